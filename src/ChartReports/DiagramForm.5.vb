@@ -1,0 +1,42 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace ChartReports
+Partial Public Class DiagramForm
+    Inherits System.Windows.Forms.Form
+
+    Sub AllesInit()
+        ' BlockValues must already be sized to at least (2, 3, 24), or this throws. Index 0 in
+        ' each dimension is never reset.
+        For GroupVorj As Integer = 1 To 2
+            For ProdVorj As Integer = 1 To 3
+                For Monat As Integer = 1 To 24
+                    BlockValues(GroupVorj, ProdVorj, Monat) = 0.0
+                Next
+            Next
+        Next
+
+        DataGroup0.Clear(ClearFlags.Content)
+        DataGroup1.Clear(ClearFlags.Content)
+        DataGroup2.Clear(ClearFlags.Content)
+        ConstantsGroup0.Clear(ClearFlags.Content)
+        ConstantsGroup1.Clear(ClearFlags.Content)
+        ConstantsGroup2.Clear(ClearFlags.Content)
+
+        List1.Rows.Count = 0
+        List20.Rows.Count = 0
+        List21.Rows.Count = 0
+
+        ' Clearing content leaves row counts unchanged, so each table is set to exactly 20 rows
+        ' here.
+        DataGroup0.Rows.Count = 20
+        DataGroup1.Rows.Count = 20
+        DataGroup2.Rows.Count = 20
+        ConstantsGroup0.Rows.Count = 20
+        ConstantsGroup1.Rows.Count = 20
+        ConstantsGroup2.Rows.Count = 20
+
+        FlexChart1.Series.Clear()
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,264 @@
+Imports C1.Win.C1FlexGrid
+Imports C1.Win.C1Sizer
+Imports C1.Win.Chart
+Imports C1.Win.Chart.Interaction
+Imports System.IO
+Imports C1.Chart.Printing
+
+Namespace ChartReports
+Partial Public Class ExpoGl2
+    Inherits Form
+
+    Private CurrentColumn As Integer
+    Private _binWidth As Single
+    Private _dataBuffer2 As Single()
+    Private _binCounts As Single()
+    Private _dataBuffer4 As Single()
+    Private _startScrollbar As AxisScrollbar
+    Private _endScrollbar As AxisScrollbar
+
+
+    Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+
+        ' Cleared on every key so that an accepted key removes the warning left by an earlier
+        ' rejected one.
+        ErrorProvider1.SetError(CType(sender, Control), "")
+
+        ' Passes digits and control keys such as Backspace. The character in
+        ' UiDefaults.DefaultValue passes only while the sender's Tag does not contain it. Tag is
+        ' read late-bound, so it must hold an object with IndexOf.
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And sender.Tag.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
+
+            ErrorProvider1.SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
+
+            ' Marking the key handled keeps it out of the control's text.
+            e.Handled = True
+
+        End If
+
+    End Sub
+
+    Private Sub AlignGridColumns(ByVal a As Object, ByVal b As EventArgs)
+
+        With Griduu
+            For CurrentColumn = 0 To .Cols.Count - 1
+                ' Columns share the width evenly after rounding. For example, 500 px over 3
+                ' columns gives 167 px each.
+                .Cols(CurrentColumn).Width = CInt(.ClientSize.Width / .Cols.Count)
+                .Cols(CurrentColumn).TextAlign = TextAlignEnum.CenterCenter
+            Next
+        End With
+
+        With Grid_2
+            ' With no fixed row, Grid_2 has no header, and its single column fills the grid.
+            .Rows.Fixed = 0
+            .Cols(0).Width = .ClientSize.Width
+            .Cols(0).TextAlign = TextAlignEnum.LeftCenter
+        End With
+
+    End Sub
+
+    Public Sub fensteroeffnen()
+        Me.StartPosition = FormStartPosition.CenterParent
+        WindowState = FormWindowState.Maximized
+    End Sub
+
+
+    Public Sub InitStartwerte()
+        Dim Text As String
+
+        _binWidth = CSng(Provis.Text)
+
+        ' Example with ProS 100, BinInputOne 10 and Provis 0.5: 100 - 10 * 0.5 / 0.5 = 90. Value 2
+        ' gives 80 and Value 3 gives 110. CSng throws on non-numeric text. The three buffers need
+        ' at least one element each.
+        _dataBuffer2(0) = CSng(ProS.Text) - CSng(BinInputOne.Text) * (1 - _binWidth) / _binWidth
+
+        Text = "Value 1: " & ProS.Text & " - " & BinInputOne.Text & " * (1 - " & Provis.Text & ") / " & Provis.Text & " = " & Format(_dataBuffer2(0), "0.00")
+
+        Grid_2.AddItem(Text)
+
+        _binCounts(0) = CSng(ProS.Text) - 2 * CSng(BinInputOne.Text) * (1 - _binWidth) / _binWidth
+
+        Text = "Value 2: " & ProS.Text & " - 2 * " & BinInputOne.Text & " * (1 - " & Provis.Text & ") / " & Provis.Text & " = " & Format(_binCounts(0), "0.00")
+
+        Grid_2.AddItem(Text)
+
+        _dataBuffer4(0) = CSng(ProS.Text) + CSng(BinInputOne.Text)
+
+        Text = "Value 3: " & ProS.Text & " + " & BinInputOne.Text & " = " & Format(_dataBuffer4(0), "0.00")
+
+        Grid_2.AddItem(Text)
+
+        ' vbTab splits the text into columns, so this row puts 1 in the first column and Value 3
+        ' in the second.
+        Griduu.AddItem(Format(1, "0") & vbTab & Format(_dataBuffer4(0), "0.00") & "")
+
+    End Sub
+
+    Public Sub SetupRangeSelector()
+
+        ' Rendered fires on every redraw, so this check adds the scrollbar and its handler only
+        ' once.
+        If _startScrollbar Is Nothing Then
+
+            If _endScrollbar Is Nothing Then
+
+                ' Erstellt das Axis-Scrollbar Interaction-Objekt
+                _startScrollbar = New AxisScrollbar(FlexChart1.AxisX)
+
+                AddHandler _startScrollbar.ValueChanged, AddressOf SyncScrollbarWithAxis
+
+            End If
+
+
+        End If
+    End Sub
+
+
+    ' Synchronisiert die Hauptachse mit dem RangeSelector-Steuerelement
+    Private Sub SyncScrollbarWithAxis(ByVal a As Object, ByVal b As EventArgs)
+        ' The axis shows only the range picked on the scrollbar.
+        FlexChart1.AxisX.Min = _startScrollbar.LowerValue
+        FlexChart1.AxisX.Max = _startScrollbar.UpperValue
+    End Sub
+
+    Private Sub HandleIgnoredEvent(ByVal a As Object, ByVal b As EventArgs)
+    End Sub
+
+    Private Sub OnChartRendered(ByVal a As Object, ByVal b As RenderEventArgs) Handles FlexChart1.Rendered
+        SetupRangeSelector()
+
+    End Sub
+
+    Public Sub FlexchartSpeichern(ByVal flexchart As FlexChart)
+
+        Dim sfd As SaveFileDialog
+        sfd = New SaveFileDialog()
+        sfd.Filter = "PNG (*.png)|*.png|JPG (*.jpg)|*.jpg|SVG (*.svg)|*.svg"
+        sfd.DefaultExt = "png"
+        sfd.FileName = "Chart"
+        sfd.OverwritePrompt = True
+        sfd.CheckPathExists = True
+        sfd.RestoreDirectory = False
+        sfd.ValidateNames = True
+        Try
+            ' Nothing is written while the chart is hidden.
+            If sfd.ShowDialog(Me) = DialogResult.OK AndAlso flexchart.Visible Then
+                Using stream As Stream = sfd.OpenFile()
+                    ' get image format from file extension
+                    Dim img As ImageFormat =
+                            CType([Enum].Parse(GetType(ImageFormat),
+                            Path.GetExtension(sfd.FileName).TrimStart("."c), True), ImageFormat)
+                    ' export image
+                    flexchart.SaveImage(stream, img, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+                End Using
+            End If
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    Public Sub FlexchartClipboard(ByVal flexchart As FlexChart)
+        Try
+
+            Dim memStream As Object
+            memStream = New MemoryStream()
+            flexchart.SaveImage(memStream, ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            ' The stream must be rewound, or Image.FromStream starts reading at its end.
+            CType(memStream, Stream).Position = 0
+
+            Clipboard.SetImage(Image.FromStream(memStream))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub FlexchartDrucken(ByVal flexchart As FlexChart)
+
+        Dim printer As ChartPrinter = New ChartPrinter(flexchart, False)
+        printer.PageSetup()
+        printer.PrinterSetup()
+        Dim scale As ChartPrinter.PrintScale
+        ' The first flag that is set wins. If none is set, scale keeps the enum's zero value.
+        If Geometry.UiDefaults.ScaleToFitFlag Then
+            scale = ChartPrinter.PrintScale.Fit
+        ElseIf Geometry.UiDefaults.ScaleNoneFlag Then
+            scale = ChartPrinter.PrintScale.None
+        ElseIf Geometry.UiDefaults.ScaleToWidthFlag Then
+            scale = ChartPrinter.PrintScale.Width
+        ElseIf Geometry.UiDefaults.ScaleToHeightFlag Then
+            scale = ChartPrinter.PrintScale.Height
+        End If
+
+        printer.Print(scale)
+
+    End Sub
+
+    Private Sub OnSaveMenuClick(ByVal a As Object, ByVal b As EventArgs)
+        FlexchartSpeichern(CType(ChartContextMenu.SourceControl, FlexChart))
+    End Sub
+
+    Private Sub OnCopyMenuClick(ByVal a As Object, ByVal b As EventArgs)
+        FlexchartClipboard(CType(ChartContextMenu.SourceControl, FlexChart))
+    End Sub
+
+    Private Sub OnPrintMenuClick(ByVal a As Object, ByVal b As EventArgs)
+        FlexchartDrucken(CType(ChartContextMenu.SourceControl, FlexChart))
+    End Sub
+
+    Private Sub OnGridExportClick(ByVal a As Object, ByVal b As EventArgs)
+        Call SetBoundProperty(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
+    End Sub
+
+    Private Sub OnGridImportClick(ByVal a As Object, ByVal b As EventArgs)
+        Call ApplyBoundSetting(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
+    End Sub
+
+    Private Sub ApplyGridCellMerge(ByVal a As Object, ByVal b As EventArgs)
+
+        Dim i As Integer
+        Dim j As Integer
+
+        ' Any other source name leaves both counts at 0.
+        If GridContextMenu.SourceControl.Name = "Griduu" Then
+            i = Griduu.Rows.Count
+            j = Griduu.Cols.Count
+
+        ElseIf GridContextMenu.SourceControl.Name = "Grid_2" Then
+            i = Grid_2.Rows.Count
+            j = Grid_2.Cols.Count
+        End If
+
+        Call SetControlPosition(CType(GridContextMenu.SourceControl, C1FlexGrid), i, j)
+
+    End Sub
+
+    Private Sub ClearGridCellMerge(ByVal a As Object, ByVal b As EventArgs)
+
+        Dim erster As Integer
+        Dim zweiter As Integer
+
+        If GridContextMenu.SourceControl.Name = "Griduu" Then
+            erster = Griduu.Rows.Count
+            zweiter = Griduu.Cols.Count
+
+        ElseIf GridContextMenu.SourceControl.Name = "Grid_2" Then
+            erster = Grid_2.Rows.Count
+            zweiter = Grid_2.Cols.Count
+        End If
+
+        Call SetControlSize(CType(GridContextMenu.SourceControl, C1FlexGrid), erster, zweiter)
+
+    End Sub
+
+    Private Sub OnGridLoadedAlign(ByVal a As Object, ByVal b As System.EventArgs)
+        ' Both arguments are Nothing, because AlignGridColumns never reads them.
+        AlignGridColumns(Nothing, Nothing)
+    End Sub
+
+    Private Sub OnSizerResizeAlign(ByVal a As Object, ByVal b As C1.Win.C1Sizer.C1SizerEventArgs)
+        AlignGridColumns(Nothing, Nothing)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,343 @@
+Namespace ChartReports
+Partial Public Class MainForm4
+    Inherits System.Windows.Forms.Form
+
+#Region "Initialize Component"
+    ''' <summary>
+    ''' The debugger steps over this method instead of into it, so walking through form construction
+    ''' skips these property assignments.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub BuildLayout()
+        ' The container has to exist before the error provider and the two context menus, because
+        ' they are constructed with it and are disposed when it is disposed.
+        _components = New System.ComponentModel.Container()
+        ' Every component is created before any property is set, since later lines wire them into
+        ' each other's item and control collections.
+        SetMainMenu(Me, New System.Windows.Forms.MenuStrip())
+        SetFileMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetOpenMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetSaveMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetExamplesMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetExample1MenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetExample2MenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetExample3MenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetEditorMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetDisplayOptionsMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetWithMapMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetOptimizationMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetAmplLocalFileMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetAmplNeosFileMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetOnlineOptimizeMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetGamsFileMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetGamsResultMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetPythonSeparator(Me, New System.Windows.Forms.ToolStripSeparator())
+        SetPythonModelMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetExitMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        ApplyErrorProvider(Me, New System.Windows.Forms.ErrorProvider(_components))
+        ConfigureSaveDialog(Me, New System.Windows.Forms.SaveFileDialog())
+        SetOpenDialog(Me, New System.Windows.Forms.OpenFileDialog())
+        SetLeftSizer(Me, New C1.Win.C1Sizer.C1Sizer())
+        SetFlowControl(Me, New Lassalle.Flow.AddFlow())
+        SetLocationGrid(Me, New C1.Win.C1FlexGrid.C1FlexGrid())
+        SetSupplyGrid(Me, New C1.Win.C1FlexGrid.C1FlexGrid())
+        SetDemandList(Me, New C1.Win.C1FlexGrid.C1FlexGrid())
+        SetRightSizer(Me, New C1.Win.C1Sizer.C1Sizer())
+        SetLayoutPanel(Me, New System.Windows.Forms.TableLayoutPanel())
+        SetNoteBox(Me, New System.Windows.Forms.TextBox())
+        SetLocationCountLabel(Me, New System.Windows.Forms.Label())
+        SetDemandCountLabel(Me, New System.Windows.Forms.Label())
+        SetNameBox(Me, New System.Windows.Forms.TextBox())
+        SetActionButton(Me, New System.Windows.Forms.Button())
+        SetGridContextMenu(Me, New System.Windows.Forms.ContextMenuStrip(_components))
+        SetCopyMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetTexClipboardMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetExcelSaveMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetPrintMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetSecondContextMenu(Me, New System.Windows.Forms.ContextMenuStrip(_components))
+        SetSvgMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetImageSaveWmfMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetImageCopyMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        SetImagePrintMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
+        ' Each suspend or begin-init here is paired with a resume or end-init further down; one
+        ' left unpaired keeps that control's layout or initialization deferred.
+        SuspendControlLayout(GetMainMenu(Me))
+        StartInitialize(GetContextMenu(Me))
+        StartInitialize(GetLeftSizer(Me))
+        SuspendSizerLayout(GetLeftSizer(Me))
+        StartInitialize(GetLocationGrid(Me))
+        StartInitialize(GetSupplyGrid(Me))
+        StartInitialize(GetDemandList(Me))
+        StartInitialize(GetRightSizer(Me))
+        SuspendSizerLayout(GetRightSizer(Me))
+        SuspendControlLayout(GetLayoutPanel(Me))
+        SuspendControlLayout(GetHostControl(Me))
+        SuspendControlLayout(GetRootPanel(Me))
+        SuspendHostLayout(Me)
+        ' The order of this array is the left-to-right order of the top menu; the same holds for
+        ' each drop-down array below.
+        AddToolStripItems(GetToolStripItems(GetMainMenu(Me)), New System.Windows.Forms.ToolStripItem() {GetFileMenuItem(Me), GetExamplesMenuItem(Me), GetEditorMenuItem(Me), GetDisplayOptionsMenuItem(Me), GetOptimizationMenuItem(Me), GetExitMenuItem(Me)})
+        SetControlLocation(GetMainMenu(Me), New System.Drawing.Point(0, 0))
+        SetControlName(GetMainMenu(Me), ResolveLocalizedText(58))
+        SetControlSize(GetMainMenu(Me), New System.Drawing.Size(800, 24))
+        SetControlTabIndex(GetMainMenu(Me), 0)
+        SetControlText(GetMainMenu(Me), ResolveLocalizedText(58))
+        AddToolStripItems(GetDropDownItems(GetFileMenuItem(Me)), New System.Windows.Forms.ToolStripItem() {GetOpenToolStripMenuItem(Me), GetSaveToolStripMenuItem(Me)})
+        SetToolStripItemName(GetFileMenuItem(Me), ResolveLocalizedText(82))
+        SetToolStripItemSize(GetFileMenuItem(Me), New System.Drawing.Size(46, 20))
+        SetToolStripItemText(GetFileMenuItem(Me), ResolveLocalizedText(130))
+        SetToolStripItemName(GetOpenToolStripMenuItem(Me), ResolveLocalizedText(146))
+        SetToolStripItemSize(GetOpenToolStripMenuItem(Me), New System.Drawing.Size(126, 22))
+        SetToolStripItemText(GetOpenToolStripMenuItem(Me), ResolveLocalizedText(2662))
+        SetToolStripItemName(GetSaveToolStripMenuItem(Me), ResolveLocalizedText(212))
+        SetToolStripItemSize(GetSaveToolStripMenuItem(Me), New System.Drawing.Size(126, 22))
+        SetToolStripItemText(GetSaveToolStripMenuItem(Me), ResolveLocalizedText(2680))
+        AddToolStripItems(GetDropDownItems(GetExamplesMenuItem(Me)), New System.Windows.Forms.ToolStripItem() {GetExample1MenuItem(Me), GetExample2MenuItem(Me), GetExample3MenuItem(Me)})
+        SetToolStripItemName(GetExamplesMenuItem(Me), ResolveLocalizedText(290))
+        SetToolStripItemSize(GetExamplesMenuItem(Me), New System.Drawing.Size(65, 20))
+        SetToolStripItemText(GetExamplesMenuItem(Me), ResolveLocalizedText(346))
+        SetToolStripItemName(GetExample1MenuItem(Me), ResolveLocalizedText(370))
+        SetToolStripItemSize(GetExample1MenuItem(Me), New System.Drawing.Size(123, 22))
+        SetToolStripItemText(GetExample1MenuItem(Me), ResolveLocalizedText(426))
+        SetToolStripItemName(GetExample2MenuItem(Me), ResolveLocalizedText(452))
+        SetToolStripItemSize(GetExample2MenuItem(Me), New System.Drawing.Size(123, 22))
+        SetToolStripItemText(GetExample2MenuItem(Me), ResolveLocalizedText(508))
+        SetToolStripItemName(GetExample3MenuItem(Me), ResolveLocalizedText(534))
+        SetToolStripItemSize(GetExample3MenuItem(Me), New System.Drawing.Size(123, 22))
+        SetToolStripItemText(GetExample3MenuItem(Me), ResolveLocalizedText(590))
+        SetToolStripItemName(GetEditorMenuItem(Me), ResolveLocalizedText(32070))
+        SetToolStripItemSize(GetEditorMenuItem(Me), New System.Drawing.Size(95, 20))
+        SetToolStripItemText(GetEditorMenuItem(Me), ResolveLocalizedText(32120))
+        AddToolStripItems(GetDropDownItems(GetDisplayOptionsMenuItem(Me)), New System.Windows.Forms.ToolStripItem() {GetMapMenuItem(Me)})
+        SetToolStripItemName(GetDisplayOptionsMenuItem(Me), ResolveLocalizedText(267582))
+        SetToolStripItemSize(GetDisplayOptionsMenuItem(Me), New System.Drawing.Size(69, 20))
+        SetToolStripItemText(GetDisplayOptionsMenuItem(Me), ResolveLocalizedText(41948))
+        SetToolStripItemName(GetMapMenuItem(Me), ResolveLocalizedText(267658))
+        SetToolStripItemSize(GetMapMenuItem(Me), New System.Drawing.Size(180, 22))
+        SetToolStripItemText(GetMapMenuItem(Me), ResolveLocalizedText(54272))
+        ' The separator sits between the GAMS result item and the Python item, so reordering this
+        ' array moves the divider too.
+        AddToolStripItems(GetDropDownItems(GetOptimizationMenuItem(Me)), New System.Windows.Forms.ToolStripItem() {GetAmplLocalFileMenuItem(Me), GetAmplNeosFileMenuItem(Me), GetOnlineOptimizeMenuItem(Me), GetGamsFileMenuItem(Me), GetGamsResultImportMenuItem(Me), GetPythonSeparator(Me), GetPythonModelMenuItem(Me)})
+        SetToolStripItemName(GetOptimizationMenuItem(Me), ResolveLocalizedText(3360))
+        SetToolStripItemSize(GetOptimizationMenuItem(Me), New System.Drawing.Size(87, 20))
+        SetToolStripItemText(GetOptimizationMenuItem(Me), ResolveLocalizedText(145132))
+        SetToolStripItemName(GetAmplLocalFileMenuItem(Me), ResolveLocalizedText(3442))
+        SetToolStripItemSize(GetAmplLocalFileMenuItem(Me), New System.Drawing.Size(246, 22))
+        SetToolStripItemText(GetAmplLocalFileMenuItem(Me), ResolveLocalizedText(3524))
+        SetToolStripItemName(GetAmplNeosFileMenuItem(Me), ResolveLocalizedText(3584))
+        SetToolStripItemSize(GetAmplNeosFileMenuItem(Me), New System.Drawing.Size(246, 22))
+        SetToolStripItemText(GetAmplNeosFileMenuItem(Me), ResolveLocalizedText(3664))
+        SetToolStripItemName(GetOnlineOptimizeMenuItem(Me), ResolveLocalizedText(3722))
+        SetToolStripItemSize(GetOnlineOptimizeMenuItem(Me), New System.Drawing.Size(246, 22))
+        SetToolStripItemText(GetOnlineOptimizeMenuItem(Me), ResolveLocalizedText(3792))
+        SetToolStripItemName(GetGamsFileMenuItem(Me), ResolveLocalizedText(3942))
+        SetToolStripItemSize(GetGamsFileMenuItem(Me), New System.Drawing.Size(246, 22))
+        SetToolStripItemText(GetGamsFileMenuItem(Me), ResolveLocalizedText(58398))
+        SetToolStripItemName(GetGamsResultImportMenuItem(Me), ResolveLocalizedText(4026))
+        SetToolStripItemSize(GetGamsResultImportMenuItem(Me), New System.Drawing.Size(246, 22))
+        SetToolStripItemText(GetGamsResultImportMenuItem(Me), ResolveLocalizedText(58410))
+        SetToolStripItemName(GetPythonSeparator(Me), ResolveLocalizedText(4130))
+        SetToolStripItemSize(GetPythonSeparator(Me), New System.Drawing.Size(243, 6))
+        SetToolStripItemName(GetPythonModelMenuItem(Me), ResolveLocalizedText(4182))
+        SetToolStripItemSize(GetPythonModelMenuItem(Me), New System.Drawing.Size(246, 22))
+        SetToolStripItemText(GetPythonModelMenuItem(Me), ResolveLocalizedText(4244))
+        SetToolStripItemName(GetExitMenuItem(Me), ResolveLocalizedText(696))
+        SetToolStripItemSize(GetExitMenuItem(Me), New System.Drawing.Size(45, 20))
+        SetToolStripItemText(GetExitMenuItem(Me), ResolveLocalizedText(742))
+        SetErrorProviderContainer(GetContextMenu(Me), Me)
+        SetFileDialogFileName(GetOpenFileDialog(Me), ResolveLocalizedText(5114))
+        ' The sizer arranges its children by the grid set at 145, so the locations and sizes below
+        ' are starting bounds. They tile the 800x520 area: columns 4+346+4+442+4 = 800 and rows
+        ' 4+88+4+198+4+218+4 = 520.
+        AddControlToCollection(GetChildControls(GetLeftSizer(Me)), GetAddFlow(Me))
+        AddControlToCollection(GetChildControls(GetLeftSizer(Me)), GetLocationGrid(Me))
+        AddControlToCollection(GetChildControls(GetLeftSizer(Me)), GetSupplyGrid(Me))
+        AddControlToCollection(GetChildControls(GetLeftSizer(Me)), GetDemandList(Me))
+        AddControlToCollection(GetChildControls(GetLeftSizer(Me)), GetRightSizer(Me))
+        ' Fill takes whatever client area the top-docked menu leaves, which is why the start
+        ' location is 24 pixels down.
+        SetControlDock(GetLeftSizer(Me), System.Windows.Forms.DockStyle.Fill)
+        SetSizerGridDefinition(GetLeftSizer(Me), ResolveLocalizedText(267720))
+        SetControlImeMode(GetLeftSizer(Me), System.Windows.Forms.ImeMode.NoControl)
+        SetControlLocation(GetLeftSizer(Me), New System.Drawing.Point(0, 24))
+        SetControlName(GetLeftSizer(Me), ResolveLocalizedText(934))
+        SetControlSize(GetLeftSizer(Me), New System.Drawing.Size(800, 520))
+        SetControlTabIndex(GetLeftSizer(Me), 1)
+        ' The sizers take no focus themselves, so tabbing passes straight to their children.
+        SetControlTabStop(GetLeftSizer(Me), False)
+        SetControlFont(GetAddFlow(Me), New System.Drawing.Font(CStr(ResolveLocalizedText(2466)), 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte)))
+        SetControlLocation(GetAddFlow(Me), New System.Drawing.Point(354, 96))
+        SetControlName(GetAddFlow(Me), ResolveLocalizedText(32550))
+        SetControlSize(GetAddFlow(Me), New System.Drawing.Size(442, 198))
+        ' Tab order follows TabIndex, not position: counters panel 2, demand list 3, supply grid
+        ' 4, location grid 5, diagram 6.
+        SetControlTabIndex(GetAddFlow(Me), 6)
+        ' All three grids get the same column-info value, so their column layouts start alike.
+        SetGridColumnInfo(GetLocationGrid(Me), ResolveLocalizedText(1268))
+        SetControlLocation(GetLocationGrid(Me), New System.Drawing.Point(4, 298))
+        SetControlMargin(GetLocationGrid(Me), New System.Windows.Forms.Padding(2))
+        SetControlName(GetLocationGrid(Me), ResolveLocalizedText(4756))
+        SetControlSize(GetLocationGrid(Me), New System.Drawing.Size(346, 218))
+        SetControlTabIndex(GetLocationGrid(Me), 5)
+        SetGridColumnInfo(GetSupplyGrid(Me), ResolveLocalizedText(1268))
+        SetControlLocation(GetSupplyGrid(Me), New System.Drawing.Point(4, 96))
+        SetControlMargin(GetSupplyGrid(Me), New System.Windows.Forms.Padding(2))
+        SetControlName(GetSupplyGrid(Me), ResolveLocalizedText(1318))
+        SetControlSize(GetSupplyGrid(Me), New System.Drawing.Size(346, 198))
+        SetControlTabIndex(GetSupplyGrid(Me), 4)
+        SetGridColumnInfo(GetDemandList(Me), ResolveLocalizedText(1268))
+        SetControlLocation(GetDemandList(Me), New System.Drawing.Point(354, 298))
+        SetControlMargin(GetDemandList(Me), New System.Windows.Forms.Padding(2))
+        SetControlName(GetDemandList(Me), ResolveLocalizedText(32454))
+        SetControlSize(GetDemandList(Me), New System.Drawing.Size(442, 218))
+        SetControlTabIndex(GetDemandList(Me), 3)
+        AddControlToCollection(GetChildControls(GetRightSizer(Me)), GetLayoutPanel(Me))
+        SetSizerGridDefinition(GetRightSizer(Me), ResolveLocalizedText(267964))
+        SetControlImeMode(GetRightSizer(Me), System.Windows.Forms.ImeMode.NoControl)
+        SetControlLocation(GetRightSizer(Me), New System.Drawing.Point(4, 4))
+        SetControlName(GetRightSizer(Me), ResolveLocalizedText(4914))
+        SetControlSize(GetRightSizer(Me), New System.Drawing.Size(346, 88))
+        SetControlTabIndex(GetRightSizer(Me), 2)
+        SetControlTabStop(GetRightSizer(Me), False)
+        ' Three columns use the default ColumnStyle, which is AutoSize; only the third is a fixed
+        ' 40-pixel gap before the button.
+        SetTableColumnCount(GetLayoutPanel(Me), 4)
+        AddTableColumnStyle(GetTableColumnStyles(GetLayoutPanel(Me)), New System.Windows.Forms.ColumnStyle())
+        AddTableColumnStyle(GetTableColumnStyles(GetLayoutPanel(Me)), New System.Windows.Forms.ColumnStyle())
+        AddTableColumnStyle(GetTableColumnStyles(GetLayoutPanel(Me)), New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
+        AddTableColumnStyle(GetTableColumnStyles(GetLayoutPanel(Me)), New System.Windows.Forms.ColumnStyle())
+        ' Arguments after the control are column then row: labels in column 0, boxes in column 1,
+        ' button in column 3.
+        AddTableControl(GetTableControls(GetLayoutPanel(Me)), GetNbBox(Me), 1, 1)
+        AddTableControl(GetTableControls(GetLayoutPanel(Me)), GetLocationCountLabel(Me), 0, 0)
+        AddTableControl(GetTableControls(GetLayoutPanel(Me)), GetDemandCountLabel(Me), 0, 1)
+        AddTableControl(GetTableControls(GetLayoutPanel(Me)), GetNaBox(Me), 1, 0)
+        AddTableControl(GetTableControls(GetLayoutPanel(Me)), GetActionButton(Me), 3, 0)
+        SetControlLocation(GetLayoutPanel(Me), New System.Drawing.Point(4, 4))
+        SetControlName(GetLayoutPanel(Me), ResolveLocalizedText(954))
+        ' Rows 0 and 1 are fixed at 36 pixels; row 2 uses the default RowStyle (AutoSize) and
+        ' takes the remaining space.
+        SetTableRowCount(GetLayoutPanel(Me), 3)
+        AddTableRowStyle(GetTableRowStyles(GetLayoutPanel(Me)), New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 36.0!))
+        AddTableRowStyle(GetTableRowStyles(GetLayoutPanel(Me)), New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 36.0!))
+        AddTableRowStyle(GetTableRowStyles(GetLayoutPanel(Me)), New System.Windows.Forms.RowStyle())
+        SetControlSize(GetLayoutPanel(Me), New System.Drawing.Size(551, 80))
+        SetControlTabIndex(GetLayoutPanel(Me), 0)
+        SetControlAnchor(GetNbBox(Me), System.Windows.Forms.AnchorStyles.Left)
+        ' A left anchor centers the 20-pixel box vertically in its 36-pixel row: (36-20)/2 = 8, so
+        ' 44 = 36 + 8 in the second row.
+        SetControlLocation(GetNbBox(Me), New System.Drawing.Point(125, 44))
+        SetControlName(GetNbBox(Me), ResolveLocalizedText(268140))
+        SetControlSize(GetNbBox(Me), New System.Drawing.Size(50, 20))
+        SetControlTabIndex(GetNbBox(Me), 4)
+        SetControlAnchor(GetLocationCountLabel(Me), System.Windows.Forms.AnchorStyles.Left)
+        ' With AutoSize the label sizes itself to its text, so the stored size only matters until
+        ' the text is measured.
+        SetLabelAutoSize(GetLocationCountLabel(Me), True)
+        ' Same centering as the boxes: (36-13)/2 rounds to 11, and 47 = 36 + 11 for the second
+        ' label.
+        SetControlLocation(GetLocationCountLabel(Me), New System.Drawing.Point(3, 11))
+        SetControlName(GetLocationCountLabel(Me), ResolveLocalizedText(268154))
+        SetControlSize(GetLocationCountLabel(Me), New System.Drawing.Size(112, 13))
+        SetControlTabIndex(GetLocationCountLabel(Me), 0)
+        SetLabelText(GetLocationCountLabel(Me), ResolveLocalizedText(268194))
+        SetControlAnchor(GetDemandCountLabel(Me), System.Windows.Forms.AnchorStyles.Left)
+        SetLabelAutoSize(GetDemandCountLabel(Me), True)
+        SetControlLocation(GetDemandCountLabel(Me), New System.Drawing.Point(3, 47))
+        SetControlName(GetDemandCountLabel(Me), ResolveLocalizedText(268244))
+        SetControlSize(GetDemandCountLabel(Me), New System.Drawing.Size(116, 13))
+        SetControlTabIndex(GetDemandCountLabel(Me), 1)
+        SetLabelText(GetDemandCountLabel(Me), ResolveLocalizedText(268292))
+        SetControlAnchor(GetNaBox(Me), System.Windows.Forms.AnchorStyles.Left)
+        ' x = 125 follows from column 0 auto-sizing to the wider 116-pixel label: 3 + 116 + 3
+        ' margins = 122, plus the box's own 3-pixel margin.
+        SetControlLocation(GetNaBox(Me), New System.Drawing.Point(125, 8))
+        SetControlName(GetNaBox(Me), ResolveLocalizedText(268342))
+        SetControlSize(GetNaBox(Me), New System.Drawing.Size(50, 20))
+        SetControlTabIndex(GetNaBox(Me), 3)
+        ' x = 221 is column 1 ending at 125 + 50 + 3 = 178, then the 40-pixel column to 218, plus
+        ' a 3-pixel margin.
+        SetControlLocation(GetActionButton(Me), New System.Drawing.Point(221, 3))
+        SetControlName(GetActionButton(Me), ResolveLocalizedText(5022))
+        ' Spanning both 36-pixel rows gives the button a 72-pixel cell beside both counters.
+        SetTableRowSpan(GetLayoutPanel(Me), GetActionButton(Me), 2)
+        SetControlSize(GetActionButton(Me), New System.Drawing.Size(75, 21))
+        SetControlTabIndex(GetActionButton(Me), 0)
+        SetButtonText(GetActionButton(Me), ResolveLocalizedText(672))
+        SetButtonVisualStyleBackColor(GetActionButton(Me), True)
+        AddToolStripItems(GetToolStripItems(GetHostControl(Me)), New System.Windows.Forms.ToolStripItem() {GetCopyMenuItem(Me), GetTeXClipboardMenuItem(Me), GetExcelSaveMenuItem(Me), GetPrintMenuItem(Me)})
+        SetControlName(GetHostControl(Me), ResolveLocalizedText(1728))
+        ' None of these items gets an image, so the image margin is hidden and the 168-pixel item
+        ' width covers the text only.
+        SetDropDownShowImageMargin(GetHostControl(Me), False)
+        SetControlSize(GetHostControl(Me), New System.Drawing.Size(169, 92))
+        SetToolStripItemName(GetCopyMenuItem(Me), ResolveLocalizedText(1766))
+        SetToolStripItemSize(GetCopyMenuItem(Me), New System.Drawing.Size(168, 22))
+        SetToolStripItemText(GetCopyMenuItem(Me), ResolveLocalizedText(1820))
+        SetToolStripItemName(GetTeXClipboardMenuItem(Me), ResolveLocalizedText(1840))
+        SetToolStripItemSize(GetTeXClipboardMenuItem(Me), New System.Drawing.Size(168, 22))
+        SetToolStripItemText(GetTeXClipboardMenuItem(Me), ResolveLocalizedText(1920))
+        SetToolStripItemName(GetExcelSaveMenuItem(Me), ResolveLocalizedText(1966))
+        SetToolStripItemSize(GetExcelSaveMenuItem(Me), New System.Drawing.Size(168, 22))
+        SetToolStripItemText(GetExcelSaveMenuItem(Me), ResolveLocalizedText(2042))
+        SetToolStripItemName(GetPrintMenuItem(Me), ResolveLocalizedText(2088))
+        SetToolStripItemSize(GetPrintMenuItem(Me), New System.Drawing.Size(168, 22))
+        SetToolStripItemText(GetPrintMenuItem(Me), ResolveLocalizedText(2140))
+        AddToolStripItems(GetToolStripItems(GetRootPanel(Me)), New System.Windows.Forms.ToolStripItem() {GetAfSvgMenuItem(Me), GetImageSaveWmfMenuItem(Me), GetImageCopyMenuItem(Me), GetImagePrintMenuItem(Me)})
+        SetControlName(GetRootPanel(Me), ResolveLocalizedText(1414))
+        SetControlSize(GetRootPanel(Me), New System.Drawing.Size(198, 92))
+        SetToolStripItemName(GetAfSvgMenuItem(Me), ResolveLocalizedText(175276))
+        SetToolStripItemSize(GetAfSvgMenuItem(Me), New System.Drawing.Size(197, 22))
+        SetToolStripItemText(GetAfSvgMenuItem(Me), ResolveLocalizedText(31918))
+        SetToolStripItemName(GetImageSaveWmfMenuItem(Me), ResolveLocalizedText(31962))
+        SetToolStripItemSize(GetImageSaveWmfMenuItem(Me), New System.Drawing.Size(197, 22))
+        SetToolStripItemText(GetImageSaveWmfMenuItem(Me), ResolveLocalizedText(268356))
+        SetToolStripItemName(GetImageCopyMenuItem(Me), ResolveLocalizedText(1548))
+        SetToolStripItemSize(GetImageCopyMenuItem(Me), New System.Drawing.Size(197, 22))
+        SetToolStripItemText(GetImageCopyMenuItem(Me), ResolveLocalizedText(1610))
+        SetToolStripItemName(GetImagePrintMenuItem(Me), ResolveLocalizedText(1640))
+        SetToolStripItemSize(GetImagePrintMenuItem(Me), New System.Drawing.Size(197, 22))
+        SetToolStripItemText(GetImagePrintMenuItem(Me), ResolveLocalizedText(1700))
+        ' At run time every size and location above is scaled by the actual font's average
+        ' character size over 6x13. For example, a 7x15 font stretches widths by 7/6. These two
+        ' lines must stay before the form's resume at 285, where the scaling is applied.
+        SetAutoScaleDimensions(Me, New System.Drawing.SizeF(6.0!, 13.0!))
+        SetAutoScaleMode(Me, System.Windows.Forms.AutoScaleMode.Font)
+        ' 800x544 is the 24-pixel menu plus the 520-pixel sizer.
+        SetFormClientSize(Me, New System.Drawing.Size(800, 544))
+        ' The sizer is added before the menu so the menu ends up later in the collection. Docking
+        ' processes the later control first, so the menu claims the top strip and Fill gets the
+        ' rest; reversing the two adds lets the sizer cover the menu area.
+        AddControlToCollection(GetControls(Me), GetLeftSizer(Me))
+        AddControlToCollection(GetControls(Me), GetMainMenu(Me))
+        ' Registering the strip as the form's main menu gives it Alt-key activation.
+        SetFormMainMenuStrip(Me, GetMainMenu(Me))
+        SetFormIdentifier(Me, ResolveLocalizedText(239538))
+        SetFormTitle(Me, ResolveLocalizedText(249614))
+        ' Resuming with False and then laying out once explicitly avoids a second pass per
+        ' control.
+        ResumeControlLayout(GetMainMenu(Me), False)
+        ApplyControlLayout(GetMainMenu(Me))
+        ' Grids and sizers end initialization before the sizers resume layout, so the sizers lay
+        ' out children whose initialization is complete.
+        EndInitialize(GetContextMenu(Me))
+        EndInitialize(GetLeftSizer(Me))
+        ResumeSizerLayout(GetLeftSizer(Me), False)
+        EndInitialize(GetLocationGrid(Me))
+        EndInitialize(GetSupplyGrid(Me))
+        EndInitialize(GetDemandList(Me))
+        EndInitialize(GetRightSizer(Me))
+        ResumeSizerLayout(GetRightSizer(Me), False)
+        ResumeControlLayout(GetLayoutPanel(Me), False)
+        ApplyControlLayout(GetLayoutPanel(Me))
+        ResumeControlLayout(GetHostControl(Me), False)
+        ResumeControlLayout(GetRootPanel(Me), False)
+        ' The form resumes last, so its single layout and autoscale pass sees every child already
+        ' configured.
+        ResumeControlLayoutDeferred(Me, False)
+        RefreshControlLayout(Me)
+    End Sub
+
+#End Region
+End Class
+End Namespace

@@ -1,0 +1,202 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace ChartReports
+Partial Public Class MainForm5
+    Inherits Form
+
+#Region "Declarations"
+    Dim _bufferPrimary(), IDForTablesUebergabe(), ObjectTypeFromDB(), _currentRoute() As Integer
+    Dim _rowCount As Integer
+    Dim _currentNode As Integer
+    Dim GridColSchonAufgemacht As Boolean
+    Dim _costs() As Double
+#End Region
+
+    Public Sub NumeinFG(sender As Object, e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
+        ' Clears the previous error on every keystroke, so a message shows only for the key just
+        ' rejected.
+        ErrorProvider1.SetError(IstWertFG.Editor, "")
+        ' Row 0 and column 0 hold labels, so keys typed there are not filtered.
+        If e.Col > 0 And e.Row > 0 Then
+            ' VB's And binds tighter than Or, so the decimal separator is accepted only while the
+            ' editor text does not already contain one. Digits and control keys such as Backspace
+            ' always pass.
+            If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And IstWertFG.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1 Then
+            Else
+                ErrorProvider1.SetError(IstWertFG.Editor, Localization.SharedState.OkOnly2)
+                e.Handled = True
+            End If
+        End If
+    End Sub
+
+#Region "Spaltenbreite"
+
+    Private Sub ApplyCellStyles(ByVal a As Object, ByVal b As EventArgs)
+
+        Dim r As Integer
+        Dim range As CellRange
+        Dim rangesum As CellRange
+
+        Try
+            ' A count of zero falls back to 10 columns.
+            If _rowCount = 0 Then
+                _rowCount = 10
+            End If
+
+            With nodegridnums
+                .Cols.Count = 1
+                .Cols.Fixed = 0
+                .Cols(0).Width = .ClientSize.Width
+                .Cols(0).TextAlign = TextAlignEnum.LeftCenter
+                .Cols(0).TextAlignFixed = TextAlignEnum.LeftCenter
+            End With
+
+            With IstWertFG
+                .Cols.Count = _rowCount + 1
+                .Cols.Fixed = 0
+                For r = 0 To .Cols.Count - 1
+                    ' At most 10 columns share the visible width. For example, width 500 with 4
+                    ' nodes gives 100 per column, and with 20 nodes each column is 50 and the grid
+                    ' scrolls.
+                    .Cols(r).Width = CInt(.ClientSize.Width / Math.Min(_rowCount + 1, 10))
+                    .Cols(r).TextAlign = TextAlignEnum.CenterCenter
+                    .Cols(r).TextAlignFixed = TextAlignEnum.CenterCenter
+                Next
+                range = .GetCellRange(0, 0, 0, .Cols.Count - 1)
+                range.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
+                range.StyleNew.ForeColor = Color.Blue
+                range = .GetCellRange(0, 0, .Rows.Count - 1, 0)
+                range.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
+                range.StyleNew.ForeColor = Color.Blue
+            End With
+
+            With ZQsum
+                .Cols.Count = _rowCount + 1
+                ' Unlike IstWertFG, ZQsum keeps column 0 fixed.
+                .Cols.Fixed = 1
+                For r = 0 To .Cols.Count - 1
+                    .Cols(r).Width = CInt(.ClientSize.Width / Math.Min(_rowCount + 1, 10))
+                    .Cols(r).TextAlign = TextAlignEnum.CenterCenter
+                    .Cols(r).TextAlignFixed = TextAlignEnum.CenterCenter
+                Next
+                rangesum = .GetCellRange(0, 0, 0, .Cols.Count - 1)
+                rangesum.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
+                rangesum.StyleNew.ForeColor = Color.Blue
+                rangesum = .GetCellRange(0, 0, .Rows.Count - 1, 0)
+                rangesum.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
+                rangesum.StyleNew.ForeColor = Color.Blue
+            End With
+        Catch ex As Exception
+        End Try
+
+        bild3()
+
+    End Sub
+#End Region
+
+#Region "Grid Aufbau der Koten"
+    Public Sub Gridauf(numNodes As Integer) 'numNodes ist die Anzahl der Knoten 
+        Dim A As Integer
+        Dim B As Integer
+
+        ZQsum.Rows.Count = 0
+        nodegridnums.Rows.Count = 0
+
+        IstWertFG.Cols.Count = _rowCount + 1
+        ' One header row, one row per node and a final total row. For example, 5 nodes give 7
+        ' rows, and row 6 holds the total.
+        IstWertFG.Rows.Count = _rowCount + 1 + 1
+        IstWertFG.BeginUpdate()
+        IstWertFG(0, 0) = ""
+        IstWertFG.Clear(ClearFlags.Content)
+
+        For A = 1 To _rowCount
+            IstWertFG(0, A) = Geometry.UiDefaults.LabelTexts(A)
+            IstWertFG(A, 0) = Geometry.UiDefaults.LabelTexts(A)
+        Next
+        IstWertFG(_rowCount + 1, 0) = Localization.SharedState.TotalLabel
+
+        For A = 1 To _rowCount
+            For B = 1 To _rowCount
+                ' The diagonal, a node paired with itself, stays blank.
+                If A = B Then
+                    IstWertFG(A, B) = ""
+                Else
+                    IstWertFG(A, B) = Format(Geometry.UiDefaults.Slots(A, B), "")
+                End If
+            Next
+        Next
+        IstWertFG(0, 0) = ""
+
+        For B = 1 To _rowCount
+            ' _costs is read from index 1 to _rowCount, so it needs at least _rowCount + 1
+            ' elements.
+            IstWertFG(_rowCount + 1, B) = _costs(B)
+        Next
+
+        ApplyCellStyles(Nothing, Nothing)
+        IstWertFG.EndUpdate()
+
+    End Sub
+#End Region
+
+#Region "NeuEinlesen()/Speichern und Übergabe"
+
+    Private Sub ResetState(ByVal a As Object, ByVal b As EventArgs)
+        Dim count As Integer
+
+        ' Values are pushed out before the dialog opens, so the editor works on the current data.
+        DatenUebergabe()
+        Geometry.UiDefaults.EmptyText = ""
+        My.Forms.EditorForm.ShowDialog(Me)
+
+        AddFlow.Items.Clear()
+
+        IstWertFG.BeginUpdate()
+        IstWertFG.Clear(ClearFlags.Content)
+        IstWertFG.EndUpdate()
+
+        ' Reloads the data after the dialog closes. The count and the grid are rebuilt from the
+        ' new _rowCount.
+        DatenUebernahme()
+        NodeCountTextBox.Text = Format(_rowCount)
+        Gridauf(_rowCount)
+        GridColSchonAufgemacht = False
+
+        ' Indexes 1 to 30 are written, so both arrays need at least 31 elements.
+        For count = 1 To 30
+            ObjectTypeFromDB(count) = 0
+            _currentRoute(count) = 0
+        Next
+
+        _currentNode = 0
+        Array.Clear(IDForTablesUebergabe, 0, IDForTablesUebergabe.Length)
+        Array.Clear(_bufferPrimary, 0, IDForTablesUebergabe.Length)
+        Array.Clear(_currentRoute, 0, _currentRoute.Length)
+        GridColSchonAufgemacht = False
+
+        bild3()
+        Button1.Text = "" & Localization.SharedState.ButtonSuffix
+        ApplyCellStyles(Nothing, Nothing)
+
+    End Sub
+#End Region
+
+#Region "Übergabe"
+
+    Public Sub DatenUebergabe()
+
+        Dim number As Integer
+        Dim maxzeilen As Integer
+        maxzeilen = Geometry.UiDefaults.LinkCount
+
+        ' With a LinkCount of zero, nothing is copied.
+        For number = 1 To maxzeilen
+            Geometry.UiDefaults.ResultTable(number, 1) = Geometry.UiDefaults.Slots(Geometry.UiDefaults.LinkTable(number, 1), Geometry.UiDefaults.LinkTable(number, 2))
+        Next
+
+    End Sub
+#End Region
+
+End Class
+End Namespace

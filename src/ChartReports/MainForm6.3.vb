@@ -1,0 +1,227 @@
+Imports C1.Win.C1FlexGrid
+Imports C1.Win.C1Sizer
+Imports System.Drawing.Imaging
+
+Namespace ChartReports
+Partial Public Class MainForm6
+    Inherits System.Windows.Forms.Form
+
+    Private Sub ResizeGridColumns(ByVal sender As Object, ByVal e As C1SizerEventArgs)
+        Dim idx As Integer
+        For idx = 0 To ResultPanel.Cols.Count - 1
+            ' Each column gets an equal share of the client width, rounded by CInt. For example,
+            ' 1000 px over 3 columns gives 333 px each, so 1 px is left over. With no columns the
+            ' loop body never runs, so there is no division by zero.
+            ResultPanel.Cols(idx).Width = CInt(ResultPanel.ClientSize.Width / ResultPanel.Cols.Count)
+            ResultPanel.Cols(idx).TextAlign = TextAlignEnum.CenterCenter
+            ResultPanel.Cols(idx).TextAlignFixed = TextAlignEnum.CenterCenter
+        Next idx
+        Call ResultPanel.EndUpdate()
+
+        ' Expects SecondList to have at least one column. That column takes the full client width.
+        SecondList.Cols(0).Width = SecondList.ClientSize.Width
+        Call bild3(0)
+
+    End Sub
+
+    Private Sub SetGridOptionsOnShow(ByVal sender As Object, ByVal e As EventArgs)
+        Call SetDynamicValue(CType(ContextMenu1.SourceControl, C1FlexGrid), ResolveExternalObject(2540))
+
+    End Sub
+
+    Private Sub ResetGridOptions(ByVal sender As Object, ByVal e As EventArgs)
+        Call InvokeDynamicAction(CType(ContextMenu1.SourceControl, C1FlexGrid), ResolveExternalObject(2540))
+    End Sub
+
+    Private Sub RefreshGridRange(ByVal sender As Object, ByVal e As EventArgs)
+        Dim idx As Integer
+        Dim idz As Integer
+        ' The menu's source grid is picked by its Name. If no name matches, both counts stay 0 and
+        ' 0,0 is passed on.
+        If ContextMenu1.SourceControl.Name = ResolveExternalObject(32454) Then
+            idx = SecondList.Rows.Count
+            idz = SecondList.Cols.Count
+        ElseIf ContextMenu1.SourceControl.Name = ResolveExternalObject(1318) Then
+            idx = SystemPanel.Rows.Count
+            idz = SystemPanel.Cols.Count
+        ElseIf ContextMenu1.SourceControl.Name = ResolveExternalObject(4756) Then
+            idx = ResultPanel.Rows.Count
+            idz = ResultPanel.Cols.Count
+        End If
+        ' The cast requires the menu to have been opened on a C1FlexGrid.
+        Call SetDynamicCell(CType(ContextMenu1.SourceControl, C1FlexGrid), idx, idz)
+    End Sub
+
+    Private Sub ApplyGridRange(ByVal sender As Object, ByVal e As EventArgs)
+        ' If no branch matches, idx and idz are both passed as 0.
+        Dim idx As Integer = 0
+        Dim idz As Integer
+        If ContextMenu1.SourceControl.Name = ResolveExternalObject(32454) Then
+            idx = SecondList.Rows.Count
+            idz = SecondList.Cols.Count
+        ElseIf ContextMenu1.SourceControl.Name = ResolveExternalObject(1318) Then
+            idx = SystemPanel.Rows.Count
+            idz = SystemPanel.Cols.Count
+        ElseIf ContextMenu1.SourceControl.Name = ResolveExternalObject(4756) Then
+            idx = ResultPanel.Rows.Count
+            idz = ResultPanel.Cols.Count
+        End If
+        Call InvokeDynamicCell(CType(ContextMenu1.SourceControl, C1FlexGrid), idx, idz)
+    End Sub
+
+
+    Public Sub afChartSpeichern()
+        Call afsaveImageAs()
+    End Sub
+
+    Public Sub afChartClipboard()
+        Dim afmetaImage As System.Drawing.Imaging.Metafile
+
+        ' Every item is made selectable and selected before the export and cleared afterwards.
+        ' Items end up unselectable whatever their earlier state was. If the export or clipboard
+        ' call throws, they stay selected.
+        For Each Item As Lassalle.Flow.Item In AddFlow.Items
+            Item.Selectable = True
+            Item.Selected = True
+        Next
+
+        afmetaImage = AddFlow.ExportMetafile(True, True, False)
+        Call PutMetafileOnClipboard(Me.Handle, afmetaImage)
+
+        For Each Item As Lassalle.Flow.Item In AddFlow.Items
+            Item.Selected = False
+            Item.Selectable = False
+        Next
+    End Sub
+
+    Public Function getSize() As System.Drawing.Size
+        getSize = System.Drawing.Size.Empty
+        Try
+            getSize.Width = Geometry.UiDefaults.LevelCount
+            getSize.Height = Geometry.UiDefaults.SlotCount
+        Catch ex As Exception
+            getSize = System.Drawing.Size.Empty
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' True gives BMP, False gives WMF.
+    ''' </summary>
+    Public Function getFormat(ByVal Flag As Boolean) As System.Drawing.Imaging.ImageFormat
+        If Flag Then
+            getFormat = System.Drawing.Imaging.ImageFormat.Bmp
+        Else
+            getFormat = System.Drawing.Imaging.ImageFormat.Wmf
+        End If
+    End Function
+
+    ''' <summary>
+    ''' FilterIndex is 1-based, and its order must match the entries of the save filter. Any unknown
+    ''' index falls back to PNG.
+    ''' </summary>
+    Private Function GetImageFormatByIndex(ByVal filterIndex As Integer) As System.Drawing.Imaging.ImageFormat
+        Dim EPYFormat As System.Drawing.Imaging.ImageFormat
+        Dim idx As Integer = filterIndex
+
+        Select Case idx
+            Case 1
+                EPYFormat = System.Drawing.Imaging.ImageFormat.Png
+            Case 2
+                EPYFormat = System.Drawing.Imaging.ImageFormat.Gif
+            Case 3
+                EPYFormat = System.Drawing.Imaging.ImageFormat.Jpeg
+            Case 4
+                EPYFormat = System.Drawing.Imaging.ImageFormat.Bmp
+            Case 5
+                EPYFormat = System.Drawing.Imaging.ImageFormat.Emf
+            Case Else
+                EPYFormat = System.Drawing.Imaging.ImageFormat.Png
+        End Select
+        Return EPYFormat
+    End Function
+
+    Public Sub afChartDrucken()
+        Dim TFlowprinter As Lassalle.PrnFlow.PrnFlow
+
+        TFlowprinter = New Lassalle.PrnFlow.PrnFlow
+        ' The diagram is scaled to fit a single page.
+        TFlowprinter.FitToPage = True
+        Call TFlowprinter.PageSetup()
+        Call TFlowprinter.Print(AddFlow)
+
+        Call AddFlow.Invalidate()
+    End Sub
+
+    Public Sub afsaveImageAs()
+        Dim ChartSave As System.Windows.Forms.SaveFileDialog
+        Dim afSaveDialog As System.Windows.Forms.DialogResult
+        Dim afFiletype As Integer
+
+        ChartSave = New System.Windows.Forms.SaveFileDialog
+        ChartSave.Filter = ResolveExternalObject(24948)
+        ChartSave.DefaultExt = ResolveExternalObject(2622)
+        ChartSave.FileName = ResolveExternalObject(2632)
+        ChartSave.OverwritePrompt = True
+        ChartSave.CheckPathExists = True
+        ChartSave.RestoreDirectory = False
+        ChartSave.AddExtension = True
+
+        afSaveDialog = ChartSave.ShowDialog(Me)
+        If afSaveDialog <> System.Windows.Forms.DialogResult.OK Then
+            Exit Sub
+        End If
+        ' This check runs only after the user has confirmed the dialog. If the diagram is hidden,
+        ' nothing is saved.
+        If Not AddFlow.Visible Then
+            Exit Sub
+        End If
+
+        Dim MetafileImg As System.Drawing.Imaging.Metafile = AddFlow.ExportMetafile(False, True, True)
+        Dim ImageFormate As System.Drawing.Imaging.ImageFormat
+
+        afFiletype = ChartSave.FilterIndex
+        ImageFormate = GetImageFormatByIndex(afFiletype)
+
+        Dim MetafileFilenam As String = ChartSave.FileName
+
+        ' The metafile is written in the format the user chose, so vector output becomes raster
+        ' except for EMF.
+        Call MetafileImg.Save(MetafileFilenam, ImageFormate)
+
+    End Sub
+
+    Private Sub OnSaveChartImageClick(ByVal sender As Object, ByVal e As EventArgs)
+        Call Me.afChartSpeichern()
+    End Sub
+
+    Private Sub OnExportImageClick(ByVal sender As Object, ByVal e As EventArgs)
+        Dim FlowSave As System.Windows.Forms.SaveFileDialog
+        Dim dialog As System.Windows.Forms.DialogResult
+
+        FlowSave = New System.Windows.Forms.SaveFileDialog
+        FlowSave.Filter = ResolveExternalObject(35726)
+        FlowSave.DefaultExt = ResolveExternalObject(22030)
+        FlowSave.FileName = ResolveExternalObject(177022) & Localization.SharedState.CurrentFileTitle
+        FlowSave.OverwritePrompt = True
+        FlowSave.CheckPathExists = True
+        FlowSave.RestoreDirectory = False
+        FlowSave.AddExtension = True
+
+        dialog = FlowSave.ShowDialog(Me)
+
+        If dialog <> System.Windows.Forms.DialogResult.OK Then
+            Exit Sub
+        End If
+        If Not AddFlow.Visible Then
+            Exit Sub
+        End If
+
+        Call SaveDiagramReport(FlowSave.FileName)
+        ' This opens the saved file in its associated application. It runs only if the save did
+        ' not throw.
+        Call Process.Start(FlowSave.FileName)
+    End Sub
+End Class
+
+End Namespace

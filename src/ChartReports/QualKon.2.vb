@@ -1,0 +1,80 @@
+Imports System.Math
+
+Namespace ChartReports
+Partial Public Class QualKon : Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NumericUpDown2 As System.Windows.Forms.NumericUpDown
+
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+    Friend WithEvents list1 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
+
+    ''' <summary>
+    ''' VB array bounds are inclusive, so this holds 201 values, indices 0 to 200.
+    ''' </summary>
+    Dim _sampleBuffer(200) As Double
+    Dim _lastIndex As Integer
+
+    Public Sub New()
+        Dim Anzahl As Integer
+        InitializeComponent()
+        Try
+            Dim HilfeItem As New ToolStripMenuItem()
+            With HilfeItem
+                .Text = ""
+                .Font = New Font(.Font.Name, .Font.Size + 2.0F, .Font.Style, .Font.Unit)
+                AddHandler .Click, AddressOf OnHelpRequested
+            End With
+            ' With an empty MenuStrip1, Anzahl - 1 is -1 and Insert throws; the empty Catch then
+            ' leaves the form without the help entry.
+            Anzahl = MenuStrip1.Items.Count
+            ' Inserting at Count - 1 puts the help entry just before the last existing menu item,
+            ' e.g. at index 3 when there are 4 items.
+            MenuStrip1.Items.Insert(Anzahl - 1, HilfeItem)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnFormEvent(ByVal sender As Object, ByVal e As EventArgs)
+        Me.Close()
+    End Sub
+
+    Private Sub ToggleInputState(ByVal sender As Object, ByVal e As EventArgs)
+        PoissonToolStripMenuItem.Checked = True
+        BinomialToolStripMenuItem.Checked = False
+        ' Poisson mode sets -1 here and binomial mode sets 0 before the redraw.
+        _lastIndex = -1
+        ' The sender and e passed to Button1_Click are Nothing, so that handler must not use them.
+        Button1_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub RefreshInputState(ByVal sender As Object, ByVal e As EventArgs)
+        PoissonToolStripMenuItem.Checked = False
+        BinomialToolStripMenuItem.Checked = True
+        _lastIndex = 0
+        Button1_Click(Nothing, Nothing)
+    End Sub
+
+#Region "Risikodiagramm Formatieren"
+
+    Public Sub Chart1FormatFestlegen()
+
+    End Sub
+
+    Public Sub HilfeAufrufen()
+        Dim Hilfe As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(31100)
+        Help.ShowHelp(Me, Hilfe)
+    End Sub
+#End Region
+End Class
+End Namespace

@@ -1,0 +1,17 @@
+Namespace ChartReports
+Partial Class StaticWarte
+    Inherits System.Windows.Forms.Form
+
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+        ' Any exception while setting focus is swallowed, so loading continues.
+        Try
+            lblAnzahlPerioden.Select()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnHelpRequested(sender As Object, e As EventArgs)
+        HilfeAufrufen()
+    End Sub
+End Class
+End Namespace

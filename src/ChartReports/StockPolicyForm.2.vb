@@ -1,0 +1,201 @@
+Imports System.Xml
+Imports Geometry
+Imports Localization
+
+Namespace ChartReports
+Partial Public Class StockPolicyForm
+    Inherits Form
+
+    Dim ValueTwo As Single
+    Dim ValueFive As Single
+    Dim ValueSix As Single
+    Dim ValueEight As Single
+    ''' <summary>
+    ''' Bounds of 500 give 501 elements, indices 0 through 500.
+    ''' </summary>
+    Dim PrimaryBuffer(500)
+    Dim SecondaryBuffer(500)
+    Private _currentFileName As String
+
+    Public Sub New()
+
+        ' Dieser Aufruf ist für den Designer erforderlich.
+        InitializeComponent()
+
+#Region "Menü"
+        Try
+            'MENÜPUNKT FORMATIEREN
+            Dim su As New ToolStripMenuItem
+            With su
+                .Text = LookupResource(2650)
+                ' Two points larger than the inherited font, keeping its name, style and unit.
+                .Font = New Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
+                AddHandler su.Click, AddressOf OnHelpRequested
+            End With
+            Dim anzahl As Integer = MenuStrip1.Items.Count
+            ' Inserts before the last existing item; an empty strip gives index -1, and the catch
+            ' leaves the window without this entry.
+            MenuStrip1.Items.Insert(anzahl - 1, su)
+        Catch ex As Exception
+        End Try
+#End Region
+
+        Me.Text = SharedState.FormTitle
+        OptionsMenuItem.Text = SharedState.OptionsText
+        ExitMenuItem.Text = SharedState.ExitText
+        TablesMenuItem.Text = SharedState.TablesText
+        MissingMenuItem.Text = SharedState.MissingText
+        DemandLabel.Text = SharedState.DemandText & LookupResource(2656)
+        SigmaLabel.Text = SharedState.SigmaText & LookupResource(2656)
+        DemandLabel.Text = SharedState.DemandText & LookupResource(2656)
+        LeadtimeLabel.Text = SharedState.LeadtimeText & LookupResource(2656)
+        HoldingCostLabel.Text = SharedState.HoldingCostText & LookupResource(2656)
+        SetupCostLabel.Text = SharedState.SetupCostText & LookupResource(2656)
+        ServiceLevelLabel.Text = LookupResource(279630) & SharedState.ServiceLevelText & LookupResource(2656)
+        OrderQuantityCheck.Text = SharedState.OrderQuantityText & LookupResource(2656)
+        ReorderPointCheck.Text = SharedState.ReorderPointText & LookupResource(2656)
+        DeficitCheck.Text = LookupResource(5418) & SharedState.DeficitText
+        CopyMenuItem.Text = SharedState.CopyText
+        TeXFormatClipboardMenuItem.Text = SharedState.TeXFormatText
+        ExcelSaveMenuItem.Text = SharedState.ExcelSaveText
+        PrintMenuItem.Text = SharedState.PrintText
+        ClipboardMenuItem.Text = SharedState.ClipboardText
+        SaveImageMenuItem.Text = SharedState.SaveImageText
+        CopyImageMenuItem.Text = SharedState.CopyImageText
+    End Sub
+
+    ''' <summary>
+    ''' Only moves focus; no figures are reset here.
+    ''' </summary>
+    Private Sub OnClearClick(sender As System.Object, e As System.EventArgs)
+        DemandLabel.Select()
+    End Sub
+
+    Private Sub OnOpenFileClick(sender As System.Object, e As System.EventArgs)
+
+        Dim olDateinameSQ As OpenFileDialog = Me.olDateinameSQ
+
+        olDateinameSQ.DefaultExt = LookupResource(281248)
+        olDateinameSQ.Filter = LookupResource(281266)
+        olDateinameSQ.Title = SharedState.FileFilter
+        ' In Visual Basic a Nothing string equals "", so the first open also gets the default file
+        ' name.
+        If _currentFileName = "" Then
+            olDateinameSQ.FileName = LookupResource(281332)
+        Else
+            olDateinameSQ.FileName = _currentFileName
+        End If
+
+        If olDateinameSQ.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+            Dim dateiname As String = olDateinameSQ.FileName
+            ' Stored before loading, so a file that fails to load still becomes the current name
+            ' shown in the title.
+            _currentFileName = dateiname
+            OpenXMLFile(dateiname)
+        End If
+
+        ' Runs even when the dialog is cancelled, so the title always shows the last remembered
+        ' file.
+        UiDefaults.NullValue = _currentFileName
+        Me.Text = UiDefaults.EmptyValue & LookupResource(2414) & UiDefaults.NullValue
+    End Sub
+
+    Private Sub OnSaveFileClick(sender As System.Object, e As System.EventArgs)
+
+        Dim slZielDateinameSQ As SaveFileDialog = Me.slZielDateinameSQ
+
+        slZielDateinameSQ.DefaultExt = LookupResource(281248)
+        slZielDateinameSQ.Filter = LookupResource(281266)
+        slZielDateinameSQ.Title = SharedState.XmlFilter
+        If _currentFileName = "" Then
+            slZielDateinameSQ.FileName = LookupResource(281354)
+        Else
+            slZielDateinameSQ.FileName = _currentFileName
+        End If
+
+        If slZielDateinameSQ.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+            Dim dateiname As String = slZielDateinameSQ.FileName
+            SaveXMLFile(dateiname)
+            ' Remembered only after SaveXMLFile returns, so a failing save keeps the previous
+            ' name.
+            _currentFileName = slZielDateinameSQ.FileName
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Reads each figure only if its element exists; a missing element leaves its field and text
+    ''' box unchanged.
+    ''' </summary>
+    Public Sub OpenXMLFile(Pfaddateiname As String)
+        Dim doc As XmlDocument
+        Dim inhalt As String
+
+        doc = New XmlDocument
+        ' On a load failure nothing changes: fields, text boxes and ParseMode keep their previous
+        ' values.
+        Try
+            doc.Load(Pfaddateiname)
+        Catch ex As Exception
+            Exit Sub
+        End Try
+
+        ' Expects the root element as the document's second child node, after the XML declaration;
+        ' other files are ignored.
+        If doc.ChildNodes.Item(1).Name = LookupResource(26306) Then
+
+            If doc.DocumentElement.SelectSingleNode(LookupResource(281380)) IsNot Nothing Then
+                inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281380)).InnerText
+                ValueSeven = ReadHelperSingle(ForwardToHelper(inhalt))
+                EvaluationRight.Text = ValueSeven.ToString(CStr(LookupResource(5492)))
+            End If
+
+            If doc.DocumentElement.SelectSingleNode(LookupResource(281472)) IsNot Nothing Then
+                inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281472)).InnerText
+                ValueEight = ReadHelperSingle(ForwardToHelper(inhalt))
+                ServiceRight.Text = ValueEight.ToString(CStr(LookupResource(5492)))
+            End If
+
+            If doc.DocumentElement.SelectSingleNode(LookupResource(281572)) IsNot Nothing Then
+                inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281572)).InnerText
+                ValueSix = ReadHelperSingle(ForwardToHelper(inhalt))
+                EvaluationLeft.Text = ValueSix.ToString(CStr(LookupResource(2440)))
+            End If
+
+            If doc.DocumentElement.SelectSingleNode(LookupResource(281664)) IsNot Nothing Then
+                inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281664)).InnerText
+                ValueThree = ReadHelperSingle(ForwardToHelper(inhalt))
+                HoldingTab.Text = ValueThree.ToString(CStr(LookupResource(281774)))
+            End If
+
+            If doc.DocumentElement.SelectSingleNode(LookupResource(281788)) IsNot Nothing Then
+                inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281788)).InnerText
+                ValueFour = ReadHelperSingle(ForwardToHelper(inhalt))
+                SetupTab.Text = ValueFour.ToString(CStr(LookupResource(281774)))
+            End If
+
+            ' ParseMode 1 marks the service-level figure as read from the file; the menu and label
+            ' texts switch with it.
+            If doc.DocumentElement.SelectSingleNode(LookupResource(281894)) IsNot Nothing Then
+                inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281894)).InnerText
+                ValueFive = ReadHelperSingle(ForwardToHelper(inhalt))
+                ServiceTab.Text = ValueFive.ToString(CStr(LookupResource(281192)))
+                ParseMode = 1
+                MissingMenuItem.Text = LookupResource(279630) & SharedState.ServiceLevelText
+                ServiceLevelLabel.Text = LookupResource(5418) & SharedState.ServiceLevelAltText
+            End If
+
+            ' Handled after the previous element, so when a file holds both, this block sets
+            ' ParseMode to 0 and decides the label texts.
+            If doc.DocumentElement.SelectSingleNode(LookupResource(282014)) IsNot Nothing Then
+                inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(282014)).InnerText
+                ValueTwo = ReadHelperSingle(ForwardToHelper(inhalt))
+                ServiceTab.Text = ValueOne.ToString(CStr(LookupResource(281150)))
+                ParseMode = 0
+                MissingMenuItem.Text = LookupResource(5418) & SharedState.ServiceLevelAltText
+                ServiceLevelLabel.Text = LookupResource(279630) & SharedState.ServiceLevelText
+            End If
+
+        End If
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,272 @@
+Namespace ChartReports
+Partial Public Class sqPoisson
+    Inherits System.Windows.Forms.Form
+
+    Dim _currentPageIndex As Integer
+    Dim _maxDemand As Single
+    Dim cfIVIjSRpce As Single
+    Dim _selectedRange As C1.Win.C1FlexGrid.CellRange
+    Dim fYvVIttOleh As Single
+    Dim _lambda As Single
+
+
+    Private Sub ColorGridCells(sender As Object, e As EventArgs)
+        Dim Zeilenzahl, Spaltenzahl As Integer
+
+        ' Row and column counts are taken only when the source control has an empty name.
+        ' Otherwise both are passed as 0.
+        If ContextMenuStrip1.SourceControl.Name = "" Then
+            Zeilenzahl = c1FgListe2.Rows.Count
+            Spaltenzahl = c1FgListe2.Cols.Count
+        End If
+
+        CallIndexedMember(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilenzahl, Spaltenzahl)
+    End Sub
+
+    Private Sub ApplySourceGridOperation(sender As Object, e As EventArgs)
+        Dim Zeilenzahl, Spaltenzahl As Integer
+
+        If ContextMenuStrip1.SourceControl.Name = "" Then
+            Zeilenzahl = c1FgListe2.Rows.Count
+            Spaltenzahl = c1FgListe2.Cols.Count
+        End If
+
+        ApplyIndexedOperation(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilenzahl, Spaltenzahl)
+    End Sub
+
+    Public Sub FlexchartSpeichern()
+        Dim Speicherdialog As New SaveFileDialog()
+        Dim Bildformat As C1.Win.Chart.ImageFormat
+
+        Speicherdialog.Filter = ""
+        Speicherdialog.DefaultExt = ""
+        Speicherdialog.FileName = ""
+        Speicherdialog.OverwritePrompt = True
+        Speicherdialog.CheckPathExists = True
+        Speicherdialog.RestoreDirectory = False
+        Speicherdialog.ValidateNames = True
+
+        Try
+            ' Nothing is written unless the chart is visible, even after the user confirms a file
+            ' name.
+            If Speicherdialog.ShowDialog(Me) = DialogResult.OK AndAlso Me.flexChart.Visible Then
+                Using Datenstrom As IO.Stream = Speicherdialog.OpenFile()
+                    Dim Endung As String = IO.Path.GetExtension(Speicherdialog.FileName).TrimStart("."c)
+                    ' The extension without its dot is matched case-insensitively against the
+                    ' ImageFormat names. The file is already open at this point, and an unknown
+                    ' extension throws into the empty Catch.
+                    Bildformat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), Endung, True), C1.Win.Chart.ImageFormat)
+                    Me.flexChart.SaveImage(Datenstrom, Bildformat, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+                End Using
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Public Sub FlexchartClipboard()
+        Try
+            Dim Bildstrom As Object = New IO.MemoryStream()
+            Me.flexChart.SaveImage(CType(Bildstrom, IO.Stream), C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            Clipboard.SetImage(Image.FromStream(CType(Bildstrom, IO.Stream)))
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Public Sub FlexchartDrucken()
+        Dim chartPrinter As C1.Chart.Printing.ChartPrinter = New C1.Chart.Printing.ChartPrinter(Me.flexChart, False)
+        ShowChartPageSetup(chartPrinter)
+        ShowChartPrintSetup(chartPrinter)
+        'Print the chart
+        Dim scale As C1.Chart.Printing.ChartPrinter.PrintScale
+        If Geometry.UiDefaults.ScaleToFitFlag Then
+            scale = C1.Chart.Printing.ChartPrinter.PrintScale.PageKeepAspect
+        ElseIf Geometry.UiDefaults.ScaleNoneFlag Then
+            scale = C1.Chart.Printing.ChartPrinter.PrintScale.NoScale
+        ElseIf Geometry.UiDefaults.ScaleToWidthFlag Then
+            scale = C1.Chart.Printing.ChartPrinter.PrintScale.PageWidthKeepAspect
+        ElseIf Geometry.UiDefaults.ScaleToHeightFlag Then
+            scale = C1.Chart.Printing.ChartPrinter.PrintScale.PageHeightKeepAspect
+        End If
+        ' If none of the four scale flags is set, scale keeps the enum's default value.
+        chartPrinter.Print(scale)
+    End Sub
+
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+        FlexchartClipboard()
+    End Sub
+
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+        FlexchartDrucken()
+    End Sub
+
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+        Me.Close()
+    End Sub
+
+
+    Private Sub BuildPoissonChart()
+        Dim i As Integer
+        Dim x(50) As Single
+        Dim y(50) As Single
+        Dim OriginalXWerte() As Double
+        Dim FunktionY() As Double
+        Dim Serie As C1.Win.Chart.Series
+
+        Try
+            ' Non-numeric text makes CSng throw before BeginUpdate, so the chart is left
+            ' unchanged.
+            _lambda = CSng(Me.txbMittelwert.Text)
+
+            ' Only indices 0 to 40 are filled, although x and y hold 51 entries.
+            For i = 0 To 40 'Punkte der einzelnen Kurve.
+                x(i) = i
+                y(i) = CSng(Poisson(_lambda, i))
+            Next
+
+            OriginalXWerte = New Double(40) {}
+            FunktionY = New Double(40) {}
+
+            For i = 0 To 40
+                ' Copying stops at the first k whose probability is below 0.001, even if that k
+                ' comes before the peak. The remaining entries of both arrays stay at zero and are
+                ' still passed to the series.
+                If y(i) < 0.001 Then Exit For
+                OriginalXWerte(i) = x(i)
+                FunktionY(i) = y(i)
+            Next
+
+            With Me.flexChart
+                .BeginUpdate()
+                .Series.Clear()
+
+                'Zeichenstil:
+                .ChartType = C1.Chart.ChartType.Column
+
+                Serie = New C1.Win.Chart.Series
+                With Serie
+                    SetSeriesData(Serie, OriginalXWerte, New Double()() {FunktionY})
+                    .Style.StrokeColor = Color.LightBlue
+                    .Style.FillColor = Color.LightBlue
+                End With
+                .Series.Add(Serie)
+
+                .Header.Content = Localization.SharedState.AZOBIyJMc6g
+                .ContextMenuStrip = Me.ContextMenuStrip2
+
+                'Abstand zu unserem Diagramm.
+                .Margin = New Padding(50)
+                .Legend.Position = C1.Chart.Position.Right
+
+                'Parameter des Diagramms.
+                With .AxisX
+                    .Title = "k - Anzahl"
+                    .Format = ""
+                    .AxisLine = True
+                    .MajorGrid = False
+                    .MajorUnit = 1
+                End With
+
+                With .AxisY
+                    .Title = "Wahrscheinlichkeit in %"
+                    .Format = ""
+                    .AxisLine = True
+                    .LabelAlignment = C1.Chart.AxisLabelAlignment.Center
+                    .MajorGrid = False
+                    .MajorTickMarks = C1.Chart.TickMark.Outside
+                End With
+
+                .EndUpdate()
+            End With
+
+        Catch
+
+        End Try
+    End Sub
+
+    Private Sub OnBuildChartClick(sender As Object, e As EventArgs)
+        BuildPoissonChart()
+    End Sub
+
+    Private Sub SizeGridColumns(sender As Object, e As EventArgs)
+        'Formatierung der Spalten:
+        With Me.c1FgListe2
+            ' Column widths are 2/6, 1/6 and 3/6 of the client width. For example, 600 pixels
+            ' gives 200, 100 and 300.
+            .Cols(0).Width = CInt(.ClientSize.Width / 6 * 2)
+            .Cols(1).Width = CInt(.ClientSize.Width / 6 * 1)
+            .Cols(2).Width = CInt(.ClientSize.Width / 6 * 3)
+
+            .Cols(0).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
+            .Cols(1).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
+            .Cols(2).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
+        End With
+    End Sub
+
+    Private Sub UpdateControlStates(sender As Object, e As EventArgs)
+        'Welche Steuerelemente sollen eingeschaltet(true) bzw. ausgeschaltet(false) werden?
+        If chkOrderQuantity.Checked Then
+            c1FgListe2.Rows.Count = 1
+            txbOrderQuantity.Visible = True
+            txbOrderQuantity.ReadOnly = False
+            txbOrderQuantity.Focus()
+            txbHold.Enabled = True
+            txbSetup.Enabled = True
+            txbMittelwert.Enabled = True
+            HScrollBar3.Visible = True
+            ' The scroll range is twice the current quantity, with the thumb at the quantity
+            ' itself. Non-numeric text gives 0 for both.
+            HScrollBar3.Maximum = CInt(Val(txbOrderQuantity.Text) * 2)
+            HScrollBar3.Value = CInt(Val(txbOrderQuantity.Text))
+        Else
+            ' All three inputs must be positive, so the division by the holding cost never sees
+            ' zero. Val returns 0 for non-numeric text, which falls through to the fixed quantity
+            ' of 20.
+            If Val(txbHold.Text) > 0 And Val(txbSetup.Text) > 0 And Val(txbMittelwert.Text) > 0 Then
+                _maxDemand = CSng(txbHold.Text)
+                cfIVIjSRpce = CSng(txbSetup.Text)
+                fYvVIttOleh = CSng(txbMittelwert.Text)
+                ' This is the economic order quantity sqrt(2 × demand × setup / holding), rounded
+                ' to a whole number. For example, demand 100, setup 50 and holding 4 give
+                ' sqrt(2500) = 50.
+                txbOrderQuantity.Text = Format(Math.Round(Math.Sqrt(2 * fYvVIttOleh * cfIVIjSRpce / _maxDemand), 0), "")
+            Else
+                txbOrderQuantity.Text = CStr(20)
+            End If
+
+            txbOrderQuantity.ReadOnly = True
+            txbHold.Enabled = False
+            txbSetup.Enabled = False
+            HScrollBar3.Visible = False
+        End If
+    End Sub
+
+    Private Sub OnGridSelectionChanged(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs)
+        SummeausgebenL()
+    End Sub
+
+    Private Sub OnRangeChanged(sender As Object, e As EventArgs)
+        _currentPageIndex = CInt(Val(txbMl.Text))
+
+        ' The input is capped at 10. A larger value is reset to 10 and passed on instead of
+        ' clearing rows.
+        If _currentPageIndex <= 10 Then
+            Try
+                ' This clears the content of columns 0 and 1 from row index+1 to the last row. Any
+                ' error from an out-of-range row is swallowed, and the sum is still shown.
+                _selectedRange = c1Fg_Poisson.GetCellRange(_currentPageIndex + 1, 0, c1Fg_Poisson.Rows.Count - 1, 1)
+                _selectedRange.Clear(C1.Win.C1FlexGrid.ClearFlags.Content)
+            Catch
+
+            End Try
+
+            SummeausgebenL()
+        Else
+            _currentPageIndex = 10
+            InvokeForwarded(txbMl, 10, "")
+        End If
+    End Sub
+
+End Class
+End Namespace

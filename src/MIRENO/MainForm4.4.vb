@@ -1,0 +1,185 @@
+Namespace MIRENO
+Partial Public Class MainForm4
+    Inherits System.Windows.Forms.Form
+
+    Private _outputBuffer As New System.Text.StringBuilder
+    Private CellValues As Integer(,)
+    Private ColumnWidths As Integer()
+    Private RowValues As Integer()
+    Private _keyNames As String()
+    Private _demandLabels As String()
+    Private _grid As Integer(,)
+    Private _colorTable As Integer(,)
+    Private _captionTexts As String()
+    Private _columnLabels2 As String()
+    Private _backupValues As Integer()
+    Private _columnValues As Integer()
+    Private _minimizeTarget As Boolean
+    Private Categories As Integer()
+    Private IsLoaded As Boolean
+    Private _captionFontSize As Single
+    Private _startIndices As Integer()
+    Private _endIndices As Integer()
+    Private _bitmapData As Integer()
+    Private _minDistance As Single
+    Private _baseScale As Single
+
+    Sub New()
+
+        ' VB array bounds are upper indices, so (31) gives 32 entries, 0 to 31, and (31, 31) gives
+        ' 32 by 32.
+        ReDim CellValues(31, 31)
+        ColumnWidths = New Integer(31) {}
+        RowValues = New Integer(31) {}
+        ReDim _cellValues2(31, 31)
+        ReDim _cellValues(31, 31)
+        ColumnValues = New Integer(31) {}
+        ColumnIndices = New Integer(31) {}
+        _labels = New String(31) {}
+        _columnLabels = New String(31) {}
+        _keyNames = New String(31) {}
+        _demandLabels = New String(31) {}
+        ColumnWidths2 = New Integer(31) {}
+        _flags = New Integer(30) {} '31 Elemente (0-30)
+        FirstPassDone = 0
+        ' 63 rows by 3 columns.
+        ReDim _grid(62, 2)
+        ReDim _colorTable(62, 2)
+        ReDim _captionTexts(31)
+        ReDim _columnLabels2(31)
+        _backupValues = New Integer(31) {}
+        _columnValues = New Integer(31) {}
+        _minimizeTarget = False
+        Categories = New Integer(30) {}
+        IsLoaded = False
+        _captionFontSize = 10.0!
+
+        _startIndices = New Integer(31) {}
+        _endIndices = New Integer(31) {}
+
+        ' Indices 0 to 961, 962 entries.
+        _bitmapData = New Integer(961) {}
+        _lowerBounds = New Single(31) {}
+        _bottomEdges = New Single(31) {}
+        _angleValues = New Single(31) {}
+        _buffer = New Single(31) {}
+
+        _minDistance = 1
+        _baseScale = 1
+        _nodeSize = 20.0!
+        _margin = 20.0!
+
+        ' These starting values are set before BuildLayout is called.
+        _currentLevel = 9999
+        _maxX = -1
+        _minY = 9999
+        _maxY = -1
+        BuildLayout()
+
+        ' Any exception while building or inserting the help entry is caught here, so the
+        ' constructor still goes on to set the captions below.
+        Try
+            Dim HelpMenuItem As New ToolStripMenuItem
+            With HelpMenuItem
+                .Text = ResolveLocalizedText(2650)
+                ' Same font name, style and unit as the default, only two points larger.
+                .Font = New Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
+                AddHandler HelpMenuItem.Click, AddressOf HelpMenuClick
+            End With
+            Dim ItemCount As Integer = MainMenu.Items.Count
+            ' Insert at Count - 1 puts the help entry just before the last existing item. On an
+            ' empty menu the index is -1, which throws and leaves the form without the entry.
+            MainMenu.Items.Insert(ItemCount - 1, HelpMenuItem)
+        Catch ex As Exception
+        End Try
+
+        Me.Text = Localization.SharedState.FormTitle
+        LocationCountLabel.Text = Localization.SharedState.LocationCountText & ResolveLocalizedText(2656)
+        DemandCountLabel.Text = Localization.SharedState.DemandCountText & ResolveLocalizedText(2656)
+        ExitMenuItem.Text = Localization.SharedState.ExitText
+        ExamplesMenuItem.Text = Localization.SharedState.ExamplesText
+        Example1MenuItem.Text = Localization.SharedState.Example1Text
+        Example2MenuItem.Text = Localization.SharedState.Example2Text
+        Example3MenuItem.Text = Localization.SharedState.Example3Text
+        FileMenuItem.Text = Localization.SharedState.FileText
+        OpenToolStripMenuItem.Text = Localization.SharedState.FileFilter
+        SaveToolStripMenuItem.Text = Localization.SharedState.XmlFilter
+        EditorMenuItem.Text = Localization.SharedState.EditorText
+        CopyMenuItem.Text = Localization.SharedState.CopyText
+        TeXClipboardMenuItem.Text = Localization.SharedState.TeXClipboardText
+        ExcelSaveMenuItem.Text = Localization.SharedState.ExcelSaveText
+        PrintMenuItem.Text = Localization.SharedState.PrintText
+        OptimizationMenuItem.Text = Localization.SharedState.OptimizationText
+        GamsFileMenuItem.Text = Localization.SharedState.GamsFileText
+        GamsResultImportMenuItem.Text = Localization.SharedState.GamsResultImportText
+        OnlineOptimizeMenuItem.Text = Localization.SharedState.OnlineOptimizeText
+        AmplLocalFileMenuItem.Text = Localization.SharedState.AmplLocalFileText
+        AmplNeosFileMenuItem.Text = Localization.SharedState.AmplNeosFileText
+        PythonModelMenuItem.Text = Localization.SharedState.PythonModelText
+        AfSvgMenuItem.Text = Localization.SharedState.SaveAsText & ResolveLocalizedText(26748)
+        ImageSaveWmfMenuItem.Text = Localization.SharedState.SaveAsText & ResolveLocalizedText(39158)
+        ImageCopyMenuItem.Text = Localization.SharedState.ImageCopyText
+        DisplayOptionsMenuItem.Text = Localization.SharedState.DisplayOptionsText
+        MapMenuItem.Text = Localization.SharedState.MapText
+        ' When the editor is disabled, MapMenuItem.Checked keeps its designer value.
+        If Helpers.FlexGridHelpers.EditorEnabled Then
+            EditorMenuItem.Visible = True
+            MapMenuItem.Checked = True
+        Else
+            EditorMenuItem.Visible = False
+        End If
+        ActionButton.Text = Localization.SharedState.ActionButtonText
+    End Sub
+
+    Private Sub OnRefreshRequested(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        LocationCountLabel.Select()
+    End Sub
+
+    Private Sub HandleZoomKey(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        Dim KeyName As Keys
+        Dim ZoomRect As RectangleF
+        ' Zoom keys act only while the diagram has focus, so the same letters can still be typed
+        ' into other controls.
+        If AddFlow.Focused Then
+            ' KeyData carries the modifier keys too, so only the plain letters match; Shift+A or
+            ' Ctrl+B fall through and do nothing.
+            KeyName = e.KeyData
+            Select Case KeyName
+                Case Keys.B
+                    With AddFlow
+                        ' B and A scale zoom and caption font by the same 1.1 factor, so captions
+                        ' keep their size relative to the nodes. Example: zoom 1 gives 1.1 after A
+                        ' and about 1 again after B.
+                        .Zoom = CSng(.Zoom / 1.1)
+                        _captionFontSize = CSng(_captionFontSize / 1.1)
+                        .Refresh()
+                    End With
+                    Exit Sub
+                Case Keys.A
+                    With AddFlow
+                        .Zoom = CSng(.Zoom * 1.1)
+                        _captionFontSize = CSng(_captionFontSize * 1.1)
+                        .Refresh()
+                    End With
+                    Exit Sub
+                Case Keys.L
+                    With AddFlow
+                        .Zoom = 1
+                        .Refresh()
+                    End With
+                    Exit Sub
+                Case Keys.N
+                    ' N fits the whole diagram extent, measured from the origin, into the view.
+                    ZoomRect = New RectangleF(New PointF(0, 0), AddFlow.Extent)
+                    AddFlow.ZoomRectangle(ZoomRect)
+                    Exit Sub
+            End Select
+        End If
+    End Sub
+
+    Private Sub LoadResults(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        GAMSErgebnisEinlesen()
+    End Sub
+
+End Class
+End Namespace

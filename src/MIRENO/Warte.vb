@@ -1,0 +1,177 @@
+Imports System.IO
+Imports C1.Win.C1FlexGrid
+Imports C1.Win.C1Sizer
+Imports C1.Win.Chart
+Imports C1.Chart.Printing
+
+Namespace MIRENO
+Partial Public Class Warte
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Nothing is reset unless ModeRadioButton is checked.
+    ''' </summary>
+    Private Sub OnWarteLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+        If ModeRadioButton.Checked Then
+            ' Setting the count to 1 drops every row except the first.
+            FlexGrid2.Rows.Count = 1
+            StartButton.Enabled = False
+            ToggleButton.Enabled = False
+            ScaleLabel.Enabled = False
+            ScaleLabel.Text = Format(1, "")
+            StartButton.Text = ""
+            ToggleButton.Text = ""
+            FlexChart1.Series.Clear()
+            FlexChart1.Visible = True
+        End If
+    End Sub
+
+    Private Sub OnWarteShown(ByVal sender As Object, ByVal e As System.EventArgs)
+        FlexGrid2.Rows.Count = 1
+        StartButton.Enabled = True
+        ToggleButton.Enabled = False
+        ScaleLabel.Enabled = False
+        ScaleLabel.Text = Format(1, "")
+        ToggleButton.Text = ""
+        FlexChart1.Series.Clear()
+        FlexChart1.Visible = True
+    End Sub
+
+    Private Sub OnChartStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        FlexGrid2.Rows.Count = 1
+        StartButton.Enabled = True
+        ToggleButton.Enabled = True
+        ScaleLabel.Enabled = False
+        ScaleLabel.Text = Format(1, "")
+        ToggleButton.Text = ""
+        FlexChart1.Series.Clear()
+        FlexChart1.Visible = True
+    End Sub
+
+    Private Sub UpdateChartZoomLabel(ByVal sender As Object, ByVal e As System.EventArgs)
+        FlexGrid2.Rows.Count = 1
+        StartButton.Enabled = False
+        ToggleButton.Enabled = False
+        ScaleLabel.Enabled = True
+        ' The label shows the square of the reciprocal of the entered value: 2 gives 0.25 and 4
+        ' gives 0.0625. Empty or non-numeric text throws InvalidCastException here.
+        ScaleLabel.Text = CStr((1 / CSng(ScaleTextBox.Text)) ^ 2)
+        StartButton.Text = ""
+        ToggleButton.Text = ""
+        FlexChart1.Series.Clear()
+        ' Hiding the chart also turns FlexchartSpeichern into a no-op, since it saves only while
+        ' the chart is visible.
+        FlexChart1.Visible = False
+    End Sub
+
+    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1SizerEventArgs)
+        ' Passes Nothing for both arguments so the column autosize handler can be reused on every
+        ' sizer resize.
+        AutoSizeColumns(Nothing, Nothing)
+    End Sub
+
+    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' ContextMenuStrip1 must have been opened on a C1FlexGrid, or this cast throws.
+        ForwardAssignToBridge(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    End Sub
+
+    Private Sub ApplyGridLayout(ByVal sender As Object, ByVal e As System.EventArgs)
+        ForwardInvokeToBridge(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    End Sub
+
+    Private Sub UpdateGridSize(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim r As Integer
+        Dim c As Integer
+        ' The name test decides whether FlexGrid1 or FlexGrid2 supplies the counts. They are not
+        ' read from the source grid itself.
+        If ContextMenuStrip1.SourceControl.Name = "" Then
+            r = FlexGrid1.Rows.Count
+            c = FlexGrid1.Cols.Count
+        Else
+            r = FlexGrid2.Rows.Count
+            c = FlexGrid2.Cols.Count
+        End If
+        ForwardGridRangeOpA(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), r, c)
+    End Sub
+
+    Private Sub RefreshGridLayout(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim r As Integer
+        Dim c As Integer
+        If ContextMenuStrip1.SourceControl.Name = "" Then
+            r = FlexGrid1.Rows.Count
+            c = FlexGrid1.Cols.Count
+        Else
+            r = FlexGrid2.Rows.Count
+            c = FlexGrid2.Cols.Count
+        End If
+        ForwardGridRangeOpB(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), r, c)
+    End Sub
+
+    Public Sub FlexchartSpeichern()
+        Dim fmt As ImageFormat
+        Dim sfd = New SaveFileDialog()
+        sfd.Filter = ""
+        sfd.Title = ""
+        sfd.FileName = ""
+        sfd.OverwritePrompt = True
+        sfd.CheckPathExists = True
+        sfd.RestoreDirectory = False
+        sfd.ValidateNames = True
+
+        Try
+            If sfd.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
+                Using st As Stream = sfd.OpenFile()
+                    Dim ext = Path.GetExtension(sfd.FileName).TrimStart("."c)
+                    ' The file extension must match an ImageFormat member name, ignoring case. Any
+                    ' other extension throws, and the Catch below swallows it.
+                    fmt = CType([Enum].Parse(GetType(ImageFormat), CStr(ext), True), ImageFormat)
+                    FlexChart1.SaveImage(st, fmt, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+                End Using
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub FlexchartClipboard()
+        Try
+            Dim st = New MemoryStream()
+
+            FlexChart1.SaveImage(st, CType(0, ImageFormat), Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+
+            Clipboard.SetImage(Drawing.Image.FromStream(st))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub FlexchartDrucken()
+        Dim prn = New ChartPrinter(FlexChart1, False)
+        prn.PageSetup()
+        prn.PrinterSetup()
+
+        Dim scale As ChartPrinter.PrintScale
+        ' Only the first set flag applies. If none is set, scale keeps its default zero value.
+        If Geometry.UiDefaults.ScaleToFitFlag Then
+            scale = CType(1, ChartPrinter.PrintScale)
+        ElseIf Geometry.UiDefaults.ScaleNoneFlag Then
+            scale = CType(0, ChartPrinter.PrintScale)
+        ElseIf Geometry.UiDefaults.ScaleToWidthFlag Then
+            scale = CType(3, ChartPrinter.PrintScale)
+        ElseIf Geometry.UiDefaults.ScaleToHeightFlag Then
+            scale = CType(2, ChartPrinter.PrintScale)
+        End If
+        prn.Print(scale)
+    End Sub
+
+    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        FlexchartSpeichern()
+    End Sub
+
+    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        FlexchartClipboard()
+    End Sub
+
+    Private Sub OnPrintChartClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        FlexchartDrucken()
+    End Sub
+End Class
+End Namespace

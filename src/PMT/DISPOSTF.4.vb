@@ -1,0 +1,712 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace PMT
+Partial Public Class DISPOSTF
+    Inherits Form
+
+    ''' <summary>
+    ''' Loads preset scenario 1, 2 or 3 into the form's tables and shared settings. The reset steps
+    ''' at the top run for every mode. Any other mode leaves only those resets done, but it still
+    ''' sizes the result grid, enables the action button and shows the data.
+    ''' </summary>
+    Private Sub RunSequence(ByVal mode As Integer)
+        Dim i As Integer
+
+        ClearGrid(GetErgebGrid(Me), ClearFlags.Content)
+        ApplyGridAction(GetGlsysGrid(Me), 1, 1)
+        ResetValues()
+        ClearGrids()
+        ' Cleared for every mode, so a result worked out on an earlier scenario is not taken as
+        ' one for the data loaded here.
+        _isCalculated = False
+
+        ' Scenario 1 has seven nodes (MaxIndex 7) and RowCount 8. The node blocks below follow one
+        ' pattern. ChildCounts(n) is the number of Ranks(n, k) entries, and each k listed there
+        ' has a Slots(n, k) value. Durations(n) counts the Slots(x, n) entries written in node n's
+        ' block. Keep these three in step when a link is added or removed.
+        If mode = 1 Then
+            SetTextBoxText(GetNpBox(Me), GetResourceByIndex(2194))
+            RowCount = 8
+            AppSettings.UiDefaults.MaxIndex = 7
+            ' SeriesCount copies MaxIndex, so in every branch it must be assigned after MaxIndex.
+            SeriesCount = AppSettings.UiDefaults.MaxIndex
+
+            ' _columnTotals is zeroed here and set to 5 further down. The later loop decides the
+            ' value that holds.
+            For i = 1 To AppSettings.UiDefaults.MaxIndex
+                _columnTotals(i) = 0
+                _balanceValues(i) = 0
+                Marks(i) = 1
+            Next
+
+            AppSettings.UiDefaults.ChildCounts(1) = 0
+            AppSettings.UiDefaults.Durations(1) = 2
+            AppSettings.UiDefaults.linkTable(1, 1) = 2
+            AppSettings.UiDefaults.linkTable(1, 2) = 3
+            AppSettings.UiDefaults.Slots(2, 1) = 2.0F
+            AppSettings.UiDefaults.LinkTable(1, 1) = 2
+            AppSettings.UiDefaults.LinkTable(1, 2) = 1
+            AppSettings.UiDefaults.Slots(3, 1) = 3.0F
+            AppSettings.UiDefaults.LinkTable(2, 1) = 3
+            AppSettings.UiDefaults.LinkTable(2, 2) = 1
+
+            AppSettings.UiDefaults.ChildCounts(2) = 1
+            AppSettings.UiDefaults.Ranks(2, 1) = 1
+            AppSettings.UiDefaults.Durations(2) = 2
+            AppSettings.UiDefaults.linkTable(2, 1) = 4
+            AppSettings.UiDefaults.linkTable(2, 2) = 5
+            AppSettings.UiDefaults.Slots(4, 2) = 2.0F
+            AppSettings.UiDefaults.LinkTable(3, 1) = 4
+            AppSettings.UiDefaults.LinkTable(3, 2) = 2
+            AppSettings.UiDefaults.Slots(5, 2) = 3.0F
+            AppSettings.UiDefaults.LinkTable(4, 1) = 5
+            AppSettings.UiDefaults.LinkTable(4, 2) = 2
+
+            AppSettings.UiDefaults.ChildCounts(3) = 1
+            AppSettings.UiDefaults.Ranks(3, 1) = 1
+            AppSettings.UiDefaults.Durations(3) = 2
+            AppSettings.UiDefaults.linkTable(3, 1) = 5
+            AppSettings.UiDefaults.linkTable(3, 2) = 6
+            AppSettings.UiDefaults.Slots(5, 3) = 1.0F
+            AppSettings.UiDefaults.LinkTable(5, 1) = 5
+            AppSettings.UiDefaults.LinkTable(5, 2) = 3
+            AppSettings.UiDefaults.Slots(6, 3) = 2.0F
+            AppSettings.UiDefaults.LinkTable(6, 1) = 6
+            AppSettings.UiDefaults.LinkTable(6, 2) = 3
+
+            AppSettings.UiDefaults.ChildCounts(4) = 2
+            AppSettings.UiDefaults.Ranks(4, 1) = 2
+            AppSettings.UiDefaults.Ranks(4, 2) = 6
+            AppSettings.UiDefaults.Durations(4) = 0
+
+            AppSettings.UiDefaults.ChildCounts(5) = 2
+            AppSettings.UiDefaults.Ranks(5, 1) = 2
+            AppSettings.UiDefaults.Ranks(5, 2) = 3
+            AppSettings.UiDefaults.Durations(5) = 0
+
+            AppSettings.UiDefaults.ChildCounts(6) = 1
+            AppSettings.UiDefaults.Ranks(6, 1) = 3
+            AppSettings.UiDefaults.Durations(6) = 2
+            AppSettings.UiDefaults.linkTable(6, 1) = 4
+            AppSettings.UiDefaults.Slots(4, 6) = 2.0F
+            AppSettings.UiDefaults.LinkTable(7, 1) = 4
+            AppSettings.UiDefaults.LinkTable(7, 2) = 6
+            AppSettings.UiDefaults.linkTable(6, 2) = 7
+            AppSettings.UiDefaults.Slots(7, 6) = 1.0F
+
+            AppSettings.UiDefaults.ChildCounts(7) = 1
+            AppSettings.UiDefaults.Ranks(7, 1) = 6
+            AppSettings.UiDefaults.Durations(7) = 0
+
+            AppSettings.UiDefaults.LinkCount = 7
+
+            AppSettings.UiDefaults.Sizes(1, 1) = 368
+            AppSettings.UiDefaults.Sizes(1, 2) = 96
+            AppSettings.UiDefaults.Sizes(2, 1) = 288
+            AppSettings.UiDefaults.Sizes(2, 2) = 272
+            AppSettings.UiDefaults.Sizes(3, 1) = 528
+            AppSettings.UiDefaults.Sizes(3, 2) = 272
+            AppSettings.UiDefaults.Sizes(4, 1) = 288
+            AppSettings.UiDefaults.Sizes(4, 2) = 576
+            AppSettings.UiDefaults.Sizes(5, 1) = 384
+            AppSettings.UiDefaults.Sizes(5, 2) = 400
+            AppSettings.UiDefaults.Sizes(6, 1) = 720
+            AppSettings.UiDefaults.Sizes(6, 2) = 400
+            AppSettings.UiDefaults.Sizes(7, 1) = 720
+            AppSettings.UiDefaults.Sizes(7, 2) = 576
+
+            AppSettings.UiDefaults.Factors(1) = 1.0F
+            AppSettings.UiDefaults.Factors(2) = 2.0F
+            AppSettings.UiDefaults.Factors(3) = 1.0F
+            AppSettings.UiDefaults.Factors(4) = 1.0F
+            AppSettings.UiDefaults.Factors(5) = 2.0F
+            AppSettings.UiDefaults.Factors(6) = 3.0F
+            AppSettings.UiDefaults.Factors(7) = 2.0F
+
+            ' The first index is the node and the second a column from 1 to RowCount (8 here).
+            _cellValues(1, 8) = 35
+
+            _rowTotals(1) = 10
+            _rowTotals(2) = 15
+            _rowTotals(3) = 20
+            _rowTotals(4) = 10
+            _rowTotals(5) = 10
+            _rowTotals(6) = 10
+            _rowTotals(7) = 30
+
+            For i = 1 To AppSettings.UiDefaults.MaxIndex
+                _columnTotals(i) = 5
+            Next
+
+            ' In this scenario the per-node rate tables run to index 8, one past MaxIndex, which
+            ' matches RowCount.
+            _initialRates(1) = 100.0F
+            _initialRates(2) = 100.0F
+            _initialRates(3) = 100.0F
+            _initialRates(4) = 100.0F
+            _initialRates(5) = 100.0F
+            _initialRates(6) = 100.0F
+            _initialRates(7) = 100.0F
+            _initialRates(8) = 100.0F
+
+            _baseRates(1) = 4.0F
+            _baseRates(2) = 3.0F
+            _baseRates(3) = 2.0F
+            _baseRates(4) = 1.0F
+            _baseRates(5) = 1.0F
+            _baseRates(6) = 1.0F
+            _baseRates(7) = 1.0F
+            _baseRates(8) = 1.0F
+
+            Weights(1) = 10.0F
+            Weights(2) = 10.0F
+            Weights(3) = 10.0F
+            Weights(4) = 10.0F
+            Weights(5) = 10.0F
+            Weights(6) = 10.0F
+            Weights(7) = 10.0F
+            Weights(8) = 10.0F
+
+            Scales(1) = 1.0F
+            Scales(2) = 1.0F
+            Scales(3) = 1.0F
+            Scales(4) = 1.0F
+            Scales(5) = 1.0F
+            Scales(6) = 1.0F
+            Scales(7) = 1.0F
+            Scales(8) = 1.0F
+
+            ' Pairs the entries: 1-2 get 1, 3-4 get 2, 5-6 get 3 and 7-8 get 4. These later writes
+            ' replace the 1 set in the loop above.
+            Marks(1) = 1
+            Marks(2) = 1
+            Marks(3) = 2
+            Marks(4) = 2
+            Marks(5) = 3
+            Marks(6) = 3
+            Marks(7) = 4
+            Marks(8) = 4
+
+            _accountIds(1) = 3
+            _accountIds(2) = 3
+            _accountIds(3) = 3
+            _accountIds(4) = 3
+            _accountIds(5) = 3
+            _accountIds(6) = 3
+            _accountIds(7) = 3
+            _accountIds(8) = 3
+
+            _bonuses(1) = 10.0F
+            _bonuses(2) = 10.0F
+            _bonuses(3) = 10.0F
+            _bonuses(4) = 10.0F
+            _bonuses(5) = 10.0F
+            _bonuses(6) = 10.0F
+            _bonuses(7) = 10.0F
+            _bonuses(8) = 10.0F
+
+            _balanceValues(1) = 0.0F
+            _balanceValues(2) = 0.0F
+            _balanceValues(3) = 0.0F
+            _balanceValues(4) = 0.0F
+            _balanceValues(5) = 0.0F
+            _balanceValues(6) = 0.0F
+            _balanceValues(7) = 0.0F
+            _balanceValues(8) = 0.0F
+
+            _dispatchState = -1
+
+        ElseIf mode = 2 Then
+            ' Scenario 2 has five nodes and RowCount 10. Here every per-node table stops at
+            ' MaxIndex.
+            SetTextBoxText(GetNpBox(Me), GetResourceByIndex(2200))
+            RowCount = 10
+            AppSettings.UiDefaults.MaxIndex = 5
+            SeriesCount = AppSettings.UiDefaults.MaxIndex
+
+            ' Defaults for all five nodes. _accountIds is 1 here, against 3 in scenario 1 and 2 in
+            ' scenario 3.
+            For i = 1 To AppSettings.UiDefaults.MaxIndex
+                _columnTotals(i) = 0
+                _initialRates(i) = 100.0F
+                _baseRates(i) = 0.1F
+                Weights(i) = 0.0F
+                Scales(i) = 1.0F
+                Marks(i) = 1
+                _balanceValues(i) = 0.0F
+                _accountIds(i) = 1
+            Next
+
+            AppSettings.UiDefaults.ChildCounts(1) = 0
+            AppSettings.UiDefaults.Durations(1) = 3
+            AppSettings.UiDefaults.linkTable(1, 1) = 3
+            AppSettings.UiDefaults.linkTable(1, 2) = 4
+            AppSettings.UiDefaults.linkTable(1, 3) = 2
+            AppSettings.UiDefaults.Slots(3, 1) = 1.0F
+            AppSettings.UiDefaults.LinkTable(1, 1) = 3
+            AppSettings.UiDefaults.LinkTable(1, 2) = 1
+            AppSettings.UiDefaults.Slots(4, 1) = 2.0F
+            AppSettings.UiDefaults.LinkTable(2, 1) = 4
+            AppSettings.UiDefaults.LinkTable(2, 2) = 1
+            AppSettings.UiDefaults.Slots(2, 1) = 4.0F
+            AppSettings.UiDefaults.LinkTable(3, 1) = 2
+            AppSettings.UiDefaults.LinkTable(3, 2) = 1
+
+            AppSettings.UiDefaults.ChildCounts(2) = 1
+            AppSettings.UiDefaults.Ranks(2, 1) = 1
+            AppSettings.UiDefaults.Durations(2) = 2
+            AppSettings.UiDefaults.linkTable(2, 1) = 4
+            AppSettings.UiDefaults.linkTable(2, 2) = 5
+            AppSettings.UiDefaults.Slots(4, 2) = 1.0F
+            AppSettings.UiDefaults.LinkTable(4, 1) = 4
+            AppSettings.UiDefaults.LinkTable(4, 2) = 2
+            AppSettings.UiDefaults.Slots(5, 2) = 2.0F
+            AppSettings.UiDefaults.LinkTable(5, 1) = 5
+            AppSettings.UiDefaults.LinkTable(5, 2) = 2
+
+            AppSettings.UiDefaults.ChildCounts(3) = 1
+            AppSettings.UiDefaults.Ranks(3, 1) = 1
+            AppSettings.UiDefaults.Durations(3) = 0
+
+            AppSettings.UiDefaults.ChildCounts(4) = 2
+            AppSettings.UiDefaults.Ranks(4, 1) = 1
+            AppSettings.UiDefaults.Ranks(4, 2) = 2
+            AppSettings.UiDefaults.Durations(4) = 0
+
+            AppSettings.UiDefaults.ChildCounts(5) = 1
+            AppSettings.UiDefaults.Ranks(5, 1) = 2
+            AppSettings.UiDefaults.Durations(5) = 0
+
+            AppSettings.UiDefaults.Sizes(1, 1) = 368
+            AppSettings.UiDefaults.Sizes(1, 2) = 96
+            AppSettings.UiDefaults.Sizes(2, 1) = 224
+            AppSettings.UiDefaults.Sizes(2, 2) = 272
+            AppSettings.UiDefaults.Sizes(3, 1) = 464
+            AppSettings.UiDefaults.Sizes(3, 2) = 272
+            AppSettings.UiDefaults.Sizes(4, 1) = 368
+            AppSettings.UiDefaults.Sizes(4, 2) = 480
+            AppSettings.UiDefaults.Sizes(5, 1) = 176
+            AppSettings.UiDefaults.Sizes(5, 2) = 480
+
+            ' Matches the five Slots entries written above: three from node 1 and two from node 2.
+            AppSettings.UiDefaults.LinkCount = 5
+
+            AppSettings.UiDefaults.Factors(1) = 1.0F
+            AppSettings.UiDefaults.Factors(2) = 1.0F
+            AppSettings.UiDefaults.Factors(3) = 3.0F
+            AppSettings.UiDefaults.Factors(4) = 1.0F
+            AppSettings.UiDefaults.Factors(5) = 2.0F
+
+            ' Node index from 1 to 5 and column from 1 to RowCount (up to 10). Cells not listed
+            ' here are not written by this branch.
+            _cellValues(1, 3) = 300
+            _cellValues(1, 6) = 330
+            _cellValues(1, 8) = 250
+            _cellValues(1, 10) = 310
+            _cellValues(3, 4) = 10
+            _cellValues(3, 6) = 10
+            _cellValues(3, 9) = 10
+            _cellValues(5, 2) = 100
+            _cellValues(5, 4) = 420
+            _cellValues(5, 8) = 600
+
+            _rowTotals(1) = 60
+            _rowTotals(2) = 990
+            _rowTotals(3) = 700
+            _rowTotals(4) = 900
+            _rowTotals(5) = 500
+
+            _bonuses(1) = 10.0F
+            _bonuses(2) = 10.0F
+            _bonuses(3) = 10.0F
+            _bonuses(4) = 10.0F
+            _bonuses(5) = 10.0F
+
+            _dispatchState = -1
+            ' _currentPeriod and the fixed-range menu check are set only in this scenario. Loading
+            ' another scenario through this method leaves them as they are.
+            _currentPeriod = 2
+            SetMenuItemChecked(GetFixedRangeMenuItem(Me), True)
+        End If
+
+        ' This is a separate If rather than ElseIf. The branches above never change mode, so only
+        ' one scenario loads.
+        If mode = 3 Then
+            SetTextBoxText(GetNpBox(Me), GetResourceByIndex(44636))
+            ' Scenario 3 has twenty nodes and RowCount 16. These are the largest bounds of all
+            ' three scenarios. Every per-node table must accept indexes up to 20, and the cell
+            ' tables must accept columns up to 16.
+            RowCount = 16
+            AppSettings.UiDefaults.MaxIndex = 20
+            ' Matches the Slots entries written below. Nodes 1 and 2 write three each and nodes 7
+            ' and 15 write two each. Nodes 3-6, 8-14 and 16 write one each, which gives 3+3+2+2+12
+            ' = 22.
+            AppSettings.UiDefaults.LinkCount = 22
+            SeriesCount = AppSettings.UiDefaults.MaxIndex
+
+            ' This is a first pass only. The loop after the Sizes table sets most of these again
+            ' with other values: _baseRates goes from 0.1 to 1.0 and Weights from 0 to 10. Only
+            ' _balanceValues keeps the value set here.
+            For i = 1 To AppSettings.UiDefaults.MaxIndex
+                _columnTotals(i) = 0
+                _initialRates(i) = 100.0F
+                _baseRates(i) = 0.1F
+                Weights(i) = 0.0F
+                Scales(i) = 1.0F
+                Marks(i) = 1
+                _balanceValues(i) = 0.0F
+            Next
+
+            ' From here on mode serves as a loop counter and ends this loop at 21. The If test has
+            ' already been evaluated and nothing later reads mode as a scenario number. The loop
+            ' zeroes a 20 by 16 block of both matrices, so only the cells written further down are
+            ' nonzero.
+            For mode = 1 To AppSettings.UiDefaults.MaxIndex
+                For i = 1 To RowCount
+                    _amountMatrix(mode, i) = 0
+                    _cellValues(mode, i) = 0
+                Next
+            Next
+
+            ' Nodes 1 and 2 are the only nodes with ChildCounts 0 and no Ranks entries. Every
+            ' other node lists at least one Rank.
+            AppSettings.UiDefaults.ChildCounts(1) = 0
+            AppSettings.UiDefaults.Durations(1) = 3
+            AppSettings.UiDefaults.linkTable(1, 1) = 3
+            AppSettings.UiDefaults.linkTable(1, 2) = 4
+            AppSettings.UiDefaults.linkTable(1, 3) = 5
+            AppSettings.UiDefaults.Slots(3, 1) = 1.0F
+            AppSettings.UiDefaults.LinkTable(1, 1) = 3
+            AppSettings.UiDefaults.LinkTable(1, 2) = 1
+            AppSettings.UiDefaults.Slots(4, 1) = 4.0F
+            AppSettings.UiDefaults.LinkTable(2, 1) = 4
+            AppSettings.UiDefaults.LinkTable(2, 2) = 1
+            AppSettings.UiDefaults.Slots(5, 1) = 1.0F
+            AppSettings.UiDefaults.LinkTable(3, 1) = 5
+            AppSettings.UiDefaults.LinkTable(3, 2) = 1
+
+            AppSettings.UiDefaults.ChildCounts(2) = 0
+            AppSettings.UiDefaults.Durations(2) = 3
+            AppSettings.UiDefaults.linkTable(2, 1) = 5
+            AppSettings.UiDefaults.linkTable(2, 2) = 6
+            AppSettings.UiDefaults.linkTable(2, 3) = 7
+            AppSettings.UiDefaults.Slots(5, 2) = 1.0F
+            AppSettings.UiDefaults.LinkTable(4, 1) = 5
+            AppSettings.UiDefaults.LinkTable(4, 2) = 2
+            AppSettings.UiDefaults.Slots(6, 2) = 2.0F
+            AppSettings.UiDefaults.LinkTable(5, 1) = 6
+            AppSettings.UiDefaults.LinkTable(5, 2) = 2
+            AppSettings.UiDefaults.Slots(7, 2) = 1.0F
+            AppSettings.UiDefaults.LinkTable(6, 1) = 7
+            AppSettings.UiDefaults.LinkTable(6, 2) = 2
+
+            AppSettings.UiDefaults.ChildCounts(3) = 1
+            AppSettings.UiDefaults.Ranks(3, 1) = 1
+            AppSettings.UiDefaults.Durations(3) = 1
+            AppSettings.UiDefaults.linkTable(3, 1) = 8
+            AppSettings.UiDefaults.Slots(8, 3) = 1.0F
+            AppSettings.UiDefaults.LinkTable(7, 1) = 8
+            AppSettings.UiDefaults.LinkTable(7, 2) = 3
+
+            AppSettings.UiDefaults.ChildCounts(4) = 1
+            AppSettings.UiDefaults.Ranks(4, 1) = 1
+            AppSettings.UiDefaults.Durations(4) = 1
+            AppSettings.UiDefaults.linkTable(4, 1) = 9
+            AppSettings.UiDefaults.Slots(9, 4) = 1.0F
+            AppSettings.UiDefaults.LinkTable(8, 1) = 9
+            AppSettings.UiDefaults.LinkTable(8, 2) = 4
+
+            AppSettings.UiDefaults.ChildCounts(5) = 2
+            AppSettings.UiDefaults.Ranks(5, 1) = 1
+            AppSettings.UiDefaults.Ranks(5, 2) = 2
+            AppSettings.UiDefaults.Durations(5) = 1
+            AppSettings.UiDefaults.linkTable(5, 1) = 10
+            AppSettings.UiDefaults.Slots(10, 5) = 1.0F
+            AppSettings.UiDefaults.LinkTable(9, 1) = 10
+            AppSettings.UiDefaults.LinkTable(9, 2) = 5
+
+            AppSettings.UiDefaults.ChildCounts(6) = 1
+            AppSettings.UiDefaults.Ranks(6, 1) = 2
+            AppSettings.UiDefaults.Durations(6) = 1
+            AppSettings.UiDefaults.linkTable(6, 1) = 11
+            AppSettings.UiDefaults.Slots(11, 6) = 1.0F
+            AppSettings.UiDefaults.LinkTable(10, 1) = 11
+            AppSettings.UiDefaults.LinkTable(10, 2) = 6
+
+            AppSettings.UiDefaults.ChildCounts(7) = 1
+            AppSettings.UiDefaults.Ranks(7, 1) = 2
+            AppSettings.UiDefaults.Durations(7) = 2
+            AppSettings.UiDefaults.linkTable(7, 1) = 12
+            AppSettings.UiDefaults.linkTable(7, 2) = 11
+            AppSettings.UiDefaults.Slots(12, 7) = 1.0F
+            AppSettings.UiDefaults.LinkTable(11, 1) = 12
+            AppSettings.UiDefaults.LinkTable(11, 2) = 7
+            AppSettings.UiDefaults.Slots(11, 7) = 1.0F
+            AppSettings.UiDefaults.LinkTable(12, 1) = 11
+            AppSettings.UiDefaults.LinkTable(12, 2) = 7
+
+            AppSettings.UiDefaults.ChildCounts(8) = 1
+            AppSettings.UiDefaults.Ranks(8, 1) = 3
+            AppSettings.UiDefaults.Durations(8) = 1
+            AppSettings.UiDefaults.linkTable(8, 1) = 13
+            AppSettings.UiDefaults.Slots(13, 8) = 1.0F
+            AppSettings.UiDefaults.LinkTable(13, 1) = 13
+            AppSettings.UiDefaults.LinkTable(13, 2) = 8
+
+            AppSettings.UiDefaults.ChildCounts(9) = 1
+            AppSettings.UiDefaults.Ranks(9, 1) = 4
+            AppSettings.UiDefaults.Durations(9) = 1
+            AppSettings.UiDefaults.linkTable(9, 1) = 14
+            AppSettings.UiDefaults.Slots(14, 9) = 1.0F
+            AppSettings.UiDefaults.LinkTable(14, 1) = 14
+            AppSettings.UiDefaults.LinkTable(14, 2) = 9
+
+            AppSettings.UiDefaults.ChildCounts(10) = 1
+            AppSettings.UiDefaults.Ranks(10, 1) = 5
+            AppSettings.UiDefaults.Durations(10) = 1
+            AppSettings.UiDefaults.linkTable(10, 1) = 14
+            AppSettings.UiDefaults.Slots(14, 10) = 2.0F
+            AppSettings.UiDefaults.LinkTable(15, 1) = 14
+            AppSettings.UiDefaults.LinkTable(15, 2) = 10
+
+            AppSettings.UiDefaults.ChildCounts(11) = 2
+            AppSettings.UiDefaults.Ranks(11, 1) = 6
+            AppSettings.UiDefaults.Ranks(11, 2) = 7
+            AppSettings.UiDefaults.Durations(11) = 1
+            AppSettings.UiDefaults.linkTable(11, 1) = 15
+            AppSettings.UiDefaults.Slots(15, 11) = 3.0F
+            AppSettings.UiDefaults.LinkTable(16, 1) = 15
+            AppSettings.UiDefaults.LinkTable(16, 2) = 11
+
+            AppSettings.UiDefaults.ChildCounts(12) = 1
+            AppSettings.UiDefaults.Ranks(12, 1) = 7
+            AppSettings.UiDefaults.Durations(12) = 1
+            AppSettings.UiDefaults.linkTable(12, 1) = 16
+            AppSettings.UiDefaults.Slots(16, 12) = 1.0F
+            AppSettings.UiDefaults.LinkTable(17, 1) = 16
+            AppSettings.UiDefaults.LinkTable(17, 2) = 12
+
+            AppSettings.UiDefaults.ChildCounts(13) = 1
+            AppSettings.UiDefaults.Ranks(13, 1) = 8
+            AppSettings.UiDefaults.Durations(13) = 1
+            AppSettings.UiDefaults.linkTable(13, 1) = 17
+            AppSettings.UiDefaults.Slots(17, 13) = 1.0F
+            AppSettings.UiDefaults.LinkTable(18, 1) = 17
+            AppSettings.UiDefaults.LinkTable(18, 2) = 13
+
+            AppSettings.UiDefaults.ChildCounts(14) = 2
+            AppSettings.UiDefaults.Ranks(14, 1) = 9
+            AppSettings.UiDefaults.Ranks(14, 2) = 10
+            AppSettings.UiDefaults.Durations(14) = 1
+            AppSettings.UiDefaults.linkTable(14, 1) = 18
+            AppSettings.UiDefaults.Slots(18, 14) = 1.0F
+            AppSettings.UiDefaults.LinkTable(19, 1) = 18
+            AppSettings.UiDefaults.LinkTable(19, 2) = 14
+
+            AppSettings.UiDefaults.ChildCounts(15) = 1
+            AppSettings.UiDefaults.Ranks(15, 1) = 11
+            AppSettings.UiDefaults.Durations(15) = 2
+            AppSettings.UiDefaults.linkTable(15, 1) = 19
+            AppSettings.UiDefaults.linkTable(15, 2) = 20
+            AppSettings.UiDefaults.Slots(19, 15) = 1.0F
+            AppSettings.UiDefaults.LinkTable(20, 1) = 19
+            AppSettings.UiDefaults.LinkTable(20, 2) = 15
+            AppSettings.UiDefaults.Slots(20, 15) = 1.0F
+            AppSettings.UiDefaults.LinkTable(21, 1) = 20
+            AppSettings.UiDefaults.LinkTable(21, 2) = 15
+
+            AppSettings.UiDefaults.ChildCounts(16) = 1
+            AppSettings.UiDefaults.Ranks(16, 1) = 12
+            AppSettings.UiDefaults.Durations(16) = 1
+            AppSettings.UiDefaults.linkTable(16, 1) = 20
+            AppSettings.UiDefaults.Slots(20, 16) = 1.0F
+            AppSettings.UiDefaults.LinkTable(22, 1) = 20
+            AppSettings.UiDefaults.LinkTable(22, 2) = 16
+
+            AppSettings.UiDefaults.ChildCounts(17) = 1
+            AppSettings.UiDefaults.Ranks(17, 1) = 13
+            ' Nodes 17 to 20 have Durations 0 and write no Slots entries, so no link starts from
+            ' them.
+            AppSettings.UiDefaults.Durations(17) = 0
+
+            AppSettings.UiDefaults.ChildCounts(18) = 1
+            AppSettings.UiDefaults.Ranks(18, 1) = 14
+            AppSettings.UiDefaults.Durations(18) = 0
+
+            AppSettings.UiDefaults.ChildCounts(19) = 1
+            AppSettings.UiDefaults.Ranks(19, 1) = 15
+            AppSettings.UiDefaults.Durations(19) = 0
+
+            AppSettings.UiDefaults.ChildCounts(20) = 2
+            AppSettings.UiDefaults.Ranks(20, 1) = 16
+            AppSettings.UiDefaults.Ranks(20, 2) = 15
+            AppSettings.UiDefaults.Durations(20) = 0
+
+            AppSettings.UiDefaults.Sizes(1, 1) = 352
+            AppSettings.UiDefaults.Sizes(1, 2) = 144
+            AppSettings.UiDefaults.Sizes(2, 1) = 608
+            AppSettings.UiDefaults.Sizes(2, 2) = 144
+            AppSettings.UiDefaults.Sizes(3, 1) = 208
+            AppSettings.UiDefaults.Sizes(3, 2) = 288
+            AppSettings.UiDefaults.Sizes(4, 1) = 352
+            AppSettings.UiDefaults.Sizes(4, 2) = 288
+            AppSettings.UiDefaults.Sizes(5, 1) = 480
+            AppSettings.UiDefaults.Sizes(5, 2) = 288
+            AppSettings.UiDefaults.Sizes(6, 1) = 608
+            AppSettings.UiDefaults.Sizes(6, 2) = 288
+            AppSettings.UiDefaults.Sizes(7, 1) = 736
+            AppSettings.UiDefaults.Sizes(7, 2) = 288
+            AppSettings.UiDefaults.Sizes(8, 1) = 208
+            AppSettings.UiDefaults.Sizes(8, 2) = 432
+            AppSettings.UiDefaults.Sizes(9, 1) = 352
+            AppSettings.UiDefaults.Sizes(9, 2) = 432
+            AppSettings.UiDefaults.Sizes(10, 1) = 480
+            AppSettings.UiDefaults.Sizes(10, 2) = 432
+            AppSettings.UiDefaults.Sizes(11, 1) = 608
+            AppSettings.UiDefaults.Sizes(11, 2) = 448
+            AppSettings.UiDefaults.Sizes(12, 1) = 736
+            AppSettings.UiDefaults.Sizes(12, 2) = 432
+            AppSettings.UiDefaults.Sizes(13, 1) = 208
+            AppSettings.UiDefaults.Sizes(13, 2) = 576
+            AppSettings.UiDefaults.Sizes(14, 1) = 352
+            AppSettings.UiDefaults.Sizes(14, 2) = 576
+            AppSettings.UiDefaults.Sizes(15, 1) = 608
+            AppSettings.UiDefaults.Sizes(15, 2) = 576
+            AppSettings.UiDefaults.Sizes(16, 1) = 736
+            AppSettings.UiDefaults.Sizes(16, 2) = 576
+            AppSettings.UiDefaults.Sizes(17, 1) = 208
+            AppSettings.UiDefaults.Sizes(17, 2) = 736
+            AppSettings.UiDefaults.Sizes(18, 1) = 352
+            AppSettings.UiDefaults.Sizes(18, 2) = 736
+            AppSettings.UiDefaults.Sizes(19, 1) = 608
+            AppSettings.UiDefaults.Sizes(19, 2) = 736
+            AppSettings.UiDefaults.Sizes(20, 1) = 736
+            AppSettings.UiDefaults.Sizes(20, 2) = 736
+
+            ' This must stay ahead of the per-node writes that follow (Factors, _baseRates,
+            ' Marks). Those overwrite what it sets, and moving the loop below them would erase the
+            ' scenario's values.
+            For mode = 1 To AppSettings.UiDefaults.MaxIndex
+                AppSettings.UiDefaults.Factors(mode) = 1.0F
+                _columnTotals(mode) = 0
+                _initialRates(mode) = 100.0F
+                _baseRates(mode) = 1.0F
+                Weights(mode) = 10.0F
+                Scales(mode) = 1.0F
+                _accountIds(mode) = 2
+                Marks(mode) = 1
+            Next
+
+            ' Factors is 0 only for nodes 1 and 2, the two nodes with ChildCounts 0. All others
+            ' keep 1.0 from the loop above.
+            AppSettings.UiDefaults.Factors(1) = 0.0F
+            AppSettings.UiDefaults.Factors(2) = 0.0F
+
+            ' Only nodes 1 and 2 get cell values, in columns 5 to 16. Every other cell keeps the
+            ' zero from the clearing loop, and zeros written here such as (1, 6) restate that.
+            _cellValues(1, 5) = 10
+            _cellValues(1, 6) = 0
+            _cellValues(1, 7) = 25
+            _cellValues(1, 8) = 10
+            _cellValues(1, 9) = 56
+            _cellValues(1, 10) = 10
+            _cellValues(1, 11) = 32
+            _cellValues(1, 12) = 4
+            _cellValues(1, 13) = 40
+            _cellValues(1, 14) = 10
+            _cellValues(1, 15) = 100
+            _cellValues(1, 16) = 10
+            _cellValues(2, 5) = 0
+            _cellValues(2, 6) = 0
+            _cellValues(2, 7) = 25
+            _cellValues(2, 8) = 0
+            _cellValues(2, 9) = 43
+            _cellValues(2, 10) = 30
+            _cellValues(2, 11) = 0
+            _cellValues(2, 12) = 4
+            _cellValues(2, 13) = 10
+            _cellValues(2, 14) = 0
+            _cellValues(2, 15) = 130
+            _cellValues(2, 16) = 50
+
+            _baseRates(1) = 27.0F
+            _baseRates(2) = 43.0F
+            _baseRates(3) = 4.0F
+            _baseRates(4) = 4.0F
+            _baseRates(5) = 6.0F
+            _baseRates(6) = 11.0F
+            _baseRates(7) = 14.0F
+            _baseRates(8) = 3.0F
+            _baseRates(9) = 3.0F
+            _baseRates(10) = 5.0F
+            _baseRates(11) = 10.0F
+            _baseRates(12) = 3.0F
+            _baseRates(13) = 2.0F
+            _baseRates(14) = 2.0F
+            _baseRates(15) = 3.0F
+            _baseRates(16) = 2.0F
+            _baseRates(17) = 1.0F
+            _baseRates(18) = 1.0F
+            _baseRates(19) = 1.0F
+            _baseRates(20) = 1.0F
+
+            _bonuses(1) = 10.0F
+            _bonuses(2) = 10.0F
+            _bonuses(3) = 10.0F
+            _bonuses(4) = 10.0F
+            _bonuses(5) = 10.0F
+            _bonuses(6) = 10.0F
+            _bonuses(7) = 10.0F
+            _bonuses(8) = 10.0F
+            _bonuses(9) = 10.0F
+            _bonuses(10) = 10.0F
+            _bonuses(11) = 10.0F
+            _bonuses(12) = 10.0F
+            _bonuses(13) = 10.0F
+            _bonuses(14) = 10.0F
+            _bonuses(15) = 10.0F
+            _bonuses(16) = 10.0F
+            _bonuses(17) = 10.0F
+            _bonuses(18) = 10.0F
+            _bonuses(19) = 10.0F
+            _bonuses(20) = 10.0F
+
+            _dispatchState = -1
+            ' Only this scenario calls RefreshMenuState here, with Nothing for both arguments,
+            ' after _dispatchState is reset.
+            RefreshMenuState(Nothing, Nothing)
+
+            ' Groups nodes 1-10, 11-15 and 16-20 as 1, 2 and 3. This replaces the 1 that the
+            ' earlier loop gave every node.
+            For mode = 1 To 10
+                Marks(mode) = 1
+            Next
+            For mode = 11 To 15
+                Marks(mode) = 2
+            Next
+            For mode = 16 To 20
+                Marks(mode) = 3
+            Next
+
+            For mode = 1 To AppSettings.UiDefaults.MaxIndex
+                For i = 1 To RowCount
+                    _amountMatrix(mode, i) = 0
+                Next
+            Next
+        End If
+
+        ' The result grid gets 21 rows and 21 columns in every scenario, one more than the 20
+        ' nodes of the largest scenario.
+        SetRowCount(GetGridRows(GetErgebGrid(Me)), 21)
+        SetColumnCount(GetGridColumns(GetErgebGrid(Me)), 21)
+        SetRowCount(GetGridRows(GetList2Grid(Me)), 1)
+        SetControlEnabled(GetActionButton(Me), True)
+        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Resources3.SharedState.CaptionSuffix))
+        PopulateGrid(0)
+        ' Runs after PopulateGrid, so the widths are fitted once the scenario's values are in the
+        ' grid.
+        FitColumnWidths(Nothing, Nothing)
+    End Sub
+
+End Class
+End Namespace

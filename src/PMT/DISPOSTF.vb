@@ -1,0 +1,55 @@
+Imports Lassalle.PrnFlow
+Imports Lassalle.Flow
+Imports C1.Win.C1FlexGrid
+Imports lf = Lassalle.Flow
+Imports System.Windows.Forms
+
+Namespace PMT
+Partial Public Class DISPOSTF
+    Inherits System.Windows.Forms.Form
+
+    Private Sub OnFormShown(ByVal sender As Object, ByVal e As System.EventArgs)
+        Me.Close()
+    End Sub
+
+    Private Sub EnableExportMenus(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        ' Every entry is unticked first, so only the one set below stays ticked. The loop casts
+        ' each entry to ToolStripMenuItem, so a separator in this drop-down would throw
+        ' InvalidCastException.
+        For Each tx As ToolStripMenuItem In LotSizesToolStripMenuItem.DropDownItems
+            tx.Checked = False
+        Next
+
+        ' Lot-for-lot pairs state 0 with period 0, while Silver-Meal and fixed range use -1 with
+        ' periods 1 and 2.
+        _dispatchState = 0
+        _currentPeriod = 0
+        LotForLotToolStripMenuItem.Checked = True
+    End Sub
+
+    Private Sub DisableExportMenus(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        For Each tx As ToolStripMenuItem In LotSizesToolStripMenuItem.DropDownItems
+            tx.Checked = False
+        Next
+
+        _dispatchState = -1
+        _currentPeriod = 1
+        SilverMealToolStripMenuItem.Checked = True
+    End Sub
+
+    Private Sub RefreshMenuState(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        For Each tx As ToolStripMenuItem In LotSizesToolStripMenuItem.DropDownItems
+            tx.Checked = False
+        Next
+
+        _dispatchState = -1
+        _currentPeriod = 2
+        FixedRangeToolStripMenuItem.Checked = True
+
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,83 @@
+Option Strict Off
+Option Explicit On
+
+Namespace PMT
+Partial Public Class EFDiskr
+    Inherits System.Windows.Forms.Form
+    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fgProb As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents list1 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents C1Sizer2 As C1.Win.C1Sizer.C1Sizer
+    Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
+
+    Private Sub CloseForm(sender As Object, e As EventArgs)
+        Me.Close()
+    End Sub
+
+    Public Sub HilfeAufrufen()
+        Dim helpUrl As String = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26500))
+        Help.ShowHelp(Me, helpUrl)
+    End Sub
+
+    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+        Dim helpUrl As String
+        ' Uses the same help target as HilfeAufrufen when IsReady holds. Otherwise it falls back
+        ' to the ContentTopic topic id.
+        If Helpers.FlexGridHelpers.IsReady Then
+            helpUrl = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26500))
+            Help.ShowHelp(Me, helpUrl)
+        Else
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Escape returns before anything changes, so both grids keep their fonts. Zoom also needs
+    ''' showHelpHints set. Only the four zoom keys mark the press as handled; other keys pass on.
+    ''' </summary>
+    Private Sub OnKeyPressZoom(sender As Object, e As KeyPressEventArgs)
+        Dim fontSize As Single
+        Dim keyChar As Char
+        If e.KeyChar = ChrW(27) Then Exit Sub
+        If Not Geometry.UiDefaults.showHelpHints Then Exit Sub
+        keyChar = e.KeyChar
+        Select Case keyChar
+            Case "+"c, "#"c
+                With list1
+                    fontSize = .Font.Size
+                    ' Each press scales by 1.1, for example 10 pt becomes 11 pt. Both grids change
+                    ' together, so their relative sizes are kept.
+                    fontSize = fontSize * 1.1
+                    .Font = New Font(.Font.Name, fontSize, .Font.Style, .Font.Unit)
+                    e.Handled = True
+                End With
+                With fgProb
+                    fontSize = .Font.Size
+                    fontSize = fontSize * 1.1
+                    .Font = New Font(.Font.Name, fontSize, .Font.Style, .Font.Unit)
+                    e.Handled = True
+                End With
+            Case "-"c, "'"c
+                With list1
+                    fontSize = .Font.Size
+                    ' Dividing by the same 1.1 undoes an enlarge step, so 11 pt returns to 10 pt
+                    ' apart from float rounding.
+                    fontSize = fontSize / 1.1
+                    .Font = New Font(.Font.Name, fontSize, .Font.Style, .Font.Unit)
+                    e.Handled = True
+                End With
+                With fgProb
+                    fontSize = .Font.Size
+                    fontSize = fontSize / 1.1
+                    .Font = New Font(.Font.Name, fontSize, .Font.Style, .Font.Unit)
+                    e.Handled = True
+                End With
+        End Select
+    End Sub
+End Class
+End Namespace

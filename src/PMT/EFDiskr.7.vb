@@ -1,0 +1,194 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.IO
+Imports C1.Win.C1FlexGrid
+Imports C1.Win.Chart
+Imports C1.Chart.Printing
+
+Namespace PMT
+Partial Public Class EFDiskr
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Upper bound 10 gives eleven elements each, indices 0 to 10.
+    ''' </summary>
+    Private Demands(10) As Single
+    Private Probabilities(10) As Single
+    Private UnitCosts(10) As Single
+
+
+    Public Sub New()
+        InitializeComponent()
+
+        Try
+            Dim HilfeMenuItem As New ToolStripMenuItem()
+            With HilfeMenuItem
+                .Text = ""
+                ' The help item's font is two units larger than its default, in the font's own
+                ' unit.
+                .Font = New Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
+                AddHandler HilfeMenuItem.Click, AddressOf HilfeAufrufen
+            End With
+            Dim Anzahl As Integer = MenuStrip1.Items.Count
+            ' Inserting at Count - 1 places the help item just before the last existing menu item.
+            ' On an empty menu the index is -1, Insert throws, and the Catch skips the help item.
+            MenuStrip1.Items.Insert(Anzahl - 1, HilfeMenuItem)
+        Catch ex As Exception
+        End Try
+
+        Me.Text = Localization.SharedState.FormTitle
+        OptionenToolStripMenuItem.Text = Localization.SharedState.MenuOptions
+        EndeToolStripMenuItem.Text = Localization.SharedState.MenuExit
+        BeispieleToolStripMenuItem.Text = Localization.SharedState.MenuExamples
+        Beispiel1ToolStripMenuItem.Text = Localization.SharedState.MenuExample1
+        Beispiel2ToolStripMenuItem.Text = Localization.SharedState.MenuExample2
+        Beispiel3ToolStripMenuItem.Text = Localization.SharedState.MenuExample3
+        BestellpunktSToolStripMenuItem.Text = Localization.SharedState.MenuReorderPoint & ""
+        FehlmengeEFToolStripMenuItem.Text = Localization.SharedState.MenuShortage & ""
+        lblDemandCount.Text = Localization.SharedState.LabelDemandCount
+        GroupBox1.Text = Localization.SharedState.GroupBoxTitle
+        Button1.Text = "" & Localization.SharedState.ButtonText
+        lblSumPD.Text = Localization.SharedState.LabelSumPD
+        TabControl1.TabPages(0).Text = Localization.SharedState.TabTable
+        TabControl1.TabPages(1).Text = Localization.SharedState.TabChart
+        KopierenToolStripMenuItem.Text = Localization.SharedState.MenuCopy
+        TeXFormatInsClipboardToolStripMenuItem.Text = Localization.SharedState.MenuTeXClipboard
+        ExcelDateiSpeichernToolStripMenuItem.Text = Localization.SharedState.MenuExcelSave
+        DruckenToolStripMenuItem.Text = Localization.SharedState.MenuPrint
+    End Sub
+
+
+#Region "X-Wert Einlesen"
+
+    Private Sub SizeProbGridColumns(ByVal a As Object, ByVal b As System.EventArgs) Handles MyBase.Resize
+        With List1
+            ' Each of the three columns gets an equal share of the client width. For example, 600
+            ' pixels over 3 columns gives 200 each. CInt rounds, so 601 / 3 gives 200 per column.
+            .Cols(0).Width = CInt(.ClientSize.Width / .Cols.Count)
+            .Cols(1).Width = CInt(.ClientSize.Width / .Cols.Count)
+            .Cols(2).Width = CInt(.ClientSize.Width / .Cols.Count)
+        End With
+    End Sub
+
+
+    Private Sub HandleFormResize(ByVal a As Object, ByVal b As System.EventArgs)
+        SizeProbGridColumns(Nothing, Nothing)
+    End Sub
+
+
+    Private Sub ApplyGridFormat(ByVal a As Object, ByVal b As System.EventArgs)
+        DelegateToHelperOne(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    End Sub
+
+    Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As System.EventArgs)
+        DelegateToHelperTwo(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    End Sub
+
+    Private Sub RefreshGridValues(ByVal a As Object, ByVal b As System.EventArgs)
+        Dim z As Integer
+        Dim s As Integer
+        ' The row and column counts come from the grid whose context menu was opened. If no branch
+        ' matches, z and s stay 0.
+        If ContextMenuStrip1.SourceControl.Name = "" Then
+            z = List1.Rows.Count
+            s = List1.Cols.Count
+        ElseIf ContextMenuStrip1.SourceControl.Name = "" Then
+            z = fgProb.Rows.Count
+            s = fgProb.Cols.Count
+        End If
+        CallPrimaryHelper(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), z, s)
+    End Sub
+
+
+    Private Sub UpdateGridSums(ByVal a As Object, ByVal b As System.EventArgs)
+        Dim z As Integer
+        Dim s As Integer
+        If ContextMenuStrip1.SourceControl.Name = "" Then
+            z = List1.Rows.Count
+            s = List1.Cols.Count
+        ElseIf ContextMenuStrip1.SourceControl.Name = "" Then
+            z = fgProb.Rows.Count
+            s = fgProb.Cols.Count
+        End If
+        CallSecondaryHelper(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), z, s)
+    End Sub
+
+#End Region
+
+
+    Public Sub FlexchartSpeichern()
+        Dim SpeicherDialog As New SaveFileDialog()
+        Dim BildFormat As ImageFormat
+        SpeicherDialog.Filter = ""
+        SpeicherDialog.DefaultExt = ""
+        SpeicherDialog.FileName = ""
+        SpeicherDialog.OverwritePrompt = True
+        SpeicherDialog.CheckPathExists = True
+        SpeicherDialog.RestoreDirectory = False
+        SpeicherDialog.ValidateNames = True
+        Try
+            ' The dialog is shown either way, but the chart is written only if it is visible.
+            If SpeicherDialog.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
+                ' The file is created before the extension is parsed. An extension that names no
+                ' ImageFormat member therefore leaves an empty file behind.
+                Using Datei As Stream = SpeicherDialog.OpenFile()
+                    Dim Endung As Object = Path.GetExtension(SpeicherDialog.FileName).TrimStart("."c)
+                    ' The match is case-insensitive, so "chart.PNG" yields ImageFormat.Png.
+                    BildFormat = CType([Enum].Parse(GetType(ImageFormat), CStr(Endung), True), ImageFormat)
+                    FlexChart1.SaveImage(Datei, BildFormat, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+                End Using
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+
+    Public Sub FlexchartClipboard()
+        Try
+            ' The stream is left open because Image.FromStream needs it for as long as the image
+            ' exists.
+            Dim Speicher As New MemoryStream()
+            FlexChart1.SaveImage(Speicher, ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            Clipboard.SetImage(Image.FromStream(Speicher))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+
+    Public Sub FlexchartDrucken()
+        Dim NeuPrinter As ChartPrinter
+        NeuPrinter = New ChartPrinter(FlexChart1, False)
+        NeuPrinter.PageSetup()
+        NeuPrinter.PrintSetup()
+        Dim Skalierung As ChartPrinter.PrintScale
+        ' The first true flag decides the scale. If none is set, Skalierung keeps the enum's
+        ' default value.
+        If Geometry.UiDefaults.ScaleToFitFlag Then
+            Skalierung = ChartPrinter.PrintScale.Fit
+        ElseIf Geometry.UiDefaults.ScaleNoneFlag Then
+            Skalierung = ChartPrinter.PrintScale.None
+        ElseIf Geometry.UiDefaults.ScaleToWidthFlag Then
+            Skalierung = ChartPrinter.PrintScale.FitWidth
+        ElseIf Geometry.UiDefaults.ScaleToHeightFlag Then
+            Skalierung = ChartPrinter.PrintScale.FitHeight
+        End If
+        NeuPrinter.Print(Skalierung)
+    End Sub
+
+
+    Private Sub OnSaveClicked(ByVal a As Object, ByVal b As System.EventArgs)
+        FlexchartSpeichern()
+    End Sub
+
+    Private Sub OnCopyClicked(ByVal a As Object, ByVal b As System.EventArgs)
+        FlexchartClipboard()
+    End Sub
+
+    Private Sub OnPrintClicked(ByVal a As Object, ByVal b As System.EventArgs)
+        FlexchartDrucken()
+    End Sub
+
+
+End Class
+End Namespace

@@ -1,0 +1,165 @@
+Imports System.IO
+Imports C1.Win.C1FlexGrid
+
+Namespace PMT
+Partial Public Class MainForm4
+    Inherits System.Windows.Forms.Form
+
+    Public Sub GAMSErgebnisEinlesen()
+        Dim VariablenIndex As Dictionary(Of String, Integer)
+        Dim GleichungsIndex As Dictionary(Of String, Integer)
+        Dim i, Spalte, Zeile As Integer
+        Dim Ergebnis, Inhalt As String
+        Dim GAMSZeilen() As String
+        Dim VariablenZeilen() As String
+        Dim betrag As Single
+        Dim Datei As OpenFileDialog
+
+        Datei = Me.OpenFileDialog1
+        Datei.DefaultExt = CStr(ResolveLocalizedText(10260))
+        Datei.Filter = "GAMS Listing(*.lst)|*.lst"
+        Datei.Title = "Auswahl GAMS Ergebnisdatei der Modell Besides"
+        Datei.FileName = CStr(ResolveLocalizedText(268772))
+        Datei.FileName = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & CStr(ResolveLocalizedText(268792))
+        If Datei.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+        If Len(Datei.FileName) = 0 Then Exit Sub
+
+        VariablenIndex = New Dictionary(Of String, Integer)
+        GleichungsIndex = New Dictionary(Of String, Integer)
+        ' Labels are indexed from 1. A duplicate label makes Add throw before the file is read.
+        For i = 1 To BaseOffset
+            VariablenIndex.Add(_labels(i), i)
+        Next
+        For Spalte = 1 To ItemCount
+            GleichungsIndex.Add(_columnLabels(Spalte), Spalte)
+        Next
+
+        Using Reader As New StreamReader(Datei.FileName)
+            Inhalt = Reader.ReadToEnd()
+        End Using
+        ' Clearing first means values from an earlier import do not survive. Cells absent from the
+        ' file stay 0.
+        Array.Clear(_cellValues2, 0, _cellValues2.Length)
+        Array.Clear(_flags, 0, _flags.Length)
+
+        GAMSZeilen = Split(Inhalt, CStr(ResolveLocalizedText(10468)))
+        i = 0
+        ' The listing must contain the end marker after the result lines. Otherwise the index runs
+        ' past the last line and throws.
+        Do Until GAMSZeilen(i).Contains(CStr(ResolveLocalizedText(10496)))
+            VariablenZeilen = Split(GAMSZeilen(i), CStr(ResolveLocalizedText(6976)))
+            i += 1
+            ' In a matching line, field 1 is the row label, field 2 the column label and field 3
+            ' the value. An unknown label throws KeyNotFoundException. CInt rounds half to even,
+            ' so "2.5" becomes 2 and "3.5" becomes 4.
+            If VariablenZeilen(0).Contains(CStr(ResolveLocalizedText(10474))) Then
+                Ergebnis = VariablenZeilen(1).Replace(CStr(ResolveLocalizedText(2248)), "")
+                Zeile = VariablenIndex(Ergebnis)
+                Ergebnis = VariablenZeilen(2).Replace(CStr(ResolveLocalizedText(2248)), "")
+                Spalte = GleichungsIndex(Ergebnis)
+                _cellValues2(Zeile, Spalte) = CInt(Trim(VariablenZeilen(3)))
+                ' A row counts as in use once any of its values is positive. Nothing in this loop
+                ' resets the flag.
+                If _cellValues2(Zeile, Spalte) > 0 Then _flags(Zeile) = 1
+            End If
+        Loop
+        ' The total sits in field 1 of the line that follows the marker.
+        i += 1
+        Ergebnis = Trim(Split(GAMSZeilen(i), CStr(ResolveLocalizedText(6976)))(1))
+        betrag = CSng(Ergebnis)
+
+        FormatGrid(CStr(Localization.SharedState.GridFormat))
+        DemandList.AddItem(Localization.SharedState.ResultTitle & CStr(ResolveLocalizedText(64242)))
+        DemandList.AddItem(Localization.SharedState.TotalLabel & CStr(ResolveLocalizedText(2432)) & Format(betrag, CStr(ResolveLocalizedText(2254))))
+
+        For i = 1 To _rowCount
+            ' Usage flags go into the column three places after the last data column.
+            SupplyGrid(i, _maxColumn + 3) = _flags(i)
+        Next
+        FirstPassDone = 1
+        If Helpers.FlexGridHelpers.NetworkViewEnabled Then
+            IsLoaded = True
+            NetzBild()
+        Else
+            ComputeLayout()
+            Bild()
+        End If
+
+        For i = 1 To _rowCount
+            For Spalte = 1 To _maxColumn
+                LocationGrid.Row = i
+                LocationGrid.Col = Spalte
+                ' Zero cells show placeholder text instead of a formatted 0.
+                If _cellValues2(i, Spalte) <> 0 Then
+                    LocationGrid(i, Spalte) = Format(_cellValues2(i, Spalte), CStr(ResolveLocalizedText(2254)))
+                Else
+                    LocationGrid(i, Spalte) = CStr(ResolveLocalizedText(33012))
+                End If
+            Next
+            LocationGrid.Col = 0
+        Next
+
+        ' Any failure while colouring is ignored, so PopulateGrid still runs.
+        Try
+            LocationGrid.GetCellRange(1, 1, _rowCount, _columnCount).StyleNew.ForeColor = Color.Red
+        Catch ex As Exception
+        End Try
+        PopulateGrid(Nothing, Nothing)
+    End Sub
+
+    Private Sub HandleAmplExportClick(ByVal sender As Object, ByVal e As EventArgs)
+        AMPLDateiSchreiben(CStr(ResolveLocalizedText(7058)))
+    End Sub
+
+    Private Sub HandleAmplExportAltClick(ByVal sender As Object, ByVal e As EventArgs)
+        AMPLDateiSchreiben(CStr(ResolveLocalizedText(7072)))
+    End Sub
+
+    Private Sub HandleRunClick(ByVal sender As Object, ByVal e As EventArgs)
+        ' A failed start is ignored without a message.
+        Try
+            Process.Start(CStr(ResolveLocalizedText(7084)))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub HandleGamsModelExportClick(ByVal sender As Object, ByVal e As EventArgs)
+        GAMSModellSchreiben(CStr(ResolveLocalizedText(7058)))
+    End Sub
+
+    Public Sub MIPanschalten()
+        ' This hides the menu only when all three flags are false. Nothing here makes it visible
+        ' again.
+        If Not Geometry.UiDefaults.IsLockedFlag And Not Geometry.UiDefaults.IsActiveFlag And Not Geometry.UiDefaults.IsDirtyFlag Then
+            Me.OptimizationMenuItem.Visible = False
+        End If
+        If Geometry.UiDefaults.IsLockedFlag Then
+            Me.AmplLocalFileMenuItem.Visible = True
+            Me.AmplNeosFileMenuItem.Visible = True
+            Me.OnlineOptimizeMenuItem.Visible = True
+        Else
+            Me.AmplLocalFileMenuItem.Visible = False
+            Me.AmplNeosFileMenuItem.Visible = False
+            Me.OnlineOptimizeMenuItem.Visible = False
+        End If
+        If Geometry.UiDefaults.IsActiveFlag Then
+            Me.GamsFileMenuItem.Visible = True
+            Me.GamsResultImportMenuItem.Visible = True
+        Else
+            Me.GamsFileMenuItem.Visible = False
+            Me.GamsResultImportMenuItem.Visible = False
+        End If
+        ' The separator is hidden here or when IsDirtyFlag is false. Nothing here ever shows it.
+        If Not Geometry.UiDefaults.IsLockedFlag And Not Geometry.UiDefaults.IsActiveFlag Then
+            Me.PythonSeparator.Visible = False
+        End If
+        If Geometry.UiDefaults.IsDirtyFlag Then
+            Me.PythonModelMenuItem.Visible = True
+        Else
+            Me.PythonSeparator.Visible = False
+            Me.PythonModelMenuItem.Visible = False
+        End If
+    End Sub
+End Class
+
+End Namespace

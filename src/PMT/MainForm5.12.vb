@@ -1,0 +1,80 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace PMT
+Partial Public Class MainForm5
+    Inherits System.Windows.Forms.Form
+
+    Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs)
+        Dim iRow As Integer, iTarget As Integer
+        Dim grid As C1FlexGrid
+
+        grid = grdSystem
+        iRow = e.Row
+        iTarget = e.Col
+
+        ' Row and column i name the same activity, so a label edited in either header is copied to
+        ' both.
+        If iTarget = 0 Then
+            Geometry.UiDefaults.LabelTexts(iRow) = grid.Editor.Text
+            grdSystem(iRow, 0) = Geometry.UiDefaults.LabelTexts(iRow)
+            grdSystem(0, iRow) = Geometry.UiDefaults.LabelTexts(iRow)
+            bild3()
+        ElseIf e.Row = 0 Then
+            Geometry.UiDefaults.LabelTexts(iTarget) = grid.Editor.Text
+            grdSystem(0, iTarget) = Geometry.UiDefaults.LabelTexts(iTarget)
+            grdSystem(iTarget, 0) = Geometry.UiDefaults.LabelTexts(iTarget)
+            bild3()
+        Else
+            ErrorProvider1.SetError(grdSystem, "")
+            If e.Col <= _rowCount And e.Row <= _rowCount + 1 Then
+                ErrorProvider1.SetError(grdSystem, "")
+                Try
+                    ' Text that is not a number makes CSng throw; the catch clears the editor and
+                    ' cancels the edit.
+                    Dim value As Single = CSng(grdSystem.Editor.Text)
+                    If e.Row <= _rowCount Then
+                        If value >= 0 Then
+                            ' A link is recorded only while its slot is still zero, so later edits
+                            ' to an existing link add no duplicate entry.
+                            If Geometry.UiDefaults.Slots(iRow, iTarget) = 0 Then
+                                Geometry.UiDefaults.ChildCounts(iRow) += 1
+                                ' ChildCounts is raised before use, so Ranks and LinkTable entries
+                                ' start at index 1.
+                                Geometry.UiDefaults.Ranks(iRow, Geometry.UiDefaults.ChildCounts(iRow)) = iTarget
+                                Geometry.UiDefaults.LinkCount += 1
+                                Geometry.UiDefaults.LinkTable(Geometry.UiDefaults.LinkCount, 1) = iRow
+                                Geometry.UiDefaults.LinkTable(Geometry.UiDefaults.LinkCount, 2) = iTarget
+                            End If
+                            Geometry.UiDefaults.Slots(e.Row, e.Col) = value
+                            bild3()
+                        End If
+                    ElseIf e.Row = _rowCount + 1 Then
+                        ' CInt rounds half to even, so 2.5 is stored as 2 and 3.5 as 4.
+                        _costs(e.Col) = CInt(value)
+                    End If
+                Catch ex As Exception
+                    ErrorProvider1.SetError(grdSystem, Localization.SharedState.OkOnly2)
+                    grdSystem.Editor.Text = ""
+                    e.Cancel = True
+                End Try
+            Else
+                ' Outside the link and cost area, the edit is kept but emptied.
+                grdSystem.Editor.Text = ""
+            End If
+        End If
+    End Sub
+
+    Private Sub HandleModeOneClick(sender As Object, e As EventArgs)
+        Call beispiel(1)
+    End Sub
+
+    Private Sub HandleModeTwoClick(sender As Object, e As EventArgs)
+        Call beispiel(2)
+    End Sub
+
+    Private Sub HandleModeThreeClick(sender As Object, e As EventArgs)
+        Call beispiel(3)
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,9 @@
+Namespace PMT
+Partial Class MainForm5
+    Inherits System.Windows.Forms.Form
+
+    Private Sub OnFormLoad(a As Object, b As System.EventArgs)
+        CloseForm(Me)
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,46 @@
+Imports Enumerations
+Imports System.Drawing.Printing
+Imports C1.Win.C1FlexGrid
+Imports C1.Win.C1Sizer
+
+Namespace PMT
+Partial Public Class NCForm
+	Inherits System.Windows.Forms.Form
+
+	Private Sub ApplyGridColumnWidth(sender As Object, e As EventArgs)
+		' CType throws if the right-clicked control isn't a C1FlexGrid.
+		Flextocopy(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), langnumber)
+	End Sub
+
+	Private Sub FillGridValues(sender As Object, e As EventArgs)
+		Dim colstart As Integer
+		Dim colend As Integer
+		' Only an unnamed source grid takes its column range from list2; any other grid passes
+		' both bounds as their default 0.
+		If ContextMenuStrip1.SourceControl.Name = "" Then
+			colstart = GetRangeStart(GetStartSource(list2))
+			colend = GetRangeEnd(GetEndSource(list2))
+		End If
+		FlextoExcel(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), colstart, colend)
+	End Sub
+
+	Private Sub RebuildGridValues(sender As Object, e As EventArgs)
+		Dim colstart As Integer
+		Dim colend As Integer
+		' As in FillGridValues, a named grid is passed bounds of 0.
+		If ContextMenuStrip1.SourceControl.Name = "" Then
+			colstart = GetRangeStart(GetStartSource(list2))
+			colend = GetRangeEnd(GetEndSource(list2))
+		End If
+		FlextoPrint(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), colstart, colend)
+	End Sub
+
+	Private Sub LoadLabelSafely(sender As Object, e As EventArgs)
+		Try
+			lblAQL.Select()
+		Catch ex As Exception
+
+		End Try
+	End Sub
+End Class
+End Namespace

@@ -1,0 +1,25 @@
+Namespace PMT
+Partial Public Class NEHnonPertub
+    Inherits Form
+
+    ''' <summary>
+    ''' Each step button passes only its own number, 1 to 4, to FillGridCells.
+    ''' </summary>
+    Private Sub OnStep1Clicked(sender As Object, e As EventArgs)
+        FillGridCells(1)
+    End Sub
+
+    Private Sub OnStep2Clicked(sender As Object, e As EventArgs)
+        FillGridCells(2)
+    End Sub
+
+    Private Sub OnStep3Clicked(sender As Object, e As EventArgs)
+        FillGridCells(3)
+    End Sub
+
+    Private Sub OnStep4Clicked(sender As Object, e As EventArgs)
+        FillGridCells(4)
+    End Sub
+
+End Class
+End Namespace

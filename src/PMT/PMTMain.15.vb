@@ -1,0 +1,39 @@
+Namespace PMT
+Partial Class PMTMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Size and Location are read at load, before the user can move or resize the window, so
+    ''' UiDefaults receives the startup geometry. Reading them in a later event would record
+    ''' whatever size and position the user had set by then.
+    ''' </summary>
+    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.LargeSize = Me.Size
+        Geometry.UiDefaults.OriginPoint = Me.Location
+    End Sub
+
+    ''' <summary>
+    ''' These action handlers ignore sender and e, so several controls or menu items can share one
+    ''' handler and get the same result.
+    ''' </summary>
+    Private Sub RunFirstAction(sender As Object, e As EventArgs)
+        RefreshFavoritesSafely()
+    End Sub
+
+    Private Sub RunSecondAction(sender As Object, e As EventArgs)
+        ExportSettingsToXml()
+    End Sub
+
+    Private Sub RunThirdAction(sender As Object, e As EventArgs)
+        ImportSettingsFromXml()
+    End Sub
+
+    Private Sub RunFourthAction(sender As Object, e As EventArgs)
+        ApplyLocalization()
+    End Sub
+
+    Private Sub RunFifthAction(sender As Object, e As EventArgs)
+        RefreshTileLayout()
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,177 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace PMT
+    Partial Public Class SSSimul
+        Inherits Form
+
+        ''' <summary>
+        ''' Row count kept in the low grid and summed by SummeausgebenL; 0 until a count is entered,
+        ''' so its sum stays 0.
+        ''' </summary>
+        Private _intValue2 As Integer
+        Private _intValue4 As Integer
+        ''' <summary>
+        ''' Row count kept in the main grid and summed by Summeausgeben; 0 until a count is entered,
+        ''' so its sum stays 0.
+        ''' </summary>
+        Private _intValue5 As Integer
+
+        Private Sub OnToggleEditing(sender As Object, e As EventArgs)
+            If (IsCheckBoxChecked(GetAutomaticCheckBox(Me))) Then
+                ' -1 while automatic refresh is on, 0 while it is off; the timer follows the same
+                ' check box.
+                _intValue2 = -1
+                SetTimerEnabled(GetInstanceValue(Me), True)
+            Else
+                _intValue2 = 0
+                SetTimerEnabled(GetInstanceValue(Me), False)
+            End If
+        End Sub
+
+        Private Sub OnRefreshGridState(sender As Object, e As EventArgs)
+            If (IsMenuItemChecked(GetGraphMenuItem(Me))) Then
+                AssignMenuItemChecked(GetGraphMenuItem(Me), False)
+            Else
+                AssignMenuItemChecked(GetGraphMenuItem(Me), True)
+            End If
+        End Sub
+
+        Private Sub OnCenterCells(sender As Object, e As EventArgs)
+            Dim lowGrid As C1FlexGrid
+            Dim grid As C1FlexGrid
+            Dim size As Size
+
+            lowGrid = CType(GetProbabilityGridLow(Me), C1FlexGrid)
+            size = GetClientSize(lowGrid)
+            ' Each of the two columns gets half the client width, e.g. 301 px gives CInt(150.5) =
+            ' 150, since CInt rounds halves to even.
+            SetColumnWidth(GetGridColumn(GetGridColumns(lowGrid), 0), CInt(size.Width / 2))
+            size = GetClientSize(lowGrid)
+            SetColumnWidth(GetGridColumn(GetGridColumns(lowGrid), 1), CInt(size.Width / 2))
+            lowGrid = Nothing
+
+            grid = CType(GetProbabilityGrid(Me), C1FlexGrid)
+            size = GetClientSize(grid)
+            SetColumnWidth(GetGridColumn(GetGridColumns(grid), 0), CInt(size.Width / 2))
+            size = GetClientSize(grid)
+            SetColumnWidth(GetGridColumn(GetGridColumns(grid), 1), CInt(size.Width / 2))
+            grid = Nothing
+        End Sub
+
+        '*************************************
+        '*************************************
+        ' Anzeige des Summenwertes
+        '
+        Private Sub OnSelectionChangedSum(sender As Object, e As RowColEventArgs)
+            Summeausgeben()
+        End Sub
+
+        Private Sub OnSelectionChangedSumLocal(sender As Object, e As RowColEventArgs)
+            SummeausgebenL()
+        End Sub
+
+        Public Sub Summeausgeben()
+            Dim Summe As Single
+            Dim i As Integer
+            Summe = 0
+            ' Starts at row 1, so row 0 is never summed; only column 1 is added.
+            For i = 1 To _intValue5
+                Summe = Summe + ConvertToFloat(ToStringValue(GetGridCellValue(GetProbabilityGrid(Me), i, 1)))
+            Next
+            SetTextBoxText(GetSumDTextBox(Me), FormatText(Summe, GetLocalizedResource(31726)))
+        End Sub
+
+        Public Sub SummeausgebenL()
+            Dim Summe As Single
+            Dim i As Integer
+            Summe = 0
+            For i = 1 To _intValue4
+                Summe = Summe + ConvertToFloat(ToStringValue(GetGridCellValue(GetProbabilityGridLow(Me), i, 1)))
+            Next
+            SetTextBoxText(GetSumLTextBox(Me), FormatText(Summe, GetLocalizedResource(31726)))
+        End Sub
+
+        Private Sub OnResetLayout(sender As Object, e As EventArgs)
+            CloseForm(Me)
+        End Sub
+
+        Private Sub OnMergeCellsAndClear(sender As Object, e As EventArgs)
+            Dim range As CellRange
+            ' A count below 1 is refused: the box is refilled with a resource text and selected
+            ' for re-entry.
+            If (CInt(ParseNumericValue(GetTextBoxText(GetMLControl(Me)))) >= 1) Then
+                _intValue4 = ParseInteger(GetTextBoxText(GetMLControl(Me)))
+                ' Clears columns 0 and 1 from the first row past the count to the last row, so
+                ' only rows 1 to N keep values.
+                range = GetGridCellRange(GetProbabilityGridLow(Me), _intValue4 + 1, 0, GetRowCount(GetGridRows(GetProbabilityGridLow(Me))) - 1, 1)
+                range.Clear(ClearFlags.Content)
+                ' A single remaining row holds the whole probability, 1.0.
+                If (_intValue4 = 1) Then
+                    SetGridCell(GetProbabilityGridLow(Me), 1, 1, 1.0)
+                End If
+                ' The sum is recomputed after trimming so the total matches the remaining rows.
+                SummeausgebenL()
+                SetButtonText(GetFirstButton(Me), ConcatStrings(GetLocalizedResource(5418), ResourceKeys.CellText.Caption))
+                ResetState()
+            Else
+                ProcessHelperItem(GetMLControl(Me))
+                SetTextBoxText(GetMLControl(Me), GetLocalizedResource(28086))
+                SelectAllText(GetMLControl(Me))
+            End If
+        End Sub
+
+        Private Sub OnRebuildMergedGrid(sender As Object, e As EventArgs)
+            Dim range As CellRange
+            If (CInt(ParseNumericValue(GetTextBoxText(GetMrValue(Me)))) >= 1) Then
+                _intValue5 = ParseInteger(GetTextBoxText(GetMrValue(Me)))
+                range = GetGridCellRange(GetProbabilityGrid(Me), _intValue5 + 1, 0, GetRowCount(GetGridRows(GetProbabilityGrid(Me))) - 1, 1)
+                range.Clear(ClearFlags.Content)
+                If (_intValue5 = 1) Then
+                    SetGridCell(GetProbabilityGrid(Me), 1, 1, 1.0)
+                End If
+                Summeausgeben()
+                SetButtonText(GetFirstButton(Me), ConcatStrings(GetLocalizedResource(5418), ResourceKeys.CellText.Caption))
+                ResetState()
+            Else
+                ProcessHelperItem(GetMrValue(Me))
+                SetTextBoxText(GetMrValue(Me), GetLocalizedResource(28086))
+                SelectAllText(GetMrValue(Me))
+            End If
+        End Sub
+
+        Private Sub OnRefreshChart(sender As Object, e As EventArgs)
+            AppResources.FontDefaults.Evr = ConvertToFloat(GetTextBoxText(GetEvrValue(Me)))
+            ResetState()
+            ChartReset()
+        End Sub
+
+        Private Sub OnUpdateChartSeries(sender As Object, e As EventArgs)
+            AppResources.FontDefaults.Svr = ConvertToFloat(GetTextBoxText(GetSvrValue(Me)))
+            ResetState()
+            ChartReset()
+        End Sub
+
+        Private Sub OnPaginateChart(sender As Object, e As EventArgs)
+            ' Keeps BLevel above BPoint: with BPoint 10 and Evr 2, a BLevel of 8 becomes 12.
+            If (ParseNumericValue(GetTextBoxText(GetBLevelControl(Me))) <= ParseNumericValue(GetTextBoxText(GetBPointControl(Me)))) Then
+                SetTextBoxText(GetBLevelControl(Me), DoubleToString(ParseNumericValue(GetTextBoxText(GetBPointControl(Me))) + ParseDouble(GetTextBoxText(GetEvrValue(Me)))))
+            End If
+            ResetState()
+            ChartReset()
+        End Sub
+
+        Private Sub OnDecrementPage(sender As Object, e As EventArgs)
+            ' Keeps BPoint below BLevel: with BLevel 12, a BPoint of 15 becomes 11.
+            If (ParseNumericValue(GetTextBoxText(GetBPointControl(Me))) >= ParseNumericValue(GetTextBoxText(GetBLevelControl(Me)))) Then
+                SetTextBoxText(GetBPointControl(Me), DoubleToString(ParseNumericValue(GetTextBoxText(GetBLevelControl(Me))) - 1.0))
+            End If
+            ResetState()
+            ChartReset()
+        End Sub
+
+        Public Sub ChartReset()
+            ' Removes every series from the result chart, so the next drawing starts empty.
+            ClearSeries(CType(GetResultChart(Me), C1.Win.Chart.FlexChart).Series)
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,12 @@
+Namespace PMT
+Partial Class Service
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Closes the form whenever this runs, so any event wired to this handler ends the form's life.
+    ''' </summary>
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+        Me.Close()
+    End Sub
+End Class
+End Namespace

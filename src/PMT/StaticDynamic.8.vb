@@ -1,0 +1,249 @@
+Imports System.IO
+Imports C1.Chart.Printing
+Imports C1.Win.C1FlexGrid
+Imports C1.Win.Chart
+Imports Geometry
+Imports Localization
+
+Namespace PMT
+Partial Public Class StaticDynamic
+    Inherits Form
+
+    Private Sub UpdateControlStates(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Select Case Me.TabControl1.SelectedIndex
+
+            Case 0
+
+                Me.Button1.Text = LookupResource(5418) & SharedState.StandardSuffix
+                Me.RepBox.Visible = False
+                Me.ReplicationLabel.Visible = False
+                Me.ToolStripProgressBar1.Visible = False
+
+            Case 1
+
+                Me.Button1.Text = LookupResource(5418) & SharedState.StandardSuffix
+                Me.RepBox.Visible = False
+                Me.ReplicationLabel.Visible = False
+                Me.ToolStripProgressBar1.Visible = False
+
+            Case 2
+
+                Me.Button1.Text = LookupResource(5418) & SharedState.ReplicationSuffix
+                Me.RepBox.Visible = True
+                Me.ReplicationLabel.Visible = True
+                ' The status text is cleared and the strip repainted at once, so the replication
+                ' progress shows fresh.
+                Me.ToolStripStatusLabel1.Text = Nothing
+                Me.ToolStripProgressBar1.Visible = True
+                Me.StatusStrip1.Refresh()
+
+        End Select
+
+        ' Widths are redistributed after the visibility changes, for every tab index.
+        DistributeColumnWidths(Nothing, Nothing)
+
+    End Sub
+
+
+    Public Sub FlexchartSpeichern()
+        Dim sfd As New SaveFileDialog()
+
+        sfd.Filter = LookupResource(2558)
+        sfd.Title = "Grafik got speichern"
+        sfd.FileName = LookupResource(2632)
+        sfd.OverwritePrompt = True
+        sfd.CheckPathExists = True
+        sfd.RestoreDirectory = False
+        sfd.ValidateNames = True
+
+        Try
+            ' Nothing is written unless the chart is visible, even after the dialog returns OK.
+            If sfd.ShowDialog(Me) = DialogResult.OK AndAlso Me.FlexChart1.Visible Then
+                Using stream As Stream = sfd.OpenFile()
+                    Dim format = ImageFormat.Png
+                    ' get explicit output format from file extension
+                    Dim ext = Path.GetExtension(sfd.FileName).TrimStart("."c)
+                    If Not String.IsNullOrEmpty(ext) Then
+                        ' The extension is matched case-insensitively against ImageFormat names,
+                        ' so "chart.svg" parses "svg". An unmatched extension throws and the Catch
+                        ' below ends the save silently.
+                        format = DirectCast([Enum].Parse(GetType(ImageFormat), ext, True), ImageFormat)
+                    End If
+                    Me.FlexChart1.SaveImage(stream, format, UiDefaults.LevelCount, UiDefaults.SlotCount)
+                End Using
+            End If
+
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub FlexchartClipboard()
+        Try
+            Dim stream As New MemoryStream()
+            Me.FlexChart1.SaveImage(stream, ImageFormat.Png, UiDefaults.LevelCount, UiDefaults.SlotCount)
+            Clipboard.SetImage(Image.FromStream(stream))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub FlexchartDrucken()
+        Dim print As New ChartPrinter(Me.FlexChart1, False)
+        print.ShowPageSetupDialog()
+        print.ShowPrintDialog()
+
+        Dim scale As ChartPrinter.PrintScale
+        ' The flags are tested in this order and the first set one wins. If none is set, scale
+        ' keeps its default enum value.
+        If UiDefaults.ScaleToFitFlag Then
+            scale = ChartPrinter.PrintScale.Fit
+        ElseIf UiDefaults.ScaleNoneFlag Then
+            scale = ChartPrinter.PrintScale.None
+        ElseIf UiDefaults.ScaleToWidthFlag Then
+            scale = ChartPrinter.PrintScale.Width
+        ElseIf UiDefaults.ScaleToHeightFlag Then
+            scale = ChartPrinter.PrintScale.Height
+        End If
+
+
+        print.Print(scale)
+    End Sub
+
+    Private Sub OnSaveChartClick(sender As Object, e As EventArgs)
+        FlexchartSpeichern()
+    End Sub
+
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+        FlexchartClipboard()
+    End Sub
+
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+        FlexchartDrucken()
+    End Sub
+
+    Private Sub ApplyGridStyle(sender As Object, e As EventArgs)
+        ApplyHelperSetting(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResource(2540))
+    End Sub
+
+    Private Sub ClearGridStyle(sender As Object, e As EventArgs)
+        ApplyHelperOption(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResource(2540))
+    End Sub
+
+    Private Sub ApplyGridSelection(sender As Object, e As EventArgs)
+
+        Dim r, c As Integer
+
+        ' Any source grid whose name does not match falls through to Grid1's sizes.
+        If Me.ContextMenuStrip1.SourceControl.Name = LookupResource(288680) Then
+
+            r = Me.Grid3.Rows.Count
+            c = Me.Grid3.Cols.Count
+
+        Else
+
+            r = Me.Grid1.Rows.Count
+            c = Me.Grid1.Cols.Count
+
+        End If
+
+        ApplyGridRowOperation(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), r, c)
+
+    End Sub
+
+    Private Sub ClearGridSelection(sender As Object, e As EventArgs)
+
+        Dim r, c As Integer
+
+        If Me.ContextMenuStrip1.SourceControl.Name = LookupResource(288680) Then
+
+            r = Me.Grid3.Rows.Count
+            c = Me.Grid3.Cols.Count
+
+        ElseIf Me.ContextMenuStrip1.SourceControl.Name = LookupResource(58726) Then
+
+            r = Me.ProtocolGrid.Rows.Count
+            c = Me.ProtocolGrid.Cols.Count
+
+        Else
+
+            r = Me.Grid1.Rows.Count
+            c = Me.Grid1.Cols.Count
+
+        End If
+
+        ApplyGridColumnOperation(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), r, c)
+
+    End Sub
+
+    Private Sub OnValidateGridEdit(sender As Object, e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+
+
+        Dim value As Single
+
+        ' Only column 3 edits in rows 1 to _periodCount are checked here; every other cell,
+        ' including header row 0, is accepted unchecked.
+        If e.Col > 0 And e.Col = 3 And e.Row > 0 And e.Row <= Me._periodCount Then
+
+            If IsNumeric(Me.Grid1.Editor.Text) Then
+
+                value = CSng(Me.Grid1.Editor.Text)
+
+                ' Negative and NaN entries are rejected; zero is accepted.
+                If Not (value < 0 OrElse Single.IsNaN(value)) Then
+
+                    Select Case e.Col
+
+                        Case 1
+
+                            ' Arrays are indexed by grid row, so each needs more than _periodCount
+                            ' elements.
+                            _baseValues(e.Row) = value
+
+                        Case 2
+
+                            _scaledValues(e.Row) = value
+
+                        Case 3
+
+                            _buffer(e.Row) = CSng(Val(value))
+
+                    End Select
+
+                    ' A valid entry returns here so the error message below is only reached for
+                    ' bad input.
+                    Exit Sub
+
+                End If
+
+            End If
+
+            MsgBox(LookupResource(61152), MsgBoxStyle.Critical, Me.Text)
+
+            Me.Grid1.Editor.Text = ""
+
+            ' Cancelling keeps the cell in edit mode with the cleared text.
+            e.Cancel = True
+
+        End If
+
+    End Sub
+
+    Private Sub ConfigureGridColumns(sender As Object, e As EventArgs)
+        ' Val reads only the leading number, so empty or non-numeric text gives 0 and takes the
+        ' lower bound branch.
+        Me._periodCount = CInt(Val(Me.NPBox.Text))
+        If Me._periodCount < 2 Then
+            ' Out-of-range counts pass the bound to the helper and skip the reset. For example,
+            ' "25" passes 20.
+            ApplyGridValueOperation(Me.NPBox, 2, LookupResource(6828))
+        ElseIf Me._periodCount > 20 Then
+            ApplyGridObjectOperation(Me.NPBox, 20, LookupResource(6828))
+        Else
+            ' Only a count from 2 to 20 returns to the first tab and resets.
+            Me.TabControl1.SelectedIndex = 0
+            Reset()
+        End If
+    End Sub
+
+End Class
+End Namespace

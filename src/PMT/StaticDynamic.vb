@@ -1,0 +1,80 @@
+Namespace PMT
+    Partial Class StaticDynamic
+        Inherits System.Windows.Forms.Form
+
+        Friend WithEvents BetaServicegradToolStripMenuItem As ToolStripMenuItem
+        Friend WithEvents AlphaServicegradToolStripMenuItem As ToolStripMenuItem
+        Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+        Friend WithEvents ToolStripProgressBar1 As ToolStripProgressBar
+        Friend WithEvents MengenBestimmenToolStripMenuItem As ToolStripMenuItem
+        Friend WithEvents ToolStripMenuItem2 As ToolStripSeparator
+        Friend WithEvents AlphaCToolStripMenuItem As ToolStripMenuItem
+        Friend WithEvents GridOne As C1.Win.C1FlexGrid.C1FlexGrid
+        Friend WithEvents GridThree As C1.Win.C1FlexGrid.C1FlexGrid
+        Friend WithEvents fgProt As C1.Win.C1FlexGrid.C1FlexGrid
+        Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+        Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
+
+        Private Sub OnFormLoad(sender As Object, e As EventArgs)
+            Me.Close()
+        End Sub
+
+        Public Sub HilfeAufrufen()
+            ' Help path is Format joined with ColorNames entry 27100; OnHelpRequested builds the
+            ' same string, so both open the same topic.
+            Dim helpUrl As String = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27100))
+            Help.ShowHelp(Me, helpUrl)
+        End Sub
+
+        Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+            Dim helpUrl As String
+            ' When IsReady is false, help falls back to the ContentTopic ID instead of the built
+            ' path.
+            If Helpers.FlexGridHelpers.IsReady Then
+                helpUrl = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27100))
+                Help.ShowHelp(Me, helpUrl)
+            Else
+                Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            End If
+        End Sub
+
+        Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs)
+            Dim fontSize As Single
+            Select Case e.KeyChar
+                ' "#" and "'" act as alternate keys for enlarge and shrink; only GridThree and
+                ' GridOne are scaled, never fgProt.
+                Case "+"c, "#"c
+                    With GridThree
+                        fontSize = .Font.Size
+                        ' Each step scales by 1.1, e.g. 10 pt becomes 11 pt, and shrinking 11 pt
+                        ' gives 10 pt again, apart from Single rounding.
+                        fontSize = CSng(fontSize * 1.1)
+                        ' Name, style and unit are carried over so only the size changes.
+                        .Font = New Font(.Font.Name, fontSize, .Font.Style, .Font.Unit)
+                        ' Marking the key handled keeps the character from reaching the grid as
+                        ' typed input.
+                        e.Handled = True
+                    End With
+                    With GridOne
+                        fontSize = .Font.Size
+                        fontSize = CSng(fontSize * 1.1)
+                        .Font = New Font(.Font.Name, fontSize, .Font.Style, .Font.Unit)
+                        e.Handled = True
+                    End With
+                Case "-"c, "'"c
+                    With GridThree
+                        fontSize = .Font.Size
+                        fontSize = CSng(fontSize / 1.1)
+                        .Font = New Font(.Font.Name, fontSize, .Font.Style, .Font.Unit)
+                        e.Handled = True
+                    End With
+                    With GridOne
+                        fontSize = .Font.Size
+                        fontSize = CSng(fontSize / 1.1)
+                        .Font = New Font(.Font.Name, fontSize, .Font.Style, .Font.Unit)
+                        e.Handled = True
+                    End With
+            End Select
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,19 @@
+Namespace PMT
+Partial Class StaticUncertainty
+    Inherits System.Windows.Forms.Form
+
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the help page for this window. The path is the concatenation of two helper values, so
+    ''' together they must form one valid help file path or URL.
+    ''' </summary>
+    Public Sub HilfeAufrufen()
+        Dim a As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27110)
+        ' Passing Me makes this form the parent of the help window.
+        Help.ShowHelp(Me, a)
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,85 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace PMT
+Partial Public Class StochLosHeuristiken
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Indexes 0 and 1 hide the replication inputs and tab 2 shows them. Any other index leaves the
+    ''' caption and visibility as they were.
+    ''' </summary>
+    Private Sub RunInitialLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Select Case TabControl1.SelectedIndex
+            Case 0, 1
+                Button1.Text = "" & ResourceKeys.CellText.Suffix
+                RepBox.Visible = False
+                ReplikationenLabel.Visible = False
+            Case 2
+                Button1.Text = ""
+                RepBox.Visible = True
+                ReplikationenLabel.Visible = True
+        End Select
+
+        AutoSizeGridColumns(Nothing, Nothing)
+    End Sub
+
+    Private Sub ApplyGridStyle(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' CType fails if the menu was opened on a control that is not a C1FlexGrid.
+        AssignHelperValues(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    End Sub
+
+    Private Sub ReapplyGridStyle(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ApplyHelperPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    End Sub
+
+    Private Sub FillGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim zeilen As Integer
+        Dim spalten As Integer
+
+        If ContextMenuStrip1.SourceControl.Name = "" Then
+            zeilen = fg3.Rows.Count
+            spalten = fg3.Cols.Count
+        ElseIf ContextMenuStrip1.SourceControl.Name = "" Then
+            zeilen = fgProt.Rows.Count
+            spalten = fgProt.Cols.Count
+        Else
+            ' With ShowDetails set, all of fg1's rows are used. Otherwise the row count comes from
+            ' NPbox.
+            If ShowDetails Then
+                zeilen = fg1.Rows.Count
+            Else
+                ' CInt throws unless NPbox holds a whole number; for example, "12" gives 13 rows.
+                zeilen = CInt(NPbox.Text) + 1
+            End If
+            spalten = fg1.Cols.Count
+        End If
+
+        ClearHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), zeilen, spalten)
+    End Sub
+
+    Private Sub UpdateGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim zeilen As Integer
+        Dim spalten As Integer
+
+        If ContextMenuStrip1.SourceControl.Name = "" Then
+            zeilen = fg3.Rows.Count
+            spalten = fg3.Cols.Count
+        ElseIf ContextMenuStrip1.SourceControl.Name = "" Then
+            zeilen = fgProt.Rows.Count
+            spalten = fgProt.Cols.Count
+        Else
+            If ShowDetails Then
+                zeilen = fg1.Rows.Count
+            Else
+                ' Keep this sizing in step with the clearing handler so both act on the same
+                ' range.
+                zeilen = CInt(NPbox.Text) + 1
+            End If
+            spalten = fg1.Cols.Count
+        End If
+
+        FillHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), zeilen, spalten)
+    End Sub
+
+End Class
+End Namespace

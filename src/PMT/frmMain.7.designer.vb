@@ -1,0 +1,6 @@
+Namespace PMT
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+End Class
+End Namespace

@@ -1,0 +1,164 @@
+Namespace PMT
+Partial Public Class Optionen
+    Inherits System.Windows.Forms.Form
+
+    Public Sub PythonInfo()
+        Try
+            Dim strTerm As String
+            If Localization.SharedState.SharedSlot001.Parent.Name <> CStr(ResolveEntry(76116)) Then
+                strTerm = CStr(ResolveEntry(209898))
+            Else
+                strTerm = CStr(ResolveEntry(209898))
+            End If
+            ' Any exception from resolving or starting the page is caught and dropped, so the
+            ' dialog stays open.
+            Process.Start(strTerm)
+        Catch ex As Exception
+        End Try
+    End Sub
+    Public Sub Numein(sender As Object, e As KeyPressEventArgs)
+        ' Clear the sender's error first, so an accepted key removes the message left by an
+        ' earlier rejected one.
+        ErrorProvider1.SetError(CType(sender, Control), "")
+        ' VB Or and And do not short-circuit, so the late-bound CallByName chain runs on every key
+        ' press. A key passes if it is a digit, a control key such as Backspace, or the
+        ' Geometry.UiDefaults.DefaultValue character when that call on the sender, given the
+        ' character, returns -1. Any other key is dropped and flagged.
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, CStr(ResolveEntry(2510)), CallType.Get), CStr(ResolveEntry(2522)), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1)) Then
+            ErrorProvider1.SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
+            e.Handled = True
+        End If
+    End Sub
+    Private Sub OkButtonClick(sender As Object, e As EventArgs)
+        ' On a modal form, setting DialogResult closes it and ShowDialog returns this value.
+        Me.DialogResult = DialogResult.OK
+    End Sub
+    Private Sub CancelButtonClick(sender As Object, e As EventArgs)
+        Me.DialogResult = DialogResult.Cancel
+    End Sub
+    Private Sub SaveFormWidth(sender As Object, e As EventArgs)
+        ' Val reads only the leading number and gives 0 for empty text. For example, "12abc"
+        ' stores 12 and "" stores 0.
+        Geometry.UiDefaults.ColumnCount = CInt(Val(TextBoxLeft.Text))
+    End Sub
+    Private Sub SaveFormHeight(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.LevelCount = CInt(Val(TextBoxWidth.Text))
+    End Sub
+    Private Sub SaveFormLeft(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.SlotCount = CInt(Val(TextBoxHeight.Text))
+    End Sub
+    Private Sub SaveFormTop(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.BatchSize = CInt(Val(TextBoxTop.Text))
+    End Sub
+    Private Sub SaveRadioButton1Checked(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.ScaleNoneFlag = RadioNone.Checked
+    End Sub
+    Private Sub SaveRadioButton2Checked(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.ScaleToFitFlag = RadioFit.Checked
+    End Sub
+    Private Sub SaveRadioButton3Checked(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.ScaleToWidthFlag = RadioMax.Checked
+    End Sub
+    Private Sub SaveCheckBoxOneChecked(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.ScaleToHeightFlag = RadioWidth.Checked
+    End Sub
+    Private Sub SaveCheckBoxTwoChecked(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.HeightRadioFlag = RadioHeight.Checked
+    End Sub
+    Private Sub EnableOnCheck(sender As Object, e As EventArgs)
+        ' Set the radio button and the stored flag together, so the control and
+        ' Geometry.UiDefaults.OptionFlag stay in step.
+        RadioOption.Checked = True
+        Geometry.UiDefaults.OptionFlag = True
+    End Sub
+    Private Sub DisableOnUncheck(sender As Object, e As EventArgs)
+        RadioOption.Checked = False
+        Geometry.UiDefaults.OptionFlag = False
+    End Sub
+    Private Sub SaveTextBoxOneValue(sender As Object, e As EventArgs)
+        ' CSng, unlike Val, throws on empty or non-numeric text, such as a box cleared with
+        ' Backspace.
+        Geometry.UiDefaults.Scale10 = CSng(TextBoxMenuFontSize.Text)
+    End Sub
+    Private Sub SaveTextBoxTwoValue(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.Scale13 = CSng(TextBoxRibbonFontSize.Text)
+    End Sub
+    Private Sub SaveTextBoxThreeValue(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.Scale8 = CSng(TextBoxTooltipFontSize.Text)
+    End Sub
+    ''' <summary>
+    ''' Captions are set after InitializeComponent, so they replace the designer's text.
+    ''' </summary>
+    Public Sub New()
+        ' Dieser Aufruf ist für den Designer erforderlich.
+        InitializeComponent()
+        ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
+        Me.Text = Localization.SharedState.OptionsTitle
+        Cancel_Button.Text = Localization.SharedState.CancelCaption
+        GroupBox8.Text = Localization.SharedState.GroupBox8Caption
+        TabPage1.Text = Localization.SharedState.TabPage1Caption
+        TabPage2.Text = Localization.SharedState.TabPage2Caption
+        TabPage3.Text = Localization.SharedState.TabPage3Caption
+        GroupBox1.Text = Localization.SharedState.GroupBox1Caption
+        GroupBox2.Text = Localization.SharedState.GroupBox2Caption
+        GroupBox3.Text = Localization.SharedState.GroupBox3Caption
+        GroupBox4.Text = Localization.SharedState.GroupBox4Caption
+        RadioOption.Text = Localization.SharedState.OptionCaption
+        RadioScalingNo.Text = Localization.SharedState.ScalingNoCaption
+        GbScale.Text = Localization.SharedState.ScaleCaption
+        CheckBoxGantt.Text = Localization.SharedState.GanttCaption
+        Label1.Text = Localization.SharedState.Label1Caption
+        Label2.Text = Localization.SharedState.Label2Caption
+        Label3.Text = Localization.SharedState.WidthCaption
+        Label4.Text = Localization.SharedState.HeightCaption
+        LabelSvgFactor.Text = Localization.SharedState.SvgFactorCaption
+        RadioFit.Text = Localization.SharedState.FitCaption
+        RadioNone.Text = Localization.SharedState.NoneCaption
+        RadioHeight.Text = Localization.SharedState.HeightCaption
+        RadioWidth.Text = Localization.SharedState.WidthCaption
+        GroupBox6.Text = Localization.SharedState.GroupBox6Caption
+        GroupBox5.Text = Localization.SharedState.GroupBox5Caption
+        GroupBox7.Text = Localization.SharedState.GroupBox7Caption
+        CheckBoxAmpl.Text = Localization.SharedState.AmplCaption
+        CheckBoxOpl.Text = Localization.SharedState.OplCaption
+        CheckBoxGams.Text = Localization.SharedState.GamsCaption
+    End Sub
+    Private Sub SaveCheckBoxThreeChecked(sender As Object, e As EventArgs)
+        Geometry.UiDefaults.GanttFlag = CheckBoxGantt.Checked
+    End Sub
+    Private Sub SaveNumericOneValue(sender As Object, e As EventArgs)
+        ' Text that is not numeric leaves the previous BatchSize unchanged.
+        If IsNumeric(TextBoxPythonCpu.Text) Then
+            Helpers.FlexGridHelpers.BatchSize = CInt(Val(TextBoxPythonCpu.Text))
+        End If
+    End Sub
+    Private Sub SaveFlagOne(sender As Object, e As EventArgs)
+        If CheckBoxGams.Checked Then
+            Geometry.UiDefaults.IsActiveFlag = True
+        Else
+            Geometry.UiDefaults.IsActiveFlag = False
+        End If
+    End Sub
+    Private Sub SaveFlagTwo(sender As Object, e As EventArgs)
+        If CheckBoxAmpl.Checked Then
+            Geometry.UiDefaults.IsLockedFlag = True
+        Else
+            Geometry.UiDefaults.IsLockedFlag = False
+        End If
+    End Sub
+    Private Sub SaveFlagThree(sender As Object, e As EventArgs)
+        If CheckBoxOpl.Checked Then
+            Geometry.UiDefaults.IsVisibleFlag = True
+        Else
+            Geometry.UiDefaults.IsVisibleFlag = False
+        End If
+    End Sub
+    Private Sub SaveFloatValue(sender As Object, e As EventArgs)
+        ' Text that is not numeric keeps the previous Opacity. Val yields a Double, which is
+        ' narrowed to Single here.
+        If IsNumeric(TextBoxSvg.Text) Then
+            Helpers.FlexGridHelpers.Opacity = CSng(Val(TextBoxSvg.Text))
+        End If
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,122 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace PMT
+Partial Public Class prozkon
+    Inherits System.Windows.Forms.Form
+
+    Private CurrentIndex As Integer
+    Private ColumnCount As Integer
+    Private SumOfColumns As Double
+    Private TotalRange As Double
+    Private ResultB As Double
+    Private ResultA As Double
+
+    Public Sub NumeinFG(ByVal sender As Object, ByVal e As KeyPressEditEventArgs)
+        ' Clears the previous error on every keystroke, so the message shows only while a rejected
+        ' key is being pressed.
+        ErrorProvider1.SetError(ValueGrid.Editor, "")
+        ' Allows digits, control keys such as backspace, and the DefaultValue character only while
+        ' the editor text does not already contain it, so at most one can be entered.
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Global.Geometry.UiDefaults.DefaultValue And ValueGrid.Editor.Text.IndexOf(Global.Geometry.UiDefaults.DefaultValue) = -1)) Then
+            ErrorProvider1.SetError(ValueGrid.Editor, Global.Localization.SharedState.OkOnly2)
+            e.Handled = True ' so verhindert man das nicht numerische Zeichen eingegeben werden
+        End If
+    End Sub
+
+    Public Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        ErrorProvider1.SetError(CType(sender, Control), "")
+        ' Same rule as NumeinFG for ordinary controls; the property and method used to search the
+        ' sender's text are looked up by names held in resources.
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Global.Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, CStr(GetResourceObject(2510)), CallType.Get), CStr(GetResourceObject(2522)), CallType.Method, Global.Geometry.UiDefaults.DefaultValue) = -1)) Then
+            ErrorProvider1.SetError(CType(sender, Control), Global.Localization.SharedState.OkOnly2)
+            e.Handled = True ' so verhindert man das nicht numerische Zeichen eingegeben werden
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Works on column ColumnCount only, using rows 1 to CurrentIndex, and writes the mean to row
+    ''' CurrentIndex+1 and the range to row CurrentIndex+2. For example, the values 2, 4 and 9 give
+    ''' a mean of 5 and a range of 7.
+    ''' </summary>
+    Private Sub CalculateTable()
+        Dim ia As Integer
+        Dim dValMin, dValMax As Double
+
+        SummaryGrid.Rows.Count = 1
+        Try
+            ColumnTotals(ColumnCount) = 0
+            _resultValues(ColumnCount) = 0
+            dValMin = 99999
+            dValMax = -99999
+            For ia = 1 To CurrentIndex
+                If _valueMatrix(ia, ColumnCount) < dValMin Then
+                    dValMin = _valueMatrix(ia, ColumnCount)
+                End If
+                If _valueMatrix(ia, ColumnCount) > dValMax Then
+                    dValMax = _valueMatrix(ia, ColumnCount)
+                End If
+                ColumnTotals(ColumnCount) += _valueMatrix(ia, ColumnCount)
+            Next
+            ColumnTotals(ColumnCount) = ColumnTotals(ColumnCount) / CSng(CStr(CurrentIndex))
+            ValueGrid(CurrentIndex + 1, ColumnCount) = Format(ColumnTotals(ColumnCount), CStr(GetResourceObject(31726)))
+            _resultValues(ColumnCount) = dValMax - dValMin
+            ValueGrid(CurrentIndex + 2, ColumnCount) = Format(_resultValues(ColumnCount), CStr(GetResourceObject(31726)))
+
+            SumOfColumns = 0
+            TotalRange = 0
+            ' Averages over columns 1 to ColumnCount, so the earlier columns must already hold
+            ' their totals and ranges.
+            For ia = 1 To ColumnCount
+                TotalRange += _resultValues(ia)
+                SumOfColumns += ColumnTotals(ia)
+            Next
+            SumOfColumns /= ColumnCount
+            TotalRange /= ColumnCount
+
+            SummaryGrid.Rows.Count = 1
+            SummaryGrid.AddItem(CStr(ColumnCount) & CStr(GetResourceObject(258702)))
+            SummaryGrid.AddItem(CStr(GetResourceObject(258732)) & Format(SumOfColumns, CStr(GetResourceObject(6982))))
+            SummaryGrid.AddItem(CStr(GetResourceObject(258774)) & Format(TotalRange, CStr(GetResourceObject(6982))))
+
+            If XMapMenuItem.Checked Then
+                ' The upper and lower values are the overall mean plus or minus the row-count
+                ' factor times the mean range. With a mean of 5, a range of 7 and a factor of 0.5,
+                ' this gives 8.5 and 1.5.
+                ResultB = CDbl(SumOfColumns + ItemsA(CurrentIndex) * TotalRange)
+                SummaryGrid.AddItem(CStr(GetResourceObject(258820)))
+                SummaryGrid.AddItem(Format(SumOfColumns, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(50796)) & Format(ItemsA(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultB, CStr(GetResourceObject(6982))))
+                ResultA = CDbl(SumOfColumns - ItemsA(CurrentIndex) * TotalRange)
+                SummaryGrid.AddItem(CStr(GetResourceObject(258866)))
+                SummaryGrid.AddItem(Format(SumOfColumns, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(33012)) & Format(ItemsA(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultA, CStr(GetResourceObject(6982))))
+            Else
+                ' The other method uses only the mean range, scaled by the ItemsB and ItemsC
+                ' factors for CurrentIndex.
+                ResultB = CDbl(ItemsB(CurrentIndex) * TotalRange)
+                SummaryGrid.AddItem(CStr(GetResourceObject(258820)))
+                SummaryGrid.AddItem(Format(ItemsB(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultB, CStr(GetResourceObject(6982))))
+                ResultA = CDbl(ItemsC(CurrentIndex) * TotalRange)
+                SummaryGrid.AddItem(CStr(GetResourceObject(258866)))
+                SummaryGrid.AddItem(Format(ItemsC(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultA, CStr(GetResourceObject(6982))))
+            End If
+
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub OnToggleChanged(sender As Object, e As System.EventArgs)
+        ' The menu checks are set before the recalculation because CalculateTable picks its method
+        ' from XMapMenuItem.Checked.
+        XMapMenuItem.Checked = True
+        RMapMenuItem.Checked = False
+        CheckColumns(Nothing, Nothing)
+        WerteTabelle()
+    End Sub
+
+    Private Sub OnRefreshClicked(sender As Object, e As System.EventArgs)
+        XMapMenuItem.Checked = False
+        RMapMenuItem.Checked = True
+        CheckColumns(Nothing, Nothing)
+        WerteTabelle()
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,108 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace PMT
+Partial Public Class prozkon
+    Inherits System.Windows.Forms.Form
+
+    Public Sub WerteTabelle()
+        Dim a As Integer
+        Dim Bereich As CellRange
+
+        If XMapMenuItem.Checked Then
+            With FlexVerbWerte
+                ' One row remains as row 0, which holds the headers. With no fixed rows, it is
+                ' styled by hand below.
+                .Rows.Count = 1
+                .Cols.Count = 2
+                .Rows.Fixed = 0
+                .Cols.Fixed = 0
+                .Cols(0).Width = CInt(.ClientSize.Width / 2)
+                .Cols(1).Width = CInt(.ClientSize.Width / 2)
+                .Cols(0).TextAlign = TextAlignEnum.CenterCenter
+                .Cols(1).TextAlign = TextAlignEnum.CenterCenter
+            End With
+
+            FlexVerbWerte.SetData(0, 1, "Langfristig Verbraucher")
+            ' This adds nine rows, for a = 2 to 10, so ItemsA needs indices up to 10.
+            For a = 2 To 10
+                FlexVerbWerte.AddItem(Format(a, "") & "" & Format(ItemsA(a), ""))
+            Next
+        Else
+            With FlexVerbWerte
+                .Rows.Count = 1
+                .Cols.Count = 3
+                .Rows.Fixed = 0
+                .Cols.Fixed = 0
+                .Cols(0).Width = CInt(.ClientSize.Width / 3)
+                .Cols(1).Width = CInt(.ClientSize.Width / 3)
+                .Cols(2).Width = CInt(.ClientSize.Width / 3)
+                .Cols(0).TextAlign = TextAlignEnum.CenterCenter
+                .Cols(1).TextAlign = TextAlignEnum.CenterCenter
+                .Cols(2).TextAlign = TextAlignEnum.CenterCenter
+            End With
+
+            FlexVerbWerte.SetData(0, 1, "Festgelder")
+            FlexVerbWerte.SetData(0, 2, "Tagesgeld")
+            For a = 2 To 10
+                FlexVerbWerte.AddItem(Format(a, "") & "" & Format(ItemsB(a), "") & "" & Format(ItemsC(a), ""))
+            Next
+        End If
+
+        With FlexVerbWerte
+            Bereich = .GetCellRange(0, 0, 0, .Cols.Count - 1)
+            Bereich.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
+            Bereich.StyleNew.ForeColor = Color.Blue
+        End With
+    End Sub
+
+    Private Sub HandleGridRefresh(sender As Object, e As EventArgs)
+        Dim Eingabe As Integer
+        Dim Bereich As CellRange
+
+        ' On the first call no column exists yet, so the fill check and recalculation are skipped.
+        If ColumnCount > 0 Then
+            For x As Integer = 1 To CurrentIndex
+                ' Any empty cell in rows 1 to CurrentIndex stops here, so no new column is added
+                ' until the current one is filled.
+                If CStr(FlexVerb.GetData(x, ColumnCount)) = "" Then Exit Sub
+            Next
+            CalculateTable()
+        End If
+
+        ColumnCount += 1
+
+        ' The grid only grows. The header row is restyled so the new column gets the same style.
+        If FlexVerb.Cols.Count < ColumnCount + 1 Then
+            FlexVerb.Cols.Count = ColumnCount + 1
+            With FlexVerb
+                Bereich = .GetCellRange(0, 0, 0, .Cols.Count - 1)
+                Bereich.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
+                Bereich.StyleNew.ForeColor = Color.Blue
+            End With
+            ApplyGridLayout(Nothing, Nothing)
+        End If
+
+        If ColumnCount <= 20 Then
+            FlexVerb.SetData(0, ColumnCount, "" & Format(ColumnCount, ""))
+            FlexVerb.Row = 1
+            FlexVerb.Col = ColumnCount
+            FlexVerb.StartEditing(1, ColumnCount)
+        Else
+            Eingabe = MsgBox("Auswahl der Spalten bereits sperren ?", MsgBoxStyle.Critical)
+        End If
+    End Sub
+
+    Private Sub CheckColumns(sender As Object, e As EventArgs)
+        ' The chart is only redrawn once at least two columns exist.
+        If ColumnCount < 2 Then Exit Sub
+
+        For x As Integer = 1 To CurrentIndex
+            If CStr(FlexVerb.GetData(x, ColumnCount)) = "" Then Exit Sub
+        Next
+
+        CalculateTable()
+        Kontrollkarte()
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,10 @@
+Namespace PMT
+Partial Public Class rcpsp
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+#End Region
+
+End Class
+End Namespace

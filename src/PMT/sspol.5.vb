@@ -1,0 +1,168 @@
+Imports C1.Win.C1FlexGrid
+Imports Geometry
+Imports Localization
+
+Namespace PMT
+Partial Public Class sspol
+    Inherits System.Windows.Forms.Form
+
+    Private _floatSetting4 As Single
+
+    Public Sub New()
+        InitializeComponent()
+
+        Try
+            Dim helpItem As New ToolStripMenuItem
+            With helpItem
+                .Text = ResolveObjectByIndex(2650)
+                ' Keeps the default font's name, style and unit, but two units larger.
+                .Font = New Font(CStr(.Font.Name), .Font.Size + 2, .Font.Style, .Font.Unit)
+                AddHandler helpItem.Click, AddressOf ShowHelp
+            End With
+            Dim itemCount As Integer = MenuStrip1.Items.Count
+            ' Inserts before the last menu item. On an empty strip the index is -1, so Insert
+            ' throws and the Catch leaves the form without a help entry.
+            MenuStrip1.Items.Insert(itemCount - 1, helpItem)
+        Catch ex As Exception
+        End Try
+
+        Me.Text = SharedState.FormTitle
+        EndeToolStripMenuItem.Text = SharedState.ExitText
+        lblEvonD.Text = SharedState.EvonDLabel & ResolveObjectByIndex(2656)
+        lblSigma.Text = SharedState.SigmaLabel & ResolveObjectByIndex(2656)
+        lblLeadtime.Text = SharedState.LeadTimeLabel & ResolveObjectByIndex(2656)
+        lblHoldingcost.Text = SharedState.HoldingCostLabel & ResolveObjectByIndex(2656)
+        lblSetupcost.Text = SharedState.SetupCostLabel & ResolveObjectByIndex(2656)
+        lblServicelevel.Text = ResolveObjectByIndex(279630) & SharedState.ServiceLevelLabel & ResolveObjectByIndex(2656)
+        chkDiffSs.Text = SharedState.DiffSsText & ResolveObjectByIndex(2656)
+        Button1.Text = ResolveObjectByIndex(5418) & SharedState.Button1Text
+        KopierenToolStripMenuItem.Text = SharedState.CopyText
+        TeXFormatToolStripMenuItem.Text = SharedState.TeXFormatText
+        ExcelSaveToolStripMenuItem.Text = SharedState.ExcelSaveText
+        DruckenToolStripMenuItem.Text = SharedState.PrintText
+    End Sub
+
+    Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        ' Clears the previous rejection message on every keystroke.
+        ErrorProvider1.SetError(CType(sender, Control), "")
+        ' Accepts digits and control keys such as backspace. The default character is accepted
+        ' only when the late-bound call on the sender returns -1.
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = UiDefaults.DefaultValue And CallByName(CallByName(sender, ResolveObjectByIndex(2510), CallType.Get), ResolveObjectByIndex(2522), CallType.Method, UiDefaults.DefaultValue) = -1)) Then
+            ErrorProvider1.SetError(CType(sender, Control), SharedState.OkOnly2)
+            e.Handled = True
+        End If
+
+    End Sub
+
+    Private Sub UpdateLayoutState(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim holdingCost, setupCost As Single
+
+        If chkDiffSs.Checked Then
+            txtQein.Visible = True
+            ' All three inputs must be positive before calculating. This also keeps the holding
+            ' cost away from zero in the division.
+            If txtHolding.Text > 0 And txtSetup.Text > 0 And txtResult.Text > 0 Then
+                holdingCost = CSng(txtHolding.Text)
+                setupCost = CSng(txtSetup.Text)
+                ' Keeps the demand in the field that RecalculateZoomFactor also writes.
+                _floatSetting4 = CSng(txtResult.Text)
+                ' Economic order quantity is sqrt(2·D·S/H). With D = 1000, S = 50 and H = 2, this
+                ' gives sqrt(50000) ≈ 223.6.
+                txtQein.Text = Format(Math.Sqrt(2 * _floatSetting4 * setupCost / holdingCost), ResolveObjectByIndex(5492))
+            Else
+                txtQein.Text = ResolveObjectByIndex(286944)
+            End If
+            txtQein.Focus()
+            Button1.Text = ResolveObjectByIndex(672)
+            ' Drops all but one row of the service-level grid.
+            grdServiceLevel.Rows.Count = 1
+            ' Holding and setup cost stay locked while the check box is set. They are re-enabled
+            ' only when it is cleared.
+            txtHolding.Enabled = False
+            txtSetup.Enabled = False
+        Else
+            txtQein.Visible = False
+            txtHolding.Enabled = True
+            txtSetup.Enabled = True
+        End If
+    End Sub
+
+    Private Sub SyncGridColumnWidths(sender As System.Object, e As System.EventArgs) Handles MyBase.Resize
+        With grdServiceLevel
+            .Cols(0).Width = .ClientSize.Width
+        End With
+        With grdResult
+            .Cols(0).Width = .ClientSize.Width
+        End With
+    End Sub
+
+    Private Sub OnGridSizerChanged(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+        ' The resize handler ignores its arguments.
+        SyncGridColumnWidths(Nothing, Nothing)
+    End Sub
+
+    Private Sub ApplyGridFormat(sender As Object, e As EventArgs)
+        RegisterHandler(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), ResolveObjectByIndex(2540))
+    End Sub
+
+    Private Sub ApplyGridStyle(sender As Object, e As EventArgs)
+        UnregisterHandler(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), ResolveObjectByIndex(2540))
+    End Sub
+
+    Private Sub UpdateGridRange(sender As Object, e As EventArgs)
+        Dim rowCount, colCount As Integer
+
+        ' Row and column counts come from the grid that opened the context menu. If neither name
+        ' matches, both stay 0.
+        If ContextMenuStrip1.SourceControl.Name = CStr(ResolveObjectByIndex(20636)) Then
+            rowCount = grdResult.Rows.Count
+            colCount = grdResult.Cols.Count
+        ElseIf ContextMenuStrip1.SourceControl.Name = CStr(ResolveObjectByIndex(31264)) Then
+            rowCount = grdServiceLevel.Rows.Count
+            colCount = grdServiceLevel.Cols.Count
+        End If
+        SetPosition(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+    End Sub
+
+    Private Sub RefreshGridRange(sender As Object, e As EventArgs)
+        Dim rowCount, colCount As Integer
+
+        If ContextMenuStrip1.SourceControl.Name = CStr(ResolveObjectByIndex(20636)) Then
+            rowCount = grdResult.Rows.Count
+            colCount = grdResult.Cols.Count
+        ElseIf ContextMenuStrip1.SourceControl.Name = CStr(ResolveObjectByIndex(31264)) Then
+            rowCount = grdServiceLevel.Rows.Count
+            colCount = grdServiceLevel.Cols.Count
+        End If
+        SetSize(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+    End Sub
+
+    Private Sub ResetZoomFactor(sender As Object, e As EventArgs)
+        ' Val gives 0 for empty or non-numeric text, so those cases are handled here too.
+        If Val(txtUpperBound.Text) = 0 Then
+            txtUpperBound.Scale(0)
+            txtUpperBound.Focus()
+        End If
+    End Sub
+
+    Private Sub RecalculateZoomFactor(sender As Object, e As EventArgs)
+        ' A non-positive value leaves the stored demand unchanged.
+        If CSng(txtResult.Text) <= 0 Then
+            txtResult.Scale(0)
+        Else
+            _floatSetting4 = CSng(txtResult.Text)
+        End If
+    End Sub
+
+    Private Sub InitializeGridData(sender As Object, e As EventArgs)
+        Try
+            lblEvonD.Select()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ShowHelp(sender As Object, e As EventArgs)
+        HilfeAufrufen()
+    End Sub
+End Class
+End Namespace

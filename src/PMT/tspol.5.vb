@@ -1,0 +1,139 @@
+Namespace PMT
+Partial Public Class tspol
+    Inherits System.Windows.Forms.Form
+
+
+    Private Sub RecalculateCosts(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        ' Non-positive entries are written back as 0 and LastValue keeps its previous value, so
+        ' only positive input reaches the chart.
+        If ConvertToSingle(GetTextBoxText(GetEvR(Me))) <= 0 Then
+            ApplyFloatValue(GetEvR(Me), 0.0F)
+        Else
+            LastValue = ConvertToSingle(GetTextBoxText(GetEvR(Me)))
+            ' The chart is rebuilt only once PendingDelta is positive; until then a new value is
+            ' just stored.
+            If PendingDelta > 0 Then
+                BuildDistributionChart()
+            End If
+        End If
+    End Sub
+
+    Private Sub ShowRowNumbers(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        ' Each pass writes the lead time into its field and rebuilds the report, so the report
+        ' runs 13 times and the field ends at 13.
+        For i As Integer = 1 To 13
+            SetTextBoxText(GetLeadtimeEvField(Me), FormatValue(i, ""))
+            UpdateReport(Nothing, Nothing)
+        Next
+
+    End Sub
+
+
+    Public Sub New()
+        Dim i As Integer
+
+        InitializeComponent()
+
+        ' Any failure here leaves the menu without the extra item; the constructor still goes on
+        ' to set the captions.
+        Try
+            Dim newitem As System.Windows.Forms.ToolStripMenuItem = _
+                New System.Windows.Forms.ToolStripMenuItem
+
+            SetToolStripItemText(newitem, GetLocalizedObject(2650))
+            ' Same font name, style and unit as the item's default, two points larger.
+            SetToolStripItemFont(newitem, New System.Drawing.Font(DirectCast(GetFontName(GetToolStripItemFont(newitem)), String), GetFontSize(GetToolStripItemFont(newitem)) + 2.0F, GetFontStyle(GetToolStripItemFont(newitem)), GetFontUnit(GetToolStripItemFont(newitem))))
+            SubscribeToolStripClick(newitem, New System.EventHandler(AddressOf HilfeAufrufen))
+
+            i = GetArrangedElementCount(GetToolStripItems(MenuStrip1))
+            ' Inserting at count minus one puts the new item ahead of the previous last one, e.g.
+            ' with 4 items it goes to index 3.
+            InsertToolStripItem(GetToolStripItems(MenuStrip1), i - 1, newitem)
+
+        Catch ex As Exception
+        End Try
+
+        SetFormTitle(Me, Localization.SharedState.FormTitle)
+        SetToolStripItemText(GetEndMenuItem(Me), Localization.SharedState.EndMenu)
+        SetLabelText(GetEvonDLabel(Me), JoinTwoStrings(Localization.SharedState.EvonD, GetLocalizedObject(2656)))
+        SetLabelText(GetSigmaLabel(Me), JoinTwoStrings(Localization.SharedState.Sigma, GetLocalizedObject(2656)))
+        SetLabelText(GetLeadtimeLabel(Me), JoinTwoStrings(Localization.SharedState.LeadTime, GetLocalizedObject(2656)))
+        SetLabelText(GetHoldingCostLabel(Me), JoinTwoStrings(Localization.SharedState.HoldingCost, GetLocalizedObject(2656)))
+        SetLabelText(GetSetupCostLabel(Me), JoinTwoStrings(Localization.SharedState.SetupCost, GetLocalizedObject(2656)))
+        SetLabelText(GetServiceLevelLabel(Me), JoinThreeStrings(GetLocalizedObject(279630), Localization.SharedState.ServiceLevel, GetLocalizedObject(2656)))
+        SetButtonText(GetCycleCheckBox(Me), JoinTwoStrings(Localization.SharedState.CycleOption, GetLocalizedObject(2656)))
+        SetButtonText(GetLevelCheckBox(Me), JoinTwoStrings(Localization.SharedState.LevelOption, GetLocalizedObject(2656)))
+        SetButtonText(GetButtonControl(Me), JoinTwoStrings(GetLocalizedObject(5418), Localization.SharedState.ButtonCaption))
+        SetToolStripItemText(GetCopyMenuItem(Me), Localization.SharedState.Copy)
+        SetToolStripItemText(GetTeXClipboardMenuItem(Me), Localization.SharedState.TeXToClipboard)
+        SetToolStripItemText(GetExcelSaveMenuItem(Me), Localization.SharedState.SaveExcelFile)
+        SetToolStripItemText(GetPrintMenuItem(Me), Localization.SharedState.Print)
+        SetToolStripItemText(GetPrintImageMenuItem(Me), Localization.SharedState.PrintImage)
+        SetToolStripItemText(GetSaveImageMenuItem(Me), Localization.SharedState.SaveImage)
+        SetToolStripItemText(GetCopyImageMenuItem(Me), Localization.SharedState.CopyImage)
+
+    End Sub
+
+
+    Private Sub ResetLabelsInSizers(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+
+            ' Only three levels are searched: form, sizer, table layout panel; selection stops at
+            ' the first label found.
+            For Each c As Control In GetControls(Me)
+
+                If TypeOf c Is C1.Win.C1Sizer.C1Sizer Then
+
+                    For Each k As Control In GetControlCollection(c)
+
+                        If TypeOf k Is TableLayoutPanel Then
+
+                            For Each j As Control In GetControlCollection(k)
+                                If TypeOf j Is Label Then
+                                    SelectControl(j)
+
+                                    Exit Sub
+                                End If
+
+                            Next
+                        End If
+
+                    Next
+
+                End If
+            Next
+
+        Catch
+        End Try
+
+    End Sub
+
+
+    Private Sub EnableCycleFields(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        SetCheckBoxChecked(GetCycleCheckBox(Me), True)
+        SetControlEnabled(GetCycleTextBox(Me), True)
+
+    End Sub
+
+
+    Private Sub EnableLevelFields(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        SetCheckBoxChecked(GetLevelCheckBox(Me), True)
+        SetControlEnabled(GetLevelTextBox(Me), True)
+    End Sub
+
+
+    Private Sub ReleaseResources(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        Try
+            ' Any error while moving the selection is ignored.
+            SelectControl(GetEvonDLabel(Me))
+        Catch
+        End Try
+
+    End Sub
+End Class
+End Namespace

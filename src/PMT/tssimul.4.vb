@@ -1,0 +1,51 @@
+Namespace PMT
+Partial Public Class tssimul
+    Inherits Form
+
+    Private Sub OnStartButtonClick(sender As Object, e As EventArgs)
+        ' Clear the other distribution items so that only the external file entry stays checked.
+        SetMenuItemChecked(GetNormalverteilungMenuItem(Me), False)
+        SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), False)
+        SetMenuItemChecked(GetGammaverteilungMenuItem(Me), False)
+        SetMenuItemChecked(GetExterneDateiMenuItem(Me), True)
+        _currentStage = 3
+        SetControlEnabled(GetRunControl(Me), False)
+        SetControlEnabled(GetSvRControl(Me), False)
+        SetControlEnabled(GetMrControl(Me), False)
+        ResetSimulationState()
+        ChartReset()
+        SetButtonText(GetFirstButton(Me), ConcatenateStrings(GetResourceByIndex(5418), ResourceKeys.CellText.ButtonSuffix))
+    End Sub
+
+    Private Sub OnSettingsChanged(sender As Object, e As EventArgs)
+        StopTimer(InvokeStateGetter(Me))
+    End Sub
+
+    Private Sub OnSimulationTick(sender As Object, e As EventArgs)
+        ' Zero or negative speed stops the timer and clears _currentRun; only a positive value
+        ' starts it.
+        If ParseDouble(GetTextBoxText(GetFirstTextBox(Me))) > 0 Then
+            SetTimerEnabled(InvokeStateGetter(Me), True)
+            ' The speed is scaled by ten and rounded, so 1.5 gives 15.
+            _currentRun = CInt(RoundValue(ParseDouble(GetTextBoxText(GetFirstTextBox(Me))) * 10))
+        Else
+            SetTimerEnabled(InvokeStateGetter(Me), False)
+            _currentRun = 0
+        End If
+    End Sub
+
+    Private Sub OnStopButtonClick(sender As Object, e As EventArgs)
+        If IsCheckBoxChecked(GetAutomaticCheckBox(Me)) Then
+            ' Automatic mode pairs a counter of -1 with a running timer, and manual mode pairs 0
+            ' with a stopped one.
+            _periodCount = -1
+            SetTimerEnabled(InvokeStateGetter(Me), True)
+        Else
+            _periodCount = 0
+            SetTimerEnabled(InvokeStateGetter(Me), False)
+        End If
+    End Sub
+
+End Class
+
+End Namespace
