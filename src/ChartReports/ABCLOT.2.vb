@@ -1,14 +1,14 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class ABCLOT
     Inherits System.Windows.Forms.Form
 
     Sub MIPanschalten()
         ' The parent menu is hidden only when all four flags are off. This method never sets it
         ' back to visible, so it keeps whatever state it had when any flag is on.
-        If Not AppSettings.UiDefaults.IsLockedFlag And Not AppSettings.UiDefaults.IsActiveFlag And Not AppSettings.UiDefaults.IsVisibleFlag And Not AppSettings.UiDefaults.IsDirtyFlag Then
+        If Not Geometry.UiDefaults.IsLockedFlag And Not Geometry.UiDefaults.IsActiveFlag And Not Geometry.UiDefaults.IsVisibleFlag And Not Geometry.UiDefaults.IsDirtyFlag Then
             OptimizationMenuItem.Visible = False
         End If
-        If AppSettings.UiDefaults.IsLockedFlag Then
+        If Geometry.UiDefaults.IsLockedFlag Then
             AmplLocalFileMenuItem.Visible = True
             AmplNeosFileMenuItem.Visible = True
             OnlineOptimizeMenuItem.Visible = True
@@ -17,13 +17,13 @@ Partial Class ABCLOT
             AmplNeosFileMenuItem.Visible = False
             OnlineOptimizeMenuItem.Visible = False
         End If
-        If AppSettings.UiDefaults.IsVisibleFlag Then
+        If Geometry.UiDefaults.IsVisibleFlag Then
             OplFileMenuItem.Visible = True
         Else
             OplFileMenuItem.Visible = False
         End If
         ' The GAMS writer and the result import always switch together.
-        If AppSettings.UiDefaults.IsActiveFlag Then
+        If Geometry.UiDefaults.IsActiveFlag Then
             GamsFileMenuItem.Visible = True
             GamsResultImportMenuItem.Visible = True
         Else
@@ -32,10 +32,10 @@ Partial Class ABCLOT
         End If
         ' The separator is hidden only when neither the AMPL nor the GAMS entries are shown.
         ' Otherwise it keeps its current visibility, because nothing here sets it to True.
-        If Not AppSettings.UiDefaults.IsLockedFlag And Not AppSettings.UiDefaults.IsActiveFlag Then
+        If Not Geometry.UiDefaults.IsLockedFlag And Not Geometry.UiDefaults.IsActiveFlag Then
             PythonSeparator.Visible = False
         End If
-        If AppSettings.UiDefaults.IsDirtyFlag Then
+        If Geometry.UiDefaults.IsDirtyFlag Then
             PythonModelMenuItem.Visible = True
         Else
             PythonModelMenuItem.Visible = False
@@ -47,7 +47,7 @@ Partial Class ABCLOT
     ''' untouched. It ties the separator to IsDirtyFlag combined with IsLockedFlag or IsVisibleFlag.
     ''' </summary>
     Sub MIPanschaltenalt()
-        If AppSettings.UiDefaults.IsLockedFlag Then
+        If Geometry.UiDefaults.IsLockedFlag Then
             AmplLocalFileMenuItem.Visible = True
             AmplNeosFileMenuItem.Visible = True
             OnlineOptimizeMenuItem.Visible = True
@@ -56,18 +56,18 @@ Partial Class ABCLOT
             AmplNeosFileMenuItem.Visible = False
             OnlineOptimizeMenuItem.Visible = False
         End If
-        If AppSettings.UiDefaults.IsVisibleFlag Then
+        If Geometry.UiDefaults.IsVisibleFlag Then
             OplFileMenuItem.Visible = True
         Else
             OplFileMenuItem.Visible = False
         End If
-        If AppSettings.UiDefaults.IsActiveFlag Then
+        If Geometry.UiDefaults.IsActiveFlag Then
             GamsFileMenuItem.Visible = True
         Else
             GamsFileMenuItem.Visible = False
         End If
-        If AppSettings.UiDefaults.IsDirtyFlag Then
-            If AppSettings.UiDefaults.IsLockedFlag Or AppSettings.UiDefaults.IsVisibleFlag Then
+        If Geometry.UiDefaults.IsDirtyFlag Then
+            If Geometry.UiDefaults.IsLockedFlag Or Geometry.UiDefaults.IsVisibleFlag Then
                 PythonSeparator.Visible = True
             Else
                 PythonSeparator.Visible = False

@@ -1,6 +1,6 @@
 Imports System.Text.RegularExpressions
 
-Namespace ChartReports
+Namespace PMT
 Partial Class ABCLOT
     Inherits System.Windows.Forms.Form
     Private _isInitialized As Boolean

@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 Imports System.Drawing.Imaging
-Namespace ChartReports
+Namespace PMT
 Partial Public Class ABCLOT
     Inherits System.Windows.Forms.Form
 #Region "Variablen ABC_lot"

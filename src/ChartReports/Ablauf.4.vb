@@ -2,7 +2,7 @@ Imports System.Math
 Imports Lassalle.Flow
 
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class Ablauf
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class Ablauf
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
     <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
     Partial Public Class COLMINPR
         Inherits System.Windows.Forms.Form

@@ -8,7 +8,7 @@ Imports Lassalle.Flow
 Imports Lassalle.PrnFlow
 Imports C1.Viewer.Converter
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class CONWIP
     Inherits System.Windows.Forms.Form
 

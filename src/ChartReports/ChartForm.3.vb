@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 Imports C1.Win.Chart
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class ChartForm
         Inherits Form
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports C1.Win.C1FlexGrid
 Imports C1.Win.C1Sizer
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class ChartForm
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Public Class ChartForm
     Inherits System.Windows.Forms.Form
 
@@ -85,7 +85,7 @@ Partial Public Class ChartForm
     ''' </summary>
     Public Sub HilfeAufrufen()
         Dim HilfeThemaID As String
-        HilfeThemaID = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(24410)
+        HilfeThemaID = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(24410)
         Help.ShowHelp(Me, HilfeThemaID)
 
 
@@ -98,7 +98,7 @@ Partial Public Class ChartForm
         Dim HilfeThemaID As String
         ' Without IsReady, a fixed topic ID in the content file is opened instead.
         If Helpers.FlexGridHelpers.IsReady Then
-            HilfeThemaID = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(24410)
+            HilfeThemaID = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(24410)
             Help.ShowHelp(Me, HilfeThemaID)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceObject(50738))

@@ -5,7 +5,7 @@ Imports C1.Win.Chart
 Imports C1.Chart.Printing
 
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class ChartGridForm
     Inherits Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class ChartGridForm2
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class ChartReportForm2
     Inherits System.Windows.Forms.Form
 

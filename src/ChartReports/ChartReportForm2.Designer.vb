@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class ChartReportForm2
   Inherits System.Windows.Forms.Form

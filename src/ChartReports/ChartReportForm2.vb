@@ -3,7 +3,7 @@ Imports C1.Win.Chart
 Imports C1.Chart.Printing
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class ChartReportForm2
     Inherits Form
 

@@ -3,7 +3,7 @@ Imports C1.Chart
 Imports C1.Win.C1FlexGrid
 
 
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class DDLTFALT
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,6 @@
 Imports Localization
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class DISPOSTF
     Inherits System.Windows.Forms.Form
 

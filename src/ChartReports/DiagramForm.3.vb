@@ -5,7 +5,7 @@ Imports System.Math
 Imports System.Resources
 Imports System.Management
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class DiagramForm
     Inherits System.Windows.Forms.Form
 

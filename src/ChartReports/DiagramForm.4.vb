@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports C1.Win.C1FlexGrid
-Namespace ChartReports
+Namespace PMT
 Partial Public Class DiagramForm
 	Inherits System.Windows.Forms.Form
 	

@@ -1,6 +1,6 @@
 Imports Microsoft.VisualBasic.CompilerServices
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class DiagramForm
     Inherits Form
 

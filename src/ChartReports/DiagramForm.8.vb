@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Geometry
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class DiagramForm
     Inherits System.Windows.Forms.Form
 

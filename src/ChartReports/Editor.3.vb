@@ -16,7 +16,7 @@ Imports Lassalle
 #End Region
 
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class Editor
     Inherits System.Windows.Forms.Form
 

@@ -12,7 +12,7 @@ Imports System.Drawing.Imaging
 Imports Microsoft.Win32
 Imports C1.Win.FlexChart
 
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Editor
     Inherits System.Windows.Forms.Form

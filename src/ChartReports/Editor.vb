@@ -3,7 +3,7 @@ Imports Lassalle.Flow
 Imports Geometry
 Imports Localization
 
-Namespace ChartReports
+Namespace PMT
 
     Partial Public Class Editor
         Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class ExpoGl2
     Inherits System.Windows.Forms.Form
 

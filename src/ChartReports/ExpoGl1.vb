@@ -2,7 +2,7 @@ Imports C1.Win.Chart
 Imports C1.Win.C1Sizer
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class ExpoGl1
 
     Inherits System.Windows.Forms.Form

@@ -5,7 +5,7 @@ Imports C1.Win.Chart.Interaction
 Imports System.IO
 Imports C1.Chart.Printing
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class ExpoGl2
     Inherits Form
 

@@ -1,8 +1,8 @@
 Imports System.Drawing.Printing
 Imports C1.Win.C1FlexGrid
 Imports C1.Win.Chart
-Imports ChartReports
-Namespace ChartReports
+Imports PMT
+Namespace PMT
 Partial Class ExportForm
     Inherits System.Windows.Forms.Form
 

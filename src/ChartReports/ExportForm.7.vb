@@ -1,7 +1,7 @@
 Imports System.Drawing.Imaging
 Imports Lassalle.Flow
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class ExportForm
     Inherits Form
 

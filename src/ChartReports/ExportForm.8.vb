@@ -6,7 +6,7 @@ Imports System.Drawing.Imaging
 Imports C1.Win.C1FlexGrid
 Imports Lassalle.Flow
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class ExportForm
     Inherits System.Windows.Forms.Form
 

@@ -4,7 +4,7 @@ Imports Geometry
 Imports Helpers
 Imports Localization
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class FlowGG1
     Inherits System.Windows.Forms.Form
 

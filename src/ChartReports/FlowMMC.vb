@@ -2,7 +2,7 @@ Imports System.IO
 Imports C1.Chart.Printing
 Imports C1.Win.Chart
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class FlowMMC
         Inherits System.Windows.Forms.Form
 

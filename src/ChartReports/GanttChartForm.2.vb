@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Helpers
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class GanttChartForm
         Inherits Form
 

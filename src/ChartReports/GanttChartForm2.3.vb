@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Public Class GanttChartForm2
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Public Class GanttChartForm3
     Inherits System.Windows.Forms.Form
 
@@ -14,7 +14,7 @@ Partial Public Class GanttChartForm3
         ' Escape (27) skips both the zoom and the row resize.
         If AscW(e.KeyChar) = 27 Then
             Exit Sub
-        ElseIf Not AppSettings.UiDefaults.showHelpHints Then
+        ElseIf Not Geometry.UiDefaults.showHelpHints Then
             Exit Sub
         End If
 

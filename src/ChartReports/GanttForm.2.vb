@@ -6,7 +6,7 @@ Imports C1.Win.C1FlexGrid.ImportExport
 Imports Geometry
 Imports Localization
 Imports Helpers
-Namespace ChartReports
+Namespace PMT
 Partial Public Class GanttForm
     Inherits System.Windows.Forms.Form
 
@@ -140,7 +140,7 @@ Partial Public Class GanttForm
 
     Public Sub HilfeAufrufen()
         Dim FormIndexString As String
-        FormIndexString = CStr(ConcatStrings(FlexGridHelpers.Format, FlexGridHelpers.ColorNames(25300)))
+        FormIndexString = CStr(ConcatStrings(FlexGridHelpers.HelpFilePath, FlexGridHelpers.ColorNames(25300)))
         ShowHelpTopic(Me, FormIndexString)
     End Sub
 
@@ -151,7 +151,7 @@ Partial Public Class GanttForm
             GoTo PM00100
         End If
 
-        htmlDatei = CStr(ConcatStrings(FlexGridHelpers.Format, FlexGridHelpers.ColorNames(25300)))
+        htmlDatei = CStr(ConcatStrings(FlexGridHelpers.HelpFilePath, FlexGridHelpers.ColorNames(25300)))
         ShowHelpTopic(Me, htmlDatei)
         GoTo PM00110
 

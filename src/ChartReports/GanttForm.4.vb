@@ -3,7 +3,7 @@ Imports System.Drawing.Printing
 Imports Lassalle.PrnFlow
 Imports System.Management
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class GanttForm
     Inherits System.Windows.Forms.Form
 

@@ -2,7 +2,7 @@ Imports Geometry
 Imports Helpers
 Imports Localization
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class GanttForm
         Inherits Form
 

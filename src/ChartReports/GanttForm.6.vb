@@ -1,7 +1,7 @@
 Imports Geometry
 Imports Localization
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class GanttForm
     Inherits System.Windows.Forms.Form
 

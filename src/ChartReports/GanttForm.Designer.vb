@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class GanttForm
     Inherits System.Windows.Forms.Form
 

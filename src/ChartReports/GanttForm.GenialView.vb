@@ -1,7 +1,7 @@
 Imports System.Drawing.Imaging
 Imports System.IO
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class GanttForm
     Inherits System.Windows.Forms.Form
 

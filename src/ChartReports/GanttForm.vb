@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Public Class GanttForm
     Inherits System.Windows.Forms.Form
 
@@ -25,22 +25,22 @@ Partial Public Class GanttForm
             Case 1
                 ' Only positive factors overwrite, so other entries keep their earlier value.
                 For row = 1 To RowCount
-                    If AppSettings.UiDefaults.Factors(row) > 0 Then
-                        _criticalPath(row) = CInt(AppSettings.UiDefaults.Factors(row))
+                    If Geometry.UiDefaults.Factors(row) > 0 Then
+                        _criticalPath(row) = CInt(Geometry.UiDefaults.Factors(row))
                     End If
                 Next row
                 SetGridValue(RowCount, _criticalPath, order)
             Case 2
                 For row = 1 To RowCount
-                    If AppSettings.UiDefaults.Factors(row) > 0 Then
-                        _criticalPath(row) = CInt(AppSettings.UiDefaults.Factors(row))
+                    If Geometry.UiDefaults.Factors(row) > 0 Then
+                        _criticalPath(row) = CInt(Geometry.UiDefaults.Factors(row))
                     End If
                 Next row
                 ApplyGridStyle(RowCount, _criticalPath, order)
             Case 3
                 For row = 1 To RowCount
-                    If AppSettings.UiDefaults.ChildCounts(row) > 0 Then
-                        _criticalPath(row) = AppSettings.UiDefaults.ChildCounts(row)
+                    If Geometry.UiDefaults.ChildCounts(row) > 0 Then
+                        _criticalPath(row) = Geometry.UiDefaults.ChildCounts(row)
                     End If
                 Next row
                 ApplyGridStyle(RowCount, _criticalPath, order)
@@ -51,16 +51,16 @@ Partial Public Class GanttForm
                 ApplyGridStyle(RowCount, _criticalPath, order)
             Case 5
                 For row = 1 To RowCount
-                    _criticalPath(row) = CInt(AppSettings.UiDefaults.Factors(row) * RawValues(row))
+                    _criticalPath(row) = CInt(Geometry.UiDefaults.Factors(row) * RawValues(row))
                 Next row
                 ApplyGridStyle(RowCount, _criticalPath, order)
             Case 6
                 ' Entry RowCount is not assigned here and keeps its earlier value. Each other
                 ' entry is its own factor plus the factor of each direct successor.
                 For row = RowCount - 1 To 1 Step -1
-                    _criticalPath(row) = CInt(AppSettings.UiDefaults.Factors(row))
-                    For col = 1 To AppSettings.UiDefaults.ChildCounts(row)
-                        _criticalPath(row) = CInt(_criticalPath(row) + AppSettings.UiDefaults.Factors(AppSettings.UiDefaults.Ranks(row, col)))
+                    _criticalPath(row) = CInt(Geometry.UiDefaults.Factors(row))
+                    For col = 1 To Geometry.UiDefaults.ChildCounts(row)
+                        _criticalPath(row) = CInt(_criticalPath(row) + Geometry.UiDefaults.Factors(Geometry.UiDefaults.Ranks(row, col)))
                     Next col
                 Next row
                 ApplyGridStyle(RowCount, _criticalPath, order)
@@ -76,9 +76,9 @@ Partial Public Class GanttForm
                 Next row
 
                 For row = 1 To RowCount
-                    For col = 1 To AppSettings.UiDefaults.ChildCounts(row)
+                    For col = 1 To Geometry.UiDefaults.ChildCounts(row)
                         ' links(successor, predecessor) = 1.
-                        links(AppSettings.UiDefaults.Ranks(row, col), row) = 1
+                        links(Geometry.UiDefaults.Ranks(row, col), row) = 1
                     Next col
                 Next row
 
@@ -137,16 +137,16 @@ Partial Public Class GanttForm
         Dim i As Integer
 
         For i = 1 To RowCount
-            AppSettings.UiDefaults.Offsets(i, 1) = AppSettings.UiDefaults.Factors(i)
-            AppSettings.UiDefaults.Offsets(i, 2) = Levels(i)
-            AppSettings.UiDefaults.Offsets(i, 3) = RawValues(i)
+            Geometry.UiDefaults.Offsets(i, 1) = Geometry.UiDefaults.Factors(i)
+            Geometry.UiDefaults.Offsets(i, 2) = Levels(i)
+            Geometry.UiDefaults.Offsets(i, 3) = RawValues(i)
         Next i
 
-        AppSettings.UiDefaults.NodeCount = _activityCount
+        Geometry.UiDefaults.NodeCount = _activityCount
 
         ' Uses _activityCount, not RowCount, as its bound.
         For i = 1 To _activityCount
-            AppSettings.UiDefaults.RatioTable(i, 1) = FillRatios(i)
+            Geometry.UiDefaults.RatioTable(i, 1) = FillRatios(i)
         Next i
     End Sub
 

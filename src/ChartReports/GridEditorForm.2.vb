@@ -4,7 +4,7 @@ Imports C1.Win.C1FlexGrid
 Imports C1.Win.Chart
 Imports System.Math
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class GridEditorForm
 
     Inherits System.Windows.Forms.Form

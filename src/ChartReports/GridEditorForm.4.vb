@@ -1,7 +1,7 @@
 Imports System.Runtime.CompilerServices
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class GridEditorForm
         Inherits System.Windows.Forms.Form
 

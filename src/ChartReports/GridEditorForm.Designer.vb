@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 Imports C1.Win.C1Sizer
 
-Namespace ChartReports
+Namespace PMT
 Partial Class GridEditorForm
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class GridEditorForm
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class Holt
     Inherits System.Windows.Forms.Form
 
@@ -83,7 +83,7 @@ Partial Class Holt
 
     Public Sub HilfeAufrufen()
         ' This builds the same path as OnHelpRequested uses when IsReady is true.
-        Dim helpPath As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23230)
+        Dim helpPath As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23230)
         Help.ShowHelp(Me, helpPath)
     End Sub
 
@@ -92,7 +92,7 @@ Partial Class Holt
         ' When IsReady is false, help falls back to the content topic by topic id instead of the
         ' formatted help path.
         If Helpers.FlexGridHelpers.IsReady Then
-            helpPath = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23230)
+            helpPath = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23230)
             Help.ShowHelp(Me, helpPath)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

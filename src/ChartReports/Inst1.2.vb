@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
     Partial Class Inst1
         Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class FlowMMC
     Inherits Form
 

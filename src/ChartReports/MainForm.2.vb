@@ -1,5 +1,5 @@
 Imports C1.Win.Chart
-Namespace ChartReports
+Namespace PMT
 Partial Public Class MainForm
     Inherits Form
     ''' <summary>

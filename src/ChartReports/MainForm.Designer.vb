@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 Imports C1.Win.Chart
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form

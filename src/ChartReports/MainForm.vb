@@ -1,6 +1,6 @@
-Imports ChartReports.CommonModule
+Imports PMT.CommonModule
 Imports Lassalle.Flow
-Namespace ChartReports
+Namespace PMT
 Partial Public Class MainForm
     Inherits Form
 

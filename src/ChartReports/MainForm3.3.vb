@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class MainForm3
     Inherits System.Windows.Forms.Form
 

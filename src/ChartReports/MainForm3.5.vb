@@ -1,7 +1,7 @@
 Imports System.Xml
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class MainForm3
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports System.IO
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class MainForm3
         Inherits Form
 

@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 Imports Geometry
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class MainForm4
     Inherits Form
 

@@ -1,7 +1,7 @@
 Imports Lassalle.Flow
 Imports Geometry
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class MainForm4
     Inherits System.Windows.Forms.Form
 

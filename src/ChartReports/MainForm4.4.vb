@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.IO
 Imports System.Text.RegularExpressions
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class MainForm4
     Inherits System.Windows.Forms.Form
 

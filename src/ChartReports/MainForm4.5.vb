@@ -1,6 +1,6 @@
 Imports Geometry
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class MainForm4
     Inherits Form
 

@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 Imports C1.Win.C1Sizer
 Imports System.Drawing.Imaging
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class MainForm6
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class MainForm6
     Inherits System.Windows.Forms.Form
 

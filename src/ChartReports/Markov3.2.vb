@@ -1,5 +1,5 @@
 Imports C1.Win.C1FlexGrid
-Namespace ChartReports
+Namespace PMT
 Partial Public Class Markov3
     Inherits System.Windows.Forms.Form
 

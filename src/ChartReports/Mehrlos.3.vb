@@ -4,7 +4,7 @@ Imports C1.Win.FlexChart
 Imports C1.Chart
 Imports Lassalle.PrnFlow
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class Mehrlos
     Inherits Form
 

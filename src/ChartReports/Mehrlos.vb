@@ -3,7 +3,7 @@ Imports Geometry
 Imports Helpers
 Imports Localization
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class Mehrlos
     Inherits Form
 

@@ -1,6 +1,6 @@
 Imports Lassalle.Flow
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class NEHnonPertub
     Inherits System.Windows.Forms.Form
 #Region "gantta nga pertubation"

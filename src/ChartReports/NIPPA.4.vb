@@ -1,6 +1,6 @@
 Imports System.Xml
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class NIPPA
     Inherits Form
 

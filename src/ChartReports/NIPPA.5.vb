@@ -2,7 +2,7 @@ Imports System.Drawing.Imaging
 Imports Lassalle.Flow
 Imports Geometry
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class NIPPA
     Inherits System.Windows.Forms.Form
 

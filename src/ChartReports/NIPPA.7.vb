@@ -1,6 +1,6 @@
 Imports System.IO
 Imports Lassalle.Flow
-Namespace ChartReports
+Namespace PMT
 Partial Public Class NIPPA
     Inherits Form
 

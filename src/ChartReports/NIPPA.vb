@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 Imports Lassalle.Flow
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class NIPPA
         Inherits Form
 

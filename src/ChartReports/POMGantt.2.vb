@@ -9,7 +9,7 @@ Imports C1.Win.C1FlexGrid.Util
 Imports C1.Win.C1FlexGrid.Framework
 Imports System.ComponentModel.Design
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class POMGantt
     Inherits UserControl
 

@@ -1,8 +1,8 @@
 Imports C1.Win.C1FlexGrid
-Imports ChartReports.POMGantt
+Imports PMT.POMGantt
 Imports System.Drawing.Drawing2D
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class POMGantt
 
     Inherits UserControl

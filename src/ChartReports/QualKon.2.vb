@@ -1,6 +1,6 @@
 Imports System.Math
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class QualKon : Inherits System.Windows.Forms.Form
 
     Friend WithEvents NumericUpDown2 As System.Windows.Forms.NumericUpDown
@@ -72,7 +72,7 @@ Partial Public Class QualKon : Inherits System.Windows.Forms.Form
     End Sub
 
     Public Sub HilfeAufrufen()
-        Dim Hilfe As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(31100)
+        Dim Hilfe As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(31100)
         Help.ShowHelp(Me, Hilfe)
     End Sub
 #End Region

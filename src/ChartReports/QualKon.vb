@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 Imports System.ComponentModel
 Imports C1.Win.Chart
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class QualKon
         Inherits System.Windows.Forms.Form
 

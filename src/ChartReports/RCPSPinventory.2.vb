@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits Form
 
@@ -29,13 +29,13 @@ Partial Public Class RCPSPinventory
     Public Sub DatenUebergabe()
         Dim a As Integer
         For a = 1 To _activityCount
-            SetFloatCell(AppSettings.UiDefaults.Offsets, a, 1, AppSettings.UiDefaults.Factors(a))
+            SetFloatCell(Geometry.UiDefaults.Offsets, a, 1, Geometry.UiDefaults.Factors(a))
         Next
-        For a = 1 To AppSettings.UiDefaults.LinkCount
-            SetFloatCell(AppSettings.UiDefaults.LinkValues, a, 1, GetFloatCell(AppSettings.UiDefaults.Slots, GetIntCell(AppSettings.UiDefaults.LinkTable, a, 1), GetIntCell(AppSettings.UiDefaults.LinkTable, a, 2)))
+        For a = 1 To Geometry.UiDefaults.LinkCount
+            SetFloatCell(Geometry.UiDefaults.LinkValues, a, 1, GetFloatCell(Geometry.UiDefaults.Slots, GetIntCell(Geometry.UiDefaults.LinkTable, a, 1), GetIntCell(Geometry.UiDefaults.LinkTable, a, 2)))
         Next
         For a = 1 To _resourceCount
-            SetObjectCell(AppSettings.UiDefaults.StartValues, a, 1, ActivityStarts(a))
+            SetObjectCell(Geometry.UiDefaults.StartValues, a, 1, ActivityStarts(a))
         Next
     End Sub
 
@@ -45,16 +45,16 @@ Partial Public Class RCPSPinventory
         Dim e As Integer
         ' With fewer than two activities, an error is shown and loading continues with exactly one
         ' activity.
-        If AppSettings.UiDefaults.MaxIndex < 2 Then
+        If Geometry.UiDefaults.MaxIndex < 2 Then
             ShowMessageBox(ConcatStrings(ResourceKeys.CellText.ErrorPrefix, GetResourceByIndex(28152)), MsgBoxStyle.Critical, GetFormTitle(Me))
-            AppSettings.UiDefaults.MaxIndex = 1
+            Geometry.UiDefaults.MaxIndex = 1
         End If
-        _activityCount = AppSettings.UiDefaults.MaxIndex
+        _activityCount = Geometry.UiDefaults.MaxIndex
         For a = 1 To _activityCount
-            AppSettings.UiDefaults.Factors(a) = GetFloatCell(AppSettings.UiDefaults.Offsets, a, 1)
+            Geometry.UiDefaults.Factors(a) = GetFloatCell(Geometry.UiDefaults.Offsets, a, 1)
         Next
         For a = 1 To _resourceCount
-            ActivityStarts(a) = ConvertToInt(GetObjectCell(AppSettings.UiDefaults.StartValues, a, 1))
+            ActivityStarts(a) = ConvertToInt(GetObjectCell(Geometry.UiDefaults.StartValues, a, 1))
         Next
         ' Grid rows are count + 1 because row 0 holds the headers.
         ClearGrid(GetSystemGrid(Me), C1.Win.C1FlexGrid.ClearFlags.Content)
@@ -62,19 +62,19 @@ Partial Public Class RCPSPinventory
         SetGridRowCount(GetGridRows(GetSystemGrid(Me)), _activityCount + 1)
         SetGridRowCount(GetGridRows(GetResultGrid(Me)), _activityCount + 1)
         For a = 1 To _activityCount
-            SetGridCell(GetSystemGrid(Me), a, 1, ConvertToString(AppSettings.UiDefaults.Factors(a)))
+            SetGridCell(GetSystemGrid(Me), a, 1, ConvertToString(Geometry.UiDefaults.Factors(a)))
         Next
         ' Slots is zeroed before links are replayed so cells from links that no longer exist do
         ' not keep old values.
         For a = 1 To 30
             For b = 1 To 30
-                SetFloatCell(AppSettings.UiDefaults.Slots, a, b, 0.0F)
+                SetFloatCell(Geometry.UiDefaults.Slots, a, b, 0.0F)
             Next
         Next
-        For e = 1 To AppSettings.UiDefaults.LinkCount
-            a = GetIntCell(AppSettings.UiDefaults.LinkTable, e, 1)
-            b = GetIntCell(AppSettings.UiDefaults.LinkTable, e, 2)
-            SetFloatCell(AppSettings.UiDefaults.Slots, a, b, GetFloatCell(AppSettings.UiDefaults.LinkValues, e, 1))
+        For e = 1 To Geometry.UiDefaults.LinkCount
+            a = GetIntCell(Geometry.UiDefaults.LinkTable, e, 1)
+            b = GetIntCell(Geometry.UiDefaults.LinkTable, e, 2)
+            SetFloatCell(Geometry.UiDefaults.Slots, a, b, GetFloatCell(Geometry.UiDefaults.LinkValues, e, 1))
         Next
         SetTextBoxText(GetNpBox(Me), FormatValue(_activityCount, ""))
         If _activityCount > 0 Then
@@ -90,13 +90,13 @@ Partial Public Class RCPSPinventory
 
     Private Sub OnFormLoad3(ByVal sender As Object, ByVal e As EventArgs)
         Dim i As Integer
-        AppSettings.UiDefaults.MaxIndex = _activityCount
+        Geometry.UiDefaults.MaxIndex = _activityCount
         ' The tables are filled before the modal dialog and read back after it returns, so
         ' whatever they hold at that point becomes the form's state.
         ClearFlow(GetAddFlowControl(Me))
         ResetArrays()
         DatenUebergabe()
-        AppSettings.UiDefaults.EmptyText = GetResourceByIndex(53992)
+        Geometry.UiDefaults.EmptyText = GetResourceByIndex(53992)
         ShowModalDialog(GetEditor(GetDefaultValue()), Me)
         ClearItems(GetAddFlowControl(Me).Items)
         ClearGrid(GetResultGrid(Me), C1.Win.C1FlexGrid.ClearFlags.Content)
@@ -108,10 +108,10 @@ Partial Public Class RCPSPinventory
         SetGridCell(GetResultGrid(Me), 0, 4, ConcatStrings(ResourceKeys.CellText.Header4, GetResourceByIndex(175842)))
         SetGridCell(GetResultGrid(Me), 0, 5, ConcatStrings(ResourceKeys.CellText.Header5, GetResourceByIndex(175842)))
         For i = 1 To _activityCount
-            SetGridCell(GetResultGrid(Me), i, 0, AppSettings.UiDefaults.LabelTexts(i))
+            SetGridCell(GetResultGrid(Me), i, 0, Geometry.UiDefaults.LabelTexts(i))
         Next
         ' The count is re-read from the shared table after the dialog, not kept from before it.
-        _activityCount = AppSettings.UiDefaults.MaxIndex
+        _activityCount = Geometry.UiDefaults.MaxIndex
         SetTextBoxText(GetNpBox(Me), FormatValue(_activityCount, ""))
         DatenUebernahme()
         FillResourceGrid()

@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 Imports Geometry
 Imports Localization
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits Form
 

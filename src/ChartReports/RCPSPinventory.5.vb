@@ -4,7 +4,7 @@ Imports C1.Win.C1FlexGrid.ImportExport
 Imports C1.Win.FlexChart
 
 
-Namespace ChartReports
+Namespace PMT
 
 Partial Public Class RCPSPinventory
     Inherits System.Windows.Forms.Form

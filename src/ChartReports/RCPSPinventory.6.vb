@@ -6,7 +6,7 @@ Imports Lassalle.Flow
 Imports Lassalle.PrnFlow
 Imports System.Drawing.Imaging
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits Form
 

@@ -1,6 +1,6 @@
 Imports System.IO
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits System.Windows.Forms.Form
 
@@ -60,9 +60,9 @@ Partial Public Class RCPSPinventory
                 ' Only the first activity is written without a separator in front of it. If
                 ' _activityCount is 0, the line holds only the opening and closing texts.
                 If Nknoten <= 1 Then
-                    MyString = MyString & AppSettings.UiDefaults.LabelTexts(Nknoten)
+                    MyString = MyString & Geometry.UiDefaults.LabelTexts(Nknoten)
                 Else
-                    MyString = MyString & GetResourceByIndex(7648) & AppSettings.UiDefaults.LabelTexts(Nknoten)
+                    MyString = MyString & GetResourceByIndex(7648) & Geometry.UiDefaults.LabelTexts(Nknoten)
                 End If
             Next
             MyString = MyString & GetResourceByIndex(7656)
@@ -86,10 +86,10 @@ Partial Public Class RCPSPinventory
             Call Wrt.WriteLine(MyString)
 
             'First and last activity
-            MyString = GetResourceByIndex(187030) & AppSettings.UiDefaults.LabelTexts(1) & GetResourceByIndex(7656)
+            MyString = GetResourceByIndex(187030) & Geometry.UiDefaults.LabelTexts(1) & GetResourceByIndex(7656)
             Call Wrt.WriteLine(MyString)
             ' The last activity is taken as the one at index _activityCount.
-            MyString = GetResourceByIndex(187100) & AppSettings.UiDefaults.LabelTexts(_activityCount) & GetResourceByIndex(7656)
+            MyString = GetResourceByIndex(187100) & Geometry.UiDefaults.LabelTexts(_activityCount) & GetResourceByIndex(7656)
             Call Wrt.WriteLine(MyString)
 
             '1.3 Set of arcs (links)
@@ -100,17 +100,17 @@ Partial Public Class RCPSPinventory
 
             ' The loop starts at activity 2, so links stored for activity 1 are never written.
             For Nknoten = 2 To _activityCount
-                MyVorgang = AppSettings.UiDefaults.LabelTexts(Nknoten)
+                MyVorgang = Geometry.UiDefaults.LabelTexts(Nknoten)
                 MyString = GetResourceByIndex(62238)
                 ' Each row of linkTable is read for Durations(Nknoten) entries, and those entries
                 ' are taken as successor indices into LabelTexts. When that count is zero, only
                 ' the opening text is written for this activity.
-                For Kante = 1 To AppSettings.UiDefaults.Durations(Nknoten)
-                    Nachfolger = AppSettings.UiDefaults.linkTable(Nknoten, Kante)
-                    MyNachfolger = AppSettings.UiDefaults.LabelTexts(Nachfolger)
+                For Kante = 1 To Geometry.UiDefaults.Durations(Nknoten)
+                    Nachfolger = Geometry.UiDefaults.linkTable(Nknoten, Kante)
+                    MyNachfolger = Geometry.UiDefaults.LabelTexts(Nachfolger)
                     ' The separator goes after every link except the last one, so the list has no
                     ' trailing separator.
-                    If Kante <> AppSettings.UiDefaults.Durations(Nknoten) Then
+                    If Kante <> Geometry.UiDefaults.Durations(Nknoten) Then
                         MyString = MyString & MyVorgang & GetResourceByIndex(7844) & MyNachfolger & GetResourceByIndex(5734)
                     Else
                         MyString = MyString & MyVorgang & GetResourceByIndex(7844) & MyNachfolger
@@ -132,7 +132,7 @@ Partial Public Class RCPSPinventory
             ' _finishTimes, Variances and Factors are read from index 1 to _activityCount.
             ' ToString uses the current culture's number format.
             For Nknoten = 1 To _activityCount
-                MyString = AppSettings.UiDefaults.LabelTexts(Nknoten).ToString & GetResourceByIndex(7834) & _finishTimes(Nknoten).ToString
+                MyString = Geometry.UiDefaults.LabelTexts(Nknoten).ToString & GetResourceByIndex(7834) & _finishTimes(Nknoten).ToString
                 Call Wrt.WriteLine(MyString)
             Next
             MyString = GetResourceByIndex(7656)
@@ -145,7 +145,7 @@ Partial Public Class RCPSPinventory
             MyString = GetResourceByIndex(7656)
             Call Wrt.WriteLine(MyString)
             For Nknoten = 1 To _activityCount
-                MyString = AppSettings.UiDefaults.LabelTexts(Nknoten).ToString & GetResourceByIndex(7834) & Variances(Nknoten).ToString
+                MyString = Geometry.UiDefaults.LabelTexts(Nknoten).ToString & GetResourceByIndex(7834) & Variances(Nknoten).ToString
                 Call Wrt.WriteLine(MyString)
             Next
             MyString = GetResourceByIndex(7656)
@@ -158,7 +158,7 @@ Partial Public Class RCPSPinventory
             MyString = GetResourceByIndex(7656)
             Call Wrt.WriteLine(MyString)
             For Nknoten = 1 To _activityCount
-                MyString = AppSettings.UiDefaults.LabelTexts(Nknoten).ToString & GetResourceByIndex(7834) & AppSettings.UiDefaults.Factors(Nknoten).ToString
+                MyString = Geometry.UiDefaults.LabelTexts(Nknoten).ToString & GetResourceByIndex(7834) & Geometry.UiDefaults.Factors(Nknoten).ToString
                 Call Wrt.WriteLine(MyString)
             Next
             MyString = GetResourceByIndex(7656)
@@ -186,7 +186,7 @@ Partial Public Class RCPSPinventory
             MyZelle = Space(8)
             MyString = Space(8)
             For Spalte = 1 To _activityCount
-                MyZelle = AppSettings.UiDefaults.LabelTexts(Spalte).ToString
+                MyZelle = Geometry.UiDefaults.LabelTexts(Spalte).ToString
                 ' Every cell is right-aligned to 8 characters. PadLeft never truncates, so a label
                 ' of 9 or more characters pushes the later columns out of line. For example, "12"
                 ' becomes six spaces followed by "12".

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class RCPSPinventory
     Inherits System.Windows.Forms.Form
 

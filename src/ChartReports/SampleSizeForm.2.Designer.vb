@@ -2,7 +2,7 @@ Imports C1.Win.Chart
 Imports C1.Chart.Printing
 Imports System.IO
 
-Namespace ChartReports
+Namespace PMT
 Partial Class SampleSizeForm
     Inherits System.Windows.Forms.Form
 

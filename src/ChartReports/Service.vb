@@ -1,5 +1,5 @@
 Imports C1.Win.C1FlexGrid
-Namespace ChartReports
+Namespace PMT
 Partial Public Class Service
     Inherits System.Windows.Forms.Form
 
@@ -126,13 +126,13 @@ Partial Public Class Service
     End Sub
 
     Public Sub HilfeAufrufen()
-        Dim help1 As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26400)
+        Dim help1 As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26400)
         Help.ShowHelp(Me, help1)
     End Sub
 
     Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
         If Helpers.FlexGridHelpers.IsReady Then
-            Dim help1 As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26400)
+            Dim help1 As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26400)
             Help.ShowHelp(Me, help1)
         Else
             ' If the helper is not ready, help opens at the content topic from UiDefaults instead.

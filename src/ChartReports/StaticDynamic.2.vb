@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class StaticDynamic
         ''' <summary>
         ''' The caption of Button1 selects the mode: one caption computes the plan and fills the

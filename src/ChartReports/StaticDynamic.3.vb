@@ -1,6 +1,6 @@
 Imports C1.Chart
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class StaticDynamic
 	Inherits System.Windows.Forms.Form
 

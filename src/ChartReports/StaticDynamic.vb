@@ -1,5 +1,5 @@
 Option Explicit On
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class StaticDynamic
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class StaticUncertainty
     Inherits System.Windows.Forms.Form
 

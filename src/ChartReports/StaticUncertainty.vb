@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class StaticUncertainty
     Inherits System.Windows.Forms.Form
 

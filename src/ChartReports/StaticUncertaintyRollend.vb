@@ -1,6 +1,6 @@
 Imports System.Math
 
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,6 @@
 Imports System.Xml
 Imports System.Resources
-Namespace ChartReports
+Namespace PMT
 Partial Public Class StochLosHeuristiken
     Inherits System.Windows.Forms.Form
 

@@ -1,5 +1,5 @@
 Imports System.Runtime.InteropServices.Marshal
-Namespace ChartReports
+Namespace PMT
 Partial Public Class StochLosHeuristiken
     Inherits System.Windows.Forms.Form
 

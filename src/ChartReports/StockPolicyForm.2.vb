@@ -2,7 +2,7 @@ Imports System.Xml
 Imports Geometry
 Imports Localization
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class StockPolicyForm
     Inherits Form
 

@@ -2,7 +2,7 @@ Imports System.Math
 Imports C1.Win.C1FlexGrid
 Imports Localization
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class StockPolicyForm
     Inherits System.Windows.Forms.Form
 

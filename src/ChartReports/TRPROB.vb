@@ -1,7 +1,7 @@
 Imports Microsoft.VisualBasic.FileIO
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class TRPROB
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,6 @@
 Imports Lassalle.Flow
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class Talteno
     Inherits System.Windows.Forms.Form
 

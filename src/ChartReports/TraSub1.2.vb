@@ -1,6 +1,6 @@
 Imports System.Math
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class Trasub1
     Inherits System.Windows.Forms.Form
 

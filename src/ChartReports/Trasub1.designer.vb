@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class Trasub1
     Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,7 @@
 Imports System.Drawing.Imaging
 Imports Lassalle.Flow
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class TspForm
         Inherits System.Windows.Forms.Form
 

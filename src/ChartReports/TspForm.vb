@@ -11,7 +11,7 @@ Imports Lassalle.Flow
 Imports Lassalle.PrnFlow
 Imports System.Runtime.Remoting.Messaging
 
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class TspForm
     Inherits System.Windows.Forms.Form

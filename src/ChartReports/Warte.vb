@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class Warte
     Inherits System.Windows.Forms.Form
 
@@ -28,8 +28,8 @@ Partial Public Class Warte
 
         ' And/Or do not short-circuit, so the CallByName lookup runs on every key. The
         ' DefaultValue character is accepted only when that call returns -1.
-        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = AppSettings.UiDefaults.DefaultValue And CallByName(CallByName(sender, LookupResource(2510), CallType.Get), LookupResource(2522), CallType.Method, AppSettings.UiDefaults.DefaultValue) = -1)) Then
-            ErrorProvider1.SetError(CType(sender, Control), Resources3.SharedState.OkOnly2)
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, LookupResource(2510), CallType.Get), LookupResource(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1)) Then
+            ErrorProvider1.SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
             e.Handled = True
         End If
 

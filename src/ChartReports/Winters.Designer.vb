@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class Winters
     Inherits System.Windows.Forms.Form
 

@@ -5,7 +5,7 @@ Imports C1.Win.Chart
 Imports Geometry
 Imports Localization
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class Winters
     Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,7 @@
 Imports Lassalle.Flow
 Imports System.IO
 
-Namespace ChartReports
+Namespace PMT
     Partial Public Class flabgl
         Inherits System.Windows.Forms.Form
 

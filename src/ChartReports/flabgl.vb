@@ -5,7 +5,7 @@ Imports System.Drawing.Imaging
 
 
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class flabgl
     Inherits System.Windows.Forms.Form
 

@@ -1,25 +1,25 @@
 Option Explicit On
 Imports C1.Win.C1FlexGrid
-Namespace ChartReports
+Namespace PMT
 Partial Public Class FMSStat
     Inherits Form
 #Region " User-defines "
 
     Public Sub HilfeAufrufen()
-        With Global.AppResources.FlexGridHelpers
+        With Global.Helpers.FlexGridHelpers
             Call ShowControlHelp(Me, CStr(JoinTwoStrings(.Format, .ColorNames(12110))))
         End With
     End Sub
     Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
         Dim Helpfile As String
-        With Global.AppResources.FlexGridHelpers
+        With Global.Helpers.FlexGridHelpers
             ' With help ready, the help file opens; otherwise a topic is shown by id.
             Select Case True
                 Case .IsReady
                     Helpfile = CStr(JoinTwoStrings(.Format, .ColorNames(12110)))
                     Call ShowControlHelp(Me, Helpfile)
                 Case Else
-                    ShowControlHelpTopic(Me, AppSettings.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetLookupEntry(75718))
+                    ShowControlHelpTopic(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetLookupEntry(75718))
             End Select
         End With
     End Sub
@@ -29,7 +29,7 @@ Partial Public Class FMSStat
         ' Escape returns before the hint check and is never marked handled.
         If ReadKeyPressChar(e) = ChrW(27) Then Exit Sub
         ' Zooming works only while help hints are on; otherwise no key is handled here.
-        If Not AppSettings.UiDefaults.showHelpHints Then Exit Sub
+        If Not Geometry.UiDefaults.showHelpHints Then Exit Sub
         Select Case ReadKeyPressChar(e)
             Case "+"c, "#"c
                 Dim myGrid As C1FlexGrid = CType(GetList1(Me), C1FlexGrid)

@@ -2,7 +2,7 @@ Imports System.Drawing.Drawing2D
 Imports System.Text.RegularExpressions
 
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class frmMain
   Inherits Form
 

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports System.Threading
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class frmMain
     Inherits Form
 

@@ -4,7 +4,7 @@ Imports System.Drawing.Drawing2D
 Imports C1.Chart
 Imports C1.Chart.Annotation
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Public Class markov
     Inherits System.Windows.Forms.Form
 

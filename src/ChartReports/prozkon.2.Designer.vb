@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class prozkon
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class prozkon
     Inherits System.Windows.Forms.Form

@@ -1,7 +1,7 @@
 Imports System.Drawing.Imaging
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class shortrt
     Inherits System.Windows.Forms.Form
 

@@ -8,7 +8,7 @@ Imports Lassalle.Flow
 Imports Lassalle.PrnFlow
 Imports System.Math
 Imports System.Drawing
-Namespace ChartReports
+Namespace PMT
 Partial Public Class shortrt
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports System.Runtime.CompilerServices
 
-Namespace ChartReports
+Namespace PMT
 Partial Class shortrt
     Inherits System.Windows.Forms.Form
 

@@ -5,7 +5,7 @@ Imports C1.Win.C1FlexGrid
 Imports System.Runtime.InteropServices.Marshal
 Imports System.Math
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class sqsimul
     Inherits Form
 

@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
 Partial Class sspol
     Inherits System.Windows.Forms.Form
 

@@ -3,7 +3,7 @@ Imports C1.Chart
 Imports C1.Win.C1TileControl
 Imports System.Management
 
-Namespace ChartReports
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class sspol
     Inherits System.Windows.Forms.Form

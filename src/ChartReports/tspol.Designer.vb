@@ -1,4 +1,4 @@
-Namespace ChartReports
+Namespace PMT
     Partial Class tspol
         Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,7 @@
 Imports C1.Win.C1Sizer
 Imports C1.Win.C1FlexGrid
 
-Namespace ChartReports
+Namespace PMT
 Partial Public Class tspol
     Inherits Form
 

@@ -104,7 +104,6 @@ Partial Module FlexGridHelpers
     ''' slots (0 to 40) and Labels an Object() with at least 21 slots. Otherwise the casts or
     ''' indexes throw.
     ''' </summary>
-    Public Palette, Labels
     Public Sub BuildPalette()
 
         Dim index As Integer

@@ -165,8 +165,8 @@ Partial Module FlexGridHelpers
 										.Height = 30
 										.Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
 									End With
-									AddHandler x.MouseEnter, AddressOf ButtonMouseEnter
-									AddHandler x.MouseLeave, AddressOf ButtonMouseLeave
+									AddHandler x.MouseEnter, AddressOf PMT.pomall.Button_MouseEnter
+									AddHandler x.MouseLeave, AddressOf PMT.pomall.Button_MouseLeave
 								End If
 								If TypeOf ctrlChild2 Is CheckBox Then
 									DirectCast(ctrlChild2, CheckBox).FlatStyle = FlatStyle.Flat

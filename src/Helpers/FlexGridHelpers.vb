@@ -33,7 +33,7 @@ Partial Module FlexGridHelpers
     ''' Color(40) and String(40) each hold 41 slots, indexes 0 to 40; colours start as Color.Empty
     ''' and labels as Nothing.
     ''' </summary>
-    Public Format As Object = "", Palette As Object = New Color(40) {}, Labels As Object = New String(40) {}
+    Public HelpFilePath As Object = "", Palette As Object = New Color(40) {}, Labels As Object = New String(40) {}
     'Path de los TC.XML
     Public History As List(Of String)
     Public Context As Object
@@ -44,5 +44,14 @@ Partial Module FlexGridHelpers
 
 #End Region
 
+    ''' <summary>
+    ''' One launcher entry in Handlers: the dispatcher's module name, the tile text and the tile's
+    ''' second line.
+    ''' </summary>
+    Public Class StartupState
+        Public SecondValue As String
+        Public ThirdValue As String
+        Public FourthValue As String
+    End Class
 End Module
 End Namespace

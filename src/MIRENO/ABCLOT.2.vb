@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 
-Namespace MIRENO
+Namespace PMT
     Partial Class ABCLOT
         Inherits System.Windows.Forms.Form
 

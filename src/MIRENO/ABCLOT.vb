@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports C1.Win.C1FlexGrid
 Imports Geometry
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class ABCLOT
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class CONWIP
     Inherits System.Windows.Forms.Form
 
@@ -49,7 +49,7 @@ Partial Public Class CONWIP
     Public Sub HilfeAufrufen()
         Dim SQ As String
 
-        SQ = CStr(ConcatTwoStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(12295)))
+        SQ = CStr(ConcatTwoStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(12295)))
         Call ShowHelp(Me, SQ)
     End Sub
 
@@ -57,7 +57,7 @@ Partial Public Class CONWIP
         Dim PfadName As String
         ' Without the ready flag, the help opens by topic ID instead of the built path.
         If Helpers.FlexGridHelpers.IsReady = True Then
-            PfadName = CStr(ConcatTwoStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(12295)))
+            PfadName = CStr(ConcatTwoStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(12295)))
             Call ShowHelp(Me, PfadName)
         Else
             Call ShowHelpWithNavigator(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetCachedBinder(31752))

@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 
 	Public Class CanvasInfo
 

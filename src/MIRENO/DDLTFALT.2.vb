@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 Imports C1.Win.Chart
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class DDLTFALT
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
     Partial Public Class DDLTFALT
         Inherits System.Windows.Forms.Form
 
@@ -7,7 +7,7 @@ Namespace MIRENO
             Dim helpPath As String
             ' When the helper is ready, help opens the built path; otherwise a topic opens by id.
             If Helpers.FlexGridHelpers.IsReady Then
-                helpPath = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26310)
+                helpPath = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26310)
                 Help.ShowHelp(Me, helpPath)
             Else
                 Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceValue(42238))

@@ -1,6 +1,6 @@
 Imports C1.Win.Chart
 
-Namespace MIRENO
+Namespace PMT
 Partial Class DISPOSTF
     Inherits System.Windows.Forms.Form
 

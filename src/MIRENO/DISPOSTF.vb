@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Public Class DISPOSTF
     Inherits System.Windows.Forms.Form
 
@@ -18,7 +18,7 @@ Partial Public Class DISPOSTF
     End Sub
 
     Public Sub HilfeAufrufen()
-        Dim filename As String = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23200))
+        Dim filename As String = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23200))
         Call System.Windows.Forms.Help.ShowHelp(Me, filename)
     End Sub
 
@@ -29,7 +29,7 @@ Partial Public Class DISPOSTF
         If Not Helpers.FlexGridHelpers.IsReady Then
             Call System.Windows.Forms.Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, System.Windows.Forms.HelpNavigator.TopicId, "")
         Else
-            filename = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23200))
+            filename = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23200))
             Call System.Windows.Forms.Help.ShowHelp(Me, filename)
         End If
     End Sub

@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 Imports C1.Win.Chart
 
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class DiagramForm
     Inherits Form
 

@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 Imports System.Drawing.Imaging
 Imports Lassalle.Flow
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class Editor
     Inherits System.Windows.Forms.Form
 

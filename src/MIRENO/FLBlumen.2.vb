@@ -1,11 +1,11 @@
-Imports MIRENO.LIBDECL.PUB
+Imports PMT.LIBDECL.PUB
 Imports System.Math
 Imports C1.Win.C1FlexGrid
 Imports C1.Win.Chart
 Imports C1.Chart
 Imports C1.C1Excel
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class FLBlumen
     Inherits System.Windows.Forms.Form
 

@@ -5,7 +5,7 @@ Imports System.IO
 Imports Geometry
 Imports Localization
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class FLBlumen
     Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,7 @@
 Imports C1.Win.C1Sizer
 Imports Localization
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class FLBlumen
     Inherits System.Windows.Forms.Form
 

@@ -3,7 +3,7 @@ Imports Lassalle.Flow
 Imports C1.Win.C1FlexGrid
 Imports Lassalle.PrnFlow
 Imports C1.Chart
-Namespace MIRENO
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class FLBlumen
     Inherits System.Windows.Forms.Form

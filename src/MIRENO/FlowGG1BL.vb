@@ -1,7 +1,7 @@
 Imports Lassalle.Flow
 Imports System.IO
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class FlowGG1BL
     Inherits Form
 

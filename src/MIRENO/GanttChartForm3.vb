@@ -1,5 +1,5 @@
 Imports System.Drawing.Imaging
-Namespace MIRENO
+Namespace PMT
 Partial Public Class GanttChartForm3
     Inherits Form
 

@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
     ''' <summary>
     ''' Holds the style objects of the chart: default, dragged and invalid-drop operation styles,
     ''' resource, chart and time span settings, and the two cursors.

@@ -1,7 +1,7 @@
 Imports C1.Chart
 Imports C1.Win.Chart
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class Mehrlos
 	Inherits Form
 

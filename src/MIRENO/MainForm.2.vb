@@ -4,7 +4,7 @@ Imports C1.Win.Chart
 Imports System.IO
 Imports C1.Chart.Printing
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class MainForm
     Inherits Form
 

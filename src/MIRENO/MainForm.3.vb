@@ -1,7 +1,7 @@
 Imports C1.Win.C1Sizer
 Imports C1.Win.C1FlexGrid
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class MainForm
     Inherits Form
 

@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
     Partial Public Class MainForm
         Inherits System.Windows.Forms.Form
 
@@ -156,7 +156,7 @@ Namespace MIRENO
             '''
             '''''' Hilfefunktion
             '''
-            Dim strHelpString As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12120)
+            Dim strHelpString As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12120)
             Help.ShowHelp(Me, strHelpString)
         End Sub
 
@@ -166,7 +166,7 @@ Namespace MIRENO
             '''
             If Helpers.FlexGridHelpers.IsReady Then
                 Dim strHelpString As String
-                strHelpString = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12120)
+                strHelpString = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12120)
                 Help.ShowHelp(Me, strHelpString)
             Else
                 Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

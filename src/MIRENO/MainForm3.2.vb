@@ -1,6 +1,6 @@
 Imports System.IO
 
-Namespace MIRENO
+Namespace PMT
     Partial Public Class MainForm3
         Inherits System.Windows.Forms.Form
 

@@ -1,9 +1,9 @@
 Imports Microsoft.VisualBasic.FileIO
-Imports MIRENO.SymbolTable
+Imports PMT.SymbolTable
 Imports C1.Win.C1FlexGrid
 Imports C1.Win.C1FlexGrid.Util
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class MainForm4
     Inherits Form
 

@@ -1,6 +1,6 @@
 Imports Lassalle.Flow
 
-Namespace MIRENO
+Namespace PMT
     Partial Public Class MainForm4
         Inherits Form
 

@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Public Class MainForm4
     Inherits System.Windows.Forms.Form
 

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports C1.Win.C1FlexGrid
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class MainForm4
     Inherits Form
 
@@ -168,7 +168,7 @@ Partial Public Class MainForm4
     Public Sub HilfeAufrufen()
         Dim sHilfeString As String
 
-        sHilfeString = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(11200)), String)
+        sHilfeString = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(11200)), String)
         Call ShowHelpTopic(Me, sHilfeString)
     End Sub
 
@@ -178,7 +178,7 @@ Partial Public Class MainForm4
         ' When IsReady is set, the help file topic is shown, as in HilfeAufrufen. Otherwise help
         ' opens by topic ID within the content topic.
         If Helpers.FlexGridHelpers.IsReady Then
-            sHilfeString = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(11200)), String)
+            sHilfeString = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(11200)), String)
             Call ShowHelpTopic(Me, sHilfeString)
         Else
             Call ShowHelpNavigation(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, ResolveLocalizedText(268478))

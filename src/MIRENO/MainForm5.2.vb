@@ -1,6 +1,6 @@
 Imports Lassalle.Flow
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class MainForm5
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Class MainForm5
     Inherits System.Windows.Forms.Form
 

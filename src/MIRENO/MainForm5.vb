@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Public Class MainForm5
     Inherits System.Windows.Forms.Form
 

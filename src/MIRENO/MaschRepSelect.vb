@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Public Class MaschRep
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Public Class Mehrlos
     Inherits System.Windows.Forms.Form
 

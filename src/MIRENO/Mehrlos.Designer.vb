@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Class Mehrlos
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class NCForm
     Inherits System.Windows.Forms.Form

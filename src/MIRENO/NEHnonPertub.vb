@@ -3,7 +3,7 @@ Imports C1.Win.C1Sizer
 Imports C1.Win.FlexChart
 Imports C1.Chart.FlexChart.Printing
 Imports System.Management
-Namespace MIRENO
+Namespace PMT
 Partial Public Class NEHnonPertub
     Inherits System.Windows.Forms.Form
 

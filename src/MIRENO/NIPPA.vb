@@ -1,6 +1,6 @@
 Imports Lassalle.Flow
 
-Namespace MIRENO
+Namespace PMT
     Partial Public Class NIPPA
         Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports System.Math
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class POMGantt
     Inherits UserControl
 

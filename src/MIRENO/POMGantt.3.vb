@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class POMGantt
 	Inherits System.Windows.Forms.UserControl
 

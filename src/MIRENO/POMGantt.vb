@@ -2,7 +2,7 @@ Option Explicit On
 Imports C1.Win.FlexChart
 Imports System.Drawing.Drawing2D
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class POMGantt
     Inherits System.Windows.Forms.UserControl
 

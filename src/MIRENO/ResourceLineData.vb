@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 ''' <summary>
 ''' Holds one resource's series as a two-row array, with times in row 0 and amounts in row 1. It
 ''' also holds the pen, the caption and the pixel points last computed.

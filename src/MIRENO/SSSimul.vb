@@ -3,7 +3,7 @@ Imports C1.Win.C1FlexGrid
 Imports C1.Win.Chart
 Imports C1.Win.C1FlexGrid.Util
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class SSSimul
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 
-Namespace MIRENO
+Namespace PMT
 Partial Class SampleSizeForm
     Inherits Form
 

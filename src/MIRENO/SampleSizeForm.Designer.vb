@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Class SampleSizeForm
     Inherits Form
 

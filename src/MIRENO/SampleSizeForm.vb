@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class SampleSizeForm
 	Inherits System.Windows.Forms.Form
 

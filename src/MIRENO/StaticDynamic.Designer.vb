@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Class StaticDynamic
     Inherits System.Windows.Forms.Form
 

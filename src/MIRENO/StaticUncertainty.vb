@@ -3,7 +3,7 @@ Imports System
 Imports System.Drawing
 Imports System.Windows.Forms
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class StaticUncertainty
     Inherits System.Windows.Forms.Form
 
@@ -19,8 +19,8 @@ Partial Public Class StaticUncertainty
         ErrorProvider1.SetError(DirectCast(sender, Control), "")
         ' And binds tighter than Or here, so the separator key passes only when the reflected
         ' lookup reports it absent (-1). Digits and control keys always pass.
-        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = AppSettings.UiDefaults.DefaultValue And CallByName(CallByName(sender, GetResource(2510), CallType.Get), GetResource(2522), CallType.Method, AppSettings.UiDefaults.DefaultValue) = -1) Then
-            ErrorProvider1.SetError(DirectCast(sender, Control), Resources3.SharedState.OkOnly2)
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, GetResource(2510), CallType.Get), GetResource(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1) Then
+            ErrorProvider1.SetError(DirectCast(sender, Control), Localization.SharedState.OkOnly2)
             ' Marking the key handled drops it, so the box never holds the rejected character.
             e.Handled = True
         End If
@@ -32,13 +32,13 @@ Partial Public Class StaticUncertainty
         ' Once the editor text holds the resource 33012 string, that key is refused. Otherwise the
         ' else branch also accepts it once.
         If DirectCast(Me.FGF, C1FlexGrid).Editor.Text.IndexOf(GetResource(33012)) <> -1 Then
-            If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = AppSettings.UiDefaults.DefaultValue And DirectCast(Me.FGF, C1FlexGrid).Editor.Text.IndexOf(AppSettings.UiDefaults.DefaultValue) = -1) Then
-                ErrorProvider1.SetError(DirectCast(Me.FGF, C1FlexGrid).Editor, Resources3.SharedState.OkOnly2)
+            If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = Geometry.UiDefaults.DefaultValue And DirectCast(Me.FGF, C1FlexGrid).Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1) Then
+                ErrorProvider1.SetError(DirectCast(Me.FGF, C1FlexGrid).Editor, Localization.SharedState.OkOnly2)
                 e.Handled = True
             End If
         Else
-            If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = AppSettings.UiDefaults.DefaultValue And DirectCast(Me.FGF, C1FlexGrid).Editor.Text.IndexOf(AppSettings.UiDefaults.DefaultValue) = -1 Or e.KeyChar = GetResource(33012) And DirectCast(Me.FGF, C1FlexGrid).Editor.Text.IndexOf(GetResource(33012)) = -1) Then
-                ErrorProvider1.SetError(DirectCast(Me.FGF, C1FlexGrid).Editor, Resources3.SharedState.OkOnly2)
+            If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = Geometry.UiDefaults.DefaultValue And DirectCast(Me.FGF, C1FlexGrid).Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1 Or e.KeyChar = GetResource(33012) And DirectCast(Me.FGF, C1FlexGrid).Editor.Text.IndexOf(GetResource(33012)) = -1) Then
+                ErrorProvider1.SetError(DirectCast(Me.FGF, C1FlexGrid).Editor, Localization.SharedState.OkOnly2)
                 e.Handled = True
             End If
         End If
@@ -47,8 +47,8 @@ Partial Public Class StaticUncertainty
     Public Sub NumeinFG1(ByVal sender As Object, ByVal e As KeyPressEditEventArgs)
 
         ErrorProvider1.SetError(DirectCast(Me.GlInstr, C1FlexGrid).Editor, "")
-        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = AppSettings.UiDefaults.DefaultValue And DirectCast(Me.GlInstr, C1FlexGrid).Editor.Text.IndexOf(AppSettings.UiDefaults.DefaultValue) = -1) Then
-            ErrorProvider1.SetError(DirectCast(Me.GlInstr, C1FlexGrid).Editor, Resources3.SharedState.OkOnly2)
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = Geometry.UiDefaults.DefaultValue And DirectCast(Me.GlInstr, C1FlexGrid).Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1) Then
+            ErrorProvider1.SetError(DirectCast(Me.GlInstr, C1FlexGrid).Editor, Localization.SharedState.OkOnly2)
             e.Handled = True
         End If
     End Sub

@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 Imports System.Xml
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class StaticWarte
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Imports System.IO
 
-Namespace MIRENO
+Namespace PMT
     Partial Public Class TRPROB
         Inherits System.Windows.Forms.Form
 

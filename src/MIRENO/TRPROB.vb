@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 Imports Localization
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class TRPROB
     Inherits System.Windows.Forms.Form
 

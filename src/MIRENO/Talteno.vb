@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 Imports Geometry
 Imports Localization
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class Talteno
     Inherits System.Windows.Forms.Form
 

@@ -3,8 +3,8 @@ Imports C1.Win.C1FlexGrid
 Imports System.Drawing.Printing
 Imports System.ComponentModel
 Imports System.Security.Cryptography
-Imports MIRENO
-Namespace MIRENO
+Imports PMT
+Namespace PMT
 Partial Public Class Trasub1
     Inherits System.Windows.Forms.Form
 

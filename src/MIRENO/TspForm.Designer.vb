@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Class TspForm
     Inherits System.Windows.Forms.Form
 

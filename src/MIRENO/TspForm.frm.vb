@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 Imports C1.Win.C1Sizer
 
-Namespace MIRENO
+Namespace PMT
     Partial Public Class TspForm
         Inherits System.Windows.Forms.Form
 

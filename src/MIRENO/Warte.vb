@@ -4,7 +4,7 @@ Imports C1.Win.C1Sizer
 Imports C1.Win.Chart
 Imports C1.Chart.Printing
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class Warte
     Inherits System.Windows.Forms.Form
 

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class flabgl
 	Inherits System.Windows.Forms.Form
 	

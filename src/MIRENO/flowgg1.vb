@@ -1,5 +1,5 @@
 Imports System.IO
-Namespace MIRENO
+Namespace PMT
 Partial Public Class FlowGG1
     Inherits Form
 

@@ -1,6 +1,6 @@
 Imports Lassalle.Flow
 
-Namespace MIRENO
+Namespace PMT
 <Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class frmSimulation
     Inherits System.Windows.Forms.Form

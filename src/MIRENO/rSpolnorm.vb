@@ -2,7 +2,7 @@ Imports C1.Win.C1Chart
 Imports System.IO.File
 Imports System.Drawing.Text
 Imports System.ComponentModel
-Namespace MIRENO
+Namespace PMT
 Partial Public Class rSpolnorm
     Inherits System.Windows.Forms.Form
 

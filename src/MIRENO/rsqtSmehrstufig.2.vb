@@ -1,6 +1,6 @@
 Imports C1.Win.C1Chart
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class rsqtSmehrstufig
     Inherits System.Windows.Forms.Form
 

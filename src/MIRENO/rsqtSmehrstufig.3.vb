@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Public Class rsqtSmehrstufig
     Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace MIRENO
+Namespace PMT
 Partial Class rsqtSmehrstufig
     Inherits System.Windows.Forms.Form
 

@@ -1,7 +1,7 @@
 Imports C1.Win.C1Chart
 Imports System.Math
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class rsqtSmehrstufig
     Inherits System.Windows.Forms.Form
 

@@ -4,7 +4,7 @@ Imports C1.Win.C1FlexGrid
 Imports Geometry
 Imports Localization
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class shortrt
     Inherits Form
 

@@ -1,6 +1,6 @@
 Imports C1.Win.C1FlexGrid
 
-Namespace MIRENO
+Namespace PMT
 Partial Public Class shortrt
     Inherits System.Windows.Forms.Form
 
@@ -19,7 +19,7 @@ Partial Public Class shortrt
     End Sub
 
     Public Sub HilfeAufrufen()
-        Dim hlpstr As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(32100)
+        Dim hlpstr As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(32100)
         Help.ShowHelp(Me, hlpstr)
     End Sub
 
@@ -27,7 +27,7 @@ Partial Public Class shortrt
         Dim hlpstr As String
         ' If the helper is not ready, help opens by topic ID instead of as a page.
         If Helpers.FlexGridHelpers.IsReady Then
-            hlpstr = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(32100)
+            hlpstr = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(32100)
             Help.ShowHelp(Me, hlpstr)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, 274996)

@@ -1,5 +1,5 @@
 Imports C1.Win.C1FlexGrid
-Namespace MIRENO
+Namespace PMT
 Partial Public Class tssimul
     Inherits System.Windows.Forms.Form
 

@@ -65,7 +65,7 @@ Namespace PMT
         End Sub
 
         Sub HilfeAufrufen()
-            Dim Option1 As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23700)
+            Dim Option1 As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23700)
             Help.ShowHelp(Me, Option1)
         End Sub
 
@@ -74,7 +74,7 @@ Namespace PMT
             ' When IsReady is false, help opens ContentTopic at the topic ID from resource string
             ' 5306.
             If Helpers.FlexGridHelpers.IsReady Then
-                HelpPath = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23700)
+                HelpPath = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23700)
                 Help.ShowHelp(Me, HelpPath)
             Else
                 Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, LoadResourceString(5306))

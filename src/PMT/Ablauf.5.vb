@@ -6,7 +6,7 @@ Partial Public Class Ablauf
 
 
     Sub HilfeAufrufen()
-        Dim URL As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(25200)
+        Dim URL As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(25200)
         Call Help.ShowHelp(Me, URL)
     End Sub
 
@@ -14,7 +14,7 @@ Partial Public Class Ablauf
 
         If Helpers.FlexGridHelpers.IsReady Then
             Dim strHilfeKapitel As String
-            strHilfeKapitel = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(25200)
+            strHilfeKapitel = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(25200)
             Call Help.ShowHelp(Me, strHilfeKapitel)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, 21822)

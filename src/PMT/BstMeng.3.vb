@@ -54,7 +54,7 @@ Partial Public Class BstMeng
 
   '~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~
   Public Sub HilfeAufrufen()
-    Dim s As String = CStr(ConcatTwoStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(22410)))
+    Dim s As String = CStr(ConcatTwoStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(22410)))
     ShowControlHelp(Me, s)
   End Sub
 
@@ -62,7 +62,7 @@ Partial Public Class BstMeng
     Dim st As String
     ' This gives the same help as HilfeAufrufen, and falls back to a topic id when not ready.
     If Helpers.FlexGridHelpers.IsReady Then
-      st = CStr(ConcatTwoStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(22410)))
+      st = CStr(ConcatTwoStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(22410)))
       ShowControlHelp(Me, st)
     Else
       ShowControlHelpNavigator(Me, Geometry.UiDefaults.ContentTopic, System.Windows.Forms.HelpNavigator.TopicId, GetLocalizedText(28118))

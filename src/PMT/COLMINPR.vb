@@ -57,7 +57,7 @@ Partial Public Class COLMINPR
     End Sub
 
     Public Sub HilfeAufrufen()
-        Dim helpPath As String = FlexGridHelpers.Format & FlexGridHelpers.ColorNames(21200)
+        Dim helpPath As String = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(21200)
         Help.ShowHelp(Me, helpPath)
     End Sub
 
@@ -65,7 +65,7 @@ Partial Public Class COLMINPR
         ' When the helpers are not ready, help falls back to the default content topic by topic
         ' ID.
         If FlexGridHelpers.IsReady Then
-            Dim helpPath As String = FlexGridHelpers.Format & FlexGridHelpers.ColorNames(21200)
+            Dim helpPath As String = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(21200)
             Help.ShowHelp(Me, helpPath)
         Else
             Help.ShowHelp(Me, UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

@@ -12,7 +12,7 @@ Partial Public Class ChartGridForm
         ' Escape returns before Handled is set, so the grid still gets it.
         If e.KeyChar = ChrW(27) Then Exit Sub
         ' With this setting off, every key reaches the grid unchanged.
-        If Not AppSettings.UiDefaults.showHelpHints Then Exit Sub
+        If Not Geometry.UiDefaults.showHelpHints Then Exit Sub
 
         ' Any other character falls through without setting Handled.
         Select Case e.KeyChar

@@ -11,7 +11,7 @@ Partial Public Class ChartGridForm
 
     Public Sub HilfeAufrufen()
         ' The help file path is Format joined with ColorNames entry 22100.
-        Dim HelpDatei As String = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.Format, Global.Helpers.FlexGridHelpers.ColorNames(22100)))
+        Dim HelpDatei As String = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(22100)))
         Call ShowControlHelp(Me, HelpDatei)
     End Sub
 
@@ -24,7 +24,7 @@ Partial Public Class ChartGridForm
         Else
             ' Built the same way as in HilfeAufrufen, so both open the same help file; change the
             ' two together.
-            Dim HelpDatei As String = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.Format, Global.Helpers.FlexGridHelpers.ColorNames(22100)))
+            Dim HelpDatei As String = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(22100)))
             Call ShowControlHelp(Me, HelpDatei)
         End If
 

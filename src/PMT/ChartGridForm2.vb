@@ -38,7 +38,7 @@ Partial Public Class ChartGridForm2
     ''' </summary>
     Public Sub HilfeAufrufen()
         Dim crRTF As String
-        crRTF = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(24510)
+        crRTF = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(24510)
         Call Help.ShowHelp(Me, crRTF)
     End Sub
 
@@ -48,7 +48,7 @@ Partial Public Class ChartGridForm2
             If Helpers.FlexGridHelpers.IsReady = True Then
                 ' When the helper is ready, the help file named by Format plus the looked-up name
                 ' opens. Otherwise a topic id is shown instead.
-                crRTF = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(24510)
+                crRTF = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(24510)
                 Help.ShowHelp(Me, crRTF)
             Else
                 Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, LookupObject(124368))   'Hinweis den User auf die Darstellungsmöglichkeiten der Anbindung einer Hilfe 

@@ -62,7 +62,7 @@ Partial Public Class ChartReportForm
 	End Sub
 
 	Public Sub HilfeAufrufen()
-		Dim strHilfeddrKurzform As String = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23300))
+		Dim strHilfeddrKurzform As String = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23300))
 
 		Call System.Windows.Forms.Help.ShowHelp(Me, strHilfeddrKurzform)
 
@@ -78,7 +78,7 @@ Partial Public Class ChartReportForm
 			Exit Sub
 		End If
 
-		strHilfeKurzform = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23300))
+		strHilfeKurzform = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23300))
 
 		Call System.Windows.Forms.Help.ShowHelp(Me, strHilfeKurzform)
 

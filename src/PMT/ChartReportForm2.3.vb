@@ -166,7 +166,7 @@ Namespace PMT
         'Hilfe aufrufen
         Public Sub HilfeAufrufen()
             Dim f As String
-            f = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(22420)
+            f = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(22420)
             Help.ShowHelp(Me, f)
         End Sub
 
@@ -175,7 +175,7 @@ Namespace PMT
 
             ' When IsReady, the whole file opens. Otherwise ContentTopic opens at topic id 169122.
             If Helpers.FlexGridHelpers.IsReady = True Then
-                helpfile = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(22420)
+                helpfile = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(22420)
                 Help.ShowHelp(Me, helpfile)
             Else
                 Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "169122")

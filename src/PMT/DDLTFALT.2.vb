@@ -13,7 +13,7 @@ Partial Public Class DDLTFALT
         ' The help topic key is put together from two shared helper values each time help is
         ' opened, so changing either value changes which topic opens. CStr makes the concatenated
         ' result a String for ShowControlHelp.
-        Dim HelpCtxt As String = CStr(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(26310)))
+        Dim HelpCtxt As String = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(26310)))
         ShowControlHelp(Me, HelpCtxt)
     End Sub
 

@@ -18,9 +18,9 @@ Partial Public Class DISPOSTF
             ' The separator passes only while the editor text lacks it, so a value keeps at most
             ' one.
             If Not (IsDigitChar(GetKeyPressChar(e)) Or IsControlChar(GetKeyPressChar(e)) Or
-                    (CompareStrings(CharToString(GetKeyPressChar(e)), AppSettings.UiDefaults.DefaultValue, False) = 0 And
-                     IndexOfText(GetControlText(GetEditor(GetGlsysGrid(Me))), AppSettings.UiDefaults.DefaultValue) = -1)) Then
-                SetControlError(GetFormContainer(Me), GetEditor(GetGlsysGrid(Me)), Resources3.SharedState.OkOnly2)
+                    (CompareStrings(CharToString(GetKeyPressChar(e)), Geometry.UiDefaults.DefaultValue, False) = 0 And
+                     IndexOfText(GetControlText(GetEditor(GetGlsysGrid(Me))), Geometry.UiDefaults.DefaultValue) = -1)) Then
+                SetControlError(GetFormContainer(Me), GetEditor(GetGlsysGrid(Me)), Localization.SharedState.OkOnly2)
                 ' Keeps the rejected character out of the editor.
                 SetKeyPressHandled(e, True)
             End If
@@ -32,9 +32,9 @@ Partial Public Class DISPOSTF
 
         ' Same rule, applied to every column.
         If Not (IsDigitChar(GetKeyPressChar(e)) Or IsControlChar(GetKeyPressChar(e)) Or
-                (CompareStrings(CharToString(GetKeyPressChar(e)), AppSettings.UiDefaults.DefaultValue, False) = 0 And
-                 IndexOfText(GetControlText(GetEditor(GetErgebGrid(Me))), AppSettings.UiDefaults.DefaultValue) = -1)) Then
-            SetControlError(GetFormContainer(Me), GetEditor(GetErgebGrid(Me)), Resources3.SharedState.OkOnly2)
+                (CompareStrings(CharToString(GetKeyPressChar(e)), Geometry.UiDefaults.DefaultValue, False) = 0 And
+                 IndexOfText(GetControlText(GetEditor(GetErgebGrid(Me))), Geometry.UiDefaults.DefaultValue) = -1)) Then
+            SetControlError(GetFormContainer(Me), GetEditor(GetErgebGrid(Me)), Localization.SharedState.OkOnly2)
             SetKeyPressHandled(e, True)
         End If
     End Sub

@@ -27,101 +27,101 @@ Partial Public Class DISPOSTF
         If mode = 1 Then
             SetTextBoxText(GetNpBox(Me), GetResourceByIndex(2194))
             RowCount = 8
-            AppSettings.UiDefaults.MaxIndex = 7
+            Geometry.UiDefaults.MaxIndex = 7
             ' SeriesCount copies MaxIndex, so in every branch it must be assigned after MaxIndex.
-            SeriesCount = AppSettings.UiDefaults.MaxIndex
+            SeriesCount = Geometry.UiDefaults.MaxIndex
 
             ' _columnTotals is zeroed here and set to 5 further down. The later loop decides the
             ' value that holds.
-            For i = 1 To AppSettings.UiDefaults.MaxIndex
+            For i = 1 To Geometry.UiDefaults.MaxIndex
                 _columnTotals(i) = 0
                 _balanceValues(i) = 0
                 Marks(i) = 1
             Next
 
-            AppSettings.UiDefaults.ChildCounts(1) = 0
-            AppSettings.UiDefaults.Durations(1) = 2
-            AppSettings.UiDefaults.linkTable(1, 1) = 2
-            AppSettings.UiDefaults.linkTable(1, 2) = 3
-            AppSettings.UiDefaults.Slots(2, 1) = 2.0F
-            AppSettings.UiDefaults.LinkTable(1, 1) = 2
-            AppSettings.UiDefaults.LinkTable(1, 2) = 1
-            AppSettings.UiDefaults.Slots(3, 1) = 3.0F
-            AppSettings.UiDefaults.LinkTable(2, 1) = 3
-            AppSettings.UiDefaults.LinkTable(2, 2) = 1
+            Geometry.UiDefaults.ChildCounts(1) = 0
+            Geometry.UiDefaults.Durations(1) = 2
+            Geometry.UiDefaults.linkTable(1, 1) = 2
+            Geometry.UiDefaults.linkTable(1, 2) = 3
+            Geometry.UiDefaults.Slots(2, 1) = 2.0F
+            Geometry.UiDefaults.LinkTable(1, 1) = 2
+            Geometry.UiDefaults.LinkTable(1, 2) = 1
+            Geometry.UiDefaults.Slots(3, 1) = 3.0F
+            Geometry.UiDefaults.LinkTable(2, 1) = 3
+            Geometry.UiDefaults.LinkTable(2, 2) = 1
 
-            AppSettings.UiDefaults.ChildCounts(2) = 1
-            AppSettings.UiDefaults.Ranks(2, 1) = 1
-            AppSettings.UiDefaults.Durations(2) = 2
-            AppSettings.UiDefaults.linkTable(2, 1) = 4
-            AppSettings.UiDefaults.linkTable(2, 2) = 5
-            AppSettings.UiDefaults.Slots(4, 2) = 2.0F
-            AppSettings.UiDefaults.LinkTable(3, 1) = 4
-            AppSettings.UiDefaults.LinkTable(3, 2) = 2
-            AppSettings.UiDefaults.Slots(5, 2) = 3.0F
-            AppSettings.UiDefaults.LinkTable(4, 1) = 5
-            AppSettings.UiDefaults.LinkTable(4, 2) = 2
+            Geometry.UiDefaults.ChildCounts(2) = 1
+            Geometry.UiDefaults.Ranks(2, 1) = 1
+            Geometry.UiDefaults.Durations(2) = 2
+            Geometry.UiDefaults.linkTable(2, 1) = 4
+            Geometry.UiDefaults.linkTable(2, 2) = 5
+            Geometry.UiDefaults.Slots(4, 2) = 2.0F
+            Geometry.UiDefaults.LinkTable(3, 1) = 4
+            Geometry.UiDefaults.LinkTable(3, 2) = 2
+            Geometry.UiDefaults.Slots(5, 2) = 3.0F
+            Geometry.UiDefaults.LinkTable(4, 1) = 5
+            Geometry.UiDefaults.LinkTable(4, 2) = 2
 
-            AppSettings.UiDefaults.ChildCounts(3) = 1
-            AppSettings.UiDefaults.Ranks(3, 1) = 1
-            AppSettings.UiDefaults.Durations(3) = 2
-            AppSettings.UiDefaults.linkTable(3, 1) = 5
-            AppSettings.UiDefaults.linkTable(3, 2) = 6
-            AppSettings.UiDefaults.Slots(5, 3) = 1.0F
-            AppSettings.UiDefaults.LinkTable(5, 1) = 5
-            AppSettings.UiDefaults.LinkTable(5, 2) = 3
-            AppSettings.UiDefaults.Slots(6, 3) = 2.0F
-            AppSettings.UiDefaults.LinkTable(6, 1) = 6
-            AppSettings.UiDefaults.LinkTable(6, 2) = 3
+            Geometry.UiDefaults.ChildCounts(3) = 1
+            Geometry.UiDefaults.Ranks(3, 1) = 1
+            Geometry.UiDefaults.Durations(3) = 2
+            Geometry.UiDefaults.linkTable(3, 1) = 5
+            Geometry.UiDefaults.linkTable(3, 2) = 6
+            Geometry.UiDefaults.Slots(5, 3) = 1.0F
+            Geometry.UiDefaults.LinkTable(5, 1) = 5
+            Geometry.UiDefaults.LinkTable(5, 2) = 3
+            Geometry.UiDefaults.Slots(6, 3) = 2.0F
+            Geometry.UiDefaults.LinkTable(6, 1) = 6
+            Geometry.UiDefaults.LinkTable(6, 2) = 3
 
-            AppSettings.UiDefaults.ChildCounts(4) = 2
-            AppSettings.UiDefaults.Ranks(4, 1) = 2
-            AppSettings.UiDefaults.Ranks(4, 2) = 6
-            AppSettings.UiDefaults.Durations(4) = 0
+            Geometry.UiDefaults.ChildCounts(4) = 2
+            Geometry.UiDefaults.Ranks(4, 1) = 2
+            Geometry.UiDefaults.Ranks(4, 2) = 6
+            Geometry.UiDefaults.Durations(4) = 0
 
-            AppSettings.UiDefaults.ChildCounts(5) = 2
-            AppSettings.UiDefaults.Ranks(5, 1) = 2
-            AppSettings.UiDefaults.Ranks(5, 2) = 3
-            AppSettings.UiDefaults.Durations(5) = 0
+            Geometry.UiDefaults.ChildCounts(5) = 2
+            Geometry.UiDefaults.Ranks(5, 1) = 2
+            Geometry.UiDefaults.Ranks(5, 2) = 3
+            Geometry.UiDefaults.Durations(5) = 0
 
-            AppSettings.UiDefaults.ChildCounts(6) = 1
-            AppSettings.UiDefaults.Ranks(6, 1) = 3
-            AppSettings.UiDefaults.Durations(6) = 2
-            AppSettings.UiDefaults.linkTable(6, 1) = 4
-            AppSettings.UiDefaults.Slots(4, 6) = 2.0F
-            AppSettings.UiDefaults.LinkTable(7, 1) = 4
-            AppSettings.UiDefaults.LinkTable(7, 2) = 6
-            AppSettings.UiDefaults.linkTable(6, 2) = 7
-            AppSettings.UiDefaults.Slots(7, 6) = 1.0F
+            Geometry.UiDefaults.ChildCounts(6) = 1
+            Geometry.UiDefaults.Ranks(6, 1) = 3
+            Geometry.UiDefaults.Durations(6) = 2
+            Geometry.UiDefaults.linkTable(6, 1) = 4
+            Geometry.UiDefaults.Slots(4, 6) = 2.0F
+            Geometry.UiDefaults.LinkTable(7, 1) = 4
+            Geometry.UiDefaults.LinkTable(7, 2) = 6
+            Geometry.UiDefaults.linkTable(6, 2) = 7
+            Geometry.UiDefaults.Slots(7, 6) = 1.0F
 
-            AppSettings.UiDefaults.ChildCounts(7) = 1
-            AppSettings.UiDefaults.Ranks(7, 1) = 6
-            AppSettings.UiDefaults.Durations(7) = 0
+            Geometry.UiDefaults.ChildCounts(7) = 1
+            Geometry.UiDefaults.Ranks(7, 1) = 6
+            Geometry.UiDefaults.Durations(7) = 0
 
-            AppSettings.UiDefaults.LinkCount = 7
+            Geometry.UiDefaults.LinkCount = 7
 
-            AppSettings.UiDefaults.Sizes(1, 1) = 368
-            AppSettings.UiDefaults.Sizes(1, 2) = 96
-            AppSettings.UiDefaults.Sizes(2, 1) = 288
-            AppSettings.UiDefaults.Sizes(2, 2) = 272
-            AppSettings.UiDefaults.Sizes(3, 1) = 528
-            AppSettings.UiDefaults.Sizes(3, 2) = 272
-            AppSettings.UiDefaults.Sizes(4, 1) = 288
-            AppSettings.UiDefaults.Sizes(4, 2) = 576
-            AppSettings.UiDefaults.Sizes(5, 1) = 384
-            AppSettings.UiDefaults.Sizes(5, 2) = 400
-            AppSettings.UiDefaults.Sizes(6, 1) = 720
-            AppSettings.UiDefaults.Sizes(6, 2) = 400
-            AppSettings.UiDefaults.Sizes(7, 1) = 720
-            AppSettings.UiDefaults.Sizes(7, 2) = 576
+            Geometry.UiDefaults.Sizes(1, 1) = 368
+            Geometry.UiDefaults.Sizes(1, 2) = 96
+            Geometry.UiDefaults.Sizes(2, 1) = 288
+            Geometry.UiDefaults.Sizes(2, 2) = 272
+            Geometry.UiDefaults.Sizes(3, 1) = 528
+            Geometry.UiDefaults.Sizes(3, 2) = 272
+            Geometry.UiDefaults.Sizes(4, 1) = 288
+            Geometry.UiDefaults.Sizes(4, 2) = 576
+            Geometry.UiDefaults.Sizes(5, 1) = 384
+            Geometry.UiDefaults.Sizes(5, 2) = 400
+            Geometry.UiDefaults.Sizes(6, 1) = 720
+            Geometry.UiDefaults.Sizes(6, 2) = 400
+            Geometry.UiDefaults.Sizes(7, 1) = 720
+            Geometry.UiDefaults.Sizes(7, 2) = 576
 
-            AppSettings.UiDefaults.Factors(1) = 1.0F
-            AppSettings.UiDefaults.Factors(2) = 2.0F
-            AppSettings.UiDefaults.Factors(3) = 1.0F
-            AppSettings.UiDefaults.Factors(4) = 1.0F
-            AppSettings.UiDefaults.Factors(5) = 2.0F
-            AppSettings.UiDefaults.Factors(6) = 3.0F
-            AppSettings.UiDefaults.Factors(7) = 2.0F
+            Geometry.UiDefaults.Factors(1) = 1.0F
+            Geometry.UiDefaults.Factors(2) = 2.0F
+            Geometry.UiDefaults.Factors(3) = 1.0F
+            Geometry.UiDefaults.Factors(4) = 1.0F
+            Geometry.UiDefaults.Factors(5) = 2.0F
+            Geometry.UiDefaults.Factors(6) = 3.0F
+            Geometry.UiDefaults.Factors(7) = 2.0F
 
             ' The first index is the node and the second a column from 1 to RowCount (8 here).
             _cellValues(1, 8) = 35
@@ -134,7 +134,7 @@ Partial Public Class DISPOSTF
             _rowTotals(6) = 10
             _rowTotals(7) = 30
 
-            For i = 1 To AppSettings.UiDefaults.MaxIndex
+            For i = 1 To Geometry.UiDefaults.MaxIndex
                 _columnTotals(i) = 5
             Next
 
@@ -221,12 +221,12 @@ Partial Public Class DISPOSTF
             ' MaxIndex.
             SetTextBoxText(GetNpBox(Me), GetResourceByIndex(2200))
             RowCount = 10
-            AppSettings.UiDefaults.MaxIndex = 5
-            SeriesCount = AppSettings.UiDefaults.MaxIndex
+            Geometry.UiDefaults.MaxIndex = 5
+            SeriesCount = Geometry.UiDefaults.MaxIndex
 
             ' Defaults for all five nodes. _accountIds is 1 here, against 3 in scenario 1 and 2 in
             ' scenario 3.
-            For i = 1 To AppSettings.UiDefaults.MaxIndex
+            For i = 1 To Geometry.UiDefaults.MaxIndex
                 _columnTotals(i) = 0
                 _initialRates(i) = 100.0F
                 _baseRates(i) = 0.1F
@@ -237,65 +237,65 @@ Partial Public Class DISPOSTF
                 _accountIds(i) = 1
             Next
 
-            AppSettings.UiDefaults.ChildCounts(1) = 0
-            AppSettings.UiDefaults.Durations(1) = 3
-            AppSettings.UiDefaults.linkTable(1, 1) = 3
-            AppSettings.UiDefaults.linkTable(1, 2) = 4
-            AppSettings.UiDefaults.linkTable(1, 3) = 2
-            AppSettings.UiDefaults.Slots(3, 1) = 1.0F
-            AppSettings.UiDefaults.LinkTable(1, 1) = 3
-            AppSettings.UiDefaults.LinkTable(1, 2) = 1
-            AppSettings.UiDefaults.Slots(4, 1) = 2.0F
-            AppSettings.UiDefaults.LinkTable(2, 1) = 4
-            AppSettings.UiDefaults.LinkTable(2, 2) = 1
-            AppSettings.UiDefaults.Slots(2, 1) = 4.0F
-            AppSettings.UiDefaults.LinkTable(3, 1) = 2
-            AppSettings.UiDefaults.LinkTable(3, 2) = 1
+            Geometry.UiDefaults.ChildCounts(1) = 0
+            Geometry.UiDefaults.Durations(1) = 3
+            Geometry.UiDefaults.linkTable(1, 1) = 3
+            Geometry.UiDefaults.linkTable(1, 2) = 4
+            Geometry.UiDefaults.linkTable(1, 3) = 2
+            Geometry.UiDefaults.Slots(3, 1) = 1.0F
+            Geometry.UiDefaults.LinkTable(1, 1) = 3
+            Geometry.UiDefaults.LinkTable(1, 2) = 1
+            Geometry.UiDefaults.Slots(4, 1) = 2.0F
+            Geometry.UiDefaults.LinkTable(2, 1) = 4
+            Geometry.UiDefaults.LinkTable(2, 2) = 1
+            Geometry.UiDefaults.Slots(2, 1) = 4.0F
+            Geometry.UiDefaults.LinkTable(3, 1) = 2
+            Geometry.UiDefaults.LinkTable(3, 2) = 1
 
-            AppSettings.UiDefaults.ChildCounts(2) = 1
-            AppSettings.UiDefaults.Ranks(2, 1) = 1
-            AppSettings.UiDefaults.Durations(2) = 2
-            AppSettings.UiDefaults.linkTable(2, 1) = 4
-            AppSettings.UiDefaults.linkTable(2, 2) = 5
-            AppSettings.UiDefaults.Slots(4, 2) = 1.0F
-            AppSettings.UiDefaults.LinkTable(4, 1) = 4
-            AppSettings.UiDefaults.LinkTable(4, 2) = 2
-            AppSettings.UiDefaults.Slots(5, 2) = 2.0F
-            AppSettings.UiDefaults.LinkTable(5, 1) = 5
-            AppSettings.UiDefaults.LinkTable(5, 2) = 2
+            Geometry.UiDefaults.ChildCounts(2) = 1
+            Geometry.UiDefaults.Ranks(2, 1) = 1
+            Geometry.UiDefaults.Durations(2) = 2
+            Geometry.UiDefaults.linkTable(2, 1) = 4
+            Geometry.UiDefaults.linkTable(2, 2) = 5
+            Geometry.UiDefaults.Slots(4, 2) = 1.0F
+            Geometry.UiDefaults.LinkTable(4, 1) = 4
+            Geometry.UiDefaults.LinkTable(4, 2) = 2
+            Geometry.UiDefaults.Slots(5, 2) = 2.0F
+            Geometry.UiDefaults.LinkTable(5, 1) = 5
+            Geometry.UiDefaults.LinkTable(5, 2) = 2
 
-            AppSettings.UiDefaults.ChildCounts(3) = 1
-            AppSettings.UiDefaults.Ranks(3, 1) = 1
-            AppSettings.UiDefaults.Durations(3) = 0
+            Geometry.UiDefaults.ChildCounts(3) = 1
+            Geometry.UiDefaults.Ranks(3, 1) = 1
+            Geometry.UiDefaults.Durations(3) = 0
 
-            AppSettings.UiDefaults.ChildCounts(4) = 2
-            AppSettings.UiDefaults.Ranks(4, 1) = 1
-            AppSettings.UiDefaults.Ranks(4, 2) = 2
-            AppSettings.UiDefaults.Durations(4) = 0
+            Geometry.UiDefaults.ChildCounts(4) = 2
+            Geometry.UiDefaults.Ranks(4, 1) = 1
+            Geometry.UiDefaults.Ranks(4, 2) = 2
+            Geometry.UiDefaults.Durations(4) = 0
 
-            AppSettings.UiDefaults.ChildCounts(5) = 1
-            AppSettings.UiDefaults.Ranks(5, 1) = 2
-            AppSettings.UiDefaults.Durations(5) = 0
+            Geometry.UiDefaults.ChildCounts(5) = 1
+            Geometry.UiDefaults.Ranks(5, 1) = 2
+            Geometry.UiDefaults.Durations(5) = 0
 
-            AppSettings.UiDefaults.Sizes(1, 1) = 368
-            AppSettings.UiDefaults.Sizes(1, 2) = 96
-            AppSettings.UiDefaults.Sizes(2, 1) = 224
-            AppSettings.UiDefaults.Sizes(2, 2) = 272
-            AppSettings.UiDefaults.Sizes(3, 1) = 464
-            AppSettings.UiDefaults.Sizes(3, 2) = 272
-            AppSettings.UiDefaults.Sizes(4, 1) = 368
-            AppSettings.UiDefaults.Sizes(4, 2) = 480
-            AppSettings.UiDefaults.Sizes(5, 1) = 176
-            AppSettings.UiDefaults.Sizes(5, 2) = 480
+            Geometry.UiDefaults.Sizes(1, 1) = 368
+            Geometry.UiDefaults.Sizes(1, 2) = 96
+            Geometry.UiDefaults.Sizes(2, 1) = 224
+            Geometry.UiDefaults.Sizes(2, 2) = 272
+            Geometry.UiDefaults.Sizes(3, 1) = 464
+            Geometry.UiDefaults.Sizes(3, 2) = 272
+            Geometry.UiDefaults.Sizes(4, 1) = 368
+            Geometry.UiDefaults.Sizes(4, 2) = 480
+            Geometry.UiDefaults.Sizes(5, 1) = 176
+            Geometry.UiDefaults.Sizes(5, 2) = 480
 
             ' Matches the five Slots entries written above: three from node 1 and two from node 2.
-            AppSettings.UiDefaults.LinkCount = 5
+            Geometry.UiDefaults.LinkCount = 5
 
-            AppSettings.UiDefaults.Factors(1) = 1.0F
-            AppSettings.UiDefaults.Factors(2) = 1.0F
-            AppSettings.UiDefaults.Factors(3) = 3.0F
-            AppSettings.UiDefaults.Factors(4) = 1.0F
-            AppSettings.UiDefaults.Factors(5) = 2.0F
+            Geometry.UiDefaults.Factors(1) = 1.0F
+            Geometry.UiDefaults.Factors(2) = 1.0F
+            Geometry.UiDefaults.Factors(3) = 3.0F
+            Geometry.UiDefaults.Factors(4) = 1.0F
+            Geometry.UiDefaults.Factors(5) = 2.0F
 
             ' Node index from 1 to 5 and column from 1 to RowCount (up to 10). Cells not listed
             ' here are not written by this branch.
@@ -337,17 +337,17 @@ Partial Public Class DISPOSTF
             ' three scenarios. Every per-node table must accept indexes up to 20, and the cell
             ' tables must accept columns up to 16.
             RowCount = 16
-            AppSettings.UiDefaults.MaxIndex = 20
+            Geometry.UiDefaults.MaxIndex = 20
             ' Matches the Slots entries written below. Nodes 1 and 2 write three each and nodes 7
             ' and 15 write two each. Nodes 3-6, 8-14 and 16 write one each, which gives 3+3+2+2+12
             ' = 22.
-            AppSettings.UiDefaults.LinkCount = 22
-            SeriesCount = AppSettings.UiDefaults.MaxIndex
+            Geometry.UiDefaults.LinkCount = 22
+            SeriesCount = Geometry.UiDefaults.MaxIndex
 
             ' This is a first pass only. The loop after the Sizes table sets most of these again
             ' with other values: _baseRates goes from 0.1 to 1.0 and Weights from 0 to 10. Only
             ' _balanceValues keeps the value set here.
-            For i = 1 To AppSettings.UiDefaults.MaxIndex
+            For i = 1 To Geometry.UiDefaults.MaxIndex
                 _columnTotals(i) = 0
                 _initialRates(i) = 100.0F
                 _baseRates(i) = 0.1F
@@ -361,7 +361,7 @@ Partial Public Class DISPOSTF
             ' already been evaluated and nothing later reads mode as a scenario number. The loop
             ' zeroes a 20 by 16 block of both matrices, so only the cells written further down are
             ' nonzero.
-            For mode = 1 To AppSettings.UiDefaults.MaxIndex
+            For mode = 1 To Geometry.UiDefaults.MaxIndex
                 For i = 1 To RowCount
                     _amountMatrix(mode, i) = 0
                     _cellValues(mode, i) = 0
@@ -370,224 +370,224 @@ Partial Public Class DISPOSTF
 
             ' Nodes 1 and 2 are the only nodes with ChildCounts 0 and no Ranks entries. Every
             ' other node lists at least one Rank.
-            AppSettings.UiDefaults.ChildCounts(1) = 0
-            AppSettings.UiDefaults.Durations(1) = 3
-            AppSettings.UiDefaults.linkTable(1, 1) = 3
-            AppSettings.UiDefaults.linkTable(1, 2) = 4
-            AppSettings.UiDefaults.linkTable(1, 3) = 5
-            AppSettings.UiDefaults.Slots(3, 1) = 1.0F
-            AppSettings.UiDefaults.LinkTable(1, 1) = 3
-            AppSettings.UiDefaults.LinkTable(1, 2) = 1
-            AppSettings.UiDefaults.Slots(4, 1) = 4.0F
-            AppSettings.UiDefaults.LinkTable(2, 1) = 4
-            AppSettings.UiDefaults.LinkTable(2, 2) = 1
-            AppSettings.UiDefaults.Slots(5, 1) = 1.0F
-            AppSettings.UiDefaults.LinkTable(3, 1) = 5
-            AppSettings.UiDefaults.LinkTable(3, 2) = 1
+            Geometry.UiDefaults.ChildCounts(1) = 0
+            Geometry.UiDefaults.Durations(1) = 3
+            Geometry.UiDefaults.linkTable(1, 1) = 3
+            Geometry.UiDefaults.linkTable(1, 2) = 4
+            Geometry.UiDefaults.linkTable(1, 3) = 5
+            Geometry.UiDefaults.Slots(3, 1) = 1.0F
+            Geometry.UiDefaults.LinkTable(1, 1) = 3
+            Geometry.UiDefaults.LinkTable(1, 2) = 1
+            Geometry.UiDefaults.Slots(4, 1) = 4.0F
+            Geometry.UiDefaults.LinkTable(2, 1) = 4
+            Geometry.UiDefaults.LinkTable(2, 2) = 1
+            Geometry.UiDefaults.Slots(5, 1) = 1.0F
+            Geometry.UiDefaults.LinkTable(3, 1) = 5
+            Geometry.UiDefaults.LinkTable(3, 2) = 1
 
-            AppSettings.UiDefaults.ChildCounts(2) = 0
-            AppSettings.UiDefaults.Durations(2) = 3
-            AppSettings.UiDefaults.linkTable(2, 1) = 5
-            AppSettings.UiDefaults.linkTable(2, 2) = 6
-            AppSettings.UiDefaults.linkTable(2, 3) = 7
-            AppSettings.UiDefaults.Slots(5, 2) = 1.0F
-            AppSettings.UiDefaults.LinkTable(4, 1) = 5
-            AppSettings.UiDefaults.LinkTable(4, 2) = 2
-            AppSettings.UiDefaults.Slots(6, 2) = 2.0F
-            AppSettings.UiDefaults.LinkTable(5, 1) = 6
-            AppSettings.UiDefaults.LinkTable(5, 2) = 2
-            AppSettings.UiDefaults.Slots(7, 2) = 1.0F
-            AppSettings.UiDefaults.LinkTable(6, 1) = 7
-            AppSettings.UiDefaults.LinkTable(6, 2) = 2
+            Geometry.UiDefaults.ChildCounts(2) = 0
+            Geometry.UiDefaults.Durations(2) = 3
+            Geometry.UiDefaults.linkTable(2, 1) = 5
+            Geometry.UiDefaults.linkTable(2, 2) = 6
+            Geometry.UiDefaults.linkTable(2, 3) = 7
+            Geometry.UiDefaults.Slots(5, 2) = 1.0F
+            Geometry.UiDefaults.LinkTable(4, 1) = 5
+            Geometry.UiDefaults.LinkTable(4, 2) = 2
+            Geometry.UiDefaults.Slots(6, 2) = 2.0F
+            Geometry.UiDefaults.LinkTable(5, 1) = 6
+            Geometry.UiDefaults.LinkTable(5, 2) = 2
+            Geometry.UiDefaults.Slots(7, 2) = 1.0F
+            Geometry.UiDefaults.LinkTable(6, 1) = 7
+            Geometry.UiDefaults.LinkTable(6, 2) = 2
 
-            AppSettings.UiDefaults.ChildCounts(3) = 1
-            AppSettings.UiDefaults.Ranks(3, 1) = 1
-            AppSettings.UiDefaults.Durations(3) = 1
-            AppSettings.UiDefaults.linkTable(3, 1) = 8
-            AppSettings.UiDefaults.Slots(8, 3) = 1.0F
-            AppSettings.UiDefaults.LinkTable(7, 1) = 8
-            AppSettings.UiDefaults.LinkTable(7, 2) = 3
+            Geometry.UiDefaults.ChildCounts(3) = 1
+            Geometry.UiDefaults.Ranks(3, 1) = 1
+            Geometry.UiDefaults.Durations(3) = 1
+            Geometry.UiDefaults.linkTable(3, 1) = 8
+            Geometry.UiDefaults.Slots(8, 3) = 1.0F
+            Geometry.UiDefaults.LinkTable(7, 1) = 8
+            Geometry.UiDefaults.LinkTable(7, 2) = 3
 
-            AppSettings.UiDefaults.ChildCounts(4) = 1
-            AppSettings.UiDefaults.Ranks(4, 1) = 1
-            AppSettings.UiDefaults.Durations(4) = 1
-            AppSettings.UiDefaults.linkTable(4, 1) = 9
-            AppSettings.UiDefaults.Slots(9, 4) = 1.0F
-            AppSettings.UiDefaults.LinkTable(8, 1) = 9
-            AppSettings.UiDefaults.LinkTable(8, 2) = 4
+            Geometry.UiDefaults.ChildCounts(4) = 1
+            Geometry.UiDefaults.Ranks(4, 1) = 1
+            Geometry.UiDefaults.Durations(4) = 1
+            Geometry.UiDefaults.linkTable(4, 1) = 9
+            Geometry.UiDefaults.Slots(9, 4) = 1.0F
+            Geometry.UiDefaults.LinkTable(8, 1) = 9
+            Geometry.UiDefaults.LinkTable(8, 2) = 4
 
-            AppSettings.UiDefaults.ChildCounts(5) = 2
-            AppSettings.UiDefaults.Ranks(5, 1) = 1
-            AppSettings.UiDefaults.Ranks(5, 2) = 2
-            AppSettings.UiDefaults.Durations(5) = 1
-            AppSettings.UiDefaults.linkTable(5, 1) = 10
-            AppSettings.UiDefaults.Slots(10, 5) = 1.0F
-            AppSettings.UiDefaults.LinkTable(9, 1) = 10
-            AppSettings.UiDefaults.LinkTable(9, 2) = 5
+            Geometry.UiDefaults.ChildCounts(5) = 2
+            Geometry.UiDefaults.Ranks(5, 1) = 1
+            Geometry.UiDefaults.Ranks(5, 2) = 2
+            Geometry.UiDefaults.Durations(5) = 1
+            Geometry.UiDefaults.linkTable(5, 1) = 10
+            Geometry.UiDefaults.Slots(10, 5) = 1.0F
+            Geometry.UiDefaults.LinkTable(9, 1) = 10
+            Geometry.UiDefaults.LinkTable(9, 2) = 5
 
-            AppSettings.UiDefaults.ChildCounts(6) = 1
-            AppSettings.UiDefaults.Ranks(6, 1) = 2
-            AppSettings.UiDefaults.Durations(6) = 1
-            AppSettings.UiDefaults.linkTable(6, 1) = 11
-            AppSettings.UiDefaults.Slots(11, 6) = 1.0F
-            AppSettings.UiDefaults.LinkTable(10, 1) = 11
-            AppSettings.UiDefaults.LinkTable(10, 2) = 6
+            Geometry.UiDefaults.ChildCounts(6) = 1
+            Geometry.UiDefaults.Ranks(6, 1) = 2
+            Geometry.UiDefaults.Durations(6) = 1
+            Geometry.UiDefaults.linkTable(6, 1) = 11
+            Geometry.UiDefaults.Slots(11, 6) = 1.0F
+            Geometry.UiDefaults.LinkTable(10, 1) = 11
+            Geometry.UiDefaults.LinkTable(10, 2) = 6
 
-            AppSettings.UiDefaults.ChildCounts(7) = 1
-            AppSettings.UiDefaults.Ranks(7, 1) = 2
-            AppSettings.UiDefaults.Durations(7) = 2
-            AppSettings.UiDefaults.linkTable(7, 1) = 12
-            AppSettings.UiDefaults.linkTable(7, 2) = 11
-            AppSettings.UiDefaults.Slots(12, 7) = 1.0F
-            AppSettings.UiDefaults.LinkTable(11, 1) = 12
-            AppSettings.UiDefaults.LinkTable(11, 2) = 7
-            AppSettings.UiDefaults.Slots(11, 7) = 1.0F
-            AppSettings.UiDefaults.LinkTable(12, 1) = 11
-            AppSettings.UiDefaults.LinkTable(12, 2) = 7
+            Geometry.UiDefaults.ChildCounts(7) = 1
+            Geometry.UiDefaults.Ranks(7, 1) = 2
+            Geometry.UiDefaults.Durations(7) = 2
+            Geometry.UiDefaults.linkTable(7, 1) = 12
+            Geometry.UiDefaults.linkTable(7, 2) = 11
+            Geometry.UiDefaults.Slots(12, 7) = 1.0F
+            Geometry.UiDefaults.LinkTable(11, 1) = 12
+            Geometry.UiDefaults.LinkTable(11, 2) = 7
+            Geometry.UiDefaults.Slots(11, 7) = 1.0F
+            Geometry.UiDefaults.LinkTable(12, 1) = 11
+            Geometry.UiDefaults.LinkTable(12, 2) = 7
 
-            AppSettings.UiDefaults.ChildCounts(8) = 1
-            AppSettings.UiDefaults.Ranks(8, 1) = 3
-            AppSettings.UiDefaults.Durations(8) = 1
-            AppSettings.UiDefaults.linkTable(8, 1) = 13
-            AppSettings.UiDefaults.Slots(13, 8) = 1.0F
-            AppSettings.UiDefaults.LinkTable(13, 1) = 13
-            AppSettings.UiDefaults.LinkTable(13, 2) = 8
+            Geometry.UiDefaults.ChildCounts(8) = 1
+            Geometry.UiDefaults.Ranks(8, 1) = 3
+            Geometry.UiDefaults.Durations(8) = 1
+            Geometry.UiDefaults.linkTable(8, 1) = 13
+            Geometry.UiDefaults.Slots(13, 8) = 1.0F
+            Geometry.UiDefaults.LinkTable(13, 1) = 13
+            Geometry.UiDefaults.LinkTable(13, 2) = 8
 
-            AppSettings.UiDefaults.ChildCounts(9) = 1
-            AppSettings.UiDefaults.Ranks(9, 1) = 4
-            AppSettings.UiDefaults.Durations(9) = 1
-            AppSettings.UiDefaults.linkTable(9, 1) = 14
-            AppSettings.UiDefaults.Slots(14, 9) = 1.0F
-            AppSettings.UiDefaults.LinkTable(14, 1) = 14
-            AppSettings.UiDefaults.LinkTable(14, 2) = 9
+            Geometry.UiDefaults.ChildCounts(9) = 1
+            Geometry.UiDefaults.Ranks(9, 1) = 4
+            Geometry.UiDefaults.Durations(9) = 1
+            Geometry.UiDefaults.linkTable(9, 1) = 14
+            Geometry.UiDefaults.Slots(14, 9) = 1.0F
+            Geometry.UiDefaults.LinkTable(14, 1) = 14
+            Geometry.UiDefaults.LinkTable(14, 2) = 9
 
-            AppSettings.UiDefaults.ChildCounts(10) = 1
-            AppSettings.UiDefaults.Ranks(10, 1) = 5
-            AppSettings.UiDefaults.Durations(10) = 1
-            AppSettings.UiDefaults.linkTable(10, 1) = 14
-            AppSettings.UiDefaults.Slots(14, 10) = 2.0F
-            AppSettings.UiDefaults.LinkTable(15, 1) = 14
-            AppSettings.UiDefaults.LinkTable(15, 2) = 10
+            Geometry.UiDefaults.ChildCounts(10) = 1
+            Geometry.UiDefaults.Ranks(10, 1) = 5
+            Geometry.UiDefaults.Durations(10) = 1
+            Geometry.UiDefaults.linkTable(10, 1) = 14
+            Geometry.UiDefaults.Slots(14, 10) = 2.0F
+            Geometry.UiDefaults.LinkTable(15, 1) = 14
+            Geometry.UiDefaults.LinkTable(15, 2) = 10
 
-            AppSettings.UiDefaults.ChildCounts(11) = 2
-            AppSettings.UiDefaults.Ranks(11, 1) = 6
-            AppSettings.UiDefaults.Ranks(11, 2) = 7
-            AppSettings.UiDefaults.Durations(11) = 1
-            AppSettings.UiDefaults.linkTable(11, 1) = 15
-            AppSettings.UiDefaults.Slots(15, 11) = 3.0F
-            AppSettings.UiDefaults.LinkTable(16, 1) = 15
-            AppSettings.UiDefaults.LinkTable(16, 2) = 11
+            Geometry.UiDefaults.ChildCounts(11) = 2
+            Geometry.UiDefaults.Ranks(11, 1) = 6
+            Geometry.UiDefaults.Ranks(11, 2) = 7
+            Geometry.UiDefaults.Durations(11) = 1
+            Geometry.UiDefaults.linkTable(11, 1) = 15
+            Geometry.UiDefaults.Slots(15, 11) = 3.0F
+            Geometry.UiDefaults.LinkTable(16, 1) = 15
+            Geometry.UiDefaults.LinkTable(16, 2) = 11
 
-            AppSettings.UiDefaults.ChildCounts(12) = 1
-            AppSettings.UiDefaults.Ranks(12, 1) = 7
-            AppSettings.UiDefaults.Durations(12) = 1
-            AppSettings.UiDefaults.linkTable(12, 1) = 16
-            AppSettings.UiDefaults.Slots(16, 12) = 1.0F
-            AppSettings.UiDefaults.LinkTable(17, 1) = 16
-            AppSettings.UiDefaults.LinkTable(17, 2) = 12
+            Geometry.UiDefaults.ChildCounts(12) = 1
+            Geometry.UiDefaults.Ranks(12, 1) = 7
+            Geometry.UiDefaults.Durations(12) = 1
+            Geometry.UiDefaults.linkTable(12, 1) = 16
+            Geometry.UiDefaults.Slots(16, 12) = 1.0F
+            Geometry.UiDefaults.LinkTable(17, 1) = 16
+            Geometry.UiDefaults.LinkTable(17, 2) = 12
 
-            AppSettings.UiDefaults.ChildCounts(13) = 1
-            AppSettings.UiDefaults.Ranks(13, 1) = 8
-            AppSettings.UiDefaults.Durations(13) = 1
-            AppSettings.UiDefaults.linkTable(13, 1) = 17
-            AppSettings.UiDefaults.Slots(17, 13) = 1.0F
-            AppSettings.UiDefaults.LinkTable(18, 1) = 17
-            AppSettings.UiDefaults.LinkTable(18, 2) = 13
+            Geometry.UiDefaults.ChildCounts(13) = 1
+            Geometry.UiDefaults.Ranks(13, 1) = 8
+            Geometry.UiDefaults.Durations(13) = 1
+            Geometry.UiDefaults.linkTable(13, 1) = 17
+            Geometry.UiDefaults.Slots(17, 13) = 1.0F
+            Geometry.UiDefaults.LinkTable(18, 1) = 17
+            Geometry.UiDefaults.LinkTable(18, 2) = 13
 
-            AppSettings.UiDefaults.ChildCounts(14) = 2
-            AppSettings.UiDefaults.Ranks(14, 1) = 9
-            AppSettings.UiDefaults.Ranks(14, 2) = 10
-            AppSettings.UiDefaults.Durations(14) = 1
-            AppSettings.UiDefaults.linkTable(14, 1) = 18
-            AppSettings.UiDefaults.Slots(18, 14) = 1.0F
-            AppSettings.UiDefaults.LinkTable(19, 1) = 18
-            AppSettings.UiDefaults.LinkTable(19, 2) = 14
+            Geometry.UiDefaults.ChildCounts(14) = 2
+            Geometry.UiDefaults.Ranks(14, 1) = 9
+            Geometry.UiDefaults.Ranks(14, 2) = 10
+            Geometry.UiDefaults.Durations(14) = 1
+            Geometry.UiDefaults.linkTable(14, 1) = 18
+            Geometry.UiDefaults.Slots(18, 14) = 1.0F
+            Geometry.UiDefaults.LinkTable(19, 1) = 18
+            Geometry.UiDefaults.LinkTable(19, 2) = 14
 
-            AppSettings.UiDefaults.ChildCounts(15) = 1
-            AppSettings.UiDefaults.Ranks(15, 1) = 11
-            AppSettings.UiDefaults.Durations(15) = 2
-            AppSettings.UiDefaults.linkTable(15, 1) = 19
-            AppSettings.UiDefaults.linkTable(15, 2) = 20
-            AppSettings.UiDefaults.Slots(19, 15) = 1.0F
-            AppSettings.UiDefaults.LinkTable(20, 1) = 19
-            AppSettings.UiDefaults.LinkTable(20, 2) = 15
-            AppSettings.UiDefaults.Slots(20, 15) = 1.0F
-            AppSettings.UiDefaults.LinkTable(21, 1) = 20
-            AppSettings.UiDefaults.LinkTable(21, 2) = 15
+            Geometry.UiDefaults.ChildCounts(15) = 1
+            Geometry.UiDefaults.Ranks(15, 1) = 11
+            Geometry.UiDefaults.Durations(15) = 2
+            Geometry.UiDefaults.linkTable(15, 1) = 19
+            Geometry.UiDefaults.linkTable(15, 2) = 20
+            Geometry.UiDefaults.Slots(19, 15) = 1.0F
+            Geometry.UiDefaults.LinkTable(20, 1) = 19
+            Geometry.UiDefaults.LinkTable(20, 2) = 15
+            Geometry.UiDefaults.Slots(20, 15) = 1.0F
+            Geometry.UiDefaults.LinkTable(21, 1) = 20
+            Geometry.UiDefaults.LinkTable(21, 2) = 15
 
-            AppSettings.UiDefaults.ChildCounts(16) = 1
-            AppSettings.UiDefaults.Ranks(16, 1) = 12
-            AppSettings.UiDefaults.Durations(16) = 1
-            AppSettings.UiDefaults.linkTable(16, 1) = 20
-            AppSettings.UiDefaults.Slots(20, 16) = 1.0F
-            AppSettings.UiDefaults.LinkTable(22, 1) = 20
-            AppSettings.UiDefaults.LinkTable(22, 2) = 16
+            Geometry.UiDefaults.ChildCounts(16) = 1
+            Geometry.UiDefaults.Ranks(16, 1) = 12
+            Geometry.UiDefaults.Durations(16) = 1
+            Geometry.UiDefaults.linkTable(16, 1) = 20
+            Geometry.UiDefaults.Slots(20, 16) = 1.0F
+            Geometry.UiDefaults.LinkTable(22, 1) = 20
+            Geometry.UiDefaults.LinkTable(22, 2) = 16
 
-            AppSettings.UiDefaults.ChildCounts(17) = 1
-            AppSettings.UiDefaults.Ranks(17, 1) = 13
+            Geometry.UiDefaults.ChildCounts(17) = 1
+            Geometry.UiDefaults.Ranks(17, 1) = 13
             ' Nodes 17 to 20 have Durations 0 and write no Slots entries, so no link starts from
             ' them.
-            AppSettings.UiDefaults.Durations(17) = 0
+            Geometry.UiDefaults.Durations(17) = 0
 
-            AppSettings.UiDefaults.ChildCounts(18) = 1
-            AppSettings.UiDefaults.Ranks(18, 1) = 14
-            AppSettings.UiDefaults.Durations(18) = 0
+            Geometry.UiDefaults.ChildCounts(18) = 1
+            Geometry.UiDefaults.Ranks(18, 1) = 14
+            Geometry.UiDefaults.Durations(18) = 0
 
-            AppSettings.UiDefaults.ChildCounts(19) = 1
-            AppSettings.UiDefaults.Ranks(19, 1) = 15
-            AppSettings.UiDefaults.Durations(19) = 0
+            Geometry.UiDefaults.ChildCounts(19) = 1
+            Geometry.UiDefaults.Ranks(19, 1) = 15
+            Geometry.UiDefaults.Durations(19) = 0
 
-            AppSettings.UiDefaults.ChildCounts(20) = 2
-            AppSettings.UiDefaults.Ranks(20, 1) = 16
-            AppSettings.UiDefaults.Ranks(20, 2) = 15
-            AppSettings.UiDefaults.Durations(20) = 0
+            Geometry.UiDefaults.ChildCounts(20) = 2
+            Geometry.UiDefaults.Ranks(20, 1) = 16
+            Geometry.UiDefaults.Ranks(20, 2) = 15
+            Geometry.UiDefaults.Durations(20) = 0
 
-            AppSettings.UiDefaults.Sizes(1, 1) = 352
-            AppSettings.UiDefaults.Sizes(1, 2) = 144
-            AppSettings.UiDefaults.Sizes(2, 1) = 608
-            AppSettings.UiDefaults.Sizes(2, 2) = 144
-            AppSettings.UiDefaults.Sizes(3, 1) = 208
-            AppSettings.UiDefaults.Sizes(3, 2) = 288
-            AppSettings.UiDefaults.Sizes(4, 1) = 352
-            AppSettings.UiDefaults.Sizes(4, 2) = 288
-            AppSettings.UiDefaults.Sizes(5, 1) = 480
-            AppSettings.UiDefaults.Sizes(5, 2) = 288
-            AppSettings.UiDefaults.Sizes(6, 1) = 608
-            AppSettings.UiDefaults.Sizes(6, 2) = 288
-            AppSettings.UiDefaults.Sizes(7, 1) = 736
-            AppSettings.UiDefaults.Sizes(7, 2) = 288
-            AppSettings.UiDefaults.Sizes(8, 1) = 208
-            AppSettings.UiDefaults.Sizes(8, 2) = 432
-            AppSettings.UiDefaults.Sizes(9, 1) = 352
-            AppSettings.UiDefaults.Sizes(9, 2) = 432
-            AppSettings.UiDefaults.Sizes(10, 1) = 480
-            AppSettings.UiDefaults.Sizes(10, 2) = 432
-            AppSettings.UiDefaults.Sizes(11, 1) = 608
-            AppSettings.UiDefaults.Sizes(11, 2) = 448
-            AppSettings.UiDefaults.Sizes(12, 1) = 736
-            AppSettings.UiDefaults.Sizes(12, 2) = 432
-            AppSettings.UiDefaults.Sizes(13, 1) = 208
-            AppSettings.UiDefaults.Sizes(13, 2) = 576
-            AppSettings.UiDefaults.Sizes(14, 1) = 352
-            AppSettings.UiDefaults.Sizes(14, 2) = 576
-            AppSettings.UiDefaults.Sizes(15, 1) = 608
-            AppSettings.UiDefaults.Sizes(15, 2) = 576
-            AppSettings.UiDefaults.Sizes(16, 1) = 736
-            AppSettings.UiDefaults.Sizes(16, 2) = 576
-            AppSettings.UiDefaults.Sizes(17, 1) = 208
-            AppSettings.UiDefaults.Sizes(17, 2) = 736
-            AppSettings.UiDefaults.Sizes(18, 1) = 352
-            AppSettings.UiDefaults.Sizes(18, 2) = 736
-            AppSettings.UiDefaults.Sizes(19, 1) = 608
-            AppSettings.UiDefaults.Sizes(19, 2) = 736
-            AppSettings.UiDefaults.Sizes(20, 1) = 736
-            AppSettings.UiDefaults.Sizes(20, 2) = 736
+            Geometry.UiDefaults.Sizes(1, 1) = 352
+            Geometry.UiDefaults.Sizes(1, 2) = 144
+            Geometry.UiDefaults.Sizes(2, 1) = 608
+            Geometry.UiDefaults.Sizes(2, 2) = 144
+            Geometry.UiDefaults.Sizes(3, 1) = 208
+            Geometry.UiDefaults.Sizes(3, 2) = 288
+            Geometry.UiDefaults.Sizes(4, 1) = 352
+            Geometry.UiDefaults.Sizes(4, 2) = 288
+            Geometry.UiDefaults.Sizes(5, 1) = 480
+            Geometry.UiDefaults.Sizes(5, 2) = 288
+            Geometry.UiDefaults.Sizes(6, 1) = 608
+            Geometry.UiDefaults.Sizes(6, 2) = 288
+            Geometry.UiDefaults.Sizes(7, 1) = 736
+            Geometry.UiDefaults.Sizes(7, 2) = 288
+            Geometry.UiDefaults.Sizes(8, 1) = 208
+            Geometry.UiDefaults.Sizes(8, 2) = 432
+            Geometry.UiDefaults.Sizes(9, 1) = 352
+            Geometry.UiDefaults.Sizes(9, 2) = 432
+            Geometry.UiDefaults.Sizes(10, 1) = 480
+            Geometry.UiDefaults.Sizes(10, 2) = 432
+            Geometry.UiDefaults.Sizes(11, 1) = 608
+            Geometry.UiDefaults.Sizes(11, 2) = 448
+            Geometry.UiDefaults.Sizes(12, 1) = 736
+            Geometry.UiDefaults.Sizes(12, 2) = 432
+            Geometry.UiDefaults.Sizes(13, 1) = 208
+            Geometry.UiDefaults.Sizes(13, 2) = 576
+            Geometry.UiDefaults.Sizes(14, 1) = 352
+            Geometry.UiDefaults.Sizes(14, 2) = 576
+            Geometry.UiDefaults.Sizes(15, 1) = 608
+            Geometry.UiDefaults.Sizes(15, 2) = 576
+            Geometry.UiDefaults.Sizes(16, 1) = 736
+            Geometry.UiDefaults.Sizes(16, 2) = 576
+            Geometry.UiDefaults.Sizes(17, 1) = 208
+            Geometry.UiDefaults.Sizes(17, 2) = 736
+            Geometry.UiDefaults.Sizes(18, 1) = 352
+            Geometry.UiDefaults.Sizes(18, 2) = 736
+            Geometry.UiDefaults.Sizes(19, 1) = 608
+            Geometry.UiDefaults.Sizes(19, 2) = 736
+            Geometry.UiDefaults.Sizes(20, 1) = 736
+            Geometry.UiDefaults.Sizes(20, 2) = 736
 
             ' This must stay ahead of the per-node writes that follow (Factors, _baseRates,
             ' Marks). Those overwrite what it sets, and moving the loop below them would erase the
             ' scenario's values.
-            For mode = 1 To AppSettings.UiDefaults.MaxIndex
-                AppSettings.UiDefaults.Factors(mode) = 1.0F
+            For mode = 1 To Geometry.UiDefaults.MaxIndex
+                Geometry.UiDefaults.Factors(mode) = 1.0F
                 _columnTotals(mode) = 0
                 _initialRates(mode) = 100.0F
                 _baseRates(mode) = 1.0F
@@ -599,8 +599,8 @@ Partial Public Class DISPOSTF
 
             ' Factors is 0 only for nodes 1 and 2, the two nodes with ChildCounts 0. All others
             ' keep 1.0 from the loop above.
-            AppSettings.UiDefaults.Factors(1) = 0.0F
-            AppSettings.UiDefaults.Factors(2) = 0.0F
+            Geometry.UiDefaults.Factors(1) = 0.0F
+            Geometry.UiDefaults.Factors(2) = 0.0F
 
             ' Only nodes 1 and 2 get cell values, in columns 5 to 16. Every other cell keeps the
             ' zero from the clearing loop, and zeros written here such as (1, 6) restate that.
@@ -688,7 +688,7 @@ Partial Public Class DISPOSTF
                 Marks(mode) = 3
             Next
 
-            For mode = 1 To AppSettings.UiDefaults.MaxIndex
+            For mode = 1 To Geometry.UiDefaults.MaxIndex
                 For i = 1 To RowCount
                     _amountMatrix(mode, i) = 0
                 Next
@@ -701,7 +701,7 @@ Partial Public Class DISPOSTF
         SetColumnCount(GetGridColumns(GetErgebGrid(Me)), 21)
         SetRowCount(GetGridRows(GetList2Grid(Me)), 1)
         SetControlEnabled(GetActionButton(Me), True)
-        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Resources3.SharedState.CaptionSuffix))
+        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.CaptionSuffix))
         PopulateGrid(0)
         ' Runs after PopulateGrid, so the widths are fitted once the scenario's values are in the
         ' grid.

@@ -106,7 +106,7 @@ Partial Public Class DISPOSTF
     Public Sub NamenInit()
         Dim index As Integer
         For index = 1 To 30
-            AppSettings.UiDefaults.LabelTexts(index) = GetResourceByIndex(5564) & Format(index, "")
+            Geometry.UiDefaults.LabelTexts(index) = GetResourceByIndex(5564) & Format(index, "")
         Next
     End Sub
 

@@ -64,7 +64,7 @@ Partial Public Class DiagramForm
     ''' Opens the same path as the F1 handler, but without its IsReady check.
     ''' </summary>
     Public Sub HilfeAufrufen()
-        Dim helpPath As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(21900)
+        Dim helpPath As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(21900)
         Help.ShowHelp(Me, helpPath)
     End Sub
 
@@ -74,7 +74,7 @@ Partial Public Class DiagramForm
     Private Sub ShowHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
         Dim helpPath As String
         If Helpers.FlexGridHelpers.IsReady Then
-            helpPath = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(21900)
+            helpPath = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(21900)
             Help.ShowHelp(Me, helpPath)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

@@ -20,7 +20,7 @@ Partial Public Class EFDiskr
     End Sub
 
     Public Sub HilfeAufrufen()
-        Dim helpUrl As String = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26500))
+        Dim helpUrl As String = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26500))
         Help.ShowHelp(Me, helpUrl)
     End Sub
 
@@ -29,7 +29,7 @@ Partial Public Class EFDiskr
         ' Uses the same help target as HilfeAufrufen when IsReady holds. Otherwise it falls back
         ' to the ContentTopic topic id.
         If Helpers.FlexGridHelpers.IsReady Then
-            helpUrl = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26500))
+            helpUrl = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26500))
             Help.ShowHelp(Me, helpUrl)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

@@ -15,7 +15,7 @@ Namespace PMT
         End Sub
 
         Public Sub HilfeAufrufen()
-            Dim helpFile As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(81000)
+            Dim helpFile As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(81000)
             Help.ShowHelp(Me, helpFile)
         End Sub
 
@@ -25,7 +25,7 @@ Namespace PMT
             If Not Helpers.FlexGridHelpers.IsReady Then
                 Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceByIndex(53928))
             Else
-                helpFile = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(81000)
+                helpFile = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(81000)
                 Help.ShowHelp(Me, helpFile)
             End If
         End Sub

@@ -60,7 +60,7 @@ Partial Public Class ExpoGl1
     End Sub
 
     Public Sub HilfeAufrufen()
-        Dim hp As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23210)
+        Dim hp As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23210)
         Help.ShowHelp(Me, hp)
     End Sub
 
@@ -69,7 +69,7 @@ Partial Public Class ExpoGl1
 
         ' Without the helper, help opens by topic id instead.
         If Helpers.FlexGridHelpers.IsReady Then
-            hp = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23210)
+            hp = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23210)
             Help.ShowHelp(Me, hp)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

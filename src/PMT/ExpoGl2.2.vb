@@ -97,7 +97,7 @@ Partial Public Class ExpoGl2
     ' Aufgabe  : Hilfedokument aufrufen
     ' ************************************************
     Public Sub HilfeAufrufen()
-        Dim sHilfeFile As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23210)
+        Dim sHilfeFile As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23210)
 
         ' ruft die Hilfe auf
         Help.ShowHelp(Me, sHilfeFile)
@@ -111,7 +111,7 @@ Partial Public Class ExpoGl2
             ' Until the helpers are ready, open topic 5021 instead of the whole help file.
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, CStr(5021))
         Else
-            Dim sHilfeFile As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23210)
+            Dim sHilfeFile As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23210)
             Help.ShowHelp(Me, sHilfeFile)
         End If
     End Sub

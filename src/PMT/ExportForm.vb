@@ -13,7 +13,7 @@ Partial Public Class ExportForm
     Public Sub HilfeAufrufen()
 
         Dim hilfeString As String
-        hilfeString = CStr(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(21910)))
+        hilfeString = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(21910)))
         ShowControlHelp(Me, hilfeString)
 
     End Sub
@@ -27,7 +27,7 @@ Partial Public Class ExportForm
         ' back to a topic in the help file.
         If Helpers.FlexGridHelpers.IsReady Then
 
-            hilfeString = CStr(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(21910)))
+            hilfeString = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(21910)))
             ShowControlHelp(Me, hilfeString)
             ' Returning here keeps the help-file topic from opening on top of the context help
             ' page.

@@ -48,7 +48,7 @@ Partial Public Class FLBlumen
 
     Public Sub HilfeAufrufen()
         Dim Topic As String
-        Topic = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12270)
+        Topic = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12270)
         Help.ShowHelp(Me, Topic)
     End Sub
 
@@ -57,7 +57,7 @@ Partial Public Class FLBlumen
         Dim helpstr As String
         'Hilfethema bestimmen und Hilfefenster anzeigen
         If Helpers.FlexGridHelpers.IsReady = True Then
-            helpstr = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12270)
+            helpstr = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12270)
             Help.ShowHelp(Me, helpstr)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceObject(69870))

@@ -58,7 +58,7 @@ Partial Public Class FlowGG1
     Public Sub HilfeAufrufen()
 
         Dim helpTxt As String
-        helpTxt = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12220)
+        helpTxt = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12220)
 
         Help.ShowHelp(Me, helpTxt)
 
@@ -70,7 +70,7 @@ Partial Public Class FlowGG1
         ' contents file opens at the topic id from resource 71670.
         If Helpers.FlexGridHelpers.IsReady = True Then
             Dim helptext As String
-            helptext = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12220)
+            helptext = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12220)
             Help.ShowHelp(Me, helptext)
             Exit Sub
         Else

@@ -16,7 +16,7 @@ Partial Public Class FlowGG1
         ' Escape returns before the setting check and leaves the key unhandled.
         If e.KeyChar = Chr(27) Then Exit Sub
         ' With this setting off, no key changes either grid's font.
-        If Not AppSettings.UiDefaults.showHelpHints Then Exit Sub
+        If Not Geometry.UiDefaults.showHelpHints Then Exit Sub
 
         tecla = e.KeyChar
         Select Case tecla

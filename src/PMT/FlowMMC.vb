@@ -49,13 +49,13 @@ Partial Public Class FlowMMC
 	End Sub
 
 	Public Sub HilfeAufrufen()
-		Dim strHelpFile As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12210)
+		Dim strHelpFile As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12210)
 		Help.ShowHelp(Me, strHelpFile)
 	End Sub
 	Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
 		' When IsReady is set the whole help file opens; otherwise the "FlowMMC" topic opens.
 		If Helpers.FlexGridHelpers.IsReady Then
-			Dim strHelpFile As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12210)
+			Dim strHelpFile As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12210)
 			Help.ShowHelp(Me, strHelpFile)
 		Else
 			Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "FlowMMC")

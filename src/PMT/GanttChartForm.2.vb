@@ -22,7 +22,7 @@ Partial Public Class GanttChartForm
     ''' Aufrufen der zugehörigen Hilfeseite zu diesem Fenster
     ''' </summary>
     Public Sub HilfeAufrufen()
-        Dim strSeite As String = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(25230))
+        Dim strSeite As String = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(25230))
         Help.ShowHelp(Me, strSeite)
     End Sub
     Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
@@ -31,7 +31,7 @@ Partial Public Class GanttChartForm
         If Not Helpers.FlexGridHelpers.IsReady Then
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetLookupItem(202968))
         Else
-            strSeite = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(25230))
+            strSeite = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(25230))
             Help.ShowHelp(Me, strSeite)
         End If
     End Sub

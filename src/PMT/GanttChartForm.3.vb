@@ -10,8 +10,8 @@ Partial Public Class GanttChartForm
         If GetKeyPressEditCol(e) <> 0 Then
             ' And binds before Or, so DefaultValue is accepted only while the editor text lacks
             ' it; digits and control keys always pass.
-            If Not (IsDigitChar(GetKeyPressEditChar(e)) Or IsControlChar(GetKeyPressEditChar(e)) Or CompareStrings(CharToText(GetKeyPressEditChar(e)), AppSettings.UiDefaults.DefaultValue, False) = 0 And IndexOfText(GetControlText(GetGridEditor(GetGlsys(Me))), AppSettings.UiDefaults.DefaultValue) = -1) Then
-                SetErrorMessage(GetContentPanel(Me), GetGridEditor(GetGlsys(Me)), Resources3.SharedState.OkOnly2)
+            If Not (IsDigitChar(GetKeyPressEditChar(e)) Or IsControlChar(GetKeyPressEditChar(e)) Or CompareStrings(CharToText(GetKeyPressEditChar(e)), Geometry.UiDefaults.DefaultValue, False) = 0 And IndexOfText(GetControlText(GetGridEditor(GetGlsys(Me))), Geometry.UiDefaults.DefaultValue) = -1) Then
+                SetErrorMessage(GetContentPanel(Me), GetGridEditor(GetGlsys(Me)), Localization.SharedState.OkOnly2)
                 SetKeyPressEditHandled(e, True)
             End If
         End If

@@ -174,14 +174,14 @@ Partial Public Class GanttChartForm2
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic,
                           System.Windows.Forms.HelpNavigator.TopicId, ResolveLookupValue(212656))
         Else
-            Dim Nachricht As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23800)
+            Dim Nachricht As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23800)
             Help.ShowHelp(Me, Nachricht)
         End If
     End Sub
 
     Public Sub HilfeAufrufen()
 
-        Dim Nachricht As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23800)
+        Dim Nachricht As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23800)
         Help.ShowHelp(Me, Nachricht)
 
     End Sub

@@ -64,9 +64,9 @@ Namespace PMT
                 ' only the opening and closing pieces are written.
                 For i = 1 To RowCount
                     If i <= 1 Then
-                        sZeile &= AppSettings.UiDefaults.LabelTexts(i)
+                        sZeile &= Geometry.UiDefaults.LabelTexts(i)
                     Else
-                        sZeile &= CStr(GetResourceObject(7648)) & AppSettings.UiDefaults.LabelTexts(i)
+                        sZeile &= CStr(GetResourceObject(7648)) & Geometry.UiDefaults.LabelTexts(i)
                     End If
                 Next
                 sZeile &= CStr(GetResourceObject(7656))
@@ -91,10 +91,10 @@ Namespace PMT
 
                 ' Row 1 and row RowCount are written as separate entries, so at least one row is
                 ' assumed.
-                sZeile = CStr(GetResourceObject(187030)) & AppSettings.UiDefaults.LabelTexts(1) & CStr(GetResourceObject(7656))
+                sZeile = CStr(GetResourceObject(187030)) & Geometry.UiDefaults.LabelTexts(1) & CStr(GetResourceObject(7656))
                 sw.WriteLine(sZeile)
 
-                sZeile = CStr(GetResourceObject(187100)) & AppSettings.UiDefaults.LabelTexts(RowCount) & CStr(GetResourceObject(7656))
+                sZeile = CStr(GetResourceObject(187100)) & Geometry.UiDefaults.LabelTexts(RowCount) & CStr(GetResourceObject(7656))
                 sw.WriteLine(sZeile)
 
                 sZeile = CStr(GetResourceObject(187170))
@@ -107,13 +107,13 @@ Namespace PMT
                 ' linkTable(i, k) holds the target row index. A row with 0 links writes only the
                 ' prefix.
                 For i = 2 To RowCount
-                    sVon = CStr(AppSettings.UiDefaults.LabelTexts(i))
+                    sVon = CStr(Geometry.UiDefaults.LabelTexts(i))
                     sZeile = CStr(GetResourceObject(62238))
-                    For k = 1 To AppSettings.UiDefaults.Durations(i)
-                        nZiel = AppSettings.UiDefaults.linkTable(i, k)
-                        sNach = CStr(AppSettings.UiDefaults.LabelTexts(nZiel))
+                    For k = 1 To Geometry.UiDefaults.Durations(i)
+                        nZiel = Geometry.UiDefaults.linkTable(i, k)
+                        sNach = CStr(Geometry.UiDefaults.LabelTexts(nZiel))
                         ' The last link has no trailing separator.
-                        If k = AppSettings.UiDefaults.Durations(i) Then
+                        If k = Geometry.UiDefaults.Durations(i) Then
                             sZeile = sZeile & sVon & CStr(GetResourceObject(7844)) & sNach
                         Else
                             sZeile = sZeile & sVon & CStr(GetResourceObject(7844)) & sNach & CStr(GetResourceObject(5734))
@@ -137,7 +137,7 @@ Namespace PMT
                 For i = 1 To RowCount
                     ' One line per row in label order. The values, weight and factor tables below
                     ' all follow this layout.
-                    sZeile = StringToText(AppSettings.UiDefaults.LabelTexts(i)) & CStr(GetResourceObject(7834)) & _values(i).ToString()
+                    sZeile = StringToText(Geometry.UiDefaults.LabelTexts(i)) & CStr(GetResourceObject(7834)) & _values(i).ToString()
                     sw.WriteLine(sZeile)
                 Next
 
@@ -152,7 +152,7 @@ Namespace PMT
                 sw.WriteLine(sZeile)
 
                 For i = 1 To RowCount
-                    sZeile = StringToText(AppSettings.UiDefaults.LabelTexts(i)) & CStr(GetResourceObject(7834)) & Weights(i).ToString()
+                    sZeile = StringToText(Geometry.UiDefaults.LabelTexts(i)) & CStr(GetResourceObject(7834)) & Weights(i).ToString()
                     sw.WriteLine(sZeile)
                 Next
 
@@ -167,7 +167,7 @@ Namespace PMT
                 sw.WriteLine(sZeile)
 
                 For i = 1 To RowCount
-                    sZeile = StringToText(AppSettings.UiDefaults.LabelTexts(i)) & CStr(GetResourceObject(7834)) & AppSettings.UiDefaults.Factors(i).ToString()
+                    sZeile = StringToText(Geometry.UiDefaults.LabelTexts(i)) & CStr(GetResourceObject(7834)) & Geometry.UiDefaults.Factors(i).ToString()
                     sw.WriteLine(sZeile)
                 Next
 
@@ -198,7 +198,7 @@ Namespace PMT
                 sFeld = Space(8)
                 sZeile = Space(8)
                 For j = 1 To RowCount
-                    sFeld = StringToText(AppSettings.UiDefaults.LabelTexts(j))
+                    sFeld = StringToText(Geometry.UiDefaults.LabelTexts(j))
                     sFeld = PadLeftText(sFeld, 8)
                     sZeile &= sFeld
                 Next j

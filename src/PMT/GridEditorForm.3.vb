@@ -78,13 +78,13 @@ Partial Public Class GridEditorForm
     End Sub
 
     Sub HilfeAufrufen()
-        Dim HilfeDatei As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12230)
+        Dim HilfeDatei As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12230)
         Call Help.ShowHelp(Me, HilfeDatei)
     End Sub
 
     Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
         If Helpers.FlexGridHelpers.IsReady Then
-            Dim HilfeDatei As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12230)
+            Dim HilfeDatei As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12230)
             Help.ShowHelp(Me, HilfeDatei)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

@@ -4,7 +4,7 @@ Partial Public Class Inst1
 
     Public Sub HilfeAufrufen()
         Dim strTopic As String
-        strTopic = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(32000)
+        strTopic = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(32000)
         Help.ShowHelp(Me, strTopic)
     End Sub
 
@@ -14,7 +14,7 @@ Partial Public Class Inst1
         ' When ready, the configured page opens; otherwise the fixed topic ID does.
         Select Case Helpers.FlexGridHelpers.IsReady
             Case True
-                strTopic = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(32000)
+                strTopic = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(32000)
                 Help.ShowHelp(Me, strTopic)
             Case Else
                 Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, 119494)

@@ -133,7 +133,7 @@ Partial Public Class KANBAN
     ' Ruft die Hilfe zum Formular auf.
     '*********************************************************************************
     Public Sub HilfeAufrufen()
-        Dim Datei As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12290)
+        Dim Datei As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12290)
         System.Windows.Forms.Help.ShowHelp(Me, Datei)
     End Sub
 
@@ -144,7 +144,7 @@ Partial Public Class KANBAN
         Dim Datei As String
         ' If the help file is not ready, the topic ID is used instead.
         If Helpers.FlexGridHelpers.IsReady Then
-            Datei = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12290)
+            Datei = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12290)
             System.Windows.Forms.Help.ShowHelp(Me, Datei)
         Else
             Call System.Windows.Forms.Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, System.Windows.Forms.HelpNavigator.TopicId, LookupResourceByIndex(122238))

@@ -14,7 +14,7 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        If Not AppSettings.UiDefaults.showHelpHints Then
+        If Not Geometry.UiDefaults.showHelpHints Then
             Exit Sub
         End If
 

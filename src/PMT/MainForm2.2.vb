@@ -148,7 +148,7 @@ Namespace PMT
         End Sub
 
         Public Sub HilfeAufrufen()
-            Dim helpPath As String = CStr(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(24520)))
+            Dim helpPath As String = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(24520)))
             ShowHelpTopic(Me, helpPath)
         End Sub
 
@@ -156,7 +156,7 @@ Namespace PMT
             Dim helpPath As String
             ' When the helper is not ready, help falls back to the content topic with a topic id.
             If Helpers.FlexGridHelpers.IsReady Then
-                helpPath = CStr(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(24520)))
+                helpPath = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(24520)))
                 ShowHelpTopic(Me, helpPath)
             Else
                 ShowHelpWithNavigator(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, BoxValue(123496))

@@ -81,7 +81,7 @@ Partial Public Class MainForm3
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 
         ' This builds the same help path as the ready branch of OnHelpRequested.
-        Dim gutno As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(13200)
+        Dim gutno As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(13200)
 
         Help.ShowHelp(Me, gutno)
         Me.Cursor = System.Windows.Forms.Cursors.Arrow
@@ -94,7 +94,7 @@ Partial Public Class MainForm3
         ' When the helpers are not ready, the help key falls back to the default content topic,
         ' opened by topic ID.
         If Helpers.FlexGridHelpers.IsReady = True Then
-            gutno = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(13200)
+            gutno = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(13200)
             Help.ShowHelp(Me, gutno)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, System.Windows.Forms.HelpNavigator.TopicId, "")

@@ -12,11 +12,11 @@ Partial Public Class MainForm4
             ' LabelTexts is one shared list: entries 1 to BaseOffset are row labels and the next
             ' ItemCount entries are column labels, so it needs at least BaseOffset + ItemCount + 1
             ' entries. Index 0 is never read.
-            _labels(a) = DirectCast(DirectCast(AppSettings.UiDefaults.LabelTexts, Object())(a), String)
+            _labels(a) = DirectCast(DirectCast(Geometry.UiDefaults.LabelTexts, Object())(a), String)
         Next
 
         For b = 1 To ItemCount
-            _columnLabels(b) = DirectCast(DirectCast(AppSettings.UiDefaults.LabelTexts, Object())(BaseOffset + b), String)
+            _columnLabels(b) = DirectCast(DirectCast(Geometry.UiDefaults.LabelTexts, Object())(BaseOffset + b), String)
         Next
 
     End Sub

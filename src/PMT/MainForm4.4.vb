@@ -17,7 +17,7 @@ Partial Public Class MainForm4
         End If
 
         ' With this setting off, no shortcut applies and every key passes through unhandled.
-        If Not AppSettings.UiDefaults.showHelpHints Then
+        If Not Geometry.UiDefaults.showHelpHints Then
             Exit Sub
         End If
 

@@ -31,7 +31,7 @@ Namespace PMT
             Dim col As Integer
             Dim column As Object
 
-            SetRowSize(GetRowAt(GetGridRows(GetSizerGrid(GetLeftSizer(Me))), 0), CInt(RoundValue(2 * AppSettings.UiDefaults.Ratio36 + 3)))
+            SetRowSize(GetRowAt(GetGridRows(GetSizerGrid(GetLeftSizer(Me))), 0), CInt(RoundValue(2 * Geometry.UiDefaults.Ratio36 + 3)))
             column = GetColumnAt(GetGridColumns2(GetSizerGrid(GetLeftSizer(Me))), 0)
             size = GetFormSize(Me)
             ' The left column takes 60% of the form width, so a 1000-pixel form gives 600.
@@ -72,7 +72,7 @@ Namespace PMT
             ' An exception while drawing is discarded, so the diagram below is still sized to the
             ' demand list and supply grid.
             Try
-                If Global.AppResources.FlexGridHelpers.UseNetworkView Then
+                If Global.Helpers.FlexGridHelpers.UseNetworkView Then
                     NetzBild()
                 Else
                     ComputeLayout()
@@ -91,7 +91,7 @@ Namespace PMT
             SetColumnWidth(GetColumnAt2(GetGridColumns(demandGrid), 0), GetClientSize(demandGrid).Width)
             demandGrid = Nothing
 
-            If Global.AppResources.FlexGridHelpers.UseNetworkView Then
+            If Global.Helpers.FlexGridHelpers.UseNetworkView Then
                 NetzBild()
             Else
                 Bild()
@@ -122,14 +122,14 @@ Namespace PMT
 
             ' The arrays are filled from index 1, and index 0 is not used by these loops.
             For i = 1 To _rowCount
-                _captionTexts(i) = DirectCast(DirectCast(AppSettings.UiDefaults.LabelTexts, Object())(i), String)
+                _captionTexts(i) = DirectCast(DirectCast(Geometry.UiDefaults.LabelTexts, Object())(i), String)
                 _backupValues(i) = ColumnValues(i)
             Next
 
             For i = 1 To _maxColumn
                 ' Column labels follow the row labels in LabelTexts. With 3 rows, column 1 reads
                 ' entry 4, so LabelTexts needs at least _rowCount + _maxColumn + 1 entries.
-                _columnLabels2(i) = DirectCast(DirectCast(AppSettings.UiDefaults.LabelTexts, Object())(_rowCount + i), String)
+                _columnLabels2(i) = DirectCast(DirectCast(Geometry.UiDefaults.LabelTexts, Object())(_rowCount + i), String)
                 _columnValues(i) = ColumnIndices(i)
             Next
 
@@ -146,18 +146,18 @@ Namespace PMT
             If _rowCount >= 2 Then
                 If _rowCount > 10 Then
                     _rowCount = 10
-                    ForwardCellUpdate(GetNaBox(Me), 10, Resources3.SharedState.NaDefault)
+                    ForwardCellUpdate(GetNaBox(Me), 10, Localization.SharedState.NaDefault)
                 End If
             Else
                 _rowCount = 2
-                ForwardCellValue(GetNaBox(Me), 2, Resources3.SharedState.NaDefault)
+                ForwardCellValue(GetNaBox(Me), 2, Localization.SharedState.NaDefault)
                 Exit Sub
             End If
 
             _auxCounter = 0
             NamenAktualisieren()
 
-            If Global.AppResources.FlexGridHelpers.UseNetworkView Then
+            If Global.Helpers.FlexGridHelpers.UseNetworkView Then
                 GraphDatenErzeugen()
                 NetzBild()
             Else
@@ -192,12 +192,12 @@ Namespace PMT
             _limitY = ItemCount
 
             For i = 1 To _rowCount
-                _captionTexts(i) = DirectCast(DirectCast(AppSettings.UiDefaults.LabelTexts, Object())(i), String)
+                _captionTexts(i) = DirectCast(DirectCast(Geometry.UiDefaults.LabelTexts, Object())(i), String)
                 _backupValues(i) = ColumnValues(i)
             Next
 
             For _columnIndex3 = 1 To _maxColumn
-                _columnLabels2(_columnIndex3) = DirectCast(DirectCast(AppSettings.UiDefaults.LabelTexts, Object())(_rowCount + _columnIndex3), String)
+                _columnLabels2(_columnIndex3) = DirectCast(DirectCast(Geometry.UiDefaults.LabelTexts, Object())(_rowCount + _columnIndex3), String)
                 _columnValues(_columnIndex3) = ColumnIndices(_columnIndex3)
             Next
 
@@ -209,12 +209,12 @@ Namespace PMT
             If _columnCount >= 2 Then
                 If _columnCount > 15 Then
                     _columnCount = 15
-                    ForwardCellUpdate(GetNbBox(Me), 15, Resources3.SharedState.NbDefault)
+                    ForwardCellUpdate(GetNbBox(Me), 15, Localization.SharedState.NbDefault)
                     Exit Sub
                 End If
             Else
                 _columnCount = 2
-                ForwardCellValue(GetNbBox(Me), 2, Resources3.SharedState.NbDefault)
+                ForwardCellValue(GetNbBox(Me), 2, Localization.SharedState.NbDefault)
                 Exit Sub
             End If
 
@@ -224,7 +224,7 @@ Namespace PMT
             _maxColumn = _columnCount
             HasErrors = False
 
-            If Global.AppResources.FlexGridHelpers.UseNetworkView Then
+            If Global.Helpers.FlexGridHelpers.UseNetworkView Then
                 GraphDatenErzeugen()
                 NetzBild()
             Else

@@ -3,7 +3,7 @@ Partial Public Class MainForm5
     Inherits System.Windows.Forms.Form
 
     Public Sub HilfeAufrufen()
-        Dim name As String = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(35100)), String)
+        Dim name As String = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(35100)), String)
         Help.ShowHelp(Me, name)
 
     End Sub
@@ -20,7 +20,7 @@ Partial Public Class MainForm5
             Exit Sub
 
         End If
-        HilfeName = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(35100)), String)
+        HilfeName = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(35100)), String)
         Help.ShowHelp(Me, HilfeName)
     End Sub
     Private Sub MainForm5_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)

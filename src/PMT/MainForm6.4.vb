@@ -35,7 +35,7 @@ Partial Public Class MainForm6
 
     Public Sub HilfeAufrufen()
         Dim helpPath As String
-        helpPath = CStr(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(25100)))
+        helpPath = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(25100)))
         Call ShowHelp(Me, helpPath)
     End Sub
 
@@ -47,7 +47,7 @@ Partial Public Class MainForm6
         ' When IsReady holds, this opens the same path as HilfeAufrufen; otherwise it shows a
         ' topic ID within the content topic.
         If Helpers.FlexGridHelpers.IsReady Then
-            helpPath = CStr(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(25100)))
+            helpPath = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(25100)))
             Call ShowHelp(Me, helpPath)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, ResolveExternalObject(175852))

@@ -16,7 +16,7 @@ Partial Class Markov3
 
     Public Sub HilfeAufrufen()
 
-        Dim webadresse As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12260)
+        Dim webadresse As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12260)
         Help.ShowHelp(Me, webadresse)
 
     End Sub
@@ -34,7 +34,7 @@ Partial Class Markov3
 
         Else
 
-            webadresse = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12260)
+            webadresse = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12260)
             Help.ShowHelp(Me, webadresse)
 
         End If

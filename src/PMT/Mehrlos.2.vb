@@ -5,7 +5,7 @@ Partial Public Class Mehrlos
     Inherits System.Windows.Forms.Form
 
     Public Sub HilfeAufrufen()
-        Dim sHelpURL As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(22430)
+        Dim sHelpURL As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(22430)
         Help.ShowHelp(Me, sHelpURL)
     End Sub
 
@@ -16,7 +16,7 @@ Partial Public Class Mehrlos
         If Not Helpers.FlexGridHelpers.IsReady Then
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, MultiLanguage.GetMLText(enumMLActions.ML_Title))
         Else
-            sHelpURL = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(22430)
+            sHelpURL = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(22430)
             Help.ShowHelp(Me, sHelpURL)
         End If
     End Sub

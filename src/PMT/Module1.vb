@@ -521,8 +521,8 @@ Module Module1
             ' to white at the right.
             Dim gr As Drawing2D.LinearGradientBrush = New _
                                     Drawing2D.LinearGradientBrush(e.AffectedBounds,
-                                        clsColors.clrHorBG_GrayBlue,
-                                        clsColors.clrHorBG_White, Drawing2D.LinearGradientMode.Horizontal)
+                                        BorderRenderer.PaletteColor01,
+                                        BorderRenderer.PaletteColor02, Drawing2D.LinearGradientMode.Horizontal)
             e.Graphics.FillRectangle(gr, e.AffectedBounds)
 
         End Sub
@@ -535,16 +535,16 @@ Module Module1
             ' Both end colours are equal, so the margin gets a single flat colour.
             Dim k As Drawing2D.LinearGradientBrush = New _
                                      Drawing2D.LinearGradientBrush(e.AffectedBounds,
-                                             clsColors.clrImageMarginBlue, clsColors.clrImageMarginBlue, Drawing2D.LinearGradientMode.Horizontal)
+                                             BorderRenderer.PaletteColor04, BorderRenderer.PaletteColor04, Drawing2D.LinearGradientMode.Horizontal)
             Dim b As New SolidBrush(Color.Transparent)
             Dim b2 As New SolidBrush(Color.Transparent)
             Dim rgLinie1 As New System.Drawing.Rectangle _
                 (e.AffectedBounds.Width, 2, 1, e.AffectedBounds.Height)
             Dim rgLinie2 As New System.Drawing.Rectangle _
                 (e.AffectedBounds.Width + 1, 2, 1, e.AffectedBounds.Height)
-            Dim bsSubmenu As New SolidBrush(clsColors.clrSubmenuBG)
+            Dim bsSubmenu As New SolidBrush(BorderRenderer.PaletteColor03)
             Dim rgSubmenu As New Rectangle(0, 0, e.ToolStrip.Width, e.ToolStrip.Height)
-            Dim c As New System.Drawing.Pen(clsColors.clrMenuBorder)
+            Dim c As New System.Drawing.Pen(BorderRenderer.PaletteColor13)
             Dim rgRahmen As New Rectangle(0, 1,
                                           e.ToolStrip.Width - 1,
                                           e.ToolStrip.Height - 2)
@@ -573,9 +573,9 @@ Module Module1
                 Dim rgAussen As New System.Drawing.Rectangle(3, 1, 20, 20)
                 Dim rgInnen As New System.Drawing.Rectangle(4, 2, 18, 18)
                 Dim BorderPen As System.Drawing.SolidBrush = New _
-                          System.Drawing.SolidBrush(clsColors.clrToolstripBtn_Border)
+                          System.Drawing.SolidBrush(BorderRenderer.PaletteHighlightColor)
                 Dim CheckBackground As System.Drawing.SolidBrush = New _
-                              System.Drawing.SolidBrush(clsColors.clrCheckBG)
+                              System.Drawing.SolidBrush(BorderRenderer.PaletteColor14)
                 e.Graphics.FillRectangle(BorderPen, rgAussen)
                 e.Graphics.FillRectangle(CheckBackground, rgInnen)
                 e.Graphics.DrawImage(e.Image, New System.Drawing.Point(5, 3))
@@ -583,9 +583,9 @@ Module Module1
                 Dim rgAussen As New System.Drawing.Rectangle(3, 1, 20, 20)
                 Dim rgInnen As New System.Drawing.Rectangle(4, 2, 18, 18)
                 Dim SelectedBrush As System.Drawing.SolidBrush = New _
-                             System.Drawing.SolidBrush(clsColors.clrSelectedBG_Drop_Border)
+                             System.Drawing.SolidBrush(BorderRenderer.PaletteColor12)
                 Dim CheckBackground As System.Drawing.SolidBrush = New _
-                              System.Drawing.SolidBrush(clsColors.clrCheckBG)
+                              System.Drawing.SolidBrush(BorderRenderer.PaletteColor14)
                 e.Graphics.FillRectangle(SelectedBrush, rgAussen)
                 e.Graphics.FillRectangle(CheckBackground, rgInnen)
                 e.Graphics.DrawImage(e.Image, New System.Drawing.Point(5, 3))
@@ -598,7 +598,7 @@ Module Module1
             MyBase.OnRenderSeparator(e)
             Dim DarkBrush As System.Drawing.SolidBrush = _
                     New System.Drawing.SolidBrush _
-                    (clsColors.clrImageMarginLine)
+                    (BorderRenderer.PaletteColor06)
             Dim SeparatorBrush As System.Drawing.SolidBrush = New _
                  System.Drawing.SolidBrush(Color.White)
             ' Two one-pixel rows at y 3 and 4, dark above light. They start at x 32 so the line
@@ -639,18 +639,18 @@ Module Module1
                     ' The rectangle is inset 3 pixels at the sides and 2 at top and bottom, so a
                     ' 60 by 24 item gives (3,2,54,20). Each of the two outlines below starts one
                     ' pixel further up and left than the one before.
-                    Dim gr As New Drawing2D.LinearGradientBrush(rg, clsColors.clrSelectedBG_White, clsColors.clrSelectedBG_White, Drawing2D.LinearGradientMode.Vertical)
-                    Dim bs As New SolidBrush(clsColors.clrSelectedBG_White)
+                    Dim gr As New Drawing2D.LinearGradientBrush(rg, BorderRenderer.PaletteColor09, BorderRenderer.PaletteColor09, Drawing2D.LinearGradientMode.Vertical)
+                    Dim bs As New SolidBrush(BorderRenderer.PaletteColor09)
                     e.Graphics.FillRectangle(gr, rg)
 
                     'Rahmen
-                    clsColors.DrawRoundedRectangle(e.Graphics,
+                    BorderRenderer.DrawRoundedBorder(e.Graphics,
                                rg.Left - 1,
                                rg.Top - 1,
                                rg.Width,
                                rg.Height + 1,
                                4, Color.White)
-                    clsColors.DrawRoundedRectangle(e.Graphics,
+                    BorderRenderer.DrawRoundedBorder(e.Graphics,
                                rg.Left - 2,
                                rg.Top - 2,
                                rg.Width + 2,
@@ -664,17 +664,17 @@ Module Module1
                     Dim rgRahmen As New Rectangle(4, 2, e.Item.Width - 6, e.Item.Height - 4)
                     ' This highlight starts at x 4 rather than 3, one pixel further right than the
                     ' top-level one, and gets a single outline with radius 6.
-                    Dim gr As New Drawing2D.LinearGradientBrush(rgRahmen, clsColors.clrSelectedBG_White, clsColors.clrSelectedBG_White, Drawing2D.LinearGradientMode.Vertical)
-                    Dim bsPen As New SolidBrush(clsColors.clrSelectedBG_Border)
+                    Dim gr As New Drawing2D.LinearGradientBrush(rgRahmen, BorderRenderer.PaletteColor09, BorderRenderer.PaletteColor09, Drawing2D.LinearGradientMode.Vertical)
+                    Dim bsPen As New SolidBrush(BorderRenderer.PaletteColor10)
                     e.Graphics.FillRectangle(gr, rgRahmen)
 
                     'Rahmen
-                    clsColors.DrawRoundedRectangle(e.Graphics,
+                    BorderRenderer.DrawRoundedBorder(e.Graphics,
                                rgRahmen.Left - 1,
                                rgRahmen.Top - 1,
                                rgRahmen.Width,
                                rgRahmen.Height + 1,
-                               6, clsColors.clrSelectedBG_Border)
+                               6, BorderRenderer.PaletteColor10)
                     e.Item.ForeColor = Color.Black
 
                 End If
@@ -687,22 +687,22 @@ Module Module1
 
                     Dim rg2 As New Rectangle(3, 2, e.Item.Width - 6, e.Item.Height - 4)
                     Dim gr2 As New Drawing2D.LinearGradientBrush(rg2, Color.DarkBlue, Color.DarkBlue, Drawing2D.LinearGradientMode.Vertical)
-                    Dim bs2 As New SolidBrush(clsColors.clrSelectedBG_Drop_Border)
+                    Dim bs2 As New SolidBrush(BorderRenderer.PaletteColor12)
                     e.Graphics.FillRectangle(gr2, rg2)
 
                     'Rand
-                    clsColors.DrawRoundedRectangle(e.Graphics,
+                    BorderRenderer.DrawRoundedBorder(e.Graphics,
                                rg2.Left - 1,
                                rg2.Top - 1,
                                rg2.Width,
                                rg2.Height + 1,
-                               4, clsColors.clrSelectedBG_Drop_Border)
-                    clsColors.DrawRoundedRectangle(e.Graphics,
+                               4, BorderRenderer.PaletteColor12)
+                    BorderRenderer.DrawRoundedBorder(e.Graphics,
                                rg2.Left - 2,
                                rg2.Top - 2,
                                rg2.Width + 2,
                                rg2.Height + 3,
-                               4, clsColors.clrSelectedBG_Drop_Border)
+                               4, BorderRenderer.PaletteColor12)
                     e.Item.ForeColor = Color.White
 
                 End If
@@ -727,9 +727,9 @@ Module Module1
             MyBase.OnRenderToolStripBackground(e)
             Dim gr As Drawing2D.LinearGradientBrush = New _
                                 Drawing2D.LinearGradientBrush(e.AffectedBounds,
-                                    clsColors.clrVerBG_GrayBlue,
-                                    clsColors.clrVerBG_GrayBlue, Drawing2D.LinearGradientMode.Vertical)
-            Dim b As New System.Drawing.SolidBrush(clsColors.clrVerBG_Shadow)
+                                    BorderRenderer.PaletteColor15,
+                                    BorderRenderer.PaletteColor15, Drawing2D.LinearGradientMode.Vertical)
+            Dim b As New System.Drawing.SolidBrush(BorderRenderer.PaletteColor17)
             ' A one-pixel row on the second-to-last line, e.g. y 28 on a strip 30 high. It is
             ' filled after the background so the gradient does not cover it.
             Dim rgSchatten As New Rectangle(0, e.ToolStrip.Height - 2, e.ToolStrip.Width, 1)
@@ -755,8 +755,8 @@ Module Module1
                 ' The same colour at both ends gives a flat fill. An item two pixels wide or high
                 ' makes r empty, and the brush constructor then throws.
                 Dim glassGrad As Drawing2D.LinearGradientBrush =
-                    New Drawing2D.LinearGradientBrush(r, clsColors.clrToolstripBtnGrad_White, clsColors.clrToolstripBtnGrad_White, Drawing2D.LinearGradientMode.Vertical)
-                Dim bsx As New SolidBrush(clsColors.clrToolstripBtn_Border)
+                    New Drawing2D.LinearGradientBrush(r, BorderRenderer.PaletteColor19, BorderRenderer.PaletteColor19, Drawing2D.LinearGradientMode.Vertical)
+                Dim bsx As New SolidBrush(BorderRenderer.PaletteHighlightColor)
                 e.Graphics.FillRectangle(bsx, rgx)
                 e.Graphics.FillRectangle(glassGrad, r)
 
@@ -772,7 +772,7 @@ Module Module1
                     e.Item.ForeColor = Color.Black
                     Dim glassGrad As Drawing2D.LinearGradientBrush =
                         New Drawing2D.LinearGradientBrush(r2, Color.LightYellow, Color.LightYellow, Drawing2D.LinearGradientMode.Vertical)
-                    Dim bs As New SolidBrush(clsColors.clrToolstripBtn_Border)
+                    Dim bs As New SolidBrush(BorderRenderer.PaletteHighlightColor)
                     e.Graphics.FillRectangle(bs, rg)
                     e.Graphics.FillRectangle(glassGrad, r2)
                 End If
@@ -785,8 +785,8 @@ Module Module1
                     Dim r2 As New Rectangle(1, 1, e.Item.Width - 2, e.Item.Height - 2)
                     e.Item.ForeColor = Color.Black
                     Dim glassGrad As Drawing2D.LinearGradientBrush =
-                        New Drawing2D.LinearGradientBrush(r2, clsColors.clrToolstripBtnGrad_White_Pressed, clsColors.clrToolstripBtnGrad_White_Pressed, Drawing2D.LinearGradientMode.Vertical)
-                    Dim bs As New SolidBrush(clsColors.clrToolstripBtn_Border)
+                        New Drawing2D.LinearGradientBrush(r2, BorderRenderer.PaletteColor22, BorderRenderer.PaletteColor22, Drawing2D.LinearGradientMode.Vertical)
+                    Dim bs As New SolidBrush(BorderRenderer.PaletteHighlightColor)
                     e.Graphics.FillRectangle(bs, rg)
                     e.Graphics.FillRectangle(glassGrad, r2)
                 End If

@@ -9,7 +9,7 @@ Partial Public Class MultRegression
             ' Local help is not ready, so open the topic in the main help file.
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
         Else
-            helpPath = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23260)
+            helpPath = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23260)
             Help.ShowHelp(Me, helpPath)
         End If
     End Sub

@@ -13,16 +13,16 @@ Partial Public Class MultRegression
 		ErrorProvider1.SetError(sender, "")
 		' Accepts digits, control keys such as Backspace, and the DefaultValue separator only
 		' while the text has none, so at most one separator gets in.
-		If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = AppSettings.UiDefaults.DefaultValue And sender.Text.IndexOf(AppSettings.UiDefaults.DefaultValue) = -1)) Then
-			ErrorProvider1.SetError(sender, Resources3.SharedState.NumbersOnly)
+		If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Geometry.UiDefaults.DefaultValue And sender.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
+			ErrorProvider1.SetError(sender, Localization.SharedState.NumbersOnly)
 			e.Handled = True
 		End If
 	End Sub
 
 	Public Sub NumeinFG(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
 		ErrorProvider1.SetError(Ergeb.Editor, "")
-		If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = AppSettings.UiDefaults.DefaultValue And sender.Text.IndexOf(AppSettings.UiDefaults.DefaultValue) = -1) Or (e.KeyChar = "" And sender.Text.IndexOf("") = -1)) Then
-			ErrorProvider1.SetError(sender, Resources3.SharedState.OkOnly2)
+		If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Geometry.UiDefaults.DefaultValue And sender.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1) Or (e.KeyChar = "" And sender.Text.IndexOf("") = -1)) Then
+			ErrorProvider1.SetError(sender, Localization.SharedState.OkOnly2)
 			e.Handled = True
 		End If
 	End Sub

@@ -100,7 +100,7 @@ Partial Public Class MultRegression
     End Sub
 
     Public Sub HilfeAufrufen()
-        Dim hilfedatei As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23260)
+        Dim hilfedatei As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23260)
         Help.ShowHelp(Me, hilfedatei)
     End Sub
 End Class

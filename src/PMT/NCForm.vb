@@ -64,7 +64,7 @@ Namespace PMT
         End Sub
 
         Public Sub HilfeAufrufen()
-            Dim helpFile As String = FlexGridHelpers.Format & FlexGridHelpers.ColorNames(31105)
+            Dim helpFile As String = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(31105)
             Help.ShowHelp(Me, helpFile)
         End Sub
 
@@ -74,7 +74,7 @@ Namespace PMT
             ' If the helpers are not ready, this falls back to the topic id from UiDefaults
             ' instead of the built help file path.
             If FlexGridHelpers.IsReady Then
-                helpFile = FlexGridHelpers.Format & FlexGridHelpers.ColorNames(31105)
+                helpFile = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(31105)
                 Help.ShowHelp(Me, helpFile)
             Else
                 Help.ShowHelp(Me, UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

@@ -14,7 +14,7 @@ Partial Public Class NEHnonPertub
     Public Sub HilfeAufrufen()
         Dim sDateiname As String
 
-        sDateiname = FlexGridHelpers.HelpFilePath & FlexGridHelpers.HelpTopicTable(25230)
+        sDateiname = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(25230)
         Help.ShowHelp(Me, sDateiname)
     End Sub
 
@@ -27,7 +27,7 @@ Partial Public Class NEHnonPertub
         If Not FlexGridHelpers.AutoSave Then
             Help.ShowHelp(Me, UiDefaults.ContentTopic, HelpNavigator.TopicId, LookupByIndex(202968))
         Else
-            sName = FlexGridHelpers.HelpFilePath & FlexGridHelpers.HelpTopicTable(25230)
+            sName = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(25230)
             Help.ShowHelp(Me, sName)
         End If
     End Sub

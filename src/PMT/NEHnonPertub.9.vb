@@ -88,7 +88,7 @@ Partial Public Class NEHnonPertub
                 ' FilterIndex is 1-based and follows the order of the entries in the dialog
                 ' filter. That filter and the Select Case must list the formats in the same order.
                 format = GetImageFormat(dlg.FilterIndex)
-                SaveGanttImage(PomGantt1, dlg.FileName, AppSettings.UiDefaults.LevelCount, AppSettings.UiDefaults.SlotCount, format)
+                SaveGanttImage(PomGantt1, dlg.FileName, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount, format)
             End If
         End If
 

@@ -60,7 +60,7 @@ Partial Public Class NIPPA
 
     Public Sub HilfeAufrufen()
         ' Both parts are joined as they are, with no separator added.
-        Dim helppath As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23600)
+        Dim helppath As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23600)
         Me.Process_Hilfe(helppath)
 
     End Sub

@@ -105,7 +105,7 @@ Partial Public Class NewsVenderVertragRuecknahme
 
     Sub HilfeAufrufen()
         Dim VORWAHLAlt As String
-        VORWAHLAlt = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27810)
+        VORWAHLAlt = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27810)
         Help.ShowHelp(Me, VORWAHLAlt)
     End Sub
 
@@ -117,7 +117,7 @@ Partial Public Class NewsVenderVertragRuecknahme
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
             Exit Sub
         Else
-            s = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27810)
+            s = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27810)
         End If
 
         Help.ShowHelp(Me, s)

@@ -28,7 +28,7 @@ Partial Public Class PMTMain
         Try
             ' The list is cleared before the refresh. If the refresh throws, the exception is
             ' swallowed and the list may stay empty or only partly filled.
-            ClearCollection(AppResources.FontDefaults.Favorites)
+            ClearCollection(Geometry.UiDefaults.Favorites)
 
             Favoritenaktualisieren()
         Catch ex As Exception
@@ -79,100 +79,100 @@ Partial Public Class PMTMain
         ' All 16 slots are always written. Slot n takes item n of the 1-based collection only when
         ' the count exceeds n - 1. With 3 favourites, slots 1 to 3 hold them and slots 4 to 16 get
         ' empty strings; items past the sixteenth are never written.
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 0 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 0 Then
             WriteXmlAttribute(writer, GetItemByIndex(235706), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235706), GetCollectionItem(AppResources.FontDefaults.Favorites, 1).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235706), GetCollectionItem(Geometry.UiDefaults.Favorites, 1).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 1 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 1 Then
             WriteXmlAttribute(writer, GetItemByIndex(235722), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235722), GetCollectionItem(AppResources.FontDefaults.Favorites, 2).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235722), GetCollectionItem(Geometry.UiDefaults.Favorites, 2).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 2 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 2 Then
             WriteXmlAttribute(writer, GetItemByIndex(235738), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235738), GetCollectionItem(AppResources.FontDefaults.Favorites, 3).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235738), GetCollectionItem(Geometry.UiDefaults.Favorites, 3).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 3 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 3 Then
             WriteXmlAttribute(writer, GetItemByIndex(235754), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235754), GetCollectionItem(AppResources.FontDefaults.Favorites, 4).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235754), GetCollectionItem(Geometry.UiDefaults.Favorites, 4).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 4 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 4 Then
             WriteXmlAttribute(writer, GetItemByIndex(235770), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235770), GetCollectionItem(AppResources.FontDefaults.Favorites, 5).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235770), GetCollectionItem(Geometry.UiDefaults.Favorites, 5).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 5 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 5 Then
             WriteXmlAttribute(writer, GetItemByIndex(235786), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235786), GetCollectionItem(AppResources.FontDefaults.Favorites, 6).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235786), GetCollectionItem(Geometry.UiDefaults.Favorites, 6).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 6 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 6 Then
             WriteXmlAttribute(writer, GetItemByIndex(235802), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235802), GetCollectionItem(AppResources.FontDefaults.Favorites, 7).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235802), GetCollectionItem(Geometry.UiDefaults.Favorites, 7).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 7 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 7 Then
             WriteXmlAttribute(writer, GetItemByIndex(235818), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235818), GetCollectionItem(AppResources.FontDefaults.Favorites, 8).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235818), GetCollectionItem(Geometry.UiDefaults.Favorites, 8).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 8 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 8 Then
             WriteXmlAttribute(writer, GetItemByIndex(235834), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235834), GetCollectionItem(AppResources.FontDefaults.Favorites, 9).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235834), GetCollectionItem(Geometry.UiDefaults.Favorites, 9).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 9 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 9 Then
             WriteXmlAttribute(writer, GetItemByIndex(235850), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235850), GetCollectionItem(AppResources.FontDefaults.Favorites, 10).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235850), GetCollectionItem(Geometry.UiDefaults.Favorites, 10).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 10 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 10 Then
             WriteXmlAttribute(writer, GetItemByIndex(235868), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235868), GetCollectionItem(AppResources.FontDefaults.Favorites, 11).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235868), GetCollectionItem(Geometry.UiDefaults.Favorites, 11).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 11 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 11 Then
             WriteXmlAttribute(writer, GetItemByIndex(235886), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235886), GetCollectionItem(AppResources.FontDefaults.Favorites, 12).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235886), GetCollectionItem(Geometry.UiDefaults.Favorites, 12).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 12 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 12 Then
             WriteXmlAttribute(writer, GetItemByIndex(235904), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235904), GetCollectionItem(AppResources.FontDefaults.Favorites, 13).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235904), GetCollectionItem(Geometry.UiDefaults.Favorites, 13).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 13 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 13 Then
             WriteXmlAttribute(writer, GetItemByIndex(235922), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235922), GetCollectionItem(AppResources.FontDefaults.Favorites, 14).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235922), GetCollectionItem(Geometry.UiDefaults.Favorites, 14).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 14 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 14 Then
             WriteXmlAttribute(writer, GetItemByIndex(235940), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235940), GetCollectionItem(AppResources.FontDefaults.Favorites, 15).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235940), GetCollectionItem(Geometry.UiDefaults.Favorites, 15).ToString())
         End If
 
-        If GetCollectionCount(AppResources.FontDefaults.Favorites) <= 15 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 15 Then
             WriteXmlAttribute(writer, GetItemByIndex(235958), "")
         Else
-            WriteXmlAttribute(writer, GetItemByIndex(235958), GetCollectionItem(AppResources.FontDefaults.Favorites, 16).ToString())
+            WriteXmlAttribute(writer, GetItemByIndex(235958), GetCollectionItem(Geometry.UiDefaults.Favorites, 16).ToString())
         End If
 
         WriteXmlEndElement(writer)

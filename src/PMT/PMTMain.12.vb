@@ -12,7 +12,7 @@ Partial Public Class PMTMain
         Try
             ' The favourites group is assumed to sit at index 0. If the control has no groups,
             ' this throws, the outer Catch swallows it, and nothing is rebuilt.
-            Me.C1TileControlMain.Groups.RemoveAt(0)
+            Me.C1TileControl1.Groups.RemoveAt(0)
             Dim FavGroup As New C1.Win.C1Tile.Group
             With FavGroup
                 .Name = "Favoriten"
@@ -20,9 +20,9 @@ Partial Public Class PMTMain
                 .Tiles.Clear()
                 Try
 
-                    If AppSettings.UiDefaults.FavoriteColumns.Count > 0 Then
-                        For i As Integer = 1 To AppSettings.UiDefaults.FavoriteColumns.Count
-                            Dim Spalte As String = AppSettings.UiDefaults.FavoriteColumns(i).ToString
+                    If Geometry.UiDefaults.Favorites.Count > 0 Then
+                        For i As Integer = 1 To Geometry.UiDefaults.Favorites.Count
+                            Dim Spalte As String = Geometry.UiDefaults.Favorites(i).ToString
                             ' This is a case-sensitive substring test. Any column whose name
                             ' contains "ES", "W" or "ADRTO" anywhere gets no tile.
                             If Not (Spalte.Contains("ES") Or Spalte.Contains("W") Or Spalte.Contains("ADRTO")) Then
@@ -33,7 +33,7 @@ Partial Public Class PMTMain
                                     ' The lookup key is upper-cased. If the lookup fails, the tile
                                     ' keeps the raw column name as its text and an empty second
                                     ' line.
-                                    Dim feldwert As Global.AppResources.FlexGridHelpers.StartupState = Global.AppResources.FlexGridHelpers.Handlers(Spalte.ToUpper())
+                                    Dim feldwert As Global.Helpers.FlexGridHelpers.StartupState = Global.Helpers.FlexGridHelpers.Handlers(Spalte.ToUpper())
                                     scode = feldwert.ThirdValue
                                     tname = feldwert.FourthValue
                                 Catch ex As Exception
@@ -47,13 +47,13 @@ Partial Public Class PMTMain
                                     ' Colours brighter than the ScaleFactor threshold go on a
                                     ' black background. Others go on white, and HotPink and
                                     ' DeepSkyBlue are then shown as black text instead.
-                                    If AppSettings.UiDefaults.RedColor.GetBrightness > Global.AppResources.FlexGridHelpers.ScaleFactor Then
+                                    If Geometry.UiDefaults.RedColor.GetBrightness > Global.Helpers.FlexGridHelpers.ScaleFactor Then
                                         .BackColor = Color.Black
-                                        .ForeColor = AppSettings.UiDefaults.RedColor
+                                        .ForeColor = Geometry.UiDefaults.RedColor
                                     Else
                                         .BackColor = Color.White
-                                        .ForeColor = AppSettings.UiDefaults.RedColor
-                                        Select Case AppSettings.UiDefaults.RedColor.Name
+                                        .ForeColor = Geometry.UiDefaults.RedColor
+                                        Select Case Geometry.UiDefaults.RedColor.Name
                                             Case "HotPink", "DeepSkyBlue"
                                                 .ForeColor = Color.Black
                                         End Select
@@ -70,7 +70,7 @@ Partial Public Class PMTMain
                 End Try
             End With
             ' The group is put back at index 0 so that the next refresh removes this same group.
-            Me.C1TileControlMain.Groups.Insert(0, FavGroup)
+            Me.C1TileControl1.Groups.Insert(0, FavGroup)
         Catch ex As Exception
         End Try
     End Sub
@@ -82,13 +82,13 @@ Partial Public Class PMTMain
         Dim y As Integer
 
         If Me.WindowState = FormWindowState.Maximized Then
-            AppSettings.UiDefaults.IsMaximized = True
+            Geometry.UiDefaults.IsMaximized = True
         Else
-            AppSettings.UiDefaults.IsMaximized = False
+            Geometry.UiDefaults.IsMaximized = False
         End If
         ' The font size is the product of the two scale settings, so changing either one resizes
         ' all tile text.
-        Me.C1TileControlMain.Font = New Font("Microsoft Sans Serif", AppSettings.UiDefaults.Scale13 * AppSettings.UiDefaults.Scale1Point1)
+        Me.C1TileControl1.Font = New Font("Microsoft Sans Serif", Geometry.UiDefaults.Scale13 * Geometry.UiDefaults.Scale1Point1)
 
         myarea = SystemInformation.WorkingArea
         newSize = New Size(1680, 1024)
@@ -99,9 +99,9 @@ Partial Public Class PMTMain
             y = 0
             Me.Location = New Point(x, y)
             Me.Size = newSize
-            AppSettings.UiDefaults.LargeSize = newSize
+            Geometry.UiDefaults.LargeSize = newSize
         Else
-            AppSettings.UiDefaults.LargeSize = Me.Size
+            Geometry.UiDefaults.LargeSize = Me.Size
         End If
     End Sub
 
@@ -134,11 +134,11 @@ Partial Public Class PMTMain
     End Function
 
     Private Sub OnPrimaryActionClick(ByVal sender As Object, ByVal e As EventArgs)
-        My.Forms.GanttView.ShowDialog(Me)
+        ShowFormDialog(GetGanttView(GetDefaultScreen()), Me)
     End Sub
 
     Private Sub OnSecondaryActionClick(ByVal sender As Object, ByVal e As EventArgs)
-        My.Forms.FlowView.ShowDialog(Me)
+        ShowFormDialog(GetFlowView(GetDefaultScreen()), Me)
     End Sub
 
     Public Sub SetFormIcon()
@@ -147,17 +147,17 @@ Partial Public Class PMTMain
     End Sub
 
     Private Sub OnViewModeChanged(ByVal sender As Object, ByVal e As EventArgs)
-        My.Forms.Optionen.OptionTabs.TabIndex = 2
-        My.Forms.Optionen.ShowDialog()
+        GetOptionen(GetDefaultScreen()).OptionTabs.TabIndex = 2
+        ShowDialogForm(GetOptionen(GetDefaultScreen()))
 
     End Sub
 
     Private Sub OnExportClick(ByVal sender As Object, ByVal e As EventArgs)
-        My.Forms.MmsView.Show()
+        ShowControl(GetMmsView(GetDefaultScreen()))
     End Sub
 
     Private Sub OnRefreshClick(ByVal sender As Object, ByVal e As EventArgs)
-        My.Forms.NewsVendorReturn.ShowDialog()
+        ShowDialogForm(GetNewsVendorReturn(GetDefaultScreen()))
 
     End Sub
 
@@ -167,7 +167,7 @@ Partial Public Class PMTMain
     End Sub
 
     Private Sub OnFormActivated(ByVal sender As Object, ByVal e As EventArgs)
-        Me.C1SizerMain.Grid.Rows(0).Size = 64
+        Me.C1Sizer1.Grid.Rows(0).Size = 64
         Me.Panel1.Visible = True
     End Sub
 
@@ -184,33 +184,33 @@ Partial Public Class PMTMain
 
     Private Sub UpdateTileLayout(ByVal sender As Object, ByVal e As EventArgs)
         ' A square sizer counts as horizontal.
-        If Me.C1SizerMain.Height <= Me.C1SizerMain.Width Then
-            Me.C1TileControlMain.Orientation = LayoutOrientation.Horizontal
+        If Me.C1Sizer1.Height <= Me.C1Sizer1.Width Then
+            Me.C1TileControl1.Orientation = LayoutOrientation.Horizontal
         Else
-            Me.C1TileControlMain.Orientation = LayoutOrientation.Vertical
+            Me.C1TileControl1.Orientation = LayoutOrientation.Vertical
         End If
-        AppSettings.UiDefaults.LargeSize = Me.Size
-        AppSettings.UiDefaults.OriginPoint = Me.Location
+        Geometry.UiDefaults.LargeSize = Me.Size
+        Geometry.UiDefaults.OriginPoint = Me.Location
     End Sub
 
     Private Function GetTileBounds(ByVal row As Integer, ByVal column As Integer) As Rectangle
 
         ' A cell is where a row band and a column band overlap. The result is an empty rectangle
         ' if they do not meet.
-        Return Rectangle.Intersect(Me.C1SizerMain.Grid.Rows(row).Bounds, Me.C1SizerMain.Grid.Columns(column).Bounds)
+        Return Rectangle.Intersect(Me.C1Sizer1.Grid.Rows(row).Bounds, Me.C1Sizer1.Grid.Columns(column).Bounds)
 
     End Function
 
     Private Sub OnToggleSidebarClick(ByVal sender As Object, ByVal e As EventArgs)
-        If AppSettings.UiDefaults.TilesVisible = True Then
-            Me.C1TileControlMain.Visible = False
-            AppSettings.UiDefaults.TilesVisible = False
+        If Geometry.UiDefaults.TilesVisible = True Then
+            Me.C1TileControl1.Visible = False
+            Geometry.UiDefaults.TilesVisible = False
         Else
-            Me.C1TileControlMain.Visible = True
-            AppSettings.UiDefaults.TilesVisible = True
+            Me.C1TileControl1.Visible = True
+            Geometry.UiDefaults.TilesVisible = True
         End If
         ' Row 0 is collapsed in both branches. OnFormActivated sets it back to 64.
-        Me.C1SizerMain.Grid.Rows(0).Size = 0
+        Me.C1Sizer1.Grid.Rows(0).Size = 0
     End Sub
 
     Private Sub OnNoOpClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -260,7 +260,7 @@ Partial Public Class PMTMain
                 ' The last character of the line after the match is dropped. The remaining text
                 ' becomes the executable path used below.
                 Location = Version.Substring(0, Version.Length - 1)
-                Global.AppResources.FlexGridHelpers.Label = Location
+                Global.Helpers.FlexGridHelpers.Label = Location
             Else
                 Return False
             End If
@@ -273,7 +273,7 @@ Partial Public Class PMTMain
             Dim pipStartInfo As New ProcessStartInfo
             Dim p As New Process()
             With p.StartInfo
-                .FileName = Global.AppResources.FlexGridHelpers.Label
+                .FileName = Global.Helpers.FlexGridHelpers.Label
                 .UseShellExecute = False
                 .RedirectStandardInput = True
                 .RedirectStandardOutput = True

@@ -25,7 +25,7 @@ Partial Class PMTMain
     End Sub
 
     Private Sub RunThirdAction(sender As Object, e As EventArgs)
-        ImportSettingsFromXml()
+        ImportFavoritesFromXml()
     End Sub
 
     Private Sub RunFourthAction(sender As Object, e As EventArgs)

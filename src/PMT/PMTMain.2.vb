@@ -25,10 +25,10 @@ Partial Public Class PMTMain
         dd = CType(CType(children, Collection(Of BaseElement))(0), TextElement)
         Dim dd2 As New TextElement
         dd2 = CType(CType(children, Collection(Of BaseElement))(1), TextElement)
-        SetTextElementFontSize(dd, CSng(AppSettings.UiDefaults.Scale13))
-        SetTextElementFontSize(dd2, CSng(AppSettings.UiDefaults.Scale8))
+        SetTextElementFontSize(dd, CSng(Geometry.UiDefaults.Scale13))
+        SetTextElementFontSize(dd2, CSng(Geometry.UiDefaults.Scale8))
 
-        titleScale = AppSettings.UiDefaults.Scale13
+        titleScale = Geometry.UiDefaults.Scale13
         ' Select Case on a Double matches exact values only, so a scale such as 12.5 takes the
         ' Case Else size.
         Select Case titleScale
@@ -43,7 +43,7 @@ Partial Public Class PMTMain
                 SetTileCellWidth(tiles, 144)
         End Select
 
-        subScale = AppSettings.UiDefaults.Scale8
+        subScale = Geometry.UiDefaults.Scale8
         ' This multiplies the cell size already chosen from Scale13, so it must run after that
         ' block. For example, Scale13 = 10 and Scale8 = 8 give 100 × 120 scaled to 110 × 132.
         Select Case subScale

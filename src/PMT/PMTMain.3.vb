@@ -224,22 +224,22 @@ Partial Public Class PMTMain
 
         End Select
 
-        Me.TileControl1.BackColor = Geometry.UiDefaults.MintCreamColor
-        Me.TileControl1.TileBackColor = Back_Color
-        Me.TileControl1.CheckBackColor = Check_Color
-        Me.TileControl1.HotBackColor = Hot_Color
-        Me.TileControl1.HotCheckBackColor = HotCheck_Color
+        Me.C1TileControl1.BackColor = Geometry.UiDefaults.MintCreamColor
+        Me.C1TileControl1.TileBackColor = Back_Color
+        Me.C1TileControl1.CheckBackColor = Check_Color
+        Me.C1TileControl1.HotBackColor = Hot_Color
+        Me.C1TileControl1.HotCheckBackColor = HotCheck_Color
 
         ' Color equality also compares known-colour identity, so Color.FromArgb(255, 255, 255)
         ' would not match here. Only case 19's Color.White takes this branch and gets black group
         ' titles.
         If Back_Color = Color.White Then
-            Me.TileControl1.GroupForeColor = Color.Black
+            Me.C1TileControl1.GroupForeColor = Color.Black
         Else
-            Me.TileControl1.GroupForeColor = Back_Color
+            Me.C1TileControl1.GroupForeColor = Back_Color
         End If
 
-        Me.TileControl1.TileBorderColor = Rand_Color
+        Me.C1TileControl1.TileBorderColor = Rand_Color
 
         ' RedColor and WhiteColor are overwritten with the theme's tile and text colours whatever
         ' they are. They must be set before the tile loop below, which reads them back.
@@ -249,7 +249,7 @@ Partial Public Class PMTMain
         ' Only tiles already in a group are recoloured here. A tile added later gets these colours
         ' only if it reads them itself.
         Dim aTile As Tile
-        For Each aGroup As C1.Win.C1Tile.Group In TileControl1.Groups
+        For Each aGroup As C1.Win.C1Tile.Group In C1TileControl1.Groups
             For Each aTile In aGroup.Tiles
                 aTile.BackColor = Geometry.UiDefaults.RedColor
                 aTile.ForeColor = Geometry.UiDefaults.WhiteColor

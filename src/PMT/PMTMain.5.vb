@@ -144,85 +144,85 @@ Partial Public Class PMTMain
         ' however many labels exist. The list is read from index 1. A test of "count <= n" leaves
         ' label n+1 empty. For example, with three labels, slots 1 to 3 hold them and slots 4 to
         ' 16 are empty strings. Labels past the sixteenth are never saved.
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 0 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 0 Then
             WriteXmlAttribute(file, GetItemByIndex(235706), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235706), GetCollectionItem(Geometry.UiDefaults.LabelList, 1).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235706), GetCollectionItem(Geometry.UiDefaults.Favorites, 1).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 1 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 1 Then
             WriteXmlAttribute(file, GetItemByIndex(235722), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235722), GetCollectionItem(Geometry.UiDefaults.LabelList, 2).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235722), GetCollectionItem(Geometry.UiDefaults.Favorites, 2).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 2 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 2 Then
             WriteXmlAttribute(file, GetItemByIndex(235738), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235738), GetCollectionItem(Geometry.UiDefaults.LabelList, 3).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235738), GetCollectionItem(Geometry.UiDefaults.Favorites, 3).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 3 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 3 Then
             WriteXmlAttribute(file, GetItemByIndex(235754), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235754), GetCollectionItem(Geometry.UiDefaults.LabelList, 4).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235754), GetCollectionItem(Geometry.UiDefaults.Favorites, 4).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 4 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 4 Then
             WriteXmlAttribute(file, GetItemByIndex(235770), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235770), GetCollectionItem(Geometry.UiDefaults.LabelList, 5).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235770), GetCollectionItem(Geometry.UiDefaults.Favorites, 5).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 5 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 5 Then
             WriteXmlAttribute(file, GetItemByIndex(235786), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235786), GetCollectionItem(Geometry.UiDefaults.LabelList, 6).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235786), GetCollectionItem(Geometry.UiDefaults.Favorites, 6).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 6 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 6 Then
             WriteXmlAttribute(file, GetItemByIndex(235802), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235802), GetCollectionItem(Geometry.UiDefaults.LabelList, 7).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235802), GetCollectionItem(Geometry.UiDefaults.Favorites, 7).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 7 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 7 Then
             WriteXmlAttribute(file, GetItemByIndex(235818), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235818), GetCollectionItem(Geometry.UiDefaults.LabelList, 8).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235818), GetCollectionItem(Geometry.UiDefaults.Favorites, 8).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 8 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 8 Then
             WriteXmlAttribute(file, GetItemByIndex(235834), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235834), GetCollectionItem(Geometry.UiDefaults.LabelList, 9).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235834), GetCollectionItem(Geometry.UiDefaults.Favorites, 9).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 9 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 9 Then
             WriteXmlAttribute(file, GetItemByIndex(235850), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235850), GetCollectionItem(Geometry.UiDefaults.LabelList, 10).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235850), GetCollectionItem(Geometry.UiDefaults.Favorites, 10).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 10 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 10 Then
             WriteXmlAttribute(file, GetItemByIndex(235868), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235868), GetCollectionItem(Geometry.UiDefaults.LabelList, 11).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235868), GetCollectionItem(Geometry.UiDefaults.Favorites, 11).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 11 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 11 Then
             WriteXmlAttribute(file, GetItemByIndex(235886), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235886), GetCollectionItem(Geometry.UiDefaults.LabelList, 12).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235886), GetCollectionItem(Geometry.UiDefaults.Favorites, 12).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 12 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 12 Then
             WriteXmlAttribute(file, GetItemByIndex(235904), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235904), GetCollectionItem(Geometry.UiDefaults.LabelList, 13).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235904), GetCollectionItem(Geometry.UiDefaults.Favorites, 13).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 13 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 13 Then
             WriteXmlAttribute(file, GetItemByIndex(235922), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235922), GetCollectionItem(Geometry.UiDefaults.LabelList, 14).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235922), GetCollectionItem(Geometry.UiDefaults.Favorites, 14).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 14 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 14 Then
             WriteXmlAttribute(file, GetItemByIndex(235940), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235940), GetCollectionItem(Geometry.UiDefaults.LabelList, 15).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235940), GetCollectionItem(Geometry.UiDefaults.Favorites, 15).ToString())
         End If
-        If GetCollectionCount(Geometry.UiDefaults.LabelList) <= 15 Then
+        If GetCollectionCount(Geometry.UiDefaults.Favorites) <= 15 Then
             WriteXmlAttribute(file, GetItemByIndex(235958), "")
         Else
-            WriteXmlAttribute(file, GetItemByIndex(235958), GetCollectionItem(Geometry.UiDefaults.LabelList, 16).ToString())
+            WriteXmlAttribute(file, GetItemByIndex(235958), GetCollectionItem(Geometry.UiDefaults.Favorites, 16).ToString())
         End If
         WriteXmlEndElement(file)
 

@@ -17,8 +17,8 @@ Partial Public Class PMTMain
         QATCaptionAusQATID = ""
         Try
             For i As Integer = 1 To 100
-                If AppResources.FontDefaults.QATID(i) = ID Then
-                    QATCaptionAusQATID = AppResources.FontDefaults.QATCaption(i)
+                If ModulRibbonName(i) = ID Then
+                    QATCaptionAusQATID = ModulRibbonCaption(i)
                     Exit For
                 End If
             Next
@@ -33,8 +33,8 @@ Partial Public Class PMTMain
             ' Only slots 1 to 100 are checked and the first match wins; exceptions are swallowed,
             ' so the result stays empty.
             For i As Integer = 1 To 100
-                If AppResources.FontDefaults.QATCaption(i) = zzz Then
-                    QATCaptionAusModulTitel = AppResources.FontDefaults.QATCaption(i)
+                If ModulRibbonCaption(i) = zzz Then
+                    QATCaptionAusModulTitel = ModulRibbonCaption(i)
                     Exit For
                 End If
             Next

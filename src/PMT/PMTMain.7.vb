@@ -214,67 +214,67 @@ Namespace PMT
                                                 ' in with "AB". Entries are only added here, never
                                                 ' cleared, so a second call appends to the existing
                                                 ' list.
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235722)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235738)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235754)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235770)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235786)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235802)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235818)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235834)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235850)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235868)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235886)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235904)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235922)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235940)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                         Case GetItemByIndex(235958)
                                             If reader.Value <> "" Then
-                                                Geometry.UiDefaults.ItemList.Add(reader.Value, UCase(Trim(reader.Value)))
+                                                Geometry.UiDefaults.Favorites.Add(reader.Value, UCase(Trim(reader.Value)))
                                             End If
                                     End Select
                                 Loop
@@ -288,8 +288,8 @@ Namespace PMT
                 End While
                 ' These follow-up steps run only when the entire file was read without an
                 ' exception; any failure above skips them as well as the remaining settings.
-                RunStartupA()
-                RunStartupB()
+                TileAendern()
+                Favoritenaktualisieren()
                 reader.Close()
 
             Catch ex As Exception

@@ -59,7 +59,7 @@ Namespace PMT
             ' FlexGridHelpers.IsReady.
             Try
                 If Helpers.FlexGridHelpers.IsReady Then
-                    Dim helpPath As String = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(10000))
+                    Dim helpPath As String = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(10000))
                     ShowHelpTopic(Me, helpPath)
                 Else
                     ShowHelpNavigator(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

@@ -102,6 +102,7 @@ Partial Public Class PMTMain
 
         ' This call is required by the designer.
         InitializeComponent()
+        WireEvents()
         ' These are set unconditionally, so no switch can turn them on.
         Geometry.UiDefaults.RememberLayout = False
         Geometry.UiDefaults.EnableLogging = False

@@ -46,7 +46,7 @@ Partial Public Class PMTMain
     Public Sub HilfeAufrufen()
         ' The help target is Format followed by entry 10000 of ColorNames; OnHelpRequested builds
         ' the same string.
-        Dim _moduleid As String = FlexGridHelpers.Format & FlexGridHelpers.ColorNames(10000)
+        Dim _moduleid As String = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(10000)
         Help.ShowHelp(Me, _moduleid)
     End Sub
 
@@ -61,7 +61,7 @@ Partial Public Class PMTMain
         End If
 
         Dim strModuleID As String
-        strModuleID = FlexGridHelpers.Format & FlexGridHelpers.ColorNames(10000)
+        strModuleID = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(10000)
         Help.ShowHelp(Me, strModuleID)
     End Sub
 

@@ -23,7 +23,7 @@ Partial Public Class RCPSPinventory
         ' Name edits are stored without a numeric check and return early, so they skip the chart
         ' redraw and result reset below.
         If GetValidateEditColumn(e) = 0 And GetValidateEditRow(e) <= _activityCount Then
-            DirectCast(AppSettings.UiDefaults.LabelTexts, Object())(GetValidateEditRow(e)) = ConvertToString2(LateGetMember(LateGetMember(sender, Nothing, GetResourceByIndex(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceByIndex(2510), New Object() {}, Nothing, Nothing, Nothing))
+            DirectCast(Geometry.UiDefaults.LabelTexts, Object())(GetValidateEditRow(e)) = ConvertToString2(LateGetMember(LateGetMember(sender, Nothing, GetResourceByIndex(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceByIndex(2510), New Object() {}, Nothing, Nothing, Nothing))
             Exit Sub
         End If
 
@@ -39,9 +39,9 @@ Partial Public Class RCPSPinventory
 
             Select Case column
                 Case 0
-                    DirectCast(AppSettings.UiDefaults.LabelTexts, Object())(index) = ConvertToString2(LateGetMember(LateGetMember(sender, Nothing, GetResourceByIndex(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceByIndex(2510), New Object() {}, Nothing, Nothing, Nothing))
+                    DirectCast(Geometry.UiDefaults.LabelTexts, Object())(index) = ConvertToString2(LateGetMember(LateGetMember(sender, Nothing, GetResourceByIndex(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceByIndex(2510), New Object() {}, Nothing, Nothing, Nothing))
                 Case 1
-                    DirectCast(AppSettings.UiDefaults.Factors, Single())(index) = ReadFloat(ConvertToString2(LateGetMember(LateGetMember(sender, Nothing, GetResourceByIndex(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceByIndex(2510), New Object() {}, Nothing, Nothing, Nothing)))
+                    DirectCast(Geometry.UiDefaults.Factors, Single())(index) = ReadFloat(ConvertToString2(LateGetMember(LateGetMember(sender, Nothing, GetResourceByIndex(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceByIndex(2510), New Object() {}, Nothing, Nothing, Nothing)))
                 Case 3
                     ' A start value is stored only for rows up to _resourceCount. Other rows in
                     ' this column change nothing but still redraw.
@@ -76,7 +76,7 @@ Partial Public Class RCPSPinventory
             Variances(index) = 0
             Residuals(index) = 0
             GetResultGrid(Me)
-            SetGridCell(GetResultGrid(Me), index, 0, DirectCast(AppSettings.UiDefaults.LabelTexts, Object())(index))
+            SetGridCell(GetResultGrid(Me), index, 0, DirectCast(Geometry.UiDefaults.LabelTexts, Object())(index))
         Next
 
         GetResultGrid(Me)

@@ -23,7 +23,7 @@ Namespace PMT
             PrintToFile(a, New Object() {GetResourceByIndex(25450)})
             PrintToFile(a, New Object() {GetResourceByIndex(25518)})
             PrintToFile(a, New Object() {GetResourceByIndex(263312)})
-            i = CStr(LeftTrimString(ConcatThreeStrings(GetResourceByIndex(25590), FormatValue(AppSettings.UiDefaults.MaxIndex, GetResourceByIndex(2254)), GetResourceByIndex(25648))))
+            i = CStr(LeftTrimString(ConcatThreeStrings(GetResourceByIndex(25590), FormatValue(Geometry.UiDefaults.MaxIndex, GetResourceByIndex(2254)), GetResourceByIndex(25648))))
             PrintToFile(a, New Object() {i})
             ' This count header must match the number of resource blocks the loop below writes.
             i = CStr(LeftTrimString(ConcatThreeStrings(GetResourceByIndex(181472), FormatValue(_resourceCount, GetResourceByIndex(2254)), GetResourceByIndex(181524))))
@@ -53,11 +53,11 @@ Namespace PMT
 
             ' The loop covers activities 1 to MaxIndex, matching the count written in the header.
             ' Each per-activity array needs an index MaxIndex.
-            For b = 1 To AppSettings.UiDefaults.MaxIndex
+            For b = 1 To Geometry.UiDefaults.MaxIndex
                 PrintToFile(a, New Object() {GetResourceByIndex(25742)})
                 PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(25766), FormatValue(b, GetResourceByIndex(2254)), GetResourceByIndex(25806))})
-                PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(33960), ConvertWithConverterAlt(DirectCast(AppSettings.UiDefaults.LabelTexts, Object())(b)), GetResourceByIndex(46280))})
-                PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(25838), FormatValue(DirectCast(AppSettings.UiDefaults.Factors, Single())(b), GetResourceByIndex(2440)), GetResourceByIndex(25898))})
+                PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(33960), ConvertWithConverterAlt(DirectCast(Geometry.UiDefaults.LabelTexts, Object())(b)), GetResourceByIndex(46280))})
+                PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(25838), FormatValue(DirectCast(Geometry.UiDefaults.Factors, Single())(b), GetResourceByIndex(2440)), GetResourceByIndex(25898))})
                 PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(263452), FormatValue(ActivityDurations(b), GetResourceByIndex(2254)), GetResourceByIndex(263510))})
                 PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(263560), FormatValue(ActivityFinishes(b), GetResourceByIndex(2254)), GetResourceByIndex(263618))})
                 PrintToFile(a, New Object() {GetResourceByIndex(263668)})
@@ -72,8 +72,8 @@ Namespace PMT
                 PrintToFile(a, New Object() {GetResourceByIndex(264000)})
                 ' Column 1 and column 2 of Sizes are written as two separate lines for each
                 ' activity.
-                PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(34016), FormatValue(GetMatrixValue(AppSettings.UiDefaults.Sizes, b, 1), GetResourceByIndex(2440)), GetResourceByIndex(47298))})
-                PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(34092), FormatValue(GetMatrixValue(AppSettings.UiDefaults.Sizes, b, 2), GetResourceByIndex(2440)), GetResourceByIndex(47338))})
+                PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(34016), FormatValue(GetMatrixValue(Geometry.UiDefaults.Sizes, b, 1), GetResourceByIndex(2440)), GetResourceByIndex(47298))})
+                PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(34092), FormatValue(GetMatrixValue(Geometry.UiDefaults.Sizes, b, 2), GetResourceByIndex(2440)), GetResourceByIndex(47338))})
                 PrintToFile(a, New Object() {GetResourceByIndex(26110)})
             Next b
             PrintToFile(a, New Object() {GetResourceByIndex(26136)})
@@ -82,16 +82,16 @@ Namespace PMT
             ' Links are numbered consecutively from 1 across all activities. For example, 2
             ' successors on activity 1 and 1 on activity 3 give link numbers 1, 2 and 3.
             ' Afterwards LinkCount holds the total.
-            AppSettings.UiDefaults.LinkCount = 0
-            For b = 1 To AppSettings.UiDefaults.MaxIndex
-                If DirectCast(AppSettings.UiDefaults.ChildCounts, Integer())(b) > 0 Then
-                    For e = 1 To DirectCast(AppSettings.UiDefaults.ChildCounts, Integer())(b)
-                        AppSettings.UiDefaults.LinkCount = AppSettings.UiDefaults.LinkCount + 1
+            Geometry.UiDefaults.LinkCount = 0
+            For b = 1 To Geometry.UiDefaults.MaxIndex
+                If DirectCast(Geometry.UiDefaults.ChildCounts, Integer())(b) > 0 Then
+                    For e = 1 To DirectCast(Geometry.UiDefaults.ChildCounts, Integer())(b)
+                        Geometry.UiDefaults.LinkCount = Geometry.UiDefaults.LinkCount + 1
                         PrintToFile(a, New Object() {GetResourceByIndex(34318)})
-                        PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(25766), FormatValue(AppSettings.UiDefaults.LinkCount, GetResourceByIndex(2254)), GetResourceByIndex(33940))})
+                        PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(25766), FormatValue(Geometry.UiDefaults.LinkCount, GetResourceByIndex(2254)), GetResourceByIndex(33940))})
                         PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(34348), FormatValue(b, GetResourceByIndex(2254)), GetResourceByIndex(34388))})
                         ' Ranks(b, e) is the e-th successor of activity b.
-                        PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(34408), FormatValue(GetMatrixValue(AppSettings.UiDefaults.Ranks, b, e), GetResourceByIndex(2254)), GetResourceByIndex(34446))})
+                        PrintToFile(a, New Object() {ConcatThreeStrings(GetResourceByIndex(34408), FormatValue(GetMatrixValue(Geometry.UiDefaults.Ranks, b, e), GetResourceByIndex(2254)), GetResourceByIndex(34446))})
                         PrintToFile(a, New Object() {GetResourceByIndex(34530)})
                     Next e
                 End If
@@ -103,7 +103,7 @@ Namespace PMT
             CloseFiles(New Integer() {a})
 
             ' This is reached only if every write above succeeded.
-            AppSettings.UiDefaults.ShowWarnings2 = False
+            Geometry.UiDefaults.ShowWarnings2 = False
         End Sub
 
     End Class

@@ -18,7 +18,7 @@ Partial Public Class RCPSPinventory
 
 #Region "Hilfe"
     Public Sub HilfeAufrufen()
-        Dim IndexKey As String = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.Format, Global.Helpers.FlexGridHelpers.ColorNames(25500)))
+        Dim IndexKey As String = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(25500)))
         ShowHelpTopic(Me, IndexKey)
     End Sub
 
@@ -27,7 +27,7 @@ Partial Public Class RCPSPinventory
 
         ' When not ready, help opens by fixed topic id instead of the index key.
         If Global.Helpers.FlexGridHelpers.IsReady Then
-            IndexKey = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.Format, Global.Helpers.FlexGridHelpers.ColorNames(25500)))
+            IndexKey = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(25500)))
             ShowHelpTopic(Me, IndexKey)
 
         Else

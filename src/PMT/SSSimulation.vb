@@ -20,7 +20,7 @@ Partial Public Class SSSimul
     Public Sub HilfeAufrufen()
         ' The help path joins the help file path with topic table entry 26900. OnHelpRequested
         ' builds the same path, so any change to the key must be made in both places.
-        Dim helpUrl As String = CStr(ConcatStrings(FlexGridHelpers.HelpFilePath, FlexGridHelpers.HelpTopicTable(26900)))
+        Dim helpUrl As String = CStr(ConcatStrings(FlexGridHelpers.HelpFilePath, FlexGridHelpers.ColorNames(26900)))
         ShowControlHelp(Me, helpUrl)
     End Sub
 
@@ -29,7 +29,7 @@ Partial Public Class SSSimul
         ' With AutoSave set, F1 opens the same topic as HilfeAufrufen. Otherwise the topic is
         ' chosen by ID from localized resource 287480 through HelpNavigator.TopicId.
         If FlexGridHelpers.AutoSave Then
-            helpUrl = CStr(ConcatStrings(FlexGridHelpers.HelpFilePath, FlexGridHelpers.HelpTopicTable(26900)))
+            helpUrl = CStr(ConcatStrings(FlexGridHelpers.HelpFilePath, FlexGridHelpers.ColorNames(26900)))
             ShowControlHelp(Me, helpUrl)
         Else
             ShowControlHelpNavigated(Me, UiDefaults.ContentTopic, System.Windows.Forms.HelpNavigator.TopicId, GetLocalizedResource(287480))

@@ -76,7 +76,7 @@ Partial Public Class SampleSizeForm
 
     Public Sub HilfeAufrufen()
         Dim HelpFile As String
-        HelpFile = Global.AppResources.FlexGridHelpers.Format & Global.AppResources.FlexGridHelpers.ColorNames(26300)
+        HelpFile = Global.Helpers.FlexGridHelpers.HelpFilePath & Global.Helpers.FlexGridHelpers.ColorNames(26300)
         System.Windows.Forms.Help.ShowHelp(Me, HelpFile)
     End Sub
 
@@ -84,12 +84,12 @@ Partial Public Class SampleSizeForm
     Private Sub HandleHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
         Dim HelpFile As String
 
-        If Global.AppResources.FlexGridHelpers.IsReady Then
-            HelpFile = Global.AppResources.FlexGridHelpers.Format & Global.AppResources.FlexGridHelpers.ColorNames(26300)
+        If Global.Helpers.FlexGridHelpers.IsReady Then
+            HelpFile = Global.Helpers.FlexGridHelpers.HelpFilePath & Global.Helpers.FlexGridHelpers.ColorNames(26300)
             System.Windows.Forms.Help.ShowHelp(Me, HelpFile)
         Else
             ' Used when FlexGridHelpers is not ready.
-            System.Windows.Forms.Help.ShowHelp(Me, AppSettings.UiDefaults.ContentTopic, HelpNavigator.TopicId, 41012)
+            System.Windows.Forms.Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, 41012)
         End If
     End Sub
 
@@ -106,7 +106,7 @@ Partial Public Class SampleSizeForm
         Dim fld7 As C1FlexGrid
 
         If e.KeyChar = Chr(27) Then Exit Sub
-        If Not AppSettings.UiDefaults.showHelpHints Then Exit Sub
+        If Not Geometry.UiDefaults.showHelpHints Then Exit Sub
 
         Key = e.KeyChar
         ' Up divides back by the same 1.1, so one step each way returns close to the old size,

@@ -97,7 +97,7 @@ Partial Public Class SilvMeal
     End Sub
 
     Public Sub HilfeAufrufen()
-        Dim strHelp As String = ConcatenateTwoStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(24420))
+        Dim strHelp As String = ConcatenateTwoStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(24420))
         ShowControlHelp(Me, strHelp)
     End Sub
 
@@ -111,7 +111,7 @@ Partial Public Class SilvMeal
         If Not Helpers.FlexGridHelpers.IsReady Then
             ShowControlHelpNavigator(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, CreateLookupValue(276802))
         Else
-            strHelp = ConcatenateTwoStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(24420))
+            strHelp = ConcatenateTwoStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(24420))
             ShowControlHelp(Me, strHelp)
         End If
     End Sub

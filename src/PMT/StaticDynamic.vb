@@ -22,7 +22,7 @@ Namespace PMT
         Public Sub HilfeAufrufen()
             ' Help path is Format joined with ColorNames entry 27100; OnHelpRequested builds the
             ' same string, so both open the same topic.
-            Dim helpUrl As String = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27100))
+            Dim helpUrl As String = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27100))
             Help.ShowHelp(Me, helpUrl)
         End Sub
 
@@ -31,7 +31,7 @@ Namespace PMT
             ' When IsReady is false, help falls back to the ContentTopic ID instead of the built
             ' path.
             If Helpers.FlexGridHelpers.IsReady Then
-                helpUrl = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27100))
+                helpUrl = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27100))
                 Help.ShowHelp(Me, helpUrl)
             Else
                 Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

@@ -11,7 +11,7 @@ Partial Class StaticUncertainty
     ''' together they must form one valid help file path or URL.
     ''' </summary>
     Public Sub HilfeAufrufen()
-        Dim a As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27110)
+        Dim a As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27110)
         ' Passing Me makes this form the parent of the help window.
         Help.ShowHelp(Me, a)
     End Sub

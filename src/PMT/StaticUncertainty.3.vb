@@ -11,7 +11,7 @@ Partial Public Class StaticUncertainty
 #Region "Form Events"
     Private Sub StaticUncertainty_HelpRequested(sender As Object, hlpevent As HelpEventArgs)
         If Helpers.FlexGridHelpers.IsReady Then
-            Help.ShowHelp(Me, Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27110))
+            Help.ShowHelp(Me, Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27110))
         Else
             ' When the helpers are not ready, this fixed topic is opened instead.
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "Introduction/Static_uncertainty_distributions.htm")

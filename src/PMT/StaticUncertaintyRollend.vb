@@ -11,7 +11,7 @@ Partial Class StaticUncertaintyRollend
     ''' IsReady first.
     ''' </summary>
     Public Sub HilfeAufrufen()
-        Dim helpPath As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27110)
+        Dim helpPath As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27110)
         Help.ShowHelp(Me, helpPath)
     End Sub
 
@@ -21,7 +21,7 @@ Partial Class StaticUncertaintyRollend
     ''' </summary>
     Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
         If Helpers.FlexGridHelpers.IsReady Then
-            Dim helpPath As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27110)
+            Dim helpPath As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27110)
             Help.ShowHelp(Me, helpPath)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

@@ -121,7 +121,7 @@ Partial Public Class StaticWarte
 
     Public Sub HilfeAufrufen()
         Dim FormularIndex As String
-        FormularIndex = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27200))
+        FormularIndex = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27200))
         Help.ShowHelp(Me, FormularIndex)
 
     End Sub
@@ -130,7 +130,7 @@ Partial Public Class StaticWarte
         ' When IsReady is false the help path is not built, and F1 opens the fixed content topic
         ' by TopicId instead.
         If Helpers.FlexGridHelpers.IsReady Then
-            FormularIndex = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27200))
+            FormularIndex = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27200))
             Help.ShowHelp(Me, FormularIndex)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, System.Windows.Forms.HelpNavigator.TopicId, "")

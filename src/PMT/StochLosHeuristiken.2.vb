@@ -92,13 +92,13 @@ Partial Public Class StochLosHeuristiken
 
     Public Sub HilfeAufrufen()
         ' Always opens the html path, without the IsReady check that F1 help makes.
-        Dim helpPath As String = CStr(FlexGridHelpers.Format & FlexGridHelpers.ColorNames(27120))
+        Dim helpPath As String = CStr(FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(27120))
         Help.ShowHelp(Me, helpPath)
     End Sub
 
     Private Sub HandleHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
         If FlexGridHelpers.IsReady Then 'Hilfetext vorhanden, als html
-            Dim helpPath As String = CStr(FlexGridHelpers.Format & FlexGridHelpers.ColorNames(27120))
+            Dim helpPath As String = CStr(FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(27120))
             Help.ShowHelp(Me, helpPath)
         Else
             ' Without html help, opens the content topic file at the resolved topic id.

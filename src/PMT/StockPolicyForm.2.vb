@@ -11,13 +11,13 @@ Partial Public Class StockPolicyForm
 
     Public Sub HilfeAufrufen()
         Dim Hilfe As String
-        Hilfe = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26100)
+        Hilfe = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26100)
         Me.ShowHelp(Hilfe)
     End Sub
     Private Sub HandleHelpRequested(sender As Object, hlpevent As HelpEventArgs)
         Dim Hilfe As String
         If Helpers.FlexGridHelpers.IsReady = True Then
-            Hilfe = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26100)
+            Hilfe = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26100)
             Me.ShowHelp(Hilfe)
             hlpevent.Handled = True
         Else

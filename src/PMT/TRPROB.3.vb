@@ -86,7 +86,7 @@ Partial Public Class TRPROB
 #Region "Hilfe"
     Public Sub HilfeAufrufen()
         Dim HelpFile As String
-        HelpFile = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.Format, Global.Helpers.FlexGridHelpers.ColorNames(34100)))
+        HelpFile = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(34100)))
         Call ShowContextHelp(Me, HelpFile)
     End Sub
 
@@ -97,7 +97,7 @@ Partial Public Class TRPROB
             Call ShowContextHelpNavigated(Me, Global.Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceString(299888))
             Exit Sub
         End If
-        HelpFile = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.Format, Global.Helpers.FlexGridHelpers.ColorNames(34100)))
+        HelpFile = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(34100)))
         Call ShowContextHelp(Me, HelpFile)
     End Sub
 #End Region

@@ -131,14 +131,14 @@ Partial Public Class Talteno
     End Sub
 
     Public Sub HilfeAufrufen()
-        Dim Sprache As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23100)
+        Dim Sprache As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23100)
         Call Help.ShowHelp(Me, Sprache)
     End Sub
 
     Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
         Dim Sprache As String
         If Helpers.FlexGridHelpers.IsReady Then
-            Sprache = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23100)
+            Sprache = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23100)
             Call Help.ShowHelp(Me, Sprache)
         Else
             ' Without the ready flag, it opens a topic by ID instead of the help file.

@@ -50,7 +50,7 @@ Partial Public Class Trasub1
 
     Public Sub HilfeAufrufen()
         Dim strTitle As String
-        strTitle = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12245)
+        strTitle = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12245)
         ShowHelpTopic(Me, strTitle)
     End Sub
 
@@ -59,7 +59,7 @@ Partial Public Class Trasub1
         If Not Helpers.FlexGridHelpers.IsReady Then
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "1201")
         Else
-            strTitle = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(12245)
+            strTitle = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12245)
             ShowHelpTopic(Me, strTitle)
         End If
     End Sub

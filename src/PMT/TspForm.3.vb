@@ -134,7 +134,7 @@ Partial Public Class TspForm
 #End Region
 
     Public Sub HilfeAufrufen()
-        Dim helpFile As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(25220)
+        Dim helpFile As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(25220)
         Help.ShowHelp(Me, helpFile)
     End Sub
 
@@ -142,7 +142,7 @@ Partial Public Class TspForm
     Private Overloads Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
         Dim helpFile As String
         If Helpers.FlexGridHelpers.IsReady Then
-            helpFile = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(25220)
+            helpFile = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(25220)
             Help.ShowHelp(Me, helpFile)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")

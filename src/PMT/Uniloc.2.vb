@@ -196,7 +196,7 @@ Partial Public Class Uniloc
     ''' </summary>
     Public Sub HilfeAufrufen()
         Dim strHelpFile As String =
- ConcatTwo(Helpers.FlexGridHelpers.Format,
+ ConcatTwo(Helpers.FlexGridHelpers.HelpFilePath,
  Helpers.FlexGridHelpers.ColorNames(11110))
 
         Call ShowHelpTopic(Me, strHelpFile)
@@ -216,7 +216,7 @@ Partial Public Class Uniloc
         End If
 
 
-        strHelpFile = ConcatTwo(Helpers.FlexGridHelpers.Format,
+        strHelpFile = ConcatTwo(Helpers.FlexGridHelpers.HelpFilePath,
             Helpers.FlexGridHelpers.ColorNames(11110))
         Call ShowHelpTopic(Me, strHelpFile)
 

@@ -9,7 +9,7 @@ Partial Class Warte
     Public Sub HilfeAufrufen()
         ' This path is built the same way as in HandleHelpRequested, so change both together or
         ' the two help entry points will diverge.
-        Dim helpPath As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(33100)
+        Dim helpPath As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(33100)
         Help.ShowHelp(Me, helpPath)
     End Sub
 
@@ -19,7 +19,7 @@ Partial Class Warte
     ''' </summary>
     Private Sub HandleHelpRequested(sender As Object, hlpevent As HelpEventArgs)
         If Helpers.FlexGridHelpers.IsReady Then
-            Dim helpPath As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(33100)
+            Dim helpPath As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(33100)
             Help.ShowHelp(Me, helpPath)
         Else
             ' With TopicId, ContentTopic is the help file and the looked-up resource is the topic

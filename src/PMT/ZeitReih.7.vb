@@ -102,14 +102,14 @@ Partial Public Class ZeitReih
 
     Public Sub HilfeAufrufen()
         Dim stpfHilfestring As String
-        stpfHilfestring = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23240)
+        stpfHilfestring = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23240)
         Help.ShowHelp(Me, stpfHilfestring)
     End Sub
 
     Private Sub ZeitReih_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
         Dim stpfHilfestring As String
         If Helpers.FlexGridHelpers.IsReady Then
-            stpfHilfestring = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(23240)
+            stpfHilfestring = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23240)
             Help.ShowHelp(Me, stpfHilfestring)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, System.Windows.Forms.HelpNavigator.TopicId, BoxInt(309528))

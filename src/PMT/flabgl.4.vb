@@ -22,7 +22,7 @@ Namespace PMT
             ''Returnwerte:	keine
             ''==========================================================================================
 
-            Dim HilfeThema As String = FlexGridHelpers.Format & FlexGridHelpers.ColorNames(13100)
+            Dim HilfeThema As String = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(13100)
             Help.ShowHelp(Me, HilfeThema)
         End Sub
 
@@ -34,7 +34,7 @@ Namespace PMT
                 ' instead of the computed topic.
                 Help.ShowHelp(Me, UiDefaults.ContentTopic, HelpNavigator.TopicId, 59410)
             Else
-                HilfeThema = FlexGridHelpers.Format & FlexGridHelpers.ColorNames(13100)
+                HilfeThema = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(13100)
                 Help.ShowHelp(Me, HilfeThema)
             End If
 

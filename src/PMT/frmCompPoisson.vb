@@ -42,7 +42,7 @@ Partial Public Class frmCompPoisson
     Public Sub HilfeAufrufen()
         ' DirectCast needs ConcatStrings to return a String at runtime. Any other type throws
         ' InvalidCastException.
-        Dim strHilfeNamespace As String = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(26305)), String)
+        Dim strHilfeNamespace As String = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(26305)), String)
         ShowHelpTopic(Me, strHilfeNamespace)
     End Sub
 
@@ -53,7 +53,7 @@ Partial Public Class frmCompPoisson
         If Helpers.FlexGridHelpers.IsReady Then
             ' This is built the same way as in HilfeAufrufen, so both paths open the same topic.
             ' Change both together.
-            strHilfeNamespace = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(26305)), String)
+            strHilfeNamespace = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(26305)), String)
             ShowHelpTopic(Me, strHilfeNamespace)
             Exit Sub
         End If

@@ -387,7 +387,7 @@ Public Class frmHilfeKachel
         ' Two help sources exist. The first is a help file path built from the helper's Format and
         ' ColorNames(10000). Otherwise, the topic "PMT/PMTHilfe.htm" is opened from ContentTopic.
         If Helpers.FlexGridHelpers.IsReady Then
-            Dim Hilfe As String = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(10000)
+            Dim Hilfe As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(10000)
             Help.ShowHelp(Me, Hilfe)
         Else
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "PMT/PMTHilfe.htm")

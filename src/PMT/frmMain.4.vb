@@ -242,7 +242,7 @@ Partial Public Class frmMain
 
     Public Sub HilfeAufrufen()
         Dim LinkToHelp As String
-        LinkToHelp = DirectCast(ConcatStrings(Global.AppResources.FlexGridHelpers.Format, Global.AppResources.FlexGridHelpers.ColorNames(12280)), String)
+        LinkToHelp = DirectCast(ConcatStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(12280)), String)
         ShowHelpTopic(Me, LinkToHelp)
     End Sub
 
@@ -252,13 +252,13 @@ Partial Public Class frmMain
     Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
         Dim helpFile As String
 
-        If Global.AppResources.FlexGridHelpers.IsReady Then
+        If Global.Helpers.FlexGridHelpers.IsReady Then
             ' Show table of contents of help file.
-            helpFile = DirectCast(ConcatStrings(Global.AppResources.FlexGridHelpers.Format, Global.AppResources.FlexGridHelpers.ColorNames(12280)), String)
+            helpFile = DirectCast(ConcatStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(12280)), String)
             ShowHelpTopic(Me, helpFile)
         Else
             ' If the help resource is not ready, help opens by topic ID instead.
-            ShowHelpNavigated(Me, Global.AppSettings.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetLocalizedValue(91202))
+            ShowHelpNavigated(Me, Global.Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetLocalizedValue(91202))
         End If
     End Sub
 

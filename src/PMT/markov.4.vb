@@ -24,7 +24,7 @@ Partial Public Class markov
     Public Sub HilfeAufrufen()
         Dim HelpTopic As String
 
-        HelpTopic = CStr(ConcatStrings(Global.AppResources.FlexGridHelpers.Format, Global.AppResources.FlexGridHelpers.ColorNames(12250)))
+        HelpTopic = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(12250)))
         ShowControlHelp(Me, HelpTopic)
     End Sub
 
@@ -33,11 +33,11 @@ Partial Public Class markov
 
         ' When the helpers are ready, this opens the same topic as HilfeAufrufen. Otherwise the
         ' help file opens at a topic id.
-        If Global.AppResources.FlexGridHelpers.IsReady = True Then
-            HelpTopic = CStr(ConcatStrings(Global.AppResources.FlexGridHelpers.Format, Global.AppResources.FlexGridHelpers.ColorNames(12250)))
+        If Global.Helpers.FlexGridHelpers.IsReady = True Then
+            HelpTopic = CStr(ConcatStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(12250)))
             ShowControlHelp(Me, HelpTopic)
         Else
-            Help.ShowHelp(Me, Global.AppSettings.UiDefaults.ContentTopic, HelpNavigator.TopicId, LookupItem(170266))
+            Help.ShowHelp(Me, Global.Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, LookupItem(170266))
         End If
     End Sub
 
@@ -53,7 +53,7 @@ Partial Public Class markov
         End If
 
         ' The zoom keys act only while showHelpHints is True.
-        If Global.AppSettings.UiDefaults.showHelpHints = False Then
+        If Global.Geometry.UiDefaults.showHelpHints = False Then
             Exit Sub
         End If
 

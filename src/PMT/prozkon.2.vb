@@ -49,7 +49,7 @@ Namespace PMT
         'Die Hilfe wird aufgerufen.
         Public Sub HilfeAufrufen()
             Dim hilfepfad As String
-            hilfepfad = Global.AppResources.FlexGridHelpers.Format & Global.AppResources.FlexGridHelpers.ColorNames(31200)
+            hilfepfad = Global.Helpers.FlexGridHelpers.HelpFilePath & Global.Helpers.FlexGridHelpers.ColorNames(31200)
             Help.ShowHelp(Me, hilfepfad)
 
         End Sub
@@ -60,11 +60,11 @@ Namespace PMT
 
             ' Only when IsReady is True is the built path used; otherwise a fixed topic ID is
             ' shown.
-            If (Global.AppResources.FlexGridHelpers.IsReady = True) Then
-                hilfepfad = Global.AppResources.FlexGridHelpers.Format & Global.AppResources.FlexGridHelpers.ColorNames(31200)
+            If (Global.Helpers.FlexGridHelpers.IsReady = True) Then
+                hilfepfad = Global.Helpers.FlexGridHelpers.HelpFilePath & Global.Helpers.FlexGridHelpers.ColorNames(31200)
                 Help.ShowHelp(Me, hilfepfad)
             Else
-                Help.ShowHelp(Me, Global.AppSettings.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+                Help.ShowHelp(Me, Global.Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
             End If
         End Sub
 

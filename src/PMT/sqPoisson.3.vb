@@ -162,7 +162,7 @@ Namespace PMT
         Public Sub HilfeAufrufen()
 
             'HilfeAufrufen
-            Dim hilfePfad As String = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27300))
+            Dim hilfePfad As String = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27300))
             Help.ShowHelp(Me, hilfePfad)
 
         End Sub
@@ -171,7 +171,7 @@ Namespace PMT
 
             If Helpers.FlexGridHelpers.IsReady Then
                 Dim hilfePfad As String
-                hilfePfad = CStr(Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(27300))
+                hilfePfad = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27300))
                 Help.ShowHelp(Me, hilfePfad)
             Else
                 Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, CreateMenuEntry(279442))

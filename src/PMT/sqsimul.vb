@@ -16,7 +16,7 @@ Partial Public Class sqsimul
     ''' Opens help from the composed help text whether or not the helpers report ready.
     ''' </summary>
     Public Sub HilfeAufrufen()
-        Dim HilfeText As String = CStr(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(26700)))
+        Dim HilfeText As String = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(26700)))
         ShowControlHelp(Me, HilfeText)
     End Sub
 
@@ -27,7 +27,7 @@ Partial Public Class sqsimul
         If Helpers.FlexGridHelpers.IsReady = False Then
             ShowControlHelpWithNavigator(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetCaqrcObject(285818))
         Else
-            HilfeText = CStr(ConcatStrings(Helpers.FlexGridHelpers.Format, Helpers.FlexGridHelpers.ColorNames(26700)))
+            HilfeText = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(26700)))
             ShowControlHelp(Me, HilfeText)
         End If
 

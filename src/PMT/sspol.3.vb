@@ -34,7 +34,7 @@ Partial Public Class sspol
         Dim j As Integer
 
         j = 0
-        ServiceLevelGrid.AddItem((Format(j, "0") & ": ") + AppSettings.UiDefaults.ColumnSeparator + Format(z, "0.00"))
+        ServiceLevelGrid.AddItem((Format(j, "0") & ": ") + Geometry.UiDefaults.ColumnSeparator + Format(z, "0.00"))
 
         Do
             j += 1
@@ -50,7 +50,7 @@ Partial Public Class sspol
                 ' 0.1, a message is shown and z keeps its last logged value.
                 If j <= 20 Then
                     z = z_neu
-                    ServiceLevelGrid.AddItem((Format(j, "0") & ": ") + AppSettings.UiDefaults.ColumnSeparator + Format(z, "0.00"))
+                    ServiceLevelGrid.AddItem((Format(j, "0") & ": ") + Geometry.UiDefaults.ColumnSeparator + Format(z, "0.00"))
                 Else
                     MsgBox("Nach deutscher Norm zu langsames Verfahren", MsgBoxStyle.Critical, Me.Text)
                     Exit Do
@@ -109,18 +109,18 @@ Partial Public Class sspol
     End Function
 
     Public Sub HilfeAufrufen()
-        Dim Hilfedatei As String = AppResources.FlexGridHelpers.Format & AppResources.FlexGridHelpers.ColorNames(26910)
+        Dim Hilfedatei As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26910)
         System.Windows.Forms.Help.ShowHelp(Me, Hilfedatei)
     End Sub
 
     Private Sub HandleHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
         Dim Hilfedatei As String
-        If Not AppResources.FlexGridHelpers.IsReady Then
+        If Not Helpers.FlexGridHelpers.IsReady Then
             ' Without a ready help file, topic id "10" of the content topic opens instead.
-            Help.ShowHelp(Me, AppSettings.UiDefaults.ContentTopic, HelpNavigator.TopicId, "10")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "10")
             Exit Sub
         Else
-            Hilfedatei = AppResources.FlexGridHelpers.Format & AppResources.FlexGridHelpers.ColorNames(26910)
+            Hilfedatei = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26910)
         End If
         System.Windows.Forms.Help.ShowHelp(Me, Hilfedatei)
     End Sub
@@ -132,7 +132,7 @@ Partial Public Class sspol
 
         ' Escape never resizes.
         If eventArgs.KeyChar = ChrW(27) Then Exit Sub
-        If Not AppSettings.UiDefaults.showHelpHints Then Exit Sub
+        If Not Geometry.UiDefaults.showHelpHints Then Exit Sub
 
         keyAscii = eventArgs.KeyChar
 

@@ -127,7 +127,7 @@ Partial Public Class tspol
 
     Public Sub HilfeAufrufen()
         Dim a As String
-        a = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26200)
+        a = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26200)
         Help.ShowHelp(Me, a)
     End Sub
 
@@ -136,7 +136,7 @@ Partial Public Class tspol
         If Not Helpers.FlexGridHelpers.IsReady Then
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, CStr(1))
         Else
-            a = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26200)
+            a = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26200)
             Help.ShowHelp(Me, a)
         End If
     End Sub

@@ -9,7 +9,7 @@ Partial Public Class tssimul
     Public Sub HilfeAufrufen()
         Dim itmp As String
 
-        itmp = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26800)
+        itmp = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26800)
         Call ShowHelpTopic(Me, itmp)
 
     End Sub
@@ -19,7 +19,7 @@ Partial Public Class tssimul
         ' When IsReady is true, this opens the same topic as HilfeAufrufen; otherwise it navigates
         ' to ContentTopic by topic id.
         If Helpers.FlexGridHelpers.IsReady Then
-            itmp = Helpers.FlexGridHelpers.Format & Helpers.FlexGridHelpers.ColorNames(26800)
+            itmp = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26800)
             Call ShowHelpTopic(Me, itmp)
         Else
             Call ShowHelpNavigated(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceByIndex(302964))

@@ -30,6 +30,7 @@ Module BorderRenderer
     Public PaletteColor20 As Color = UiDefaults.DefaultColor
     Public PaletteColor21 As Color = UiDefaults.DefaultColor
     Public PaletteColor22 As Color = Color.White
+    Public PaletteHighlightColor As Color = UiDefaults.DefaultColor
     ''' <summary>
     ''' pe must be a Graphics, or each CType throws InvalidCastException. Edges are drawn at p+width
     ''' and y+height, so the outline spans width+1 by height+1 pixels.
