@@ -2,7 +2,7 @@ Namespace AppResources
     ''' <summary>
     ''' Values that the screens share for the whole run: one copy each, the last write wins.
     ''' </summary>
-    Friend Module FontDefaults
+    Partial Friend Module FontDefaults
         ''' <summary>
         ''' The settings marker of the previous start (PMTMain.RunStartupChecks).
         ''' </summary>

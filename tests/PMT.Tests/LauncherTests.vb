@@ -1,0 +1,29 @@
+Imports C1.Win.C1Tile
+
+' The launcher (issue 2). A test creates PMTMain itself, so it begins behind the licence gate,
+' which runs only at the program's start (My.MyApplication.OnCreateMainForm).
+Public Class LauncherTests
+
+    Private Shared Function ModuleTiles(main As PMT.PMTMain) As List(Of Tile)
+        Return main.C1TileControl1.Groups.Cast(Of Group)().SelectMany(Function(g) g.Tiles.Cast(Of Tile)()).ToList()
+    End Function
+
+    <Fact>
+    Public Sub LauncherShowsATilePerModule()
+        TestApp.StartWithoutArguments()
+        Using main As New PMT.PMTMain()
+            main.Show()
+            Application.DoEvents()
+            Dim tiles = ModuleTiles(main)
+            Assert.Equal(71, tiles.Count)
+            Assert.Contains(tiles, Function(t) t.Text = Helpers.FlexGridHelpers.GetItemByIndex(2158))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LicenceChecksRefuseWithoutAKey()
+        Assert.False(Licensing2.LicenseManager.IsValidKey(Licensing2.LicenseManager.GetLicenseKey()))
+        Assert.False(Licensing2.LicenseManager.GetLicensed())
+        Assert.False(Cryptography2.KeyCipher.IsValid("not a signed key"))
+    End Sub
+End Class
