@@ -440,7 +440,10 @@ Namespace Global.C1.Win.C1FlexGrid
                     Dim cd = cells(c)
                     If cd Is Nothing Then Continue For
                     If (flags And ClearFlags.Content) <> 0 Then cd.Value = Nothing : cd.Check = CheckEnum.None
-                    If (flags And ClearFlags.Style) <> 0 Then cd.Style = Nothing
+                    If (flags And ClearFlags.Style) <> 0 AndAlso cd.Style IsNot Nothing Then
+                        cd.Style._cellRefs -= 1
+                        cd.Style = Nothing
+                    End If
                     If (flags And ClearFlags.UserData) <> 0 Then cd.UserData = Nothing
                     If cd.IsEmpty Then cells(c) = Nothing
                 Next
@@ -467,7 +470,10 @@ Namespace Global.C1.Win.C1FlexGrid
         Friend Sub SetCellStyleSilently(row As Integer, col As Integer, style As CellStyle)
             CheckCell(row, col)
             Dim c = CellAt(row, col, style IsNot Nothing)
-            If c IsNot Nothing Then c.Style = style
+            If c Is Nothing OrElse c.Style Is style Then Return
+            If c.Style IsNot Nothing Then c.Style._cellRefs -= 1
+            c.Style = style
+            If style IsNot Nothing Then style._cellRefs += 1
         End Sub
 
         Public Function GetCellCheck(row As Integer, col As Integer) As CheckEnum
@@ -723,13 +729,14 @@ Namespace Global.C1.Win.C1FlexGrid
                 If show AndAlso row >= 0 Then ShowCell(row, col)
                 Return True
             End If
+            ' A Before… handler cannot move the selection itself; After… handlers can.
             If _inSelectionChange Then Return False
+            Dim oldCursor = CursorCell, newCursor = New CellRange(Me, row, col, row, col)
+            Dim oldSel = Selection
+            Dim newSel = New CellRange(Me, row, col, rowSel, colSel)
+            newSel.Normalize()
             _inSelectionChange = True
             Try
-                Dim oldCursor = CursorCell, newCursor = New CellRange(Me, row, col, row, col)
-                Dim oldSel = Selection
-                Dim newSel = New CellRange(Me, row, col, rowSel, colSel)
-                newSel.Normalize()
                 If cursorChanged Then
                     Dim e = New RangeEventArgs(oldCursor, newCursor)
                     OnBeforeRowColChange(e)
@@ -738,22 +745,22 @@ Namespace Global.C1.Win.C1FlexGrid
                 Dim es = New RangeEventArgs(oldSel, newSel)
                 OnBeforeSelChange(es)
                 If es.Cancel Then Return False
-                If cursorChanged Then
-                    If IsEditing AndAlso Not FinishEditing() Then Return False
-                    OnLeaveCell(EventArgs.Empty)
-                End If
-                _row = row : _col = col : _rowSel = rowSel : _colSel = colSel
-                If show AndAlso row >= 0 Then ShowCell(If(rowSel >= 0, rowSel, row), If(colSel >= 0, colSel, col))
-                InvalidateGrid()
-                If cursorChanged Then
-                    OnAfterRowColChange(New RangeEventArgs(oldCursor, newCursor))
-                    OnEnterCell(EventArgs.Empty)
-                End If
-                OnAfterSelChange(New RangeEventArgs(oldSel, newSel))
-                Return True
             Finally
                 _inSelectionChange = False
             End Try
+            If cursorChanged Then
+                If IsEditing AndAlso Not FinishEditing() Then Return False
+                OnLeaveCell(EventArgs.Empty)
+            End If
+            _row = row : _col = col : _rowSel = rowSel : _colSel = colSel
+            If show AndAlso row >= 0 Then ShowCell(If(rowSel >= 0, rowSel, row), If(colSel >= 0, colSel, col))
+            InvalidateGrid()
+            If cursorChanged Then
+                OnAfterRowColChange(New RangeEventArgs(oldCursor, newCursor))
+                OnEnterCell(EventArgs.Empty)
+            End If
+            OnAfterSelChange(New RangeEventArgs(oldSel, newSel))
+            Return True
         End Function
 
         Private Shared Function ClampIndex(value As Integer, coll As RowColCollection) As Integer

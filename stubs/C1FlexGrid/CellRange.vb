@@ -142,17 +142,30 @@ Namespace Global.C1.Win.C1FlexGrid
             End Set
         End Property
 
-        ''' <summary>The range's shared custom style; a new one is made and assigned when there is none.</summary>
+        ''' <summary>
+        ''' The range's custom style, to change the look of these cells: the style the cells share
+        ''' when no cell outside the range uses it, otherwise a new style (a copy of the shared one,
+        ''' if any) that is assigned to the range.
+        ''' </summary>
         Public ReadOnly Property StyleNew As CellStyle
             Get
                 Dim s = Style
-                If s Is Nothing Then
-                    s = Grid().Styles.AddUnique()
-                    Style = s
+                If s Is Nothing OrElse s._cellRefs > CellCount() Then
+                    Dim n = Grid().Styles.AddUnique()
+                    If s IsNot Nothing Then n.CopyFrom(s)
+                    Style = n
+                    s = n
                 End If
                 Return s
             End Get
         End Property
+
+        Private Function CellCount() As Integer
+            Dim g = Grid()
+            Dim rows = Math.Min(BottomRow, g.Rows.Count - 1) - Math.Max(0, TopRow) + 1
+            Dim cols = Math.Min(RightCol, g.Cols.Count - 1) - Math.Max(0, LeftCol) + 1
+            Return Math.Max(0, rows) * Math.Max(0, cols)
+        End Function
 
         ''' <summary>Check box state of the top-left cell; setting applies it to every cell.</summary>
         Public Property Checkbox As CheckEnum

@@ -73,6 +73,8 @@ Namespace Global.C1.Win.C1FlexGrid
         Friend _format As String
         Friend _dataType As Type
         Private ReadOnly _border As CellBorder
+        ''' <summary>Number of cells this style is assigned to (may overcount after rows/columns are removed).</summary>
+        Friend _cellRefs As Integer
 
         Friend Sub New(collection As CellStyleCollection, name As String, basedOn As CellStyle)
             _collection = collection
@@ -209,6 +211,15 @@ Namespace Global.C1.Win.C1FlexGrid
         Public Overrides Function ToString() As String
             Return _name
         End Function
+
+        ''' <summary>Takes over the attributes set on another style.</summary>
+        Friend Sub CopyFrom(other As CellStyle)
+            _basedOn = other._basedOn
+            _backColor = other._backColor : _foreColor = other._foreColor : _font = other._font
+            _textAlign = other._textAlign : _wordWrap = other._wordWrap : _format = other._format
+            _dataType = other._dataType
+            _border._style = other.Border._style : _border._color = other.Border._color : _border._width = other.Border._width
+        End Sub
 
         ' ---- helpers for drawing: attributes explicitly set along a custom style chain ----
 

@@ -172,6 +172,14 @@ Namespace Global.C1.Win.C1FlexGrid
     Partial Public Class C1FlexGridBase
         Private _printer As GridPrinter
 
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing AndAlso _printer IsNot Nothing Then
+                _printer.PrintDocument.Dispose()
+                _printer = Nothing
+            End If
+            MyBase.Dispose(disposing)
+        End Sub
+
         ''' <summary>Print settings (PrintDocument, HeaderFont, FooterFont …).</summary>
         <Browsable(False)>
         Public ReadOnly Property PrintParameters As GridPrinter
