@@ -5,8 +5,9 @@ cd "$(dirname "$0")/.."
 dotnet build tests/PMT.Tests/PMT.Tests.vbproj -v q -nologo 2>&1 | grep -E " error |Warn|rror\(s\)" | sort -u
 [ "${PIPESTATUS[0]}" -eq 0 ] || { echo "0 passed, 1 failed"; exit 1; }
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :97 -screen 0 1680x1050x24 >/dev/null 2>&1 & xvfb=$!
-  export DISPLAY=:97; sleep 1
+  n=90; while [ -e /tmp/.X$n-lock ]; do n=$((n + 1)); done
+  Xvfb :$n -screen 0 1680x1050x24 >/dev/null 2>&1 & xvfb=$!
+  export DISPLAY=:$n; sleep 1
 fi
 export MONO_IOMAP=all
 out=$(mktemp)

@@ -10,6 +10,8 @@ Namespace My
 
         Protected Overrides Sub OnCreateMainForm()
             Dim ergebnis As Boolean
+            ' The licence dialog reads the UI culture from this slot when it is made.
+            Localization.SharedState.SharedSlot001 = System.Globalization.CultureInfo.CurrentUICulture
             Global.My.Forms.PMTMain.Fragen(ergebnis)
             Me.MainForm = Global.My.Forms.PMTMain
         End Sub

@@ -61,11 +61,25 @@ Partial Public Class PMTMain
         AddHandler Me.FormClosing, AddressOf OnFormClosing
         AddHandler Me.HelpRequested, AddressOf OnHelpRequested
         AddHandler Me.Activated, AddressOf OnFormActivated
-        AddHandler Me.Resize, AddressOf OnUpdateLayoutClick
+        AddHandler Me.Resize, AddressOf UpdateTileLayout
+        AddHandler Me.Load, AddressOf ApplyResponsiveLayout
         AddHandler Me.Panel1.Paint, AddressOf PaintTrendArrows
     End Sub
 
+    ''' <summary>
+    ''' The launcher's layout sat in its resource file, which is not in the tree: the window takes
+    ''' the recorded size and the sizer fills it, the theme strip in row 0 above the tiles in row 1.
+    ''' </summary>
+    Private Sub LayoutLauncher()
+        Me.Size = Geometry.UiDefaults.LargeSize
+        C1Sizer1.Dock = DockStyle.Fill
+        Panel1.Bounds = New Rectangle(0, 0, C1Sizer1.ClientSize.Width, 64)
+        C1TileControl1.Bounds = New Rectangle(0, 64, C1Sizer1.ClientSize.Width, C1Sizer1.ClientSize.Height - 64)
+        C1Sizer1.GridDefinition = CStr(64 * 100.0 / C1Sizer1.ClientSize.Height) & ":True:False;" & CStr(100 - 64 * 100.0 / C1Sizer1.ClientSize.Height) & ":False:False;" & vbTab & "100:False:False;"
+    End Sub
+
     Private Sub OnMainFormLoad(ByVal sender As Object, ByVal e As EventArgs)
+        LayoutLauncher()
         OnFormLoad(sender, e)
         Try
             ParseXmlSettings()
