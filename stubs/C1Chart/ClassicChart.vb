@@ -238,6 +238,7 @@ Namespace C1.Win.C1Chart
             p.Position = defaultSide
             If a.AnnoMethod <> AnnotationMethodEnum.Values AndAlso a.ValueLabels.Count > 0 Then
                 p.ValueLabels = a.ValueLabels.Where(Function(v) v.Visible).Select(Function(v) New KeyValuePair(Of Double, String)(v.NumericValue, v.Text)).ToList()
+                p.MixedLabels = a.AnnoMethod = AnnotationMethodEnum.Mixed
             End If
             Return p
         End Function

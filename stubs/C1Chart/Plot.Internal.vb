@@ -133,6 +133,7 @@ Namespace C1.Win.Chart.Internal
         Public Reversed As Boolean
         Public LabelAngle As Double
         Public ValueLabels As List(Of KeyValuePair(Of Double, String))
+        Public MixedLabels As Boolean      ' numbers and ValueLabels together
         Public CategoryLabels As String()
         Public Visible As Boolean = True
         Public IncludeZero As Boolean
@@ -389,6 +390,13 @@ Namespace C1.Win.Chart.Internal
                 For Each kv In ax.ValueLabels
                     If kv.Key >= ax.ActualMin - 0.000000001 AndAlso kv.Key <= ax.ActualMax + 0.000000001 Then res.Add(New AxisLabel With {.Value = kv.Key, .Text = kv.Value})
                 Next
+                If ax.MixedLabels Then
+                    Dim tol = ax.ActualUnit * 0.000001
+                    For Each v In Ticks(ax)
+                        If Not res.Any(Function(l) Math.Abs(l.Value - v) <= tol) Then res.Add(New AxisLabel With {.Value = v, .Text = FormatValue(v, ax.Format, ax.IsDate)})
+                    Next
+                    res.Sort(Function(a, b) a.Value.CompareTo(b.Value))
+                End If
                 Return res
             End If
             If ax.CategoryLabels IsNot Nothing AndAlso ax.CategoryLabels.Length > 0 Then
