@@ -16,7 +16,7 @@ Namespace Global.Lassalle.Flow
     '   a selected link                      → drag adds and moves a bend point (CanStretchLink)
     '   empty space                          → drag draws a node (CanDrawNode), else a rubber band
     '                                          selects (CanMultiSelect); a click clears the selection
-'   Ctrl+click adds to / removes from the selection (CanMultiSelect).
+    '   Ctrl+click adds to / removes from the selection (CanMultiSelect).
     '   Double click on a node or caption edits its text (CanEditContentItem, IsEditable).
     '   Delete removes the selection (DeleteSel); Escape cancels a drag.
     ' The control does its own work first, then raises MouseDown/MouseUp/KeyDown… to the form, so
