@@ -335,8 +335,9 @@ Namespace Global.Lassalle.Flow
             _layoutPending = False
             If IsDisposed Then Return
             Dim ext As SizeF = Extent
-            Dim w As Integer = CInt(Math.Ceiling((ext.Width + _gridSize.Width) * ZoomX))
-            Dim h As Integer = CInt(Math.Ceiling((ext.Height + _gridSize.Height) * ZoomY))
+            ' A few pixels beyond the furthest item, so its outline and arrow heads stay visible.
+            Dim w As Integer = If(ext.Width > 0, CInt(Math.Ceiling(ext.Width * ZoomX)) + 4, 0)
+            Dim h As Integer = If(ext.Height > 0, CInt(Math.Ceiling(ext.Height * ZoomY)) + 4, 0)
             Dim sz As New Size(Math.Max(0, w), Math.Max(0, h))
             If AutoScrollMinSize <> sz Then AutoScrollMinSize = sz
         End Sub
@@ -414,7 +415,8 @@ Namespace Global.Lassalle.Flow
             If r.Width <= 0 OrElse r.Height <= 0 Then Return
             Dim cs As Size = ClientSize
             If cs.Width <= 0 OrElse cs.Height <= 0 Then Return
-            Dim z As Single = Math.Min(cs.Width / r.Width, cs.Height / r.Height)
+            Dim z As Single = Math.Min((cs.Width - 4) / r.Width, (cs.Height - 4) / r.Height)
+            If z <= 0 Then Return
             Zoom = z
             AutoScrollPosition = New Point(CInt(r.X * z), CInt(r.Y * z))
             Invalidate()
@@ -730,8 +732,9 @@ Namespace Global.Lassalle.Flow
         ''' <summary>
         ''' Draws the diagram (only the selected items when selectedOnly) into a new metafile, cut
         ''' to the items' bounds. emfPlus/dual pick EmfPlusOnly, EmfPlusDual or EmfOnly. On Mono,
-        ''' libgdiplus records nothing into metafiles and cannot save them, so there the result is
-        ''' an empty metafile.
+        ''' libgdiplus records nothing into metafiles and cannot save them; there the returned
+        ''' Metafile object carries a bitmap of the diagram instead (see MonoImage), so Save(file,
+        ''' Png/Bmp/Jpeg/Gif) and DrawImage work, while Emf/Wmf saving and metafile-only calls do not.
         ''' </summary>
         Public Function ExportMetafile(selectedOnly As Boolean, emfPlus As Boolean, dual As Boolean) As Metafile
             Dim area As RectangleF = ItemsBounds(selectedOnly)
@@ -753,6 +756,17 @@ Namespace Global.Lassalle.Flow
                 g.TranslateTransform(-area.X, -area.Y)
                 RenderDiagram(g, selectedOnly)
             End Using
+            If MonoImage.IsMono Then
+                Using bmp As New Bitmap(Math.Max(1, CInt(Math.Ceiling(area.Width))), Math.Max(1, CInt(Math.Ceiling(area.Height))))
+                    Using g As Graphics = Graphics.FromImage(bmp)
+                        g.Clear(BackColor)
+                        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+                        g.TranslateTransform(-area.X, -area.Y)
+                        RenderDiagram(g, selectedOnly)
+                    End Using
+                    MonoImage.TakeOverBitmap(mf, bmp)
+                End Using
+            End If
             Return mf
         End Function
 
