@@ -6,75 +6,23 @@ Partial Public Class DiagramForm
     'Wird vom Windows Form-Designer benötigt.
     Private _components As System.ComponentModel.IContainer
 
-    Friend WithEvents Beispiel1ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel3ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel4ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AddFlow1 As Lassalle.Flow.AddFlow
-    Friend WithEvents Beispiel5ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ÖffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Daten0 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents Daten1 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents Daten2 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents List1 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents List20 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents List21 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents Konstanten0 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents Konstanten1 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents Konstanten2 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
     ''' <summary>
     ''' Arrays declared without bounds are Nothing until sized with ReDim or assigned, so indexing
     ''' them first throws NullReferenceException.
     ''' </summary>
     Private _values(,) As Double
-    Private _sampleValues(,) As Double
     Private _rowCount As Integer
     Private _columnCount As Integer
     Private _pageIndex As Integer
     Private _selectedIndex As Integer
     Private _lastIndex As Integer
-    Private _backupRow() As Integer
-    Private _firstCounts() As Integer
-    Private _levels() As Integer
-    Private _basicIndices() As Integer
-    Private _fourthCounts() As Integer
     Private _title As String
     Private _width As Integer
-    Private LayerCount As Integer
-    Private ItemLimit As Integer
-    Private ColumnCount As Integer
     ''' <summary>
     ''' Single keeps about seven significant digits, so a Double stored in these arrays is rounded.
     ''' </summary>
-    Private BlockValues(,,) As Single
-    Private BandValues(,) As Single
-    Private ChannelValues(,) As Single
-    Private Gains(,) As Single
-    Private CellSamples(,,) As Single
-    Private EdgeValues(,) As Single
-    Private MarginValues(,) As Single
-    Private PhaseValues(,) As Single
-    Private Deviations(,) As Single
-    Private Thresholds() As Single
-    Private TiltValues(,) As Single
-    Private Coefficients(,) As Single
-    Private GainValues(,) As Single
-    Private Volumes(,,) As Single
 
-    Private _cubeWeights(,,) As Single
-    Private HasOverride As Boolean
     Private _isDirty As Boolean
     Private _isEnabled As Boolean
     Private _isVisible As Boolean
@@ -114,7 +62,6 @@ Partial Public Class DiagramForm
     Private _cellCount As Integer
     Private _weights() As Double
 
-    Private SelectedFilePath As String
 
     ''' <summary>
     ''' Holds the grid range last chosen, apart from the grid's own current selection.

@@ -30,55 +30,10 @@ Partial Class ExportForm
     ''' WithEvents lets Handles clauses in this class attach to these controls. Assigning a new
     ''' instance moves the handlers to it, and assigning Nothing detaches them.
     ''' </summary>
-    Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
-    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
-    Friend WithEvents DateiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ÖffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BeispieleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel1ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel3ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel4ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel5ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents OptimierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EndeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     ''' <summary>
     ''' Both dialogs are kept for the life of the form and reused. Filter, FileName and
     ''' InitialDirectory from a previous use carry over unless they are set again before ShowDialog.
     ''' </summary>
-    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents C1Sizer1 As C1.Win.C1Sizer.C1Sizer
-    Friend WithEvents TabControl3 As System.Windows.Forms.TabControl
-    Friend WithEvents TabPage8 As System.Windows.Forms.TabPage
-    Friend WithEvents TabPage9 As System.Windows.Forms.TabPage
-    Friend WithEvents TabPage10 As System.Windows.Forms.TabPage
-    Friend WithEvents TabPage11 As System.Windows.Forms.TabPage
-    Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
-    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
-    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
-    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
-    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
-    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
-    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
-    Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
-    Friend WithEvents C1Sizer2 As C1.Win.C1Sizer.C1Sizer
-    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents ProdBox As System.Windows.Forms.TextBox
-    Friend WithEvents PerBox As System.Windows.Forms.TextBox
-    Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents AddFlow1 As Lassalle.Flow.AddFlow
-    Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents ProdBox2 As System.Windows.Forms.TextBox
-    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents C1Sizer3 As C1.Win.C1Sizer.C1Sizer
@@ -105,14 +60,10 @@ Partial Class ExportForm
     Private _stepCount As Integer
     Private _sourceText As String
     Private _lastIndex As Integer
-    Private _columnSum As Integer
-    Private _lastHeight As Integer
-    Private _choiceIndex As Integer
     ''' <summary>
     ''' These flags start out False, and the Integer fields below start at 0, until code assigns
     ''' them.
     ''' </summary>
-    Private _isDragging As Boolean
     Private _isChanged As Boolean
     Private _isValid As Boolean
     Private _isLoaded As Boolean

@@ -53,49 +53,16 @@ Partial Public Class MainForm3
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents DateiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ÖffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BeispieleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel1ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel2ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel3ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Beispiel4ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EndeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
-    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents txtStation As System.Windows.Forms.TextBox
-    Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents txtTaktzeit As System.Windows.Forms.TextBox
-    Friend WithEvents OptionenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ZwischenergebnisseLöschenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SpringereinsatzzeitenZeichnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents glsys As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
-    Friend WithEvents OptimierungToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents VAMHeuristikToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents GAMSDateiErzeugenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents GAMSResultEinlesenToolStripMenuItem2 As ToolStripMenuItem
-    Friend WithEvents PythonModellToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents AMPLDateilokalErzeugenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents PythonToolStripSeparator As ToolStripSeparator
-    Friend WithEvents MIPSeparator As ToolStripSeparator
 
 #Region "Deklarationen allgemein"
     ''' <summary>
     ''' Boolean fields start False, so the form opens with nothing marked as pending, optimised,
     ''' failed or dirty.
     ''' </summary>
-    Private _hasPendingChanges As Boolean
     ''' <summary>
     ''' Integer and Single fields start at zero until code assigns them.
     ''' </summary>
     Private _selectedRow As Integer
-    Private _rowCount As Integer
-    Private _columnCount2 As Integer
     ''' <summary>
     ''' The dictionary starts as Nothing and must be created before records are added; adding an
     ''' existing key raises an exception.
@@ -105,24 +72,11 @@ Partial Public Class MainForm3
     ''' Every array field stays Nothing until it is sized, so indexing one before that raises a
     ''' NullReferenceException.
     ''' </summary>
-    Private _cellValues(,) As Single
-    Private _matrixB(,) As Single
-    Private _assignmentGrid(,) As Integer
-    Private ValueList() As Single
-    Private _scaleFactor As Single
-    Private _columnIndices() As Integer
     Private _selectedRange As C1.Win.C1FlexGrid.CellRange
-    Private _selectedIndex As Integer
-    Private _columnCount As Integer
     Private _currentRow As Integer
     Private _endIndex As Integer
     Private _stepCount As Integer
     Private _rowValues() As Single
-    Private _order() As Integer
-    Private _costs() As Single
-    Private _slotIndices() As Integer
-    Private _rankOrder() As Integer
-    Private _lengths() As Integer
     Private _totalCost As Single
     Private _isOptimized As Boolean
     ''' <summary>
@@ -130,8 +84,6 @@ Partial Public Class MainForm3
     ''' </summary>
     Private _startTicks As Long
     Private _endTicks As Long
-    Private _efficiencyTable(,) As Single
-    Private _costMatrix(,) As Single
     Private _zoomFactor As Single
     ''' <summary>
     ''' Stays Nothing until a path is assigned.
@@ -139,13 +91,6 @@ Partial Public Class MainForm3
     Private _exportPath As String
     Private _loadFailed As Boolean
     Private _elapsedSeconds As Double
-    Private _isDirty As Boolean
-    Private ActiveTabIndex As Integer
-    Private _runningTotal As Single
-    Private _resultMatrix(,) As Single
-    Private _bestMatrix(,) As Single
-    Private _minimum As Single
-    Private _maximum As Single
 #End Region
 
 End Class

@@ -5,33 +5,6 @@ Namespace PMT
 Partial Public Class MainForm4
     Inherits System.Windows.Forms.Form
 
-    Private ColumnValues As Integer()
-    Private ColumnIndices As Integer()
-    Private _labels As String()
-    Private _columnLabels As String()
-    Private _flags As Integer()
-    Private _grid As Integer(,)
-    Private _captionTexts As String()
-    Private _columnLabels2 As String()
-    Private _backupValues As Integer()
-    Private _columnValues As Integer()
-    Private Categories As Integer()
-    Private _maxIndex As Integer
-    Private _limitY As Integer
-    Private BaseOffset As Integer
-    Private ItemCount As Integer
-    Private _rowCount As Integer
-    Private _columnCount As Integer
-    Private _lowerBounds As Single()
-    Private _bottomEdges As Single()
-    Private _angleValues As Single()
-    Private _buffer As Single()
-    Private _nodeSize As Single
-    Private _margin As Single
-    Private _currentLevel As Single
-    Private _maxX As Single
-    Private _minY As Single
-    Private _maxY As Single
 
     Public Sub NamenAktualisieren()
         Dim z, s As Integer

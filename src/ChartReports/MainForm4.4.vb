@@ -8,10 +8,7 @@ Namespace PMT
 Partial Public Class MainForm4
     Inherits System.Windows.Forms.Form
 
-    Private _cellValues(,) As Integer
-    Private ColumnWidths2() As Integer
 
-    Private FirstPassDone As Integer
 
     ''' <summary>
     ''' Writes the grid's counts, labels, widths and cell values as a script file in the user's

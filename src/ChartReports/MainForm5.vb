@@ -5,11 +5,8 @@ Partial Public Class MainForm5
     Inherits Form
 
 #Region "Declarations"
-    Dim _bufferPrimary(), IDForTablesUebergabe(), ObjectTypeFromDB(), _currentRoute() As Integer
-    Dim _rowCount As Integer
-    Dim _currentNode As Integer
+    Dim IDForTablesUebergabe(), ObjectTypeFromDB() As Integer
     Dim GridColSchonAufgemacht As Boolean
-    Dim _costs() As Double
 #End Region
 
     Public Sub NumeinFG(sender As Object, e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)

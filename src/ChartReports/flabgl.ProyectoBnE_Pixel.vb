@@ -5,7 +5,6 @@ Namespace PMT
     Partial Public Class flabgl
         Inherits System.Windows.Forms.Form
 
-        Private NodeSize As Single
 
         ''' <summary>
         ''' Writes the whole diagram as one SVG document to the path strDir. File.CreateText

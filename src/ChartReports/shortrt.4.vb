@@ -8,22 +8,9 @@ Partial Class shortrt
     ''' WithEvents fields: assigning a different instance moves any Handles-clause handlers from the
     ''' old object to the new one. The Get*MenuItem accessors read these fields by name.
     ''' </summary>
-    Friend WithEvents DateiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EditorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents EndeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ÖffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AddFlow1 As Lassalle.Flow.AddFlow
-    Friend WithEvents lblAnzahlKnoten As System.Windows.Forms.Label
     ''' <summary>
     ''' Declared as a TextBox. GetPictureBox and SetTextBoxText both act on it.
     ''' </summary>
-    Friend WithEvents NPbox As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     ''' <summary>
     ''' Every helper below takes Object and casts with DirectCast, so a target of the wrong type

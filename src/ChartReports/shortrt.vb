@@ -2,7 +2,6 @@ Namespace PMT
 Partial Public Class shortrt
     Inherits Form
 
-    Private _columnCount As Integer
 
     Public Sub SaveXMLFile(ByVal PfadDateiName As String)
 

@@ -3,8 +3,6 @@ Partial Class DiagramForm
     Inherits Form
 
 #Region "Structures"
-    Dim ColumnCount As Integer
-    Dim _cubeWeights(,,) As Single
 #End Region
 
 #Region "Sub Bild3D"

@@ -6,8 +6,6 @@ Namespace PMT
 Partial Public Class DiagramForm
     Inherits Form
 
-    Private LayerCount As Integer
-    Private ItemLimit As Integer
 
     Private Sub InitializeGridLayouts(sender As Object, e As EventArgs)
         Dim colIndex As Integer

@@ -4,8 +4,6 @@ Namespace PMT
     Partial Public Class MainForm3
         Inherits System.Windows.Forms.Form
 
-        Private _hasPendingChanges As Boolean
-        Private _currentRow As Integer
 
         Private Sub ImportScheduleData()
 

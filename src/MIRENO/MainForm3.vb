@@ -4,13 +4,6 @@ Namespace PMT
 Partial Public Class MainForm3
 	Inherits System.Windows.Forms.Form
 
-	Private _rowCount As Integer
-	Private _columnCount2 As Integer
-	Private _cellValues(,) As Single
-	Private ValueList() As Single
-	Private _scaleFactor As Single
-	Private _columnIndices() As Integer
-	Private _selectedIndex As Integer
 
 
 	Public Sub FlexchartDrucken()

@@ -4,18 +4,6 @@ Namespace PMT
     Partial Public Class MainForm4
         Inherits Form
 
-        Private _cellValues2(,) As Integer
-        Private FirstPassDone As Integer
-        Private _lowerBounds() As Single
-        Private _bottomEdges() As Single
-        Private _angleValues() As Single
-        Private _buffer() As Single
-        Private _nodeSize As Single
-        Private _margin As Single
-        Private _currentLevel As Single
-        Private _maxX As Single
-        Private _minY As Single
-        Private _maxY As Single
 
         Public Sub BildMitEntfernungen() 'Zeichnet die Maschinenflussmatrix, mit der entsprechenden Rangfolge und den Entfernungen zueinander'
             Dim sourceNode, targetNode As Node

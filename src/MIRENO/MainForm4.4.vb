@@ -3,26 +3,9 @@ Partial Public Class MainForm4
     Inherits System.Windows.Forms.Form
 
     Private _outputBuffer As New System.Text.StringBuilder
-    Private CellValues As Integer(,)
-    Private ColumnWidths As Integer()
-    Private RowValues As Integer()
-    Private _keyNames As String()
-    Private _demandLabels As String()
-    Private _grid As Integer(,)
-    Private _colorTable As Integer(,)
-    Private _captionTexts As String()
-    Private _columnLabels2 As String()
-    Private _backupValues As Integer()
-    Private _columnValues As Integer()
     Private _minimizeTarget As Boolean
-    Private Categories As Integer()
-    Private IsLoaded As Boolean
-    Private _captionFontSize As Single
     Private _startIndices As Integer()
     Private _endIndices As Integer()
-    Private _bitmapData As Integer()
-    Private _minDistance As Single
-    Private _baseScale As Single
 
     Sub New()
 

@@ -7,28 +7,6 @@ Namespace PMT
 Partial Public Class MainForm4
     Inherits Form
 
-    Private _cellValues(,) As Integer
-    Private ColumnValues() As Integer
-    Private ColumnIndices() As Integer
-    Private _labels() As String
-    Private _columnLabels() As String
-    Private ColumnWidths2() As Integer
-    Private _flags() As Integer
-    Private HeaderColumn As Integer
-    Private LastColumn As Integer
-    Private DataStartColumn As Integer
-    Private KeyColumn As Integer
-    Private BaseOffset As Integer
-    Private ItemCount As Integer
-    Private _rowCount As Integer
-    Private _columnCount As Integer
-    Private TotalRowCount As Integer
-    Private TotalColumnCount As Integer
-    Private _maxColumn As Integer
-    Private _totalRowMode As Integer
-    Private HasErrors As Boolean
-    Private _columnIndex2 As Integer
-    Private _columnIndex3 As Integer
 
     ''' <summary>
     ''' The loop counters are the form fields _columnIndex2 and _columnIndex3, and _columnIndex2

@@ -4,16 +4,11 @@ Namespace PMT
 Partial Public Class MainForm5
     Inherits System.Windows.Forms.Form
 
-    Dim _customerCount As Integer
     Dim _bufferPrimary(30) As Integer
     Dim _visited(30) As Integer
-    Dim _improvementCount As Integer
     Dim _distances(30) As Integer
     Dim _currentRoute(30) As Integer
-    Dim _rowCount As Integer
-    Dim _currentNode As Integer
     Dim _fontSize As Single = 8.0!
-    Dim _distanceMatrix(_rowCount, _rowCount) As Double
     Dim _costs(30) As Double
     Dim _exportLevel As Integer = 60
     Dim _maxIterations As Integer = 0

@@ -4,9 +4,6 @@ Namespace PMT
     Partial Public Class TRPROB
         Inherits System.Windows.Forms.Form
 
-        Private _bestValue As Integer
-        Private _currentValue As Integer
-        Private _filePath As String
         Private _cachedValue30 As Object
         Private _cachedValue31 As Object
         Private _cachedValue32 As Object

@@ -5,13 +5,6 @@ Namespace PMT
 Partial Public Class TRPROB
     Inherits System.Windows.Forms.Form
 
-    Private _rowCount As Integer
-    Private _columnCount As Integer
-    Private DefaultLimit As Integer
-    Private RowLimit As Integer
-    Private ColumnLimit As Integer
-    Private _rowIndex As Integer
-    Private _columnIndex As Integer
 
     Public Sub NumeinFG(sender As Object, e As KeyPressEditEventArgs)
         ErrorProvider1.SetError(grd1.Editor, "")

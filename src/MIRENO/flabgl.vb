@@ -7,17 +7,6 @@ Partial Public Class flabgl
 	Inherits System.Windows.Forms.Form
 	
 	Private ValueGrid(,) As Single
-	Private PairFloatGrid(,) As Single
-	Private ItemCounts() As Integer
-	Private LabelValues() As Single
-	Private RowStates() As Integer
-	Private Thresholds() As Single
-	Private ColorIndices() As Integer
-	Private HiddenFlags() As Integer
-	Private _selectedIndex As Integer
-	Private ThresholdIndex As Integer
-	Private ShowValues As Integer
-	Private Priorities() As Integer
 	
 	
 	Private Sub HandleFormLoad2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)

@@ -8,7 +8,6 @@ Namespace PMT
 Partial Public Class shortrt
     Inherits Form
 
-    Dim _columnCount As Integer
 
     Private Sub OnFormLoad2(sender As Object, e As EventArgs)
         ApplyHelperPair(CType(GetContextMenuSourceControl(GetContextMenuStrip(Me)), C1FlexGrid), BoxInt(2540))

@@ -4,15 +4,6 @@ Namespace PMT
 Partial Public Class shortrt
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents glsys As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents list1 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents AddFlowSVGToolstripmenuitem As System.Windows.Forms.ToolStripMenuItem
 
     Private Sub OnFormLoad(sender As Object, e As EventArgs)
         Me.Close()

@@ -9,8 +9,6 @@ Partial Public Class ExportForm
     Inherits Form
 
     Private _lastHeight As Integer
-    Private _cubeValues1(,,) As Single
-    Private _bounds() As Integer
 
     Sub AllesInit()
 

@@ -4,12 +4,6 @@ Namespace PMT
     Partial Public Class ExportForm
         Inherits Form
 
-        Private Matrix(,) As Double
-        Private Slots() As Integer
-        Private Values() As Integer
-        Private Indices() As Integer
-        Private Positions() As Integer
-        Private Flags() As Integer
 
         ''' <summary>
         ''' Returns -1 when no feasible solution exists, 0 at the optimum, 1 when unbounded.

@@ -9,14 +9,12 @@ Namespace PMT
 
         Private _columnSum As Integer
         Private _choiceIndex As Integer
-        Private _cubeValues4 As Single(,,)
 
         Public Sub bild3d()
             Dim i As Integer
             Dim j As Integer
             ' VB bounds are inclusive and every loop starts at 1, so row 0 and column 0 stay
             ' unused. Rows run 1.._columnSum and columns 1.._lastHeight.
-            Dim values(_choiceIndex * _columnSum, _lastHeight) As Double
             ' Rows 1 to _bounds(1) come from the first slice of _cubeValues4.
             For i = 1 To _bounds(1)
                 For j = 1 To _lastHeight

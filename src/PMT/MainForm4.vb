@@ -13,7 +13,6 @@ Partial Public Class MainForm4
     ''' The buffer and every array field below start as Nothing; each must be created before first
     ''' use, or any access throws a NullReferenceException.
     ''' </summary>
-    Private _outputBuffer As StringBuilder
     Private CellValues As Integer(,)
     Private ColumnWidths As Integer()
     Private RowValues As Integer()
@@ -50,7 +49,6 @@ Partial Public Class MainForm4
     Private _maxIndex As Integer
     Private _limitY As Integer
     Private BaseOffset As Integer
-    Private ItemCount As Integer
     Private _rowCount As Integer
     Private _columnCount As Integer
     Private TotalRowCount As Integer

@@ -37,7 +37,6 @@ Partial Public Class MainForm5
     Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents glsys As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents list1 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents AddFlowSVGToolstripmenuitem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NKapBox As System.Windows.Forms.TextBox
@@ -54,11 +53,9 @@ Partial Public Class MainForm5
 
     Private _fleetSize As Integer
     Private _customerCount As Integer
-    Private _bufferPrimary As Integer()
     Private _bufferSecondary As Integer()
     Private _improvementCount As Integer
     Private _routeAssignment As Integer()
-    Private _currentRoute As Integer()
     Private _totalDemand As Integer
     Private _rowCount As Integer
     Private _currentNode As Integer
@@ -74,7 +71,6 @@ Partial Public Class MainForm5
     Private _lastResult As Object
     Private _isPrinted As Boolean
     Private _filePath As String
-    Private _fontSize As Single
     Private _customers As List(Of VrpModel.Customer)
     Private _records As List(Of Routing.CellValue)
     ''' <summary>
@@ -82,13 +78,6 @@ Partial Public Class MainForm5
     ''' and GetUpperBound(1), not with Length.
     ''' </summary>
     Private _distanceMatrix As Double(,)
-    Private _costs As Double()
-    Private _exportLevel As Integer
-    Private _maxIterations As Integer
-    Private _isLoaded As Boolean
-    Private _isDirty As Boolean
-    Private _chartTitle As Object
-    Private _isReady As Boolean
     Private _currentIteration As Integer
     Private _endIndex As Integer
 

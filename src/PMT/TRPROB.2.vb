@@ -6,11 +6,6 @@ Partial Public Class TRPROB
     ''' Indexed from 1, with slot 0 unused. The presets need room for at least 3 rows and 7 columns,
     ''' and the supply and demand arrays need matching bounds.
     ''' </summary>
-    Dim CostMatrix(,) As Integer
-    Dim _rowValues() As Integer
-    Dim _columnValues() As Integer
-    Dim _baseValues() As Integer
-    Dim _defaultValues() As Integer
     Dim _rowCount As Integer
     Dim _columnCount As Integer
     Dim RowLimit As Integer
