@@ -8,39 +8,39 @@ Partial Module pomall
     ''' was disposed.
     ''' </summary>
     Friend Function GetSFLP1Form(a As Object) As Object
-        Return DirectCast(a, My.MyProject.MyForms).SFLP1
+        Return a.MainForm4
     End Function
 
     Friend Function GetCompPoissonForm(a As Object) As Object
-        Return DirectCast(a, My.MyProject.MyForms).frmCompPoisson
+        Return a.frmCompPoisson
     End Function
 
     Friend Function GetMultRegressionForm(a As Object) As Object
-        Return DirectCast(a, My.MyProject.MyForms).MultRegression
+        Return a.MultRegression
     End Function
 
     Friend Function GetPLSPForm(a As Object) As Object
-        Return DirectCast(a, My.MyProject.MyForms).PLSP
+        Return a.GanttChartForm2
     End Function
 
 
     Friend Function GetRsqPolNormForm(a As Object) As Object
-        Return DirectCast(a, My.MyProject.MyForms).rsqpolnorm
+        Return a.rSpolnorm
     End Function
 
     Friend Function GetRsqtSmehrstufigForm(a As Object) As Object
-        Return DirectCast(a, My.MyProject.MyForms).rsqtSmehrstufig
+        Return a.rsqtSmehrstufig
     End Function
 
     Friend Function GetStaticUncertaintyForm(a As Object) As Object
-        Return DirectCast(a, My.MyProject.MyForms).StaticUncertainty
+        Return a.StaticUncertainty
     End Function
 
     Friend Function GetStaticDynamicForm(a As Object) As Object
-        Return DirectCast(a, My.MyProject.MyForms).StaticDynamic
+        Return a.StaticDynamic
     End Function
     Friend Function GetStochLosHeuristikenForm(a As Object) As Object
-        Return DirectCast(a, My.MyProject.MyForms).StochLosHeuristiken
+        Return a.StochLosHeuristiken
     End Function
 
     ''' <summary>

@@ -175,40 +175,40 @@ Partial Module pomall
     ''' background, image-margin line and button highlights stay white.
     ''' </summary>
     Public Sub UpdateClsMenuRendererColors()
-        clsColors.clrHorBG_White = MenuBackgroundFarbe
-        clsColors.clrVerBG_White = Color.White
-        clsColors.clrVerBG_GrayBlue = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor02 = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor16 = Color.White
+        BorderRenderer.PaletteColor15 = MenuBackgroundFarbe
 
-        clsColors.clrVerBG_Shadow = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor17 = MenuBackgroundFarbe
 
-        clsColors.clrHorBG_GrayBlue = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor01 = MenuBackgroundFarbe
 
-        clsColors.clrSubmenuBG = MenuBackgroundFarbe
-        clsColors.clrSelectedBG_Blue = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor03 = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor05 = MenuBackgroundFarbe
 
-        clsColors.clrSelectedBG_Border = Color.White
+        BorderRenderer.PaletteColor10 = Color.White
 
-        clsColors.clrSelectedBG_Drop_Blue = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor07 = MenuBackgroundFarbe
 
-        clsColors.clrSelectedBG_Drop_Border = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor12 = MenuBackgroundFarbe
 
-        clsColors.clrCheckBG = Color.White
-        clsColors.clrSelectedBG_White = Color.White
-        clsColors.clrMenuBorder = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor14 = Color.White
+        BorderRenderer.PaletteColor09 = Color.White
+        BorderRenderer.PaletteColor13 = MenuBackgroundFarbe
 
-        clsColors.clrImageMarginBlue = MenuBackgroundFarbe
-        clsColors.clrImageMarginWhite = MenuBackgroundFarbe
-        clsColors.clrImageMarginLine = Color.White
+        BorderRenderer.PaletteColor04 = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor08 = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor06 = Color.White
 
-        clsColors.clrToolstripBtn_Border = MenuBackgroundFarbe
+        BorderRenderer.PaletteHighlightColor = MenuBackgroundFarbe
 
-        clsColors.clrToolstripBtnGrad_White = Color.White
-        clsColors.clrToolstripBtnGrad_Blue = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor19 = Color.White
+        BorderRenderer.PaletteColor11 = MenuBackgroundFarbe
 
-        clsColors.clrToolstripBtnGrad_White_Pressed = Color.White
-        clsColors.clrToolstripBtnGrad_Blue_Pressed = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor22 = Color.White
+        BorderRenderer.PaletteColor18 = MenuBackgroundFarbe
 
-        clsColors.clrSelectedBG_Header_Blue = MenuBackgroundFarbe
+        BorderRenderer.PaletteColor20 = MenuBackgroundFarbe
 
     End Sub
     Public Sub Zentrier(ByVal frm As Object)

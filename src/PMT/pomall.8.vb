@@ -238,20 +238,20 @@ Partial Module pomall
     Public Sub ChartStil(ByVal Chart As Object)
         With Chart
             .Header.Visible = True
-            .Header.Style.Font = New Drawing.Font("Calibri", 14)
+            .Header.Style.Font = New System.Drawing.Font("Calibri", 14)
             .Header.Style.BackColor = Module1.HeaderStyleBackColor
             .Header.Style.BackColor2 = Module1.HeaderStyleBackColor2
-            .Header.Style.ForeColor = Drawing.Color.Black
+            .Header.Style.ForeColor = System.Drawing.Color.Black
             .Header.Style.Border.BorderStyle = C1.Win.C1Chart.BorderStyleEnum.Solid
             .BorderStyle = BorderStyle.None
 
             .ChartArea.PlotArea.GradientStyle = C1.Win.C1Chart.GradientStyleEnum.None
-            .BackColor = Drawing.Color.White
+            .BackColor = System.Drawing.Color.White
             .ChartArea.PlotArea.BackColor = Module1.ChartAreaPlotAreaBackColor
             .ChartArea.PlotArea.BackColor2 = Module1.ChartAreaPlotAreaBackColor2
             .ChartArea.Style.Border.BorderStyle = C1.Win.C1Chart.BorderStyleEnum.Solid
             .ChartArea.Style.Border.Rounding.All = 0
-            .Style.Border.Color = Drawing.Color.White
+            .Style.Border.Color = System.Drawing.Color.White
         End With
     End Sub
 

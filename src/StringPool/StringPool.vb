@@ -326,3 +326,19 @@ Namespace Bootstrap
         End Sub
     End Class
 End Namespace
+
+Namespace PMT
+    ''' <summary>
+    ''' pomall's message texts, from the same pool: placeholders made from their names.
+    ''' </summary>
+    Friend NotInheritable Class Messages
+        Friend Shared strLeer As String = "[strLeer]"
+        Friend Shared strMinimalerWert As String = "[strMinimalerWert]"
+        Friend Shared strwurdeumerschritten As String = "[strwurdeumerschritten]"
+        Friend Shared strwurdeunterschritten As String = "[strwurdeunterschritten]"
+    End Class
+
+    Friend NotInheritable Class MessageText
+        Friend Shared maxZ As String = "[maxZ]"
+    End Class
+End Namespace
