@@ -2,7 +2,6 @@ Namespace PMT
     Partial Public Class TRPROB
         Inherits Form
 
-        Private _maxRow As Integer
 
         ''' <summary>
         ''' Lays out the cost grid. Labels go in row 0 and column 0, and costs fill rows 1 to
@@ -30,7 +29,7 @@ Namespace PMT
 
             SetGridCell(GetSystemControl(Me), 0, _columnCount + 1, GetResourceString(262210))
 
-            For row = 1 To _maxRow
+            For row = 1 To _secondaryLimit
                 If row > _rowCount Then
                     SetGridCell(GetSystemControl(Me), row, _columnCount + 1, "")
                 Else
@@ -55,13 +54,13 @@ Namespace PMT
 
             ' Clearing starts two rows past the last cost row because row _rowCount + 1 holds the
             ' column values.
-            For row = _rowCount + 2 To _maxRow
+            For row = _rowCount + 2 To _secondaryLimit
                 For col = 0 To DefaultLimit
                     SetGridCell(GetSystemControl(Me), row, col, "")
                 Next
             Next
 
-            For row = 0 To _maxRow
+            For row = 0 To _secondaryLimit
                 ' Column _columnCount + 1 holds the row values, so blanking starts one column
                 ' after it.
                 For col = _columnCount + 2 To DefaultLimit
@@ -80,7 +79,7 @@ Namespace PMT
                 End If
             Next
 
-            For row = 1 To _maxRow
+            For row = 1 To _secondaryLimit
                 If row > _rowCount Then
                     SetGridCell(GetResultBox(Me), row, 0, "")
                 ElseIf row = _rowCount And RowLimit = -1 Then
@@ -100,13 +99,13 @@ Namespace PMT
 
             ' The result grid has no totals row or column, so its clearing starts right after the
             ' last cost row and column.
-            For row = _rowCount + 1 To _maxRow
+            For row = _rowCount + 1 To _secondaryLimit
                 For col = 0 To DefaultLimit
                     SetGridCell(GetResultBox(Me), row, col, "")
                 Next
             Next
 
-            For row = 0 To _maxRow
+            For row = 0 To _secondaryLimit
                 For col = _columnCount + 1 To DefaultLimit
                     SetGridCell(GetResultBox(Me), row, col, "")
                 Next

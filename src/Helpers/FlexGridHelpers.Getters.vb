@@ -291,7 +291,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetTrprob(ByVal forms As Object) As Object
-        Return forms.TRPROB
+        Return DirectCast(forms, My.MyProject.MyForms).TRPROB
     End Function
 
     Friend Function GetJohn2(ByVal forms As Object) As Object

@@ -77,20 +77,20 @@ Namespace PMT
             Next
         End Sub
 
-        Private Sub OnToolbarClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnToolbarClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel4ToolStripMenuItem.Click
             RunStateMachine(4)
         End Sub
 
-        Private Sub OnGridResize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnGridResize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles list2.Resize
             Dim Grid As C1.Win.C1FlexGrid.C1FlexGrid
-            Grid = Me.MIRENOGrid1
+            Grid = Me.list2
 
             ' The single column 0 is stretched to fill the grid's client width.
             Grid.Cols(0).Width = Grid.ClientSize.Width
             Grid = Nothing
         End Sub
 
-        Private Sub OnOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
             Dim MyDialog As OpenFileDialog
 
             MyDialog = Me.OpenFileDialog1
@@ -115,7 +115,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
             Dim MyDialog As SaveFileDialog
 
             MyDialog = Me.SaveFileDialog1
@@ -165,14 +165,14 @@ Namespace PMT
 
                 For _rowIndex = 1 To _rowCount
                     For _columnIndex = 1 To _columnCount
-                        CostMatrix(_rowIndex, _columnIndex) = CInt(Val(CalcGrid3.GetData(_rowIndex, _columnIndex)))
+                        CostMatrix(_rowIndex, _columnIndex) = CInt(Val(glsys.GetData(_rowIndex, _columnIndex)))
                     Next
                 Next
                 For _columnIndex = 1 To _columnCount
-                    _columnValues(_columnIndex) = CInt(Val(CalcGrid3.GetData(_rowCount + 1, _columnIndex)))
+                    _columnValues(_columnIndex) = CInt(Val(glsys.GetData(_rowCount + 1, _columnIndex)))
                 Next
                 For _rowIndex = 1 To _rowCount
-                    _rowValues(_rowIndex) = CInt(Val(CalcGrid3.GetData(_rowIndex, _columnCount + 1)))
+                    _rowValues(_rowIndex) = CInt(Val(glsys.GetData(_rowIndex, _columnCount + 1)))
                 Next
 
                 ' The file is column by column: each line holds _rowCount costs and then that
@@ -191,16 +191,16 @@ Namespace PMT
                     _rowValues(j) = CInt(CSng(temptrenn(j - 1)))
                 Next
 
-                tvCmb1.Text = _rowCount & ""
-                tvCmb2.Text = _columnCount & ""
-                MIRENOGrid1.Select(1, 0)
+                NABox.Text = _rowCount & ""
+                NBBox.Text = _columnCount & ""
+                list2.Select(1, 0)
                 FillTable()
                 InitializeWeights()
                 RowLimit = 0
                 ColumnLimit = 0
                 _currentValue = 0
                 _bestValue = 0
-                ButtonA1.Text = GetResourceString(5418) & Localization.SharedState.TextSuffix
+                Button1.Text = GetResourceString(5418) & Localization.SharedState.StartCaption
             Catch ex As Exception
                 MsgBox(GetResourceString(6998), MsgBoxStyle.Critical, Me.Text)
             End Try

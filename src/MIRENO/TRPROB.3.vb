@@ -52,15 +52,15 @@ Partial Public Class TRPROB
 
     End Sub
 
-    Private Sub RefreshGrid(sender As Object, e As EventArgs)
+    Private Sub RefreshGrid(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         InvokeHelperPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ResetGrid(sender As Object, e As EventArgs)
+    Private Sub ResetGrid(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         InvokeHelperSecond(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub FillGridCells(sender As Object, e As EventArgs)
+    Private Sub FillGridCells(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim zel, spa As Integer
 
@@ -80,7 +80,7 @@ Partial Public Class TRPROB
 
     End Sub
 
-    Private Sub UpdateGridSizes(sender As Object, e As EventArgs)
+    Private Sub UpdateGridSizes(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim zel As Integer
         Dim spa As Integer
@@ -127,9 +127,9 @@ Partial Public Class TRPROB
         Beispiel2ToolStripMenuItem.Text = Localization.SharedState.Example2Text
         Beispiel3ToolStripMenuItem.Text = Localization.SharedState.Example3Text
         KopierenToolStripMenuItem.Text = Localization.SharedState.CopyText
-        TeXZwischenablageToolStripMenuItem.Text = Localization.SharedState.TeXClipboardText
-        SpeicherToolstripMenuItem1.Text = Localization.SharedState.ExcelSaveText
-        Bildschirmausdruck1ToolStripMenuItem.Text = Localization.SharedState.PrintText
+        TeXFormatInsClipboardToolStripMenuItem.Text = Localization.SharedState.TeXClipboardText
+        ExcelDateiSpeichernToolStripMenuItem.Text = Localization.SharedState.ExcelSaveText
+        DruckenToolStripMenuItem.Text = Localization.SharedState.PrintText
         Button1.Text = "" & Localization.SharedState.Button1Caption
         lblAnzahlNachfrager.Text = Localization.SharedState.DemanderCountText & ""
         lblAnzahlAnbieter.Text = Localization.SharedState.SharedSlot059 & ""
@@ -137,7 +137,7 @@ Partial Public Class TRPROB
     End Sub
 
 
-    Private Sub ProcessGridData(sender As Object, e As EventArgs)
+    Private Sub ProcessGridData(sender As Object, e As EventArgs) Handles Me.Shown
 
         Try
             lblAnzahlNachfrager.Select()

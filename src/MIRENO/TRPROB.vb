@@ -7,28 +7,28 @@ Partial Public Class TRPROB
 
 
     Public Sub NumeinFG(sender As Object, e As KeyPressEditEventArgs)
-        ErrorProvider1.SetError(grd1.Editor, "")
+        ErrorProvider1.SetError(glsys.Editor, "")
         ' Only digits and control keys get through, so a cell cannot hold a sign or a decimal
         ' point.
         If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar)) Then
-            ErrorProvider1.SetError(grd1.Editor, SharedState.DigitsOnlyMessage)
+            ErrorProvider1.SetError(glsys.Editor, SharedState.DigitsOnlyMessage)
             e.Handled = True
         End If
     End Sub
 
-    Private Sub RunPathSearch(sender As Object, e As EventArgs)
+    Private Sub RunPathSearch(sender As Object, e As EventArgs) Handles NABox.Leave
         Button1.Enabled = True
-        _rowCount = CInt(Val(txtNA.Text))
+        _rowCount = CInt(Val(NABox.Text))
         ' An out-of-range count is pinned to the limit, and the method returns without rebuilding
         ' the grid.
         If _rowCount < 2 Then
             _rowCount = 2
-            WarnBelowMinimum(txtNA, 2, SharedState.RowCountCaption)
+            WarnBelowMinimum(NABox, 2, SharedState.RowCountCaption)
             Exit Sub
         End If
         If _rowCount > 12 Then
             _rowCount = 12
-            WarnAboveMaximum(txtNA, 12, SharedState.RowCountCaption)
+            WarnAboveMaximum(NABox, 12, SharedState.RowCountCaption)
             Exit Sub
         End If
         RowLimit = 0
@@ -37,17 +37,17 @@ Partial Public Class TRPROB
         Button1.Text = GetResourceString(5418) & SharedState.StartCaption
     End Sub
 
-    Private Sub UpdateColumnCount(sender As Object, e As EventArgs)
+    Private Sub UpdateColumnCount(sender As Object, e As EventArgs) Handles NBBox.Leave
         Button1.Enabled = True
-        _columnCount = CInt(Val(txtNB.Text))
+        _columnCount = CInt(Val(NBBox.Text))
         If _columnCount < 2 Then
             _columnCount = 2
-            WarnBelowMinimum(txtNB, 2, SharedState.ColumnCountCaption)
+            WarnBelowMinimum(NBBox, 2, SharedState.ColumnCountCaption)
             Exit Sub
         End If
         If _columnCount > 15 Then
             _columnCount = 15
-            WarnAboveMaximum(txtNB, 15, SharedState.ColumnCountCaption)
+            WarnAboveMaximum(NBBox, 15, SharedState.ColumnCountCaption)
             Exit Sub
         End If
         ' DefaultLimit only changes above 10 columns. Otherwise it keeps its earlier value.
@@ -60,7 +60,7 @@ Partial Public Class TRPROB
         Button1.Text = GetResourceString(5418) & SharedState.StartCaption
     End Sub
 
-    Private Sub Giai_Click(sender As Object, e As EventArgs)
+    Private Sub Giai_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim stepIndex As Integer
         Dim columnTotal As Integer
         Dim rowTotal As Integer
@@ -72,17 +72,17 @@ Partial Public Class TRPROB
             For _rowIndex = 1 To _rowCount
                 For _columnIndex = 1 To _columnCount
                     ' Val turns a blank or non-numeric cell into 0.
-                    CostMatrix(_rowIndex, _columnIndex) = CInt(Val(grd1(_rowIndex, _columnIndex)))
+                    CostMatrix(_rowIndex, _columnIndex) = CInt(Val(glsys(_rowIndex, _columnIndex)))
                 Next
             Next
 
             For _columnIndex = 1 To _columnCount
-                _columnValues(_columnIndex) = CInt(Val(grd1(_rowCount + 1, _columnIndex)))
+                _columnValues(_columnIndex) = CInt(Val(glsys(_rowCount + 1, _columnIndex)))
                 _defaultValues(_columnIndex) = _columnValues(_columnIndex)
             Next
 
             For _rowIndex = 1 To _rowCount
-                _rowValues(_rowIndex) = CInt(Val(grd1(_rowIndex, _columnCount + 1)))
+                _rowValues(_rowIndex) = CInt(Val(glsys(_rowIndex, _columnCount + 1)))
                 _baseValues(_rowIndex) = _rowValues(_rowIndex)
             Next
 
@@ -115,7 +115,7 @@ Partial Public Class TRPROB
                     ' Dummy cells get cost 9999.
                     CostMatrix(_rowIndex, _columnCount) = 9999
                 Next
-                txtNB.Text = Format(_columnCount, "")
+                NBBox.Text = Format(_columnCount, "")
                 ColumnLimit = -1
                 MsgBox(GetResourceString(299922) & SharedState.ColumnCountCaption & GetResourceString(2248) & SharedState.SharedSlot057, MsgBoxStyle.Information, Me.Text)
             Else
@@ -128,7 +128,7 @@ Partial Public Class TRPROB
                 For _columnIndex = 1 To _columnCount
                     CostMatrix(_rowCount, _columnIndex) = 9999
                 Next
-                txtNA.Text = Format(_rowCount, "")
+                NABox.Text = Format(_rowCount, "")
                 RowLimit = -1
                 MsgBox(GetResourceString(299922) & SharedState.RowCountCaption & GetResourceString(2248) & SharedState.SharedSlot057, MsgBoxStyle.Information, Me.Text)
             Else
@@ -138,11 +138,11 @@ Partial Public Class TRPROB
             FillTable()
             ' The grid is resized to the new counts plus two, to cover the header and the supply
             ' or demand line.
-            SetupGrid(grd1, _rowCount + 2, 0)
-            SetupGrid(grd1, 0, _columnCount + 2)
+            SetupGrid(glsys, _rowCount + 2, 0)
+            SetupGrid(glsys, 0, _columnCount + 2)
             InitializeWeights()
-            grdDanhsach.Rows.Count = 1
-            grdDanhsach.AddItem(GetResourceString(299938))
+            list2.Rows.Count = 1
+            list2.AddItem(GetResourceString(299938))
             caption = SharedState.InputCaption & GetResourceString(299986)
             Button1.Text = GetResourceString(5418) & caption
         End If
@@ -155,21 +155,21 @@ Partial Public Class TRPROB
                 For _columnIndex = 1 To _columnCount
                     ' Any cell whose weight is 9999 shows the resource text instead of a number.
                     If WeightMatrix(_rowIndex, _columnIndex) <> 9999 Then
-                        grdKetqua(_rowIndex, _columnIndex) = Format(WeightMatrix(_rowIndex, _columnIndex), GetResourceString(2254))
+                        ergeb(_rowIndex, _columnIndex) = Format(WeightMatrix(_rowIndex, _columnIndex), GetResourceString(2254))
                     Else
-                        grdKetqua(_rowIndex, _columnIndex) = GetResourceString(33012)
+                        ergeb(_rowIndex, _columnIndex) = GetResourceString(33012)
                     End If
                 Next
             Next
-            grdDanhsach.AddItem(SharedState.ResultHeader & GetResourceString(2656))
-            grdDanhsach.AddItem(SharedState.Caption2 & GetResourceString(2432) & Format(SumProducts(stepIndex), GetResourceString(2254)))
+            list2.AddItem(SharedState.ResultHeader & GetResourceString(2656))
+            list2.AddItem(SharedState.Caption2 & GetResourceString(2432) & Format(SumProducts(stepIndex), GetResourceString(2254)))
             Button1.Text = GetResourceString(5418) & SharedState.ResetCaption
         ElseIf Button1.Text = GetResourceString(5418) & SharedState.NextCaption Then
             Button1.Text = GetResourceString(5418) & SharedState.ResetCaption
         ElseIf Button1.Text = GetResourceString(5418) & SharedState.ResetCaption Then
             RunStateMachine(9)
             Button1.Text = GetResourceString(5418) & SharedState.StartCaption
-            grdDanhsach.Rows.Count = 1
+            list2.Rows.Count = 1
         End If
     End Sub
 End Class

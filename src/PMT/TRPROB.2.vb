@@ -157,7 +157,7 @@ Partial Public Class TRPROB
         ColumnLimit = 0
         _currentValue = 0
         _bestValue = 0
-        SetButtonText(GetButton1(Me), ConcatStrings(GetResourceString(5418), Localization.SharedState.Caption))
+        SetButtonText(GetButton1(Me), ConcatStrings(GetResourceString(5418), Localization.SharedState.StartCaption))
     End Sub
 
 End Class

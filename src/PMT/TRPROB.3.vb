@@ -32,7 +32,7 @@ Partial Public Class TRPROB
 
 #Region "grafisch"
 
-    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim fontSize As Single
         Dim keyChar As Char
         Dim systemGrid As C1FlexGrid
@@ -90,7 +90,7 @@ Partial Public Class TRPROB
         Call ShowContextHelp(Me, HelpFile)
     End Sub
 
-    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim HelpFile As String
         ' If help is not ready, a fixed topic opens in place of the help file.
         If Not Global.Helpers.FlexGridHelpers.IsReady Then

@@ -8,7 +8,7 @@ Partial Public Class TRPROB
     Private DefaultLimit As Integer
     Private _selection As CellRange
 
-    Private Sub ApplyGridFormatting(sender As Object, e As EventArgs)
+    Private Sub ApplyGridFormatting(sender As Object, e As EventArgs) Handles Me.Load
         Dim Ctrl As Control
         Dim I As Integer
         Geometry.UiDefaults.CurrentTitle = ""
@@ -19,15 +19,15 @@ Partial Public Class TRPROB
         ' Lets the form see key events before the focused control does.
         Me.KeyPreview = True
         _columnCount = 5
-        Me.GridPrincipal.Rows.Count = 16
-        Me.GridPrincipal.Cols.Count = 20
-        Me.GridA.Rows.Count = 16
-        Me.GridA.Cols.Count = 20
+        Me.glsys.Rows.Count = 16
+        Me.glsys.Cols.Count = 20
+        Me.ergeb.Rows.Count = 16
+        Me.ergeb.Cols.Count = 20
         DefaultLimit = 16
         _secondaryLimit = 13
         RunStateMachine(4)
 
-        With Me.GridC
+        With Me.list2
             .Rows.Count = 1
             .Cols.Count = 1
             .Rows.Fixed = 0
@@ -36,7 +36,7 @@ Partial Public Class TRPROB
             _selection = .GetCellRange(0, 0, 0, 0)
             _selection.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
             _selection.StyleNew.ForeColor = Color.Blue
-            Me.GridC(0, 0) = Localization.SharedState.CornerCaption
+            Me.list2(0, 0) = Localization.SharedState.CornerCaption
             ' The single column takes the grid's client width as measured at this moment.
             .Cols(0).Width = .ClientSize.Width
             .BorderStyle = Geometry.UiDefaults.DefaultBorderStyle
@@ -54,7 +54,7 @@ Partial Public Class TRPROB
             .ContextMenuStrip = Me.ContextMenuStrip1
         End With
 
-        With Me.GridPrincipal
+        With Me.glsys
             ' With no fixed rows or columns, the TextAlignFixed and Fixed border settings below
             ' only take effect if fixed cells are added later.
             .Rows.Fixed = 0
@@ -80,7 +80,7 @@ Partial Public Class TRPROB
             .ContextMenuStrip = Me.ContextMenuStrip1
         End With
 
-        With Me.GridA
+        With Me.ergeb
             .Rows.Fixed = 0
             .Cols.Fixed = 0
             For I = 0 To .Cols.Count - 1
@@ -123,13 +123,13 @@ Partial Public Class TRPROB
             End If
         Next
 
-        With Me.GridA
+        With Me.ergeb
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
         End With
-        With Me.GridPrincipal
+        With Me.glsys
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
         End With
-        With Me.GridC
+        With Me.list2
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
         End With
         With Me.Button1
@@ -137,9 +137,9 @@ Partial Public Class TRPROB
             .AutoSize = True
         End With
 
-        ' GridPrincipal is the only grid left editable (AllowEditing is not turned off for it), so
+        ' glsys is the only grid left editable (AllowEditing is not turned off for it), so
         ' its cell editor gets its own key filter.
-        AddHandler Me.GridPrincipal.KeyPressEdit, AddressOf NumeinFG
+        AddHandler Me.glsys.KeyPressEdit, AddressOf NumeinFG
         For Each Ctrl In Me.TableLayoutPanel1.Controls
             If TypeOf Ctrl Is TextBox Then
                 AddHandler Ctrl.KeyPress, AddressOf NumIntein

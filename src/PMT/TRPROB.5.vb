@@ -312,7 +312,7 @@ CellSolved:
                     message = message & GetNewLine() & Localization.SharedState.Caption2 & GetResourceString(2432) & Format(SumProducts(_cachedCounter), "")
                     MsgBox(message, MsgBoxStyle.Information, GetFormTitle(Me))
                     _bestValue = 0
-                    SetButtonText(GetButton1(Me), GetResourceString(5418) & Localization.SharedState.StartText)
+                    SetButtonText(GetButton1(Me), GetResourceString(5418) & Localization.SharedState.ResultCaption)
                 Else
                     AddGridItem(GetDataList(Me), GetResourceString(300076) & Format(_cachedValue3, GetResourceString(2254)) & GetResourceString(5734) & Format(_cachedValue4, GetResourceString(2254)) & GetResourceString(5740))
                     ReportValues(_cachedArray2, _cachedArray4)

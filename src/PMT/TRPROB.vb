@@ -20,19 +20,19 @@ Partial Class TRPROB
     ''' The three selection handlers differ only in the choice number passed to RunStateMachine, so
     ''' that number alone tells the selections apart.
     ''' </summary>
-    Private Sub OnSelectionOneClick(sender As Object, e As System.EventArgs)
+    Private Sub OnSelectionOneClick(sender As Object, e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         RunStateMachine(1)
     End Sub
 
-    Private Sub OnSelectionTwoClick(sender As Object, e As System.EventArgs)
+    Private Sub OnSelectionTwoClick(sender As Object, e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         RunStateMachine(2)
     End Sub
 
-    Private Sub OnSelectionThreeClick(sender As Object, e As System.EventArgs)
+    Private Sub OnSelectionThreeClick(sender As Object, e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         RunStateMachine(3)
     End Sub
 
-    Private Sub OnFormLoadHandler(sender As Object, e As System.EventArgs)
+    Private Sub OnFormLoadHandler(sender As Object, e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         CloseForm(Me)
     End Sub
 End Class
