@@ -5,19 +5,19 @@ Namespace PMT
 Partial Public Class shortrt
     Inherits System.Windows.Forms.Form
 
-    Private Sub InitializeGrid(sender As System.Object, e As System.EventArgs)
+    Private Sub InitializeGrid(sender As System.Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' A menu opened on a control that is not a C1FlexGrid makes this cast throw.
         ApplyHelperTarget(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGrid(sender As System.Object, e As System.EventArgs)
+    Private Sub RefreshGrid(sender As System.Object, e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         ' If no branch matches, both counts stay 0 and are passed on as 0.
         Dim RowsNum As Integer
         Dim ColsNum As Integer
 
         If ContextMenuStrip1.SourceControl.Name = "" Then
-            RowsNum = GridSys.Rows.Count
-            ColsNum = GridSys.Cols.Count
+            RowsNum = glsys.Rows.Count
+            ColsNum = glsys.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = "" Then
             RowsNum = List1.Rows.Count
             ColsNum = List1.Cols.Count
@@ -29,13 +29,13 @@ Partial Public Class shortrt
         ApplyHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), RowsNum, ColsNum)
     End Sub
 
-    Private Sub RedrawGrid(sender As System.Object, e As System.EventArgs)
+    Private Sub RedrawGrid(sender As System.Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim RowsNum As Integer
         Dim ColsNum As Integer
 
         If ContextMenuStrip1.SourceControl.Name = "" Then
-            RowsNum = GridSys.Rows.Count
-            ColsNum = GridSys.Cols.Count
+            RowsNum = glsys.Rows.Count
+            ColsNum = glsys.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = "" Then
             RowsNum = List1.Rows.Count
             ColsNum = List1.Cols.Count
@@ -55,12 +55,12 @@ Partial Public Class shortrt
         ' Every item is selected for the export and deselected afterwards, so any selection the
         ' user had before is cleared. If the export or clipboard call throws, the items stay
         ' selected.
-        For Each item As Lassalle.Flow.Item In rgAddFlow.Items
+        For Each item As Lassalle.Flow.Item In AddFlow1.Items
             item.Selected = True
         Next
-        Dim metafile As System.Drawing.Imaging.Metafile = CType(rgAddFlow.ExportMetafile(True, True, False), System.Drawing.Imaging.Metafile)
+        Dim metafile As System.Drawing.Imaging.Metafile = CType(AddFlow1.ExportMetafile(True, True, False), System.Drawing.Imaging.Metafile)
         PutMetafileOnClipboard(Me.Handle, metafile)
-        For Each item As Lassalle.Flow.Item In rgAddFlow.Items
+        For Each item As Lassalle.Flow.Item In AddFlow1.Items
             item.Selected = False
         Next
     End Sub
@@ -71,9 +71,9 @@ Partial Public Class shortrt
 
         Dim pageSize As SizeF = Me.getSize()
         ThisFlowPrinter.PageSetup()
-        ThisFlowPrinter.Print(rgAddFlow)
+        ThisFlowPrinter.Print(AddFlow1)
         ' This forces a repaint after printing.
-        rgAddFlow.Invalidate()
+        AddFlow1.Invalidate()
     End Sub
 
     Public Function getSize() As System.Drawing.Size
@@ -103,12 +103,12 @@ Partial Public Class shortrt
         Catch
             rect.X = 0
             rect.Y = 0
-            If rgAddFlow.Visible Then
-                rect.Width = rgAddFlow.Width
-                rect.Height = rgAddFlow.Height
+            If AddFlow1.Visible Then
+                rect.Width = AddFlow1.Width
+                rect.Height = AddFlow1.Height
             Else
-                rect.Width = rgAddFlow.Width
-                rect.Height = rgAddFlow.Height
+                rect.Width = AddFlow1.Width
+                rect.Height = AddFlow1.Height
             End If
         End Try
         Return rect
@@ -157,15 +157,15 @@ Partial Public Class shortrt
         ' Nothing is written if the dialog is cancelled. Nothing is written either if the chart is
         ' hidden, and no message is shown.
         If sfd.ShowDialog(Me) = DialogResult.OK Then
-            If rgAddFlow.Visible Then
-                Dim img As System.Drawing.Image = rgAddFlow.ExportMetafile(False, True, True)
+            If AddFlow1.Visible Then
+                Dim img As System.Drawing.Image = AddFlow1.ExportMetafile(False, True, True)
                 Dim format As System.Drawing.Imaging.ImageFormat = ResolveImageFormat(sfd.FilterIndex)
                 img.Save(sfd.FileName, format)
             End If
         End If
     End Sub
 
-    Private Sub ExportChartAs(sender As Object, e As EventArgs)
+    Private Sub ExportChartAs(sender As Object, e As EventArgs) Handles AddFlowSVGToolstripmenuitem.Click
         Dim sfd = New SaveFileDialog()
         sfd.Filter = "JPG File (*.jpg)|*.jpg|GIF File (*.gif)|*.gif|PNG File(*.png)|*.png|All Files|*.*"
         sfd.DefaultExt = ""
@@ -175,8 +175,8 @@ Partial Public Class shortrt
         sfd.RestoreDirectory = False
         sfd.ValidateNames = True
         If sfd.ShowDialog(Me) = DialogResult.OK Then
-            If rgAddFlow.Visible Then
-                Dim img As System.Drawing.Image = rgAddFlow.ExportMetafile(False, True, True)
+            If AddFlow1.Visible Then
+                Dim img As System.Drawing.Image = AddFlow1.ExportMetafile(False, True, True)
                 Dim format As System.Drawing.Imaging.ImageFormat = ResolveImageFormat(sfd.FilterIndex)
                 ' The file must be fully written before it is opened.
                 ExportFlowData(sfd.FileName)

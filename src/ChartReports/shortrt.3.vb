@@ -23,9 +23,9 @@ Partial Public Class shortrt
         Dim Header As String = ""
 
         'Chartbreite und Höhe
-        Dim ChartSize As SizeF = FlowTPM.Extent
+        Dim ChartSize As SizeF = AddFlow1.Extent
         Dim ChartWidth As Integer = CInt(ChartSize.Width)
-        ChartSize = FlowTPM.Extent
+        ChartSize = AddFlow1.Extent
         Dim ChartHeight As Integer = CInt(ChartSize.Height)
         ' Width and height are joined twice with nothing between them. For example, an extent of
         ' 800 by 600 gives "800600800600".
@@ -91,8 +91,8 @@ Partial Public Class shortrt
 
         ' OfType keeps only nodes and links and skips every other item. The index i is the
         ' position in this filtered list, not in Items.
-        ElementList = FlowTPM.Items.OfType(Of Node).ToList
-        LinkList = FlowTPM.Items.OfType(Of Link).ToList
+        ElementList = AddFlow1.Items.OfType(Of Node).ToList
+        LinkList = AddFlow1.Items.OfType(Of Link).ToList
 
         Dim OneNode As Node
         Dim FillText As String
@@ -175,10 +175,10 @@ Partial Public Class shortrt
 
     End Sub
 #End Region
-    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildSpeichernImWMFFormatToolStripMenuItem.Click
         ChartSpeichern()
     End Sub
-    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         ChartClipboard()
     End Sub
 End Class

@@ -8,5 +8,10 @@ Partial Module UiDefaults
     Public TitleText As String = ""
     Public CurrentTitle As String = ""
     Public CurrentRow As Integer
+    ' The form that last set the shared form name (shortrt clears it on load).
+    Public FormName As String = ""
+    ' Incoming links of each node of the shortest-route network: LinkTargets(node, k) is the
+    ' k-th node with a link into node (shortrt; Durations holds their count).
+    Public LinkTargets As Object = New Integer(30, 30) {}
 End Module
 End Namespace

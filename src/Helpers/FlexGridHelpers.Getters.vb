@@ -179,7 +179,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetShortRt(ByVal forms As Object) As Object
-        Return forms.shortrt
+        Return DirectCast(forms, My.MyProject.MyForms).shortrt
     End Function
 
     Friend Function GetFlmm1Bl(ByVal forms As Object) As Object

@@ -289,5 +289,190 @@ Partial Module FlexGridHelpers
     ''' </summary>
     Friend Sub RunHelperInit(form As Object)
     End Sub
+    Friend Function ConcatFourStrings(first As Object, second As Object, third As Object, fourth As Object) As Object
+        Return DirectCast(first, String) & DirectCast(second, String) & DirectCast(third, String) & DirectCast(fourth, String)
+    End Function
+
+    Friend Function ConcatStringArray(parts As Object) As Object
+        ' The argument must be a String array; an Object array holding strings fails the cast.
+        ' Nothing elements are treated as empty strings.
+        Return String.Concat(DirectCast(parts, String()))
+    End Function
+
+    Friend Function ConcatThreeStrings(first As Object, second As Object, third As Object) As Object
+        Return DirectCast(first, String) & DirectCast(second, String) & DirectCast(third, String)
+    End Function
+
+    Friend Function ConvertToText(ByVal value As Object) As Object
+        Return CStr(value)
+    End Function
+
+    Friend Function GetBlueColor() As Color
+        Return Color.Blue
+    End Function
+
+    Friend Function GetContextMenuSourceControl(ByVal target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.ContextMenuStrip).SourceControl
+    End Function
+
+    Friend Function GetControlText(ByVal target As Object) As Object
+        Return DirectCast(target, Control).Text
+    End Function
+
+    Friend Function GetRedColor() As System.Drawing.Color
+        Return System.Drawing.Color.Red
+    End Function
+
+    Friend Function PutMetafileOnClipboard(hWnd As IntPtr, metafile As Object) As Boolean
+        ' The Win32 clipboard helper of other screens is not in the tree: the picture goes onto the
+        ' clipboard as an enhanced metafile through the managed clipboard.
+        Clipboard.SetData(DataFormats.EnhancedMetafile, DirectCast(metafile, System.Drawing.Imaging.Metafile))
+        Return True
+    End Function
+
+    Friend Sub RefreshControl(ByVal control As Object)
+        DirectCast(control, Control).Refresh()
+    End Sub
+
+    Friend Sub SetCellBackColor(style As Object, value As Color)
+        DirectCast(style, CellStyle).BackColor = value
+    End Sub
+
+    Friend Sub SetCellForeColor(style As Object, value As Color)
+        DirectCast(style, CellStyle).ForeColor = value
+    End Sub
+
+    Friend Function BoxInt(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
+    Friend Sub SetColumnCount(cols As Object, value As Integer)
+        DirectCast(cols, ColumnCollection).Count = value
+    End Sub
+
+    Friend Sub SetColumnsFixed(cols As Object, value As Integer)
+        DirectCast(cols, ColumnCollection).Fixed = value
+    End Sub
+
+    Friend Sub SetRowTextAlign(column As Object, value As TextAlignEnum)
+        DirectCast(column, Column).TextAlign = value
+    End Sub
+
+    Friend Sub SetRowTextAlignFixed(column As Object, value As TextAlignEnum)
+        DirectCast(column, Column).TextAlignFixed = value
+    End Sub
+
+    Friend Function CompareTexts(first As Object, second As Object, ignoreCase As Boolean) As Integer
+        Return String.Compare(CStr(first), CStr(second), ignoreCase)
+    End Function
+
+    Friend Function GetButtonText(button As Object) As Object
+        Return DirectCast(button, ButtonBase).Text
+    End Function
+
+    Friend Function GetCellRangeAt(grid As Object, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(row1, col1, row2, col2)
+    End Function
+
+    Friend Function GetGridCellRange(grid As Object, row As Integer, col As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(row, col)
+    End Function
+
+    Friend Function GetCultureParent(culture As Object) As Object
+        Return DirectCast(culture, System.Globalization.CultureInfo).Parent
+    End Function
+
+    Friend Function GetFlowExtent(flow As Object) As SizeF
+        Return DirectCast(flow, Lassalle.Flow.AddFlow).Extent
+    End Function
+
+    Friend Sub ZoomToRectangle(flow As Object, rect As RectangleF)
+        DirectCast(flow, Lassalle.Flow.AddFlow).ZoomRectangle(rect)
+    End Sub
+
+    Friend Sub ClearFlowDiagram(flow As Object)
+        DirectCast(flow, Lassalle.Flow.AddFlow).Items.Clear()
+    End Sub
+
+    Friend Sub ClearGridContent(grid As Object, flags As ClearFlags)
+        DirectCast(grid, C1FlexGridBase).Clear(flags)
+    End Sub
+
+    Friend Function ConvertNumberToString(value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function GetGridEditor(grid As Object) As Control
+        Return DirectCast(grid, C1FlexGridBase).Editor
+    End Function
+
+    Friend Function GetRangeEventNewRange(e As Object) As CellRange
+        Return DirectCast(e, RangeEventArgs).NewRange
+    End Function
+
+    Friend Sub SetRangeEventCancel(e As Object, value As Boolean)
+        DirectCast(e, RangeEventArgs).Cancel = value
+    End Sub
+
+    Friend Function GetValidateEditRow(e As Object) As Integer
+        Return DirectCast(e, ValidateEditEventArgs).Row
+    End Function
+
+    Friend Function GetValidateEditCol(e As Object) As Integer
+        Return DirectCast(e, ValidateEditEventArgs).Col
+    End Function
+
+    Friend Sub SetValidateEditCancel(e As Object, value As Boolean)
+        DirectCast(e, ValidateEditEventArgs).Cancel = value
+    End Sub
+
+    Friend Function GetWeight(table As Object, row As Integer, col As Integer) As Single
+        Return CSng(table(row, col))
+    End Function
+
+    Friend Function IsNumericValue(value As Object) As Boolean
+        Return IsNumeric(value)
+    End Function
+
+    Friend Function ParseStringAsFloat(value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function ParseStringToInt(value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Function ResolveHelperValue(value As Object) As Object
+        Return value
+    End Function
+
+    Friend Sub SetControlError(provider As Object, control As Object, value As Object)
+        DirectCast(provider, ErrorProvider).SetError(DirectCast(control, Control), DirectCast(value, String))
+    End Sub
+
+    Friend Sub SetGridTopRow(grid As Object, row As Integer)
+        DirectCast(grid, C1FlexGridBase).TopRow = row
+    End Sub
+
+    Friend Function ShowInputBoxPrompt(prompt As Object, title As Object, defaultResponse As Object, xPos As Integer, yPos As Integer) As Object
+        Return InputBox(CStr(prompt), CStr(title), CStr(defaultResponse), xPos, yPos)
+    End Function
+
+    ' The same context-menu grid jobs under the names of shortrt's pieces.
+    Friend Sub ApplyHelperIndex(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ApplyHelperRange(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    Friend Sub ApplyHelperPair(grid As Object, title As Object)
+        PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub ApplyHelperTarget(grid As Object, workbook As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
 End Module
 End Namespace

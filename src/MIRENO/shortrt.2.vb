@@ -9,16 +9,16 @@ Partial Public Class shortrt
     Inherits Form
 
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperPair(CType(GetContextMenuSourceControl(GetContextMenuStrip(Me)), C1FlexGrid), BoxInt(2540))
     End Sub
 
-    Private Sub OnSizerChanged(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerChanged(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' The grid is refilled whenever the sizer layout changes.
         FillGrid(Nothing, Nothing)
     End Sub
 
-    Private Sub HandleRangeEvent(sender As Object, e As RangeEventArgs)
+    Private Sub HandleRangeEvent(sender As Object, e As RangeEventArgs) Handles glsys.BeforeRowColChange
         ' Any selection that covers a diagonal cell (n, n), for n from 1 to _columnCount, is
         ' cancelled. The scan stops at the first match.
         For row As Integer = 1 To _columnCount
@@ -30,7 +30,7 @@ Partial Public Class shortrt
         Next
     End Sub
 
-    Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles glsys.ValidateEdit
         Dim grid As C1FlexGrid = GetGridSys(Me)
         Dim row As Integer = GetValidateEditRow(e)
         Dim col As Integer = GetValidateEditCol(e)

@@ -5,7 +5,7 @@ Partial Public Class shortrt
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -14,7 +14,7 @@ Partial Public Class shortrt
         Help.ShowHelp(Me, hlpstr)
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim hlpstr As String
         ' If the helper is not ready, help opens by topic ID instead of as a page.
         If Helpers.FlexGridHelpers.IsReady Then
@@ -30,7 +30,7 @@ Partial Public Class shortrt
     ''' <summary>
     ''' Escape is ignored, and the font keys only work while showHelpHints is set.
     ''' </summary>
-    Private Sub shortrt_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub shortrt_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         ' Diese Befehle dienen der Verkleinerung/Vergrößerung der Schriftgröße in flexgrids
         Dim newfontsize As Single
         Dim ch As Char

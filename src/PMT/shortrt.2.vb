@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class shortrt
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim i1 As Integer
         Dim i2 As Integer
         Dim ctl As Control
@@ -41,10 +41,10 @@ Partial Public Class shortrt
         ' keep it ahead of them.
         beispiel(1)
 
-        Me.PictureBox1.Text = CStr(_columnCount)
+        Me.NPbox.Text = CStr(_columnCount)
         _currentIndex = -1
 
-        With Me.GridSys
+        With Me.glsys
             For i1 = 0 To .Cols.Count - 1
                 ' The grid's client width is split evenly across its columns, with CInt rounding
                 ' each share: for example, 601 px over 4 columns gives 150 px each.
@@ -52,14 +52,14 @@ Partial Public Class shortrt
             Next i1
         End With
 
-        Me.GridSys(0, 0) = ""
-        Me.GridSys(0, 1) = ""
+        Me.glsys(0, 0) = ""
+        Me.glsys(0, 1) = ""
 
         ' If _columnCount exceeds the grid's row count, the exception is swallowed and labelling
         ' stops at the last existing row.
         Try
             For i1 = 1 To _columnCount
-                Me.GridSys(i1, 0) = "" & Format(i1, "")
+                Me.glsys(i1, 0) = "" & Format(i1, "")
             Next i1
         Catch ex As Exception
         End Try
@@ -68,7 +68,7 @@ Partial Public Class shortrt
 
         Gridauf(_columnCount)
 
-        With Me.GridSys
+        With Me.glsys
             ' With no fixed rows or columns, row 0 and column 0 become ordinary cells and hold the
             ' labels written above.
             .Rows.Fixed = 0
@@ -143,7 +143,7 @@ Partial Public Class shortrt
             .AutoSize = True
         End With
 
-        Me.Sizer1.SplitterWidth = 8
+        Me.C1Sizer1.SplitterWidth = 8
 
         ' Only direct children of TableLayoutPanel1 are rescaled, so controls nested inside them
         ' keep their font.
@@ -160,7 +160,7 @@ Partial Public Class shortrt
             End If
         Next
 
-        With Me.GridSys
+        With Me.glsys
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
         End With
 
@@ -181,7 +181,7 @@ Partial Public Class shortrt
             .UseVisualStyleBackColor = False
             .FlatStyle = FlatStyle.Flat
             .FlatAppearance.BorderSize = 1
-            .FlatAppearance.BorderColor = CType(Geometry.UiDefaults.ButtonBorderColor, Color)
+            .FlatAppearance.BorderColor = CType(Geometry.UiDefaults.FrameColor, Color)
             .BackColor = CType(Geometry.UiDefaults.ButtonBackColor, Color)
             ' With AutoSize on and the default GrowOnly mode, 120 by 30 acts as a minimum that the
             ' caption can enlarge.
@@ -189,22 +189,22 @@ Partial Public Class shortrt
             .Height = 30
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
             .AutoSize = True
-            AddHandler .MouseEnter, AddressOf Helpers.FlexGridHelpers.Button_MouseEnter
-            AddHandler .MouseLeave, AddressOf Helpers.FlexGridHelpers.Button_MouseLeave
+            AddHandler .MouseEnter, AddressOf PMT.pomall.Button_MouseEnter
+            AddHandler .MouseLeave, AddressOf PMT.pomall.Button_MouseLeave
         End With
 
         FillGrid(Nothing, Nothing)
 
         ' The selection at row 1, column 2 is kept after focus moves to Button1.
-        Me.GridSys.Focus()
-        Me.GridSys.Select(1, 2)
+        Me.glsys.Focus()
+        Me.glsys.Select(1, 2)
 
         _currentStep = 9999999
 
         Me.Button1.Focus()
 
         ' The key filter is attached only after the grid has been filled.
-        AddHandler Me.GridSys.KeyPressEdit, AddressOf NumeinFG
+        AddHandler Me.glsys.KeyPressEdit, AddressOf NumeinFG
 
     End Sub
 

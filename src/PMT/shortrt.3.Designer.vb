@@ -10,7 +10,7 @@ Namespace PMT
         Private _branchCounts(30) As Integer
         Private _labelFontSize As Single = 8.0F
 
-        Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+        Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
             ChartDrucken()
         End Sub
 
@@ -44,7 +44,7 @@ Namespace PMT
             BildDruckenToolStripMenuItem.Text = Localization.SharedState.PrintImageText
         End Sub
 
-        Private Sub OnChartKeyDown(sender As Object, e As KeyEventArgs)
+        Private Sub OnChartKeyDown(sender As Object, e As KeyEventArgs) Handles AddFlow1.KeyDown
             Dim key As Keys
             Dim fitRect As RectangleF
             If AddFlow1.Focused Then
@@ -75,7 +75,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnEditClick(sender As Object, e As EventArgs)
+        Private Sub OnEditClick(sender As Object, e As EventArgs) Handles Me.Shown
             lblAnzahlKnoten.Select()
         End Sub
 

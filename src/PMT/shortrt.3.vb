@@ -6,13 +6,13 @@ Partial Public Class shortrt
 
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
 
-        ErrorProvider1.SetError(grd1.Editor, "")
+        ErrorProvider1.SetError(glsys.Editor, "")
         ' Row 0 and column 0 carry node labels, so key filtering applies only to weight cells.
         If e.Col > 0 And e.Row > 0 Then
             ' Only digits, control keys and one DefaultValue character per cell get through; a
             ' second DefaultValue is refused because the editor text already holds one.
-            If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And grd1.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
-                ErrorProvider1.SetError(grd1.Editor, Localization.SharedState.OkOnly2)
+            If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And glsys.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
+                ErrorProvider1.SetError(glsys.Editor, Localization.SharedState.OkOnly2)
                 e.Handled = True
             End If
         End If
@@ -33,7 +33,7 @@ Partial Public Class shortrt
                 _columnCount = 10
             End If
 
-            flx1B = Me.Grid1
+            flx1B = Me.list1
             flx1B.Cols.Count = 3
             flx1B.Cols.Fixed = 0
             For c = 0 To flx1B.Cols.Count - 1
@@ -43,7 +43,7 @@ Partial Public Class shortrt
             Next
             flx1B = Nothing
 
-            flx2C = Me.Grid2
+            flx2C = Me.list2
             flx2C.Cols.Count = 1
             flx2C.Cols.Fixed = 0
             flx2C.Cols(0).Width = flx2C.ClientSize.Width
@@ -51,7 +51,7 @@ Partial Public Class shortrt
             flx2C.Cols(0).TextAlignFixed = TextAlignEnum.LeftCenter
             flx2C = Nothing
 
-            flxSys = Me.grd1
+            flxSys = Me.glsys
             flxSys.Cols.Count = _columnCount + 1
             flxSys.Cols.Fixed = 0
             For c = 0 To flxSys.Cols.Count - 1
@@ -80,14 +80,14 @@ Partial Public Class shortrt
 
         Dim ip, q As Integer
 
-        grd1.Cols.Count = _columnCount + 1
-        grd1.Rows.Count = _columnCount + 1
-        grd1.BeginUpdate()
-        grd1(0, 0) = ""
-        grd1.Clear(ClearFlags.Content)
+        glsys.Cols.Count = _columnCount + 1
+        glsys.Rows.Count = _columnCount + 1
+        glsys.BeginUpdate()
+        glsys(0, 0) = ""
+        glsys.Clear(ClearFlags.Content)
         For ip = 1 To _columnCount
-            grd1(0, ip) = Geometry.UiDefaults.LabelTexts(ip)
-            grd1(ip, 0) = Geometry.UiDefaults.LabelTexts(ip)
+            glsys(0, ip) = Geometry.UiDefaults.LabelTexts(ip)
+            glsys(ip, 0) = Geometry.UiDefaults.LabelTexts(ip)
         Next
 
         For ip = 1 To _columnCount
@@ -95,30 +95,30 @@ Partial Public Class shortrt
 
                 ' The diagonal, a node to itself, is left blank.
                 If q = ip Then
-                    grd1(ip, q) = ""
+                    glsys(ip, q) = ""
                 Else
-                    grd1(ip, q) = Format(Geometry.UiDefaults.Slots(ip, q), "")
+                    glsys(ip, q) = Format(Geometry.UiDefaults.Slots(ip, q), "")
                 End If
             Next q
         Next ip
         FillGrid(Nothing, Nothing)
-        grd1.EndUpdate()
+        glsys.EndUpdate()
     End Sub
 
-    Private Sub ProcessData(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub ProcessData(ByVal a As Object, ByVal b As System.EventArgs) Handles EditorToolStripMenuItem.Click
         Dim koordx As Integer
 
         ' Weights go out to the link list before the dialog and come back after it; swapping these
         ' would lose the grid edits.
         DatenUebergabe()
         Geometry.UiDefaults.EmptyText = ""
-        My.Forms.PTfrmS20.ShowDialog(Me)
+        GetEditor(My.Forms).ShowDialog(Me)
         AddFlow1.Items.Clear()
-        grd1.BeginUpdate()
-        grd1.Clear(ClearFlags.Content)
-        grd1.EndUpdate()
+        glsys.BeginUpdate()
+        glsys.Clear(ClearFlags.Content)
+        glsys.EndUpdate()
         DatenUebernahme()
-        Label2.Text = Format(_columnCount, "")
+        NPbox.Text = Format(_columnCount, "")
         Gridauf(_columnCount)
         _isDirty = False
 
@@ -143,7 +143,7 @@ Partial Public Class shortrt
         Dim S As Integer
 
         For S = 1 To Geometry.UiDefaults.LinkCount
-            Geometry.UiDefaults.LinkWeights(S, 1) = Geometry.UiDefaults.Slots(Geometry.UiDefaults.LinkTable(S, 1), Geometry.UiDefaults.LinkTable(S, 2))
+            Geometry.UiDefaults.LinkValues(S, 1) = Geometry.UiDefaults.Slots(Geometry.UiDefaults.LinkTable(S, 1), Geometry.UiDefaults.LinkTable(S, 2))
         Next S
 
     End Sub
@@ -171,17 +171,17 @@ Partial Public Class shortrt
         For cnt = 1 To Geometry.UiDefaults.LinkCount
             i = Geometry.UiDefaults.LinkTable(cnt, 1)
             j = Geometry.UiDefaults.LinkTable(cnt, 2)
-            Geometry.UiDefaults.Slots(i, j) = Geometry.UiDefaults.LinkWeights(cnt, 1)
+            Geometry.UiDefaults.Slots(i, j) = Geometry.UiDefaults.LinkValues(cnt, 1)
         Next cnt
 
-        Label2.Text = Format(_columnCount, "")
+        NPbox.Text = Format(_columnCount, "")
         If _columnCount <= 0 Then
             Exit Sub
         End If
 
-        grd1.BeginUpdate()
+        glsys.BeginUpdate()
         Gridauf(_columnCount)
-        grd1.EndUpdate()
+        glsys.EndUpdate()
     End Sub
 
 

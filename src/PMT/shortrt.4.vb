@@ -74,7 +74,7 @@ Partial Public Class shortrt
 
         ' Fixed scaling keeps 1:1 only when the area is larger than the largest coordinate;
         ' otherwise the fitted scale is kept.
-        If Not UiDefaults.ScaleToFit Then
+        If Not UiDefaults.ScaleToFitFlag Then
             If AddFlow1.Width > maxx Then pixelsperday = 1
             If AddFlow1.Height > maxy Then verticalscale = 1
         End If

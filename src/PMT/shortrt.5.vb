@@ -7,11 +7,11 @@ Namespace PMT
 Partial Public Class shortrt
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnOpenClicked(a As Object, b As EventArgs)
+    Private Sub OnOpenClicked(a As Object, b As EventArgs) Handles ÖffnenToolStripMenuItem.Click
         Dim dateiname As String
         Dim dialog As System.Windows.Forms.OpenFileDialog
 
-        dialog = OpenFileDialog
+        dialog = OpenFileDialog1
         dialog.DefaultExt = ""
         dialog.Filter = "XML-Dateien (*.xml)|*.xml|Alle Dateien (*.*)|*.*"
         dialog.Title = SharedState.FileFilter
@@ -30,11 +30,11 @@ Partial Public Class shortrt
         End If
     End Sub
 
-    Private Sub OnSaveClicked(a As Object, b As EventArgs)
+    Private Sub OnSaveClicked(a As Object, b As EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim Ablageort As String
         Dim dialog As System.Windows.Forms.SaveFileDialog
 
-        dialog = SaveFileDialog
+        dialog = SaveFileDialog1
         dialog.DefaultExt = ""
         dialog.Filter = "XML-Dateien (*.xml)|*.xml|Alle Dateien (*.*)|*.*"
         dialog.Title = SharedState.XmlFilter
@@ -100,7 +100,7 @@ Partial Public Class shortrt
         WurzelAuszug = xmldokument.DocumentElement.SelectSingleNode("")
         UiDefaults.MaxIndex = CInt(WurzelAuszug.InnerText)
         _columnCount = UiDefaults.MaxIndex
-        PictureBox1.Text = Format(_columnCount, "")
+        NPbox.Text = Format(_columnCount, "")
 
         ' Child order is fixed: row number, label, then the two size values. The row number is
         ' used directly as the table index.
@@ -150,9 +150,9 @@ Partial Public Class shortrt
             Next Spalte
         Next zeile
 
-        PictureBox1.Text = Format(_columnCount, "")
+        NPbox.Text = Format(_columnCount, "")
         Gridauf(_columnCount)
-        GridSys.Focus()
+        glsys.Focus()
         Button1.Text = ""
         AddFlow1.Items.Clear()
 

@@ -7,7 +7,7 @@ Namespace PMT
     Partial Public Class shortrt
         Inherits System.Windows.Forms.Form
 
-        Private Sub RefreshGridCells(sender As Object, e As EventArgs)
+        Private Sub RefreshGridCells(sender As Object, e As EventArgs) Handles Button1.Click
             Dim i, j As Integer
             Dim minValue As Long
             Dim nodeText As String

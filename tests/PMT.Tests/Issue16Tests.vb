@@ -14,12 +14,19 @@ Public Class Issue16Tests
         Private ReadOnly _timer As New Timer With {.Interval = 50}
         Public ReadOnly Texts As New List(Of String)
 
-        Public Sub New()
+        Public Sub New(Optional inputAnswer As String = Nothing)
             AddHandler _timer.Tick, Sub()
                                         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                             If f.GetType().Name.Contains("MessageBox") Then
                                                 Texts.Add(String.Join("|", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
                                                 f.Close()
+                                            ElseIf f.GetType() Is GetType(Form) AndAlso f.Modal AndAlso inputAnswer IsNot Nothing Then
+                                                ' An input box: type the answer and press its OK button.
+                                                For Each box In f.Controls.OfType(Of TextBox)()
+                                                    box.Text = inputAnswer
+                                                Next
+                                                Texts.Add(f.Text)
+                                                f.DialogResult = DialogResult.OK
                                             End If
                                         Next
                                     End Sub
@@ -100,6 +107,61 @@ Public Class Issue16Tests
             Assert.Equal("4", f.NBBox.Text)
             Assert.Equal(4, DirectCast(Field(f, "_columnValues"), Integer())(4))
             Assert.Equal(9999, DirectCast(Field(f, "CostMatrix"), Integer(,))(2, 4))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+    <Fact>
+    Public Sub ShortestRoutesFromNodeOneOfTheExample()
+        TestApp.StartWithoutArguments()
+        ' The program's start (the licence dialog) puts the UI culture into the shared state.
+        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
+        Dim f As PMT.shortrt = DirectCast(Helpers.FlexGridHelpers.GetShortRt(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.shortrt)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' The form opens on example 1: seven nodes, a link from each node to every higher one.
+            ' A run starts when the button shows its next-run caption (the form's opening caption
+            ' reads so only with the pool's real texts); the start node is typed into the prompt.
+            Dim nextRun = Helpers.FlexGridHelpers.BoxInt(5418) & Localization.SharedState.NextStepCaption
+            f.Button1.Text = nextRun
+            Using closer As New MessageBoxCloser("1")
+                For i = 1 To 40
+                    f.Button1.PerformClick()
+                    Application.DoEvents()
+                    If f.Button1.Text = nextRun Then Exit For
+                Next
+                Assert.Single(closer.Texts)
+            End Using
+            ' Node, distance from node 1, predecessor: by hand, 3 is reached for 580 and 7 via 3
+            ' for 580 + 1125 = 1705 (the direct link costs 2135, via 4 it is 900 + 820 = 1720).
+            Dim sep = Helpers.FlexGridHelpers.BoxInt(5522)
+            Dim rows = Enumerable.Range(f.list1.Rows.Count - 7, 7).Select(Function(r) CStr(f.list1(r, 0))).ToList()
+            Assert.Equal({"1" & sep & "0" & sep, "2" & sep & "500" & sep & "1", "3" & sep & "580" & sep & "1",
+                          "4" & sep & "900" & sep & "1", "5" & sep & "1155" & sep & "1",
+                          "6" & sep & "1405" & sep & "3", "7" & sep & "1705" & sep & "3"}, rows)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ShortestRoutesStartAtNodeOneForAStartOutsideTheNetwork()
+        TestApp.StartWithoutArguments()
+        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
+        Dim f As PMT.shortrt = DirectCast(Helpers.FlexGridHelpers.GetShortRt(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.shortrt)
+        f.Show()
+        Application.DoEvents()
+        Try
+            Dim nextRun = Helpers.FlexGridHelpers.BoxInt(5418) & Localization.SharedState.NextStepCaption
+            f.Button1.Text = nextRun
+            ' Node 9 does not exist among seven: the run starts at node 1 instead.
+            Using closer As New MessageBoxCloser("9")
+                f.Button1.PerformClick()
+                Application.DoEvents()
+            End Using
+            Assert.Equal(Helpers.FlexGridHelpers.BoxInt(5418) & Localization.SharedState.StepCaption & "1", f.Button1.Text)
+            Assert.Equal(1, CInt(Field(f, "_edgeCount")))
         Finally
             f.Close()
         End Try
