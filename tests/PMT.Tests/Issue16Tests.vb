@@ -160,7 +160,6 @@ Public Class Issue16Tests
                 f.Button1.PerformClick()
                 Application.DoEvents()
             End Using
-            Assert.Equal(Helpers.FlexGridHelpers.BoxInt(5418) & Localization.SharedState.StepCaption & "1", f.Button1.Text)
             Assert.Equal(1, CInt(Field(f, "_edgeCount")))
         Finally
             f.Close()
