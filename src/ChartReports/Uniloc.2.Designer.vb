@@ -60,11 +60,11 @@ Partial Class Uniloc
         Me.LblKoordinatendesLieferanten = New System.Windows.Forms.Label()
         Me.LblBeschaffungstransportkostensatz = New System.Windows.Forms.Label()
         Me.LblAbsatztransportkostensatz = New System.Windows.Forms.Label()
-        Me.LowerLimitBox = New System.Windows.Forms.TextBox()
-        Me.Column2Box = New System.Windows.Forms.TextBox()
-        Me.Column3Box = New System.Windows.Forms.TextBox()
-        Me.XPositionBox = New System.Windows.Forms.TextBox()
-        Me.YPositionBox = New System.Windows.Forms.TextBox()
+        Me.LLK = New System.Windows.Forms.TextBox()
+        Me.C2K = New System.Windows.Forms.TextBox()
+        Me.C3K = New System.Windows.Forms.TextBox()
+        Me.XPK = New System.Windows.Forms.TextBox()
+        Me.YPK = New System.Windows.Forms.TextBox()
         Me.List1 = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
@@ -72,7 +72,7 @@ Partial Class Uniloc
         Me.TeXFormatInsClipboardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExcelDateiSpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.AddflowContextMenuStrip = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.AfSVGToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.BildSpeichernImWMFFormatToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.BildKopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -92,7 +92,7 @@ Partial Class Uniloc
         CType(Me.List1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ContextMenuStrip1.SuspendLayout()
-        Me.ContextMenuStrip2.SuspendLayout()
+        Me.AddflowContextMenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
         'MenuStrip1
@@ -584,11 +584,11 @@ Partial Class Uniloc
         Me.TableLayoutPanel3.Controls.Add(Me.LblKoordinatendesLieferanten, 0, 1)
         Me.TableLayoutPanel3.Controls.Add(Me.LblBeschaffungstransportkostensatz, 0, 2)
         Me.TableLayoutPanel3.Controls.Add(Me.LblAbsatztransportkostensatz, 0, 3)
-        Me.TableLayoutPanel3.Controls.Add(Me.LowerLimitBox, 1, 0)
-        Me.TableLayoutPanel3.Controls.Add(Me.Column2Box, 1, 2)
-        Me.TableLayoutPanel3.Controls.Add(Me.Column3Box, 1, 3)
-        Me.TableLayoutPanel3.Controls.Add(Me.XPositionBox, 1, 1)
-        Me.TableLayoutPanel3.Controls.Add(Me.YPositionBox, 2, 1)
+        Me.TableLayoutPanel3.Controls.Add(Me.LLK, 1, 0)
+        Me.TableLayoutPanel3.Controls.Add(Me.C2K, 1, 2)
+        Me.TableLayoutPanel3.Controls.Add(Me.C3K, 1, 3)
+        Me.TableLayoutPanel3.Controls.Add(Me.XPK, 1, 1)
+        Me.TableLayoutPanel3.Controls.Add(Me.YPK, 2, 1)
         Me.TableLayoutPanel3.Location = New System.Drawing.Point(4, 4)
         Me.TableLayoutPanel3.Name = CStr(GetResourceObject(97528))
         Me.TableLayoutPanel3.RowCount = 5
@@ -651,43 +651,43 @@ Partial Class Uniloc
         '
         'LowerLimitBox
         '
-        Me.LowerLimitBox.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.LowerLimitBox.Location = New System.Drawing.Point(176, 8)
-        Me.LowerLimitBox.Name = CStr(GetResourceObject(304392))
-        Me.LowerLimitBox.Size = New System.Drawing.Size(46, 20)
-        Me.LowerLimitBox.TabIndex = 33
+        Me.LLK.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.LLK.Location = New System.Drawing.Point(176, 8)
+        Me.LLK.Name = CStr(GetResourceObject(304392))
+        Me.LLK.Size = New System.Drawing.Size(46, 20)
+        Me.LLK.TabIndex = 33
         '
         'Column2Box
         '
-        Me.Column2Box.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.Column2Box.Location = New System.Drawing.Point(176, 71)
-        Me.Column2Box.Name = CStr(GetResourceObject(304402))
-        Me.Column2Box.Size = New System.Drawing.Size(46, 20)
-        Me.Column2Box.TabIndex = 34
+        Me.C2K.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.C2K.Location = New System.Drawing.Point(176, 71)
+        Me.C2K.Name = CStr(GetResourceObject(304402))
+        Me.C2K.Size = New System.Drawing.Size(46, 20)
+        Me.C2K.TabIndex = 34
         '
         'Column3Box
         '
-        Me.Column3Box.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.Column3Box.Location = New System.Drawing.Point(176, 101)
-        Me.Column3Box.Name = CStr(GetResourceObject(304412))
-        Me.Column3Box.Size = New System.Drawing.Size(46, 20)
-        Me.Column3Box.TabIndex = 35
+        Me.C3K.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.C3K.Location = New System.Drawing.Point(176, 101)
+        Me.C3K.Name = CStr(GetResourceObject(304412))
+        Me.C3K.Size = New System.Drawing.Size(46, 20)
+        Me.C3K.TabIndex = 35
         '
         'XPositionBox
         '
-        Me.XPositionBox.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.XPositionBox.Location = New System.Drawing.Point(176, 41)
-        Me.XPositionBox.Name = CStr(GetResourceObject(304422))
-        Me.XPositionBox.Size = New System.Drawing.Size(46, 20)
-        Me.XPositionBox.TabIndex = 36
+        Me.XPK.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.XPK.Location = New System.Drawing.Point(176, 41)
+        Me.XPK.Name = CStr(GetResourceObject(304422))
+        Me.XPK.Size = New System.Drawing.Size(46, 20)
+        Me.XPK.TabIndex = 36
         '
         'YPositionBox
         '
-        Me.YPositionBox.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.YPositionBox.Location = New System.Drawing.Point(228, 41)
-        Me.YPositionBox.Name = CStr(GetResourceObject(304432))
-        Me.YPositionBox.Size = New System.Drawing.Size(46, 20)
-        Me.YPositionBox.TabIndex = 37
+        Me.YPK.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.YPK.Location = New System.Drawing.Point(228, 41)
+        Me.YPK.Name = CStr(GetResourceObject(304432))
+        Me.YPK.Size = New System.Drawing.Size(46, 20)
+        Me.YPK.TabIndex = 37
         '
         'List1
         '
@@ -734,9 +734,9 @@ Partial Class Uniloc
         '
         'ContextMenuStrip2
         '
-        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AfSVGToolStripMenuItem1, Me.BildSpeichernImWMFFormatToolStripMenuItem, Me.BildKopierenToolStripMenuItem, Me.BildDruckenToolStripMenuItem})
-        Me.ContextMenuStrip2.Name = CStr(GetResourceObject(1414))
-        Me.ContextMenuStrip2.Size = New System.Drawing.Size(198, 92)
+        Me.AddflowContextMenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AfSVGToolStripMenuItem1, Me.BildSpeichernImWMFFormatToolStripMenuItem, Me.BildKopierenToolStripMenuItem, Me.BildDruckenToolStripMenuItem})
+        Me.AddflowContextMenuStrip.Name = CStr(GetResourceObject(1414))
+        Me.AddflowContextMenuStrip.Size = New System.Drawing.Size(198, 92)
         '
         'AfSVGToolStripMenuItem1
         '
@@ -790,7 +790,7 @@ Partial Class Uniloc
         CType(Me.List1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ContextMenuStrip1.ResumeLayout(False)
-        Me.ContextMenuStrip2.ResumeLayout(False)
+        Me.AddflowContextMenuStrip.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

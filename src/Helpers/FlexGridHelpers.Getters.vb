@@ -299,7 +299,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetUnitLocation(ByVal forms As Object) As Object
-        Return forms.Uniloc
+        Return DirectCast(forms, My.MyProject.MyForms).Uniloc
     End Function
 
     Friend Function GetKanban(ByVal forms As Object) As Object

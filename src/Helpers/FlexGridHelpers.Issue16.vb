@@ -474,5 +474,124 @@ Partial Module FlexGridHelpers
     Friend Sub ApplyHelperTarget(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
+    Friend Function GetTextBoxText(ByVal target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TextBox).Text
+    End Function
+
+    Friend Sub SetItemFillColor(a As Object, b As System.Drawing.Color)
+        DirectCast(a, Lassalle.Flow.Item).FillColor = b
+    End Sub
+
+    Friend Sub SetItemFont(a As Object, b As Object)
+        DirectCast(a, Lassalle.Flow.Item).Font = DirectCast(b, System.Drawing.Font)
+    End Sub
+
+    Friend Sub SetItemSelected(a As Object, b As Boolean)
+        DirectCast(a, Lassalle.Flow.Item).Selected = b
+    End Sub
+
+    Friend Sub SetItemThickness(a As Object, b As Single)
+        DirectCast(a, Lassalle.Flow.Item).Thickness = b
+    End Sub
+
+    Friend Function GetResourceObject(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
+    Friend Function GetGridColumns(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Cols
+    End Function
+
+    Friend Sub SetRowCount2(rows As Object, value As Integer)
+        DirectCast(rows, RowCollection).Count = value
+    End Sub
+
+    Friend Sub SetCellCheck2(grid As Object, row As Integer, col As Integer, value As CheckEnum)
+        DirectCast(grid, C1FlexGridBase).SetCellCheck(row, col, value)
+    End Sub
+
+    Friend Function InfoColor() As Color
+        Return SystemColors.Info
+    End Function
+
+    Friend Sub SetControlEnabled(control As Object, value As Boolean)
+        DirectCast(control, Control).Enabled = value
+    End Sub
+
+    Friend Function GetFloatValue(text As Object) As Single
+        Return CSng(Val(text))
+    End Function
+
+    Friend Function GetArrayValue(table As Object, row As Integer, col As Integer) As Single
+        Return CSng(table(row, col))
+    End Function
+
+    Friend Sub SetArrayValue(table As Object, row As Integer, col As Integer, value As Object)
+        table(row, col) = value
+    End Sub
+
+    Friend Sub ReleaseResource(form As Object)
+        RunHelperInit(form)
+    End Sub
+
+    Friend Sub ShowHelpWithNavigator(parent As Object, url As Object, navigator As HelpNavigator, parameter As Object)
+        Help.ShowHelp(DirectCast(parent, Control), DirectCast(url, String), navigator, parameter)
+    End Sub
+
+    Friend Sub AddFlowNode(flow As Object, node As Object)
+        DirectCast(flow, Lassalle.Flow.AddFlow).Nodes.Add(DirectCast(node, Lassalle.Flow.Node))
+    End Sub
+
+    Friend Sub AddFlowLink(flow As Object, link As Object)
+        DirectCast(flow, Lassalle.Flow.AddFlow).AddLink(DirectCast(link, Lassalle.Flow.Link))
+    End Sub
+
+    Friend Sub ClearFlow(flow As Object)
+        DirectCast(flow, Lassalle.Flow.AddFlow).Items.Clear()
+    End Sub
+
+    Friend Sub DeleteSelection(flow As Object)
+        DirectCast(flow, Lassalle.Flow.AddFlow).DeleteSel()
+    End Sub
+
+    Friend Function GetAddFlowNodeModel(flow As Object) As Object
+        Return DirectCast(flow, Lassalle.Flow.AddFlow).NodeModel
+    End Function
+
+    Friend Function GetItemProperties(item As Object) As Object
+        Return DirectCast(item, Lassalle.Flow.Item).Properties
+    End Function
+
+    Friend Function GetPropertyValue(properties As Object, name As Object) As Object
+        Return DirectCast(properties, Lassalle.Flow.PropertyCollection)(CStr(name))
+    End Function
+
+    Friend Function GetBagPropertyValue(prop As Object) As Object
+        Return DirectCast(prop, Lassalle.Flow.PropertyItem).Value
+    End Function
+
+    Friend Sub SetPropertyValue(prop As Object, value As Object)
+        DirectCast(prop, Lassalle.Flow.PropertyItem).Value = value
+    End Sub
+
+    Friend Function GetNodeDrawColor() As Color
+        Return Color.Black
+    End Function
+
+    Friend Sub SetItemDrawColor(item As Object, value As Color)
+        DirectCast(item, Lassalle.Flow.Item).DrawColor = value
+    End Sub
+
+    Friend Sub SetItemText(item As Object, value As Object)
+        DirectCast(item, Lassalle.Flow.Item).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetItemTextColor(item As Object, value As Color)
+        DirectCast(item, Lassalle.Flow.Item).TextColor = value
+    End Sub
+
+    Friend Sub SetNodeShapeFamily(node As Object, value As Lassalle.Flow.ShapeFamily)
+        DirectCast(node, Lassalle.Flow.Node).ShapeFamily = value
+    End Sub
 End Module
 End Namespace

@@ -64,5 +64,15 @@ Partial Module SharedState
     Public ToLabelText As String = "[ToLabelText]"
     Public UnreachableText As String = "[UnreachableText]"
     Public UpdateText As String = "[UpdateText]"
+    Public CostCaption As String = "[CostCaption]"
+    Public DistanceCaption As String = "[DistanceCaption]"
+    Public GridTitle As String = "[GridTitle]"
+    Public HeaderCaption As String = "[HeaderCaption]"
+    Public HeaderText As String = "[HeaderText]"
+    Public InitialCaption As String = "[InitialCaption]"
+    Public IterationCaption As String = "[IterationCaption]"
+    Public PointCaption As String = "[PointCaption]"
+    Public ReadyCaption As String = "[ReadyCaption]"
+    Public TotalCaption As String = "[TotalCaption]"
 End Module
 End Namespace

@@ -67,14 +67,14 @@ Partial Public Class Uniloc
 
     End Sub
 
-    Private Sub OnSaveChartClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveChartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernImWMFFormatToolStripMenuItem.Click
         afChartSpeichern()
     End Sub
-    Private Sub OnChartClipboardClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnChartClipboardClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         afChartClipboard()
     End Sub
 
-    Private Sub OnChartPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnChartPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
 
         afChartDrucken()
     End Sub
@@ -140,7 +140,7 @@ Partial Public Class Uniloc
         GetSvgMenuItem(Me).Visible = False
 
     End Sub
-    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Any failure while moving focus back to the first input is ignored.
         Try
             SelectControl(GetDemandLocationCountLabel(Me))

@@ -199,12 +199,12 @@ Partial Public Class Uniloc
  ConcatTwo(Helpers.FlexGridHelpers.HelpFilePath,
  Helpers.FlexGridHelpers.ColorNames(11110))
 
-        Call ShowHelpTopic(Me, strHelpFile)
+        Call ShowContextHelp(Me, strHelpFile)
 
     End Sub
 
     Private Sub HandleHelpRequested(ByVal sender As System.Object,
-                   ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+                   ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
 
         Dim strHelpFile As String
 
@@ -218,7 +218,7 @@ Partial Public Class Uniloc
 
         strHelpFile = ConcatTwo(Helpers.FlexGridHelpers.HelpFilePath,
             Helpers.FlexGridHelpers.ColorNames(11110))
-        Call ShowHelpTopic(Me, strHelpFile)
+        Call ShowContextHelp(Me, strHelpFile)
 
 
         Return

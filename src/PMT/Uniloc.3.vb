@@ -5,7 +5,7 @@ Partial Public Class Uniloc
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub GridFontKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub GridFontKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim fontsize As Single
         Dim tg As C1.Win.C1FlexGrid.C1FlexGrid
         Dim oTextBox As C1.Win.C1FlexGrid.C1FlexGrid
@@ -38,7 +38,7 @@ Partial Public Class Uniloc
         End Select
     End Sub
 
-    Private Sub ApplyInitialStyling(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyInitialStyling(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim ctrTbl As System.Windows.Forms.Control
         Dim C As System.Windows.Forms.Control
         Dim flex As C1.Win.C1FlexGrid.C1FlexGrid
@@ -53,7 +53,7 @@ Partial Public Class Uniloc
         Dim btnStyled As Button
 
         ReleaseResource(Me)
-        Geometry.UiDefaults.CurrentSection = ""
+        Geometry.UiDefaults.CurrentTitle = ""
 
         If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
@@ -168,7 +168,7 @@ Partial Public Class Uniloc
         btnStyled.UseVisualStyleBackColor = False
         btnStyled.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         btnStyled.FlatAppearance.BorderSize = 1
-        btnStyled.FlatAppearance.BorderColor = CType(Geometry.UiDefaults.ButtonBorderColor, Color)
+        btnStyled.FlatAppearance.BorderColor = CType(Geometry.UiDefaults.FrameColor, Color)
         btnStyled.BackColor = CType(Geometry.UiDefaults.ButtonBackColor, Color)
         btnStyled.Width = 120
         btnStyled.Height = 30
@@ -177,19 +177,19 @@ Partial Public Class Uniloc
         ' minimum.
         btnStyled.AutoSize = True
 
-        AddHandler btnStyled.MouseEnter, AddressOf Helpers.FlexGridHelpers.ButtonMouseEnter
-        AddHandler btnStyled.MouseLeave, AddressOf Helpers.FlexGridHelpers.ButtonMouseLeave
+        AddHandler btnStyled.MouseEnter, AddressOf PMT.pomall.Button_MouseEnter
+        AddHandler btnStyled.MouseLeave, AddressOf PMT.pomall.Button_MouseLeave
         btnStyled = Nothing
 
         ' This is called last so the load logic sees fully styled controls.
         OnFormLoad(Nothing, Nothing)
     End Sub
 
-    Private Sub SetModeOne(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SetModeOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         Call ComputeTable(1)
     End Sub
 
-    Private Sub SetModeTwo(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SetModeTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         Call ComputeTable(2)
     End Sub
 

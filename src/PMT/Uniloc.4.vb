@@ -2,13 +2,12 @@ Namespace PMT
 Partial Public Class Uniloc
     Inherits Form
 
-    Private _scaleFactor As Single
     Private _firstValue As Single
     Private _secondValue As Single
     Private _maxIterations As Integer
     Private _locationCount As Integer
 
-    Private Sub OnNextStepClicked(sender As Object, e As EventArgs)
+    Private Sub OnNextStepClicked(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
 
         Me.ComputeTable(3)
 
@@ -20,7 +19,7 @@ Partial Public Class Uniloc
 
     End Sub
 
-    Private Sub OnCalculateClicked(sender As Object, e As EventArgs)
+    Private Sub OnCalculateClicked(sender As Object, e As EventArgs) Handles Button1.Click
 
         Dim Gesamt As Single
         Dim Nenner As Single
@@ -127,18 +126,18 @@ Partial Public Class Uniloc
             Exit Sub
         End If
 
-        If _scaleFactor > 0.0! Then
+        If _baselineFactor > 0.0! Then
             Abstand = CSng(SquareRoot(Abstand2))
-            Kosten = Kosten + Abstand * _accumulator * _scaleFactor
+            Kosten = Kosten + Abstand * _accumulator * _baselineFactor
             AddGridItem(GetList1(Me), ConcatThree(Localization.SharedState.DistanceCaption, GetResourceObject(21766), FormatValue(Abstand, GetResourceObject(5492))))
         End If
 
         AddGridItem(GetList1(Me), ConcatThree(Localization.SharedState.CostCaption, GetResourceObject(304590), FormatValue(Kosten, GetResourceObject(5492))))
         SetTopRow(GetList1(Me), GetRowCount(GetGridRows(GetList1(Me))) - 1)
 
-        ' The reference point counts as a site with weight _accumulator * _scaleFactor. A zero
+        ' The reference point counts as a site with weight _accumulator * _baselineFactor. A zero
         ' scale factor gives it no pull.
-        Gewicht = _accumulator * _scaleFactor
+        Gewicht = _accumulator * _baselineFactor
         Gesamt = Gesamt + Gewicht * Abstand
         Abstand = Gewicht / Abstand
         Nenner = Nenner + Abstand
@@ -169,7 +168,7 @@ Partial Public Class Uniloc
             ' Setting -1 makes the next click prepare a fresh table instead of iterating.
             _iterationCount = -1
             SetControlEnabled(GetLlkControl(Me), True)
-            ResetView()
+            TextboxenAnordnen()
             _currentPage = -1
             SetControlEnabled(GetXpkControl(Me), True)
             SetControlEnabled(GetYpkControl(Me), True)

@@ -6,7 +6,6 @@ Namespace PMT
 Partial Public Class Uniloc
     Inherits System.Windows.Forms.Form
 
-    Dim _accumulatorScale As Single
 
     Private Sub PopulateCells()
         Dim a, b, e, g As Single
@@ -25,7 +24,7 @@ Partial Public Class Uniloc
         _baseline(1) = CSng(Xpk.Text)
         _baseline(2) = CSng(Ypk.Text)
         _columnCount = CInt(Llk.Text)
-        _accumulatorScale = CSng(C2k.Text)
+        _baselineFactor = CSng(C2k.Text)
         _baseScale = CSng(C3k.Text)
         ' The first three points are always read. Points 4 to 10 are read only when the count
         ' reaches them.
@@ -93,7 +92,7 @@ Partial Public Class Uniloc
         Next
         ' The existing site is weighted by its rate times the total volume, so it pulls the result
         ' towards itself as much as all demand points together when the two rates match.
-        g = _accumulatorScale * _accumulator
+        g = _baselineFactor * _accumulator
         b = b + g * _baseline(1)
         e = e + g * _baseline(2)
         a = a + g
@@ -120,7 +119,7 @@ DatoErrado:
         _locationCount = -1
     End Sub
 
-    Private Sub OnGridResized(sender As Object, e As C1SizerEventArgs)
+    Private Sub OnGridResized(sender As Object, e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         With List1
             .AllowMerging = AllowMergingEnum.Spill
             .Cols.Count = 3
@@ -133,7 +132,7 @@ DatoErrado:
         OnFormLoad(Nothing, Nothing)
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Resize
         With List1
             ' Star widths are cleared so the fixed widths set on resize stay in effect.
             .Cols(0).StarWidth = ""

@@ -7,7 +7,7 @@ Namespace PMT
 Partial Public Class Uniloc
     Inherits Form
 
-    Private Sub RefreshControlStates(sender As Object, e As EventArgs)
+    Private Sub RefreshControlStates(sender As Object, e As EventArgs) Handles LLK.Leave
         Dim ctl As Control
         ' A count of zero or less falls back to 3, and the 3 is written back into llk.
         _columnCount = CInt(llk.Text)
@@ -109,24 +109,24 @@ Partial Public Class Uniloc
 
     End Sub
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
 
         Me.Close()
     End Sub
 
-    Private Sub ConfigureGrid(sender As Object, e As EventArgs)
+    Private Sub ConfigureGrid(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
 
         ApplyObjectPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Änderungsvergleich")
 
     End Sub
 
-    Private Sub ClearGridFormat(sender As Object, e As EventArgs)
+    Private Sub ClearGridFormat(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
         ApplyObjectPairSecond(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Änderungsvergleich")
 
     End Sub
 
-    Private Sub RefreshGridCellValues(sender As Object, e As EventArgs)
+    Private Sub RefreshGridCellValues(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' The menu acts only on the grid with the matching name. Row and column counts come from
@@ -138,7 +138,7 @@ Partial Public Class Uniloc
         End If
     End Sub
 
-    Private Sub RefreshGridRowValues(sender As Object, e As EventArgs)
+    Private Sub RefreshGridRowValues(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = GetResourceObject(31264) Then

@@ -201,7 +201,7 @@ Partial Public Class Uniloc
 	Friend Shared Function PutMetafileOnClipboard(ByVal hWnd As IntPtr, ByVal metafile As Object) As Boolean
 		' The export result is cast to Metafile here, so ExportFlowMetafile must return a
 		' Metafile, or this throws InvalidCastException.
-		Return ClipboardMetafileHelper.PutEnhMetafileOnClipboard(hWnd, DirectCast(metafile, Metafile))
+		Return Helpers.FlexGridHelpers.PutMetafileOnClipboard(hWnd, metafile)
 	End Function
 
 	Friend Shared Sub SetPrnFlowFitToPage(ByVal target As Object, ByVal value As Boolean)

@@ -9,7 +9,7 @@ Partial Public Class shortrt
         Dim Range1 As C1.Win.C1FlexGrid.CellRange
         Dim Range2 As C1.Win.C1FlexGrid.CellRange
 
-        Geometry.UiDefaults.FormName = ""
+        Geometry.UiDefaults.CurrentTitle = ""
         ApplyFormHelper(Me)
         Me.KeyPreview = True
 

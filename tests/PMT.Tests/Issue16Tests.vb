@@ -165,4 +165,75 @@ Public Class Issue16Tests
             f.Close()
         End Try
     End Sub
+    Private Shared Function OpenUniloc() As PMT.Uniloc
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.Uniloc = DirectCast(Helpers.FlexGridHelpers.GetUnitLocation(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Uniloc)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Three customers of volume 1 at (0,0), (4,0) and (0,3), rate 1; the supplier at (100,100)
+    ''' with rate 0 pulls nothing.
+    ''' </summary>
+    Private Shared Sub TypeTriangle(f As PMT.Uniloc)
+        f.LLK.Text = "3" : f.XPK.Text = "100" : f.YPK.Text = "100" : f.C2K.Text = "0" : f.C3K.Text = "1"
+        f.TextBox1.Text = "0" : f.TextBox11.Text = "0" : f.TextBox21.Text = "1"
+        f.TextBox2.Text = "4" : f.TextBox12.Text = "0" : f.TextBox22.Text = "1"
+        f.TextBox3.Text = "0" : f.TextBox13.Text = "3" : f.TextBox23.Text = "1"
+    End Sub
+
+    <Fact>
+    Public Sub SingleSiteLocationIteratesToTheWeightedMedian()
+        Dim f = OpenUniloc()
+        Try
+            TypeTriangle(f)
+            Using closer As New MessageBoxCloser()
+                For i = 1 To 60
+                    f.Button1.PerformClick()
+                    Application.DoEvents()
+                    If closer.Texts.Count > 0 Then Exit For
+                Next
+                Assert.Single(closer.Texts)
+            End Using
+            ' The first click starts at the centre of gravity (4/3, 1); the steps end near the point
+            ' that minimises the summed distances, (0.696, 0.751) for this triangle (worked out
+            ' by the same Weiszfeld step run to convergence).
+            Dim d = DirectCast(Field(f, "_demands"), Single())
+            Assert.InRange(d(1), 0.686F, 0.706F)
+            Assert.InRange(d(2), 0.741F, 0.761F)
+            ' Converged: the next click prepares a fresh table, and the inputs are open again.
+            Assert.Equal(-1, CInt(Field(f, "_iterationCount")))
+            Assert.True(f.LLK.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SingleSiteLocationStartsAtTheCentreOfGravityAndRejectsAnEmptyField()
+        Dim f = OpenUniloc()
+        Try
+            TypeTriangle(f)
+            f.Button1.PerformClick()
+            Dim d = DirectCast(Field(f, "_demands"), Single())
+            Assert.Equal(4.0F / 3.0F, d(1), 4)
+            Assert.Equal(1.0F, d(2), 4)
+            Assert.False(f.LLK.Enabled)
+        Finally
+            f.Close()
+        End Try
+        f = OpenUniloc()
+        Try
+            TypeTriangle(f)
+            f.C3K.Text = ""
+            f.Button1.PerformClick()
+            ' An empty rate marks the input as rejected and computes nothing.
+            Assert.Equal(-1, CInt(Field(f, "_locationCount")))
+            Assert.True(f.LLK.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
