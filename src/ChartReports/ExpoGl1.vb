@@ -8,7 +8,6 @@ Partial Public Class ExpoGl1
     Inherits System.Windows.Forms.Form
 
 
-    Private _axisScrollbar As C1.Win.Chart.Interaction.AxisScrollbar
 
     Private Sub OnFormLoad(a As Object, b As EventArgs)
 
@@ -94,22 +93,22 @@ Partial Public Class ExpoGl1
         printer.PrintPreview(printscale)
     End Sub
 
-    Private Sub OnSaveButtonClick(a As Object, b As EventArgs)
+    Private Sub OnSaveButtonClick(a As Object, b As EventArgs) Handles BildSpeichernMenuItem.Click
         FlexchartSpeichern(CType(ContextMenuStrip2.SourceControl, C1.Win.Chart.FlexChart))
     End Sub
 
-    Private Sub OnCopyButtonClick(a As Object, b As EventArgs)
+    Private Sub OnCopyButtonClick(a As Object, b As EventArgs) Handles BildKopierenMenuItem.Click
         FlexchartClipboard(CType(ContextMenuStrip2.SourceControl, C1.Win.Chart.FlexChart))
     End Sub
 
-    Private Sub OnPrintButtonClick(a As Object, b As EventArgs)
+    Private Sub OnPrintButtonClick(a As Object, b As EventArgs) Handles BildDruckenMenuItem.Click
         FlexchartDrucken()
     End Sub
 
 #End Region
 #Region "control C1FlexGrid"
 
-    Private Sub OnGridButtonClick(a As Object, b As EventArgs)
+    Private Sub OnGridButtonClick(a As Object, b As EventArgs) Handles CopyMenuItem.Click
         c1cpyClipbDt(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
@@ -126,8 +125,8 @@ Partial Public Class ExpoGl1
             row = C1FlexGrid1.Rows.Count
             col = C1FlexGrid1.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = "C1FlexGrid2" Then
-            row = C1FlexGrid2.Rows.Count
-            col = C1FlexGrid2.Cols.Count
+            row = List2.Rows.Count
+            col = List2.Cols.Count
         End If
 
         CType(ContextMenuStrip1.SourceControl, C1FlexGrid).Select(row, col)
@@ -146,15 +145,15 @@ Partial Public Class ExpoGl1
             row = C1FlexGrid1.Rows.Count
             col = C1FlexGrid1.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = "C1FlexGrid2" Then
-            row = C1FlexGrid2.Rows.Count
-            col = C1FlexGrid2.Cols.Count
+            row = List2.Rows.Count
+            col = List2.Cols.Count
         End If
 
         CType(ContextMenuStrip1.SourceControl, C1FlexGrid).Select(row, col)
 
     End Sub
 
-    Private Sub OnFormShown(a As Object, b As EventArgs)
+    Private Sub OnFormShown(a As Object, b As EventArgs) Handles EndeMenuItem.Click
         Me.Close()
     End Sub
 #End Region

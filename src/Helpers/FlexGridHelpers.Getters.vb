@@ -135,7 +135,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetExpoSetting(ByVal forms As Object) As Object
-        Return forms.ExpoGl1
+        Return DirectCast(forms, My.MyProject.MyForms).ExpoGl1
     End Function
 
     Friend Function GetProzkon(ByVal forms As Object) As Object

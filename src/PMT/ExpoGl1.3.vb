@@ -8,7 +8,7 @@ Namespace PMT
 Partial Public Class ExpoGl1
     Inherits System.Windows.Forms.Form
 
-    Private Sub LoadDataFile(sender As Object, e As EventArgs)
+    Private Sub LoadDataFile(sender As Object, e As EventArgs) Handles OeffnenMenuItem.Click
         Dim dlgOpen As OpenFileDialog
         dlgOpen = Me.OpenFileDialog1
         dlgOpen.DefaultExt = ""
@@ -40,15 +40,15 @@ Partial Public Class ExpoGl1
                     _currentText = Replace(_currentText, "", "")
                 End If
 
-                Me.txtY0.Text = _currentText
-                Me.txtYt.Text = _currentText
-                ' Both fields start with the same value, but only txtY0 stays editable.
-                Me.txtYt.ReadOnly = True
-                Me.FlexGrid.Rows.Count = 1
+                Me.YStartTextBox.Text = _currentText
+                Me.YMinTextBox.Text = _currentText
+                ' Both fields start with the same value, but only YStartTextBox stays editable.
+                Me.YMinTextBox.ReadOnly = True
+                Me.C1FlexGrid1.Rows.Count = 1
                 _dataReader.Close()
                 _lastIndex = -1
-                Me.txtAlpha.Enabled = True
-                Me.FlexChart.Series.Clear()
+                Me.Alpha.Enabled = True
+                Me.FlexChart2.Series.Clear()
                 Me.FlexChart1.Series.Clear()
             Else
                 ' The line number in the message is always reported as 0.
@@ -64,7 +64,7 @@ Partial Public Class ExpoGl1
         Help.ShowHelp(Me, hp)
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
         Dim hp As String
 
         ' Without the helper, help opens by topic id instead.
@@ -77,7 +77,7 @@ Partial Public Class ExpoGl1
 
     End Sub
 
-    Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         Dim Schriftgrad As Single
         Dim Schrifttyp As Char
         Dim g1, g2, g3, g4 As C1.Win.C1FlexGrid.C1FlexGrid
@@ -99,7 +99,7 @@ Partial Public Class ExpoGl1
             ' them by the same factor, so a 10 pt font becomes 11 pt and returns to 10 pt.
             ' Repeated presses compound: three enlargements give 13.31 pt.
             Case "+"c, "#"c
-                g1 = Me.FlexGrid
+                g1 = Me.C1FlexGrid1
                 Schriftgrad = g1.Font.Size
                 Schriftgrad = Schriftgrad * 1.1
                 ' Font.Size is read-only, so a new font is built that keeps the name, style and
@@ -110,7 +110,7 @@ Partial Public Class ExpoGl1
                 e.Handled = True
                 g1 = Nothing
 
-                g2 = Me.FlexGrid1
+                g2 = Me.List2
                 Schriftgrad = g2.Font.Size
                 Schriftgrad = Schriftgrad * 1.1
                 g2.Font = New System.Drawing.Font(g2.Font.Name, Schriftgrad, g2.Font.Style, g2.Font.Unit)
@@ -118,14 +118,14 @@ Partial Public Class ExpoGl1
                 g2 = Nothing
 
             Case "-"c, "'"c
-                g3 = Me.FlexGrid
+                g3 = Me.C1FlexGrid1
                 Schriftgrad = g3.Font.Size
                 Schriftgrad = Schriftgrad / 1.1
                 g3.Font = New System.Drawing.Font(g3.Font.Name, Schriftgrad, g3.Font.Style, g3.Font.Unit)
                 e.Handled = True
                 g3 = Nothing
 
-                g4 = Me.FlexGrid1
+                g4 = Me.List2
                 Schriftgrad = g4.Font.Size
                 Schriftgrad = Schriftgrad / 1.1
                 g4.Font = New System.Drawing.Font(g4.Font.Name, Schriftgrad, g4.Font.Style, g4.Font.Unit)

@@ -4,11 +4,11 @@ Partial Public Class ExpoGl1
     ' حل قضية ضغط تدوين الحقول الرقمية
     Public Sub NumeinFG(sender As Object, e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
         ' Clear the marker first so a valid key removes an earlier error.
-        ErrorProvider1.SetError(FG.Editor, "")
+        ErrorProvider1.SetError(C1FlexGrid1.Editor, "")
         ' The key passes if it is a digit, a control key, or the separator while the text has none
         ' yet, so a value holds at most one separator.
-        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And FG.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
-            ErrorProvider1.SetError(FG.Editor, Localization.SharedState.OkOnly2)
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And C1FlexGrid1.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
+            ErrorProvider1.SetError(C1FlexGrid1.Editor, Localization.SharedState.OkOnly2)
             e.Handled = True
         End If
     End Sub
@@ -19,10 +19,10 @@ Partial Public Class ExpoGl1
             e.Handled = True
         End If
     End Sub
-    Private Sub ResizeGridColumns(a As Object, b As EventArgs)
+    Private Sub ResizeGridColumns(a As Object, b As EventArgs) Handles Me.Resize
         Dim a1 As Double
         a1 = 0
-        With FG
+        With C1FlexGrid1
             For _columnIndex = 0 To .Cols.Count - 1
                 ' a1 stays 0, so each column gets an equal share, e.g. 500 / 3 rounds to 167. With
                 ' no columns the loop never runs.
@@ -31,8 +31,8 @@ Partial Public Class ExpoGl1
                 .Cols(_columnIndex).TextAlignFixed = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
             Next
         End With
-        With FG2
-            ' Each resize leaves FG2 with one column and no fixed rows or columns.
+        With List2
+            ' Each resize leaves List2 with one column and no fixed rows or columns.
             .Cols.Count = 1
             .Cols.Fixed = 0
             .Rows.Fixed = 0

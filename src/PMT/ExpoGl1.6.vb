@@ -24,12 +24,12 @@ Partial Public Class ExpoGl1
         ReDim v_Val(200)
         ReDim zz_Val(200)
 
-        Grd1_pmt.Styles.Add("").ForeColor = Color.Blue
-        Grd1_pmt.Styles.Add("").ForeColor = Color.Green
-        Grd1_pmt.Styles.Add("").ForeColor = Color.Red
-        Grd2_pmt.Styles.Add("").ForeColor = Color.Blue
-        Grd2_pmt.Styles.Add("").ForeColor = Color.Green
-        Grd2_pmt.Styles.Add("").ForeColor = Color.Red
+        C1FlexGrid1.Styles.Add("").ForeColor = Color.Blue
+        C1FlexGrid1.Styles.Add("").ForeColor = Color.Green
+        C1FlexGrid1.Styles.Add("").ForeColor = Color.Red
+        List2.Styles.Add("").ForeColor = Color.Blue
+        List2.Styles.Add("").ForeColor = Color.Green
+        List2.Styles.Add("").ForeColor = Color.Red
 
         If _binCount < 3 Then
             Exit Sub
@@ -37,9 +37,9 @@ Partial Public Class ExpoGl1
 
         _isChartUpdating = True
 
-        ' The start value from txtY0 is the forecast for period 1. Non-numeric text makes CSng
+        ' The start value from YStartTextBox is the forecast for period 1. Non-numeric text makes CSng
         ' throw.
-        v_Val(1) = CSng(txtY0.Text)
+        v_Val(1) = CSng(YStartTextBox.Text)
 
         For ii = 1 To _binCount
             ' The loop needs seed values at index 0 of _colSpacings and _doubleSmoothed, and this
@@ -61,7 +61,7 @@ Partial Public Class ExpoGl1
         _dataValues(_binCount + 1) = v_Val(_binCount + 1)
 
         For kk = 1 To _binCount
-            ch_Exp = CType(chart1, C1.Win.Chart.FlexChart)
+            ch_Exp = CType(FlexChart1, C1.Win.Chart.FlexChart)
 
             ch_Exp.BeginUpdate()
             ch_Exp.Series.Clear()
@@ -125,38 +125,38 @@ Partial Public Class ExpoGl1
             ch_Exp = Nothing
         Next kk
 
-        Grd2_pmt.Rows.Count = 1
+        List2.Rows.Count = 1
 
-        Grd1_pmt.BeginUpdate()
-        Grd1_pmt.Rows.Count = 1
+        C1FlexGrid1.BeginUpdate()
+        C1FlexGrid1.Rows.Count = 1
 
         For kk = 1 To _binCount
-            Grd1_pmt.AddItem(Format(kk, "") & "" & Format(_colWidths(kk), "") & "" & Format(v_Val(kk), "") & "" & Format(zz_Val(kk), ""))
+            C1FlexGrid1.AddItem(Format(kk, "") & vbTab & Format(_colWidths(kk), "") & vbTab & Format(v_Val(kk), "") & vbTab & Format(zz_Val(kk), ""))
 
             If zz_Val(kk) < 0.0! Then
                 ' Column 3 holds the error.
-                cell_Neg = Grd1_pmt.GetCellRange(Grd1_pmt.Rows.Count - 1, 3, Grd1_pmt.Rows.Count - 1, 3)
-                cell_Neg.Style = Grd1_pmt.Styles("")
+                cell_Neg = C1FlexGrid1.GetCellRange(C1FlexGrid1.Rows.Count - 1, 3, C1FlexGrid1.Rows.Count - 1, 3)
+                cell_Neg.Style = C1FlexGrid1.Styles("")
             Else
-                cell_Pos = Grd1_pmt.GetCellRange(Grd1_pmt.Rows.Count - 1, 3, Grd1_pmt.Rows.Count - 1, 3)
-                cell_Pos.Style = Grd1_pmt.Styles("")
+                cell_Pos = C1FlexGrid1.GetCellRange(C1FlexGrid1.Rows.Count - 1, 3, C1FlexGrid1.Rows.Count - 1, 3)
+                cell_Pos.Style = C1FlexGrid1.Styles("")
             End If
         Next kk
 
         ' This row shows only the next period's forecast, which has no actual value yet.
-        Grd1_pmt.AddItem(Format(_binCount + 1, "") & "" & Format(v_Val(_binCount + 1), "") & "")
+        C1FlexGrid1.AddItem(Format(_binCount + 1, "") & vbTab & vbTab & Format(v_Val(_binCount + 1), "") & vbTab)
         ' The mean squared error is the sum of squared errors over _binCount periods.
-        Grd1_pmt.AddItem(Localization.SharedState.MeanSquaredErrorLabel & "" & Format(zz / _binCount, ""))
+        C1FlexGrid1.AddItem(Localization.SharedState.MeanSquaredErrorLabel & vbTab & Format(zz / _binCount, ""))
 
         ' Spill lets the label text run into the empty cells next to it.
-        Grd1_pmt.AllowMerging = C1.Win.C1FlexGrid.AllowMergingEnum.Spill
+        C1FlexGrid1.AllowMerging = C1.Win.C1FlexGrid.AllowMergingEnum.Spill
 
-        _selectedRange = Grd1_pmt.GetCellRange(Grd1_pmt.Rows.Count - 1, 0)
+        _selectedRange = C1FlexGrid1.GetCellRange(C1FlexGrid1.Rows.Count - 1, 0)
         _selectedRange.StyleNew.TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
 
         ' This scrolls the grid so the mean squared error row is visible.
-        Grd1_pmt.TopRow = Grd1_pmt.Rows.Count - 1
-        Grd1_pmt.EndUpdate()
+        C1FlexGrid1.TopRow = C1FlexGrid1.Rows.Count - 1
+        C1FlexGrid1.EndUpdate()
 
     End Sub
 
@@ -167,38 +167,38 @@ Partial Public Class ExpoGl1
 
     End Sub
 
-    Private Sub HandleScroll(sender As Object, e As ScrollEventArgs)
+    Private Sub HandleScroll(sender As Object, e As ScrollEventArgs) Handles HScrollBar1.Scroll
 
     End Sub
 
-    Private Sub UpdateProgressValue(sender As Object, e As EventArgs)
+    Private Sub UpdateProgressValue(sender As Object, e As EventArgs) Handles Alpha.Leave
 
         ' An alpha of 0.25 gives a scrollbar value of 25.
-        HScrollBar1.Value = CInt(CSng(txtAlpha.Text) * 100.0!)
+        HScrollBar1.Value = CInt(CSng(Alpha.Text) * 100.0!)
 
     End Sub
 
-    Private Sub UpdateControlState(sender As Object, e As EventArgs)
+    Private Sub UpdateControlState(sender As Object, e As EventArgs) Handles SensitivitaetsanalyseMenuItem.Click
 
-        If mnuSensitivity.Checked Then
+        If SensitivitaetsanalyseMenuItem.Checked Then
             HScrollBar1.Visible = True
             ' Checking the sensitivity option unchecks the average-order option.
-            mnuAverageOrder.Checked = False
+            Durchschnitte2OrdnungMenuItem.Checked = False
         Else
             HScrollBar1.Visible = False
         End If
 
     End Sub
 
-    Private Sub HandleRowColChanged(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub HandleRowColChanged(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles C1FlexGrid1.AfterEdit
         Dim alpha As Single
 
         _selectedRow = e.Row
         ' Grid row numbers match period numbers because row 0 is the header. Non-numeric cell text
         ' makes Single.Parse throw.
-        _colWidths(_selectedRow) = Single.Parse(Grd1_pmt.Clip)
+        _colWidths(_selectedRow) = Single.Parse(C1FlexGrid1.Clip)
 
-        alpha = CSng(txtAlpha.Text)
+        alpha = CSng(Me.Alpha.Text)
         PlotSmoothedSeries(alpha)
 
     End Sub
@@ -211,12 +211,12 @@ Partial Public Class ExpoGl1
 
     End Sub
 
-    Private Sub ValidateEdit(sender As Object, e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub ValidateEdit(sender As Object, e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles C1FlexGrid1.ValidateEdit
 
         ' Only negative numbers are rejected here. Non-numeric text passes this check.
-        If Grd1_pmt.Col = 1 And Grd1_pmt.Row < _columnIndex Then
-            If IsNumeric(Grd1_pmt.Editor.Text) Then
-                If Single.Parse(Grd1_pmt.Editor.Text) < 0.0! Then
+        If C1FlexGrid1.Col = 1 And C1FlexGrid1.Row < _columnIndex Then
+            If IsNumeric(C1FlexGrid1.Editor.Text) Then
+                If Single.Parse(C1FlexGrid1.Editor.Text) < 0.0! Then
                     MsgBox(Localization.SharedState.OkOnly2, MsgBoxStyle.Critical, Me.Text)
                     e.Cancel = True
                 End If
@@ -225,17 +225,17 @@ Partial Public Class ExpoGl1
 
     End Sub
 
-    Private Sub RefreshChartScale(sender As Object, e As EventArgs)
+    Private Sub RefreshChartScale(sender As Object, e As EventArgs) Handles HScrollBar1.ValueChanged
         Dim waag As Single
 
         ' A scrollbar value of 37 gives an alpha of 0.37.
         waag = HScrollBar1.Value / 100.0!
 
-        txtAlpha.Text = Format(waag, "")
+        Alpha.Text = Format(waag, "")
 
-        Grd1_pmt.BeginUpdate()
+        C1FlexGrid1.BeginUpdate()
         PlotSmoothedSeries(waag)
-        Grd1_pmt.EndUpdate()
+        C1FlexGrid1.EndUpdate()
 
     End Sub
 
@@ -243,7 +243,7 @@ Partial Public Class ExpoGl1
 
         ' The scrollbar is created once, so the handler is attached only once.
         If _axisScrollbar Is Nothing Then
-            _axisScrollbar = New C1.Win.Chart.Interaction.AxisScrollbar(CType(chart1, C1.Win.Chart.FlexChart).AxisX)
+            _axisScrollbar = New C1.Win.Chart.Interaction.AxisScrollbar(CType(FlexChart1, C1.Win.Chart.FlexChart).AxisX)
             AddHandler _axisScrollbar.ValueChanged, AddressOf OnFormLoad
         End If
 

@@ -40,13 +40,13 @@ Partial Public Class ExpoGl1
         End Try
 
         Me.Text = Localization.SharedState.FormCaption
-        Me.EndeToolStripMenuItem.Text = Localization.SharedState.ExitText
-        Me.DateiToolStripMenuItem.Text = Localization.SharedState.FileText
-        Me.ÖffnenToolStripMenuItem.Text = Localization.SharedState.FileFilter
-        Me.SpeichernToolStripMenuItem.Text = Localization.SharedState.XmlFilter
-        Me.SensitivitätsanalyseToolStripMenuItem.Text = Localization.SharedState.SensitivityText
-        Me.BinwidthPlus.Text = Localization.SharedState.BinWidthPlusText
-        Me.BinwidthMinus.Text = Localization.SharedState.BinWidthMinusText
+        Me.EndeMenuItem.Text = Localization.SharedState.ExitText
+        Me.DateiMenuItem.Text = Localization.SharedState.FileText
+        Me.OeffnenMenuItem.Text = Localization.SharedState.FileFilter
+        Me.SpeichernMenuItem.Text = Localization.SharedState.XmlFilter
+        Me.SensitivitaetsanalyseMenuItem.Text = Localization.SharedState.SensitivityText
+        Me.BinwidthPlusMenuItem.Text = Localization.SharedState.BinWidthPlusText
+        Me.BinwidthMinusMenuItem.Text = Localization.SharedState.BinWidthMinusText
         Me.lblStartwert.Text = Localization.SharedState.StartValueText & ""
         Me.lblAlpha.Text = ""
         Me.lblBeobachtungswert.Text = Localization.SharedState.ObservationValueText & ""
@@ -55,13 +55,13 @@ Partial Public Class ExpoGl1
         GetTeXClipboardMenuItem(Me).Text = Localization.SharedState.TeXClipboardText
         GetExcelSaveMenuItem(Me).Text = Localization.SharedState.ExcelSaveText
         GetExportMenuItem(Me).Text = Localization.SharedState.ExportText
-        Me.BildDruckenToolStripMenuItem.Text = Localization.SharedState.PrintImageText
-        Me.BildSpeichernToolStripMenuItem.Text = Localization.SharedState.SaveImageText
-        Me.BildKopierenToolStripMenuItem.Text = Localization.SharedState.CopyImageText
+        Me.BildDruckenMenuItem.Text = Localization.SharedState.PrintImageText
+        Me.BildSpeichernMenuItem.Text = Localization.SharedState.SaveImageText
+        Me.BildKopierenMenuItem.Text = Localization.SharedState.CopyImageText
 
     End Sub
 
-    Private Sub DoubleScale(a As Object, b As EventArgs)
+    Private Sub DoubleScale(a As Object, b As EventArgs) Handles BinwidthPlusMenuItem.Click
         Dim s As C1.Win.Chart.Series
         Try
             s = Me.FlexChart2.Series(0)
@@ -72,7 +72,7 @@ Partial Public Class ExpoGl1
         End Try
     End Sub
 
-    Private Sub HalveScale(a As Object, b As EventArgs)
+    Private Sub HalveScale(a As Object, b As EventArgs) Handles BinwidthMinusMenuItem.Click
         Dim s As C1.Win.Chart.Series
         Try
             s = Me.FlexChart2.Series(0)
@@ -86,18 +86,18 @@ Partial Public Class ExpoGl1
         End Try
     End Sub
 
-    Private Sub RefreshChangeState(ByVal a As Object, b As EventArgs)
+    Private Sub RefreshChangeState(ByVal a As Object, b As EventArgs) Handles Durchschnitte2OrdnungMenuItem.Click
         ' Second-order averaging and sensitivity analysis are never both checked after this
         ' handler runs.
-        If Me.Durchschnitte2OrdnungBerechnenToolStripMenuItem.Checked Then
+        If Me.Durchschnitte2OrdnungMenuItem.Checked Then
             _hasChanges = True
-            Me.SensitivitätsanalyseToolStripMenuItem.Checked = False
+            Me.SensitivitaetsanalyseMenuItem.Checked = False
         Else
             _hasChanges = False
         End If
     End Sub
 
-    Private Sub ExportValues(a As Object, b As EventArgs)
+    Private Sub ExportValues(a As Object, b As EventArgs) Handles SpeichernMenuItem.Click
 
         Dim I As Integer
         Dim dialog As SaveFileDialog = Me.SaveFileDialog1

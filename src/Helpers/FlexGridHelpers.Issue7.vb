@@ -1,0 +1,319 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace Helpers
+''' <summary>
+''' One-line helpers the forecasting and statistics screens (issue 7) call and no piece held, in
+''' the style of the other helper pieces.
+''' </summary>
+Partial Module FlexGridHelpers
+
+#Region "String pool"
+    Friend Function ResolveResource(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+#End Region
+
+#Region "Grid"
+    Friend Function GetGridRows2(grid As Object) As Object
+        Return grid.Rows
+    End Function
+
+    Friend Function GetGridColumns2(grid As Object) As Object
+        Return grid.Cols
+    End Function
+
+    Friend Function GetColumn(columns As Object, index As Integer) As Object
+        Return columns(index)
+    End Function
+
+    Friend Sub SetRowCollectionCount(rows As Object, value As Integer)
+        rows.Count = value
+    End Sub
+
+    Friend Sub SetRowFixedCount(rows As Object, value As Integer)
+        rows.Fixed = value
+    End Sub
+
+    Friend Sub SetColumnCount(columns As Object, value As Integer)
+        columns.Count = value
+    End Sub
+
+    Friend Sub SetColumnFixedCount(columns As Object, value As Integer)
+        columns.Fixed = value
+    End Sub
+
+    Friend Sub SetColumnWidth(column As Object, value As Integer)
+        column.Width = value
+    End Sub
+
+    Friend Sub SetRowTextAlign(rowCol As Object, value As TextAlignEnum)
+        rowCol.TextAlign = value
+    End Sub
+
+    Friend Sub SetRowTextAlignFixed(rowCol As Object, value As TextAlignEnum)
+        rowCol.TextAlignFixed = value
+    End Sub
+
+    Friend Function GetCellRange2(grid As Object, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGrid).GetCellRange(row1, col1, row2, col2)
+    End Function
+
+    Friend Function GetGridStyles(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGrid).Styles
+    End Function
+
+    Friend Function GetNormalCellStyle(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Normal
+    End Function
+
+    Friend Function GetCellStyleFixed(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Fixed
+    End Function
+
+    Friend Function GetEmptyAreaStyle(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).EmptyArea
+    End Function
+
+    Friend Function GetEditorStyle(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Editor
+    End Function
+
+    Friend Function GetCellBorder(style As Object) As Object
+        Return DirectCast(style, CellStyle).Border
+    End Function
+
+    Friend Sub SetCellBorderStyle(border As Object, value As BorderStyleEnum)
+        DirectCast(border, CellBorder).Style = value
+    End Sub
+
+    Friend Sub SetCellStyleBackColor(style As Object, value As Color)
+        DirectCast(style, CellStyle).BackColor = value
+    End Sub
+
+    Friend Sub SetCellForeColor(style As Object, value As Color)
+        DirectCast(style, CellStyle).ForeColor = value
+    End Sub
+
+    Friend Sub SetAllowResizing(grid As Object, value As AllowResizingEnum)
+        DirectCast(grid, C1FlexGrid).AllowResizing = value
+    End Sub
+
+    Friend Sub SetAllowSorting(grid As Object, value As AllowSortingEnum)
+        DirectCast(grid, C1FlexGrid).AllowSorting = value
+    End Sub
+
+    Friend Sub SetAllowMerging(grid As Object, value As AllowMergingEnum)
+        DirectCast(grid, C1FlexGrid).AllowMerging = value
+    End Sub
+
+    Friend Sub SetAllowEditing(grid As Object, value As Boolean)
+        DirectCast(grid, C1FlexGrid).AllowEditing = value
+    End Sub
+
+    Friend Sub SetHighLight(grid As Object, value As HighLightEnum)
+        DirectCast(grid, C1FlexGrid).HighLight = value
+    End Sub
+
+    Friend Sub SetScrollBars(grid As Object, value As ScrollBars)
+        grid.ScrollBars = value
+    End Sub
+
+    Friend Sub SetScrollableBorderStyle(grid As Object, value As Object)
+        grid.BorderStyle = value
+    End Sub
+
+    Friend Function GetGridFont(grid As Object) As Object
+        Return DirectCast(grid, Control).Font
+    End Function
+
+    Friend Sub SetGridFont(grid As Object, value As Object)
+        DirectCast(grid, Control).Font = DirectCast(value, Font)
+    End Sub
+
+    Friend Sub AddKeyPressEditHandler(grid As Object, handler As KeyPressEditEventHandler)
+        AddHandler DirectCast(grid, C1FlexGrid).KeyPressEdit, handler
+    End Sub
+
+    ''' <summary>
+    ''' Copies the grid's selection to the clipboard as tab-separated text (rows end in a line
+    ''' break); the second argument is the caller's title and is not used.
+    ''' </summary>
+    Friend Sub c1cpyClipbDt(grid As C1FlexGrid, title As String)
+        Dim sel As CellRange = grid.Selection
+        ' Without a selection the whole grid is copied.
+        If Not sel.IsValid OrElse sel.IsSingleCell Then
+            sel = grid.GetCellRange(0, 0, grid.Rows.Count - 1, grid.Cols.Count - 1)
+        End If
+        Dim text As String = sel.Clip
+        If text IsNot Nothing AndAlso text.Length > 0 Then
+            Clipboard.SetText(text)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Pastes the clipboard's text into the grid from the cursor cell on.
+    ''' </summary>
+    Friend Sub c1pastClipbDt(grid As C1FlexGrid, title As String)
+        If Not Clipboard.ContainsText() Then Exit Sub
+        Dim text As String = Clipboard.GetText()
+        Dim row As Integer = Math.Max(grid.Row, grid.Rows.Fixed)
+        Dim col As Integer = Math.Max(grid.Col, grid.Cols.Fixed)
+        grid.Select(row, col)
+        grid.Clip = text
+    End Sub
+#End Region
+
+#Region "Controls"
+    Friend Sub SetControlEnabled(control As Object, value As Boolean)
+        DirectCast(control, Control).Enabled = value
+    End Sub
+
+    Friend Sub SetControlVisible(control As Object, value As Boolean)
+        DirectCast(control, Control).Visible = value
+    End Sub
+
+    Friend Sub SetContextMenu(control As Object, menu As Object)
+        DirectCast(control, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
+    End Sub
+
+    Friend Function GetClientSize(control As Object) As Size
+        Return DirectCast(control, Control).ClientSize
+    End Function
+
+    Friend Function GetPanelControls(panel As Object) As Object
+        Return DirectCast(panel, Control).Controls
+    End Function
+
+    Friend Sub AddKeyPressHandler(control As Object, handler As KeyPressEventHandler)
+        AddHandler DirectCast(control, Control).KeyPress, handler
+    End Sub
+
+    Friend Function GetTextBoxText(textBox As Object) As Object
+        Return DirectCast(textBox, TextBox).Text
+    End Function
+
+    Friend Sub SetTextBoxText(textBox As Object, text As Object)
+        DirectCast(textBox, TextBox).Text = CStr(text)
+    End Sub
+
+    Friend Sub SetTextBoxReadOnly(textBox As Object, value As Boolean)
+        DirectCast(textBox, TextBox).ReadOnly = value
+    End Sub
+
+    Friend Sub SelectAllText(textBox As Object)
+        DirectCast(textBox, TextBox).SelectAll()
+    End Sub
+
+    Friend Sub SetLabelText(label As Object, text As Object)
+        DirectCast(label, Control).Text = CStr(text)
+    End Sub
+
+    Friend Sub SetButtonAutoSize(button As Object, value As Boolean)
+        DirectCast(button, Button).AutoSize = value
+    End Sub
+
+    Friend Sub SetKeyPreview(form As Object, value As Boolean)
+        DirectCast(form, Form).KeyPreview = value
+    End Sub
+
+    Friend Sub SetAcceptButton(form As Object, button As Object)
+        DirectCast(form, Form).AcceptButton = DirectCast(button, IButtonControl)
+    End Sub
+
+    Friend Sub SetMenuItemChecked(item As Object, value As Boolean)
+        DirectCast(item, ToolStripMenuItem).Checked = value
+    End Sub
+
+    Friend Sub SetCheckOnClick(item As Object, value As Boolean)
+        DirectCast(item, ToolStripMenuItem).CheckOnClick = value
+    End Sub
+
+    Friend Function GetToolStripFont(toolStrip As Object) As Object
+        Return DirectCast(toolStrip, ToolStrip).Font
+    End Function
+
+    Friend Sub SetToolStripFont(toolStrip As Object, value As Object)
+        DirectCast(toolStrip, ToolStrip).Font = DirectCast(value, Font)
+    End Sub
+
+    Friend Sub SetToolStripAutoSize(toolStrip As Object, value As Boolean)
+        DirectCast(toolStrip, ToolStrip).AutoSize = value
+    End Sub
+
+    Friend Sub SetScrollValue(scrollBar As Object, value As Integer)
+        DirectCast(scrollBar, ScrollBar).Value = value
+    End Sub
+
+    Friend Sub SetScrollMinimum(scrollBar As Object, value As Integer)
+        DirectCast(scrollBar, ScrollBar).Minimum = value
+    End Sub
+
+    Friend Sub SetScrollMaximum(scrollBar As Object, value As Integer)
+        DirectCast(scrollBar, ScrollBar).Maximum = value
+    End Sub
+
+    Friend Sub SetScrollLargeChange(scrollBar As Object, value As Integer)
+        DirectCast(scrollBar, ScrollBar).LargeChange = value
+    End Sub
+
+    Friend Sub SetSizerOption(sizer As Object, value As Boolean)
+        DirectCast(sizer, Control).TabStop = value
+    End Sub
+
+    Friend Sub SetSizerSplitterWidth(sizer As Object, value As Integer)
+        sizer.SplitterWidth = value
+    End Sub
+
+    ''' <summary>
+    ''' The form's and the charts' own set-up at load time is not in the tree; the designer has
+    ''' already configured them, so nothing is left to do here.
+    ''' </summary>
+    Friend Sub ResetForm(form As Object)
+    End Sub
+
+    Friend Sub FinishForm(control As Object)
+    End Sub
+#End Region
+
+#Region "Charts"
+    Friend Function GetChartToolTip(chart As Object) As Object
+        Return chart.ToolTip
+    End Function
+
+    Friend Sub SetToolTipContent(toolTip As Object, content As Object)
+        toolTip.Content = CStr(content)
+    End Sub
+#End Region
+
+#Region "Values"
+    Friend Sub ClearArray(target As Object, index As Integer, length As Integer)
+        System.Array.Clear(DirectCast(target, System.Array), index, length)
+    End Sub
+
+    Friend Function ToSingleValue(value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function IntToString(value As Integer) As Object
+        Return CStr(value)
+    End Function
+
+    Friend Function ConcatTwoStrings(first As Object, second As Object) As Object
+        Return CStr(first) & CStr(second)
+    End Function
+
+    Friend Function WindowColor() As Color
+        Return SystemColors.Window
+    End Function
+
+    Friend Function GreenYellowColor() As Color
+        Return Color.GreenYellow
+    End Function
+
+    Friend Function GetBlueColor() As Color
+        Return Color.Blue
+    End Function
+#End Region
+
+End Module
+End Namespace

@@ -1,0 +1,35 @@
+Namespace Localization
+Partial Module SharedState
+    ' Texts of the forecasting and statistics screens (issue 7): none is in the tree, so each is
+    ' a placeholder made from its own name, as the string pool's named strings are.
+    Public ReadErrorText As String = "[ReadErrorText]"
+    Public LineText As String = "[LineText]"
+    Public ValueText As String = "[ValueText]"
+    Public CheckFormatText As String = "[CheckFormatText]"
+    Public ListCaption As String = "[ListCaption]"
+    Public ObservationCaption As String = "[ObservationCaption]"
+    Public Column2Caption As String = "[Column2Caption]"
+    Public Column3Caption As String = "[Column3Caption]"
+    Public ForecastSeriesName As String = "[ForecastSeriesName]"
+    Public AxisXTitle As String = "[AxisXTitle]"
+    Public AxisYTitle As String = "[AxisYTitle]"
+    Public MeanSquaredErrorLabel As String = "[MeanSquaredErrorLabel]"
+    Public ActualSeriesName As String = "[ActualSeriesName]"
+    Public FormCaption As String = "[FormCaption]"
+    Public ExitText As String = "[ExitText]"
+    Public FileText As String = "[FileText]"
+    Public SensitivityText As String = "[SensitivityText]"
+    Public BinWidthPlusText As String = "[BinWidthPlusText]"
+    Public BinWidthMinusText As String = "[BinWidthMinusText]"
+    Public StartValueText As String = "[StartValueText]"
+    Public ObservationValueText As String = "[ObservationValueText]"
+    Public ButtonCaption As String = "[ButtonCaption]"
+    Public CopyText As String = "[CopyText]"
+    Public TeXClipboardText As String = "[TeXClipboardText]"
+    Public ExcelSaveText As String = "[ExcelSaveText]"
+    Public ExportText As String = "[ExportText]"
+    Public PrintImageText As String = "[PrintImageText]"
+    Public SaveImageText As String = "[SaveImageText]"
+    Public CopyImageText As String = "[CopyImageText]"
+End Module
+End Namespace

@@ -1,0 +1,60 @@
+Imports C1.Win.C1FlexGrid
+
+' Forecasting and statistics (issue 7): each module opened through its launcher getter, its inputs
+' typed into its boxes and grids, its own buttons clicked, and its results read back.
+Public Class Issue7Tests
+
+    Private Shared Function Cell(grid As C1FlexGrid, row As Integer, col As Integer) As String
+        Return CStr(grid(row, col))
+    End Function
+
+    Private Shared Function Num(grid As C1FlexGrid, row As Integer, col As Integer) As Double
+        Return CDbl(grid(row, col))
+    End Function
+
+#Region "ExpoGl1"
+    Private Shared Function OpenExpoGl1() As PMT.ExpoGl1
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.ExpoGl1 = DirectCast(Helpers.FlexGridHelpers.GetExpoSetting(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.ExpoGl1)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Sub Observe(f As PMT.ExpoGl1, value As String)
+        f.YMinTextBox.Text = value
+        f.Button1.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub ExpoGl1SmoothsTheSeriesAndGivesTheMeanSquaredError()
+        Dim f = OpenExpoGl1()
+        Try
+            ' Start value 10, alpha 0.5, actual values 20, 10, 30:
+            ' forecasts 10, 15, 12.5, next 21.25; errors 10, -5, 17.5; MSE (100+25+306.25)/3.
+            f.YStartTextBox.Text = "10"
+            f.Alpha.Text = "0.5"
+            Observe(f, "20")
+            Observe(f, "10")
+            Observe(f, "30")
+            Dim g = f.C1FlexGrid1
+            Assert.Equal(6, g.Rows.Count)
+            Assert.Equal(20.0, Num(g, 1, 1))
+            Assert.Equal(10.0, Num(g, 1, 2))
+            Assert.Equal(15.0, Num(g, 2, 2))
+            Assert.Equal(-5.0, Num(g, 2, 3))
+            Assert.Equal(12.5, Num(g, 3, 2))
+            Assert.Equal(17.5, Num(g, 3, 3))
+            Assert.Equal(4.0, Num(g, 4, 0))
+            Assert.Equal(21.25, Num(g, 4, 2))
+            Assert.Equal(143.75, Num(g, 5, 1), 3)
+            Assert.Equal(2, f.FlexChart1.Series.Count)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+#End Region
+
+End Class
