@@ -9,13 +9,6 @@ Namespace PMT
 Partial Public Class ExpoGl2
     Inherits Form
 
-    Private CurrentColumn As Integer
-    Private _binWidth As Single
-    Private _dataBuffer2 As Single()
-    Private _binCounts As Single()
-    Private _dataBuffer4 As Single()
-    Private _startScrollbar As AxisScrollbar
-    Private _endScrollbar As AxisScrollbar
 
 
     Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
@@ -25,9 +18,9 @@ Partial Public Class ExpoGl2
         ErrorProvider1.SetError(CType(sender, Control), "")
 
         ' Passes digits and control keys such as Backspace. The character in
-        ' UiDefaults.DefaultValue passes only while the sender's Tag does not contain it. Tag is
-        ' read late-bound, so it must hold an object with IndexOf.
-        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And sender.Tag.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
+        ' UiDefaults.DefaultValue passes only while the sender's text does not contain it yet (the
+        ' text is read late-bound).
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And sender.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
 
             ErrorProvider1.SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
 
@@ -40,7 +33,7 @@ Partial Public Class ExpoGl2
 
     Private Sub AlignGridColumns(ByVal a As Object, ByVal b As EventArgs)
 
-        With Griduu
+        With Grid1
             For CurrentColumn = 0 To .Cols.Count - 1
                 ' Columns share the width evenly after rounding. For example, 500 px over 3
                 ' columns gives 167 px each.
@@ -49,8 +42,8 @@ Partial Public Class ExpoGl2
             Next
         End With
 
-        With Grid_2
-            ' With no fixed row, Grid_2 has no header, and its single column fills the grid.
+        With Grid2
+            ' With no fixed row, Grid2 has no header, and its single column fills the grid.
             .Rows.Fixed = 0
             .Cols(0).Width = .ClientSize.Width
             .Cols(0).TextAlign = TextAlignEnum.LeftCenter
@@ -67,32 +60,32 @@ Partial Public Class ExpoGl2
     Public Sub InitStartwerte()
         Dim Text As String
 
-        _binWidth = CSng(Provis.Text)
+        _binWidth = CSng(AlphaTextBox.Text)
 
-        ' Example with ProS 100, BinInputOne 10 and Provis 0.5: 100 - 10 * 0.5 / 0.5 = 90. Value 2
+        ' Example with BinZeroTextBox 100, BinOneTextBox 10 and AlphaTextBox 0.5: 100 - 10 * 0.5 / 0.5 = 90. Value 2
         ' gives 80 and Value 3 gives 110. CSng throws on non-numeric text. The three buffers need
         ' at least one element each.
-        _dataBuffer2(0) = CSng(ProS.Text) - CSng(BinInputOne.Text) * (1 - _binWidth) / _binWidth
+        _dataBuffer2(0) = CSng(BinZeroTextBox.Text) - CSng(BinOneTextBox.Text) * (1 - _binWidth) / _binWidth
 
-        Text = "Value 1: " & ProS.Text & " - " & BinInputOne.Text & " * (1 - " & Provis.Text & ") / " & Provis.Text & " = " & Format(_dataBuffer2(0), "0.00")
+        Text = "Value 1: " & BinZeroTextBox.Text & " - " & BinOneTextBox.Text & " * (1 - " & AlphaTextBox.Text & ") / " & AlphaTextBox.Text & " = " & Format(_dataBuffer2(0), "0.00")
 
-        Grid_2.AddItem(Text)
+        Grid2.AddItem(Text)
 
-        _binCounts(0) = CSng(ProS.Text) - 2 * CSng(BinInputOne.Text) * (1 - _binWidth) / _binWidth
+        _binCounts(0) = CSng(BinZeroTextBox.Text) - 2 * CSng(BinOneTextBox.Text) * (1 - _binWidth) / _binWidth
 
-        Text = "Value 2: " & ProS.Text & " - 2 * " & BinInputOne.Text & " * (1 - " & Provis.Text & ") / " & Provis.Text & " = " & Format(_binCounts(0), "0.00")
+        Text = "Value 2: " & BinZeroTextBox.Text & " - 2 * " & BinOneTextBox.Text & " * (1 - " & AlphaTextBox.Text & ") / " & AlphaTextBox.Text & " = " & Format(_binCounts(0), "0.00")
 
-        Grid_2.AddItem(Text)
+        Grid2.AddItem(Text)
 
-        _dataBuffer4(0) = CSng(ProS.Text) + CSng(BinInputOne.Text)
+        _dataBuffer4(0) = CSng(BinZeroTextBox.Text) + CSng(BinOneTextBox.Text)
 
-        Text = "Value 3: " & ProS.Text & " + " & BinInputOne.Text & " = " & Format(_dataBuffer4(0), "0.00")
+        Text = "Value 3: " & BinZeroTextBox.Text & " + " & BinOneTextBox.Text & " = " & Format(_dataBuffer4(0), "0.00")
 
-        Grid_2.AddItem(Text)
+        Grid2.AddItem(Text)
 
         ' vbTab splits the text into columns, so this row puts 1 in the first column and Value 3
         ' in the second.
-        Griduu.AddItem(Format(1, "0") & vbTab & Format(_dataBuffer4(0), "0.00") & "")
+        Grid1.AddItem(Format(1, "0") & vbTab & Format(_dataBuffer4(0), "0.00") & "")
 
     End Sub
 
@@ -194,24 +187,24 @@ Partial Public Class ExpoGl2
 
     End Sub
 
-    Private Sub OnSaveMenuClick(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub OnSaveMenuClick(ByVal a As Object, ByVal b As EventArgs) Handles SaveImageMenuItem.Click
         FlexchartSpeichern(CType(ChartContextMenu.SourceControl, FlexChart))
     End Sub
 
-    Private Sub OnCopyMenuClick(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub OnCopyMenuClick(ByVal a As Object, ByVal b As EventArgs) Handles CopyImageMenuItem.Click
         FlexchartClipboard(CType(ChartContextMenu.SourceControl, FlexChart))
     End Sub
 
-    Private Sub OnPrintMenuClick(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub OnPrintMenuClick(ByVal a As Object, ByVal b As EventArgs) Handles PrintImageMenuItem.Click
         FlexchartDrucken(CType(ChartContextMenu.SourceControl, FlexChart))
     End Sub
 
-    Private Sub OnGridExportClick(ByVal a As Object, ByVal b As EventArgs)
-        Call SetBoundProperty(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
+    Private Sub OnGridExportClick(ByVal a As Object, ByVal b As EventArgs) Handles CopyMenuItem.Click
+        Call c1cpyClipbDt(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
     End Sub
 
     Private Sub OnGridImportClick(ByVal a As Object, ByVal b As EventArgs)
-        Call ApplyBoundSetting(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
+        Call c1pastClipbDt(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
     End Sub
 
     Private Sub ApplyGridCellMerge(ByVal a As Object, ByVal b As EventArgs)
@@ -221,12 +214,12 @@ Partial Public Class ExpoGl2
 
         ' Any other source name leaves both counts at 0.
         If GridContextMenu.SourceControl.Name = "Griduu" Then
-            i = Griduu.Rows.Count
-            j = Griduu.Cols.Count
+            i = Grid1.Rows.Count
+            j = Grid1.Cols.Count
 
         ElseIf GridContextMenu.SourceControl.Name = "Grid_2" Then
-            i = Grid_2.Rows.Count
-            j = Grid_2.Cols.Count
+            i = Grid2.Rows.Count
+            j = Grid2.Cols.Count
         End If
 
         Call SetControlPosition(CType(GridContextMenu.SourceControl, C1FlexGrid), i, j)
@@ -239,19 +232,19 @@ Partial Public Class ExpoGl2
         Dim zweiter As Integer
 
         If GridContextMenu.SourceControl.Name = "Griduu" Then
-            erster = Griduu.Rows.Count
-            zweiter = Griduu.Cols.Count
+            erster = Grid1.Rows.Count
+            zweiter = Grid1.Cols.Count
 
         ElseIf GridContextMenu.SourceControl.Name = "Grid_2" Then
-            erster = Grid_2.Rows.Count
-            zweiter = Grid_2.Cols.Count
+            erster = Grid2.Rows.Count
+            zweiter = Grid2.Cols.Count
         End If
 
         Call SetControlSize(CType(GridContextMenu.SourceControl, C1FlexGrid), erster, zweiter)
 
     End Sub
 
-    Private Sub OnGridLoadedAlign(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnGridLoadedAlign(ByVal a As Object, ByVal b As System.EventArgs) Handles Me.Shown
         ' Both arguments are Nothing, because AlignGridColumns never reads them.
         AlignGridColumns(Nothing, Nothing)
     End Sub

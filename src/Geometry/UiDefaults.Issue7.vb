@@ -4,5 +4,17 @@ Partial Module UiDefaults
     ''' The key of the screen that is open last (issue 7: ExpoGl1 writes it at load).
     ''' </summary>
     Public CurrentForm As String
+    Public ActiveScreenKey As String
+    Public SelectedFileName As String
+    ''' <summary>
+    ''' Stored start values of ExpoGl2's intercept and slope; empty means the form's own defaults.
+    ''' </summary>
+    Public BinZeroDefault As Object = ""
+    Public BinOneDefault As Object = ""
+    ''' <summary>
+    ''' Resolution of saved chart pictures.
+    ''' </summary>
+    Public DefaultDpi As Integer = 96
+    Public DefaultDpiY As Integer = 96
 End Module
 End Namespace

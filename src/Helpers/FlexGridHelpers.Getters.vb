@@ -127,7 +127,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetExpoGl2(ByVal forms As Object) As Object
-        Return forms.ExpoGl2
+        Return DirectCast(forms, My.MyProject.MyForms).ExpoGl2
     End Function
 
     Friend Function GetPlsp(ByVal forms As Object) As Object

@@ -315,5 +315,201 @@ Partial Module FlexGridHelpers
     End Function
 #End Region
 
+#Region "ExpoGl2, Holt, Winters"
+    Friend Function GetFactoryItem(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function JoinTwoStrings(first As Object, second As Object) As Object
+        Return CStr(first) & CStr(second)
+    End Function
+
+    Friend Function ConvertToString(value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function CompareStringsWithOption(left As String, right As String, textCompare As Boolean) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(left, right, textCompare)
+    End Function
+
+    Friend Function DoubleToString(value As Double) As Object
+        Return CStr(value)
+    End Function
+
+    Friend Function RoundValue(value As Double, digits As Integer) As Double
+        Return Math.Round(value, digits)
+    End Function
+
+    Friend Sub SetGridCell(grid As Object, row As Integer, col As Integer, value As Object)
+        DirectCast(grid, C1FlexGrid)(row, col) = value
+    End Sub
+
+    Friend Sub SetGridRowCount(rows As Object, value As Integer)
+        rows.Count = value
+    End Sub
+
+    Friend Sub SetRowCollectionFixed(rows As Object, value As Integer)
+        rows.Fixed = value
+    End Sub
+
+    Friend Sub SetColumnCollectionFixed(columns As Object, value As Integer)
+        columns.Fixed = value
+    End Sub
+
+    Friend Function GetColumnByIndex(columns As Object, index As Integer) As Object
+        Return columns(index)
+    End Function
+
+    Friend Sub SetRowColTextAlign(rowCol As Object, value As TextAlignEnum)
+        rowCol.TextAlign = value
+    End Sub
+
+    Friend Sub SetRowColTextAlignFixed(rowCol As Object, value As TextAlignEnum)
+        rowCol.TextAlignFixed = value
+    End Sub
+
+    Friend Function GetCellStyleNormal(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Normal
+    End Function
+
+    Friend Function GetFixedStyle(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Fixed
+    End Function
+
+    Friend Sub SetGridHighLight(grid As Object, value As HighLightEnum)
+        DirectCast(grid, C1FlexGrid).HighLight = value
+    End Sub
+
+    Friend Sub SetGridAllowSorting(grid As Object, value As AllowSortingEnum)
+        DirectCast(grid, C1FlexGrid).AllowSorting = value
+    End Sub
+
+    Friend Sub SetGridAllowResizing(grid As Object, value As AllowResizingEnum)
+        DirectCast(grid, C1FlexGrid).AllowResizing = value
+    End Sub
+
+    Friend Sub SetGridAllowEditing(grid As Object, value As Boolean)
+        DirectCast(grid, C1FlexGrid).AllowEditing = value
+    End Sub
+
+    Friend Sub SetScrollableScrollBars(grid As Object, value As ScrollBars)
+        grid.ScrollBars = value
+    End Sub
+
+    ''' <summary>
+    ''' Both put the grid's cursor on the given cell (the callers pass the row and column counts).
+    ''' </summary>
+    Friend Sub SetControlPosition(grid As C1FlexGrid, row As Integer, col As Integer)
+        grid.Select(row, col)
+    End Sub
+
+    Friend Sub SetControlSize(grid As C1FlexGrid, row As Integer, col As Integer)
+        grid.Select(row, col)
+    End Sub
+
+    Friend Sub SetControlContextMenu(control As Object, menu As Object)
+        DirectCast(control, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
+    End Sub
+
+    Friend Sub AddControlKeyPressHandler(control As Object, handler As KeyPressEventHandler)
+        AddHandler DirectCast(control, Control).KeyPress, handler
+    End Sub
+
+    Friend Sub SetButtonText(button As Object, text As Object)
+        DirectCast(button, Control).Text = CStr(text)
+    End Sub
+
+    Friend Sub SetFormText(form As Object, text As Object)
+        DirectCast(form, Form).Text = CStr(text)
+    End Sub
+
+    Friend Sub SetFormWindowState(form As Object, value As FormWindowState)
+        DirectCast(form, Form).WindowState = value
+    End Sub
+
+    Friend Sub SetFormKeyPreview(form As Object, value As Boolean)
+        DirectCast(form, Form).KeyPreview = value
+    End Sub
+
+    Friend Sub SetFormAcceptButton(form As Object, button As Object)
+        DirectCast(form, Form).AcceptButton = DirectCast(button, IButtonControl)
+    End Sub
+
+    Friend Function GetControlWidth(control As Object) As Integer
+        Return DirectCast(control, Control).Width
+    End Function
+
+    Friend Function GetControlHeight(control As Object) As Integer
+        Return DirectCast(control, Control).Height
+    End Function
+
+    Friend Sub SetControlBounds(control As Object, bounds As Object)
+        DirectCast(control, Control).Bounds = DirectCast(bounds, Rectangle)
+    End Sub
+
+    Friend Function UnionRectangles(first As Rectangle, second As Rectangle) As Rectangle
+        Return Rectangle.Union(first, second)
+    End Function
+
+    Friend Function IntersectRectangles(first As Rectangle, second As Rectangle) As Rectangle
+        Return Rectangle.Intersect(first, second)
+    End Function
+
+    Friend Function GetSizerGrid(sizer As Object) As Object
+        Return DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).Grid
+    End Function
+
+    Friend Function GetGridColumns(grid As Object) As Object
+        Return grid.Columns
+    End Function
+
+    Friend Function GetRowAt(rows As Object, index As Integer) As Object
+        Return rows(index)
+    End Function
+
+    Friend Function GetColumnAt(columns As Object, index As Integer) As Object
+        Return columns(index)
+    End Function
+
+    Friend Function GetBandBounds(band As Object) As Rectangle
+        Return band.Bounds
+    End Function
+
+    Friend Function GetToolStripItemFont(item As Object) As Object
+        Return DirectCast(item, ToolStripItem).Font
+    End Function
+
+    Friend Sub SetToolStripItemFont(item As Object, value As Object)
+        DirectCast(item, ToolStripItem).Font = DirectCast(value, Font)
+    End Sub
+
+    Friend Sub SetToolStripItemText(item As Object, text As Object)
+        DirectCast(item, ToolStripItem).Text = CStr(text)
+    End Sub
+
+    Friend Sub SubscribeToolStripItemClick(item As Object, handler As EventHandler)
+        AddHandler DirectCast(item, ToolStripItem).Click, handler
+    End Sub
+
+    Friend Function GetArrangedElementCount(items As Object) As Integer
+        Return DirectCast(items, ToolStripItemCollection).Count
+    End Function
+
+    Friend Sub InsertToolStripItem(items As Object, index As Integer, item As Object)
+        DirectCast(items, ToolStripItemCollection).Insert(index, DirectCast(item, ToolStripItem))
+    End Sub
+
+    Friend Function GetFontSize(font As Object) As Single
+        Return DirectCast(font, Font).Size
+    End Function
+
+    ''' <summary>
+    ''' The charts' selection colour; the designers of the sibling forms write Color.Red here.
+    ''' </summary>
+    Friend Function GetDefaultColor() As Color
+        Return Color.Red
+    End Function
+#End Region
+
 End Module
 End Namespace

@@ -8,13 +8,13 @@ Partial Public Class ExpoGl2
     Private sLoadedFile As String
     Private bFirstCall As Boolean
 
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click
         Me.Close()
     End Sub
 
 #Region "Datei laden"
 
-    Private Sub LoadDataFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LoadDataFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenMenuItem.Click
         Dim fdlg As OpenFileDialog
 
         fdlg = OpenFileDialog1
@@ -39,7 +39,7 @@ Partial Public Class ExpoGl2
             ExportInProgress = True
             SelectedRowIndex = -1
             ' Reduce the grid to its first row, dropping rows from the earlier file.
-            List2.Rows.Count = 1
+            Grid2.Rows.Count = 1
             ' The reserved file number is kept for the FileClose calls; the StreamReader does not
             ' use it.
             _binCount = FreeFile()
@@ -58,18 +58,18 @@ Partial Public Class ExpoGl2
                     If Geometry.UiDefaults.DefaultValue = "" Then
                         _currentLine = Replace(_currentLine, "", "")
                     End If
-                    BinInput0.Text = _currentLine
-                    List1.Rows.Count = 1
+                    BinZeroTextBox.Text = _currentLine
+                    Grid1.Rows.Count = 1
                     FileClose(_binCount)
-                    YtValue.Text = _currentLine
+                    YtTextBox.Text = _currentLine
                     ' The loaded value is shown read-only, and the bin and alpha inputs are
                     ' enabled only after a numeric first value.
-                    YtValue.ReadOnly = True
-                    FirstButton.Text = "" & Localization.SharedState.ButtonCaption
+                    YtTextBox.ReadOnly = True
+                    Button1.Text = "" & Localization.SharedState.ButtonCaption
                     SelectedRowIndex = -1
-                    BinInput0.Enabled = True
-                    BinInput1.Enabled = True
-                    AlphaInput.Enabled = True
+                    BinZeroTextBox.Enabled = True
+                    BinOneTextBox.Enabled = True
+                    AlphaTextBox.Enabled = True
                     _dataReader.Close()
                 Else
                     MsgBox(Localization.SharedState.MessageTitle & "" & Localization.SharedState.FormatErrorText & "" & CStr(0) & "" & Localization.SharedState.LineText & "" & _currentLine & "" & Localization.SharedState.ValueHintText, MsgBoxStyle.Information, Me.Text)
@@ -103,7 +103,7 @@ Partial Public Class ExpoGl2
         Help.ShowHelp(Me, sHilfeFile)
     End Sub
 
-    Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         ' ------------------------------------------------------------------------------------------
         ' erst auf internes Handling abfragen!
         ' ------------------------------------------------------------------------------------------

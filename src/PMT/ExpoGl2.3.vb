@@ -4,10 +4,10 @@ Namespace PMT
     Partial Public Class ExpoGl2
         Inherits System.Windows.Forms.Form
 
-        Private Sub HandleFormLoad2(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub HandleFormLoad2(ByVal a As Object, ByVal b As System.EventArgs) Handles Me.Load
             Dim ctl As Control
 
-            ForwardSecondControlOperation(Me)
+            ResetForm(Me)
             Geometry.UiDefaults.ActiveScreenKey = GetFactoryItem(2314)
             If Geometry.UiDefaults.StartMaximized Then
                 SetFormWindowState(Me, FormWindowState.Maximized)
@@ -15,8 +15,8 @@ Namespace PMT
             ' KeyPreview lets the form see key events before the focused control. The AcceptButton
             ' below makes Enter trigger the first button.
             SetFormKeyPreview(Me, True)
-            ForwardThirdControlOperation(GetFlexChartOne(Me))
-            ForwardThirdControlOperation(GetFlexChartTwo(Me))
+            FinishForm(GetFlexChartOne(Me))
+            FinishForm(GetFlexChartTwo(Me))
             SetFormAcceptButton(Me, GetFirstButton(Me))
             ' -1 means no row is selected yet.
             SelectedRowIndex = -1

@@ -22,7 +22,7 @@ Partial Public Class ExpoGl2
     ''' <summary>
     ''' Doubles the zoom factor, for example 5 to 10 to 20.
     ''' </summary>
-    Private Sub ZoomIn(sender As Object, e As EventArgs)
+    Private Sub ZoomIn(sender As Object, e As EventArgs) Handles BinWidthPlusMenuItem.Click
 
         Try
             ' The With target is evaluated before the body. If the second chart cannot be cast or
@@ -40,7 +40,7 @@ Partial Public Class ExpoGl2
     ''' Halves the zoom factor and rounds it to whole digits through RoundValue. Any factor of 2 or
     ''' less becomes 1, so the result is never below 1.
     ''' </summary>
-    Private Sub ZoomOut(sender As Object, e As EventArgs)
+    Private Sub ZoomOut(sender As Object, e As EventArgs) Handles BinWidthMinusMenuItem.Click
 
         Try
             ' If the chart cast or Series(0) throws, the catch leaves the factor as it was.

@@ -57,4 +57,42 @@ Public Class Issue7Tests
     End Sub
 #End Region
 
+#Region "ExpoGl2"
+    <Fact>
+    Public Sub ExpoGl2SmoothsTwiceFromInterceptAndSlope()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.ExpoGl2 = DirectCast(Helpers.FlexGridHelpers.GetExpoGl2(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.ExpoGl2)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' a0 = 100, b0 = 10, alpha 0.5: S1(0) = 90, S2(0) = 80, forecast for period 1 = 110.
+            ' y1 = 120: S1 = 105, S2 = 92.5, a = 117.5, b = 12.5, forecast 130, error 10.
+            ' y2 = 125: S1 = 115, S2 = 103.75, a = 126.25, b = 11.25, forecast 137.5, error -5.
+            f.BinZeroTextBox.Text = "100"
+            f.BinOneTextBox.Text = "10"
+            f.AlphaTextBox.Text = "0.5"
+            f.YtTextBox.Text = "120"
+            f.Button1.PerformClick()
+            f.YtTextBox.Text = "125"
+            f.Button1.PerformClick()
+            Application.DoEvents()
+            Dim g = f.Grid1
+            Assert.Equal(4, g.Rows.Count)
+            Assert.Equal(110.0, Num(g, 1, 1))
+            Assert.Equal(120.0, Num(g, 1, 2))
+            Assert.Equal(10.0, Num(g, 1, 3))
+            Assert.Equal(130.0, Num(g, 2, 1))
+            Assert.Equal(-5.0, Num(g, 2, 3))
+            Assert.Equal(3.0, Num(g, 3, 0))
+            Assert.Equal(137.5, Num(g, 3, 1))
+            Assert.False(f.AlphaTextBox.Enabled)
+            Assert.EndsWith(" 62.50", Cell(f.Grid2, f.Grid2.Rows.Count - 1, 0))
+            Assert.Equal(2, f.FlexChart1.Series.Count)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+#End Region
+
 End Class
