@@ -56,10 +56,10 @@ Namespace C1.Win.Chart
             End Set
         End Property
 
-        ''' <summary>Line width in pixels (NaN until set).</summary>
+        ''' <summary>Line width in pixels (1 until set; unset series lines are drawn 2 px wide).</summary>
         Public Property StrokeWidth As Single
             Get
-                Return _strokeWidth
+                Return If(Single.IsNaN(_strokeWidth), 1.0F, _strokeWidth)
             End Get
             Set(value As Single)
                 _strokeWidth = value : Touch()
@@ -793,13 +793,6 @@ Namespace C1.Win.Chart
             MyBase.ClearItems()
             _host.HostChanged()
         End Sub
-
-        ''' <summary>The series with this name, or Nothing.</summary>
-        Default Public Overloads ReadOnly Property Item(name As String) As Series
-            Get
-                Return Me.FirstOrDefault(Function(s) s.Name = name)
-            End Get
-        End Property
 
         Public Sub AddRange(items As IEnumerable(Of Series))
             For Each s In items

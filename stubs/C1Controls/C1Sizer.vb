@@ -64,10 +64,9 @@ Namespace Global.C1.Win.C1Sizer
         Private _splitterWidth As Integer = 4
         Private _initCount As Integer
         Private _applying As Boolean
-        Private _pinned As Band
 
-        ' Breakpoints of the last band layout (see ComputeBreakpoints) and the client size they
-        ' were computed for; Nothing before the first layout.
+        ' Breakpoints of the last band layout (see BandCollection.Arrange); Nothing before the
+        ' first layout.
         Private _xPoints As Integer()
         Private _yPoints As Integer()
 
@@ -214,18 +213,22 @@ Namespace Global.C1.Win.C1Sizer
         End Sub
 
         Friend Sub BandSizeSet(band As Band)
-            ' The band keeps exactly the size just set; the other flexible bands of its direction
-            ' take up the difference.
-            _pinned = band
-            Try
-                RequestGridLayout()
-            Finally
-                _pinned = Nothing
-            End Try
+            ' At the next layout the band keeps exactly the size just set; the other flexible
+            ' bands of its direction take up the difference.
+            band.PinnedForNextLayout = True
+            RequestGridLayout()
         End Sub
 
         Protected Overrides Sub OnLayout(levent As LayoutEventArgs)
-            MyBase.OnLayout(levent)
+            ' Docked children are laid out by the base panel. Moves it makes to grid children
+            ' (anchoring) are overridden by the grid, so they do not detach them.
+            Dim wasApplying As Boolean = _applying
+            _applying = True
+            Try
+                MyBase.OnLayout(levent)
+            Finally
+                _applying = wasApplying
+            End Try
             If _initCount = 0 Then LayoutGrid()
         End Sub
 
@@ -252,27 +255,20 @@ Namespace Global.C1.Win.C1Sizer
         ''' <summary>Lays the bands out for the current client size and moves the children with them.</summary>
         Private Sub LayoutGrid()
             If _applying Then Return
-            ' Children not yet attached are attached against the layout that was in force when
-            ' they were placed (the current one if there was none).
-            If _xPoints Is Nothing OrElse _yPoints Is Nothing Then ComputeBands()
-            For Each child As Control In Controls
-                If child.Dock <> DockStyle.None Then Continue For
-                If Not _anchors.ContainsKey(child) Then
-                    _anchors(child) = ChildAnchor.Record(child.Bounds, _xPoints, _yPoints)
-                End If
-            Next
-
             ComputeBands()
-
             _applying = True
             Try
                 For Each child As Control In Controls
                     If child.Dock <> DockStyle.None Then Continue For
                     Dim anchor As ChildAnchor = Nothing
-                    If _anchors.TryGetValue(child, anchor) Then
-                        Dim target As Rectangle = anchor.Apply(_xPoints, _yPoints)
-                        If child.Bounds <> target Then child.Bounds = target
+                    If Not _anchors.TryGetValue(child, anchor) Then
+                        ' Not attached yet (just added, or moved/resized/scaled by code since the
+                        ' last layout): attached where it is now, against the grid as it is now.
+                        anchor = ChildAnchor.Record(child.Bounds, _xPoints, _yPoints)
+                        _anchors(child) = anchor
                     End If
+                    Dim target As Rectangle = anchor.Apply(_xPoints, _yPoints)
+                    If child.Bounds <> target Then child.Bounds = target
                 Next
             Finally
                 _applying = False
@@ -282,8 +278,8 @@ Namespace Global.C1.Win.C1Sizer
         Private Sub ComputeBands()
             Dim cs As Size = ClientSize
             Dim pad As Padding = Padding
-            _xPoints = _grid.Columns.Arrange(cs.Width, pad.Left, pad.Right, _splitterWidth, _pinned)
-            _yPoints = _grid.Rows.Arrange(cs.Height, pad.Top, pad.Bottom, _splitterWidth, _pinned)
+            _xPoints = _grid.Columns.Arrange(cs.Width, pad.Left, pad.Right, _splitterWidth)
+            _yPoints = _grid.Rows.Arrange(cs.Height, pad.Top, pad.Bottom, _splitterWidth)
             Dim w As Integer = Math.Max(0, cs.Width - pad.Horizontal)
             Dim h As Integer = Math.Max(0, cs.Height - pad.Vertical)
             For i As Integer = 0 To _grid.Rows.Count - 1
@@ -516,6 +512,9 @@ Namespace Global.C1.Win.C1Sizer
                 _isSplitter = isSplitter
             End Sub
 
+            ''' <summary>Set when code sets Size: the next layout keeps that size exactly.</summary>
+            Friend PinnedForNextLayout As Boolean
+
             Friend Property Owner As BandCollection
                 Get
                     Return _owner
@@ -685,10 +684,10 @@ Namespace Global.C1.Win.C1Sizer
 
             ''' <summary>
             ''' Lays the bands out along an extent and returns the breakpoints: 0, then the start and
-            ''' the end of every band, then the extent. Fixed bands (and the pinned one) keep their
-            ''' size; the others share the rest in proportion to their current sizes.
+            ''' the end of every band, then the extent. Fixed bands (and a band whose Size code just
+            ''' set) keep their size; the others share the rest in proportion to their current sizes.
             ''' </summary>
-            Friend Function Arrange(extent As Integer, padStart As Integer, padEnd As Integer, gap As Integer, pinned As Band) As Integer()
+            Friend Function Arrange(extent As Integer, padStart As Integer, padEnd As Integer, gap As Integer) As Integer()
                 Dim n As Integer = Count
                 Dim points As New List(Of Integer) From {0}
                 If n = 0 Then
@@ -702,7 +701,7 @@ Namespace Global.C1.Win.C1Sizer
                 For i As Integer = 0 To n - 1
                     Dim b As Band = Me(i)
                     sizes(i) = b.Wanted(extent)
-                    If b.IsFixedSize OrElse b Is pinned Then
+                    If b.IsFixedSize OrElse b.PinnedForNextLayout Then
                         fixedTotal += sizes(i)
                     Else
                         flexTotal += sizes(i)
@@ -711,11 +710,11 @@ Namespace Global.C1.Win.C1Sizer
                 Dim rest As Double = Math.Max(0, available - fixedTotal)
                 Dim flexCount As Integer = 0
                 For i As Integer = 0 To n - 1
-                    If Not (Me(i).IsFixedSize OrElse Me(i) Is pinned) Then flexCount += 1
+                    If Not (Me(i).IsFixedSize OrElse Me(i).PinnedForNextLayout) Then flexCount += 1
                 Next
                 For i As Integer = 0 To n - 1
                     Dim b As Band = Me(i)
-                    If b.IsFixedSize OrElse b Is pinned Then Continue For
+                    If b.IsFixedSize OrElse b.PinnedForNextLayout Then Continue For
                     If flexTotal > 0 Then
                         sizes(i) = rest * sizes(i) / flexTotal
                     Else
@@ -729,6 +728,7 @@ Namespace Global.C1.Win.C1Sizer
                     pos += sizes(i)
                     Dim endPx As Integer = CInt(Math.Round(pos))
                     Me(i).Place(startPx, endPx - startPx, sizes(i))
+                    Me(i).PinnedForNextLayout = False
                     points.Add(startPx)
                     points.Add(endPx)
                     If i < n - 1 Then pos += gap
