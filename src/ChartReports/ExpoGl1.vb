@@ -108,12 +108,12 @@ Partial Public Class ExpoGl1
 #End Region
 #Region "control C1FlexGrid"
 
-    Private Sub OnGridButtonClick(a As Object, b As EventArgs) Handles CopyMenuItem.Click
-        c1cpyClipbDt(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    Private Sub OnGridButtonClick(a As Object, b As EventArgs) Handles PrintMenuItem.Click
+        PrintGridReport(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnGridRefreshClick(a As Object, b As EventArgs)
-        c1pastClipbDt(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    Private Sub OnGridRefreshClick(a As Object, b As EventArgs) Handles ExcelSaveMenuItem.Click
+        ExportGridToFile(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
     Private Sub RefreshGridData(a As Object, b As EventArgs)

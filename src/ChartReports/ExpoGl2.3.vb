@@ -199,15 +199,15 @@ Partial Public Class ExpoGl2
         FlexchartDrucken(CType(ChartContextMenu.SourceControl, FlexChart))
     End Sub
 
-    Private Sub OnGridExportClick(ByVal a As Object, ByVal b As EventArgs) Handles CopyMenuItem.Click
-        Call c1cpyClipbDt(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
+    Private Sub OnGridExportClick(ByVal a As Object, ByVal b As EventArgs) Handles PrintMenuItem.Click
+        Call PrintGridReport(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
     End Sub
 
-    Private Sub OnGridImportClick(ByVal a As Object, ByVal b As EventArgs)
-        Call c1pastClipbDt(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
+    Private Sub OnGridImportClick(ByVal a As Object, ByVal b As EventArgs) Handles ExcelSaveMenuItem.Click
+        Call ExportGridToFile(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
     End Sub
 
-    Private Sub ApplyGridCellMerge(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub ApplyGridCellMerge(ByVal a As Object, ByVal b As EventArgs) Handles CopyMenuItem.Click
 
         Dim i As Integer
         Dim j As Integer
@@ -222,11 +222,11 @@ Partial Public Class ExpoGl2
             j = Grid2.Cols.Count
         End If
 
-        Call SetControlPosition(CType(GridContextMenu.SourceControl, C1FlexGrid), i, j)
+        Call fgKopieren(CType(GridContextMenu.SourceControl, C1FlexGrid), i, j)
 
     End Sub
 
-    Private Sub ClearGridCellMerge(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub ClearGridCellMerge(ByVal a As Object, ByVal b As EventArgs) Handles TexClipboardMenuItem.Click
 
         Dim erster As Integer
         Dim zweiter As Integer
@@ -240,7 +240,7 @@ Partial Public Class ExpoGl2
             zweiter = Grid2.Cols.Count
         End If
 
-        Call SetControlSize(CType(GridContextMenu.SourceControl, C1FlexGrid), erster, zweiter)
+        Call fgKopierenTex(CType(GridContextMenu.SourceControl, C1FlexGrid), erster, zweiter)
 
     End Sub
 

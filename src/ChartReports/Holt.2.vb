@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class Holt
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnGridKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnGridKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         'Declaring: Temporary numeric value used for the font size
         Dim tmpnum As Single
         'Declaring: Char variable

@@ -6,7 +6,7 @@ Partial Public Class Holt
 
     Private _columnIndex As Integer
 
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim ctl As Control
         Dim grd As C1FlexGrid
         Dim Rng As CellRange
@@ -14,7 +14,7 @@ Partial Public Class Holt
         Dim rng1 As CellRange
         Dim mnu As MenuStrip
 
-        Call ApplyHelperAction(Me)
+        Call ResetForm(Me)
         Geometry.UiDefaults.CurrentFormName = GetResourceText(2314)
 
         If Geometry.UiDefaults.StartMaximized Then
@@ -23,42 +23,42 @@ Partial Public Class Holt
         ' Lets the form see key presses before the focused control does.
         Me.KeyPreview = True
 
-        Call ResetControlHelper(Me.FlexChart1)
-        Call ResetControlHelper(Me.FlexChart2)
+        Call FinishForm(Me.FlexChart1)
+        Call FinishForm(Me.FlexChart2)
 
         Me.AcceptButton = Me.Button1
 
         _sampleCount = -1
         _columnIndex = 0
 
-        Me.txtB00.Enabled = True
-        Me.txtB10.Enabled = True
-        Me.txtAlpha.Enabled = True
-        Me.txtBeta.Enabled = True
-        Me.txtYT.Enabled = True
+        Me.B00ein.Enabled = True
+        Me.B10ein.Enabled = True
+        Me.Alpha.Enabled = True
+        Me.BETA.Enabled = True
+        Me.YT.Enabled = True
 
         ' Default parameters
-        Me.txtAlpha.Text = Format(0.1, GetResourceText(5492))
-        Me.txtBeta.Text = Format(0.08, GetResourceText(5492))
-        Me.txtB00.Text = Format(275.0R, GetResourceText(5492))
-        Me.txtB10.Text = Format(10.88, GetResourceText(5492))
-        Me.txtYT.Text = CStr(317)
+        Me.Alpha.Text = Format(0.1, GetResourceText(5492))
+        Me.BETA.Text = Format(0.08, GetResourceText(5492))
+        Me.B00ein.Text = Format(275.0R, GetResourceText(5492))
+        Me.B10ein.Text = Format(10.88, GetResourceText(5492))
+        Me.YT.Text = CStr(317)
 
         ' Saved parameters
         If CStr(Geometry.UiDefaults.SavedB00) <> "" Then
-            Me.txtB00.Text = Format(Geometry.UiDefaults.SavedB00, GetResourceText(5492))
+            Me.B00ein.Text = Format(Geometry.UiDefaults.SavedB00, GetResourceText(5492))
         End If
 
         If CStr(Geometry.UiDefaults.SavedB10) <> "" Then
-            Me.txtB10.Text = Format(Geometry.UiDefaults.SavedB10, GetResourceText(5492))
+            Me.B10ein.Text = Format(Geometry.UiDefaults.SavedB10, GetResourceText(5492))
         End If
 
         ' Runs after the defaults, so 275 is the period count shown on open, not the 317 set
         ' above.
-        Me.txtYT.Text = CStr(275)
+        Me.YT.Text = CStr(275)
         ' Selecting the whole text lets typing replace the value at once.
-        Me.txtYT.SelectAll()
-        Me.txtYT.Focus()
+        Me.YT.SelectAll()
+        Me.YT.Focus()
 
         _hasChanges = False
         Me.Button1.Enabled = True
@@ -138,7 +138,7 @@ Partial Public Class Holt
         grd1.ContextMenuStrip = Me.ContextMenuStrip1
         grd1 = Nothing
 
-        Me.lblObservationValue.Text = GetResourceText(116926)
+        Me.lblBeobachtungswert.Text = GetResourceText(116926)
         _hasChanges = False
 
         mnu = Me.MenuStrip1

@@ -2,32 +2,14 @@ Namespace PMT
 Partial Class Holt
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents List1 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents List2 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
-    Friend WithEvents FlexChart2 As C1.Win.Chart.FlexChart
-    Friend WithEvents OptionenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PlusToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents MinusToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
-    Dim _sampleCount As Integer
-    Dim _dataCount As Integer
-    Dim _filePath As String
-    Dim _hasChanges As Boolean
-    Dim _fileText As String
-    Dim _fileReader As System.IO.StreamReader
-    Dim _isBusy As Boolean
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Close()
     End Sub
 
     'Open File
-    Private Sub OnOpenFileClick(sender As Object, e As EventArgs)
+    Private Sub OnOpenFileClick(sender As Object, e As EventArgs) Handles OeffnenToolStripMenuItem.Click
         Dim OFD As OpenFileDialog
 
         OFD = Me.OpenFileDialog1
@@ -60,15 +42,15 @@ Partial Class Holt
                 If Geometry.UiDefaults.DefaultValue = "" Then
                     _fileText = Replace(_fileText, "", "")
                 End If
-                ' The first value of the file seeds the start level shown in B00.
-                B00.Text = _fileText
+                ' The first value of the file seeds the start level shown in B00ein.
+                B00ein.Text = _fileText
                 ' List1 is cut back to one row only after the first value proves numeric.
                 List1.Rows.Count = 1
                 FileClose(_dataCount)
                 Button1.Text = "" & Localization.SharedState.LoadedText
                 _sampleCount = -1
-                B00.Enabled = True
-                B10.Enabled = True
+                B00ein.Enabled = True
+                B10ein.Enabled = True
                 Alpha.Enabled = True
                 Beta.Enabled = True
             Else
@@ -87,7 +69,7 @@ Partial Class Holt
         Help.ShowHelp(Me, helpPath)
     End Sub
 
-    Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim helpPath As String
         ' When IsReady is false, help falls back to the content topic by topic id instead of the
         ' formatted help path.

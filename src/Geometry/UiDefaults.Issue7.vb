@@ -16,5 +16,12 @@ Partial Module UiDefaults
     ''' </summary>
     Public DefaultDpi As Integer = 96
     Public DefaultDpiY As Integer = 96
+    Public CurrentFormName As String
+    Public LastFileName As String
+    ''' <summary>
+    ''' Stored start values of Holt's intercept and slope; empty means the form's own defaults.
+    ''' </summary>
+    Public SavedB00 As Object = ""
+    Public SavedB10 As Object = ""
 End Module
 End Namespace

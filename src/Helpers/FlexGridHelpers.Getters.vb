@@ -267,7 +267,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetHolt(ByVal forms As Object) As Object
-        Return forms.Holt
+        Return DirectCast(forms, My.MyProject.MyForms).Holt
     End Function
 
     Friend Function GetWinters(ByVal forms As Object) As Object

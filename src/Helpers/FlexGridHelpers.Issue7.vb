@@ -134,33 +134,6 @@ Partial Module FlexGridHelpers
         AddHandler DirectCast(grid, C1FlexGrid).KeyPressEdit, handler
     End Sub
 
-    ''' <summary>
-    ''' Copies the grid's selection to the clipboard as tab-separated text (rows end in a line
-    ''' break); the second argument is the caller's title and is not used.
-    ''' </summary>
-    Friend Sub c1cpyClipbDt(grid As C1FlexGrid, title As String)
-        Dim sel As CellRange = grid.Selection
-        ' Without a selection the whole grid is copied.
-        If Not sel.IsValid OrElse sel.IsSingleCell Then
-            sel = grid.GetCellRange(0, 0, grid.Rows.Count - 1, grid.Cols.Count - 1)
-        End If
-        Dim text As String = sel.Clip
-        If text IsNot Nothing AndAlso text.Length > 0 Then
-            Clipboard.SetText(text)
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Pastes the clipboard's text into the grid from the cursor cell on.
-    ''' </summary>
-    Friend Sub c1pastClipbDt(grid As C1FlexGrid, title As String)
-        If Not Clipboard.ContainsText() Then Exit Sub
-        Dim text As String = Clipboard.GetText()
-        Dim row As Integer = Math.Max(grid.Row, grid.Rows.Fixed)
-        Dim col As Integer = Math.Max(grid.Col, grid.Cols.Fixed)
-        grid.Select(row, col)
-        grid.Clip = text
-    End Sub
 #End Region
 
 #Region "Controls"
@@ -316,6 +289,10 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "ExpoGl2, Holt, Winters"
+    Friend Function GetResourceText(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
     Friend Function GetFactoryItem(ByVal index As Integer) As String
         Return StringResources.IndexLookup.GetString(index)
     End Function
@@ -394,17 +371,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetScrollableScrollBars(grid As Object, value As ScrollBars)
         grid.ScrollBars = value
-    End Sub
-
-    ''' <summary>
-    ''' Both put the grid's cursor on the given cell (the callers pass the row and column counts).
-    ''' </summary>
-    Friend Sub SetControlPosition(grid As C1FlexGrid, row As Integer, col As Integer)
-        grid.Select(row, col)
-    End Sub
-
-    Friend Sub SetControlSize(grid As C1FlexGrid, row As Integer, col As Integer)
-        grid.Select(row, col)
     End Sub
 
     Friend Sub SetControlContextMenu(control As Object, menu As Object)
@@ -509,6 +475,17 @@ Partial Module FlexGridHelpers
     Friend Function GetDefaultColor() As Color
         Return Color.Red
     End Function
+    Friend Sub ShowPageSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
+    End Sub
+
+    Friend Sub ShowPrintSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrinterSetup()
+    End Sub
+
+    Friend Sub PrintChart(ByVal printer As Object, ByVal scale As C1.Chart.Printing.ChartPrinter.PrintScale)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintCtrl(scale)
+    End Sub
 #End Region
 
 End Module

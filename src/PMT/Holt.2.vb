@@ -3,7 +3,7 @@ Partial Public Class Holt
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub AutoSizeGridColumns(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub AutoSizeGridColumns(ByVal a As Object, ByVal b As System.EventArgs) Handles Me.Shown
         Dim spalte As Integer
         Dim grd As C1.Win.C1FlexGrid.C1FlexGrid = Me.List1
         For spalte = 0 To grd.Cols.Count - 1
@@ -17,7 +17,7 @@ Partial Public Class Holt
         Me.List2.Cols(0).Width = Me.List2.ClientSize.Width
     End Sub
 
-    Private Sub OnCloseClick(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnCloseClick(ByVal a As Object, ByVal b As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -112,26 +112,26 @@ Partial Public Class Holt
         PrintChart(printer, scale)
     End Sub
 
-    Private Sub OnSaveClick(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnSaveClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         ' Ein Diagramm als Datei speichern
         FlexchartSpeichern(CType(Me.ContextMenuStrip2.SourceControl, C1.Win.Chart.FlexChart))
     End Sub
 
-    Private Sub OnCopyClick(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnCopyClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         ' Kopieren des Diagrammes in die Zwischenablage (für weitere Bearbeitung)
         FlexchartClipboard(CType(Me.ContextMenuStrip2.SourceControl, C1.Win.Chart.FlexChart))
     End Sub
 
-    Private Sub OnPrintClick2(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnPrintClick2(ByVal a As Object, ByVal b As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         ' Drucken eines Diagrammes
         FlexchartDrucken(CType(Me.ContextMenuStrip2.SourceControl, C1.Win.Chart.FlexChart))
     End Sub
 
-    Private Sub OnGridExportClick(ByVal a As Object, ByVal b As System.EventArgs)
-        ApplyHelperValue(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceText(2540))
+    Private Sub OnGridExportClick(ByVal a As Object, ByVal b As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGridReport(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceText(2540))
     End Sub
 
-    Private Sub OnZoomInClick(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnZoomInClick(ByVal a As Object, ByVal b As System.EventArgs) Handles PlusToolStripMenuItem.Click
         Try
             ' If FlexChart2 has no series, this throws before _period changes, so the click does
             ' nothing.
@@ -142,7 +142,7 @@ Partial Public Class Holt
         End Try
     End Sub
 
-    Private Sub OnZoomOutClick(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnZoomOutClick(ByVal a As Object, ByVal b As System.EventArgs) Handles MinusToolStripMenuItem.Click
         Try
 
             Dim serie As C1.Win.Chart.Series = Me.FlexChart2.Series(0)
@@ -159,12 +159,12 @@ Partial Public Class Holt
         End Try
     End Sub
 
-    Private Sub OnGridResetClick(ByVal a As Object, ByVal b As System.EventArgs)
-        ApplyHelperSetting(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceText(2540))
+    Private Sub OnGridResetClick(ByVal a As Object, ByVal b As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        ExportGridToFile(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceText(2540))
     End Sub
 
 
-    Private Sub RefreshGridSelection(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub RefreshGridSelection(ByVal a As Object, ByVal b As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim hoch As Integer
         Dim spalte As Integer
         ' If the source control matches neither name, both counts stay 0 and are still passed on.
@@ -175,10 +175,10 @@ Partial Public Class Holt
             hoch = Me.List2.Rows.Count
             spalte = Me.List2.Cols.Count
         End If
-        ApplyHelperSize(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), hoch, spalte)
+        fgKopieren(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), hoch, spalte)
     End Sub
 
-    Private Sub RefreshGridRanges(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub RefreshGridRanges(ByVal a As Object, ByVal b As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim hoch As Integer
         Dim spalte As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = GetResourceText(31264) Then
@@ -188,7 +188,7 @@ Partial Public Class Holt
             hoch = Me.List2.Rows.Count
             spalte = Me.List2.Cols.Count
         End If
-        ApplyHelperLocation(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), hoch, spalte)
+        fgKopierenTex(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), hoch, spalte)
     End Sub
 
     Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)

@@ -42,7 +42,7 @@ Namespace PMT
 
             Me.EndeToolStripMenuItem.Text = SharedState.EndeText
             Me.DateiToolStripMenuItem.Text = SharedState.DateiText
-            Me.ÖffnenToolStripMenuItem.Text = SharedState.FileFilter
+            Me.OeffnenToolStripMenuItem.Text = SharedState.FileFilter
             Me.SpeichernToolStripMenuItem.Text = SharedState.XmlFilter
             Me.OptionenToolStripMenuItem.Text = SharedState.OptionenText
             Me.MinusToolStripMenuItem.Text = SharedState.MinusText

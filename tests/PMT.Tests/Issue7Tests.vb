@@ -95,4 +95,41 @@ Public Class Issue7Tests
     End Sub
 #End Region
 
+#Region "Holt"
+    <Fact>
+    Public Sub HoltSmoothsLevelAndTrend()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.Holt = DirectCast(Helpers.FlexGridHelpers.GetHolt(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Holt)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' L(0) = 100, T(0) = 10, alpha 0.5, beta 0.2: forecast for period 1 = 110.
+            ' y1 = 120: L = 115, T = 0.2 * 15 + 0.8 * 10 = 11, forecast 126, error 10.
+            ' y2 = 130: L = 65 + 63 = 128, T = 0.2 * 13 + 0.8 * 11 = 11.4, forecast 139.4, error 4.
+            f.Alpha.Text = "0.5"
+            f.BETA.Text = "0.2"
+            f.B00ein.Text = "100"
+            f.B10ein.Text = "10"
+            f.YT.Text = "120"
+            f.Button1.PerformClick()
+            f.YT.Text = "130"
+            f.Button1.PerformClick()
+            Application.DoEvents()
+            Dim g = f.List1
+            Assert.Equal(4, g.Rows.Count)
+            Assert.Equal(110.0, Num(g, 1, 1))
+            Assert.Equal(10.0, Num(g, 1, 3))
+            Assert.Equal(126.0, Num(g, 2, 1))
+            Assert.Equal(4.0, Num(g, 2, 3))
+            Assert.Equal(139.4, Num(g, 3, 1), 3)
+            Assert.EndsWith(" 58.00", Cell(f.List2, f.List2.Rows.Count - 1, 0))
+            Assert.Equal(2, f.FlexChart1.Series.Count)
+            Assert.Equal(1, f.FlexChart2.Series.Count)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+#End Region
+
 End Class
