@@ -9,17 +9,9 @@ Namespace PMT
 Partial Public Class Winters
     Inherits System.Windows.Forms.Form
 
-    Dim _periodCount As Integer
-    Dim _columnIndex As Integer
-    Dim _coefficients() As Single
-    Dim _fixedRowCount As Integer
-    Dim _inputPath As String
-    Dim _isFileLoaded As Boolean
-    Dim _fileContents As String
 
     Dim exLesen As StreamReader
     Dim Numeingefunden As Boolean
-    Dim _errorSum As Double
 
     Public Sub Numein(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
 
@@ -36,16 +28,16 @@ Partial Public Class Winters
 
     End Sub
 
-    Private Sub ResetScaleIfAbove(sender As Object, e As EventArgs)
+    Private Sub ResetScaleIfAbove(sender As Object, e As EventArgs) Handles Beta.Leave
         ' Beta is capped at 1.
-        If CDbl(Beta.Value) > 1 Then
-            Beta.Value = 1.0F
+        If CDbl(Beta.Text) > 1 Then
+            Beta.Text = 1.0F
         End If
     End Sub
 
-    Private Sub OpenFileClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OpenFileClick(sender As System.Object, e As System.EventArgs) Handles OeffnenToolStripMenuItem.Click
         Dim Datei As OpenFileDialog
-        Datei = DialogBox2
+        Datei = OpenFileDialog1
 
         Datei.DefaultExt = ""
         Datei.CheckFileExists = True
@@ -71,8 +63,8 @@ Partial Public Class Winters
             End If
 
             NZein.Enabled = True
-            EinButton00.Enabled = True
-            EinButton10.Enabled = True
+            B00EIN.Enabled = True
+            B10EIN.Enabled = True
             Alpha.Enabled = True
             Beta.Enabled = True
             Gamma.Enabled = True
@@ -86,7 +78,7 @@ Partial Public Class Winters
             ' Only the first line is tested; on success the grids drop to 2 and 1 rows and both
             ' charts lose their series.
             If IsNumeric(_fileContents) Then
-                ObservedValueLabel.Text = ""
+                lblBeobachtungswert.Text = ""
                 If UiDefaults.DefaultValue = "" Then
                     _fileContents = Replace(_fileContents, "", "")
                 End If
@@ -94,9 +86,9 @@ Partial Public Class Winters
                     _fileContents = Replace(_fileContents, "", "")
                 End If
                 Yt.Text = _fileContents
-                FGraph.Rows.Count = 2
-                FDaten.Rows.Count = 1
-                C1FlexChart1.Series.Clear()
+                List1.Rows.Count = 2
+                List2.Rows.Count = 1
+                FlexChart2.Series.Clear()
                 FlexChart1.Series.Clear()
                 exLesen.Close()
             Else
@@ -110,7 +102,7 @@ Partial Public Class Winters
     Private Sub FitColumnsToWidth(sender As Object, e As EventArgs)
         Dim i As Integer
 
-        With Me.FGraph
+        With Me.List1
             For i = 0 To .Cols.Count - 1
                 ' Each column gets an equal share of the client width, rounded by CInt, e.g. 500
                 ' px over 3 columns gives 167 px each. With no columns the loop does not run, so
@@ -121,10 +113,10 @@ Partial Public Class Winters
             Next
         End With
     End Sub
-    Private Sub AlignGridCells(sender As Object, e As EventArgs)
+    Private Sub AlignGridCells(sender As Object, e As EventArgs) Handles Me.Shown
         Dim i As Integer
 
-        With Me.FGraph
+        With Me.List1
             For i = 0 To .Cols.Count - 1
                 .Cols(i).Width = CInt(.ClientSize.Width / .Cols.Count)
                 .Cols(i).TextAlign = TextAlignEnum.CenterCenter
@@ -213,27 +205,27 @@ Partial Public Class Winters
 
 
 #Region "Exportknöpfe"
-    Private Sub SaveChartClick(sender As Object, e As System.EventArgs)
+    Private Sub SaveChartClick(sender As Object, e As System.EventArgs) Handles SaveImageToolStripMenuItem.Click
         ' SourceControl is the chart the context menu was opened on.
-        Me.FlexchartSpeichern(CType(ChartContextMenu.SourceControl, FlexChart))
+        Me.FlexchartSpeichern(CType(ChartContextMenuStrip.SourceControl, FlexChart))
     End Sub
 
-    Private Sub CopyChartClick(sender As Object, e As EventArgs)
-        Call FlexchartClipboard(CType(ChartContextMenu.SourceControl, FlexChart))
+    Private Sub CopyChartClick(sender As Object, e As EventArgs) Handles CopyImageToolStripMenuItem.Click
+        Call FlexchartClipboard(CType(ChartContextMenuStrip.SourceControl, FlexChart))
     End Sub
 
 
-    Private Sub PrintChartClick(sender As Object, e As EventArgs)
-        Call FlexchartDrucken(CType(ChartContextMenu.SourceControl, FlexChart))
+    Private Sub PrintChartClick(sender As Object, e As EventArgs) Handles PrintImageToolStripMenuItem.Click
+        Call FlexchartDrucken(CType(ChartContextMenuStrip.SourceControl, FlexChart))
     End Sub
 
-    Private Sub ExportGridClick(sender As Object, e As EventArgs)
-        FGraph2Exceltabelle(CType(GridContextMenu.SourceControl, C1FlexGrid), "Graph")
+    Private Sub ExportGridClick(sender As Object, e As EventArgs) Handles ExcelSaveToolStripMenuItem.Click
+        ExportGridToFile(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), "Graph")
     End Sub
 
 #End Region
 
-    Private Sub ZoomInClick(sender As Object, e As EventArgs)
+    Private Sub ZoomInClick(sender As Object, e As EventArgs) Handles PlusToolStripMenuItem.Click
         Try
             ' Reading Series(0) throws when the chart has no series, so the catch leaves _errorSum
             ' unchanged.
@@ -244,7 +236,7 @@ Partial Public Class Winters
 
     End Sub
 
-    Private Sub ZoomOutClick(sender As Object, e As EventArgs)
+    Private Sub ZoomOutClick(sender As Object, e As EventArgs) Handles MinusToolStripMenuItem.Click
         Try
             Dim s As C1.Win.Chart.Series = Me.FlexChart1.Series(0)
             ' Halving rounds to even, e.g. 5 becomes 2.5 then 2; values of 2 or less reset to 1,

@@ -23,5 +23,20 @@ Partial Module UiDefaults
     ''' </summary>
     Public SavedB00 As Object = ""
     Public SavedB10 As Object = ""
+    ''' <summary>
+    ''' Winters: the method name of the screen open last, stored start level and trend (empty means
+    ''' none), season length (4 or 12, anything else means 4), stored seasonal factors and start
+    ''' values (indexes 1 to 12; a zero at index 1 means none are stored).
+    ''' </summary>
+    Public ActiveMethod As String
+    Public InitialLevel As Object = ""
+    Public InitialTrend As Object = ""
+    Public SeasonLength As Integer
+    Public SavedFactors As Object = New Single(12) {}
+    Public StartValues(12) As Single
+    ''' <summary>
+    ''' Border colour of the flat buttons.
+    ''' </summary>
+    Public ButtonBorderColor As Object = Color.Gray
 End Module
 End Namespace

@@ -271,7 +271,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetWinters(ByVal forms As Object) As Object
-        Return forms.Winters
+        Return DirectCast(forms, My.MyProject.MyForms).Winters
     End Function
 
     Friend Function GetTimeRange(ByVal forms As Object) As Object

@@ -488,5 +488,56 @@ Partial Module FlexGridHelpers
     End Sub
 #End Region
 
+#Region "Winters"
+    ''' <summary>
+    ''' Whether help is read online, and its address (Winters' help; the settings never set them).
+    ''' </summary>
+    Friend optHilfeOnline As Boolean
+    Friend hilfeAdresse As String = ""
+
+    Friend Sub HilfeAnzeigen(form As Object, helpFile As Object)
+        Help.ShowHelp(DirectCast(form, Control), HelpFilePath & CStr(helpFile))
+    End Sub
+
+    Friend Function GetString(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function GetSourceControl(menu As Object) As Object
+        Return DirectCast(menu, ContextMenuStrip).SourceControl
+    End Function
+
+    Friend Function GetRows(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGrid).Rows
+    End Function
+
+    Friend Function GetColumns(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGrid).Cols
+    End Function
+
+    ''' <summary>
+    ''' The leading number of the text, 0 when there is none (Winters checks the season length
+    ''' with it and puts 4 in place of anything but 4 or 12).
+    ''' </summary>
+    Friend Function ConvertToInteger(value As Object) As Integer
+        Return CInt(Val(value))
+    End Function
+
+    Friend Sub TryFocusControl(control As Object)
+        DirectCast(control, Control).Focus()
+    End Sub
+
+    ''' <summary>
+    ''' The flat buttons light up while the mouse is over them.
+    ''' </summary>
+    Friend Sub ButtonMouseEnter(sender As Object, e As EventArgs)
+        DirectCast(sender, Control).BackColor = SystemColors.ControlLight
+    End Sub
+
+    Friend Sub ButtonMouseLeave(sender As Object, e As EventArgs)
+        DirectCast(sender, Control).BackColor = Geometry.UiDefaults.ButtonBackColor
+    End Sub
+#End Region
+
 End Module
 End Namespace

@@ -8,30 +8,30 @@ Namespace PMT
         ''' Resets every input on the screen and rebuilds both grids, so it can run again to clear a
         ''' previous forecast. The sender and args are not used.
         ''' </summary>
-        Private Sub ConfigureControls(sender As Object, e As EventArgs)
+        Private Sub ConfigureControls(sender As Object, e As EventArgs) Handles Me.Load
             Dim indC As Integer
             Dim ctrl As Control
             Dim lastRow As CellRange
             Dim headerRow As CellRange
 
-            ReleaseResource(Me)
+            ResetForm(Me)
             Geometry.UiDefaults.ActiveMethod = ""
             If Geometry.UiDefaults.StartMaximized Then
                 WindowState = FormWindowState.Maximized
             End If
             KeyPreview = True
             AcceptButton = Button1
-            InitializeControl(Chart2)
-            InitializeControl(Chart1)
+            FinishForm(FlexChart2)
+            FinishForm(FlexChart1)
             _periodCount = -1
             _inputPath = ""
             indC = 0
             NZein.Enabled = True
-            EinButton00.Enabled = True
-            EinButton10.Enabled = True
-            AlphaValue.Enabled = True
-            BetaValue.Enabled = True
-            GammaValue.Enabled = True
+            B00EIN.Enabled = True
+            B10EIN.Enabled = True
+            Alpha.Enabled = True
+            Beta.Enabled = True
+            Gamma.Enabled = True
             Yt.Enabled = True
             ' Concatenating with "" turns a Nothing caption into an empty string instead of
             ' failing.
@@ -45,21 +45,21 @@ Namespace PMT
                 NZein.Text = ""
                 _fixedRowCount = 4
             End If
-            SectionPanel1.Visible = True
-            SectionPanel2.Visible = True
-            SectionPanel3.Visible = True
-            SectionPanel4.Visible = True
+            Sf1.Visible = True
+            Sf2.Visible = True
+            Sf3.Visible = True
+            Sf4.Visible = True
             ' Factor fields 5 to 12 are shown only when the season length is 12. With 4, only
             ' fields 1 to 4 stay visible.
             If _fixedRowCount > 4 Then
-                SectionPanel5.Visible = True
-                SectionPanel6.Visible = True
-                SectionPanel7.Visible = True
-                SectionPanel8.Visible = True
-                SectionPanel9.Visible = True
-                SectionPanel10.Visible = True
-                SectionPanel11.Visible = True
-                SectionPanel12.Visible = True
+                Sf5.Visible = True
+                Sf6.Visible = True
+                Sf7.Visible = True
+                Sf8.Visible = True
+                Sf9.Visible = True
+                Sf10.Visible = True
+                Sf11.Visible = True
+                Sf12.Visible = True
                 Faktlab5.Visible = True
                 Faktlab6.Visible = True
                 Faktlab7.Visible = True
@@ -69,14 +69,14 @@ Namespace PMT
                 Faktlab11.Visible = True
                 Faktlab12.Visible = True
             Else
-                SectionPanel5.Visible = False
-                SectionPanel6.Visible = False
-                SectionPanel7.Visible = False
-                SectionPanel8.Visible = False
-                SectionPanel9.Visible = False
-                SectionPanel10.Visible = False
-                SectionPanel11.Visible = False
-                SectionPanel12.Visible = False
+                Sf5.Visible = False
+                Sf6.Visible = False
+                Sf7.Visible = False
+                Sf8.Visible = False
+                Sf9.Visible = False
+                Sf10.Visible = False
+                Sf11.Visible = False
+                Sf12.Visible = False
                 Faktlab5.Visible = False
                 Faktlab6.Visible = False
                 Faktlab7.Visible = False
@@ -88,16 +88,16 @@ Namespace PMT
             End If
             ' Smoothing factors always go back to these values on open. The start level and trend,
             ' by contrast, come from saved defaults below.
-            AlphaValue.Text = Format(0.2, "")
-            BetaValue.Text = Format(0.1, "")
-            GammaValue.Text = Format(0.3, "")
+            Alpha.Text = Format(0.2, "")
+            Beta.Text = Format(0.1, "")
+            Gamma.Text = Format(0.3, "")
             ' Level and trend are copied only when their text form is non-empty. Otherwise the
             ' boxes keep their current text.
             If CStr(Geometry.UiDefaults.InitialLevel) <> "" Then
-                EinButton00.Text = Format(Geometry.UiDefaults.InitialLevel, "")
+                B00EIN.Text = Format(Geometry.UiDefaults.InitialLevel, "")
             End If
             If CStr(Geometry.UiDefaults.InitialTrend) <> "" Then
-                EinButton10.Text = Format(Geometry.UiDefaults.InitialTrend, "")
+                B10EIN.Text = Format(Geometry.UiDefaults.InitialTrend, "")
             End If
             ' A zero in element 1 means there are no saved factors, and every factor is reset to
             ' 1. Indexing is 1-based, so SavedFactors needs at least _fixedRowCount + 1 elements.
@@ -113,22 +113,22 @@ Namespace PMT
             ' All twelve fields are filled even when the season length is 4, so _coefficients must
             ' reach index 12. In that case entries 5 to 12 keep their earlier values but stay
             ' hidden.
-            SectionPanel1.Text = Format(_coefficients(1), "")
-            SectionPanel2.Text = Format(_coefficients(2), "")
-            SectionPanel3.Text = Format(_coefficients(3), "")
-            SectionPanel4.Text = Format(_coefficients(4), "")
-            SectionPanel5.Text = Format(_coefficients(5), "")
-            SectionPanel6.Text = Format(_coefficients(6), "")
-            SectionPanel7.Text = Format(_coefficients(7), "")
-            SectionPanel8.Text = Format(_coefficients(8), "")
-            SectionPanel9.Text = Format(_coefficients(9), "")
-            SectionPanel10.Text = Format(_coefficients(10), "")
-            SectionPanel11.Text = Format(_coefficients(11), "")
-            SectionPanel12.Text = Format(_coefficients(12), "")
+            Sf1.Text = Format(_coefficients(1), "")
+            Sf2.Text = Format(_coefficients(2), "")
+            Sf3.Text = Format(_coefficients(3), "")
+            Sf4.Text = Format(_coefficients(4), "")
+            Sf5.Text = Format(_coefficients(5), "")
+            Sf6.Text = Format(_coefficients(6), "")
+            Sf7.Text = Format(_coefficients(7), "")
+            Sf8.Text = Format(_coefficients(8), "")
+            Sf9.Text = Format(_coefficients(9), "")
+            Sf10.Text = Format(_coefficients(10), "")
+            Sf11.Text = Format(_coefficients(11), "")
+            Sf12.Text = Format(_coefficients(12), "")
             Yt.Text = ""
             Button1.Enabled = True
 
-            With ResultGrid
+            With List1
                 .Cols.Count = 6
                 .Rows.Count = 1
                 .Rows.Fixed = 0
@@ -138,12 +138,12 @@ Namespace PMT
                 lastRow = .GetCellRange(.Rows.Count - 1, 0, .Rows.Count - 1, .Cols.Count - 1)
                 lastRow.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
                 lastRow.StyleNew.ForeColor = Color.Blue
-                ResultGrid(0, 0) = ""
-                ResultGrid(0, 1) = ""
-                ResultGrid(0, 2) = ""
-                ResultGrid(0, 3) = ""
-                ResultGrid(0, 4) = Localization.SharedState.Column4Header
-                ResultGrid(0, 5) = Localization.SharedState.Column5Header
+                List1(0, 0) = ""
+                List1(0, 1) = ""
+                List1(0, 2) = ""
+                List1(0, 3) = ""
+                List1(0, 4) = Localization.SharedState.Column4Header
+                List1(0, 5) = Localization.SharedState.Column5Header
                 For indC = 0 To .Cols.Count - 1
                     ' Columns share the client width equally, e.g. 605 px / 6 = 100.83, which CInt
                     ' rounds to 101 per column.
@@ -162,17 +162,17 @@ Namespace PMT
                 .HighLight = HighLightEnum.Never
                 .AllowEditing = False
                 .AllowSorting = AllowSortingEnum.None
-                .ContextMenuStrip = GridContextMenu
+                .ContextMenuStrip = GridContextMenuStrip
             End With
 
-            With DataGrid
+            With List2
                 .Rows.Count = 1
                 .Rows.Fixed = 0
                 .Cols.Fixed = 0
                 headerRow = .GetCellRange(0, 0, 0, .Cols.Count - 1)
                 headerRow.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
                 headerRow.StyleNew.ForeColor = Color.Blue
-                DataGrid(0, 0) = Localization.SharedState.DataHeader
+                List2(0, 0) = Localization.SharedState.DataHeader
                 ' The single data column fills the whole client width.
                 .Cols(0).Width = .ClientSize.Width
                 With .Styles
@@ -187,10 +187,10 @@ Namespace PMT
                 .ScrollBars = ScrollBars.Vertical
                 .BorderStyle = C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum.None
                 .HighLight = HighLightEnum.Never
-                .ContextMenuStrip = GridContextMenu
+                .ContextMenuStrip = GridContextMenuStrip
             End With
 
-            Chart1.ContextMenuStrip = ChartContextMenu
+            FlexChart1.ContextMenuStrip = ChartContextMenuStrip
 
             With MenuStrip1
                 ' Only the size changes, to Scale10; the font name, style and unit are kept.
@@ -200,7 +200,7 @@ Namespace PMT
 
             ' Controls lists only direct children, so labels and text boxes nested in inner
             ' containers keep their font.
-            For Each ctrl In InputTable.Controls
+            For Each ctrl In TableLayoutPanel1.Controls
                 If TypeOf ctrl Is Label Then
                     With ctrl
                         .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
@@ -213,10 +213,10 @@ Namespace PMT
                 End If
             Next
 
-            With ResultGrid
+            With List1
                 .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
             End With
-            With DataGrid
+            With List2
                 .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
             End With
             With TabControl1
@@ -246,7 +246,7 @@ Namespace PMT
 
             ' Every direct TextBox child of InputTable gets Numein on KeyPress. Each call of this
             ' method adds it again.
-            For Each ctrl In InputTable.Controls
+            For Each ctrl In TableLayoutPanel1.Controls
                 If TypeOf ctrl Is TextBox Then
                     AddHandler ctrl.KeyPress, AddressOf Numein
                 End If

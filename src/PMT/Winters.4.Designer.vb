@@ -27,7 +27,7 @@ Partial Class Winters
         End Try
         Me.Text = Localization.SharedState.WintersTitle
         DateiToolStripMenuItem.Text = Localization.SharedState.FileMenuText
-        ÖffnenToolStripMenuItem.Text = Localization.SharedState.OpenMenuText
+        OeffnenToolStripMenuItem.Text = Localization.SharedState.OpenMenuText
         SpeichernToolStripMenuItem.Text = Localization.SharedState.FileFilter
         EndeToolStripMenuItem.Text = Localization.SharedState.ExitMenuText
         PlusToolStripMenuItem.Text = Localization.SharedState.PlusText
@@ -42,13 +42,13 @@ Partial Class Winters
         TabPage1.Text = Localization.SharedState.InputTabText
         TabPage2.Text = Localization.SharedState.ResultTabText
         Button1.Text = "" & Localization.SharedState.CalculateText
-        KopierenToolStripMenuItem.Text = Localization.SharedState.CopyText
+        CopyToolStripMenuItem.Text = Localization.SharedState.CopyText
         TeXClipboardToolStripMenuItem.Text = Localization.SharedState.TeXClipboardText
-        ExcelSpeichernToolStripMenuItem.Text = Localization.SharedState.ExcelSaveText
-        DruckenToolStripMenuItem.Text = Localization.SharedState.PrintText
-        BildDruckenToolStripMenuItem.Text = Localization.SharedState.PrintImageText
-        BildSpeichernToolStripMenuItem.Text = Localization.SharedState.SaveImageText
-        BildKopierenToolStripMenuItem.Text = Localization.SharedState.CopyImageText
+        ExcelSaveToolStripMenuItem.Text = Localization.SharedState.ExcelSaveText
+        PrintToolStripMenuItem.Text = Localization.SharedState.PrintText
+        PrintImageToolStripMenuItem.Text = Localization.SharedState.PrintImageText
+        SaveImageToolStripMenuItem.Text = Localization.SharedState.SaveImageText
+        CopyImageToolStripMenuItem.Text = Localization.SharedState.CopyImageText
     End Sub
 
     Private Sub OnRefreshClicked(sender As Object, e As EventArgs)

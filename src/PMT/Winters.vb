@@ -7,7 +7,7 @@ Namespace PMT
 Partial Public Class Winters
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
     Private Sub HandleNoOpEvent(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -27,7 +27,7 @@ Partial Public Class Winters
     End Sub
 
 
-    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim stHilfeDatei As String
         If optHilfeOnline = True Then
             ' Exit here so the local help is not opened as well.
@@ -43,7 +43,7 @@ Partial Public Class Winters
 
     End Sub
 
-    Private Sub HandleZoomKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim x As Single
         Dim hold As Char
         Dim schriftartzeigen As C1FlexGrid

@@ -132,4 +132,51 @@ Public Class Issue7Tests
     End Sub
 #End Region
 
+#Region "Winters"
+    <Fact>
+    Public Sub WintersSmoothsLevelTrendAndSeasonalFactors()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.Winters = DirectCast(Helpers.FlexGridHelpers.GetWinters(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Winters)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' Season length 4, alpha = beta = gamma = 0.5, L(0) = 100, T(0) = 0, all start factors 1:
+            ' forecast for period 1 = 100.
+            ' y1 = 120: L = 60 + 50 = 110, T = 5, S = 0.5 * 120 / 110 + 0.5 = 1.045, forecast 115.
+            ' y2 = 100: L = 50 + 57.5 = 107.5, T = -1.25 + 2.5 = 1.25, S = 0.965, forecast 108.75.
+            ' Errors 20 and -15, MSE (400 + 225) / 2 = 312.5.
+            Assert.Equal("0.2", f.Alpha.Text)
+            f.Alpha.Text = "0.5"
+            f.Beta.Text = "0.5"
+            f.Gamma.Text = "0.5"
+            f.B00EIN.Text = "100"
+            f.B10EIN.Text = "0"
+            For Each box In {f.Sf1, f.Sf2, f.Sf3, f.Sf4}
+                box.Text = "1"
+            Next
+            f.YT.Text = "120"
+            f.Button1.PerformClick()
+            f.YT.Text = "100"
+            f.Button1.PerformClick()
+            Application.DoEvents()
+            Dim g = f.List1
+            Assert.Equal(4, g.Rows.Count)
+            Assert.Equal(110.0, Num(g, 2, 2))
+            Assert.Equal(5.0, Num(g, 2, 3))
+            Assert.Equal(1.045, Num(g, 2, 4))
+            Assert.Equal(100.0, Num(g, 2, 5))
+            Assert.Equal(107.5, Num(g, 3, 2))
+            Assert.Equal(1.25, Num(g, 3, 3))
+            Assert.Equal(0.965, Num(g, 3, 4))
+            Assert.Equal(115.0, Num(g, 3, 5))
+            Assert.EndsWith(" 312.50", Cell(f.List2, f.List2.Rows.Count - 1, 0))
+            Assert.Contains("= 108.75", Cell(f.List2, f.List2.Rows.Count - 2, 0))
+            Assert.False(f.Gamma.Enabled)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+#End Region
+
 End Class

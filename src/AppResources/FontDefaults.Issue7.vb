@@ -1,0 +1,9 @@
+Namespace AppResources
+    Partial Friend Module FontDefaults
+        ''' <summary>
+        ''' Stored seasonal factors of Winters, indexes 1 to 12; a zero at index 1 means none are
+        ''' stored (issue 7).
+        ''' </summary>
+        Public DefaultCoefficients(12) As Single
+    End Module
+End Namespace
