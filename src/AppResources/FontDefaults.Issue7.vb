@@ -5,5 +5,10 @@ Namespace AppResources
         ''' stored (issue 7).
         ''' </summary>
         Public DefaultCoefficients(12) As Single
+        ''' <summary>
+        ''' The seasonal factors ZeitReih shows for its value-period listing: the same array that
+        ''' ZeitReih fills as Geometry.UiDefaults.SeasonFactors.
+        ''' </summary>
+        Public SeasonalFactors As Object = Geometry.UiDefaults.SeasonFactors
     End Module
 End Namespace

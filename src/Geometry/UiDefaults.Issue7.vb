@@ -38,5 +38,21 @@ Partial Module UiDefaults
     ''' Border colour of the flat buttons.
     ''' </summary>
     Public ButtonBorderColor As Object = Color.Gray
+    ''' <summary>
+    ''' ZeitReih: the screen key, the export and open file names, whether the options menu is
+    ''' offered and input may have several columns, and the last results (trend line, season
+    ''' length, seasonal factors, mean and standard deviation of the series).
+    ''' </summary>
+    Public CurrentView As String
+    Public DefaultExportFile As String = ""
+    Public LastOpenedFile As String = ""
+    Public ShowOptions As Boolean
+    Public MultiColumnInput As Boolean
+    Public ChartMinimum As Single
+    Public ChartAmplitude As Single
+    Public Period As Integer
+    Public SeasonFactors As Object = New Single(1000) {}
+    Public SeriesMean As Single
+    Public SeriesStandardDeviation As Single
 End Module
 End Namespace

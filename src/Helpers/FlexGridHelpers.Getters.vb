@@ -275,7 +275,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetTimeRange(ByVal forms As Object) As Object
-        Return forms.ZeitReih
+        Return DirectCast(forms, My.MyProject.MyForms).ZeitReih
     End Function
 
     Friend Function GetHpprGr(ByVal forms As Object) As Object

@@ -539,5 +539,83 @@ Partial Module FlexGridHelpers
     End Sub
 #End Region
 
+#Region "ZeitReih"
+    Friend Function BoxInt(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function GetSeriesStyle(series As Object) As Object
+        Return DirectCast(series, C1.Win.Chart.Series).Style
+    End Function
+
+    Friend Sub SetSeriesData(series As Object, x As Double(), y As Double()())
+        DirectCast(series, C1.Win.Chart.Series).SetData(x, y(0))
+    End Sub
+
+    Friend Sub SetChartStyleStroke(style As Object, value As Color)
+        style.StrokeColor = value
+    End Sub
+
+    Friend Sub SetChartStyleStrokeWidth(style As Object, value As Single)
+        style.StrokeWidth = value
+    End Sub
+
+    Friend Sub SetAxisTitle(axis As Object, value As Object)
+        axis.Title = CStr(value)
+    End Sub
+
+    Friend Sub SetAxisFormat(axis As Object, value As Object)
+        axis.Format = CStr(value)
+    End Sub
+
+    Friend Sub SetAxisMajorGrid(axis As Object, value As Boolean)
+        axis.MajorGrid = value
+    End Sub
+
+    Friend Sub SetChartTitleContent(title As Object, value As Object)
+        title.Content = CStr(value)
+    End Sub
+
+    Friend Sub BeginChartUpdate(chart As Object)
+        DirectCast(chart, C1.Win.Chart.FlexChart).BeginUpdate()
+    End Sub
+
+    Friend Sub EndChartUpdate(chart As Object)
+        DirectCast(chart, C1.Win.Chart.FlexChart).EndUpdate()
+    End Sub
+
+    Friend Function OrangeRedColor() As Color
+        Return Color.OrangeRed
+    End Function
+
+    Friend Sub SetControlMargin(control As Object, value As Padding)
+        DirectCast(control, Control).Margin = value
+    End Sub
+
+    Friend Sub SetControlContextMenuStrip(control As Object, menu As Object)
+        DirectCast(control, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
+    End Sub
+
+    Friend Sub SetControlState(control As Object, value As Boolean)
+        DirectCast(control, Control).Visible = value
+    End Sub
+
+    Friend Sub SetControlToolTip(toolTip As Object, control As Object, text As Object)
+        DirectCast(toolTip, ToolTip).SetToolTip(DirectCast(control, Control), CStr(text))
+    End Sub
+
+    Friend Sub RefreshLabel(control As Object)
+        DirectCast(control, Control).Select()
+    End Sub
+
+    Friend Sub SetGridRow(grid As Object, row As Integer)
+        DirectCast(grid, C1FlexGrid).Row = row
+    End Sub
+
+    Friend Function ConvertToFloat(value As Object) As Single
+        Return CSng(value)
+    End Function
+#End Region
+
 End Module
 End Namespace

@@ -5,7 +5,7 @@ Partial Public Class ZeitReih
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub HandleGridMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleGridMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Ergeb.MouseClick
         Dim row As Integer
         Dim col As Integer
         Dim i As Integer
@@ -124,7 +124,7 @@ Partial Public Class ZeitReih
     End Sub
 
 
-    Private Sub HandleRowColChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub HandleRowColChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles Ergeb.BeforeEdit
         ' A ScrollOffset of -1 makes the grid read-only.
         If ScrollOffset = -1 Then
             Ergeb.AllowEditing = False
@@ -152,7 +152,7 @@ Partial Public Class ZeitReih
     End Sub
 
 
-    Private Sub HandleValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub HandleValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles Ergeb.ValidateEdit
         Try
             If Ergeb.Col = 1 And Ergeb.Row < PointCount Then
                 Dim wert_num As Single
@@ -175,7 +175,7 @@ Partial Public Class ZeitReih
     End Sub
 
 
-    Private Sub HandleCloseClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleCloseClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

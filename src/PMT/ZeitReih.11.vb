@@ -17,7 +17,7 @@ Partial Public Class ZeitReih
 
 
 #Region "Prozeduren - Form"
-	Private Sub UpdateDisplay(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub UpdateDisplay(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPBox.Leave
 		Dim minPoints As Integer
 
 		' An empty window box falls back to a minimum of 10 points; otherwise at least two windows
@@ -48,7 +48,7 @@ Partial Public Class ZeitReih
 		' The grid gets one row more than the number of points.
 		Ergeb.Rows.Count = PointCount + 1
 		Ergeb.Clear(ClearFlags.Style)
-		Button1.Text = "Berechnen " & SharedState.ResultLabel
+		Button1.Text = BoxInt(5418) & SharedState.DetailTitle
 		FillGrid()
 		_selectedIndex = -1
 		_startIndex = -1
@@ -57,7 +57,7 @@ Partial Public Class ZeitReih
 		bild0()
 	End Sub
 
-	Private Sub UpdateRowLimits(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub UpdateRowLimits(ByVal sender As Object, ByVal e As System.EventArgs) Handles NTBox.Leave
 		' Only window sizes 4 and 12 are taken; any other value leaves WindowSize as it was and
 		' sets _selectedIndex to 0.
 		Select Case CInt(NTBox.Text)
@@ -139,14 +139,14 @@ Partial Public Class ZeitReih
 		printer.PrintChart(PS)
 	End Sub
 
-	Private Sub OnSaveClick(sender As Object, e As EventArgs)
+	Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
 		FlexchartSpeichern()
 	End Sub
-	Private Sub OnCopyClick(sender As Object, e As EventArgs)
+	Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
 		FlexchartClipboard()
 	End Sub
 
-	Private Sub OnPrintClick(sender As Object, e As EventArgs)
+	Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
 		FlexchartDrucken()
 	End Sub
 #End Region
@@ -172,7 +172,7 @@ Partial Public Class ZeitReih
 		SetupRangeSelector()
 	End Sub
 
-	Private Sub ExportSeriesToFile(sender As Object, e As EventArgs)
+	Private Sub ExportSeriesToFile(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
 		Dim iCount As Int32
 
 		With Me.SaveFileDialog1
@@ -212,15 +212,15 @@ Partial Public Class ZeitReih
 #End Region
 
 #Region "Prozeduren - FlexGrid"
-	Private Sub OnGridRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		Call Grid_Drucken(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "ZeitReih_")
+	Private Sub OnGridRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+		Call PrintGridReport(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "ZeitReih_")
 	End Sub
 
-	Private Sub OnGridReset(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		Call GridXlsx_Drucken(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "ZeitReih_")
+	Private Sub OnGridReset(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+		Call ExportGridToFile(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "ZeitReih_")
 	End Sub
 
-	Private Sub ApplyGridSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ApplyGridSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
 		Dim iZeileR As Int32
 		Dim iZelleC As Int32
 		' The row and column counts stay 0 unless the menu was opened on Ergeb.
@@ -228,20 +228,20 @@ Partial Public Class ZeitReih
 			iZeileR = Ergeb.Rows.Count
 			iZelleC = Ergeb.Cols.Count
 		End If
-		Call ApplyGridRowAction(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), iZeileR, iZelleC)
+		Call fgKopieren(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), iZeileR, iZelleC)
 	End Sub
 
-	Private Sub ApplyGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ApplyGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 		Dim iZeileR As Int32
 		Dim iZelleC As Int32
 		If ContextMenuStrip1.SourceControl.Name = "Ergeb" Then
 			iZeileR = Ergeb.Rows.Count
 			iZelleC = Ergeb.Cols.Count
 		End If
-		Call ApplyGridColumnAction(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), iZeileR, iZelleC)
+		Call fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), iZeileR, iZelleC)
 	End Sub
 
-	Private Sub ScaleGridFont(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ScaleGridFont(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SchriftGroesserToolStripMenuItem.Click
 		Dim FontGr As Single
 		Dim G1 As C1FlexGrid
 

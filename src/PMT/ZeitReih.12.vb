@@ -39,28 +39,28 @@ Partial Public Class ZeitReih
         Me.Text = SharedState.FormTitle
         Me.EndeToolStripMenuItem.Text = SharedState.ExitMenuText
         Me.BeispieleToolStripMenuItem.Text = SharedState.ExamplesMenuText
-        Me.Example1MenuItem.Text = SharedState.Example1Text
-        Me.Example2MenuItem.Text = SharedState.Example2Text
-        Me.Example3MenuItem.Text = SharedState.Example3Text
+        Me.Beispiel1ToolStripMenuItem.Text = SharedState.Example1Text
+        Me.Beispiel2ToolStripMenuItem.Text = SharedState.Example2Text
+        Me.Beispiel3ToolStripMenuItem.Text = SharedState.Example3Text
         Me.DateiToolStripMenuItem.Text = SharedState.FileMenuText
-        Me.OpenMenuItem.Text = SharedState.FileFilter
-        Me.SaveMenuItem.Text = SharedState.XmlFilter
+        Me.OeffnenToolStripMenuItem.Text = SharedState.FileFilter
+        Me.SpeichernToolStripMenuItem.Text = SharedState.XmlFilter
         Me.OptionenToolStripMenuItem.Text = SharedState.OptionsMenuText
         Me.Button1.Text = "" & SharedState.CalculateText
         Me.lblAnzahlPerioden.Text = SharedState.PeriodCountLabel & ""
         Me.lblAnzahlSaisonperioden.Text = SharedState.SeasonPeriodCountLabel & ""
         Me.GroupBox1.Text = SharedState.GroupTitlePart1 & "" & SharedState.GroupTitlePart2 & "" & SharedState.GroupTitlePart3
-        Me.CopyMenuItem.Text = SharedState.CopyText
-        Me.TeXFormatClipboardMenuItem.Text = SharedState.TeXClipboardText
-        Me.ExcelSaveMenuItem.Text = SharedState.ExcelSaveText
-        Me.PrintMenuItem.Text = SharedState.PrintText
-        Me.CopyMenuItem.Text = SharedState.CopyText
-        Me.TeXFormatClipboardMenuItem.Text = SharedState.TeXClipboardText
-        Me.ExcelSaveMenuItem.Text = SharedState.ExcelSaveText
-        Me.PrintMenuItem.Text = SharedState.PrintText
+        Me.KopierenToolStripMenuItem.Text = SharedState.CopyText
+        Me.TeXFormatInsClipboardToolStripMenuItem.Text = SharedState.TeXClipboardText
+        Me.ExcelDateiSpeichernToolStripMenuItem.Text = SharedState.ExcelSaveText
+        Me.DruckenToolStripMenuItem.Text = SharedState.PrintText
+        Me.KopierenToolStripMenuItem.Text = SharedState.CopyText
+        Me.TeXFormatInsClipboardToolStripMenuItem.Text = SharedState.TeXClipboardText
+        Me.ExcelDateiSpeichernToolStripMenuItem.Text = SharedState.ExcelSaveText
+        Me.DruckenToolStripMenuItem.Text = SharedState.PrintText
     End Sub
 
-    Private Sub RefreshGridFont(sender As Object, e As EventArgs)
+    Private Sub RefreshGridFont(sender As Object, e As EventArgs) Handles SchriftKleinerToolStripMenuItem.Click
         Dim fontSize As Single
         If UiDefaults.showHelpHints Then
             With Me.Ergeb
@@ -74,20 +74,20 @@ Partial Public Class ZeitReih
         End If
     End Sub
 
-    Private Sub SetGridEnabled(sender As Object, e As EventArgs)
+    Private Sub SetGridEnabled(sender As Object, e As EventArgs) Handles EinzelwerteToolStripMenuItem.Click
         ' These two options stay opposite: mapping is checked exactly when single values is not.
-        If Not Me.SingleValuesMenuItem.Checked Then
-            Me.ValuePeriodMappingMenuItem.Checked = True
+        If Not Me.EinzelwerteToolStripMenuItem.Checked Then
+            Me.WertPeriodenzuordnungToolStripMenuItem.Checked = True
         Else
-            Me.ValuePeriodMappingMenuItem.Checked = False
+            Me.WertPeriodenzuordnungToolStripMenuItem.Checked = False
         End If
     End Sub
 
-    Private Sub ApplyGridState(sender As Object, e As EventArgs)
-        If Not Me.ValuePeriodMappingMenuItem.Checked Then
-            Me.SingleValuesMenuItem.Checked = True
+    Private Sub ApplyGridState(sender As Object, e As EventArgs) Handles WertPeriodenzuordnungToolStripMenuItem.Click
+        If Not Me.WertPeriodenzuordnungToolStripMenuItem.Checked Then
+            Me.EinzelwerteToolStripMenuItem.Checked = True
         Else
-            Me.SingleValuesMenuItem.Checked = False
+            Me.EinzelwerteToolStripMenuItem.Checked = False
         End If
     End Sub
 

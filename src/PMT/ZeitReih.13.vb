@@ -10,7 +10,7 @@ Partial Public Class ZeitReih
 
     'Diese Routine wird aufgerufen, wenn der Anwender eine Taste drückt.
     'Je nachdem welche Taste der Anwender drückt, kopiert er Daten oder fügt sie ein
-    Private Sub HandleKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub HandleKeyDown(sender As Object, e As KeyEventArgs) Handles Ergeb.KeyDown
         Dim Data As String = String.Empty
         Dim range() As String = Nothing
         Dim flexGrid As C1.Win.C1FlexGrid.C1FlexGrid

@@ -24,8 +24,8 @@ Partial Public Class ZeitReih
             Case 1
                 PointCount = 28
                 WindowSize = 4
-                NP.Text = BoxInt(199720)
-                NT.Text = BoxInt(5348)
+                NPBox.Text = BoxInt(199720)
+                NTBox.Text = BoxInt(5348)
                 _seriesValues(1) = 289
                 _seriesValues(2) = 410
                 _seriesValues(3) = 301
@@ -58,8 +58,8 @@ Partial Public Class ZeitReih
             Case 2
                 PointCount = 36
                 WindowSize = 12
-                NP.Text = BoxInt(199728)
-                NT.Text = BoxInt(42286)
+                NPBox.Text = BoxInt(199728)
+                NTBox.Text = BoxInt(42286)
                 _seriesValues(1) = 42
                 _seriesValues(2) = 59
                 _seriesValues(3) = 57
@@ -100,8 +100,8 @@ Partial Public Class ZeitReih
             Case 3
                 PointCount = 16
                 WindowSize = 4
-                NP.Text = BoxInt(44636)
-                NT.Text = BoxInt(5348)
+                NPBox.Text = BoxInt(44636)
+                NTBox.Text = BoxInt(5348)
                 _seriesValues(1) = 43
                 _seriesValues(2) = 57
                 _seriesValues(3) = 71
@@ -119,10 +119,11 @@ Partial Public Class ZeitReih
                 _seriesValues(15) = 102
                 _seriesValues(16) = 61
                 _selectedIndex = -1
+            Case 4
                 PointCount = 14
                 WindowSize = 4
-                NP.Text = BoxInt(31788)
-                NT.Text = BoxInt(5348)
+                NPBox.Text = BoxInt(31788)
+                NTBox.Text = BoxInt(5348)
                 _seriesValues(1) = 3.5
                 _seriesValues(2) = 8
                 _seriesValues(3) = 5.5
@@ -151,7 +152,7 @@ Partial Public Class ZeitReih
         ' Zeroing the work buffers on each series change keeps values from the previous series out
         ' of later calculations.
         ResetBuffers()
-        Button1.Text = BoxInt(5418) & Localization.SharedState.CaptionSuffix
+        Button1.Text = BoxInt(5418) & Localization.SharedState.DetailTitle
         ' Start and scroll positions return to the beginning for each newly loaded series.
         _startIndex = 0
         ScrollOffset = 0

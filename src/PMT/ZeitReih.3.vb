@@ -24,16 +24,16 @@ Partial Public Class ZeitReih
             Next a
         End With
     End Sub
-    Private Sub OnFirstViewClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFirstViewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         RenderSeries(1)
     End Sub
-    Private Sub OnSecondViewClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSecondViewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         RenderSeries(2)
     End Sub
-    Private Sub OnThirdViewClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnThirdViewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         RenderSeries(3)
     End Sub
-    Private Sub RefreshChart(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshChart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim x As Integer
         Dim TxtGr, TxtSgn, TxtN, TxtBk As String
         Dim SumSgn As Single
@@ -51,7 +51,7 @@ Partial Public Class ZeitReih
             ReadInputData()
             ' On failed input the caption is left unchanged, so the next press retries reading the
             ' data.
-            If _inputStatus = -1 Then Exit Sub
+            If _dataError = -1 Then Exit Sub
             ' -1 marks that the points fill whole periods. Otherwise it is 0, and after the
             ' averages step the ratio and seasonal-factor steps are skipped and the report is
             ' next.
@@ -62,7 +62,7 @@ Partial Public Class ZeitReih
                 _selectedIndex = 0
             End If
             BuildSeriesChart()
-            If _inputStatus = -1 Then Exit Sub
+            If _dataError = -1 Then Exit Sub
             Button1.Text = BoxInt(5418) & TxtGr
             SetControlState(ComboBox1, True)
         ElseIf sts = BoxInt(5418) & TxtGr Then

@@ -17,14 +17,14 @@ Partial Public Class ZeitReih
         Ergeb(0, 4) = ""
         For column = 1 To WindowSize
             Weights(column) = 0
-            For cycle = 1 To CycleCount
+            For cycle = 1 To PeriodCount
                 ' Cycle c of column k sits at k + (c-1)*WindowSize. With WindowSize 4, cycle 3 of
-                ' column 2 is index 10, so AltValues must hold WindowSize*CycleCount entries from
+                ' column 2 is index 10, so AltValues must hold WindowSize*PeriodCount entries from
                 ' index 1.
                 Weights(column) = Weights(column) + AltValues(column + (cycle - 1) * WindowSize)
             Next cycle
-            ' With CycleCount 1 this divisor is zero, so the means become infinity or NaN.
-            Weights(column) = Weights(column) / (CycleCount - 1)
+            ' With PeriodCount 1 this divisor is zero, so the means become infinity or NaN.
+            Weights(column) = Weights(column) / (PeriodCount - 1)
         Next column
 
         ' Cycle now counts the position inside the window. Rows 1, 5, 9 get Weights(1) when
@@ -74,7 +74,7 @@ Partial Public Class ZeitReih
             ' Clearing keeps repeated calls from stacking lines. The header is always item 0,
             ' which is selected at the end.
             ComboBox1.Items.Clear()
-            line = CStr(CellText.ResultHeader)
+            line = CStr(ResourceKeys.CellText.ResultHeader)
             ComboBox1.Items.Add(line)
             line = "" & Format(sumX, "")
             ComboBox1.Items.Add(line)
@@ -87,9 +87,9 @@ Partial Public Class ZeitReih
             ' This is the square of sumX, not sumXSquared.
             line = "" & Format(sumX ^ 2, "")
             ComboBox1.Items.Add(line)
-            line = CStr(CellText.InterceptLabel) & "" & Format(AxisMinimum, "")
+            line = CStr(ResourceKeys.CellText.InterceptLabel) & "" & Format(AxisMinimum, "")
             ComboBox1.Items.Add(line)
-            line = CStr(CellText.SlopeLabel) & "" & Format(Amplitude, "")
+            line = CStr(ResourceKeys.CellText.SlopeLabel) & "" & Format(Amplitude, "")
             ComboBox1.Items.Add(line)
 
             totalSquares = 0
@@ -116,7 +116,7 @@ Partial Public Class ZeitReih
             Amplitude = CSng((PointCount * sumXY - sumX * sumY) / (PointCount * sumXSquared - sumX ^ 2))
 
             ComboBox1.Items.Clear()
-            line = CStr(CellText.ResultHeader)
+            line = CStr(ResourceKeys.CellText.ResultHeader)
             ComboBox1.Items.Add(line)
             line = "" & Format(sumX, "")
             ComboBox1.Items.Add(line)
@@ -128,9 +128,9 @@ Partial Public Class ZeitReih
             ComboBox1.Items.Add(line)
             line = "" & Format(sumX ^ 2, "")
             ComboBox1.Items.Add(line)
-            line = CStr(CellText.InterceptLabel) & "" & Format(AxisMinimum, "")
+            line = CStr(ResourceKeys.CellText.InterceptLabel) & "" & Format(AxisMinimum, "")
             ComboBox1.Items.Add(line)
-            line = CStr(CellText.SlopeLabel) & "" & Format(Amplitude, "")
+            line = CStr(ResourceKeys.CellText.SlopeLabel) & "" & Format(Amplitude, "")
             ComboBox1.Items.Add(line)
 
             totalSquares = 0
@@ -141,12 +141,12 @@ Partial Public Class ZeitReih
             Next index
         End If
 
-        line = CStr(CellText.TotalSquaresLabel) & "" & Format(totalSquares, "")
+        line = CStr(ResourceKeys.CellText.TotalSquaresLabel) & "" & Format(totalSquares, "")
         ComboBox1.Items.Add(line)
-        line = CStr(CellText.ExplainedSquaresLabel) & "" & Format(explainedSquares, "")
+        line = CStr(ResourceKeys.CellText.ExplainedSquaresLabel) & "" & Format(explainedSquares, "")
         ComboBox1.Items.Add(line)
         ' If every value equals the mean, totalSquares is 0 and this ratio is NaN or infinity.
-        line = CStr(CellText.DeterminationLabel) & "" & Format(explainedSquares / totalSquares, "")
+        line = CStr(ResourceKeys.CellText.DeterminationLabel) & "" & Format(explainedSquares / totalSquares, "")
         ComboBox1.Items.Add(line)
         ComboBox1.SelectedIndex = 0
     End Sub

@@ -106,7 +106,7 @@ Partial Public Class ZeitReih
         Help.ShowHelp(Me, stpfHilfestring)
     End Sub
 
-    Private Sub ZeitReih_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub ZeitReih_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim stpfHilfestring As String
         If Helpers.FlexGridHelpers.IsReady Then
             stpfHilfestring = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23240)
@@ -116,7 +116,7 @@ Partial Public Class ZeitReih
         End If
     End Sub
 
-    Private Sub HandleGridKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleGridKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim i As Single
         Dim Tas As Char
 

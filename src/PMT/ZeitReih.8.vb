@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class ZeitReih
     Inherits System.Windows.Forms.Form
 
-    Private Sub ApplyLayoutOnLoad(a As Object, b As EventArgs)
+    Private Sub ApplyLayoutOnLoad(a As Object, b As EventArgs) Handles Me.Load
 
         Dim i As Integer
         Dim c As Control
@@ -18,7 +18,7 @@ Partial Public Class ZeitReih
         Dim grp As GroupBox
         Dim btn As Button
 
-        ConfigureControl(Me)
+        ResetForm(Me)
         Geometry.UiDefaults.CurrentView = BoxInt(2314)
 
         If Geometry.UiDefaults.StartMaximized Then
@@ -67,7 +67,7 @@ Partial Public Class ZeitReih
         grid.AllowSorting = AllowSortingEnum.None
         grid = Nothing
 
-        ReleaseControl(FlexChart1)
+        FinishForm(FlexChart1)
         SetControlVisible(ComboBox1, False)
 
         ' Without the options setting, the menu is both hidden and disabled, so its shortcuts

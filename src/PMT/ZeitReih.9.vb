@@ -11,7 +11,7 @@ Partial Public Class ZeitReih
     Dim inhalt As String
 
 
-    Private Sub öffnenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub öffnenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OeffnenToolStripMenuItem.Click
 
         Dim i As Integer
         Dim tmp As Integer

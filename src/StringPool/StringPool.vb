@@ -54,7 +54,7 @@ Namespace ResourceKeys
     ''' <summary>
     ''' The pool's named strings, each a placeholder made from its own name.
     ''' </summary>
-    Friend NotInheritable Class CellText
+    Friend NotInheritable Partial Class CellText
         Friend Shared ArrivalPeriodLabel As String = "[ArrivalPeriodLabel]"
         Friend Shared AverageSeriesName As String = "[AverageSeriesName]"
         Friend Shared AxisYTitle As String = "[AxisYTitle]"

@@ -179,4 +179,50 @@ Public Class Issue7Tests
     End Sub
 #End Region
 
+#Region "ZeitReih"
+    <Fact>
+    Public Sub ZeitReihStepsFromMomentsToSeasonalFactorsAndTrend()
+        TestApp.StartWithoutArguments()
+        ' The program's start (licence dialog) sets the UI culture the statistics step reads.
+        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
+        Dim f As PMT.ZeitReih = DirectCast(Helpers.FlexGridHelpers.GetTimeRange(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.ZeitReih)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' The first example has 28 periods and season length 4; its values are typed over with
+            ' seven seasons of 10, 20, 30, 40: mean 25, variance 750 - 625 = 125; every centred
+            ' moving average is 25, so the ratios are 0.4, 0.8, 1.2, 1.6 and so are the seasonal
+            ' factors (they sum to 4); the deseasonalised series is 25 throughout: trend 25 + 0 t.
+            f.NTBox.Text = "4"
+            f.NPBox.Text = "28"
+            Dim values = {10, 20, 30, 40}
+            For i = 1 To 28
+                f.Ergeb(i, 1) = values((i - 1) Mod 4).ToString()
+            Next
+            f.Button1.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(25.0, Geometry.UiDefaults.SeriesMean, 4)
+            Assert.Equal(Math.Sqrt(125), Geometry.UiDefaults.SeriesStandardDeviation, 3)
+            Assert.True(f.ComboBox1.Visible)
+            For i = 1 To 5
+                f.Button1.PerformClick()
+                Application.DoEvents()
+            Next
+            Assert.Equal(0.4, Num(f.Ergeb, 1, 4), 4)
+            Assert.Equal(1.6, Num(f.Ergeb, 8, 4), 4)
+            Dim factors = DirectCast(Geometry.UiDefaults.SeasonFactors, Single())
+            Assert.Equal(0.4, factors(1), 4)
+            Assert.Equal(0.8, factors(2), 4)
+            Assert.Equal(1.2, factors(3), 4)
+            Assert.Equal(1.6, factors(4), 4)
+            Assert.Equal(25.0, Geometry.UiDefaults.ChartMinimum, 3)
+            Assert.Equal(0.0, Geometry.UiDefaults.ChartAmplitude, 3)
+            Assert.Contains(f.ComboBox1.Items.Cast(Of Object)(), Function(o) CStr(o).StartsWith("[InterceptLabel]25"))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+#End Region
+
 End Class
