@@ -6,7 +6,7 @@ Partial Public Class BstMeng
 
     Private Grmn As Single
 
-    Private Sub FormLoaded(sender As Object, e As EventArgs)
+    Private Sub FormLoaded(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -39,32 +39,32 @@ Partial Public Class BstMeng
         Dim count As Integer
 
         _orderCost = CSng(Me.Bedarf.Text)
-        _annualDemand = CSng(Me.C3TextBox.Text)
-        _holdingCostRate = CSng(Me.C1TextBox.Text)
+        _annualDemand = CSng(Me.txtC3.Text)
+        _holdingCostRate = CSng(Me.txtC1.Text)
 
         ' Q* = sqrt(2·D·S/H), using _annualDemand as D, _orderCost as S and _holdingCostRate as H.
         ' Example: sqrt(2·1000·50/10) = 100.
         _orderCostValue = CSng(Math.Sqrt(2 * _annualDemand * _orderCost / _holdingCostRate))
 
         ' Row 0 is kept and earlier results are dropped, so repeated clicks do not append rows.
-        Me.C1FlexGrid2.Rows.Count = 1
+        Me.List2.Rows.Count = 1
 
-        y = GetLocalizedText(28092) & Me.C3TextBox.Text & GetLocalizedText(5354) & Me.Bedarf.Text & GetLocalizedText(7656) & Me.C1TextBox.Text & GetLocalizedText(5690) & Format(_orderCostValue, GetLocalizedText(5492))
-        Me.C1FlexGrid2.AddItem(y)
+        y = GetLocalizedText(28092) & Me.txtC3.Text & GetLocalizedText(5354) & Me.Bedarf.Text & GetLocalizedText(7656) & Me.txtC1.Text & GetLocalizedText(5690) & Format(_orderCostValue, GetLocalizedText(5492))
+        Me.List2.AddItem(y)
 
         ' Holding cost H·Q/2 plus ordering cost D·S/Q. At Q* the two terms are equal: 10·100/2 =
         ' 500 and 1000·50/100 = 500, so the total is 1000.
         total_cost = _holdingCostRate * _orderCostValue / 2 + _annualDemand * _orderCost / _orderCostValue
         y = Localization.SharedState.Caption2 & GetLocalizedText(2656) & Format(total_cost, GetLocalizedText(5492))
-        Me.C1FlexGrid2.AddItem(y)
+        Me.List2.AddItem(y)
 
         _baseValue = _orderCostValue
         y = Localization.SharedState.BaseValueCaption & GetLocalizedText(2432) & Format(_baseValue, GetLocalizedText(5492))
-        Me.C1FlexGrid2.AddItem(y)
+        Me.List2.AddItem(y)
 
         _quantityRatio = _orderCostValue / _orderCost
         y = Localization.SharedState.RatioCaption & GetLocalizedText(2432) & Format(_quantityRatio, GetLocalizedText(5492))
-        Me.C1FlexGrid2.AddItem(y)
+        Me.List2.AddItem(y)
 
         Grmn = 1
 

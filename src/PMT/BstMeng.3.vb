@@ -58,7 +58,7 @@ Partial Public Class BstMeng
     ShowControlHelp(Me, s)
   End Sub
 
-  Private Sub HandleHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+  Private Sub HandleHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
     Dim st As String
     ' This gives the same help as HilfeAufrufen, and falls back to a topic id when not ready.
     If Helpers.FlexGridHelpers.IsReady Then
@@ -69,7 +69,7 @@ Partial Public Class BstMeng
     End If
   End Sub
 
-  Private Sub HandleKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+  Private Sub HandleKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
     Dim siz As Single
     ' Escape is ignored before the setting is checked.
     If GetPressedKeyChar(e) = ChrW(27) Then Exit Sub

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class BstMeng
         Inherits System.Windows.Forms.Form
 
-        Private Sub BuildMainLayout(sender As Object, e As EventArgs)
+        Private Sub BuildMainLayout(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim grid As C1FlexGrid
             Dim headerRange As CellRange
             Dim mainStrip As MenuStrip
@@ -69,20 +69,20 @@ Namespace PMT
             mainStrip = DirectCast(GetMainMenu(Me), MenuStrip)
             ' Font objects can't be changed after creation, so a new one is built that keeps the
             ' name, style and unit and only changes the size.
-            SetToolStripFont(mainStrip, New Font(GetFontName(GetToolStripFont(mainStrip)), Geometry.UiDefaults.Scale10, GetFontStyle(GetToolStripFont(mainStrip)), GetFontUnit(GetToolStripFont(mainStrip))))
+            SetToolStripFont(mainStrip, New Font(CStr(GetFontName(GetToolStripFont(mainStrip))), Geometry.UiDefaults.Scale10, GetFontStyle(GetToolStripFont(mainStrip)), GetFontUnit(GetToolStripFont(mainStrip))))
             SetToolStripAutoSize(mainStrip, True)
 
             For Each ctl As Control In GetLayoutControls(GetMainTableLayout(Me))
                 If TypeOf ctl Is Label Then
-                    SetControlFont(ctl, New Font(GetFontName(GetControlFont(ctl)), Geometry.UiDefaults.Scale10, GetFontStyle(GetControlFont(ctl)), GetFontUnit(GetControlFont(ctl))))
+                    SetControlFont(ctl, New Font(CStr(GetFontName(GetControlFont(ctl))), Geometry.UiDefaults.Scale10, GetFontStyle(GetControlFont(ctl)), GetFontUnit(GetControlFont(ctl))))
                 End If
                 If TypeOf ctl Is TextBox Then
-                    SetControlFont(ctl, New Font(GetFontName(GetControlFont(ctl)), Geometry.UiDefaults.Scale10, GetFontStyle(GetControlFont(ctl)), GetFontUnit(GetControlFont(ctl))))
+                    SetControlFont(ctl, New Font(CStr(GetFontName(GetControlFont(ctl))), Geometry.UiDefaults.Scale10, GetFontStyle(GetControlFont(ctl)), GetFontUnit(GetControlFont(ctl))))
                 End If
             Next
 
             layoutGrid = DirectCast(GetSecondList(Me), C1FlexGrid)
-            SetGridFont(layoutGrid, New Font(GetFontName(GetGridFont(layoutGrid)), Geometry.UiDefaults.Scale10, GetFontStyle(GetGridFont(layoutGrid)), GetFontUnit(GetGridFont(layoutGrid))))
+            SetGridFont(layoutGrid, New Font(CStr(GetFontName(GetGridFont(layoutGrid))), Geometry.UiDefaults.Scale10, GetFontStyle(GetGridFont(layoutGrid)), GetFontUnit(GetGridFont(layoutGrid))))
 
             actionButton = DirectCast(GetPrimaryButton(Me), System.Windows.Forms.Button)
             ' Without this, the button ignores BackColor and keeps its visual-style background.
@@ -93,12 +93,12 @@ Namespace PMT
             SetButtonBackColor(actionButton, CType(Geometry.UiDefaults.ButtonBackColor, Color))
             SetControlWidth(actionButton, 120)
             SetControlHeight(actionButton, 30)
-            SetControlFont(actionButton, New Font(GetFontName(GetControlFont(actionButton)), Geometry.UiDefaults.Scale10, GetFontStyle(GetControlFont(actionButton)), GetFontUnit(GetControlFont(actionButton))))
+            SetControlFont(actionButton, New Font(CStr(GetFontName(GetControlFont(actionButton))), Geometry.UiDefaults.Scale10, GetFontStyle(GetControlFont(actionButton)), GetFontUnit(GetControlFont(actionButton))))
             ' AutoSize is turned on after 120x30 is set. With the default GrowOnly mode, that size
             ' is the minimum.
             SetButtonAutoSize(actionButton, True)
-            AddMouseEnterHandler(actionButton, New EventHandler(AddressOf Helpers.FlexGridHelpers.Button_MouseEnter))
-            AddMouseLeaveHandler(actionButton, New EventHandler(AddressOf Helpers.FlexGridHelpers.Button_MouseLeave))
+            AddMouseEnterHandler(actionButton, New EventHandler(AddressOf pomall.Button_MouseEnter))
+            AddMouseLeaveHandler(actionButton, New EventHandler(AddressOf pomall.Button_MouseLeave))
 
             ' Only controls returned by GetLayoutControls get the numeric check.
             For Each ctl As Control In GetLayoutControls(GetMainTableLayout(Me))
@@ -111,7 +111,7 @@ Namespace PMT
             RecalculateCharts(Nothing, Nothing)
         End Sub
 
-        Private Sub ShowCriticalWarning(sender As Object, e As EventArgs)
+        Private Sub ShowCriticalWarning(sender As Object, e As EventArgs) Handles txtC1.LostFocus
             ' Zero and negative amounts both fail. The box is then reset to its default text, so
             ' it never keeps a non-positive amount.
             If GetHelperFloat(GetTextBoxText(GetC1TextBox(Me))) <= 0 Then
@@ -120,7 +120,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub ShowCriticalWarningAlt(sender As Object, e As EventArgs)
+        Private Sub ShowCriticalWarningAlt(sender As Object, e As EventArgs) Handles txtC3.LostFocus
             ' Applies the same rule to the C3 box.
             If GetHelperFloat(GetTextBoxText(GetC3TextBox(Me))) <= 0 Then
                 MsgBox(Localization.SharedState.MessagePrefix & GetLocalizedText(28152), MsgBoxStyle.Critical, GetFormText(Me))
@@ -141,16 +141,16 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub ApplyGridDefaults(sender As Object, e As EventArgs)
+        Private Sub ApplyGridDefaults(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
             ' Adds under the same key that RefreshGridDefaults removes.
             AddSharedHandler(DirectCast(GetMenuSourceControl(GetPrimaryContextMenu(Me)), C1FlexGrid), GetLocalizedText(2540))
         End Sub
 
-        Private Sub RefreshGridDefaults(sender As Object, e As EventArgs)
+        Private Sub RefreshGridDefaults(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
             RemoveSharedHandler(DirectCast(GetMenuSourceControl(GetPrimaryContextMenu(Me)), C1FlexGrid), GetLocalizedText(2540))
         End Sub
 
-        Private Sub SyncGridSelection(sender As Object, e As EventArgs)
+        Private Sub SyncGridSelection(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
             Dim rowCount As Integer
             Dim colCount As Integer
             If GetControlName(GetMenuSourceControl(GetPrimaryContextMenu(Me))) = GetLocalizedText(20636) Then
@@ -162,7 +162,7 @@ Namespace PMT
             ApplyRowRange(DirectCast(GetMenuSourceControl(GetPrimaryContextMenu(Me)), C1FlexGrid), rowCount, colCount)
         End Sub
 
-        Private Sub RefreshGridSelection(sender As Object, e As EventArgs)
+        Private Sub RefreshGridSelection(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
             Dim rowCount As Integer
             Dim colCount As Integer
             If GetControlName(GetMenuSourceControl(GetPrimaryContextMenu(Me))) = GetLocalizedText(20636) Then

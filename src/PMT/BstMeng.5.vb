@@ -86,15 +86,15 @@ Partial Public Class BstMeng
 
     End Sub
 
-    Private Sub SaveChartClick(sender As Object, e As EventArgs)
+    Private Sub SaveChartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub CopyChartClick(sender As Object, e As EventArgs)
+    Private Sub CopyChartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub PrintChartClick(sender As Object, e As EventArgs)
+    Private Sub PrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 #End Region
@@ -110,7 +110,7 @@ Partial Public Class BstMeng
             With t
                 .Text = ""
                 ' The font keeps the item's default name, style and unit and is two units larger.
-                .Font = New Drawing.Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
+                .Font = New Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
                 AddHandler t.Click, AddressOf HilfeAufrufen
             End With
             Dim i As Integer = MenuStrip1.Items.Count

@@ -1,0 +1,351 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace Helpers
+''' <summary>
+''' One-line helpers the lot-sizing screens (issue 8) call and no piece in the build held.
+''' </summary>
+Partial Module FlexGridHelpers
+
+#Region "String pool"
+    Friend Function GetLocalizedText(index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+#End Region
+
+#Region "Strings and numbers"
+    Friend Function ConcatTwoStrings(first As Object, second As Object) As Object
+        Return CStr(first) & CStr(second)
+    End Function
+
+    Friend Function GetHelperFloat(value As Object) As Single
+        Return CSng(Val(value))
+    End Function
+
+    Friend Function IsControlChar(ByVal value As Char) As Boolean
+        Return Char.IsControl(value)
+    End Function
+
+    Friend Function IsDigitChar(ByVal value As Char) As Boolean
+        Return Char.IsDigit(value)
+    End Function
+#End Region
+
+#Region "Forms and controls"
+    ''' <summary>Places and sizes a module form as the program does (pomall.Zentrier).</summary>
+    Friend Sub ExecuteHelperAction(form As Object)
+        'PENDING-POMALL PMT.pomall.Zentrier(form)
+    End Sub
+
+    ''' <summary>Gives a FlexChart the program's look (pomall.FlexchartStil).</summary>
+    Friend Sub ExecuteHelperCleanup(chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub SetFormKeyPreview(ByVal form As Object, ByVal value As Boolean)
+        DirectCast(form, Form).KeyPreview = value
+    End Sub
+
+    Friend Sub SetFormWindowState(ByVal form As Object, ByVal state As FormWindowState)
+        DirectCast(form, Form).WindowState = state
+    End Sub
+
+    Friend Sub SetControlEnabled(control As Object, value As Boolean)
+        DirectCast(control, Control).Enabled = value
+    End Sub
+
+    Friend Sub SetControlVisible(control As Object, value As Boolean)
+        DirectCast(control, Control).Visible = value
+    End Sub
+
+    Friend Sub SetControlMargin(instance As Object, value As Padding)
+        DirectCast(instance, Control).Margin = value
+    End Sub
+
+    Friend Function GetControlClientSize(target As Object) As System.Drawing.Size
+        Return DirectCast(target, System.Windows.Forms.Control).ClientSize
+    End Function
+
+    Friend Sub SetContextMenuStrip(control As Object, menu As Object)
+        DirectCast(control, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
+    End Sub
+
+    Friend Function GetMenuSourceControl(menu As Object) As Object
+        Return DirectCast(menu, ContextMenuStrip).SourceControl
+    End Function
+
+    Friend Function GetLayoutControls(panel As Object) As Control.ControlCollection
+        Return DirectCast(panel, Control).Controls
+    End Function
+
+    Friend Function GetTextBoxText(ByVal target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TextBox).Text
+    End Function
+
+    Friend Sub SetTextBoxText(ByVal textBox As Object, ByVal text As Object)
+        DirectCast(textBox, TextBox).Text = CStr(text)
+    End Sub
+
+    Friend Function GetPressedKeyChar(args As Object) As Char
+        Return DirectCast(args, KeyPressEventArgs).KeyChar
+    End Function
+
+    Friend Sub SetKeyPressHandled(args As Object, value As Boolean)
+        DirectCast(args, KeyPressEventArgs).Handled = value
+    End Sub
+
+    Friend Sub SetValidationError(provider As Object, control As Control, message As Object)
+        DirectCast(provider, ErrorProvider).SetError(control, CStr(message))
+    End Sub
+
+    Friend Sub AttachKeyPressHandler(control As Object, handler As KeyPressEventHandler)
+        AddHandler DirectCast(control, Control).KeyPress, handler
+    End Sub
+
+    Friend Sub AddMouseEnterHandler(control As Object, handler As EventHandler)
+        AddHandler DirectCast(control, Control).MouseEnter, handler
+    End Sub
+
+    Friend Sub AddMouseLeaveHandler(control As Object, handler As EventHandler)
+        AddHandler DirectCast(control, Control).MouseLeave, handler
+    End Sub
+
+    Friend Function GetWindowBackgroundColor() As Color
+        Return SystemColors.Window
+    End Function
+
+    Friend Function GetBlueColor() As Color
+        Return Color.Blue
+    End Function
+
+    Friend Sub SetButtonAutoSize(ByVal button As Object, ByVal value As Boolean)
+        DirectCast(button, ButtonBase).AutoSize = value
+    End Sub
+
+    Friend Sub SetButtonUseVisualStyleBackColor(target As Object, value As Boolean)
+        DirectCast(target, System.Windows.Forms.ButtonBase).UseVisualStyleBackColor = value
+    End Sub
+
+    Friend Sub SetButtonFlatStyle(button As Object, value As FlatStyle)
+        DirectCast(button, ButtonBase).FlatStyle = value
+    End Sub
+
+    Friend Function GetButtonFlatAppearance(button As Object) As Object
+        Return DirectCast(button, ButtonBase).FlatAppearance
+    End Function
+
+    Friend Sub SetFlatBorderSize(appearance As Object, value As Integer)
+        DirectCast(appearance, FlatButtonAppearance).BorderSize = value
+    End Sub
+
+    Friend Sub SetFlatBorderColor(appearance As Object, value As Color)
+        DirectCast(appearance, FlatButtonAppearance).BorderColor = value
+    End Sub
+
+    Friend Function GetToolStripFont(ByVal toolStrip As Object) As Object
+        Return DirectCast(toolStrip, ToolStrip).Font
+    End Function
+
+    Friend Sub SetToolStripFont(ByVal toolStrip As Object, ByVal value As Object)
+        DirectCast(toolStrip, ToolStrip).Font = DirectCast(value, System.Drawing.Font)
+    End Sub
+
+    Friend Sub SetToolStripAutoSize(ByVal toolStrip As Object, ByVal value As Boolean)
+        DirectCast(toolStrip, ToolStrip).AutoSize = value
+    End Sub
+
+    Friend Function GetFontSize(target As Object) As Single
+        Return DirectCast(target, Font).Size
+    End Function
+
+    Friend Sub ShowControlHelp(ByVal parent As Object, ByVal url As Object)
+        Help.ShowHelp(DirectCast(parent, Control), CStr(url))
+    End Sub
+
+    Friend Sub ShowControlHelpNavigator(parent As Object, url As Object, navigator As HelpNavigator, param As Object)
+        Help.ShowHelp(DirectCast(parent, Control), CStr(url), navigator, param)
+    End Sub
+
+    ''' <summary>Wraps a label's text to the width it has.</summary>
+    Friend Class ut
+        Friend Shared Sub Umbruch(label As Object)
+            Dim lb As Label = DirectCast(label, Label)
+            lb.MaximumSize = New Size(lb.Width, 0)
+            lb.AutoSize = True
+        End Sub
+    End Class
+#End Region
+
+#Region "Grids"
+    Friend Function GetGridFont(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1FlexGrid).Font
+    End Function
+
+    Friend Sub SetGridFont(ByVal grid As Object, ByVal value As Object)
+        DirectCast(grid, C1FlexGrid).Font = DirectCast(value, System.Drawing.Font)
+    End Sub
+
+    Friend Function GetGridStyles(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Styles
+    End Function
+
+    Friend Function GetNormalCellStyle(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Normal
+    End Function
+
+    Friend Function GetFixedCellStyle(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Fixed
+    End Function
+
+    Friend Function GetEmptyAreaStyle(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).EmptyArea
+    End Function
+
+    Friend Function GetEditorCellStyle(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Editor
+    End Function
+
+    Friend Function GetCellBorder(style As Object) As Object
+        Return DirectCast(style, CellStyle).Border
+    End Function
+
+    Friend Sub SetCellBorderStyle(ByVal border As Object, ByVal value As BorderStyleEnum)
+        DirectCast(border, CellBorder).Style = value
+    End Sub
+
+    Friend Sub SetCellStyleBackColor(style As Object, value As Color)
+        DirectCast(style, CellStyle).BackColor = value
+    End Sub
+
+    Friend Sub SetCellStyleForeColor(style As Object, value As Color)
+        DirectCast(style, CellStyle).ForeColor = value
+    End Sub
+
+    Friend Sub SetRowCount2(rows As Object, count As Integer)
+        DirectCast(rows, RowCollection).Count = count
+    End Sub
+
+    Friend Sub SetRowFixedCount(ByVal rows As Object, ByVal count As Integer)
+        DirectCast(rows, RowCollection).Fixed = count
+    End Sub
+
+    Friend Sub SetColumnCount2(cols As Object, count As Integer)
+        DirectCast(cols, ColumnCollection).Count = count
+    End Sub
+
+    Friend Sub SetColumnFixedCount(ByVal columns As Object, ByVal count As Integer)
+        DirectCast(columns, ColumnCollection).Fixed = count
+    End Sub
+
+    Friend Function GetColumnAt(cols As Object, index As Integer) As Object
+        Return DirectCast(cols, ColumnCollection).Item(index)
+    End Function
+
+    Friend Sub SetColumnWidth(column As Object, value As Integer)
+        DirectCast(column, Column).Width = value
+    End Sub
+
+    Friend Sub SetGridCellValue(grid As Object, row As Integer, col As Integer, value As Object)
+        DirectCast(grid, C1FlexGridBase)(row, col) = value
+    End Sub
+
+    Friend Sub SetScrollableScrollBars(grid As Object, value As ScrollBars)
+        DirectCast(grid, C1FlexGridBase).ScrollBars = value
+    End Sub
+
+    Friend Sub SetScrollableBorderStyle(ByVal control As Object, ByVal value As C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum)
+        DirectCast(control, C1.Win.C1FlexGrid.Util.BaseControls.ScrollableControl).BorderStyle = value
+    End Sub
+
+    Friend Sub SetGridHighLight(ByVal grid As Object, ByVal value As HighLightEnum)
+        DirectCast(grid, C1FlexGridBase).HighLight = value
+    End Sub
+
+    Friend Sub SetGridAllowMerging(grid As Object, value As AllowMergingEnum)
+        DirectCast(grid, C1FlexGridBase).AllowMerging = value
+    End Sub
+
+    Friend Sub SetAllowEditing(grid As Object, value As Boolean)
+        DirectCast(grid, C1FlexGridBase).AllowEditing = value
+    End Sub
+
+    Friend Sub SelectGridRange(grid As Object, row As Integer, col As Integer)
+        DirectCast(grid, C1FlexGridBase).Select(row, col)
+    End Sub
+
+    ''' <summary>Prints a grid (pomall.fgDrucken).</summary>
+    Friend Sub AddSharedHandler(grid As Object, title As Object)
+        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    ''' <summary>Saves a grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
+    Friend Sub RemoveSharedHandler(grid As Object, workbook As Object)
+        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
+
+    ''' <summary>Copies a grid's rows × columns to the clipboard (pomall.fgKopieren).</summary>
+    Friend Sub ApplyRowRange(grid As Object, rows As Integer, cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    ''' <summary>Copies a grid's rows × columns to the clipboard as a TeX table (pomall.fgKopierenTex).</summary>
+    Friend Sub ApplyColumnRange(grid As Object, rows As Integer, cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+#End Region
+
+#Region "Charts"
+    Friend Sub ClearChartSeries(series As Object)
+        DirectCast(series, System.Collections.IList).Clear()
+    End Sub
+
+    Friend Sub SetSeriesData(series As Object, x As Double(), y As Double()())
+        DirectCast(series, C1.Win.Chart.Series).SetData(x, y(0))
+    End Sub
+
+    Friend Function GetSeriesStyle(instance As Object) As Object
+        Return DirectCast(instance, C1.Win.Chart.Series).Style
+    End Function
+
+    Friend Sub SetChartStyleStrokeWidth(instance As Object, value As Single)
+        DirectCast(instance, C1.Win.Chart.ChartStyle).StrokeWidth = value
+    End Sub
+
+    Friend Sub SetChartStyleFont(a As Object, b As Object)
+        DirectCast(a, C1.Win.Chart.ChartStyle).Font = DirectCast(b, Font)
+    End Sub
+
+    Friend Sub SetChartTitleContent(title As Object, value As Object)
+        DirectCast(title, C1.Win.Chart.ChartTitle).Content = CStr(value)
+    End Sub
+
+    Friend Function GetAxisTitleStyle(axisObject As Object) As Object
+        Return DirectCast(axisObject, C1.Win.Chart.Axis).TitleStyle
+    End Function
+
+    Friend Sub SetAxisLineVisible(axis As Object, value As Boolean)
+        DirectCast(axis, C1.Win.Chart.Axis).AxisLine = value
+    End Sub
+
+    Friend Sub SetAxisMajorGrid(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.Axis).MajorGrid = value
+    End Sub
+
+    Friend Sub SetAxisTitle(axis As Object, value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).Title = CStr(value)
+    End Sub
+
+    Friend Sub SetAxisFormat(axis As Object, value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).Format = CStr(value)
+    End Sub
+
+    Friend Sub SetAxisMajorUnit(axis As Object, value As Double)
+        DirectCast(axis, C1.Win.Chart.Axis).MajorUnit = value
+    End Sub
+
+    Friend Sub SetAxisMinorUnit(axis As Object, value As Double)
+        DirectCast(axis, C1.Win.Chart.Axis).MinorUnit = value
+    End Sub
+#End Region
+
+End Module
+End Namespace

@@ -1,0 +1,31 @@
+Namespace Localization
+''' <summary>Texts of the lot-sizing screens (issue 8); their language setting fills them.</summary>
+Partial Module SharedState
+    Public DemandErrorMessage As String = ""
+    Public MessagePrefix As String = ""
+    Public TotalCostSeriesName As String = ""
+    Public OrderCostSeriesName As String = ""
+    Public HoldingCostSeriesName As String = ""
+    Public HeaderCaption As String = ""
+    Public AxisXCaption As String = ""
+    Public BaseValueCaption As String = ""
+    Public RatioCaption As String = ""
+    Public ChartHeaderText As String = ""
+    Public AxisXTitleText As String = ""
+    Public AxisYTitleText As String = ""
+    Public GridHeaderText As String = ""
+    Public FormTitle As String = ""
+    Public ExitText As String = ""
+    Public DemandRateText As String = ""
+    Public StorageCostText As String = ""
+    Public OrderCostRateText As String = ""
+    Public ButtonText As String = ""
+    Public CopyText As String = ""
+    Public TexClipboardText As String = ""
+    Public ExcelSaveText As String = ""
+    Public PrintText As String = ""
+    Public PrintImageText As String = ""
+    Public SaveImageText As String = ""
+    Public CopyImageText As String = ""
+End Module
+End Namespace

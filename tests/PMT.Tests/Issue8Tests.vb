@@ -1,0 +1,47 @@
+Imports C1.Win.C1FlexGrid
+Imports System.Reflection
+
+' Single-level lot sizing (issue 8): each module opened through its launcher getter, its inputs
+' typed into its own boxes and grids, its own buttons pressed, the results read back.
+Public Class Issue8Tests
+
+    Private Shared Function Open(getter As Func(Of Object, Object)) As Form
+        TestApp.StartWithoutArguments()
+        Dim f As Form = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), Form)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function Field(Of T)(o As Object, name As String) As T
+        Return CType(o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(o), T)
+    End Function
+
+#Region "BstMeng (classic EOQ)"
+    <Fact>
+    Public Sub BstMengGivesTheClassicOrderQuantity()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetBstMeng), PMT.BstMeng)
+        Try
+            ' Demand 1000, order cost 50, holding cost 10: Q* = sqrt(2·1000·50/10) = 100, cost 1000.
+            f.Bedarf.Text = "1000"
+            f.txtC3.Text = "50"
+            f.txtC1.Text = "10"
+            f.Button1.PerformClick()
+            Assert.Equal(100.0!, Field(Of Single)(f, "_orderCostValue"))
+            Assert.Equal(5, f.List2.Rows.Count)
+            ' Cost curves: total, ordering and holding cost over 31 lot sizes, the total lowest near Q*.
+            Assert.Equal(3, f.FlexChart2.Series.Count)
+            Dim tc = f.FlexChart2.Series(0).GetValues(0)
+            Assert.Equal(31, tc.Length)
+            Assert.InRange(tc.Min(), 1000.0, 1010.0)
+            ' Stock chart: saw tooth from Q* = 100 down to 0 every cycle T = Q/D = 0.1.
+            Dim stock = f.FlexChart1.Series(0)
+            Assert.Equal(New Double() {0, 0, 0.1, 0.1, 0.2, 0.2, 0.25}, stock.GetValues(1).Select(Function(v) Math.Round(v, 6)))
+            Assert.Equal(New Double() {0, 100, 0, 100, 0, 100, 50}, stock.GetValues(0).Select(Function(v) Math.Round(v, 6)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
+End Class
