@@ -8,7 +8,7 @@ Partial Public Class ChartReportForm2
     Inherits Form
 
 
-    Private Sub RefreshGrid(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshGrid(ByVal sender As Object, ByVal e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -82,15 +82,15 @@ Partial Public Class ChartReportForm2
         FF.Print(Skalierung)
     End Sub
 
-    Private Sub OnSaveImageClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 

@@ -6,5 +6,7 @@ Partial Module UiDefaults
     Public DefaultDpi As Integer
     Public DefaultDpiY As Integer
     Public ButtonBorderColor As Color = SystemColors.ControlDark
+    Public WarningMessage As Object = ""
+    Public MaximizeWindows As Boolean
 End Module
 End Namespace

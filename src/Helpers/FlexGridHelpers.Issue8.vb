@@ -10,6 +10,10 @@ Partial Module FlexGridHelpers
     Friend Function GetLocalizedText(index As Integer) As String
         Return StringResources.IndexLookup.GetString(index)
     End Function
+
+    Friend Function GetResourceObject(index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
 #End Region
 
 #Region "Strings and numbers"
@@ -34,6 +38,14 @@ Partial Module FlexGridHelpers
     ''' <summary>Places and sizes a module form as the program does (pomall.Zentrier).</summary>
     Friend Sub ExecuteHelperAction(form As Object)
         'PENDING-POMALL PMT.pomall.Zentrier(form)
+    End Sub
+
+    Friend Sub DisposeResource(form As Object)
+        ExecuteHelperAction(form)
+    End Sub
+
+    Friend Sub CloseHelperObject(chart As Object)
+        ExecuteHelperCleanup(chart)
     End Sub
 
     ''' <summary>Gives a FlexChart the program's look (pomall.FlexchartStil).</summary>
@@ -290,6 +302,21 @@ Partial Module FlexGridHelpers
     ''' <summary>Copies a grid's rows × columns to the clipboard as a TeX table (pomall.fgKopierenTex).</summary>
     Friend Sub ApplyColumnRange(grid As Object, rows As Integer, cols As Integer)
         'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+    Friend Sub RunHelperFirst(grid As Object, title As Object)
+        AddSharedHandler(grid, title)
+    End Sub
+
+    Friend Sub RunHelperSecond(grid As Object, workbook As Object)
+        RemoveSharedHandler(grid, workbook)
+    End Sub
+
+    Friend Sub RunHelperWithRange(grid As Object, rows As Integer, cols As Integer)
+        ApplyRowRange(grid, rows, cols)
+    End Sub
+
+    Friend Sub RunHelperWithRangeAlt(grid As Object, rows As Integer, cols As Integer)
+        ApplyColumnRange(grid, rows, cols)
     End Sub
 #End Region
 

@@ -6,15 +6,9 @@ Namespace PMT
 Partial Public Class ChartReportForm2
     Inherits System.Windows.Forms.Form
 
-    Private _periodCount As Integer
-    Private _pageSize As Long
-    Private _demandRate As Single
-    Private _baseValue As Single
-    Private _holdingCostRate As Single
-    Private _divisor As Single
     Private _lotSize As Single
 
-    Private Sub RunCalculation(sender As Object, e As EventArgs)
+    Private Sub RunCalculation(sender As Object, e As EventArgs) Handles Button1.Click
 
         Dim line As String
         Dim setupCost, holdingCost, totalCost, classicLotSize, startQuantity, stepSize, quantity As Single
@@ -25,7 +19,7 @@ Partial Public Class ChartReportForm2
         Dim minIndex As Integer
 
         line = ""
-        _divisor = CSng(Me.P.Text)
+        _divisor = CSng(Me.PValue.Text)
         _holdingCostRate = CSng(Me.Bedarf.Text)
         ' Demand must stay below the production rate; otherwise P - demand is zero or negative and
         ' the lot size formula divides by zero or takes the root of a negative.
@@ -40,10 +34,12 @@ Partial Public Class ChartReportForm2
         ' Classic lot size scaled by sqrt(P / (P - demand)). Example: setup 100, demand 1000,
         ' holding 2, P 4000 gives 316.2 * 1.1547 = 365.1.
         _lotSize = CSng(Math.Sqrt(2 * setupCost * _holdingCostRate / holdingCost) * Math.Sqrt(_divisor / (_divisor - _holdingCostRate)))
+        ' The stock chart (bestandbild) draws the cumulative production up to the lot size.
+        _maxValue = _lotSize
 
         ' Keeps only the first row so a repeated run does not append to earlier results.
         Me.LotGrid.Rows.Count = 1
-        line = "" & Me.TxtC3.Text & "" & Me.Bedarf.Text & "" & Me.TxtC1.Text & "" & Me.P.Text & "" & Me.P.Text & "" & Me.Bedarf.Text & "" & Format(_lotSize, "") & ""
+        line = "" & Me.TxtC3.Text & "" & Me.Bedarf.Text & "" & Me.TxtC1.Text & "" & Me.PValue.Text & "" & Me.PValue.Text & "" & Me.Bedarf.Text & "" & Format(_lotSize, "") & ""
         Me.LotGrid.AddItem(line)
 
         ' At the optimum both terms are equal: with the example, 273.9 holding + 273.9 setup =

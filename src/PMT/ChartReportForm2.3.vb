@@ -170,7 +170,7 @@ Namespace PMT
             Help.ShowHelp(Me, f)
         End Sub
 
-        Private Overloads Sub OnHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+        Private Overloads Sub OnHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
             Dim helpfile As String
 
             ' When IsReady, the whole file opens. Otherwise ContentTopic opens at topic id 169122.
@@ -182,7 +182,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub HandleZoomKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        Private Sub HandleZoomKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
             Dim fs As Single
             Dim g As C1FlexGrid = Nothing
             Dim gschrg As C1FlexGrid = Nothing

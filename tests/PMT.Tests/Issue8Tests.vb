@@ -44,4 +44,36 @@ Public Class Issue8Tests
     End Sub
 #End Region
 
+#Region "ChartReportForm2 (EPQ)"
+    <Fact>
+    Public Sub ChartReportForm2GivesTheProductionLotSize()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetLosKon), PMT.ChartReportForm2)
+        Try
+            ' Demand 1000, production rate 4000, holding 2, setup 100:
+            ' Q = sqrt(2·100·1000/2)·sqrt(4000/3000) = 365.15, maximum stock Q·3000/4000 = 273.86,
+            ' cycle Q/1000 = 0.365, cost 273.86 + 273.86 = 547.72.
+            f.Bedarf.Text = "1000"
+            f.PValue.Text = "4000"
+            f.TxtC1.Text = "2"
+            f.TxtC3.Text = "100"
+            f.Button1.PerformClick()
+            Assert.Equal(365.15, CDbl(Field(Of Single)(f, "_lotSize")), 2)
+            Assert.Equal(273.86, CDbl(Field(Of Single)(f, "_demandRate")), 2)
+            Assert.Equal(0.365, CDbl(Field(Of Single)(f, "_baseValue")), 3)
+            Assert.Equal(7, f.LotGrid.Rows.Count)
+            ' Cost curves over 21 lot sizes from Q/4 to 7Q/4, lowest total at Q.
+            Assert.Equal(3, f.FlexChart1.Series.Count)
+            Dim tc = f.FlexChart1.Series(0).GetValues(0)
+            Assert.Equal(21, tc.Length)
+            Assert.Equal(547.72, tc.Min(), 1)
+            ' Stock chart: up to 273.86 while producing (Q/P = 0.091), down to 0 at the cycle's end.
+            Dim stock = f.FlexChart2.Series(0)
+            Assert.Equal(New Double() {0, 0.091, 0.365, 0.456, 0.73}, stock.GetValues(1).Select(Function(v) Math.Round(v, 3)))
+            Assert.Equal(New Double() {0, 273.86, 0, 273.86, 0}, stock.GetValues(0).Select(Function(v) Math.Round(v, 2)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
