@@ -8,5 +8,6 @@ Partial Module UiDefaults
     Public ButtonBorderColor As Color = SystemColors.ControlDark
     Public WarningMessage As Object = ""
     Public MaximizeWindows As Boolean
+    Public CurrentScreenName As Object = ""
 End Module
 End Namespace

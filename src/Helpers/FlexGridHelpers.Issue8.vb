@@ -1,3 +1,4 @@
+Imports Microsoft.VisualBasic.CompilerServices
 Imports C1.Win.C1FlexGrid
 
 Namespace Helpers
@@ -371,6 +372,196 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetAxisMinorUnit(axis As Object, value As Double)
         DirectCast(axis, C1.Win.Chart.Axis).MinorUnit = value
+    End Sub
+#End Region
+
+#Region "Silver-Meal screen"
+    Friend Function CreateLookupValue(index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function ConcatenateTwoStrings(first As Object, second As Object) As String
+        Return CStr(first) & CStr(second)
+    End Function
+
+    Friend Function ConcatenateFourStrings(a As Object, b As Object, c As Object, d As Object) As String
+        Return CStr(a) & CStr(b) & CStr(c) & CStr(d)
+    End Function
+
+    Friend Function ConcatenateStrings(parts As String()) As String
+        Return String.Concat(parts)
+    End Function
+
+    Friend Function GetCeiling(value As Double) As Double
+        Return Math.Ceiling(value)
+    End Function
+
+    Friend Function LightGreenColor() As Color
+        Return Color.LightGreen
+    End Function
+
+    Friend Sub ApplyFormHelperPrimary(form As Object)
+        ExecuteHelperAction(form)
+    End Sub
+
+    Friend Sub ApplyFormHelperSecondary(chart As Object)
+        ExecuteHelperCleanup(chart)
+    End Sub
+
+    Friend Sub ClearArrayRange(values As Object, index As Integer, length As Integer)
+        Array.Clear(DirectCast(values, Array), index, length)
+    End Sub
+
+    Friend Sub SetToolStripMenuItemChecked(item As Object, value As Boolean)
+        DirectCast(item, ToolStripMenuItem).Checked = value
+    End Sub
+
+    Friend Function IsToolStripMenuItemChecked(item As Object) As Boolean
+        Return DirectCast(item, ToolStripMenuItem).Checked
+    End Function
+
+    Friend Sub SetLabelText(label As Object, value As Object)
+        DirectCast(label, Label).Text = CStr(value)
+    End Sub
+
+    Friend Function GetKeyPressChar(args As Object) As Char
+        Return DirectCast(args, KeyPressEventArgs).KeyChar
+    End Function
+
+    Friend Sub SelectAllText(textBox As Object)
+        DirectCast(textBox, TextBoxBase).SelectAll()
+    End Sub
+
+    Friend Function GetGridRows2(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Rows
+    End Function
+
+    Friend Sub SetRowCount(rows As Object, value As Integer)
+        DirectCast(rows, RowCollection).Count = value
+    End Sub
+
+    Friend Function AddGridItem(grid As Object, item As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).AddItem(CStr(item))
+    End Function
+
+    Friend Sub SetGridTopRow(grid As Object, row As Integer)
+        DirectCast(grid, C1FlexGridBase).TopRow = row
+    End Sub
+
+    Friend Sub SetCellStyleTextAlign(style As Object, value As TextAlignEnum)
+        DirectCast(style, CellStyle).TextAlign = value
+    End Sub
+
+    Friend Sub SaveGridSettings(grid As Object, title As Object)
+        AddSharedHandler(grid, title)
+    End Sub
+
+    Friend Sub LoadGridSettings(grid As Object, workbook As Object)
+        RemoveSharedHandler(grid, workbook)
+    End Sub
+
+    Friend Sub FillGridValues(grid As Object, rows As Integer, cols As Integer)
+        ApplyRowRange(grid, rows, cols)
+    End Sub
+
+    Friend Sub UpdateGridValues(grid As Object, rows As Integer, cols As Integer)
+        ApplyColumnRange(grid, rows, cols)
+    End Sub
+
+    Friend Function LateGetMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object, ByVal argumentNames As Object, ByVal typeArguments As Object, ByVal copyBack As Object) As Object
+        Return NewLateBinding.LateGet(instance, type, CStr(memberName), DirectCast(arguments, Object()), DirectCast(argumentNames, String()), DirectCast(typeArguments, Type()), DirectCast(copyBack, Boolean()))
+    End Function
+
+    Friend Sub LateSetMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type())
+        NewLateBinding.LateSet(instance, type, CStr(memberName), arguments, argumentNames, typeArguments)
+    End Sub
+
+    Friend Sub LateSetMemberComplex(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal optimisticSet As Boolean, ByVal rValueBase As Boolean)
+        NewLateBinding.LateSetComplex(instance, type, CStr(memberName), arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
+    End Sub
+
+    Friend Function LateCallMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal copyBack As Boolean(), ByVal ignoreReturn As Boolean) As Object
+        Return NewLateBinding.LateCall(instance, type, CStr(memberName), arguments, argumentNames, typeArguments, copyBack, ignoreReturn)
+    End Function
+
+    Friend Sub BeginChartUpdate(chart As Object)
+        DirectCast(chart, C1.Win.Chart.FlexChartBase).BeginUpdate()
+    End Sub
+
+    Friend Sub EndChartUpdate(chart As Object)
+        DirectCast(chart, C1.Win.Chart.FlexChartBase).EndUpdate()
+    End Sub
+
+    Friend Function GetLegend(a As Object) As Object
+        Return DirectCast(a, C1.Win.Chart.FlexChartBase).Legend
+    End Function
+
+    Friend Function GetDataLabel(target As Object) As Object
+        Return DirectCast(target, C1.Win.Chart.FlexChart).DataLabel
+    End Function
+
+    Friend Sub SetDataLabelConnectingLine(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.DataLabelBase).ConnectingLine = value
+    End Sub
+
+    Friend Sub SetDataLabelContent(instance As Object, value As Object)
+        DirectCast(instance, C1.Win.Chart.DataLabelBase).Content = CStr(value)
+    End Sub
+
+    Friend Sub SetDataLabelOffset(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.DataLabelBase).Offset = value
+    End Sub
+
+    Friend Sub SetDataLabelPosition(instance As Object, value As C1.Chart.LabelPosition)
+        DirectCast(instance, C1.Win.Chart.DataLabel).Position = value
+    End Sub
+
+    Friend Sub SetControlContextMenuStrip(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, System.Windows.Forms.Control).ContextMenuStrip = DirectCast(value, System.Windows.Forms.ContextMenuStrip)
+    End Sub
+
+    Friend Sub SetMargin(target As Object, value As Padding)
+        DirectCast(target, Control).Margin = value
+    End Sub
+
+    Friend Sub SetAxisMajorTickMarks(instance As Object, value As C1.Chart.TickMark)
+        DirectCast(instance, C1.Win.Chart.Axis).MajorTickMarks = value
+    End Sub
+
+    Friend Sub SetAxisMax(axis As Object, value As Double)
+        DirectCast(axis, C1.Win.Chart.Axis).Max = value
+    End Sub
+
+    Friend Sub SetSeriesName(series As Object, value As Object)
+        DirectCast(series, C1.Win.Chart.Series).Name = CStr(value)
+    End Sub
+
+    Friend Sub SetSeriesAxisY(series As Object, axis As C1.Win.Chart.Axis)
+        DirectCast(series, C1.Win.Chart.Series).AxisY = axis
+    End Sub
+
+    Friend Sub SetSeriesBaseSymbolSize(series As Object, value As Integer)
+        DirectCast(series, C1.Win.Chart.Series).SymbolSize = value
+    End Sub
+
+    Friend Function GetSeriesSymbolStyle(series As Object) As Object
+        Return DirectCast(series, C1.Win.Chart.Series).SymbolStyle
+    End Function
+
+    Friend Sub SetChartStyleFillColor(style As Object, value As Color)
+        DirectCast(style, C1.Win.Chart.ChartStyle).FillColor = value
+    End Sub
+
+    Friend Sub ShowPageSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
+    End Sub
+
+    Friend Sub ShowPrintSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintSetup()
+    End Sub
+
+    Friend Sub PrintWithScale(printer As Object, scale As C1.Chart.Printing.ChartPrinter.PrintScale)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).Print(scale)
     End Sub
 #End Region
 

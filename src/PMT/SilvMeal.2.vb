@@ -8,7 +8,7 @@ Partial Public Class SilvMeal
     ''' Shared by both method handlers. They must reset the same state and differ only in the
     ''' checked menu item, the chart title suffix and the row-1 header texts.
     ''' </summary>
-    Private Sub ApplyChartSettings(sender As Object, e As EventArgs)
+    Private Sub ApplyChartSettings(sender As Object, e As EventArgs) Handles GroffMenuItem.Click
         Dim chart As Object
 
         SetToolStripMenuItemChecked(GetSlidingLotSizeMenuItem(Me), False)
@@ -55,7 +55,7 @@ Partial Public Class SilvMeal
     ''' Same reset as ApplyChartSettings. Change both together so the methods start from identical
     ''' state.
     ''' </summary>
-    Private Sub ResetChartLayout(sender As Object, e As EventArgs)
+    Private Sub ResetChartLayout(sender As Object, e As EventArgs) Handles SilverMealMenuItem.Click
         Dim chart As Object
 
         SetToolStripMenuItemChecked(GetSlidingLotSizeMenuItem(Me), False)
@@ -92,7 +92,7 @@ Partial Public Class SilvMeal
         LateSetMemberComplex(LateGetMember(GetGridCellRange(GetFirstList(Me), 1, 0, 1, 3), Nothing, CreateLookupValue(276656), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(276676), New Object() {Helpers.FlexGridHelpers.AccentColor}, Nothing, Nothing, False, True)
     End Sub
 
-    Private Sub OnFormShown(sender As Object, e As EventArgs)
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles ExitMenuItem.Click
         CloseForm(Me)
     End Sub
 
@@ -105,7 +105,7 @@ Partial Public Class SilvMeal
     ''' Falls back to the topic navigator while the helpers are not ready. Otherwise it opens the
     ''' same topic as HilfeAufrufen.
     ''' </summary>
-    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
         Dim strHelp As String
 
         If Not Helpers.FlexGridHelpers.IsReady Then
@@ -116,7 +116,7 @@ Partial Public Class SilvMeal
         End If
     End Sub
 
-    Private Sub OnZoomKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub OnZoomKeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         Dim c As Char
         Dim sO As Single
         Dim fG1 As C1.Win.C1FlexGrid.C1FlexGrid

@@ -7,7 +7,7 @@ Partial Public Class SilvMeal
     ''' Load-style handler that resets per-screen counters, fills default inputs, and lays out and
     ''' styles both grids, the menu, the Panel1 inputs and btnAddBack.
     ''' </summary>
-    Private Sub ApplyGridLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ApplyGridLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim Selon As C1.Win.C1FlexGrid.CellRange
         Dim Selon2 As C1.Win.C1FlexGrid.CellRange
@@ -177,8 +177,8 @@ Partial Public Class SilvMeal
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
             .AutoSize = True
             ' Each run of this method adds another subscription.
-            AddHandler .MouseEnter, AddressOf Helpers.FlexGridHelpers.Button_MouseEnter
-            AddHandler .MouseLeave, AddressOf Helpers.FlexGridHelpers.Button_MouseLeave
+            AddHandler .MouseEnter, AddressOf pomall.Button_MouseEnter
+            AddHandler .MouseLeave, AddressOf pomall.Button_MouseLeave
         End With
 
         ' Called with Nothing for both arguments, so the handler must not read sender or e. It

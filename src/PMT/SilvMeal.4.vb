@@ -11,7 +11,7 @@ Partial Public Class SilvMeal
     ''' block runs in turn on shared state. _rowHeights and _columnWidths are indexed by period
     ''' number from 1; _costValues and _holdingCostSeries are indexed by period minus 1.
     ''' </summary>
-    Private Sub BuildChart(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BuildChart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunButton.Click
         Dim period As Integer
         Dim periodCount As Integer
         Dim detail As String
@@ -114,14 +114,14 @@ Partial Public Class SilvMeal
                     AddGridItem(GetFirstList(Me), ResourceKeys.CellText.LotText & CreateLookupValue(2248) & ResourceKeys.CellText.OrderText & CreateLookupValue(2248) & ResourceKeys.CellText.QuantityText & CreateLookupValue(2248) & Format(_columnIndex, CreateLookupValue(2254)) & CreateLookupValue(276846) & Format(_columnWidths(_columnIndex), CreateLookupValue(2254)))
                     range = GetGridCellRange(GetFirstList(Me), GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 3, GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 3)
                     SetCellStyleForeColor(range.StyleNew, GetBlueColor())
-                    SetCellStyleBackColor(range.StyleNew, LightBlueColor())
+                    SetCellStyleBackColor(range.StyleNew, GetLightBlue())
                     range = GetGridCellRange(GetFirstList(Me), GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 0, GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 0)
                     SetCellStyleTextAlign(range.StyleNew, TextAlignEnum.LeftCenter)
                     AddGridItem(GetSecondList(Me), CreateLookupValue(276828) & Format(_columnIndex, CreateLookupValue(2254)) & CreateLookupValue(5734) & Format(_clickCount, CreateLookupValue(2254)) & CreateLookupValue(241004) & detail)
                     AddGridItem(GetSecondList(Me), ResourceKeys.CellText.ResultHeaderText & CreateLookupValue(276860))
                     range = GetGridCellRange(GetSecondList(Me), GetRowCount(GetGridRows2(GetSecondList(Me))) - 1, 0, GetRowCount(GetGridRows2(GetSecondList(Me))) - 1, 0)
-                    SetCellStyleForeColor(range.StyleNew, WhiteColor())
-                    SetCellStyleBackColor(range.StyleNew, OrangeRedColor())
+                    SetCellStyleForeColor(range.StyleNew, GetWhiteColor())
+                    SetCellStyleBackColor(range.StyleNew, GetOrangeRedColor())
                     ' The period whose demand broke the rule becomes the first period of the new
                     ' lot. Its demand is already stored.
                     _columnIndex = _clickCount
@@ -210,14 +210,14 @@ Partial Public Class SilvMeal
                     AddGridItem(GetFirstList(Me), ResourceKeys.CellText.LotText & CreateLookupValue(2248) & ResourceKeys.CellText.OrderText & CreateLookupValue(2248) & ResourceKeys.CellText.QuantityText & CreateLookupValue(2248) & Format(_columnIndex, CreateLookupValue(2254)) & CreateLookupValue(276846) & Format(_columnWidths(_columnIndex), CreateLookupValue(2254)))
                     range = GetGridCellRange(GetFirstList(Me), GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 3, GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 3)
                     SetCellStyleForeColor(range.StyleNew, GetBlueColor())
-                    SetCellStyleBackColor(range.StyleNew, LightBlueColor())
+                    SetCellStyleBackColor(range.StyleNew, GetLightBlue())
                     range = GetGridCellRange(GetFirstList(Me), GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 0, GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 0)
                     SetCellStyleTextAlign(range.StyleNew, TextAlignEnum.LeftCenter)
                     AddGridItem(GetSecondList(Me), detail)
                     AddGridItem(GetSecondList(Me), ResourceKeys.CellText.ResultHeaderText & CreateLookupValue(276860))
                     range = GetGridCellRange(GetSecondList(Me), GetRowCount(GetGridRows2(GetSecondList(Me))) - 1, 0, GetRowCount(GetGridRows2(GetSecondList(Me))) - 1, 0)
-                    SetCellStyleForeColor(range.StyleNew, WhiteColor())
-                    SetCellStyleBackColor(range.StyleNew, OrangeRedColor())
+                    SetCellStyleForeColor(range.StyleNew, GetWhiteColor())
+                    SetCellStyleBackColor(range.StyleNew, GetOrangeRedColor())
                     ' The new lot starts at the period that broke the limit (start + offset), with
                     ' offset 0.
                     _columnIndex = _columnIndex + _clickCount
@@ -310,13 +310,13 @@ Partial Public Class SilvMeal
                         AddGridItem(GetSecondList(Me), detail)
                         range = GetGridCellRange(GetFirstList(Me), GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 3, GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 3)
                         SetCellStyleForeColor(range.StyleNew, GetBlueColor())
-                        SetCellStyleBackColor(range.StyleNew, LightBlueColor())
+                        SetCellStyleBackColor(range.StyleNew, GetLightBlue())
                         range = GetGridCellRange(GetFirstList(Me), GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 0, GetRowCount(GetGridRows2(GetFirstList(Me))) - 1, 0)
                         SetCellStyleTextAlign(range.StyleNew, TextAlignEnum.LeftCenter)
                         AddGridItem(GetSecondList(Me), ResourceKeys.CellText.ResultHeaderText & CreateLookupValue(276860))
                         range = GetGridCellRange(GetSecondList(Me), GetRowCount(GetGridRows2(GetSecondList(Me))) - 1, 0, GetRowCount(GetGridRows2(GetSecondList(Me))) - 1, 0)
-                        SetCellStyleForeColor(range.StyleNew, WhiteColor())
-                        SetCellStyleBackColor(range.StyleNew, OrangeRedColor())
+                        SetCellStyleForeColor(range.StyleNew, GetWhiteColor())
+                        SetCellStyleBackColor(range.StyleNew, GetOrangeRedColor())
                         _columnIndex = _clickCount
                         _scrollMaximum = 0
                         _columnWidths(_columnIndex) = 0
@@ -382,7 +382,7 @@ Partial Public Class SilvMeal
             LateCallMember(lotSeries, Nothing, CreateLookupValue(50962), callArgs, Nothing, Nothing, copyBack, True)
             If copyBack(0) Then xValues = CType(callArgs(0), Double())
             If copyBack(1) Then lotValues = CType(callArgs(1), Double())
-            LateSetMemberComplex(LateGetMember(lotSeries, Nothing, CreateLookupValue(50980), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(50994), New Object() {LightBlueColor()}, Nothing, Nothing, False, True)
+            LateSetMemberComplex(LateGetMember(lotSeries, Nothing, CreateLookupValue(50980), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(50994), New Object() {GetLightBlue()}, Nothing, Nothing, False, True)
             LateSetMember(lotSeries, Nothing, CreateLookupValue(51016), New Object() {ResourceKeys.CellText.LotSizeLabel}, Nothing, Nothing)
             chart.Series.Add(CType(lotSeries, C1.Win.Chart.Series))
 
@@ -397,7 +397,7 @@ Partial Public Class SilvMeal
             LateCallMember(demandSeries, Nothing, CreateLookupValue(50962), callArgs, Nothing, Nothing, copyBack, True)
             If copyBack(0) Then xValues = CType(callArgs(0), Double())
             If copyBack(1) Then demandValues = CType(callArgs(1), Double())
-            LateSetMemberComplex(LateGetMember(demandSeries, Nothing, CreateLookupValue(50980), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(50994), New Object() {OrangeRedColor()}, Nothing, Nothing, False, True)
+            LateSetMemberComplex(LateGetMember(demandSeries, Nothing, CreateLookupValue(50980), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(50994), New Object() {GetOrangeRedColor()}, Nothing, Nothing, False, True)
             LateSetMember(demandSeries, Nothing, CreateLookupValue(51016), New Object() {ResourceKeys.CellText.DemandLabel}, Nothing, Nothing)
             chart.Series.Add(CType(demandSeries, C1.Win.Chart.Series))
 
@@ -425,7 +425,7 @@ Partial Public Class SilvMeal
             If copyBack(1) Then _costValues = CType(callArgs(1), Double())
             LateSetMember(costSeries, Nothing, CreateLookupValue(50940), New Object() {C1.Chart.ChartType.Line}, Nothing, Nothing)
             LateSetMember(costSeries, Nothing, CreateLookupValue(276902), New Object() {New C1.Win.Chart.Axis()}, Nothing, Nothing)
-            LateSetMemberComplex(LateGetMember(costSeries, Nothing, CreateLookupValue(50980), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(72102), New Object() {BlackColor()}, Nothing, Nothing, False, True)
+            LateSetMemberComplex(LateGetMember(costSeries, Nothing, CreateLookupValue(50980), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(72102), New Object() {GetBlackColor()}, Nothing, Nothing, False, True)
             LateSetMemberComplex(LateGetMember(costSeries, Nothing, CreateLookupValue(276916), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(50994), New Object() {LightGreenColor()}, Nothing, Nothing, False, True)
             LateSetMember(costSeries, Nothing, CreateLookupValue(276942), New Object() {10}, Nothing, Nothing)
             LateSetMemberComplex(LateGetMember(costSeries, Nothing, CreateLookupValue(98994), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(276966), New Object() {3}, Nothing, Nothing, False, True)
@@ -462,7 +462,7 @@ Partial Public Class SilvMeal
                 LateCallMember(limitSeries, Nothing, CreateLookupValue(276884), callArgs, Nothing, Nothing, copyBack, True)
                 If copyBack(0) Then limitX = CType(callArgs(0), Double())
                 If copyBack(1) Then limitY = CType(callArgs(1), Double())
-                LateSetMemberComplex(LateGetMember(limitSeries, Nothing, CreateLookupValue(50980), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(72102), New Object() {CornflowerBlueColor()}, Nothing, Nothing, False, True)
+                LateSetMemberComplex(LateGetMember(limitSeries, Nothing, CreateLookupValue(50980), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(72102), New Object() {GetCornflowerBlueColor()}, Nothing, Nothing, False, True)
                 LateSetMemberComplex(LateGetMember(limitSeries, Nothing, CreateLookupValue(98994), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(276966), New Object() {3}, Nothing, Nothing, False, True)
                 chart.Series.Add(CType(limitSeries, C1.Win.Chart.Series))
             ElseIf periodCount > 1 AndAlso _holdingCostSeries(periodCount - 1) > 0 Then
@@ -497,7 +497,7 @@ Partial Public Class SilvMeal
             SetSeriesData(goalSeries, xValues, New Double()() {_holdingCostSeries})
             goalSeries.ChartType = C1.Chart.ChartType.Line
             SetSeriesAxisY(goalSeries, CType(LateGetMember(costSeries, Nothing, CreateLookupValue(277016), New Object() {}, Nothing, Nothing, Nothing), C1.Win.Chart.Axis))
-            SetStrokeColor(GetSeriesStyle(goalSeries), BlackColor())
+            SetStrokeColor(GetSeriesStyle(goalSeries), GetBlackColor())
             SetChartStyleFillColor(GetSeriesSymbolStyle(goalSeries), GetHighlightColor())
             SetSeriesBaseSymbolSize(goalSeries, 10)
             SetStrokeWidth(GetSeriesStyle(goalSeries), 3.0F)

@@ -13,7 +13,7 @@ Partial Public Class SilvMeal
 
 #Region "Silv And Meal Technique"
 
-    Private Sub OnRenderDataLabel(sender As Object, e As C1.Win.Chart.RenderDataLabelEventArgs)
+    Private Sub OnRenderDataLabel(sender As Object, e As C1.Win.Chart.RenderDataLabelEventArgs) Handles CostChart.RenderDataLabel
         Dim pointIndex As Integer = e.Index
         Dim seriesName As String = e.Series.Name
         If seriesName = Localization.SharedState.SeriesName1 Then e.Cancel = True
@@ -36,7 +36,7 @@ Partial Public Class SilvMeal
 
     End Sub
 
-    Private Sub OnChartRender(sender As Object, e As C1.Win.Chart.RenderEventArgs)
+    Private Sub OnChartRender(sender As Object, e As C1.Win.Chart.RenderEventArgs) Handles CostChart.Rendering
         Dim renderEngine As Object = e.Engine
         Dim fc As Object = TryCast(sender, C1.Win.Chart.FlexChart)
         If renderEngine IsNot Nothing AndAlso fc IsNot Nothing Then
@@ -53,7 +53,7 @@ Partial Public Class SilvMeal
     End Sub
 
 
-    Private Sub ResizeGridColumns(sender As Object, e As EventArgs)
+    Private Sub ResizeGridColumns(sender As Object, e As EventArgs) Handles Me.Resize
         ' Column 0 takes a fifth of the width and the other three share the rest equally. For
         ' example, 500 px gives 100, then 133 for each of the others.
         Me.FlexList1.Cols(0).Width = CInt(Me.FlexList1.ClientSize.Width / 5)
@@ -63,7 +63,7 @@ Partial Public Class SilvMeal
 
     End Sub
 
-    Private Sub OnSizerResizeColumns(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerResizeColumns(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles PrimarySizer.SplitterMoved
         Me.FlexList1.Cols(3).Width = CInt(Me.FlexList1.ClientSize.Width / 3)
         Me.FlexList1.Cols(0).Width = CInt((Me.FlexList1.ClientSize.Width - Me.FlexList1.Cols(0).Width) / 3)
         Me.FlexList1.Cols(1).Width = CInt((Me.FlexList1.ClientSize.Width - Me.FlexList1.Cols(0).Width) / 3)
@@ -72,16 +72,16 @@ Partial Public Class SilvMeal
     End Sub
 
 
-    Private Sub OnPrintClick2(sender As Object, e As EventArgs)
+    Private Sub OnPrintClick2(sender As Object, e As EventArgs) Handles DataTextBox.Enter
         Me.txtDiscrete.SelectAll()
 
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles Cost1TextBox.Enter
         Me.txtSilverMod.SelectAll()
     End Sub
 
-    Private Sub OnExportClick(sender As Object, e As EventArgs)
+    Private Sub OnExportClick(sender As Object, e As EventArgs) Handles Cost3TextBox.Enter
         Me.txtSilverFix.SelectAll()
     End Sub
 
@@ -98,16 +98,16 @@ Partial Public Class SilvMeal
 
     End Sub
 
-    Private Sub SaveGridLayout(sender As Object, e As EventArgs)
+    Private Sub SaveGridLayout(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
         ' The grid is whichever control opened the menu. It must be a C1FlexGrid, or CType throws.
         SaveGridSettings(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub RestoreGridLayout(sender As Object, e As EventArgs)
+    Private Sub RestoreGridLayout(sender As Object, e As EventArgs) Handles SaveExcelMenuItem.Click
         LoadGridSettings(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub PopulateGridValues(sender As Object, e As EventArgs)
+    Private Sub PopulateGridValues(sender As Object, e As EventArgs) Handles CopyMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = "" Then
@@ -121,7 +121,7 @@ Partial Public Class SilvMeal
         FillGridValues(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub UpdateGridCells(sender As Object, e As EventArgs)
+    Private Sub UpdateGridCells(sender As Object, e As EventArgs) Handles TexClipboardMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = "" Then

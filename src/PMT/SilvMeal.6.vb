@@ -79,15 +79,15 @@ Namespace PMT
             PrintWithScale(pr, scale)
         End Sub
 
-        Private Sub OnSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveImageMenuItem.Click
             FlexchartSpeichern()
         End Sub
 
-        Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyImageMenuItem.Click
             FlexchartClipboard()
         End Sub
 
-        Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintImageMenuItem.Click
             FlexchartDrucken()
         End Sub
 
@@ -150,7 +150,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub OnChartRendered(ByVal sender As Object, ByVal e As RenderEventArgs)
+        Private Sub OnChartRendered(ByVal sender As Object, ByVal e As RenderEventArgs) Handles CostChart.Rendered
             Me.SetupRangeSelector()
         End Sub
 

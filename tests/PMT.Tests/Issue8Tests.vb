@@ -76,4 +76,34 @@ Public Class Issue8Tests
     End Sub
 #End Region
 
+#Region "SilvMeal (Silver-Meal heuristic)"
+    <Fact>
+    Public Sub SilvMealClosesTheLotWhenTheAverageCostRises()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetSilvMeal), PMT.SilvMeal)
+        Try
+            Assert.True(f.SilverMealMenuItem.Checked)
+            ' Setup 100, holding 1 per unit and period, demands 50, 20, 30, 40 entered one by one.
+            f.Cost3TextBox.Text = "100"
+            f.Cost1TextBox.Text = "1"
+            For Each d In {"50", "20", "30", "40"}
+                f.DataTextBox.Text = d
+                f.RunButton.PerformClick()
+            Next
+            ' Average cost per period: 100, (100+20)/2 = 60, (120+60)/3 = 60, (180+120)/4 = 75 > 60:
+            ' the first lot covers periods 1-3 (100 units, cost 180), the second starts in period 4.
+            Dim averages = Field(Of Double())(f, "_costValues")
+            Assert.Equal(New Double() {100, 60, 60, 100}, averages.Take(4))
+            Assert.Equal(75.0, Field(Of Double())(f, "_holdingCostSeries")(3))
+            Dim lots = Field(Of Single())(f, "_columnWidths")
+            Assert.Equal(100.0!, lots(1))
+            Assert.Equal(40.0!, lots(4))
+            Assert.Equal(180.0!, Field(Of Single)(f, "_zoomFactor"))
+            ' The cost boxes are locked once the first period is in.
+            Assert.False(f.Cost1TextBox.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
