@@ -70,7 +70,7 @@ Partial Public Class COLMINPR
         pmat.EndUpdate()
     End Sub
 
-    Private Sub ApplyColumnLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ApplyColumnLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim i As Integer
 
         With pmat

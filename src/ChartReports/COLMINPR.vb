@@ -43,8 +43,6 @@ Namespace PMT
         Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
         Friend WithEvents Pmat As C1.Win.C1FlexGrid.C1FlexGrid
 
-        Private _columnWidths() As Single
-        Private _columnSpacings() As Single
         Private _interestRate As Single
         Private _presentValue As Single
 

@@ -2,14 +2,6 @@ Namespace PMT
 Partial Public Class ChartForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents list1 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents BerechnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
-
     ' Arrays für Berechnungen dynamische Lexis-Graphik
 
     Private MaxFirstArraysDim As Integer

@@ -9,5 +9,6 @@ Partial Module UiDefaults
     Public WarningMessage As Object = ""
     Public MaximizeWindows As Boolean
     Public CurrentScreenName As Object = ""
+    Public ReportTitle As Object = ""
 End Module
 End Namespace

@@ -565,5 +565,149 @@ Partial Module FlexGridHelpers
     End Sub
 #End Region
 
+#Region "Column-minimum screen"
+    Friend Function GetString(index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function ParseNumber(value As Object) As Double
+        Return Val(value)
+    End Function
+
+    Friend Function ParseInteger(value As Object) As Integer
+        Return CInt(Val(value))
+    End Function
+
+    Friend Function GetObjectCopy(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+
+    Friend Function AddObjects(a As Object, b As Object) As Object
+        Return Operators.AddObject(a, b)
+    End Function
+
+    Friend Function CompareText(a As Object, b As Object, textCompare As Boolean) As Integer
+        Return Operators.CompareString(CStr(a), CStr(b), textCompare)
+    End Function
+
+    Friend Function JoinStrings(a As Object, b As Object) As String
+        Return CStr(a) & CStr(b)
+    End Function
+
+    Friend Function JoinThreeStrings(a As Object, b As Object, c As Object) As String
+        Return CStr(a) & CStr(b) & CStr(c)
+    End Function
+
+    Friend Function JoinFourStrings(a As Object, b As Object, c As Object, d As Object) As String
+        Return CStr(a) & CStr(b) & CStr(c) & CStr(d)
+    End Function
+
+    Friend Function JoinStringArray(parts As String()) As String
+        Return String.Concat(parts)
+    End Function
+
+    Friend Function GetContextMenuSource(target As Object) As Object
+        Return DirectCast(target, ContextMenuStrip).SourceControl
+    End Function
+
+    Friend Function GetComboItems(combo As Object) As ComboBox.ObjectCollection
+        Return DirectCast(combo, ComboBox).Items
+    End Function
+
+    Friend Function AddComboItem(items As Object, item As Object) As Integer
+        Return DirectCast(items, ComboBox.ObjectCollection).Add(item)
+    End Function
+
+    Friend Sub ClearComboItems(items As Object)
+        DirectCast(items, ComboBox.ObjectCollection).Clear()
+    End Sub
+
+    Friend Sub SetComboSelectedIndex(combo As Object, index As Integer)
+        DirectCast(combo, ComboBox).SelectedIndex = index
+    End Sub
+
+    Friend Sub SetButtonText(button As Object, value As Object)
+        DirectCast(button, ButtonBase).Text = CStr(value)
+    End Sub
+
+    Friend Function GetButtonText(button As Object) As String
+        Return DirectCast(button, ButtonBase).Text
+    End Function
+
+    Friend Sub SetCellBackColor(style As Object, color As Color)
+        DirectCast(style, CellStyle).BackColor = color
+    End Sub
+
+    Friend Function GetInfoColor() As Color
+        Return SystemColors.Info
+    End Function
+
+    Friend Function GetCellRangeOf(grid As Object, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(r1, c1, r2, c2)
+    End Function
+
+    Friend Function GetRows(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Rows
+    End Function
+
+    Friend Function GetColumns(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Cols
+    End Function
+
+    Friend Sub SetGridRow(grid As Object, row As Integer)
+        DirectCast(grid, C1FlexGridBase).Row = row
+    End Sub
+
+    Friend Sub SetGridCol(grid As Object, col As Integer)
+        DirectCast(grid, C1FlexGridBase).Col = col
+    End Sub
+
+    Friend Function GetValidateRow(e As Object) As Integer
+        Return DirectCast(e, ValidateEditEventArgs).Row
+    End Function
+
+    Friend Function GetValidateCol(e As Object) As Integer
+        Return DirectCast(e, ValidateEditEventArgs).Col
+    End Function
+
+    Friend Sub SetEditCancel(e As Object, value As Boolean)
+        DirectCast(e, ValidateEditEventArgs).Cancel = value
+    End Sub
+
+    Friend Sub SelectControl(target As Object)
+        DirectCast(target, Control).Select()
+    End Sub
+
+    Friend Function GetFormControls(form As Object) As Control.ControlCollection
+        Return DirectCast(form, Control).Controls
+    End Function
+
+    ''' <summary>Caps an entry at its maximum, with the program's message (pomall.MaxMeld).</summary>
+    Friend Sub LimitInputToMaximum(control As Object, maximum As Integer, name As Object)
+        'PENDING-POMALL PMT.pomall.MaxMeld(control, maximum, name)
+    End Sub
+
+    ''' <summary>Raises an entry to its minimum, with the program's message (pomall.MinMeld).</summary>
+    Friend Sub LimitInputToMinimum(control As Object, minimum As Integer, name As Object)
+        'PENDING-POMALL PMT.pomall.MinMeld(control, minimum, name)
+    End Sub
+
+    Friend Sub ApplyGridConfiguration(grid As Object, title As Object)
+        AddSharedHandler(grid, title)
+    End Sub
+
+    Friend Sub ResetGridConfiguration(grid As Object, workbook As Object)
+        RemoveSharedHandler(grid, workbook)
+    End Sub
+
+    Friend Sub UpdateGridSelection(grid As Object, rows As Integer, cols As Integer)
+        ApplyRowRange(grid, rows, cols)
+    End Sub
+
+    Friend Sub UpdateGridLayout(grid As Object, rows As Integer, cols As Integer)
+        ApplyColumnRange(grid, rows, cols)
+    End Sub
+#End Region
+
 End Module
 End Namespace

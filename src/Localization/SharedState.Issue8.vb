@@ -72,5 +72,15 @@ Partial Module SharedState
     Public TitleText3 As String = ""
     Public TitleText4 As String = ""
     Public UnitCaption As String = ""
+    Public StepText As String = ""
+    Public StartText As String = ""
+    Public TopValueText As String = ""
+    Public SideValueText As String = ""
+    Public SecondRowHeaderText As String = ""
+    Public PeriodCountText As String = ""
+    Public FirstRowHeaderText As String = ""
+    Public FirstColumnHeaderText As String = ""
+    Public EndeText As String = ""
+    Public CornerHeaderText As String = ""
 End Module
 End Namespace

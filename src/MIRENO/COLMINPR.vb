@@ -4,11 +4,7 @@ Namespace PMT
 Partial Public Class COLMINPR
     Inherits Form
 
-    Dim _columnWidths() As Single
-    Dim _columnSpacings() As Single
-    Dim _columnCount As Integer
-    Dim _currentPeriod As Integer
-    Private Sub HandleZoomKeyPress(ByVal a As Object, ByVal b As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(ByVal a As Object, ByVal b As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim oSize As Single
         Dim ch As Char
         ' Escape is let through so the form's own handling of it is not affected.
@@ -40,7 +36,7 @@ Partial Public Class COLMINPR
                 End With
         End Select
     End Sub
-    Private Sub COLMINPR_Shown(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub COLMINPR_Shown(ByVal a As Object, ByVal b As System.EventArgs) Handles Me.Shown
         Dim cr As CellRange
         Dim oC As Control
         Geometry.UiDefaults.ReportTitle = ""

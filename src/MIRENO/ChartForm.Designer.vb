@@ -46,13 +46,6 @@ Partial Class ChartForm
     Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
-    Private XValues As Single()
-    Private YValues As Single()
-    Private MaxValues As Single()
-    Private MinValues As Single()
-    Private AverageValues As Single()
-    Private ZValues As Single()
-    Private PointIndexes As Integer()
     Private _currentScale As Single
     Private _valueCount As Integer
     Private _columnCount As Integer

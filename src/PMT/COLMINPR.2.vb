@@ -4,12 +4,8 @@ Namespace PMT
 Partial Public Class COLMINPR
     Inherits System.Windows.Forms.Form
 
-    Private _interestRate As Single
-    Private _presentValue As Single
-    Private _columnCount As Integer
-    Private _currentPeriod As Integer
 
-    Private Sub RunNextStep(sender As Object, e As EventArgs)
+    Private Sub RunNextStep(sender As Object, e As EventArgs) Handles Button1.Click
         Dim idx As Integer
         Dim colIndex As Integer
         Dim rowIndex As Integer
@@ -135,7 +131,7 @@ Partial Public Class COLMINPR
         End If
     End Sub
 
-    Private Sub ValidateCellEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub ValidateCellEdit(sender As Object, e As ValidateEditEventArgs) Handles Pmat.ValidateEdit
         ' Only column 1 below row 2 and row 2 right of column 2 accept edits. Every other cell,
         ' including the computed ones, cancels the edit.
         If GetValidateCol(e) = 1 And GetValidateRow(e) > 2 Then
@@ -147,7 +143,7 @@ Partial Public Class COLMINPR
         SetEditCancel(e, True)
     End Sub
 
-    Private Sub ApplyCellStyles(sender As Object, e As EventArgs)
+    Private Sub ApplyCellStyles(sender As Object, e As EventArgs) Handles NTbox.LostFocus
         Dim range As CellRange
 
         ' The size entry is kept between 2 and 50 inclusive, and the grid is restyled only inside
@@ -169,15 +165,15 @@ Partial Public Class COLMINPR
         End If
     End Sub
 
-    Private Sub ConfigureFlexGrid(sender As Object, e As EventArgs)
+    Private Sub ConfigureFlexGrid(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyGridConfiguration(CType(GetContextMenuSource(GetContextMenuStrip1(Me)), C1FlexGrid), GetString(2540))
     End Sub
 
-    Private Sub ResetFlexGrid(sender As Object, e As EventArgs)
+    Private Sub ResetFlexGrid(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ResetGridConfiguration(CType(GetContextMenuSource(GetContextMenuStrip1(Me)), C1FlexGrid), GetString(2540))
     End Sub
 
-    Private Sub RefreshGridSelection(sender As Object, e As EventArgs)
+    Private Sub RefreshGridSelection(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -190,7 +186,7 @@ Partial Public Class COLMINPR
         UpdateGridSelection(CType(GetContextMenuSource(GetContextMenuStrip1(Me)), C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub RefreshGridLayout(sender As Object, e As EventArgs)
+    Private Sub RefreshGridLayout(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 

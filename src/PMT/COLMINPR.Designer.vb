@@ -2,7 +2,6 @@ Namespace PMT
 Partial Class COLMINPR
     Inherits System.Windows.Forms.Form
 
-    Private _components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -189,6 +188,5 @@ Partial Class COLMINPR
 
     End Sub
 
-    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
 End Class
 End Namespace

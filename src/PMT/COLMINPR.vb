@@ -6,20 +6,6 @@ Namespace PMT
 Partial Public Class COLMINPR
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents EndeToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
-    Friend WithEvents C1Sizer1 As C1.Win.C1Sizer.C1Sizer
-    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents lblAnzahlPerioden As System.Windows.Forms.Label
-    Friend WithEvents NTbox As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
-    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
-    Friend WithEvents KopierenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents Pmat As C1.Win.C1FlexGrid.C1FlexGrid
 
     Private _columnWidths(50) As Single
     Private _columnSpacings(50) As Single

@@ -106,4 +106,35 @@ Public Class Issue8Tests
     End Sub
 #End Region
 
+#Region "COLMINPR (period × period allocation, step by step)"
+    <Fact>
+    Public Sub ColMinPrStepsThroughThePeriods()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetColMinPr), PMT.COLMINPR)
+        Try
+            ' Six periods (the form's default): demands in row 2, capacities in column 1.
+            Assert.Equal(9, f.Pmat.Rows.Count)
+            Dim demand = {60, 110, 50, 170, 40, 110}
+            Dim capacity = {100, 120, 100, 200, 100, 150}
+            For p = 1 To 6
+                f.Pmat(2, p + 2) = CStr(demand(p - 1))
+                f.Pmat(p + 2, 1) = CStr(capacity(p - 1))
+            Next
+            ' Every capacity covers its own period's demand: each step puts the demand on the
+            ' diagonal and books it in column 2 of its row.
+            For p = 1 To 6
+                f.Button1.PerformClick()
+                Assert.Equal(CStr(demand(p - 1)), CStr(f.Pmat(p + 2, p + 2)))
+                Assert.Equal(CStr(demand(p - 1)), CStr(f.Pmat(p + 2, 2)))
+            Next
+            ' After the last period the button offers a new start; the next click resets the grid.
+            Assert.Equal(Helpers.FlexGridHelpers.GetString(5418), f.Button1.Text)
+            f.Button1.PerformClick()
+            Assert.Null(f.Pmat(3, 3))
+            Assert.Equal("60", CStr(f.Pmat(2, 3)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
