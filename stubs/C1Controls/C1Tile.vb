@@ -1267,10 +1267,6 @@ Namespace Global.C1.Win.C1Tile
             Invalidate()
         End Sub
 
-        Private Function HeaderFont() As Font
-            Return _groupFont
-        End Function
-
         Private Sub EnsureLayout()
             If _layoutValid Then Return
             _layoutValid = True

@@ -222,8 +222,9 @@ Namespace Global.WIBUKEYLib
 
     ''' <summary>
     ''' The added entry of a missing box. Its value (and remaining time) is 0; it converts to a
-    ''' number through IConvertible so that late-bound comparisons and assignments with numbers
-    ''' (Option Strict Off callers) see 0, i.e. "no time left".
+    ''' number (IConvertible, CType to Long, = and &lt;&gt; with numbers) so that late-bound
+    ''' comparisons and assignments with numbers (Option Strict Off callers) see 0, i.e. "no time
+    ''' left".
     ''' </summary>
     Friend NotInheritable Class NoAddedEntry
         Implements IAddedEntry, IConvertible
@@ -237,6 +238,28 @@ Namespace Global.WIBUKEYLib
         Public Overrides Function ToString() As String
             Return "0"
         End Function
+
+        ' Late-bound "UsedAddedEntry = 65535" (Option Strict Off callers) looks for these operators;
+        ' "restlaufzeit = UsedAddedEntry" (to Long) goes through IConvertible or the conversion.
+        Public Shared Widening Operator CType(entry As NoAddedEntry) As Long
+            Return 0
+        End Operator
+
+        Public Shared Operator =(entry As NoAddedEntry, value As Long) As Boolean
+            Return value = 0
+        End Operator
+
+        Public Shared Operator <>(entry As NoAddedEntry, value As Long) As Boolean
+            Return value <> 0
+        End Operator
+
+        Public Shared Operator =(value As Long, entry As NoAddedEntry) As Boolean
+            Return value = 0
+        End Operator
+
+        Public Shared Operator <>(value As Long, entry As NoAddedEntry) As Boolean
+            Return value <> 0
+        End Operator
 
         Public Function GetTypeCode() As TypeCode Implements IConvertible.GetTypeCode
             Return TypeCode.Int32
