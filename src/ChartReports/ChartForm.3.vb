@@ -187,7 +187,7 @@ Namespace PMT
             LateSetMember(averageSeries, Nothing, GetResourceObject(51016), New Object() {ResourceKeys.CellText.SecondSeriesName}, Nothing, Nothing)
             chart.Series.Add(CType(averageSeries, Series))
 
-            SetChartTitleContent(GetChartHeader(GetChartView(Me)), ConcatStringArray(New String() {CStr(ResourceKeys.CellText.FirstSeriesName), CStr(GetResourceObject(2248)), CStr(ResourceKeys.CellText.HeaderMiddleText), CStr(GetResourceObject(2248)), CStr(ResourceKeys.CellText.SecondSeriesName)}))
+            SetChartTitleContent(GetFlexChartHeader(GetChartView(Me)), ConcatStringArray(New String() {CStr(ResourceKeys.CellText.FirstSeriesName), CStr(GetResourceObject(2248)), CStr(ResourceKeys.CellText.HeaderMiddleText), CStr(GetResourceObject(2248)), CStr(ResourceKeys.CellText.SecondSeriesName)}))
             SetContextMenu(chart, GetChartContextMenu(Me))
             SetControlMargin(chart, New Padding(50))
             SetLegendPosition(GetChartLegend(chart), CType(3, C1.Chart.Position))

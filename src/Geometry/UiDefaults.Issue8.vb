@@ -10,5 +10,7 @@ Partial Module UiDefaults
     Public MaximizeWindows As Boolean
     Public CurrentScreenName As Object = ""
     Public ReportTitle As Object = ""
+    Public MaximizeForms As Boolean
+    Public CurrentFormKey As Object = ""
 End Module
 End Namespace

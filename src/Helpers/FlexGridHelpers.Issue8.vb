@@ -38,7 +38,7 @@ Partial Module FlexGridHelpers
 #Region "Forms and controls"
     ''' <summary>Places and sizes a module form as the program does (pomall.Zentrier).</summary>
     Friend Sub ExecuteHelperAction(form As Object)
-        'PENDING-POMALL PMT.pomall.Zentrier(form)
+        PMT.pomall.Zentrier(form)
     End Sub
 
     Friend Sub DisposeResource(form As Object)
@@ -287,22 +287,22 @@ Partial Module FlexGridHelpers
 
     ''' <summary>Prints a grid (pomall.fgDrucken).</summary>
     Friend Sub AddSharedHandler(grid As Object, title As Object)
-        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+        PMT.pomall.fgDrucken(grid, title)
     End Sub
 
     ''' <summary>Saves a grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
     Friend Sub RemoveSharedHandler(grid As Object, workbook As Object)
-        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
 
     ''' <summary>Copies a grid's rows × columns to the clipboard (pomall.fgKopieren).</summary>
     Friend Sub ApplyRowRange(grid As Object, rows As Integer, cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+        PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
     ''' <summary>Copies a grid's rows × columns to the clipboard as a TeX table (pomall.fgKopierenTex).</summary>
     Friend Sub ApplyColumnRange(grid As Object, rows As Integer, cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
     Friend Sub RunHelperFirst(grid As Object, title As Object)
         AddSharedHandler(grid, title)
@@ -684,12 +684,12 @@ Partial Module FlexGridHelpers
 
     ''' <summary>Caps an entry at its maximum, with the program's message (pomall.MaxMeld).</summary>
     Friend Sub LimitInputToMaximum(control As Object, maximum As Integer, name As Object)
-        'PENDING-POMALL PMT.pomall.MaxMeld(control, maximum, name)
+        PMT.pomall.MaxMeld(control, maximum, name)
     End Sub
 
     ''' <summary>Raises an entry to its minimum, with the program's message (pomall.MinMeld).</summary>
     Friend Sub LimitInputToMinimum(control As Object, minimum As Integer, name As Object)
-        'PENDING-POMALL PMT.pomall.MinMeld(control, minimum, name)
+        PMT.pomall.MinMeld(control, minimum, name)
     End Sub
 
     Friend Sub ApplyGridConfiguration(grid As Object, title As Object)
@@ -706,6 +706,152 @@ Partial Module FlexGridHelpers
 
     Friend Sub UpdateGridLayout(grid As Object, rows As Integer, cols As Integer)
         ApplyColumnRange(grid, rows, cols)
+    End Sub
+#End Region
+
+#Region "Karmarkar screens"
+    Friend Function LookupObject(index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function ComputeSingleValue(value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function DoubleToString(a As Double) As String
+        Return CStr(a)
+    End Function
+
+    Friend Sub ForwardExternalNotify(form As Object)
+        ExecuteHelperAction(form)
+    End Sub
+
+    Friend Sub ForwardExternalClose(chart As Object)
+        ExecuteHelperCleanup(chart)
+    End Sub
+
+    Friend Sub AddControlKeyPressHandler2(control As Object, handler As KeyPressEventHandler)
+        AddHandler DirectCast(control, Control).KeyPress, handler
+    End Sub
+
+    Friend Function GetTableLayoutControls(panel As Object) As Control.ControlCollection
+        Return DirectCast(panel, Control).Controls
+    End Function
+
+    Friend Sub SetSizerSplitterWidth(sizer As Object, value As Integer)
+        DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).SplitterWidth = value
+    End Sub
+
+    Friend Function GetDefaultHighlightColor() As Color
+        Return Color.Red
+    End Function
+
+    Friend Function GetSystemWindowColor() As Color
+        Return SystemColors.Window
+    End Function
+
+    Friend Function GetFlexGridColumns(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Cols
+    End Function
+
+    Friend Function GetFlexGridRows(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Rows
+    End Function
+
+    Friend Function GetFlexGridFont(grid As Object) As Object
+        Return DirectCast(grid, Control).Font
+    End Function
+
+    Friend Sub SetFlexGridFont(grid As Object, value As Object)
+        DirectCast(grid, Control).Font = DirectCast(value, Font)
+    End Sub
+
+    Friend Function GetFlexGridStyles(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Styles
+    End Function
+
+    Friend Function GetFlexGridCellRange(grid As Object, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(r1, c1, r2, c2)
+    End Function
+
+    Friend Sub SetFlexGridCell(grid As Object, row As Integer, col As Integer, value As Object)
+        DirectCast(grid, C1FlexGridBase)(row, col) = value
+    End Sub
+
+    Friend Sub SetFlexGridAllowSorting(grid As Object, value As AllowSortingEnum)
+        DirectCast(grid, C1FlexGridBase).AllowSorting = value
+    End Sub
+
+    Friend Sub SetFlexGridAllowEditing(grid As Object, value As Boolean)
+        DirectCast(grid, C1FlexGridBase).AllowEditing = value
+    End Sub
+
+    Friend Sub SetFlexGridHighLight(grid As Object, value As HighLightEnum)
+        DirectCast(grid, C1FlexGridBase).HighLight = value
+    End Sub
+
+    Friend Sub SetRowCollectionCount(rows As Object, value As Integer)
+        DirectCast(rows, RowCollection).Count = value
+    End Sub
+
+    Friend Sub SetRowCollectionFixed(rows As Object, value As Integer)
+        DirectCast(rows, RowCollection).Fixed = value
+    End Sub
+
+    Friend Sub SetColumnCollectionCount(cols As Object, value As Integer)
+        DirectCast(cols, ColumnCollection).Count = value
+    End Sub
+
+    Friend Sub SetColumnCollectionFixed(cols As Object, value As Integer)
+        DirectCast(cols, ColumnCollection).Fixed = value
+    End Sub
+
+    Friend Function GetColumnCollectionCount(cols As Object) As Integer
+        Return DirectCast(cols, ColumnCollection).Count
+    End Function
+
+    Friend Function GetColumnAt2(cols As Object, index As Integer) As Object
+        Return DirectCast(cols, ColumnCollection).Item(index)
+    End Function
+
+    Friend Function GetCellStyleBorder(style As Object) As Object
+        Return DirectCast(style, CellStyle).Border
+    End Function
+
+    Friend Function GetCellStyleNormal(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Normal
+    End Function
+
+    Friend Function GetCellStyleEmptyArea(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).EmptyArea
+    End Function
+
+    Friend Function GetCellStyleFixed(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Fixed
+    End Function
+
+    Friend Function GetCellStyleEditor(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Editor
+    End Function
+
+    Friend Sub SetHelperValuePair(grid As Object, title As Object)
+        AddSharedHandler(grid, title)
+    End Sub
+
+    Friend Sub InvokeHelperOperation(grid As Object, workbook As Object)
+        RemoveSharedHandler(grid, workbook)
+    End Sub
+
+    Friend Sub ApplyHelperRange(grid As Object, rows As Integer, cols As Integer)
+        ApplyRowRange(grid, rows, cols)
+    End Sub
+
+    Friend Sub ApplyHelperSpan(grid As Object, rows As Integer, cols As Integer)
+        ApplyColumnRange(grid, rows, cols)
+    End Sub
+
+    Friend Sub ExecutePrintControl(printer As Object, scale As C1.Chart.Printing.ChartPrinter.PrintScale)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).Print(scale)
     End Sub
 #End Region
 

@@ -26,7 +26,7 @@ Partial Public Class BstMeng
     besthb = Nothing
     '~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~~
     Try
-      SetChartTitleContent(GetChartHeader(flex), Localization.SharedState.ChartHeaderText)
+      SetChartTitleContent(GetFlexChartHeader(flex), Localization.SharedState.ChartHeaderText)
       SetContextMenuStrip(flex, GetSecondContextMenu(Me))
       flex.Series.Add(ser)
       SetControlMargin(flex, New System.Windows.Forms.Padding(50))

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class ChartGridForm2
     Inherits System.Windows.Forms.Form
 
-    Private Sub InitializeControls(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub InitializeControls(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim ctl As Control
         Dim grid As C1FlexGrid
         Dim headerRange As CellRange

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class ChartGridForm2
         Inherits System.Windows.Forms.Form
 
-        Private Sub HandleCalculate(sender As Object, e As EventArgs)
+        Private Sub HandleCalculate(sender As Object, e As EventArgs) Handles Button1.Click
             Dim line As String = ""
 
             Periods = ComputeSingleValue(GetTextBoxText(GetPanel(Me)))

@@ -14,13 +14,13 @@ Partial Class ChartGridForm2
         End If
     End Sub
 
-    Private Sub SyncChartWidthOnResize(sender As Object, e As EventArgs)
+    Private Sub SyncChartWidthOnResize(sender As Object, e As EventArgs) Handles Me.Resize
         ' Column 0 is stretched to the grid's client width after every resize, so the single
         ' column always fills the grid.
         list2.Cols(0).Width = list2.ClientSize.Width
     End Sub
 
-    Private Sub OnSizerLayoutChanged(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerLayoutChanged(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         list2.Cols(0).Width = list2.ClientSize.Width
     End Sub
 
@@ -46,15 +46,15 @@ Partial Class ChartGridForm2
         list2.Rows.Count = 1
     End Sub
 
-    Private Sub SetupGridLayout(sender As Object, e As EventArgs)
+    Private Sub SetupGridLayout(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         SetHelperValuePair(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LookupObject(2540))
     End Sub
 
-    Private Sub ResetGridLayout(sender As Object, e As EventArgs)
+    Private Sub ResetGridLayout(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         InvokeHelperOperation(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LookupObject(2540))
     End Sub
 
-    Private Sub FillGridData(sender As Object, e As EventArgs)
+    Private Sub FillGridData(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' For any other source control both counts stay 0, and 0 is what gets passed on.
@@ -65,7 +65,7 @@ Partial Class ChartGridForm2
         ApplyHelperRange(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub RefreshGridData(sender As Object, e As EventArgs)
+    Private Sub RefreshGridData(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = LookupObject(32454) Then
@@ -133,15 +133,15 @@ Partial Class ChartGridForm2
         ExecutePrintControl(printer, scale)
     End Sub
 
-    Private Sub OnSaveChartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 

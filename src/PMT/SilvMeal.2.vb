@@ -37,7 +37,7 @@ Partial Public Class SilvMeal
 
         chart = GetChartView(Me)
         ClearChartSeries(CType(chart, C1.Win.Chart.FlexChart).Series)
-        SetChartTitleContent(GetChartHeader(chart), ConcatenateStrings(New String() {Localization.SharedState.TitleText1, CreateLookupValue(2248), Localization.SharedState.TitleText2, CreateLookupValue(2248), Localization.SharedState.TitleText3, CreateLookupValue(276698), Localization.SharedState.TitleText4}))
+        SetChartTitleContent(GetFlexChartHeader(chart), ConcatenateStrings(New String() {Localization.SharedState.TitleText1, CreateLookupValue(2248), Localization.SharedState.TitleText2, CreateLookupValue(2248), Localization.SharedState.TitleText3, CreateLookupValue(276698), Localization.SharedState.TitleText4}))
 
         SetGridCellValue(GetFirstList(Me), 1, 0, ConcatenateTwoStrings(Localization.SharedState.HeaderText1, CreateLookupValue(276720)))
         SetGridCellValue(GetFirstList(Me), 1, 1, ConcatenateTwoStrings(Localization.SharedState.HeaderText2, CreateLookupValue(276728)))
@@ -80,7 +80,7 @@ Partial Public Class SilvMeal
 
         chart = GetChartView(Me)
         ClearChartSeries(CType(chart, C1.Win.Chart.FlexChart).Series)
-        SetChartTitleContent(GetChartHeader(chart), ConcatenateStrings(New String() {Localization.SharedState.TitleText1, CreateLookupValue(2248), Localization.SharedState.TitleText2, CreateLookupValue(2248), Localization.SharedState.TitleText3, CreateLookupValue(276742), Localization.SharedState.TitleText4}))
+        SetChartTitleContent(GetFlexChartHeader(chart), ConcatenateStrings(New String() {Localization.SharedState.TitleText1, CreateLookupValue(2248), Localization.SharedState.TitleText2, CreateLookupValue(2248), Localization.SharedState.TitleText3, CreateLookupValue(276742), Localization.SharedState.TitleText4}))
 
         SetGridCellValue(GetFirstList(Me), 1, 0, CreateLookupValue(7742))
         SetGridCellValue(GetFirstList(Me), 1, 1, CreateLookupValue(276618))

@@ -39,7 +39,7 @@ Partial Public Class SilvMeal
         End If
 
         If IsToolStripMenuItemChecked(GetSilverMealMenuItem(Me)) Then
-            SetChartTitleContent(GetChartHeader(GetChartView(Me)), ResourceKeys.CellText.DemandLabel & CreateLookupValue(2248) & ResourceKeys.CellText.MethodLabel & CreateLookupValue(2248) & ResourceKeys.CellText.LotSizeLabel & CreateLookupValue(276742) & ResourceKeys.CellText.ChartSubtitle)
+            SetChartTitleContent(GetFlexChartHeader(GetChartView(Me)), ResourceKeys.CellText.DemandLabel & CreateLookupValue(2248) & ResourceKeys.CellText.MethodLabel & CreateLookupValue(2248) & ResourceKeys.CellText.LotSizeLabel & CreateLookupValue(276742) & ResourceKeys.CellText.ChartSubtitle)
             ' _lastIndex of -1 means no period has been accepted yet. Each first-period branch
             ' sets it to 0.
             If _lastIndex = -1 Then
@@ -151,7 +151,7 @@ Partial Public Class SilvMeal
         End If
 
         If IsToolStripMenuItemChecked(GetGroffMenuItem(Me)) Then
-            SetChartTitleContent(GetChartHeader(GetChartView(Me)), ResourceKeys.CellText.DemandLabel & CreateLookupValue(2248) & ResourceKeys.CellText.MethodLabel & CreateLookupValue(2248) & ResourceKeys.CellText.LotSizeLabel & CreateLookupValue(276698) & ResourceKeys.CellText.ChartSubtitle)
+            SetChartTitleContent(GetFlexChartHeader(GetChartView(Me)), ResourceKeys.CellText.DemandLabel & CreateLookupValue(2248) & ResourceKeys.CellText.MethodLabel & CreateLookupValue(2248) & ResourceKeys.CellText.LotSizeLabel & CreateLookupValue(276698) & ResourceKeys.CellText.ChartSubtitle)
             ' The Groff limit is 2 * per-lot cost / h, e.g. 2 * 100 / 1 = 200. It is recomputed on
             ' every call.
             _unitCost = 2.0F * _dragStartY / _dragStartX
@@ -240,7 +240,7 @@ Partial Public Class SilvMeal
         End If
 
         If IsToolStripMenuItemChecked(GetSlidingLotSizeMenuItem(Me)) Then
-            SetChartTitleContent(GetChartHeader(GetChartView(Me)), ResourceKeys.CellText.DemandLabel & CreateLookupValue(2248) & ResourceKeys.CellText.MethodLabel & CreateLookupValue(2248) & ResourceKeys.CellText.LotSizeLabel & CreateLookupValue(276576) & ResourceKeys.CellText.ChartSubtitle)
+            SetChartTitleContent(GetFlexChartHeader(GetChartView(Me)), ResourceKeys.CellText.DemandLabel & CreateLookupValue(2248) & ResourceKeys.CellText.MethodLabel & CreateLookupValue(2248) & ResourceKeys.CellText.LotSizeLabel & CreateLookupValue(276576) & ResourceKeys.CellText.ChartSubtitle)
             If _lastIndex = -1 Then
                 _columnIndex = 1
                 _clickCount = _columnIndex

@@ -137,4 +137,48 @@ Public Class Issue8Tests
     End Sub
 #End Region
 
+#Region "ChartGridForm2 (Karmarkar, one product, M/M/1 with setup)"
+    <Fact>
+    Public Sub KarmarkarOneProductGivesUtilisationAndLeadTimeCurve()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetKarGg1), PMT.ChartGridForm2)
+        Try
+            ' Demand 2, production rate 5, setup time 1, lot 10: lots arrive at 2/10 = 0.2, one
+            ' lot takes 1 + 10/5 = 3, utilisation 0.2·3 = 0.6.
+            f.Bedarf.Text = "2"
+            f.QuantityBox.Text = "5"
+            f.txtRuestzeit.Text = "1"
+            f.txtLosgroesse.Text = "10"
+            f.Button1.PerformClick()
+            Assert.Equal(0.2, CDbl(Field(Of Single)(f, "Numerator")), 5)
+            Assert.Equal(1 / 3, CDbl(Field(Of Single)(f, "Denominator")), 5)
+            Assert.Equal(0.6, CDbl(Field(Of Single)(f, "Ratio")), 5)
+            Assert.True(f.list2.Rows.Count > 10)
+            ' Lead time T(Q) = (1 + Q/5)/(1 - 0.4 - 2/Q) over 51 lots from 1.1·Qmin to 3·Q*; its
+            ' minimum is at Q* = 2·(1 + 1/sqrt(0.4))/0.6 = 8.60, T(Q*) = 7.40.
+            Dim curve = f.FlexChart1.Series(0)
+            Assert.Equal(51, curve.GetValues(0).Length)
+            Assert.InRange(curve.GetValues(0).Min(), 7.4, 7.42)
+            Assert.InRange(curve.GetValues(1).Max(), 26.24, 26.27)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub KarmarkarOneProductIgnoresANonPositiveLot()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetKarGg1), PMT.ChartGridForm2)
+        Try
+            f.Bedarf.Text = "2"
+            f.QuantityBox.Text = "5"
+            f.txtRuestzeit.Text = "1"
+            f.txtLosgroesse.Text = "0"
+            Dim rows = f.list2.Rows.Count
+            f.Button1.PerformClick()
+            Assert.Equal(rows, f.list2.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
