@@ -3,7 +3,7 @@ Namespace PMT
     Partial Public Class MainForm2
         Inherits Form
 
-        Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs)
+        Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
             Dim ro As Single
             Dim symb As Char
             Dim systemGrid, resultGrid, productGrid As C1FlexGrid

@@ -8,7 +8,7 @@ Partial Public Class MainForm2
     ''' Runs once when the form loads: styles the three grids, scales fonts to Scale10, then loads
     ''' scenario 1 and calls AutoSizeColumns.
     ''' </summary>
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         Dim c As Integer
         Dim ff As Control
@@ -80,7 +80,7 @@ Partial Public Class MainForm2
         End With
 
         With ProductGrid
-            ProductGrid(0, 0) = 4732
+            ProductGrid(0, 0) = BoxValue(4732)
             .Cols.Count = 1
             .Rows.Count = 1
             .Cols.Fixed = 0

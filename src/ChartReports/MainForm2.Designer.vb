@@ -38,15 +38,6 @@ Partial Class MainForm2
     Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
 
     Private _columnCount As Integer
-    Private _floatSeriesOne As Single()
-    Private _floatSeriesTwo As Single()
-    Private _baseValues As Single()
-    Private _baseValues2 As Single()
-    Private _divisorValues As Single()
-    Private _floatSeriesSix As Single()
-    Private _floatSeriesSeven As Single()
-    Private _balanceSteps As Single()
-    Private _floatSeriesNine As Single()
     Private _offsetX As Single
     Private _denominator As Single
 End Class

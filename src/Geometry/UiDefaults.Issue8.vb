@@ -12,5 +12,6 @@ Partial Module UiDefaults
     Public ReportTitle As Object = ""
     Public MaximizeForms As Boolean
     Public CurrentFormKey As Object = ""
+    Public ActiveFormId As Integer
 End Module
 End Namespace

@@ -855,5 +855,123 @@ Partial Module FlexGridHelpers
     End Sub
 #End Region
 
+#Region "Karmarkar, several products"
+    Friend Function BoxValue(index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Sub SetGridCell(grid As Object, row As Integer, col As Integer, value As Object)
+        DirectCast(grid, C1FlexGridBase)(row, col) = value
+    End Sub
+
+    Friend Function GetGridColumns(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Cols
+    End Function
+
+    Friend Function GetGridColumn(cols As Object, index As Integer) As Object
+        Return DirectCast(cols, ColumnCollection).Item(index)
+    End Function
+
+    Friend Sub SetGridRowCount(rows As Object, value As Integer)
+        DirectCast(rows, RowCollection).Count = value
+    End Sub
+
+    Friend Sub SetGridColumnCount(cols As Object, value As Integer)
+        DirectCast(cols, ColumnCollection).Count = value
+    End Sub
+
+    Friend Sub SetButtonBaseText(target As Object, value As Object)
+        DirectCast(target, ButtonBase).Text = CStr(value)
+    End Sub
+
+    Friend Function GetGridEditor(grid As Object) As Control
+        Return DirectCast(grid, C1FlexGridBase).Editor
+    End Function
+
+    Friend Function GetEditorText(editor As Object) As String
+        Return DirectCast(editor, Control).Text
+    End Function
+
+    Friend Function GetContextSourceControl(menu As Object) As Object
+        Return DirectCast(menu, ContextMenuStrip).SourceControl
+    End Function
+
+    Friend Sub SetControlError(provider As Object, control As Object, message As Object)
+        DirectCast(provider, ErrorProvider).SetError(DirectCast(control, Control), CStr(message))
+    End Sub
+
+    Friend Function ConcatThreeStrings(first As Object, second As Object, third As Object) As Object
+        Return CStr(first) & CStr(second) & CStr(third)
+    End Function
+
+    Friend Function CharToText(ByVal value As Char) As Object
+        Return CStr(value)
+    End Function
+
+    Friend Function ConvertToInteger(value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Function ParseFloatText(value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function RaiseToPower(value As Double, power As Double) As Double
+        Return Math.Pow(value, power)
+    End Function
+
+    Friend Function FindSubstringIndex(text As Object, value As Object) As Integer
+        Return CStr(text).IndexOf(CStr(value))
+    End Function
+
+    Friend Function GetValidateColumn(e As Object) As Integer
+        Return DirectCast(e, ValidateEditEventArgs).Col
+    End Function
+
+    Friend Sub SetValidateCancel(e As Object, value As Boolean)
+        DirectCast(e, ValidateEditEventArgs).Cancel = value
+    End Sub
+
+    Friend Function GetEventRow(e As Object) As Integer
+        Return DirectCast(e, RowColEventArgs).Row
+    End Function
+
+    Friend Function GetEventColumn(e As Object) As Integer
+        Return DirectCast(e, RowColEventArgs).Col
+    End Function
+
+    Friend Sub ClearGrid(ByVal target As Object, ByVal flags As ClearFlags)
+        DirectCast(target, C1FlexGridBase).Clear(flags)
+    End Sub
+
+    Friend Sub ActivateControl(target As Object)
+        DirectCast(target, Control).Select()
+    End Sub
+
+    Friend Sub ShowHelpWithNavigator(parent As Object, url As Object, navigator As HelpNavigator, param As Object)
+        Help.ShowHelp(DirectCast(parent, Control), CStr(url), navigator, param)
+    End Sub
+
+    Friend Sub RunGridOperation(form As Object)
+        ExecuteHelperAction(form)
+    End Sub
+
+    Friend Sub StyleGridControl(grid As Object, title As Object)
+        AddSharedHandler(grid, title)
+    End Sub
+
+    Friend Sub LinkGridControl(grid As Object, workbook As Object)
+        RemoveSharedHandler(grid, workbook)
+    End Sub
+
+    Friend Sub ApplyGridRowSetting(grid As Object, rows As Integer, cols As Integer)
+        ApplyRowRange(grid, rows, cols)
+    End Sub
+
+    Friend Sub ApplyGridColumnSetting(grid As Object, rows As Integer, cols As Integer)
+        ApplyColumnRange(grid, rows, cols)
+    End Sub
+#End Region
+
 End Module
 End Namespace

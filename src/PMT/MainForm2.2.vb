@@ -2,9 +2,8 @@ Namespace PMT
     Partial Public Class MainForm2
         Inherits Form
 
-        Private _offsetX As Single
 
-        Private Sub NextStep_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub NextStep_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim row As Integer
             Dim sumWeighted As Single, sumSquares As Single, product As Single
             Dim line As String
@@ -149,15 +148,15 @@ Namespace PMT
 
         Public Sub HilfeAufrufen()
             Dim helpPath As String = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(24520)))
-            ShowHelpTopic(Me, helpPath)
+            ShowControlHelp(Me, helpPath)
         End Sub
 
-        Private Overloads Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As HelpEventArgs)
+        Private Overloads Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As HelpEventArgs) Handles Me.HelpRequested
             Dim helpPath As String
             ' When the helper is not ready, help falls back to the content topic with a topic id.
             If Helpers.FlexGridHelpers.IsReady Then
                 helpPath = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(24520)))
-                ShowHelpTopic(Me, helpPath)
+                ShowControlHelp(Me, helpPath)
             Else
                 ShowHelpWithNavigator(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, BoxValue(123496))
             End If

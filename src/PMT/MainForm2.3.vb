@@ -16,7 +16,7 @@ Partial Public Class MainForm2
     End Sub
 
 
-    Private Sub AutoSizeColumns(sender As Object, e As EventArgs)
+    Private Sub AutoSizeColumns(sender As Object, e As EventArgs) Handles Me.Resize
         Dim col_count As Integer
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
         Dim last_col As Integer
@@ -57,11 +57,11 @@ Partial Public Class MainForm2
     ''' <summary>
     ''' Column widths are recalculated on every sizer resize so the grids keep filling their space.
     ''' </summary>
-    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub RefreshRowSummary(sender As Object, e As RowColEventArgs)
+    Private Sub RefreshRowSummary(sender As Object, e As RowColEventArgs) Handles ergeb.BeforeEdit
 
         Dim RowL As String
         Dim row_count As Integer
@@ -136,21 +136,21 @@ Partial Public Class MainForm2
 
     End Sub
 
-    Private Sub ConfigureGridLimits(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ConfigureGridLimits(ByVal sender As Object, ByVal e As EventArgs) Handles NPbox.LostFocus
         _columnCount = ConvertToInteger(GetTextBoxText(GetNPbox(Me)))
 
         ' Only 2 to 10 is accepted. Out-of-range input is replaced by the nearest limit instead of
         ' rebuilding the grids.
         If _columnCount < 2 Then
-            SetGridCellValue(GetNPbox(Me), 2, BoxValue(2334))
+            LimitInputToMinimum(GetNPbox(Me), 2, BoxValue(2334))
         ElseIf _columnCount > 10 Then
-            SetGridCellOption(GetNPbox(Me), 10, BoxValue(2334))
+            LimitInputToMaximum(GetNPbox(Me), 10, BoxValue(2334))
         Else
             InitializeGridLayout()
         End If
     End Sub
 
-    Private Sub ValidateCellEdit(ByVal sender As Object, ByVal e As ValidateEditEventArgs)
+    Private Sub ValidateCellEdit(ByVal sender As Object, ByVal e As ValidateEditEventArgs) Handles glsys.ValidateEdit
         Dim row As Integer
         Dim col As Integer
 
@@ -188,16 +188,16 @@ Partial Public Class MainForm2
         End If
     End Sub
 
-    Private Sub ApplyGridStyle(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyGridStyle(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ' CType throws if the menu's source control is not a FlexGrid.
         StyleGridControl(CType(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), BoxValue(2540))
     End Sub
 
-    Private Sub ResetGridStyle(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ResetGridStyle(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         LinkGridControl(CType(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), BoxValue(2540))
     End Sub
 
-    Private Sub RecalculateCell(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RecalculateCell(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 

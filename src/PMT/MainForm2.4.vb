@@ -19,7 +19,7 @@ Namespace PMT
 Partial Public Class MainForm2
     Inherits Form
 
-    Private Sub MainFormLoad(sender As Object, e As EventArgs)
+    Private Sub MainFormLoad(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 

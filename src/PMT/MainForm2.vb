@@ -2,11 +2,6 @@ Namespace PMT
     Partial Public Class MainForm2
         Inherits System.Windows.Forms.Form
 
-        Friend WithEvents glsys As C1.Win.C1FlexGrid.C1FlexGrid
-        Friend WithEvents ergeb As C1.Win.C1FlexGrid.C1FlexGrid
-        Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
-
-        Private _columnCount As Integer
         ''' <summary>
         ''' Arrays declared with upper bound 10 hold indices 0 to 10. Only 1 to _columnCount are
         ''' used, so _columnCount must stay at 10 or below.
@@ -20,7 +15,6 @@ Namespace PMT
         Private _floatSeriesSeven(10) As Single
         Private _balanceSteps(10) As Single
         Private _floatSeriesNine(10) As Single
-        Private _denominator As Single
 
         Public Sub New()
             InitializeComponent()
@@ -40,7 +34,7 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub HandleFormLoad2(sender As Object, e As EventArgs)
+        Private Sub HandleFormLoad2(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             Me.Close()
         End Sub
 
@@ -169,15 +163,15 @@ Namespace PMT
             Combo1.Visible = False
         End Sub
 
-        Private Sub OnScenarioOneClick(sender As Object, e As EventArgs)
+        Private Sub OnScenarioOneClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
             LoadScenario(1)
         End Sub
 
-        Private Sub OnScenarioTwoClick(sender As Object, e As EventArgs)
+        Private Sub OnScenarioTwoClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
             LoadScenario(2)
         End Sub
 
-        Private Sub OnScenarioThreeClick(sender As Object, e As EventArgs)
+        Private Sub OnScenarioThreeClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
             LoadScenario(3)
         End Sub
 

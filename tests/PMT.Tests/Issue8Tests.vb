@@ -181,4 +181,34 @@ Public Class Issue8Tests
     End Sub
 #End Region
 
+#Region "MainForm2 (Karmarkar, several products, M/G/1, step by step)"
+    <Fact>
+    Public Sub KarmarkarSeveralProductsStepsToTheLeadTime()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetFavoriteForm3), PMT.MainForm2)
+        Try
+            ' Example 1 (loaded at start): demands 1, 2, 2; production rates 10, 12, 8; setup
+            ' times 1, 2, 1; lots 30, 50, 40.
+            f.Beispiel1ToolStripMenuItem.PerformClick()
+            Assert.Equal("3", f.NPbox.Text)
+            Assert.Equal("1", Trim(CStr(f.glsys(1, 1))))
+            f.neuanfang()
+            For i = 1 To 5
+                f.Button1.PerformClick()
+            Next
+            ' Lot arrival rates 1/30, 2/50, 2/40 (total 0.1233); lot times 1 + 30/10 = 4,
+            ' 2 + 50/12 = 6.167, 1 + 40/8 = 6; service rates 1/4, 0.162, 1/6; mix 0.270, 0.324, 0.405.
+            Dim t = Field(Of Single())(f, "_floatSeriesSeven")
+            Assert.Equal(New Double() {4, 6.167, 6}, t.Skip(1).Take(3).Select(Function(v) Math.Round(CDbl(v), 3)))
+            Assert.Equal(0.1233, Math.Round(CDbl(Field(Of Single)(f, "_offsetX")), 4))
+            Dim mix = Field(Of Single())(f, "_floatSeriesNine")
+            Assert.Equal(New Double() {0.27, 0.324, 0.405}, mix.Skip(1).Take(3).Select(Function(v) Math.Round(CDbl(v), 3)))
+            ' The summary (mean service 5.51, utilisation 0.68, lead time 11.54) is written as text.
+            Assert.Equal(11, f.list2.Rows.Count)
+            Assert.Equal(-1.0!, Field(Of Single)(f, "_denominator"))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
