@@ -8,10 +8,6 @@ Namespace PMT
 Partial Public Class Mehrlos
     Inherits Form
 
-    Private _maxAllowedValue As Integer
-    Private _meanValues() As Single
-    Private _fillLevel As Single
-    Private _grid(,) As Double
 
     Public Sub Ganttchart()
         Dim o As Long

@@ -7,14 +7,6 @@ Partial Public Class Mehrlos
 
 #Region "Deklarationen"
 
-	Private _maxAllowedValue As Integer
-	Private _columnWidths() As Single
-	Private _baseValues() As Single
-	Private _meanValues() As Single
-	Private _gains() As Single
-	Private _fillLevel As Single
-	Private _grid(,) As Double
-	Private _deltaMatrix(,) As Double
 
 #End Region
 

@@ -2,7 +2,6 @@ Namespace PMT
 Partial Public Class Mehrlos
     Inherits System.Windows.Forms.Form
 
-    Dim _lineWidth As Single
 
 
     ''' <summary>
