@@ -49,15 +49,15 @@ Partial Public Class ChartReportForm
 
 	End Sub
 
-	Private Sub SelectTab1(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub SelectTab1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
 		InitializePrices(1)
 	End Sub
 
-	Private Sub SelectTab2(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub SelectTab2(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
 		InitializePrices(2)
 	End Sub
 
-	Private Sub SelectTab3(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub SelectTab3(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
 		InitializePrices(3)
 	End Sub
 
@@ -68,7 +68,7 @@ Partial Public Class ChartReportForm
 
 	End Sub
 
-	Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+	Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
 
 		Dim strHilfeKurzform As String
 
@@ -84,7 +84,7 @@ Partial Public Class ChartReportForm
 
 	End Sub
 
-	Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 		Dim dblFont As Single
 		Dim KeyAscii As Char
 		Dim C1Grid As C1FlexGrid
@@ -122,7 +122,7 @@ Partial Public Class ChartReportForm
 
 	End Sub
 
-	Private Sub InitializeLayout(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub InitializeLayout(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
 
 		Dim ctlCurrent As Control
 		Dim rngHeader As C1.Win.C1FlexGrid.CellRange

@@ -7,7 +7,7 @@ Namespace PMT
 Partial Public Class ChartReportForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub ConfigureGrid(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ConfigureGrid(ByVal sender As Object, ByVal e As EventArgs) Handles TabControl1.SelectedIndexChanged
 
         TabControl1.Refresh()
 
@@ -34,13 +34,13 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
 
         Me.Close()
 
     End Sub
 
-    Private Sub ValidateSampleCount(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ValidateSampleCount(ByVal sender As Object, ByVal e As EventArgs) Handles NPbox.Validated
 
         ' Counts above 100 are capped to match the 100-value read limit.
         If CInt(TextBox_Waehrungsbereich.Text) > 100 Then
@@ -60,7 +60,7 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Private Sub OnOpenFileClick(sender As Object, e As EventArgs)
+    Private Sub OnOpenFileClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
 
         With OpenFileDialog1
 
@@ -156,7 +156,7 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Private Sub OnSaveFileClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveFileClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
 
         With SaveFileDialog1
 

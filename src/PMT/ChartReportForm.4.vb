@@ -47,7 +47,7 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Public Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Public Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NPbox.KeyPress
 
         ' Clears the previous error on every key press, so the warning only stays while the last
         ' key was rejected.
@@ -63,7 +63,7 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Private Sub OnGridValidateEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub OnGridValidateEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles glsys.ValidateEdit
 
         ' Only column 1 of rows 1 to _productCount can be edited. Row 0 is the header, and any
         ' other cell has its editor text cleared.
@@ -102,20 +102,20 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Private Sub OnGridSetup(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnGridSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
         ' The menu must be opened from a C1FlexGrid, or CType throws.
         BindHandler(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Grid")
 
     End Sub
 
-    Private Sub OnGridRefresh(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnGridRefresh(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
 
         UnbindHandler(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Grid")
 
     End Sub
 
-    Private Sub ApplyGridDefaults(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyGridDefaults(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim rowCount As Integer, colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "C1FlexGrid1" Then
@@ -128,7 +128,7 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Private Sub ResizeGridColumns(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResizeGridColumns(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim rowCount As Integer, colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "C1FlexGrid1" Then
@@ -229,19 +229,19 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Private Sub OnSaveChartClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveChartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCopyChartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintChartClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnEvaluateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnEvaluateClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnenToolStripMenuItem.Click
         Auswerten()
     End Sub
 

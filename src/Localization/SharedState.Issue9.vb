@@ -1,0 +1,30 @@
+Namespace Localization
+''' <summary>Texts of the lot-sizing and MRP screens (issue 9); their language setting fills them.</summary>
+Partial Module SharedState
+    Public AxisTitlePrefix As String = ""
+    Public AxisTitleSuffixX As String = ""
+    Public AxisTitleSuffixY As String = ""
+    Public Beispiel1Text As String = ""
+    Public Beispiel2Text As String = ""
+    Public Beispiel3Text As String = ""
+    Public BeispieleText As String = ""
+    Public CopyImageText As String = ""
+    Public CopyText As String = ""
+    Public DateiText As String = ""
+    Public EndeText As String = ""
+    Public ExcelExportText As String = ""
+    Public FormTitle As String = ""
+    Public PasteText As String = ""
+    Public PrintImageText As String = ""
+    Public PrintText As String = ""
+    Public ProductCountText As String = ""
+    Public ReadErrorHint As String = ""
+    Public ReadErrorText As String = ""
+    Public SaveImageText As String = ""
+    Public TabTitle2 As String = ""
+    Public TabTitlePart1 As String = ""
+    Public TabTitlePart2 As String = ""
+    Public TabTitlePart3 As String = ""
+    Public ValueLabel As String = ""
+End Module
+End Namespace
