@@ -1,0 +1,38 @@
+Imports System.IO
+
+' Issue 9: capacitated and multi-level lot sizing, MRP, the graph editor, load factors, ABC analysis.
+Public Class Issue9Tests
+
+    Private Shared Function Forms() As Object
+        TestApp.StartWithoutArguments()
+        Return Helpers.FlexGridHelpers.GetDefaultScreen()
+    End Function
+
+    Private Shared Sub ShowForm(f As Form)
+        Try
+            f.Show()
+        Catch ex As InvalidCastException
+            ' A sample count read from the hidden string pool is a placeholder, not a number.
+        End Try
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub AbcAnalysisSortsValuesAndCumulatesShares()
+        Dim f As PMT.ChartReportForm = Helpers.FlexGridHelpers.GetAbc(Forms())
+        ShowForm(f)
+        Dim file As String = Path.GetTempFileName()
+        IO.File.WriteAllText(file, "20" & vbCrLf & "50" & vbCrLf & "30" & vbCrLf)
+        f.DatenLesen(file)
+        Dim g = f.glsys
+        Assert.Equal("3", f.NPbox.Text)
+        ' Sorted by value: item 2 (50), item 3 (30), item 1 (20).
+        Assert.Equal({"2", "3", "1"}, {CStr(g(1, 2)), CStr(g(2, 2)), CStr(g(3, 2))})
+        Assert.Equal({"50", "80", "100"}, {CStr(g(1, 5)), CStr(g(2, 5)), CStr(g(3, 5))})
+        Assert.Equal(0.5, CDbl(g(1, 6)), 6)
+        Assert.Equal(0.8, CDbl(g(2, 6)), 6)
+        Assert.Equal(1.0, CDbl(g(3, 6)), 6)
+        Assert.Equal(1 / 3, CDbl(g(1, 4)), 5)
+        f.Close()
+    End Sub
+End Class
