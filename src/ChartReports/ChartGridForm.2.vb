@@ -90,7 +90,7 @@ Namespace PMT
     Private Sub OnGridSortColumn(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.SortColEventArgs)
     End Sub
 
-    Private Sub ResetGridLayout(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ResetGridLayout(ByVal sender As Object, ByVal e As EventArgs) Handles PreviewGrid.Click
         PreviewGrid.BeginUpdate()
         FormatGrid2.BeginUpdate()
         PreviewGrid.Clear(ClearFlags.Style)
@@ -100,7 +100,7 @@ Namespace PMT
         FormatGrid2.EndUpdate()
     End Sub
 
-    Private Sub ClearGridSelection(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ClearGridSelection(ByVal sender As Object, ByVal e As EventArgs) Handles FormatGrid2.Click
         PreviewGrid.BeginUpdate()
         FormatGrid2.BeginUpdate()
         PreviewGrid.Clear(ClearFlags.Style)
@@ -113,7 +113,7 @@ Namespace PMT
     Private Sub OnGridRowColChanged(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
     End Sub
 
-    Private Sub ValidateValueCellEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub ValidateValueCellEdit(sender As Object, e As ValidateEditEventArgs) Handles FormatGrid2.ValidateEdit
         Dim Z As Single
 
         ' Edits outside the filled area blank the editor without cancelling and do not touch
@@ -140,7 +140,7 @@ Namespace PMT
 
     End Sub
 
-    Private Sub ValidateMatrixCellEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub ValidateMatrixCellEdit(sender As Object, e As ValidateEditEventArgs) Handles PreviewGrid.ValidateEdit
         Dim Z As Single
 
         ' Same checks as ValidateValueCellEdit, with this grid's bounds of SeriesCount rows by
@@ -170,6 +170,7 @@ Namespace PMT
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
+        JoinDesignerNames()
 
         ' Add any initialization after the InitializeComponent() call.
         Try
@@ -190,12 +191,12 @@ Namespace PMT
         End Try
     End Sub
 
-    Private Sub ResetGridFormat(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ResetGridFormat(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelExportMenuItem.Click
         ' SourceControl is the grid the context menu was opened on.
         ClearFlexGridFormat(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As EventArgs) Handles PrintMenuItem.Click
         SetFlexGridFormat(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 

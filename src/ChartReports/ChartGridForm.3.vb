@@ -73,15 +73,15 @@ Partial Public Class ChartGridForm
 
     End Sub
 
-    Private Sub OnSaveChartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartClick(sender As Object, e As EventArgs) Handles SaveImageMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles CopyImageMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles PrintImageMenuItem.Click
         FlexchartDrucken()
     End Sub
 
@@ -89,7 +89,7 @@ Partial Public Class ChartGridForm
 
 #Region "Grid-Kontextmenue"
 
-    Private Sub FillGrid(sender As Object, e As EventArgs)
+    Private Sub FillGrid(sender As Object, e As EventArgs) Handles CopyMenuItem.Click
 
         Dim Zeilen As Integer
         Dim Spalten As Integer
@@ -129,7 +129,7 @@ Partial Public Class ChartGridForm
 
 #Region "Refresh"
 
-    Private Sub RefreshGrid(sender As Object, e As EventArgs)
+    Private Sub RefreshGrid(sender As Object, e As EventArgs) Handles TeXFormatMenuItem.Click
 
         Dim Zeilen As Integer
         Dim Spalten As Integer

@@ -8,7 +8,7 @@ Namespace PMT
         ''' Sets up the screen in a fixed order: counts first, then grid sizes, styles, default
         ''' values, fonts, chart and input handlers. Each step relies on the sizes set before it.
         ''' </summary>
-        Private Sub ApplyGridStyles(sender As Object, e As EventArgs)
+        Private Sub ApplyGridStyles(sender As Object, e As EventArgs) Handles Me.Load
             Dim n As Integer
             Dim m As Integer
             Dim ctl As Control

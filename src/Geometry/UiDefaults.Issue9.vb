@@ -5,5 +5,6 @@ Partial Module UiDefaults
     Public DefaultDpi As Integer
     Public DefaultDpiY As Integer
     Public StatusText As String = ""
+    Public CurrentTitle As String = ""
 End Module
 End Namespace

@@ -26,5 +26,8 @@ Partial Module SharedState
     Public TabTitlePart2 As String = ""
     Public TabTitlePart3 As String = ""
     Public ValueLabel As String = ""
+    Public AxisXTitle As String = ""
+    Public AxisYTitle As String = ""
+    Public ChartHeader As String = ""
 End Module
 End Namespace

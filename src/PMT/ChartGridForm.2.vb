@@ -6,7 +6,7 @@ Partial Public Class ChartGridForm
     ''' Scales the fonts of four grids by the same factor, so grids that start at different sizes
     ''' keep their size ratio.
     ''' </summary>
-    Private Sub HandleGridKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleGridKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim fntSize As Single
 
         ' Escape returns before Handled is set, so the grid still gets it.

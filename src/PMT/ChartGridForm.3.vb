@@ -96,7 +96,7 @@ Partial Public Class ChartGridForm
         ResultGrid.EndUpdate()
     End Sub
 
-    Private Sub BuildChart(ByVal FC As Object, ByVal e As System.EventArgs)
+    Private Sub BuildChart(ByVal FC As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim i As Integer
         Dim j As Integer
         Dim k As Integer

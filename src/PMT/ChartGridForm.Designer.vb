@@ -55,13 +55,7 @@ Partial Class ChartGridForm
     Private _rowCount As Integer
     Private _columnCount As Integer
     Private _scaleFactor As Single
-    Private _matrixValues As Single(,)
-    Private ResultMatrix As Single(,)
-    Private LeftMatrix As Single(,)
     Private _chartValues As Double()
-    Private RowCount As Integer
-    Private ColumnCount As Integer
-    Private SeriesCount As Integer
     Private _secondIndex As Integer
     Private _pageIndex As Integer
     Private _pageCount As Integer

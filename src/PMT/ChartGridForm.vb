@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class ChartGridForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles EndMenuItem.Click
         CloseForm(Me)
     End Sub
 
@@ -15,7 +15,7 @@ Partial Public Class ChartGridForm
         Call ShowControlHelp(Me, HelpDatei)
     End Sub
 
-    Private Sub ShowHelpTopic(sender As Object, e As HelpEventArgs)
+    Private Sub ShowHelpTopic(sender As Object, e As HelpEventArgs) Handles Me.HelpRequested
 
         ' Until IsReady is True, help opens a topic by id from ContentTopic instead of the whole
         ' file.
