@@ -35,4 +35,26 @@ Public Class Issue9Tests
         Assert.Equal(1 / 3, CDbl(g(1, 4)), 5)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub LoadFactorsMultiplyCoefficientsByTheProgram()
+        Dim f As PMT.ChartGridForm = Helpers.FlexGridHelpers.GetHpprGr(Forms())
+        f.Show()
+        Application.DoEvents()
+        ' Sample: 3 resources x 2 products (0.4 1.6 / 0.6 2.4 / 2 2), program 2 products x 6 periods.
+        Dim r = f.ResultGrid
+        Assert.Equal(4, r.Rows.Count)
+        Assert.Equal(7, r.Cols.Count)
+        ' 0.4*100 + 1.6*40 = 104; 2*100 + 2*40 = 280; 2.4*0 + 0.6*80 = 48.
+        Assert.Equal(3, f.FlexChart1.Series.Count)
+        Assert.Equal(104.0, f.FlexChart1.Series(0).GetValues(0)(0), 3)
+        ' A new coefficient typed into the left matrix: resource 1 needs 1.0 of product 1.
+        Dim g = f.FormatGrid2
+        g.StartEditing(1, 1)
+        g.Editor.Text = "1"
+        g.FinishEditing()
+        f.Button1.PerformClick()
+        Assert.Equal(164.0, f.FlexChart1.Series(0).GetValues(0)(0), 3)
+        f.Close()
+    End Sub
 End Class
