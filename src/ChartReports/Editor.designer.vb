@@ -78,19 +78,12 @@ Partial Class Editor
     Private _selectedIndex As Integer
     Private _scale As Single
     Private _isModified As Boolean
-    Private ScoreTable As Single(,)
-    Private CellSizes As Single(,)
-    Private Labels As String()
-    Private Counters As Long()
     Private _itemCount As Integer
     Private _arrowCount As Integer
     Private LastRowIndex As Integer
     Private _dragStartX As Integer
     Private _dragStartY As Integer
     Private _isDragging As Boolean
-    Private Identifiers As Integer()
-    Private Offsets As Integer()
-    Private Lengths As Integer()
     Private _undoDepth As Integer
     Private _isLoaded As Boolean
     Private _currentNode As Lassalle.Flow.Node

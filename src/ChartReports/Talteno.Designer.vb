@@ -45,26 +45,9 @@ Partial Class Talteno
     Friend WithEvents glsys As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents ergeb As C1.Win.C1FlexGrid.C1FlexGrid
 
-    Private Coefficients As Single(,)
-    Private InverseMatrix As Single(,)
-    Private _exportStarted As Integer
-    Private _columnIndex As Integer
-    Private EndIndex As Integer
     Private _selectedColumn As Integer
     Private _productCount As Integer
     Private _number As Integer
     Private _text As String
-    Private _captionSpacing As Single
-    Private _cellRange As C1.Win.C1FlexGrid.CellRange
-    Private ArrayIndex As Integer
-    Private PivotIndex As Integer
-    Private RowIndex As Integer
-    Private ColumnIndex As Integer
-    Private ScanRow As Integer
-    Private ScanColumn As Integer
-    Private TargetRow As Integer
-    Private Tolerance As Single
-    Private Factor As Single
-    Private PivotInverse As Single
 End Class
 End Namespace

@@ -6,8 +6,6 @@ Namespace PMT
 Partial Public Class Editor
     Inherits System.Windows.Forms.Form
 
-    Private CellSizes As Single(,)
-    Private LastRowIndex As Integer
 
     ''' <summary>
     ''' Acts only while the current cell of PufferGrid is row 0, column 1. CellSizes must already

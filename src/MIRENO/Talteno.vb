@@ -6,7 +6,6 @@ Namespace PMT
 Partial Public Class Talteno
     Inherits System.Windows.Forms.Form
 
-    Private InverseMatrix As Single(,)
     Private iFlx As Integer
 
     'für Grid1 Parameterdefinition

@@ -2,12 +2,6 @@ Namespace PMT
     Partial Class Editor
         Inherits System.Windows.Forms.Form
 
-        Friend WithEvents NormalToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents AnpassenToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents DruckenToolStripMenuItem1 As ToolStripMenuItem
-        Public WithEvents ToolStrip1 As ToolStrip
-        Private WithEvents ToolStripButton2 As ToolStripButton
-        Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
 
         Private Sub OnEditorFormClosed(sender As Object, e As FormClosedEventArgs)
             ToolStripStatusLabel1.Text = ""

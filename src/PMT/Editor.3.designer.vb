@@ -69,6 +69,7 @@ Partial Class Editor
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+        JoinDesignerNames()
 
         Dim menu_Zoom_Item As ToolStripMenuItem
 

@@ -9,7 +9,6 @@ Namespace PMT
 Partial Public Class Editor
 	Inherits System.Windows.Forms.Form
 
-	Dim _undoDepth As Integer
 
 	Public Sub TopologischeSortierung()
 

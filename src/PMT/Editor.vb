@@ -2,8 +2,6 @@ Namespace PMT
     Partial Public Class Editor
         Inherits System.Windows.Forms.Form
 
-        'Required by the Windows Form Designer
-        Private _components As System.ComponentModel.IContainer
 
         ''' <summary>
         ''' PufferGrid, TextBox1 and PictureBox1 start hidden. Only StationGrid and AddFlow1 show at
@@ -30,7 +28,6 @@ Namespace PMT
         ''' The form adds StatusStrip1 after ToolStripContainer1, so the strip docks at the bottom
         ''' first. The container then fills the remaining 662 - 22 = 640.
         ''' </summary>
-        Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
         Friend WithEvents statusLabel As System.Windows.Forms.ToolStripStatusLabel
 
         <System.Diagnostics.DebuggerStepThrough()>

@@ -91,8 +91,8 @@ Partial Public Class Talteno
         InvalidateControl(GetAddFlow(Me))
     End Sub
 
-    Public Function getSize() As Drawing.Size
-        Dim m_Size As Drawing.Size = System.Drawing.Size.Empty
+    Public Function getSize() As System.Drawing.Size
+        Dim m_Size As System.Drawing.Size = System.Drawing.Size.Empty
         Try
             m_Size.Width = Geometry.UiDefaults.LevelCount
             m_Size.Height = Geometry.UiDefaults.SlotCount
@@ -104,8 +104,8 @@ Partial Public Class Talteno
         Return m_Size
     End Function
 
-    Public Function getRect() As Drawing.Rectangle
-        Dim rect As Drawing.Rectangle = System.Drawing.Rectangle.Empty
+    Public Function getRect() As System.Drawing.Rectangle
+        Dim rect As System.Drawing.Rectangle = System.Drawing.Rectangle.Empty
         Try
             rect.X = Geometry.UiDefaults.ColumnCount
             rect.Y = Geometry.UiDefaults.BatchSize

@@ -125,7 +125,7 @@ Partial Public Class Talteno
                 AddFlow1.ZoomRectangle(fenster)
             Case Keys.L
                 With AddFlow1
-                    .Zoom = CSng(.Zoom = 1)
+                    .Zoom = 1
                     .Refresh()
                     .Focus()
                 End With
