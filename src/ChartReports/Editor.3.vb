@@ -22,7 +22,7 @@ Partial Public Class Editor
 
     Public WithEvents ToolStrip1 As ToolStrip
 
-    Private Sub HandleKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Private Sub HandleKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles PufferGrid.KeyPress
         Dim nodes1 As List(Of Lassalle.Flow.Node) = AddFlow1.Items.OfType(Of Lassalle.Flow.Node).ToList
         Dim links As List(Of Link) = AddFlow1.Items.OfType(Of Link).ToList
         Dim c As Char = e.KeyChar

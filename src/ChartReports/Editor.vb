@@ -13,7 +13,7 @@ Namespace PMT
         ''' checked, or runs the link cycle when button four is checked. A right click on a link
         ''' opens the link grid, and a right click on a step opens the station grid.
         ''' </summary>
-        Private Sub HandleFlowMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Private Sub HandleFlowMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles AddFlow1.MouseDown
             Dim currentLink As Link = Nothing
             Dim midX, midY, sideX, sideY As Single
 

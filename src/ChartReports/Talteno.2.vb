@@ -8,7 +8,7 @@ Partial Public Class Talteno
     Private DataPath As String
 
 
-    Private Sub OpenFileClick(sender As Object, e As EventArgs)
+    Private Sub OpenFileClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
 
         Dim strFileName As String
 
@@ -48,7 +48,7 @@ Partial Public Class Talteno
     End Sub
 
 
-    Private Sub RefreshGridLayout(sender As Object, e As EventArgs)
+    Private Sub RefreshGridLayout(sender As Object, e As EventArgs) Handles GozintographToolStripMenuItem.Click
 
         ' The column at index K+1 is reset to the window color: rows 0 to K in glsys and rows 1 to
         ' K in ergeb, so both grids look unmarked before the editor opens.

@@ -7,7 +7,7 @@ Namespace PMT
 Partial Public Class Talteno
     Inherits Form
 
-    Private Sub ConfigureGrids(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ConfigureGrids(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Dim i As Integer
         Dim ctl As Control
         Dim headRange As CellRange

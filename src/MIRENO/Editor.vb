@@ -11,7 +11,7 @@ Partial Public Class Editor
     ''' Acts only while the current cell of PufferGrid is row 0, column 1. CellSizes must already
     ''' hold LastRowIndex as a row and at least two columns.
     ''' </summary>
-    Private Sub RefreshLinkLabels(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshLinkLabels(ByVal sender As Object, ByVal e As System.EventArgs) Handles PufferGrid.Click
         Dim nodes As List(Of Lassalle.Flow.Node) = AddFlow1.Items.OfType(Of Lassalle.Flow.Node)().ToList()
         Dim links As List(Of Lassalle.Flow.Link) = AddFlow1.Items.OfType(Of Lassalle.Flow.Link)().ToList()
         Dim strText As String
@@ -63,11 +63,11 @@ Partial Public Class Editor
         End With
     End Sub
 
-    Private Sub LockMainGrid(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LockMainGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles PufferGrid.Leave
         PufferGrid.Visible = False
     End Sub
 
-    Private Sub OnMainGridValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub OnMainGridValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles PufferGrid.ValidateEdit
         ' Clear the old message first so a valid entry removes it.
         ErrorProvider1.SetError(PufferGrid, "")
         Try
@@ -81,11 +81,11 @@ Partial Public Class Editor
         End Try
     End Sub
 
-    Private Sub HideStationGrid(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HideStationGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles StationGrid.Leave
         StationGrid.Visible = False
     End Sub
 
-    Private Sub OnSecondaryGridValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub OnSecondaryGridValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles StationGrid.ValidateEdit
         ' Cell (0,0) is exempt from the numeric check.
         If e.Col = 0 And e.Row = 0 Then
             Exit Sub
@@ -100,7 +100,7 @@ Partial Public Class Editor
         End Try
     End Sub
 
-    Private Sub SaveChartAsImage(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveChartAsImage(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton10.Click
         Dim dialog As SaveFileDialog = SaveFileDialog1
         With dialog
             .DefaultExt = GetResourceByIndex(2622)
@@ -118,7 +118,7 @@ Partial Public Class Editor
         End If
     End Sub
 
-    Private Sub ArrangeNodes(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ArrangeNodes(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton11.Click
         Dim li As List(Of Lassalle.Flow.Node) = AddFlow1.Items.OfType(Of Lassalle.Flow.Node)().ToList()
         Dim li1 As List(Of Lassalle.Flow.Link) = AddFlow1.Items.OfType(Of Lassalle.Flow.Link)().ToList()
 
@@ -154,7 +154,7 @@ Partial Public Class Editor
         Dim rec As New RectangleF(New PointF(0, 0), SizeF.Add(AddFlow1.Extent, AddFlow1.GridSize))
     End Sub
 
-    Private Sub ShowHelp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowHelp(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpMenuItem.Click
         Try
             ' A failing help call is swallowed so it cannot close the editor.
             System.Windows.Forms.Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "#Editor")
@@ -163,17 +163,17 @@ Partial Public Class Editor
         End Try
     End Sub
 
-    Private Sub TransferData(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TransferData(ByVal sender As Object, ByVal e As System.EventArgs) Handles BackMenuItem.Click
         ' Hand the data over before Close, while the form still exists.
         Datenuebergabe()
         Me.Close()
     End Sub
 
-    Private Sub ResetSettingsClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetSettingsClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewMenuItem.Click
         ConfirmAndResetSettings(Nothing, Nothing)
     End Sub
 
-    Private Sub UpdateControlStates(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateControlStates(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertNodeMenuItem.Click
         ' Menu item and toolbar button toggle together. Arrow insertion is always switched off, so
         ' only one insert mode is active.
         If InsertNodeMenuItem.Checked Then
@@ -188,7 +188,7 @@ Partial Public Class Editor
         ToolStripButton3.Checked = False
     End Sub
 
-    Private Sub ShowSettingsDialog(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowSettingsDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteNodeMenuItem.Click
         ProcessSelectedFlowItems(Nothing, Nothing)
     End Sub
 

@@ -3,7 +3,7 @@ Namespace PMT
         Inherits System.Windows.Forms.Form
 
 
-        Private Sub OnEditorFormClosed(sender As Object, e As FormClosedEventArgs)
+        Private Sub OnEditorFormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
             ToolStripStatusLabel1.Text = ""
             ClearFlow(AddFlow1)
         End Sub
@@ -13,7 +13,7 @@ Namespace PMT
             Help.ShowHelp(Me, helpFile)
         End Sub
 
-        Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+        Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
             Dim helpFile As String
             ' Until the helper is ready, a fixed topic ID is shown instead of the help file.
             If Not Helpers.FlexGridHelpers.IsReady Then
@@ -24,7 +24,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnKeyPressClearSelection(sender As Object, e As KeyPressEventArgs)
+        Private Sub OnKeyPressClearSelection(sender As Object, e As KeyPressEventArgs) Handles AddFlow1.KeyPress
             ' Only Escape clears the selection. Other keys pass through.
             If e.KeyChar = ChrW(27) Then
                 AddFlow1.SelectedItems.Clear()

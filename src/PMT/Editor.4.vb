@@ -6,7 +6,7 @@ Namespace PMT
     Partial Public Class Editor
         Inherits Form
 
-        Private Sub InitializeDiagram(sender As Object, e As EventArgs)
+        Private Sub InitializeDiagram(sender As Object, e As EventArgs) Handles Me.Load
             Dim newNode As Lassalle.Flow.Node
             Dim targetNode As Lassalle.Flow.Node
             Dim index As Integer

@@ -49,17 +49,17 @@ Partial Public Class Editor
         End If
     End Sub
 
-    Private Sub HandleToolStripItemClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub HandleToolStripItemClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ToolStrip1.ItemClicked
         Dim itemKey As String = CStr(e.ClickedItem.Tag)
     End Sub
 
-    Private Sub HandleDataTransfer(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleDataTransfer(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton9.Click
         ' Data is handed over first, then the window closes.
         Datenuebergabe()
         Me.Close()
     End Sub
 
-    Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles AddFlow1.KeyDown
         If e.KeyCode = Keys.Delete Then
             If AddFlow1.SelectedItems.Count > 0 Then
                 AddFlow1.DeleteSel()

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class Editor
     Inherits Form
 
-    Private Sub ConfirmAndResetSettings(sender As Object, e As EventArgs)
+    Private Sub ConfirmAndResetSettings(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         ' The default button is No, so pressing Enter keeps the diagram. Any answer other than Yes
         ' returns before anything is cleared.
         If ShowMessageDialog(ConcatStrings(Localization.SharedState.MessagePrefix, GetResourceByIndex(2650)), Localization.SharedState.MessageCaption, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then
@@ -17,7 +17,7 @@ Partial Public Class Editor
         Geometry.UiDefaults.LinkCount = 0
     End Sub
 
-    Private Sub ToggleInsertNodeMode(sender As Object, e As EventArgs)
+    Private Sub ToggleInsertNodeMode(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         If IsToolStripButtonChecked(GetToolStripButtonTwo(Me)) Then
             SetMenuItemChecked(GetInsertNodeMenuItem(Me), False)
             SetToolStripButtonChecked(GetToolStripButtonTwo(Me), False)
@@ -32,14 +32,14 @@ Partial Public Class Editor
         SetToolStripButtonChecked(GetToolStripButtonThree(Me), False)
     End Sub
 
-    Private Sub ProcessSelectedFlowItems(sender As Object, e As EventArgs)
+    Private Sub ProcessSelectedFlowItems(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         ' Deletion runs only when the selection collection exists.
         If CType(GetAddFlow1(Me), AddFlow).SelectedItems IsNot Nothing Then
             DeleteSelectedFlow(GetAddFlow1(Me))
         End If
     End Sub
 
-    Private Sub RefreshControlStates(sender As Object, e As EventArgs)
+    Private Sub RefreshControlStates(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         If GetMenuItemChecked(GetInsertArrowMenuItem(Me)) Then
             SetMenuItemChecked(GetInsertArrowMenuItem(Me), False)
             SetToolStripButtonChecked(GetToolStripButtonFour(Me), False)
@@ -54,7 +54,7 @@ Partial Public Class Editor
         SetToolStripButtonChecked(GetToolStripButtonThree(Me), False)
     End Sub
 
-    Private Sub ResetCheckBoxes(sender As Object, e As EventArgs)
+    Private Sub ResetCheckBoxes(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
         If Not IsToolStripButtonChecked(GetToolStripButtonFive(Me)) Then
             SetToolStripButtonCheckState(GetToolStripButtonTwo(Me), CheckState.Unchecked)
             SetToolStripButtonCheckState(GetToolStripButtonThree(Me), CheckState.Unchecked)

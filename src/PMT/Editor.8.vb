@@ -171,18 +171,18 @@ Partial Public Class Editor
 	End Sub
 
 
-	Private Sub OnZoomInClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OnZoomInClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
 		Dim flow As Object = GetAddFlow1(Me)
 		' Zoom In and then Zoom Out restore the previous zoom, apart from Single rounding.
 		SetFlowZoom(flow, CSng(GetFlowZoom(flow) * 1.1))
 	End Sub
 
-	Private Sub OnZoomOutClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OnZoomOutClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
 		Dim flow As Object = GetAddFlow1(Me)
 		SetFlowZoom(flow, CSng(GetFlowZoom(flow) / 1.1))
 	End Sub
 
-	Private Sub OnResetZoomClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OnResetZoomClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton8.Click
 		SetFlowZoom(GetAddFlow1(Me), 1.0F)
 	End Sub
 

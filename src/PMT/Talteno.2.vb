@@ -89,7 +89,7 @@ Partial Public Class Talteno
 
 #Region "alt für Umdenkensvorlage"
 
-    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim DateiName As String
         Dim SaveDialog1 As SaveFileDialog
 
@@ -118,7 +118,7 @@ Partial Public Class Talteno
 
     End Sub
 #End Region
-    Private Sub FormatGridCells(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FormatGridCells(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim i As Integer
         Dim j As Integer
 

@@ -135,7 +135,7 @@ Partial Public Class Talteno
         Call Help.ShowHelp(Me, Sprache)
     End Sub
 
-    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim Sprache As String
         If Helpers.FlexGridHelpers.IsReady Then
             Sprache = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23100)
@@ -146,7 +146,7 @@ Partial Public Class Talteno
         End If
     End Sub
 
-    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim Schriftgröße As Single
         Dim TastaturEingabe As Char
         Dim vergrößernSystem As C1.Win.C1FlexGrid.C1FlexGrid

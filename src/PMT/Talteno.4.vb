@@ -149,12 +149,12 @@ Partial Public Class Talteno
         bild3()
     End Sub
 
-    Private Sub OnSizerResized(ByVal a As Object, ByVal b As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerResized(ByVal a As Object, ByVal b As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ResizeGridColumns(Nothing, Nothing)
         bild3()
     End Sub
 
-    Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles glsys.ValidateEdit
         Dim row, col, m As Integer
         Dim valor As Single
         ' The label, factor and slot arrays cover only the first _itemCount rows and _itemCount+2
@@ -213,7 +213,7 @@ Partial Public Class Talteno
     Private Sub OnEmptyEvent(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnShownLayout(sender As Object, e As EventArgs)
+    Private Sub OnShownLayout(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 End Class

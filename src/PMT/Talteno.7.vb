@@ -87,15 +87,15 @@ Partial Public Class Talteno
         End If
     End Sub
 
-    Private Sub OnSaveChartClicked(sender As System.Object, e As System.EventArgs)
+    Private Sub OnSaveChartClicked(sender As System.Object, e As System.EventArgs) Handles BildSpeichernImWMFFormatToolStripMenuItem.Click
         ChartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClicked(sender As System.Object, e As System.EventArgs)
+    Private Sub OnCopyChartClicked(sender As System.Object, e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         ChartClipboard()
     End Sub
 
-    Private Sub ChartDruckenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ChartDruckenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         ChartDrucken()
     End Sub
 
@@ -103,7 +103,7 @@ Partial Public Class Talteno
 
 #Region "KeyPress"
 
-    Private Sub OnFormKeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnFormKeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles AddFlow1.KeyDown
         ' KeyData includes modifiers, so Ctrl+A or Shift+A matches none of these cases.
         Dim pressedKey As Keys = e.KeyData
         Select Case pressedKey
