@@ -3,10 +3,6 @@ Namespace PMT
 Partial Public Class Service
     Inherits System.Windows.Forms.Form
 
-    Dim _pointCount As Integer
-    Dim _meanBuffer() As Single
-    Dim _deviationBuffer() As Single
-    Dim _interactionState As Long
 
     ''' <summary>
     ''' Draws the measured means (x) against the deviations (y) as one blue line and replaces any
@@ -69,16 +65,16 @@ Partial Public Class Service
         c1FlexChartLine = Nothing
     End Sub
 
-    Private Sub OnToolbarRefresh(sender As Object, e As EventArgs)
-        FehlmengenwahrscheinlichkeitMenuItem.Checked = True
-        ErwartungswertMenuItem.Checked = False
-        VFErwartungswertMenuItem.Checked = False
-        VFFehlmengenMenuItem.Checked = False
+    Private Sub OnToolbarRefresh(sender As Object, e As EventArgs) Handles FehlmengenwahrscheinlichkeitToolStripMenuItem.Click
+        FehlmengenwahrscheinlichkeitToolStripMenuItem.Checked = True
+        ErwartungswertToolStripMenuItem.Checked = False
+        VFErwartungswertToolStripMenuItem.Checked = False
+        VFFehlmengenToolStripMenuItem.Checked = False
         ' Each menu handler sets one mode code (0 here, 1, 2 or 3 in the others), and
         ' HandleGridZoomKey reads these codes.
         _interactionState = 0
-        StartValue.Text = Format(0.0, "")
-        StepValue.Text = Format(0.01, "")
+        txtStart.Text = Format(0.0, "")
+        txtStep.Text = Format(0.01, "")
         ' Setting Rows.Count to 1 keeps only the first row and drops all result rows before the
         ' layout is rebuilt.
         ItemList.Rows.Count = 1
@@ -86,11 +82,11 @@ Partial Public Class Service
         ItemList.EndUpdate()
     End Sub
 
-    Private Sub OnToolbarStateChanged(sender As Object, e As EventArgs)
-        FehlmengenwahrscheinlichkeitMenuItem.Checked = False
-        ErwartungswertMenuItem.Checked = True
-        VFErwartungswertMenuItem.Checked = False
-        VFFehlmengenMenuItem.Checked = False
+    Private Sub OnToolbarStateChanged(sender As Object, e As EventArgs) Handles ErwartungswertToolStripMenuItem.Click
+        FehlmengenwahrscheinlichkeitToolStripMenuItem.Checked = False
+        ErwartungswertToolStripMenuItem.Checked = True
+        VFErwartungswertToolStripMenuItem.Checked = False
+        VFFehlmengenToolStripMenuItem.Checked = False
         ' Unlike the other modes, this one leaves the start and step inputs as they are.
         _interactionState = 3
         ItemList.Rows.Count = 1
@@ -98,28 +94,28 @@ Partial Public Class Service
         ItemList.EndUpdate()
     End Sub
 
-    Private Sub OnToolbarUpdate(sender As Object, e As EventArgs)
-        FehlmengenwahrscheinlichkeitMenuItem.Checked = False
-        ErwartungswertMenuItem.Checked = False
-        VFErwartungswertMenuItem.Checked = True
-        VFFehlmengenMenuItem.Checked = False
+    Private Sub OnToolbarUpdate(sender As Object, e As EventArgs) Handles VFErwartungswertToolStripMenuItem.Click
+        FehlmengenwahrscheinlichkeitToolStripMenuItem.Checked = False
+        ErwartungswertToolStripMenuItem.Checked = False
+        VFErwartungswertToolStripMenuItem.Checked = True
+        VFFehlmengenToolStripMenuItem.Checked = False
         _interactionState = 2
         ' Only the step is reset here, and the start value is kept.
-        StepValue.Text = Format(0.01, "")
+        txtStep.Text = Format(0.01, "")
         ItemList.BeginUpdate()
         ItemList.Rows.Count = 1
         UpdateGridLayout()
         ItemList.EndUpdate()
     End Sub
 
-    Private Sub OnToolbarReset(sender As Object, e As EventArgs)
-        FehlmengenwahrscheinlichkeitMenuItem.Checked = False
-        ErwartungswertMenuItem.Checked = False
-        VFErwartungswertMenuItem.Checked = False
-        VFFehlmengenMenuItem.Checked = True
+    Private Sub OnToolbarReset(sender As Object, e As EventArgs) Handles VFFehlmengenToolStripMenuItem.Click
+        FehlmengenwahrscheinlichkeitToolStripMenuItem.Checked = False
+        ErwartungswertToolStripMenuItem.Checked = False
+        VFErwartungswertToolStripMenuItem.Checked = False
+        VFFehlmengenToolStripMenuItem.Checked = True
         _interactionState = 1
-        StartValue.Text = Format(0.0, "")
-        StepValue.Text = Format(0.01, "")
+        txtStart.Text = Format(0.0, "")
+        txtStep.Text = Format(0.01, "")
         ItemList.Rows.Count = 1
         UpdateGridLayout()
         ItemList.EndUpdate()
@@ -130,7 +126,7 @@ Partial Public Class Service
         Help.ShowHelp(Me, help1)
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         If Helpers.FlexGridHelpers.IsReady Then
             Dim help1 As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26400)
             Help.ShowHelp(Me, help1)
@@ -140,7 +136,7 @@ Partial Public Class Service
         End If
     End Sub
 
-    Private Sub HandleGridZoomKey(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleGridZoomKey(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim fontsize As Single
         Dim test As Char
         Dim Titel, Kleiner, Gross As C1FlexGrid

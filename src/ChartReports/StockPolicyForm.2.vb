@@ -6,16 +6,11 @@ Namespace PMT
 Partial Public Class StockPolicyForm
     Inherits Form
 
-    Dim ValueTwo As Single
-    Dim ValueFive As Single
-    Dim ValueSix As Single
-    Dim ValueEight As Single
     ''' <summary>
     ''' Bounds of 500 give 501 elements, indices 0 through 500.
     ''' </summary>
     Dim PrimaryBuffer(500)
     Dim SecondaryBuffer(500)
-    Private _currentFileName As String
 
     Public Sub New()
 
@@ -42,7 +37,7 @@ Partial Public Class StockPolicyForm
 
         Me.Text = SharedState.FormTitle
         OptionsMenuItem.Text = SharedState.OptionsText
-        ExitMenuItem.Text = SharedState.ExitText
+        EndMenuItem.Text = SharedState.ExitText
         TablesMenuItem.Text = SharedState.TablesText
         MissingMenuItem.Text = SharedState.MissingText
         DemandLabel.Text = SharedState.DemandText & LookupResource(2656)
@@ -52,16 +47,16 @@ Partial Public Class StockPolicyForm
         HoldingCostLabel.Text = SharedState.HoldingCostText & LookupResource(2656)
         SetupCostLabel.Text = SharedState.SetupCostText & LookupResource(2656)
         ServiceLevelLabel.Text = LookupResource(279630) & SharedState.ServiceLevelText & LookupResource(2656)
-        OrderQuantityCheck.Text = SharedState.OrderQuantityText & LookupResource(2656)
-        ReorderPointCheck.Text = SharedState.ReorderPointText & LookupResource(2656)
-        DeficitCheck.Text = LookupResource(5418) & SharedState.DeficitText
+        OrderQuantityCheckBox.Text = SharedState.OrderQuantityText & LookupResource(2656)
+        ReorderPointCheckBox.Text = SharedState.ReorderPointText & LookupResource(2656)
+        DeficitCheckBox.Text = LookupResource(5418) & SharedState.DeficitText
         CopyMenuItem.Text = SharedState.CopyText
-        TeXFormatClipboardMenuItem.Text = SharedState.TeXFormatText
+        PasteTeXMenuItem.Text = SharedState.TeXFormatText
         ExcelSaveMenuItem.Text = SharedState.ExcelSaveText
         PrintMenuItem.Text = SharedState.PrintText
-        ClipboardMenuItem.Text = SharedState.ClipboardText
-        SaveImageMenuItem.Text = SharedState.SaveImageText
-        CopyImageMenuItem.Text = SharedState.CopyImageText
+        PrintBuildMenuItem.Text = SharedState.ClipboardText
+        SaveBuildMenuItem.Text = SharedState.SaveImageText
+        CopyBuildMenuItem.Text = SharedState.CopyImageText
     End Sub
 
     ''' <summary>
@@ -71,23 +66,23 @@ Partial Public Class StockPolicyForm
         DemandLabel.Select()
     End Sub
 
-    Private Sub OnOpenFileClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnOpenFileClick(sender As System.Object, e As System.EventArgs) Handles OpenMenuItem.Click
 
-        Dim olDateinameSQ As OpenFileDialog = Me.olDateinameSQ
+        Dim OpenFileDialog1 As OpenFileDialog = Me.OpenFileDialog1
 
-        olDateinameSQ.DefaultExt = LookupResource(281248)
-        olDateinameSQ.Filter = LookupResource(281266)
-        olDateinameSQ.Title = SharedState.FileFilter
+        OpenFileDialog1.DefaultExt = LookupResource(281248)
+        OpenFileDialog1.Filter = LookupResource(281266)
+        OpenFileDialog1.Title = SharedState.FileFilter
         ' In Visual Basic a Nothing string equals "", so the first open also gets the default file
         ' name.
         If _currentFileName = "" Then
-            olDateinameSQ.FileName = LookupResource(281332)
+            OpenFileDialog1.FileName = LookupResource(281332)
         Else
-            olDateinameSQ.FileName = _currentFileName
+            OpenFileDialog1.FileName = _currentFileName
         End If
 
-        If olDateinameSQ.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
-            Dim dateiname As String = olDateinameSQ.FileName
+        If OpenFileDialog1.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+            Dim dateiname As String = OpenFileDialog1.FileName
             ' Stored before loading, so a file that fails to load still becomes the current name
             ' shown in the title.
             _currentFileName = dateiname
@@ -100,25 +95,25 @@ Partial Public Class StockPolicyForm
         Me.Text = UiDefaults.EmptyValue & LookupResource(2414) & UiDefaults.NullValue
     End Sub
 
-    Private Sub OnSaveFileClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnSaveFileClick(sender As System.Object, e As System.EventArgs) Handles SaveMenuItem.Click
 
-        Dim slZielDateinameSQ As SaveFileDialog = Me.slZielDateinameSQ
+        Dim SaveFileDialog1 As SaveFileDialog = Me.SaveFileDialog1
 
-        slZielDateinameSQ.DefaultExt = LookupResource(281248)
-        slZielDateinameSQ.Filter = LookupResource(281266)
-        slZielDateinameSQ.Title = SharedState.XmlFilter
+        SaveFileDialog1.DefaultExt = LookupResource(281248)
+        SaveFileDialog1.Filter = LookupResource(281266)
+        SaveFileDialog1.Title = SharedState.XmlFilter
         If _currentFileName = "" Then
-            slZielDateinameSQ.FileName = LookupResource(281354)
+            SaveFileDialog1.FileName = LookupResource(281354)
         Else
-            slZielDateinameSQ.FileName = _currentFileName
+            SaveFileDialog1.FileName = _currentFileName
         End If
 
-        If slZielDateinameSQ.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
-            Dim dateiname As String = slZielDateinameSQ.FileName
+        If SaveFileDialog1.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+            Dim dateiname As String = SaveFileDialog1.FileName
             SaveXMLFile(dateiname)
             ' Remembered only after SaveXMLFile returns, so a failing save keeps the previous
             ' name.
-            _currentFileName = slZielDateinameSQ.FileName
+            _currentFileName = SaveFileDialog1.FileName
         End If
     End Sub
 
@@ -145,40 +140,40 @@ Partial Public Class StockPolicyForm
 
             If doc.DocumentElement.SelectSingleNode(LookupResource(281380)) IsNot Nothing Then
                 inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281380)).InnerText
-                ValueSeven = ReadHelperSingle(ForwardToHelper(inhalt))
+                ValueSeven = ParseSingle(ForwardToHelper(inhalt))
                 EvaluationRight.Text = ValueSeven.ToString(CStr(LookupResource(5492)))
             End If
 
             If doc.DocumentElement.SelectSingleNode(LookupResource(281472)) IsNot Nothing Then
                 inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281472)).InnerText
-                ValueEight = ReadHelperSingle(ForwardToHelper(inhalt))
+                ValueEight = ParseSingle(ForwardToHelper(inhalt))
                 ServiceRight.Text = ValueEight.ToString(CStr(LookupResource(5492)))
             End If
 
             If doc.DocumentElement.SelectSingleNode(LookupResource(281572)) IsNot Nothing Then
                 inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281572)).InnerText
-                ValueSix = ReadHelperSingle(ForwardToHelper(inhalt))
+                ValueSix = ParseSingle(ForwardToHelper(inhalt))
                 EvaluationLeft.Text = ValueSix.ToString(CStr(LookupResource(2440)))
             End If
 
             If doc.DocumentElement.SelectSingleNode(LookupResource(281664)) IsNot Nothing Then
                 inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281664)).InnerText
-                ValueThree = ReadHelperSingle(ForwardToHelper(inhalt))
-                HoldingTab.Text = ValueThree.ToString(CStr(LookupResource(281774)))
+                ValueThree = ParseSingle(ForwardToHelper(inhalt))
+                HoldTextBox.Text = ValueThree.ToString(CStr(LookupResource(281774)))
             End If
 
             If doc.DocumentElement.SelectSingleNode(LookupResource(281788)) IsNot Nothing Then
                 inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281788)).InnerText
-                ValueFour = ReadHelperSingle(ForwardToHelper(inhalt))
-                SetupTab.Text = ValueFour.ToString(CStr(LookupResource(281774)))
+                ValueFour = ParseSingle(ForwardToHelper(inhalt))
+                SetupTextBox.Text = ValueFour.ToString(CStr(LookupResource(281774)))
             End If
 
             ' ParseMode 1 marks the service-level figure as read from the file; the menu and label
             ' texts switch with it.
             If doc.DocumentElement.SelectSingleNode(LookupResource(281894)) IsNot Nothing Then
                 inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281894)).InnerText
-                ValueFive = ReadHelperSingle(ForwardToHelper(inhalt))
-                ServiceTab.Text = ValueFive.ToString(CStr(LookupResource(281192)))
+                ValueFive = ParseSingle(ForwardToHelper(inhalt))
+                ServTextBox.Text = ValueFive.ToString(CStr(LookupResource(281192)))
                 ParseMode = 1
                 MissingMenuItem.Text = LookupResource(279630) & SharedState.ServiceLevelText
                 ServiceLevelLabel.Text = LookupResource(5418) & SharedState.ServiceLevelAltText
@@ -188,8 +183,8 @@ Partial Public Class StockPolicyForm
             ' ParseMode to 0 and decides the label texts.
             If doc.DocumentElement.SelectSingleNode(LookupResource(282014)) IsNot Nothing Then
                 inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(282014)).InnerText
-                ValueTwo = ReadHelperSingle(ForwardToHelper(inhalt))
-                ServiceTab.Text = ValueOne.ToString(CStr(LookupResource(281150)))
+                ValueTwo = ParseSingle(ForwardToHelper(inhalt))
+                ServTextBox.Text = ValueOne.ToString(CStr(LookupResource(281150)))
                 ParseMode = 0
                 MissingMenuItem.Text = LookupResource(5418) & SharedState.ServiceLevelAltText
                 ServiceLevelLabel.Text = LookupResource(279630) & SharedState.ServiceLevelText

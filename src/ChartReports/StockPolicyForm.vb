@@ -6,18 +6,9 @@ Namespace PMT
 Partial Public Class StockPolicyForm
     Inherits System.Windows.Forms.Form
 
-    Private _flowState As Integer
-    Private ValueOne As Single
-    Private ValueThree As Single
-    Private ValueFour As Single
-    Private _orderQuantity As Single
-    Private _cycleStock As Single
-    Private _strike As Single
-    Private ValueSeven As Single
-    Private ParseMode As Integer
 
 #Region "Bestellmenge und Tabellen aktualisieren"
-    Private Sub RefreshGridRows(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshGridRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OrderQuantityCheckBox.CheckedChanged
         Dim colIndex As Integer
         Dim grid As C1FlexGrid
 
@@ -25,19 +16,19 @@ Partial Public Class StockPolicyForm
         _flowState = -1
 
         If IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Then
-            SetRowCount(GetGridRows2(GetList2(Me)), 1)
+            SetRowCount(GetGridRows(GetList2(Me)), 1)
             SetControlVisible(GetOrderQuantityBox(Me), True)
             SetTextBoxReadOnly(GetOrderQuantityBox(Me), False)
 
             ' Economic order quantity √(2·D·S/H). All three inputs must be above zero, which also
             ' keeps the holding cost out of a division by zero. For example, D = 1000, S = 50 and
             ' H = 2 give √50000 ≈ 223.6.
-            If ParseVisualBasicVal(GetTextBoxText(GetHoldingTab(Me))) > 0.0 And
-               ParseVisualBasicVal(GetTextBoxText(GetSetupTab(Me))) > 0.0 And
-               ParseVisualBasicVal(GetTextBoxText(GetEvaluationRight(Me))) > 0.0 Then
-                ValueThree = ReadHelperSingle(GetTextBoxText(GetHoldingTab(Me)))
-                ValueFour = ReadHelperSingle(GetTextBoxText(GetSetupTab(Me)))
-                ValueSeven = ReadHelperSingle(GetTextBoxText(GetEvaluationRight(Me)))
+            If Val(GetTextBoxText(GetHoldingTab(Me))) > 0.0 And
+               Val(GetTextBoxText(GetSetupTab(Me))) > 0.0 And
+               Val(GetTextBoxText(GetEvaluationRight(Me))) > 0.0 Then
+                ValueThree = ParseSingle(GetTextBoxText(GetHoldingTab(Me)))
+                ValueFour = ParseSingle(GetTextBoxText(GetSetupTab(Me)))
+                ValueSeven = ParseSingle(GetTextBoxText(GetEvaluationRight(Me)))
                 SetTextBoxText(GetOrderQuantityBox(Me), FormatValue(SquareRoot(2.0F * ValueSeven * ValueFour / ValueThree), LookupResource(5492)))
             Else
                 ' When any input is zero, negative or unreadable, the order quantity defaults to
@@ -46,7 +37,7 @@ Partial Public Class StockPolicyForm
             End If
 
             FocusControl(GetOrderQuantityBox(Me))
-            SetRowCount(GetGridRows2(GetList1(Me)), 1)
+            SetRowCount(GetGridRows(GetList1(Me)), 1)
             SetControlEnabled(GetHoldingTab(Me), False)
             SetControlEnabled(GetSetupTab(Me), False)
             SetControlEnabled(GetEvaluationRight(Me), True)
@@ -56,13 +47,13 @@ Partial Public Class StockPolicyForm
 
             grid = CType(GetList2(Me), C1FlexGrid)
             If IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
-                SetColumnCount(GetGridColumns(grid), 2)
+                SetColumnCount(GetGridCols(grid), 2)
             Else
-                SetColumnCount(GetGridColumns(grid), 1)
+                SetColumnCount(GetGridCols(grid), 1)
             End If
             ' Splits the client width evenly, so a width of 300 over 2 columns gives 150 each.
-            For colIndex = 0 To GetColumnCount(GetGridColumns(grid)) - 1
-                SetColumnWidth(GetColumn(GetGridColumns(grid), colIndex), CInt(RoundValue(CDbl(GetFormClientSize(grid).Width) / CDbl(GetColumnCount(GetGridColumns(grid))))))
+            For colIndex = 0 To GetColumnCount(GetGridCols(grid)) - 1
+                SetColumnWidth(GetColumnAt(GetGridCols(grid), colIndex), CInt(RoundValue(CDbl(GetFormClientSize(grid).Width) / CDbl(GetColumnCount(GetGridCols(grid))))))
             Next
             grid = Nothing
         Else
@@ -83,28 +74,28 @@ Partial Public Class StockPolicyForm
 #End Region
 
 #Region "Eingabebereiche aktualisieren"
-    Private Sub RefreshPanels(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshPanels(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeficitCheckBox.CheckedChanged
         BuildDensityChart()
         _flowState = -1
 
         If IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Then
-            SetRowCount(GetGridRows2(GetList2(Me)), 1)
+            SetRowCount(GetGridRows(GetList2(Me)), 1)
             SetControlVisible(GetOrderQuantityBox(Me), True)
             SetTextBoxReadOnly(GetOrderQuantityBox(Me), False)
 
-            If ParseTextValue(GetTextBoxText(GetHoldingTab(Me))) > 0.0 And
-               ParseTextValue(GetTextBoxText(GetSetupTab(Me))) > 0.0 And
-               ParseTextValue(GetTextBoxText(GetEvaluationRight(Me))) > 0.0 Then
-                ValueThree = ReadHelperSingle(GetTextBoxText(GetHoldingTab(Me)))
-                ValueFour = ReadHelperSingle(GetTextBoxText(GetSetupTab(Me)))
-                ValueSeven = ReadHelperSingle(GetTextBoxText(GetEvaluationRight(Me)))
+            If Val(GetTextBoxText(GetHoldingTab(Me))) > 0.0 And
+               Val(GetTextBoxText(GetSetupTab(Me))) > 0.0 And
+               Val(GetTextBoxText(GetEvaluationRight(Me))) > 0.0 Then
+                ValueThree = ParseSingle(GetTextBoxText(GetHoldingTab(Me)))
+                ValueFour = ParseSingle(GetTextBoxText(GetSetupTab(Me)))
+                ValueSeven = ParseSingle(GetTextBoxText(GetEvaluationRight(Me)))
                 SetTextBoxText(GetOrderQuantityBox(Me), FormatValue(SquareRoot(2.0F * ValueSeven * ValueFour / ValueThree), LookupResource(5492)))
             Else
                 SetTextBoxText(GetOrderQuantityBox(Me), IntToText(100))
             End If
 
             FocusControl(GetOrderQuantityBox(Me))
-            SetRowCount(GetGridRows2(GetList1(Me)), 1)
+            SetRowCount(GetGridRows(GetList1(Me)), 1)
             SetControlEnabled(GetHoldingTab(Me), False)
             SetControlEnabled(GetSetupTab(Me), False)
             SetControlEnabled(GetEvaluationRight(Me), True)
@@ -189,7 +180,7 @@ Partial Public Class StockPolicyForm
             End If
             ' An interval 10 wide halves to about 0.0098 after 10 steps, which is below the 0.01
             ' tolerance.
-            If AbsoluteSingle(stepSize) < tolerance Or upperValue = 0.0 Then
+            If AbsoluteValue(stepSize) < tolerance Or upperValue = 0.0 Then
                 result = root
                 Return result
             End If
@@ -234,7 +225,7 @@ Partial Public Class StockPolicyForm
         Dim result As Double
         Dim pi As Double = 3.14159265359
         Dim factor As Double = 1.0 / SquareRoot(2.0 * pi)
-        Dim expPart As Double = ExponentialValue(-0.5 * x * x)
+        Dim expPart As Double = ExponentialOf(-0.5 * x * x)
         result = factor * expPart
         Return result
     End Function
@@ -261,10 +252,10 @@ Partial Public Class StockPolicyForm
         ElseIf Z < -6.0 Then
             result = 0.0
         Else
-            absZ = AbsoluteDouble(Z)
+            absZ = AbsoluteValue(Z)
             t = 1.0 / (1.0 + absZ * p)
             ' This uses Z rather than absZ, which gives the same value because only Z² enters.
-            density = densityFactor * ExponentialValue(-Z * (Z / 2.0))
+            density = densityFactor * ExponentialOf(-Z * (Z / 2.0))
             result = ((((c5 * t + c4) * t + c3) * t + c2) * t + c1) * t
             result = 1.0 - density * result
             ' The formula above gives Φ(|Z|). Negative Z is reflected as Φ(Z) = 1 − Φ(−Z).
@@ -278,21 +269,21 @@ Partial Public Class StockPolicyForm
 #End Region
 
 #Region "Spaltenbreiten setzen"
-    Private Sub FillGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FillGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Any exception while setting widths, such as a column index beyond the current column
         ' count, is discarded.
         Try
             If IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
-                SetColumnStarWidth(GetColumn(GetGridColumns(GetList2(Me)), 0), LookupResource(5354))
-                SetColumnStarWidth(GetColumn(GetGridColumns(GetList2(Me)), 1), LookupResource(5354))
-                SetColumnStarWidth(GetColumn(GetGridColumns(GetList2(Me)), 2), LookupResource(5354))
+                SetColumnStarWidth(GetColumnAt(GetGridCols(GetList2(Me)), 0), LookupResource(5354))
+                SetColumnStarWidth(GetColumnAt(GetGridCols(GetList2(Me)), 1), LookupResource(5354))
+                SetColumnStarWidth(GetColumnAt(GetGridCols(GetList2(Me)), 2), LookupResource(5354))
             Else
-                SetColumnWidth(GetColumn(GetGridColumns(GetList2(Me)), 0), GetFormClientSize(GetList2(Me)).Width)
+                SetColumnWidth(GetColumnAt(GetGridCols(GetList2(Me)), 0), GetFormClientSize(GetList2(Me)).Width)
             End If
 
             Dim list As Object = GetList1(Me)
-            SetColumnStarWidth(GetColumn(GetGridColumns(list), 0), LookupResource(5354))
-            SetColumnStarWidth(GetColumn(GetGridColumns(list), 1), LookupResource(5354))
+            SetColumnStarWidth(GetColumnAt(GetGridCols(list), 0), LookupResource(5354))
+            SetColumnStarWidth(GetColumnAt(GetGridCols(list), 1), LookupResource(5354))
         Catch ex As Exception
 
         End Try
@@ -300,10 +291,10 @@ Partial Public Class StockPolicyForm
 #End Region
 
 #Region "Eingabe prüfen"
-    Private Sub ClampRateToZero(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClampRateToZero(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HoldTextBox.Leave
         ' A holding cost of zero or less is written back as 0, which later makes the order
         ' quantity fall back to 100.
-        If ReadHelperSingle(GetTextBoxText(GetHoldingTab(Me))) <= 0.0 Then
+        If ParseSingle(GetTextBoxText(GetHoldingTab(Me))) <= 0.0 Then
             WriteHelperSingle(GetHoldingTab(Me), 0.0F)
         End If
     End Sub

@@ -44,7 +44,7 @@ Namespace PMT
                     ' A failing call ends the table with the rows already added, and _pointCount
                     ' is not lowered.
                     Try
-                        pValue = ScaleDoubleValue(zValue)
+                        pValue = NormalCumulative(zValue)
                         _meanBuffer(idx) = CSng(_stepSize)
                         _deviationBuffer(idx) = CSng(pValue)
                     Catch ex As Exception
@@ -58,8 +58,8 @@ Namespace PMT
                         Exit For
                     End If
                 Next
-                SetAxisTitle(GetFlexChartAxisX(GetFlexChart1(Me)), Localization.SharedState.QuantityLabel)
-                SetAxisTitle(GetFlexChartAxisY(GetFlexChart1(Me)), Localization.SharedState.ProbabilityLabel)
+                SetAxisTitle(GetAxisX(GetFlexChart1(Me)), Localization.SharedState.QuantityLabel)
+                SetAxisTitle(GetAxisY(GetFlexChart1(Me)), Localization.SharedState.ProbabilityLabel)
 
             ElseIf IsMenuItemChecked(GetVFFehlmengenMenuItem(Me)) Then
                 _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
@@ -105,8 +105,8 @@ Namespace PMT
                         Exit For
                     End Try
                 Next
-                SetAxisTitle(GetFlexChartAxisX(GetFlexChart1(Me)), Localization.SharedState.ProbabilityLabel)
-                SetAxisTitle(GetFlexChartAxisY(GetFlexChart1(Me)), Localization.SharedState.QuantityLabel)
+                SetAxisTitle(GetAxisX(GetFlexChart1(Me)), Localization.SharedState.ProbabilityLabel)
+                SetAxisTitle(GetAxisY(GetFlexChart1(Me)), Localization.SharedState.QuantityLabel)
 
             ElseIf IsMenuItemChecked(GetVFErwartungswertMenuItem(Me)) Then
                 _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
@@ -127,7 +127,7 @@ Namespace PMT
                         ' From a ratio of 4 upward, z is the negated ratio. For example, x 50 with
                         ' sigma 10 gives z -5 and a quantity of -50.
                         If xValue / _standardDeviation < 4 Then
-                            zValue = AdjustDoubleValue(xValue / _standardDeviation)
+                            zValue = SFKT(xValue / _standardDeviation)
                         Else
                             zValue = -xValue / _standardDeviation
                         End If
@@ -138,8 +138,8 @@ Namespace PMT
                         Exit For
                     End Try
                 Next
-                SetAxisTitle(GetFlexChartAxisX(GetFlexChart1(Me)), LoadStringResource(42502) & Localization.SharedState.ExpectedValueLabel & LoadStringResource(59340))
-                SetAxisTitle(GetFlexChartAxisY(GetFlexChart1(Me)), Localization.SharedState.QuantityLabel)
+                SetAxisTitle(GetAxisX(GetFlexChart1(Me)), LoadStringResource(42502) & Localization.SharedState.ExpectedValueLabel & LoadStringResource(59340))
+                SetAxisTitle(GetAxisY(GetFlexChart1(Me)), Localization.SharedState.QuantityLabel)
 
             ElseIf IsMenuItemChecked(GetErwartungswertMenuItem(Me)) Then
                 _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
@@ -156,7 +156,7 @@ Namespace PMT
                         _stepSize += _startValue
                         zValue = _stepSize / _standardDeviation
                         ' CSng rounds the result to single precision before it is scaled by sigma.
-                        pValue = CSng(AdjustDoubleValueAlt(zValue)) * _standardDeviation
+                        pValue = CSng(StandardNormalLoss(zValue)) * _standardDeviation
                         _meanBuffer(idx) = CSng(_stepSize)
                         _deviationBuffer(idx) = CSng(pValue)
                         AddGridItem(GetItemList(Me), Format(_stepSize, LoadStringResource(6982)) & LoadStringResource(5522) & Format(zValue, LoadStringResource(6982)) & LoadStringResource(5522) & Format(pValue, LoadStringResource(6982)))
@@ -169,17 +169,17 @@ Namespace PMT
                         Exit For
                     End Try
                 Next
-                SetAxisTitle(GetFlexChartAxisX(GetFlexChart1(Me)), Localization.SharedState.QuantityLabel)
-                SetAxisTitle(GetFlexChartAxisY(GetFlexChart1(Me)), LoadStringResource(42502) & Localization.SharedState.ExpectedValueLabel & LoadStringResource(59340))
+                SetAxisTitle(GetAxisX(GetFlexChart1(Me)), Localization.SharedState.QuantityLabel)
+                SetAxisTitle(GetAxisY(GetFlexChart1(Me)), LoadStringResource(42502) & Localization.SharedState.ExpectedValueLabel & LoadStringResource(59340))
             End If
 
             grid = CType(GetItemList(Me), C1FlexGrid)
-            SetColumnWidth(GetColumnAt(GetGridColumns(grid), 0), CInt(GetControlClientSize(grid).Width / 2))
-            SetColumnWidth(GetColumnAt(GetGridColumns(grid), 1), CInt(GetControlClientSize(grid).Width / 2))
-            SetRowColTextAlign(GetColumnAt(GetGridColumns(grid), 0), TextAlignEnum.CenterCenter)
-            SetRowColTextAlign(GetColumnAt(GetGridColumns(grid), 1), TextAlignEnum.CenterCenter)
-            SetRowColTextAlignFixed(GetColumnAt(GetGridColumns(grid), 0), TextAlignEnum.CenterCenter)
-            SetRowColTextAlignFixed(GetColumnAt(GetGridColumns(grid), 1), TextAlignEnum.CenterCenter)
+            SetColumnWidth(GetColumnAt(GetGridCols(grid), 0), CInt(GetControlClientSize(grid).Width / 2))
+            SetColumnWidth(GetColumnAt(GetGridCols(grid), 1), CInt(GetControlClientSize(grid).Width / 2))
+            SetRowColTextAlign(GetColumnAt(GetGridCols(grid), 0), TextAlignEnum.CenterCenter)
+            SetRowColTextAlign(GetColumnAt(GetGridCols(grid), 1), TextAlignEnum.CenterCenter)
+            SetRowColTextAlignFixed(GetColumnAt(GetGridCols(grid), 0), TextAlignEnum.CenterCenter)
+            SetRowColTextAlignFixed(GetColumnAt(GetGridCols(grid), 1), TextAlignEnum.CenterCenter)
             grid = Nothing
             Bild()
             AutoSizeColumns(Nothing, Nothing)

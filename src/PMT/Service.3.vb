@@ -3,23 +3,23 @@ Namespace PMT
 Partial Public Class Service
     Inherits Form
 
-    Private Sub InitializeLayout(sender As Object, e As EventArgs)
+    Private Sub InitializeLayout(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Ctrl As Control
         Geometry.UiDefaults.CurrentTitle = LoadStringResource(41026)
-        InvokeFirstHelper(Me)
+        ConfigureFormControls(Me)
         If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
-        InvokeSecondHelper(Me.FlexChart1)
+        FlexchartStil(Me.FlexChart1)
         ' The form sees key events before the focused control.
         Me.KeyPreview = True
         ' First sizer column gets a third of the form width, e.g. 900 px gives 300.
-        Me.Sizer.Grid.Columns(0).Size = CInt(Me.Width / 3)
-        Me.MyTextBox.Text = LoadStringResource(2254)
-        Me.SigmaTextBox.Text = LoadStringResource(28086)
+        Me.C1Sizer1.Grid.Columns(0).Size = CInt(Me.Width / 3)
+        Me.txtMu.Text = LoadStringResource(2254)
+        Me.txtSigma.Text = LoadStringResource(28086)
         Me.Button1.Visible = False
-        Me.StartValue.Text = Format(0.0, LoadStringResource(31726))
-        Me.StepValue.Text = Format(0.001, LoadStringResource(31726))
+        Me.txtStart.Text = Format(0.0, LoadStringResource(31726))
+        Me.txtStep.Text = Format(0.001, LoadStringResource(31726))
         Me.C1FlexGridDetails.Visible = False
         With Me.ItemList
             .Rows.Count = 1
@@ -38,19 +38,19 @@ Partial Public Class Service
             .AllowSorting = AllowSortingEnum.None
             .Styles.EmptyArea.Border.Style = BorderStyleEnum.None
             .Styles.Fixed.Border.Style = BorderStyleEnum.Flat
-            .Styles.EmptyArea.BackColor = GetEmptyAreaBackColor()
+            .Styles.EmptyArea.BackColor = GetWindowColor()
             .Styles.Editor.BackColor = Color.GreenYellow
             .ScrollBars = ScrollBars.Vertical
             .HighLight = HighLightEnum.Never
             .AllowEditing = False
             .ContextMenuStrip = Me.ContextMenuStrip1
         End With
-        InvokeSecondHelper(Me.FlexChart1)
+        FlexchartStil(Me.FlexChart1)
         With Me.MenuStrip1
             .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
             .AutoSize = True
         End With
-        Me.Sizer.SplitterWidth = 8
+        Me.C1Sizer1.SplitterWidth = 8
         For Each Ctrl In Me.TableLayoutPanel1.Controls
             If TypeOf Ctrl Is Label Then
                 With Ctrl
@@ -79,11 +79,11 @@ Partial Public Class Service
 
     Public Sub Numein(sender As Object, e As KeyPressEventArgs)
         ' Clear any earlier flag first so only the latest key is judged.
-        Me.ServiceView.SetError(CType(sender, Control), "")
+        Me.ErrorProvider1.SetError(CType(sender, Control), "")
         ' Digits and control keys always pass; each separator passes only while the method named
         ' by resource 2522 returns -1 for it on the current text, so a second copy is refused.
         If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And CallByName(sender.Text, LoadStringResource(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1) Or (CStr(e.KeyChar) = LoadStringResource(33012) And CallByName(sender.Text, LoadStringResource(2522), CallType.Method, LoadStringResource(33012)) = -1)) Then
-            Me.ServiceView.SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
+            Me.ErrorProvider1.SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
             ' Marking the key handled drops it, leaving the text unchanged.
             e.Handled = True
         End If
@@ -102,21 +102,21 @@ Partial Public Class Service
         End With
     End Sub
 
-    Private Sub RefreshGridStatus(sender As Object, e As EventArgs)
-        If Me.StartValue.Text = "" Then
-            Me.StartValue.Text = Format(0.001, LoadStringResource(31726))
+    Private Sub RefreshGridStatus(sender As Object, e As EventArgs) Handles txtStart.Leave
+        If Me.txtStart.Text = "" Then
+            Me.txtStart.Text = Format(0.001, LoadStringResource(31726))
         End If
         ' One row leaves only the fixed header row.
         Me.ItemList.Rows.Count = 1
         UpdateGridLayout()
     End Sub
 
-    Private Sub PollGridState(sender As Object, e As EventArgs)
-        If Me.StepValue.Text = "" Then
-            Me.StepValue.Text = Format(0.0005, LoadStringResource(6982))
+    Private Sub PollGridState(sender As Object, e As EventArgs) Handles txtStep.Leave
+        If Me.txtStep.Text = "" Then
+            Me.txtStep.Text = Format(0.0005, LoadStringResource(6982))
         End If
         ' CSng throws if the text is not numeric; the default above only covers an empty box.
-        Dim StepSize As Double = CSng(Me.StepValue.Text)
+        Dim StepSize As Double = CSng(Me.txtStep.Text)
         ' Suspend repainting while rows are cleared and the layout is rebuilt; EndUpdate must
         ' follow.
         Me.ItemList.BeginUpdate()

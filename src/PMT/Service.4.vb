@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class Service
     Inherits System.Windows.Forms.Form
 
-    Private Sub CreateChartFromGrid(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CreateChartFromGrid(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSearch.TextChanged, Button1.Click
         Dim xValue As Double, yValue As Double, startValue As Double, endValue As Double
         Dim prefix As String
         Dim found As Boolean
@@ -15,12 +15,12 @@ Partial Class Service
         Dim highlight As C1.Win.C1FlexGrid.CellStyle = ItemList.Styles.Add(LoadStringResource(42252))
         highlight.BackColor = Color.Yellow
         highlight.ForeColor = Color.Black
-        prefix = VeinValue.Text
+        prefix = txtSearch.Text
         found = False
         range = ItemList.GetCellRange(0, 0, ItemList.Rows.Count - 1, ItemList.Cols.Count - 1)
         ' All cells are repainted with the default color first, so only one row stays highlighted
         ' across repeated calls.
-        range.StyleNew.BackColor = GetDefaultBackColor()
+        range.StyleNew.BackColor = GetWhiteColor()
 
         For row = 1 To ItemList.Rows.Count - 1
             ' Row 0 is skipped as the header. An empty prefix matches the first data row, because
@@ -33,14 +33,14 @@ Partial Class Service
                     Case 0, 3
                         xValue = CDbl(ItemList(row, 0))
                         yValue = CDbl(ItemList(row, 2))
-                        startValue = CDbl(Me.StartValue.Text)
+                        startValue = CDbl(Me.txtStart.Text)
                         ' The end value comes from the grid's last row, in the same column as the
                         ' row value.
                         endValue = CDbl(ItemList(lastRow, 2))
                     Case 1, 2
                         xValue = CDbl(ItemList(row, 0))
                         yValue = CDbl(ItemList(row, 1))
-                        startValue = CDbl(Me.StartValue.Text)
+                        startValue = CDbl(Me.txtStart.Text)
                         endValue = CDbl(ItemList(lastRow, 1))
                 End Select
                 found = True
@@ -83,7 +83,7 @@ Partial Class Service
         End If
     End Sub
 
-    Private Sub OnSizerResized(ByVal sender As System.Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerResized(ByVal sender As System.Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' Columns are re-fitted each time the sizer layout changes.
         AutoSizeColumns(Nothing, Nothing)
     End Sub
@@ -92,40 +92,40 @@ Partial Class Service
 
     End Sub
 
-    Private Sub RefreshGridLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshGridLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSigma.Leave
         ' Val gives 0 for empty or non-numeric text, so such input fails this check. Selecting the
         ' text lets the user type over it.
-        If Val(SigmaTextBox.Text) < 0.0005 Then
-            ProcessControlHelper(SigmaTextBox)
-            SigmaTextBox.SelectAll()
+        If Val(txtSigma.Text) < 0.0005 Then
+            FocusControl(txtSigma)
+            txtSigma.SelectAll()
         End If
     End Sub
 
-    Private Sub ApplyGridSetting(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ApplyHelperPair(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LoadStringResource(2540))
+    Private Sub ApplyGridSetting(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelSaveToolStripMenuItem.Click
+        fgAlsExcelSpeichern(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LoadStringResource(2540))
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ApplyHelperValue(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LoadStringResource(2540))
+    Private Sub ApplyGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
+        fgDrucken(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LoadStringResource(2540))
     End Sub
 
-    Private Sub SetGridSize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SetGridSize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXClipboardToolStripMenuItem.Click
         Dim rowCount As Integer, colCount As Integer
         ' The counts are filled only for the named grid. Any other source grid gets 0 for both.
         If ContextMenuStrip1.SourceControl.Name = LoadStringResource(32454) Then
             rowCount = ItemList.Rows.Count
             colCount = ItemList.Cols.Count
         End If
-        ApplyHelperIndexed(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
+        fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub ResetGridCellSize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResetGridCellSize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
         Dim rowCount As Integer, colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = LoadStringResource(32454) Then
             rowCount = ItemList.Rows.Count
             colCount = ItemList.Cols.Count
         End If
-        ApplyHelperRange(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
+        fgKopieren(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
     '***********************************************************************************************
@@ -191,29 +191,29 @@ Partial Class Service
     '* Das folgende Modul lädt bei Klick auf "Speichern unter..." einen Dialog
     '* für die Speicherung in unterschiedlichen Dateiformaten
     '***********************************************************************************************
-    Private Sub OnSaveChartClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveChartClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveImageToolStripMenuItem.Click
         Call FlexchartSpeichern()
     End Sub
 
     '***********************************************************************************************
     '* Das Dahinterliegende Modul ist für das Kopieren des Charts in die Zwischenablage verantwortlich
     '***********************************************************************************************
-    Private Sub OnCopyChartClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCopyChartClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyImageToolStripMenuItem.Click
         Call FlexchartClipboard()
     End Sub
 
     '***********************************************************************************************
     '* Das Dahinterliegende Modul ist für das Drucken eines Charts verantwortlich
     '***********************************************************************************************
-    Private Sub OnPrintChartClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintChartClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintImageToolStripMenuItem.Click
         Call FlexchartDrucken()
     End Sub
 
-    Private Sub RefreshChartLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshChartLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnenToolStripMenuItem.Click
         ' This uses a different threshold from RefreshGridLayout.
-        If Val(SigmaTextBox.Text) < 0.001 Then
-            ProcessControlHelper(SigmaTextBox)
-            SigmaTextBox.SelectAll()
+        If Val(txtSigma.Text) < 0.001 Then
+            FocusControl(txtSigma)
+            txtSigma.SelectAll()
         Else
             ' The grid is cut back to its header row before the layout is rebuilt.
             ItemList.Rows.Count = 1
@@ -230,13 +230,13 @@ Partial Class Service
 
     End Sub
 
-    Private Sub AdjustChartSize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AdjustChartSize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Portrait screens, where height is greater than width, are left unchanged.
         If Screen.PrimaryScreen.Bounds.Height > Screen.PrimaryScreen.Bounds.Width Then Exit Sub
         ' Only windows narrower than 900 pixels get the first sizer column fixed at 300 and the
         ' columns re-fitted.
         If Me.Width < 900.0 Then
-            Sizer.Grid.Columns(0).Size = 300
+            C1Sizer1.Grid.Columns(0).Size = 300
             AutoSizeColumns(Nothing, Nothing)
         End If
     End Sub

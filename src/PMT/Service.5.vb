@@ -30,22 +30,22 @@ Partial Public Class Service
         OptionenToolStripMenuItem.Text = Localization.SharedState.OptionenText
         BerechnenToolStripMenuItem.Text = Localization.SharedState.BerechnenText
         EndeToolStripMenuItem.Text = Localization.SharedState.EndeText
-        VFErwartungswertDerFehlmengeToolStripMenuItem.Text = Localization.SharedState.VFErwartungswertText
-        VFFehlmengenwahrscheinliohkeitToolStripMenuItem.Text = Localization.SharedState.VFFehlmengenText
-        FehlmengenwahrscheinlichkeitFvToolStripMenuItem.Text = Localization.SharedState.FehlmengenwahrscheinlichkeitText
-        ErwartungswertDerFehlmengeFvToolStripMenuItem.Text = Localization.SharedState.ErwartungswertText
+        VFErwartungswertToolStripMenuItem.Text = Localization.SharedState.VFErwartungswertText
+        VFFehlmengenToolStripMenuItem.Text = Localization.SharedState.VFFehlmengenText
+        FehlmengenwahrscheinlichkeitToolStripMenuItem.Text = Localization.SharedState.FehlmengenwahrscheinlichkeitText
+        ErwartungswertToolStripMenuItem.Text = Localization.SharedState.ErwartungswertText
         lblStartwert.Text = Localization.SharedState.StartwertText & ""
         lblSchrittweite.Text = Localization.SharedState.SchrittweiteText & ""
         lblSuchen.Text = Localization.SharedState.SuchenText & ""
-        lblMittelwert.Text = Localization.SharedState.MittelwertText & ""
-        lblStandardAbw.Text = Localization.SharedState.StandardabweichungText & ""
-        KopierenToolStripMenuItem.Text = Localization.SharedState.KopierenText
-        TeXFormatInsClipboardToolStripMenuItem.Text = Localization.SharedState.TeXClipboardText
-        ExcelDateiSpeichernToolStripMenuItem.Text = Localization.SharedState.ExcelSpeichernText
-        DruckenToolStripMenuItem.Text = Localization.SharedState.DruckenText
-        BildDruckenToolStripMenuItem.Text = Localization.SharedState.BildDruckenText
-        BildSpeichernToolStripMenuItem.Text = Localization.SharedState.BildSpeichernText
-        BildKopierenToolStripMenuItem.Text = Localization.SharedState.BildKopierenText
+        lblMean.Text = Localization.SharedState.MittelwertText & ""
+        lblStdDev.Text = Localization.SharedState.StandardabweichungText & ""
+        CopyToolStripMenuItem.Text = Localization.SharedState.KopierenText
+        TeXClipboardToolStripMenuItem.Text = Localization.SharedState.TeXClipboardText
+        ExcelSaveToolStripMenuItem.Text = Localization.SharedState.ExcelSpeichernText
+        PrintToolStripMenuItem.Text = Localization.SharedState.DruckenText
+        PrintImageToolStripMenuItem.Text = Localization.SharedState.BildDruckenText
+        SaveImageToolStripMenuItem.Text = Localization.SharedState.BildSpeichernText
+        CopyImageToolStripMenuItem.Text = Localization.SharedState.BildKopierenText
     End Sub
 
     ''' <summary>
@@ -59,24 +59,24 @@ Partial Public Class Service
         Dim wertText As String = CStr(CallByName(grid, "", CallType.Get, zeile, spalte))
         ' CSng throws on non-numeric text. Rounding to four places sends 0.00004 to 0, which falls
         ' into the first branch.
-        Dim schrittweite As Single = Math.Round(CSng(Schritt.Text), 4)
-        list2.Rows.Count = 1
+        Dim schrittweite As Single = Math.Round(CSng(txtStep.Text), 4)
+        ItemList.Rows.Count = 1
         ' Thresholds ascend, so the first match wins; 0.005 takes the 0.01 branch. Widths above 1
         ' match none and skip the layout update.
         If schrittweite <= 0.0001F Then
-            Schritt.Text = ""
+            txtStep.Text = ""
             UpdateGridLayout()
         ElseIf schrittweite <= 0.001F Then
-            Schritt.Text = ""
+            txtStep.Text = ""
             UpdateGridLayout()
         ElseIf schrittweite <= 0.01F Then
-            Schritt.Text = ""
+            txtStep.Text = ""
             UpdateGridLayout()
         ElseIf schrittweite <= 0.1F Then
-            Schritt.Text = ""
+            txtStep.Text = ""
             UpdateGridLayout()
         ElseIf schrittweite <= 1.0F Then
-            Schritt.Text = ""
+            txtStep.Text = ""
             UpdateGridLayout()
         End If
     End Sub

@@ -18,36 +18,36 @@ Partial Class Service
     Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents OptionenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents FehlmengenwahrscheinlichkeitFvToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents VFFehlmengenwahrscheinliohkeitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ErwartungswertDerFehlmengeFvToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents VFErwartungswertDerFehlmengeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FehlmengenwahrscheinlichkeitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VFFehlmengenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ErwartungswertToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VFErwartungswertToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EndeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents C1Sizer1 As C1.Win.C1Sizer.C1Sizer
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents lblStartwert As System.Windows.Forms.Label
     Friend WithEvents lblSchrittweite As System.Windows.Forms.Label
     Friend WithEvents lblSuchen As System.Windows.Forms.Label
-    Friend WithEvents Anfang As System.Windows.Forms.TextBox
-    Friend WithEvents Schritt As System.Windows.Forms.TextBox
-    Friend WithEvents Vein As System.Windows.Forms.TextBox
+    Friend WithEvents txtStart As System.Windows.Forms.TextBox
+    Friend WithEvents txtStep As System.Windows.Forms.TextBox
+    Friend WithEvents txtSearch As System.Windows.Forms.TextBox
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExcelSaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TeXClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents txtMy As System.Windows.Forms.TextBox
+    Friend WithEvents SaveImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtMu As System.Windows.Forms.TextBox
     Friend WithEvents txtSigma As System.Windows.Forms.TextBox
-    Friend WithEvents lblMittelwert As System.Windows.Forms.Label
-    Friend WithEvents lblStandardAbw As System.Windows.Forms.Label
+    Friend WithEvents lblMean As System.Windows.Forms.Label
+    Friend WithEvents lblStdDev As System.Windows.Forms.Label
     Friend WithEvents BerechnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents ItemList As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
     Friend WithEvents C1FlexGridDetails As C1.Win.C1FlexGrid.C1FlexGrid
 

@@ -14,7 +14,7 @@ Partial Public Class StockPolicyForm
         Hilfe = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26100)
         Me.ShowHelp(Hilfe)
     End Sub
-    Private Sub HandleHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub HandleHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         Dim Hilfe As String
         If Helpers.FlexGridHelpers.IsReady = True Then
             Hilfe = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26100)
@@ -28,7 +28,7 @@ Partial Public Class StockPolicyForm
         End If
 
     End Sub
-    Private Sub HandleGridKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleGridKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim fs As Single
         ' Escape is never used for zooming, and no key is used unless showHelpHints is set.
         If e.KeyChar <> ChrW(27) AndAlso Geometry.UiDefaults.showHelpHints Then

@@ -9,7 +9,7 @@ Namespace PMT
         ''' override them, and fonts are applied before the splitter is sized from Button1.
         ''' FillGridCells runs last, on grids that are already set up.
         ''' </summary>
-        Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+        Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim ctl As Control
             Dim grid1 As C1FlexGrid
             Dim headerRange1 As CellRange
@@ -24,30 +24,30 @@ Namespace PMT
             Dim btn As Button
 
             Geometry.UiDefaults.CurrentFormKey = LookupResource(41026)
-            ForwardToInternalHelper(Me)
+            ConfigureFormControls(Me)
             If Geometry.UiDefaults.StartMaximized Then
                 WindowState = FormWindowState.Maximized
             End If
             KeyPreview = True
             ' Enter anywhere on the form clicks Button1.
             AcceptButton = Button1
-            ForwardToInternalDispose(FlexChart1)
-            ForwardToInternalDispose(FlexChart2)
+            FlexchartStil(FlexChart1)
+            FlexchartStil(FlexChart2)
             Button1.Text = LookupResource(5418) & Localization.SharedState.ButtonCaption
             _flowState = -1
 
             EvaluationRight.Enabled = True
             ServiceRight.Enabled = True
             EvaluationLeft.Enabled = True
-            HoldingTab.Enabled = True
-            SetupTab.Enabled = True
-            ServiceTab.Enabled = True
-            HoldingTab.Text = CStr(0.024)
-            SetupTab.Text = CStr(120)
+            HoldTextBox.Enabled = True
+            SetupTextBox.Enabled = True
+            ServTextBox.Enabled = True
+            HoldTextBox.Text = CStr(0.024)
+            SetupTextBox.Text = CStr(120)
             EvaluationLeft.Text = CStr(8)
             ServiceRight.Text = CStr(30)
-            ServiceTab.Text = CStr(0.95)
-            ' This matches the 0.95 shown in ServiceTab, and ValueTwo starts equal to it.
+            ServTextBox.Text = CStr(0.95)
+            ' This matches the 0.95 shown in ServTextBox, and ValueTwo starts equal to it.
             ValueOne = 0.95F
             ValueTwo = ValueOne
             EvaluationRight.Text = CStr(100)
@@ -55,11 +55,11 @@ Namespace PMT
             BuildDensityChart()
 
             ' Both boxes start read-only with their checkboxes cleared.
-            ReorderPointBox.ReadOnly = True
-            ReorderPointCheck.Checked = False
-            OrderQuantityBox.ReadOnly = True
-            OrderQuantityCheck.Checked = False
-            DeficitCheck.Checked = False
+            ReorderPointTextBox.ReadOnly = True
+            ReorderPointCheckBox.Checked = False
+            OrderQuantityTextBox.ReadOnly = True
+            OrderQuantityCheckBox.Checked = False
+            DeficitCheckBox.Checked = False
 
             ' Only values above zero replace the hard-coded text above. Zero or a negative value
             ' keeps it.
@@ -73,7 +73,7 @@ Namespace PMT
                 ServiceRight.Text = Format(Geometry.UiDefaults.ServiceRightDefault, LookupResource(5492))
             End If
             If Geometry.UiDefaults.OrderQuantityDefault > 0.0F Then
-                OrderQuantityBox.Text = Format(Geometry.UiDefaults.OrderQuantityDefault, LookupResource(5492))
+                OrderQuantityTextBox.Text = Format(Geometry.UiDefaults.OrderQuantityDefault, LookupResource(5492))
             End If
 
             ParseMode = 0
@@ -153,18 +153,18 @@ Namespace PMT
             grid2.ContextMenuStrip = ContextMenuStrip1
             grid2 = Nothing
 
-            menu = MenuStrip
+            menu = MenuStrip1
             ' A Font cannot be changed in place. Each control gets a new one with the scaled size
             ' and the same name, style and unit.
             menu.Font = New Font(menu.Font.Name, CSng(Geometry.UiDefaults.Scale10), menu.Font.Style, menu.Font.Unit)
             menu.AutoSize = True
             menu = Nothing
 
-            SizerControl.SplitterWidth = 8
+            C1Sizer1.SplitterWidth = 8
 
             ' Only direct children of TableLayoutPanel are reached. Controls nested deeper keep
             ' their fonts.
-            For Each ctl In TableLayoutPanel.Controls
+            For Each ctl In TableLayoutPanel1.Controls
                 If TypeOf ctl Is Label Then
                     lbl = ctl
                     lbl.Font = New Font(lbl.Font.Name, CSng(Geometry.UiDefaults.Scale10), lbl.Font.Style, lbl.Font.Unit)
@@ -196,12 +196,12 @@ Namespace PMT
 
             ' This follows the font change and AutoSize, so Button1's width is final. The 50 is
             ' extra margin past the button's right edge.
-            SizerControl.Grid.Columns(0).Size = Button1.Left + Button1.Width + 50
-            SizerControl.Grid.Columns(0).IsSplitter = True
-            SizerControl.Grid.Rows(0).Size = 324
+            C1Sizer1.Grid.Columns(0).Size = Button1.Left + Button1.Width + 50
+            C1Sizer1.Grid.Columns(0).IsSplitter = True
+            C1Sizer1.Grid.Rows(0).Size = 324
 
             ' Only text boxes that are direct children of the panel get the Numein key filter.
-            For Each ctl In TableLayoutPanel.Controls
+            For Each ctl In TableLayoutPanel1.Controls
                 If TypeOf ctl Is TextBox Then
                     AddHandler ctl.KeyPress, AddressOf Numein
                 End If

@@ -8,31 +8,31 @@ Namespace PMT
 Partial Public Class StockPolicyForm
     Inherits Form
 
-    Private Sub HandleLoad(sender As Object, e As EventArgs)
+    Private Sub HandleLoad(sender As Object, e As EventArgs) Handles EndMenuItem.Click
         CloseForm(Me)
     End Sub
 
-    Private Sub HandleSizerLayout(sender As Object, e As C1SizerEventArgs)
+    Private Sub HandleSizerLayout(sender As Object, e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         Dim grid As C1FlexGrid
 
         If IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
-            SetColumnStarWidth(GetColumn(GetGridColumns(GetList2(Me)), 0), LookupResource(5354))
-            SetColumnStarWidth(GetColumn(GetGridColumns(GetList2(Me)), 1), LookupResource(5354))
-            SetColumnStarWidth(GetColumn(GetGridColumns(GetList2(Me)), 2), LookupResource(5354))
+            SetColumnStarWidth(GetColumnAt(GetGridCols(GetList2(Me)), 0), LookupResource(5354))
+            SetColumnStarWidth(GetColumnAt(GetGridCols(GetList2(Me)), 1), LookupResource(5354))
+            SetColumnStarWidth(GetColumnAt(GetGridCols(GetList2(Me)), 2), LookupResource(5354))
         Else
             grid = CType(GetList2(Me), C1FlexGrid)
-            SetColumnCount(GetGridColumns(grid), 1)
+            SetColumnCount(GetGridCols(grid), 1)
             ' A single column takes the whole client width.
-            SetColumnWidth(GetColumn(GetGridColumns(grid), 0), CInt(RoundValue(GetFormClientSize(grid).Width / 1)))
+            SetColumnWidth(GetColumnAt(GetGridCols(grid), 0), CInt(RoundValue(GetFormClientSize(grid).Width / 1)))
             grid = Nothing
         End If
 
         Dim list As Object = GetList1(Me)
-        SetColumnStarWidth(GetColumn(GetGridColumns(list), 0), LookupResource(5354))
-        SetColumnStarWidth(GetColumn(GetGridColumns(list), 1), LookupResource(5354))
+        SetColumnStarWidth(GetColumnAt(GetGridCols(list), 0), LookupResource(5354))
+        SetColumnStarWidth(GetColumnAt(GetGridCols(list), 1), LookupResource(5354))
     End Sub
 
-    Private Sub HandleGridSetup(sender As Object, e As EventArgs)
+    Private Sub HandleGridSetup(sender As Object, e As EventArgs) Handles ReorderPointCheckBox.CheckedChanged
         Dim col As Integer
         Dim grid As C1FlexGrid
         Dim range As CellRange
@@ -42,7 +42,7 @@ Partial Public Class StockPolicyForm
         _flowState = -1
         If IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
             _elapsedTicks = 0L
-            SetRowCount(GetGridRows2(GetList1(Me)), 1)
+            SetRowCount(GetGridRows(GetList1(Me)), 1)
             SetControlVisible(GetReorderPointBox(Me), True)
             SetTextBoxReadOnly(GetReorderPointBox(Me), False)
             SetTextBoxText(GetReorderPointBox(Me), FormatValue(_safetyStock, LookupResource(5492)))
@@ -50,50 +50,50 @@ Partial Public Class StockPolicyForm
             FocusControl(GetReorderPointBox(Me))
 
             grid = CType(GetList2(Me), C1FlexGrid)
-            SetRowCount(GetGridRows2(grid), 1)
-            SetRowFixed(GetGridRows2(grid), 0)
+            SetRowCount(GetGridRows(grid), 1)
+            SetRowFixed(GetGridRows(grid), 0)
             ' Inside this branch the reorder point check is already set, so the result grid always
             ' gets three columns here.
             If IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
-                SetColumnCount(GetGridColumns(GetList2(Me)), 3)
+                SetColumnCount(GetGridCols(GetList2(Me)), 3)
             Else
-                SetColumnCount(GetGridColumns(GetList2(Me)), 1)
+                SetColumnCount(GetGridCols(GetList2(Me)), 1)
             End If
 
             ' Row 0 is styled across every column, so this must come after the column count is
             ' set. Otherwise new columns would miss the accent colours.
-            range = GetCellRange8(grid, 0, 0, 0, GetColumnCount(GetGridColumns(grid)) - 1)
+            range = GetGridCellRange(grid, 0, 0, 0, GetColumnCount(GetGridCols(grid)) - 1)
             SetCellStyleBackColor(range.StyleNew, FlexGridHelpers.AccentColor)
             SetCellStyleForeColor(range.StyleNew, GetBlueColor())
 
-            For col = 0 To GetColumnCount(GetGridColumns(grid)) - 1
+            For col = 0 To GetColumnCount(GetGridCols(grid)) - 1
                 ' Each column gets an equal share of the client width, rounded. For example, 300
                 ' px over 3 columns gives 100 px each.
-                SetColumnWidth(GetColumn(GetGridColumns(grid), col), CInt(RoundValue(GetFormClientSize(grid).Width / GetColumnCount(GetGridColumns(grid)))))
+                SetColumnWidth(GetColumnAt(GetGridCols(grid), col), CInt(RoundValue(GetFormClientSize(grid).Width / GetColumnCount(GetGridCols(grid)))))
             Next
 
             AddGridItem(grid, SharedState.FirstCellText & LookupResource(280480) & SharedState.Separator & LookupResource(280494) & SharedState.Separator)
-            SetRowColTextAlign(GetColumn(GetGridColumns(grid), 0), TextAlignEnum.LeftCenter)
-            SetRowColTextAlign(GetColumn(GetGridColumns(grid), 1), TextAlignEnum.LeftCenter)
+            SetRowColTextAlign(GetColumnAt(GetGridCols(grid), 0), TextAlignEnum.LeftCenter)
+            SetRowColTextAlign(GetColumnAt(GetGridCols(grid), 1), TextAlignEnum.LeftCenter)
             SetGridHighLight(grid, HighLightEnum.Never)
             SetCellStyleBackColor(GetEditorStyle(GetGridStyles(grid)), GetGreenYellowColor())
             SetGridAllowMerging(grid, AllowMergingEnum.Spill)
             SetScrollBars(grid, ScrollBars.Vertical)
             SetScrollableBorderStyle(grid, UiDefaults.DefaultBorderStyle)
             grid = Nothing
-            SetRowCount(GetGridRows2(GetList1(Me)), 1)
+            SetRowCount(GetGridRows(GetList1(Me)), 1)
         Else
             other = CType(GetList2(Me), C1FlexGrid)
-            SetRowCount(GetGridRows2(other), 1)
-            SetColumnCount(GetGridColumns(other), 1)
-            SetRowFixed(GetGridRows2(other), 0)
-            SetColumnWidth(GetColumn(GetGridColumns(other), 0), GetFormClientSize(other).Width)
+            SetRowCount(GetGridRows(other), 1)
+            SetColumnCount(GetGridCols(other), 1)
+            SetRowFixed(GetGridRows(other), 0)
+            SetColumnWidth(GetColumnAt(GetGridCols(other), 0), GetFormClientSize(other).Width)
             other = Nothing
 
             SetTextBoxReadOnly(GetReorderPointBox(Me), True)
             ' The service level is capped at 0.999 before the tab is enabled and the density chart
             ' is rebuilt.
-            If ParseVisualBasicVal(GetTextBoxText(GetServiceTab(Me))) > 0.999 Then
+            If Val(GetTextBoxText(GetServiceTab(Me))) > 0.999 Then
                 SetTextBoxText(GetServiceTab(Me), DoubleToText(0.999))
             End If
             SetControlEnabled(GetServiceTab(Me), True)
@@ -117,19 +117,19 @@ Partial Public Class StockPolicyForm
         End If
     End Sub
 
-    Private Sub EnsureMinimumWidth(sender As Object, e As EventArgs)
+    Private Sub EnsureMinimumWidth(sender As Object, e As EventArgs) Handles EvaluationLeft.Leave
         ' A left bound at or below zero is reset to 1.0, not to 0.
-        If ReadHelperSingle(GetTextBoxText(GetEvaluationLeft(Me))) <= 0.0F Then
+        If ParseSingle(GetTextBoxText(GetEvaluationLeft(Me))) <= 0.0F Then
             WriteHelperDouble(GetEvaluationLeft(Me), 1.0)
         End If
     End Sub
 
-    Private Sub HandleLayoutTick(sender As Object, e As EventArgs)
+    Private Sub HandleLayoutTick(sender As Object, e As EventArgs) Handles EvaluationRight.Leave
         ' A right bound at or below zero is reset to 0 and the chart is left alone.
-        If ReadHelperSingle(GetTextBoxText(GetEvaluationRight(Me))) <= 0 Then
+        If ParseSingle(GetTextBoxText(GetEvaluationRight(Me))) <= 0 Then
             WriteHelperSingle(GetEvaluationRight(Me), 0.0F)
         Else
-            ValueSeven = ReadHelperSingle(GetTextBoxText(GetEvaluationRight(Me)))
+            ValueSeven = ParseSingle(GetTextBoxText(GetEvaluationRight(Me)))
             ' The chart is redrawn only once ValueEight is positive, so a valid right bound alone
             ' does not trigger it.
             If ValueEight > 0.0F Then
@@ -139,8 +139,8 @@ Partial Public Class StockPolicyForm
     End Sub
 
     Public Sub NeuInitiliasieren()
-        SetRowCount(GetGridRows2(GetList1(Me)), 1)
-        SetRowCount(GetGridRows2(GetList2(Me)), 1)
+        SetRowCount(GetGridRows(GetList1(Me)), 1)
+        SetRowCount(GetGridRows(GetList2(Me)), 1)
         ' The inactive suffix is set here whatever the checks hold. The setup handler restores the
         ' active suffix when it runs.
         SetButtonText(GetButton1Control(Me), ConcatStrings(LookupResource(5418), SharedState.InactiveSuffix))
@@ -153,7 +153,7 @@ Partial Public Class StockPolicyForm
         SetControlEnabled(GetServiceTab(Me), True)
     End Sub
 
-    Private Sub HandleCommandClick(sender As Object, e As EventArgs)
+    Private Sub HandleCommandClick(sender As Object, e As EventArgs) Handles MissingMenuItem.Click
         ' ParseMode toggles between 0 and 1. Each branch swaps the menu and label texts, then sets
         ' the deficit check and the service level text for that mode.
         If ParseMode = 1 Then
@@ -177,9 +177,9 @@ Partial Public Class StockPolicyForm
         End If
     End Sub
 
-    Private Sub EnsureMinimumHeight(sender As Object, e As EventArgs)
+    Private Sub EnsureMinimumHeight(sender As Object, e As EventArgs) Handles OrderQuantityTextBox.Leave
         ' An order quantity at or below zero is written back as 0.
-        If ReadHelperSingle(GetTextBoxText(GetOrderQuantityBox(Me))) <= 0.0F Then
+        If ParseSingle(GetTextBoxText(GetOrderQuantityBox(Me))) <= 0.0F Then
             WriteHelperSingle(GetOrderQuantityBox(Me), 0.0F)
         End If
     End Sub

@@ -13,7 +13,7 @@ Partial Public Class StockPolicyForm
     ''' between a full restart and one step of the alternating order-quantity / reorder-point loop.
     ''' Every path that does not leave by Exit Sub ends at StoreResults.
     ''' </summary>
-    Private Sub RebuildReportGrid(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RebuildReportGrid(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
         Dim demandVariance As Single
         Dim leadTimeVariance As Single
         Dim deficitMean As Single
@@ -40,9 +40,9 @@ Partial Public Class StockPolicyForm
         Dim leadTimeDays As Integer
 
         If IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
-            SetRowCount(GetGridRows2(GetList1(Me)), 1)
-            ValueSeven = ReadHelperSingle(GetTextBoxText(GetEvaluationRight(Me)))
-            ValueEight = ReadHelperSingle(GetTextBoxText(GetServiceRight(Me)))
+            SetRowCount(GetGridRows(GetList1(Me)), 1)
+            ValueSeven = ParseSingle(GetTextBoxText(GetEvaluationRight(Me)))
+            ValueEight = ParseSingle(GetTextBoxText(GetServiceRight(Me)))
             ' The 0.01 floor keeps ValueSeven away from zero, because it is a divisor at 70, 75,
             ' 332 and 445. The method writes the floor back into the box and exits without
             ' computing anything.
@@ -56,7 +56,7 @@ Partial Public Class StockPolicyForm
                 WriteHelperSingle(GetServiceRight(Me), 0.01F)
                 Exit Sub
             End If
-            ValueSix = ReadHelperSingle(GetTextBoxText(GetEvaluationLeft(Me)))
+            ValueSix = ParseSingle(GetTextBoxText(GetEvaluationLeft(Me)))
             ' Worked example: ValueSix 4, ValueSeven 10 and ValueEight 3 give variance 9,
             ' lead-time variance 36, _strike 40, _cycleStock 6 and a coefficient of 6 / 40 = 0.15.
             demandVariance = ValueEight * ValueEight
@@ -104,16 +104,16 @@ Partial Public Class StockPolicyForm
             _cycleStock = CSng(SquareRoot(_chartWidth))
             _flowState = 0
             If IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Then
-                _orderQuantity = ReadHelperSingle(GetTextBoxText(GetOrderQuantityBox(Me)))
+                _orderQuantity = ParseSingle(GetTextBoxText(GetOrderQuantityBox(Me)))
             Else
-                ValueThree = ReadHelperSingle(GetTextBoxText(GetHoldingTab(Me)))
-                ValueFour = ReadHelperSingle(GetTextBoxText(GetSetupTab(Me)))
+                ValueThree = ParseSingle(GetTextBoxText(GetHoldingTab(Me)))
+                ValueFour = ParseSingle(GetTextBoxText(GetSetupTab(Me)))
                 ' Square-root order quantity. Example: ValueSeven 10, ValueFour 50 and ValueThree
                 ' 2 give sqrt(500) = 22.36.
                 _orderQuantity = CSng(SquareRoot(2.0 * ValueSeven * ValueFour / ValueThree))
                 SetTextBoxText(GetOrderQuantityBox(Me), FormatValue(_orderQuantity, LookupResource(5492)))
             End If
-            _safetyStock = ReadHelperSingle(GetTextBoxText(GetReorderPointBox(Me)))
+            _safetyStock = ParseSingle(GetTextBoxText(GetReorderPointBox(Me)))
             ' _minHeight and _maxWidth are loss-function values at the reorder point and at
             ' reorder point plus order quantity, both standardised by _cycleStock. Their scaled
             ' difference is the expected shortage per cycle that is used below.
@@ -123,29 +123,29 @@ Partial Public Class StockPolicyForm
             ' 0.0, quantity 22.36 gives 1 - 0.6 / 22.36 = 0.973. The divisor is re-parsed from the
             ' box text with Val, so it carries the displayed rounding. Text that Val reads as 0
             ' makes this Double division give Infinity or NaN instead of throwing.
-            SetTextBoxText(GetServiceTab(Me), FormatValue(1 - (_cycleStock * _minHeight - _cycleStock * _maxWidth) / ParseVisualBasicVal(GetTextBoxText(GetOrderQuantityBox(Me))), LookupResource(6982)))
+            SetTextBoxText(GetServiceTab(Me), FormatValue(1 - (_cycleStock * _minHeight - _cycleStock * _maxWidth) / Val(GetTextBoxText(GetOrderQuantityBox(Me))), LookupResource(6982)))
             If IsCheckBoxChecked(GetDeficitCheck(Me)) Then
                 ' Without the deficit, _defaultGap equals _strike (85), so both arms pass the same
                 ' argument; only the row label at 108/110 differs.
-                probability = ComputeHelperDouble((_safetyStock - _defaultGap) / _cycleStock)
+                probability = NormalCumulative((_safetyStock - _defaultGap) / _cycleStock)
             Else
-                probability = ComputeHelperDouble((_safetyStock - _strike) / _cycleStock)
+                probability = NormalCumulative((_safetyStock - _strike) / _cycleStock)
             End If
             If IsCheckBoxChecked(GetDeficitCheck(Me)) Then
-                AddGridItem(GetList2(Me), ConcatStringArray(New String() {FormatValue(_safetyStock, LookupResource(5492)), LookupResource(5522), FormatValue(1 - (_cycleStock * _minHeight - _cycleStock * _maxWidth) / ParseVisualBasicVal(GetTextBoxText(GetOrderQuantityBox(Me))), LookupResource(6982)), LookupResource(5522), (1 - probability).ToString(CStr(LookupResource(6982))), LookupResource(19298), SharedState.TextWithDeficit, LookupResource(5740)}))
+                AddGridItem(GetList2(Me), ConcatStringArray(New String() {FormatValue(_safetyStock, LookupResource(5492)), LookupResource(5522), FormatValue(1 - (_cycleStock * _minHeight - _cycleStock * _maxWidth) / Val(GetTextBoxText(GetOrderQuantityBox(Me))), LookupResource(6982)), LookupResource(5522), (1 - probability).ToString(CStr(LookupResource(6982))), LookupResource(19298), SharedState.TextWithDeficit, LookupResource(5740)}))
             Else
-                AddGridItem(GetList2(Me), ConcatStringArray(New String() {FormatValue(_safetyStock, LookupResource(5492)), LookupResource(5522), FormatValue(1 - (_cycleStock * _minHeight - _cycleStock * _maxWidth) / ParseVisualBasicVal(GetTextBoxText(GetOrderQuantityBox(Me))), LookupResource(6982)), LookupResource(5522), (1 - probability).ToString(CStr(LookupResource(6982))), LookupResource(19298), SharedState.TextWithoutDeficit, LookupResource(5740)}))
+                AddGridItem(GetList2(Me), ConcatStringArray(New String() {FormatValue(_safetyStock, LookupResource(5492)), LookupResource(5522), FormatValue(1 - (_cycleStock * _minHeight - _cycleStock * _maxWidth) / Val(GetTextBoxText(GetOrderQuantityBox(Me))), LookupResource(6982)), LookupResource(5522), (1 - probability).ToString(CStr(LookupResource(6982))), LookupResource(19298), SharedState.TextWithoutDeficit, LookupResource(5740)}))
             End If
             ' Scrolls List2 so that the row just added is visible.
-            SetGridTopRow(GetList2(Me), GetGridRowCount(GetGridRows2(GetList2(Me))) - 1)
+            SetGridTopRow(GetList2(Me), GetRowCount(GetGridRows(GetList2(Me))) - 1)
             ' The shortage and average-inventory lines appear only when the string form of
             ' ValueSix parses as an Integer. A fractional ValueSix such as 4.5 skips them.
-            If Integer.TryParse(SingleToString(ValueSix), leadTimeDays) Then
+            If Integer.TryParse(SingleToText(ValueSix), leadTimeDays) Then
                 ' These use ValueSix + 1 periods: mean _strike + ValueSeven and variance (ValueSix
                 ' + 1) * demandVariance. Example: 40 + 10 = 50 and 36 + 9 = 45, so a deviation of
                 ' 6.708. Any deficit terms are ignored here.
-                lowerLoss = ToDoubleFromObject(ConvertHelperDoubleToObject((_safetyStock - (_strike + ValueSeven)) / SquareRoot(leadTimeVariance + demandVariance)))
-                upperLoss = ToDoubleFromObject(ConvertHelperDoubleToObject((_safetyStock + _orderQuantity - (_strike + ValueSeven)) / SquareRoot(leadTimeVariance + demandVariance)))
+                lowerLoss = ToDoubleFromObject(ComputeTailIntegral((_safetyStock - (_strike + ValueSeven)) / SquareRoot(leadTimeVariance + demandVariance)))
+                upperLoss = ToDoubleFromObject(ComputeTailIntegral((_safetyStock + _orderQuantity - (_strike + ValueSeven)) / SquareRoot(leadTimeVariance + demandVariance)))
                 expectedShortage = (leadTimeVariance + demandVariance) / _orderQuantity * (lowerLoss - upperLoss)
                 reportLine = ConcatStringArray(New String() {SharedState.TextExpectedShortage, LookupResource(19298), SharedState.TextPerCycle, LookupResource(280756), FormatValue(expectedShortage, LookupResource(5492))})
                 AddGridItem(GetList1(Me), reportLine)
@@ -155,8 +155,8 @@ Partial Public Class StockPolicyForm
         Else
             ' List2 is cut to a single column in this mode; its width is set to the full client
             ' width at 543.
-            SetColumnCount(GetGridColumns(GetList2(Me)), 1)
-            SetRowCount(GetGridRows2(GetList2(Me)), 1)
+            SetColumnCount(GetGridCols(GetList2(Me)), 1)
+            SetRowCount(GetGridRows(GetList2(Me)), 1)
             ' With the deficit box checked, the caption is forced to Iterate before the test
             ' below, so every call in that state takes the restart block and never the step
             ' branch.
@@ -169,12 +169,12 @@ Partial Public Class StockPolicyForm
             ' 373, Start at 536, NextIteration at 538), only NextIteration reaches the step branch
             ' at 376. Changing any of those caption texts changes which branch runs.
             If CompareStrings(GetButtonText(GetButton1Control(Me)), ConcatStrings(LookupResource(5418), SharedState.TextStart), False) = 0 Or CompareStrings(GetButtonText(GetButton1Control(Me)), ConcatStrings(LookupResource(5418), SharedState.TextIterate), False) = 0 Then
-                ValueThree = ReadHelperSingle(GetTextBoxText(GetHoldingTab(Me)))
-                ValueFour = ReadHelperSingle(GetTextBoxText(GetSetupTab(Me)))
+                ValueThree = ParseSingle(GetTextBoxText(GetHoldingTab(Me)))
+                ValueFour = ParseSingle(GetTextBoxText(GetSetupTab(Me)))
                 ' ParseMode 0 reads the service box as a level and stores its complement in
                 ' ValueOne. Any other mode reads the same box as the cost ValueFive.
                 If ParseMode = 0 Then
-                    ValueOne = CSng(1.0 - ReadHelperSingle(GetTextBoxText(GetServiceTab(Me))))
+                    ValueOne = CSng(1.0 - ParseSingle(GetTextBoxText(GetServiceTab(Me))))
                     ' Rejects entries of 0.9999 or above (ValueOne at most 0.0001) and entries of
                     ' 0 or below (ValueOne at least 1). Rejection jumps to StoreResults with the
                     ' inputs still enabled.
@@ -188,7 +188,7 @@ Partial Public Class StockPolicyForm
                         GoTo StoreResults
                     End If
                 Else
-                    ValueFive = ReadHelperSingle(GetTextBoxText(GetServiceTab(Me)))
+                    ValueFive = ParseSingle(GetTextBoxText(GetServiceTab(Me)))
                     ' Rejects a ValueFive of 0.0001 or less, because it is a divisor in the ratios
                     ' at 332 and 473.
                     If ValueFive <= 0.0001 Then
@@ -197,8 +197,8 @@ Partial Public Class StockPolicyForm
                         GoTo StoreResults
                     End If
                 End If
-                ValueSeven = ReadHelperSingle(GetTextBoxText(GetEvaluationRight(Me)))
-                ValueEight = ReadHelperSingle(GetTextBoxText(GetServiceRight(Me)))
+                ValueSeven = ParseSingle(GetTextBoxText(GetEvaluationRight(Me)))
+                ValueEight = ParseSingle(GetTextBoxText(GetServiceRight(Me)))
                 If ValueSeven < 0.01 Then
                     WriteHelperSingle(GetEvaluationRight(Me), 0.01F)
                     Exit Sub
@@ -224,8 +224,8 @@ Partial Public Class StockPolicyForm
                 ' Starts at -1 because the step branch increments before displaying, so the first
                 ' step is shown as 0.
                 _rowCount = -1
-                SetRowCount(GetGridRows2(GetList1(Me)), 1)
-                SetRowCount(GetGridRows2(GetList2(Me)), 1)
+                SetRowCount(GetGridRows(GetList1(Me)), 1)
+                SetRowCount(GetGridRows(GetList2(Me)), 1)
                 ' Inputs stay locked while a run is in progress and are unlocked at 358 or when
                 ' the loop ends or stalls.
                 SetControlEnabled(GetEvaluationRight(Me), False)
@@ -238,16 +238,16 @@ Partial Public Class StockPolicyForm
             ' While the order quantity box is editable, List1 is cleared to its header row on
             ' every call.
             If Not IsTextBoxReadOnly(GetOrderQuantityBox(Me)) Then
-                SetRowCount(GetGridRows2(GetList1(Me)), 1)
+                SetRowCount(GetGridRows(GetList1(Me)), 1)
             End If
             ' The per-run header and the recomputation of _strike, _minWidth and _cycleStock
             ' happen only when _flowState is -1. StoreResults sets it to -1, but the Exit Sub
             ' paths skip StoreResults and leave it as it was. If this block does not run,
             ' _minWidth keeps the zero written at 162.
             If _flowState = -1 Then
-                reportLine = ObjectToString(ConcatenateObjects(SharedState.TextIteration, LookupResource(2656)))
+                reportLine = ObjectToText(ConcatStrings(SharedState.TextIteration, LookupResource(2656)))
                 AddGridItem(GetList1(Me), reportLine)
-                ValueSix = ReadHelperSingle(GetTextBoxText(GetEvaluationLeft(Me)))
+                ValueSix = ParseSingle(GetTextBoxText(GetEvaluationLeft(Me)))
                 _strike = ValueSix * ValueSeven
                 demandVariance = ValueEight * ValueEight
                 leadTimeVariance = ValueSix * demandVariance
@@ -266,10 +266,10 @@ Partial Public Class StockPolicyForm
                 AddGridItem(GetList1(Me), reportLine)
                 _flowState = 0
             End If
-            SetRowCount(GetGridRows2(GetList2(Me)), 1)
+            SetRowCount(GetGridRows(GetList2(Me)), 1)
             If IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Or IsCheckBoxChecked(GetReorderPointCheck(Me)) Or IsCheckBoxChecked(GetDeficitCheck(Me)) Then
                 If IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Then
-                    _orderQuantity = ReadHelperSingle(GetTextBoxText(GetOrderQuantityBox(Me)))
+                    _orderQuantity = ParseSingle(GetTextBoxText(GetOrderQuantityBox(Me)))
                 Else
                     _orderQuantity = CSng(SquareRoot(2.0 * ValueSeven * ValueFour / ValueThree))
                 End If
@@ -277,9 +277,9 @@ Partial Public Class StockPolicyForm
                 reportLine = ConcatStrings(LookupResource(280796), FormatValue(_orderQuantity, LookupResource(5492)))
                 listGrid = GetList2(Me)
                 AddGridItem(listGrid, reportLine)
-                SetGridCellCheck(listGrid, GetGridRowCount(GetGridRows2(listGrid)) - 1, 0, CheckEnum.Checked)
+                SetGridCellCheck(listGrid, GetRowCount(GetGridRows(listGrid)) - 1, 0, CheckEnum.Checked)
                 quantityGrid = GetList2(Me)
-                rowRange = GetCellRange8(quantityGrid, GetGridRowCount(GetGridRows2(quantityGrid)) - 1, 0, GetGridRowCount(GetGridRows2(quantityGrid)) - 1, GetColumnCount(GetGridColumns(quantityGrid)) - 1)
+                rowRange = GetGridCellRange(quantityGrid, GetRowCount(GetGridRows(quantityGrid)) - 1, 0, GetRowCount(GetGridRows(quantityGrid)) - 1, GetColumnCount(GetGridCols(quantityGrid)) - 1)
                 SetCellStyleBackColor(rowRange.StyleNew, FlexGridHelpers.ShadowColor)
                 SetCellStyleForeColor(rowRange.StyleNew, GetBlueColor())
                 quantityGrid = Nothing
@@ -298,7 +298,7 @@ Partial Public Class StockPolicyForm
                     AddGridItem(GetList2(Me), reportLine)
                     ' Late-bound call whose member name comes from a resource string. A name the
                     ' grid does not have fails only at run time.
-                    InvokeLateMethod(GetList2(Me), Nothing, LookupResource(34982), New Object() {ConcatenateObjects(ConcatenateObjects(ConcatenateObjects(SharedState.TextIteration, LookupResource(118328)), SharedState.TextDeficitHeader), LookupResource(2656))}, Nothing, Nothing, Nothing, True)
+                    InvokeLateMethod(GetList2(Me), Nothing, LookupResource(34982), New Object() {ConcatStrings(ConcatStrings(ConcatStrings(SharedState.TextIteration, LookupResource(118328)), SharedState.TextDeficitHeader), LookupResource(2656))}, Nothing, Nothing, Nothing, True)
                     _defaultGap = _strike + deficitMean
                     reportLine = ConcatStringArray(New String() {LookupResource(280826), FormatValue(_strike, LookupResource(5492)), LookupResource(50796), FormatValue(deficitMean, LookupResource(5492)), LookupResource(19244), FormatValue(_defaultGap, LookupResource(5492))})
                     AddGridItem(GetList2(Me), reportLine)
@@ -322,7 +322,7 @@ Partial Public Class StockPolicyForm
                 If ParseMode = 0 Then
                     ' Worked example: an entry of 0.95 gives ValueOne 0.05; with _orderQuantity
                     ' 22.36 this is 1.118. Divided by a _minWidth of 6 it becomes 0.1863, and that
-                    ' value goes to ProcessHelperDouble.
+                    ' value goes to SFKT.
                     _startDensity = ValueOne * _orderQuantity
                     reportLine = ConcatStringArray(New String() {LookupResource(42502), SharedState.TextProbability, LookupResource(280894), SharedState.TextNoStockout, LookupResource(19244)})
                     AddGridItem(GetList2(Me), reportLine)
@@ -336,7 +336,7 @@ Partial Public Class StockPolicyForm
                     reportLine = ConcatStringArray(New String() {LookupResource(280902), FormatValue(1.0F - ValueOne, LookupResource(6982)), LookupResource(57494), FormatValue(_orderQuantity, LookupResource(5492)), LookupResource(7656), FormatValue(_minWidth, LookupResource(5492))})
                     reportLine = ConcatThreeStrings(reportLine, LookupResource(44716), FormatValue(_startDensity, LookupResource(6982)))
                     AddGridItem(GetList2(Me), reportLine)
-                    _tolerance = ProcessHelperDouble(_startDensity)
+                    _tolerance = SFKT(_startDensity)
                     reportLine = ConcatStringArray(New String() {SharedState.TextStandardNormal, LookupResource(54468), FormatValue(_startDensity, LookupResource(6982)), LookupResource(6116), FormatValue(_tolerance, LookupResource(6982))})
                     AddGridItem(GetList2(Me), reportLine)
                     ' Multiplying back restores _startDensity to units of stock (ValueOne *
@@ -357,24 +357,24 @@ Partial Public Class StockPolicyForm
                     reportLine = ConcatThreeStrings(reportLine, LookupResource(19244), FormatValue(_safetyStock, LookupResource(5492)))
                     listGrid = GetList2(Me)
                     AddGridItem(listGrid, reportLine)
-                    SetGridCellCheck(listGrid, GetGridRowCount(GetGridRows2(listGrid)) - 1, 0, CheckEnum.Checked)
+                    SetGridCellCheck(listGrid, GetRowCount(GetGridRows(listGrid)) - 1, 0, CheckEnum.Checked)
                     reorderGrid = GetList2(Me)
-                    rowRange = GetCellRange8(reorderGrid, GetGridRowCount(GetGridRows2(reorderGrid)) - 1, 0, GetGridRowCount(GetGridRows2(reorderGrid)) - 1, GetColumnCount(GetGridColumns(reorderGrid)) - 1)
+                    rowRange = GetGridCellRange(reorderGrid, GetRowCount(GetGridRows(reorderGrid)) - 1, 0, GetRowCount(GetGridRows(reorderGrid)) - 1, GetColumnCount(GetGridCols(reorderGrid)) - 1)
                     SetCellStyleBackColor(rowRange.StyleNew, FlexGridHelpers.ShadowColor)
                     SetCellStyleForeColor(rowRange.StyleNew, GetBlueColor())
                     reorderGrid = Nothing
-                    densityValue = ComputeHelperDouble(_tolerance)
+                    densityValue = NormalCumulative(_tolerance)
                     _padding = CSng(_tolerance * _minWidth)
                     AddGridItem(GetList2(Me), ConcatStringArray(New String() {SharedState.TextSafetyStock, LookupResource(19244), FormatValue(_tolerance, LookupResource(6982)), LookupResource(5354), FormatValue(_minWidth, LookupResource(5492)), LookupResource(19244), FormatValue(_padding, LookupResource(5492))}))
                     ' The shortage and cost lines below must use the plain mean ValueSeven *
                     ' ValueSix, not the shifted one used for the reorder point.
                     _strike = ValueSeven * ValueSix
-                    lowerLoss = ToDoubleFromObject(ConvertHelperDoubleToObject((_safetyStock - (_strike + ValueSeven)) / SquareRoot(leadTimeVariance + demandVariance)))
-                    upperLoss = ToDoubleFromObject(ConvertHelperDoubleToObject((_safetyStock + _orderQuantity - (_strike + ValueSeven)) / SquareRoot(leadTimeVariance + demandVariance)))
+                    lowerLoss = ToDoubleFromObject(ComputeTailIntegral((_safetyStock - (_strike + ValueSeven)) / SquareRoot(leadTimeVariance + demandVariance)))
+                    upperLoss = ToDoubleFromObject(ComputeTailIntegral((_safetyStock + _orderQuantity - (_strike + ValueSeven)) / SquareRoot(leadTimeVariance + demandVariance)))
                     expectedShortage = (leadTimeVariance + demandVariance) / _orderQuantity * (lowerLoss - upperLoss)
                     ' The shortage value above is computed regardless, but it is listed only under
                     ' the same Integer test on ValueSix as at 113.
-                    If Integer.TryParse(SingleToString(ValueSix), leadTimeDays) Then
+                    If Integer.TryParse(SingleToText(ValueSix), leadTimeDays) Then
                         reportLine = ConcatStringArray(New String() {SharedState.TextExpectedShortage, LookupResource(19298), SharedState.TextPerCycle, LookupResource(6116), FormatValue(expectedShortage, LookupResource(5492))})
                         AddGridItem(GetList2(Me), reportLine)
                         reportLine = ConcatStringArray(New String() {SharedState.TextAverageInventory, LookupResource(19298), SharedState.TextPerCycle, LookupResource(6116), FormatValue(_orderQuantity / 2.0F + _safetyStock - _strike + expectedShortage - ValueSeven, LookupResource(5492))})
@@ -396,7 +396,7 @@ Partial Public Class StockPolicyForm
                     AddGridItem(GetList2(Me), reportLine)
                 Else
                     If IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Then
-                        _orderQuantity = ReadHelperSingle(GetTextBoxText(GetOrderQuantityBox(Me)))
+                        _orderQuantity = ParseSingle(GetTextBoxText(GetOrderQuantityBox(Me)))
                     Else
                         ' On the restart pass _startDensity is still the zero written at 169, so
                         ' this reduces to the plain square-root quantity as well.
@@ -406,12 +406,12 @@ Partial Public Class StockPolicyForm
                         reportLine = ConcatStrings(reportLine, FormatValue(_orderQuantity, LookupResource(5492)))
                         listGrid = GetList2(Me)
                         AddGridItem(listGrid, reportLine)
-                        SetGridCellCheck(listGrid, GetGridRowCount(GetGridRows2(listGrid)) - 1, 0, CheckEnum.Checked)
+                        SetGridCellCheck(listGrid, GetRowCount(GetGridRows(listGrid)) - 1, 0, CheckEnum.Checked)
                     End If
                     ' When the order quantity box is used, no row is added just above, so this
                     ' styles whatever row is currently last.
                     shortageQuantityGrid = GetList2(Me)
-                    rowRange = GetCellRange8(shortageQuantityGrid, GetGridRowCount(GetGridRows2(shortageQuantityGrid)) - 1, 0, GetGridRowCount(GetGridRows2(shortageQuantityGrid)) - 1, GetColumnCount(GetGridColumns(shortageQuantityGrid)) - 1)
+                    rowRange = GetGridCellRange(shortageQuantityGrid, GetRowCount(GetGridRows(shortageQuantityGrid)) - 1, 0, GetRowCount(GetGridRows(shortageQuantityGrid)) - 1, GetColumnCount(GetGridCols(shortageQuantityGrid)) - 1)
                     SetCellStyleBackColor(rowRange.StyleNew, FlexGridHelpers.ShadowColor)
                     SetCellStyleForeColor(rowRange.StyleNew, GetBlueColor())
                     shortageQuantityGrid = Nothing
@@ -419,7 +419,7 @@ Partial Public Class StockPolicyForm
                     AddGridItem(GetList1(Me), ConcatThreeStrings(SharedState.TextOrderQuantity, LookupResource(280550), FormatValue(_orderQuantity, LookupResource(5492))))
                     ' _unitPrice holds the previous order quantity and starts at zero (170), so
                     ' the first _margin equals the whole quantity and cannot signal convergence.
-                    _margin = AbsoluteSingle(_orderQuantity - _unitPrice)
+                    _margin = AbsoluteValue(_orderQuantity - _unitPrice)
                     _unitPrice = _orderQuantity
                     ' Example: ValueThree 2, quantity 22.36, ValueFive 20 and ValueSeven 10 give
                     ' 44.72 / 200 = 0.2236.
@@ -443,9 +443,9 @@ Partial Public Class StockPolicyForm
                     reportLine = ConcatThreeStrings(reportLine, LookupResource(19244), FormatValue(_safetyStock, LookupResource(5492)))
                     listGrid = GetList2(Me)
                     AddGridItem(listGrid, reportLine)
-                    SetGridCellCheck(listGrid, GetGridRowCount(GetGridRows2(listGrid)) - 1, 0, CheckEnum.Checked)
+                    SetGridCellCheck(listGrid, GetRowCount(GetGridRows(listGrid)) - 1, 0, CheckEnum.Checked)
                     shortageReorderGrid = GetList2(Me)
-                    rowRange = GetCellRange8(shortageReorderGrid, GetGridRowCount(GetGridRows2(shortageReorderGrid)) - 1, 0, GetGridRowCount(GetGridRows2(shortageReorderGrid)) - 1, GetColumnCount(GetGridColumns(shortageReorderGrid)) - 1)
+                    rowRange = GetGridCellRange(shortageReorderGrid, GetRowCount(GetGridRows(shortageReorderGrid)) - 1, 0, GetRowCount(GetGridRows(shortageReorderGrid)) - 1, GetColumnCount(GetGridCols(shortageReorderGrid)) - 1)
                     SetCellStyleBackColor(rowRange.StyleNew, FlexGridHelpers.ShadowColor)
                     SetCellStyleForeColor(rowRange.StyleNew, GetBlueColor())
                     shortageReorderGrid = Nothing
@@ -475,7 +475,7 @@ Partial Public Class StockPolicyForm
                 _rowCount = _rowCount + 1
                 _flowState = 0
                 AddGridItem(GetList1(Me), ConcatStrings(LookupResource(29824), FormatValue(_rowCount, LookupResource(2254))))
-                rowRange = GetCellRange8(GetList1(Me), GetGridRowCount(GetGridRows2(GetList1(Me))) - 1, 0, GetGridRowCount(GetGridRows2(GetList1(Me))) - 1, GetColumnCount(GetGridColumns(GetList1(Me))) - 1)
+                rowRange = GetGridCellRange(GetList1(Me), GetRowCount(GetGridRows(GetList1(Me))) - 1, 0, GetRowCount(GetGridRows(GetList1(Me))) - 1, GetColumnCount(GetGridCols(GetList1(Me))) - 1)
                 SetCellStyleBackColor(rowRange.StyleNew, GetInfoBackgroundColor())
                 SetCellStyleForeColor(rowRange.StyleNew, GetBlueColor())
                 If ParseMode = 0 Then
@@ -487,9 +487,9 @@ Partial Public Class StockPolicyForm
                     reportLine = ConcatStrings(reportLine, FormatValue(_orderQuantity, LookupResource(5492)))
                     listGrid = GetList2(Me)
                     AddGridItem(listGrid, reportLine)
-                    SetGridCellCheck(listGrid, GetGridRowCount(GetGridRows2(listGrid)) - 1, 0, CheckEnum.Checked)
+                    SetGridCellCheck(listGrid, GetRowCount(GetGridRows(listGrid)) - 1, 0, CheckEnum.Checked)
                     iterationQuantityGrid = GetList2(Me)
-                    rowRange = GetCellRange8(iterationQuantityGrid, GetGridRowCount(GetGridRows2(iterationQuantityGrid)) - 1, 0, GetGridRowCount(GetGridRows2(iterationQuantityGrid)) - 1, GetColumnCount(GetGridColumns(iterationQuantityGrid)) - 1)
+                    rowRange = GetGridCellRange(iterationQuantityGrid, GetRowCount(GetGridRows(iterationQuantityGrid)) - 1, 0, GetRowCount(GetGridRows(iterationQuantityGrid)) - 1, GetColumnCount(GetGridCols(iterationQuantityGrid)) - 1)
                     SetCellStyleBackColor(rowRange.StyleNew, FlexGridHelpers.ShadowColor)
                     SetCellStyleForeColor(rowRange.StyleNew, GetBlueColor())
                     iterationQuantityGrid = Nothing
@@ -497,7 +497,7 @@ Partial Public Class StockPolicyForm
                     AddGridItem(GetList1(Me), ConcatThreeStrings(SharedState.TextOrderQuantity, LookupResource(280550), FormatValue(_orderQuantity, LookupResource(5492))))
                     ' Same bookkeeping as 330: _margin is the change in order quantity since the
                     ' last step, and _unitPrice is then advanced to the new value.
-                    _margin = AbsoluteSingle(_orderQuantity - _unitPrice)
+                    _margin = AbsoluteValue(_orderQuantity - _unitPrice)
                     _unitPrice = _orderQuantity
                     _startDensity = ValueOne * _orderQuantity
                     reportLine = ConcatThreeStrings(LookupResource(42502), SharedState.TextProbability, LookupResource(280978))
@@ -526,7 +526,7 @@ Partial Public Class StockPolicyForm
                         SetControlEnabled(GetEvaluationRight(Me), True)
                         GoTo StoreResults
                     End If
-                    _tolerance = ProcessHelperDouble(_startDensity)
+                    _tolerance = SFKT(_startDensity)
                     AddGridItem(GetList2(Me), ConcatStringArray(New String() {SharedState.TextStandardNormal, LookupResource(54468), SharedState.TextProbability, LookupResource(7648), SharedState.TextStockout, LookupResource(19244), FormatValue(_startDensity, LookupResource(6982)), LookupResource(6116), FormatValue(_tolerance, LookupResource(6982))}))
                     _startDensity *= _minWidth
                     _safetyStock = CSng(_strike + _tolerance * _minWidth)
@@ -539,15 +539,15 @@ Partial Public Class StockPolicyForm
                     reportLine = ConcatThreeStrings(reportLine, LookupResource(19244), FormatValue(_safetyStock, LookupResource(5492)))
                     listGrid = GetList2(Me)
                     AddGridItem(listGrid, reportLine)
-                    SetGridCellCheck(listGrid, GetGridRowCount(GetGridRows2(listGrid)) - 1, 0, CheckEnum.Checked)
+                    SetGridCellCheck(listGrid, GetRowCount(GetGridRows(listGrid)) - 1, 0, CheckEnum.Checked)
                     iterationReorderGrid = GetList2(Me)
-                    rowRange = GetCellRange8(iterationReorderGrid, GetGridRowCount(GetGridRows2(iterationReorderGrid)) - 1, 0, GetGridRowCount(GetGridRows2(iterationReorderGrid)) - 1, GetColumnCount(GetGridColumns(iterationReorderGrid)) - 1)
+                    rowRange = GetGridCellRange(iterationReorderGrid, GetRowCount(GetGridRows(iterationReorderGrid)) - 1, 0, GetRowCount(GetGridRows(iterationReorderGrid)) - 1, GetColumnCount(GetGridCols(iterationReorderGrid)) - 1)
                     SetCellStyleBackColor(rowRange.StyleNew, FlexGridHelpers.ShadowColor)
                     SetCellStyleForeColor(rowRange.StyleNew, GetBlueColor())
                     iterationReorderGrid = Nothing
                     SetTextBoxText(GetReorderPointBox(Me), FormatValue(_safetyStock, LookupResource(5492)))
                     AddGridItem(GetList1(Me), ConcatThreeStrings(SharedState.TextReorderPoint, LookupResource(280550), FormatValue(_safetyStock, LookupResource(5492))))
-                    densityValue = ComputeHelperDouble(_tolerance)
+                    densityValue = NormalCumulative(_tolerance)
                     AddGridItem(GetList1(Me), ConcatThreeStrings(SharedState.TextCostRatio, LookupResource(280550), FormatValue(densityValue, LookupResource(6982))))
                     ' Example: ValueThree 2, quantity 25, ValueSeven 10 and densityValue 0.3 give
                     ' 50 / 3 = 16.67. This becomes the weight of _startDensity in the next step's
@@ -570,15 +570,15 @@ Partial Public Class StockPolicyForm
                     reportLine = ConcatStrings(reportLine, FormatValue(_orderQuantity, LookupResource(5492)))
                     listGrid = GetList2(Me)
                     AddGridItem(listGrid, reportLine)
-                    SetGridCellCheck(listGrid, GetGridRowCount(GetGridRows2(listGrid)) - 1, 0, CheckEnum.Checked)
+                    SetGridCellCheck(listGrid, GetRowCount(GetGridRows(listGrid)) - 1, 0, CheckEnum.Checked)
                     costQuantityGrid = GetList2(Me)
-                    rowRange = GetCellRange8(costQuantityGrid, GetGridRowCount(GetGridRows2(costQuantityGrid)) - 1, 0, GetGridRowCount(GetGridRows2(costQuantityGrid)) - 1, GetColumnCount(GetGridColumns(costQuantityGrid)) - 1)
+                    rowRange = GetGridCellRange(costQuantityGrid, GetRowCount(GetGridRows(costQuantityGrid)) - 1, 0, GetRowCount(GetGridRows(costQuantityGrid)) - 1, GetColumnCount(GetGridCols(costQuantityGrid)) - 1)
                     SetCellStyleBackColor(rowRange.StyleNew, FlexGridHelpers.ShadowColor)
                     SetCellStyleForeColor(rowRange.StyleNew, GetBlueColor())
                     costQuantityGrid = Nothing
                     SetTextBoxText(GetOrderQuantityBox(Me), FormatValue(_orderQuantity, LookupResource(5492)))
                     AddGridItem(GetList1(Me), ConcatThreeStrings(SharedState.TextOrderQuantity, LookupResource(280550), FormatValue(_orderQuantity, LookupResource(5492))))
-                    _margin = AbsoluteSingle(_orderQuantity - _unitPrice)
+                    _margin = AbsoluteValue(_orderQuantity - _unitPrice)
                     _unitPrice = _orderQuantity
                     shortageRatio = ValueThree * _orderQuantity / (ValueFive * ValueSeven)
                     FlexGridHelpers.ComputeNormalQuantile(2, _tolerance, shortageRatio)
@@ -598,9 +598,9 @@ Partial Public Class StockPolicyForm
                     reportLine = ConcatThreeStrings(reportLine, LookupResource(19244), FormatValue(_safetyStock, LookupResource(5492)))
                     listGrid = GetList2(Me)
                     AddGridItem(listGrid, reportLine)
-                    SetGridCellCheck(listGrid, GetGridRowCount(GetGridRows2(listGrid)) - 1, 0, CheckEnum.Checked)
+                    SetGridCellCheck(listGrid, GetRowCount(GetGridRows(listGrid)) - 1, 0, CheckEnum.Checked)
                     costReorderGrid = GetList2(Me)
-                    rowRange = GetCellRange8(costReorderGrid, GetGridRowCount(GetGridRows2(costReorderGrid)) - 1, 0, GetGridRowCount(GetGridRows2(costReorderGrid)) - 1, GetColumnCount(GetGridColumns(costReorderGrid)) - 1)
+                    rowRange = GetGridCellRange(costReorderGrid, GetRowCount(GetGridRows(costReorderGrid)) - 1, 0, GetRowCount(GetGridRows(costReorderGrid)) - 1, GetColumnCount(GetGridCols(costReorderGrid)) - 1)
                     SetCellStyleBackColor(rowRange.StyleNew, FlexGridHelpers.ShadowColor)
                     SetCellStyleForeColor(rowRange.StyleNew, GetBlueColor())
                     costReorderGrid = Nothing
@@ -617,9 +617,9 @@ Partial Public Class StockPolicyForm
                 End If
                 ' Same Integer gate as 113. _maxHeight at 514 is updated only inside it, so with a
                 ' fractional ValueSix it keeps its previous value.
-                If Integer.TryParse(SingleToString(ValueSix), leadTimeDays) Then
-                    lowerLoss = ToDoubleFromObject(ConvertHelperDoubleToObject((_safetyStock - (ValueSix * ValueSeven + ValueSeven)) / SquareRoot(ValueSix * demandVariance + demandVariance)))
-                    upperLoss = ToDoubleFromObject(ConvertHelperDoubleToObject((_safetyStock + _orderQuantity - (ValueSix * ValueSeven + ValueSeven)) / SquareRoot(ValueSix * demandVariance + demandVariance)))
+                If Integer.TryParse(SingleToText(ValueSix), leadTimeDays) Then
+                    lowerLoss = ToDoubleFromObject(ComputeTailIntegral((_safetyStock - (ValueSix * ValueSeven + ValueSeven)) / SquareRoot(ValueSix * demandVariance + demandVariance)))
+                    upperLoss = ToDoubleFromObject(ComputeTailIntegral((_safetyStock + _orderQuantity - (ValueSix * ValueSeven + ValueSeven)) / SquareRoot(ValueSix * demandVariance + demandVariance)))
                     expectedShortage = (ValueSix * demandVariance + demandVariance) / _orderQuantity * (lowerLoss - upperLoss)
                     reportLine = ConcatStringArray(New String() {SharedState.TextExpectedShortage, LookupResource(54468), SharedState.TextPerCycle, LookupResource(280756), FormatValue(expectedShortage, LookupResource(5492))})
                     AddGridItem(GetList1(Me), reportLine)
@@ -657,10 +657,10 @@ Partial Public Class StockPolicyForm
                 End If
                 ' Splits List1 roughly 66/34 of its client width; for example, 600 pixels gives
                 ' 396 and 204.
-                SetColumnWidth(GetColumn(GetGridColumns(GetList1(Me)), 0), CInt(RoundValue(GetFormClientSize(GetList1(Me)).Width * 0.66)))
-                SetColumnWidth(GetColumn(GetGridColumns(GetList1(Me)), 1), CInt(RoundValue(GetFormClientSize(GetList1(Me)).Width * 0.34)))
-                SetGridTopRow(GetList1(Me), GetGridRowCount(GetGridRows2(GetList1(Me))) - 1)
-                SetColumnWidth(GetColumn(GetGridColumns(GetList2(Me)), 0), GetFormClientSize(GetList2(Me)).Width)
+                SetColumnWidth(GetColumnAt(GetGridCols(GetList1(Me)), 0), CInt(RoundValue(GetFormClientSize(GetList1(Me)).Width * 0.66)))
+                SetColumnWidth(GetColumnAt(GetGridCols(GetList1(Me)), 1), CInt(RoundValue(GetFormClientSize(GetList1(Me)).Width * 0.34)))
+                SetGridTopRow(GetList1(Me), GetRowCount(GetGridRows(GetList1(Me))) - 1)
+                SetColumnWidth(GetColumnAt(GetGridCols(GetList2(Me)), 0), GetFormClientSize(GetList2(Me)).Width)
                 BuildComparisonChart()
             End If
         End If

@@ -47,16 +47,16 @@ Namespace PMT
                 ReDim Hdeph(Nn)
                 ReDim Hhorich(Nn)
 
-                ValueSeven = ReadHelperSingle(GetTextBoxText(GetEvaluationRight(Me)))
-                ValueEight = ReadHelperSingle(GetTextBoxText(GetServiceRight(Me)))
+                ValueSeven = ParseSingle(GetTextBoxText(GetEvaluationRight(Me)))
+                ValueEight = ParseSingle(GetTextBoxText(GetServiceRight(Me)))
 
                 For I = 0 To Nn
                     ' Reduces to PP = -3 + 0.15*I, so I = 0 gives -3 and I = 40 gives +3 sigma, as
                     ' long as ValueEight is non-zero.
-                    PP = CSng((-3 * ValueEight + ReadHelperSingle(IntToText(I)) * 0.5 * 6 * ValueEight / (Nn / 2)) / ValueEight)
+                    PP = CSng((-3 * ValueEight + ParseSingle(IntToText(I)) * 0.5 * 6 * ValueEight / (Nn / 2)) / ValueEight)
                     ' The density is the standard one, not divided by ValueEight, so the curve
                     ' peaks near 0.399 whatever the spread.
-                    PG = CSng(N01Dichte(GetHelperDoubleFromObject(SingleToString(PP))))
+                    PG = CSng(N01Dichte(GetHelperDoubleFromObject(SingleToText(PP))))
                     Hdep(I) = ValueSeven + PP * ValueEight
                     Hhoric(I) = PG
                     ' Z ends at the last sample with demand at or below zero; these samples form
@@ -74,7 +74,7 @@ Namespace PMT
                 ' 1 and the area collapses onto x = 0.
                 Z = Z + 1
                 PP = ValueSeven / ValueEight
-                PG = CSng(N01Dichte(GetHelperDoubleFromObject(SingleToString(PP))))
+                PG = CSng(N01Dichte(GetHelperDoubleFromObject(SingleToText(PP))))
                 Hdeph(Z) = 0
                 Hhorich(Z) = PG
 
@@ -163,8 +163,8 @@ Namespace PMT
 
             ' The EvaluationLeft value scales the mean directly and the standard deviation by its
             ' square root. For example, mean 50, sigma 10 and left 4 give DS 200 and DH 20.
-            DS = ReadHelperSingle(GetTextBoxText(GetEvaluationRight(Me))) * ReadHelperSingle(GetTextBoxText(GetEvaluationLeft(Me)))
-            DH = CSng(SquareRoot(ReadHelperSingle(GetTextBoxText(GetServiceRight(Me))) ^ 2 * ReadHelperSingle(GetTextBoxText(GetEvaluationLeft(Me)))))
+            DS = ParseSingle(GetTextBoxText(GetEvaluationRight(Me))) * ParseSingle(GetTextBoxText(GetEvaluationLeft(Me)))
+            DH = CSng(SquareRoot(ParseSingle(GetTextBoxText(GetServiceRight(Me))) ^ 2 * ParseSingle(GetTextBoxText(GetEvaluationLeft(Me)))))
 
             ' When checked, stored values replace both; _chartWidth is treated as a variance, so
             ' 400 gives DH 20.

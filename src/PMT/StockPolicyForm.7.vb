@@ -2,16 +2,16 @@ Namespace PMT
 Partial Public Class StockPolicyForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub AutoSizeGridColumn(ByVal sender As Object, ByVal e As EventArgs)
-        SetRowCount(GetGridRows2(GetList1(Me)), 1)
-        SetRowCount(GetGridRows2(GetList2(Me)), 1)
-        SetColumnWidth(GetColumn(GetGridColumns(GetList1(Me)), 0), GetFormClientSize(GetList1(Me)).Width)
+    Private Sub AutoSizeGridColumn(ByVal sender As Object, ByVal e As EventArgs) Handles TablesMenuItem.Click
+        SetRowCount(GetGridRows(GetList1(Me)), 1)
+        SetRowCount(GetGridRows(GetList2(Me)), 1)
+        SetColumnWidth(GetColumnAt(GetGridCols(GetList1(Me)), 0), GetFormClientSize(GetList1(Me)).Width)
         ' Each column width is the client width split evenly across List2's columns, but only
         ' column 0 is set. For example, 600 px over 3 columns gives 200.
-        SetColumnWidth(GetColumn(GetGridColumns(GetList2(Me)), 0), CInt(GetFormClientSize(GetList2(Me)).Width / GetColumnCount(GetGridColumns(GetList2(Me)))))
+        SetColumnWidth(GetColumnAt(GetGridCols(GetList2(Me)), 0), CInt(GetFormClientSize(GetList2(Me)).Width / GetColumnCount(GetGridCols(GetList2(Me)))))
     End Sub
 
-    Private Sub UpdateChartView(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateChartView(ByVal sender As Object, ByVal e As EventArgs) Handles ServiceRight.Leave
         ' Val returns 0 for empty or non-numeric text, so such input is reset to 0 and focus goes
         ' back to the box instead of redrawing the chart.
         If Val(GetTextBoxText(GetServiceRight(Me))) <> 0 Then
@@ -22,44 +22,44 @@ Partial Public Class StockPolicyForm
         End If
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As EventArgs)
-        WriteHelperObject(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
+    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As EventArgs) Handles PrintMenuItem.Click
+        fgDrucken(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
     End Sub
 
-    Private Sub ApplyGridTheme(ByVal sender As Object, ByVal e As EventArgs)
-        ApplyHelperObjects(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
+    Private Sub ApplyGridTheme(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelSaveMenuItem.Click
+        fgAlsExcelSpeichern(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
     End Sub
 
-    Private Sub FillGridRows(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FillGridRows(ByVal sender As Object, ByVal e As EventArgs) Handles CopyMenuItem.Click
         Dim nRows As Integer
         Dim nCols As Integer
 
         ' The grid is identified by the name of the control the menu opened on. If neither name
         ' matches, nRows and nCols stay 0.
         If GetControlName(GetContextSourceControl(GetContextMenuStrip1(Me))) = LookupResource(32454) Then
-            nRows = GetGridRowCount(GetGridRows2(GetList2(Me)))
-            nCols = GetColumnCount(GetGridColumns(GetList2(Me)))
+            nRows = GetRowCount(GetGridRows(GetList2(Me)))
+            nCols = GetColumnCount(GetGridCols(GetList2(Me)))
         ElseIf GetControlName(GetContextSourceControl(GetContextMenuStrip1(Me))) = LookupResource(32502) Then
-            nRows = GetGridRowCount(GetGridRows2(GetList1(Me)))
-            nCols = GetColumnCount(GetGridColumns(GetList1(Me)))
+            nRows = GetRowCount(GetGridRows(GetList1(Me)))
+            nCols = GetColumnCount(GetGridCols(GetList1(Me)))
         End If
 
-        ApplyHelperPoint(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), nRows, nCols)
+        fgKopieren(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), nRows, nCols)
     End Sub
 
-    Private Sub FillGridSummary(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FillGridSummary(ByVal sender As Object, ByVal e As EventArgs) Handles PasteTeXMenuItem.Click
         Dim nRows As Integer
         Dim nCols As Integer
 
         If GetControlName(GetContextSourceControl(GetContextMenuStrip1(Me))) = LookupResource(32454) Then
-            nRows = GetGridRowCount(GetGridRows2(GetList2(Me)))
-            nCols = GetColumnCount(GetGridColumns(GetList2(Me)))
+            nRows = GetRowCount(GetGridRows(GetList2(Me)))
+            nCols = GetColumnCount(GetGridCols(GetList2(Me)))
         ElseIf GetControlName(GetContextSourceControl(GetContextMenuStrip1(Me))) = LookupResource(32502) Then
-            nRows = GetGridRowCount(GetGridRows2(GetList1(Me)))
-            nCols = GetColumnCount(GetGridColumns(GetList1(Me)))
+            nRows = GetRowCount(GetGridRows(GetList1(Me)))
+            nCols = GetColumnCount(GetGridCols(GetList1(Me)))
         End If
 
-        ApplyHelperSize(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), nRows, nCols)
+        fgKopierenTex(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), nRows, nCols)
     End Sub
 
     Public Sub FlexchartSpeichern()
@@ -135,15 +135,15 @@ Partial Public Class StockPolicyForm
 
     End Sub
 
-    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles SaveBuildMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles CopyBuildMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPrintChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles PrintBuildMenuItem.Click
         FlexchartDrucken()
     End Sub
 

@@ -77,7 +77,7 @@ Partial Public Class StockPolicyForm
     ''' Only unlocks the order-quantity input and never locks it again. A repeated call leaves the
     ''' same state.
     ''' </summary>
-    Private Sub ToggleFormControls(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToggleFormControls(ByVal sender As Object, ByVal e As EventArgs) Handles OrderQuantityTextBox.DoubleClick
         SetCheckBoxChecked(GetOrderQuantityCheck(Me), True)
         ' Enabling alone is not enough: a read-only box stays uneditable, so both the enabled and
         ' read-only states are set.
@@ -88,7 +88,7 @@ Partial Public Class StockPolicyForm
     ''' <summary>
     ''' Same unlock steps as for the order quantity, applied to the reorder-point check box and box.
     ''' </summary>
-    Private Sub UpdateFormControls(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateFormControls(ByVal sender As Object, ByVal e As EventArgs) Handles ReorderPointTextBox.DoubleClick
         SetCheckBoxChecked(GetReorderPointCheck(Me), True)
         SetControlEnabled(GetReorderPointBox(Me), True)
         SetTextBoxReadOnly(GetReorderPointBox(Me), False)
@@ -140,15 +140,15 @@ Partial Public Class StockPolicyForm
     End Sub
 
     Friend Shared Sub SetServTextBox(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).SERV = CType(value, TextBox)
+        CType(target, StockPolicyForm).ServTextBox = CType(value, TextBox)
     End Sub
 
     Friend Shared Sub SetSetupTextBox(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).SETUP = CType(value, TextBox)
+        CType(target, StockPolicyForm).SetupTextBox = CType(value, TextBox)
     End Sub
 
     Friend Shared Sub SetHoldTextBox(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).HOLD = CType(value, TextBox)
+        CType(target, StockPolicyForm).HoldTextBox = CType(value, TextBox)
     End Sub
 
     Friend Shared Sub SetEvLTextBox(ByVal target As Object, ByVal value As Object)
@@ -160,27 +160,27 @@ Partial Public Class StockPolicyForm
     End Sub
 
     Friend Shared Sub SetDemandLabel(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).lblDemand = CType(value, Label)
+        CType(target, StockPolicyForm).DemandLabel = CType(value, Label)
     End Sub
 
     Friend Shared Sub SetSigmaLabel(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).lblSigma = CType(value, Label)
+        CType(target, StockPolicyForm).SigmaLabel = CType(value, Label)
     End Sub
 
     Friend Shared Sub SetLeadtimeLabel(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).lblLeadtime = CType(value, Label)
+        CType(target, StockPolicyForm).LeadtimeLabel = CType(value, Label)
     End Sub
 
     Friend Shared Sub SetHoldingCostLabel(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).lblHoldingcost = CType(value, Label)
+        CType(target, StockPolicyForm).HoldingCostLabel = CType(value, Label)
     End Sub
 
     Friend Shared Sub SetSetupCostLabel(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).lblSetupcost = CType(value, Label)
+        CType(target, StockPolicyForm).SetupCostLabel = CType(value, Label)
     End Sub
 
     Friend Shared Sub SetServiceLevelLabel(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).lblServicelevel = CType(value, Label)
+        CType(target, StockPolicyForm).ServiceLevelLabel = CType(value, Label)
     End Sub
 
     Friend Shared Sub SetEvRTextBox(ByVal target As Object, ByVal value As Object)
@@ -188,23 +188,23 @@ Partial Public Class StockPolicyForm
     End Sub
 
     Friend Shared Sub SetOrderQuantityCheckBox(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).chkBestellmenge = CType(value, CheckBox)
+        CType(target, StockPolicyForm).OrderQuantityCheckBox = CType(value, CheckBox)
     End Sub
 
     Friend Shared Sub SetReorderPointCheckBox(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).chkBestellpunkt = CType(value, CheckBox)
+        CType(target, StockPolicyForm).ReorderPointCheckBox = CType(value, CheckBox)
     End Sub
 
     Friend Shared Sub SetDeficitCheckBox(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).chkDefizit = CType(value, CheckBox)
+        CType(target, StockPolicyForm).DeficitCheckBox = CType(value, CheckBox)
     End Sub
 
     Friend Shared Sub SetOrderQuantityTextBox(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).tbBestellmenge = CType(value, TextBox)
+        CType(target, StockPolicyForm).OrderQuantityTextBox = CType(value, TextBox)
     End Sub
 
     Friend Shared Sub SetReorderPointTextBox(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).tbBestellpunkt = CType(value, TextBox)
+        CType(target, StockPolicyForm).ReorderPointTextBox = CType(value, TextBox)
     End Sub
 
     Friend Shared Sub SetButton1(ByVal target As Object, ByVal value As Object)
@@ -216,15 +216,15 @@ Partial Public Class StockPolicyForm
     End Sub
 
     Friend Shared Sub SetSaveBuildMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).BildSpeichernToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).SaveBuildMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetCopyBuildMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).BildKopierenToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).CopyBuildMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetPrintBuildMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).BildDruckenToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).PrintBuildMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetMenuStrip(ByVal target As Object, ByVal value As Object)
@@ -232,31 +232,31 @@ Partial Public Class StockPolicyForm
     End Sub
 
     Friend Shared Sub SetFileMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).DateiToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).FileMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetOpenMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).ÖffnenToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).OpenMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetSaveMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).SpeichernToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).SaveMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetOptionsMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).OptionenToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).OptionsMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetTablesMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).TabellenToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).TablesMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetMissingMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).mnuFehlToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).MissingMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetEndMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).EndeToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).EndMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     ''' <summary>
@@ -276,19 +276,19 @@ Partial Public Class StockPolicyForm
     End Sub
 
     Friend Shared Sub SetCopyMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).KopierenToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).CopyMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetPasteTeXMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).TeXFormatInsClipboardToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).PasteTeXMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetExcelSaveMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).ExcelDateiSpeichernToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).ExcelSaveMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetPrintMenuItem(ByVal target As Object, ByVal value As Object)
-        CType(target, StockPolicyForm).DruckenToolStripMenuItem = CType(value, ToolStripMenuItem)
+        CType(target, StockPolicyForm).PrintMenuItem = CType(value, ToolStripMenuItem)
     End Sub
 
     Friend Shared Sub SetOpenFileDialog(ByVal target As Object, ByVal value As Object)

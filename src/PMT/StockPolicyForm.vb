@@ -28,28 +28,28 @@ Partial Public Class StockPolicyForm
     Friend WithEvents EvL As System.Windows.Forms.TextBox
     Friend WithEvents SvR As System.Windows.Forms.TextBox
     Friend WithEvents EvR As System.Windows.Forms.TextBox
-    Friend WithEvents EndeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents tbBestellmenge As System.Windows.Forms.TextBox
-    Friend WithEvents tbBestellpunkt As System.Windows.Forms.TextBox
+    Friend WithEvents EndMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OrderQuantityTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ReorderPointTextBox As System.Windows.Forms.TextBox
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
     Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveBuildMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyBuildMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintBuildMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteTeXMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExcelSaveMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents list1 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
     Friend WithEvents FlexChart2 As C1.Win.Chart.FlexChart
-    Friend WithEvents DateiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ÖffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
 
     ''' <summary>
@@ -67,7 +67,6 @@ Partial Public Class StockPolicyForm
     ''' <summary>
     ''' Object arrays box their elements and stay Nothing until assigned.
     ''' </summary>
-    Dim PrimaryBuffer As Object(), SecondaryBuffer As Object()
     Dim _elapsedTicks As Long, _scale As Single, ParseMode As Integer
     Dim _highlightStyle As CellStyle, _currentFileName As String
 End Class

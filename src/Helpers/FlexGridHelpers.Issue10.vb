@@ -1,0 +1,448 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace Helpers
+''' <summary>
+''' One-line wrappers the stochastic-inventory modules (issue 10) call and no other piece has.
+''' Each binds to the one type it names; an argument of another type throws InvalidCastException.
+''' </summary>
+Partial Module FlexGridHelpers
+
+    ''' <summary>
+    ''' A string-pool lookup: a placeholder made from the key, the same for the same key.
+    ''' </summary>
+    Friend Function LoadStringResource(ByVal key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
+    Friend Function LookupResource(ByVal key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
+    Friend Function AddGridItem(grid As Object, item As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).AddItem(DirectCast(item, String))
+    End Function
+
+    Friend Function GetTextBoxText(ByVal target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TextBox).Text
+    End Function
+
+    Friend Sub SetGridCell(grid As Object, row As Integer, col As Integer, value As Object)
+        DirectCast(grid, C1FlexGridBase).Item(row, col) = value
+    End Sub
+
+    Friend Sub SetAxisTitle(ByVal axis As Object, ByVal title As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).Title = CStr(title)
+    End Sub
+
+    Friend Sub SetChartTitleContent(ByVal header As Object, ByVal content As Object)
+        DirectCast(header, C1.Win.Chart.ChartTitle).Content = CStr(content)
+    End Sub
+
+    Friend Function IsMenuItemChecked(ByVal item As Object) As Boolean
+        Return DirectCast(item, System.Windows.Forms.ToolStripMenuItem).Checked
+    End Function
+
+    Friend Sub SetColumnWidth(column As Object, value As Integer)
+        DirectCast(column, Column).Width = value
+    End Sub
+
+    Friend Function GetColumnAt(cols As Object, index As Integer) As Object
+        Return DirectCast(cols, ColumnCollection).Item(index)
+    End Function
+
+    Friend Function GetControlClientSize(target As Object) As System.Drawing.Size
+        Return DirectCast(target, System.Windows.Forms.Control).ClientSize
+    End Function
+
+    Friend Sub SetRowColTextAlign(rowCol As Object, value As TextAlignEnum)
+        DirectCast(rowCol, RowCol).TextAlign = value
+    End Sub
+
+    Friend Sub SetRowColTextAlignFixed(rowCol As Object, value As TextAlignEnum)
+        DirectCast(rowCol, RowCol).TextAlignFixed = value
+    End Sub
+
+    Friend Function ShowChartPageSetup(ByVal printer As Object) As Boolean
+        Return DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
+    End Function
+
+    Friend Function ShowChartPrintSetup(ByVal printer As Object) As Boolean
+        Return DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintSetup()
+    End Function
+
+    Friend Sub PrintChartWithScale(ByVal printer As Object, ByVal scale As C1.Chart.Printing.ChartPrinter.PrintScale)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintCtrl(scale)
+    End Sub
+
+    Friend Function ConcatFourStrings(first As Object, second As Object, third As Object, fourth As Object) As Object
+        Return DirectCast(first, String) & DirectCast(second, String) & DirectCast(third, String) & DirectCast(fourth, String)
+    End Function
+
+    Friend Function ConcatStringArray(parts As Object) As Object
+        ' The argument must be a String array; an Object array holding strings fails the cast.
+        ' Nothing elements are treated as empty strings.
+        Return String.Concat(DirectCast(parts, String()))
+    End Function
+
+    Friend Function ConcatThreeStrings(first As Object, second As Object, third As Object) As Object
+        Return String.Concat(DirectCast(first, String), DirectCast(second, String), DirectCast(third, String))
+    End Function
+
+    Friend Sub EndChartUpdate(chartObject As Object)
+        DirectCast(chartObject, C1.Win.Chart.FlexChartBase).EndUpdate()
+    End Sub
+
+    Friend Function GetBandBounds(band As Object) As Rectangle
+        Return DirectCast(band, C1.Win.C1Sizer.Band).Bounds
+    End Function
+
+    Friend Function GetBlueColor() As Color
+        Return Color.Blue
+    End Function
+
+    Friend Function GetChartAxisX(instance As Object) As Object
+        Return DirectCast(instance, C1.Win.Chart.FlexChart).AxisX
+    End Function
+
+    Friend Function GetChartAxisY(instance As Object) As Object
+        Return DirectCast(instance, C1.Win.Chart.FlexChart).AxisY
+    End Function
+
+    Friend Function GetControlHeight(control As Object) As Integer
+        Return DirectCast(control, Control).Height
+    End Function
+
+    Friend Function GetControlVisible(ByVal control As Object) As Boolean
+        Return DirectCast(control, Control).Visible
+    End Function
+
+    Friend Function GetControlWidth(control As Object) As Integer
+        Return DirectCast(control, Control).Width
+    End Function
+
+    Friend Function GetFormClientSize(control As Object) As Size
+        Return DirectCast(control, Control).ClientSize
+    End Function
+
+    Friend Function GetGridStyles(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Styles
+    End Function
+
+    Friend Function GetKeyPressChar(args As Object) As Char
+        Return DirectCast(args, KeyPressEventArgs).KeyChar
+    End Function
+
+    Friend Function GetRowAt(rows As Object, index As Integer) As Object
+        Return DirectCast(rows, C1.Win.C1Sizer.RowCollection)(index)
+    End Function
+
+    Friend Function GetSeriesStyle(instance As Object) As Object
+        Return DirectCast(instance, C1.Win.Chart.Series).Style
+    End Function
+
+    Friend Function GetSizerGrid(sizer As Object) As Object
+        Return DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).Grid
+    End Function
+
+    Friend Function IntersectRectangles(first As Rectangle, second As Rectangle) As Rectangle
+        ' When the two don't overlap, the result is Rectangle.Empty.
+        Return Rectangle.Intersect(first, second)
+    End Function
+
+    Friend Function IsControlChar(ByVal value As Char) As Boolean
+    	' Backspace arrives in KeyPress as a control character, so a key filter that rejects
+    	' everything but digits must also let these through.
+    	Return Char.IsControl(value)
+    End Function
+
+    Friend Function IsDigitChar(ByVal value As Char) As Boolean
+    	' Char.IsDigit accepts every Unicode decimal digit, not only 0 to 9, so a digit filter
+    	' built on it also lets through other scripts' digits.
+    	Return Char.IsDigit(value)
+    End Function
+
+    Friend Function PowerValue(ByVal number As Double, ByVal power As Double) As Double
+        Return number ^ power
+    End Function
+
+    Friend Sub SaveChartImage(ByVal chart As Object, ByVal stream As Object, ByVal format As C1.Win.Chart.ImageFormat, ByVal width As Integer, ByVal height As Integer)
+        ' The image is written at the stream's current position. Width and height are in
+        ' pixels.
+        DirectCast(chart, C1.Win.Chart.FlexChartBase).SaveImage(DirectCast(stream, System.IO.Stream), format, width, height)
+    End Sub
+
+    Friend Sub SetAxisMajorGrid(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.Axis).MajorGrid = value
+    End Sub
+
+    Friend Sub SetAxisMajorTickMarks(instance As Object, value As C1.Chart.TickMark)
+        DirectCast(instance, C1.Win.Chart.Axis).MajorTickMarks = value
+    End Sub
+
+    Friend Sub SetButtonText(button As Object, value As Object)
+        DirectCast(button, ButtonBase).Text = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetChartStyleStrokeColor(instance As Object, value As Color)
+        ' The target is the style object, for example the one returned by GetChartSelectionStyle
+        ' or GetSeriesStyle, not the chart or series itself.
+        DirectCast(instance, C1.Win.Chart.ChartStyle).StrokeColor = value
+    End Sub
+
+    Friend Sub SetChartStyleStrokeWidth(instance As Object, value As Single)
+        ' StrokeWidth is a Single, so Integer widths widen implicitly with no loss.
+        DirectCast(instance, C1.Win.Chart.ChartStyle).StrokeWidth = value
+    End Sub
+
+    Friend Sub SetColumnCount(ByVal columns As Object, ByVal count As Integer)
+        ' Lowering the count removes columns from the right end along with their data.
+        DirectCast(columns, ColumnCollection).Count = count
+    End Sub
+
+    Friend Sub SetControlBounds(control As Object, bounds As Rectangle)
+        DirectCast(control, Control).Bounds = bounds
+    End Sub
+
+    Friend Sub SetControlMargin(instance As Object, value As Padding)
+        DirectCast(instance, Control).Margin = value
+    End Sub
+
+    Friend Sub SetControlVisible(control As Object, value As Boolean)
+        DirectCast(control, Control).Visible = value
+    End Sub
+
+    Friend Sub SetGridHighLight(ByVal grid As Object, ByVal value As HighLightEnum)
+        DirectCast(grid, C1FlexGridBase).HighLight = value
+    End Sub
+
+    Friend Sub SetKeyPressHandled(args As Object, value As Boolean)
+        DirectCast(args, KeyPressEventArgs).Handled = value
+    End Sub
+
+    Friend Sub SetLabelText(label As Object, value As Object)
+        DirectCast(label, Label).Text = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetRowCount(rows As Object, value As Integer)
+        ' FlexGrid row counts include the fixed rows, so one header row and ten data rows give a
+        ' count of 11.
+        DirectCast(rows, RowCollection).Count = value
+    End Sub
+
+    Friend Sub SetScrollableBorderStyle(ByVal control As Object, ByVal value As C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum)
+        ' This is the control-level border enum from Util.BaseControls, not the cell border
+        ' enum that SetCellBorderStyle takes.
+        DirectCast(control, C1.Win.C1FlexGrid.Util.BaseControls.ScrollableControl).BorderStyle = value
+    End Sub
+
+    Friend Sub SetTextBoxText(ByVal textBox As Object, ByVal text As Object)
+        DirectCast(textBox, TextBox).Text = DirectCast(text, String)
+    End Sub
+
+    Friend Sub SetToolStripItemText(target As Object, value As Object)
+        DirectCast(target, System.Windows.Forms.ToolStripItem).Text = DirectCast(value, String)
+    End Sub
+
+    Friend Function UnionRectangles(first As Rectangle, second As Rectangle) As Rectangle
+        ' Returns the smallest box holding both. For example, (0,0,10,10) and (20,0,10,10) give
+        ' (0,0,30,10).
+        Return Rectangle.Union(first, second)
+    End Function
+
+    Friend Function ToDoubleFromObject(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function GetHelperDoubleFromObject(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function DoubleToText(ByVal value As Double) As Object
+        Return CStr(value)
+    End Function
+
+    Friend Function CharToString(ByVal value As Char) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function TrimLeadingSpaces(ByVal text As Object) As Object
+        Return LTrim(CStr(text))
+    End Function
+
+    Friend Function CreateSpaces(ByVal count As Integer) As Object
+        Return Space(count)
+    End Function
+
+    ''' <summary>
+    ''' Hands a figure read from a data file through unchanged.
+    ''' </summary>
+    Friend Function ForwardToHelper(ByVal text As Object) As Object
+        Return text
+    End Function
+
+    Friend Sub WriteHelperSingle(ByVal box As Object, ByVal value As Single)
+        DirectCast(box, System.Windows.Forms.TextBox).Text = CStr(value)
+    End Sub
+
+    Friend Sub WriteHelperDouble(ByVal box As Object, ByVal value As Double)
+        DirectCast(box, System.Windows.Forms.TextBox).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetControlEnabled(ByVal target As Object, ByVal value As Boolean)
+        DirectCast(target, System.Windows.Forms.Control).Enabled = value
+    End Sub
+
+    Friend Function IsCheckBoxChecked(ByVal box As Object) As Boolean
+        Return DirectCast(box, System.Windows.Forms.CheckBox).Checked
+    End Function
+
+    Friend Sub SetCheckBoxChecked(ByVal box As Object, ByVal value As Boolean)
+        DirectCast(box, System.Windows.Forms.CheckBox).Checked = value
+    End Sub
+
+    Friend Function IsTextBoxReadOnly(ByVal box As Object) As Boolean
+        Return DirectCast(box, System.Windows.Forms.TextBoxBase).ReadOnly
+    End Function
+
+    Friend Sub SetTextBoxReadOnly(ByVal box As Object, ByVal value As Boolean)
+        DirectCast(box, System.Windows.Forms.TextBoxBase).ReadOnly = value
+    End Sub
+
+    Friend Function GetButtonText(ByVal button As Object) As Object
+        Return DirectCast(button, System.Windows.Forms.ButtonBase).Text
+    End Function
+
+    Friend Function GetContextSourceControl(ByVal menu As Object) As Object
+        Return DirectCast(menu, System.Windows.Forms.ContextMenuStrip).SourceControl
+    End Function
+
+    Friend Sub SetContextMenuStrip(ByVal target As Object, ByVal menu As Object)
+        DirectCast(target, System.Windows.Forms.Control).ContextMenuStrip = DirectCast(menu, System.Windows.Forms.ContextMenuStrip)
+    End Sub
+
+    Friend Sub SetControlError(ByVal provider As Object, ByVal target As Object, ByVal message As Object)
+        DirectCast(provider, System.Windows.Forms.ErrorProvider).SetError(DirectCast(target, System.Windows.Forms.Control), CStr(message))
+    End Sub
+
+    Friend Sub SetColumnStarWidth(ByVal column As Object, ByVal value As Object)
+        DirectCast(column, Column).StarWidth = CStr(value)
+    End Sub
+
+    Friend Sub SetCellStyleBackColor(ByVal style As Object, ByVal value As Color)
+        DirectCast(style, CellStyle).BackColor = value
+    End Sub
+
+    Friend Sub SetCellStyleForeColor(ByVal style As Object, ByVal value As Color)
+        DirectCast(style, CellStyle).ForeColor = value
+    End Sub
+
+    Friend Function GetEditorStyle(ByVal styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Editor
+    End Function
+
+    Friend Sub SetGridAllowMerging(ByVal grid As Object, ByVal value As AllowMergingEnum)
+        DirectCast(grid, C1FlexGridBase).AllowMerging = value
+    End Sub
+
+    Friend Sub SetGridCellCheck(ByVal grid As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As CheckEnum)
+        DirectCast(grid, C1FlexGridBase).SetCellCheck(row, col, value)
+    End Sub
+
+    Friend Sub SetGridTopRow(ByVal grid As Object, ByVal row As Integer)
+        DirectCast(grid, C1FlexGridBase).TopRow = row
+    End Sub
+
+    Friend Sub SetRowFixed(ByVal rows As Object, ByVal count As Integer)
+        DirectCast(rows, RowCollection).Fixed = count
+    End Sub
+
+    Friend Sub SetScrollBars(ByVal grid As Object, ByVal value As System.Windows.Forms.ScrollBars)
+        DirectCast(grid, C1FlexGridBase).ScrollBars = value
+    End Sub
+
+    Friend Sub BeginChartUpdate(ByVal chart As Object)
+        DirectCast(chart, C1.Win.Chart.FlexChartBase).BeginUpdate()
+    End Sub
+
+    Friend Sub ClearSeriesCollection(ByVal series As Object)
+        DirectCast(series, System.Collections.IList).Clear()
+    End Sub
+
+    Friend Sub SetSeriesBinding(ByVal series As Object, ByVal value As Object)
+        DirectCast(series, C1.Win.Chart.Series).Binding = CStr(value)
+    End Sub
+
+    Friend Sub SetSeriesBindingX(ByVal series As Object, ByVal value As Object)
+        DirectCast(series, C1.Win.Chart.Series).BindingX = CStr(value)
+    End Sub
+
+    Friend Sub SetSeriesData(ByVal series As Object, ByVal xValues As Object, ByVal yValues As Object)
+        DirectCast(series, C1.Win.Chart.Series).SetData(xValues, yValues)
+    End Sub
+
+    Friend Sub SetSeriesSymbolSize(ByVal series As Object, ByVal value As Integer)
+        DirectCast(series, C1.Win.Chart.Series).SymbolSize = value
+    End Sub
+
+    Friend Sub SetAxisFormat(ByVal axis As Object, ByVal value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).Format = CStr(value)
+    End Sub
+
+    Friend Sub SetAxisMinimum(ByVal axis As Object, ByVal value As Double)
+        DirectCast(axis, C1.Win.Chart.Axis).Min = value
+    End Sub
+
+    Friend Sub SetAxisMaximum(ByVal axis As Object, ByVal value As Double)
+        DirectCast(axis, C1.Win.Chart.Axis).Max = value
+    End Sub
+
+    Friend Sub SetAxisMajorUnit(ByVal axis As Object, ByVal value As Double)
+        DirectCast(axis, C1.Win.Chart.Axis).MajorUnit = value
+    End Sub
+
+    Friend Sub SetChartFillColor(ByVal style As Object, ByVal value As Color)
+        DirectCast(style, C1.Win.Chart.ChartStyle).FillColor = value
+    End Sub
+
+    Friend Function GetIndianRedColor() As Color
+        Return Color.IndianRed
+    End Function
+
+    Friend Function GetSteelBlueColor() As Color
+        Return Color.SteelBlue
+    End Function
+
+    Friend Function GetInfoBackgroundColor() As Color
+        Return SystemColors.Info
+    End Function
+
+    Friend Function InvokeLateGet(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal copyBack As Boolean()) As Object
+        Return Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateGet(instance, type, memberName, arguments, argumentNames, typeArguments, copyBack)
+    End Function
+
+    Friend Sub InvokeLateMethod(ByVal instance As Object, ByVal type As Type, ByVal memberName As String, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal copyBack As Boolean(), ByVal ignoreReturn As Boolean)
+        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateCall(instance, type, memberName, arguments, argumentNames, typeArguments, copyBack, ignoreReturn)
+    End Sub
+
+    Friend Function GetFreeFileNumber() As Integer
+        Return FreeFile()
+    End Function
+
+    Friend Sub OpenFileHandle(ByVal fileNumber As Integer, ByVal fileName As String, ByVal mode As OpenMode, ByVal access As OpenAccess, ByVal share As OpenShare, ByVal recordLength As Integer)
+        FileOpen(fileNumber, fileName, mode, access, share, recordLength)
+    End Sub
+
+    Friend Sub PrintToFile(ByVal fileNumber As Integer, ByVal output As Object())
+        Print(fileNumber, output)
+    End Sub
+
+    Friend Sub CloseFiles(ByVal fileNumbers As Integer())
+        FileClose(fileNumbers)
+    End Sub
+
+    Friend Function GetGridColumns2(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1.Win.C1Sizer.Grid).Columns
+    End Function
+
+End Module
+End Namespace
