@@ -68,13 +68,22 @@ Namespace Global.Lassalle.Flow
                 Dim l As Link = TryCast(it, Link)
                 If l Is Nothing OrElse IsHiddenItem(l) Then Continue For
                 If selectedOnly AndAlso Not l.Selected Then Continue For
-                DrawLink(g, l)
+                Try
+                    DrawLink(g, l)
+                Catch ex As Exception
+                    ' One item that cannot be drawn (degenerate geometry) must not stop the rest.
+                    Trace.WriteLine("AddFlow: link not drawn: " & ex.Message)
+                End Try
             Next
             For Each it In _items
                 Dim c As ContentItem = TryCast(it, ContentItem)
                 If c Is Nothing OrElse c.Hidden Then Continue For
                 If selectedOnly AndAlso Not c.Selected Then Continue For
-                DrawContentItem(g, c)
+                Try
+                    DrawContentItem(g, c)
+                Catch ex As Exception
+                    Trace.WriteLine("AddFlow: item not drawn: " & ex.Message)
+                End Try
             Next
         End Sub
 
@@ -214,7 +223,7 @@ Namespace Global.Lassalle.Flow
         End Function
 
         Private Sub DrawLink(g As Graphics, l As Link)
-            Dim pts As PointF() = LinkGeometry(l)
+            Dim pts As PointF() = WithoutRepeats(LinkGeometry(l))
             If pts.Length < 2 Then Return
             Dim w As Single = Math.Max(l.DrawWidth, 0.01F)
             Dim lineColor As Color = If(l.DrawColor.A = 0, Color.Black, l.DrawColor)
@@ -245,6 +254,15 @@ Namespace Global.Lassalle.Flow
                 End Using
             End If
         End Sub
+
+        ''' <summary>The points without consecutive repeats (GDI+ curves reject them).</summary>
+        Private Shared Function WithoutRepeats(pts As PointF()) As PointF()
+            Dim res As New List(Of PointF)(pts.Length)
+            For Each p As PointF In pts
+                If res.Count = 0 OrElse Distance(res(res.Count - 1), p) > 0.01 Then res.Add(p)
+            Next
+            Return res.ToArray()
+        End Function
 
         Private Shared Sub DrawArrowHead(g As Graphics, b As Brush, fromPt As PointF, tip As PointF, penWidth As Single)
             Dim dx As Double = tip.X - fromPt.X, dy As Double = tip.Y - fromPt.Y

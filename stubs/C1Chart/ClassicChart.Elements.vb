@@ -801,12 +801,12 @@ Namespace C1.Win.C1Chart
             End While
         End Sub
 
-        ''' <summary>The value at index (Nothing if unset). Setting past the end lengthens the array.</summary>
+        ''' <summary>The value at index (Nothing if unset or past the end). Setting past the end lengthens the array.</summary>
         Default Public Property Item(index As Integer) As Object
             Get
                 If _isPointData Then Return New PointF(CSng(_series.XValue(index)), CSng(_series.YValue(index)))
-                If index < 0 OrElse index >= _values.Count Then Throw New IndexOutOfRangeException()
-                Return _values(index)
+                If index < 0 Then Throw New IndexOutOfRangeException()
+                Return If(index < _values.Count, _values(index), Nothing)
             End Get
             Set(value As Object)
                 If index < 0 Then Throw New IndexOutOfRangeException()
