@@ -33,7 +33,6 @@ Partial Module SharedState
     Public VFErwartungswertTitle As String = "[VFErwartungswertTitle]"
     Public VFFehlmengenText As String = "[VFFehlmengenText]"
     Public VFFehlmengenTitle As String = "[VFFehlmengenTitle]"
-    Public ActiveSuffix As String = "[ActiveSuffix]"
     Public ButtonCaption As String = "[ButtonCaption]"
     Public ButtonSuffixActive As String = "[ButtonSuffixActive]"
     Public ButtonSuffixInactive As String = "[ButtonSuffixInactive]"
@@ -50,7 +49,6 @@ Partial Module SharedState
     Public FirstListHeader As String = "[FirstListHeader]"
     Public FormTitle As String = "[FormTitle]"
     Public HoldingCostText As String = "[HoldingCostText]"
-    Public InactiveSuffix As String = "[InactiveSuffix]"
     Public LeadtimeText As String = "[LeadtimeText]"
     Public LossAxisLabel As String = "[LossAxisLabel]"
     Public MenuItemSuffix As String = "[MenuItemSuffix]"
@@ -93,12 +91,19 @@ Partial Module SharedState
     Public TextShortageCost As String = "[TextShortageCost]"
     Public TextShortageNotConverging As String = "[TextShortageNotConverging]"
     Public TextStandardNormal As String = "[TextStandardNormal]"
-    Public TextStart As String = "[TextStart]"
     Public TextStockout As String = "[TextStockout]"
     Public TextTotalCost As String = "[TextTotalCost]"
     Public TextValueOutOfRange As String = "[TextValueOutOfRange]"
     Public TextVariationCoefficient As String = "[TextVariationCoefficient]"
     Public TextWithDeficit As String = "[TextWithDeficit]"
     Public TextWithoutDeficit As String = "[TextWithoutDeficit]"
+    ''' <summary>
+    ''' StockPolicyForm tells its run state by its button's caption: the start caption is the
+    ''' program's start caption (ButtonCaption), the inactive caption is the start caption and the
+    ''' active one the iterate caption, so equal texts share one placeholder.
+    ''' </summary>
+    Public TextStart As String = CStr(ButtonCaption)
+    Public InactiveSuffix As String = TextStart
+    Public ActiveSuffix As String = TextIterate
 End Module
 End Namespace

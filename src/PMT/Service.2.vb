@@ -29,7 +29,7 @@ Namespace PMT
             If IsMenuItemChecked(GetFehlmengenwahrscheinlichkeitMenuItem(Me)) Then
                 _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
                 _standardDeviation = CSng(GetTextBoxText(GetSigmaTextBox(Me)))
-                SetChartTitleContent(GetChartHeader(GetFlexChart1(Me)), Localization.SharedState.FehlmengenTitle)
+                SetChartTitleContent(GetFlexChartHeader(GetFlexChart1(Me)), Localization.SharedState.FehlmengenTitle)
                 SetGridCell(GetItemList(Me), 0, 0, Localization.SharedState.QuantityLabel)
                 SetGridCell(GetItemList(Me), 0, 2, Localization.SharedState.ProbabilityLabel)
                 SetGridCell(GetItemList(Me), 0, 1, Localization.SharedState.StandardizedLabel)
@@ -64,7 +64,7 @@ Namespace PMT
             ElseIf IsMenuItemChecked(GetVFFehlmengenMenuItem(Me)) Then
                 _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
                 _standardDeviation = CSng(GetTextBoxText(GetSigmaTextBox(Me)))
-                SetChartTitleContent(GetChartHeader(GetFlexChart1(Me)), Localization.SharedState.VFFehlmengenTitle)
+                SetChartTitleContent(GetFlexChartHeader(GetFlexChart1(Me)), Localization.SharedState.VFFehlmengenTitle)
                 SetGridCell(GetItemList(Me), 0, 0, Localization.SharedState.ProbabilityLabel)
                 SetGridCell(GetItemList(Me), 0, 1, Localization.SharedState.QuantityLabel)
                 SetGridCell(GetItemList(Me), 0, 2, Localization.SharedState.StandardizedLabel)
@@ -111,7 +111,7 @@ Namespace PMT
             ElseIf IsMenuItemChecked(GetVFErwartungswertMenuItem(Me)) Then
                 _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
                 _standardDeviation = CSng(GetTextBoxText(GetSigmaTextBox(Me)))
-                SetChartTitleContent(GetChartHeader(GetFlexChart1(Me)), Localization.SharedState.VFErwartungswertTitle)
+                SetChartTitleContent(GetFlexChartHeader(GetFlexChart1(Me)), Localization.SharedState.VFErwartungswertTitle)
                 SetGridCell(GetItemList(Me), 0, 0, LoadStringResource(42502) & Localization.SharedState.ExpectedValueLabel & LoadStringResource(59340))
                 SetGridCell(GetItemList(Me), 0, 1, Localization.SharedState.QuantityLabel)
                 SetGridCell(GetItemList(Me), 0, 2, Localization.SharedState.StandardizedLabel)
@@ -144,7 +144,7 @@ Namespace PMT
             ElseIf IsMenuItemChecked(GetErwartungswertMenuItem(Me)) Then
                 _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
                 _standardDeviation = CSng(GetTextBoxText(GetSigmaTextBox(Me)))
-                SetChartTitleContent(GetChartHeader(GetFlexChart1(Me)), Localization.SharedState.ErwartungswertTitle)
+                SetChartTitleContent(GetFlexChartHeader(GetFlexChart1(Me)), Localization.SharedState.ErwartungswertTitle)
                 SetGridCell(GetItemList(Me), 0, 0, Localization.SharedState.QuantityLabel)
                 SetGridCell(GetItemList(Me), 0, 1, Localization.SharedState.StandardizedLabel)
                 SetGridCell(GetItemList(Me), 0, 2, LoadStringResource(42502) & Localization.SharedState.ExpectedValueLabel & LoadStringResource(59340))

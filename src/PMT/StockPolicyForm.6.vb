@@ -94,7 +94,7 @@ Namespace PMT
                 SetChartFillColor(GetSeriesStyle(Shshape), GetIndianRedColor())
                 flvA.Series.Add(Shshape)
 
-                SetChartTitleContent(GetChartHeader(flvA), Localization.SharedState.DensityTitle)
+                SetChartTitleContent(GetFlexChartHeader(flvA), Localization.SharedState.DensityTitle)
                 SetContextMenuStrip(flvA, GetContextMenuStrip2(Me))
                 SetControlMargin(flvA, New System.Windows.Forms.Padding(50))
 
@@ -177,7 +177,7 @@ Namespace PMT
             ReDim XX(100)
             ReDim KR(100)
 
-            SetChartTitleContent(GetChartHeader(GetFlexChart1(Me)), Localization.SharedState.ComparisonTitle)
+            SetChartTitleContent(GetFlexChartHeader(GetFlexChart1(Me)), Localization.SharedState.ComparisonTitle)
 
             ' The range starts one ValueEight below the safety stock. With step PP = 1, the
             ' samples run from Xmin+1 to Xmin+100.
@@ -218,7 +218,7 @@ Namespace PMT
 
             Flex.Series.Add(Shshape)
 
-            SetChartTitleContent(GetChartHeader(Flex), "")
+            SetChartTitleContent(GetFlexChartHeader(Flex), "")
             SetControlMargin(Flex, New System.Windows.Forms.Padding(50))
 
             AxisX = GetChartAxisX(Flex)
