@@ -2,36 +2,32 @@ Namespace PMT
 Partial Public Class sqPoisson
     Inherits System.Windows.Forms.Form
 
-    Dim _currentPageIndex As Integer
-    Dim _maxDemand As Single
     Dim cfIVIjSRpce As Single
-    Dim _selectedRange As C1.Win.C1FlexGrid.CellRange
     Dim fYvVIttOleh As Single
-    Dim _lambda As Single
 
 
-    Private Sub ColorGridCells(sender As Object, e As EventArgs)
+    Private Sub ColorGridCells(sender As Object, e As EventArgs) Handles KopierenMenuItem.Click
         Dim Zeilenzahl, Spaltenzahl As Integer
 
         ' Row and column counts are taken only when the source control has an empty name.
         ' Otherwise both are passed as 0.
         If ContextMenuStrip1.SourceControl.Name = "" Then
-            Zeilenzahl = c1FgListe2.Rows.Count
-            Spaltenzahl = c1FgListe2.Cols.Count
+            Zeilenzahl = List2.Rows.Count
+            Spaltenzahl = List2.Cols.Count
         End If
 
-        CallIndexedMember(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilenzahl, Spaltenzahl)
+        fgKopieren(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilenzahl, Spaltenzahl)
     End Sub
 
-    Private Sub ApplySourceGridOperation(sender As Object, e As EventArgs)
+    Private Sub ApplySourceGridOperation(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardMenuItem.Click
         Dim Zeilenzahl, Spaltenzahl As Integer
 
         If ContextMenuStrip1.SourceControl.Name = "" Then
-            Zeilenzahl = c1FgListe2.Rows.Count
-            Spaltenzahl = c1FgListe2.Cols.Count
+            Zeilenzahl = List2.Rows.Count
+            Spaltenzahl = List2.Cols.Count
         End If
 
-        ApplyIndexedOperation(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilenzahl, Spaltenzahl)
+        fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilenzahl, Spaltenzahl)
     End Sub
 
     Public Sub FlexchartSpeichern()
@@ -49,14 +45,14 @@ Partial Public Class sqPoisson
         Try
             ' Nothing is written unless the chart is visible, even after the user confirms a file
             ' name.
-            If Speicherdialog.ShowDialog(Me) = DialogResult.OK AndAlso Me.flexChart.Visible Then
+            If Speicherdialog.ShowDialog(Me) = DialogResult.OK AndAlso Me.FlexChart1.Visible Then
                 Using Datenstrom As IO.Stream = Speicherdialog.OpenFile()
                     Dim Endung As String = IO.Path.GetExtension(Speicherdialog.FileName).TrimStart("."c)
                     ' The extension without its dot is matched case-insensitively against the
                     ' ImageFormat names. The file is already open at this point, and an unknown
                     ' extension throws into the empty Catch.
                     Bildformat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), Endung, True), C1.Win.Chart.ImageFormat)
-                    Me.flexChart.SaveImage(Datenstrom, Bildformat, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+                    Me.FlexChart1.SaveImage(Datenstrom, Bildformat, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                 End Using
             End If
         Catch ex As Exception
@@ -67,7 +63,7 @@ Partial Public Class sqPoisson
     Public Sub FlexchartClipboard()
         Try
             Dim Bildstrom As Object = New IO.MemoryStream()
-            Me.flexChart.SaveImage(CType(Bildstrom, IO.Stream), C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            Me.FlexChart1.SaveImage(CType(Bildstrom, IO.Stream), C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
             Clipboard.SetImage(Image.FromStream(CType(Bildstrom, IO.Stream)))
         Catch ex As Exception
 
@@ -75,7 +71,7 @@ Partial Public Class sqPoisson
     End Sub
 
     Public Sub FlexchartDrucken()
-        Dim chartPrinter As C1.Chart.Printing.ChartPrinter = New C1.Chart.Printing.ChartPrinter(Me.flexChart, False)
+        Dim chartPrinter As C1.Chart.Printing.ChartPrinter = New C1.Chart.Printing.ChartPrinter(Me.FlexChart1, False)
         ShowChartPageSetup(chartPrinter)
         ShowChartPrintSetup(chartPrinter)
         'Print the chart
@@ -93,15 +89,15 @@ Partial Public Class sqPoisson
         chartPrinter.Print(scale)
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles ImageCopyMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles ImagePrintMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles EndMenuItem.Click
         Me.Close()
     End Sub
 
@@ -117,7 +113,7 @@ Partial Public Class sqPoisson
         Try
             ' Non-numeric text makes CSng throw before BeginUpdate, so the chart is left
             ' unchanged.
-            _lambda = CSng(Me.txbMittelwert.Text)
+            _lambda = CSng(Me.EvrTextBox.Text)
 
             ' Only indices 0 to 40 are filled, although x and y hold 51 entries.
             For i = 0 To 40 'Punkte der einzelnen Kurve.
@@ -137,7 +133,7 @@ Partial Public Class sqPoisson
                 FunktionY(i) = y(i)
             Next
 
-            With Me.flexChart
+            With Me.FlexChart1
                 .BeginUpdate()
                 .Series.Clear()
 
@@ -185,13 +181,13 @@ Partial Public Class sqPoisson
         End Try
     End Sub
 
-    Private Sub OnBuildChartClick(sender As Object, e As EventArgs)
+    Private Sub OnBuildChartClick(sender As Object, e As EventArgs) Handles EvrTextBox.TextChanged
         BuildPoissonChart()
     End Sub
 
-    Private Sub SizeGridColumns(sender As Object, e As EventArgs)
+    Private Sub SizeGridColumns(sender As Object, e As EventArgs) Handles List2.Resize
         'Formatierung der Spalten:
-        With Me.c1FgListe2
+        With Me.List2
             ' Column widths are 2/6, 1/6 and 3/6 of the client width. For example, 600 pixels
             ' gives 200, 100 and 300.
             .Cols(0).Width = CInt(.ClientSize.Width / 6 * 2)
@@ -204,50 +200,50 @@ Partial Public Class sqPoisson
         End With
     End Sub
 
-    Private Sub UpdateControlStates(sender As Object, e As EventArgs)
+    Private Sub UpdateControlStates(sender As Object, e As EventArgs) Handles OrderQuantityCheckBox.CheckedChanged
         'Welche Steuerelemente sollen eingeschaltet(true) bzw. ausgeschaltet(false) werden?
-        If chkOrderQuantity.Checked Then
-            c1FgListe2.Rows.Count = 1
-            txbOrderQuantity.Visible = True
-            txbOrderQuantity.ReadOnly = False
-            txbOrderQuantity.Focus()
-            txbHold.Enabled = True
-            txbSetup.Enabled = True
-            txbMittelwert.Enabled = True
+        If OrderQuantityCheckBox.Checked Then
+            List2.Rows.Count = 1
+            OrderQuantityTextBox.Visible = True
+            OrderQuantityTextBox.ReadOnly = False
+            OrderQuantityTextBox.Focus()
+            HoldTextBox.Enabled = True
+            SetupTextBox.Enabled = True
+            EvrTextBox.Enabled = True
             HScrollBar3.Visible = True
             ' The scroll range is twice the current quantity, with the thumb at the quantity
             ' itself. Non-numeric text gives 0 for both.
-            HScrollBar3.Maximum = CInt(Val(txbOrderQuantity.Text) * 2)
-            HScrollBar3.Value = CInt(Val(txbOrderQuantity.Text))
+            HScrollBar3.Maximum = CInt(Val(OrderQuantityTextBox.Text) * 2)
+            HScrollBar3.Value = CInt(Val(OrderQuantityTextBox.Text))
         Else
             ' All three inputs must be positive, so the division by the holding cost never sees
             ' zero. Val returns 0 for non-numeric text, which falls through to the fixed quantity
             ' of 20.
-            If Val(txbHold.Text) > 0 And Val(txbSetup.Text) > 0 And Val(txbMittelwert.Text) > 0 Then
-                _maxDemand = CSng(txbHold.Text)
-                cfIVIjSRpce = CSng(txbSetup.Text)
-                fYvVIttOleh = CSng(txbMittelwert.Text)
+            If Val(HoldTextBox.Text) > 0 And Val(SetupTextBox.Text) > 0 And Val(EvrTextBox.Text) > 0 Then
+                _maxDemand = CSng(HoldTextBox.Text)
+                cfIVIjSRpce = CSng(SetupTextBox.Text)
+                fYvVIttOleh = CSng(EvrTextBox.Text)
                 ' This is the economic order quantity sqrt(2 × demand × setup / holding), rounded
                 ' to a whole number. For example, demand 100, setup 50 and holding 4 give
                 ' sqrt(2500) = 50.
-                txbOrderQuantity.Text = Format(Math.Round(Math.Sqrt(2 * fYvVIttOleh * cfIVIjSRpce / _maxDemand), 0), "")
+                OrderQuantityTextBox.Text = Format(Math.Round(Math.Sqrt(2 * fYvVIttOleh * cfIVIjSRpce / _maxDemand), 0), "")
             Else
-                txbOrderQuantity.Text = CStr(20)
+                OrderQuantityTextBox.Text = CStr(20)
             End If
 
-            txbOrderQuantity.ReadOnly = True
-            txbHold.Enabled = False
-            txbSetup.Enabled = False
+            OrderQuantityTextBox.ReadOnly = True
+            HoldTextBox.Enabled = False
+            SetupTextBox.Enabled = False
             HScrollBar3.Visible = False
         End If
     End Sub
 
-    Private Sub OnGridSelectionChanged(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub OnGridSelectionChanged(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles ProbabilityGrid.AfterEdit
         SummeausgebenL()
     End Sub
 
-    Private Sub OnRangeChanged(sender As Object, e As EventArgs)
-        _currentPageIndex = CInt(Val(txbMl.Text))
+    Private Sub OnRangeChanged(sender As Object, e As EventArgs) Handles MlTextBox.TextChanged
+        _currentPageIndex = CInt(Val(MlTextBox.Text))
 
         ' The input is capped at 10. A larger value is reset to 10 and passed on instead of
         ' clearing rows.
@@ -255,7 +251,7 @@ Partial Public Class sqPoisson
             Try
                 ' This clears the content of columns 0 and 1 from row index+1 to the last row. Any
                 ' error from an out-of-range row is swallowed, and the sum is still shown.
-                _selectedRange = c1Fg_Poisson.GetCellRange(_currentPageIndex + 1, 0, c1Fg_Poisson.Rows.Count - 1, 1)
+                _selectedRange = ProbabilityGrid.GetCellRange(_currentPageIndex + 1, 0, ProbabilityGrid.Rows.Count - 1, 1)
                 _selectedRange.Clear(C1.Win.C1FlexGrid.ClearFlags.Content)
             Catch
 
@@ -264,7 +260,7 @@ Partial Public Class sqPoisson
             SummeausgebenL()
         Else
             _currentPageIndex = 10
-            InvokeForwarded(txbMl, 10, "")
+            MaxMeld(MlTextBox, 10, "")
         End If
     End Sub
 

@@ -444,5 +444,143 @@ Partial Module FlexGridHelpers
         Return DirectCast(grid, C1.Win.C1Sizer.Grid).Columns
     End Function
 
+    Friend Sub AddKeyPressHandler(ByVal control As Object, ByVal handler As Object)
+        AddHandler DirectCast(control, Control).KeyPress, DirectCast(handler, KeyPressEventHandler)
+    End Sub
+
+    Friend Function DoubleToString(value As Double) As Object
+        Return CStr(value)
+    End Function
+
+    Friend Function GetCellBorder(style As Object) As Object
+        Return DirectCast(style, C1.Win.C1FlexGrid.CellStyle).Border
+    End Function
+
+    Friend Function GetClientSize(control As Object) As Size
+        Return DirectCast(control, Control).ClientSize
+    End Function
+
+    Friend Function GetEmptyAreaStyle(styles As Object) As Object
+        Return DirectCast(styles, C1.Win.C1FlexGrid.CellStyleCollection).EmptyArea
+    End Function
+
+    Friend Function GetGridFont(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1FlexGrid).Font
+    End Function
+
+    Friend Function GetTableControls(target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).Controls
+    End Function
+
+    Friend Function GetToolStripFont(ByVal toolStrip As Object) As Object
+        Return DirectCast(toolStrip, ToolStrip).Font
+    End Function
+
+    Friend Sub SetButtonAutoSize(ByVal button As Object, ByVal value As Boolean)
+        DirectCast(button, ButtonBase).AutoSize = value
+    End Sub
+
+    Friend Sub SetCellBackColor(ByVal style As Object, ByVal color As Color)
+        DirectCast(style, CellStyle).BackColor = color
+    End Sub
+
+    Friend Sub SetCellBorderStyle(ByVal border As Object, ByVal value As C1.Win.C1FlexGrid.BorderStyleEnum)
+        DirectCast(border, CellBorder).Style = value
+    End Sub
+
+    Friend Sub SetCellForeColor(ByVal style As Object, ByVal color As Color)
+        DirectCast(style, CellStyle).ForeColor = color
+    End Sub
+
+    Friend Sub SetFormKeyPreview(ByVal form As Object, ByVal value As Boolean)
+        DirectCast(form, Form).KeyPreview = value
+    End Sub
+
+    Friend Sub SetFormWindowState(ByVal form As Object, ByVal state As FormWindowState)
+        DirectCast(form, Form).WindowState = state
+    End Sub
+
+    Friend Sub SetGridFont(ByVal grid As Object, ByVal value As Object)
+        DirectCast(grid, C1FlexGrid).Font = DirectCast(value, System.Drawing.Font)
+    End Sub
+
+    Friend Sub SetToolStripAutoSize(ByVal toolStrip As Object, ByVal value As Boolean)
+        DirectCast(toolStrip, ToolStrip).AutoSize = value
+    End Sub
+
+    Friend Sub SetToolStripFont(ByVal toolStrip As Object, ByVal value As Object)
+        DirectCast(toolStrip, ToolStrip).Font = DirectCast(value, System.Drawing.Font)
+    End Sub
+
+    ''' <summary>
+    ''' A string-pool lookup under another name: the placeholder made from the key.
+    ''' </summary>
+    Friend Function CreateMenuEntry(ByVal key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
+    Friend Function ParseInteger(ByVal text As Object) As Integer
+        Return CInt(text)
+    End Function
+
+    Friend Sub AddKeyPressEditHandler(ByVal grid As Object, ByVal handler As Object)
+        AddHandler DirectCast(grid, C1FlexGridBase).KeyPressEdit, DirectCast(handler, KeyPressEditEventHandler)
+    End Sub
+
+    Friend Function GetFixedStyle(ByVal styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Fixed
+    End Function
+
+    Friend Function GetHighlightStyle(ByVal styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Highlight
+    End Function
+
+    Friend Sub SetAllowEditing(ByVal grid As Object, ByVal value As Boolean)
+        DirectCast(grid, C1FlexGridBase).AllowEditing = value
+    End Sub
+
+    Friend Sub SetColumnCount2(ByVal cols As Object, ByVal count As Integer)
+        DirectCast(cols, ColumnCollection).Count = count
+    End Sub
+
+    Friend Sub SetColumnsFixed(ByVal cols As Object, ByVal count As Integer)
+        DirectCast(cols, ColumnCollection).Fixed = count
+    End Sub
+
+    Friend Sub SetRowsFixed(ByVal rows As Object, ByVal count As Integer)
+        DirectCast(rows, RowCollection).Fixed = count
+    End Sub
+
+    Friend Sub SetSplitterWidth(ByVal sizer As Object, ByVal value As Integer)
+        DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).SplitterWidth = value
+    End Sub
+
+    Friend Sub SetScrollBarMaximum(ByVal bar As Object, ByVal value As Integer)
+        DirectCast(bar, System.Windows.Forms.ScrollBar).Maximum = value
+    End Sub
+
+    Friend Sub SetScrollBarValue(ByVal bar As Object, ByVal value As Integer)
+        DirectCast(bar, System.Windows.Forms.ScrollBar).Value = value
+    End Sub
+
+    Friend Sub SetScrollBarLargeChange(ByVal bar As Object, ByVal value As Integer)
+        DirectCast(bar, System.Windows.Forms.ScrollBar).LargeChange = value
+    End Sub
+
+    Friend Sub SetScrollBarSmallChange(ByVal bar As Object, ByVal value As Integer)
+        DirectCast(bar, System.Windows.Forms.ScrollBar).SmallChange = value
+    End Sub
+
+    ''' <summary>
+    ''' n! in Double: finite up to n = 170; 0! = 1.
+    ''' </summary>
+    Friend Function Factorial(ByVal n As Integer) As Double
+        Dim result As Double = 1
+        For i As Integer = 2 To n
+            result *= i
+        Next
+        Return result
+    End Function
+
 End Module
 End Namespace

@@ -105,5 +105,16 @@ Partial Module SharedState
     Public TextStart As String = CStr(ButtonCaption)
     Public InactiveSuffix As String = TextStart
     Public ActiveSuffix As String = TextIterate
+    Public AZOBIyJMc6g As String = "[AZOBIyJMc6g]"
+    Public DistributionHeader As String = "[DistributionHeader]"
+    Public ExpectedShortageLabel As String = "[ExpectedShortageLabel]"
+    Public IntegersOnly As String = "[IntegersOnly]"
+    Public ListHeaderText As String = "[ListHeaderText]"
+    Public OrderQuantityLabel As String = "[OrderQuantityLabel]"
+    Public ReorderPointLabel As String = "[ReorderPointLabel]"
+    Public ServiceLevelLabel As String = "[ServiceLevelLabel]"
+    Public ServiceLevelResultLabel As String = "[ServiceLevelResultLabel]"
+    Public SumNotOneMessage As String = "[SumNotOneMessage]"
+    Public TargetShortageLabel As String = "[TargetShortageLabel]"
 End Module
 End Namespace

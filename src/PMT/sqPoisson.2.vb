@@ -13,7 +13,7 @@ Partial Public Class sqPoisson
         sum = 0
         corSum = 0
 
-        If chkPeriodischeUeberwachung.Checked Then
+        If PeriodicMonitoringCheckBox.Checked Then
             step1 = 0.5 * _lambda
         Else
             step1 = 0

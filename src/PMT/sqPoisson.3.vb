@@ -136,7 +136,7 @@ Namespace PMT
 
             Try
                 Dim fxDummy As Single
-                fxDummy = CSng(Me.CalculateExpectedShortage(CInt(x0))) ' Minuend
+                fxDummy = CSng(Me.EFehl(CInt(x0))) ' Minuend
                 Dim FA2 As Integer = 0
 
                 ' On 99999 or an exception funcd returns 0, which FindRoot then takes as an exact
@@ -167,7 +167,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As HelpEventArgs)
+        Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
 
             If Helpers.FlexGridHelpers.IsReady Then
                 Dim hilfePfad As String

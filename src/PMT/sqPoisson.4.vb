@@ -8,7 +8,7 @@ Partial Public Class sqPoisson
     Inherits System.Windows.Forms.Form
 
     'Einstellungen beim Laden der Form
-    Private Sub OnFormLoadSetup(sender As Object, e As EventArgs)
+    Private Sub OnFormLoadSetup(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim probabilityGrid As C1FlexGrid
         Dim listGrid As C1FlexGrid
         Dim headerRange As CellRange
@@ -20,7 +20,7 @@ Partial Public Class sqPoisson
         Dim target As Object
 
         UiDefaults.CurrentFormKey = CreateMenuEntry(41026)
-        DelegateToHelper(Me)
+        ConfigureFormControls(Me)
 
         If UiDefaults.StartMaximized Then
             SetFormWindowState(Me, FormWindowState.Maximized)
@@ -29,31 +29,31 @@ Partial Public Class sqPoisson
 
         SetControlVisible(GetGroupBoxTwo(Me), True)
         SetControlVisible(GetTableLayoutOne(Me), True)
-        ForwardToUtility(GetFlexChart(Me))
+        FlexchartStil(GetFlexChart(Me))
 
         'Vorgabewerte der Eingabefelder
         SetCheckBoxChecked(GetOrderQuantityCheckBox(Me), True)
         SetCheckBoxChecked(GetPeriodicMonitoringCheckBox(Me), False)
         SetControlVisible(GetPeriodicMonitoringCheckBox(Me), True)
         SetTextBoxReadOnly(GetServControl(Me), False)
-        SetTextBoxText(GetEvrTextBox(Me), ConvertIntToString(2))
+        SetTextBoxText(GetEvrTextBox(Me), IntToText(2))
         ' The order quantity formula uses _lambda, not the Evr text box, so these two defaults
         ' must stay equal.
         _lambda = 2.0F
-        SetTextBoxText(GetPeinTextBox(Me), ConvertIntToString(9))
+        SetTextBoxText(GetPeinTextBox(Me), IntToText(9))
         SetTextBoxText(GetHoldTextBox(Me), DoubleToString(0.024))
         ' The order quantity computed after this block reads the setup and holding text boxes, so
         ' both must be filled first. With the defaults, sqrt(2 × 2 × 120 / 0.024) = sqrt(20000) ≈
         ' 141.4, which is rounded to 141.
-        SetTextBoxText(GetSetupControl(Me), ConvertIntToString(120))
+        SetTextBoxText(GetSetupControl(Me), IntToText(120))
 
         'Bestellmenge aus Rüstkosten und Lagerkostensatz berechnen
-        SetTextBoxText(GetOrderQuantityTextBox(Me), ConvertIntToString(CInt(RoundValue(SquareRoot(2.0F * _lambda * ParseValString(GetTextBoxText(GetSetupControl(Me))) / ParseValString(GetTextBoxText(GetHoldTextBox(Me))))))))
+        SetTextBoxText(GetOrderQuantityTextBox(Me), IntToText(CInt(RoundValue(SquareRoot(2.0F * _lambda * Val(GetTextBoxText(GetSetupControl(Me))) / Val(GetTextBoxText(GetHoldTextBox(Me))))))))
 
-        SetTextBoxText(GetMlTextBox(Me), ConvertIntToString(2))
+        SetTextBoxText(GetMlTextBox(Me), IntToText(2))
         SetTextBoxText(GetServControl(Me), DoubleToString(0.95))
-        SetTextBoxText(GetMlTextBox(Me), ConvertIntToString(1))
-        SetTextBoxText(GetMlTextBox(Me), ConvertIntToString(3))
+        SetTextBoxText(GetMlTextBox(Me), IntToText(1))
+        SetTextBoxText(GetMlTextBox(Me), IntToText(3))
         _currentPageIndex = 3
 
         'Wahrscheinlichkeitstabelle mit Beispielwerten füllen
@@ -69,7 +69,7 @@ Partial Public Class sqPoisson
         probabilityGrid = CType(GetProbabilityGrid(Me), C1FlexGrid)
         ' With no fixed rows, row 0 is an ordinary cell. That is why the header colours are set on
         ' the cell range below instead of through the fixed style.
-        SetRowsFixed(GetGridRows2(probabilityGrid), 0)
+        SetRowsFixed(GetGridRows(probabilityGrid), 0)
         SetColumnsFixed(GetGridCols(probabilityGrid), 0)
         SetGridHighLight(probabilityGrid, HighLightEnum.Never)
         SetScrollBars(probabilityGrid, ScrollBars.Vertical)
@@ -79,7 +79,7 @@ Partial Public Class sqPoisson
         ' current column count.
         headerRange = GetGridCellRange(probabilityGrid, 0, 0, 0, GetColumnCount(GetGridCols(probabilityGrid)) - 1)
         SetCellBackColor(headerRange.StyleNew, FlexGridHelpers.AccentColor)
-        SetCellForeColor(headerRange.StyleNew, BlueColor())
+        SetCellForeColor(headerRange.StyleNew, GetBlueColor())
 
         'Summenformeln schreiben
         SummeausgebenL()
@@ -115,7 +115,7 @@ Partial Public Class sqPoisson
 
         'Ergebnisliste formatieren
         listGrid = CType(GetListTwo(Me), C1FlexGrid)
-        SetRowsFixed(GetGridRows2(listGrid), 0)
+        SetRowsFixed(GetGridRows(listGrid), 0)
         ' The column count must be set before the header range below, or the range would not span
         ' all three columns.
         SetColumnCount2(GetGridCols(listGrid), 3)
@@ -123,7 +123,7 @@ Partial Public Class sqPoisson
         SetScrollBars(listGrid, ScrollBars.Vertical)
         headerRange = GetGridCellRange(listGrid, 0, 0, 0, GetColumnCount(GetGridCols(listGrid)) - 1)
         SetCellBackColor(headerRange.StyleNew, FlexGridHelpers.AccentColor)
-        SetCellForeColor(headerRange.StyleNew, BlueColor())
+        SetCellForeColor(headerRange.StyleNew, GetBlueColor())
         SetGridCell(GetListTwo(Me), 0, 0, SharedState.ListHeaderText)
         column = GetColumnAt(GetGridCols(listGrid), 0)
         gridSize = GetClientSize(GetListTwo(Me))
@@ -133,11 +133,11 @@ Partial Public Class sqPoisson
         gridStyles = GetGridStyles(listGrid)
         SetCellBorderStyle(GetCellBorder(GetEmptyAreaStyle(gridStyles)), BorderStyleEnum.None)
         SetCellBorderStyle(GetCellBorder(GetFixedStyle(gridStyles)), BorderStyleEnum.Flat)
-        SetCellBackColor(GetEmptyAreaStyle(gridStyles), WindowColor())
-        SetCellBackColor(GetHighlightStyle(gridStyles), GreenYellowColor())
+        SetCellBackColor(GetEmptyAreaStyle(gridStyles), GetWindowColor())
+        SetCellBackColor(GetHighlightStyle(gridStyles), GetGreenYellowColor())
         SetAllowEditing(listGrid, False)
         SetGridHighLight(listGrid, HighLightEnum.Never)
-        SetAllowMerging(listGrid, AllowMergingEnum.Spill)
+        SetGridAllowMerging(listGrid, AllowMergingEnum.Spill)
         SetContextMenuStrip(listGrid, GetContextMenuOne(Me))
 
         'Wahrscheinlichkeitstabelle formatieren
@@ -145,11 +145,11 @@ Partial Public Class sqPoisson
         SetColumnsFixed(GetGridCols(probabilityGrid), 0)
         ' The sample values already sit in rows 0 to 3. Growing the table to 11 rows gives a
         ' header plus ten entry rows.
-        SetRowCount(GetGridRows2(probabilityGrid), 11)
-        SetTextAlign(GetColumnAt(GetGridCols(probabilityGrid), 0), TextAlignEnum.CenterCenter)
-        SetTextAlign(GetColumnAt(GetGridCols(probabilityGrid), 1), TextAlignEnum.CenterCenter)
-        SetTextAlignFixed(GetColumnAt(GetGridCols(probabilityGrid), 0), TextAlignEnum.CenterCenter)
-        SetTextAlignFixed(GetColumnAt(GetGridCols(probabilityGrid), 1), TextAlignEnum.CenterCenter)
+        SetRowCount(GetGridRows(probabilityGrid), 11)
+        SetRowColTextAlign(GetColumnAt(GetGridCols(probabilityGrid), 0), TextAlignEnum.CenterCenter)
+        SetRowColTextAlign(GetColumnAt(GetGridCols(probabilityGrid), 1), TextAlignEnum.CenterCenter)
+        SetRowColTextAlignFixed(GetColumnAt(GetGridCols(probabilityGrid), 0), TextAlignEnum.CenterCenter)
+        SetRowColTextAlignFixed(GetColumnAt(GetGridCols(probabilityGrid), 1), TextAlignEnum.CenterCenter)
         column = GetColumnAt(GetGridCols(probabilityGrid), 0)
         gridSize = GetClientSize(probabilityGrid)
         ' Both columns get half of the client width each.
@@ -160,8 +160,8 @@ Partial Public Class sqPoisson
         gridStyles = GetGridStyles(probabilityGrid)
         SetCellBorderStyle(GetCellBorder(GetEmptyAreaStyle(gridStyles)), BorderStyleEnum.None)
         SetCellBorderStyle(GetCellBorder(GetFixedStyle(gridStyles)), BorderStyleEnum.Flat)
-        SetCellBackColor(GetEmptyAreaStyle(gridStyles), WindowColor())
-        SetCellBackColor(GetHighlightStyle(gridStyles), GreenYellowColor())
+        SetCellBackColor(GetEmptyAreaStyle(gridStyles), GetWindowColor())
+        SetCellBackColor(GetHighlightStyle(gridStyles), GetGreenYellowColor())
 
         'Schriftgrößen anpassen
         mainMenu = CType(GetMainMenu(Me), MenuStrip)

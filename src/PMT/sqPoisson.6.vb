@@ -19,14 +19,14 @@ Partial Public Class sqPoisson
 #End Region
 
 
-    Private Sub OnHorizontalScroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub OnHorizontalScroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar2.Scroll
 
         GetPeinTextBox(Me).Text = e.NewValue.ToString()
 
         RecalculateGrid(Nothing, Nothing)
 
     End Sub
-    Private Sub OnVerticalScroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub OnVerticalScroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar3.Scroll
 
         GetOrderQuantityTextBox(Me).Text = e.NewValue.ToString()
 
@@ -35,7 +35,7 @@ Partial Public Class sqPoisson
     '=============================
     'Summenspalte
     '=============================
-    Private Sub SpalteMenge(sender As Object, e As System.EventArgs)
+    Private Sub SpalteMenge(sender As Object, e As System.EventArgs) Handles MlTextBox.Leave
 
         ' Val returns 0 for non-numeric text, so only a value of 1 clears the column.
         _currentPageIndex = CInt(Val(GetMlTextBox(Me).Text))
@@ -117,7 +117,7 @@ Partial Public Class sqPoisson
             mi.Text = ""
 
             ' Keeps the font name, style and unit, two points larger.
-            mi.Font = New Drawing.Font(mi.Font.Name, mi.Font.Size + 2, mi.Font.Style, mi.Font.Unit)
+            mi.Font = New System.Drawing.Font(mi.Font.Name, mi.Font.Size + 2, mi.Font.Style, mi.Font.Unit)
             AddHandler mi.Click, New EventHandler(AddressOf ShowHelp)
 
             Dim ZZ = MenuStrip1.Items.Count
@@ -132,7 +132,7 @@ Partial Public Class sqPoisson
         End Try
 
         Me.Text = ResourceKeys.CellText.FormTitle
-        EndeToolStripMenuItem.Text = ResourceKeys.CellText.EndMenu
+        EndMenuItem.Text = ResourceKeys.CellText.EndMenu
         GetDemandLabel(Me).Text = ResourceKeys.CellText.DemandLabel
         GetDemandLabel(Me).Text = ResourceKeys.CellText.DemandLabel
         GetAnzahlLabel(Me).Text = ResourceKeys.CellText.CountLabel
@@ -146,18 +146,18 @@ Partial Public Class sqPoisson
         GroupBox2.Text = ResourceKeys.CellText.GroupBoxTitle
         GetButtonOne(Me).Text = ResourceKeys.CellText.ButtonText
         GetSumLabel(Me).Text = ResourceKeys.CellText.SumLabel
-        KopierenToolStripMenuItem.Text = ResourceKeys.CellText.CopyMenu
-        TeXFormatInsClipboardToolStripMenuItem.Text = ResourceKeys.CellText.TexClipboardMenu
-        ExcelDateiSpeichernToolStripMenuItem.Text = ResourceKeys.CellText.ExcelSaveMenu
-        DruckenToolStripMenuItem.Text = ResourceKeys.CellText.PrintMenu
-        BildDruckenToolStripMenuItem.Text = ResourceKeys.CellText.PrintImageMenu
-        BildSpeichernImWMFFormatToolStripMenuItem.Text = ResourceKeys.CellText.SaveImageMenu
-        BildKopierenToolStripMenuItem.Text = ResourceKeys.CellText.CopyImageMenu
-        BildSpeichernImWMFFormatToolStripMenuItem.Visible = False
+        KopierenMenuItem.Text = ResourceKeys.CellText.CopyMenu
+        TeXFormatInsClipboardMenuItem.Text = ResourceKeys.CellText.TexClipboardMenu
+        ExcelSaveMenuItem.Text = ResourceKeys.CellText.ExcelSaveMenu
+        PrintMenuItem.Text = ResourceKeys.CellText.PrintMenu
+        ImagePrintMenuItem.Text = ResourceKeys.CellText.PrintImageMenu
+        SaveImageMenuItem.Text = ResourceKeys.CellText.SaveImageMenu
+        ImageCopyMenuItem.Text = ResourceKeys.CellText.CopyImageMenu
+        SaveImageMenuItem.Visible = False
 
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As System.EventArgs)
+    Private Sub OnCopyClick(sender As Object, e As System.EventArgs) Handles PeinTextBox.TextChanged
         Try
             ' Both non-numeric text and a value outside the scrollbar range throw here. The
             ' scrollbar then keeps its old position.
@@ -168,7 +168,7 @@ Partial Public Class sqPoisson
         End Try
 
     End Sub
-    Private Sub OnCopyAllClick(sender As Object, e As System.EventArgs)
+    Private Sub OnCopyAllClick(sender As Object, e As System.EventArgs) Handles OrderQuantityTextBox.TextChanged
         Try
             GetHScrollBarThree(Me).Value = CInt(GetOrderQuantityTextBox(Me).Text)
 
@@ -181,7 +181,7 @@ Partial Public Class sqPoisson
         GetDemandLabel(Me).Select()
     End Sub
 
-    Private Sub ApplyGridSettings(sender As System.Object, e As System.EventArgs)
+    Private Sub ApplyGridSettings(sender As System.Object, e As System.EventArgs) Handles ReorderPointCheckBox.CheckedChanged
 
         If GetReorderPointCheckBox(Me).Checked Then
             GetHScrollBarTwo(Me).Visible = True

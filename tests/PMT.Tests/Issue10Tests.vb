@@ -116,4 +116,62 @@ Public Class Issue10Tests
         End Try
     End Sub
 
+    ' --- sqPoisson: (s,q) policy, Poisson demand per period, random lead time ---
+
+    <Fact>
+    Public Sub SqPoissonFindsTheReorderPointForAFillRate()
+        Dim f = Open(Of PMT.sqPoisson)(AddressOf Helpers.FlexGridHelpers.GetSqPoisson)
+        Try
+            ' Lead time 1 period for sure, demand Poisson(2) a period, Q = 10, fill rate 0.95.
+            f.ProbabilityGrid(1, 0) = 1
+            f.ProbabilityGrid(1, 1) = 1
+            f.MlTextBox.Text = "1"
+            f.EvrTextBox.Text = "2"
+            f.OrderQuantityTextBox.Text = "10"
+            f.ServTextBox.Text = "0.95"
+            f.PeinTextBox.Text = "0"
+            f.Button1.PerformClick()
+            ' Target shortage (1 - 0.95) * 10 = 0.5. E[(Y - s)+] for Y ~ Poisson(2): s = 2 gives
+            ' 0.5413, s = 3 gives 0.2180, so the reorder point is 3 and the fill rate
+            ' 1 - 0.2180 / 10 = 0.9782.
+            Assert.Equal("3", f.PeinTextBox.Text)
+            Dim cells = Enumerable.Range(1, f.List2.Rows.Count - 1).Select(Function(r) CStr(f.List2(r, 1))).ToList()
+            Assert.Contains("0.2180", cells)
+            Assert.Contains("0.9782", cells)
+            ' The chart shows the Poisson(2) probabilities: P(0) = e^-2 = 0.1353.
+            Assert.Equal(0.1353, Points(f.FlexChart1).Y(0), 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SqPoissonUsesAGivenReorderPointAndQuantity()
+        Dim f = Open(Of PMT.sqPoisson)(AddressOf Helpers.FlexGridHelpers.GetSqPoisson)
+        Try
+            ' Lead time 1 or 2 periods with 0.5 each, demand Poisson(1): with s and Q given
+            ' (both boxes checked) the reorder point stays and only the shortage is worked out.
+            f.ProbabilityGrid(1, 0) = 1
+            f.ProbabilityGrid(1, 1) = 0.5
+            f.ProbabilityGrid(2, 0) = 2
+            f.ProbabilityGrid(2, 1) = 0.5
+            f.MlTextBox.Text = "2"
+            f.EvrTextBox.Text = "1"
+            f.OrderQuantityTextBox.Text = "20"
+            f.ServTextBox.Text = "0.95"
+            f.ReorderPointCheckBox.Checked = True
+            f.OrderQuantityCheckBox.Checked = True
+            f.PeinTextBox.Text = "1"
+            f.Button1.PerformClick()
+            ' E[(Y - 1)+]: Poisson(1) gives 1 - 1 + e^-1 = 0.3679, Poisson(2) gives 2 - 1 + e^-2 =
+            ' 1.1353; half each is 0.7516. Fill rate 1 - 0.7516 / 20 = 0.9624.
+            Assert.Equal("1", f.PeinTextBox.Text)
+            Dim cells = Enumerable.Range(1, f.List2.Rows.Count - 1).Select(Function(r) CStr(f.List2(r, 1))).ToList()
+            Assert.Contains("0.7516", cells)
+            Assert.Contains("0.9624", cells)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
