@@ -4,11 +4,6 @@ Namespace PMT
 Partial Public Class MaschRep
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents TableLayoutPanel3 As TableLayoutPanel
-    Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
     Private Sub ApplyGridLayout(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         drucken()
@@ -37,7 +32,7 @@ Partial Public Class MaschRep
         Exit Sub
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         ' Until FlexGridHelpers reports ready, help opens a fixed topic instead of the PDF.
         If Not Helpers.FlexGridHelpers.IsReady Then
             Call HilfeAnzeigenTHEMA(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, 171868)
@@ -49,7 +44,7 @@ Partial Public Class MaschRep
         Exit Sub
     End Sub
 
-    Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
 
         ' Escape is left unhandled so the key still reaches any other handler.
         If e.KeyChar = ChrW(Keys.Escape) Then

@@ -4,28 +4,6 @@ Namespace PMT
 Partial Public Class Trasub1
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' These controls are public with events so the shared helpers below can reach them by casting
-    ''' the form; renaming a field means renaming the getter that returns it.
-    ''' </summary>
-    Public WithEvents EndeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents radVollstaendig As System.Windows.Forms.RadioButton
-    Public WithEvents radVereinfacht As System.Windows.Forms.RadioButton
-    Public WithEvents lblaus1 As System.Windows.Forms.Label
-    Public WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Public WithEvents Button1 As System.Windows.Forms.Button
-    Public WithEvents ReportOne As System.Windows.Forms.TextBox
-    Public WithEvents ReportOneLabel As System.Windows.Forms.Label
-    Public WithEvents InputOne As System.Windows.Forms.ComboBox
-    Public WithEvents ReportTwo As System.Windows.Forms.TextBox
-    Public WithEvents ReportTwoLabel As System.Windows.Forms.Label
-    Public WithEvents InputTwo As System.Windows.Forms.ComboBox
-    Public WithEvents lblaus2 As System.Windows.Forms.Label
-    Public WithEvents PufBox As System.Windows.Forms.TextBox
-    Public WithEvents lblPuffergroesse As System.Windows.Forms.Label
 
     ''' <summary>
     ''' Every helper here takes Object and casts with DirectCast, which never converts: a wrong

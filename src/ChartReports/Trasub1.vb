@@ -4,11 +4,6 @@ Namespace PMT
     Partial Public Class Trasub1
         Inherits System.Windows.Forms.Form
 
-        Private _gridValues As Single(,)
-        Private _augmented As Single(,)
-        Private _columnCount2 As Integer
-        Private _columnNames As String()
-        Private _copyCount As Integer
 
 #Region "Private Sub"
         Private Sub PopulateGrid()

@@ -7,18 +7,6 @@ Namespace PMT
 Partial Public Class Warte
     Inherits System.Windows.Forms.Form
 
-    Dim _sampleIndex As Integer
-    Dim _samples() As Single
-    Dim _fraction As Single
-    Dim _averageValue As Single
-    Dim _normalizedValue As Single
-    Dim _deltaTotal As Single
-    Dim _difference As Single
-    Dim _accumulator As Single
-    Dim _minWaitTime As Single
-    Dim _maxWaitTime As Single
-    Dim _arrivalSpread As Single
-    Dim _statusText As String
 
 
     Public Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
@@ -35,7 +23,7 @@ Partial Public Class Warte
 
     End Sub
 
-    Private Sub AutoSizeColumns(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AutoSizeColumns(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
 
         Dim i As Integer
 
@@ -55,7 +43,7 @@ Partial Public Class Warte
 
     End Sub
 
-    Private Sub RefreshStatus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshStatus(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
 
         Dim summary As String
 
@@ -69,36 +57,36 @@ Partial Public Class Warte
         Next
 
         ' Any load ratio of 1 or more is refused, e.g. 9/(2*5) = 0.9 passes and 10/(2*5) = 1.0
-        ' stops here. AndAlso skips the parsing when RadioButton1 is checked. CSng throws on empty
+        ' stops here. AndAlso skips the parsing when Option1 is checked. CSng throws on empty
         ' text, but Val gives 0, which makes the ratio Infinity and so refused.
-        If Not RadioButton1.Checked AndAlso CSng(CSng(TextBox1.Text) / (CSng(TextBox2.Text) * Val(TextBox3.Text))) >= 1 Then
+        If Not Option1.Checked AndAlso CSng(CSng(meblambda.Text) / (CSng(mebmue.Text) * Val(ServerCount.Text))) >= 1 Then
             MsgBox(LookupResource(305962), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
 
-        If RadioButton2.Checked Then
-            ' Squared reciprocal, e.g. TextBox2 = 4 gives 0.0625.
-            TextBox4.Text = CStr((1 / CSng(TextBox2.Text)) ^ 2)
+        If Option2.Checked Then
+            ' Squared reciprocal, e.g. mebmue = 4 gives 0.0625.
+            mebvart.Text = CStr((1 / CSng(mebmue.Text)) ^ 2)
             BuildChart()
         End If
 
-        If RadioButton3.Checked Then
-            TextBox4.Text = CStr((1 / CSng(TextBox2.Text)) ^ 2)
+        If Option3.Checked Then
+            mebvart.Text = CStr((1 / CSng(mebmue.Text)) ^ 2)
             RenderPlots()
         End If
 
-        If RadioButton1.Checked Then
-            TextBox4.Text = CStr((1 / CSng(TextBox2.Text)) ^ 2)
+        If Option1.Checked Then
+            mebvart.Text = CStr((1 / CSng(mebmue.Text)) ^ 2)
             BuildChart2()
         End If
 
-        If RadioButton4.Checked Then
+        If Option4.Checked Then
             UpdateParameters()
         End If
 
         FlexGrid1.AddItem(Format(_fraction, LookupResource(6982)) & LookupResource(5522) & Format(_deltaTotal, LookupResource(31726)) & LookupResource(5522) & Format(_difference, LookupResource(31726)) & LookupResource(5522) & Format(_normalizedValue, LookupResource(31726)) & LookupResource(5522) & Format(_averageValue, LookupResource(31726)) & LookupResource(5522) & Format(_accumulator, LookupResource(6982)))
 
-        If RadioButton2.Checked Then
+        If Option2.Checked Then
             summary = ""
 
             _statusText = LookupResource(305984) & Format(_minWaitTime, LookupResource(31726)) & LookupResource(7656) & Format(_maxWaitTime, LookupResource(31726)) & LookupResource(280550) & Format(_fraction, LookupResource(31726))
@@ -126,7 +114,7 @@ Partial Public Class Warte
             summary = summary & _statusText & LookupResource(2424)
         End If
 
-        If RadioButton1.Checked Then
+        If Option1.Checked Then
             _statusText = LookupResource(306096) & Format(_accumulator, LookupResource(6982))
             FlexGrid2.AddItem(_statusText)
 

@@ -74,17 +74,7 @@ Partial Public Class MaschRep
         End With
     End Sub
 
-    Private Sub ApplyGridLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' SourceControl is the control the menu was opened on. The cast throws if it is not a
-        ' C1FlexGrid.
-        SetExternalValue(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "")
-    End Sub
-
-    Private Sub ApplyGridStyle(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        InvokeExternalAction(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "")
-    End Sub
-
-    Private Sub UpdateGridSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateGridSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' The counts stay 0 unless the clicked control's name is empty. In that case list2's size
@@ -96,7 +86,7 @@ Partial Public Class MaschRep
         SelectGridRange(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub RefreshGridContent(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshGridContent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' The counts stay 0 unless the clicked control's name is empty. In that case list2's size
@@ -132,7 +122,7 @@ Partial Public Class MaschRep
                         ' "chart.PNG" gives "PNG", which parses to Png. An unknown extension
                         ' throws and ends up in the Catch.
                         format = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), ext, True)
-                        FlexChart1.SaveImage(stream, format, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+                        FlexChart1.SaveImage(stream, format, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
                     End Using
                 End If
@@ -145,7 +135,7 @@ Partial Public Class MaschRep
     Public Sub FlexchartClipboard()
         Try
             Dim stream As New MemoryStream
-            FlexChart1.SaveImage(stream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            FlexChart1.SaveImage(stream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
             Clipboard.SetImage(Image.FromStream(stream))
         Catch ex As Exception
         End Try
@@ -171,13 +161,13 @@ Partial Public Class MaschRep
         newPrinter.PrintChart(scale)
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
-    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
@@ -211,7 +201,7 @@ Partial Public Class MaschRep
 
     End Sub
 
-    Private Sub OnPreviewClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPreviewClick(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         Try
             Me.lblBedienzeit.Select()
         Catch ex As Exception

@@ -8,10 +8,6 @@ Namespace PMT
 Partial Public Class Trasub1
     Inherits System.Windows.Forms.Form
 
-    Private _gridValues As Single(,)
-    Private _augmented As Single(,)
-    Private _columnCount2 As Integer
-    Private _columnCount As Integer
 
     Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         ErrorProvider1.SetError(sender, "")

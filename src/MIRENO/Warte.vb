@@ -9,77 +9,77 @@ Partial Public Class Warte
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Nothing is reset unless ModeRadioButton is checked.
+    ''' Nothing is reset unless Option2 is checked.
     ''' </summary>
-    Private Sub OnWarteLoad(ByVal sender As Object, ByVal e As System.EventArgs)
-        If ModeRadioButton.Checked Then
+    Private Sub OnWarteLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option2.CheckedChanged
+        If Option2.Checked Then
             ' Setting the count to 1 drops every row except the first.
             FlexGrid2.Rows.Count = 1
-            StartButton.Enabled = False
-            ToggleButton.Enabled = False
-            ScaleLabel.Enabled = False
-            ScaleLabel.Text = Format(1, "")
-            StartButton.Text = ""
-            ToggleButton.Text = ""
+            ServerCount.Enabled = False
+            MaximalCustomerCount.Enabled = False
+            mebvart.Enabled = False
+            mebvart.Text = Format(1, "")
+            ServerCount.Text = ""
+            MaximalCustomerCount.Text = ""
             FlexChart1.Series.Clear()
             FlexChart1.Visible = True
         End If
     End Sub
 
-    Private Sub OnWarteShown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnWarteShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option3.CheckedChanged
         FlexGrid2.Rows.Count = 1
-        StartButton.Enabled = True
-        ToggleButton.Enabled = False
-        ScaleLabel.Enabled = False
-        ScaleLabel.Text = Format(1, "")
-        ToggleButton.Text = ""
+        ServerCount.Enabled = True
+        MaximalCustomerCount.Enabled = False
+        mebvart.Enabled = False
+        mebvart.Text = Format(1, "")
+        MaximalCustomerCount.Text = ""
         FlexChart1.Series.Clear()
         FlexChart1.Visible = True
     End Sub
 
-    Private Sub OnChartStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnChartStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option1.CheckedChanged
         FlexGrid2.Rows.Count = 1
-        StartButton.Enabled = True
-        ToggleButton.Enabled = True
-        ScaleLabel.Enabled = False
-        ScaleLabel.Text = Format(1, "")
-        ToggleButton.Text = ""
+        ServerCount.Enabled = True
+        MaximalCustomerCount.Enabled = True
+        mebvart.Enabled = False
+        mebvart.Text = Format(1, "")
+        MaximalCustomerCount.Text = ""
         FlexChart1.Series.Clear()
         FlexChart1.Visible = True
     End Sub
 
-    Private Sub UpdateChartZoomLabel(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateChartZoomLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option4.CheckedChanged
         FlexGrid2.Rows.Count = 1
-        StartButton.Enabled = False
-        ToggleButton.Enabled = False
-        ScaleLabel.Enabled = True
+        ServerCount.Enabled = False
+        MaximalCustomerCount.Enabled = False
+        mebvart.Enabled = True
         ' The label shows the square of the reciprocal of the entered value: 2 gives 0.25 and 4
         ' gives 0.0625. Empty or non-numeric text throws InvalidCastException here.
-        ScaleLabel.Text = CStr((1 / CSng(ScaleTextBox.Text)) ^ 2)
-        StartButton.Text = ""
-        ToggleButton.Text = ""
+        mebvart.Text = CStr((1 / CSng(mebmue.Text)) ^ 2)
+        ServerCount.Text = ""
+        MaximalCustomerCount.Text = ""
         FlexChart1.Series.Clear()
         ' Hiding the chart also turns FlexchartSpeichern into a no-op, since it saves only while
         ' the chart is visible.
         FlexChart1.Visible = False
     End Sub
 
-    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1SizerEventArgs)
+    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' Passes Nothing for both arguments so the column autosize handler can be reused on every
         ' sizer resize.
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' ContextMenuStrip1 must have been opened on a C1FlexGrid, or this cast throws.
         ForwardAssignToBridge(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ApplyGridLayout(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyGridLayout(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         ForwardInvokeToBridge(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub UpdateGridSize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateGridSize(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim r As Integer
         Dim c As Integer
         ' The name test decides whether FlexGrid1 or FlexGrid2 supplies the counts. They are not
@@ -94,7 +94,7 @@ Partial Public Class Warte
         ForwardGridRangeOpA(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), r, c)
     End Sub
 
-    Private Sub RefreshGridLayout(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshGridLayout(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim r As Integer
         Dim c As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -138,7 +138,7 @@ Partial Public Class Warte
 
             FlexChart1.SaveImage(st, CType(0, ImageFormat), Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
-            Clipboard.SetImage(Drawing.Image.FromStream(st))
+            Clipboard.SetImage(System.Drawing.Image.FromStream(st))
         Catch ex As Exception
         End Try
     End Sub
@@ -162,15 +162,15 @@ Partial Public Class Warte
         prn.Print(scale)
     End Sub
 
-    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintChartClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 End Class

@@ -51,9 +51,6 @@ Partial Public Class MaschRep
     Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
-    Private SampleValues As Single()
-
-    Private LastPointIndex As Integer
     Private _rowIndex As Integer
 End Class
 End Namespace

@@ -54,7 +54,7 @@ Partial Public Class Trasub1
         ShowHelpTopic(Me, strTitle)
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         Dim strTitle As String
         If Not Helpers.FlexGridHelpers.IsReady Then
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "1201")
@@ -64,7 +64,7 @@ Partial Public Class Trasub1
         End If
     End Sub
 
-    Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim ts As Single
         Dim ziffer As Char
 
@@ -81,7 +81,7 @@ Partial Public Class Trasub1
                         ' Each press scales by 1.1, so one '+' and one '-' return to about the
                         ' starting size, for example 10 → 11 → 10.
                         ts *= 1.1
-                        .Font = New Drawing.Font(.Font.Name, ts, .Font.Style, .Font.Unit)
+                        .Font = New System.Drawing.Font(.Font.Name, ts, .Font.Style, .Font.Unit)
                         ' Marking the key handled keeps the grid from also processing the zoom
                         ' character.
                         e.Handled = True
@@ -90,20 +90,20 @@ Partial Public Class Trasub1
                     With list2
                         ts = .Font.Size
                         ts *= 1.1
-                        .Font = New Drawing.Font(.Font.Name, ts, .Font.Style, .Font.Unit)
+                        .Font = New System.Drawing.Font(.Font.Name, ts, .Font.Style, .Font.Unit)
                         e.Handled = True
                     End With
                 Case "'"c, "-"c
                     With glsys
                         ts = .Font.Size
                         ts /= 1.1
-                        .Font = New Drawing.Font(.Font.Name, ts, .Font.Style, .Font.Unit)
+                        .Font = New System.Drawing.Font(.Font.Name, ts, .Font.Style, .Font.Unit)
                         e.Handled = True
                     End With
                     With list2
                         ts = .Font.Size
                         ts /= 1.1
-                        .Font = New Drawing.Font(.Font.Name, ts, .Font.Style, .Font.Unit)
+                        .Font = New System.Drawing.Font(.Font.Name, ts, .Font.Style, .Font.Unit)
                         e.Handled = True
                     End With
             End Select

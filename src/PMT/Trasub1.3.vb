@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class Trasub1
     Inherits System.Windows.Forms.Form
 
-    Private Sub ApplyFormLayout(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyFormLayout(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim lb As Integer
         Dim x As Control
         Dim rg As C1.Win.C1FlexGrid.CellRange

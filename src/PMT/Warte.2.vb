@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class Warte
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -17,7 +17,7 @@ Partial Class Warte
     ''' When IsReady is set, F1 opens the same help file as HilfeAufrufen; otherwise it opens a
     ''' single topic by ID instead.
     ''' </summary>
-    Private Sub HandleHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub HandleHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         If Helpers.FlexGridHelpers.IsReady Then
             Dim helpPath As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(33100)
             Help.ShowHelp(Me, helpPath)

@@ -9,7 +9,7 @@ Partial Public Class Warte
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub OnGridKeyPressZoom(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Private Sub OnGridKeyPressZoom(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MyBase.KeyPress
         ' Schriftgroesse einstellen
         Dim Size As Single
 
@@ -28,14 +28,14 @@ Partial Public Class Warte
                     Size = .Font.Size
                     Size *= 1.1
                     ' Font size is read-only, so a new font keeps name, style and unit.
-                    .Font = New Drawing.Font(.Font.Name, Size, .Font.Style, .Font.Unit)
+                    .Font = New System.Drawing.Font(.Font.Name, Size, .Font.Style, .Font.Unit)
                 End With
                 ' Handled keeps the key from also reaching the grid as typed input.
                 e.Handled = True
                 With Me.FlexGrid2
                     Size = .Font.Size
                     Size *= 1.1
-                    .Font = New Drawing.Font(.Font.Name, Size, .Font.Style, .Font.Unit)
+                    .Font = New System.Drawing.Font(.Font.Name, Size, .Font.Style, .Font.Unit)
                 End With
                 e.Handled = True
             Case "-"c, "'"c
@@ -44,13 +44,13 @@ Partial Public Class Warte
                     ' Dividing by 1.1, not multiplying by 0.9, lets plus then minus restore the
                     ' size, e.g. 10 to 11 to 10.
                     Size /= 1.1
-                    .Font = New Drawing.Font(.Font.Name, Size, .Font.Style, .Font.Unit)
+                    .Font = New System.Drawing.Font(.Font.Name, Size, .Font.Style, .Font.Unit)
                 End With
                 e.Handled = True
                 With Me.FlexGrid2
                     Size = .Font.Size
                     Size /= 1.1
-                    .Font = New Drawing.Font(.Font.Name, Size, .Font.Style, .Font.Unit)
+                    .Font = New System.Drawing.Font(.Font.Name, Size, .Font.Style, .Font.Unit)
                 End With
                 e.Handled = True
         End Select

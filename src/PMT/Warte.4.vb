@@ -8,7 +8,7 @@ Partial Public Class Warte
     ''' Prepares the status bar, both header grids, the default inputs and the fonts, then attaches
     ''' Numein to the text boxes.
     ''' </summary>
-    Private Sub ConfigureGridsAndFonts(sender As Object, e As System.EventArgs)
+    Private Sub ConfigureGridsAndFonts(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Dim col As Integer
         Dim g As Control
         Dim headerRange1 As C1.Win.C1FlexGrid.CellRange
@@ -22,7 +22,7 @@ Partial Public Class Warte
         InvokeExternalCleanup(FlexChart1)
         ' Lets the form receive key events before the focused control does.
         Me.KeyPreview = True
-        _serverCount = -1
+        _serverCountValue = -1
         _sampleIndex = 0
 
         With StatusStrip1
@@ -31,7 +31,7 @@ Partial Public Class Warte
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
         End With
 
-        With C1FlexGrid2
+        With list2
             .Cols.Count = 3
             .Rows.Count = 1
             ' With no fixed rows or columns, the single row is an ordinary cell row, so its header
@@ -42,9 +42,9 @@ Partial Public Class Warte
             headerRange1 = .GetCellRange(0, 0, 0, 2)
             headerRange1.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
             headerRange1.StyleNew.ForeColor = Color.Blue
-            C1FlexGrid2(0, 0) = Localization.SharedState.FirstHeader
-            C1FlexGrid2(0, 1) = Localization.SharedState.SecondHeader
-            C1FlexGrid2(0, 2) = Localization.SharedState.ThirdHeader
+            list2(0, 0) = Localization.SharedState.FirstHeader
+            list2(0, 1) = Localization.SharedState.SecondHeader
+            list2(0, 2) = Localization.SharedState.ThirdHeader
             ' Widths come from the current ClientSize and are not recomputed here. CInt rounds, so
             ' 301 / 3 = 100.33 gives 100 per column and leaves 1 pixel of empty area on the right.
             .Cols(0).Width = CInt(.ClientSize.Width / 3)
@@ -70,20 +70,20 @@ Partial Public Class Warte
             .ContextMenuStrip = ContextMenuStrip1
         End With
 
-        With C1FlexGrid1
-            C1FlexGrid1.Cols.Count = 6
-            C1FlexGrid1.Rows.Count = 1
-            C1FlexGrid1.Rows.Fixed = 0
+        With list1
+            list1.Cols.Count = 6
+            list1.Rows.Count = 1
+            list1.Rows.Fixed = 0
             .Cols.Fixed = 0
             headerRange2 = .GetCellRange(0, 0, 0, 5)
             headerRange2.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
             headerRange2.StyleNew.ForeColor = Color.Blue
-            C1FlexGrid1(0, 0) = LookupResource(305902)
-            C1FlexGrid1(0, 1) = LookupResource(305912)
-            C1FlexGrid1(0, 2) = LookupResource(305920)
-            C1FlexGrid1(0, 3) = LookupResource(305928)
-            C1FlexGrid1(0, 4) = LookupResource(305936)
-            C1FlexGrid1(0, 5) = LookupResource(305944)
+            list1(0, 0) = LookupResource(305902)
+            list1(0, 1) = LookupResource(305912)
+            list1(0, 2) = LookupResource(305920)
+            list1(0, 3) = LookupResource(305928)
+            list1(0, 4) = LookupResource(305936)
+            list1(0, 5) = LookupResource(305944)
             For col = 0 To .Cols.Count - 1
                 ' Dividing by Cols.Count (6) gives equal shares, so 600 pixels yields 100 per
                 ' column.
@@ -104,18 +104,18 @@ Partial Public Class Warte
         End With
 
         ' Boxes 1, 2 and 5 only display values; boxes 3 and 4 and Button1 stay editable.
-        TextBox1.Enabled = False
-        TextBox2.Enabled = False
-        TextBox3.Enabled = True
-        TextBox4.Enabled = True
+        ServerCount.Enabled = False
+        MaximalCustomerCount.Enabled = False
+        meblambda.Enabled = True
+        mebmue.Enabled = True
         Button1.Enabled = True
-        TextBox5.Enabled = False
-        TextBox1.Text = LookupResource(28086)
-        TextBox2.Text = LookupResource(305952)
-        TextBox3.Text = Format(0.4, LookupResource(6572))
-        TextBox4.Text = Format(0.5, LookupResource(6572))
-        TextBox5.Text = Format(1, LookupResource(6572))
-        CheckBox1.Checked = True
+        mebvart.Enabled = False
+        ServerCount.Text = LookupResource(28086)
+        MaximalCustomerCount.Text = LookupResource(305952)
+        meblambda.Text = Format(0.4, LookupResource(6572))
+        mebmue.Text = Format(0.5, LookupResource(6572))
+        mebvart.Text = Format(1, LookupResource(6572))
+        Option2.Checked = True
         ToolStripStatusLabel1.Text = Nothing
 
         With MenuStrip1
@@ -151,11 +151,11 @@ Partial Public Class Warte
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
         End With
 
-        With C1FlexGrid1
+        With list1
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
         End With
 
-        With C1FlexGrid2
+        With list2
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
         End With
 

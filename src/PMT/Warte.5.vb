@@ -7,8 +7,8 @@ Partial Public Class Warte
         Dim series As C1.Win.Chart.Series
 
         state = 1
-        _minWaitTime = CSng(TextBoxArrivalRate.Text)
-        _maxWaitTime = CSng(TextBoxServiceRate.Text)
+        _minWaitTime = CSng(meblambda.Text)
+        _maxWaitTime = CSng(mebmue.Text)
         _meanServiceTime = 1
         ' With rates 2 and 4, the ratio is 0.5. This yields mean in system 1, in queue 0.5, times
         ' 0.5 and 0.25. A ratio of 1 or more makes 1 − _fraction zero or negative.
@@ -77,12 +77,12 @@ Partial Public Class Warte
         Dim maxValue As Double
 
         index = 1
-        _minWaitTime = CSng(TextBoxArrivalRate.Text)
-        _maxWaitTime = CSng(TextBoxServiceRate.Text)
-        _meanServiceTime = CSng(TextBoxServers.Text)
+        _minWaitTime = CSng(meblambda.Text)
+        _maxWaitTime = CSng(mebmue.Text)
+        _meanServiceTime = CSng(ServerCount.Text)
 
-        If TextBoxCapacity.Text <> LookupResource(305952) Then
-            _maxIterations = CSng(TextBoxCapacity.Text)
+        If MaximalCustomerCount.Text <> LookupResource(305952) Then
+            _maxIterations = CSng(MaximalCustomerCount.Text)
         Else
             _maxIterations = 10000
         End If
@@ -201,12 +201,12 @@ Partial Public Class Warte
     Private Sub UpdateParameters()
         Dim serviceTime As Single, variance As Single
 
-        _minWaitTime = CSng(TextBoxArrivalRate.Text)
-        _maxWaitTime = CSng(TextBoxServiceRate.Text)
+        _minWaitTime = CSng(meblambda.Text)
+        _maxWaitTime = CSng(mebmue.Text)
         _meanServiceTime = 1
         _maxIterations = 10000
         serviceTime = 1 / _maxWaitTime
-        variance = CSng(TextBoxVariance.Text)
+        variance = CSng(mebvart.Text)
         _fraction = _minWaitTime / _maxWaitTime
         ' Mean number in system for a general service time: utilisation plus λ²(E[S]² + variance)
         ' / (2(1 − ρ)). With rates 2 and 4 and variance 0, this gives 0.5 + 4·0.0625/1 = 0.75,

@@ -14,15 +14,15 @@ Partial Public Class Warte
 
 		count = 0
 		idx = 1
-		_minWaitTime = CSng(C1NumericInput22.Text)
-		_maxWaitTime = CSng(C1NumericInput3.Text)
-		_meanServiceTime = CSng(C1NumericInput23.Text)
+		_minWaitTime = CSng(meblambda.Text)
+		_maxWaitTime = CSng(mebmue.Text)
+		_meanServiceTime = CSng(ServerCount.Text)
 		' When input 21 holds the resource 305952 text, the capacity is fixed at 69 instead of
 		' being parsed.
-		If C1NumericInput21.Text = LookupResource(305952) Then
+		If MaximalCustomerCount.Text = LookupResource(305952) Then
 			_maxIterations = 69
 		Else
-			_maxIterations = CSng(C1NumericInput21.Text)
+			_maxIterations = CSng(MaximalCustomerCount.Text)
 		End If
 		' _fraction is input 22 divided by input 3, which must be nonzero. Every probability below
 		' is a power of this ratio.
@@ -89,7 +89,7 @@ Partial Public Class Warte
 		Next
 
 		' set chart properties
-		With FC
+		With FlexChart1
 			' remove existing series 
 			.Series.Clear()
 			' initialise object
@@ -153,42 +153,42 @@ Partial Public Class Warte
 		StatusLabel.Text = LookupResource(306142) & Format((1 - _accumulator) * _maxWaitTime, LookupResource(6982))
 	End Sub
 
-	Private Sub SyncPercentValue(sender As Object, e As System.EventArgs)
-		If IsNumeric(C1NumericInput23.Text) Then
-			_maxIterations = CInt(C1NumericInput23.Text)
+	Private Sub SyncPercentValue(sender As Object, e As System.EventArgs) Handles ServerCount.TextChanged
+		If IsNumeric(ServerCount.Text) Then
+			_maxIterations = CInt(ServerCount.Text)
 			' This writes the shared _maxIterations field. BuildChart2 reads it again from input
 			' 21.
 			If (_maxIterations < 1 Or _maxIterations > 100) Then
-				C1NumericInput23.Select(1, 100)
-				C1NumericInput23.Text = CStr(1)
+				ServerCount.Select(1, 100)
+				ServerCount.Text = CStr(1)
 			End If
 		End If
 	End Sub
 
 
-	Private Sub OnLoadTimerTick(sender As Object, e As System.EventArgs)
-		If CSng(C1NumericInput22.Text) = 0 Then
+	Private Sub OnLoadTimerTick(sender As Object, e As System.EventArgs) Handles meblambda.Leave
+		If CSng(meblambda.Text) = 0 Then
 			MsgBox("Kein Startwert vorhanden", MsgBoxStyle.Critical, LookupResource(26306))
-			C1NumericInput22.Text = Format(0.01, LookupResource(5492))
-			C1NumericInput22.Focus()
+			meblambda.Text = Format(0.01, LookupResource(5492))
+			meblambda.Focus()
 		End If
 	End Sub
 
-	Private Sub OnCheckPercentLimit(sender As Object, e As System.EventArgs)
+	Private Sub OnCheckPercentLimit(sender As Object, e As System.EventArgs) Handles mebmue.Leave
 		' Input 3 is a divisor, so zero or negative values are replaced with 999.
-		If CSng(C1NumericInput3.Text) <= 0 Then
+		If CSng(mebmue.Text) <= 0 Then
 			MsgBox("Kein gültiger Endwert vorhanden", MsgBoxStyle.Critical, LookupResource(26306))
-			C1NumericInput3.Text = CStr(999.0)
-			C1NumericInput3.Focus()
+			mebmue.Text = CStr(999.0)
+			mebmue.Focus()
 		End If
 	End Sub
 
-	Private Sub OnPercentChanged(sender As Object, e As System.EventArgs)
-		If IsNumeric(C1NumericInput21.Text) Then
-			_maxIterations = CInt(C1NumericInput21.Text)
+	Private Sub OnPercentChanged(sender As Object, e As System.EventArgs) Handles MaximalCustomerCount.TextChanged
+		If IsNumeric(MaximalCustomerCount.Text) Then
+			_maxIterations = CInt(MaximalCustomerCount.Text)
 			If (_maxIterations < 1 Or _maxIterations > 100) Then
-				C1NumericInput21.Select(1, 100)
-				C1NumericInput21.Text = CStr(100)
+				MaximalCustomerCount.Select(1, 100)
+				MaximalCustomerCount.Text = CStr(100)
 			End If
 		End If
 	End Sub

@@ -79,7 +79,7 @@ Partial Public Class Warte
 
     ' --> System
 
-    Private Sub InvokeGuardedHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub InvokeGuardedHandler(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         ' Any exception from moving the focus is ignored, so this handler never raises an error to
         ' its caller.
         Try

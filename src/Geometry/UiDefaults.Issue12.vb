@@ -1,0 +1,12 @@
+Namespace Geometry
+
+Partial Module UiDefaults
+
+    ''' <summary>
+    ''' Name of the module screen last loaded (issue 12: queueing screens set it on Load).
+    ''' </summary>
+    Public ActiveFormName As String = ""
+
+End Module
+
+End Namespace

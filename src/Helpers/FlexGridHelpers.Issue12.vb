@@ -1,0 +1,155 @@
+Namespace Helpers
+''' <summary>
+''' One-line helpers that the queueing and flow-line screens call and no piece held (issue 12).
+''' </summary>
+Partial Module FlexGridHelpers
+
+    Friend Function GetToolStripItemFont(ByVal target As Object) As Object
+        Return DirectCast(target, ToolStripItem).Font
+    End Function
+
+    Friend Sub SetToolStripItemFont(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, ToolStripItem).Font = DirectCast(value, Font)
+    End Sub
+
+    Friend Function GetFontSize(ByVal target As Object) As Single
+        Return DirectCast(target, Font).Size
+    End Function
+
+    Friend Sub AddItemClickHandler(ByVal target As Object, ByVal handler As EventHandler)
+        AddHandler DirectCast(target, ToolStripItem).Click, handler
+    End Sub
+
+    Friend Function GetArrangedElementCount(ByVal target As Object) As Integer
+        Return DirectCast(target, ToolStripItemCollection).Count
+    End Function
+
+    Friend Sub InsertToolStripItem(ByVal target As Object, ByVal index As Integer, ByVal item As Object)
+        DirectCast(target, ToolStripItemCollection).Insert(index, DirectCast(item, ToolStripItem))
+    End Sub
+
+    Friend Sub SetFormText(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, Form).Text = CStr(value)
+    End Sub
+
+    Friend Sub SelectControl(ByVal target As Object)
+        DirectCast(target, Control).Select()
+    End Sub
+
+    ''' <summary>
+    ''' Gives a chart series its X values and one or more Y value sets.
+    ''' </summary>
+    Friend Sub SetSeriesData(ByVal series As Object, ByVal x As Double(), ByVal y As Double()())
+        DirectCast(series, C1.Win.Chart.Series).SetData(x, y)
+    End Sub
+
+    ''' <summary>
+    ''' Opens a PDF help file from the program's help folder.
+    ''' </summary>
+    Friend Sub HilfeAnzeigenPDF(ByVal owner As Object, ByVal file As String)
+        Help.ShowHelp(DirectCast(owner, Control), Helpers.FlexGridHelpers.HelpFilePath & file)
+    End Sub
+
+    Friend Sub HilfeAnzeigenTHEMA(ByVal owner As Object, ByVal file As String, ByVal navigator As HelpNavigator, ByVal topic As Object)
+        Help.ShowHelp(DirectCast(owner, Control), file, navigator, topic)
+    End Sub
+
+    Friend Function SprachRessource(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function GetTextBoxText(ByVal target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TextBox).Text
+    End Function
+
+    Friend Function GetContextMenuSourceControl(ByVal menu As Object) As Object
+            Return DirectCast(menu, ContextMenuStrip).SourceControl
+        End Function
+
+    Friend Function GetBlueColor() As Color
+            Return Color.Blue
+        End Function
+
+    Friend Sub SetMatrixValue(ByVal matrix As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
+        matrix(row, col) = value
+    End Sub
+
+    Friend Function GetExternalFloatValue(ByVal text As Object) As Single
+        Return CSng(text)
+    End Function
+
+    Friend Function ParseNumericValue(ByVal text As Object) As Double
+        Return Val(text)
+    End Function
+
+    Friend Sub SetExternalFloatValue(ByVal target As Object, ByVal value As Single)
+        DirectCast(target, Control).Text = CStr(value)
+    End Sub
+
+    ''' <summary>
+    ''' Puts a value into a box and tells the user why (the box's limit was exceeded).
+    ''' </summary>
+    Friend Sub SetExternalIndexedValue(ByVal target As Object, ByVal value As Object, ByVal message As Object)
+        MsgBox(message, MsgBoxStyle.Critical)
+        DirectCast(target, Control).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetRowColTextAlign(ByVal target As Object, ByVal value As C1.Win.C1FlexGrid.TextAlignEnum)
+        DirectCast(target, C1.Win.C1FlexGrid.RowCol).TextAlign = value
+    End Sub
+
+    Friend Sub SetRowColTextAlignFixed(ByVal target As Object, ByVal value As C1.Win.C1FlexGrid.TextAlignEnum)
+        DirectCast(target, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
+    End Sub
+
+    Friend Sub ClearGridCells(ByVal grid As Object, ByVal flags As C1.Win.C1FlexGrid.ClearFlags)
+        DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Clear(flags)
+    End Sub
+
+    Friend Function GetColumnWidth(ByVal target As Object) As Integer
+        Return DirectCast(target, C1.Win.C1FlexGrid.Column).Width
+    End Function
+
+    Friend Sub SetColumnInfo(ByVal grid As Object, ByVal value As Object)
+        DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).ColumnInfo = CStr(value)
+    End Sub
+
+    Friend Sub SetCellStyleForeColor(ByVal style As Object, ByVal value As Color)
+        DirectCast(style, C1.Win.C1FlexGrid.CellStyle).ForeColor = value
+    End Sub
+
+    Friend Sub SetCellStyleBackColor(ByVal style As Object, ByVal value As Color)
+        DirectCast(style, C1.Win.C1FlexGrid.CellStyle).BackColor = value
+    End Sub
+
+    Friend Function GetRadioButtonChecked(ByVal target As Object) As Boolean
+        Return DirectCast(target, RadioButton).Checked
+    End Function
+
+    Friend Function GetButtonText(ByVal target As Object) As String
+        Return DirectCast(target, Control).Text
+    End Function
+
+    ' Grid jobs of the screens' context menus (pomall).
+    Friend Sub SetExternalSize(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub SetExternalPosition(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    Friend Sub ApplyExternalPair(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, value)
+    End Sub
+
+    Friend Sub ApplyExternalSetting(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgDrucken(grid, value)
+    End Sub
+
+    Friend Sub PrepareFormLayout(ByVal target As Object)
+        PMT.pomall.Zentrier(target)
+    End Sub
+
+End Module
+End Namespace
