@@ -74,4 +74,75 @@ Public Class Issue12Tests
         End Try
     End Sub
 
+    ' ---- MaschRep ----
+
+    <Fact>
+    Public Sub MaschRepFiveMachinesOneRepairman()
+        Dim f = Open(Of PMT.MaschRep)(AddressOf Helpers.FlexGridHelpers.GetMachineReport)
+        Try
+            ' Repair time 2, running time 10 (r = 0.2), 5 machines, 1 repairman: unnormalised
+            ' P(n) = 1, 1, 0.8, 0.48, 0.192, 0.0384 (sum 3.5104), so P0 = 0.28487, L = 5/3.5104.
+            f.Ein1.Text = "2"
+            f.Ein2.Text = "10"
+            f.Ein3.Text = "5"
+            f.Ein4.Text = "1"
+            f.Button1.PerformClick()
+            Assert.Equal(10, f.list2.Rows.Count)
+            Assert.Equal(Format(1 / 3.5104, "0.0000"), CStr(f.list2(1, 1)))
+            Assert.Equal(Format(5 / 3.5104, "0.0000"), CStr(f.list2(2, 1)))
+            Assert.Equal(Format(2.4896 / 3.5104, "0.0000"), CStr(f.list2(3, 1)))
+            ' Throughput of the repair shop = (N - L)/running time = (1 - P0)/repair time.
+            Assert.Equal(Format((1 - 1 / 3.5104) / 2, "0.0000"), CStr(f.list2(5, 1)))
+            Assert.Equal(Format(1 - 1 / 3.5104, "0.0000"), CStr(f.list2(8, 1)))
+            Dim y = f.FlexChart1.Series(0).GetValues(0)
+            Assert.Equal(6, y.Length)
+            Assert.Equal(0.0384 / 3.5104, y(5), 5)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MaschRepTwoRepairmenShareTheQueue()
+        Dim f = Open(Of PMT.MaschRep)(AddressOf Helpers.FlexGridHelpers.GetMachineReport)
+        Try
+            ' 3 machines, 2 repairmen, r = 1: unnormalised P = 1, 3, 3, 1.5 (state 3 waits: 3*1/2).
+            f.Ein1.Text = "1"
+            f.Ein2.Text = "1"
+            f.Ein3.Text = "3"
+            f.Ein4.Text = "2"
+            f.Button1.PerformClick()
+            Assert.Equal(Format(1 / 8.5, "0.0000"), CStr(f.list2(1, 1)))
+            Assert.Equal(Format((3 + 6 + 4.5) / 8.5, "0.0000"), CStr(f.list2(2, 1)))
+            Assert.Equal(Format(1.5 / 8.5, "0.0000"), CStr(f.list2(3, 1)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' ---- Trasub1 ----
+
+    <Fact>
+    Public Sub Trasub1FillsTheTransitionTableThenSolvesIt()
+        Dim f = Open(Of PMT.Trasub1)(AddressOf Helpers.FlexGridHelpers.GetTrasub)
+        Try
+            Assert.True(f.radVereinfacht.Checked)
+            f.Button1.PerformClick()
+            ' Buffer 0: four states (both blocks of one level each).
+            Assert.Equal(4, CInt(Field(f, "_columnCount2")))
+            f.Button1.PerformClick()
+            Dim a = DirectCast(Field(f, "_augmented"), Single(,))
+            Dim sum As Double = 0
+            For i = 1 To 4
+                Assert.True(a(i, 1) >= 0)
+                sum += a(i, 1)
+            Next
+            Assert.Equal(1.0, sum, 4)
+            Assert.Equal(1 + 1 + 4 + 1, f.list2.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
 End Class
