@@ -2,12 +2,7 @@ Namespace PMT
 Partial Public Class markov
     Inherits System.Windows.Forms.Form
 
-    Dim _transitionMatrix(,), EmissionMatrix(,) As Single
-    Dim ColumnSplitCount, nfoy As Integer
-    Dim _stateLabels() As String
-    Dim TertiaryRatio As Single
-    Dim RetryCount As Integer
-    Dim _shiftedColumn(,) As Single
+    Dim _shiftedColumn(14, 1) As Single
 
     ''' <summary>
     ''' Clears any earlier error so a valid key removes the previous message. Or does not
@@ -35,7 +30,7 @@ Partial Public Class markov
 
     ''' <summary>
     ''' Solves in place by full pivoting. On exit _transitionMatrix holds its inverse and
-    ''' EmissionMatrix columns 1 to nfoy hold the solutions. Indexing is 1-based and the pivot
+    ''' EmissionMatrix columns 1 to zeilen1 hold the solutions. Indexing is 1-based and the pivot
     ''' arrays hold 14 entries, so ColumnSplitCount must be at most 14.
     ''' </summary>
     Private Sub SolveLinearSystem()
@@ -83,7 +78,7 @@ Partial Public Class markov
                     _transitionMatrix(_currentColumn, _innerIndex) = _multiplier
                 Next
 
-                For _innerIndex = 1 To nfoy
+                For _innerIndex = 1 To zeilen1
                     _multiplier = EmissionMatrix(_pivotRow, _innerIndex)
                     EmissionMatrix(_pivotRow, _innerIndex) = EmissionMatrix(_currentColumn, _innerIndex)
                     EmissionMatrix(_currentColumn, _innerIndex) = _multiplier
@@ -107,7 +102,7 @@ Partial Public Class markov
                 _transitionMatrix(_currentColumn, _innerIndex) = _transitionMatrix(_currentColumn, _innerIndex) * _inverseScale
             Next
 
-            For _innerIndex = 1 To nfoy
+            For _innerIndex = 1 To zeilen1
                 EmissionMatrix(_currentColumn, _innerIndex) = EmissionMatrix(_currentColumn, _innerIndex) * _inverseScale
             Next
 
@@ -122,7 +117,7 @@ Partial Public Class markov
                         _transitionMatrix(_maxIndex, _innerIndex) = _transitionMatrix(_maxIndex, _innerIndex) - _transitionMatrix(_currentColumn, _innerIndex) * _multiplier
                     Next
 
-                    For _innerIndex = 1 To nfoy
+                    For _innerIndex = 1 To zeilen1
                         EmissionMatrix(_maxIndex, _innerIndex) = EmissionMatrix(_maxIndex, _innerIndex) - EmissionMatrix(_currentColumn, _innerIndex) * _multiplier
                     Next
                 End If
@@ -148,10 +143,10 @@ Partial Public Class markov
         Dim i As Integer
         Dim ratio, mean As Object
 
-        List2.Items.Add(LookupItem(70540) & Localization.SharedState.ResultsHeader & LookupItem(59340))
+        List2.AddItem(LookupItem(70540) & Localization.SharedState.ResultsHeader & LookupItem(59340))
 
         For i = 1 To ColumnSplitCount
-            List2.Items.Add(LookupItem(70540) & _stateLabels(i) & LookupItem(169958) & Format(EmissionMatrix(i, 1), LookupItem(6982)))
+            List2.AddItem(LookupItem(70540) & _stateLabels(i) & LookupItem(169958) & Format(EmissionMatrix(i, 1), LookupItem(6982)))
         Next
 
         mean = 0.0
@@ -169,12 +164,12 @@ Partial Public Class markov
 
         mean = mean + EmissionMatrix(ColumnSplitCount, 1) * (ColumnSplitCount - 1)
 
-        List2.Items.Add(Localization.SharedState.MeanLabel & LookupItem(21766) & Format(mean, LookupItem(6982)))
+        List2.AddItem(Localization.SharedState.MeanLabel & LookupItem(21766) & Format(mean, LookupItem(6982)))
 
         ' For a first value of 0.2 and a TertiaryRatio of 5 this gives 0.8*5 = 4.
         ratio = (1 - EmissionMatrix(1, 1)) * TertiaryRatio
 
-        List2.Items.Add(Localization.SharedState.RatioLabel & LookupItem(170108) & Format(ratio, LookupItem(6982)))
+        List2.AddItem(Localization.SharedState.RatioLabel & LookupItem(170108) & Format(ratio, LookupItem(6982)))
 
     End Sub
 

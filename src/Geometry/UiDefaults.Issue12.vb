@@ -7,6 +7,11 @@ Partial Module UiDefaults
     ''' </summary>
     Public ActiveFormName As String = ""
 
+    ''' <summary>
+    ''' Key of the module screen last loaded (markov sets it on Load).
+    ''' </summary>
+    Public CurrentKey As String = ""
+
 End Module
 
 End Namespace

@@ -151,5 +151,45 @@ Partial Module FlexGridHelpers
         PMT.pomall.Zentrier(target)
     End Sub
 
+    Friend Sub ShowControlHelp(ByVal parent As Object, ByVal url As Object)
+            Help.ShowHelp(DirectCast(parent, Control), DirectCast(url, String))
+        End Sub
+
+    Friend Sub SetHelperSize(grid As Object, first As Integer, second As Integer)
+        Global.Helpers.FlexGridHelpers.SortMatrix(grid, first, second)
+    End Sub
+
+    Friend Sub SetHelperPosition(grid As Object, first As Integer, second As Integer)
+        Global.Helpers.FlexGridHelpers.ExportMatrixReport(grid, first, second)
+    End Sub
+
+    Friend Function LookupItem(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function GetMatrixValue(ByVal matrix As Object, ByVal row As Integer, ByVal col As Integer) As Object
+        Return matrix(row, col)
+    End Function
+
+    ''' <summary>
+    ''' Puts a value into a box and tells the user why (the box's limit was exceeded).
+    ''' </summary>
+    Friend Sub SetHelperIndexed(ByVal target As Object, ByVal value As Object, ByVal message As Object)
+        MsgBox(message, MsgBoxStyle.Critical)
+        DirectCast(target, Control).Text = CStr(value)
+    End Sub
+
+    Friend Sub WireObjects(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgDrucken(grid, value)
+    End Sub
+
+    Friend Sub BindObjects(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, value)
+    End Sub
+
+    Friend Sub ReleaseResource(ByVal target As Object)
+        PMT.pomall.Zentrier(target)
+    End Sub
+
 End Module
 End Namespace

@@ -25,5 +25,13 @@ Partial Module SharedState
     Public ReportHeader
     Public InvalidIntegerMessage
 
+    Public HeaderText
+    Public ScorePrefix
+    Public ResultsHeader
+    Public RatioPrefix
+    Public RatioLabel
+    Public MeanLabel
+    Public IntegerOnlyMessage
+
 End Module
 End Namespace

@@ -14,40 +14,6 @@ Partial Public Class markov
     ''' With WithEvents, any Handles clause bound to one of these fields follows the field, so
     ''' assigning a new control moves those handlers to it.
     ''' </summary>
-    Friend WithEvents _sizer As C1.Win.C1Sizer.C1Sizer
-    Friend WithEvents _mainMenuStrip As System.Windows.Forms.MenuStrip
-    Friend WithEvents _endMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _groupBox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents _ein1Box As System.Windows.Forms.TextBox
-    Friend WithEvents _processLabel1 As System.Windows.Forms.Label
-    Friend WithEvents _groupBox2 As System.Windows.Forms.GroupBox
-    Friend WithEvents _groupBox3 As System.Windows.Forms.GroupBox
-    Friend WithEvents _npBox As System.Windows.Forms.TextBox
-    Friend WithEvents _bufferSizeLabel As System.Windows.Forms.Label
-    Friend WithEvents _ein2Box As System.Windows.Forms.TextBox
-    Friend WithEvents _processLabel2 As System.Windows.Forms.Label
-    Friend WithEvents _groupBox4 As System.Windows.Forms.GroupBox
-    Friend WithEvents _button1 As System.Windows.Forms.Button
-    Friend WithEvents _lameinBox As System.Windows.Forms.TextBox
-    Friend WithEvents _unendlichCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents _tabControl As System.Windows.Forms.TabControl
-    Friend WithEvents _tabPage1 As System.Windows.Forms.TabPage
-    Friend WithEvents _tabPage2 As System.Windows.Forms.TabPage
-    Friend WithEvents _saveFileDialog As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents _contextMenu2 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents _saveImageWmfMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _copyImageMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _printImageMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _errorProvider As System.Windows.Forms.ErrorProvider
-    Friend WithEvents _prnFlow As Lassalle.PrnFlow.PrnFlow
-    Friend WithEvents _contextMenuStrip As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents _copyMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _texClipboardMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _saveExcelMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _printMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _glsysGrid As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents _labelGrid As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents _layoutPanel As System.Windows.Forms.TableLayoutPanel
 
     Private _rowCount As Integer
     Private ColumnSplitCount As Integer

@@ -16,13 +16,13 @@ Partial Public Class markov
     Dim zeilen1 As Integer
 
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
 
     End Sub
 
 
-    Private Sub GenerateMatrix(sender As Object, e As EventArgs)
+    Private Sub GenerateMatrix(sender As Object, e As EventArgs) Handles Button1.Click
 
         Dim i As Integer
 

@@ -28,7 +28,7 @@ Partial Public Class markov
         ShowControlHelp(Me, HelpTopic)
     End Sub
 
-    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As HelpEventArgs)
+    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         Dim HelpTopic As String
 
         ' When the helpers are ready, this opens the same topic as HilfeAufrufen. Otherwise the
@@ -41,7 +41,7 @@ Partial Public Class markov
         End If
     End Sub
 
-    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         '-----------------------------------------------------------------
         'Es wird die Schriftgröße der Tabellen eingestellt
         '-----------------------------------------------------------------

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class markov
     Inherits System.Windows.Forms.Form
 
-    Private Sub UpdateGridDisplay(sender As Object, e As EventArgs)
+    Private Sub UpdateGridDisplay(sender As Object, e As EventArgs) Handles chkUnendlich.CheckedChanged
         'validaciones
         If chkUnendlich.Checked Then
             Lamein.Visible = False
@@ -22,7 +22,7 @@ Partial Public Class markov
         Button1.Text = LookupItem(169742)
     End Sub
 
-    Private Sub FormatGridCells(sender As Object, e As EventArgs)
+    Private Sub FormatGridCells(sender As Object, e As EventArgs) Handles MyBase.Resize
         'resizing widths of columns
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
         Dim grid2 As C1.Win.C1FlexGrid.C1FlexGrid
@@ -71,7 +71,7 @@ Partial Public Class markov
         grid2 = Nothing
     End Sub
 
-    Private Sub LayoutGridCells(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub LayoutGridCells(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         'resizing widths of columns
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
         Dim grid2 As C1.Win.C1FlexGrid.C1FlexGrid
@@ -113,7 +113,7 @@ Partial Public Class markov
 
     End Sub
 
-    Private Sub ValidateSecondaryReading(sender As Object, e As EventArgs)
+    Private Sub ValidateSecondaryReading(sender As Object, e As EventArgs) Handles Ein1.LostFocus
         'validaciones
         SecondaryRatio = CSng(ein1.Text)
         ' Even after the warning, the matrices and grids are still reset below.
@@ -130,7 +130,7 @@ Partial Public Class markov
         list2.Rows.Count = 1
     End Sub
 
-    Private Sub ValidateTertiaryReading(sender As Object, e As EventArgs)
+    Private Sub ValidateTertiaryReading(sender As Object, e As EventArgs) Handles Ein2.LostFocus
         'validaciones
         TertiaryRatio = CSng(ein2.Text)
         If TertiaryRatio <= 0 Then
@@ -146,7 +146,7 @@ Partial Public Class markov
         list2.Rows.Count = 1
     End Sub
 
-    Private Sub ValidatePrimaryReading(sender As Object, e As EventArgs)
+    Private Sub ValidatePrimaryReading(sender As Object, e As EventArgs) Handles Lamein.LostFocus
         'validaciones
         PrimaryRatio = CSng(Lamein.Text)
         If PrimaryRatio <= 0 Then
@@ -162,7 +162,7 @@ Partial Public Class markov
         list2.Rows.Count = 1
     End Sub
 
-    Private Sub ProcessRetries(sender As Object, e As EventArgs)
+    Private Sub ProcessRetries(sender As Object, e As EventArgs) Handles NPbox.LostFocus
         'validaciones
         RetryCount = CInt(NPbox.Text)
         If chkUnendlich.Checked Then
@@ -195,11 +195,11 @@ Partial Public Class markov
         Button1.Text = LookupItem(169742)
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs)
+    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         BindObjects(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LookupItem(2540))
     End Sub
 
-    Private Sub ResetGridStyle(sender As Object, e As EventArgs)
+    Private Sub ResetGridStyle(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         WireObjects(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LookupItem(2540))
     End Sub
 

@@ -33,7 +33,7 @@ Partial Public Class markov
                 .Text = LookupItem(2650)
                 ' The help item is drawn two font units larger than the menu's default font,
                 ' keeping family, style and unit.
-                .Font = New Drawing.Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
+                .Font = New System.Drawing.Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
                 AddHandler m.Click, AddressOf HilfeAufrufen
             End With
 
@@ -63,7 +63,7 @@ Partial Public Class markov
 
     End Sub
 
-    Private Sub UpdateGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
         ' If the menu's source control matches neither name, both counts stay 0 and are still
         ' passed on. The cast below requires the source control to be a C1FlexGrid.
@@ -77,7 +77,7 @@ Partial Public Class markov
         SetHelperPosition(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub RefreshGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
         ' The same name matching as UpdateGridValues, but the counts go to SetHelperSize.
         If ContextMenuStrip1.SourceControl.Name = LookupItem(32454) Then
@@ -90,7 +90,7 @@ Partial Public Class markov
         SetHelperSize(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub HandleButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         ' Exceptions from moving the focus are ignored.
         Try
             lblProc1.Select()

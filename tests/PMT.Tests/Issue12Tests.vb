@@ -145,4 +145,33 @@ Public Class Issue12Tests
     End Sub
 
 
+    ' ---- markov ----
+
+    <Fact>
+    Public Sub MarkovTwoStationsNoBufferSaturated()
+        Dim f = Open(Of PMT.markov)(AddressOf Helpers.FlexGridHelpers.GetMarkov)
+        Try
+            Assert.True(f.chkUnendlich.Checked)
+            f.Ein1.Text = "1"
+            f.Ein2.Text = "2"
+            f.NPbox.Text = "0"
+            ' The designer's caption is neither of the button's two states; any change of the
+            ' inputs (here the option) resets it to "fill the table".
+            f.chkUnendlich.Checked = False
+            f.chkUnendlich.Checked = True
+            f.Button1.PerformClick()
+            f.Button1.PerformClick()
+            ' States: station 2 idle, both busy, station 1 blocked; a birth-death chain with
+            ' rates 1 up and 2 down: P = 4/7, 2/7, 1/7. Throughput (1 - P1) * mu2 = 6/7.
+            Dim p = DirectCast(Field(f, "EmissionMatrix"), Single(,))
+            Assert.Equal(4 / 7.0, p(1, 1), 4)
+            Assert.Equal(2 / 7.0, p(2, 1), 4)
+            Assert.Equal(1 / 7.0, p(3, 1), 4)
+            Assert.Equal(1 + 1 + 3 + 2, f.list2.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
 End Class
