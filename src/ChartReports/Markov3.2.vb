@@ -30,75 +30,75 @@ Partial Public Class Markov3
         ChartType = secondSize + 1
 
         '   Etiquetas y posiciones de los estados
-        StateIndex = 1
-        ' StateIndex counts states as they are labelled. State 1 is level pair (0,0). After
-        ' labelling, StateIndex holds the total, SelectedIndex*ChartType + 2*SelectedIndex +
+        StateCount = 1
+        ' StateCount counts states as they are labelled. State 1 is level pair (0,0). After
+        ' labelling, StateCount holds the total, SelectedIndex*ChartType + 2*SelectedIndex +
         ' 2*ChartType + 3. For example, entering 1 and 1 gives 2*2 + 4 + 4 + 3 = 15 states.
-        Labels(StateIndex) = GetObjectFromId(170154)
-        SetArrayItem(StateLevels, StateIndex, 1, 0)
-        SetArrayItem(StateLevels, StateIndex, 2, 0)
+        Labels(StateCount) = GetObjectFromId(170154)
+        SetArrayItem(StatePairs, StateCount, 1, 0)
+        SetArrayItem(StatePairs, StateCount, 2, 0)
         For k = 1 To ChartType
-            StateIndex = StateIndex + 1
-            Labels(StateIndex) = ConcatThreeStrings(GetObjectFromId(170144), FormatValue(k, GetObjectFromId(2254)), GetObjectFromId(5740))
-            SetArrayItem(StateLevels, StateIndex, 1, 0)
-            SetArrayItem(StateLevels, StateIndex, 2, k)
+            StateCount = StateCount + 1
+            Labels(StateCount) = ConcatThreeStrings(GetObjectFromId(170144), FormatValue(k, GetObjectFromId(2254)), GetObjectFromId(5740))
+            SetArrayItem(StatePairs, StateCount, 1, 0)
+            SetArrayItem(StatePairs, StateCount, 2, k)
         Next k
-        StateIndex = StateIndex + 1
-        Labels(StateIndex) = ConcatThreeStrings(GetObjectFromId(170144), FormatValue(ChartType + 1, GetObjectFromId(2254)), GetObjectFromId(5740))
-        SetArrayItem(StateLevels, StateIndex, 1, 0)
-        SetArrayItem(StateLevels, StateIndex, 2, ChartType + 1)
+        StateCount = StateCount + 1
+        Labels(StateCount) = ConcatThreeStrings(GetObjectFromId(170144), FormatValue(ChartType + 1, GetObjectFromId(2254)), GetObjectFromId(5740))
+        SetArrayItem(StatePairs, StateCount, 1, 0)
+        SetArrayItem(StatePairs, StateCount, 2, ChartType + 1)
 
         For k = 1 To SelectedIndex
-            StateIndex = StateIndex + 1
-            Labels(StateIndex) = ConcatThreeStrings(GetObjectFromId(54468), FormatValue(k, GetObjectFromId(2254)), GetObjectFromId(171138))
-            SetArrayItem(StateLevels, StateIndex, 1, k)
-            SetArrayItem(StateLevels, StateIndex, 2, 0)
+            StateCount = StateCount + 1
+            Labels(StateCount) = ConcatThreeStrings(GetObjectFromId(54468), FormatValue(k, GetObjectFromId(2254)), GetObjectFromId(171138))
+            SetArrayItem(StatePairs, StateCount, 1, k)
+            SetArrayItem(StatePairs, StateCount, 2, 0)
         Next k
 
         For k = 1 To SelectedIndex
             For m = 1 To ChartType
-                StateIndex = StateIndex + 1
-                Labels(StateIndex) = ConcatStringArray(New String() {GetObjectFromId(54468), FormatValue(k, GetObjectFromId(2254)), GetObjectFromId(5734), FormatValue(m, GetObjectFromId(2254)), GetObjectFromId(5740)})
-                SetArrayItem(StateLevels, StateIndex, 1, k)
-                SetArrayItem(StateLevels, StateIndex, 2, m)
+                StateCount = StateCount + 1
+                Labels(StateCount) = ConcatStringArray(New String() {GetObjectFromId(54468), FormatValue(k, GetObjectFromId(2254)), GetObjectFromId(5734), FormatValue(m, GetObjectFromId(2254)), GetObjectFromId(5740)})
+                SetArrayItem(StatePairs, StateCount, 1, k)
+                SetArrayItem(StatePairs, StateCount, 2, m)
             Next m
         Next k
 
         ' When SelectedIndex is 1 there is no pair below it here, so the loop is skipped.
         If SelectedIndex - 1 >= 1 Then
             For k = 1 To SelectedIndex - 1
-                StateIndex = StateIndex + 1
-                Labels(StateIndex) = ConcatStringArray(New String() {GetObjectFromId(54468), FormatValue(k, GetObjectFromId(2254)), GetObjectFromId(5734), FormatValue(ChartType + 1, GetObjectFromId(2254)), GetObjectFromId(5740)})
-                SetArrayItem(StateLevels, StateIndex, 1, k)
-                SetArrayItem(StateLevels, StateIndex, 2, ChartType + 1)
+                StateCount = StateCount + 1
+                Labels(StateCount) = ConcatStringArray(New String() {GetObjectFromId(54468), FormatValue(k, GetObjectFromId(2254)), GetObjectFromId(5734), FormatValue(ChartType + 1, GetObjectFromId(2254)), GetObjectFromId(5740)})
+                SetArrayItem(StatePairs, StateCount, 1, k)
+                SetArrayItem(StatePairs, StateCount, 2, ChartType + 1)
             Next k
         End If
-        StateIndex = StateIndex + 1
-        Labels(StateIndex) = ConcatStringArray(New String() {GetObjectFromId(54468), FormatValue(SelectedIndex, GetObjectFromId(2254)), GetObjectFromId(5734), FormatValue(ChartType + 1, GetObjectFromId(2254)), GetObjectFromId(5740)})
-        SetArrayItem(StateLevels, StateIndex, 1, SelectedIndex)
-        SetArrayItem(StateLevels, StateIndex, 2, ChartType + 1)
+        StateCount = StateCount + 1
+        Labels(StateCount) = ConcatStringArray(New String() {GetObjectFromId(54468), FormatValue(SelectedIndex, GetObjectFromId(2254)), GetObjectFromId(5734), FormatValue(ChartType + 1, GetObjectFromId(2254)), GetObjectFromId(5740)})
+        SetArrayItem(StatePairs, StateCount, 1, SelectedIndex)
+        SetArrayItem(StatePairs, StateCount, 2, ChartType + 1)
 
-        StateIndex = StateIndex + 1
-        Labels(StateIndex) = ConcatThreeStrings(GetObjectFromId(54468), FormatValue(SelectedIndex + 1, GetObjectFromId(2254)), GetObjectFromId(171138))
-        SetArrayItem(StateLevels, StateIndex, 1, SelectedIndex + 1)
-        SetArrayItem(StateLevels, StateIndex, 2, 0)
+        StateCount = StateCount + 1
+        Labels(StateCount) = ConcatThreeStrings(GetObjectFromId(54468), FormatValue(SelectedIndex + 1, GetObjectFromId(2254)), GetObjectFromId(171138))
+        SetArrayItem(StatePairs, StateCount, 1, SelectedIndex + 1)
+        SetArrayItem(StatePairs, StateCount, 2, 0)
         If ChartType - 1 >= 1 Then
             For k = 1 To ChartType - 1
-                StateIndex = StateIndex + 1
-                Labels(StateIndex) = ConcatStringArray(New String() {GetObjectFromId(54468), FormatValue(SelectedIndex + 1, GetObjectFromId(2254)), GetObjectFromId(5734), FormatValue(k, GetObjectFromId(2254)), GetObjectFromId(5740)})
-                SetArrayItem(StateLevels, StateIndex, 1, SelectedIndex + 1)
-                SetArrayItem(StateLevels, StateIndex, 2, k)
+                StateCount = StateCount + 1
+                Labels(StateCount) = ConcatStringArray(New String() {GetObjectFromId(54468), FormatValue(SelectedIndex + 1, GetObjectFromId(2254)), GetObjectFromId(5734), FormatValue(k, GetObjectFromId(2254)), GetObjectFromId(5740)})
+                SetArrayItem(StatePairs, StateCount, 1, SelectedIndex + 1)
+                SetArrayItem(StatePairs, StateCount, 2, k)
             Next k
         End If
-        StateIndex = StateIndex + 1
-        Labels(StateIndex) = ConcatStringArray(New String() {GetObjectFromId(54468), FormatValue(SelectedIndex + 1, GetObjectFromId(2254)), GetObjectFromId(5734), FormatValue(ChartType, GetObjectFromId(2254)), GetObjectFromId(5740)})
-        SetArrayItem(StateLevels, StateIndex, 1, SelectedIndex + 1)
-        SetArrayItem(StateLevels, StateIndex, 2, ChartType)
+        StateCount = StateCount + 1
+        Labels(StateCount) = ConcatStringArray(New String() {GetObjectFromId(54468), FormatValue(SelectedIndex + 1, GetObjectFromId(2254)), GetObjectFromId(5734), FormatValue(ChartType, GetObjectFromId(2254)), GetObjectFromId(5740)})
+        SetArrayItem(StatePairs, StateCount, 1, SelectedIndex + 1)
+        SetArrayItem(StatePairs, StateCount, 2, ChartType)
 
         '   Matriz de transición
         row = 1
         ' Rows are added in the same order the states were labelled, so row r is the equation for
-        ' state r. Columns come from CountMatches on the same level pairs stored in StateLevels,
+        ' state r. Columns come from CountMatches on the same level pairs stored in StatePairs,
         ' so labelling must finish before this block.
         col = CountMatches(0, 0)
         ' In every row the diagonal entry is minus the sum of the rates that state can leave by.
@@ -191,11 +191,11 @@ Partial Public Class Markov3
         SetMatrixItem(TransitionMatrix, row, col, MaxValue)
         ' The right-hand side has 1 only in the last position. This matches the normalising row
         ' written below.
-        SetMatrixItem(InitialProbabilities, StateIndex, 1, 1.0F)
+        SetMatrixItem(InitialProbabilities, StateCount, 1, 1.0F)
 
         '   Tamaño de la grilla
-        If StateIndex > 20 Then
-            SampleCount = StateIndex
+        If StateCount > 20 Then
+            SampleCount = StateCount
             SetRowCount(GetGridRows(GetGlsys(Me)), SampleCount + 1)
             SetColumnCount(GetGridColumns(GetGlsys(Me)), SampleCount + 2)
         Else
@@ -203,12 +203,12 @@ Partial Public Class Markov3
             SetRowCount(GetGridRows(GetGlsys(Me)), 21)
             SetColumnCount(GetGridColumns(GetGlsys(Me)), 22)
         End If
-        SetGridRow(GetGlsys(Me), StateIndex)
+        SetGridRow(GetGlsys(Me), StateCount)
 
         '   Fila de normalización
-        For k = 1 To StateIndex + 1
-            SetMatrixItem(TransitionMatrix, StateIndex, k, 1.0F)
-            SetGridCell(GetGlsys(Me), StateIndex, k, FormatValue(GetMatrixItem(TransitionMatrix, StateIndex, k), GetObjectFromId(31726)))
+        For k = 1 To StateCount + 1
+            SetMatrixItem(TransitionMatrix, StateCount, k, 1.0F)
+            SetGridCell(GetGlsys(Me), StateCount, k, FormatValue(GetMatrixItem(TransitionMatrix, StateCount, k), GetObjectFromId(31726)))
         Next k
 
         '   Encabezados

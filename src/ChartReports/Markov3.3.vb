@@ -16,11 +16,11 @@ Partial Public Class Markov3
     Dim ColumnValues As Single() = New Single(3) {}
     Dim CellData(,) As Object = New Object(65, 2) {}
 
-    Private Sub ConfigureGrid(ByVal Sender As Object, ByVal E As System.EventArgs)
+    Private Sub ConfigureGrid(ByVal Sender As Object, ByVal E As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         SetLateProperty(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGridValues(ByVal Sender As Object, ByVal E As System.EventArgs)
+    Private Sub RefreshGridValues(ByVal Sender As Object, ByVal E As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -34,7 +34,7 @@ Partial Public Class Markov3
         PrepareLateBoundIndex(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub UpdateGridRange(ByVal Sender As Object, ByVal E As System.EventArgs)
+    Private Sub UpdateGridRange(ByVal Sender As Object, ByVal E As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -119,13 +119,13 @@ Partial Public Class Markov3
         End With
     End Sub
 
-    Private Sub OnSaveFlexchartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveFlexchartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         Call FlexchartSpeichern()
     End Sub
-    Private Sub OnCopyFlexchartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyFlexchartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         Call FlexchartClipboard()
     End Sub
-    Private Sub OnPrintFlexchartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintFlexchartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         Call FlexchartDrucken()
     End Sub
 
@@ -139,12 +139,12 @@ Partial Public Class Markov3
         GT.Cols(1).Width = 0.36 * GT.ClientSize.Width
         GT = Nothing
     End Sub
-    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' The sender and arguments are unused, so Nothing is passed.
         OnResizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub OnFormInitialized(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnFormInitialized(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

@@ -35,7 +35,7 @@ Partial Public Class Markov3
         End If
     End Sub
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
         ' The button caption is the only state switch, so each branch must match exactly the
         ' caption the other branch sets.
         If CStr(GetButton1(Me).Text) = CStr(GetObjectFromId(169742)) Then

@@ -12,6 +12,8 @@ Partial Module UiDefaults
     ''' </summary>
     Public CurrentKey As String = ""
 
+    Public ActiveScreenName As String = ""
+
 End Module
 
 End Namespace

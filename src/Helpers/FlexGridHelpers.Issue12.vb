@@ -1,3 +1,5 @@
+Imports C1.Win.C1FlexGrid
+
 Namespace Helpers
 ''' <summary>
 ''' One-line helpers that the queueing and flow-line screens call and no piece held (issue 12).
@@ -189,6 +191,81 @@ Partial Module FlexGridHelpers
 
     Friend Sub ReleaseResource(ByVal target As Object)
         PMT.pomall.Zentrier(target)
+    End Sub
+
+    Friend Function ConcatStringArray(parts As Object) As Object
+        ' The argument must be a String array; an Object array holding strings fails the cast.
+        ' Nothing elements are treated as empty strings.
+        Return String.Concat(DirectCast(parts, String()))
+    End Function
+
+    Friend Function ConcatThreeStrings(first As Object, second As Object, third As Object) As Object
+        Return String.Concat(DirectCast(first, String), DirectCast(second, String), DirectCast(third, String))
+    End Function
+
+    Friend Function GetGridColumns(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Cols
+    End Function
+
+    Friend Sub SetRowCount(rows As Object, value As Integer)
+        ' FlexGrid row counts include the fixed rows, so one header row and ten data rows give a
+        ' count of 11.
+        DirectCast(rows, RowCollection).Count = value
+    End Sub
+
+    Friend Sub SetColumnCount(ByVal columns As Object, ByVal count As Integer)
+            ' Lowering the count removes columns from the right end along with their data.
+            DirectCast(columns, ColumnCollection).Count = count
+        End Sub
+
+    Friend Sub SetCellForeColor(ByVal style As Object, ByVal color As Color)
+            DirectCast(style, CellStyle).ForeColor = color
+        End Sub
+
+    Friend Sub SetCellBackColor(ByVal style As Object, ByVal color As Color)
+            DirectCast(style, CellStyle).BackColor = color
+        End Sub
+
+    Friend Sub SetGridCell(grid As Object, row As Integer, col As Integer, value As Object)
+        ' The row and col indexes count the fixed rows and columns too, so with one fixed row the
+        ' first data row is row 1.
+        DirectCast(grid, C1FlexGridBase).Item(row, col) = value
+    End Sub
+
+    Friend Sub SetIndexedValue(ByVal target As Object, ByVal index As Integer, ByVal value As Object)
+		Global.Helpers.FlexGridHelpers.ShowIndexError(target, index, value)
+	End Sub
+
+    Friend Function GetObjectFromId(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function getConstText(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Sub SetMatrixItem(ByVal matrix As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
+        matrix(row, col) = value
+    End Sub
+
+    Friend Function GetMatrixItem(ByVal matrix As Object, ByVal row As Integer, ByVal col As Integer) As Object
+        Return matrix(row, col)
+    End Function
+
+    Friend Sub SetArrayItem(ByVal matrix As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
+        matrix(row, col) = value
+    End Sub
+
+    Friend Sub SetErrorMessage(ByVal provider As Object, ByVal control As Object, ByVal message As Object)
+        DirectCast(provider, ErrorProvider).SetError(DirectCast(control, Control), CStr(message))
+    End Sub
+
+    Friend Function ParseInteger(ByVal text As Object) As Integer
+        Return CInt(text)
+    End Function
+
+    Friend Sub SetGridRow(ByVal grid As Object, ByVal row As Integer)
+        DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Row = row
     End Sub
 
 End Module

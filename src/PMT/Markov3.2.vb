@@ -25,7 +25,7 @@ Partial Class Markov3
     ''' If IsReady is False, the topic opens by ID; otherwise the same address as HilfeAufrufen
     ''' opens.
     ''' </summary>
-    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim webadresse As String
 
         If Helpers.FlexGridHelpers.IsReady = False Then
@@ -44,7 +44,7 @@ Partial Class Markov3
     ''' Enlarges or shrinks the fonts of both grids together, keeping each font's name, style and
     ''' unit.
     ''' </summary>
-    Private Sub HandleFontZoomKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleFontZoomKeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         Dim headerfont As Single
         Dim c As Char

@@ -5,7 +5,7 @@ Namespace PMT
     Partial Public Class Markov3
         Inherits Form
 
-        Private Sub ConfigureFormControls(sender As Object, e As EventArgs)
+        Private Sub ConfigureFormControls(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim c As Integer
             Dim g As Control
             Dim i As Double

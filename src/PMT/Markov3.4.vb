@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class Markov3
     Inherits System.Windows.Forms.Form
 
-    Dim StatePairs(,) As Object
+    Dim StatePairs(65, 2) As Object
 
     ''' <summary>
     ''' Clears fixed indexes 1 to 65, regardless of StateCount, so all three arrays must already be

@@ -6,7 +6,6 @@ Namespace PMT
     Partial Public Class Markov3
         Inherits Form
 
-        Private StateTable(,) As Object
 
         Private Sub CalculateTransitions()
             Dim a, b As Integer
@@ -16,7 +15,7 @@ Namespace PMT
                 List2.AddItem(Format(a, GetObjectFromId(2254)) & GetObjectFromId(171148) & Labels(a) & GetObjectFromId(169958) & Format(InitialProbabilities(a, 1), GetObjectFromId(31726)))
             Next
             ' The sums use slots 1 to 3, so RowValues and ColumnValues need an upper bound of at
-            ' least 3. Labels, StateTable and InitialProbabilities need rows up to StateCount.
+            ' least 3. Labels, StatePairs and InitialProbabilities need rows up to StateCount.
             RowValues(1) = 1
             RowValues(2) = 0
             RowValues(3) = 0
@@ -24,21 +23,21 @@ Namespace PMT
             ColumnValues(2) = 0
             ColumnValues(3) = 0
             For a = 1 To StateCount
-                If StateTable(a, 1) = GridRows + 2 Then
+                If StatePairs(a, 1) = GridRows + 2 Then
                     ColumnValues(1) = ColumnValues(1) + InitialProbabilities(a, 1)
                 End If
-                If StateTable(a, 2) = ColumnCount + 2 Then
+                If StatePairs(a, 2) = ColumnCount + 2 Then
                     ColumnValues(2) = ColumnValues(2) + InitialProbabilities(a, 1)
                 End If
                 ' A first entry of GridRows + 1 adds to the first column sum only when the second
                 ' entry is ColumnCount + 2. A first entry of GridRows + 2 adds regardless.
-                If StateTable(a, 1) = GridRows + 1 And StateTable(a, 2) = ColumnCount + 2 Then
+                If StatePairs(a, 1) = GridRows + 1 And StatePairs(a, 2) = ColumnCount + 2 Then
                     ColumnValues(1) = ColumnValues(1) + InitialProbabilities(a, 1)
                 End If
                 ' These are probability-weighted means of the two table entries. Two states with
                 ' entries 1 and 3, each at 0.5, give 2.
-                RowValues(2) = RowValues(2) + StateTable(a, 1) * InitialProbabilities(a, 1)
-                RowValues(3) = RowValues(3) + StateTable(a, 2) * InitialProbabilities(a, 1)
+                RowValues(2) = RowValues(2) + StatePairs(a, 1) * InitialProbabilities(a, 1)
+                RowValues(3) = RowValues(3) + StatePairs(a, 2) * InitialProbabilities(a, 1)
             Next
             List2.AddItem(ResourceKeys.CellText.ColumnSummaryText & GetObjectFromId(2656))
             List2.AddItem(GetObjectFromId(171162) & Format(ColumnValues(1), GetObjectFromId(31726)))
@@ -82,7 +81,7 @@ Namespace PMT
                 i(1) = 3
                 j(1) = RowValues(3)
                 With sr
-                    .ChartType = ChartType.Column
+                    .ChartType = C1.Chart.ChartType.Column
                     .SetData(i, j)
                     .Style.StrokeColor = Color.OrangeRed
                     .Style.FillColor = Color.OrangeRed
@@ -107,7 +106,7 @@ Namespace PMT
             End With
         End Sub
 
-        Private Sub OnReadMinValue(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnReadMinValue(ByVal sender As Object, ByVal e As EventArgs) Handles InputBox1.LostFocus
             ' Text that is not numeric makes Single.Parse throw, so nothing below runs.
             MaxValue = Single.Parse(Ein1.Text)
             If MaxValue <= 0 Then
@@ -121,7 +120,7 @@ Namespace PMT
             Button1.Text = GetObjectFromId(169742)
         End Sub
 
-        Private Sub OnReadMaxValue(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnReadMaxValue(ByVal sender As Object, ByVal e As EventArgs) Handles InputBox2.LostFocus
             MaxValue2 = Single.Parse(Ein2.Text)
             If MaxValue2 <= 0 Then
                 MsgBox(GetObjectFromId(170300), MsgBoxStyle.Critical)
@@ -133,7 +132,7 @@ Namespace PMT
             Button1.Text = GetObjectFromId(169742)
         End Sub
 
-        Private Sub OnReadScaleValue(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnReadScaleValue(ByVal sender As Object, ByVal e As EventArgs) Handles InputBox3.LostFocus
             Scale = Single.Parse(Ein3.Text)
             If Scale <= 0 Then
                 MsgBox(GetObjectFromId(170300), MsgBoxStyle.Critical)
@@ -145,7 +144,7 @@ Namespace PMT
             Button1.Text = GetObjectFromId(169742)
         End Sub
 
-        Private Sub OnReadIndices(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnReadIndices(ByVal sender As Object, ByVal e As EventArgs) Handles NPbox2.LostFocus
             GridRows = Integer.Parse(NPbox2.Text)
             ColumnCount = Integer.Parse(NPBox3.Text)
             ' A negative row index is raised to 0 before the upper-limit check.
@@ -164,7 +163,7 @@ Namespace PMT
             Button1.Text = GetObjectFromId(169742)
         End Sub
 
-        Private Sub OnValidateIndices(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnValidateIndices(ByVal sender As Object, ByVal e As EventArgs) Handles NPBox3.LostFocus
             ' Both boxes are parsed here, so text that is not a number in either box throws.
             GridRows = Integer.Parse(NPbox2.Text)
             ColumnCount = Integer.Parse(NPBox3.Text)
@@ -181,7 +180,7 @@ Namespace PMT
             Button1.Text = GetObjectFromId(169742)
         End Sub
 
-        Private Sub OnGridLoaded(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnGridLoaded(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
             InvokeAssign(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetObjectFromId(2540))
         End Sub
     End Class

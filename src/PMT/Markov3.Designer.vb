@@ -55,24 +55,12 @@ Partial Class Markov3
     Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
     Private SampleCount As Integer
-    Private TransitionMatrix As Single(,)
-    Private InitialProbabilities As Single(,)
-    Private Mode As Integer
-    Private StateCount As Integer
-    Private FirstCharCode As Integer
-    Private Iterations As Integer
     Private StartIndex As Integer
     Private EndIndex As Integer
-    Private Labels As String()
     Private MinValue As Single
     Private MaxValue As Single
     Private MaxValue2 As Single
     Private Scale As Single
-    Private GridRows As Integer
-    Private ColumnCount As Integer
-    Private WeightMatrix As Single(,)
-    Private RowValues As Single()
-    Private ColumnValues As Single()
     Private TableValues As Object(,)
     Private SelectedIndex As Integer
     Private ChartType As Integer

@@ -174,4 +174,42 @@ Public Class Issue12Tests
     End Sub
 
 
+    ' ---- Markov3 ----
+
+    <Fact>
+    Public Sub Markov3ThreeStationsNoBuffers()
+        Dim f = Open(Of PMT.Markov3)(AddressOf Helpers.FlexGridHelpers.GetMarkov3)
+        Try
+            f.InputBox1.Text = "1"
+            f.InputBox2.Text = "1"
+            f.InputBox3.Text = "1"
+            f.NPbox2.Text = "0"
+            f.NPBox3.Text = "0"
+            ' Leaving an input box resets the button to its first step (fill the table).
+            f.Activate()
+            f.InputBox1.Focus()
+            Application.DoEvents()
+            f.InputBox2.Focus()
+            Application.DoEvents()
+            f.Button1.PerformClick()
+            f.Button1.PerformClick()
+            ' Saturated line of three exponential stations (rate 1), no buffers: 8 states,
+            ' throughput 22/39 (the rate of station 3 times the share of time it is busy).
+            Dim n = CInt(Field(f, "StateCount"))
+            Dim p = DirectCast(Field(f, "InitialProbabilities"), Single(,))
+            Dim pairs = DirectCast(Field(f, "StatePairs"), Object(,))
+            Dim sum As Double = 0, idle3 As Double = 0
+            For a = 1 To n
+                sum += p(a, 1)
+                If CInt(pairs(a, 2)) = 0 Then idle3 += p(a, 1)
+            Next
+            Assert.Equal(8, n)
+            Assert.Equal(1.0, sum, 4)
+            Assert.Equal(22 / 39.0, 1 - idle3, 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
 End Class
