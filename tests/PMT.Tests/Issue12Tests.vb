@@ -1,0 +1,215 @@
+Imports System.Reflection
+Imports C1.Win.C1FlexGrid
+
+' Queueing and flow-line modules (issue 12): each opens through its launcher getter and is run
+' through its own buttons and option handlers.
+Public Class Issue12Tests
+
+    Private Shared Function Field(f As Object, name As String) As Object
+        Return f.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+    End Function
+
+    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ' ---- Warte ----
+
+    Private Shared Sub WarteInput(f As PMT.Warte, lambda As String, mu As String, c As String, n As String)
+        f.meblambda.Text = lambda
+        f.mebmue.Text = mu
+        f.ServerCount.Text = c
+        f.MaximalCustomerCount.Text = n
+    End Sub
+
+    <Fact>
+    Public Sub WarteMM1GivesQueueMeasuresAndGeometricChart()
+        Dim f = Open(Of PMT.Warte)(AddressOf Helpers.FlexGridHelpers.GetWarte)
+        Try
+            f.Option2.Checked = True
+            WarteInput(f, "2", "4", "1", "10")
+            f.Button1.PerformClick()
+            ' rho = 0.5: L = 1, Lq = 0.5, W = 0.5, Wq = 0.25, P0 = 0.5.
+            Assert.Equal(1.0F, CSng(Field(f, "_deltaTotal")), 4)
+            Assert.Equal(0.5F, CSng(Field(f, "_difference")), 4)
+            Assert.Equal(0.5F, CSng(Field(f, "_normalizedValue")), 4)
+            Assert.Equal(0.25F, CSng(Field(f, "_averageValue")), 4)
+            Dim y = f.FlexChart1.Series(0).GetValues(0)
+            Assert.Equal(0.5, y(0), 4)
+            Assert.Equal(0.25, y(1), 4)
+            Assert.Equal(0.125, y(2), 4)
+            Assert.Equal(2, f.FlexGrid1.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WarteMMcAndMG1()
+        Dim f = Open(Of PMT.Warte)(AddressOf Helpers.FlexGridHelpers.GetWarte)
+        Try
+            ' M/M/2, lambda 2, mu 2 (a = 1): P0 = 1/3, Lq = 1/3, L = 4/3.
+            f.Option3.Checked = True
+            Assert.True(f.ServerCount.Enabled)
+            WarteInput(f, "2", "2", "2", "10")
+            f.Button1.PerformClick()
+            Assert.Equal(1 / 3.0F, CSng(Field(f, "_accumulator")), 4)
+            Assert.Equal(1 / 3.0F, CSng(Field(f, "_difference")), 4)
+            Assert.Equal(4 / 3.0F, CSng(Field(f, "_deltaTotal")), 4)
+            ' M/G/1 (M/D/1: variance 0), lambda 2, mu 4: L = 0.75, Lq = 0.25.
+            f.Option4.Checked = True
+            Assert.True(f.mebvart.Enabled)
+            Assert.False(f.FlexChart1.Visible)
+            WarteInput(f, "2", "4", "1", "10")
+            f.mebvart.Text = "0"
+            f.Button1.PerformClick()
+            Assert.Equal(0.75F, CSng(Field(f, "_deltaTotal")), 4)
+            Assert.Equal(0.25F, CSng(Field(f, "_difference")), 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' ---- MaschRep ----
+
+    <Fact>
+    Public Sub MaschRepFiveMachinesOneRepairman()
+        Dim f = Open(Of PMT.MaschRep)(AddressOf Helpers.FlexGridHelpers.GetMachineReport)
+        Try
+            ' Repair time 2, running time 10 (r = 0.2), 5 machines, 1 repairman: unnormalised
+            ' P(n) = 1, 1, 0.8, 0.48, 0.192, 0.0384 (sum 3.5104), so P0 = 0.28487, L = 5/3.5104.
+            f.Ein1.Text = "2"
+            f.Ein2.Text = "10"
+            f.Ein3.Text = "5"
+            f.Ein4.Text = "1"
+            f.Button1.PerformClick()
+            Assert.Equal(10, f.list2.Rows.Count)
+            Assert.Equal(Format(1 / 3.5104, "0.0000"), CStr(f.list2(1, 1)))
+            Assert.Equal(Format(5 / 3.5104, "0.0000"), CStr(f.list2(2, 1)))
+            Assert.Equal(Format(2.4896 / 3.5104, "0.0000"), CStr(f.list2(3, 1)))
+            ' Throughput of the repair shop = (N - L)/running time = (1 - P0)/repair time.
+            Assert.Equal(Format((1 - 1 / 3.5104) / 2, "0.0000"), CStr(f.list2(5, 1)))
+            Assert.Equal(Format(1 - 1 / 3.5104, "0.0000"), CStr(f.list2(8, 1)))
+            Dim y = f.FlexChart1.Series(0).GetValues(0)
+            Assert.Equal(6, y.Length)
+            Assert.Equal(0.0384 / 3.5104, y(5), 5)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MaschRepTwoRepairmenShareTheQueue()
+        Dim f = Open(Of PMT.MaschRep)(AddressOf Helpers.FlexGridHelpers.GetMachineReport)
+        Try
+            ' 3 machines, 2 repairmen, r = 1: unnormalised P = 1, 3, 3, 1.5 (state 3 waits: 3*1/2).
+            f.Ein1.Text = "1"
+            f.Ein2.Text = "1"
+            f.Ein3.Text = "3"
+            f.Ein4.Text = "2"
+            f.Button1.PerformClick()
+            Assert.Equal(Format(1 / 8.5, "0.0000"), CStr(f.list2(1, 1)))
+            Assert.Equal(Format((3 + 6 + 4.5) / 8.5, "0.0000"), CStr(f.list2(2, 1)))
+            Assert.Equal(Format(1.5 / 8.5, "0.0000"), CStr(f.list2(3, 1)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' ---- Trasub1 ----
+
+    <Fact>
+    Public Sub Trasub1FillsTheTransitionTableThenSolvesIt()
+        Dim f = Open(Of PMT.Trasub1)(AddressOf Helpers.FlexGridHelpers.GetTrasub)
+        Try
+            Assert.True(f.radVereinfacht.Checked)
+            f.Button1.PerformClick()
+            ' Buffer 0: four states (both blocks of one level each).
+            Assert.Equal(4, CInt(Field(f, "_columnCount2")))
+            f.Button1.PerformClick()
+            Dim a = DirectCast(Field(f, "_augmented"), Single(,))
+            Dim sum As Double = 0
+            For i = 1 To 4
+                Assert.True(a(i, 1) >= 0)
+                sum += a(i, 1)
+            Next
+            Assert.Equal(1.0, sum, 4)
+            Assert.Equal(1 + 1 + 4 + 1, f.list2.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+    ' ---- markov ----
+
+    <Fact>
+    Public Sub MarkovTwoStationsNoBufferSaturated()
+        Dim f = Open(Of PMT.markov)(AddressOf Helpers.FlexGridHelpers.GetMarkov)
+        Try
+            Assert.True(f.chkUnendlich.Checked)
+            f.Ein1.Text = "1"
+            f.Ein2.Text = "2"
+            f.NPbox.Text = "0"
+            ' The designer's caption is neither of the button's two states; any change of the
+            ' inputs (here the option) resets it to "fill the table".
+            f.chkUnendlich.Checked = False
+            f.chkUnendlich.Checked = True
+            f.Button1.PerformClick()
+            f.Button1.PerformClick()
+            ' States: station 2 idle, both busy, station 1 blocked; a birth-death chain with
+            ' rates 1 up and 2 down: P = 4/7, 2/7, 1/7. Throughput (1 - P1) * mu2 = 6/7.
+            Dim p = DirectCast(Field(f, "EmissionMatrix"), Single(,))
+            Assert.Equal(4 / 7.0, p(1, 1), 4)
+            Assert.Equal(2 / 7.0, p(2, 1), 4)
+            Assert.Equal(1 / 7.0, p(3, 1), 4)
+            Assert.Equal(1 + 1 + 3 + 2, f.list2.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+    ' ---- Markov3 ----
+
+    <Fact>
+    Public Sub Markov3ThreeStationsNoBuffers()
+        Dim f = Open(Of PMT.Markov3)(AddressOf Helpers.FlexGridHelpers.GetMarkov3)
+        Try
+            f.InputBox1.Text = "1"
+            f.InputBox2.Text = "1"
+            f.InputBox3.Text = "1"
+            f.NPbox2.Text = "0"
+            f.NPBox3.Text = "0"
+            ' Leaving an input box resets the button to its first step (fill the table).
+            f.Activate()
+            f.InputBox1.Focus()
+            Application.DoEvents()
+            f.InputBox2.Focus()
+            Application.DoEvents()
+            f.Button1.PerformClick()
+            f.Button1.PerformClick()
+            ' Saturated line of three exponential stations (rate 1), no buffers: 8 states,
+            ' throughput 22/39 (the rate of station 3 times the share of time it is busy).
+            Dim n = CInt(Field(f, "StateCount"))
+            Dim p = DirectCast(Field(f, "InitialProbabilities"), Single(,))
+            Dim pairs = DirectCast(Field(f, "StatePairs"), Object(,))
+            Dim sum As Double = 0, idle3 As Double = 0
+            For a = 1 To n
+                sum += p(a, 1)
+                If CInt(pairs(a, 2)) = 0 Then idle3 += p(a, 1)
+            Next
+            Assert.Equal(8, n)
+            Assert.Equal(1.0, sum, 4)
+            Assert.Equal(22 / 39.0, 1 - idle3, 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+End Class
