@@ -21,31 +21,31 @@ Partial Public Class POMGantt
     ''' when curDate is before baseDate.
     ''' </summary>
     Public Function GetPeriodFromDate(ByVal baseDate As Date, ByVal curDate As Date) As Double
-        Select Case Defaults.ChartStore.Unit
+        Select Case Defaults.ChartStore.UnitsStore
             Case GanttProperties.DateUnits.Weeks
-                Return DateDiff(LookupText(56196), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 604800
+                Return DateDiff(CStr(LookupText(56196)), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 604800
 
             Case GanttProperties.DateUnits.Days
-                Return DateDiff(LookupText(56196), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 86400
+                Return DateDiff(CStr(LookupText(56196)), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 86400
 
             Case GanttProperties.DateUnits.Hours
-                Return DateDiff(LookupText(56196), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 3600
+                Return DateDiff(CStr(LookupText(56196)), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 3600
 
             Case GanttProperties.DateUnits.Minutes
-                Return DateDiff(LookupText(56196), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 60
+                Return DateDiff(CStr(LookupText(56196)), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 60
 
             ' A month counts as 31 days (2678400 = 31 × 86400) and a year as 365 days (31536000).
             Case GanttProperties.DateUnits.Month
-                Return DateDiff(LookupText(56196), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 2678400
+                Return DateDiff(CStr(LookupText(56196)), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 2678400
 
             Case GanttProperties.DateUnits.Seconds
-                Return DateDiff(LookupText(56196), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+                Return DateDiff(CStr(LookupText(56196)), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
 
             Case GanttProperties.DateUnits.Years
-                Return DateDiff(LookupText(56196), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 31536000
+                Return DateDiff(CStr(LookupText(56196)), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 31536000
 
             Case Else
-                Return DateDiff(LookupText(56196), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 86400
+                Return DateDiff(CStr(LookupText(56196)), baseDate, curDate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 86400
         End Select
     End Function
 
@@ -54,17 +54,15 @@ Partial Public Class POMGantt
 #Region "Invalidate"
 
     Public Overrides Sub Refresh()
-        ' Exceptions from RedrawChart are discarded, so Refresh never throws to its caller.
+        ' Exceptions from RenderEntireCanvas are discarded, so Refresh never throws to its caller.
         Try
-            RedrawChart()
+            RenderEntireCanvas()
         Catch ex As Exception
         End Try
     End Sub
 
 #End Region
 
-    Private _jobs As Collection
-    Private _connectorItems As Collection
 
 #Region "Defaults (TimeLine, FlexGrid)"
 #End Region
@@ -79,7 +77,7 @@ Partial Public Class POMGantt
 
         ' Alt is left out here because Alt plus drag starts the selection rectangle in
         ' HandleMouseMove. And evaluates every operand, so Defaults must be set.
-        If clickedOperation Is Nothing And Defaults.Chart.ResourceHighlighting.Mode <> GanttProperties.ResourceHighlightingModes.None And Not ((ModifierKeys And Keys.Alt) = Keys.Alt) Then
+        If clickedOperation Is Nothing And Defaults.Chart.ResourceHighlighting.Mode <> GanttProperties.ResourceHighlightingModes.NoHighlighting And Not ((ModifierKeys And Keys.Alt) = Keys.Alt) Then
             If e.X > _canvasInfo.ChartArea.Left And Defaults.Chart.ResourceHighlighting.CaptionAreaOnly Then
                 Return
             End If
@@ -116,7 +114,7 @@ Partial Public Class POMGantt
                 _connectorItems.Remove(clickedResource.Key)
             End If
 
-            RedrawChart()
+            RenderEntireCanvas()
         End If
     End Sub
 #End Region
@@ -226,23 +224,14 @@ Partial Public Class POMGantt
     Private Sub HandleMouseDoubleClick(ByVal sender As Object, ByVal e As MouseEventArgs)
         ' Either event can carry Nothing when nothing lies under the pointer.
         If e.X <= _canvasInfo.ChartArea.Left Then
-            RaiseEvent ResourceDoubleClick(GetResourceFromPosition(e.Y), e)
+            RaiseEvent ResourceDblClick(GetResourceFromPosition(e.Y), e)
         Else
-            RaiseEvent OperationDoubleClick(GetOperationFromPosition(e.X, e.Y), e)
+            RaiseEvent OperationDblClick(GetOperationFromPosition(e.X, e.Y), e)
         End If
     End Sub
 #End Region
 
 #End Region
 
-    Private DraggedOperation As Operation
-    Private _dragType As DragTypes
-    Private _canvasInfo As CanvasInfo
-    Private ViewportSize As Size
-    Private VisibleBounds As Rectangle
-    Private _dragEdge As GanttHitArea
-    Private HoveredResource As Resource
-    Private DraggedResource As Resource
-    Private _isScrolling As Boolean
 End Class
 End Namespace

@@ -8,26 +8,13 @@ Partial Public Class POMGantt
     Inherits UserControl
 
 #Region "Events & Declarations"
-    Public Event OnZoom As OnZoomEventHandler
-    Public Event ValidateOperationPosition As ValidateOperationPositionEventHandler
 #End Region
 
 #Region "Fields & Properties"
-    Private _operations As Collection
 
     'Resources displayed in screen
-    Friend MinDate As Double
 
-    Private _cachedPeriodWidth As Double
-    Private PreviousEnd As Double
 
-    Private _graphicsBuffer As BufferedGraphics
-    Private _dragStartPeriod As Single
-    Private _selectedResource As Resource
-    Private _firstResource As Integer
-    Private ViewStart As Double
-    Private ChartHeight As Double
-    Private _isDragging As Boolean
 
 #End Region
 
@@ -401,7 +388,7 @@ Partial Public Class POMGantt
     Private Sub HandleScrollChange(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
         ' The scroll position is taken as the new StartDate period.
         Me.StartDate = e.NewValue
-        IncrementalPeriod()
+        RenderEntireCanvas()
     End Sub
 
 End Class

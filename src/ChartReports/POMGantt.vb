@@ -3,9 +3,6 @@ Partial Public Class POMGantt
     Inherits System.Windows.Forms.UserControl
 
 #Region " ResourceProperties "
-    Private _resources As Collection
-    Friend VisibleResources As Collection
-    Public Defaults As GanttProperties
 
 #End Region
 
@@ -117,7 +114,7 @@ Partial Public Class POMGantt
                             ResourceInfo = CType(GetResourceStyle(R), GanttProperties.ResourceProperties)
                             LoadStep = GetResourceMajorTickStep(ResourceInfo)
                         Else
-                            ResourceInfo = Defaults.ResourceStore
+                            ResourceInfo = Defaults.m_Resource
                         End If
                         Info.Canvas.DrawString(GetResourceCaption(R), GetResourceLabelFont(ResourceInfo), ResourceInfo.LabelBrushStore, Info.ChartArea.Left - Defaults.ChartStore.TickLengthYStore - Defaults.ChartStore.TickLabelSpacingStore - GetResourceScaleWidth(Info), GetResourceRectangle(R).Top + GetResourceRectangle(R).Height / 2, GetResourceLabelFormat(ResourceInfo))
                         If GetResourceViewType(R) = Resource.ViewTypes.Loads Then
@@ -126,19 +123,19 @@ Partial Public Class POMGantt
                             ' and the loops end. For example, an inner height of 100, MaximumLoad
                             ' 50 and LoadStep 10 give StepY 20, which makes six ticks from the
                             ' bottom up.
-                            StepY = GetResourceInnerRectangle(R).Height / (R.MaximumLoad / LoadStep)
+                            StepY = GetResourceInnerRectangle(R).Height / (R._maxValue / LoadStep)
                             Do While Y >= GetResourceInnerRectangle(R).Top
                                 Info.Canvas.DrawLine(Pens.Black, Info.ChartArea.Left - Defaults.ChartStore.TickLengthYStore * 0.5F, Y, Info.ChartArea.Left, Y)
                                 Y -= StepY
                             Loop
                             Y = GetResourceInnerRectangle(R).Bottom
-                            StepY = GetResourceInnerRectangle(R).Height / (R.MaximumLoad / LoadStep)
+                            StepY = GetResourceInnerRectangle(R).Height / (R._maxValue / LoadStep)
                             LoadValue = 0
                             ' Labels run from 0 up to MaximumLoad in LoadStep increments, one per
                             ' tick.
-                            Do While LoadValue <= R.MaximumLoad
+                            Do While LoadValue <= R._maxValue
                                 Info.Canvas.DrawLine(Pens.Black, Info.ChartArea.Left - Defaults.ChartStore.TickLengthYStore * 0.5F, Y, Info.ChartArea.Left, Y)
-                                Info.Canvas.DrawString(GetResourceLabel(R, ResourceInfo.LoadFormatText, LoadValue, R.MaximumLoad), GetResourceLoadLabelFont(ResourceInfo), ResourceInfo.LoadLabelBrushStore, Info.ChartArea.Left - Defaults.ChartStore.TickLengthYStore * 0.5F - Defaults.ChartStore.TickLabelSpacingStore, Y, GetResourceLoadLabelFormat(ResourceInfo))
+                                Info.Canvas.DrawString(GetResourceLabel(R, ResourceInfo.LoadFormatText, LoadValue, R._maxValue), GetResourceLoadLabelFont(ResourceInfo), ResourceInfo.LoadLabelBrushStore, Info.ChartArea.Left - Defaults.ChartStore.TickLengthYStore * 0.5F - Defaults.ChartStore.TickLabelSpacingStore, Y, GetResourceLoadLabelFormat(ResourceInfo))
                                 Y -= StepY
                                 LoadValue += LoadStep
                             Loop
@@ -199,7 +196,6 @@ Partial Public Class POMGantt
 
 #Region " OnDrawContents "
 
-    Private _cursor As ResourceCursor
 #End Region
 
 

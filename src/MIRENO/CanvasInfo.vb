@@ -110,7 +110,7 @@ Namespace PMT
 
                     ' Rows in Fixed mode add to the fixed total. Every other mode adds to the
                     ' relative total.
-                    If resProperties.Height.Mode = GanttProperties.HeightModes.Fixed Then
+                    If resProperties.Height.Mode = GanttProperties.HeightModes.Absolute Then
                         _totalResourceHeight += resProperties.Height.Value
                     Else
                         _totalRowHeight += resProperties.Height.Value
@@ -200,7 +200,7 @@ Namespace PMT
                     r = parent.VisibleResources.Item(i)
 
                     If r.Style Is Nothing Then
-                        _labelWidthY = Math.Max(_labelWidthY, g.MeasureString(r.Caption, parent.Defaults.ResourceStore.LabelFont).Width)
+                        _labelWidthY = Math.Max(_labelWidthY, g.MeasureString(r.Caption, parent.Defaults.m_Resource.LabelFont).Width)
                     Else
                         _labelWidthY = Math.Max(_labelWidthY, g.MeasureString(r.Caption, r.Style.LabelFont).Width)
                     End If
@@ -214,7 +214,7 @@ Namespace PMT
 
                         ' Only resources in Loads view widen the scale. The added width is the
                         ' load label plus the tick spacing and the Y tick length.
-                        scaleWidth = Math.Max(scaleWidth, g.MeasureString(parent.GetResourceLabel(r, resProperties.LoadFormatText, r.LoadValue, r.LoadValue), parent.Defaults.ChartStore.CaptionFontYStore).Width _
+                        scaleWidth = Math.Max(scaleWidth, g.MeasureString(parent.GetResourceLabel(r, resProperties.LoadFormatText, r._maxValue, r._maxValue), parent.Defaults.ChartStore.CaptionFontYStore).Width _
                                       + parent.Defaults.Chart.TickLabelSpacing _
                                       + parent.Defaults.Chart.TickLengthY)
                     End If

@@ -5,21 +5,10 @@ Partial Public Class POMGantt
     Inherits UserControl
 
 #Region "Events Declaration"
-    ''' <summary>
-    ''' Occured on the formating of a label that is not formated to be displayed
-    ''' </summary>
-    ''' <remarks>You can take any predefined and use it as format to personalize the string to display</remarks>
-    Public Event FormatLabel As FormatLabelEventHandler
-    ''' <summary>
-    ''' Occured on formating the last label to display in the load section
-    ''' </summary>
-    ''' <remarks>You can personalize the last load label to display as you want</remarks>
-    Public Event FormatLoadLabel As FormatLoadLabelEventHandler
 #End Region
 
 
 #Region "Private Declarations"
-    Private _cachedPeriodWidth As Double
 #End Region
 
 #Region "Get Position / Period-Date"
@@ -50,7 +39,7 @@ Partial Public Class POMGantt
     ''' <returns>A string with the new representation of the date-time</returns>
     Public Function GetLabel(ByVal curDate As Double, ByVal tickType As GanttProperties.TickTypes) As String
         Dim label As String, step_ As String
-        If tickType = GanttProperties.TickTypes.MinorTick Then
+        If tickType = GanttProperties.TickTypes.Minor Then
             step_ = CType(GetChartMinorTickStep(GetChartProperties(Defaults)), GanttProperties.TickStep).DateFormatText
         Else
             step_ = CType(GetChartMajorTickStep(GetChartProperties(Defaults)), GanttProperties.TickStep).DateFormatText

@@ -8,8 +8,6 @@ Partial Public Class POMGantt
 #Region " Component Designer generated code "
 
 	'Required by the Control object
-	Private _components As System.ComponentModel.IContainer
-	Friend Shared CachedLicense As System.ComponentModel.License
 
 #End Region
 
@@ -31,7 +29,7 @@ Partial Public Class POMGantt
 			currentResource = CType(_resources(resourceIndex), Resource)
 			' Filling forward stops at the first fixed resource or at the end of the 1-based
 			' collection.
-			If currentResource.IsFixed Then Exit Do
+			If currentResource.Fixed Then Exit Do
 			' Collection.Add fails on a duplicate key, so no resource may be added twice.
 			VisibleResources.Add(currentResource, currentResource.Key)
 			resourceIndex = resourceIndex + 1
@@ -51,7 +49,7 @@ Partial Public Class POMGantt
 			currentResource = CType(_resources(_firstResource), Resource)
 			VisibleResources.Add(currentResource, currentResource.Key, 1)
 		Loop
-		With vsAlpha02
+		With vsbGantt
 			' LargeChange is a fifth of the visible rows, rounded up: 7 visible rows give 2.
 			largeChange = CInt(Math.Ceiling(VisibleResources.Count * 0.2))
 			.Minimum = 1
@@ -125,10 +123,10 @@ Partial Public Class POMGantt
 		If sizeFactor <= 0 Then Exit Sub
 
 		Defaults.Chart.AdjustFontSizes(sizeFactor)
-		Defaults.DefaultResource.AdjustFontSizes(sizeFactor)
+		Defaults.Resource.AdjustFontSizes(sizeFactor)
 		Defaults.InvalidOperation.AdjustFontSizes(sizeFactor)
 		Defaults.MovingOperation.AdjustFontSizes(sizeFactor)
-		Defaults.DefaultOperation.AdjustFontSizes(sizeFactor)
+		Defaults.Operation.AdjustFontSizes(sizeFactor)
 
 		For i = 1 To _resources.Count
 			currentResource = CType(_resources(i), Resource)
@@ -164,21 +162,21 @@ Partial Public Class POMGantt
 
 		' A blank or whitespace key, or the current one, keeps the resource; it is removed from
 		' the old one before being added to the new one.
-		If newRessource <> selectedOperation.ResourceKey And Len(newRessource) > 0 Then
-			operationResource = CType(_resources(selectedOperation.ResourceKey), Resource)
+		If newRessource <> selectedOperation.Resource And Len(newRessource) > 0 Then
+			operationResource = CType(_resources(selectedOperation.Resource), Resource)
 			operationResource.RemoveOperation(operationKey)
 			' add operation to different resource
 			CType(_resources(newRessource), Resource).AddOperation(selectedOperation)
-			selectedOperation.ResourceKey = newRessource
+			selectedOperation.Resource = newRessource
 		Else
-			operationResource = CType(_resources(selectedOperation.ResourceKey), Resource)
+			operationResource = CType(_resources(selectedOperation.Resource), Resource)
 		End If
 
-		If Not Double.IsNaN(newStartPeriod) Then selectedOperation.StartPeriod = newStartPeriod
+		If Not Double.IsNaN(newStartPeriod) Then selectedOperation.StartDate = newStartPeriod
 		selectedOperation.CalculateNonProductiveSpans(operationResource)
 
 		If redrawChart Then
-			UpdateChart()
+			RenderEntireCanvas()
 		End If
 	End Sub
 
@@ -224,7 +222,7 @@ Partial Public Class POMGantt
 		MyBase.Dispose(disposing)
 	End Sub
 
-	Public Sub InvalidateOperation(ByVal thisOperation As Operation)
+	Public Overloads Sub InvalidateOperation(ByVal thisOperation As Operation)
 		InvalidateOperation(thisOperation, CType(Nothing, GanttProperties.OperationProperties))
 	End Sub
 

@@ -8,47 +8,14 @@ Partial Public Class POMGantt
 
 #Region " Private data members "
 
-    Dim _operations As Collection
-    Dim _jobs As Collection
     'Holds the last index used to create a resource.
-    Dim _resourceCounter As Integer
-    Dim _resources As Collection
-    Friend VisibleResources As Collection
-    Private _connectorItems As Collection
-    Dim _minimumWidth As Single
-    Friend MinDate As Double
-    Friend EndPeriod As Double
-    Dim PreviousEnd As Double
 
-    Public Defaults As GanttProperties
 
-    Dim HoveredOperation As Operation
-    Dim HoveredJob As Job
-    Dim DraggedOperation As Operation
 
-    Dim _dragType As DragTypes
 
-    Dim _bufferContext As BufferedGraphicsContext
 
-    Private _canvasInfo As CanvasInfo
-    Private ViewportSize As System.Drawing.Size
-    Private VisibleBounds As System.Drawing.Rectangle
-    Private _firstResource As Integer
 
-    Private _operationTypes() As GanttProperties.OperationType
-    Private _hoverColumn As Integer
 
-    Private ViewStart As Double
-    Private ChartHeight As Double
-    Private _selectedResource2 As Resource
-    Private ScrollOffset As Double
-    Private _connectorVisibility As ConnectorVisibility
-    Dim _isDragging As Boolean
-    Private HoveredResource As Resource
-    Private DraggedResource As Resource
-    Private _cursor As ResourceCursor
-    Private _captionText As String
-    Private _labelText As String
 
 #End Region
 
@@ -142,7 +109,7 @@ Partial Public Class POMGantt
         ' Keys are trimmed, and Collection keys ignore case, so " A" and "a" clash.
         result.Key = Trim(resourceKey)
 
-        result.SwimLaneShow = True
+        result.Visible = True
         result.Fixed = fixed
 
         Try
@@ -189,7 +156,7 @@ Partial Public Class POMGantt
 
         End Try
 
-        s = Me.CreateGraphics.MeasureString(result.Caption, Defaults.ResourceCaption.Font)
+        s = Me.CreateGraphics.MeasureString(result.Caption, Defaults.Resource.LabelFont)
         MaxWidth = s.Width
         ' _minimumWidth only grows as captions are added. It holds the widest caption width
         ' measured in the resource caption font.
@@ -217,6 +184,14 @@ Partial Public Class POMGantt
 
         'Necessary by the new Windows form designer
         InitializeComponent()
+        AddHandler MouseDown, AddressOf HandleMouseDown
+        AddHandler MouseMove, AddressOf HandleMouseMove
+        AddHandler MouseMove, AddressOf HandleChartMouseMove
+        AddHandler MouseDoubleClick, AddressOf HandleMouseDoubleClick
+        AddHandler MouseWheel, AddressOf OnMouseDown
+        AddHandler Resize, AddressOf OnRefreshRequested
+        AddHandler hsbGantt.Scroll, AddressOf HandleScrollChange
+        AddHandler vsbGantt.Scroll, AddressOf OnScroll
 
         _selectedResource2 = Nothing
         ScrollOffset = Double.NaN
@@ -242,10 +217,10 @@ Partial Public Class POMGantt
             If Defaults.Chart.Background IsNot Nothing Then
                 ' The background is inset by the border width on each side and shrunk by the
                 ' shadow width, so border and shadow stay inside the canvas.
-                DrawOperationBar(info.Canvas, New RectangleF(info.UpperLeft.X + Defaults.Chart.Background.BorderPen.Width, _
-                    info.UpperLeft.Y + Defaults.Chart.Background.BorderPen.Width, _
-                    info.LowerRight.X - 2 * Defaults.Chart.Background.BorderPen.Width - Defaults.Chart.Background.ShadowWidth, _
-                    info.LowerRight.Y - 2 * Defaults.Chart.Background.BorderPen.Width - Defaults.Chart.Background.ShadowWidth), _
+                DrawOperationBar(info.Canvas, New RectangleF(info.UL.X + Defaults.Chart.Background.BorderPen.Width, _
+                    info.UL.Y + Defaults.Chart.Background.BorderPen.Width, _
+                    info.LR.X - 2 * Defaults.Chart.Background.BorderPen.Width - Defaults.Chart.Background.ShadowWidth, _
+                    info.LR.Y - 2 * Defaults.Chart.Background.BorderPen.Width - Defaults.Chart.Background.ShadowWidth), _
                     Defaults.Chart.Background)
             End If
 
@@ -260,34 +235,34 @@ Partial Public Class POMGantt
                 For i = 0 To r._operationCount - 1
 
                     'Update the start and end date if necessary
-                    MinDate = Math.Min(CDbl(IIf(Double.IsNaN(MinDate), Double.MaxValue, MinDate)), r.GetTask(i).StartDateAsDouble)
-                    EndPeriod = Math.Max(CDbl(IIf(Double.IsNaN(EndPeriod), Double.MinValue, EndPeriod)), r.GetTask(i).FinishDateAsDouble)
+                    MinDate = Math.Min(CDbl(IIf(Double.IsNaN(MinDate), Double.MaxValue, MinDate)), r._operations(i).StartDate)
+                    EndPeriod = Math.Max(CDbl(IIf(Double.IsNaN(EndPeriod), Double.MinValue, EndPeriod)), r._operations(i).EndDate)
 
                 Next
 
                 If r.Fixed And r.ViewType = Resource.ViewTypes.Loads Then
 
-                    If Not r.NonLinearLoadUnit Is Nothing Then
+                    If Not r.LoadData Is Nothing Then
                         ' Row 0 of the load arrays holds dates. The first and last columns are
                         ' taken as the range, so columns must be in ascending date order.
                         MinDate = Math.Min(CDbl(IIf(Double.IsNaN(MinDate), Double.MaxValue, MinDate)), _
-                            r.NonLinearLoadUnit(0, 0))
+                            r.LoadData(0, 0))
                         EndPeriod = Math.Max(CDbl(IIf(Double.IsNaN(EndPeriod), Double.MinValue, EndPeriod)), _
-                            r.NonLinearLoadUnit(0, UBound(r.NonLinearLoadUnit, 2)))
+                            r.LoadData(0, UBound(r.LoadData, 2)))
                     End If
 
-                    If Not r.AssignedStartUnit Is Nothing Then
+                    If Not r.CapacityData Is Nothing Then
                         MinDate = Math.Min(CDbl(IIf(Double.IsNaN(MinDate), Double.MaxValue, MinDate)), _
-                            r.AssignedStartUnit(0, 0))
+                            r.CapacityData(0, 0))
                         EndPeriod = Math.Max(CDbl(IIf(Double.IsNaN(EndPeriod), Double.MinValue, EndPeriod)), _
-                            r.AssignedStartUnit(0, UBound(r.AssignedStartUnit, 2)))
+                            r.CapacityData(0, UBound(r.CapacityData, 2)))
                     End If
 
-                    For u = 0 To r.Lines.Length - 1
+                    For u = 0 To r.Lines.Count - 1
                         MinDate = Math.Min(CDbl(IIf(Double.IsNaN(MinDate), Double.MaxValue, MinDate)), _
-                            r.Lines(u).LoadUnit(0, 0))
+                            r.Lines(u).LineData(0, 0))
                         EndPeriod = Math.Max(CDbl(IIf(Double.IsNaN(EndPeriod), Double.MinValue, EndPeriod)), _
-                            r.Lines(u).LoadUnit(0, UBound(r.Lines(u).LoadUnit, 2)))
+                            r.Lines(u).LineData(0, UBound(r.Lines(u).LineData, 2)))
                     Next
 
                 End If
@@ -300,8 +275,8 @@ Partial Public Class POMGantt
 
             For k = 1 To _resources.Count
                 r = _resources.Item(k)
-                If r.SwimLaneShow Then
-                    r.DrawSwimLane(d, d + GetCurrentPeriod(), ViewStart, ChartHeight)
+                If r.Visible Then
+                    r.ComputeGeometry(d, d + GetCurrentPeriod(), ViewStart, ChartHeight)
                 End If
 
             Next
@@ -310,7 +285,7 @@ Partial Public Class POMGantt
 
                 info.LayoutChart(Me)
 
-                DrawCanvasFor(info, Me)
+                info.ComputeResourceHeights(Me)
 
             End If
 

@@ -267,7 +267,7 @@ Partial Public Class POMGantt
                         ' Load and capacity curves and invalid-load rectangles are drawn only when
                         ' the load scale is positive and bar coordinates exist. The resource lines
                         ' below are drawn in every case.
-                        If currentrow._loadScale > 0.0F And currentrow._barCoordinates IsNot Nothing Then
+                        If currentrow._maxValue > 0.0F And currentrow._barCoordinates IsNot Nothing Then
 
                             xl = 0
 
@@ -312,17 +312,17 @@ Partial Public Class POMGantt
                             xl = 0
 
                             ' Capacity curve
-                            Do While xl <= GetArrayUpperBound(currentrow._capacityCoordinates, 1) AndAlso IsNotANumber(GetArrayValue(currentrow._capacityCoordinates, 2, xl))
+                            Do While xl <= GetArrayUpperBound(currentrow._profileCoordinates, 1) AndAlso IsNotANumber(GetArrayValue(currentrow._profileCoordinates, 2, xl))
                                 xl += 1
                             Loop
 
                             Using path As New GraphicsPath()
 
-                                Do While xl <= GetArrayUpperBound(currentrow._capacityCoordinates, 1)
+                                Do While xl <= GetArrayUpperBound(currentrow._profileCoordinates, 1)
 
-                                    If IsNotANumber(GetArrayValue(currentrow._capacityCoordinates, 2, xl)) OrElse xl >= GetArrayUpperBound(currentrow._capacityCoordinates, 1) OrElse IsNotANumber(GetArrayValue(currentrow._capacityCoordinates, 2, xl + 1)) Then Exit Do
+                                    If IsNotANumber(GetArrayValue(currentrow._profileCoordinates, 2, xl)) OrElse xl >= GetArrayUpperBound(currentrow._profileCoordinates, 1) OrElse IsNotANumber(GetArrayValue(currentrow._profileCoordinates, 2, xl + 1)) Then Exit Do
 
-                                    AddPathLine(path, GetArrayValue(currentrow._capacityCoordinates, 2, xl), GetResourceRectangle(currentrow).Bottom - GetArrayValue(currentrow._capacityCoordinates, 3, xl), GetArrayValue(currentrow._capacityCoordinates, 2, xl + 1), GetResourceRectangle(currentrow).Bottom - GetArrayValue(currentrow._capacityCoordinates, 3, xl + 1))
+                                    AddPathLine(path, GetArrayValue(currentrow._profileCoordinates, 2, xl), GetResourceRectangle(currentrow).Bottom - GetArrayValue(currentrow._profileCoordinates, 3, xl), GetArrayValue(currentrow._profileCoordinates, 2, xl + 1), GetResourceRectangle(currentrow).Bottom - GetArrayValue(currentrow._profileCoordinates, 3, xl + 1))
 
                                     xl += 1
 

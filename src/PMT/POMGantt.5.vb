@@ -53,11 +53,11 @@ Namespace PMT
                         resProps = CType(GetGanttResourceProperties(Defaults), GanttProperties.ResourceProperties)
                     End If
 
-                    ' The bar takes BarHeightRatio of the row, capped at MaxBarHeight, and the
+                    ' The bar takes ResourceSpacing of the row, capped at MaxBarHeight, and the
                     ' rest is split evenly above and below. Example: height 40, ratio 0.5, cap 30
                     ' gives bar 20 and halfGap 10.
-                    If resProps.Height.Mode = HeightMode.Absolute Then
-                        barHeight = CSng(Math.Min(Defaults.ChartStore.BarHeightRatio * resProps.Height.Value, Defaults.ChartStore.MaxBarHeight))
+                    If resProps.Height.Mode = GanttProperties.HeightModes.Absolute Then
+                        barHeight = CSng(Math.Min(Defaults.ChartStore.ResourceSpacingStore * resProps.Height.Value, Defaults.ChartStore.MaxBarHeight))
                         res._halfGap = CSng((resProps.Height.Value - barHeight) / 2.0)
                         SetResourceRectangle(res, New RectangleF(canvas.ChartArea.Left, top, canvas.ChartArea.Width, CSng(resProps.Height.Value)))
                         SetResourceInnerRectangle(res, New Rectangle(CInt(canvas.ChartArea.Left), CInt(top + res._halfGap), CInt(canvas.ChartArea.Width), CInt(resProps.Height.Value - 2.0F * res._halfGap)))
@@ -65,7 +65,7 @@ Namespace PMT
                         ' Example: chart area 500, canvas data 100, height value 1 and bounds 4
                         ' give a row of 100.
                         rowHeight = CSng((canvas.ChartArea.Height - GetCanvasInfoData(canvas)) * resProps.Height.Value / GetCanvasInfoBounds(canvas))
-                        barHeight = Math.Min(Defaults.ChartStore.BarHeightRatio * rowHeight, Defaults.ChartStore.MaxBarHeight)
+                        barHeight = Math.Min(Defaults.ChartStore.ResourceSpacingStore * rowHeight, Defaults.ChartStore.MaxBarHeight)
                         res._halfGap = (rowHeight - barHeight) / 2.0F
                         SetResourceRectangle(res, New RectangleF(canvas.ChartArea.Left, top, canvas.ChartArea.Width, rowHeight))
                         SetResourceInnerRectangle(res, New Rectangle(CInt(canvas.ChartArea.Left), CInt(top + res._halfGap), CInt(canvas.ChartArea.Width), CInt(rowHeight - 2.0F * res._halfGap)))
@@ -206,14 +206,14 @@ Namespace PMT
                             End If
                         Next
 
-                        upper = GetArrayUpperBound(res._pointCoordinates, 1)
+                        upper = GetArrayUpperBound(res._profileCoordinates, 1)
                         For idx = 0 To upper
-                            If res._pointCoordinates(0, idx) < visibleStart Or res._pointCoordinates(0, idx) > visibleEnd Then
-                                res._pointCoordinates(2, idx) = Single.NaN
-                                res._pointCoordinates(3, idx) = Single.NaN
+                            If res._profileCoordinates(0, idx) < visibleStart Or res._profileCoordinates(0, idx) > visibleEnd Then
+                                res._profileCoordinates(2, idx) = Single.NaN
+                                res._profileCoordinates(3, idx) = Single.NaN
                             Else
-                                res._pointCoordinates(2, idx) = CSng(canvas.ChartArea.Left + Math.Max(0.0, res._pointCoordinates(0, idx) - visibleStart) * GetTickSpacingX(canvas))
-                                res._pointCoordinates(3, idx) = barHeight * res._pointCoordinates(1, idx) / res._maxValue + res._halfGap
+                                res._profileCoordinates(2, idx) = CSng(canvas.ChartArea.Left + Math.Max(0.0, res._profileCoordinates(0, idx) - visibleStart) * GetTickSpacingX(canvas))
+                                res._profileCoordinates(3, idx) = barHeight * res._profileCoordinates(1, idx) / res._maxValue + res._halfGap
                             End If
                         Next
 

@@ -43,7 +43,7 @@ Partial Public Class POMGantt
             End If
 
             'Resize cursor on the border of a resource caption
-            If Defaults.ChartProperties.AllowResourceResizing Then
+            If Defaults.Chart.AllowResourceResizing Then
                 If HoveredResource Is Nothing Then
                     If e.X <= _canvasInfo.ChartArea.Left Then
                         resizeResource = GetResourceFromPosition(e.Y)
@@ -52,7 +52,7 @@ Partial Public Class POMGantt
                             ' The split cursor shows within 10 px of a resource's top or bottom
                             ' edge. It is kept off within 10 px of the chart area's top and
                             ' bottom.
-                            If (e.Y - resizeResource.Bounds.Top <= 10.0F Or resizeResource.Bounds.Bottom - e.Y <= 10.0F) And e.Y > _canvasInfo.ChartArea.Top + 10.0F And e.Y < _canvasInfo.ChartArea.Bottom - 10.0F Then
+                            If (e.Y - resizeResource.Rectangle.Top <= 10.0F Or resizeResource.Rectangle.Bottom - e.Y <= 10.0F) And e.Y > _canvasInfo.ChartArea.Top + 10.0F And e.Y < _canvasInfo.ChartArea.Bottom - 10.0F Then
                                 Me.Cursor = Cursors.HSplit
                             Else
                                 Me.Cursor = Defaults.DefaultCursor
@@ -97,7 +97,7 @@ Partial Public Class POMGantt
                 If _sourceResource IsNot Nothing Then
                     RaiseEvent ResourceCaptionExit(_sourceResource)
                     _sourceResource = Nothing
-                    ToolTip1.SetToolTip(Me, "")
+                    m_TipGantt.SetToolTip(Me, "")
                 End If
 
                 If hitresource IsNot Nothing Then
@@ -114,18 +114,18 @@ Partial Public Class POMGantt
 
                             For lineIndex As Integer = 0 To hitresource.Lines.Count - 1
                                 lineData = hitresource.Lines(lineIndex)
-                                For pointIndex As Integer = 0 To lineData.Points.Length - 1
+                                For pointIndex As Integer = 0 To lineData.GetPixelPoints().Length - 1
                                     ' Points must be in ascending X order. The scan stops at the
                                     ' first point right of the cursor.
-                                    If e.X < lineData.Points(pointIndex).X Then Exit For
+                                    If e.X < lineData.GetPixelPoints()(pointIndex).X Then Exit For
 
                                     ' The point at or left of the cursor whose successor lies to
                                     ' its right owns the cursor's X. The last point covers
                                     ' everything to its right.
-                                    If lineData.Points(pointIndex).X <= e.X AndAlso (pointIndex >= lineData.Points.Length - 1 OrElse lineData.Points(pointIndex + 1).X > e.X) Then
+                                    If lineData.GetPixelPoints()(pointIndex).X <= e.X AndAlso (pointIndex >= lineData.GetPixelPoints().Length - 1 OrElse lineData.GetPixelPoints()(pointIndex + 1).X > e.X) Then
                                         ' The hit band is the pen width plus 3 px on each side.
                                         ' For example, a 2 px pen at Y 100 is hit from 95 to 105.
-                                        If lineData.Points(pointIndex).Y - lineData.Pen.Width - 3.0F <= e.Y And e.Y <= lineData.Points(pointIndex).Y + lineData.Pen.Width + 3.0F Then
+                                        If lineData.GetPixelPoints()(pointIndex).Y - lineData.LineStyle.Width - 3.0F <= e.Y And e.Y <= lineData.GetPixelPoints()(pointIndex).Y + lineData.LineStyle.Width + 3.0F Then
                                             operations.Add(lineData.Caption)
                                             lineCaptions &= lineData.Caption
                                             ' This leaves only the point loop, so each line adds
@@ -147,10 +147,10 @@ Partial Public Class POMGantt
                                 If operations IsNot Nothing Then
                                     For i As Integer = 0 To operations.Count - 1
                                         If Len(operations(i)) > 0 Then
-                                            tooltipString += IIf(i = 0, "", Defaults.ChartProperties.TooltipDelimiter) + operations(i)
+                                            tooltipString += IIf(i = 0, "", Defaults.Chart.ToolTipFragmentDelimiter) + operations(i)
                                         End If
                                     Next
-                                    ToolTip1.SetToolTip(Me, tooltipString)
+                                    m_TipGantt.SetToolTip(Me, tooltipString)
                                     Return
                                 End If
                             End If
@@ -166,20 +166,20 @@ Partial Public Class POMGantt
 
                         loadTooltip = ""
                         RaiseEvent FormatLoadTooltip(period, hitresource, loadTooltip)
-                        ToolTip1.SetToolTip(Me, loadTooltip)
+                        m_TipGantt.SetToolTip(Me, loadTooltip)
                         _selectedResource2 = hitresource
                         ScrollOffset = period
 #End Region 'Machine loading
 
                     Else
-                        ToolTip1.SetToolTip(Me, "")
+                        m_TipGantt.SetToolTip(Me, "")
                         _selectedResource2 = Nothing
                         ' NaN equals no period, so the next load hover always raises
                         ' FormatLoadTooltip.
                         ScrollOffset = Double.NaN
                     End If
                 Else
-                    ToolTip1.SetToolTip(Me, "")
+                    m_TipGantt.SetToolTip(Me, "")
                     _selectedResource2 = Nothing
                     ScrollOffset = Double.NaN
                 End If
@@ -203,11 +203,11 @@ Partial Public Class POMGantt
                     tooltipString = _sourceResource.Caption
                     ' The resource caption is the default text given to handlers.
                     RaiseEvent ResourceCaptionEnter(_sourceResource, tooltipString)
-                    ToolTip1.SetToolTip(Me, tooltipString)
+                    m_TipGantt.SetToolTip(Me, tooltipString)
                 ElseIf _sourceResource IsNot Nothing Then
                     RaiseEvent ResourceCaptionExit(_sourceResource)
                     _sourceResource = Nothing
-                    ToolTip1.SetToolTip(Me, "")
+                    m_TipGantt.SetToolTip(Me, "")
                 End If
 #End Region 'Resource caption tooltip
 
@@ -241,11 +241,11 @@ Partial Public Class POMGantt
                 If operations IsNot Nothing Then
                     For i As Integer = 0 To operations.Count - 1
                         If Len(operations(i)) > 0 Then
-                            tooltipString += IIf(i = 0, "", Defaults.ChartProperties.TooltipDelimiter) + operations(i)
+                            tooltipString += IIf(i = 0, "", Defaults.Chart.ToolTipFragmentDelimiter) + operations(i)
                         End If
                     Next
                 End If
-                ToolTip1.SetToolTip(Me, tooltipString)
+                m_TipGantt.SetToolTip(Me, tooltipString)
                 ' The shown Id lets a later move over the same operation skip the rebuild when the
                 ' Id has not changed.
                 _captionText = loc.Id
@@ -262,7 +262,7 @@ Partial Public Class POMGantt
                 'Leaving an operation
                 RaiseEvent OperationExit(HoveredOperation, DraggedOperation IsNot Nothing)
                 _captionText = ""
-                ToolTip1.SetToolTip(Me, "")
+                m_TipGantt.SetToolTip(Me, "")
 
                 If HoveredJob.HoverStyle IsNot Nothing Then
                     For i As Integer = 0 To HoveredJob._operations.Count - 1
@@ -292,11 +292,11 @@ Partial Public Class POMGantt
                 If operations IsNot Nothing Then
                     For i As Integer = 0 To operations.Count - 1
                         If Len(operations(i)) > 0 Then
-                            tooltipString += IIf(i = 0, "", Defaults.ChartProperties.TooltipDelimiter) + operations(i)
+                            tooltipString += IIf(i = 0, "", Defaults.Chart.ToolTipFragmentDelimiter) + operations(i)
                         End If
                     Next
                 End If
-                ToolTip1.SetToolTip(Me, tooltipString)
+                m_TipGantt.SetToolTip(Me, tooltipString)
                 _captionText = loc.Id
 
             Else
@@ -322,11 +322,11 @@ Partial Public Class POMGantt
                 If operations IsNot Nothing Then
                     For i As Integer = 0 To operations.Count - 1
                         If Len(operations(i)) > 0 Then
-                            tooltipString += IIf(i = 0, "", Defaults.ChartProperties.TooltipDelimiter) + operations(i)
+                            tooltipString += IIf(i = 0, "", Defaults.Chart.ToolTipFragmentDelimiter) + operations(i)
                         End If
                     Next
                 End If
-                ToolTip1.SetToolTip(Me, tooltipString)
+                m_TipGantt.SetToolTip(Me, tooltipString)
                 _captionText = loc.Id
 
                 If HoveredJob.Key <> _dragOperation.Job Then

@@ -106,7 +106,7 @@ Namespace PMT
             ' In Visual Basic, And binds tighter than Or, so VisibleAlways shows the bar on its
             ' own. Otherwise the bar needs some resources visible but not all of them.
             If (GetVerticalScrollBarMode(Defaults.ChartStore) = ScrollBarMode.VisibleAlways _
-            Or VisibleResources.Count < _resources.Count And VisibleResources.Count <> 0) And CBool(Defaults.ChartStore.VerticalScrollBarStore) Then
+            Or VisibleResources.Count < _resources.Count And VisibleResources.Count <> 0) And CBool(Defaults.ChartStore.m_VScrollBarMode) Then
                 CType(GetVerticalScrollBar(Me), VScrollBar).Visible = True
             Else
                 CType(GetVerticalScrollBar(Me), VScrollBar).Visible = False
@@ -164,7 +164,7 @@ Namespace PMT
                 End With
             End If
 
-            Me.Refresh()
+            MyBase.Refresh()
         End Sub
 
 

@@ -30,7 +30,7 @@ Partial Public Class POMGantt
         If _firstResource = e.NewValue Then Exit Sub
         _firstResource = e.NewValue
         SetResourceSpan(VisibleResources.Count)
-        RefreshResourceOpsTable()
+        RenderEntireCanvas()
     End Sub
 #Region " resources"
 
@@ -92,7 +92,7 @@ Partial Public Class POMGantt
                                 If pArr.GetUpperBound(0) >= 1 Then
                                     ' CDate reads the "yyyy-MM-dd HH:mm:ss" text that SaveToFile
                                     ' writes.
-                                    Me.Defaults.ChartProperties.BaseDate = CDate(pArr(1))
+                                    Me.Defaults.Chart.BaseDate = CDate(pArr(1))
                                 End If
 
                             Case "dateunit"
@@ -100,7 +100,7 @@ Partial Public Class POMGantt
                                     pc = New EnumConverter(GetType(GanttProperties.DateUnits))
                                     ' Parses the enum name written by ConvertToString in
                                     ' SaveToFile.
-                                    Me.Defaults.ChartProperties.DateUnits = CType(pc.ConvertFromString(pArr(1)), GanttProperties.DateUnits)
+                                    Me.Defaults.Chart.Units = CType(pc.ConvertFromString(pArr(1)), GanttProperties.DateUnits)
                                 End If
 
                         End Select
@@ -175,9 +175,9 @@ Partial Public Class POMGantt
             '#name;value
             writer.WriteLine("#" & CenterText("Properties", 80, 1, "."))
             ' Written in a fixed format so that the CDate call in LoadFromFile reads it back.
-            writer.WriteLine("basedate;" & Me.Defaults.ChartProperties.BaseDate.ToString("yyyy-MM-dd HH:mm:ss"))
+            writer.WriteLine("basedate;" & Me.Defaults.Chart.BaseDate.ToString("yyyy-MM-dd HH:mm:ss"))
             pc = New EnumConverter(GetType(GanttProperties.DateUnits))
-            writer.WriteLine("dateunit;" & pc.ConvertToString(Me.Defaults.ChartProperties.DateUnits))
+            writer.WriteLine("dateunit;" & pc.ConvertToString(Me.Defaults.Chart.Units))
             writer.WriteLine("")
 
             'resources

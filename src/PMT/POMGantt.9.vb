@@ -9,7 +9,6 @@ Partial Public Class POMGantt
     Inherits System.Windows.Forms.UserControl
 
 #Region "Gantt Declarations"
-    Public Property ToolTip As System.Windows.Forms.ToolTip
 #End Region
 
 
