@@ -141,13 +141,9 @@ Namespace PMT
                             ' Inset from each side of the bar. Example: OperationHeight 0.6 with
                             ' barHeight 20 gives an inset of 4 and a bar 12 high.
                             current._height = (1.0F - GetOperationHeight(opProps)) * barHeight / 2.0F
-                            ' The rectangle is filled in through the boxed copy in box and read
-                            ' back from it when stored as the operation rectangle. The width call
-                            ' reads the value set by the first call, so that call must run first.
-                            CallByName(box, LookupText(10474), CallType.Let, canvas.ChartArea.Left + opStart * GetTickSpacingX(canvas))
-                            CallByName(box, LookupText(56248), CallType.Let, top + res._halfGap + current._height)
-                            CallByName(box, LookupText(253744), CallType.Let, canvas.ChartArea.Left + opEnd * GetTickSpacingX(canvas) - CallByName(box, LookupText(10474), CallType.Get))
-                            CallByName(box, LookupText(253758), CallType.Let, Math.Max(barHeight - current._height * 2.0F, 0.0F))
+                            ' The rectangle is built from the clipped start and end; the width is the distance
+                            ' between the two x positions.
+                            box = New RectangleF(CSng(canvas.ChartArea.Left + opStart * GetTickSpacingX(canvas)), top + res._halfGap + current._height, CSng(canvas.ChartArea.Left + opEnd * GetTickSpacingX(canvas) - (canvas.ChartArea.Left + opStart * GetTickSpacingX(canvas))), Math.Max(barHeight - current._height * 2.0F, 0.0F))
                             SetOperationRectangle(current, CType(box, RectangleF))
 
                             If current.Segments IsNot Nothing Then
