@@ -51,7 +51,7 @@ Namespace PMT
             Next
         End Sub
 
-        Private Sub AutoSizeColumns(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub AutoSizeColumns(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
             Dim col As Integer
 
             Try
@@ -92,28 +92,28 @@ Namespace PMT
             SetColumnWidth(GetColumnAt(GetGridCols(listGrid), 1), CInt(RoundValue(GetFormClientSize(listGrid).Width * 0.2)))
         End Sub
 
-        Private Sub OnModeOneClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnModeOneClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
             FormatGridColumns(1)
         End Sub
 
-        Private Sub OnModeTwoClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnModeTwoClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
             FormatGridColumns(2)
         End Sub
 
-        Private Sub OnModeThreeClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnModeThreeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
             FormatGridColumns(3)
         End Sub
 
-        Private Sub OnModeFourClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnModeFourClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel4ToolStripMenuItem.Click
             FormatGridColumns(4)
         End Sub
 
-        Private Sub OnFormLoad2(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnFormLoad2(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
             DisposeComponent2(Me)
             CloseForm(Me)
         End Sub
 
-        Private Sub OnValidateEdit(ByVal sender As Object, ByVal e As ValidateEditEventArgs)
+        Private Sub OnValidateEdit(ByVal sender As Object, ByVal e As ValidateEditEventArgs) Handles glsys.ValidateEdit
             ' Column 0 is the step number and is not an input.
             If GetValidateEditColumn(e) = 0 Then Exit Sub
 
@@ -149,7 +149,7 @@ Namespace PMT
             RunGanttExport()
         End Sub
 
-        Private Sub ResetArrays(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub ResetArrays(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.LostFocus
             Dim index As Integer
 
             _columnCount = ToInt(GetTextBoxText(GetNPbox(Me)))
@@ -183,13 +183,13 @@ Namespace PMT
             Next
         End Sub
 
-        Private Sub OnGridActionOneClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnGridActionOneClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
             ' Acts on whichever grid opened the context menu. That control must be a C1FlexGrid
             ' for the cast to succeed.
             DispatchObjectEventOne(CType(GetContextMenuSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResourceObject(2540))
         End Sub
 
-        Private Sub OnGridActionTwoClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnGridActionTwoClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
             DispatchObjectEventTwo(CType(GetContextMenuSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResourceObject(2540))
         End Sub
     End Class

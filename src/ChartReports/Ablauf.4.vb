@@ -21,15 +21,15 @@ Partial Public Class Ablauf
     Dim _priorities(20) As Single
     Dim _timestampBuffer(20) As Long
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles radFCFS.Click
         RunGanttExport()
     End Sub
 
-    Private Sub HandlePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub HandlePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
 
     End Sub
 
-    Private Sub HandleSizerEvent(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub HandleSizerEvent(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' Every sizer change re-runs the column auto-sizing.
         AutoSizeColumns(Nothing, Nothing)
     End Sub
@@ -104,7 +104,7 @@ Partial Public Class Ablauf
     End Sub
 
 #Region "Speicher- und Druckfunktionen"
-    Private Sub HandleEditKeyPress(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
+    Private Sub HandleEditKeyPress(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs) Handles glsys.KeyPressEdit
         ' Keystrokes in column 0 are swallowed, so that column cannot be typed into.
         If e.Col = 0 Then
             e.Handled = True
@@ -112,7 +112,7 @@ Partial Public Class Ablauf
     End Sub
 #End Region
 #Region "Daten rund um das Grid herum füllen"
-    Private Sub HandleRangeChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs)
+    Private Sub HandleRangeChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles glsys.BeforeRowColChange
         Dim col As Integer
         col = e.NewRange.LeftCol
     End Sub

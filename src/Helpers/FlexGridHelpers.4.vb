@@ -21,8 +21,8 @@ Namespace Helpers
             Do While j <= (iStart)
                 i = j - 1
                 ' Save the entry being placed before the larger entries shift right over its slot.
-                oldValue = sData(i)
-                iOldValue = iptr(i)
+                oldValue = sData(j)
+                iOldValue = iptr(j)
                 Do While i > 0
                     ' Stop at an equal value so equal keys keep their order.
                     If sData(i) <= oldValue Then Exit Do

@@ -43,7 +43,7 @@ Partial Public Class Ablauf
     ''' </summary>
     Private Sub FormatGridColumns(mode As Integer)
         If mode = 3 Then
-            NPbox.Text = ""
+            NPbox.Text = "7"
             _columnCount = CInt(NPbox.Text)
             ' The loop reuses mode as its counter, so mode is 21 after it and none of the later
             ' preset blocks run on this call.
@@ -77,7 +77,7 @@ Partial Public Class Ablauf
             ConfigureGrid()
         End If
         If mode = 4 Then
-            NPbox.Text = ""
+            NPbox.Text = "7"
             _columnCount = CInt(NPbox.Text)
             For mode = 1 To 20
                 _cellOffsets(mode) = 99
@@ -109,7 +109,7 @@ Partial Public Class Ablauf
             ConfigureGrid()
         End If
         If mode = 1 Then
-            NPbox.Text = ""
+            NPbox.Text = "8"
             _columnCount = CInt(NPbox.Text)
             For mode = 1 To 20
                 _cellOffsets(mode) = 99
@@ -144,7 +144,7 @@ Partial Public Class Ablauf
             ConfigureGrid()
         End If
         If mode = 2 Then
-            NPbox.Text = ""
+            NPbox.Text = "5"
             _columnCount = CInt(NPbox.Text)
             For mode = 1 To 20
                 ' Unused slots in this preset get an offset of 999, while the other presets use

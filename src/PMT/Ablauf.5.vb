@@ -10,7 +10,7 @@ Partial Public Class Ablauf
         Call Help.ShowHelp(Me, URL)
     End Sub
 
-    Private Overloads Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Overloads Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
 
         If Helpers.FlexGridHelpers.IsReady Then
             Dim strHilfeKapitel As String
@@ -21,7 +21,7 @@ Partial Public Class Ablauf
         End If
     End Sub
 
-    Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
 
         '*** Anpassung der Schriftgröße von C1FlexGrids
         Dim grid As C1FlexGrid, font_size As Single

@@ -2,7 +2,7 @@ Namespace PMT
     Partial Class Ablauf
         Inherits System.Windows.Forms.Form
 
-        Private Sub ConfigureControls(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub ConfigureControls(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
             Dim CG As Control
             Dim listHeader As C1.Win.C1FlexGrid.CellRange
             Dim glsysHeader As C1.Win.C1FlexGrid.CellRange

@@ -32,10 +32,10 @@ Partial Public Class Ablauf
 
     End Sub
 
-    Private Sub OnSaveClicked(sender As Object, e As EventArgs)
+    Private Sub OnSaveClicked(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
         POMGanttSpeichern()
     End Sub
-    Private Sub OnCopyClicked(sender As Object, e As EventArgs)
+    Private Sub OnCopyClicked(sender As Object, e As EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
         POMGanttKopieren()
     End Sub
     Public Sub POMGanttKopieren()
@@ -87,7 +87,7 @@ Partial Public Class Ablauf
             End If
         End If
     End Sub
-    Private Sub IncreaseFontSizes(sender As Object, e As EventArgs)
+    Private Sub IncreaseFontSizes(sender As Object, e As EventArgs) Handles ZeichenVergrößernToolStripMenuItem.Click
         Dim size As Single
         Dim loadLabelFont, labelFont, tickFont, labelFontY, captionFontX, captionFontY, operationFont As Font
 
@@ -139,7 +139,7 @@ Partial Public Class Ablauf
         ' The chart redraws only after this refresh, so the new fonts show up here.
         PomGantt1.Refresh()
     End Sub
-    Private Sub DecreaseFontSizes(sender As Object, e As EventArgs)
+    Private Sub DecreaseFontSizes(sender As Object, e As EventArgs) Handles ZeichenVerkleinernToolStripMenuItem.Click
         Dim size As Single
         Dim loadLabelFont, labelFont, tickFont, labelFontY, captionFontX, captionFontY, operationFont As Font
 
@@ -190,28 +190,28 @@ Partial Public Class Ablauf
 
         PomGantt1.Refresh()
     End Sub
-    Private Sub OnToolItemOneClicked(sender As Object, e As EventArgs)
+    Private Sub OnToolItemOneClicked(sender As Object, e As EventArgs) Handles radKOZ.Click
         RunGanttExport()
     End Sub
 #End Region
 
-    Private Sub OnToolItemTwoClicked(sender As Object, e As EventArgs)
+    Private Sub OnToolItemTwoClicked(sender As Object, e As EventArgs) Handles radLiefertermin.Click
         RunGanttExport()
     End Sub
 
-    Private Sub OnToolItemThreeClicked(sender As Object, e As EventArgs)
+    Private Sub OnToolItemThreeClicked(sender As Object, e As EventArgs) Handles radHodgson.Click
         RunGanttExport()
     End Sub
 
-    Private Sub OnToolItemFourClicked(sender As Object, e As EventArgs)
+    Private Sub OnToolItemFourClicked(sender As Object, e As EventArgs) Handles radAuftragsIndex.Click
         RunGanttExport()
     End Sub
 
-    Private Sub OnToolItemFiveClicked(sender As Object, e As EventArgs)
+    Private Sub OnToolItemFiveClicked(sender As Object, e As EventArgs) Handles radLOZ.Click
         RunGanttExport()
     End Sub
 
-    Private Sub SaveXmlWithDialog(sender As Object, e As EventArgs)
+    Private Sub SaveXmlWithDialog(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
 
         Dim tempSpeichern As New SaveFileDialog
         tempSpeichern.DefaultExt = ""

@@ -65,19 +65,8 @@ Partial Class Ablauf
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents GanttChartSpeichernToolStripMenuItemSVG As System.Windows.Forms.ToolStripMenuItem
 
-    Private _exportInProgress As Boolean
-    Private _columnCount As Integer
-    Private _cellWidths As Single()
-    Private _rowHeights As Single()
-    Private _minWidths As Single()
-    Private _cellHeights As Single()
-    Private _cellOffsets As Single()
-    Private _sizeBuffer6 As Single()
     Private _rowCount As Integer
-    Private _indexBuffer As Integer()
-    Private _priorities As Single()
     Private _columnCount2 As Integer
-    Private _timestampBuffer As Long()
     Private _hasPendingChanges As Boolean
     Private _currentFilePath As String
     Private _isModified As Boolean

@@ -59,14 +59,14 @@ Namespace PMT
         'Datei auswählen, einlesen und Tabellen einrichten
         '==============================================================================================================
 
-        Private Sub HandleFileDialogClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleFileDialogClick(ByVal sender As Object, ByVal e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
             Dim Dateiname As String
             Dim Dialog As System.Windows.Forms.OpenFileDialog
             Dim i As Integer
             Dim GridSys As C1.Win.C1FlexGrid.C1FlexGrid
             Dim GridErgeb As C1.Win.C1FlexGrid.C1FlexGrid
 
-            Dialog = Me.OpenFileDialog
+            Dialog = Me.OpenFileDialog1
             Dialog.DefaultExt = GetResourceObject(25320)
             Dialog.Filter = GetResourceObject(25330)
             Dialog.Title = Localization.SharedState.FileFilter

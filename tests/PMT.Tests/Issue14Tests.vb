@@ -28,4 +28,27 @@ Public Class Issue14Tests
         End Using
     End Sub
 
+    Private Shared Function Cell(grid As C1.Win.C1FlexGrid.C1FlexGrid, r As Integer, c As Integer) As String
+        Return CStr(grid(r, c)).Trim()
+    End Function
+
+    ' Example 2 of the single-machine screen, earliest due date first: processing times 4 7 1 6 3,
+    ' due dates 8 12 4 13 14. Order 3 1 2 4 5, completions 1 5 12 18 21, jobs 4 and 5 late.
+    <Fact>
+    Public Sub ScheduleOrdersJobsByDueDate()
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetSchedule(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Ablauf)
+        f.Show()
+        Application.DoEvents()
+        f.Beispiel2ToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Assert.True(f.radLiefertermin.Checked)
+        Assert.Equal(New String() {"3", "1", "2", "4", "5"}, Enumerable.Range(1, 5).Select(Function(r) Cell(f.ergeb, r, 0)).ToArray())
+        Assert.Equal(New String() {"1", "5", "12", "18", "21"}, Enumerable.Range(1, 5).Select(Function(r) Cell(f.ergeb, r, 3)).ToArray())
+        Assert.Equal("0", Cell(f.ergeb, 3, 4))
+        Assert.Equal(12.0, f.PomGantt1.Operations("4").StartDate)
+        Assert.Equal(18.0, f.PomGantt1.Operations("4").EndDate)
+        f.Close()
+    End Sub
+
 End Class
