@@ -3,27 +3,10 @@ Imports System.Math
 Namespace PMT
 Partial Public Class QualKon : Inherits System.Windows.Forms.Form
 
-    Friend WithEvents NumericUpDown2 As System.Windows.Forms.NumericUpDown
-
-    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-
-    Friend WithEvents list1 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
-
     ''' <summary>
     ''' VB array bounds are inclusive, so this holds 201 values, indices 0 to 200.
     ''' </summary>
     Dim _sampleBuffer(200) As Double
-    Dim _lastIndex As Integer
 
     Public Sub New()
         Dim Anzahl As Integer
@@ -45,22 +28,22 @@ Partial Public Class QualKon : Inherits System.Windows.Forms.Form
         End Try
     End Sub
 
-    Private Sub OnFormEvent(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnFormEvent(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub ToggleInputState(ByVal sender As Object, ByVal e As EventArgs)
-        PoissonToolStripMenuItem.Checked = True
-        BinomialToolStripMenuItem.Checked = False
+    Private Sub ToggleInputState(ByVal sender As Object, ByVal e As EventArgs) Handles PoissonverteilungToolStripMenuItem.Click
+        PoissonverteilungToolStripMenuItem.Checked = True
+        BinomialverteilungToolStripMenuItem.Checked = False
         ' Poisson mode sets -1 here and binomial mode sets 0 before the redraw.
         _lastIndex = -1
         ' The sender and e passed to Button1_Click are Nothing, so that handler must not use them.
         Button1_Click(Nothing, Nothing)
     End Sub
 
-    Private Sub RefreshInputState(ByVal sender As Object, ByVal e As EventArgs)
-        PoissonToolStripMenuItem.Checked = False
-        BinomialToolStripMenuItem.Checked = True
+    Private Sub RefreshInputState(ByVal sender As Object, ByVal e As EventArgs) Handles BinomialverteilungToolStripMenuItem.Click
+        PoissonverteilungToolStripMenuItem.Checked = False
+        BinomialverteilungToolStripMenuItem.Checked = True
         _lastIndex = 0
         Button1_Click(Nothing, Nothing)
     End Sub

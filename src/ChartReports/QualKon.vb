@@ -13,45 +13,45 @@ Namespace PMT
             Dim Series1 As C1.Win.Chart.Series = New C1.Win.Chart.Series()
             Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me._components)
             Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-            Me.ViewMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.AcceptanceCurveMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.SlippageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.DistributionMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.PoissonMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.BinomialMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.ParameterMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.AnsichtToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.AnnahmekennlinieToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.DurchschlupfAOQToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.VerteilungToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.PoissonverteilungToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.BinomialverteilungToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.ParameterNUndCToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.EndeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.C1Sizer1 = New C1.Win.C1Sizer.C1Sizer()
             Me.FlexChart1 = New C1.Win.Chart.FlexChart()
             Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-            Me.FlexGrid1 = New C1.Win.C1FlexGrid.C1FlexGrid()
-            Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
-            Me.AcceptanceLimitLabel = New System.Windows.Forms.Label()
-            Me.SecondLabel = New System.Windows.Forms.Label()
-            Me.ThirdLabel = New System.Windows.Forms.Label()
-            Me.InputTextBox = New System.Windows.Forms.TextBox()
+            Me.list1 = New C1.Win.C1FlexGrid.C1FlexGrid()
+            Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
+            Me.lblAnnahmegrenze = New System.Windows.Forms.Label()
+            Me.Label2 = New System.Windows.Forms.Label()
+            Me.Label3 = New System.Windows.Forms.Label()
+            Me.lgbox = New System.Windows.Forms.TextBox()
             Me.NumericUpDown1 = New System.Windows.Forms.NumericUpDown()
             Me.NumericUpDown2 = New System.Windows.Forms.NumericUpDown()
-            Me.CanzTextBox = New System.Windows.Forms.TextBox()
-            Me.NumfTextBox = New System.Windows.Forms.TextBox()
+            Me.canz = New System.Windows.Forms.TextBox()
+            Me.numf = New System.Windows.Forms.TextBox()
             Me.Button1 = New System.Windows.Forms.Button()
             Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me._components)
-            Me.SaveImageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.CopyImageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.PrintImageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.BildSpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.BildKopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.BildDruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me._components)
-            Me.CopyMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.TeXClipboardMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.ExcelExportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.PrintMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.KopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.TeXFormatInsClipboardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.ExcelDateiSpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.DruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).BeginInit()
             Me.MenuStrip1.SuspendLayout()
             CType(Me.C1Sizer1, System.ComponentModel.ISupportInitialize).BeginInit()
             Me.C1Sizer1.SuspendLayout()
             CType(Me.FlexChart1, System.ComponentModel.ISupportInitialize).BeginInit()
             Me.GroupBox1.SuspendLayout()
-            CType(Me.FlexGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
-            Me.TableLayoutPanel1.SuspendLayout()
+            CType(Me.list1, System.ComponentModel.ISupportInitialize).BeginInit()
+            Me.TableLayoutPanel2.SuspendLayout()
             CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).BeginInit()
             CType(Me.NumericUpDown2, System.ComponentModel.ISupportInitialize).BeginInit()
             Me.ContextMenuStrip2.SuspendLayout()
@@ -64,74 +64,74 @@ Namespace PMT
             '
             'MenuStrip1
             '
-            Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ViewMenuItem, Me.DistributionMenuItem, Me.ParameterMenuItem, Me.ExitMenuItem})
+            Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AnsichtToolStripMenuItem, Me.VerteilungToolStripMenuItem, Me.ParameterNUndCToolStripMenuItem, Me.EndeToolStripMenuItem})
             Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
             Me.MenuStrip1.Name = ""
             Me.MenuStrip1.Size = New System.Drawing.Size(928, 24)
             Me.MenuStrip1.TabIndex = 0
             Me.MenuStrip1.Text = ""
             '
-            'ViewMenuItem
+            'AnsichtToolStripMenuItem
             '
-            Me.ViewMenuItem.Checked = True
-            Me.ViewMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
-            Me.ViewMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AcceptanceCurveMenuItem, Me.SlippageMenuItem})
-            Me.ViewMenuItem.Name = ""
-            Me.ViewMenuItem.Size = New System.Drawing.Size(59, 20)
-            Me.ViewMenuItem.Text = ""
+            Me.AnsichtToolStripMenuItem.Checked = True
+            Me.AnsichtToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+            Me.AnsichtToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AnnahmekennlinieToolStripMenuItem, Me.DurchschlupfAOQToolStripMenuItem})
+            Me.AnsichtToolStripMenuItem.Name = ""
+            Me.AnsichtToolStripMenuItem.Size = New System.Drawing.Size(59, 20)
+            Me.AnsichtToolStripMenuItem.Text = ""
             '
-            'AcceptanceCurveMenuItem
+            'AnnahmekennlinieToolStripMenuItem
             '
-            Me.AcceptanceCurveMenuItem.Checked = True
-            Me.AcceptanceCurveMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
-            Me.AcceptanceCurveMenuItem.Name = ""
-            Me.AcceptanceCurveMenuItem.Size = New System.Drawing.Size(237, 22)
-            Me.AcceptanceCurveMenuItem.Text = ""
+            Me.AnnahmekennlinieToolStripMenuItem.Checked = True
+            Me.AnnahmekennlinieToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+            Me.AnnahmekennlinieToolStripMenuItem.Name = ""
+            Me.AnnahmekennlinieToolStripMenuItem.Size = New System.Drawing.Size(237, 22)
+            Me.AnnahmekennlinieToolStripMenuItem.Text = ""
             '
-            'SlippageMenuItem
+            'DurchschlupfAOQToolStripMenuItem
             '
-            Me.SlippageMenuItem.Name = ""
-            Me.SlippageMenuItem.Size = New System.Drawing.Size(237, 22)
-            Me.SlippageMenuItem.Text = ""
+            Me.DurchschlupfAOQToolStripMenuItem.Name = ""
+            Me.DurchschlupfAOQToolStripMenuItem.Size = New System.Drawing.Size(237, 22)
+            Me.DurchschlupfAOQToolStripMenuItem.Text = ""
             '
-            'DistributionMenuItem
+            'VerteilungToolStripMenuItem
             '
-            Me.DistributionMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PoissonMenuItem, Me.BinomialMenuItem})
-            Me.DistributionMenuItem.Name = ""
-            Me.DistributionMenuItem.Size = New System.Drawing.Size(72, 20)
-            Me.DistributionMenuItem.Text = ""
+            Me.VerteilungToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PoissonverteilungToolStripMenuItem, Me.BinomialverteilungToolStripMenuItem})
+            Me.VerteilungToolStripMenuItem.Name = ""
+            Me.VerteilungToolStripMenuItem.Size = New System.Drawing.Size(72, 20)
+            Me.VerteilungToolStripMenuItem.Text = ""
             '
-            'PoissonMenuItem
+            'PoissonverteilungToolStripMenuItem
             '
-            Me.PoissonMenuItem.Checked = True
-            Me.PoissonMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
-            Me.PoissonMenuItem.Name = ""
-            Me.PoissonMenuItem.Size = New System.Drawing.Size(174, 22)
-            Me.PoissonMenuItem.Text = ""
+            Me.PoissonverteilungToolStripMenuItem.Checked = True
+            Me.PoissonverteilungToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+            Me.PoissonverteilungToolStripMenuItem.Name = ""
+            Me.PoissonverteilungToolStripMenuItem.Size = New System.Drawing.Size(174, 22)
+            Me.PoissonverteilungToolStripMenuItem.Text = ""
             '
-            'BinomialMenuItem
+            'BinomialverteilungToolStripMenuItem
             '
-            Me.BinomialMenuItem.Name = ""
-            Me.BinomialMenuItem.Size = New System.Drawing.Size(174, 22)
-            Me.BinomialMenuItem.Text = ""
+            Me.BinomialverteilungToolStripMenuItem.Name = ""
+            Me.BinomialverteilungToolStripMenuItem.Size = New System.Drawing.Size(174, 22)
+            Me.BinomialverteilungToolStripMenuItem.Text = ""
             '
-            'ParameterMenuItem
+            'ParameterNUndCToolStripMenuItem
             '
-            Me.ParameterMenuItem.Name = ""
-            Me.ParameterMenuItem.Size = New System.Drawing.Size(116, 20)
-            Me.ParameterMenuItem.Text = ""
+            Me.ParameterNUndCToolStripMenuItem.Name = ""
+            Me.ParameterNUndCToolStripMenuItem.Size = New System.Drawing.Size(116, 20)
+            Me.ParameterNUndCToolStripMenuItem.Text = ""
             '
-            'ExitMenuItem
+            'EndeToolStripMenuItem
             '
-            Me.ExitMenuItem.Name = ""
-            Me.ExitMenuItem.Size = New System.Drawing.Size(45, 20)
-            Me.ExitMenuItem.Text = ""
+            Me.EndeToolStripMenuItem.Name = ""
+            Me.EndeToolStripMenuItem.Size = New System.Drawing.Size(45, 20)
+            Me.EndeToolStripMenuItem.Text = ""
             '
             'C1Sizer1
             '
             Me.C1Sizer1.Controls.Add(Me.FlexChart1)
             Me.C1Sizer1.Controls.Add(Me.GroupBox1)
-            Me.C1Sizer1.Controls.Add(Me.TableLayoutPanel1)
+            Me.C1Sizer1.Controls.Add(Me.TableLayoutPanel2)
             Me.C1Sizer1.Dock = System.Windows.Forms.DockStyle.Fill
             Me.C1Sizer1.GridDefinition = ""
             Me.C1Sizer1.ImeMode = System.Windows.Forms.ImeMode.NoControl
@@ -217,7 +217,7 @@ Namespace PMT
             '
             'GroupBox1
             '
-            Me.GroupBox1.Controls.Add(Me.FlexGrid1)
+            Me.GroupBox1.Controls.Add(Me.list1)
             Me.GroupBox1.Location = New System.Drawing.Point(651, 121)
             Me.GroupBox1.Name = ""
             Me.GroupBox1.Size = New System.Drawing.Size(273, 537)
@@ -225,82 +225,82 @@ Namespace PMT
             Me.GroupBox1.TabStop = False
             Me.GroupBox1.Text = ""
             '
-            'FlexGrid1
+            'list1
             '
-            Me.FlexGrid1.ColumnInfo = ""
-            Me.FlexGrid1.Dock = System.Windows.Forms.DockStyle.Fill
-            Me.FlexGrid1.Location = New System.Drawing.Point(3, 16)
-            Me.FlexGrid1.Margin = New System.Windows.Forms.Padding(2)
-            Me.FlexGrid1.Name = ""
-            Me.FlexGrid1.Size = New System.Drawing.Size(267, 518)
-            Me.FlexGrid1.TabIndex = 0
+            Me.list1.ColumnInfo = ""
+            Me.list1.Dock = System.Windows.Forms.DockStyle.Fill
+            Me.list1.Location = New System.Drawing.Point(3, 16)
+            Me.list1.Margin = New System.Windows.Forms.Padding(2)
+            Me.list1.Name = ""
+            Me.list1.Size = New System.Drawing.Size(267, 518)
+            Me.list1.TabIndex = 0
             '
-            'TableLayoutPanel1
+            'TableLayoutPanel2
             '
-            Me.TableLayoutPanel1.Anchor = System.Windows.Forms.AnchorStyles.Left
-            Me.TableLayoutPanel1.ColumnCount = 6
-            Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
-            Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
-            Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
-            Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
-            Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
-            Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
-            Me.TableLayoutPanel1.Controls.Add(Me.AcceptanceLimitLabel, 0, 0)
-            Me.TableLayoutPanel1.Controls.Add(Me.SecondLabel, 0, 1)
-            Me.TableLayoutPanel1.Controls.Add(Me.ThirdLabel, 0, 2)
-            Me.TableLayoutPanel1.Controls.Add(Me.InputTextBox, 1, 2)
-            Me.TableLayoutPanel1.Controls.Add(Me.NumericUpDown1, 1, 0)
-            Me.TableLayoutPanel1.Controls.Add(Me.NumericUpDown2, 1, 1)
-            Me.TableLayoutPanel1.Controls.Add(Me.CanzTextBox, 5, 0)
-            Me.TableLayoutPanel1.Controls.Add(Me.NumfTextBox, 5, 1)
-            Me.TableLayoutPanel1.Controls.Add(Me.Button1, 3, 0)
-            Me.TableLayoutPanel1.Location = New System.Drawing.Point(4, 4)
-            Me.TableLayoutPanel1.Name = ""
-            Me.TableLayoutPanel1.RowCount = 4
-            Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 36.0!))
-            Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 36.0!))
-            Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 36.0!))
-            Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle())
-            Me.TableLayoutPanel1.Size = New System.Drawing.Size(920, 113)
-            Me.TableLayoutPanel1.TabIndex = 7
+            Me.TableLayoutPanel2.Anchor = System.Windows.Forms.AnchorStyles.Left
+            Me.TableLayoutPanel2.ColumnCount = 6
+            Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+            Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+            Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
+            Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+            Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+            Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
+            Me.TableLayoutPanel2.Controls.Add(Me.lblAnnahmegrenze, 0, 0)
+            Me.TableLayoutPanel2.Controls.Add(Me.Label2, 0, 1)
+            Me.TableLayoutPanel2.Controls.Add(Me.Label3, 0, 2)
+            Me.TableLayoutPanel2.Controls.Add(Me.lgbox, 1, 2)
+            Me.TableLayoutPanel2.Controls.Add(Me.NumericUpDown1, 1, 0)
+            Me.TableLayoutPanel2.Controls.Add(Me.NumericUpDown2, 1, 1)
+            Me.TableLayoutPanel2.Controls.Add(Me.canz, 5, 0)
+            Me.TableLayoutPanel2.Controls.Add(Me.numf, 5, 1)
+            Me.TableLayoutPanel2.Controls.Add(Me.Button1, 3, 0)
+            Me.TableLayoutPanel2.Location = New System.Drawing.Point(4, 4)
+            Me.TableLayoutPanel2.Name = ""
+            Me.TableLayoutPanel2.RowCount = 4
+            Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 36.0!))
+            Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 36.0!))
+            Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 36.0!))
+            Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle())
+            Me.TableLayoutPanel2.Size = New System.Drawing.Size(920, 113)
+            Me.TableLayoutPanel2.TabIndex = 7
             '
-            'AcceptanceLimitLabel
+            'lblAnnahmegrenze
             '
-            Me.AcceptanceLimitLabel.Anchor = System.Windows.Forms.AnchorStyles.Left
-            Me.AcceptanceLimitLabel.AutoSize = True
-            Me.AcceptanceLimitLabel.Location = New System.Drawing.Point(3, 11)
-            Me.AcceptanceLimitLabel.Name = ""
-            Me.AcceptanceLimitLabel.Size = New System.Drawing.Size(96, 13)
-            Me.AcceptanceLimitLabel.TabIndex = 3
-            Me.AcceptanceLimitLabel.Text = ""
+            Me.lblAnnahmegrenze.Anchor = System.Windows.Forms.AnchorStyles.Left
+            Me.lblAnnahmegrenze.AutoSize = True
+            Me.lblAnnahmegrenze.Location = New System.Drawing.Point(3, 11)
+            Me.lblAnnahmegrenze.Name = ""
+            Me.lblAnnahmegrenze.Size = New System.Drawing.Size(96, 13)
+            Me.lblAnnahmegrenze.TabIndex = 3
+            Me.lblAnnahmegrenze.Text = ""
             '
-            'SecondLabel
+            'Label2
             '
-            Me.SecondLabel.Anchor = System.Windows.Forms.AnchorStyles.Left
-            Me.SecondLabel.AutoSize = True
-            Me.SecondLabel.Location = New System.Drawing.Point(3, 47)
-            Me.SecondLabel.Name = ""
-            Me.SecondLabel.Size = New System.Drawing.Size(111, 13)
-            Me.SecondLabel.TabIndex = 5
-            Me.SecondLabel.Text = ""
+            Me.Label2.Anchor = System.Windows.Forms.AnchorStyles.Left
+            Me.Label2.AutoSize = True
+            Me.Label2.Location = New System.Drawing.Point(3, 47)
+            Me.Label2.Name = ""
+            Me.Label2.Size = New System.Drawing.Size(111, 13)
+            Me.Label2.TabIndex = 5
+            Me.Label2.Text = ""
             '
-            'ThirdLabel
+            'Label3
             '
-            Me.ThirdLabel.Anchor = System.Windows.Forms.AnchorStyles.Left
-            Me.ThirdLabel.AutoSize = True
-            Me.ThirdLabel.Location = New System.Drawing.Point(3, 83)
-            Me.ThirdLabel.Name = ""
-            Me.ThirdLabel.Size = New System.Drawing.Size(65, 13)
-            Me.ThirdLabel.TabIndex = 6
-            Me.ThirdLabel.Text = ""
+            Me.Label3.Anchor = System.Windows.Forms.AnchorStyles.Left
+            Me.Label3.AutoSize = True
+            Me.Label3.Location = New System.Drawing.Point(3, 83)
+            Me.Label3.Name = ""
+            Me.Label3.Size = New System.Drawing.Size(65, 13)
+            Me.Label3.TabIndex = 6
+            Me.Label3.Text = ""
             '
-            'InputTextBox
+            'lgbox
             '
-            Me.InputTextBox.Anchor = System.Windows.Forms.AnchorStyles.Left
-            Me.InputTextBox.Location = New System.Drawing.Point(120, 80)
-            Me.InputTextBox.Name = ""
-            Me.InputTextBox.Size = New System.Drawing.Size(70, 20)
-            Me.InputTextBox.TabIndex = 9
+            Me.lgbox.Anchor = System.Windows.Forms.AnchorStyles.Left
+            Me.lgbox.Location = New System.Drawing.Point(120, 80)
+            Me.lgbox.Name = ""
+            Me.lgbox.Size = New System.Drawing.Size(70, 20)
+            Me.lgbox.TabIndex = 9
             '
             'NumericUpDown1
             '
@@ -318,23 +318,23 @@ Namespace PMT
             Me.NumericUpDown2.Size = New System.Drawing.Size(70, 20)
             Me.NumericUpDown2.TabIndex = 11
             '
-            'CanzTextBox
+            'canz
             '
-            Me.CanzTextBox.Anchor = System.Windows.Forms.AnchorStyles.Left
-            Me.CanzTextBox.Location = New System.Drawing.Point(342, 8)
-            Me.CanzTextBox.Name = ""
-            Me.CanzTextBox.Size = New System.Drawing.Size(31, 20)
-            Me.CanzTextBox.TabIndex = 4
-            Me.CanzTextBox.Visible = False
+            Me.canz.Anchor = System.Windows.Forms.AnchorStyles.Left
+            Me.canz.Location = New System.Drawing.Point(342, 8)
+            Me.canz.Name = ""
+            Me.canz.Size = New System.Drawing.Size(31, 20)
+            Me.canz.TabIndex = 4
+            Me.canz.Visible = False
             '
-            'NumfTextBox
+            'numf
             '
-            Me.NumfTextBox.Anchor = System.Windows.Forms.AnchorStyles.Left
-            Me.NumfTextBox.Location = New System.Drawing.Point(342, 44)
-            Me.NumfTextBox.Name = ""
-            Me.NumfTextBox.Size = New System.Drawing.Size(31, 20)
-            Me.NumfTextBox.TabIndex = 8
-            Me.NumfTextBox.Visible = False
+            Me.numf.Anchor = System.Windows.Forms.AnchorStyles.Left
+            Me.numf.Location = New System.Drawing.Point(342, 44)
+            Me.numf.Name = ""
+            Me.numf.Size = New System.Drawing.Size(31, 20)
+            Me.numf.TabIndex = 8
+            Me.numf.Visible = False
             '
             'Button1
             '
@@ -347,58 +347,58 @@ Namespace PMT
             '
             'ContextMenuStrip2
             '
-            Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SaveImageMenuItem, Me.CopyImageMenuItem, Me.PrintImageMenuItem})
+            Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BildSpeichernToolStripMenuItem, Me.BildKopierenToolStripMenuItem, Me.BildDruckenToolStripMenuItem})
             Me.ContextMenuStrip2.Name = ""
             Me.ContextMenuStrip2.Size = New System.Drawing.Size(149, 70)
             '
-            'SaveImageMenuItem
+            'BildSpeichernToolStripMenuItem
             '
-            Me.SaveImageMenuItem.Name = ""
-            Me.SaveImageMenuItem.Size = New System.Drawing.Size(148, 22)
-            Me.SaveImageMenuItem.Text = ""
+            Me.BildSpeichernToolStripMenuItem.Name = ""
+            Me.BildSpeichernToolStripMenuItem.Size = New System.Drawing.Size(148, 22)
+            Me.BildSpeichernToolStripMenuItem.Text = ""
             '
-            'CopyImageMenuItem
+            'BildKopierenToolStripMenuItem
             '
-            Me.CopyImageMenuItem.Name = ""
-            Me.CopyImageMenuItem.Size = New System.Drawing.Size(148, 22)
-            Me.CopyImageMenuItem.Text = ""
+            Me.BildKopierenToolStripMenuItem.Name = ""
+            Me.BildKopierenToolStripMenuItem.Size = New System.Drawing.Size(148, 22)
+            Me.BildKopierenToolStripMenuItem.Text = ""
             '
-            'PrintImageMenuItem
+            'BildDruckenToolStripMenuItem
             '
-            Me.PrintImageMenuItem.Name = ""
-            Me.PrintImageMenuItem.Size = New System.Drawing.Size(148, 22)
-            Me.PrintImageMenuItem.Text = ""
+            Me.BildDruckenToolStripMenuItem.Name = ""
+            Me.BildDruckenToolStripMenuItem.Size = New System.Drawing.Size(148, 22)
+            Me.BildDruckenToolStripMenuItem.Text = ""
             '
             'ContextMenuStrip1
             '
-            Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyMenuItem, Me.TeXClipboardMenuItem, Me.ExcelExportMenuItem, Me.PrintMenuItem})
+            Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KopierenToolStripMenuItem, Me.TeXFormatInsClipboardToolStripMenuItem, Me.ExcelDateiSpeichernToolStripMenuItem, Me.DruckenToolStripMenuItem})
             Me.ContextMenuStrip1.Name = ""
             Me.ContextMenuStrip1.ShowImageMargin = False
             Me.ContextMenuStrip1.Size = New System.Drawing.Size(169, 92)
             '
-            'CopyMenuItem
+            'KopierenToolStripMenuItem
             '
-            Me.CopyMenuItem.Name = ""
-            Me.CopyMenuItem.Size = New System.Drawing.Size(168, 22)
-            Me.CopyMenuItem.Text = ""
+            Me.KopierenToolStripMenuItem.Name = ""
+            Me.KopierenToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+            Me.KopierenToolStripMenuItem.Text = ""
             '
-            'TeXClipboardMenuItem
+            'TeXFormatInsClipboardToolStripMenuItem
             '
-            Me.TeXClipboardMenuItem.Name = ""
-            Me.TeXClipboardMenuItem.Size = New System.Drawing.Size(168, 22)
-            Me.TeXClipboardMenuItem.Text = ""
+            Me.TeXFormatInsClipboardToolStripMenuItem.Name = ""
+            Me.TeXFormatInsClipboardToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+            Me.TeXFormatInsClipboardToolStripMenuItem.Text = ""
             '
-            'ExcelExportMenuItem
+            'ExcelDateiSpeichernToolStripMenuItem
             '
-            Me.ExcelExportMenuItem.Name = ""
-            Me.ExcelExportMenuItem.Size = New System.Drawing.Size(168, 22)
-            Me.ExcelExportMenuItem.Text = ""
+            Me.ExcelDateiSpeichernToolStripMenuItem.Name = ""
+            Me.ExcelDateiSpeichernToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+            Me.ExcelDateiSpeichernToolStripMenuItem.Text = ""
             '
-            'PrintMenuItem
+            'DruckenToolStripMenuItem
             '
-            Me.PrintMenuItem.Name = ""
-            Me.PrintMenuItem.Size = New System.Drawing.Size(168, 22)
-            Me.PrintMenuItem.Text = ""
+            Me.DruckenToolStripMenuItem.Name = ""
+            Me.DruckenToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+            Me.DruckenToolStripMenuItem.Text = ""
             '
             'QualKon
             '
@@ -417,9 +417,9 @@ Namespace PMT
             Me.C1Sizer1.ResumeLayout(False)
             CType(Me.FlexChart1, System.ComponentModel.ISupportInitialize).EndInit()
             Me.GroupBox1.ResumeLayout(False)
-            CType(Me.FlexGrid1, System.ComponentModel.ISupportInitialize).EndInit()
-            Me.TableLayoutPanel1.ResumeLayout(False)
-            Me.TableLayoutPanel1.PerformLayout()
+            CType(Me.list1, System.ComponentModel.ISupportInitialize).EndInit()
+            Me.TableLayoutPanel2.ResumeLayout(False)
+            Me.TableLayoutPanel2.PerformLayout()
             CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).EndInit()
             CType(Me.NumericUpDown2, System.ComponentModel.ISupportInitialize).EndInit()
             Me.ContextMenuStrip2.ResumeLayout(False)

@@ -35,22 +35,22 @@ Partial Public Class NCForm
 
         ' Both quality levels are scaled by 100 here and divided by 100 again wherever they are
         ' used, so every Poisson mean is n times the entered fraction.
-        aql = CSng(Me.TextBox1.Text) * 100
-        ltpd = CSng(Me.TextBox2.Text) * 100
-        alpha = CSng(Me.TextBox3.Text)
-        beta = CSng(Me.TextBox4.Text)
+        aql = CSng(Me.txtein1.Text) * 100
+        ltpd = CSng(Me.txtein2.Text) * 100
+        alpha = CSng(Me.txtein3.Text)
+        beta = CSng(Me.txtein4.Text)
 
         ' Keeping only the first row drops earlier results and keeps the header.
-        Me.GrdSchedule.Rows.Count = 1
+        Me.list2.Rows.Count = 1
 
         For riskIndex = 0 To 1
 
             If riskIndex = 0 Then
-                Me.GrdSchedule.AddItem("")
-                Me.GrdSchedule.AddItem("" & Format(alpha, ""))
+                Me.list2.AddItem("")
+                Me.list2.AddItem("" & Format(alpha, ""))
             Else
-                Me.GrdSchedule.AddItem("")
-                Me.GrdSchedule.AddItem("" & Format(beta, ""))
+                Me.list2.AddItem("")
+                Me.list2.AddItem("" & Format(beta, ""))
             End If
 
             ' Lambda is reset only per risk, not per acceptance number. The search for the next
@@ -161,9 +161,9 @@ Partial Public Class NCForm
                     If acceptNumber <> 0 AndAlso deviation(acceptNumber) > deviation(acceptNumber - 1) Then
                         stopFlag = 1
                     Else
-                        Me.GrdSchedule.AddItem(Format(acceptNumber, "") & "" & Format(sampleSizes(acceptNumber, riskIndex), "") & "" & Format(1 - acceptAtAql(acceptNumber), "") & "" & Format(acceptAtLtpd(acceptNumber), "") & "" & Format(deviation(acceptNumber), ""))
+                        Me.list2.AddItem(Format(acceptNumber, "") & "" & Format(sampleSizes(acceptNumber, riskIndex), "") & "" & Format(1 - acceptAtAql(acceptNumber), "") & "" & Format(acceptAtLtpd(acceptNumber), "") & "" & Format(deviation(acceptNumber), ""))
 
-                        rowRange = Me.GrdSchedule.GetCellRange(Me.GrdSchedule.Rows.Count - 1, 0, Me.GrdSchedule.Rows.Count - 1, 4)
+                        rowRange = Me.list2.GetCellRange(Me.list2.Rows.Count - 1, 0, Me.list2.Rows.Count - 1, 4)
                         rowRange.StyleNew.BackColor = SystemColors.Highlight
                         rowRange.StyleNew.ForeColor = SystemColors.HighlightText
 
@@ -247,17 +247,17 @@ Partial Public Class NCForm
         Loop
 
         ' The last of these blank rows is highlighted as a separator before the final plan.
-        Me.GrdSchedule.AddItem("")
-        Me.GrdSchedule.AddItem("")
-        Me.GrdSchedule.AddItem("")
+        Me.list2.AddItem("")
+        Me.list2.AddItem("")
+        Me.list2.AddItem("")
 
-        rowRange = Me.GrdSchedule.GetCellRange(Me.GrdSchedule.Rows.Count - 1, 0, Me.GrdSchedule.Rows.Count - 1, 4)
+        rowRange = Me.list2.GetCellRange(Me.list2.Rows.Count - 1, 0, Me.list2.Rows.Count - 1, 4)
         rowRange.StyleNew.BackColor = SystemColors.Highlight
         rowRange.StyleNew.ForeColor = SystemColors.HighlightText
 
-        Me.GrdSchedule.AddItem(Format(bestAcceptNumber(0), "") & "" & Format(bestSampleSize(0), "") & "" & Format(bestAcceptAql(0), "") & "" & Format(bestAcceptLtpd(0), "") & "" & Format(bestDeviation(0), ""))
+        Me.list2.AddItem(Format(bestAcceptNumber(0), "") & "" & Format(bestSampleSize(0), "") & "" & Format(bestAcceptAql(0), "") & "" & Format(bestAcceptLtpd(0), "") & "" & Format(bestDeviation(0), ""))
 
-        rowRange = Me.GrdSchedule.GetCellRange(Me.GrdSchedule.Rows.Count - 1, 0, Me.GrdSchedule.Rows.Count - 1, 4)
+        rowRange = Me.list2.GetCellRange(Me.list2.Rows.Count - 1, 0, Me.list2.Rows.Count - 1, 4)
         rowRange.StyleNew.BackColor = SystemColors.Highlight
         rowRange.StyleNew.ForeColor = SystemColors.HighlightText
 
@@ -277,9 +277,9 @@ Partial Public Class NCForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub AdjustColumnWidths(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AdjustColumnWidths(ByVal sender As Object, ByVal e As System.EventArgs) Handles list2.Resize
         Dim g As C1.Win.C1FlexGrid.C1FlexGrid
-        g = CType(Me.GrdSchedule, C1.Win.C1FlexGrid.C1FlexGrid)
+        g = CType(Me.list2, C1.Win.C1FlexGrid.C1FlexGrid)
         For i As Integer = 0 To g.Cols.Count - 1
             g.Cols(i).TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
             g.Cols(i).TextAlignFixed = C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter
@@ -291,7 +291,7 @@ Partial Public Class NCForm
         g = Nothing
     End Sub
 
-    Private Sub ConfigureGridOnLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ConfigureGridOnLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ForwardObjectPair(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 

@@ -7,12 +7,12 @@ Namespace PMT
 Partial Public Class NCForm
 	Inherits System.Windows.Forms.Form
 
-	Private Sub ApplyGridColumnWidth(sender As Object, e As EventArgs)
+	Private Sub ApplyGridColumnWidth(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
 		' CType throws if the right-clicked control isn't a C1FlexGrid.
 		Flextocopy(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), langnumber)
 	End Sub
 
-	Private Sub FillGridValues(sender As Object, e As EventArgs)
+	Private Sub FillGridValues(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 		Dim colstart As Integer
 		Dim colend As Integer
 		' Only an unnamed source grid takes its column range from list2; any other grid passes
@@ -24,7 +24,7 @@ Partial Public Class NCForm
 		FlextoExcel(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), colstart, colend)
 	End Sub
 
-	Private Sub RebuildGridValues(sender As Object, e As EventArgs)
+	Private Sub RebuildGridValues(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 		Dim colstart As Integer
 		Dim colend As Integer
 		' As in FillGridValues, a named grid is passed bounds of 0.
@@ -35,7 +35,7 @@ Partial Public Class NCForm
 		FlextoPrint(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), colstart, colend)
 	End Sub
 
-	Private Sub LoadLabelSafely(sender As Object, e As EventArgs)
+	Private Sub LoadLabelSafely(sender As Object, e As EventArgs) Handles MyBase.Shown
 		Try
 			lblAQL.Select()
 		Catch ex As Exception

@@ -12,27 +12,27 @@ Partial Public Class NCForm
         Me.EndeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         Me.C1Sizer1 = New C1.Win.C1Sizer.C1Sizer()
-        Me.ResultGrid = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.list2 = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.StatusLabel = New System.Windows.Forms.Label()
-        Me.InputTextBox1 = New System.Windows.Forms.TextBox()
+        Me.lblAQL = New System.Windows.Forms.Label()
+        Me.txtein1 = New System.Windows.Forms.TextBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.InputTextBox2 = New System.Windows.Forms.TextBox()
-        Me.InputTextBox3 = New System.Windows.Forms.TextBox()
+        Me.txtein2 = New System.Windows.Forms.TextBox()
+        Me.txtein3 = New System.Windows.Forms.TextBox()
         Me.Button1 = New System.Windows.Forms.Button()
-        Me.InputTextBox4 = New System.Windows.Forms.TextBox()
+        Me.txtein4 = New System.Windows.Forms.TextBox()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.CopyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.TexClipboardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExcelSaveToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PrintToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.KopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TeXFormatInsClipboardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExcelDateiSpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.MenuStrip1.SuspendLayout()
         CType(Me.C1Sizer1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.C1Sizer1.SuspendLayout()
-        CType(Me.ResultGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.list2, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TableLayoutPanel2.SuspendLayout()
         Me.ContextMenuStrip1.SuspendLayout()
         Me.SuspendLayout()
@@ -58,7 +58,7 @@ Partial Public Class NCForm
         '
         'C1Sizer1
         '
-        Me.C1Sizer1.Controls.Add(Me.ResultGrid)
+        Me.C1Sizer1.Controls.Add(Me.list2)
         Me.C1Sizer1.Controls.Add(Me.TableLayoutPanel2)
         Me.C1Sizer1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.C1Sizer1.GridDefinition = BoxInt(201418)
@@ -69,14 +69,14 @@ Partial Public Class NCForm
         Me.C1Sizer1.TabIndex = 1
         Me.C1Sizer1.TabStop = False
         '
-        'ResultGrid
+        'list2
         '
-        Me.ResultGrid.ColumnInfo = BoxInt(1268)
-        Me.ResultGrid.Location = New System.Drawing.Point(4, 157)
-        Me.ResultGrid.Margin = New System.Windows.Forms.Padding(2)
-        Me.ResultGrid.Name = BoxInt(32454)
-        Me.ResultGrid.Size = New System.Drawing.Size(873, 396)
-        Me.ResultGrid.TabIndex = 9
+        Me.list2.ColumnInfo = BoxInt(1268)
+        Me.list2.Location = New System.Drawing.Point(4, 157)
+        Me.list2.Margin = New System.Windows.Forms.Padding(2)
+        Me.list2.Name = BoxInt(32454)
+        Me.list2.Size = New System.Drawing.Size(873, 396)
+        Me.list2.TabIndex = 9
         '
         'TableLayoutPanel2
         '
@@ -89,14 +89,14 @@ Partial Public Class NCForm
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TableLayoutPanel2.Controls.Add(Me.Label1, 0, 3)
-        Me.TableLayoutPanel2.Controls.Add(Me.StatusLabel, 0, 0)
-        Me.TableLayoutPanel2.Controls.Add(Me.InputTextBox1, 1, 0)
+        Me.TableLayoutPanel2.Controls.Add(Me.lblAQL, 0, 0)
+        Me.TableLayoutPanel2.Controls.Add(Me.txtein1, 1, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.Label2, 0, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.Label3, 0, 2)
-        Me.TableLayoutPanel2.Controls.Add(Me.InputTextBox2, 1, 1)
-        Me.TableLayoutPanel2.Controls.Add(Me.InputTextBox3, 1, 2)
+        Me.TableLayoutPanel2.Controls.Add(Me.txtein2, 1, 1)
+        Me.TableLayoutPanel2.Controls.Add(Me.txtein3, 1, 2)
         Me.TableLayoutPanel2.Controls.Add(Me.Button1, 3, 0)
-        Me.TableLayoutPanel2.Controls.Add(Me.InputTextBox4, 1, 3)
+        Me.TableLayoutPanel2.Controls.Add(Me.txtein4, 1, 3)
         Me.TableLayoutPanel2.Location = New System.Drawing.Point(4, 4)
         Me.TableLayoutPanel2.Name = BoxInt(20258)
         Me.TableLayoutPanel2.RowCount = 5
@@ -118,23 +118,23 @@ Partial Public Class NCForm
         Me.Label1.TabIndex = 10
         Me.Label1.Text = BoxInt(201654)
         '
-        'StatusLabel
+        'lblAQL
         '
-        Me.StatusLabel.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.StatusLabel.AutoSize = True
-        Me.StatusLabel.Location = New System.Drawing.Point(3, 11)
-        Me.StatusLabel.Name = BoxInt(201690)
-        Me.StatusLabel.Size = New System.Drawing.Size(31, 13)
-        Me.StatusLabel.TabIndex = 3
-        Me.StatusLabel.Text = BoxInt(201706)
+        Me.lblAQL.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.lblAQL.AutoSize = True
+        Me.lblAQL.Location = New System.Drawing.Point(3, 11)
+        Me.lblAQL.Name = BoxInt(201690)
+        Me.lblAQL.Size = New System.Drawing.Size(31, 13)
+        Me.lblAQL.TabIndex = 3
+        Me.lblAQL.Text = BoxInt(201706)
         '
-        'InputTextBox1
+        'txtein1
         '
-        Me.InputTextBox1.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.InputTextBox1.Location = New System.Drawing.Point(103, 8)
-        Me.InputTextBox1.Name = BoxInt(201720)
-        Me.InputTextBox1.Size = New System.Drawing.Size(59, 20)
-        Me.InputTextBox1.TabIndex = 4
+        Me.txtein1.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtein1.Location = New System.Drawing.Point(103, 8)
+        Me.txtein1.Name = BoxInt(201720)
+        Me.txtein1.Size = New System.Drawing.Size(59, 20)
+        Me.txtein1.TabIndex = 4
         '
         'Label2
         '
@@ -156,21 +156,21 @@ Partial Public Class NCForm
         Me.Label3.TabIndex = 6
         Me.Label3.Text = BoxInt(201766)
         '
-        'InputTextBox2
+        'txtein2
         '
-        Me.InputTextBox2.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.InputTextBox2.Location = New System.Drawing.Point(103, 44)
-        Me.InputTextBox2.Name = BoxInt(201808)
-        Me.InputTextBox2.Size = New System.Drawing.Size(59, 20)
-        Me.InputTextBox2.TabIndex = 8
+        Me.txtein2.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtein2.Location = New System.Drawing.Point(103, 44)
+        Me.txtein2.Name = BoxInt(201808)
+        Me.txtein2.Size = New System.Drawing.Size(59, 20)
+        Me.txtein2.TabIndex = 8
         '
-        'InputTextBox3
+        'txtein3
         '
-        Me.InputTextBox3.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.InputTextBox3.Location = New System.Drawing.Point(103, 80)
-        Me.InputTextBox3.Name = BoxInt(201826)
-        Me.InputTextBox3.Size = New System.Drawing.Size(59, 20)
-        Me.InputTextBox3.TabIndex = 9
+        Me.txtein3.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtein3.Location = New System.Drawing.Point(103, 80)
+        Me.txtein3.Name = BoxInt(201826)
+        Me.txtein3.Size = New System.Drawing.Size(59, 20)
+        Me.txtein3.TabIndex = 9
         '
         'Button1
         '
@@ -182,44 +182,44 @@ Partial Public Class NCForm
         Me.Button1.Text = BoxInt(672)
         Me.Button1.UseVisualStyleBackColor = True
         '
-        'InputTextBox4
+        'txtein4
         '
-        Me.InputTextBox4.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.InputTextBox4.Location = New System.Drawing.Point(103, 116)
-        Me.InputTextBox4.Name = BoxInt(201844)
-        Me.InputTextBox4.Size = New System.Drawing.Size(59, 20)
-        Me.InputTextBox4.TabIndex = 11
+        Me.txtein4.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.txtein4.Location = New System.Drawing.Point(103, 116)
+        Me.txtein4.Name = BoxInt(201844)
+        Me.txtein4.Size = New System.Drawing.Size(59, 20)
+        Me.txtein4.TabIndex = 11
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyToolStripMenuItem, Me.TexClipboardToolStripMenuItem, Me.ExcelSaveToolStripMenuItem, Me.PrintToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KopierenToolStripMenuItem, Me.TeXFormatInsClipboardToolStripMenuItem, Me.ExcelDateiSpeichernToolStripMenuItem, Me.DruckenToolStripMenuItem})
         Me.ContextMenuStrip1.Name = BoxInt(1728)
         Me.ContextMenuStrip1.ShowImageMargin = False
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(169, 92)
         '
-        'CopyToolStripMenuItem
+        'KopierenToolStripMenuItem
         '
-        Me.CopyToolStripMenuItem.Name = BoxInt(1766)
-        Me.CopyToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.CopyToolStripMenuItem.Text = BoxInt(1820)
+        Me.KopierenToolStripMenuItem.Name = BoxInt(1766)
+        Me.KopierenToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.KopierenToolStripMenuItem.Text = BoxInt(1820)
         '
-        'TexClipboardToolStripMenuItem
+        'TeXFormatInsClipboardToolStripMenuItem
         '
-        Me.TexClipboardToolStripMenuItem.Name = BoxInt(1840)
-        Me.TexClipboardToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.TexClipboardToolStripMenuItem.Text = BoxInt(1920)
+        Me.TeXFormatInsClipboardToolStripMenuItem.Name = BoxInt(1840)
+        Me.TeXFormatInsClipboardToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.TeXFormatInsClipboardToolStripMenuItem.Text = BoxInt(1920)
         '
-        'ExcelSaveToolStripMenuItem
+        'ExcelDateiSpeichernToolStripMenuItem
         '
-        Me.ExcelSaveToolStripMenuItem.Name = BoxInt(1966)
-        Me.ExcelSaveToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.ExcelSaveToolStripMenuItem.Text = BoxInt(2042)
+        Me.ExcelDateiSpeichernToolStripMenuItem.Name = BoxInt(1966)
+        Me.ExcelDateiSpeichernToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.ExcelDateiSpeichernToolStripMenuItem.Text = BoxInt(2042)
         '
-        'PrintToolStripMenuItem
+        'DruckenToolStripMenuItem
         '
-        Me.PrintToolStripMenuItem.Name = BoxInt(2088)
-        Me.PrintToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.PrintToolStripMenuItem.Text = BoxInt(2140)
+        Me.DruckenToolStripMenuItem.Name = BoxInt(2088)
+        Me.DruckenToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.DruckenToolStripMenuItem.Text = BoxInt(2140)
         '
         'NCForm
         '
@@ -236,7 +236,7 @@ Partial Public Class NCForm
         Me.MenuStrip1.PerformLayout()
         CType(Me.C1Sizer1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.C1Sizer1.ResumeLayout(False)
-        CType(Me.ResultGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.list2, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TableLayoutPanel2.ResumeLayout(False)
         Me.TableLayoutPanel2.PerformLayout()
         Me.ContextMenuStrip1.ResumeLayout(False)

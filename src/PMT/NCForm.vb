@@ -6,7 +6,7 @@ Namespace PMT
     Partial Public Class NCForm
         Inherits System.Windows.Forms.Form
 
-        Private Sub UpdateSettingsView(sender As Object, e As System.EventArgs)
+        Private Sub UpdateSettingsView(sender As Object, e As System.EventArgs) Handles MyBase.Activated
             ' ViewMode is kept at 1 or more before the form repaints.
             If UiDefaults.ViewMode < 1 Then
                 UiDefaults.ViewMode = 1
@@ -14,52 +14,52 @@ Namespace PMT
             Me.Refresh()
         End Sub
 
-        Private Sub ResetView(sender As Object, e As System.EventArgs)
+        Private Sub ResetView(sender As Object, e As System.EventArgs) Handles Button1.Click
             RecalculateGridValues()
         End Sub
 
-        Private Sub AnimateGridScroll(sender As Object, e As System.EventArgs)
+        Private Sub AnimateGridScroll(sender As Object, e As System.EventArgs) Handles txtein1.Leave
             ' Non-numeric text makes CSng throw here. Values at or below 0 become 0 and values at
             ' or above 1 become 1, so 1.5 shows as 1. Values in between are left as typed.
-            If CSng(Me.InputTextBox1.Text) <= 0 Then
-                Me.InputTextBox1.Text = CStr(0.0F)
-                Me.InputTextBox1.Refresh()
-            ElseIf CSng(Me.InputTextBox1.Text) >= 1 Then
-                Me.InputTextBox1.Text = CStr(1.0F)
-                Me.InputTextBox1.Refresh()
+            If CSng(Me.txtein1.Text) <= 0 Then
+                Me.txtein1.Text = CStr(0.0F)
+                Me.txtein1.Refresh()
+            ElseIf CSng(Me.txtein1.Text) >= 1 Then
+                Me.txtein1.Text = CStr(1.0F)
+                Me.txtein1.Refresh()
             End If
         End Sub
 
-        Private Sub AnimateScrollBar(sender As Object, e As System.EventArgs)
+        Private Sub AnimateScrollBar(sender As Object, e As System.EventArgs) Handles txtein2.Leave
             ' Same 0 to 1 clamp as for the first input box.
-            If CSng(Me.InputTextBox2.Text) <= 0 Then
-                Me.InputTextBox2.Text = CStr(0.0F)
-                Me.InputTextBox2.Refresh()
-            ElseIf CSng(Me.InputTextBox2.Text) >= 1 Then
-                Me.InputTextBox2.Text = CStr(1.0F)
-                Me.InputTextBox2.Refresh()
+            If CSng(Me.txtein2.Text) <= 0 Then
+                Me.txtein2.Text = CStr(0.0F)
+                Me.txtein2.Refresh()
+            ElseIf CSng(Me.txtein2.Text) >= 1 Then
+                Me.txtein2.Text = CStr(1.0F)
+                Me.txtein2.Refresh()
             End If
         End Sub
 
-        Private Sub AnimateLabelScroll(sender As Object, e As System.EventArgs)
+        Private Sub AnimateLabelScroll(sender As Object, e As System.EventArgs) Handles txtein3.Leave
             ' Same 0 to 1 clamp as for the first input box.
-            If CSng(Me.InputTextBox3.Text) <= 0 Then
-                Me.InputTextBox3.Text = CStr(0.0F)
-                Me.InputTextBox3.Refresh()
-            ElseIf CSng(Me.InputTextBox3.Text) >= 1 Then
-                Me.InputTextBox3.Text = CStr(1.0F)
-                Me.InputTextBox3.Refresh()
+            If CSng(Me.txtein3.Text) <= 0 Then
+                Me.txtein3.Text = CStr(0.0F)
+                Me.txtein3.Refresh()
+            ElseIf CSng(Me.txtein3.Text) >= 1 Then
+                Me.txtein3.Text = CStr(1.0F)
+                Me.txtein3.Refresh()
             End If
         End Sub
 
-        Private Sub AnimateTextScroll(sender As Object, e As System.EventArgs)
+        Private Sub AnimateTextScroll(sender As Object, e As System.EventArgs) Handles txtein4.Leave
             ' Same 0 to 1 clamp as for the first input box.
-            If CSng(Me.InputTextBox4.Text) <= 0 Then
-                Me.InputTextBox4.Text = CStr(0.0F)
-                Me.InputTextBox4.Refresh()
-            ElseIf CSng(Me.InputTextBox4.Text) >= 1 Then
-                Me.InputTextBox4.Text = CStr(1.0F)
-                Me.InputTextBox4.Refresh()
+            If CSng(Me.txtein4.Text) <= 0 Then
+                Me.txtein4.Text = CStr(0.0F)
+                Me.txtein4.Refresh()
+            ElseIf CSng(Me.txtein4.Text) >= 1 Then
+                Me.txtein4.Text = CStr(1.0F)
+                Me.txtein4.Refresh()
             End If
         End Sub
 
@@ -68,7 +68,7 @@ Namespace PMT
             Help.ShowHelp(Me, helpFile)
         End Sub
 
-        Private Overloads Sub OnHelpRequested(sender As System.Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+        Private Overloads Sub OnHelpRequested(sender As System.Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
             ''F1-HILFE
             Dim helpFile As String
             ' If the helpers are not ready, this falls back to the topic id from UiDefaults
@@ -81,7 +81,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub InitializeGridLayout(sender As Object, e As System.EventArgs)
+        Private Sub InitializeGridLayout(sender As Object, e As System.EventArgs) Handles MyBase.Load
             Dim formSize As System.Drawing.Size
             Dim itm As System.Windows.Forms.Control
             Dim T As C1.Win.C1FlexGrid.C1FlexGrid
@@ -92,7 +92,7 @@ Namespace PMT
             Dim fontGrid As C1.Win.C1FlexGrid.C1FlexGrid
             Dim ChoiceButton As System.Windows.Forms.Button
 
-            If UiDefaults.Maximize Then
+            If UiDefaults.StartMaximized Then
                 Me.WindowState = Windows.Forms.FormWindowState.Maximized
             End If
             ' The form sees key presses before its child controls do, so F1 reaches the form even
@@ -107,12 +107,12 @@ Namespace PMT
             Me.MinimumSize = formSize
             Me.MaximumSize = Screen.PrimaryScreen.WorkingArea.Size
 
-            Me.InputTextBox1.Text = Format(0.01, "")
-            Me.InputTextBox2.Text = Format(0.06, "")
-            Me.InputTextBox3.Text = Format(0.05, "")
-            Me.InputTextBox4.Text = Format(0.1, "")
+            Me.txtein1.Text = Format(0.01, "")
+            Me.txtein2.Text = Format(0.06, "")
+            Me.txtein3.Text = Format(0.05, "")
+            Me.txtein4.Text = Format(0.1, "")
 
-            T = Me.ResultGrid
+            T = Me.list2
             T.Rows.Count = 1
             T.Cols.Count = 5
             ' With no fixed rows, the header is an ordinary row 0 that gets its colors from the
@@ -120,11 +120,11 @@ Namespace PMT
             T.Rows.Fixed = 0
             T.Cols.Fixed = 0
 
-            Me.ResultGrid.SetData(0, 0, "")
-            Me.ResultGrid.SetData(0, 1, "")
-            Me.ResultGrid.SetData(0, 2, "")
-            Me.ResultGrid.SetData(0, 3, "")
-            Me.ResultGrid.SetData(0, 4, "")
+            Me.list2.SetData(0, 0, "")
+            Me.list2.SetData(0, 1, "")
+            Me.list2.SetData(0, 2, "")
+            Me.list2.SetData(0, 3, "")
+            Me.list2.SetData(0, 4, "")
 
             cr = T.GetCellRange(0, 0, 0, T.Cols.Count - 1)
             cr.StyleNew.BackColor = FlexGridHelpers.AccentColor
@@ -175,7 +175,7 @@ Namespace PMT
                 End If
             Next
 
-            fontGrid = Me.ResultGrid
+            fontGrid = Me.list2
             fontGrid.Font = New System.Drawing.Font(fontGrid.Font.Name, CSng(UiDefaults.Scale10), fontGrid.Font.Style, fontGrid.Font.Unit)
             fontGrid = Nothing
 
@@ -185,14 +185,14 @@ Namespace PMT
             ' FlatAppearance border settings take effect only in Flat style.
             ChoiceButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
             ChoiceButton.FlatAppearance.BorderSize = 1
-            ChoiceButton.FlatAppearance.BorderColor = CType(UiDefaults.ButtonBorderColor, Color)
-            ChoiceButton.BackColor = CType(UiDefaults.ButtonColor, Color)
+            ChoiceButton.FlatAppearance.BorderColor = CType(ButtonRandFarbe, Color)
+            ChoiceButton.BackColor = CType(UiDefaults.ButtonBackColor, Color)
             ChoiceButton.Width = 120
             ChoiceButton.Height = 30
             ChoiceButton.Font = New System.Drawing.Font(ChoiceButton.Font.Name, CSng(UiDefaults.Scale10), ChoiceButton.Font.Style, ChoiceButton.Font.Unit)
             ChoiceButton.Enabled = True
-            AddHandler ChoiceButton.MouseEnter, AddressOf FlexGridHelpers.Button_MouseEnter
-            AddHandler ChoiceButton.MouseLeave, AddressOf FlexGridHelpers.Button_MouseLeave
+            AddHandler ChoiceButton.MouseEnter, AddressOf pomall.Button_MouseEnter
+            AddHandler ChoiceButton.MouseLeave, AddressOf pomall.Button_MouseLeave
             ChoiceButton = Nothing
 
             AdjustColumnWidths(Nothing, Nothing)

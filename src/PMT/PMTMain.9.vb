@@ -99,6 +99,8 @@ Partial Public Class PMTMain
             Helpers.FlexGridHelpers.AutoSave = False
             Helpers.FlexGridHelpers.HelpFilePath = "<help-file-2>"
         End If
+        ' The help topics of the modules (HilfeAufrufen: HelpFilePath & ColorNames(topic)).
+        Helpers.FlexGridHelpers.FillColorNames()
 
         ' This call is required by the designer.
         InitializeComponent()

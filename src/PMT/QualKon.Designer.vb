@@ -44,7 +44,6 @@ Partial Public Class QualKon
     Private _cachedWidth As Long
     Private _cachedHeight As Long
     Private _limitValue As Long
-    Private _sampleBuffer() As Double
     Private _lastIndex As Integer
 
     'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.

@@ -7,7 +7,8 @@ Namespace PMT
     Partial Public Class QualKon
         Inherits System.Windows.Forms.Form
 
-        Private Sub HandleFormLoad(a As Object, b As EventArgs)
+        Private Sub HandleFormLoad(a As Object, b As EventArgs) Handles MyBase.Load
+            InitializeForm()
         End Sub
 
         Private Sub HandleFormClosing(a As Object, b As EventArgs)
@@ -40,7 +41,7 @@ Namespace PMT
             Return Y
         End Function
 
-        Private Sub AutoSizeGridColumns(a As Object, b As EventArgs)
+        Private Sub AutoSizeGridColumns(a As Object, b As EventArgs) Handles list1.Resize
             'Spaltenweite des Grids anpassen'
             With list1
                 ' Only the first two columns are sized, each to an equal share of the client
@@ -50,18 +51,18 @@ Namespace PMT
             End With
         End Sub
 
-        Private Sub OnSizerResized(a As Object, b As C1SizerEventArgs)
+        Private Sub OnSizerResized(a As Object, b As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
             'Spaltenweite des Grids anpassen'
             AutoSizeGridColumns(Nothing, Nothing)
         End Sub
 
-        Private Sub LoadGridSizeCache(a As Object, b As EventArgs)
+        Private Sub LoadGridSizeCache(a As Object, b As EventArgs) Handles NumericUpDown1.ValueChanged
             _cachedHeight = CLng(NumericUpDown1.Value)
             _cachedWidth = CLng(NumericUpDown2.Value)
             RefreshChart(Nothing, Nothing)
         End Sub
 
-        Private Sub ApplyGridLayout2(a As Object, b As EventArgs)
+        Private Sub ApplyGridLayout2(a As Object, b As EventArgs) Handles NumericUpDown2.ValueChanged
             ' Both values are cached before the maximum changes, so _cachedHeight holds the value
             ' as it was before any clamping.
             _cachedHeight = CLng(NumericUpDown1.Value)
@@ -72,15 +73,15 @@ Namespace PMT
             RefreshChart(Nothing, Nothing)
         End Sub
 
-        Private Sub ConfigureGridFormat(a As Object, b As EventArgs)
+        Private Sub ConfigureGridFormat(a As Object, b As EventArgs) Handles DruckenToolStripMenuItem.Click
             AssignObjectValue(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
         End Sub
 
-        Private Sub ApplyGridStyle(a As Object, b As EventArgs)
+        Private Sub ApplyGridStyle(a As Object, b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
             ApplyObjectPair(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
         End Sub
 
-        Private Sub UpdateGridCells(a As Object, b As EventArgs)
+        Private Sub UpdateGridCells(a As Object, b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
             Dim rowCount, colCount As Integer
             ' rowCount and colCount stay 0 unless the source control's Name is the empty string.
             If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -90,7 +91,7 @@ Namespace PMT
             ProcessCellRange(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
         End Sub
 
-        Private Sub RedrawGridCells(a As Object, b As EventArgs)
+        Private Sub RedrawGridCells(a As Object, b As EventArgs) Handles KopierenToolStripMenuItem.Click
             Dim rowCount, colCount As Integer
             If ContextMenuStrip1.SourceControl.Name = "" Then
                 rowCount = list1.Rows.Count
@@ -158,19 +159,19 @@ Namespace PMT
             printer.PrintChart(scale)
         End Sub
 
-        Private Sub OnSaveChartClick(a As Object, b As EventArgs)
+        Private Sub OnSaveChartClick(a As Object, b As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
             FlexchartSpeichern()
         End Sub
 
-        Private Sub OnCopyChartClick(a As Object, b As EventArgs)
+        Private Sub OnCopyChartClick(a As Object, b As EventArgs) Handles BildKopierenToolStripMenuItem.Click
             FlexchartClipboard()
         End Sub
 
-        Private Sub OnPrintChartClick(a As Object, b As EventArgs)
+        Private Sub OnPrintChartClick(a As Object, b As EventArgs) Handles BildDruckenToolStripMenuItem.Click
             FlexchartDrucken()
         End Sub
 
-        Private Sub SelectAcceptanceLimitLabel(a As Object, b As EventArgs)
+        Private Sub SelectAcceptanceLimitLabel(a As Object, b As EventArgs) Handles MyBase.Shown
             Try
                 lblAnnahmegrenze.Select()
             Catch ex As Exception

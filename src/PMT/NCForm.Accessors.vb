@@ -1,0 +1,37 @@
+Imports System.Runtime.CompilerServices
+
+Namespace PMT
+Partial Public Class NCForm
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' The print job's document name: none is given, as in QualKon's print.
+    ''' </summary>
+    Friend langnumber As Object = ""
+
+    ' The grid jobs of the context menu, the same helpers as QualKon's twins (QualKon.3.vb).
+    <MethodImpl(MethodImplOptions.NoInlining)>
+    Friend Shared Sub Flextocopy(ByVal grid As Object, ByVal documentName As Object)
+        FlexGridHelpers.PrintGridReport(grid, documentName)
+    End Sub
+
+    <MethodImpl(MethodImplOptions.NoInlining)>
+    Friend Shared Sub ForwardObjectPair(ByVal grid As Object, ByVal sheetName As Object)
+        FlexGridHelpers.ExportGridToFile(grid, sheetName)
+    End Sub
+
+    <MethodImpl(MethodImplOptions.NoInlining)>
+    Friend Shared Sub FlextoExcel(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        FlexGridHelpers.ExportMatrixReport(grid, rows, cols)
+    End Sub
+
+    <MethodImpl(MethodImplOptions.NoInlining)>
+    Friend Shared Sub FlextoPrint(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        FlexGridHelpers.SortMatrix(grid, rows, cols)
+    End Sub
+
+    Private Sub CloseForm(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+End Class
+End Namespace
