@@ -107,7 +107,7 @@ Partial Public Class QualKon
             ' The lot must hold the sample: a lot size below n (or none) draws no AOQ curve.
             _limitValue = CLng(Val(lgbox.Text))
             If _limitValue < n Then
-                ErrorProvider1.SetError(lgbox, Label3.Text)
+                ErrorProvider1.SetError(lgbox, "N < n")
                 Exit Sub
             End If
             ErrorProvider1.SetError(lgbox, "")

@@ -1,0 +1,95 @@
+Imports System.Reflection
+
+' Issue 17: acceptance sampling (QualKon, NCForm), process control (prozkon) and the support screens.
+Public Class Issue17Tests
+
+    Private Shared Function OpenQualKon() As PMT.QualKon
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetQualKon(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.QualKon)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ' The plan 2 of 50: p runs to 10 (c + 1) / n = 0.6 in 200 steps, so grid row 11 is p = 0.03,
+    ' n p = 1.5. Poisson: e^-1.5 (1 + 1.5 + 1.125) = 0.80885. Binomial: 0.97^50 + 50 0.03 0.97^49
+    ' + 1225 0.0009 0.97^48 = 0.81080. AOQ from lots of 1000: 0.03 * 0.81080 * 950 / 1000 = 0.023107.
+    <Fact>
+    Public Sub QualKonDrawsTheOcCurveAndTheAoqOfThePlan()
+        Dim f = OpenQualKon()
+        Try
+            Assert.Equal(50D, f.NumericUpDown2.Value)
+            Assert.Equal(2D, f.NumericUpDown1.Value)
+            Assert.Equal(0.03, CDbl(f.list1(11, 0)), 6)
+            Assert.Equal(0.80885, CDbl(f.list1(11, 1)), 4)
+            Assert.Equal(1.0, CDbl(f.list1(1, 1)), 6)
+            Assert.Equal(201, f.FlexChart1.Series(0).Length)
+            f.BinomialverteilungToolStripMenuItem.PerformClick()
+            Assert.Equal(0.8108, CDbl(f.list1(11, 1)), 4)
+            f.DurchschlupfAOQToolStripMenuItem.PerformClick()
+            Assert.Equal(0.023107, CDbl(f.list1(11, 1)), 5)
+            Assert.Equal(0.0, CDbl(f.list1(1, 1)), 6)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' AQL 1 %, LTPD 6 %, alpha 5 %, beta 10 %: c = 2 meets alpha at n = 82 (n p = 0.82) and beta at
+    ' n = 89 (n p = 5.34); between them n = 88 has the smallest sum of relative risk errors:
+    ' P(X > 2 | 0.88) = 0.0596, P(X <= 2 | 5.28) = 0.1030, |0.0596-0.05|/0.05 + |0.1030-0.1|/0.1 = 0.22.
+    <Fact>
+    Public Sub NCFormFindsThePlanForBothRisks()
+        TestApp.StartWithoutArguments()
+        Dim nc = DirectCast(PMT.QualKon.GetFormHostForm(PMT.QualKon.GetSharedInstance()), PMT.NCForm)
+        nc.Show()
+        Application.DoEvents()
+        Try
+            Assert.Equal("0.01", nc.txtein1.Text)
+            nc.Button1.PerformClick()
+            Assert.Equal(2, AppResources.FontDefaults.AcceptanceNumber)
+            Assert.Equal(88, AppResources.FontDefaults.SampleSize)
+        Finally
+            nc.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub QualKonRulesOfThePlanAndTheLot()
+        Dim f = OpenQualKon()
+        Try
+            ' c may not exceed n.
+            f.NumericUpDown2.Value = 1
+            Assert.Equal(1D, f.NumericUpDown1.Value)
+            ' c = n accepts every lot under the binomial, not under Poisson: e^-0.745 1.745 = 0.8284.
+            Assert.Equal(0.82841, CDbl(f.list1(150, 1)), 5)
+            f.BinomialverteilungToolStripMenuItem.PerformClick()
+            Assert.Equal(1.0, CDbl(f.list1(150, 1)), 6)
+            ' A lot smaller than the sample draws no AOQ curve and marks the lot size.
+            f.NumericUpDown2.Value = 50
+            f.NumericUpDown1.Value = 2
+            f.lgbox.Text = "10"
+            f.DurchschlupfAOQToolStripMenuItem.PerformClick()
+            Assert.NotEqual("", f.ErrorProvider1.GetError(f.lgbox))
+            Assert.Equal(0.8108, CDbl(f.list1(11, 1)), 4)
+        Finally
+            f.Close()
+        End Try
+        ' Poisson acceptance with c = 0 is e^-lambda.
+        Assert.Equal(Math.Exp(-2), PMT.QualKon.PoissonAcceptance(0, 2), 12)
+    End Sub
+
+    <Fact>
+    Public Sub NCFormHoldsProbabilitiesBetweenZeroAndOne()
+        TestApp.StartWithoutArguments()
+        Using nc As New PMT.NCForm()
+            nc.Show()
+            Application.DoEvents()
+            nc.txtein1.Text = "1.5"
+            nc.txtein2.Text = "-2"
+            GetType(PMT.NCForm).GetMethod("AnimateGridScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nc, {nc, EventArgs.Empty})
+            GetType(PMT.NCForm).GetMethod("AnimateScrollBar", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nc, {nc, EventArgs.Empty})
+            Assert.Equal("1", nc.txtein1.Text)
+            Assert.Equal("0", nc.txtein2.Text)
+        End Using
+    End Sub
+End Class
