@@ -55,19 +55,7 @@ Partial Class prozkon
     Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
-    Private _valueMatrix As Double(,)
-    Private ColumnTotals As Double()
-    Private _resultValues As Double()
-    Private ItemsA As Object()
-    Private ItemsB As Object()
-    Private ItemsC As Object()
-    Private CurrentIndex As Integer
     Private _rowCount As Integer
-    Private ColumnCount As Integer
-    Private SumOfColumns As Double
-    Private TotalRange As Double
-    Private ResultB As Double
-    Private ResultA As Double
     Private _textValue As String
 End Class
 End Namespace

@@ -5,6 +5,10 @@ Partial Module FlexGridHelpers
     Friend Function BoxInt(ByVal index As Integer) As String
         Return StringResources.IndexLookup.GetString(index)
     End Function
+
+    Friend Function GetResourceObject(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
 #End Region
 
 #Region "Grid"
@@ -22,6 +26,132 @@ Partial Module FlexGridHelpers
 
     Friend Function GetRangeEnd(ByVal cols As Object) As Integer
         Return cols.Count
+    End Function
+
+    Friend Sub SetGridCellValue(ByVal grid As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
+        DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase)(row, col) = value
+    End Sub
+
+    Friend Function AddGridItem(ByVal grid As Object, ByVal item As Object) As Object
+        Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).AddItem(DirectCast(item, String))
+    End Function
+
+    Friend Function GetColumnAt(ByVal cols As Object, ByVal index As Integer) As Object
+        Return DirectCast(cols, C1.Win.C1FlexGrid.ColumnCollection).Item(index)
+    End Function
+
+    Friend Function GetColumnWidth(ByVal column As Object) As Integer
+        Return DirectCast(column, C1.Win.C1FlexGrid.Column).Width
+    End Function
+
+    Friend Sub SetColumnWidth(ByVal column As Object, ByVal value As Integer)
+        DirectCast(column, C1.Win.C1FlexGrid.Column).Width = value
+    End Sub
+
+    Friend Sub SetRowColTextAlign(ByVal target As Object, ByVal value As C1.Win.C1FlexGrid.TextAlignEnum)
+        DirectCast(target, C1.Win.C1FlexGrid.RowCol).TextAlign = value
+    End Sub
+
+    Friend Sub SetRowColTextAlignFixed(ByVal target As Object, ByVal value As C1.Win.C1FlexGrid.TextAlignEnum)
+        DirectCast(target, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
+    End Sub
+
+    Friend Sub SetColumnCollectionCount(ByVal cols As Object, ByVal value As Integer)
+        DirectCast(cols, C1.Win.C1FlexGrid.ColumnCollection).Count = value
+    End Sub
+
+    Friend Sub SetRowCollectionCount(ByVal rows As Object, ByVal value As Integer)
+        DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).Count = value
+    End Sub
+
+    Friend Sub SetCellBackColor(ByVal style As Object, ByVal value As Color)
+        DirectCast(style, C1.Win.C1FlexGrid.CellStyle).BackColor = value
+    End Sub
+
+    Friend Sub SetCellForeColor(ByVal style As Object, ByVal value As Color)
+        DirectCast(style, C1.Win.C1FlexGrid.CellStyle).ForeColor = value
+    End Sub
+
+    Friend Function GetBlueColor() As Color
+        Return Color.Blue
+    End Function
+
+    Friend Sub AddKeyPressEditHandler(ByVal grid As Object, ByVal handler As C1.Win.C1FlexGrid.KeyPressEditEventHandler)
+        AddHandler DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).KeyPressEdit, handler
+    End Sub
+#End Region
+
+#Region "Controls"
+    Friend Sub SetContextMenuStrip(ByVal target As Object, ByVal menu As Object)
+        DirectCast(target, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
+    End Sub
+
+    Friend Function GetTableControls(ByVal target As Object) As Object
+        Return DirectCast(target, TableLayoutPanel).Controls
+    End Function
+
+    Friend Sub SetTextBoxText(ByVal box As Object, ByVal value As Object)
+        DirectCast(box, TextBox).Text = DirectCast(value, String)
+    End Sub
+
+    Friend Function GetTextBoxText(ByVal target As Object) As Object
+        Return DirectCast(target, TextBox).Text
+    End Function
+
+    Friend Function IsMenuItemChecked(ByVal item As Object) As Boolean
+        Return DirectCast(item, ToolStripMenuItem).Checked
+    End Function
+
+    Friend Sub SetSplitterWidth(ByVal sizer As Object, ByVal width As Integer)
+        DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).SplitterWidth = width
+    End Sub
+
+    ''' <summary>
+    ''' The form's look as every module screen gets it (menu colours, size and place, caption).
+    ''' </summary>
+    Friend Sub RunFormInitialization(ByVal frm As Object)
+        ConfigureFormControls(frm)
+    End Sub
+
+    ''' <summary>
+    ''' The chart's look as every module chart gets it (pomall.FlexchartStil).
+    ''' </summary>
+    Friend Sub RunFormFinalization(ByVal chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+#End Region
+
+#Region "Values"
+    Friend Function ConcatStrings(ByVal first As Object, ByVal second As Object, ByVal third As Object) As Object
+        Return CStr(first) & CStr(second) & CStr(third)
+    End Function
+
+    Friend Function ConcatStringArray(ByVal parts As Object) As Object
+        Return String.Concat(DirectCast(parts, String()))
+    End Function
+
+    Friend Function ConvertIntToString(ByVal value As Integer) As Object
+        Return CStr(value)
+    End Function
+
+    Friend Function ToStr(ByVal value As Object) As Object
+        Return Str(value)
+    End Function
+
+    Friend Function ToDoubleValue(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function AddObjects(ByVal a As Object, ByVal b As Object) As Object
+        Return a + b
+    End Function
+
+    Friend Function SubtractObjects(ByVal a As Object, ByVal b As Object) As Object
+        Return a - b
+    End Function
+
+    Friend Function MultiplyObjects(ByVal a As Object, ByVal b As Object) As Object
+        Return a * b
     End Function
 #End Region
 

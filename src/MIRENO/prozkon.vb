@@ -6,12 +6,6 @@ Partial Public Class prozkon
     ''' Sample values, indexed 1-based: the row (1 to CurrentIndex) is the value within a sample and
     ''' the column (1 to ColumnCount) is the sample. Index 0 is not read.
     ''' </summary>
-    Private _valueMatrix(,) As Double
-    Private ColumnTotals() As Double
-    Private _resultValues() As Double
-    Private ItemsA As Object()
-    Private ItemsB As Object()
-    Private ItemsC As Object()
     ''' <summary>
     ''' Used both as the number of values per sample and as the index into ItemsA, ItemsB and
     ''' ItemsC, so those arrays need an entry at this index.

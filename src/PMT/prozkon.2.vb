@@ -2,9 +2,6 @@ Namespace PMT
     Partial Public Class prozkon
         Inherits System.Windows.Forms.Form
 
-        Friend WithEvents DruckenToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents Button1 As Button
-
         ''' <summary>
         ''' VB bounds are inclusive, so these hold 21 entries (0 to 20).
         ''' </summary>
@@ -42,7 +39,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+        Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             Me.Close()
         End Sub
 

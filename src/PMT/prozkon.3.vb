@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class prozkon
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleGridKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleGridKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim fon As Single
         Dim key As Char
 

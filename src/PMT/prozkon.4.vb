@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class prozkon
         Inherits System.Windows.Forms.Form
 
-        Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim headerRange As CellRange
             Dim index As Integer
             Dim ctrl As Control
@@ -15,7 +15,7 @@ Namespace PMT
             Dim titleGrid As C1FlexGrid
 
             RunFormInitialization(Me)
-            Geometry.UiDefaults.ActiveFormTitle = GetResourceObject(119508)
+            Localization.SharedState.CurrentCaption = GetResourceObject(119508)
 
             If Geometry.UiDefaults.StartMaximized Then
                 Me.WindowState = FormWindowState.Maximized

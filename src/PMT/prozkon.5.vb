@@ -4,21 +4,14 @@ Namespace PMT
 Partial Public Class prozkon
     Inherits System.Windows.Forms.Form
 
-    Private CurrentIndex As Integer
-    Private ColumnCount As Integer
-    Private SumOfColumns As Double
-    Private TotalRange As Double
-    Private ResultB As Double
-    Private ResultA As Double
-
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As KeyPressEditEventArgs)
         ' Clears the previous error on every keystroke, so the message shows only while a rejected
         ' key is being pressed.
-        ErrorProvider1.SetError(ValueGrid.Editor, "")
+        ErrorProvider1.SetError(glsys.Editor, "")
         ' Allows digits, control keys such as backspace, and the DefaultValue character only while
         ' the editor text does not already contain it, so at most one can be entered.
-        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Global.Geometry.UiDefaults.DefaultValue And ValueGrid.Editor.Text.IndexOf(Global.Geometry.UiDefaults.DefaultValue) = -1)) Then
-            ErrorProvider1.SetError(ValueGrid.Editor, Global.Localization.SharedState.OkOnly2)
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Global.Geometry.UiDefaults.DefaultValue And glsys.Editor.Text.IndexOf(Global.Geometry.UiDefaults.DefaultValue) = -1)) Then
+            ErrorProvider1.SetError(glsys.Editor, Global.Localization.SharedState.OkOnly2)
             e.Handled = True ' so verhindert man das nicht numerische Zeichen eingegeben werden
         End If
     End Sub
@@ -42,7 +35,7 @@ Partial Public Class prozkon
         Dim ia As Integer
         Dim dValMin, dValMax As Double
 
-        SummaryGrid.Rows.Count = 1
+        list1.Rows.Count = 1
         Try
             ColumnTotals(ColumnCount) = 0
             _resultValues(ColumnCount) = 0
@@ -58,9 +51,9 @@ Partial Public Class prozkon
                 ColumnTotals(ColumnCount) += _valueMatrix(ia, ColumnCount)
             Next
             ColumnTotals(ColumnCount) = ColumnTotals(ColumnCount) / CSng(CStr(CurrentIndex))
-            ValueGrid(CurrentIndex + 1, ColumnCount) = Format(ColumnTotals(ColumnCount), CStr(GetResourceObject(31726)))
+            glsys(CurrentIndex + 1, ColumnCount) = Format(ColumnTotals(ColumnCount), CStr(GetResourceObject(31726)))
             _resultValues(ColumnCount) = dValMax - dValMin
-            ValueGrid(CurrentIndex + 2, ColumnCount) = Format(_resultValues(ColumnCount), CStr(GetResourceObject(31726)))
+            glsys(CurrentIndex + 2, ColumnCount) = Format(_resultValues(ColumnCount), CStr(GetResourceObject(31726)))
 
             SumOfColumns = 0
             TotalRange = 0
@@ -73,48 +66,48 @@ Partial Public Class prozkon
             SumOfColumns /= ColumnCount
             TotalRange /= ColumnCount
 
-            SummaryGrid.Rows.Count = 1
-            SummaryGrid.AddItem(CStr(ColumnCount) & CStr(GetResourceObject(258702)))
-            SummaryGrid.AddItem(CStr(GetResourceObject(258732)) & Format(SumOfColumns, CStr(GetResourceObject(6982))))
-            SummaryGrid.AddItem(CStr(GetResourceObject(258774)) & Format(TotalRange, CStr(GetResourceObject(6982))))
+            list1.Rows.Count = 1
+            list1.AddItem(CStr(ColumnCount) & CStr(GetResourceObject(258702)))
+            list1.AddItem(CStr(GetResourceObject(258732)) & Format(SumOfColumns, CStr(GetResourceObject(6982))))
+            list1.AddItem(CStr(GetResourceObject(258774)) & Format(TotalRange, CStr(GetResourceObject(6982))))
 
-            If XMapMenuItem.Checked Then
+            If XKarteToolStripMenuItem.Checked Then
                 ' The upper and lower values are the overall mean plus or minus the row-count
                 ' factor times the mean range. With a mean of 5, a range of 7 and a factor of 0.5,
                 ' this gives 8.5 and 1.5.
                 ResultB = CDbl(SumOfColumns + ItemsA(CurrentIndex) * TotalRange)
-                SummaryGrid.AddItem(CStr(GetResourceObject(258820)))
-                SummaryGrid.AddItem(Format(SumOfColumns, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(50796)) & Format(ItemsA(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultB, CStr(GetResourceObject(6982))))
+                list1.AddItem(CStr(GetResourceObject(258820)))
+                list1.AddItem(Format(SumOfColumns, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(50796)) & Format(ItemsA(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultB, CStr(GetResourceObject(6982))))
                 ResultA = CDbl(SumOfColumns - ItemsA(CurrentIndex) * TotalRange)
-                SummaryGrid.AddItem(CStr(GetResourceObject(258866)))
-                SummaryGrid.AddItem(Format(SumOfColumns, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(33012)) & Format(ItemsA(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultA, CStr(GetResourceObject(6982))))
+                list1.AddItem(CStr(GetResourceObject(258866)))
+                list1.AddItem(Format(SumOfColumns, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(33012)) & Format(ItemsA(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultA, CStr(GetResourceObject(6982))))
             Else
                 ' The other method uses only the mean range, scaled by the ItemsB and ItemsC
                 ' factors for CurrentIndex.
                 ResultB = CDbl(ItemsB(CurrentIndex) * TotalRange)
-                SummaryGrid.AddItem(CStr(GetResourceObject(258820)))
-                SummaryGrid.AddItem(Format(ItemsB(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultB, CStr(GetResourceObject(6982))))
+                list1.AddItem(CStr(GetResourceObject(258820)))
+                list1.AddItem(Format(ItemsB(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultB, CStr(GetResourceObject(6982))))
                 ResultA = CDbl(ItemsC(CurrentIndex) * TotalRange)
-                SummaryGrid.AddItem(CStr(GetResourceObject(258866)))
-                SummaryGrid.AddItem(Format(ItemsC(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultA, CStr(GetResourceObject(6982))))
+                list1.AddItem(CStr(GetResourceObject(258866)))
+                list1.AddItem(Format(ItemsC(CurrentIndex), CStr(GetResourceObject(31726))) & CStr(GetResourceObject(5354)) & Format(TotalRange, CStr(GetResourceObject(6982))) & CStr(GetResourceObject(19244)) & Format(ResultA, CStr(GetResourceObject(6982))))
             End If
 
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub OnToggleChanged(sender As Object, e As System.EventArgs)
+    Private Sub OnToggleChanged(sender As Object, e As System.EventArgs) Handles XKarteToolStripMenuItem.Click
         ' The menu checks are set before the recalculation because CalculateTable picks its method
-        ' from XMapMenuItem.Checked.
-        XMapMenuItem.Checked = True
-        RMapMenuItem.Checked = False
+        ' from XKarteToolStripMenuItem.Checked.
+        XKarteToolStripMenuItem.Checked = True
+        RKarteToolStripMenuItem.Checked = False
         CheckColumns(Nothing, Nothing)
         WerteTabelle()
     End Sub
 
-    Private Sub OnRefreshClicked(sender As Object, e As System.EventArgs)
-        XMapMenuItem.Checked = False
-        RMapMenuItem.Checked = True
+    Private Sub OnRefreshClicked(sender As Object, e As System.EventArgs) Handles RKarteToolStripMenuItem.Click
+        XKarteToolStripMenuItem.Checked = False
+        RKarteToolStripMenuItem.Checked = True
         CheckColumns(Nothing, Nothing)
         WerteTabelle()
     End Sub

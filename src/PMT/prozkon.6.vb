@@ -8,8 +8,8 @@ Partial Public Class prozkon
         Dim a As Integer
         Dim Bereich As CellRange
 
-        If XMapMenuItem.Checked Then
-            With FlexVerbWerte
+        If XKarteToolStripMenuItem.Checked Then
+            With list2
                 ' One row remains as row 0, which holds the headers. With no fixed rows, it is
                 ' styled by hand below.
                 .Rows.Count = 1
@@ -22,13 +22,13 @@ Partial Public Class prozkon
                 .Cols(1).TextAlign = TextAlignEnum.CenterCenter
             End With
 
-            FlexVerbWerte.SetData(0, 1, "Langfristig Verbraucher")
+            list2.SetData(0, 1, "Langfristig Verbraucher")
             ' This adds nine rows, for a = 2 to 10, so ItemsA needs indices up to 10.
             For a = 2 To 10
-                FlexVerbWerte.AddItem(Format(a, "") & "" & Format(ItemsA(a), ""))
+                list2.AddItem(Format(a, "") & "" & Format(ItemsA(a), ""))
             Next
         Else
-            With FlexVerbWerte
+            With list2
                 .Rows.Count = 1
                 .Cols.Count = 3
                 .Rows.Fixed = 0
@@ -41,21 +41,21 @@ Partial Public Class prozkon
                 .Cols(2).TextAlign = TextAlignEnum.CenterCenter
             End With
 
-            FlexVerbWerte.SetData(0, 1, "Festgelder")
-            FlexVerbWerte.SetData(0, 2, "Tagesgeld")
+            list2.SetData(0, 1, "Festgelder")
+            list2.SetData(0, 2, "Tagesgeld")
             For a = 2 To 10
-                FlexVerbWerte.AddItem(Format(a, "") & "" & Format(ItemsB(a), "") & "" & Format(ItemsC(a), ""))
+                list2.AddItem(Format(a, "") & "" & Format(ItemsB(a), "") & "" & Format(ItemsC(a), ""))
             Next
         End If
 
-        With FlexVerbWerte
+        With list2
             Bereich = .GetCellRange(0, 0, 0, .Cols.Count - 1)
             Bereich.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
             Bereich.StyleNew.ForeColor = Color.Blue
         End With
     End Sub
 
-    Private Sub HandleGridRefresh(sender As Object, e As EventArgs)
+    Private Sub HandleGridRefresh(sender As Object, e As EventArgs) Handles Button2.Click
         Dim Eingabe As Integer
         Dim Bereich As CellRange
 
@@ -64,7 +64,7 @@ Partial Public Class prozkon
             For x As Integer = 1 To CurrentIndex
                 ' Any empty cell in rows 1 to CurrentIndex stops here, so no new column is added
                 ' until the current one is filled.
-                If CStr(FlexVerb.GetData(x, ColumnCount)) = "" Then Exit Sub
+                If CStr(glsys.GetData(x, ColumnCount)) = "" Then Exit Sub
             Next
             CalculateTable()
         End If
@@ -72,9 +72,9 @@ Partial Public Class prozkon
         ColumnCount += 1
 
         ' The grid only grows. The header row is restyled so the new column gets the same style.
-        If FlexVerb.Cols.Count < ColumnCount + 1 Then
-            FlexVerb.Cols.Count = ColumnCount + 1
-            With FlexVerb
+        If glsys.Cols.Count < ColumnCount + 1 Then
+            glsys.Cols.Count = ColumnCount + 1
+            With glsys
                 Bereich = .GetCellRange(0, 0, 0, .Cols.Count - 1)
                 Bereich.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
                 Bereich.StyleNew.ForeColor = Color.Blue
@@ -83,10 +83,10 @@ Partial Public Class prozkon
         End If
 
         If ColumnCount <= 20 Then
-            FlexVerb.SetData(0, ColumnCount, "" & Format(ColumnCount, ""))
-            FlexVerb.Row = 1
-            FlexVerb.Col = ColumnCount
-            FlexVerb.StartEditing(1, ColumnCount)
+            glsys.SetData(0, ColumnCount, "" & Format(ColumnCount, ""))
+            glsys.Row = 1
+            glsys.Col = ColumnCount
+            glsys.StartEditing(1, ColumnCount)
         Else
             Eingabe = MsgBox("Auswahl der Spalten bereits sperren ?", MsgBoxStyle.Critical)
         End If
@@ -97,7 +97,7 @@ Partial Public Class prozkon
         If ColumnCount < 2 Then Exit Sub
 
         For x As Integer = 1 To CurrentIndex
-            If CStr(FlexVerb.GetData(x, ColumnCount)) = "" Then Exit Sub
+            If CStr(glsys.GetData(x, ColumnCount)) = "" Then Exit Sub
         Next
 
         CalculateTable()

@@ -4,15 +4,15 @@ Namespace PMT
 
         ''' <summary>
         ''' Rebuilds every series from the fields on each call, so the fields must be set first. The
-        ''' mode depends on XMapToolStripMenuItem.Checked.
+        ''' mode depends on XKarteToolStripMenuItem.Checked.
         ''' </summary>
         Public Sub Kontrollkarte()
             Dim i As Integer
 
             'REM Alle Series-Objekte entfernen
-            FlexChartKontrollkarte.Series.Clear()
+            FlexChart1.Series.Clear()
 
-            If XMapToolStripMenuItem.Checked Then
+            If XKarteToolStripMenuItem.Checked Then
                 Dim seriesTotals As New C1.Win.Chart.Series()
                 Dim seriesSum As New C1.Win.Chart.Series()
                 Dim seriesResultA As New C1.Win.Chart.Series()
@@ -89,7 +89,7 @@ Namespace PMT
                     .Style.StrokeColor = Color.Red
                 End With
 
-                With FlexChartKontrollkarte
+                With FlexChart1
                     .Header.Content = GetResourceObject(259014)
                     .ContextMenuStrip = ContextMenuStrip2
                     .Margin = New Padding(50)
@@ -192,7 +192,7 @@ Namespace PMT
                     .Style.StrokeColor = Color.Red
                 End With
 
-                With FlexChartKontrollkarte
+                With FlexChart1
                     .Header.Content = GetResourceObject(259056)
                     .ContextMenuStrip = ContextMenuStrip2
                     .Margin = New Padding(50)
@@ -227,7 +227,7 @@ Namespace PMT
             End If
 
             ' The chart is shown only after all series and axes are set.
-            FlexChartKontrollkarte.Visible = True
+            FlexChart1.Visible = True
 
         End Sub
     End Class

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class prozkon
     Inherits System.Windows.Forms.Form
 
-    Private Sub ApplyGridLayout(sender As Object, e As EventArgs)
+    Private Sub ApplyGridLayout(sender As Object, e As EventArgs) Handles MyBase.Resize
         Dim j As Integer
         GetGlobalSystem(Me).Cols(0).Width = 100
         GetGlobalSystem(Me).Cols(0).TextAlign = TextAlignEnum.CenterCenter
@@ -34,7 +34,7 @@ Partial Public Class prozkon
         End With
     End Sub
 
-    Private Sub GuardRowColChange(sender As Object, e As RowColEventArgs)
+    Private Sub GuardRowColChange(sender As Object, e As RowColEventArgs) Handles glsys.BeforeEdit
         ' Columns left of the input column and the header row 0 cannot be entered.
         If e.Col < ColumnCount Or e.Row < 1 Then
             e.Cancel = True
@@ -46,7 +46,7 @@ Partial Public Class prozkon
         End If
     End Sub
 
-    Private Sub ComputeRangeStatistics(sender As Object, e As RangeEventArgs)
+    Private Sub ComputeRangeStatistics(sender As Object, e As RangeEventArgs) Handles glsys.AfterRowColChange
         Dim row As Integer, col As Integer, i As Integer
         Dim minValue As Single, maxValue As Single
         Dim filled As Integer
@@ -96,7 +96,7 @@ Partial Public Class prozkon
         End Try
     End Sub
 
-    Private Sub ValidateCellEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub ValidateCellEdit(sender As Object, e As ValidateEditEventArgs) Handles glsys.ValidateEdit
         Dim row As Integer
         row = e.Row
         If e.Col < ColumnCount Or row < 1 Then Exit Sub
@@ -132,15 +132,15 @@ Partial Public Class prozkon
         End If
     End Sub
 
-    Private Sub ResetGridSettings(sender As Object, e As EventArgs)
+    Private Sub ResetGridSettings(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ForwardHelperA(GetContextMenu(Me).SourceControl, GetResourceObject(2540))
     End Sub
 
-    Private Sub ApplyGridSettings(sender As Object, e As EventArgs)
+    Private Sub ApplyGridSettings(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ForwardHelperB(GetContextMenu(Me).SourceControl, GetResourceObject(2540))
     End Sub
 
-    Private Sub ApplyGridDimensions(sender As Object, e As EventArgs)
+    Private Sub ApplyGridDimensions(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows As Integer, cols As Integer
         ' If no name matches, rows and cols stay 0 when passed on.
         If GetContextMenu(Me).SourceControl.Name = GetResourceObject(32454) Then
@@ -156,7 +156,7 @@ Partial Public Class prozkon
         ForwardHelperC(GetContextMenu(Me).SourceControl, rows, cols)
     End Sub
 
-    Private Sub UpdateRowTotals(sender As Object, e As EventArgs)
+    Private Sub UpdateRowTotals(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer, cols As Integer
         If GetContextMenu(Me).SourceControl.Name = GetResourceObject(32454) Then
             rows = GetSecondList(Me).Rows.Count

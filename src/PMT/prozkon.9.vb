@@ -71,28 +71,28 @@ Partial Public Class prozkon
         Cpr.PrintPreviewDialog(Scale)
 
     End Sub
-    Private Sub OnSaveChartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
 
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
 
     End Sub
 
-    Private Sub InitializeGrid(sender As Object, e As EventArgs)
+    Private Sub InitializeGrid(sender As Object, e As EventArgs) Handles Button1.Click
         Dim Zaehler As Integer
 
         ' CDbl accepts decimal text and CInt then rounds half to even, so "4.5" gives 4;
         ' non-numeric text throws.
         CurrentIndex = CInt(CDbl(NpBox.Text))
 
-        With Kon
+        With glsys
             .Clear(ClearFlags.Style)
             .Cols.Count = 2
             ' Rows are header, one per time point, mean and standard deviation, so 5 points give 8
@@ -127,14 +127,14 @@ Partial Public Class prozkon
 
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles MyBase.Shown
         Try
-            SampleSizeLabel.Select()
+            lblStichprobenumfang.Select()
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub OnOpenFileClick(sender As Object, e As EventArgs)
+    Private Sub OnOpenFileClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
         Dim Datei As System.Windows.Forms.OpenFileDialog
 
         Datei = Me.OpenFileDialog1
@@ -162,7 +162,7 @@ Partial Public Class prozkon
 
     End Sub
 
-    Private Sub OnSaveFileClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveFileClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim Datei As System.Windows.Forms.SaveFileDialog
 
         Datei = Me.SaveFileDialog1
