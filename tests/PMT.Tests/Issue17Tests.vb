@@ -92,4 +92,37 @@ Public Class Issue17Tests
             Assert.Equal("0", nc.txtein2.Text)
         End Using
     End Sub
+
+    ' Three samples of five: 10 12 11 13 14 (mean 12, range 4), 11 11 12 10 11 (11, 2), 13 12 14 12
+    ' 14 (13, 2). Grand mean 12, mean range 8/3. X chart: 12 +- 0.577 * 8/3 = 13.5387 / 10.4613;
+    ' R chart: 2.114 * 8/3 = 5.6373 and 0 * 8/3 = 0.
+    <Fact>
+    Public Sub ProzkonDrawsTheControlChartsOfSamplesFromAFile()
+        TestApp.StartWithoutArguments()
+        Dim path = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(path, "7" & vbCrLf & "3;5" & vbCrLf & "10;11;13" & vbCrLf & "12;11;12" & vbCrLf & "11;12;14" & vbCrLf & "13;10;12" & vbCrLf & "14;11;14" & vbCrLf)
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetProzkon(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.prozkon)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.Lesen(path)
+            Assert.Equal("5", f.NPBox.Text)
+            Assert.Equal(8, f.glsys.Rows.Count)
+            Assert.Equal(5, f.glsys.Cols.Count)
+            f.XKarteToolStripMenuItem.PerformClick()
+            Assert.Equal(4, f.FlexChart1.Series.Count)
+            Assert.Equal(13.0, f.FlexChart1.Series(0).GetValues(0)(3), 6)
+            Assert.Equal(12.0, f.FlexChart1.Series(1).GetValues(0)(1), 6)
+            Assert.Equal(10.4613, f.FlexChart1.Series(2).GetValues(0)(1), 4)
+            Assert.Equal(13.5387, f.FlexChart1.Series(3).GetValues(0)(1), 4)
+            f.RKarteToolStripMenuItem.PerformClick()
+            Assert.False(f.XKarteToolStripMenuItem.Checked)
+            Assert.Equal(2.0, f.FlexChart1.Series(0).GetValues(0)(2), 6)
+            Assert.Equal(0.0, f.FlexChart1.Series(2).GetValues(0)(1), 6)
+            Assert.Equal(5.6373, f.FlexChart1.Series(3).GetValues(0)(1), 4)
+        Finally
+            f.Close()
+            IO.File.Delete(path)
+        End Try
+    End Sub
 End Class
