@@ -9,6 +9,10 @@ Partial Module FlexGridHelpers
     Friend Function GetResourceObject(ByVal index As Integer) As String
         Return StringResources.IndexLookup.GetString(index)
     End Function
+
+    Friend Function ResolveEntry(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
 #End Region
 
 #Region "Grid"
@@ -153,6 +157,113 @@ Partial Module FlexGridHelpers
     Friend Function MultiplyObjects(ByVal a As Object, ByVal b As Object) As Object
         Return a * b
     End Function
+#End Region
+
+
+#Region "Dialog controls"
+    Friend Sub SetControlVisible(ByVal target As Object, ByVal value As Boolean)
+        DirectCast(target, Control).Visible = value
+    End Sub
+
+    Friend Sub SetControlEnabled(ByVal target As Object, ByVal value As Boolean)
+        DirectCast(target, Control).Enabled = value
+    End Sub
+
+    Friend Sub SetControlForeColor(ByVal target As Object, ByVal value As Color)
+        DirectCast(target, Control).ForeColor = value
+    End Sub
+
+    Friend Sub SetGroupBoxText(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, GroupBox).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetLabelText(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, Label).Text = CStr(value)
+    End Sub
+
+    Friend Function GetRadioChecked(ByVal radio As Object) As Boolean
+        Return DirectCast(radio, RadioButton).Checked
+    End Function
+
+    Friend Sub SetRadioChecked(ByVal radio As Object, ByVal value As Boolean)
+        DirectCast(radio, RadioButton).Checked = value
+    End Sub
+
+    Friend Sub SetCheckBoxChecked(ByVal box As Object, ByVal value As Boolean)
+        DirectCast(box, CheckBox).Checked = value
+    End Sub
+
+    Friend Function GetComboBoxItems(ByVal box As Object) As Object
+        Return DirectCast(box, ComboBox).Items
+    End Function
+
+    Friend Sub ClearComboBoxItems(ByVal items As Object)
+        DirectCast(items, ComboBox.ObjectCollection).Clear()
+    End Sub
+
+    Friend Sub AddComboBoxItem(ByVal items As Object, ByVal item As Object)
+        DirectCast(items, ComboBox.ObjectCollection).Add(item)
+    End Sub
+
+    Friend Function GetComboBoxSelectedItem(ByVal box As Object) As Object
+        Return DirectCast(box, ComboBox).SelectedItem
+    End Function
+
+    Friend Function GetComboBoxSelectedIndex(ByVal box As Object) As Integer
+        Return DirectCast(box, ComboBox).SelectedIndex
+    End Function
+
+    Friend Sub SetComboBoxSelectedIndex(ByVal box As Object, ByVal index As Integer)
+        DirectCast(box, ComboBox).SelectedIndex = index
+    End Sub
+
+    Friend Sub AddControlClickHandler(ByVal target As Object, ByVal handler As EventHandler)
+        AddHandler DirectCast(target, Control).Click, handler
+    End Sub
+
+    Friend Sub AddControlKeyPressHandler(ByVal target As Object, ByVal handler As KeyPressEventHandler)
+        AddHandler DirectCast(target, Control).KeyPress, handler
+    End Sub
+
+    Friend Function GetPanelControls(ByVal panel As Object) As Object
+        Return DirectCast(panel, Control).Controls
+    End Function
+
+    Friend Function GetStringListCount(ByVal list As Object) As Integer
+        Return DirectCast(list, List(Of String)).Count
+    End Function
+
+    Friend Function GetCurrentUiCulture() As Object
+        Return System.Globalization.CultureInfo.CurrentUICulture
+    End Function
+
+    Friend Function GetCultureParent(ByVal culture As Object) As Object
+        Return DirectCast(culture, System.Globalization.CultureInfo).Parent
+    End Function
+
+    ''' <summary>
+    ''' A colour from its name ("Red") or its components ("177, 199, 234"), as the tile colour list
+    ''' holds them.
+    ''' </summary>
+    Friend Function ParseColorName(ByVal name As String) As Color
+        Return DirectCast(New ColorConverter().ConvertFromString(Nothing, System.Globalization.CultureInfo.InvariantCulture, name), Color)
+    End Function
+
+    ''' <summary>
+    ''' The tile colours the options dialog offers (History, by index PaddingValue): the named
+    ''' colours that are not system colours, then the launcher's own two (PMTMain.4: "Control" and
+    ''' "177, 199, 234").
+    ''' </summary>
+    Friend Sub FillTileColorNames()
+        History = New List(Of String)
+        For Each k As KnownColor In [Enum].GetValues(GetType(KnownColor))
+            If Not Color.FromKnownColor(k).IsSystemColor AndAlso k <> KnownColor.Transparent Then
+                History.Add(k.ToString())
+            End If
+        Next
+        History.Add("Control")
+        History.Add("177, 199, 234")
+    End Sub
 #End Region
 
 End Module

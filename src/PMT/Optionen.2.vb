@@ -6,7 +6,7 @@ Namespace PMT
         ''' Loads the saved export, scaling, solver and font-size settings into the controls, then
         ''' styles them. Runs as an event handler, so the sender and e arguments are unused.
         ''' </summary>
-        Private Sub ApplyControlStyles(sender As Object, e As EventArgs)
+        Private Sub ApplyControlStyles(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim w As String
             Geometry.UiDefaults.LastDialogKey = ResolveEntry(41948)
             SetControlVisible(GetGroupBox8(Me), True)
@@ -24,10 +24,10 @@ Namespace PMT
             SetRadioChecked(GetFitRadio(Me), Geometry.UiDefaults.ScaleToFitFlag)
             SetRadioChecked(GetMaxRadio(Me), Geometry.UiDefaults.ScaleToWidthFlag)
             SetRadioChecked(GetWidthRadio(Me), Geometry.UiDefaults.ScaleToHeightFlag)
-            SetRadioChecked(GetHeightRadio(Me), Geometry.UiDefaults.ScaleMaxFlag)
+            SetRadioChecked(GetHeightRadio(Me), c1rbHeight)
             ' Both options are set explicitly, so exactly one ends up checked even if they do not
             ' share a container.
-            If Geometry.UiDefaults.ScalingEnabled Then
+            If afSkalierung Then
                 SetRadioChecked(GetScalingYesOption(Me), True)
                 SetRadioChecked(GetScalingNoOption(Me), False)
             Else
@@ -40,7 +40,7 @@ Namespace PMT
             Else
                 SetRadioChecked(GetTabulatorRadio(Me), True)
             End If
-            SetCheckBoxChecked(GetOptionenGanttCheckBox(Me), Geometry.UiDefaults.ShowGantt)
+            SetCheckBoxChecked(GetOptionenGanttCheckBox(Me), GanttJa)
             SetCheckBoxChecked(GetAmplCheckBox(Me), Geometry.UiDefaults.IsLockedFlag)
             SetCheckBoxChecked(GetOplCheckBox(Me), Geometry.UiDefaults.IsVisibleFlag)
             SetCheckBoxChecked(GetGamsCheckBox(Me), Geometry.UiDefaults.IsActiveFlag)
@@ -87,7 +87,7 @@ Namespace PMT
                 .UseVisualStyleBackColor = False
                 .FlatStyle = FlatStyle.Flat
                 .FlatAppearance.BorderSize = 1
-                .FlatAppearance.BorderColor = CType(Geometry.UiDefaults.ButtonBorderColor, Color)
+                .FlatAppearance.BorderColor = CType(ButtonRandFarbe, Color)
                 .BackColor = CType(Geometry.UiDefaults.ButtonBackColor, Color)
                 ' With AutoSize on, a button's default GrowOnly mode keeps 120x30 as the minimum
                 ' and lets the text widen it.
@@ -100,7 +100,7 @@ Namespace PMT
                 .UseVisualStyleBackColor = False
                 .FlatStyle = FlatStyle.Flat
                 .FlatAppearance.BorderSize = 1
-                .FlatAppearance.BorderColor = CType(Geometry.UiDefaults.ButtonBorderColor, Color)
+                .FlatAppearance.BorderColor = CType(ButtonRandFarbe, Color)
                 .BackColor = CType(Geometry.UiDefaults.ButtonBackColor, Color)
                 .Width = 120
                 .Height = 30
@@ -142,7 +142,7 @@ Namespace PMT
         ''' Repeats the contrast rule from ApplyControlStyles, so change both together or the
         ''' preview differs between load and selection.
         ''' </summary>
-        Private Sub UpdateTextAndColors(sender As Object, e As EventArgs)
+        Private Sub UpdateTextAndColors(sender As Object, e As EventArgs) Handles CB_Tilecolor.SelectedIndexChanged
             Dim selectedColor As Color = ParseColorName(GetComboBoxSelectedItem(GetTileColorComboBox(Me)).ToString())
             SetControlBackColor(GetColorTestLabel(Me), ParseColorName(GetComboBoxSelectedItem(GetTileColorComboBox(Me)).ToString()))
             If selectedColor.GetBrightness() > Helpers.FlexGridHelpers.ScaleFactor Then

@@ -16,7 +16,7 @@ Partial Class Optionen
         Me.RadioButton5 = New System.Windows.Forms.RadioButton()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
         Me.GroupBox9 = New System.Windows.Forms.GroupBox()
-        Me.chkOptionenGantt = New System.Windows.Forms.CheckBox()
+        Me.OptionenGanttCheckBox = New System.Windows.Forms.CheckBox()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.rbSkalierungNein = New System.Windows.Forms.RadioButton()
         Me.rbSkalierungJa = New System.Windows.Forms.RadioButton()
@@ -42,7 +42,7 @@ Partial Class Optionen
         Me.TabPage2 = New System.Windows.Forms.TabPage()
         Me.GroupBox8 = New System.Windows.Forms.GroupBox()
         Me.lblFarbTest = New System.Windows.Forms.Label()
-        Me.cbTilecolor = New System.Windows.Forms.ComboBox()
+        Me.CB_Tilecolor = New System.Windows.Forms.ComboBox()
         Me.chkHilfeSeiten = New System.Windows.Forms.CheckBox()
         Me.GroupOptimierung = New System.Windows.Forms.GroupBox()
         Me.chkGams = New System.Windows.Forms.CheckBox()
@@ -174,7 +174,7 @@ Partial Class Optionen
         '
         'GroupBox9
         '
-        Me.GroupBox9.Controls.Add(Me.chkOptionenGantt)
+        Me.GroupBox9.Controls.Add(Me.OptionenGanttCheckBox)
         Me.GroupBox9.Location = New System.Drawing.Point(288, 273)
         Me.GroupBox9.Name = "GroupBox9"
         Me.GroupBox9.Size = New System.Drawing.Size(307, 91)
@@ -182,15 +182,15 @@ Partial Class Optionen
         Me.GroupBox9.TabStop = False
         Me.GroupBox9.Text = ""
         '
-        'chkOptionenGantt
+        'OptionenGanttCheckBox
         '
-        Me.chkOptionenGantt.AutoSize = True
-        Me.chkOptionenGantt.Location = New System.Drawing.Point(27, 30)
-        Me.chkOptionenGantt.Name = "chkOptionenGantt"
-        Me.chkOptionenGantt.Size = New System.Drawing.Size(154, 17)
-        Me.chkOptionenGantt.TabIndex = 7
-        Me.chkOptionenGantt.Text = ""
-        Me.chkOptionenGantt.UseVisualStyleBackColor = True
+        Me.OptionenGanttCheckBox.AutoSize = True
+        Me.OptionenGanttCheckBox.Location = New System.Drawing.Point(27, 30)
+        Me.OptionenGanttCheckBox.Name = "OptionenGanttCheckBox"
+        Me.OptionenGanttCheckBox.Size = New System.Drawing.Size(154, 17)
+        Me.OptionenGanttCheckBox.TabIndex = 7
+        Me.OptionenGanttCheckBox.Text = ""
+        Me.OptionenGanttCheckBox.UseVisualStyleBackColor = True
         '
         'GroupBox2
         '
@@ -416,7 +416,7 @@ Partial Class Optionen
         'GroupBox8
         '
         Me.GroupBox8.Controls.Add(Me.lblFarbTest)
-        Me.GroupBox8.Controls.Add(Me.cbTilecolor)
+        Me.GroupBox8.Controls.Add(Me.CB_Tilecolor)
         Me.GroupBox8.Controls.Add(Me.chkHilfeSeiten)
         Me.GroupBox8.Location = New System.Drawing.Point(67, 316)
         Me.GroupBox8.Name = "GroupBox8"
@@ -435,14 +435,14 @@ Partial Class Optionen
         Me.lblFarbTest.TabIndex = 8
         Me.lblFarbTest.Text = ""
         '
-        'cbTilecolor
+        'CB_Tilecolor
         '
-        Me.cbTilecolor.FormattingEnabled = True
-        Me.cbTilecolor.Location = New System.Drawing.Point(34, 24)
-        Me.cbTilecolor.Name = "cbTilecolor"
-        Me.cbTilecolor.Size = New System.Drawing.Size(283, 21)
-        Me.cbTilecolor.TabIndex = 6
-        Me.cbTilecolor.Visible = False
+        Me.CB_Tilecolor.FormattingEnabled = True
+        Me.CB_Tilecolor.Location = New System.Drawing.Point(34, 24)
+        Me.CB_Tilecolor.Name = "CB_Tilecolor"
+        Me.CB_Tilecolor.Size = New System.Drawing.Size(283, 21)
+        Me.CB_Tilecolor.TabIndex = 6
+        Me.CB_Tilecolor.Visible = False
         '
         'chkHilfeSeiten
         '

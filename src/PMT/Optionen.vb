@@ -2,19 +2,16 @@ Namespace PMT
 Partial Class Optionen
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents tbSVG As TextBox
-    Private WithEvents lblSVGfaktor As Label
-
     ''' <summary>
     ''' Copies the dialog's current choices into the shared defaults each time this runs. It never
     ''' reads e, so the close reason does not change what is stored.
     ''' </summary>
-    Private Sub HandleClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub HandleClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         Global.Geometry.UiDefaults.ScaleNoneFlag = GetRadioChecked(GetNoneRadio(Me))
         Global.Geometry.UiDefaults.ScaleToFitFlag = GetRadioChecked(GetFitRadio(Me))
         Global.Geometry.UiDefaults.ScaleToWidthFlag = GetRadioChecked(GetMaxRadio(Me))
         Global.Geometry.UiDefaults.ScaleToHeightFlag = GetRadioChecked(GetWidthRadio(Me))
-        Global.Geometry.UiDefaults.ScaleByHeightFlag = GetRadioChecked(GetHeightRadio(Me))
+        c1rbHeight = GetRadioChecked(GetHeightRadio(Me))
         Global.Geometry.UiDefaults.ScaleOriginalFlag = GetRadioChecked(GetOriginalRadio(Me))
         Global.Helpers.FlexGridHelpers.HighlightColor = ParseColorName(GetComboBoxSelectedItem(GetTileColorComboBox(Me)).ToString())
         ' The index of the same tile colour entry is stored next to the parsed colour, in

@@ -101,6 +101,8 @@ Partial Public Class PMTMain
         End If
         ' The help topics of the modules (HilfeAufrufen: HelpFilePath & ColorNames(topic)).
         Helpers.FlexGridHelpers.FillColorNames()
+        ' The tile colours of the options dialog.
+        Helpers.FlexGridHelpers.FillTileColorNames()
 
         ' This call is required by the designer.
         InitializeComponent()

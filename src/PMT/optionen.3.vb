@@ -29,62 +29,62 @@ Partial Public Class Optionen
             e.Handled = True
         End If
     End Sub
-    Private Sub OkButtonClick(sender As Object, e As EventArgs)
+    Private Sub OkButtonClick(sender As Object, e As EventArgs) Handles OK_Button.Click
         ' On a modal form, setting DialogResult closes it and ShowDialog returns this value.
         Me.DialogResult = DialogResult.OK
     End Sub
-    Private Sub CancelButtonClick(sender As Object, e As EventArgs)
+    Private Sub CancelButtonClick(sender As Object, e As EventArgs) Handles Cancel_Button.Click
         Me.DialogResult = DialogResult.Cancel
     End Sub
-    Private Sub SaveFormWidth(sender As Object, e As EventArgs)
+    Private Sub SaveFormWidth(sender As Object, e As EventArgs) Handles tbLeft.TextChanged
         ' Val reads only the leading number and gives 0 for empty text. For example, "12abc"
         ' stores 12 and "" stores 0.
-        Geometry.UiDefaults.ColumnCount = CInt(Val(TextBoxLeft.Text))
+        Geometry.UiDefaults.ColumnCount = CInt(Val(tbLeft.Text))
     End Sub
-    Private Sub SaveFormHeight(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.LevelCount = CInt(Val(TextBoxWidth.Text))
+    Private Sub SaveFormHeight(sender As Object, e As EventArgs) Handles tbWidth.TextChanged
+        Geometry.UiDefaults.LevelCount = CInt(Val(tbWidth.Text))
     End Sub
-    Private Sub SaveFormLeft(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.SlotCount = CInt(Val(TextBoxHeight.Text))
+    Private Sub SaveFormLeft(sender As Object, e As EventArgs) Handles tbHeight.TextChanged
+        Geometry.UiDefaults.SlotCount = CInt(Val(tbHeight.Text))
     End Sub
-    Private Sub SaveFormTop(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.BatchSize = CInt(Val(TextBoxTop.Text))
+    Private Sub SaveFormTop(sender As Object, e As EventArgs) Handles tbTop.TextChanged
+        Geometry.UiDefaults.BatchSize = CInt(Val(tbTop.Text))
     End Sub
-    Private Sub SaveRadioButton1Checked(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.ScaleNoneFlag = RadioNone.Checked
+    Private Sub SaveRadioButton1Checked(sender As Object, e As EventArgs) Handles rbNone.CheckedChanged
+        Geometry.UiDefaults.ScaleNoneFlag = rbNone.Checked
     End Sub
-    Private Sub SaveRadioButton2Checked(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.ScaleToFitFlag = RadioFit.Checked
+    Private Sub SaveRadioButton2Checked(sender As Object, e As EventArgs) Handles rbFit.CheckedChanged
+        Geometry.UiDefaults.ScaleToFitFlag = rbFit.Checked
     End Sub
-    Private Sub SaveRadioButton3Checked(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.ScaleToWidthFlag = RadioMax.Checked
+    Private Sub SaveRadioButton3Checked(sender As Object, e As EventArgs) Handles rbMax.CheckedChanged
+        Geometry.UiDefaults.ScaleToWidthFlag = rbMax.Checked
     End Sub
-    Private Sub SaveCheckBoxOneChecked(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.ScaleToHeightFlag = RadioWidth.Checked
+    Private Sub SaveCheckBoxOneChecked(sender As Object, e As EventArgs) Handles rbWidth.CheckedChanged
+        Geometry.UiDefaults.ScaleToHeightFlag = rbWidth.Checked
     End Sub
-    Private Sub SaveCheckBoxTwoChecked(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.HeightRadioFlag = RadioHeight.Checked
+    Private Sub SaveCheckBoxTwoChecked(sender As Object, e As EventArgs) Handles rbHeight.CheckedChanged
+        c1rbHeight = rbHeight.Checked
     End Sub
-    Private Sub EnableOnCheck(sender As Object, e As EventArgs)
+    Private Sub EnableOnCheck(sender As Object, e As EventArgs) Handles rbSkalierungJa.Click
         ' Set the radio button and the stored flag together, so the control and
-        ' Geometry.UiDefaults.OptionFlag stay in step.
-        RadioOption.Checked = True
-        Geometry.UiDefaults.OptionFlag = True
+        ' afSkalierung stay in step.
+        rbSkalierungJa.Checked = True
+        afSkalierung = True
     End Sub
-    Private Sub DisableOnUncheck(sender As Object, e As EventArgs)
-        RadioOption.Checked = False
-        Geometry.UiDefaults.OptionFlag = False
+    Private Sub DisableOnUncheck(sender As Object, e As EventArgs) Handles rbSkalierungNein.Click
+        rbSkalierungJa.Checked = False
+        afSkalierung = False
     End Sub
-    Private Sub SaveTextBoxOneValue(sender As Object, e As EventArgs)
+    Private Sub SaveTextBoxOneValue(sender As Object, e As EventArgs) Handles txtMenuFontsize.TextChanged
         ' CSng, unlike Val, throws on empty or non-numeric text, such as a box cleared with
         ' Backspace.
-        Geometry.UiDefaults.Scale10 = CSng(TextBoxMenuFontSize.Text)
+        Geometry.UiDefaults.Scale10 = CSng(txtMenuFontsize.Text)
     End Sub
-    Private Sub SaveTextBoxTwoValue(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.Scale13 = CSng(TextBoxRibbonFontSize.Text)
+    Private Sub SaveTextBoxTwoValue(sender As Object, e As EventArgs) Handles txtRibbonFontsize.TextChanged
+        Geometry.UiDefaults.Scale13 = CSng(txtRibbonFontsize.Text)
     End Sub
-    Private Sub SaveTextBoxThreeValue(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.Scale8 = CSng(TextBoxTooltipFontSize.Text)
+    Private Sub SaveTextBoxThreeValue(sender As Object, e As EventArgs) Handles txtTooltipFontsize.TextChanged
+        Geometry.UiDefaults.Scale8 = CSng(txtTooltipFontsize.Text)
     End Sub
     ''' <summary>
     ''' Captions are set after InitializeComponent, so they replace the designer's text.
@@ -103,61 +103,61 @@ Partial Public Class Optionen
         GroupBox2.Text = Localization.SharedState.GroupBox2Caption
         GroupBox3.Text = Localization.SharedState.GroupBox3Caption
         GroupBox4.Text = Localization.SharedState.GroupBox4Caption
-        RadioOption.Text = Localization.SharedState.OptionCaption
-        RadioScalingNo.Text = Localization.SharedState.ScalingNoCaption
+        rbSkalierungJa.Text = Localization.SharedState.OptionCaption
+        rbSkalierungNein.Text = Localization.SharedState.ScalingNoCaption
         GbScale.Text = Localization.SharedState.ScaleCaption
-        CheckBoxGantt.Text = Localization.SharedState.GanttCaption
+        OptionenGanttCheckBox.Text = Localization.SharedState.GanttCaption
         Label1.Text = Localization.SharedState.Label1Caption
         Label2.Text = Localization.SharedState.Label2Caption
         Label3.Text = Localization.SharedState.WidthCaption
         Label4.Text = Localization.SharedState.HeightCaption
-        LabelSvgFactor.Text = Localization.SharedState.SvgFactorCaption
-        RadioFit.Text = Localization.SharedState.FitCaption
-        RadioNone.Text = Localization.SharedState.NoneCaption
-        RadioHeight.Text = Localization.SharedState.HeightCaption
-        RadioWidth.Text = Localization.SharedState.WidthCaption
+        lblSVGfaktor.Text = Localization.SharedState.SvgFactorCaption
+        rbFit.Text = Localization.SharedState.FitCaption
+        rbNone.Text = Localization.SharedState.NoneCaption
+        rbHeight.Text = Localization.SharedState.HeightCaption
+        rbWidth.Text = Localization.SharedState.WidthCaption
         GroupBox6.Text = Localization.SharedState.GroupBox6Caption
         GroupBox5.Text = Localization.SharedState.GroupBox5Caption
         GroupBox7.Text = Localization.SharedState.GroupBox7Caption
-        CheckBoxAmpl.Text = Localization.SharedState.AmplCaption
-        CheckBoxOpl.Text = Localization.SharedState.OplCaption
-        CheckBoxGams.Text = Localization.SharedState.GamsCaption
+        chkAMPL.Text = Localization.SharedState.AmplCaption
+        chkOPL.Text = Localization.SharedState.OplCaption
+        chkGAMS.Text = Localization.SharedState.GamsCaption
     End Sub
-    Private Sub SaveCheckBoxThreeChecked(sender As Object, e As EventArgs)
-        Geometry.UiDefaults.GanttFlag = CheckBoxGantt.Checked
+    Private Sub SaveCheckBoxThreeChecked(sender As Object, e As EventArgs) Handles OptionenGanttCheckBox.CheckedChanged
+        GanttJa = OptionenGanttCheckBox.Checked
     End Sub
-    Private Sub SaveNumericOneValue(sender As Object, e As EventArgs)
+    Private Sub SaveNumericOneValue(sender As Object, e As EventArgs) Handles tbPythonCPU.TextChanged
         ' Text that is not numeric leaves the previous BatchSize unchanged.
-        If IsNumeric(TextBoxPythonCpu.Text) Then
-            Helpers.FlexGridHelpers.BatchSize = CInt(Val(TextBoxPythonCpu.Text))
+        If IsNumeric(tbPythonCPU.Text) Then
+            Helpers.FlexGridHelpers.BatchSize = CInt(Val(tbPythonCPU.Text))
         End If
     End Sub
-    Private Sub SaveFlagOne(sender As Object, e As EventArgs)
-        If CheckBoxGams.Checked Then
+    Private Sub SaveFlagOne(sender As Object, e As EventArgs) Handles chkGAMS.CheckedChanged
+        If chkGAMS.Checked Then
             Geometry.UiDefaults.IsActiveFlag = True
         Else
             Geometry.UiDefaults.IsActiveFlag = False
         End If
     End Sub
-    Private Sub SaveFlagTwo(sender As Object, e As EventArgs)
-        If CheckBoxAmpl.Checked Then
+    Private Sub SaveFlagTwo(sender As Object, e As EventArgs) Handles chkAMPL.CheckedChanged
+        If chkAMPL.Checked Then
             Geometry.UiDefaults.IsLockedFlag = True
         Else
             Geometry.UiDefaults.IsLockedFlag = False
         End If
     End Sub
-    Private Sub SaveFlagThree(sender As Object, e As EventArgs)
-        If CheckBoxOpl.Checked Then
+    Private Sub SaveFlagThree(sender As Object, e As EventArgs) Handles chkOPL.CheckedChanged
+        If chkOPL.Checked Then
             Geometry.UiDefaults.IsVisibleFlag = True
         Else
             Geometry.UiDefaults.IsVisibleFlag = False
         End If
     End Sub
-    Private Sub SaveFloatValue(sender As Object, e As EventArgs)
+    Private Sub SaveFloatValue(sender As Object, e As EventArgs) Handles tbSVG.TextChanged
         ' Text that is not numeric keeps the previous Opacity. Val yields a Double, which is
         ' narrowed to Single here.
-        If IsNumeric(TextBoxSvg.Text) Then
-            Helpers.FlexGridHelpers.Opacity = CSng(Val(TextBoxSvg.Text))
+        If IsNumeric(tbSVG.Text) Then
+            Helpers.FlexGridHelpers.Opacity = CSng(Val(tbSVG.Text))
         End If
     End Sub
 End Class

@@ -125,4 +125,40 @@ Public Class Issue17Tests
             IO.File.Delete(path)
         End Try
     End Sub
+
+    ' The options dialog shows the settings and stores what is changed: menu font size, scaling of
+    ' the network pictures, solver choice, the print scale choice and the tile colour on closing.
+    <Fact>
+    Public Sub OptionenShowsAndStoresTheSettings()
+        TestApp.StartWithoutArguments()
+        Helpers.FlexGridHelpers.FillTileColorNames()
+        Geometry.UiDefaults.Scale10 = 12
+        Geometry.UiDefaults.PaddingValue = Helpers.FlexGridHelpers.History.IndexOf("Red")
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetOptionen(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Optionen)
+        f.Show()
+        Application.DoEvents()
+        Try
+            Assert.Equal("12", f.txtMenuFontsize.Text)
+            Assert.Equal("Red", CStr(f.CB_Tilecolor.SelectedItem))
+            Assert.Equal(Color.White.ToArgb(), f.lblFarbTest.ForeColor.ToArgb())
+            f.txtMenuFontsize.Text = "11"
+            Assert.Equal(11.0, Geometry.UiDefaults.Scale10)
+            f.rbSkalierungJa.PerformClick()
+            Assert.True(PMT.Module1.afSkalierung)
+            f.chkGAMS.Checked = Not Geometry.UiDefaults.IsActiveFlag
+            Assert.Equal(f.chkGAMS.Checked, Geometry.UiDefaults.IsActiveFlag)
+            f.rbFit.Checked = True
+            Assert.True(Geometry.UiDefaults.ScaleToFitFlag)
+            Assert.False(Geometry.UiDefaults.ScaleNoneFlag)
+            f.CB_Tilecolor.SelectedItem = "LightYellow"
+            Assert.Equal(Color.Black.ToArgb(), f.lblFarbTest.ForeColor.ToArgb())
+            f.OptionTabs.SelectedIndex = 2
+            Assert.Same(f.TabPage3, f.TabControl1.SelectedTab)
+        Finally
+            f.Close()
+        End Try
+        Assert.Equal(Color.LightYellow.ToArgb(), Helpers.FlexGridHelpers.HighlightColor.ToArgb())
+        Assert.Equal(Helpers.FlexGridHelpers.History.IndexOf("LightYellow"), Geometry.UiDefaults.PaddingValue)
+        Assert.True(Geometry.UiDefaults.ScaleToFitFlag)
+    End Sub
 End Class
