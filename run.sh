@@ -4,8 +4,9 @@ set -u
 cd "$(dirname "$0")"
 dotnet build src/App.vbproj -v q -nologo 2>&1 | grep -E " error |rror\(s\)" | sort -u
 if [ -z "${DISPLAY:-}" ]; then
-  n=99; while [ -e /tmp/.X$n-lock ]; do n=$((n + 1)); done
-  Xvfb :$n -screen 0 1680x1050x24 >/dev/null 2>&1 &
-  export DISPLAY=:$n; sleep 1
+  displayfile=$(mktemp)
+  Xvfb -displayfd 3 -screen 0 1680x1050x24 3>"$displayfile" >/dev/null 2>&1 & xvfb=$!
+  for _ in $(seq 50); do [ -s "$displayfile" ] && break; sleep 0.2; done
+  export DISPLAY=:$(cat "$displayfile")
 fi
 MONO_IOMAP=all exec mono src/bin/Debug/net48/PMT.exe "$@"

@@ -11,11 +11,6 @@ Partial Module UiDefaults
     ''' </summary>
     Public BinZeroDefault As Object = ""
     Public BinOneDefault As Object = ""
-    ''' <summary>
-    ''' Resolution of saved chart pictures.
-    ''' </summary>
-    Public DefaultDpi As Integer = 96
-    Public DefaultDpiY As Integer = 96
     Public CurrentFormName As String
     Public LastFileName As String
     ''' <summary>

@@ -1,13 +1,8 @@
 Namespace Geometry
 ''' <summary>Settings the lot-sizing and MRP screens (issue 9) read.</summary>
 Partial Module UiDefaults
-    ''' <summary>Width and height of a saved chart picture (0: the chart's own size).</summary>
-    Public DefaultDpi As Integer
-    Public DefaultDpiY As Integer
     Public StatusText As String = ""
-    Public CurrentTitle As String = ""
     Public HeaderText As String = ""
-    Public ButtonBorderColor As Color = SystemColors.ControlDark
     ''' <summary>The Gozinto graph is scaled to fill its view (Talteno.bild3).</summary>
     Public FitToView As Boolean = True
     ''' <summary>Predecessors of each node of the graph, in file order (IncomingLinkTable(node, k)).</summary>

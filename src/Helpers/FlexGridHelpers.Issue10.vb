@@ -18,50 +18,6 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
-    Friend Function AddGridItem(grid As Object, item As Object) As Object
-        Return DirectCast(grid, C1FlexGridBase).AddItem(DirectCast(item, String))
-    End Function
-
-    Friend Function GetTextBoxText(ByVal target As Object) As Object
-        Return DirectCast(target, System.Windows.Forms.TextBox).Text
-    End Function
-
-    Friend Sub SetGridCell(grid As Object, row As Integer, col As Integer, value As Object)
-        DirectCast(grid, C1FlexGridBase).Item(row, col) = value
-    End Sub
-
-    Friend Sub SetAxisTitle(ByVal axis As Object, ByVal title As Object)
-        DirectCast(axis, C1.Win.Chart.Axis).Title = CStr(title)
-    End Sub
-
-    Friend Sub SetChartTitleContent(ByVal header As Object, ByVal content As Object)
-        DirectCast(header, C1.Win.Chart.ChartTitle).Content = CStr(content)
-    End Sub
-
-    Friend Function IsMenuItemChecked(ByVal item As Object) As Boolean
-        Return DirectCast(item, System.Windows.Forms.ToolStripMenuItem).Checked
-    End Function
-
-    Friend Sub SetColumnWidth(column As Object, value As Integer)
-        DirectCast(column, Column).Width = value
-    End Sub
-
-    Friend Function GetColumnAt(cols As Object, index As Integer) As Object
-        Return DirectCast(cols, ColumnCollection).Item(index)
-    End Function
-
-    Friend Function GetControlClientSize(target As Object) As System.Drawing.Size
-        Return DirectCast(target, System.Windows.Forms.Control).ClientSize
-    End Function
-
-    Friend Sub SetRowColTextAlign(rowCol As Object, value As TextAlignEnum)
-        DirectCast(rowCol, RowCol).TextAlign = value
-    End Sub
-
-    Friend Sub SetRowColTextAlignFixed(rowCol As Object, value As TextAlignEnum)
-        DirectCast(rowCol, RowCol).TextAlignFixed = value
-    End Sub
-
     Friend Function ShowChartPageSetup(ByVal printer As Object) As Boolean
         Return DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
     End Function
@@ -78,28 +34,6 @@ Partial Module FlexGridHelpers
         Return DirectCast(first, String) & DirectCast(second, String) & DirectCast(third, String) & DirectCast(fourth, String)
     End Function
 
-    Friend Function ConcatStringArray(parts As Object) As Object
-        ' The argument must be a String array; an Object array holding strings fails the cast.
-        ' Nothing elements are treated as empty strings.
-        Return String.Concat(DirectCast(parts, String()))
-    End Function
-
-    Friend Function ConcatThreeStrings(first As Object, second As Object, third As Object) As Object
-        Return String.Concat(DirectCast(first, String), DirectCast(second, String), DirectCast(third, String))
-    End Function
-
-    Friend Sub EndChartUpdate(chartObject As Object)
-        DirectCast(chartObject, C1.Win.Chart.FlexChartBase).EndUpdate()
-    End Sub
-
-    Friend Function GetBandBounds(band As Object) As Rectangle
-        Return DirectCast(band, C1.Win.C1Sizer.Band).Bounds
-    End Function
-
-    Friend Function GetBlueColor() As Color
-        Return Color.Blue
-    End Function
-
     Friend Function GetChartAxisX(instance As Object) As Object
         Return DirectCast(instance, C1.Win.Chart.FlexChart).AxisX
     End Function
@@ -108,57 +42,8 @@ Partial Module FlexGridHelpers
         Return DirectCast(instance, C1.Win.Chart.FlexChart).AxisY
     End Function
 
-    Friend Function GetControlHeight(control As Object) As Integer
-        Return DirectCast(control, Control).Height
-    End Function
-
-    Friend Function GetControlVisible(ByVal control As Object) As Boolean
-        Return DirectCast(control, Control).Visible
-    End Function
-
-    Friend Function GetControlWidth(control As Object) As Integer
-        Return DirectCast(control, Control).Width
-    End Function
-
     Friend Function GetFormClientSize(control As Object) As Size
         Return DirectCast(control, Control).ClientSize
-    End Function
-
-    Friend Function GetGridStyles(ByVal grid As Object) As Object
-        Return DirectCast(grid, C1FlexGridBase).Styles
-    End Function
-
-    Friend Function GetKeyPressChar(args As Object) As Char
-        Return DirectCast(args, KeyPressEventArgs).KeyChar
-    End Function
-
-    Friend Function GetRowAt(rows As Object, index As Integer) As Object
-        Return DirectCast(rows, C1.Win.C1Sizer.RowCollection)(index)
-    End Function
-
-    Friend Function GetSeriesStyle(instance As Object) As Object
-        Return DirectCast(instance, C1.Win.Chart.Series).Style
-    End Function
-
-    Friend Function GetSizerGrid(sizer As Object) As Object
-        Return DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).Grid
-    End Function
-
-    Friend Function IntersectRectangles(first As Rectangle, second As Rectangle) As Rectangle
-        ' When the two don't overlap, the result is Rectangle.Empty.
-        Return Rectangle.Intersect(first, second)
-    End Function
-
-    Friend Function IsControlChar(ByVal value As Char) As Boolean
-    	' Backspace arrives in KeyPress as a control character, so a key filter that rejects
-    	' everything but digits must also let these through.
-    	Return Char.IsControl(value)
-    End Function
-
-    Friend Function IsDigitChar(ByVal value As Char) As Boolean
-    	' Char.IsDigit accepts every Unicode decimal digit, not only 0 to 9, so a digit filter
-    	' built on it also lets through other scripts' digits.
-    	Return Char.IsDigit(value)
     End Function
 
     Friend Function PowerValue(ByVal number As Double, ByVal power As Double) As Double
@@ -171,83 +56,15 @@ Partial Module FlexGridHelpers
         DirectCast(chart, C1.Win.Chart.FlexChartBase).SaveImage(DirectCast(stream, System.IO.Stream), format, width, height)
     End Sub
 
-    Friend Sub SetAxisMajorGrid(instance As Object, value As Boolean)
-        DirectCast(instance, C1.Win.Chart.Axis).MajorGrid = value
-    End Sub
-
-    Friend Sub SetAxisMajorTickMarks(instance As Object, value As C1.Chart.TickMark)
-        DirectCast(instance, C1.Win.Chart.Axis).MajorTickMarks = value
-    End Sub
-
-    Friend Sub SetButtonText(button As Object, value As Object)
-        DirectCast(button, ButtonBase).Text = DirectCast(value, String)
-    End Sub
-
     Friend Sub SetChartStyleStrokeColor(instance As Object, value As Color)
         ' The target is the style object, for example the one returned by GetChartSelectionStyle
         ' or GetSeriesStyle, not the chart or series itself.
         DirectCast(instance, C1.Win.Chart.ChartStyle).StrokeColor = value
     End Sub
 
-    Friend Sub SetChartStyleStrokeWidth(instance As Object, value As Single)
-        ' StrokeWidth is a Single, so Integer widths widen implicitly with no loss.
-        DirectCast(instance, C1.Win.Chart.ChartStyle).StrokeWidth = value
-    End Sub
-
-    Friend Sub SetColumnCount(ByVal columns As Object, ByVal count As Integer)
-        ' Lowering the count removes columns from the right end along with their data.
-        DirectCast(columns, ColumnCollection).Count = count
-    End Sub
-
     Friend Sub SetControlBounds(control As Object, bounds As Rectangle)
         DirectCast(control, Control).Bounds = bounds
     End Sub
-
-    Friend Sub SetControlMargin(instance As Object, value As Padding)
-        DirectCast(instance, Control).Margin = value
-    End Sub
-
-    Friend Sub SetControlVisible(control As Object, value As Boolean)
-        DirectCast(control, Control).Visible = value
-    End Sub
-
-    Friend Sub SetGridHighLight(ByVal grid As Object, ByVal value As HighLightEnum)
-        DirectCast(grid, C1FlexGridBase).HighLight = value
-    End Sub
-
-    Friend Sub SetKeyPressHandled(args As Object, value As Boolean)
-        DirectCast(args, KeyPressEventArgs).Handled = value
-    End Sub
-
-    Friend Sub SetLabelText(label As Object, value As Object)
-        DirectCast(label, Label).Text = DirectCast(value, String)
-    End Sub
-
-    Friend Sub SetRowCount(rows As Object, value As Integer)
-        ' FlexGrid row counts include the fixed rows, so one header row and ten data rows give a
-        ' count of 11.
-        DirectCast(rows, RowCollection).Count = value
-    End Sub
-
-    Friend Sub SetScrollableBorderStyle(ByVal control As Object, ByVal value As C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum)
-        ' This is the control-level border enum from Util.BaseControls, not the cell border
-        ' enum that SetCellBorderStyle takes.
-        DirectCast(control, C1.Win.C1FlexGrid.Util.BaseControls.ScrollableControl).BorderStyle = value
-    End Sub
-
-    Friend Sub SetTextBoxText(ByVal textBox As Object, ByVal text As Object)
-        DirectCast(textBox, TextBox).Text = DirectCast(text, String)
-    End Sub
-
-    Friend Sub SetToolStripItemText(target As Object, value As Object)
-        DirectCast(target, System.Windows.Forms.ToolStripItem).Text = DirectCast(value, String)
-    End Sub
-
-    Friend Function UnionRectangles(first As Rectangle, second As Rectangle) As Rectangle
-        ' Returns the smallest box holding both. For example, (0,0,10,10) and (20,0,10,10) give
-        ' (0,0,30,10).
-        Return Rectangle.Union(first, second)
-    End Function
 
     Friend Function ToDoubleFromObject(ByVal value As Object) As Double
         Return CDbl(value)
@@ -273,12 +90,6 @@ Partial Module FlexGridHelpers
         Return Space(count)
     End Function
 
-    ''' <summary>
-    ''' Hands a figure read from a data file through unchanged.
-    ''' </summary>
-    Friend Function ForwardToHelper(ByVal text As Object) As Object
-        Return text
-    End Function
 
     Friend Sub WriteHelperSingle(ByVal box As Object, ByVal value As Single)
         DirectCast(box, System.Windows.Forms.TextBox).Text = CStr(value)
@@ -288,80 +99,25 @@ Partial Module FlexGridHelpers
         DirectCast(box, System.Windows.Forms.TextBox).Text = CStr(value)
     End Sub
 
-    Friend Sub SetControlEnabled(ByVal target As Object, ByVal value As Boolean)
-        DirectCast(target, System.Windows.Forms.Control).Enabled = value
-    End Sub
-
     Friend Function IsCheckBoxChecked(ByVal box As Object) As Boolean
         Return DirectCast(box, System.Windows.Forms.CheckBox).Checked
     End Function
-
-    Friend Sub SetCheckBoxChecked(ByVal box As Object, ByVal value As Boolean)
-        DirectCast(box, System.Windows.Forms.CheckBox).Checked = value
-    End Sub
 
     Friend Function IsTextBoxReadOnly(ByVal box As Object) As Boolean
         Return DirectCast(box, System.Windows.Forms.TextBoxBase).ReadOnly
     End Function
 
-    Friend Sub SetTextBoxReadOnly(ByVal box As Object, ByVal value As Boolean)
-        DirectCast(box, System.Windows.Forms.TextBoxBase).ReadOnly = value
-    End Sub
-
-    Friend Function GetButtonText(ByVal button As Object) As Object
-        Return DirectCast(button, System.Windows.Forms.ButtonBase).Text
-    End Function
-
-    Friend Function GetContextSourceControl(ByVal menu As Object) As Object
-        Return DirectCast(menu, System.Windows.Forms.ContextMenuStrip).SourceControl
-    End Function
-
-    Friend Sub SetContextMenuStrip(ByVal target As Object, ByVal menu As Object)
-        DirectCast(target, System.Windows.Forms.Control).ContextMenuStrip = DirectCast(menu, System.Windows.Forms.ContextMenuStrip)
-    End Sub
-
-    Friend Sub SetControlError(ByVal provider As Object, ByVal target As Object, ByVal message As Object)
-        DirectCast(provider, System.Windows.Forms.ErrorProvider).SetError(DirectCast(target, System.Windows.Forms.Control), CStr(message))
-    End Sub
 
     Friend Sub SetColumnStarWidth(ByVal column As Object, ByVal value As Object)
         DirectCast(column, Column).StarWidth = CStr(value)
-    End Sub
-
-    Friend Sub SetCellStyleBackColor(ByVal style As Object, ByVal value As Color)
-        DirectCast(style, CellStyle).BackColor = value
-    End Sub
-
-    Friend Sub SetCellStyleForeColor(ByVal style As Object, ByVal value As Color)
-        DirectCast(style, CellStyle).ForeColor = value
-    End Sub
-
-    Friend Function GetEditorStyle(ByVal styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).Editor
-    End Function
-
-    Friend Sub SetGridAllowMerging(ByVal grid As Object, ByVal value As AllowMergingEnum)
-        DirectCast(grid, C1FlexGridBase).AllowMerging = value
     End Sub
 
     Friend Sub SetGridCellCheck(ByVal grid As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As CheckEnum)
         DirectCast(grid, C1FlexGridBase).SetCellCheck(row, col, value)
     End Sub
 
-    Friend Sub SetGridTopRow(ByVal grid As Object, ByVal row As Integer)
-        DirectCast(grid, C1FlexGridBase).TopRow = row
-    End Sub
-
     Friend Sub SetRowFixed(ByVal rows As Object, ByVal count As Integer)
         DirectCast(rows, RowCollection).Fixed = count
-    End Sub
-
-    Friend Sub SetScrollBars(ByVal grid As Object, ByVal value As System.Windows.Forms.ScrollBars)
-        DirectCast(grid, C1FlexGridBase).ScrollBars = value
-    End Sub
-
-    Friend Sub BeginChartUpdate(ByVal chart As Object)
-        DirectCast(chart, C1.Win.Chart.FlexChartBase).BeginUpdate()
     End Sub
 
     Friend Sub ClearSeriesCollection(ByVal series As Object)
@@ -384,20 +140,12 @@ Partial Module FlexGridHelpers
         DirectCast(series, C1.Win.Chart.Series).SymbolSize = value
     End Sub
 
-    Friend Sub SetAxisFormat(ByVal axis As Object, ByVal value As Object)
-        DirectCast(axis, C1.Win.Chart.Axis).Format = CStr(value)
-    End Sub
-
     Friend Sub SetAxisMinimum(ByVal axis As Object, ByVal value As Double)
         DirectCast(axis, C1.Win.Chart.Axis).Min = value
     End Sub
 
     Friend Sub SetAxisMaximum(ByVal axis As Object, ByVal value As Double)
         DirectCast(axis, C1.Win.Chart.Axis).Max = value
-    End Sub
-
-    Friend Sub SetAxisMajorUnit(ByVal axis As Object, ByVal value As Double)
-        DirectCast(axis, C1.Win.Chart.Axis).MajorUnit = value
     End Sub
 
     Friend Sub SetChartFillColor(ByVal style As Object, ByVal value As Color)
@@ -440,76 +188,8 @@ Partial Module FlexGridHelpers
         FileClose(fileNumbers)
     End Sub
 
-    Friend Function GetGridColumns2(ByVal grid As Object) As Object
-        Return DirectCast(grid, C1.Win.C1Sizer.Grid).Columns
-    End Function
-
     Friend Sub AddKeyPressHandler(ByVal control As Object, ByVal handler As Object)
         AddHandler DirectCast(control, Control).KeyPress, DirectCast(handler, KeyPressEventHandler)
-    End Sub
-
-    Friend Function DoubleToString(value As Double) As Object
-        Return CStr(value)
-    End Function
-
-    Friend Function GetCellBorder(style As Object) As Object
-        Return DirectCast(style, C1.Win.C1FlexGrid.CellStyle).Border
-    End Function
-
-    Friend Function GetClientSize(control As Object) As Size
-        Return DirectCast(control, Control).ClientSize
-    End Function
-
-    Friend Function GetEmptyAreaStyle(styles As Object) As Object
-        Return DirectCast(styles, C1.Win.C1FlexGrid.CellStyleCollection).EmptyArea
-    End Function
-
-    Friend Function GetGridFont(ByVal grid As Object) As Object
-        Return DirectCast(grid, C1FlexGrid).Font
-    End Function
-
-    Friend Function GetTableControls(target As Object) As Object
-        Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).Controls
-    End Function
-
-    Friend Function GetToolStripFont(ByVal toolStrip As Object) As Object
-        Return DirectCast(toolStrip, ToolStrip).Font
-    End Function
-
-    Friend Sub SetButtonAutoSize(ByVal button As Object, ByVal value As Boolean)
-        DirectCast(button, ButtonBase).AutoSize = value
-    End Sub
-
-    Friend Sub SetCellBackColor(ByVal style As Object, ByVal color As Color)
-        DirectCast(style, CellStyle).BackColor = color
-    End Sub
-
-    Friend Sub SetCellBorderStyle(ByVal border As Object, ByVal value As C1.Win.C1FlexGrid.BorderStyleEnum)
-        DirectCast(border, CellBorder).Style = value
-    End Sub
-
-    Friend Sub SetCellForeColor(ByVal style As Object, ByVal color As Color)
-        DirectCast(style, CellStyle).ForeColor = color
-    End Sub
-
-    Friend Sub SetFormKeyPreview(ByVal form As Object, ByVal value As Boolean)
-        DirectCast(form, Form).KeyPreview = value
-    End Sub
-
-    Friend Sub SetFormWindowState(ByVal form As Object, ByVal state As FormWindowState)
-        DirectCast(form, Form).WindowState = state
-    End Sub
-
-    Friend Sub SetGridFont(ByVal grid As Object, ByVal value As Object)
-        DirectCast(grid, C1FlexGrid).Font = DirectCast(value, System.Drawing.Font)
-    End Sub
-
-    Friend Sub SetToolStripAutoSize(ByVal toolStrip As Object, ByVal value As Boolean)
-        DirectCast(toolStrip, ToolStrip).AutoSize = value
-    End Sub
-
-    Friend Sub SetToolStripFont(ByVal toolStrip As Object, ByVal value As Object)
-        DirectCast(toolStrip, ToolStrip).Font = DirectCast(value, System.Drawing.Font)
     End Sub
 
     ''' <summary>
@@ -519,29 +199,13 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
-    Friend Function ParseInteger(ByVal text As Object) As Integer
-        Return CInt(text)
-    End Function
-
     Friend Sub AddKeyPressEditHandler(ByVal grid As Object, ByVal handler As Object)
         AddHandler DirectCast(grid, C1FlexGridBase).KeyPressEdit, DirectCast(handler, KeyPressEditEventHandler)
     End Sub
 
-    Friend Function GetFixedStyle(ByVal styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).Fixed
-    End Function
-
     Friend Function GetHighlightStyle(ByVal styles As Object) As Object
         Return DirectCast(styles, CellStyleCollection).Highlight
     End Function
-
-    Friend Sub SetAllowEditing(ByVal grid As Object, ByVal value As Boolean)
-        DirectCast(grid, C1FlexGridBase).AllowEditing = value
-    End Sub
-
-    Friend Sub SetColumnCount2(ByVal cols As Object, ByVal count As Integer)
-        DirectCast(cols, ColumnCollection).Count = count
-    End Sub
 
     Friend Sub SetColumnsFixed(ByVal cols As Object, ByVal count As Integer)
         DirectCast(cols, ColumnCollection).Fixed = count
@@ -549,10 +213,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetRowsFixed(ByVal rows As Object, ByVal count As Integer)
         DirectCast(rows, RowCollection).Fixed = count
-    End Sub
-
-    Friend Sub SetSplitterWidth(ByVal sizer As Object, ByVal value As Integer)
-        DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).SplitterWidth = value
     End Sub
 
     Friend Sub SetScrollBarMaximum(ByVal bar As Object, ByVal value As Integer)

@@ -6,43 +6,8 @@ Namespace Helpers
 ''' </summary>
 Partial Module FlexGridHelpers
 
-    Friend Function GetToolStripItemFont(ByVal target As Object) As Object
-        Return DirectCast(target, ToolStripItem).Font
-    End Function
-
-    Friend Sub SetToolStripItemFont(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, ToolStripItem).Font = DirectCast(value, Font)
-    End Sub
-
-    Friend Function GetFontSize(ByVal target As Object) As Single
-        Return DirectCast(target, Font).Size
-    End Function
-
     Friend Sub AddItemClickHandler(ByVal target As Object, ByVal handler As EventHandler)
         AddHandler DirectCast(target, ToolStripItem).Click, handler
-    End Sub
-
-    Friend Function GetArrangedElementCount(ByVal target As Object) As Integer
-        Return DirectCast(target, ToolStripItemCollection).Count
-    End Function
-
-    Friend Sub InsertToolStripItem(ByVal target As Object, ByVal index As Integer, ByVal item As Object)
-        DirectCast(target, ToolStripItemCollection).Insert(index, DirectCast(item, ToolStripItem))
-    End Sub
-
-    Friend Sub SetFormText(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, Form).Text = CStr(value)
-    End Sub
-
-    Friend Sub SelectControl(ByVal target As Object)
-        DirectCast(target, Control).Select()
-    End Sub
-
-    ''' <summary>
-    ''' Gives a chart series its X values and one or more Y value sets.
-    ''' </summary>
-    Friend Sub SetSeriesData(ByVal series As Object, ByVal x As Double(), ByVal y As Double()())
-        DirectCast(series, C1.Win.Chart.Series).SetData(x, y)
     End Sub
 
     ''' <summary>
@@ -59,18 +24,6 @@ Partial Module FlexGridHelpers
     Friend Function SprachRessource(ByVal index As Integer) As String
         Return StringResources.IndexLookup.GetString(index)
     End Function
-
-    Friend Function GetTextBoxText(ByVal target As Object) As Object
-        Return DirectCast(target, System.Windows.Forms.TextBox).Text
-    End Function
-
-    Friend Function GetContextMenuSourceControl(ByVal menu As Object) As Object
-            Return DirectCast(menu, ContextMenuStrip).SourceControl
-        End Function
-
-    Friend Function GetBlueColor() As Color
-            Return Color.Blue
-        End Function
 
     Friend Sub SetMatrixValue(ByVal matrix As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
         matrix(row, col) = value
@@ -96,40 +49,16 @@ Partial Module FlexGridHelpers
         DirectCast(target, Control).Text = CStr(value)
     End Sub
 
-    Friend Sub SetRowColTextAlign(ByVal target As Object, ByVal value As C1.Win.C1FlexGrid.TextAlignEnum)
-        DirectCast(target, C1.Win.C1FlexGrid.RowCol).TextAlign = value
-    End Sub
-
-    Friend Sub SetRowColTextAlignFixed(ByVal target As Object, ByVal value As C1.Win.C1FlexGrid.TextAlignEnum)
-        DirectCast(target, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
-    End Sub
-
     Friend Sub ClearGridCells(ByVal grid As Object, ByVal flags As C1.Win.C1FlexGrid.ClearFlags)
         DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Clear(flags)
     End Sub
-
-    Friend Function GetColumnWidth(ByVal target As Object) As Integer
-        Return DirectCast(target, C1.Win.C1FlexGrid.Column).Width
-    End Function
 
     Friend Sub SetColumnInfo(ByVal grid As Object, ByVal value As Object)
         DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).ColumnInfo = CStr(value)
     End Sub
 
-    Friend Sub SetCellStyleForeColor(ByVal style As Object, ByVal value As Color)
-        DirectCast(style, C1.Win.C1FlexGrid.CellStyle).ForeColor = value
-    End Sub
-
-    Friend Sub SetCellStyleBackColor(ByVal style As Object, ByVal value As Color)
-        DirectCast(style, C1.Win.C1FlexGrid.CellStyle).BackColor = value
-    End Sub
-
     Friend Function GetRadioButtonChecked(ByVal target As Object) As Boolean
         Return DirectCast(target, RadioButton).Checked
-    End Function
-
-    Friend Function GetButtonText(ByVal target As Object) As String
-        Return DirectCast(target, Control).Text
     End Function
 
     ' Grid jobs of the screens' context menus (pomall).
@@ -152,10 +81,6 @@ Partial Module FlexGridHelpers
     Friend Sub PrepareFormLayout(ByVal target As Object)
         PMT.pomall.Zentrier(target)
     End Sub
-
-    Friend Sub ShowControlHelp(ByVal parent As Object, ByVal url As Object)
-            Help.ShowHelp(DirectCast(parent, Control), DirectCast(url, String))
-        End Sub
 
     Friend Sub SetHelperSize(grid As Object, first As Integer, second As Integer)
         Global.Helpers.FlexGridHelpers.SortMatrix(grid, first, second)
@@ -193,45 +118,6 @@ Partial Module FlexGridHelpers
         PMT.pomall.Zentrier(target)
     End Sub
 
-    Friend Function ConcatStringArray(parts As Object) As Object
-        ' The argument must be a String array; an Object array holding strings fails the cast.
-        ' Nothing elements are treated as empty strings.
-        Return String.Concat(DirectCast(parts, String()))
-    End Function
-
-    Friend Function ConcatThreeStrings(first As Object, second As Object, third As Object) As Object
-        Return String.Concat(DirectCast(first, String), DirectCast(second, String), DirectCast(third, String))
-    End Function
-
-    Friend Function GetGridColumns(grid As Object) As Object
-        Return DirectCast(grid, C1FlexGridBase).Cols
-    End Function
-
-    Friend Sub SetRowCount(rows As Object, value As Integer)
-        ' FlexGrid row counts include the fixed rows, so one header row and ten data rows give a
-        ' count of 11.
-        DirectCast(rows, RowCollection).Count = value
-    End Sub
-
-    Friend Sub SetColumnCount(ByVal columns As Object, ByVal count As Integer)
-            ' Lowering the count removes columns from the right end along with their data.
-            DirectCast(columns, ColumnCollection).Count = count
-        End Sub
-
-    Friend Sub SetCellForeColor(ByVal style As Object, ByVal color As Color)
-            DirectCast(style, CellStyle).ForeColor = color
-        End Sub
-
-    Friend Sub SetCellBackColor(ByVal style As Object, ByVal color As Color)
-            DirectCast(style, CellStyle).BackColor = color
-        End Sub
-
-    Friend Sub SetGridCell(grid As Object, row As Integer, col As Integer, value As Object)
-        ' The row and col indexes count the fixed rows and columns too, so with one fixed row the
-        ' first data row is row 1.
-        DirectCast(grid, C1FlexGridBase).Item(row, col) = value
-    End Sub
-
     Friend Sub SetIndexedValue(ByVal target As Object, ByVal index As Integer, ByVal value As Object)
 		Global.Helpers.FlexGridHelpers.ShowIndexError(target, index, value)
 	End Sub
@@ -258,14 +144,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetErrorMessage(ByVal provider As Object, ByVal control As Object, ByVal message As Object)
         DirectCast(provider, ErrorProvider).SetError(DirectCast(control, Control), CStr(message))
-    End Sub
-
-    Friend Function ParseInteger(ByVal text As Object) As Integer
-        Return CInt(text)
-    End Function
-
-    Friend Sub SetGridRow(ByVal grid As Object, ByVal row As Integer)
-        DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Row = row
     End Sub
 
 End Module

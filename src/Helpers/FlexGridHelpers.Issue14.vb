@@ -1,24 +1,7 @@
 Namespace Helpers
     Partial Module FlexGridHelpers
-        Friend Function AddColumnStyle(target As Object, style As Object) As Integer
-            Return DirectCast(target, System.Windows.Forms.TableLayoutColumnStyleCollection).Add(DirectCast(style, System.Windows.Forms.ColumnStyle))
-        End Function
-        Friend Sub AddControl(a As Object, b As Object)
-            ' A control has only one parent, so adding it here takes it out of any collection it was
-            ' in before.
-            DirectCast(a, System.Windows.Forms.Control.ControlCollection).Add(DirectCast(b, System.Windows.Forms.Control))
-        End Sub
-        Friend Function AddRowStyle(styles As Object, style As Object) As Integer
-            Return DirectCast(styles, TableLayoutRowStyleCollection).Add(DirectCast(style, RowStyle))
-        End Function
-        Friend Sub AddTableControl(target As Object, control As Object, column As Integer, row As Integer)
-            DirectCast(target, System.Windows.Forms.TableLayoutControlCollection).Add(DirectCast(control, System.Windows.Forms.Control), column, row)
-        End Sub
         Friend Sub AdjustGanttFontSizes(a As Object, sizeFactor As Double)
             DirectCast(a, PMT.POMGantt).AdjustFontSizes(sizeFactor)
-        End Sub
-        Friend Sub BeginComponentInit(target As Object)
-            DirectCast(target, System.ComponentModel.ISupportInitialize).BeginInit()
         End Sub
         Friend Function CreateGanttOperation(a As Object, b As Object, c As Object, d As Object, e As Object, operationStartDate As Double, operationEndDate As Double, typeId As Integer) As Object
             Return DirectCast(a, PMT.POMGantt).CreateOperation(DirectCast(b, String), DirectCast(c, String), DirectCast(d, String), DirectCast(e, String), operationStartDate, operationEndDate, typeId)
@@ -32,18 +15,8 @@ Namespace Helpers
         Friend Function GetContextMenuSourceControl(ByVal menu As Object) As Object
             Return DirectCast(menu, ContextMenuStrip).SourceControl
         End Function
-        Friend Function GetControlHeight(control As Object) As Integer
-            Return DirectCast(control, Control).Height
-        End Function
         Friend Function GetControlText(ByVal target As Object) As Object
             Return DirectCast(target, Control).Text
-        End Function
-        Friend Function GetDropDownItems(instance As Object) As Object
-            ' The target may be any ToolStripDropDownItem, such as a menu item or a drop-down button.
-            Return DirectCast(instance, ToolStripDropDownItem).DropDownItems
-        End Function
-        Friend Function GetGridRows2(grid As Object) As Object
-            Return DirectCast(grid, C1.Win.C1Sizer.Grid).Rows
         End Function
         Friend Function GetOperationTypeId(target As Object) As Integer
             Return DirectCast(target, PMT.GanttProperties.OperationType).Id
@@ -51,51 +24,9 @@ Namespace Helpers
         Friend Function GetRedBrush() As Object
             Return Brushes.Red
         End Function
-        Friend Function GetRowAt(rows As Object, index As Integer) As Object
-            Return DirectCast(rows, C1.Win.C1Sizer.RowCollection)(index)
-        End Function
         Friend Function GetRowStyles(panel As Object) As Object
             Return DirectCast(panel, TableLayoutPanel).RowStyles
         End Function
-        Friend Function GetSizerGrid(sizer As Object) As Object
-            Return DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).Grid
-        End Function
-        Friend Function GetTableControls(target As Object) As Object
-            Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).Controls
-        End Function
-        Friend Function GetTextBoxText(ByVal target As Object) As Object
-            Return DirectCast(target, System.Windows.Forms.TextBox).Text
-        End Function
-        Friend Sub SetButtonAutoSize(ByVal button As Object, ByVal value As Boolean)
-            DirectCast(button, ButtonBase).AutoSize = value
-        End Sub
-        Friend Sub SetButtonText(button As Object, value As Object)
-            DirectCast(button, ButtonBase).Text = DirectCast(value, String)
-        End Sub
-        Friend Sub SetButtonUseVisualStyleBackColor(target As Object, value As Boolean)
-            DirectCast(target, System.Windows.Forms.ButtonBase).UseVisualStyleBackColor = value
-        End Sub
-        Friend Sub SetColumnCount(ByVal columns As Object, ByVal count As Integer)
-            ' Lowering the count removes columns from the right end along with their data.
-            DirectCast(columns, C1.Win.C1FlexGrid.ColumnCollection).Count = count
-        End Sub
-        Friend Sub SetControlAnchor(a As Object, b As System.Windows.Forms.AnchorStyles)
-            ' Anchor and Dock exclude each other in Windows Forms; setting an anchor resets Dock to
-            ' None.
-            DirectCast(a, System.Windows.Forms.Control).Anchor = b
-        End Sub
-        Friend Sub SetControlDock(instance As Object, value As DockStyle)
-            DirectCast(instance, Control).Dock = value
-        End Sub
-        Friend Sub SetControlImeMode(instance As Object, value As ImeMode)
-            DirectCast(instance, Control).ImeMode = value
-        End Sub
-        Friend Sub SetControlLocation(instance As Object, value As Point)
-            DirectCast(instance, Control).Location = value
-        End Sub
-        Friend Sub SetControlMargin(instance As Object, value As Padding)
-            DirectCast(instance, Control).Margin = value
-        End Sub
         Friend Sub SetControlName2(ByVal target As Object, ByVal value As Object)
             ' CStr turns Nothing into Nothing rather than raising an error.
             DirectCast(target, Control).Name = CStr(value)
@@ -103,29 +34,11 @@ Namespace Helpers
         Friend Sub SetControlPadding(target As Object, value As Padding)
             DirectCast(target, Control).Padding = value
         End Sub
-        Friend Sub SetControlSize(instance As Object, value As Size)
-            DirectCast(instance, Control).Size = value
-        End Sub
-        Friend Sub SetControlTabIndex(instance As Object, value As Integer)
-            DirectCast(instance, Control).TabIndex = value
-        End Sub
-        Friend Sub SetControlTabStop(instance As Object, value As Boolean)
-            DirectCast(instance, Control).TabStop = value
-        End Sub
         Friend Sub SetGridColumnInfo(target As Object, value As Object)
             DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).ColumnInfo = DirectCast(value, String)
         End Sub
         Friend Sub SetGroupBoxTabStop(box As Object, value As Boolean)
             DirectCast(box, GroupBox).TabStop = value
-        End Sub
-        Friend Sub SetGroupBoxText(box As Object, value As Object)
-            DirectCast(box, GroupBox).Text = DirectCast(value, String)
-        End Sub
-        Friend Sub SetLabelAutoSize(label As Object, value As Boolean)
-            DirectCast(label, Label).AutoSize = value
-        End Sub
-        Friend Sub SetLabelText(label As Object, value As Object)
-            DirectCast(label, Label).Text = DirectCast(value, String)
         End Sub
         Friend Sub SetOperationCaptionFont(a As Object, b As Object)
             DirectCast(a, PMT.GanttProperties.OperationProperties).CaptionFont = DirectCast(b, System.Drawing.Font)
@@ -148,19 +61,6 @@ Namespace Helpers
         Friend Sub SetTabPageText(target As Object, value As Object)
             DirectCast(target, TabPage).Text = DirectCast(value, String)
         End Sub
-        Friend Sub SetTableColumnCount(target As Object, value As Integer)
-            DirectCast(target, System.Windows.Forms.TableLayoutPanel).ColumnCount = value
-        End Sub
-        Friend Sub SetTableRowCount(target As Object, value As Integer)
-            DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowCount = value
-        End Sub
-        Friend Sub SetToolStripItemSize(target As Object, value As System.Drawing.Size)
-            DirectCast(target, System.Windows.Forms.ToolStripItem).Size = value
-        End Sub
-        Friend Sub SetToolStripItemText(target As Object, value As Object)
-            DirectCast(target, System.Windows.Forms.ToolStripItem).Text = DirectCast(value, String)
-        End Sub
-
         ' Grid, text and number wrappers
         Friend Sub ClearGridFlags(grid As Object, flags As C1.Win.C1FlexGrid.ClearFlags)
             DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Clear(flags)
@@ -170,9 +70,6 @@ Namespace Helpers
         End Function
         Friend Function ParseFloat(value As Object) As Single
             Return Single.Parse(CStr(value))
-        End Function
-        Friend Function GetGridEditor(grid As Object) As Object
-            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Editor
         End Function
         Friend Function GetValidateEditColumn(e As Object) As Integer
             Return DirectCast(e, C1.Win.C1FlexGrid.ValidateEditEventArgs).Col
@@ -214,9 +111,6 @@ Namespace Helpers
                 target.EditOptions = value
             Catch ex As MissingMemberException
             End Try
-        End Sub
-        Friend Sub SetRowColTextAlignFixed(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
-            DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
         End Sub
         Friend Function GetGanttValue(text As Object) As String
             Return CStr(text)
@@ -366,8 +260,5 @@ Namespace Helpers
         End Sub
 
         ' String pool
-        Friend Function GetResourceObject(key As Integer) As Object
-            Return StringResources.IndexLookup.GetString(key)
-        End Function
     End Module
 End Namespace

@@ -14,10 +14,6 @@ Partial Module FlexGridHelpers
         DirectCast(a, System.Windows.Forms.Control.ControlCollection).Add(DirectCast(b, System.Windows.Forms.Control))
     End Sub
 
-    Friend Function AddGridItem(grid As Object, item As Object) As Object
-        Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).AddItem(DirectCast(item, String))
-    End Function
-
     Friend Function AddRowStyle(styles As Object, style As Object) As Integer
         Return DirectCast(styles, TableLayoutRowStyleCollection).Add(DirectCast(style, RowStyle))
     End Function
@@ -42,22 +38,6 @@ Partial Module FlexGridHelpers
         Return DirectCast(target, System.Windows.Forms.ToolStripDropDownItem).DropDownItems
     End Function
 
-    Friend Function GetFontSize(font As Object) As Single
-        Return DirectCast(font, Font).Size
-    End Function
-
-    Friend Function GetFormTitle(form As Object) As Object
-        Return DirectCast(form, Form).Text
-    End Function
-
-    Friend Function GetGridFont(grid As Object) As Object
-        Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Font
-    End Function
-
-    Friend Function GetTableControls(target As Object) As Object
-        Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).Controls
-    End Function
-
     Friend Sub PerformControlLayout(control As Object)
         DirectCast(control, Control).PerformLayout()
     End Sub
@@ -66,16 +46,8 @@ Partial Module FlexGridHelpers
         DirectCast(container, ContainerControl).AutoScaleDimensions = value
     End Sub
 
-    Friend Sub SetButtonText(button As Object, value As Object)
-        DirectCast(button, ButtonBase).Text = DirectCast(value, String)
-    End Sub
-
     Friend Sub SetControlAnchor(control As Object, value As AnchorStyles)
         DirectCast(control, Control).Anchor = value
-    End Sub
-
-    Friend Sub SetControlDock(target As Object, value As System.Windows.Forms.DockStyle)
-        DirectCast(target, System.Windows.Forms.Control).Dock = value
     End Sub
 
     Friend Sub SetControlImeMode(target As Object, value As System.Windows.Forms.ImeMode)
@@ -84,10 +56,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetControlLocation(target As Object, value As System.Drawing.Point)
         DirectCast(target, System.Windows.Forms.Control).Location = value
-    End Sub
-
-    Friend Sub SetControlMargin(control As Object, value As Padding)
-        DirectCast(control, Control).Margin = value
     End Sub
 
     Friend Sub SetControlSize(target As Object, value As System.Drawing.Size)
@@ -127,24 +95,8 @@ Partial Module FlexGridHelpers
         DirectCast(form, Form).Text = DirectCast(value, String)
     End Sub
 
-    Friend Sub SetGridCell(grid As Object, row As Integer, col As Integer, value As Object)
-        DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Item(row, col) = value
-    End Sub
-
-    Friend Sub SetGridFont(grid As Object, font As Object)
-        DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Font = DirectCast(font, Font)
-    End Sub
-
     Friend Sub SetLabelAutoSize(label As Object, value As Boolean)
         DirectCast(label, Label).AutoSize = value
-    End Sub
-
-    Friend Sub SetLabelText(label As Object, value As Object)
-        DirectCast(label, Label).Text = DirectCast(value, String)
-    End Sub
-
-    Friend Sub SetRowCount(rows As Object, value As Integer)
-        DirectCast(rows, RowCollection).Count = value
     End Sub
 
     Friend Sub SetTableColumnCount(target As Object, value As Integer)
@@ -155,16 +107,8 @@ Partial Module FlexGridHelpers
         DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowCount = value
     End Sub
 
-    Friend Sub SetTextBoxText(box As Object, value As Object)
-        DirectCast(box, TextBox).Text = DirectCast(value, String)
-    End Sub
-
     Friend Sub SetToolStripItemSize(item As Object, value As Size)
         DirectCast(item, ToolStripItem).Size = value
-    End Sub
-
-    Friend Sub SetToolStripItemText(item As Object, value As Object)
-        DirectCast(item, ToolStripItem).Text = DirectCast(value, String)
     End Sub
 
 
@@ -229,13 +173,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetButtonVisualStyle(button As Object, value As Boolean)
         DirectCast(button, ButtonBase).UseVisualStyleBackColor = value
-    End Sub
-
-    ''' <summary>
-    ''' Makes the column the grid's current column.
-    ''' </summary>
-    Friend Sub SetGridCol(grid As Object, col As Integer)
-        DirectCast(grid, C1FlexGridBase).Col = col
     End Sub
 
     Friend Sub ShowContextHelp(parent As Object, helpFile As Object)

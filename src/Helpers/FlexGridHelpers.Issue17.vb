@@ -2,14 +2,6 @@ Namespace Helpers
 Partial Module FlexGridHelpers
 
 #Region "String pool"
-    Friend Function BoxInt(ByVal index As Integer) As String
-        Return StringResources.IndexLookup.GetString(index)
-    End Function
-
-    Friend Function GetResourceObject(ByVal index As Integer) As String
-        Return StringResources.IndexLookup.GetString(index)
-    End Function
-
     Friend Function ResolveEntry(ByVal index As Integer) As String
         Return StringResources.IndexLookup.GetString(index)
     End Function
@@ -32,74 +24,11 @@ Partial Module FlexGridHelpers
         Return cols.Count
     End Function
 
-    Friend Sub SetGridCellValue(ByVal grid As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
-        DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase)(row, col) = value
-    End Sub
-
-    Friend Function AddGridItem(ByVal grid As Object, ByVal item As Object) As Object
-        Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).AddItem(DirectCast(item, String))
-    End Function
-
-    Friend Function GetColumnAt(ByVal cols As Object, ByVal index As Integer) As Object
-        Return DirectCast(cols, C1.Win.C1FlexGrid.ColumnCollection).Item(index)
-    End Function
-
-    Friend Function GetColumnWidth(ByVal column As Object) As Integer
-        Return DirectCast(column, C1.Win.C1FlexGrid.Column).Width
-    End Function
-
-    Friend Sub SetColumnWidth(ByVal column As Object, ByVal value As Integer)
-        DirectCast(column, C1.Win.C1FlexGrid.Column).Width = value
-    End Sub
-
-    Friend Sub SetRowColTextAlign(ByVal target As Object, ByVal value As C1.Win.C1FlexGrid.TextAlignEnum)
-        DirectCast(target, C1.Win.C1FlexGrid.RowCol).TextAlign = value
-    End Sub
-
-    Friend Sub SetRowColTextAlignFixed(ByVal target As Object, ByVal value As C1.Win.C1FlexGrid.TextAlignEnum)
-        DirectCast(target, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
-    End Sub
-
-    Friend Sub SetColumnCollectionCount(ByVal cols As Object, ByVal value As Integer)
-        DirectCast(cols, C1.Win.C1FlexGrid.ColumnCollection).Count = value
-    End Sub
-
-    Friend Sub SetRowCollectionCount(ByVal rows As Object, ByVal value As Integer)
-        DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).Count = value
-    End Sub
-
-    Friend Sub SetCellBackColor(ByVal style As Object, ByVal value As Color)
-        DirectCast(style, C1.Win.C1FlexGrid.CellStyle).BackColor = value
-    End Sub
-
-    Friend Sub SetCellForeColor(ByVal style As Object, ByVal value As Color)
-        DirectCast(style, C1.Win.C1FlexGrid.CellStyle).ForeColor = value
-    End Sub
-
-    Friend Function GetBlueColor() As Color
-        Return Color.Blue
-    End Function
-
-    Friend Sub AddKeyPressEditHandler(ByVal grid As Object, ByVal handler As C1.Win.C1FlexGrid.KeyPressEditEventHandler)
-        AddHandler DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).KeyPressEdit, handler
-    End Sub
 #End Region
 
 #Region "Controls"
-    Friend Sub SetContextMenuStrip(ByVal target As Object, ByVal menu As Object)
-        DirectCast(target, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
-    End Sub
-
     Friend Function GetTableControls(ByVal target As Object) As Object
         Return DirectCast(target, TableLayoutPanel).Controls
-    End Function
-
-    Friend Sub SetTextBoxText(ByVal box As Object, ByVal value As Object)
-        DirectCast(box, TextBox).Text = DirectCast(value, String)
-    End Sub
-
-    Friend Function GetTextBoxText(ByVal target As Object) As Object
-        Return DirectCast(target, TextBox).Text
     End Function
 
     Friend Function IsMenuItemChecked(ByVal item As Object) As Boolean
@@ -130,13 +59,6 @@ Partial Module FlexGridHelpers
         Return CStr(first) & CStr(second) & CStr(third)
     End Function
 
-    Friend Function ConcatStringArray(ByVal parts As Object) As Object
-        Return String.Concat(DirectCast(parts, String()))
-    End Function
-
-    Friend Function ConvertIntToString(ByVal value As Integer) As Object
-        Return CStr(value)
-    End Function
 
     Friend Function ToStr(ByVal value As Object) As Object
         Return Str(value)
@@ -144,10 +66,6 @@ Partial Module FlexGridHelpers
 
     Friend Function ToDoubleValue(ByVal value As Object) As Double
         Return CDbl(value)
-    End Function
-
-    Friend Function AddObjects(ByVal a As Object, ByVal b As Object) As Object
-        Return a + b
     End Function
 
     Friend Function SubtractObjects(ByVal a As Object, ByVal b As Object) As Object
@@ -161,24 +79,12 @@ Partial Module FlexGridHelpers
 
 
 #Region "Dialog controls"
-    Friend Sub SetControlVisible(ByVal target As Object, ByVal value As Boolean)
-        DirectCast(target, Control).Visible = value
-    End Sub
-
-    Friend Sub SetControlEnabled(ByVal target As Object, ByVal value As Boolean)
-        DirectCast(target, Control).Enabled = value
-    End Sub
-
     Friend Sub SetControlForeColor(ByVal target As Object, ByVal value As Color)
         DirectCast(target, Control).ForeColor = value
     End Sub
 
     Friend Sub SetGroupBoxText(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GroupBox).Text = CStr(value)
-    End Sub
-
-    Friend Sub SetLabelText(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, Label).Text = CStr(value)
     End Sub
 
     Friend Function GetRadioChecked(ByVal radio As Object) As Boolean
@@ -220,14 +126,6 @@ Partial Module FlexGridHelpers
     Friend Sub AddControlClickHandler(ByVal target As Object, ByVal handler As EventHandler)
         AddHandler DirectCast(target, Control).Click, handler
     End Sub
-
-    Friend Sub AddControlKeyPressHandler(ByVal target As Object, ByVal handler As KeyPressEventHandler)
-        AddHandler DirectCast(target, Control).KeyPress, handler
-    End Sub
-
-    Friend Function GetPanelControls(ByVal panel As Object) As Object
-        Return DirectCast(panel, Control).Controls
-    End Function
 
     Friend Function GetStringListCount(ByVal list As Object) As Integer
         Return DirectCast(list, List(Of String)).Count

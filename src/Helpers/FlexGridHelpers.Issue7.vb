@@ -14,10 +14,6 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "Grid"
-    Friend Function GetGridRows2(grid As Object) As Object
-        Return grid.Rows
-    End Function
-
     Friend Function GetGridColumns2(grid As Object) As Object
         Return grid.Cols
     End Function
@@ -26,24 +22,8 @@ Partial Module FlexGridHelpers
         Return columns(index)
     End Function
 
-    Friend Sub SetRowCollectionCount(rows As Object, value As Integer)
-        rows.Count = value
-    End Sub
-
-    Friend Sub SetRowFixedCount(rows As Object, value As Integer)
-        rows.Fixed = value
-    End Sub
-
     Friend Sub SetColumnCount(columns As Object, value As Integer)
         columns.Count = value
-    End Sub
-
-    Friend Sub SetColumnFixedCount(columns As Object, value As Integer)
-        columns.Fixed = value
-    End Sub
-
-    Friend Sub SetColumnWidth(column As Object, value As Integer)
-        column.Width = value
     End Sub
 
     Friend Sub SetRowTextAlign(rowCol As Object, value As TextAlignEnum)
@@ -58,38 +38,6 @@ Partial Module FlexGridHelpers
         Return DirectCast(grid, C1FlexGrid).GetCellRange(row1, col1, row2, col2)
     End Function
 
-    Friend Function GetGridStyles(grid As Object) As Object
-        Return DirectCast(grid, C1FlexGrid).Styles
-    End Function
-
-    Friend Function GetNormalCellStyle(styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).Normal
-    End Function
-
-    Friend Function GetCellStyleFixed(styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).Fixed
-    End Function
-
-    Friend Function GetEmptyAreaStyle(styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).EmptyArea
-    End Function
-
-    Friend Function GetEditorStyle(styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).Editor
-    End Function
-
-    Friend Function GetCellBorder(style As Object) As Object
-        Return DirectCast(style, CellStyle).Border
-    End Function
-
-    Friend Sub SetCellBorderStyle(border As Object, value As BorderStyleEnum)
-        DirectCast(border, CellBorder).Style = value
-    End Sub
-
-    Friend Sub SetCellStyleBackColor(style As Object, value As Color)
-        DirectCast(style, CellStyle).BackColor = value
-    End Sub
-
     Friend Sub SetCellForeColor(style As Object, value As Color)
         DirectCast(style, CellStyle).ForeColor = value
     End Sub
@@ -98,60 +46,20 @@ Partial Module FlexGridHelpers
         DirectCast(grid, C1FlexGrid).AllowResizing = value
     End Sub
 
-    Friend Sub SetAllowSorting(grid As Object, value As AllowSortingEnum)
-        DirectCast(grid, C1FlexGrid).AllowSorting = value
-    End Sub
-
     Friend Sub SetAllowMerging(grid As Object, value As AllowMergingEnum)
         DirectCast(grid, C1FlexGrid).AllowMerging = value
-    End Sub
-
-    Friend Sub SetAllowEditing(grid As Object, value As Boolean)
-        DirectCast(grid, C1FlexGrid).AllowEditing = value
-    End Sub
-
-    Friend Sub SetHighLight(grid As Object, value As HighLightEnum)
-        DirectCast(grid, C1FlexGrid).HighLight = value
-    End Sub
-
-    Friend Sub SetScrollBars(grid As Object, value As ScrollBars)
-        grid.ScrollBars = value
     End Sub
 
     Friend Sub SetScrollableBorderStyle(grid As Object, value As Object)
         grid.BorderStyle = value
     End Sub
 
-    Friend Function GetGridFont(grid As Object) As Object
-        Return DirectCast(grid, Control).Font
-    End Function
-
-    Friend Sub SetGridFont(grid As Object, value As Object)
-        DirectCast(grid, Control).Font = DirectCast(value, Font)
-    End Sub
-
-    Friend Sub AddKeyPressEditHandler(grid As Object, handler As KeyPressEditEventHandler)
-        AddHandler DirectCast(grid, C1FlexGrid).KeyPressEdit, handler
-    End Sub
-
 #End Region
 
 #Region "Controls"
-    Friend Sub SetControlEnabled(control As Object, value As Boolean)
-        DirectCast(control, Control).Enabled = value
-    End Sub
-
-    Friend Sub SetControlVisible(control As Object, value As Boolean)
-        DirectCast(control, Control).Visible = value
-    End Sub
-
     Friend Sub SetContextMenu(control As Object, menu As Object)
         DirectCast(control, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
     End Sub
-
-    Friend Function GetClientSize(control As Object) As Size
-        Return DirectCast(control, Control).ClientSize
-    End Function
 
     Friend Function GetPanelControls(panel As Object) As Object
         Return DirectCast(panel, Control).Controls
@@ -161,28 +69,8 @@ Partial Module FlexGridHelpers
         AddHandler DirectCast(control, Control).KeyPress, handler
     End Sub
 
-    Friend Function GetTextBoxText(textBox As Object) As Object
-        Return DirectCast(textBox, TextBox).Text
-    End Function
-
-    Friend Sub SetTextBoxText(textBox As Object, text As Object)
-        DirectCast(textBox, TextBox).Text = CStr(text)
-    End Sub
-
     Friend Sub SetTextBoxReadOnly(textBox As Object, value As Boolean)
         DirectCast(textBox, TextBox).ReadOnly = value
-    End Sub
-
-    Friend Sub SelectAllText(textBox As Object)
-        DirectCast(textBox, TextBox).SelectAll()
-    End Sub
-
-    Friend Sub SetLabelText(label As Object, text As Object)
-        DirectCast(label, Control).Text = CStr(text)
-    End Sub
-
-    Friend Sub SetButtonAutoSize(button As Object, value As Boolean)
-        DirectCast(button, Button).AutoSize = value
     End Sub
 
     Friend Sub SetKeyPreview(form As Object, value As Boolean)
@@ -193,24 +81,8 @@ Partial Module FlexGridHelpers
         DirectCast(form, Form).AcceptButton = DirectCast(button, IButtonControl)
     End Sub
 
-    Friend Sub SetMenuItemChecked(item As Object, value As Boolean)
-        DirectCast(item, ToolStripMenuItem).Checked = value
-    End Sub
-
     Friend Sub SetCheckOnClick(item As Object, value As Boolean)
         DirectCast(item, ToolStripMenuItem).CheckOnClick = value
-    End Sub
-
-    Friend Function GetToolStripFont(toolStrip As Object) As Object
-        Return DirectCast(toolStrip, ToolStrip).Font
-    End Function
-
-    Friend Sub SetToolStripFont(toolStrip As Object, value As Object)
-        DirectCast(toolStrip, ToolStrip).Font = DirectCast(value, Font)
-    End Sub
-
-    Friend Sub SetToolStripAutoSize(toolStrip As Object, value As Boolean)
-        DirectCast(toolStrip, ToolStrip).AutoSize = value
     End Sub
 
     Friend Sub SetScrollValue(scrollBar As Object, value As Integer)
@@ -231,10 +103,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetSizerOption(sizer As Object, value As Boolean)
         DirectCast(sizer, Control).TabStop = value
-    End Sub
-
-    Friend Sub SetSizerSplitterWidth(sizer As Object, value As Integer)
-        sizer.SplitterWidth = value
     End Sub
 
     ''' <summary>
@@ -271,10 +139,6 @@ Partial Module FlexGridHelpers
         Return CStr(value)
     End Function
 
-    Friend Function ConcatTwoStrings(first As Object, second As Object) As Object
-        Return CStr(first) & CStr(second)
-    End Function
-
     Friend Function WindowColor() As Color
         Return SystemColors.Window
     End Function
@@ -283,9 +147,6 @@ Partial Module FlexGridHelpers
         Return Color.GreenYellow
     End Function
 
-    Friend Function GetBlueColor() As Color
-        Return Color.Blue
-    End Function
 #End Region
 
 #Region "ExpoGl2, Holt, Winters"
@@ -309,52 +170,17 @@ Partial Module FlexGridHelpers
         Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(left, right, textCompare)
     End Function
 
-    Friend Function DoubleToString(value As Double) As Object
-        Return CStr(value)
-    End Function
 
     Friend Function RoundValue(value As Double, digits As Integer) As Double
         Return Math.Round(value, digits)
     End Function
 
-    Friend Sub SetGridCell(grid As Object, row As Integer, col As Integer, value As Object)
-        DirectCast(grid, C1FlexGrid)(row, col) = value
-    End Sub
-
-    Friend Sub SetGridRowCount(rows As Object, value As Integer)
-        rows.Count = value
-    End Sub
-
-    Friend Sub SetRowCollectionFixed(rows As Object, value As Integer)
-        rows.Fixed = value
-    End Sub
-
-    Friend Sub SetColumnCollectionFixed(columns As Object, value As Integer)
-        columns.Fixed = value
-    End Sub
-
     Friend Function GetColumnByIndex(columns As Object, index As Integer) As Object
         Return columns(index)
     End Function
 
-    Friend Sub SetRowColTextAlign(rowCol As Object, value As TextAlignEnum)
-        rowCol.TextAlign = value
-    End Sub
-
     Friend Sub SetRowColTextAlignFixed(rowCol As Object, value As TextAlignEnum)
         rowCol.TextAlignFixed = value
-    End Sub
-
-    Friend Function GetCellStyleNormal(styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).Normal
-    End Function
-
-    Friend Function GetFixedStyle(styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).Fixed
-    End Function
-
-    Friend Sub SetGridHighLight(grid As Object, value As HighLightEnum)
-        DirectCast(grid, C1FlexGrid).HighLight = value
     End Sub
 
     Friend Sub SetGridAllowSorting(grid As Object, value As AllowSortingEnum)
@@ -369,10 +195,6 @@ Partial Module FlexGridHelpers
         DirectCast(grid, C1FlexGrid).AllowEditing = value
     End Sub
 
-    Friend Sub SetScrollableScrollBars(grid As Object, value As ScrollBars)
-        grid.ScrollBars = value
-    End Sub
-
     Friend Sub SetControlContextMenu(control As Object, menu As Object)
         DirectCast(control, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
     End Sub
@@ -381,33 +203,13 @@ Partial Module FlexGridHelpers
         AddHandler DirectCast(control, Control).KeyPress, handler
     End Sub
 
-    Friend Sub SetButtonText(button As Object, text As Object)
-        DirectCast(button, Control).Text = CStr(text)
-    End Sub
-
     Friend Sub SetFormText(form As Object, text As Object)
         DirectCast(form, Form).Text = CStr(text)
-    End Sub
-
-    Friend Sub SetFormWindowState(form As Object, value As FormWindowState)
-        DirectCast(form, Form).WindowState = value
-    End Sub
-
-    Friend Sub SetFormKeyPreview(form As Object, value As Boolean)
-        DirectCast(form, Form).KeyPreview = value
     End Sub
 
     Friend Sub SetFormAcceptButton(form As Object, button As Object)
         DirectCast(form, Form).AcceptButton = DirectCast(button, IButtonControl)
     End Sub
-
-    Friend Function GetControlWidth(control As Object) As Integer
-        Return DirectCast(control, Control).Width
-    End Function
-
-    Friend Function GetControlHeight(control As Object) As Integer
-        Return DirectCast(control, Control).Height
-    End Function
 
     Friend Sub SetControlBounds(control As Object, bounds As Object)
         DirectCast(control, Control).Bounds = DirectCast(bounds, Rectangle)
@@ -425,16 +227,8 @@ Partial Module FlexGridHelpers
         Return DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).Grid
     End Function
 
-    Friend Function GetGridColumns(grid As Object) As Object
-        Return grid.Columns
-    End Function
-
     Friend Function GetRowAt(rows As Object, index As Integer) As Object
         Return rows(index)
-    End Function
-
-    Friend Function GetColumnAt(columns As Object, index As Integer) As Object
-        Return columns(index)
     End Function
 
     Friend Function GetBandBounds(band As Object) As Rectangle
@@ -449,10 +243,6 @@ Partial Module FlexGridHelpers
         DirectCast(item, ToolStripItem).Font = DirectCast(value, Font)
     End Sub
 
-    Friend Sub SetToolStripItemText(item As Object, text As Object)
-        DirectCast(item, ToolStripItem).Text = CStr(text)
-    End Sub
-
     Friend Sub SubscribeToolStripItemClick(item As Object, handler As EventHandler)
         AddHandler DirectCast(item, ToolStripItem).Click, handler
     End Sub
@@ -465,24 +255,12 @@ Partial Module FlexGridHelpers
         DirectCast(items, ToolStripItemCollection).Insert(index, DirectCast(item, ToolStripItem))
     End Sub
 
-    Friend Function GetFontSize(font As Object) As Single
-        Return DirectCast(font, Font).Size
-    End Function
-
     ''' <summary>
     ''' The charts' selection colour; the designers of the sibling forms write Color.Red here.
     ''' </summary>
     Friend Function GetDefaultColor() As Color
         Return Color.Red
     End Function
-    Friend Sub ShowPageSetup(ByVal printer As Object)
-        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
-    End Sub
-
-    Friend Sub ShowPrintSetup(ByVal printer As Object)
-        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrinterSetup()
-    End Sub
-
     Friend Sub PrintChart(ByVal printer As Object, ByVal scale As C1.Chart.Printing.ChartPrinter.PrintScale)
         DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintCtrl(scale)
     End Sub
@@ -497,34 +275,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub HilfeAnzeigen(form As Object, helpFile As Object)
         Help.ShowHelp(DirectCast(form, Control), HelpFilePath & CStr(helpFile))
-    End Sub
-
-    Friend Function GetString(ByVal index As Integer) As String
-        Return StringResources.IndexLookup.GetString(index)
-    End Function
-
-    Friend Function GetSourceControl(menu As Object) As Object
-        Return DirectCast(menu, ContextMenuStrip).SourceControl
-    End Function
-
-    Friend Function GetRows(grid As Object) As Object
-        Return DirectCast(grid, C1FlexGrid).Rows
-    End Function
-
-    Friend Function GetColumns(grid As Object) As Object
-        Return DirectCast(grid, C1FlexGrid).Cols
-    End Function
-
-    ''' <summary>
-    ''' The leading number of the text, 0 when there is none (Winters checks the season length
-    ''' with it and puts 4 in place of anything but 4 or 12).
-    ''' </summary>
-    Friend Function ConvertToInteger(value As Object) As Integer
-        Return CInt(Val(value))
-    End Function
-
-    Friend Sub TryFocusControl(control As Object)
-        DirectCast(control, Control).Focus()
     End Sub
 
     ''' <summary>
@@ -544,57 +294,13 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(index)
     End Function
 
-    Friend Function GetSeriesStyle(series As Object) As Object
-        Return DirectCast(series, C1.Win.Chart.Series).Style
-    End Function
-
-    Friend Sub SetSeriesData(series As Object, x As Double(), y As Double()())
-        DirectCast(series, C1.Win.Chart.Series).SetData(x, y(0))
-    End Sub
-
     Friend Sub SetChartStyleStroke(style As Object, value As Color)
         style.StrokeColor = value
-    End Sub
-
-    Friend Sub SetChartStyleStrokeWidth(style As Object, value As Single)
-        style.StrokeWidth = value
-    End Sub
-
-    Friend Sub SetAxisTitle(axis As Object, value As Object)
-        axis.Title = CStr(value)
-    End Sub
-
-    Friend Sub SetAxisFormat(axis As Object, value As Object)
-        axis.Format = CStr(value)
-    End Sub
-
-    Friend Sub SetAxisMajorGrid(axis As Object, value As Boolean)
-        axis.MajorGrid = value
-    End Sub
-
-    Friend Sub SetChartTitleContent(title As Object, value As Object)
-        title.Content = CStr(value)
-    End Sub
-
-    Friend Sub BeginChartUpdate(chart As Object)
-        DirectCast(chart, C1.Win.Chart.FlexChart).BeginUpdate()
-    End Sub
-
-    Friend Sub EndChartUpdate(chart As Object)
-        DirectCast(chart, C1.Win.Chart.FlexChart).EndUpdate()
     End Sub
 
     Friend Function OrangeRedColor() As Color
         Return Color.OrangeRed
     End Function
-
-    Friend Sub SetControlMargin(control As Object, value As Padding)
-        DirectCast(control, Control).Margin = value
-    End Sub
-
-    Friend Sub SetControlContextMenuStrip(control As Object, menu As Object)
-        DirectCast(control, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
-    End Sub
 
     Friend Sub SetControlState(control As Object, value As Boolean)
         DirectCast(control, Control).Visible = value
@@ -606,10 +312,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub RefreshLabel(control As Object)
         DirectCast(control, Control).Select()
-    End Sub
-
-    Friend Sub SetGridRow(grid As Object, row As Integer)
-        DirectCast(grid, C1FlexGrid).Row = row
     End Sub
 
     Friend Function ConvertToFloat(value As Object) As Single

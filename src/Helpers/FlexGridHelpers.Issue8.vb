@@ -54,20 +54,8 @@ Partial Module FlexGridHelpers
         PMT.pomall.FlexchartStil(chart)
     End Sub
 
-    Friend Sub SetFormKeyPreview(ByVal form As Object, ByVal value As Boolean)
-        DirectCast(form, Form).KeyPreview = value
-    End Sub
-
-    Friend Sub SetFormWindowState(ByVal form As Object, ByVal state As FormWindowState)
-        DirectCast(form, Form).WindowState = state
-    End Sub
-
     Friend Sub SetControlEnabled(control As Object, value As Boolean)
         DirectCast(control, Control).Enabled = value
-    End Sub
-
-    Friend Sub SetControlVisible(control As Object, value As Boolean)
-        DirectCast(control, Control).Visible = value
     End Sub
 
     Friend Sub SetControlMargin(instance As Object, value As Padding)
@@ -154,25 +142,9 @@ Partial Module FlexGridHelpers
         DirectCast(appearance, FlatButtonAppearance).BorderColor = value
     End Sub
 
-    Friend Function GetToolStripFont(ByVal toolStrip As Object) As Object
-        Return DirectCast(toolStrip, ToolStrip).Font
-    End Function
-
-    Friend Sub SetToolStripFont(ByVal toolStrip As Object, ByVal value As Object)
-        DirectCast(toolStrip, ToolStrip).Font = DirectCast(value, System.Drawing.Font)
-    End Sub
-
-    Friend Sub SetToolStripAutoSize(ByVal toolStrip As Object, ByVal value As Boolean)
-        DirectCast(toolStrip, ToolStrip).AutoSize = value
-    End Sub
-
     Friend Function GetFontSize(target As Object) As Single
         Return DirectCast(target, Font).Size
     End Function
-
-    Friend Sub ShowControlHelp(ByVal parent As Object, ByVal url As Object)
-        Help.ShowHelp(DirectCast(parent, Control), CStr(url))
-    End Sub
 
     Friend Sub ShowControlHelpNavigator(parent As Object, url As Object, navigator As HelpNavigator, param As Object)
         Help.ShowHelp(DirectCast(parent, Control), CStr(url), navigator, param)
@@ -197,10 +169,6 @@ Partial Module FlexGridHelpers
         DirectCast(grid, C1FlexGrid).Font = DirectCast(value, System.Drawing.Font)
     End Sub
 
-    Friend Function GetGridStyles(ByVal grid As Object) As Object
-        Return DirectCast(grid, C1FlexGridBase).Styles
-    End Function
-
     Friend Function GetNormalCellStyle(styles As Object) As Object
         Return DirectCast(styles, CellStyleCollection).Normal
     End Function
@@ -209,16 +177,8 @@ Partial Module FlexGridHelpers
         Return DirectCast(styles, CellStyleCollection).Fixed
     End Function
 
-    Friend Function GetEmptyAreaStyle(styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).EmptyArea
-    End Function
-
     Friend Function GetEditorCellStyle(styles As Object) As Object
         Return DirectCast(styles, CellStyleCollection).Editor
-    End Function
-
-    Friend Function GetCellBorder(style As Object) As Object
-        Return DirectCast(style, CellStyle).Border
     End Function
 
     Friend Sub SetCellBorderStyle(ByVal border As Object, ByVal value As BorderStyleEnum)
@@ -249,24 +209,8 @@ Partial Module FlexGridHelpers
         DirectCast(columns, ColumnCollection).Fixed = count
     End Sub
 
-    Friend Function GetColumnAt(cols As Object, index As Integer) As Object
-        Return DirectCast(cols, ColumnCollection).Item(index)
-    End Function
-
-    Friend Sub SetColumnWidth(column As Object, value As Integer)
-        DirectCast(column, Column).Width = value
-    End Sub
-
-    Friend Sub SetGridCellValue(grid As Object, row As Integer, col As Integer, value As Object)
-        DirectCast(grid, C1FlexGridBase)(row, col) = value
-    End Sub
-
     Friend Sub SetScrollableScrollBars(grid As Object, value As ScrollBars)
         DirectCast(grid, C1FlexGridBase).ScrollBars = value
-    End Sub
-
-    Friend Sub SetScrollableBorderStyle(ByVal control As Object, ByVal value As C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum)
-        DirectCast(control, C1.Win.C1FlexGrid.Util.BaseControls.ScrollableControl).BorderStyle = value
     End Sub
 
     Friend Sub SetGridHighLight(ByVal grid As Object, ByVal value As HighLightEnum)
@@ -279,10 +223,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetAllowEditing(grid As Object, value As Boolean)
         DirectCast(grid, C1FlexGridBase).AllowEditing = value
-    End Sub
-
-    Friend Sub SelectGridRange(grid As Object, row As Integer, col As Integer)
-        DirectCast(grid, C1FlexGridBase).Select(row, col)
     End Sub
 
     ''' <summary>Prints a grid (pomall.fgDrucken).</summary>
@@ -435,10 +375,6 @@ Partial Module FlexGridHelpers
     Friend Function GetGridRows2(grid As Object) As Object
         Return DirectCast(grid, C1FlexGridBase).Rows
     End Function
-
-    Friend Sub SetRowCount(rows As Object, value As Integer)
-        DirectCast(rows, RowCollection).Count = value
-    End Sub
 
     Friend Function AddGridItem(grid As Object, item As Object) As Object
         Return DirectCast(grid, C1FlexGridBase).AddItem(CStr(item))
@@ -634,10 +570,6 @@ Partial Module FlexGridHelpers
         Return DirectCast(button, ButtonBase).Text
     End Function
 
-    Friend Sub SetCellBackColor(style As Object, color As Color)
-        DirectCast(style, CellStyle).BackColor = color
-    End Sub
-
     Friend Function GetInfoColor() As Color
         Return SystemColors.Info
     End Function
@@ -794,18 +726,6 @@ Partial Module FlexGridHelpers
         DirectCast(rows, RowCollection).Count = value
     End Sub
 
-    Friend Sub SetRowCollectionFixed(rows As Object, value As Integer)
-        DirectCast(rows, RowCollection).Fixed = value
-    End Sub
-
-    Friend Sub SetColumnCollectionCount(cols As Object, value As Integer)
-        DirectCast(cols, ColumnCollection).Count = value
-    End Sub
-
-    Friend Sub SetColumnCollectionFixed(cols As Object, value As Integer)
-        DirectCast(cols, ColumnCollection).Fixed = value
-    End Sub
-
     Friend Function GetColumnCollectionCount(cols As Object) As Integer
         Return DirectCast(cols, ColumnCollection).Count
     End Function
@@ -864,10 +784,6 @@ Partial Module FlexGridHelpers
         DirectCast(grid, C1FlexGridBase)(row, col) = value
     End Sub
 
-    Friend Function GetGridColumns(grid As Object) As Object
-        Return DirectCast(grid, C1FlexGridBase).Cols
-    End Function
-
     Friend Function GetGridColumn(cols As Object, index As Integer) As Object
         Return DirectCast(cols, ColumnCollection).Item(index)
     End Function
@@ -899,10 +815,6 @@ Partial Module FlexGridHelpers
     Friend Sub SetControlError(provider As Object, control As Object, message As Object)
         DirectCast(provider, ErrorProvider).SetError(DirectCast(control, Control), CStr(message))
     End Sub
-
-    Friend Function ConcatThreeStrings(first As Object, second As Object, third As Object) As Object
-        Return CStr(first) & CStr(second) & CStr(third)
-    End Function
 
     Friend Function CharToText(ByVal value As Char) As Object
         Return CStr(value)

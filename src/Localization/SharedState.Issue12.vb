@@ -35,21 +35,12 @@ Partial Module SharedState
 
     Public ProcessText
     Public GroupBoxText
-    Public ButtonCaption
     Public BufferText
-    Public TeXClipboardText
     Public TabPageText
     Public TabPageSuffixText
-    Public SaveImageText
-    Public PrintText
     Public PrintImageText
     Public MarkovTitleText
     Public ListHeader
-    Public IntegersOnly
-    Public ExitText
-    Public ExcelSaveText
-    Public CopyText
-    Public CopyImageText
 
 End Module
 End Namespace

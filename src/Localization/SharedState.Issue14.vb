@@ -20,7 +20,6 @@ Partial Module SharedState
     Public FileMenu As String = "[FileMenu]"
     Public FinalSequenceTitle As String = "[FinalSequenceTitle]"
     Public FlowTimeRatioText As String = "[FlowTimeRatioText]"
-    Public FormTitle As String = "[FormTitle]"
     Public GanttChartCopy As String = "[GanttChartCopy]"
     Public GanttChartPrint As String = "[GanttChartPrint]"
     Public GanttChartSave As String = "[GanttChartSave]"

@@ -7,7 +7,6 @@ Partial Module SharedState
     ''' </summary>
     Public Button1Caption As String = "[Button1Caption]"
     Public ColumnCountCaption As String = "[ColumnCountCaption]"
-    Public CopyText As String = "[CopyText]"
     Public CornerCaption As String = "[CornerCaption]"
     Public DegenerateText As String = "[DegenerateText]"
     Public DemanderCountText As String = "[DemanderCountText]"
@@ -16,8 +15,6 @@ Partial Module SharedState
     Public Example2Text As String = "[Example2Text]"
     Public Example3Text As String = "[Example3Text]"
     Public ExamplesText As String = "[ExamplesText]"
-    Public ExcelSaveText As String = "[ExcelSaveText]"
-    Public ExitText As String = "[ExitText]"
     Public InitialSolutionText As String = "[InitialSolutionText]"
     Public InputCaption As String = "[InputCaption]"
     Public IterationLimitText As String = "[IterationLimitText]"
@@ -26,14 +23,11 @@ Partial Module SharedState
     Public NumericOnlyMessage As String = "[NumericOnlyMessage]"
     Public OptimalSolutionText As String = "[OptimalSolutionText]"
     Public OptimizeText As String = "[OptimizeText]"
-    Public PrintText As String = "[PrintText]"
     Public ResetCaption As String = "[ResetCaption]"
     Public ResultCaption As String = "[ResultCaption]"
-    Public ResultHeader As String = "[ResultHeader]"
     Public RowCountCaption As String = "[RowCountCaption]"
     Public StartCaption As String = "[StartCaption]"
     Public StepText As String = "[StepText]"
-    Public TeXClipboardText As String = "[TeXClipboardText]"
     Public TrprobTitle As String = "[TrprobTitle]"
 End Module
 End Namespace

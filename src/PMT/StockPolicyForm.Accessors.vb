@@ -80,5 +80,12 @@ Partial Class StockPolicyForm
         Return CType(target, StockPolicyForm).ServiceLevelLabel
     End Function
 
+    ''' <summary>
+    ''' Hands a grid cell's text on unchanged to the parse.
+    ''' </summary>
+    Friend Shared Function ForwardToHelper(ByVal text As Object) As Object
+        Return text
+    End Function
+
 End Class
 End Namespace

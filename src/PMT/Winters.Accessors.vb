@@ -316,5 +316,12 @@ Partial Public Class Winters
         FlexChart2.EndUpdate()
     End Sub
 
+    ''' <summary>
+    ''' The season count as a whole number; an empty box counts as 0.
+    ''' </summary>
+    Friend Shared Function ConvertToInteger(ByVal value As Object) As Integer
+        Return CInt(Val(value))
+    End Function
+
 End Class
 End Namespace
