@@ -125,6 +125,13 @@ Partial Public Class PMTMain
         Help.ShowHelp(parent, helpPath)
     End Sub
 
+    ''' <summary>
+    ''' The text of a value (the dispatcher's keys and module names are text already).
+    ''' </summary>
+    Friend Shared Function ToStringValue(ByVal value As Object) As Object
+        Return CStr(value)
+    End Function
+
 #Region "Accessors"
     Friend Shared Function InvokeMainRoutine(ByVal f As PMTMain) As SaveFileDialog
         Return f.SaveFileDialog1

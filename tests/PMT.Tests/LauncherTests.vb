@@ -21,6 +21,28 @@ Public Class LauncherTests
     End Sub
 
     <Fact>
+    Public Sub ATileClickOpensItsModule()
+        TestApp.StartWithoutArguments()
+        Using main As New PMT.PMTMain()
+            main.Show()
+            Application.DoEvents()
+            Dim opened As Form = Nothing
+            Dim closer As New Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub()
+                                        Dim found = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) TypeOf f Is PMT.QualKon)
+                                        If found IsNot Nothing Then
+                                            opened = found
+                                            found.Close()
+                                        End If
+                                    End Sub
+            closer.Start()
+            ModuleTiles(main).First(Function(t) t.Text = Helpers.FlexGridHelpers.GetItemByIndex(238816)).PerformClick()
+            closer.Stop()
+            Assert.IsType(Of PMT.QualKon)(opened)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LicenceChecksRefuseWithoutAKey()
         Assert.False(Licensing2.LicenseManager.IsValidKey(Licensing2.LicenseManager.GetLicenseKey()))
         Assert.False(Licensing2.LicenseManager.GetLicensed())
