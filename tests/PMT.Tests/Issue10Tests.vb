@@ -110,7 +110,7 @@ Public Class Issue10Tests
             Assert.InRange(Geometry.UiDefaults.ReorderPoint, 770.5F, 772.5F)
             Assert.Equal(800.0F, Geometry.UiDefaults.Demand * Geometry.UiDefaults.LeadTime, 1)
             ' Not converged yet: the button now offers the next step.
-            Assert.Equal("[5418]" & Localization.SharedState.TextNextIteration, f.Button1.Text)
+            Assert.Equal(Helpers.FlexGridHelpers.GetItemByIndex(5418) & Localization.SharedState.TextNextIteration, f.Button1.Text)
         Finally
             f.Close()
         End Try

@@ -43,6 +43,28 @@ Public Class LauncherTests
     End Sub
 
     <Fact>
+    Public Sub FavouritesAreKeptInTheSettingsFileAndShownAsTiles()
+        TestApp.StartWithoutArguments()
+        Dim favourite As String = Helpers.FlexGridHelpers.GetItemByIndex(238816)
+        Using main As New PMT.PMTMain()
+            main.Show()
+            Application.DoEvents()
+            Geometry.UiDefaults.Favorites.Clear()
+            Geometry.UiDefaults.Favorites.Add(favourite, favourite.ToUpper())
+            main.Close()
+        End Using
+        Geometry.UiDefaults.Favorites.Clear()
+        Using main As New PMT.PMTMain()
+            main.Show()
+            Application.DoEvents()
+            Assert.Equal(1, Geometry.UiDefaults.Favorites.Count)
+            Dim favourites As Group = main.C1TileControl1.Groups(0)
+            Assert.Equal(favourite, favourites.Tiles.Cast(Of Tile)().Single().Text)
+        End Using
+        Geometry.UiDefaults.Favorites.Clear()
+    End Sub
+
+    <Fact>
     Public Sub LicenceChecksRefuseWithoutAKey()
         Assert.False(Licensing2.LicenseManager.IsValidKey(Licensing2.LicenseManager.GetLicenseKey()))
         Assert.False(Licensing2.LicenseManager.GetLicensed())
