@@ -53,11 +53,11 @@ Namespace PMT
                         resProps = CType(GetGanttResourceProperties(Defaults), GanttProperties.ResourceProperties)
                     End If
 
-                    ' The bar takes BarHeightRatio of the row, capped at MaxBarHeight, and the
+                    ' The bar takes ResourceSpacing of the row, capped at MaxBarHeight, and the
                     ' rest is split evenly above and below. Example: height 40, ratio 0.5, cap 30
                     ' gives bar 20 and halfGap 10.
-                    If resProps.Height.Mode = HeightMode.Absolute Then
-                        barHeight = CSng(Math.Min(Defaults.ChartStore.BarHeightRatio * resProps.Height.Value, Defaults.ChartStore.MaxBarHeight))
+                    If resProps.Height.Mode = GanttProperties.HeightModes.Absolute Then
+                        barHeight = CSng(Math.Min(Defaults.ChartStore.ResourceSpacingStore * resProps.Height.Value, Defaults.ChartStore.MaxBarHeight))
                         res._halfGap = CSng((resProps.Height.Value - barHeight) / 2.0)
                         SetResourceRectangle(res, New RectangleF(canvas.ChartArea.Left, top, canvas.ChartArea.Width, CSng(resProps.Height.Value)))
                         SetResourceInnerRectangle(res, New Rectangle(CInt(canvas.ChartArea.Left), CInt(top + res._halfGap), CInt(canvas.ChartArea.Width), CInt(resProps.Height.Value - 2.0F * res._halfGap)))
@@ -65,7 +65,7 @@ Namespace PMT
                         ' Example: chart area 500, canvas data 100, height value 1 and bounds 4
                         ' give a row of 100.
                         rowHeight = CSng((canvas.ChartArea.Height - GetCanvasInfoData(canvas)) * resProps.Height.Value / GetCanvasInfoBounds(canvas))
-                        barHeight = Math.Min(Defaults.ChartStore.BarHeightRatio * rowHeight, Defaults.ChartStore.MaxBarHeight)
+                        barHeight = Math.Min(Defaults.ChartStore.ResourceSpacingStore * rowHeight, Defaults.ChartStore.MaxBarHeight)
                         res._halfGap = (rowHeight - barHeight) / 2.0F
                         SetResourceRectangle(res, New RectangleF(canvas.ChartArea.Left, top, canvas.ChartArea.Width, rowHeight))
                         SetResourceInnerRectangle(res, New Rectangle(CInt(canvas.ChartArea.Left), CInt(top + res._halfGap), CInt(canvas.ChartArea.Width), CInt(rowHeight - 2.0F * res._halfGap)))
@@ -141,13 +141,9 @@ Namespace PMT
                             ' Inset from each side of the bar. Example: OperationHeight 0.6 with
                             ' barHeight 20 gives an inset of 4 and a bar 12 high.
                             current._height = (1.0F - GetOperationHeight(opProps)) * barHeight / 2.0F
-                            ' The rectangle is filled in through the boxed copy in box and read
-                            ' back from it when stored as the operation rectangle. The width call
-                            ' reads the value set by the first call, so that call must run first.
-                            CallByName(box, LookupText(10474), CallType.Let, canvas.ChartArea.Left + opStart * GetTickSpacingX(canvas))
-                            CallByName(box, LookupText(56248), CallType.Let, top + res._halfGap + current._height)
-                            CallByName(box, LookupText(253744), CallType.Let, canvas.ChartArea.Left + opEnd * GetTickSpacingX(canvas) - CallByName(box, LookupText(10474), CallType.Get))
-                            CallByName(box, LookupText(253758), CallType.Let, Math.Max(barHeight - current._height * 2.0F, 0.0F))
+                            ' The rectangle is built from the clipped start and end; the width is the distance
+                            ' between the two x positions.
+                            box = New RectangleF(CSng(canvas.ChartArea.Left + opStart * GetTickSpacingX(canvas)), top + res._halfGap + current._height, CSng(canvas.ChartArea.Left + opEnd * GetTickSpacingX(canvas) - (canvas.ChartArea.Left + opStart * GetTickSpacingX(canvas))), Math.Max(barHeight - current._height * 2.0F, 0.0F))
                             SetOperationRectangle(current, CType(box, RectangleF))
 
                             If current.Segments IsNot Nothing Then
@@ -206,14 +202,14 @@ Namespace PMT
                             End If
                         Next
 
-                        upper = GetArrayUpperBound(res._pointCoordinates, 1)
+                        upper = GetArrayUpperBound(res._profileCoordinates, 1)
                         For idx = 0 To upper
-                            If res._pointCoordinates(0, idx) < visibleStart Or res._pointCoordinates(0, idx) > visibleEnd Then
-                                res._pointCoordinates(2, idx) = Single.NaN
-                                res._pointCoordinates(3, idx) = Single.NaN
+                            If res._profileCoordinates(0, idx) < visibleStart Or res._profileCoordinates(0, idx) > visibleEnd Then
+                                res._profileCoordinates(2, idx) = Single.NaN
+                                res._profileCoordinates(3, idx) = Single.NaN
                             Else
-                                res._pointCoordinates(2, idx) = CSng(canvas.ChartArea.Left + Math.Max(0.0, res._pointCoordinates(0, idx) - visibleStart) * GetTickSpacingX(canvas))
-                                res._pointCoordinates(3, idx) = barHeight * res._pointCoordinates(1, idx) / res._maxValue + res._halfGap
+                                res._profileCoordinates(2, idx) = CSng(canvas.ChartArea.Left + Math.Max(0.0, res._profileCoordinates(0, idx) - visibleStart) * GetTickSpacingX(canvas))
+                                res._profileCoordinates(3, idx) = barHeight * res._profileCoordinates(1, idx) / res._maxValue + res._halfGap
                             End If
                         Next
 
