@@ -226,85 +226,20 @@ Partial Module FlexGridHelpers
     ''' </summary>
     Friend Sub RunHelperInit(form As Object)
     End Sub
-    Friend Function ConcatFourStrings(first As Object, second As Object, third As Object, fourth As Object) As Object
-        Return DirectCast(first, String) & DirectCast(second, String) & DirectCast(third, String) & DirectCast(fourth, String)
-    End Function
-
-    Friend Function ConcatStringArray(parts As Object) As Object
-        ' The argument must be a String array; an Object array holding strings fails the cast.
-        ' Nothing elements are treated as empty strings.
-        Return String.Concat(DirectCast(parts, String()))
-    End Function
-
-    Friend Function ConcatThreeStrings(first As Object, second As Object, third As Object) As Object
-        Return DirectCast(first, String) & DirectCast(second, String) & DirectCast(third, String)
-    End Function
-
     Friend Function ConvertToText(ByVal value As Object) As Object
         Return CStr(value)
-    End Function
-
-    Friend Function GetBlueColor() As Color
-        Return Color.Blue
-    End Function
-
-    Friend Function GetContextMenuSourceControl(ByVal target As Object) As Object
-        Return DirectCast(target, System.Windows.Forms.ContextMenuStrip).SourceControl
-    End Function
-
-    Friend Function GetControlText(ByVal target As Object) As Object
-        Return DirectCast(target, Control).Text
     End Function
 
     Friend Function GetRedColor() As System.Drawing.Color
         Return System.Drawing.Color.Red
     End Function
 
-    Friend Function PutMetafileOnClipboard(hWnd As IntPtr, metafile As Object) As Boolean
-        ' The Win32 clipboard helper of other screens is not in the tree: the picture goes onto the
-        ' clipboard as an enhanced metafile through the managed clipboard.
-        Clipboard.SetData(DataFormats.EnhancedMetafile, DirectCast(metafile, System.Drawing.Imaging.Metafile))
-        Return True
-    End Function
-
     Friend Sub RefreshControl(ByVal control As Object)
         DirectCast(control, Control).Refresh()
     End Sub
 
-    Friend Sub SetCellBackColor(style As Object, value As Color)
-        DirectCast(style, CellStyle).BackColor = value
-    End Sub
-
-    Friend Sub SetCellForeColor(style As Object, value As Color)
-        DirectCast(style, CellStyle).ForeColor = value
-    End Sub
-
-    Friend Function BoxInt(key As Integer) As String
-        Return StringResources.IndexLookup.GetString(key)
-    End Function
-
-    Friend Sub SetColumnCount(cols As Object, value As Integer)
-        DirectCast(cols, ColumnCollection).Count = value
-    End Sub
-
-    Friend Sub SetColumnsFixed(cols As Object, value As Integer)
-        DirectCast(cols, ColumnCollection).Fixed = value
-    End Sub
-
-    Friend Sub SetRowTextAlign(column As Object, value As TextAlignEnum)
-        DirectCast(column, Column).TextAlign = value
-    End Sub
-
-    Friend Sub SetRowTextAlignFixed(column As Object, value As TextAlignEnum)
-        DirectCast(column, Column).TextAlignFixed = value
-    End Sub
-
     Friend Function CompareTexts(first As Object, second As Object, ignoreCase As Boolean) As Integer
         Return String.Compare(CStr(first), CStr(second), ignoreCase)
-    End Function
-
-    Friend Function GetButtonText(button As Object) As Object
-        Return DirectCast(button, ButtonBase).Text
     End Function
 
     Friend Function GetCellRangeAt(grid As Object, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer) As CellRange
@@ -313,10 +248,6 @@ Partial Module FlexGridHelpers
 
     Friend Function GetGridCellRange(grid As Object, row As Integer, col As Integer) As CellRange
         Return DirectCast(grid, C1FlexGridBase).GetCellRange(row, col)
-    End Function
-
-    Friend Function GetCultureParent(culture As Object) As Object
-        Return DirectCast(culture, System.Globalization.CultureInfo).Parent
     End Function
 
     Friend Function GetFlowExtent(flow As Object) As SizeF
@@ -339,10 +270,6 @@ Partial Module FlexGridHelpers
         Return CStr(value)
     End Function
 
-    Friend Function GetGridEditor(grid As Object) As Control
-        Return DirectCast(grid, C1FlexGridBase).Editor
-    End Function
-
     Friend Function GetRangeEventNewRange(e As Object) As CellRange
         Return DirectCast(e, RangeEventArgs).NewRange
     End Function
@@ -351,17 +278,9 @@ Partial Module FlexGridHelpers
         DirectCast(e, RangeEventArgs).Cancel = value
     End Sub
 
-    Friend Function GetValidateEditRow(e As Object) As Integer
-        Return DirectCast(e, ValidateEditEventArgs).Row
-    End Function
-
     Friend Function GetValidateEditCol(e As Object) As Integer
         Return DirectCast(e, ValidateEditEventArgs).Col
     End Function
-
-    Friend Sub SetValidateEditCancel(e As Object, value As Boolean)
-        DirectCast(e, ValidateEditEventArgs).Cancel = value
-    End Sub
 
     Friend Function GetWeight(table As Object, row As Integer, col As Integer) As Single
         Return CSng(table(row, col))
@@ -383,14 +302,6 @@ Partial Module FlexGridHelpers
         Return value
     End Function
 
-    Friend Sub SetControlError(provider As Object, control As Object, value As Object)
-        DirectCast(provider, ErrorProvider).SetError(DirectCast(control, Control), DirectCast(value, String))
-    End Sub
-
-    Friend Sub SetGridTopRow(grid As Object, row As Integer)
-        DirectCast(grid, C1FlexGridBase).TopRow = row
-    End Sub
-
     Friend Function ShowInputBoxPrompt(prompt As Object, title As Object, defaultResponse As Object, xPos As Integer, yPos As Integer) As Object
         Return InputBox(CStr(prompt), CStr(title), CStr(defaultResponse), xPos, yPos)
     End Function
@@ -400,10 +311,6 @@ Partial Module FlexGridHelpers
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
-    Friend Sub ApplyHelperRange(grid As Object, rows As Integer, cols As Integer)
-        PMT.pomall.fgKopierenTex(grid, rows, cols)
-    End Sub
-
     Friend Sub ApplyHelperPair(grid As Object, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
@@ -411,36 +318,12 @@ Partial Module FlexGridHelpers
     Friend Sub ApplyHelperTarget(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
-    Friend Function GetTextBoxText(ByVal target As Object) As Object
-        Return DirectCast(target, System.Windows.Forms.TextBox).Text
-    End Function
-
-    Friend Sub SetItemFillColor(a As Object, b As System.Drawing.Color)
-        DirectCast(a, Lassalle.Flow.Item).FillColor = b
-    End Sub
-
     Friend Sub SetItemFont(a As Object, b As Object)
         DirectCast(a, Lassalle.Flow.Item).Font = DirectCast(b, System.Drawing.Font)
     End Sub
 
-    Friend Sub SetItemSelected(a As Object, b As Boolean)
-        DirectCast(a, Lassalle.Flow.Item).Selected = b
-    End Sub
-
     Friend Sub SetItemThickness(a As Object, b As Single)
         DirectCast(a, Lassalle.Flow.Item).Thickness = b
-    End Sub
-
-    Friend Function GetResourceObject(key As Integer) As String
-        Return StringResources.IndexLookup.GetString(key)
-    End Function
-
-    Friend Function GetGridColumns(grid As Object) As Object
-        Return DirectCast(grid, C1FlexGridBase).Cols
-    End Function
-
-    Friend Sub SetRowCount2(rows As Object, value As Integer)
-        DirectCast(rows, RowCollection).Count = value
     End Sub
 
     Friend Sub SetCellCheck2(grid As Object, row As Integer, col As Integer, value As CheckEnum)
@@ -450,10 +333,6 @@ Partial Module FlexGridHelpers
     Friend Function InfoColor() As Color
         Return SystemColors.Info
     End Function
-
-    Friend Sub SetControlEnabled(control As Object, value As Boolean)
-        DirectCast(control, Control).Enabled = value
-    End Sub
 
     Friend Function GetFloatValue(text As Object) As Single
         Return CSng(Val(text))
@@ -467,68 +346,21 @@ Partial Module FlexGridHelpers
         table(row, col) = value
     End Sub
 
-    Friend Sub ReleaseResource(form As Object)
-        RunHelperInit(form)
-    End Sub
-
-    Friend Sub ShowHelpWithNavigator(parent As Object, url As Object, navigator As HelpNavigator, parameter As Object)
-        Help.ShowHelp(DirectCast(parent, Control), DirectCast(url, String), navigator, parameter)
-    End Sub
-
-    Friend Sub AddFlowNode(flow As Object, node As Object)
-        DirectCast(flow, Lassalle.Flow.AddFlow).Nodes.Add(DirectCast(node, Lassalle.Flow.Node))
-    End Sub
-
-    Friend Sub AddFlowLink(flow As Object, link As Object)
-        DirectCast(flow, Lassalle.Flow.AddFlow).AddLink(DirectCast(link, Lassalle.Flow.Link))
-    End Sub
-
-    Friend Sub ClearFlow(flow As Object)
-        DirectCast(flow, Lassalle.Flow.AddFlow).Items.Clear()
-    End Sub
-
     Friend Sub DeleteSelection(flow As Object)
         DirectCast(flow, Lassalle.Flow.AddFlow).DeleteSel()
     End Sub
-
-    Friend Function GetAddFlowNodeModel(flow As Object) As Object
-        Return DirectCast(flow, Lassalle.Flow.AddFlow).NodeModel
-    End Function
-
-    Friend Function GetItemProperties(item As Object) As Object
-        Return DirectCast(item, Lassalle.Flow.Item).Properties
-    End Function
-
-    Friend Function GetPropertyValue(properties As Object, name As Object) As Object
-        Return DirectCast(properties, Lassalle.Flow.PropertyCollection)(CStr(name))
-    End Function
 
     Friend Function GetBagPropertyValue(prop As Object) As Object
         Return DirectCast(prop, Lassalle.Flow.PropertyItem).Value
     End Function
 
-    Friend Sub SetPropertyValue(prop As Object, value As Object)
-        DirectCast(prop, Lassalle.Flow.PropertyItem).Value = value
-    End Sub
-
     Friend Function GetNodeDrawColor() As Color
         Return Color.Black
     End Function
-
-    Friend Sub SetItemDrawColor(item As Object, value As Color)
-        DirectCast(item, Lassalle.Flow.Item).DrawColor = value
-    End Sub
-
-    Friend Sub SetItemText(item As Object, value As Object)
-        DirectCast(item, Lassalle.Flow.Item).Text = CStr(value)
-    End Sub
 
     Friend Sub SetItemTextColor(item As Object, value As Color)
         DirectCast(item, Lassalle.Flow.Item).TextColor = value
     End Sub
 
-    Friend Sub SetNodeShapeFamily(node As Object, value As Lassalle.Flow.ShapeFamily)
-        DirectCast(node, Lassalle.Flow.Node).ShapeFamily = value
-    End Sub
 End Module
 End Namespace

@@ -92,5 +92,10 @@ Partial Class Uniloc
     Friend Shared Sub SetContextMenu(target As Object, value As Object)
         DirectCast(target, Uniloc).AddFlow1.ContextMenuStrip = DirectCast(value, ContextMenuStrip)
     End Sub
+    ' The diagram's user properties by name (the shared GetPropertyValue of another screen reads
+    ' WMI objects).
+    Friend Shared Function GetPropertyValue(properties As Object, name As Object) As Object
+        Return DirectCast(properties, Lassalle.Flow.PropertyCollection)(CStr(name))
+    End Function
 End Class
 End Namespace
