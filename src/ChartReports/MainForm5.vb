@@ -12,15 +12,15 @@ Partial Public Class MainForm5
     Public Sub NumeinFG(sender As Object, e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
         ' Clears the previous error on every keystroke, so a message shows only for the key just
         ' rejected.
-        ErrorProvider1.SetError(IstWertFG.Editor, "")
+        ErrorProvider1.SetError(glsys.Editor, "")
         ' Row 0 and column 0 hold labels, so keys typed there are not filtered.
         If e.Col > 0 And e.Row > 0 Then
             ' VB's And binds tighter than Or, so the decimal separator is accepted only while the
             ' editor text does not already contain one. Digits and control keys such as Backspace
             ' always pass.
-            If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And IstWertFG.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1 Then
+            If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And glsys.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1 Then
             Else
-                ErrorProvider1.SetError(IstWertFG.Editor, Localization.SharedState.OkOnly2)
+                ErrorProvider1.SetError(glsys.Editor, Localization.SharedState.OkOnly2)
                 e.Handled = True
             End If
         End If
@@ -40,7 +40,7 @@ Partial Public Class MainForm5
                 _rowCount = 10
             End If
 
-            With nodegridnums
+            With list2
                 .Cols.Count = 1
                 .Cols.Fixed = 0
                 .Cols(0).Width = .ClientSize.Width
@@ -48,7 +48,7 @@ Partial Public Class MainForm5
                 .Cols(0).TextAlignFixed = TextAlignEnum.LeftCenter
             End With
 
-            With IstWertFG
+            With glsys
                 .Cols.Count = _rowCount + 1
                 .Cols.Fixed = 0
                 For r = 0 To .Cols.Count - 1
@@ -67,9 +67,9 @@ Partial Public Class MainForm5
                 range.StyleNew.ForeColor = Color.Blue
             End With
 
-            With ZQsum
+            With list1
                 .Cols.Count = _rowCount + 1
-                ' Unlike IstWertFG, ZQsum keeps column 0 fixed.
+                ' Unlike glsys, list1 keeps column 0 fixed.
                 .Cols.Fixed = 1
                 For r = 0 To .Cols.Count - 1
                     .Cols(r).Width = CInt(.ClientSize.Width / Math.Min(_rowCount + 1, 10))
@@ -96,67 +96,67 @@ Partial Public Class MainForm5
         Dim A As Integer
         Dim B As Integer
 
-        ZQsum.Rows.Count = 0
-        nodegridnums.Rows.Count = 0
+        list1.Rows.Count = 0
+        list2.Rows.Count = 0
 
-        IstWertFG.Cols.Count = _rowCount + 1
+        glsys.Cols.Count = _rowCount + 1
         ' One header row, one row per node and a final total row. For example, 5 nodes give 7
         ' rows, and row 6 holds the total.
-        IstWertFG.Rows.Count = _rowCount + 1 + 1
-        IstWertFG.BeginUpdate()
-        IstWertFG(0, 0) = ""
-        IstWertFG.Clear(ClearFlags.Content)
+        glsys.Rows.Count = _rowCount + 1 + 1
+        glsys.BeginUpdate()
+        glsys(0, 0) = ""
+        glsys.Clear(ClearFlags.Content)
 
         For A = 1 To _rowCount
-            IstWertFG(0, A) = Geometry.UiDefaults.LabelTexts(A)
-            IstWertFG(A, 0) = Geometry.UiDefaults.LabelTexts(A)
+            glsys(0, A) = Geometry.UiDefaults.LabelTexts(A)
+            glsys(A, 0) = Geometry.UiDefaults.LabelTexts(A)
         Next
-        IstWertFG(_rowCount + 1, 0) = Localization.SharedState.TotalLabel
+        glsys(_rowCount + 1, 0) = Localization.SharedState.TotalLabel
 
         For A = 1 To _rowCount
             For B = 1 To _rowCount
                 ' The diagonal, a node paired with itself, stays blank.
                 If A = B Then
-                    IstWertFG(A, B) = ""
+                    glsys(A, B) = ""
                 Else
-                    IstWertFG(A, B) = Format(Geometry.UiDefaults.Slots(A, B), "")
+                    glsys(A, B) = Format(Geometry.UiDefaults.Slots(A, B), "")
                 End If
             Next
         Next
-        IstWertFG(0, 0) = ""
+        glsys(0, 0) = ""
 
         For B = 1 To _rowCount
             ' _costs is read from index 1 to _rowCount, so it needs at least _rowCount + 1
             ' elements.
-            IstWertFG(_rowCount + 1, B) = _costs(B)
+            glsys(_rowCount + 1, B) = _costs(B)
         Next
 
         ApplyCellStyles(Nothing, Nothing)
-        IstWertFG.EndUpdate()
+        glsys.EndUpdate()
 
     End Sub
 #End Region
 
 #Region "NeuEinlesen()/Speichern und Übergabe"
 
-    Private Sub ResetState(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub ResetState(ByVal a As Object, ByVal b As EventArgs) Handles EditorToolStripMenuItem.Click
         Dim count As Integer
 
         ' Values are pushed out before the dialog opens, so the editor works on the current data.
         DatenUebergabe()
         Geometry.UiDefaults.EmptyText = ""
-        My.Forms.EditorForm.ShowDialog(Me)
+        GetEditor(My.Forms).ShowDialog(Me)
 
-        AddFlow.Items.Clear()
+        AddFlow1.Items.Clear()
 
-        IstWertFG.BeginUpdate()
-        IstWertFG.Clear(ClearFlags.Content)
-        IstWertFG.EndUpdate()
+        glsys.BeginUpdate()
+        glsys.Clear(ClearFlags.Content)
+        glsys.EndUpdate()
 
         ' Reloads the data after the dialog closes. The count and the grid are rebuilt from the
         ' new _rowCount.
         DatenUebernahme()
-        NodeCountTextBox.Text = Format(_rowCount)
+        NPbox.Text = Format(_rowCount)
         Gridauf(_rowCount)
         GridColSchonAufgemacht = False
 
@@ -189,7 +189,7 @@ Partial Public Class MainForm5
 
         ' With a LinkCount of zero, nothing is copied.
         For number = 1 To maxzeilen
-            Geometry.UiDefaults.ResultTable(number, 1) = Geometry.UiDefaults.Slots(Geometry.UiDefaults.LinkTable(number, 1), Geometry.UiDefaults.LinkTable(number, 2))
+            Geometry.UiDefaults.LinkValues(number, 1) = Geometry.UiDefaults.Slots(Geometry.UiDefaults.LinkTable(number, 1), Geometry.UiDefaults.LinkTable(number, 2))
         Next
 
     End Sub

@@ -71,7 +71,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetCwvrp(ByVal forms As Object) As Object
-        Return forms.MainForm5
+        Return DirectCast(forms, My.MyProject.MyForms).MainForm5
     End Function
 
     Friend Function GetMpm0(ByVal forms As Object) As Object

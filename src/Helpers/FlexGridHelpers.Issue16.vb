@@ -362,5 +362,166 @@ Partial Module FlexGridHelpers
         DirectCast(item, Lassalle.Flow.Item).TextColor = value
     End Sub
 
+
+    Friend Sub ShowMessage(text As Object, title As Object)
+        MsgBox(text, MsgBoxStyle.OkOnly, title)
+    End Sub
+
+    ' MainForm5's context-menu grid jobs: print with a title, save as Excel.
+    Friend Sub SetHelperValue(grid As Object, title As Object)
+        PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub AssignHelperValue(grid As Object, workbook As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
+    Friend Function ExportFlowMetafile(ByVal target As Object, ByVal first As Boolean, ByVal second As Boolean, ByVal third As Boolean) As Object
+        Return DirectCast(target, Lassalle.Flow.AddFlow).ExportMetafile(first, second, third)
+    End Function
+
+    Friend Function GetTransparentColor() As Color
+        Return Color.Transparent
+    End Function
+
+    Friend Sub SetDialogFilter(ByVal dialog As Object, ByVal filter As Object)
+        ' The filter must be made of "description|pattern" pairs. A malformed string makes the
+        ' setter throw ArgumentException.
+        DirectCast(dialog, FileDialog).Filter = DirectCast(filter, String)
+    End Sub
+
+    Friend Sub SetItemDashStyle(ByVal target As Object, ByVal value As System.Drawing.Drawing2D.DashStyle)
+        DirectCast(target, Lassalle.Flow.Item).DashStyle = value
+    End Sub
+
+    Friend Function ConvertIndexToValue(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
+    Friend Function GetItemFont2(item As Object) As Font
+        Return DirectCast(item, Lassalle.Flow.Item).Font
+    End Function
+
+    Friend Function TrimLeading(text As Object) As String
+        Return LTrim(CStr(text))
+    End Function
+
+    ' A diagram item's user property by name (Properties(name)).
+    Friend Function GetPropertyBagValue(properties As Object, name As Object) As Object
+        Return DirectCast(properties, Lassalle.Flow.PropertyCollection)(CStr(name))
+    End Function
+
+    Friend Function GetIntCell(table As Object, row As Integer, col As Integer) As Integer
+        Return CInt(table(row, col))
+    End Function
+
+    Friend Function GetCell(table As Object, row As Integer, col As Integer) As Object
+        Return table(row, col)
+    End Function
+
+    Friend Sub SetLinkArrowOrg(link As Object, value As Boolean)
+        DirectCast(link, Lassalle.Flow.Link).IsArrowOrg = value
+    End Sub
+
+    Friend Sub SetLinkArrowDst(link As Object, value As Boolean)
+        DirectCast(link, Lassalle.Flow.Link).IsArrowDst = value
+    End Sub
+
+    Friend Function GetZoom(flow As Object) As Single
+        Return DirectCast(flow, Lassalle.Flow.AddFlow).Zoom.X
+    End Function
+
+    Friend Sub SetZoom(flow As Object, value As Single)
+        DirectCast(flow, Lassalle.Flow.AddFlow).Zoom = New Lassalle.Flow.Zoom(value, value)
+    End Sub
+
+    Friend Function GetFlowNodeModel(flow As Object) As Object
+        Return DirectCast(flow, Lassalle.Flow.AddFlow).NodeModel
+    End Function
+
+    Friend Function CountIntList(list As Object) As Integer
+        Return DirectCast(list, List(Of Integer)).Count
+    End Function
+
+    Friend Sub SetScrollbarsDisplayMode(flow As Object, value As Lassalle.Flow.ScrollbarsDisplayMode)
+        DirectCast(flow, Lassalle.Flow.AddFlow).ScrollbarsDisplayMode = value
+    End Sub
+
+    Friend Sub SetPrintFitToPage(printer As Object, value As Boolean)
+        DirectCast(printer, Lassalle.PrnFlow.PrnFlow).FitToPage = value
+    End Sub
+
+    Friend Sub PrintFlowDiagram(printer As Object, flow As Object)
+        DirectCast(printer, Lassalle.PrnFlow.PrnFlow).Print(DirectCast(flow, Lassalle.Flow.AddFlow))
+    End Sub
+
+    Friend Sub SetDialogDefaultExt(dialog As Object, value As Object)
+        DirectCast(dialog, FileDialog).DefaultExt = CStr(value)
+    End Sub
+
+    Friend Sub SetCanMultiLink(flow As Object, value As Boolean)
+        DirectCast(flow, Lassalle.Flow.AddFlow).CanMultiLink = value
+    End Sub
+
+    Friend Sub SetCanDrawNode(flow As Object, value As Boolean)
+        DirectCast(flow, Lassalle.Flow.AddFlow).CanDrawNode = value
+    End Sub
+
+    Friend Sub SetCanDrawLink(flow As Object, value As Boolean)
+        DirectCast(flow, Lassalle.Flow.AddFlow).CanDrawLink = value
+    End Sub
+
+    Friend Sub SetAutoScroll(control As Object, value As Boolean)
+        DirectCast(control, ScrollableControl).AutoScroll = value
+    End Sub
+
+    Friend Function ResolveViewValue(value As Object) As Object
+        Return value
+    End Function
+
+    Friend Function ConvertViaHelper(value As Object) As Object
+        Return value
+    End Function
+
+    ' MainForm5's context-menu copy jobs: the grid as text, and as a TeX table.
+    Friend Sub ApplyGridRange(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ResizeGridRange(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    Friend Sub RedrawControl(control As Object)
+        DirectCast(control, Control).Refresh()
+    End Sub
+
+    Friend Sub OpenFileForAccess(fileNumber As Integer, path As Object, mode As OpenMode, access As OpenAccess, share As OpenShare, recordLength As Integer)
+        FileOpen(fileNumber, CStr(path), mode, access, share, recordLength)
+    End Sub
+
+    Friend Function NextFreeFileNumber() As Integer
+        Return FreeFile()
+    End Function
+
+    Friend Function MakeSpaces(count As Integer) As String
+        Return Space(count)
+    End Function
+
+    Friend Sub CopyMetafileToClipboard(hWnd As IntPtr, metafile As Object)
+        PutMetafileOnClipboard(hWnd, metafile)
+    End Sub
+
+    Friend Function ConvertSizeToSizeF(size As Size) As SizeF
+        Return New SizeF(size.Width, size.Height)
+    End Function
+
+    Friend Sub BeginFlowUpdate(flow As Object)
+        DirectCast(flow, Control).SuspendLayout()
+    End Sub
+
+    Friend Sub EndFlowUpdate(flow As Object)
+        DirectCast(flow, Control).ResumeLayout()
+        DirectCast(flow, Control).Refresh()
+    End Sub
 End Module
 End Namespace

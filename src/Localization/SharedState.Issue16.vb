@@ -58,5 +58,9 @@ Partial Module SharedState
     Public IterationCaption As String = "[IterationCaption]"
     Public PointCaption As String = "[PointCaption]"
     Public ReadyCaption As String = "[ReadyCaption]"
+    Public EndText As String = "[EndText]"
+    Public MainTitle As String = "[MainTitle]"
+    Public SvgText As String = "[SvgText]"
+    Public TotalLabel As String = "[TotalLabel]"
 End Module
 End Namespace

@@ -25,13 +25,13 @@ Partial Public Class MainForm5
         ' Any failure while building the text returns an empty string.
         Return result
     End Function
-    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildSpeichernImWMFFormatToolStripMenuItem.Click
         ChartSpeichern()
     End Sub
-    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         ChartClipboard()
     End Sub
-    Private Sub OnPrintChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPrintChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         ChartDrucken()
     End Sub
     Private Sub OnPlaceholderClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -54,7 +54,7 @@ Partial Public Class MainForm5
         End Try
         ' The texts are still set if adding Help failed.
         Me.Text = Localization.SharedState.MainTitle
-        Me.BeendenToolStripMenuItem.Text = Localization.SharedState.EndText
+        Me.EndeToolStripMenuItem.Text = Localization.SharedState.EndText
         Me.DateiToolStripMenuItem.Text = Localization.SharedState.FileText
         Me.ÖffnenToolStripMenuItem.Text = Localization.SharedState.FileFilter
         Me.SpeichernToolStripMenuItem.Text = Localization.SharedState.XmlFilter
@@ -65,7 +65,7 @@ Partial Public Class MainForm5
         Me.BildKopierenToolStripMenuItem.Text = Localization.SharedState.CopyImageText
         Me.BildDruckenToolStripMenuItem.Text = Localization.SharedState.PrintImageText
     End Sub
-    Private Sub OnChartKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub OnChartKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles AddFlow1.KeyDown
         If Me.AddFlow1.Focused Then
             ' KeyData includes modifiers, so Shift+A or Ctrl+A match no case.
             Select Case e.KeyData
@@ -89,20 +89,20 @@ Partial Public Class MainForm5
             End Select
         End If
     End Sub
-    Private Sub OnRefreshClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnRefreshClick(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         Me.Label1.Select()
     End Sub
-    Private Sub OnRefreshIntervalChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnRefreshIntervalChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NKapBox.TextChanged
         Try
-            Me._exportLevel = Integer.Parse(Me.ToolStripComboBox1.Text)
+            Me._exportLevel = Integer.Parse(Me.NKapBox.Text)
         Catch ex As Exception
             ' Text that is not a number gives 10, not the starting value 60.
             Me._exportLevel = 10
         End Try
     End Sub
-    Private Sub OnWidthChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnWidthChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtDepot.TextChanged
         Try
-            Me._customerCount = Integer.Parse(Me.ToolStripTextBox1.Text)
+            Me._customerCount = Integer.Parse(Me.txtDepot.Text)
         Catch ex As Exception
             ' Text that is not a number falls back to the node count.
             Me._customerCount = Me._rowCount
@@ -154,7 +154,7 @@ Partial Public Class MainForm5
                 ' Only a cost above 0 counts as an edge; 0 or less means no link.
                 If Geometry.UiDefaults.Slots(Me._currentNode, t) > 0.0! Then
                     ' Adds one grid row per edge examined, so a node can be listed several times.
-                    Me.Grid1.AddItem(ConvertIndexToValue(39368) & Format(t, ConvertIndexToValue(2254)) & ConvertIndexToValue(2656))
+                    Me.list1.AddItem(ConvertIndexToValue(39368) & Format(t, ConvertIndexToValue(2254)) & ConvertIndexToValue(2656))
                     If Me._distances(t) > Me._distances(Me._currentNode) + Geometry.UiDefaults.Slots(Me._currentNode, t) Then
                         ' CInt rounds the summed Double cost, so distances stay whole numbers,
                         ' e.g. 2 + 1.6 gives 4.

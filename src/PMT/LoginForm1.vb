@@ -10,7 +10,7 @@ Public Class LoginForm1
             .UseVisualStyleBackColor = False
             .FlatStyle = FlatStyle.Flat
             .FlatAppearance.BorderSize = 1
-            .FlatAppearance.BorderColor = CType(Geometry.UiDefaults.ButtonBorderColor, Color)
+            .FlatAppearance.BorderColor = CType(Geometry.UiDefaults.FrameColor, Color)
             .BackColor = CType(Geometry.UiDefaults.ButtonBackColor, Color)
             .Width = 120
             .Height = 30
@@ -21,7 +21,7 @@ Public Class LoginForm1
             .UseVisualStyleBackColor = False
             .FlatStyle = FlatStyle.Flat
             .FlatAppearance.BorderSize = 1
-            .FlatAppearance.BorderColor = CType(Geometry.UiDefaults.ButtonBorderColor, Color)
+            .FlatAppearance.BorderColor = CType(Geometry.UiDefaults.FrameColor, Color)
             .BackColor = CType(Geometry.UiDefaults.ButtonBackColor, Color)
             .Width = 120
             .Height = 30

@@ -73,7 +73,7 @@ Partial Public Class MainForm5
 
         For Each record As Routing.CellValue In _records
             ' Each record adds one row holding its row, column and value.
-            str = record.Row.ToString & "‡" & record.Col.ToString & "‡" & record.Value.ToString
+            str = record.FromIndex.ToString & "‡" & record.ToIndex.ToString & "‡" & record.Saving.ToString
             GetGrid1(Me).AddItem(str)
         Next
 

@@ -75,7 +75,7 @@ Namespace PMT
 
             ' Without stretching, an axis keeps its own units when its largest coordinate already
             ' fits the control. Positions are still offset by the minimum and the margin.
-            If Not Geometry.UiDefaults.StretchToFit Then
+            If Not Geometry.UiDefaults.ScaleToFitFlag Then
                 If GetControlWidth(GetAddFlow(Me)) > maxX Then
                     scaleX = 1
                 End If
@@ -107,7 +107,7 @@ Namespace PMT
                     nodeLeft = (Geometry.UiDefaults.Sizes(index, 1) - minX) * scaleX + 2 * margin
                     nodeTop = (Geometry.UiDefaults.Sizes(index, 2) - minY) * scaleY + 2 * margin
                     ' Nodes are twice as wide as they are tall.
-                    startNode = New Node(nodeLeft, nodeTop, nodeSize, nodeSize / 2, CStr(Geometry.UiDefaults.LabelTexts(index)), CType(GetAddFlow(Me), AddFlow))
+                    startNode = New Node(nodeLeft, nodeTop, nodeSize, nodeSize / 2, CStr(Geometry.UiDefaults.LabelTexts(index)), CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
                     AddFlowNode(GetAddFlow(Me), startNode)
 
                     SetContentItemXSizeable(startNode, False)
@@ -128,7 +128,7 @@ Namespace PMT
 
             ' Nodes were added in location order onto a cleared flow, so location n sits at
             ' nodes(n - 1). Adding any other node before the routes breaks this mapping.
-            nodes = CType(GetAddFlow(Me), AddFlow).Items.OfType(Of Node)().ToList()
+            nodes = CType(GetAddFlow(Me), Lassalle.Flow.AddFlow).Items.OfType(Of Node)().ToList()
             ' Location number _customerCount is the depot, matching the yellow node.
             depotIndex = _customerCount
             colorIndex = 0
@@ -137,16 +137,16 @@ Namespace PMT
             Try
                 GetAddFlow(Me)
                 For Each routeCustomer As VrpModel.Customer In _customers
-                    colorIndex = routeCustomer.RouteIndex
+                    colorIndex = routeCustomer.PaletteIndex
                     stops = New List(Of Integer)
-                    stops = routeCustomer.RouteStops
+                    stops = routeCustomer.Stops
 
                     ' A one-stop route gets only a dashed blue link out from the depot, with no
                     ' return link.
                     If CountIntList(stops) = 1 Then
                         startNode = nodes(depotIndex - 1)
                         endNode = nodes(stops(0) - 1)
-                        routeLink = New Link(startNode, endNode, "", CType(GetAddFlow(Me), AddFlow))
+                        routeLink = New Link(startNode, endNode, "", CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
                         AddFlowLink(GetAddFlow(Me), routeLink)
 
                         ' Only the size changes to _fontSize. The family, style and unit come from
@@ -160,7 +160,7 @@ Namespace PMT
                     Else
                         startNode = nodes(depotIndex - 1)
                         endNode = nodes(stops(0) - 1)
-                        routeLink = New Link(startNode, endNode, "", CType(GetAddFlow(Me), AddFlow))
+                        routeLink = New Link(startNode, endNode, "", CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
                         AddFlowLink(GetAddFlow(Me), routeLink)
 
                         routeLink.Font = New Font(CStr(GetFontName(GetItemFont2(routeLink))), _fontSize, GetFontStyle(GetItemFont2(routeLink)), GetFontUnit(GetItemFont2(routeLink)))
@@ -176,7 +176,7 @@ Namespace PMT
                         ' from and back to the depot are silver.
                         For index = 1 To lastStopIndex
                             endNode = nodes(stops(index) - 1)
-                            routeLink = New Link(startNode, endNode, "", CType(GetAddFlow(Me), AddFlow))
+                            routeLink = New Link(startNode, endNode, "", CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
                             AddFlowLink(GetAddFlow(Me), routeLink)
 
                             routeLink.Font = New Font(CStr(GetFontName(GetItemFont2(routeLink))), _fontSize, GetFontStyle(GetItemFont2(routeLink)), GetFontUnit(GetItemFont2(routeLink)))
@@ -191,7 +191,7 @@ Namespace PMT
                         ' After the loop, endNode holds the route's last stop, so this link closes
                         ' the route back to the depot.
                         startNode = nodes(depotIndex - 1)
-                        routeLink = New Link(endNode, startNode, "", CType(GetAddFlow(Me), AddFlow))
+                        routeLink = New Link(endNode, startNode, "", CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
                         AddFlowLink(GetAddFlow(Me), routeLink)
 
                         routeLink.Font = New Font(CStr(GetFontName(GetItemFont2(routeLink))), _fontSize, GetFontStyle(GetItemFont2(routeLink)), GetFontUnit(GetItemFont2(routeLink)))
@@ -208,7 +208,7 @@ Namespace PMT
         ''' <summary>
         ''' Re-applies the grid cell styles whenever the sizer layout changes.
         ''' </summary>
-        Private Sub OnLayoutChanged(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs)
+        Private Sub OnLayoutChanged(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
             ApplyCellStyles(Nothing, Nothing)
         End Sub
 

@@ -4,11 +4,11 @@ Namespace PMT
 Partial Public Class MainForm5
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles glsys.ValidateEdit
         Dim iRow As Integer, iTarget As Integer
         Dim grid As C1FlexGrid
 
-        grid = grdSystem
+        grid = glsys
         iRow = e.Row
         iTarget = e.Col
 
@@ -16,22 +16,22 @@ Partial Public Class MainForm5
         ' both.
         If iTarget = 0 Then
             Geometry.UiDefaults.LabelTexts(iRow) = grid.Editor.Text
-            grdSystem(iRow, 0) = Geometry.UiDefaults.LabelTexts(iRow)
-            grdSystem(0, iRow) = Geometry.UiDefaults.LabelTexts(iRow)
+            glsys(iRow, 0) = Geometry.UiDefaults.LabelTexts(iRow)
+            glsys(0, iRow) = Geometry.UiDefaults.LabelTexts(iRow)
             bild3()
         ElseIf e.Row = 0 Then
             Geometry.UiDefaults.LabelTexts(iTarget) = grid.Editor.Text
-            grdSystem(0, iTarget) = Geometry.UiDefaults.LabelTexts(iTarget)
-            grdSystem(iTarget, 0) = Geometry.UiDefaults.LabelTexts(iTarget)
+            glsys(0, iTarget) = Geometry.UiDefaults.LabelTexts(iTarget)
+            glsys(iTarget, 0) = Geometry.UiDefaults.LabelTexts(iTarget)
             bild3()
         Else
-            ErrorProvider1.SetError(grdSystem, "")
+            ErrorProvider1.SetError(glsys, "")
             If e.Col <= _rowCount And e.Row <= _rowCount + 1 Then
-                ErrorProvider1.SetError(grdSystem, "")
+                ErrorProvider1.SetError(glsys, "")
                 Try
                     ' Text that is not a number makes CSng throw; the catch clears the editor and
                     ' cancels the edit.
-                    Dim value As Single = CSng(grdSystem.Editor.Text)
+                    Dim value As Single = CSng(glsys.Editor.Text)
                     If e.Row <= _rowCount Then
                         If value >= 0 Then
                             ' A link is recorded only while its slot is still zero, so later edits
@@ -53,26 +53,26 @@ Partial Public Class MainForm5
                         _costs(e.Col) = CInt(value)
                     End If
                 Catch ex As Exception
-                    ErrorProvider1.SetError(grdSystem, Localization.SharedState.OkOnly2)
-                    grdSystem.Editor.Text = ""
+                    ErrorProvider1.SetError(glsys, Localization.SharedState.OkOnly2)
+                    glsys.Editor.Text = ""
                     e.Cancel = True
                 End Try
             Else
                 ' Outside the link and cost area, the edit is kept but emptied.
-                grdSystem.Editor.Text = ""
+                glsys.Editor.Text = ""
             End If
         End If
     End Sub
 
-    Private Sub HandleModeOneClick(sender As Object, e As EventArgs)
+    Private Sub HandleModeOneClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         Call beispiel(1)
     End Sub
 
-    Private Sub HandleModeTwoClick(sender As Object, e As EventArgs)
+    Private Sub HandleModeTwoClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         Call beispiel(2)
     End Sub
 
-    Private Sub HandleModeThreeClick(sender As Object, e As EventArgs)
+    Private Sub HandleModeThreeClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         Call beispiel(3)
     End Sub
 

@@ -12,15 +12,15 @@ Partial Public Class MainForm5
     ''' Acts on whichever grid opened the context menu, with the same looked-up value as the layout
     ''' action.
     ''' </summary>
-    Private Sub OnGridFormatClick(sender As Object, e As EventArgs)
+    Private Sub OnGridFormatClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         SetHelperValue(CType(GetContextMenuStrip1(Me).SourceControl, C1FlexGrid), ConvertIndexToValue(2540))
     End Sub
 
-    Private Sub OnGridLayoutClick(sender As Object, e As EventArgs)
+    Private Sub OnGridLayoutClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         AssignHelperValue(CType(GetContextMenuStrip1(Me).SourceControl, C1FlexGrid), ConvertIndexToValue(2540))
     End Sub
 
-    Private Sub OnGridRangeApplied(sender As Object, e As EventArgs)
+    Private Sub OnGridRangeApplied(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim rowCount As Integer = 0
         Dim colCount As Integer = 0
@@ -44,7 +44,7 @@ Partial Public Class MainForm5
 
     End Sub
 
-    Private Sub OnGridRangeSelected(sender As Object, e As EventArgs)
+    Private Sub OnGridRangeSelected(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim rowCount As Integer = 0
         Dim colCount As Integer = 0
@@ -75,7 +75,7 @@ Partial Public Class MainForm5
     Public Sub ChartClipboard()
 
         '---Metadatei als Kopie ins Clipboard
-        Dim metafile As Drawing.Imaging.Metafile
+        Dim metafile As System.Drawing.Imaging.Metafile
 
         ' Every item is selected before the export and deselected afterwards. Items that were
         ' selected before this call end up deselected.
@@ -117,13 +117,13 @@ Partial Public Class MainForm5
 
     Public Function getSize() As System.Drawing.Size
         '--- Größe zurückgeben.
-        Dim size As New Drawing.Size
+        Dim size As New System.Drawing.Size
         ' If the defaults cannot be read, Size.Empty (0 x 0) is returned instead of an exception.
         Try
             size.Width = Geometry.UiDefaults.LevelCount
             size.Height = Geometry.UiDefaults.SlotCount
         Catch ex As Exception
-            size = Drawing.Size.Empty
+            size = System.Drawing.Size.Empty
         End Try
         Return size
     End Function
@@ -216,14 +216,14 @@ Partial Public Class MainForm5
                 metafile = ExportFlowMetafile(Me.AddFlow1, False, True, True)
 
                 Dim ImgFormat = GetImageFormat(l_SaveFileDialog.FilterIndex)
-                SaveImageAs(metafile, l_SaveFileDialog.FileName, ImgFormat)
+                metafile.Save(l_SaveFileDialog.FileName, ImgFormat)
 
             End If
         End If
 
     End Sub
 
-    Private Sub OnSaveChartAsClicked(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartAsClicked(sender As Object, e As EventArgs) Handles AddFlowSVGToolstripmenuitem.Click
 
         Dim metafile As Object
         Dim l_SaveFileDialog As System.Windows.Forms.SaveFileDialog

@@ -23,7 +23,7 @@ Partial Public Class MainForm5
         HilfeName = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(35100)), String)
         Help.ShowHelp(Me, HilfeName)
     End Sub
-    Private Sub MainForm5_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub MainForm5_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim sizeFonts As Single
         ' Escape returns before any shortcut handling and leaves e.Handled unset, so the key is
         ' not consumed here.

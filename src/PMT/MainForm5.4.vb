@@ -16,10 +16,10 @@ Partial Public Class MainForm5
     ''' diagram, menu and buttons. The NpTextBox value and the SystemGrid row labels take _rowCount
     ''' as it stands after beispiel(1) runs.
     ''' </summary>
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         Dim i, j As Integer
 
-        UiDefaults.Title = ConvertIndexToValue(32934)
+        UiDefaults.TitleText = ConvertIndexToValue(32934)
         ApplyHelperLayout(Me)
         ' With KeyPreview on, the form sees key events before the focused control does.
         Me.KeyPreview = True
@@ -87,21 +87,21 @@ Partial Public Class MainForm5
         FlexGridHelpers.Palette(39) = Color.LightCoral
         FlexGridHelpers.Palette(40) = Color.DarkOrange
 
-        Example3MenuItem.Visible = False
+        Beispiel3ToolStripMenuItem.Visible = False
 
         _currentNode = 0
         _customerCount = -1
         Array.Clear(_bufferSecondary, 0, _bufferSecondary.Length)
         Array.Clear(_bufferPrimary, 0, _bufferSecondary.Length)
         Array.Clear(_currentRoute, 0, _currentRoute.Length)
-        _isModified = False
+        _isPrinted = False
 
         beispiel(1)
 
-        NpTextBox.Text = CStr(_rowCount)
+        NPbox.Text = CStr(_rowCount)
         _fleetSize = -1
 
-        With Me.SystemGrid
+        With Me.glsys
             For i = 0 To .Cols.Count - 1
                 ' Each column gets an equal share of the client width, for example 600 pixels over
                 ' 3 columns gives 200 each. CInt rounds, so the columns can add up to a pixel or
@@ -110,13 +110,13 @@ Partial Public Class MainForm5
             Next
         End With
 
-        Me.SystemGrid(0, 0) = ConvertIndexToValue(32960)
-        Me.SystemGrid(0, 1) = ConvertIndexToValue(32976)
+        Me.glsys(0, 0) = ConvertIndexToValue(32960)
+        Me.glsys(0, 1) = ConvertIndexToValue(32976)
 
         ' Any exception here ends the loop, and the rows after that point keep no label.
         Try
             For i = 1 To _rowCount
-                Me.SystemGrid(i, 0) = ConvertIndexToValue(32988) & Format(i, ConvertIndexToValue(2254))
+                Me.glsys(i, 0) = ConvertIndexToValue(32988) & Format(i, ConvertIndexToValue(2254))
             Next
         Catch ex As Exception
         End Try
@@ -126,20 +126,20 @@ Partial Public Class MainForm5
         Gridauf(_rowCount)
 
         ' With no fixed rows or columns, row 0 holding the captions is an ordinary cell row.
-        SystemGrid.Rows.Fixed = 0
-        SystemGrid.Cols.Fixed = 0
-        SystemGrid.ScrollBars = System.Windows.Forms.ScrollBars.Both
-        SystemGrid.Styles.EmptyArea.Border.Style = BorderStyleEnum.None
-        SystemGrid.Styles.Fixed.Border.Style = BorderStyleEnum.Flat
-        SystemGrid.Styles.EmptyArea.BackColor = SystemColors.Window
-        SystemGrid.Styles.Editor.BackColor = Color.GreenYellow
-        SystemGrid.BorderStyle = UiDefaults.DefaultBorderStyle
-        SystemGrid.AllowSorting = AllowSortingEnum.SingleColumn
-        SystemGrid.HighLight = HighLightEnum.Never
-        SystemGrid.EndUpdate()
-        SystemGrid.ContextMenuStrip = ContextMenuStrip1
+        glsys.Rows.Fixed = 0
+        glsys.Cols.Fixed = 0
+        glsys.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        glsys.Styles.EmptyArea.Border.Style = BorderStyleEnum.None
+        glsys.Styles.Fixed.Border.Style = BorderStyleEnum.Flat
+        glsys.Styles.EmptyArea.BackColor = SystemColors.Window
+        glsys.Styles.Editor.BackColor = Color.GreenYellow
+        glsys.BorderStyle = UiDefaults.DefaultBorderStyle
+        glsys.AllowSorting = AllowSortingEnum.SingleColumn
+        glsys.HighLight = HighLightEnum.Never
+        glsys.EndUpdate()
+        glsys.ContextMenuStrip = ContextMenuStrip1
 
-        With Me.Grid1
+        With Me.list1
             .Rows.Count = 1
             .Rows.Fixed = 0
             .Cols.Count = 3
@@ -162,7 +162,7 @@ Partial Public Class MainForm5
             .ContextMenuStrip = ContextMenuStrip1
         End With
 
-        With Me.Grid2
+        With Me.list2
             .Rows.Count = 1
             .Rows.Fixed = 0
             .Cols.Fixed = 0
@@ -171,7 +171,7 @@ Partial Public Class MainForm5
             Dim header As CellRange = .GetCellRange(0, 0, 0, .Cols.Count - 1)
             header.StyleNew.ForeColor = Color.Blue
             header.StyleNew.BackColor = FlexGridHelpers.AccentColor
-            Me.Grid2(0, 0) = SharedState.GridHeaderText
+            Me.list2(0, 0) = SharedState.GridHeaderText
             .Styles.Normal.Border.Style = BorderStyleEnum.None
             .Styles.EmptyArea.Border.Style = BorderStyleEnum.None
             .Styles.Fixed.Border.Style = BorderStyleEnum.Flat
@@ -191,7 +191,7 @@ Partial Public Class MainForm5
         AddFlow1.AutoScroll = True
         AddFlow1.ScrollbarsDisplayMode = CType(0, Lassalle.Flow.ScrollbarsDisplayMode)
 
-        With Me.MainMenu
+        With Me.MenuStrip1
             ' Only the size changes to Scale10; name, style and unit are kept, so Scale10 is read
             ' in the font's existing unit.
             .Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
@@ -213,13 +213,13 @@ Partial Public Class MainForm5
             End If
         Next
 
-        With Me.SystemGrid
+        With Me.glsys
             .Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
-        With Me.Grid1
+        With Me.list1
             .Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
-        With Me.Grid2
+        With Me.list2
             .Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
 
@@ -246,16 +246,16 @@ Partial Public Class MainForm5
 
         ApplyCellStyles(Nothing, Nothing)
 
-        SystemGrid.Focus()
+        glsys.Focus()
         ' Row 1 and column 2 must exist. Focus then moves to Button1, but the grid keeps this
         ' selection.
-        SystemGrid.Select(1, 2)
+        glsys.Select(1, 2)
         _totalDemand = 9999999
         Button1.Focus()
 
         ' NumeinFG is attached last and handles keys typed while a SystemGrid cell is being
         ' edited.
-        AddHandler SystemGrid.KeyPressEdit, AddressOf NumeinFG
+        AddHandler glsys.KeyPressEdit, AddressOf NumeinFG
     End Sub
 
 End Class

@@ -77,7 +77,7 @@ Namespace PMT
             Else
                 scaleY = 1
             End If
-            If Not Geometry.UiDefaults.AlwaysScale Then
+            If Not Geometry.UiDefaults.ScaleToFitFlag Then
                 ' Without AlwaysScale, coordinates that already fit are drawn unscaled but still
                 ' shifted by the minimum. Example: x from 50 to 300 in a 500-wide control gives
                 ' posX from 20 to 270.
@@ -102,7 +102,7 @@ Namespace PMT
                     ' 20.
                     posX = (Geometry.UiDefaults.Sizes(idx, 1) - minX) * scaleX + 2 * margin
                     posY = (Geometry.UiDefaults.Sizes(idx, 2) - minY) * scaleY + 2 * margin
-                    srcNode = New Lassalle.Flow.Node(posX, posY, nodeSize, nodeSize / 2, CStr(Geometry.UiDefaults.LabelTexts(idx)), CType(GetAddFlow(Me), AddFlow))
+                    srcNode = New Lassalle.Flow.Node(posX, posY, nodeSize, nodeSize / 2, CStr(Geometry.UiDefaults.LabelTexts(idx)), CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
                     AddFlowNode(GetAddFlow(Me), srcNode)
                     SetContentItemXSizeable(srcNode, False)
                     SetContentItemYSizeable(srcNode, False)
@@ -117,7 +117,7 @@ Namespace PMT
                 Next
             Catch ex As Exception
             End Try
-            knoten = CType(GetAddFlow(Me), AddFlow).Items.OfType(Of Node)().ToList()
+            knoten = CType(GetAddFlow(Me), Lassalle.Flow.AddFlow).Items.OfType(Of Node)().ToList()
 
             Try
                 GetAddFlow(Me)
@@ -136,7 +136,7 @@ Namespace PMT
                             Next
                             dstNode = knoten(found)
                             Dim neu As Boolean = True
-                            Dim links As Object = outlinks(dstNode, CType(GetAddFlow(Me), AddFlow))
+                            Dim links As Object = outlinks(dstNode, CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
                             If Not (CallByName(links, CStr(ConvertIndexToValue(33084)), CallType.Get) = 0) Then
                                 ' If the target already links back to this node, that link gets
                                 ' arrows at both ends. A new link is still added below.
@@ -148,7 +148,7 @@ Namespace PMT
                                     End If
                                 Next
                             End If
-                            lnk = New Lassalle.Flow.Link(srcNode, dstNode, CStr(ConvertIndexToValue(33098)), CType(GetAddFlow(Me), AddFlow))
+                            lnk = New Lassalle.Flow.Link(srcNode, dstNode, CStr(ConvertIndexToValue(33098)), CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
                             AddFlowLink(GetAddFlow(Me), lnk)
                             ' The label is the weight from the matrix filled by DatenUebernahme,
                             ' indexed by source row and target rank.
@@ -178,7 +178,7 @@ Namespace PMT
             EndFlowUpdate(GetAddFlow(Me))
         End Sub
 
-        Private Sub OnOpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnOpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
             Dim ofd As System.Windows.Forms.OpenFileDialog
             ofd = CType(Me.OpenFileDialog1, System.Windows.Forms.OpenFileDialog)
             ofd.DefaultExt = ConvertIndexToValue(25320)

@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class MainForm5
     Inherits System.Windows.Forms.Form
 
-    Private Sub ExportClick(sender As Object, e As EventArgs)
+    Private Sub ExportClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim dialog As SaveFileDialog
         Dim fileName As String
 

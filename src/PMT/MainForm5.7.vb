@@ -132,7 +132,7 @@ Namespace PMT
                     If UiDefaults.LinkTable(Verbindung, 2) = Knoten Then
                         UiDefaults.Durations(Knoten) = UiDefaults.Durations(Knoten) + 1
                         Zähler = Zähler + 1
-                        UiDefaults.IncomingLinks(Knoten, Zähler) = UiDefaults.LinkTable(Verbindung, 1)
+                        UiDefaults.LinkTargets(Knoten, Zähler) = UiDefaults.LinkTable(Verbindung, 1)
                     End If
                 Next
             Next
@@ -141,7 +141,7 @@ Namespace PMT
             Gridauf(_rowCount)
             FocusControl(GetSystemGrid(Me))
             SetButtonText(GetButton1(Me), ConvertIndexToValue(32438))
-            ClearItemList(CType(GetAddFlow(Me), AddFlow).Items)
+            ClearItemList(CType(GetAddFlow(Me), Lassalle.Flow.AddFlow).Items)
 
             For Knoten = 1 To 30
                 _routeFlags(Knoten) = 0

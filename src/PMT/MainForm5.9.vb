@@ -4,7 +4,7 @@ Imports C1.Win.C1FlexGrid
 Namespace PMT
 Partial Public Class MainForm5
     Inherits System.Windows.Forms.Form
-    Private Sub BuildReport(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BuildReport(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim FirstKey As Integer
         Dim SecondKey As Integer
         Dim colorIndex As Integer
@@ -42,7 +42,7 @@ Partial Public Class MainForm5
             ShowMessage(ConvertIndexToValue(34618), Localization.SharedState.MessageTitle)
             Exit Sub
         End If
-        _visitMarks(p) = 0
+        _visited(p) = 0
         GetSystemGrid(Me).AllowMerging = AllowMergingEnum.Spill
         GetGrid1(Me).Rows.Count = 0
         GetGrid2(Me).Rows.Count = 0

@@ -53,7 +53,7 @@ Partial Public Class MainForm5
 
     Private _fleetSize As Integer
     Private _customerCount As Integer
-    Private _bufferSecondary As Integer()
+    Private _bufferSecondary(30) As Integer
     Private _improvementCount As Integer
     Private _routeAssignment As Integer()
     Private _totalDemand As Integer

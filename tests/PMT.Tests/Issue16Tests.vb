@@ -20,6 +20,10 @@ Public Class Issue16Tests
                                             If f.GetType().Name.Contains("MessageBox") Then
                                                 Texts.Add(String.Join("|", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
                                                 f.Close()
+                                            ElseIf TypeOf f Is PMT.LoginForm1 Then
+                                                ' The routing step dialog: go on to the next step.
+                                                Texts.Add(DirectCast(f, PMT.LoginForm1).Label.Text)
+                                                DirectCast(f, PMT.LoginForm1).OK.PerformClick()
                                             ElseIf f.GetType() Is GetType(Form) AndAlso f.Modal AndAlso inputAnswer IsNot Nothing Then
                                                 ' An input box: type the answer and press its OK button.
                                                 For Each box In f.Controls.OfType(Of TextBox)()
@@ -232,6 +236,52 @@ Public Class Issue16Tests
             ' An empty rate marks the input as rejected and computes nothing.
             Assert.Equal(-1, CInt(Field(f, "_locationCount")))
             Assert.True(f.LLK.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+    <Fact>
+    Public Sub VehicleRoutingMergesRoutesBySavingsWithinCapacity()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MainForm5 = DirectCast(Helpers.FlexGridHelpers.GetCwvrp(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm5)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' The example: depot 1, customers 2 to 5 with demands 4, 5, 3, 6, capacity 12.
+            Assert.Equal("12", f.NKapBox.Text)
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+                ' One step dialog per merge. By hand, shortest distances give the savings
+                ' s(3,5) = 12 + 11 - 7 = 16, s(2,4) = 10 + 9 - 8 = 11, s(2,3) = 2, s(4,5) = 1; the
+                ' last two would load 18 > 12 and are refused.
+                Assert.Equal(2, closer.Texts.Count)
+            End Using
+            Dim routes = DirectCast(Field(f, "_customers"), List(Of VrpModel.Customer))
+            Dim summary = routes.Select(Function(r) String.Join(",", r.Stops.OrderBy(Function(s) s)) & ":" & r.Load.ToString()).OrderBy(Function(t) t).ToList()
+            Assert.Equal({"2,4:7", "3,5:11"}, summary)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub VehicleRoutingKeepsSingleCustomerRoutesWhenNothingFits()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MainForm5 = DirectCast(Helpers.FlexGridHelpers.GetCwvrp(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm5)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' A capacity of 6 fits no pair of customers: every customer keeps its own trip.
+            f.NKapBox.Text = "6"
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+                Assert.Empty(closer.Texts)
+            End Using
+            Dim routes = DirectCast(Field(f, "_customers"), List(Of VrpModel.Customer))
+            Assert.Equal(4, routes.Count)
+            Assert.All(routes, Sub(r) Assert.Single(r.Stops))
         Finally
             f.Close()
         End Try
