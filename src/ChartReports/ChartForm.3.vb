@@ -5,7 +5,7 @@ Namespace PMT
     Partial Public Class ChartForm
         Inherits Form
 
-        Private Sub RebuildChart(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RebuildChart(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim gridLine As String
             Dim stepTotal As String
             Dim summaryLine As String

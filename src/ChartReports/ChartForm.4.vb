@@ -63,17 +63,17 @@ Partial Public Class ChartForm
 
     End Sub
 
-    Private Sub ResetGridView(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub ResetGridView(ByVal a As Object, ByVal b As EventArgs) Handles DruckenToolStripMenuItem.Click
         SetHelperValue(DirectCast(GetContextMenuSourceControl(GetGridContextMenu(Me)), C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
         BindHelperValue(DirectCast(GetContextMenuSourceControl(GetGridContextMenu(Me)), C1FlexGrid), GetResourceObject(2540))
 
     End Sub
 
-    Private Sub HighlightGridRange(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub HighlightGridRange(ByVal a As Object, ByVal b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim iRows, i2Cols As Int32
 
@@ -94,7 +94,7 @@ Partial Public Class ChartForm
 
     End Sub
 
-    Private Sub SelectGridRange(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub SelectGridRange(ByVal a As Object, ByVal b As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim iRows, i2Cols As Int32
 
         ' This uses the same name matching as HighlightGridRange, so a grid with no matching name
@@ -192,19 +192,19 @@ Partial Public Class ChartForm
 
     End Sub
 
-    Private Sub OnSaveClick(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub OnSaveClick(ByVal a As Object, ByVal b As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub OnCopyClick(ByVal a As Object, ByVal b As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub OnPrintClick(ByVal a As Object, ByVal b As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnSizerResize(ByVal a As Object, ByVal b As C1SizerEventArgs)
+    Private Sub OnSizerResize(ByVal a As Object, ByVal b As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' Sizer changes rerun the same column and heading layout as a form resize.
         LoadGridData(Nothing, Nothing)
     End Sub

@@ -7,23 +7,23 @@ Partial Public Class ChartForm
     Private MaxFirstArraysDim As Integer
 
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub StoreSecondSeries(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub StoreSecondSeries(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClTextBox.LostFocus
         YValues(MaxFirstArraysDim) = CSng(ClientTextBox.Text)
     End Sub
 
-    Private Sub StoreThirdSeries(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub StoreThirdSeries(ByVal sender As Object, ByVal e As System.EventArgs) Handles CpTextBox.LostFocus
         MaxValues(MaxFirstArraysDim) = CSng(PathTextBox.Text)
     End Sub
 
-    Private Sub StoreFirstSeries(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub StoreFirstSeries(ByVal sender As Object, ByVal e As System.EventArgs) Handles CrTextBox.LostFocus
         XValues(MaxFirstArraysDim) = CSng(ReferenceTextBox.Text)
     End Sub
 
-    Private Sub CalculateRatios(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CalculateRatios(ByVal sender As Object, ByVal e As System.EventArgs) Handles DjTextBox.LostFocus
         ' CSng throws on text that is not a number.
         MinValues(MaxFirstArraysDim) = CSng(SourceTextBox.Text)
 
@@ -86,7 +86,7 @@ Partial Public Class ChartForm
     ''' <summary>
     ''' Aufruf der OnLine Hilfe
     ''' </summary>
-    Private Sub HandleHelpRequest(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub HandleHelpRequest(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim HilfeThemaID As String
         ' Without IsReady, a fixed topic ID in the content file is opened instead.
         If Helpers.FlexGridHelpers.IsReady Then
@@ -99,7 +99,7 @@ Partial Public Class ChartForm
     End Sub
 
 
-    Private Sub HandleKeyPressZoom(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleKeyPressZoom(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
 
         Dim form_font As Single = 8

@@ -13,5 +13,6 @@ Partial Module UiDefaults
     Public MaximizeForms As Boolean
     Public CurrentFormKey As Object = ""
     Public ActiveFormId As Integer
+    Public ActiveFormTitle As Object = ""
 End Module
 End Namespace

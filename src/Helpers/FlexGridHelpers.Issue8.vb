@@ -973,5 +973,605 @@ Partial Module FlexGridHelpers
     End Sub
 #End Region
 
+#Region "Dynamic lot sizing screen"
+    Friend Function ShowCommonDialog(ByVal dialog As Object, ByVal owner As Object) As DialogResult
+        Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
+    End Function
+
+    Friend Function GetFileDialogFileName(dialog As Object) As String
+        Return DirectCast(dialog, FileDialog).FileName
+    End Function
+
+    Friend Function OpenSaveFile(dialog As Object) As System.IO.Stream
+        Return DirectCast(dialog, SaveFileDialog).OpenFile()
+    End Function
+
+    Friend Function ParseEnumValue(enumType As Type, value As String, ignoreCase As Boolean) As Object
+        Return [Enum].Parse(enumType, value, ignoreCase)
+    End Function
+
+    Friend Sub SaveChartImage(chart As Object, stream As System.IO.Stream, format As C1.Win.Chart.ImageFormat, width As Integer, height As Integer)
+        DirectCast(chart, C1.Win.Chart.FlexChartBase).SaveImage(stream, format, width, height)
+    End Sub
+
+    Friend Function LoadImageFromStream(stream As System.IO.Stream) As Image
+        Return Image.FromStream(stream)
+    End Function
+
+    Friend Sub CopyImageToClipboard(image As Image)
+        Clipboard.SetImage(image)
+    End Sub
+
+    Friend Sub ShowChartPageSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
+    End Sub
+
+    Friend Sub ShowChartPrintSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintSetup()
+    End Sub
+
+    Friend Sub PrintChart(printer As Object, scale As C1.Chart.Printing.ChartPrinter.PrintScale)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).Print(scale)
+    End Sub
+
+    Friend Function ConcatFourStrings(a As Object, b As Object, c As Object, d As Object) As Object
+        Return CStr(a) & CStr(b) & CStr(c) & CStr(d)
+    End Function
+
+    Friend Function ConcatStringArray(parts As String()) As Object
+        Return String.Concat(parts)
+    End Function
+
+    Friend Function ConvertToString2(value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function IntToString(value As Integer) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ComputeScaleValue(value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function GetObjectValueCopy(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+
+    Friend Function GetTypeFromHandleValue(handle As RuntimeTypeHandle) As Type
+        Return Type.GetTypeFromHandle(handle)
+    End Function
+
+    Friend Function ChangeObjectType(value As Object, target As Type) As Object
+        Return Conversions.ChangeType(value, target)
+    End Function
+
+    Friend Sub LateSetComplexMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal optimisticSet As Boolean, ByVal rValueBase As Boolean)
+        NewLateBinding.LateSetComplex(instance, type, CStr(memberName), arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
+    End Sub
+
+    Friend Function CreateRedColor() As Color
+        Return Color.Red
+    End Function
+
+    Friend Function GetDarkBlueColor() As Color
+        Return Color.DarkBlue
+    End Function
+
+    Friend Function GetLightBlueColor() As Color
+        Return Color.LightBlue
+    End Function
+
+    Friend Sub RunHelperOnObject(form As Object)
+        ExecuteHelperAction(form)
+    End Sub
+
+    Friend Sub DisposeHelperObject(chart As Object)
+        ExecuteHelperCleanup(chart)
+    End Sub
+
+    ''' <summary>Selects the whole text of an entry box.</summary>
+    Friend Sub InvokeHelperOnObject(textBox As Object)
+        DirectCast(textBox, TextBoxBase).SelectAll()
+    End Sub
+
+    Friend Sub LabelAutosizer(label As Object)
+        ut.Umbruch(label)
+    End Sub
+
+    Friend Sub SetHelperValue(grid As Object, title As Object)
+        AddSharedHandler(grid, title)
+    End Sub
+
+    Friend Sub BindHelperValue(grid As Object, workbook As Object)
+        RemoveSharedHandler(grid, workbook)
+    End Sub
+
+    Friend Sub SetHelperRange(grid As Object, rows As Integer, cols As Integer)
+        ApplyColumnRange(grid, rows, cols)
+    End Sub
+
+    Friend Function GetContextMenuSourceControl(menu As Object) As Object
+        Return DirectCast(menu, ContextMenuStrip).SourceControl
+    End Function
+
+    Friend Sub AddKeyPressHandler2(control As Object, handler As KeyPressEventHandler)
+        AddHandler DirectCast(control, Control).KeyPress, handler
+    End Sub
+
+    Friend Sub AddToolStripItemClick(item As Object, handler As EventHandler)
+        AddHandler DirectCast(item, ToolStripItem).Click, handler
+    End Sub
+
+    Friend Sub InsertToolStripItem(items As Object, index As Integer, item As Object)
+        DirectCast(items, ToolStripItemCollection).Insert(index, DirectCast(item, ToolStripItem))
+    End Sub
+
+    Friend Function GetArrangedElementCount(items As Object) As Integer
+        Return DirectCast(items, ToolStripItemCollection).Count
+    End Function
+
+    Friend Sub SetToolStripItemSize(item As Object, value As Size)
+        DirectCast(item, ToolStripItem).Size = value
+    End Sub
+
+    Friend Sub SetToolStripItemText(item As Object, value As Object)
+        DirectCast(item, ToolStripItem).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetToolStripItemVisible(item As Object, value As Boolean)
+        DirectCast(item, ToolStripItem).Visible = value
+    End Sub
+
+    Friend Sub SetDropDownShowImageMargin(menu As Object, value As Boolean)
+        DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
+    End Sub
+
+    Friend Sub AddChildControl(controls As Object, control As Object)
+        DirectCast(controls, Control.ControlCollection).Add(DirectCast(control, Control))
+    End Sub
+
+    Friend Function GetTableControls(panel As Object) As TableLayoutControlCollection
+        Return DirectCast(panel, TableLayoutPanel).Controls
+    End Function
+
+    Friend Sub AddTableControl(controls As Object, control As Object, column As Integer, row As Integer)
+        DirectCast(controls, TableLayoutControlCollection).Add(DirectCast(control, Control), column, row)
+    End Sub
+
+    Friend Function GetTableColumnStyles(panel As Object) As TableLayoutColumnStyleCollection
+        Return DirectCast(panel, TableLayoutPanel).ColumnStyles
+    End Function
+
+    Friend Function GetTableRowStyles(panel As Object) As TableLayoutRowStyleCollection
+        Return DirectCast(panel, TableLayoutPanel).RowStyles
+    End Function
+
+    Friend Function AddTableColumnStyle(styles As Object, style As ColumnStyle) As Integer
+        Return DirectCast(styles, TableLayoutColumnStyleCollection).Add(style)
+    End Function
+
+    Friend Function AddTableRowStyle(styles As Object, style As RowStyle) As Integer
+        Return DirectCast(styles, TableLayoutRowStyleCollection).Add(style)
+    End Function
+
+    Friend Sub SetTableColumnCount(panel As Object, value As Integer)
+        DirectCast(panel, TableLayoutPanel).ColumnCount = value
+    End Sub
+
+    Friend Sub SetTableRowCount(panel As Object, value As Integer)
+        DirectCast(panel, TableLayoutPanel).RowCount = value
+    End Sub
+
+    Friend Sub FinishInitialization(target As Object)
+        DirectCast(target, System.ComponentModel.ISupportInitialize).EndInit()
+    End Sub
+
+    Friend Sub PerformControlLayout(control As Object)
+        DirectCast(control, Control).PerformLayout()
+    End Sub
+
+    Friend Sub PerformContainerLayout(control As Object)
+        DirectCast(control, Control).PerformLayout()
+    End Sub
+
+    Friend Sub SuspendHostLayout(control As Object)
+        DirectCast(control, Control).SuspendLayout()
+    End Sub
+
+    Friend Sub SetErrorProviderContainer(provider As Object, container As Object)
+        DirectCast(provider, ErrorProvider).ContainerControl = DirectCast(container, ContainerControl)
+    End Sub
+
+    Friend Sub SetControlAnchor(control As Object, value As AnchorStyles)
+        DirectCast(control, Control).Anchor = value
+    End Sub
+
+    Friend Sub SetControlDock(control As Object, value As DockStyle)
+        DirectCast(control, Control).Dock = value
+    End Sub
+
+    Friend Sub SetControlImeMode(control As Object, value As ImeMode)
+        DirectCast(control, Control).ImeMode = value
+    End Sub
+
+    Friend Sub SetControlLocation(control As Object, value As Point)
+        DirectCast(control, Control).Location = value
+    End Sub
+
+    Friend Sub SetControlSize(control As Object, value As Size)
+        DirectCast(control, Control).Size = value
+    End Sub
+
+    Friend Sub SetControlTabIndex(control As Object, value As Integer)
+        DirectCast(control, Control).TabIndex = value
+    End Sub
+
+    Friend Sub SetControlTabStop(control As Object, value As Boolean)
+        DirectCast(control, Control).TabStop = value
+    End Sub
+
+    Friend Sub SetControlName2(control As Object, value As Object)
+        DirectCast(control, Control).Name = CStr(value)
+    End Sub
+
+    Friend Function GetControlVisible(control As Object) As Boolean
+        Return DirectCast(control, Control).Visible
+    End Function
+
+    Friend Function GetControlWidth(control As Object) As Integer
+        Return DirectCast(control, Control).Width
+    End Function
+
+    Friend Function GetClientSize(control As Object) As Size
+        Return DirectCast(control, Control).ClientSize
+    End Function
+
+    Friend Sub SetContextMenu(control As Object, menu As Object)
+        DirectCast(control, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
+    End Sub
+
+    Friend Sub SetLabelAutoSize(label As Object, value As Boolean)
+        DirectCast(label, Label).AutoSize = value
+    End Sub
+
+    Friend Sub SetButtonVisualStyleBackColor(button As Object, value As Boolean)
+        DirectCast(button, ButtonBase).UseVisualStyleBackColor = value
+    End Sub
+
+    Friend Sub SetAcceptButton(form As Object, button As Object)
+        DirectCast(form, Form).AcceptButton = DirectCast(button, IButtonControl)
+    End Sub
+
+    Friend Sub SetKeyPreview(form As Object, value As Boolean)
+        DirectCast(form, Form).KeyPreview = value
+    End Sub
+
+    Friend Sub SetFormText(form As Object, value As Object)
+        DirectCast(form, Form).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetFormAutoScaleDimensions(form As Object, value As SizeF)
+        DirectCast(form, ContainerControl).AutoScaleDimensions = value
+    End Sub
+
+    Friend Sub SetFormAutoScaleMode(form As Object, value As AutoScaleMode)
+        DirectCast(form, ContainerControl).AutoScaleMode = value
+    End Sub
+
+    Friend Sub SetFormClientSize(form As Object, value As Size)
+        DirectCast(form, Form).ClientSize = value
+    End Sub
+
+    Friend Sub SetFormMainMenuStrip(form As Object, menu As Object)
+        DirectCast(form, Form).MainMenuStrip = DirectCast(menu, MenuStrip)
+    End Sub
+
+    Friend Sub SetSplitterWidth(sizer As Object, value As Integer)
+        DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).SplitterWidth = value
+    End Sub
+
+    Friend Function GetStyles(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Styles
+    End Function
+
+    Friend Function GetFixedStyle(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Fixed
+    End Function
+
+    Friend Function GetEditorStyle(styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Editor
+    End Function
+
+    Friend Sub SetCellForeColor(style As Object, value As Color)
+        DirectCast(style, CellStyle).ForeColor = value
+    End Sub
+
+    Friend Sub SetCellTextAlign(column As Object, value As TextAlignEnum)
+        DirectCast(column, Column).TextAlign = value
+    End Sub
+
+    Friend Sub SetCellTextAlignFixed(column As Object, value As TextAlignEnum)
+        DirectCast(column, Column).TextAlignFixed = value
+    End Sub
+
+    Friend Function GetColumnWidth(column As Object) As Integer
+        Return DirectCast(column, Column).Width
+    End Function
+
+    Friend Sub SetColumnCount(cols As Object, value As Integer)
+        DirectCast(cols, ColumnCollection).Count = value
+    End Sub
+
+    Friend Sub SetFixedColumns(cols As Object, value As Integer)
+        DirectCast(cols, ColumnCollection).Fixed = value
+    End Sub
+
+    Friend Sub SetFixedRows(rows As Object, value As Integer)
+        DirectCast(rows, RowCollection).Fixed = value
+    End Sub
+
+    Friend Function GetGridRowCount(rows As Object) As Integer
+        Return DirectCast(rows, RowCollection).Count
+    End Function
+
+    Friend Function GetRowAt(rows As Object, index As Integer) As Object
+        Return DirectCast(rows, RowCollection).Item(index)
+    End Function
+
+    Friend Sub SetScrollBars(grid As Object, value As ScrollBars)
+        DirectCast(grid, C1FlexGridBase).ScrollBars = value
+    End Sub
+
+    Friend Sub SetHighLightMode(grid As Object, value As HighLightEnum)
+        DirectCast(grid, C1FlexGridBase).HighLight = value
+    End Sub
+
+    Friend Sub SetAllowMerging(grid As Object, value As AllowMergingEnum)
+        DirectCast(grid, C1FlexGridBase).AllowMerging = value
+    End Sub
+
+    Friend Sub SetAllowResizing(grid As Object, value As AllowResizingEnum)
+        DirectCast(grid, C1FlexGridBase).AllowResizing = value
+    End Sub
+
+    Friend Sub SetGridColumnInfo(grid As Object, value As Object)
+        DirectCast(grid, C1FlexGridBase).ColumnInfo = CStr(value)
+    End Sub
+
+    Friend Sub SelectRange(grid As Object, row As Integer, col As Integer)
+        DirectCast(grid, C1FlexGridBase).Select(row, col)
+    End Sub
+
+    ''' <summary>The grid's outline tree (C1FlexGrid.Tree; late bound).</summary>
+    Friend Function GetGridTree(grid As Object) As Object
+        Return grid.Tree
+    End Function
+
+    Friend Sub SetTreeColumn(tree As Object, value As Integer)
+        tree.Column = value
+    End Sub
+
+    Friend Sub SetTreeStyle(tree As Object, value As Object)
+        tree.Style = value
+    End Sub
+
+    Friend Sub SetTreeLineStyle(tree As Object, value As System.Drawing.Drawing2D.DashStyle)
+        tree.LineStyle = value
+    End Sub
+
+    Friend Sub SetTreeLineColor(tree As Object, value As Color)
+        tree.LineColor = value
+    End Sub
+
+    Friend Function GetRowIsNode(row As Object) As Boolean
+        Return row.IsNode
+    End Function
+
+    Friend Sub SetRowIsNode(row As Object, value As Boolean)
+        row.IsNode = value
+    End Sub
+
+    Friend Function GetRowNode(row As Object) As Object
+        Return row.Node
+    End Function
+
+    Friend Sub SetNodeCollapsed(node As Object, value As Boolean)
+        node.Collapsed = value
+    End Sub
+
+    Friend Function GetChartAxisX(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).AxisX
+    End Function
+
+    Friend Function GetChartAxisY(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).AxisY
+    End Function
+
+    Friend Function GetChartDataLabel(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).DataLabel
+    End Function
+
+    Friend Function GetChartAnimationLoad(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).AnimationLoad
+    End Function
+
+    Friend Function GetChartAnimationUpdate(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).AnimationUpdate
+    End Function
+
+    Friend Function GetChartOptions(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).Options
+    End Function
+
+    Friend Function GetChartSelectionStyle(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).SelectionStyle
+    End Function
+
+    Friend Function GetChartToolTip(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).ToolTip
+    End Function
+
+    Friend Sub SetToolTipContent(toolTip As Object, value As Object)
+        DirectCast(toolTip, C1.Win.Chart.ChartToolTip).Content = CStr(value)
+    End Sub
+
+    Friend Sub SetChartStyleStrokeColor(style As Object, value As Color)
+        DirectCast(style, C1.Win.Chart.ChartStyle).StrokeColor = value
+    End Sub
+
+    Friend Sub SetChartAnimationSettings(chart As Object, value As C1.Chart.AnimationSettings)
+        DirectCast(chart, C1.Win.Chart.FlexChart).AnimationSettings = value
+    End Sub
+
+    Friend Sub SetChartClusterSize(options As Object, value As C1.Chart.ElementSize)
+        DirectCast(options, C1.Win.Chart.ChartOptions).ClusterSize = value
+    End Sub
+
+    Friend Sub SetChartPlotMargin(chart As Object, value As Padding)
+        DirectCast(chart, C1.Win.Chart.FlexChart).PlotMargin = value
+    End Sub
+
+    Friend Sub SetChartSelectedSeries(chart As Object, value As C1.Win.Chart.Series)
+        DirectCast(chart, C1.Win.Chart.FlexChart).SelectedSeries = value
+    End Sub
+
+    Friend Sub SetElementSizeType(size As Object, value As C1.Chart.ElementSizeType)
+        DirectCast(size, C1.Chart.ElementSize).SizeType = value
+    End Sub
+
+    Friend Sub SetElementSizeValue(size As Object, value As Double)
+        DirectCast(size, C1.Chart.ElementSize).Value = value
+    End Sub
+
+    Friend Sub SetAnimationDuration(animation As Object, value As Integer)
+        animation.Duration = value
+    End Sub
+
+    Friend Sub SetAnimationEasing(animation As Object, value As C1.Chart.Easing)
+        animation.Easing = value
+    End Sub
+
+    Friend Sub SetAnimationType(animation As Object, value As C1.Chart.AnimationType)
+        animation.Type = value
+    End Sub
+
+    Friend Sub SetAnimationLoadDirection(animation As Object, value As C1.Chart.AnimationDirection)
+        animation.Direction = value
+    End Sub
+
+    Friend Sub SetAxisChart(axis As Object, chart As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).Chart = DirectCast(chart, C1.Win.Chart.FlexChart)
+    End Sub
+
+    Friend Sub SetAxisDataSource(axis As Object, value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).DataSource = value
+    End Sub
+
+    Friend Sub SetAxisGroupProvider(axis As Object, value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).GroupProvider = value
+    End Sub
+
+    Friend Sub SetAxisGroupSeparator(axis As Object, value As C1.Chart.AxisGroupSeparator)
+        DirectCast(axis, C1.Win.Chart.Axis).GroupSeparator = value
+    End Sub
+
+    Friend Sub SetAxisGroupTitleAlignment(axis As Object, value As C1.Chart.AxisLabelAlignment)
+        DirectCast(axis, C1.Win.Chart.Axis).GroupTitleAlignment = value
+    End Sub
+
+    Friend Sub SetAxisGroupVisibilityLevel(axis As Object, value As Integer)
+        DirectCast(axis, C1.Win.Chart.Axis).GroupVisibilityLevel = value
+    End Sub
+
+    Friend Sub SetAxisLabelMax(axis As Object, value As Boolean)
+        DirectCast(axis, C1.Win.Chart.Axis).LabelMax = value
+    End Sub
+
+    Friend Sub SetAxisLabelMin(axis As Object, value As Boolean)
+        DirectCast(axis, C1.Win.Chart.Axis).LabelMin = value
+    End Sub
+
+    Friend Sub SetAxisPlotAreaName(axis As Object, value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).PlotAreaName = CStr(value)
+    End Sub
+
+    Friend Sub SetAxisPosition(axis As Object, value As C1.Chart.Position)
+        DirectCast(axis, C1.Win.Chart.Axis).Position = value
+    End Sub
+
+    Friend Sub SetAxisTimeUnit(axis As Object, value As C1.Chart.TimeUnits)
+        DirectCast(axis, C1.Win.Chart.Axis).TimeUnit = value
+    End Sub
+
+    Friend Sub SetDataLabelAngle(label As Object, value As Integer)
+        DirectCast(label, C1.Win.Chart.DataLabel).Angle = value
+    End Sub
+
+    Friend Sub SetDataLabelBorder(label As Object, value As Boolean)
+        DirectCast(label, C1.Win.Chart.DataLabelBase).Border = value
+    End Sub
+
+    Friend Sub SetDataLabelContentOptions(label As Object, value As C1.Chart.ContentOptions)
+        DirectCast(label, C1.Win.Chart.DataLabel).ContentOptions = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxAutoLabels(label As Object, value As Integer)
+        DirectCast(label, C1.Win.Chart.DataLabel).MaxAutoLabels = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxLines(label As Object, value As Integer)
+        DirectCast(label, C1.Win.Chart.DataLabel).MaxLines = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxWidth(label As Object, value As Integer)
+        DirectCast(label, C1.Win.Chart.DataLabel).MaxWidth = value
+    End Sub
+
+    Friend Sub SetDataLabelOverlapping(label As Object, value As C1.Chart.LabelOverlapping)
+        DirectCast(label, C1.Win.Chart.DataLabel).Overlapping = value
+    End Sub
+
+    Friend Sub SetDataLabelOverlappingOptions(label As Object, value As C1.Chart.LabelOverlappingOptions)
+        DirectCast(label, C1.Win.Chart.DataLabel).OverlappingOptions = value
+    End Sub
+
+    Friend Sub SetLegendItemMaxWidth(legend As Object, value As Integer)
+        DirectCast(legend, C1.Win.Chart.Legend).ItemMaxWidth = value
+    End Sub
+
+    Friend Sub SetLegendOrientation(legend As Object, value As C1.Chart.Orientation)
+        DirectCast(legend, C1.Win.Chart.Legend).Orientation = value
+    End Sub
+
+    Friend Sub SetLegendReversed(legend As Object, value As Boolean)
+        DirectCast(legend, C1.Win.Chart.Legend).Reversed = value
+    End Sub
+
+    Friend Sub SetLegendScrollBars(legend As Object, value As C1.Chart.LegendScrollBars)
+        DirectCast(legend, C1.Win.Chart.Legend).ScrollBars = value
+    End Sub
+
+    Friend Sub SetLegendTextWrapping(legend As Object, value As C1.Chart.TextWrapping)
+        DirectCast(legend, C1.Win.Chart.Legend).TextWrapping = value
+    End Sub
+
+    Friend Sub SetLegendTitle(legend As Object, value As Object)
+        DirectCast(legend, C1.Win.Chart.Legend).Title = CStr(value)
+    End Sub
+
+    Friend Sub SetSeriesDataLabel(series As Object, value As C1.Win.Chart.DataLabel)
+        DirectCast(series, C1.Win.Chart.Series).DataLabel = value
+    End Sub
+
+    Friend Sub SetSeriesStackingGroup(series As Object, value As Integer)
+        DirectCast(series, C1.Win.Chart.Series).StackingGroup = value
+    End Sub
+
+    Friend Sub SetSeriesTooltip(series As Object, value As Object)
+        DirectCast(series, C1.Win.Chart.Series).Tooltip = CStr(value)
+    End Sub
+#End Region
+
 End Module
 End Namespace

@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class ChartForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub InitializeComponent(sender As Object, e As EventArgs)
+    Private Sub InitializeComponent(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ctrl As Control
         Dim mainGrid As C1FlexGrid
         Dim headerRange As CellRange
@@ -53,7 +53,7 @@ Partial Public Class ChartForm
         SetCellTextAlignFixed(GetColumnAt(GetColumns(mainGrid), 3), TextAlignEnum.CenterCenter)
         SetCellTextAlignFixed(GetColumnAt(GetColumns(mainGrid), 4), TextAlignEnum.CenterCenter)
         SetScrollBars(mainGrid, ScrollBars.Vertical)
-        SetBorderStyle(mainGrid, Geometry.UiDefaults.DefaultBorderStyle)
+        SetScrollableBorderStyle(mainGrid, Geometry.UiDefaults.DefaultBorderStyle)
         Dim mainStyles As Object = GetStyles(mainGrid)
         SetCellBorderStyle(GetCellBorder(GetEmptyAreaStyle(mainStyles)), BorderStyleEnum.None)
         SetCellBorderStyle(GetCellBorder(GetFixedStyle(mainStyles)), BorderStyleEnum.Flat)
@@ -90,7 +90,7 @@ Partial Public Class ChartForm
         SetTreeStyle(GetGridTree(detailGrid), TreeStyleFlags.CompleteLeaf)
         SetTreeLineColor(GetGridTree(detailGrid), GetDarkBlueColor())
         SetTreeLineStyle(GetGridTree(detailGrid), DashStyle.Dash)
-        SetBorderStyle(detailGrid, Geometry.UiDefaults.DefaultBorderStyle)
+        SetScrollableBorderStyle(detailGrid, Geometry.UiDefaults.DefaultBorderStyle)
         Dim detailStyles As Object = GetStyles(detailGrid)
         SetCellBorderStyle(GetCellBorder(GetEmptyAreaStyle(detailStyles)), BorderStyleEnum.None)
         SetCellBorderStyle(GetCellBorder(GetFixedStyle(detailStyles)), BorderStyleEnum.None)
@@ -160,8 +160,8 @@ Partial Public Class ChartForm
         SetControlHeight(styledButton, 30)
         SetControlFont(styledButton, New Font(CStr(GetFontName(GetControlFont(styledButton))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetControlFont(styledButton)), GetFontUnit(GetControlFont(styledButton))))
         SetButtonAutoSize(styledButton, True)
-        AddMouseEnterHandler(styledButton, New EventHandler(AddressOf Helpers.FlexGridHelpers.Button_MouseEnter))
-        AddMouseLeaveHandler(styledButton, New EventHandler(AddressOf Helpers.FlexGridHelpers.Button_MouseLeave))
+        AddMouseEnterHandler(styledButton, New EventHandler(AddressOf pomall.Button_MouseEnter))
+        AddMouseLeaveHandler(styledButton, New EventHandler(AddressOf pomall.Button_MouseLeave))
         styledButton = Nothing
 
         LoadGridData(Nothing, Nothing)
