@@ -104,6 +104,48 @@ Public Class Issue8Tests
             f.Close()
         End Try
     End Sub
+    <Fact>
+    Public Sub SilvMealGroffClosesTheLotAtTheLimit()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetSilvMeal), PMT.SilvMeal)
+        Try
+            ' The method menu resets the run; its last step styles the header through hidden
+            ' member names, which the string-pool stand-in cannot give.
+            Try
+                f.GroffMenuItem.PerformClick()
+            Catch ex As MissingMemberException
+            End Try
+            Assert.True(f.GroffMenuItem.Checked)
+            Assert.False(f.SilverMealMenuItem.Checked)
+            f.Cost3TextBox.Text = "100"
+            f.Cost1TextBox.Text = "1"
+            For Each d In {"50", "20", "30", "40"}
+                f.DataTextBox.Text = d
+                f.RunButton.PerformClick()
+            Next
+            ' Limit 2·100/1 = 200; d·k·(k+1): 20·1·2 = 40, 30·2·3 = 180, 40·3·4 = 480 > 200, so
+            ' the lot of period 1 covers 1-3 (100 units); cost 100 + 20 + 60 + 100 (new setup).
+            Dim lots = Field(Of Single())(f, "_columnWidths")
+            Assert.Equal(100.0!, lots(1))
+            Assert.Equal(40.0!, lots(4))
+            Assert.Equal(280.0!, Field(Of Single)(f, "_zoomFactor"))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SilvMealIgnoresAnEmptyDemand()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetSilvMeal), PMT.SilvMeal)
+        Try
+            f.DataTextBox.Text = ""
+            Dim rows = f.ResultGrid.Rows.Count
+            f.RunButton.PerformClick()
+            Assert.Equal(rows, f.ResultGrid.Rows.Count)
+            Assert.True(f.Cost1TextBox.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 #Region "COLMINPR (period × period allocation, step by step)"
