@@ -886,10 +886,6 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "Dynamic lot sizing screen"
-    Friend Function ShowCommonDialog(ByVal dialog As Object, ByVal owner As Object) As DialogResult
-        Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
-    End Function
-
     Friend Function GetFileDialogFileName(dialog As Object) As String
         Return DirectCast(dialog, FileDialog).FileName
     End Function
@@ -914,31 +910,11 @@ Partial Module FlexGridHelpers
         Clipboard.SetImage(image)
     End Sub
 
-    Friend Sub ShowChartPageSetup(ByVal printer As Object)
-        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
-    End Sub
-
-    Friend Sub ShowChartPrintSetup(ByVal printer As Object)
-        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintSetup()
-    End Sub
-
-    Friend Sub PrintChart(printer As Object, scale As C1.Chart.Printing.ChartPrinter.PrintScale)
-        DirectCast(printer, C1.Chart.Printing.ChartPrinter).Print(scale)
-    End Sub
-
-    Friend Function ConcatFourStrings(a As Object, b As Object, c As Object, d As Object) As Object
-        Return CStr(a) & CStr(b) & CStr(c) & CStr(d)
-    End Function
-
     Friend Function ConcatStringArray(parts As String()) As Object
         Return String.Concat(parts)
     End Function
 
     Friend Function ConvertToString2(value As Object) As String
-        Return CStr(value)
-    End Function
-
-    Friend Function IntToString(value As Integer) As String
         Return CStr(value)
     End Function
 
@@ -1003,10 +979,6 @@ Partial Module FlexGridHelpers
         ApplyColumnRange(grid, rows, cols)
     End Sub
 
-    Friend Function GetContextMenuSourceControl(menu As Object) As Object
-        Return DirectCast(menu, ContextMenuStrip).SourceControl
-    End Function
-
     Friend Sub AddKeyPressHandler2(control As Object, handler As KeyPressEventHandler)
         AddHandler DirectCast(control, Control).KeyPress, handler
     End Sub
@@ -1015,49 +987,13 @@ Partial Module FlexGridHelpers
         AddHandler DirectCast(item, ToolStripItem).Click, handler
     End Sub
 
-    Friend Sub InsertToolStripItem(items As Object, index As Integer, item As Object)
-        DirectCast(items, ToolStripItemCollection).Insert(index, DirectCast(item, ToolStripItem))
-    End Sub
-
-    Friend Function GetArrangedElementCount(items As Object) As Integer
-        Return DirectCast(items, ToolStripItemCollection).Count
-    End Function
-
-    Friend Sub SetToolStripItemSize(item As Object, value As Size)
-        DirectCast(item, ToolStripItem).Size = value
-    End Sub
-
-    Friend Sub SetToolStripItemText(item As Object, value As Object)
-        DirectCast(item, ToolStripItem).Text = CStr(value)
-    End Sub
-
     Friend Sub SetToolStripItemVisible(item As Object, value As Boolean)
         DirectCast(item, ToolStripItem).Visible = value
-    End Sub
-
-    Friend Sub SetDropDownShowImageMargin(menu As Object, value As Boolean)
-        DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
     End Sub
 
     Friend Sub AddChildControl(controls As Object, control As Object)
         DirectCast(controls, Control.ControlCollection).Add(DirectCast(control, Control))
     End Sub
-
-    Friend Function GetTableControls(panel As Object) As TableLayoutControlCollection
-        Return DirectCast(panel, TableLayoutPanel).Controls
-    End Function
-
-    Friend Sub AddTableControl(controls As Object, control As Object, column As Integer, row As Integer)
-        DirectCast(controls, TableLayoutControlCollection).Add(DirectCast(control, Control), column, row)
-    End Sub
-
-    Friend Function GetTableColumnStyles(panel As Object) As TableLayoutColumnStyleCollection
-        Return DirectCast(panel, TableLayoutPanel).ColumnStyles
-    End Function
-
-    Friend Function GetTableRowStyles(panel As Object) As TableLayoutRowStyleCollection
-        Return DirectCast(panel, TableLayoutPanel).RowStyles
-    End Function
 
     Friend Function AddTableColumnStyle(styles As Object, style As ColumnStyle) As Integer
         Return DirectCast(styles, TableLayoutColumnStyleCollection).Add(style)
@@ -1067,20 +1003,8 @@ Partial Module FlexGridHelpers
         Return DirectCast(styles, TableLayoutRowStyleCollection).Add(style)
     End Function
 
-    Friend Sub SetTableColumnCount(panel As Object, value As Integer)
-        DirectCast(panel, TableLayoutPanel).ColumnCount = value
-    End Sub
-
-    Friend Sub SetTableRowCount(panel As Object, value As Integer)
-        DirectCast(panel, TableLayoutPanel).RowCount = value
-    End Sub
-
     Friend Sub FinishInitialization(target As Object)
         DirectCast(target, System.ComponentModel.ISupportInitialize).EndInit()
-    End Sub
-
-    Friend Sub PerformControlLayout(control As Object)
-        DirectCast(control, Control).PerformLayout()
     End Sub
 
     Friend Sub PerformContainerLayout(control As Object)
@@ -1091,76 +1015,8 @@ Partial Module FlexGridHelpers
         DirectCast(control, Control).SuspendLayout()
     End Sub
 
-    Friend Sub SetErrorProviderContainer(provider As Object, container As Object)
-        DirectCast(provider, ErrorProvider).ContainerControl = DirectCast(container, ContainerControl)
-    End Sub
-
-    Friend Sub SetControlAnchor(control As Object, value As AnchorStyles)
-        DirectCast(control, Control).Anchor = value
-    End Sub
-
-    Friend Sub SetControlDock(control As Object, value As DockStyle)
-        DirectCast(control, Control).Dock = value
-    End Sub
-
-    Friend Sub SetControlImeMode(control As Object, value As ImeMode)
-        DirectCast(control, Control).ImeMode = value
-    End Sub
-
-    Friend Sub SetControlLocation(control As Object, value As Point)
-        DirectCast(control, Control).Location = value
-    End Sub
-
-    Friend Sub SetControlSize(control As Object, value As Size)
-        DirectCast(control, Control).Size = value
-    End Sub
-
-    Friend Sub SetControlTabIndex(control As Object, value As Integer)
-        DirectCast(control, Control).TabIndex = value
-    End Sub
-
-    Friend Sub SetControlTabStop(control As Object, value As Boolean)
-        DirectCast(control, Control).TabStop = value
-    End Sub
-
-    Friend Sub SetControlName2(control As Object, value As Object)
-        DirectCast(control, Control).Name = CStr(value)
-    End Sub
-
-    Friend Function GetControlVisible(control As Object) As Boolean
-        Return DirectCast(control, Control).Visible
-    End Function
-
-    Friend Function GetControlWidth(control As Object) As Integer
-        Return DirectCast(control, Control).Width
-    End Function
-
-    Friend Function GetClientSize(control As Object) As Size
-        Return DirectCast(control, Control).ClientSize
-    End Function
-
-    Friend Sub SetContextMenu(control As Object, menu As Object)
-        DirectCast(control, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
-    End Sub
-
-    Friend Sub SetLabelAutoSize(label As Object, value As Boolean)
-        DirectCast(label, Label).AutoSize = value
-    End Sub
-
     Friend Sub SetButtonVisualStyleBackColor(button As Object, value As Boolean)
         DirectCast(button, ButtonBase).UseVisualStyleBackColor = value
-    End Sub
-
-    Friend Sub SetAcceptButton(form As Object, button As Object)
-        DirectCast(form, Form).AcceptButton = DirectCast(button, IButtonControl)
-    End Sub
-
-    Friend Sub SetKeyPreview(form As Object, value As Boolean)
-        DirectCast(form, Form).KeyPreview = value
-    End Sub
-
-    Friend Sub SetFormText(form As Object, value As Object)
-        DirectCast(form, Form).Text = CStr(value)
     End Sub
 
     Friend Sub SetFormAutoScaleDimensions(form As Object, value As SizeF)
@@ -1171,33 +1027,13 @@ Partial Module FlexGridHelpers
         DirectCast(form, ContainerControl).AutoScaleMode = value
     End Sub
 
-    Friend Sub SetFormClientSize(form As Object, value As Size)
-        DirectCast(form, Form).ClientSize = value
-    End Sub
-
     Friend Sub SetFormMainMenuStrip(form As Object, menu As Object)
         DirectCast(form, Form).MainMenuStrip = DirectCast(menu, MenuStrip)
-    End Sub
-
-    Friend Sub SetSplitterWidth(sizer As Object, value As Integer)
-        DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).SplitterWidth = value
     End Sub
 
     Friend Function GetStyles(grid As Object) As Object
         Return DirectCast(grid, C1FlexGridBase).Styles
     End Function
-
-    Friend Function GetFixedStyle(styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).Fixed
-    End Function
-
-    Friend Function GetEditorStyle(styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).Editor
-    End Function
-
-    Friend Sub SetCellForeColor(style As Object, value As Color)
-        DirectCast(style, CellStyle).ForeColor = value
-    End Sub
 
     Friend Sub SetCellTextAlign(column As Object, value As TextAlignEnum)
         DirectCast(column, Column).TextAlign = value
@@ -1205,18 +1041,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetCellTextAlignFixed(column As Object, value As TextAlignEnum)
         DirectCast(column, Column).TextAlignFixed = value
-    End Sub
-
-    Friend Function GetColumnWidth(column As Object) As Integer
-        Return DirectCast(column, Column).Width
-    End Function
-
-    Friend Sub SetColumnCount(cols As Object, value As Integer)
-        DirectCast(cols, ColumnCollection).Count = value
-    End Sub
-
-    Friend Sub SetFixedColumns(cols As Object, value As Integer)
-        DirectCast(cols, ColumnCollection).Fixed = value
     End Sub
 
     Friend Sub SetFixedRows(rows As Object, value As Integer)
@@ -1227,28 +1051,8 @@ Partial Module FlexGridHelpers
         Return DirectCast(rows, RowCollection).Count
     End Function
 
-    Friend Function GetRowAt(rows As Object, index As Integer) As Object
-        Return DirectCast(rows, RowCollection).Item(index)
-    End Function
-
-    Friend Sub SetScrollBars(grid As Object, value As ScrollBars)
-        DirectCast(grid, C1FlexGridBase).ScrollBars = value
-    End Sub
-
     Friend Sub SetHighLightMode(grid As Object, value As HighLightEnum)
         DirectCast(grid, C1FlexGridBase).HighLight = value
-    End Sub
-
-    Friend Sub SetAllowMerging(grid As Object, value As AllowMergingEnum)
-        DirectCast(grid, C1FlexGridBase).AllowMerging = value
-    End Sub
-
-    Friend Sub SetAllowResizing(grid As Object, value As AllowResizingEnum)
-        DirectCast(grid, C1FlexGridBase).AllowResizing = value
-    End Sub
-
-    Friend Sub SetGridColumnInfo(grid As Object, value As Object)
-        DirectCast(grid, C1FlexGridBase).ColumnInfo = CStr(value)
     End Sub
 
     Friend Sub SelectRange(grid As Object, row As Integer, col As Integer)
@@ -1292,14 +1096,6 @@ Partial Module FlexGridHelpers
         node.Collapsed = value
     End Sub
 
-    Friend Function GetChartAxisX(chart As Object) As Object
-        Return DirectCast(chart, C1.Win.Chart.FlexChart).AxisX
-    End Function
-
-    Friend Function GetChartAxisY(chart As Object) As Object
-        Return DirectCast(chart, C1.Win.Chart.FlexChart).AxisY
-    End Function
-
     Friend Function GetChartDataLabel(chart As Object) As Object
         Return DirectCast(chart, C1.Win.Chart.FlexChart).DataLabel
     End Function
@@ -1319,18 +1115,6 @@ Partial Module FlexGridHelpers
     Friend Function GetChartSelectionStyle(chart As Object) As Object
         Return DirectCast(chart, C1.Win.Chart.FlexChartBase).SelectionStyle
     End Function
-
-    Friend Function GetChartToolTip(chart As Object) As Object
-        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).ToolTip
-    End Function
-
-    Friend Sub SetToolTipContent(toolTip As Object, value As Object)
-        DirectCast(toolTip, C1.Win.Chart.ChartToolTip).Content = CStr(value)
-    End Sub
-
-    Friend Sub SetChartStyleStrokeColor(style As Object, value As Color)
-        DirectCast(style, C1.Win.Chart.ChartStyle).StrokeColor = value
-    End Sub
 
     Friend Sub SetChartAnimationSettings(chart As Object, value As C1.Chart.AnimationSettings)
         DirectCast(chart, C1.Win.Chart.FlexChart).AnimationSettings = value

@@ -259,5 +259,9 @@ Partial Public Class ChartForm
         End Get
     End Property
 
+    ''' <summary>Fixes the first columns of a column collection (the callers pass Cols).</summary>
+    Friend Shared Sub SetFixedColumns(cols As Object, value As Integer)
+        DirectCast(cols, C1.Win.C1FlexGrid.ColumnCollection).Fixed = value
+    End Sub
 End Class
 End Namespace
