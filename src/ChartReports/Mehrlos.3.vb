@@ -145,7 +145,7 @@ Partial Public Class Mehrlos
 
     End Sub
 
-    Private Sub AdjustColumnWidths(sender As System.Object, e As System.EventArgs)
+    Private Sub AdjustColumnWidths(sender As System.Object, e As System.EventArgs) Handles Me.Resize
         Dim f2 As C1.Win.C1FlexGrid.C1FlexGrid = GetGlsys(Me)
 
         ' Each of the six columns gets a sixth of the client width. For example, 600 px gives 100

@@ -11,7 +11,7 @@ Partial Public Class Mehrlos
     ''' Lays out the form when it opens. It runs once per call, so calling it again would attach the
     ''' key and mouse handlers a second time.
     ''' </summary>
-    Private Sub InitializeFormLayout(sender As Object, e As EventArgs)
+    Private Sub InitializeFormLayout(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim r As Integer
         Dim rowHeight As Object
@@ -112,7 +112,7 @@ Partial Public Class Mehrlos
         ' The start value and the first view both use 1.
         Ein.Text = CStr(1)
         UpdateView(1)
-        _measuredWidth = 0.6 * GanttChart.Width
+        _measuredWidth = 0.6 * POMGantt1.Width
         ' Controls lists only direct children, so text boxes nested deeper get no Numein check.
         For Each ctrl In TableLayoutPanel1.Controls
             If TypeOf ctrl Is TextBox Then
@@ -160,7 +160,7 @@ Partial Public Class Mehrlos
             AddHandler .MouseEnter, AddressOf FlexGridHelpers.ButtonMouseEnter
             AddHandler .MouseLeave, AddressOf FlexGridHelpers.ButtonMouseLeave
         End With
-        GanttChart.ContextMenuStrip = ContextMenu2
+        POMGantt1.ContextMenuStrip = ContextMenu2
         ' KeyPressEdit covers typing in the grid's cell editor, which the text box handlers above
         ' do not reach.
         AddHandler Glsys.KeyPressEdit, AddressOf NumeinFG

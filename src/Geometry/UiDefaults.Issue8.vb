@@ -9,5 +9,11 @@ Partial Module UiDefaults
     Public MaximizeForms As Boolean
     Public ActiveFormId As Integer
     Public ActiveFormTitle As Object = ""
+    ''' <summary>Whether the multi-product Gantt chart labels its operations.</summary>
+    Public ShowLabels As Boolean
+    ''' <summary>Width and height of a saved Gantt picture.</summary>
+    Public PRG_gestartet As Integer = 1200
+    Public Prog_pausiert As Integer = 800
+    Public ActiveModule As Object = ""
 End Module
 End Namespace

@@ -9,7 +9,7 @@ Partial Public Class Mehrlos
         Help.ShowHelp(Me, sHelpURL)
     End Sub
 
-    Private Sub Mehrlos_HelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub Mehrlos_HelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim sHelpURL As String
         ' Shows the local help topic until FlexGridHelpers is ready, then switches to the help
         ' address.
@@ -21,7 +21,7 @@ Partial Public Class Mehrlos
         End If
     End Sub
 
-    Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         Dim fontSize As Single
         ' Escape is ignored here so the key stays free for other handlers.
         If e.KeyChar = Chr(27) Then

@@ -62,31 +62,31 @@ Namespace PMT
             GetC1Sizer1(Me).Grid.Rows(1).Size = GetGlsys(Me).Rows(0).HeightDisplay * (_maxAllowedValue + 1) + 3
         End Sub
 
-        Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+        Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             DisposeComponent(Me)
             CloseForm(Me)
         End Sub
 
-        Private Sub OnModeOneSelected(sender As Object, e As EventArgs)
+        Private Sub OnModeOneSelected(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
             SetZaehl(1)
         End Sub
 
-        Private Sub OnModeTwoSelected(sender As Object, e As EventArgs)
+        Private Sub OnModeTwoSelected(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
             SetZaehl(2)
         End Sub
 
-        Private Sub OnModeThreeSelected(sender As Object, e As EventArgs)
+        Private Sub OnModeThreeSelected(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
             SetZaehl(3)
         End Sub
 
-        Private Sub OnModeFourSelected(sender As Object, e As EventArgs)
+        Private Sub OnModeFourSelected(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
             SetZaehl(4)
         End Sub
 
         Private Sub OnNoOpClick(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub RefreshChartView(sender As Object, e As EventArgs)
+        Private Sub RefreshChartView(sender As Object, e As EventArgs) Handles NPbox.LostFocus
             ' Val returns 0 for text without a leading number, so such input falls into the lower
             ' bound check.
             _maxAllowedValue = CInt(Val(GetPictureBox(Me).Text))

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class Mehrlos
         Inherits System.Windows.Forms.Form
 
-        Private Sub OnCalculateClick(sender As Object, args As EventArgs)
+        Private Sub OnCalculateClick(sender As Object, args As EventArgs) Handles Button1.Click
             Dim idx As Integer
             Dim cycleIdx As Integer
             Dim totalCost As Single

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class Mehrlos
     Inherits System.Windows.Forms.Form
 
-    Private Sub GridValidateEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub GridValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles glsys.ValidateEdit
         Dim Zeile As Integer
         Dim Spalte As Integer
 
@@ -41,9 +41,9 @@ Partial Public Class Mehrlos
             ' A stored value makes every chart stale: the Gantt chart is reset and hidden and the
             ' data series are cleared. The export handlers check Button1.Text for the export
             ' marker, so the text set here decides whether export stays available.
-            ResetGantt(GanttChart)
-            RefreshGantt(GanttChart)
-            GanttChart.Visible = False
+            ResetGantt(POMGantt1)
+            RefreshGantt(POMGantt1)
+            POMGantt1.Visible = False
             DataFlexChart.Series.Clear()
             Button1.Text = "" & Localization.SharedState.ButtonSuffix
         Catch ex As Exception
@@ -54,15 +54,15 @@ Partial Public Class Mehrlos
         End Try
     End Sub
 
-    Private Sub RefreshGrid(sender As Object, e As EventArgs)
+    Private Sub RefreshGrid(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ForwardGanttAssign(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ApplyGridFormat(sender As Object, e As EventArgs)
+    Private Sub ApplyGridFormat(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ForwardGanttBind(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGridColumns(sender As Object, e As EventArgs)
+    Private Sub RefreshGridColumns(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
 
@@ -77,7 +77,7 @@ Partial Public Class Mehrlos
         ForwardGanttRangeA(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), Zeilen, Spalten)
     End Sub
 
-    Private Sub RefreshGridRows(sender As Object, e As EventArgs)
+    Private Sub RefreshGridRows(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
 
@@ -146,35 +146,35 @@ Partial Public Class Mehrlos
         PrintChartWithScale(printer, scale)
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
 #Region "Gantt-Methoden"
 
-    Private Sub OnGanttSaveClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnGanttSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
         POMGanttSpeichern()
     End Sub
 
-    Private Sub OnGanttCopyClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnGanttCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
         POMGanttKopieren()
     End Sub
 
     Public Sub POMGanttKopieren()
-        CopyGanttToClipboard(GanttChart)
+        CopyGanttToClipboard(POMGantt1)
     End Sub
 
 #End Region
 
-    Private Sub ExportToDocuments(sender As Object, e As EventArgs)
+    Private Sub ExportToDocuments(sender As Object, e As EventArgs) Handles GanttChartdruckenToolStripMenuItem.Click
         Dim Speicherordner As Object
 
         If Button1.Text.Contains(Localization.SharedState.ExportMarker) Then
@@ -186,7 +186,7 @@ Partial Public Class Mehrlos
         End If
     End Sub
 
-    Private Sub ShowSaveDialog(sender As Object, e As EventArgs)
+    Private Sub ShowSaveDialog(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItemSVG.Click
         Dim SaveFileDialog1 As SaveFileDialog
 
         If Not Button1.Text.Contains(Localization.SharedState.ExportMarker) Then Exit Sub
@@ -202,7 +202,7 @@ Partial Public Class Mehrlos
         If SaveFileDialog1.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         ' The dialog is shown before this check, so a hidden Gantt chart cancels the export after
         ' the user has picked a file.
-        If Not GanttChart.Visible Then Exit Sub
+        If Not POMGantt1.Visible Then Exit Sub
         GetImageFormat(SaveFileDialog1.FilterIndex)
         ExportReport(SaveFileDialog1.FileName)
     End Sub

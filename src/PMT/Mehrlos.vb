@@ -185,7 +185,7 @@ Namespace PMT
             Me.POMGantt1.Name = GetResourceObject(20832)
             Me.POMGantt1.ResourceSpan = 0
             Me.POMGantt1.Size = New System.Drawing.Size(838, 288)
-            Me.POMGantt1.SnapToGrid = True
+            Me.POMGantt1.SnapToPeriod = True
             Me.POMGantt1.StartDate = Double.NaN
             Me.POMGantt1.TabIndex = 0
             Me.POMGantt1.TimeSpan = Double.NaN

@@ -87,7 +87,7 @@ Partial Public Class Mehrlos
         Ganttdiagrammtechnik.ImageSaveAs(GanttObjekt, dlg.FileName, Geometry.UiDefaults.PRG_gestartet, Geometry.UiDefaults.Prog_pausiert, iformat)
     End Sub
 
-    Private Sub IncreaseDefaultFonts(sender As Object, e As EventArgs)
+    Private Sub IncreaseDefaultFonts(sender As Object, e As EventArgs) Handles ZeichenVergrößernToolStripMenuItem.Click
         ' Each size grows by 2 in the font's own unit, for example 10 pt to 12 pt. The two
         ' resource fonts are rebuilt without a unit, so their new size is read as points.
         Dim a_besch = GanttObjekt.Defaults.Resource.LoadLabelFont
@@ -128,7 +128,7 @@ Partial Public Class Mehrlos
         GanttObjekt.Refresh()
     End Sub
 
-    Private Sub DecreaseDefaultFonts(sender As Object, e As EventArgs)
+    Private Sub DecreaseDefaultFonts(sender As Object, e As EventArgs) Handles ZeichenVerkleinernToolStripMenuItem.Click
         ' Sizes are read in points and shrink by 1, so an increase followed by a decrease does not
         ' restore them: 10 pt becomes 12 pt, then 11 pt. There is no lower limit, and the Font
         ' constructor throws once a size reaches zero or less.
@@ -170,7 +170,7 @@ Partial Public Class Mehrlos
         GanttObjekt.Refresh()
     End Sub
 
-    Private Sub UpdateScaleFactor(sender As Object, e As EventArgs)
+    Private Sub UpdateScaleFactor(sender As Object, e As EventArgs) Handles PomGantt1.Resize
         Dim neueHoehe As Double = GanttObjekt.Height
         ' The comparison is false for zero and NaN, so no scaling happens until a positive
         ' previous value has been stored.
@@ -186,7 +186,7 @@ Partial Public Class Mehrlos
         _measuredWidth = neueHoehe
     End Sub
 
-    Private Sub FormatTickValue(ByRef text As String, value As Double, type As GanttProperties.TickTypes)
+    Private Sub FormatTickValue(ByRef text As String, value As Double, type As GanttProperties.TickTypes) Handles PomGantt1.FormatLabel
         ' Tick values are shown shifted by one, so 0 is labelled "1". The text follows the current
         ' culture's number format.
         text = (value + 1).ToString()
