@@ -238,7 +238,7 @@ Partial Class BstMeng
         '
         Me.C1Sizer2.Controls.Add(Me.TableLayoutPanel1)
         Me.C1Sizer2.Controls.Add(Me.C1FlexGrid1)
-        Me.C1Sizer2.GridDefinition = GetLocalizedText(27614)
+        Me.C1Sizer2.GridDefinition = resources.GetString(GetLocalizedText(27614))
         Me.C1Sizer2.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.C1Sizer2.Location = New System.Drawing.Point(4, 4)
         Me.C1Sizer2.Name = GetLocalizedText(4914)
