@@ -134,6 +134,34 @@ Public Class Issue8Tests
     End Sub
 
     <Fact>
+    Public Sub SilvMealSlidingLotSizeClosesWhenTheUnitCostRises()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetSilvMeal), PMT.SilvMeal)
+        Try
+            Try
+                f.DynamicLotSizeMenuItem.PerformClick()
+            Catch ex As MissingMemberException
+            End Try
+            Assert.True(f.DynamicLotSizeMenuItem.Checked)
+            f.Cost3TextBox.Text = "100"
+            f.Cost1TextBox.Text = "1"
+            For Each d In {"50", "20", "30", "40"}
+                f.DataTextBox.Text = d
+                f.RunButton.PerformClick()
+            Next
+            ' Cost per unit: 100/50 = 2, (100+20)/70 = 1.71, (120+60)/100 = 1.8 > 1.71: the first lot
+            ' covers periods 1-2 (70 units); the next starts in period 3 at 100/30 = 3.33 and takes
+            ' period 4 at (100+40)/70 = 2 < 3.33. Cost 100 + 20 + 100 + 40 = 260.
+            Dim lots = Field(Of Single())(f, "_columnWidths")
+            Assert.Equal(70.0!, lots(1))
+            Assert.Equal(70.0!, lots(3))
+            Assert.Equal(260.0!, Field(Of Single)(f, "_zoomFactor"))
+            Assert.Equal(New Double() {2, 1.714, 3.333, 2}, Field(Of Double())(f, "_costValues").Take(4).Select(Function(v) Math.Round(v, 3)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SilvMealIgnoresAnEmptyDemand()
         Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetSilvMeal), PMT.SilvMeal)
         Try
