@@ -14,7 +14,7 @@ Public Class LauncherTests
         Using main As New PMT.PMTMain()
             main.Show()
             Application.DoEvents()
-            Dim tiles = ModuleTiles(main)
+            Dim tiles = main.C1TileControl1.Groups(1).Tiles.Cast(Of Tile)().ToList()
             Assert.Equal(71, tiles.Count)
             Assert.Contains(tiles, Function(t) t.Text = Helpers.FlexGridHelpers.GetItemByIndex(2158))
         End Using
