@@ -167,6 +167,13 @@ Namespace Global.C1.Win.C1FlexGrid
             End Get
         End Property
 
+        ''' <summary>The outline tree's settings.</summary>
+        Public ReadOnly Property Tree As New GridTree
+
+        Public Class GridTree
+            Public Property Style As TreeStyleFlags
+        End Class
+
         Public ReadOnly Property Styles As CellStyleCollection
             Get
                 Return _styles

@@ -4,6 +4,12 @@
 Namespace Global.C1.Win.C1FlexGrid
 
     ''' <summary>Text alignment of a cell. "General" aligns numbers right and text left.</summary>
+    ''' <summary>How the outline tree is drawn.</summary>
+    Public Enum TreeStyleFlags
+        None = 0
+        CompleteLeaf = 15
+    End Enum
+
     Public Enum TextAlignEnum
         LeftTop = 0
         LeftCenter = 1

@@ -175,6 +175,39 @@ Namespace Global.C1.Win.C1FlexGrid
             Return n
         End Function
 
+        ''' <summary>Whether the row is an outline node: collapsing it hides the rows below it, up to the next node.</summary>
+        Public Property IsNode As Boolean
+
+        ''' <summary>The row's outline node.</summary>
+        Public ReadOnly Property Node As OutlineNode
+            Get
+                Return New OutlineNode(Me)
+            End Get
+        End Property
+
+        Public Class OutlineNode
+            Private ReadOnly _row As Row
+
+            Friend Sub New(row As Row)
+                _row = row
+            End Sub
+
+            Public Property Collapsed As Boolean
+                Get
+                    Dim i As Integer = _row.Index + 1
+                    Return i < _row._grid.Rows.Count AndAlso Not _row._grid.Rows(i).IsNode AndAlso Not _row._grid.Rows(i).Visible
+                End Get
+                Set(value As Boolean)
+                    Dim rows = _row._grid.Rows
+                    Dim i As Integer = _row.Index + 1
+                    While i < rows.Count AndAlso Not rows(i).IsNode
+                        rows(i).Visible = Not value
+                        i += 1
+                    End While
+                End Set
+            End Property
+        End Class
+
         ''' <summary>Height in pixels; -1 means Rows.DefaultSize.</summary>
         Public Property Height As Integer
             Get
