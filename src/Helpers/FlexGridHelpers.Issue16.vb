@@ -367,11 +367,7 @@ Partial Module FlexGridHelpers
         MsgBox(text, MsgBoxStyle.OkOnly, title)
     End Sub
 
-    ' MainForm5's context-menu grid jobs: print with a title, save as Excel.
-    Friend Sub SetHelperValue(grid As Object, title As Object)
-        PMT.pomall.fgDrucken(grid, title)
-    End Sub
-
+    ' MainForm5's context-menu grid job: save as Excel.
     Friend Sub AssignHelperValue(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
