@@ -14,17 +14,17 @@ Partial Public Class DiagramForm
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.FileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OpenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SaveMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExamplesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Example1MenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Example2MenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Example3MenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Example4MenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Example5MenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OptimizeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DateiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ÖffnenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BeispieleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Beispiel1ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Beispiel2ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Beispiel3ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Beispiel4ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.Beispiel5ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OptimierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EndeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me._components)
         Me.C1Sizer1 = New C1.Win.C1Sizer.C1Sizer()
         Me.TabControl3 = New System.Windows.Forms.TabControl()
@@ -38,18 +38,18 @@ Partial Public Class DiagramForm
         Me.FlexChart1 = New C1.Win.Chart.FlexChart()
         Me.TabControl2 = New System.Windows.Forms.TabControl()
         Me.TabPage3 = New System.Windows.Forms.TabPage()
-        Me.Constants0 = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.Konstanten0 = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.TabPage4 = New System.Windows.Forms.TabPage()
-        Me.Constants1 = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.Konstanten1 = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.TabPage5 = New System.Windows.Forms.TabPage()
-        Me.Constants2 = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.Konstanten2 = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
-        Me.Data0 = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.Daten0 = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
-        Me.Data1 = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.Daten1 = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.TabPage7 = New System.Windows.Forms.TabPage()
-        Me.Data2 = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.Daten2 = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.C1Sizer2 = New C1.Win.C1Sizer.C1Sizer()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.ProdBox = New System.Windows.Forms.TextBox()
@@ -58,14 +58,14 @@ Partial Public Class DiagramForm
         Me.Label2 = New System.Windows.Forms.Label()
         Me.AddFlow1 = New Lassalle.Flow.AddFlow()
         Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.SaveImageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.CopyImageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PrintImageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BildSpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BildKopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BildDruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.CopyMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.TeXFormatMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExcelSaveMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PrintMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.KopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TeXFormatInsClipboardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExcelDateiSpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuStrip1.SuspendLayout()
         CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.C1Sizer1, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -81,18 +81,18 @@ Partial Public Class DiagramForm
         CType(Me.FlexChart1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabControl2.SuspendLayout()
         Me.TabPage3.SuspendLayout()
-        CType(Me.Constants0, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Konstanten0, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabPage4.SuspendLayout()
-        CType(Me.Constants1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Konstanten1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabPage5.SuspendLayout()
-        CType(Me.Constants2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Konstanten2, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabControl1.SuspendLayout()
         Me.TabPage1.SuspendLayout()
-        CType(Me.Data0, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Daten0, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabPage2.SuspendLayout()
-        CType(Me.Data1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Daten1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabPage7.SuspendLayout()
-        CType(Me.Data2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Daten2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.C1Sizer2, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.C1Sizer2.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -106,7 +106,7 @@ Partial Public Class DiagramForm
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenuItem, Me.ExamplesMenuItem, Me.OptimizeMenuItem, Me.ExitMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DateiToolStripMenuItem, Me.BeispieleToolStripMenuItem, Me.OptimierenToolStripMenuItem, Me.EndeToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = GetResourceObject(58)
         Me.MenuStrip1.Size = New System.Drawing.Size(915, 24)
@@ -115,71 +115,71 @@ Partial Public Class DiagramForm
         '
         'FileMenuItem
         '
-        Me.FileMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenMenuItem, Me.SaveMenuItem})
-        Me.FileMenuItem.Name = GetResourceObject(82)
-        Me.FileMenuItem.Size = New System.Drawing.Size(46, 20)
-        Me.FileMenuItem.Text = GetResourceObject(130)
+        Me.DateiToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ÖffnenToolStripMenuItem, Me.SpeichernToolStripMenuItem})
+        Me.DateiToolStripMenuItem.Name = GetResourceObject(82)
+        Me.DateiToolStripMenuItem.Size = New System.Drawing.Size(46, 20)
+        Me.DateiToolStripMenuItem.Text = GetResourceObject(130)
         '
         'OpenMenuItem
         '
-        Me.OpenMenuItem.Name = GetResourceObject(146)
-        Me.OpenMenuItem.Size = New System.Drawing.Size(126, 22)
-        Me.OpenMenuItem.Text = GetResourceObject(2662)
+        Me.ÖffnenToolStripMenuItem.Name = GetResourceObject(146)
+        Me.ÖffnenToolStripMenuItem.Size = New System.Drawing.Size(126, 22)
+        Me.ÖffnenToolStripMenuItem.Text = GetResourceObject(2662)
         '
         'SaveMenuItem
         '
-        Me.SaveMenuItem.Name = GetResourceObject(212)
-        Me.SaveMenuItem.Size = New System.Drawing.Size(126, 22)
-        Me.SaveMenuItem.Text = GetResourceObject(2680)
+        Me.SpeichernToolStripMenuItem.Name = GetResourceObject(212)
+        Me.SpeichernToolStripMenuItem.Size = New System.Drawing.Size(126, 22)
+        Me.SpeichernToolStripMenuItem.Text = GetResourceObject(2680)
         '
         'ExamplesMenuItem
         '
-        Me.ExamplesMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Example1MenuItem, Me.Example2MenuItem, Me.Example3MenuItem, Me.Example4MenuItem, Me.Example5MenuItem})
-        Me.ExamplesMenuItem.Name = GetResourceObject(290)
-        Me.ExamplesMenuItem.Size = New System.Drawing.Size(65, 20)
-        Me.ExamplesMenuItem.Text = GetResourceObject(346)
+        Me.BeispieleToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Beispiel1ToolStripMenuItem, Me.Beispiel2ToolStripMenuItem, Me.Beispiel3ToolStripMenuItem, Me.Beispiel4ToolStripMenuItem, Me.Beispiel5ToolStripMenuItem})
+        Me.BeispieleToolStripMenuItem.Name = GetResourceObject(290)
+        Me.BeispieleToolStripMenuItem.Size = New System.Drawing.Size(65, 20)
+        Me.BeispieleToolStripMenuItem.Text = GetResourceObject(346)
         '
         'Example1MenuItem
         '
-        Me.Example1MenuItem.Name = GetResourceObject(370)
-        Me.Example1MenuItem.Size = New System.Drawing.Size(123, 22)
-        Me.Example1MenuItem.Text = GetResourceObject(426)
+        Me.Beispiel1ToolStripMenuItem.Name = GetResourceObject(370)
+        Me.Beispiel1ToolStripMenuItem.Size = New System.Drawing.Size(123, 22)
+        Me.Beispiel1ToolStripMenuItem.Text = GetResourceObject(426)
         '
         'Example2MenuItem
         '
-        Me.Example2MenuItem.Name = GetResourceObject(452)
-        Me.Example2MenuItem.Size = New System.Drawing.Size(123, 22)
-        Me.Example2MenuItem.Text = GetResourceObject(508)
+        Me.Beispiel2ToolStripMenuItem.Name = GetResourceObject(452)
+        Me.Beispiel2ToolStripMenuItem.Size = New System.Drawing.Size(123, 22)
+        Me.Beispiel2ToolStripMenuItem.Text = GetResourceObject(508)
         '
         'Example3MenuItem
         '
-        Me.Example3MenuItem.Name = GetResourceObject(534)
-        Me.Example3MenuItem.Size = New System.Drawing.Size(123, 22)
-        Me.Example3MenuItem.Text = GetResourceObject(590)
+        Me.Beispiel3ToolStripMenuItem.Name = GetResourceObject(534)
+        Me.Beispiel3ToolStripMenuItem.Size = New System.Drawing.Size(123, 22)
+        Me.Beispiel3ToolStripMenuItem.Text = GetResourceObject(590)
         '
         'Example4MenuItem
         '
-        Me.Example4MenuItem.Name = GetResourceObject(19622)
-        Me.Example4MenuItem.Size = New System.Drawing.Size(123, 22)
-        Me.Example4MenuItem.Text = GetResourceObject(19678)
+        Me.Beispiel4ToolStripMenuItem.Name = GetResourceObject(19622)
+        Me.Beispiel4ToolStripMenuItem.Size = New System.Drawing.Size(123, 22)
+        Me.Beispiel4ToolStripMenuItem.Text = GetResourceObject(19678)
         '
         'Example5MenuItem
         '
-        Me.Example5MenuItem.Name = GetResourceObject(110376)
-        Me.Example5MenuItem.Size = New System.Drawing.Size(123, 22)
-        Me.Example5MenuItem.Text = GetResourceObject(110432)
+        Me.Beispiel5ToolStripMenuItem.Name = GetResourceObject(110376)
+        Me.Beispiel5ToolStripMenuItem.Size = New System.Drawing.Size(123, 22)
+        Me.Beispiel5ToolStripMenuItem.Text = GetResourceObject(110432)
         '
         'OptimizeMenuItem
         '
-        Me.OptimizeMenuItem.Name = GetResourceObject(110458)
-        Me.OptimizeMenuItem.Size = New System.Drawing.Size(79, 20)
-        Me.OptimizeMenuItem.Text = GetResourceObject(110516)
+        Me.OptimierenToolStripMenuItem.Name = GetResourceObject(110458)
+        Me.OptimierenToolStripMenuItem.Size = New System.Drawing.Size(79, 20)
+        Me.OptimierenToolStripMenuItem.Text = GetResourceObject(110516)
         '
         'ExitMenuItem
         '
-        Me.ExitMenuItem.Name = GetResourceObject(696)
-        Me.ExitMenuItem.Size = New System.Drawing.Size(45, 20)
-        Me.ExitMenuItem.Text = GetResourceObject(742)
+        Me.EndeToolStripMenuItem.Name = GetResourceObject(696)
+        Me.EndeToolStripMenuItem.Size = New System.Drawing.Size(45, 20)
+        Me.EndeToolStripMenuItem.Text = GetResourceObject(742)
         '
         'ErrorProvider1
         '
@@ -372,7 +372,7 @@ Partial Public Class DiagramForm
         '
         'TabPage3
         '
-        Me.TabPage3.Controls.Add(Me.Constants0)
+        Me.TabPage3.Controls.Add(Me.Konstanten0)
         Me.TabPage3.Location = New System.Drawing.Point(4, 22)
         Me.TabPage3.Name = GetResourceObject(4622)
         Me.TabPage3.Padding = New System.Windows.Forms.Padding(3)
@@ -383,17 +383,17 @@ Partial Public Class DiagramForm
         '
         'Constants0
         '
-        Me.Constants0.ColumnInfo = GetResourceObject(1268)
-        Me.Constants0.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Constants0.Location = New System.Drawing.Point(3, 3)
-        Me.Constants0.Margin = New System.Windows.Forms.Padding(2)
-        Me.Constants0.Name = GetResourceObject(110958)
-        Me.Constants0.Size = New System.Drawing.Size(351, 254)
-        Me.Constants0.TabIndex = 0
+        Me.Konstanten0.ColumnInfo = GetResourceObject(1268)
+        Me.Konstanten0.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Konstanten0.Location = New System.Drawing.Point(3, 3)
+        Me.Konstanten0.Margin = New System.Windows.Forms.Padding(2)
+        Me.Konstanten0.Name = GetResourceObject(110958)
+        Me.Konstanten0.Size = New System.Drawing.Size(351, 254)
+        Me.Konstanten0.TabIndex = 0
         '
         'TabPage4
         '
-        Me.TabPage4.Controls.Add(Me.Constants1)
+        Me.TabPage4.Controls.Add(Me.Konstanten1)
         Me.TabPage4.Location = New System.Drawing.Point(4, 22)
         Me.TabPage4.Name = GetResourceObject(4676)
         Me.TabPage4.Padding = New System.Windows.Forms.Padding(3)
@@ -404,17 +404,17 @@ Partial Public Class DiagramForm
         '
         'Constants1
         '
-        Me.Constants1.ColumnInfo = GetResourceObject(1268)
-        Me.Constants1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Constants1.Location = New System.Drawing.Point(3, 3)
-        Me.Constants1.Margin = New System.Windows.Forms.Padding(2)
-        Me.Constants1.Name = GetResourceObject(110984)
-        Me.Constants1.Size = New System.Drawing.Size(351, 254)
-        Me.Constants1.TabIndex = 0
+        Me.Konstanten1.ColumnInfo = GetResourceObject(1268)
+        Me.Konstanten1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Konstanten1.Location = New System.Drawing.Point(3, 3)
+        Me.Konstanten1.Margin = New System.Windows.Forms.Padding(2)
+        Me.Konstanten1.Name = GetResourceObject(110984)
+        Me.Konstanten1.Size = New System.Drawing.Size(351, 254)
+        Me.Konstanten1.TabIndex = 0
         '
         'TabPage5
         '
-        Me.TabPage5.Controls.Add(Me.Constants2)
+        Me.TabPage5.Controls.Add(Me.Konstanten2)
         Me.TabPage5.Location = New System.Drawing.Point(4, 22)
         Me.TabPage5.Name = GetResourceObject(44050)
         Me.TabPage5.Size = New System.Drawing.Size(357, 260)
@@ -424,13 +424,13 @@ Partial Public Class DiagramForm
         '
         'Constants2
         '
-        Me.Constants2.ColumnInfo = GetResourceObject(1268)
-        Me.Constants2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Constants2.Location = New System.Drawing.Point(0, 0)
-        Me.Constants2.Margin = New System.Windows.Forms.Padding(2)
-        Me.Constants2.Name = GetResourceObject(111034)
-        Me.Constants2.Size = New System.Drawing.Size(357, 260)
-        Me.Constants2.TabIndex = 0
+        Me.Konstanten2.ColumnInfo = GetResourceObject(1268)
+        Me.Konstanten2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Konstanten2.Location = New System.Drawing.Point(0, 0)
+        Me.Konstanten2.Margin = New System.Windows.Forms.Padding(2)
+        Me.Konstanten2.Name = GetResourceObject(111034)
+        Me.Konstanten2.Size = New System.Drawing.Size(357, 260)
+        Me.Konstanten2.TabIndex = 0
         '
         'TabControl1
         '
@@ -445,7 +445,7 @@ Partial Public Class DiagramForm
         '
         'TabPage1
         '
-        Me.TabPage1.Controls.Add(Me.Data0)
+        Me.TabPage1.Controls.Add(Me.Daten0)
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = GetResourceObject(1106)
         Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)
@@ -456,17 +456,17 @@ Partial Public Class DiagramForm
         '
         'Data0
         '
-        Me.Data0.ColumnInfo = GetResourceObject(1268)
-        Me.Data0.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Data0.Location = New System.Drawing.Point(3, 3)
-        Me.Data0.Margin = New System.Windows.Forms.Padding(2)
-        Me.Data0.Name = GetResourceObject(111060)
-        Me.Data0.Size = New System.Drawing.Size(524, 250)
-        Me.Data0.TabIndex = 0
+        Me.Daten0.ColumnInfo = GetResourceObject(1268)
+        Me.Daten0.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Daten0.Location = New System.Drawing.Point(3, 3)
+        Me.Daten0.Margin = New System.Windows.Forms.Padding(2)
+        Me.Daten0.Name = GetResourceObject(111060)
+        Me.Daten0.Size = New System.Drawing.Size(524, 250)
+        Me.Daten0.TabIndex = 0
         '
         'TabPage2
         '
-        Me.TabPage2.Controls.Add(Me.Data1)
+        Me.TabPage2.Controls.Add(Me.Daten1)
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = GetResourceObject(1332)
         Me.TabPage2.Padding = New System.Windows.Forms.Padding(3)
@@ -477,17 +477,17 @@ Partial Public Class DiagramForm
         '
         'Data1
         '
-        Me.Data1.ColumnInfo = GetResourceObject(1268)
-        Me.Data1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Data1.Location = New System.Drawing.Point(3, 3)
-        Me.Data1.Margin = New System.Windows.Forms.Padding(2)
-        Me.Data1.Name = GetResourceObject(111076)
-        Me.Data1.Size = New System.Drawing.Size(524, 250)
-        Me.Data1.TabIndex = 0
+        Me.Daten1.ColumnInfo = GetResourceObject(1268)
+        Me.Daten1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Daten1.Location = New System.Drawing.Point(3, 3)
+        Me.Daten1.Margin = New System.Windows.Forms.Padding(2)
+        Me.Daten1.Name = GetResourceObject(111076)
+        Me.Daten1.Size = New System.Drawing.Size(524, 250)
+        Me.Daten1.TabIndex = 0
         '
         'TabPage7
         '
-        Me.TabPage7.Controls.Add(Me.Data2)
+        Me.TabPage7.Controls.Add(Me.Daten2)
         Me.TabPage7.Location = New System.Drawing.Point(4, 22)
         Me.TabPage7.Name = GetResourceObject(111092)
         Me.TabPage7.Size = New System.Drawing.Size(530, 256)
@@ -497,13 +497,13 @@ Partial Public Class DiagramForm
         '
         'Data2
         '
-        Me.Data2.ColumnInfo = GetResourceObject(1268)
-        Me.Data2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.Data2.Location = New System.Drawing.Point(0, 0)
-        Me.Data2.Margin = New System.Windows.Forms.Padding(2)
-        Me.Data2.Name = GetResourceObject(111136)
-        Me.Data2.Size = New System.Drawing.Size(530, 256)
-        Me.Data2.TabIndex = 0
+        Me.Daten2.ColumnInfo = GetResourceObject(1268)
+        Me.Daten2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Daten2.Location = New System.Drawing.Point(0, 0)
+        Me.Daten2.Margin = New System.Windows.Forms.Padding(2)
+        Me.Daten2.Name = GetResourceObject(111136)
+        Me.Daten2.Size = New System.Drawing.Size(530, 256)
+        Me.Daten2.TabIndex = 0
         '
         'C1Sizer2
         '
@@ -581,59 +581,59 @@ Partial Public Class DiagramForm
         '
         'ContextMenuStrip2
         '
-        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SaveImageMenuItem, Me.CopyImageMenuItem, Me.PrintImageMenuItem})
+        Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BildSpeichernToolStripMenuItem, Me.BildKopierenToolStripMenuItem, Me.BildDruckenToolStripMenuItem})
         Me.ContextMenuStrip2.Name = GetResourceObject(1414)
         Me.ContextMenuStrip2.Size = New System.Drawing.Size(149, 70)
         '
         'SaveImageMenuItem
         '
-        Me.SaveImageMenuItem.Name = GetResourceObject(1452)
-        Me.SaveImageMenuItem.Size = New System.Drawing.Size(148, 22)
-        Me.SaveImageMenuItem.Text = GetResourceObject(1516)
+        Me.BildSpeichernToolStripMenuItem.Name = GetResourceObject(1452)
+        Me.BildSpeichernToolStripMenuItem.Size = New System.Drawing.Size(148, 22)
+        Me.BildSpeichernToolStripMenuItem.Text = GetResourceObject(1516)
         '
         'CopyImageMenuItem
         '
-        Me.CopyImageMenuItem.Name = GetResourceObject(1548)
-        Me.CopyImageMenuItem.Size = New System.Drawing.Size(148, 22)
-        Me.CopyImageMenuItem.Text = GetResourceObject(1610)
+        Me.BildKopierenToolStripMenuItem.Name = GetResourceObject(1548)
+        Me.BildKopierenToolStripMenuItem.Size = New System.Drawing.Size(148, 22)
+        Me.BildKopierenToolStripMenuItem.Text = GetResourceObject(1610)
         '
         'PrintImageMenuItem
         '
-        Me.PrintImageMenuItem.Name = GetResourceObject(1640)
-        Me.PrintImageMenuItem.Size = New System.Drawing.Size(148, 22)
-        Me.PrintImageMenuItem.Text = GetResourceObject(1700)
-        Me.PrintImageMenuItem.Visible = False
+        Me.BildDruckenToolStripMenuItem.Name = GetResourceObject(1640)
+        Me.BildDruckenToolStripMenuItem.Size = New System.Drawing.Size(148, 22)
+        Me.BildDruckenToolStripMenuItem.Text = GetResourceObject(1700)
+        Me.BildDruckenToolStripMenuItem.Visible = False
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyMenuItem, Me.TeXFormatMenuItem, Me.ExcelSaveMenuItem, Me.PrintMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KopierenToolStripMenuItem, Me.TeXFormatInsClipboardToolStripMenuItem, Me.ExcelDateiSpeichernToolStripMenuItem, Me.DruckenToolStripMenuItem})
         Me.ContextMenuStrip1.Name = GetResourceObject(1728)
         Me.ContextMenuStrip1.ShowImageMargin = False
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(169, 92)
         '
         'CopyMenuItem
         '
-        Me.CopyMenuItem.Name = GetResourceObject(1766)
-        Me.CopyMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.CopyMenuItem.Text = GetResourceObject(1820)
+        Me.KopierenToolStripMenuItem.Name = GetResourceObject(1766)
+        Me.KopierenToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.KopierenToolStripMenuItem.Text = GetResourceObject(1820)
         '
         'TeXFormatMenuItem
         '
-        Me.TeXFormatMenuItem.Name = GetResourceObject(1840)
-        Me.TeXFormatMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.TeXFormatMenuItem.Text = GetResourceObject(1920)
+        Me.TeXFormatInsClipboardToolStripMenuItem.Name = GetResourceObject(1840)
+        Me.TeXFormatInsClipboardToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.TeXFormatInsClipboardToolStripMenuItem.Text = GetResourceObject(1920)
         '
         'ExcelSaveMenuItem
         '
-        Me.ExcelSaveMenuItem.Name = GetResourceObject(1966)
-        Me.ExcelSaveMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.ExcelSaveMenuItem.Text = GetResourceObject(2042)
+        Me.ExcelDateiSpeichernToolStripMenuItem.Name = GetResourceObject(1966)
+        Me.ExcelDateiSpeichernToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.ExcelDateiSpeichernToolStripMenuItem.Text = GetResourceObject(2042)
         '
         'PrintMenuItem
         '
-        Me.PrintMenuItem.Name = GetResourceObject(2088)
-        Me.PrintMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.PrintMenuItem.Text = GetResourceObject(2140)
+        Me.DruckenToolStripMenuItem.Name = GetResourceObject(2088)
+        Me.DruckenToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.DruckenToolStripMenuItem.Text = GetResourceObject(2140)
         '
         'DiagramForm
         '
@@ -661,18 +661,18 @@ Partial Public Class DiagramForm
         CType(Me.FlexChart1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabControl2.ResumeLayout(False)
         Me.TabPage3.ResumeLayout(False)
-        CType(Me.Constants0, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Konstanten0, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabPage4.ResumeLayout(False)
-        CType(Me.Constants1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Konstanten1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabPage5.ResumeLayout(False)
-        CType(Me.Constants2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Konstanten2, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabControl1.ResumeLayout(False)
         Me.TabPage1.ResumeLayout(False)
-        CType(Me.Data0, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Daten0, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabPage2.ResumeLayout(False)
-        CType(Me.Data1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Daten1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabPage7.ResumeLayout(False)
-        CType(Me.Data2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Daten2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.C1Sizer2, System.ComponentModel.ISupportInitialize).EndInit()
         Me.C1Sizer2.ResumeLayout(False)
         Me.TableLayoutPanel1.ResumeLayout(False)

@@ -15,12 +15,12 @@ Partial Public Class DiagramForm
             Next
         Next
 
-        DataGroup0.Clear(ClearFlags.Content)
-        DataGroup1.Clear(ClearFlags.Content)
-        DataGroup2.Clear(ClearFlags.Content)
-        ConstantsGroup0.Clear(ClearFlags.Content)
-        ConstantsGroup1.Clear(ClearFlags.Content)
-        ConstantsGroup2.Clear(ClearFlags.Content)
+        Daten0.Clear(ClearFlags.Content)
+        Daten1.Clear(ClearFlags.Content)
+        Daten2.Clear(ClearFlags.Content)
+        Konstanten0.Clear(ClearFlags.Content)
+        Konstanten1.Clear(ClearFlags.Content)
+        Konstanten2.Clear(ClearFlags.Content)
 
         List1.Rows.Count = 0
         List20.Rows.Count = 0
@@ -28,12 +28,12 @@ Partial Public Class DiagramForm
 
         ' Clearing content leaves row counts unchanged, so each table is set to exactly 20 rows
         ' here.
-        DataGroup0.Rows.Count = 20
-        DataGroup1.Rows.Count = 20
-        DataGroup2.Rows.Count = 20
-        ConstantsGroup0.Rows.Count = 20
-        ConstantsGroup1.Rows.Count = 20
-        ConstantsGroup2.Rows.Count = 20
+        Daten0.Rows.Count = 20
+        Daten1.Rows.Count = 20
+        Daten2.Rows.Count = 20
+        Konstanten0.Rows.Count = 20
+        Konstanten1.Rows.Count = 20
+        Konstanten2.Rows.Count = 20
 
         FlexChart1.Series.Clear()
     End Sub

@@ -62,5 +62,6 @@ Partial Module SharedState
     Public MainTitle As String = "[MainTitle]"
     Public SvgText As String = "[SvgText]"
     Public TotalLabel As String = "[TotalLabel]"
+    Public ChartCaption As String = "[ChartCaption]"
 End Module
 End Namespace

@@ -214,23 +214,23 @@ Partial Class DiagramForm
             Zeilen = List21.Rows.Count
             Spalten = List21.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(111060)) Then
-            Zeilen = DataGroup0.Rows.Count
-            Spalten = DataGroup0.Cols.Count
+            Zeilen = Daten0.Rows.Count
+            Spalten = Daten0.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(111076)) Then
-            Zeilen = DataGroup1.Rows.Count
-            Spalten = DataGroup1.Cols.Count
+            Zeilen = Daten1.Rows.Count
+            Spalten = Daten1.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(111136)) Then
-            Zeilen = DataGroup2.Rows.Count
-            Spalten = DataGroup2.Cols.Count
+            Zeilen = Daten2.Rows.Count
+            Spalten = Daten2.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(110958)) Then
-            Zeilen = ConstantsGroup0.Rows.Count
-            Spalten = ConstantsGroup0.Cols.Count
+            Zeilen = Konstanten0.Rows.Count
+            Spalten = Konstanten0.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(110984)) Then
-            Zeilen = ConstantsGroup1.Rows.Count
-            Spalten = ConstantsGroup1.Cols.Count
+            Zeilen = Konstanten1.Rows.Count
+            Spalten = Konstanten1.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(111034)) Then
-            Zeilen = ConstantsGroup2.Rows.Count
-            Spalten = ConstantsGroup2.Cols.Count
+            Zeilen = Konstanten2.Rows.Count
+            Spalten = Konstanten2.Cols.Count
         End If
 
         Try

@@ -27,8 +27,8 @@ Partial Public Class DiagramForm
         PerBox.Text = Format(ItemLimit, "")
         ProdBox.Text = Format(LayerCount, "")
 
-        With DataGroup0
-            ' DataGroup0 is forced to seven columns, while DataGroup1 and DataGroup2 keep whatever
+        With Daten0
+            ' Daten0 is forced to seven columns, while Daten1 and Daten2 keep whatever
             ' column count they already have.
             .Cols.Count = 7
             ' With no fixed rows or columns there is no header, so row 0 and column 0 hold data.
@@ -54,8 +54,8 @@ Partial Public Class DiagramForm
             .ContextMenuStrip = ContextMenuStrip1
         End With
 
-        ' This repeats the DataGroup0 setup, except that the column count is left as it is.
-        With DataGroup1
+        ' This repeats the Daten0 setup, except that the column count is left as it is.
+        With Daten1
             .Rows.Fixed = 0
             .Cols.Fixed = 0
             For col = 0 To .Cols.Count - 1
@@ -71,10 +71,10 @@ Partial Public Class DiagramForm
             .AllowSorting = AllowSortingEnum.None
             .HighLight = HighLightEnum.Never
             .ContextMenuStrip = ContextMenuStrip1
-            EndGridUpdate(DataGroup1)
+            EndGridUpdate(Daten1)
         End With
 
-        With DataGroup2
+        With Daten2
             .Rows.Fixed = 0
             .Cols.Fixed = 0
             For col = 0 To .Cols.Count - 1
@@ -90,10 +90,10 @@ Partial Public Class DiagramForm
             .AllowSorting = AllowSortingEnum.None
             .HighLight = HighLightEnum.Never
             .ContextMenuStrip = ContextMenuStrip1
-            EndGridUpdate(DataGroup2)
+            EndGridUpdate(Daten2)
         End With
 
-        With ConstantsGroup0
+        With Konstanten0
             .Cols.Count = 4
             .Cols.Fixed = 0
             .Rows.Fixed = 0
@@ -117,7 +117,7 @@ Partial Public Class DiagramForm
             .ContextMenuStrip = ContextMenuStrip1
         End With
 
-        With ConstantsGroup1
+        With Konstanten1
             .Cols.Count = 4
             .Cols.Fixed = 0
             .Rows.Fixed = 0
@@ -137,7 +137,7 @@ Partial Public Class DiagramForm
             .ContextMenuStrip = ContextMenuStrip1
         End With
 
-        With ConstantsGroup2
+        With Konstanten2
             .Cols.Count = 4
             .Cols.Fixed = 0
             .Rows.Fixed = 0
@@ -281,22 +281,22 @@ Partial Public Class DiagramForm
 
         ' The grid fonts are changed after the column widths are set, and the widths do not depend
         ' on them.
-        With DataGroup0
+        With Daten0
             .Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
-        With DataGroup1
+        With Daten1
             .Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
-        With DataGroup2
+        With Daten2
             .Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
-        With ConstantsGroup0
+        With Konstanten0
             .Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
-        With ConstantsGroup1
+        With Konstanten1
             .Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
-        With ConstantsGroup2
+        With Konstanten2
             .Font = New Font(.Font.Name, CSng(UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
         With List1
@@ -316,12 +316,12 @@ Partial Public Class DiagramForm
 
         ' Only the data and constants grids get the numeric key filter. The three lists are
         ' read-only and need none.
-        AddHandler DataGroup0.KeyPressEdit, AddressOf NumeinFG
-        AddHandler DataGroup1.KeyPressEdit, AddressOf NumeinFG
-        AddHandler DataGroup2.KeyPressEdit, AddressOf NumeinFG
-        AddHandler ConstantsGroup0.KeyPressEdit, AddressOf NumeinFG
-        AddHandler ConstantsGroup1.KeyPressEdit, AddressOf NumeinFG
-        AddHandler ConstantsGroup2.KeyPressEdit, AddressOf NumeinFG
+        AddHandler Daten0.KeyPressEdit, AddressOf NumeinFG
+        AddHandler Daten1.KeyPressEdit, AddressOf NumeinFG
+        AddHandler Daten2.KeyPressEdit, AddressOf NumeinFG
+        AddHandler Konstanten0.KeyPressEdit, AddressOf NumeinFG
+        AddHandler Konstanten1.KeyPressEdit, AddressOf NumeinFG
+        AddHandler Konstanten2.KeyPressEdit, AddressOf NumeinFG
     End Sub
 
 End Class
