@@ -6,7 +6,7 @@ Partial Class MainForm3
     ''' Resizes the fonts of Glsys and List1 together. Escape returns without being marked handled,
     ''' and nothing happens while help hints are off.
     ''' </summary>
-    Private Sub HandleKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim schriftgroesse As Single
         Dim zeichen As Char
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
@@ -67,30 +67,30 @@ Partial Class MainForm3
         End If
 
         If Geometry.UiDefaults.IsLockedFlag Then
-            AmplLocalFileCreateMI.Visible = True
+            AMPLDateilokalErzeugenToolStripMenuItem.Visible = True
         Else
-            AmplLocalFileCreateMI.Visible = False
+            AMPLDateilokalErzeugenToolStripMenuItem.Visible = False
         End If
 
         If Geometry.UiDefaults.IsActiveFlag Then
-            GamsFileCreateMI.Visible = True
-            GamsResultImportMI.Visible = True
+            GAMSDateiErzeugenToolStripMenuItem.Visible = True
+            GAMSResultEinlesenToolStripMenuItem2.Visible = True
         Else
-            GamsFileCreateMI.Visible = False
-            GamsResultImportMI.Visible = False
+            GAMSDateiErzeugenToolStripMenuItem.Visible = False
+            GAMSResultEinlesenToolStripMenuItem2.Visible = False
         End If
 
         If Not Geometry.UiDefaults.IsLockedFlag And Not Geometry.UiDefaults.IsActiveFlag Then
-            PythonSeparator.Visible = False
+            PythonToolStripSeparator.Visible = False
         End If
 
         If Geometry.UiDefaults.IsDirtyFlag Then
-            PythonModelMI.Visible = True
+            PythonModellToolStripMenuItem.Visible = True
         Else
-            ' PythonSeparator is hidden whenever IsDirtyFlag is off, even if IsLockedFlag or
+            ' PythonToolStripSeparator is hidden whenever IsDirtyFlag is off, even if IsLockedFlag or
             ' IsActiveFlag is set.
-            PythonSeparator.Visible = False
-            PythonModelMI.Visible = False
+            PythonToolStripSeparator.Visible = False
+            PythonModellToolStripMenuItem.Visible = False
         End If
 
     End Sub

@@ -8,7 +8,7 @@ Partial Class MainForm3
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
         Dim lastCol As Integer
 
-        ClearGrid(GetGlsysGrid(Me))
+        ClearGrid(GetGlsysGrid(Me), C1.Win.C1FlexGrid.ClearFlags.All)
         layoutCase = index
 
         Select Case layoutCase

@@ -99,47 +99,47 @@ Partial Public Class MainForm3
         ' The grid is transposed: one row per _columnCount2 and one column per _rowCount, plus a
         ' header and a trailing row or column. For example, _rowCount 5 and _columnCount2 3 give 5
         ' rows and 7 columns.
-        GlsysGrid.Rows.Count = _columnCount2 + 2
-        GlsysGrid.Cols.Count = _rowCount + 2
+        glsys.Rows.Count = _columnCount2 + 2
+        glsys.Cols.Count = _rowCount + 2
         Nauf.Text = Format(_rowCount, GetResourceText(2254))
         Nmasch.Text = Format(_columnCount2, GetResourceText(2254))
         txtTaktzeit.Text = Format(_scaleFactor, GetResourceText(99416))
         Button1.Enabled = True
         Button1.Text = GetResourceText(32438)
-        GlsysGrid.Clear(ClearFlags.All)
+        glsys.Clear(ClearFlags.All)
         ' With no fixed rows or columns, the headers are ordinary cells at index 0.
-        GlsysGrid.Rows.Fixed = 0
-        GlsysGrid.Cols.Fixed = 0
-        GlsysGrid.Rows.Count = _columnCount2 + 2
-        GlsysGrid(0, 0) = GetResourceText(98486)
+        glsys.Rows.Fixed = 0
+        glsys.Cols.Fixed = 0
+        glsys.Rows.Count = _columnCount2 + 2
+        glsys(0, 0) = GetResourceText(98486)
 
         For Zeile = 1 To _columnCount2
-            GlsysGrid(Zeile, 0) = GetResourceText(59314) & Zeile.ToString()
+            glsys(Zeile, 0) = GetResourceText(59314) & Zeile.ToString()
         Next
-        GlsysGrid(_columnCount2 + 1, 0) = GetResourceText(98538)
-        GlsysGrid(0, _rowCount + 1) = GetResourceText(98508)
-        GlsysGrid.Cols.Count = _rowCount + 2
+        glsys(_columnCount2 + 1, 0) = GetResourceText(98538)
+        glsys(0, _rowCount + 1) = GetResourceText(98508)
+        glsys.Cols.Count = _rowCount + 2
 
         For Zeile = 1 To _rowCount
-            GlsysGrid(0, Zeile) = Zeile.ToString()
+            glsys(0, Zeile) = Zeile.ToString()
         Next
 
         For Zeile = 1 To _columnCount2
             For Spalte = 1 To _rowCount
                 ' Both arrays are read from index 1, so their upper bounds must reach
                 ' _columnCount2 and _rowCount.
-                GlsysGrid(Zeile, Spalte) = Format(_cellValues(Zeile, Spalte), GetResourceText(99416))
+                glsys(Zeile, Spalte) = Format(_cellValues(Zeile, Spalte), GetResourceText(99416))
             Next
-            GlsysGrid(Zeile, _rowCount + 1) = Format(ValueList(Zeile), GetResourceText(99416))
+            glsys(Zeile, _rowCount + 1) = Format(ValueList(Zeile), GetResourceText(99416))
         Next
 
         For Spalte = 1 To _rowCount
             ' Each target must lie between 0 and _rowCount + 1. If two entries share a target, the
             ' later number overwrites the earlier one.
-            GlsysGrid(_columnCount2 + 1, _columnIndices(Spalte)) = Spalte
+            glsys(_columnCount2 + 1, _columnIndices(Spalte)) = Spalte
         Next
 
-        With GlsysGrid
+        With glsys
             .Cols(0).TextAlign = TextAlignEnum.LeftCenter
             .Cols(0).TextAlign = TextAlignEnum.CenterCenter
             .Cols(0).TextAlignFixed = TextAlignEnum.CenterCenter
@@ -165,19 +165,19 @@ Partial Public Class MainForm3
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub SelectFirstTab(sender As Object, e As EventArgs)
+    Private Sub SelectFirstTab(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         RunLayoutSteps(1)
     End Sub
 
-    Private Sub SelectSecondTab(sender As Object, e As EventArgs)
+    Private Sub SelectSecondTab(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         RunLayoutSteps(2)
     End Sub
 
-    Private Sub SelectThirdTab(sender As Object, e As EventArgs)
+    Private Sub SelectThirdTab(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         RunLayoutSteps(3)
     End Sub
 
-    Private Sub SaveSelectedRow(sender As Object, e As EventArgs)
+    Private Sub SaveSelectedRow(sender As Object, e As EventArgs) Handles txtStation.Leave
         ' CInt throws if the text is not numeric.
         ActiveTabIndex = CInt(txtStation.Text)
         RefreshChart(Nothing, Nothing)

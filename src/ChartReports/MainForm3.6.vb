@@ -4,20 +4,20 @@ Namespace PMT
     Partial Public Class MainForm3
         Inherits Form
 
-        Private Sub RefreshChart(sender As Object, e As EventArgs)
+        Private Sub RefreshChart(sender As Object, e As EventArgs) Handles ZwischenergebnisseLöschenToolStripMenuItem.Click
             Me.List1.Rows.Count = 0
             Me.FlexChart1.Series.Clear()
         End Sub
 
-        Private Sub ResetView(sender As Object, e As EventArgs)
+        Private Sub ResetView(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             Me.Close()
         End Sub
 
-        Private Sub SaveDataFile(sender As Object, e As EventArgs)
+        Private Sub SaveDataFile(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
             Dim Dlg As SaveFileDialog
             Dim s As String
 
-            Dlg = Me.SaveFileDialog
+            Dlg = Me.SaveFileDialog1
 
             Dlg.DefaultExt = "xml"
             Dlg.Filter = "XML-Dateien (*.xml)|*.xml"
@@ -37,12 +37,12 @@ Namespace PMT
 
         End Sub
 
-        Private Sub ÖffnenToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+        Private Sub ÖffnenToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
 
             Dim Dlg As OpenFileDialog
             Dim s As String
 
-            Dlg = Me.OpenFileDialog
+            Dlg = Me.OpenFileDialog1
             Dlg.DefaultExt = "xml"
             Dlg.Filter = "XML-Dateien (*.xml)|*.xml"
             Dlg.Title = Localization.SharedState.FileFilter
@@ -68,19 +68,19 @@ Namespace PMT
 
         End Sub
 
-        Private Sub UpdateControlStates(sender As Object, e As EventArgs)
+        Private Sub UpdateControlStates(sender As Object, e As EventArgs) Handles SpringereinsatzzeitenZeichnenToolStripMenuItem.Click
             ' The menu check is flipped, and _isDirty always ends up equal to the new Checked
             ' value.
-            If Me.JumperDeploymentTimesDrawMenuItem.Checked Then
+            If Me.SpringereinsatzzeitenZeichnenToolStripMenuItem.Checked Then
                 _isDirty = False
-                Me.JumperDeploymentTimesDrawMenuItem.Checked = False
+                Me.SpringereinsatzzeitenZeichnenToolStripMenuItem.Checked = False
             Else
                 _isDirty = True
-                Me.JumperDeploymentTimesDrawMenuItem.Checked = True
+                Me.SpringereinsatzzeitenZeichnenToolStripMenuItem.Checked = True
             End If
         End Sub
 
-        Private Sub RunSafely(sender As Object, e As EventArgs)
+        Private Sub RunSafely(sender As Object, e As EventArgs) Handles Me.Shown
             ' Any exception from Select is swallowed, so this handler never throws.
             Try
                 Me.lblAnzahlWerkstuecke.Select()
@@ -88,28 +88,28 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub ShowHelp(sender As Object, e As System.ComponentModel.CancelEventArgs)
+        Private Sub ShowHelp(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "IMAGES_Administration/OptionIMAGESAdministration.htm")
         End Sub
 
-        Private Sub RefreshButtonStates(sender As Object, e As EventArgs)
+        Private Sub RefreshButtonStates(sender As Object, e As EventArgs) Handles VAMHeuristikToolStripMenuItem.Click
             ' This works like the toggle above: _hasPendingChanges always equals the new Checked
             ' value.
-            If Me.VamHeuristicMenuItem.Checked Then
+            If Me.VAMHeuristikToolStripMenuItem.Checked Then
                 _hasPendingChanges = False
-                Me.VamHeuristicMenuItem.Checked = False
+                Me.VAMHeuristikToolStripMenuItem.Checked = False
             Else
                 _hasPendingChanges = True
-                Me.VamHeuristicMenuItem.Checked = True
+                Me.VAMHeuristikToolStripMenuItem.Checked = True
             End If
         End Sub
 
-        Private Sub ReloadChart(sender As Object, e As EventArgs)
+        Private Sub ReloadChart(sender As Object, e As EventArgs) Handles GAMSDateiErzeugenToolStripMenuItem.Click
             RefreshChart(Nothing, Nothing)
             WriteReport("")
         End Sub
 
-        Private Sub ImportGamsResults(sender As Object, e As EventArgs)
+        Private Sub ImportGamsResults(sender As Object, e As EventArgs) Handles GAMSResultEinlesenToolStripMenuItem2.Click
 
             GAMSErgebnisEinlesen()
 
@@ -128,7 +128,7 @@ Namespace PMT
             Dim lastPosition As Integer
             Dim objectiveValue As Object
 
-            Dlg = Me.OpenFileDialog
+            Dlg = Me.OpenFileDialog1
             Dlg.DefaultExt = ""
             Dlg.Filter = ""
             Dlg.Title = ""

@@ -67,7 +67,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetMmsView(ByVal forms As Object) As Object
-        Return forms.MainForm3
+        Return DirectCast(forms, My.MyProject.MyForms).MainForm3
     End Function
 
     Friend Function GetCwvrp(ByVal forms As Object) As Object

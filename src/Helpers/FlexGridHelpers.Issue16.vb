@@ -183,19 +183,13 @@ Partial Module FlexGridHelpers
         Help.ShowHelp(DirectCast(parent, Control), DirectCast(url, String), navigator, parameter)
     End Sub
 
-    ''' <summary>
-    ''' A count typed below the least allowed is set back to that least, and a message says so.
-    ''' </summary>
+    ' Too small / too large a count: pomall's messages set the box back to the limit.
     Friend Sub WarnBelowMinimum(box As Object, minimum As Integer, caption As Object)
-        Dim tb As TextBox = DirectCast(box, TextBox)
-        tb.Text = CStr(minimum)
-        MsgBox(CStr(caption) & " >= " & CStr(minimum), MsgBoxStyle.Exclamation, tb.FindForm().Text)
+        PMT.pomall.MinMeld(box, minimum, caption)
     End Sub
 
     Friend Sub WarnAboveMaximum(box As Object, maximum As Integer, caption As Object)
-        Dim tb As TextBox = DirectCast(box, TextBox)
-        tb.Text = CStr(maximum)
-        MsgBox(CStr(caption) & " <= " & CStr(maximum), MsgBoxStyle.Exclamation, tb.FindForm().Text)
+        PMT.pomall.MaxMeld(box, maximum, caption)
     End Sub
 
     Friend Sub LateSetComplexValue(instance As Object, type As Type, memberName As Object, arguments As Object, argumentNames As Object, typeArguments As Object, optimisticSet As Boolean, rValueBase As Boolean)
@@ -219,12 +213,9 @@ Partial Module FlexGridHelpers
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
 
-    ''' <summary>
-    ''' A form's start-up translation of its texts (TranslateClass.TranslateWinForm in other
-    ''' screens). That class and its texts are not in the tree, so the form keeps the texts the
-    ''' string pool's stand-in gave it.
-    ''' </summary>
+    ' A form's first step on load: it takes its place on the screen (pomall.Zentrier).
     Friend Sub RunHelperInit(form As Object)
+        PMT.pomall.Zentrier(form)
     End Sub
     Friend Function ConvertToText(ByVal value As Object) As Object
         Return CStr(value)
@@ -518,6 +509,276 @@ Partial Module FlexGridHelpers
     Friend Sub EndFlowUpdate(flow As Object)
         DirectCast(flow, Control).ResumeLayout()
         DirectCast(flow, Control).Refresh()
+    End Sub
+    Friend Sub BeginInitObject(a As Object)
+        DirectCast(a, System.ComponentModel.ISupportInitialize).BeginInit()
+    End Sub
+
+    Friend Sub DisposeComponent(target As Object)
+        DirectCast(target, IDisposable).Dispose()
+    End Sub
+
+    Friend Function GetAnimationLoad(target As Object) As Object
+        Return DirectCast(target, C1.Win.Chart.FlexChart).AnimationLoad
+    End Function
+
+    Friend Function GetAnimationUpdate(target As Object) As Object
+        Return DirectCast(target, C1.Win.Chart.FlexChart).AnimationUpdate
+    End Function
+
+    Friend Function GetListCount(target As System.Collections.ICollection) As Integer
+        Return target.Count
+    End Function
+
+    Friend Sub SetAnimationDirection(target As Object, value As C1.Chart.AnimationDirection)
+        DirectCast(target, C1.Chart.AnimationLoadOptions).Direction = value
+    End Sub
+
+    Friend Sub SetAnimationSettings(target As Object, value As C1.Chart.AnimationSettings)
+        DirectCast(target, C1.Win.Chart.FlexChart).AnimationSettings = value
+    End Sub
+
+    Friend Sub SetDock(target As Object, value As DockStyle)
+        DirectCast(target, Control).Dock = value
+    End Sub
+
+    Friend Sub SetGridDefinition(a As Object, b As Object)
+        DirectCast(a, C1.Win.C1Sizer.C1Sizer).GridDefinition = DirectCast(b, String)
+    End Sub
+
+    Friend Sub SetLocation(target As Object, value As Point)
+        DirectCast(target, Control).Location = value
+    End Sub
+
+    Friend Sub SetMenuItemCheckState(target As Object, value As CheckState)
+        DirectCast(target, ToolStripMenuItem).CheckState = value
+    End Sub
+
+    Friend Sub SetName(target As Object, value As Object)
+        DirectCast(target, Control).Name = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
+        DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
+    End Sub
+
+    Friend Sub SetSize(target As Object, value As Size)
+        DirectCast(target, Control).Size = value
+    End Sub
+
+    Friend Sub SetTabIndex(target As Object, value As Integer)
+        DirectCast(target, Control).TabIndex = value
+    End Sub
+
+    Friend Sub AddControlAt(controls As Object, control As Object, column As Integer, row As Integer)
+        DirectCast(controls, TableLayoutControlCollection).Add(DirectCast(control, Control), column, row)
+    End Sub
+
+    Friend Sub AutoSizeColumn(grid As Object, col As Integer)
+        DirectCast(grid, C1FlexGridBase).AutoSizeCol(col)
+    End Sub
+
+    Friend Sub CallLateBound(instance As Object, type As Type, memberName As Object, arguments As Object, argumentNames As Object, typeArguments As Object, copyBack As Object, ignoreReturn As Boolean)
+        NewLateBinding.LateCall(instance, type, CStr(memberName), DirectCast(arguments, Object()), DirectCast(argumentNames, String()), DirectCast(typeArguments, Type()), DirectCast(copyBack, Boolean()), ignoreReturn)
+    End Sub
+
+    Friend Function GetLateBound(instance As Object, type As Type, memberName As Object, arguments As Object, argumentNames As Object, typeArguments As Object, copyBack As Object) As Object
+        Return NewLateBinding.LateGet(instance, type, CStr(memberName), DirectCast(arguments, Object()), DirectCast(argumentNames, String()), DirectCast(typeArguments, Type()), DirectCast(copyBack, Boolean()))
+    End Function
+
+    Friend Sub SetLateBound(instance As Object, type As Type, memberName As Object, arguments As Object, argumentNames As Object, typeArguments As Object)
+        NewLateBinding.LateSet(instance, type, CStr(memberName), DirectCast(arguments, Object()), DirectCast(argumentNames, String()), DirectCast(typeArguments, Type()))
+    End Sub
+
+    Friend Sub SetLateBoundComplex(instance As Object, type As Type, memberName As Object, arguments As Object, argumentNames As Object, typeArguments As Object, optimisticSet As Boolean, rValueBase As Boolean)
+        NewLateBinding.LateSetComplex(instance, type, CStr(memberName), DirectCast(arguments, Object()), DirectCast(argumentNames, String()), DirectCast(typeArguments, Type()), optimisticSet, rValueBase)
+    End Sub
+
+    Friend Sub ClearDictionary(dictionary As Object)
+        DirectCast(dictionary, System.Collections.IDictionary).Clear()
+    End Sub
+
+    Friend Function GetDictionaryCount(dictionary As Object) As Integer
+        Return DirectCast(dictionary, System.Collections.ICollection).Count
+    End Function
+
+    Friend Sub CloseTextWriter(writer As Object)
+        DirectCast(writer, System.IO.TextWriter).Close()
+    End Sub
+
+    Friend Function ConcatThreeTexts(first As Object, second As Object, third As Object) As Object
+        Return CStr(first) & CStr(second) & CStr(third)
+    End Function
+
+    Friend Function ConcatFourTexts(first As Object, second As Object, third As Object, fourth As Object) As Object
+        Return CStr(first) & CStr(second) & CStr(third) & CStr(fourth)
+    End Function
+
+    Friend Function ConcatTextArray(parts As Object) As String
+        Return String.Concat(DirectCast(parts, String()))
+    End Function
+
+    Friend Sub EndInitComponent(component As Object)
+        DirectCast(component, System.ComponentModel.ISupportInitialize).EndInit()
+    End Sub
+
+    ' A text cut or padded to the given width.
+    Friend Function FitText(text As Object, width As Integer) As String
+        Return Left(CStr(text) & Space(width), width)
+    End Function
+
+    Friend Function LeftPadText(text As Object, width As Integer) As String
+        Return CStr(text).PadLeft(width)
+    End Function
+
+    Friend Function PadTextLeft(text As Object, width As Integer) As String
+        Return CStr(text).PadLeft(width)
+    End Function
+
+    Friend Function RightAlignText(text As Object, width As Integer) As String
+        Return CStr(text).PadLeft(width)
+    End Function
+
+    Friend Function RightPadText(text As Object, width As Integer) As String
+        Return CStr(text).PadRight(width)
+    End Function
+
+    Friend Sub ForwardToExternalHandler(form As Object)
+        PMT.pomall.Zentrier(form)
+    End Sub
+
+    Friend Function GetColumnItem(cols As Object, index As Integer) As Column
+        Return DirectCast(cols, ColumnCollection)(index)
+    End Function
+
+    Friend Function GetColumnsCount(cols As Object) As Integer
+        Return DirectCast(cols, ColumnCollection).Count
+    End Function
+
+    Friend Sub SetColumnsCount(cols As Object, value As Integer)
+        DirectCast(cols, ColumnCollection).Count = value
+    End Sub
+
+    Friend Function GetRowsCount(rows As Object) As Integer
+        Return DirectCast(rows, RowCollection).Count
+    End Function
+
+    Friend Sub SetRowsCount(rows As Object, value As Integer)
+        DirectCast(rows, RowCollection).Count = value
+    End Sub
+
+    Friend Function GetRangeOfCells(grid As Object, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(row1, col1, row2, col2)
+    End Function
+
+    Friend Function GetDirectoryOfPath(path As Object) As String
+        Return System.IO.Path.GetDirectoryName(CStr(path))
+    End Function
+
+    Friend Function GetFileStemName(path As Object) As String
+        Return System.IO.Path.GetFileNameWithoutExtension(CStr(path))
+    End Function
+
+    Friend Function GetTextLength(text As Object) As Integer
+        Return Len(CStr(text))
+    End Function
+
+    Friend Function GetSelectionStyle(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).SelectionStyle
+    End Function
+
+    Friend Function GetToolTip(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).ToolTip
+    End Function
+
+    Friend Sub SetSelectedSeries(chart As Object, series As Object)
+        DirectCast(chart, C1.Win.Chart.FlexChart).SelectedSeries = DirectCast(series, C1.Win.Chart.Series)
+    End Sub
+
+    Friend Sub SetPlotMargin(chart As Object, value As Padding)
+        DirectCast(chart, C1.Win.Chart.FlexChart).PlotMargin = value
+    End Sub
+
+    ' Too small / too large a count (MainForm3, DiagramForm): pomall's messages.
+    Friend Sub SetIndexedItem(box As Object, minimum As Integer, caption As Object)
+        PMT.pomall.MinMeld(box, minimum, caption)
+    End Sub
+
+    Friend Sub InvokeIndexedItem(box As Object, maximum As Integer, caption As Object)
+        PMT.pomall.MaxMeld(box, maximum, caption)
+    End Sub
+
+    ' The grid jobs of MainForm3's context menu.
+    Friend Sub InvokeLateBoundCall(grid As Object, title As Object)
+        PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub InvokeLateBoundPair(grid As Object, workbook As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
+
+    Friend Sub InvokeLateBoundRange(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub SetLateBoundRange(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    Friend Sub RunSharedInitializer()
+        PMT.pomall.UpdateClsMenuRendererColors()
+    End Sub
+
+    Friend Sub InvokeSharedHandler(chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub ResumeLayoutWithFlag(control As Object, performLayout As Boolean)
+        DirectCast(control, Control).ResumeLayout(performLayout)
+    End Sub
+
+    Friend Sub RunControlLayout(control As Object)
+        DirectCast(control, Control).PerformLayout()
+    End Sub
+
+    Friend Sub SuspendTabLayout(control As Object)
+        DirectCast(control, Control).SuspendLayout()
+    End Sub
+
+    Friend Sub SetAnchor(control As Object, value As AnchorStyles)
+        DirectCast(control, Control).Anchor = value
+    End Sub
+
+    Friend Sub SetImeMode(control As Object, value As ImeMode)
+        DirectCast(control, Control).ImeMode = value
+    End Sub
+
+    Friend Sub SetPadding(control As Object, value As Padding)
+        DirectCast(control, Control).Padding = value
+    End Sub
+
+    Friend Sub SetTabStop(control As Object, value As Boolean)
+        DirectCast(control, Control).TabStop = value
+    End Sub
+
+    Friend Sub SetSelectedTabIndex(tabs As Object, value As Integer)
+        DirectCast(tabs, TabControl).SelectedIndex = value
+    End Sub
+
+    Friend Sub SetTabPageIndex(page As Object, value As Integer)
+        DirectCast(page, Control).TabIndex = value
+    End Sub
+
+    Friend Sub SetCheckFileExists(dialog As Object, value As Boolean)
+        DirectCast(dialog, FileDialog).CheckFileExists = value
+    End Sub
+
+    Friend Sub SetDialogDefaultExtension(dialog As Object, value As Object)
+        DirectCast(dialog, FileDialog).DefaultExt = CStr(value)
+    End Sub
+
+    Friend Sub ShowMessage(text As Object, style As MsgBoxStyle, title As Object)
+        MsgBox(text, style, title)
     End Sub
 End Module
 End Namespace

@@ -63,5 +63,13 @@ Partial Module SharedState
     Public SvgText As String = "[SvgText]"
     Public TotalLabel As String = "[TotalLabel]"
     Public ChartCaption As String = "[ChartCaption]"
+    Public AmplLocalFileCreateText As String = "[AmplLocalFileCreateText]"
+    Public DetailPrefix As String = "[DetailPrefix]"
+    Public GamsFileCreateText As String = "[GamsFileCreateText]"
+    Public GamsResultImportText As String = "[GamsResultImportText]"
+    Public IdleText As String = "[IdleText]"
+    Public OrderPrefix As String = "[OrderPrefix]"
+    Public PythonModelText As String = "[PythonModelText]"
+    Public SummaryHeader As String = "[SummaryHeader]"
 End Module
 End Namespace

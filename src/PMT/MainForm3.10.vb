@@ -48,7 +48,7 @@ Partial Public Class MainForm3
             ' Numbers use the format from resource 5492 and FlexGridHelpers.Culture, so the text
             ' does not depend on the machine's regional settings.
             ScriptZeile = _scaleFactor.ToString(CStr(GetResourceText(5492)), Global.Helpers.FlexGridHelpers.Culture)
-            TextPython = ReplaceText(ScriptZeile, GetResourceText(5734), GetResourceText(7844))
+            TextPython = ReplaceText(ScriptZeile, GetResourceText(5734), GetResourceText(7844), 1, -1, CompareMethod.Binary)
             ScriptZeile = ConcatStrings(GetResourceText(106982), TextPython)
             WriteTextLine(NeuerWriter, ScriptZeile)
             WriteTextLine(NeuerWriter, GetResourceText(106996))
@@ -87,9 +87,9 @@ Partial Public Class MainForm3
                     ' columns line up from row to row.
                     TextPython = RightPadText(_cellValues(i, a).ToString(CStr(GetResourceText(5492)), Global.Helpers.FlexGridHelpers.Culture), 10)
                     If i < _columnCount2 Then
-                        TextPython = ConcatStrings(ReplaceText(TextPython, GetResourceText(5734), GetResourceText(7844)), GetResourceText(5734))
+                        TextPython = ConcatStrings(ReplaceText(TextPython, GetResourceText(5734), GetResourceText(7844), 1, -1, CompareMethod.Binary), GetResourceText(5734))
                     Else
-                        TextPython = ReplaceText(TextPython, GetResourceText(5734), GetResourceText(7844))
+                        TextPython = ReplaceText(TextPython, GetResourceText(5734), GetResourceText(7844), 1, -1, CompareMethod.Binary)
                     End If
                     ScriptZeile = ConcatStrings(ScriptZeile, TextPython)
                 Next i

@@ -71,8 +71,8 @@ Partial Public Class MainForm3
 
     Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        DisposeComponent()
-        CloseForm()
+        DisposeComponent(_components)
+        CloseForm(Me)
 
     End Sub
 

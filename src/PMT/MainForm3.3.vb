@@ -11,16 +11,16 @@ Namespace PMT
         Private ActiveTabIndex As Integer
 
         ''' <summary>
-        ''' Sets up the form: sizes glsysGrid from the counts in nauf and nmasch, styles both grids,
+        ''' Sets up the form: sizes glsys from the counts in nauf and nmasch, styles both grids,
         ''' scales fonts and finally attaches the key filter for grid edits.
         ''' </summary>
-        Private Sub ApplyGridStyling(sender As Object, e As EventArgs)
+        Private Sub ApplyGridStyling(sender As Object, e As EventArgs) Handles Me.Load
             Dim i As Integer
             Dim headerRange As CellRange
 
             ForwardToExternalHandler(Me)
 
-            Geometry.UiDefaults.ViewTitle = ""
+            Geometry.UiDefaults.CurrentTitle = ""
             If Geometry.UiDefaults.StartMaximized Then
                 WindowState = FormWindowState.Maximized
             End If
@@ -37,16 +37,16 @@ Namespace PMT
             _rowCount = CInt(nauf.Text)
             _columnCount2 = CInt(nmasch.Text)
 
-            glsysGrid(0, 0) = ""
-            glsysGrid(0, _rowCount + 1) = ""
+            glsys(0, 0) = ""
+            glsys(0, _rowCount + 1) = ""
 
             For i = 1 To _columnCount2
-                glsysGrid(i, 0) = "" & Format(i, "")
+                glsys(i, 0) = "" & Format(i, "")
             Next
-            glsysGrid(_columnCount2 + 1, 0) = ""
+            glsys(_columnCount2 + 1, 0) = ""
 
             For i = 1 To _rowCount
-                glsysGrid(0, i) = i.ToString()
+                glsys(0, i) = i.ToString()
             Next
 
             Button1.Text = ""
@@ -54,9 +54,9 @@ Namespace PMT
 
             ' The sizer row is made tall enough for every grid row at header height (20 pixels
             ' times 5 rows gives 100), since the grid shows no scroll bars.
-            C1Sizer1.Grid.Rows(1).Size = glsysGrid.Rows(0).HeightDisplay * (_columnCount2 + 2)
+            C1Sizer1.Grid.Rows(1).Size = glsys.Rows(0).HeightDisplay * (_columnCount2 + 2)
 
-            With glsysGrid
+            With glsys
                 .Cols.Fixed = 0
                 ' The nmasch count runs down the rows and the nauf count across the columns, each
                 ' with one extra line at both ends; nauf 5 and nmasch 3 give 7 columns and 5 rows.
@@ -126,7 +126,7 @@ Namespace PMT
                     .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
                     .AutoSize = True
                 End With
-                With MainTabControl
+                With TabControl1
                     .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
                 End With
 
@@ -143,7 +143,7 @@ Namespace PMT
                     End If
                 Next
 
-                With glsysGrid
+                With glsys
                     .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
                 End With
                 With List1
@@ -160,7 +160,7 @@ Namespace PMT
             AutoSizeColumns(Nothing, Nothing)
             ' The handler is added on every run of this method, so a second call would filter each
             ' key twice.
-            AddHandler glsysGrid.KeyPressEdit, AddressOf NumeinFG
+            AddHandler glsys.KeyPressEdit, AddressOf NumeinFG
         End Sub
 
         ''' <summary>
@@ -169,7 +169,7 @@ Namespace PMT
         ''' </summary>
         Public Sub NumeinFG(ByVal sender As Object, ByVal e As KeyPressEditEventArgs)
             ' Clears the last hint so it goes away once a valid key is typed.
-            ucbPanel.SetError(glsysGrid.Editor, "")
+            ErrorProvider1.SetError(glsys.Editor, "")
 
             ' Column 0 holds the row numbers and is not filtered.
             If e.Col = 0 Then
@@ -178,11 +178,11 @@ Namespace PMT
 
             ' The separator is refused when the editor text already contains one, so "1.5" cannot
             ' take a second one.
-            If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Geometry.UiDefaults.DefaultValue And glsysGrid.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1) Then
+            If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Geometry.UiDefaults.DefaultValue And glsys.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1) Then
                 Exit Sub
             End If
 
-            ucbPanel.SetError(glsysGrid.Editor, Localization.SharedState.OkOnly2)
+            ErrorProvider1.SetError(glsys.Editor, Localization.SharedState.OkOnly2)
             e.Handled = True
         End Sub
     End Class

@@ -5,7 +5,7 @@ Namespace PMT
     Partial Public Class MainForm3
         Inherits Form
 
-        Private Sub RunChartReport(sender As Object, e As EventArgs)
+        Private Sub RunChartReport(sender As Object, e As EventArgs) Handles Button1.Click
             Dim index, row, position, col As Integer
             ' Sized for at most 19 sequence slots, since row + 1 reaches _rowCount + 1, and at
             ' most 10 columns.
@@ -53,10 +53,10 @@ Namespace PMT
                 List1.Rows.Count = 0
                 Nauf.Enabled = True
                 Nmasch.Enabled = True
-                GlsysGrid.Clear(ClearFlags.Style)
+                glsys.Clear(ClearFlags.Style)
                 AutoSizeColumns(Nothing, Nothing)
 
-                gridSys = GlsysGrid
+                gridSys = glsys
                 gridSys.Cols(0).TextAlign = TextAlignEnum.CenterCenter
                 gridSys.Cols(0).TextAlignFixed = TextAlignEnum.CenterCenter
                 For index = 1 To gridSys.Cols.Count - 1
@@ -75,20 +75,20 @@ Namespace PMT
                 gridList = Nothing
 
                 _stepCount = 0
-                GlsysGrid(0, 0) = GetResourceText(98486)
+                glsys(0, 0) = GetResourceText(98486)
                 For index = 1 To _columnCount2
-                    GlsysGrid(index, 0) = CStr(GetResourceText(98558)) & Format(index, "")
+                    glsys(index, 0) = CStr(GetResourceText(98558)) & Format(index, "")
                 Next
                 ' Header for the entries that hold each row's sequence slot.
-                GlsysGrid(_columnCount2 + 1, 0) = GetResourceText(98580)
+                glsys(_columnCount2 + 1, 0) = GetResourceText(98580)
                 For index = 1 To _rowCount
-                    GlsysGrid(0, index) = index.ToString()
+                    glsys(0, index) = index.ToString()
                 Next
                 For index = 1 To _columnCount2
                     For row = 1 To _rowCount
-                        _cellValues(index, row) = CSng(GlsysGrid(index, row))
+                        _cellValues(index, row) = CSng(glsys(index, row))
                     Next
-                    ValueList(index) = CSng(GlsysGrid(index, _rowCount + 1))
+                    ValueList(index) = CSng(glsys(index, _rowCount + 1))
                 Next
 
                 ' Forces InitializeGrid on the next call.
@@ -106,8 +106,8 @@ Namespace PMT
                     For row = 1 To _rowCount
                         ' An empty or non-numeric work time counts as zero.
                         Try
-                            If GlsysGrid(index, row) <> "" Then
-                                _cellValues(index, row) = CSng(GlsysGrid(index, row))
+                            If glsys(index, row) <> "" Then
+                                _cellValues(index, row) = CSng(glsys(index, row))
                             Else
                                 _cellValues(index, row) = 0
                             End If
@@ -116,7 +116,7 @@ Namespace PMT
                         End Try
                     Next
                     ' Entry _rowCount + 1 holds the limit for this column.
-                    ValueList(index) = CSng(GlsysGrid(index, _rowCount + 1))
+                    ValueList(index) = CSng(glsys(index, _rowCount + 1))
                 Next
 
                 For index = 1 To _columnCount2
@@ -131,7 +131,7 @@ Namespace PMT
                 ' check below then stops the run.
                 assigned = New Integer(20) {}
                 For index = 1 To _rowCount
-                    position = CInt(GlsysGrid(_columnCount2 + 1, index))
+                    position = CInt(glsys(_columnCount2 + 1, index))
                     _columnIndices(position) = index
                     assigned(position) = 1
                 Next

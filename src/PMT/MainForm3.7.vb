@@ -24,22 +24,22 @@ Partial Public Class MainForm3
         For i = 1 To _columnCount2
             For j = 1 To _rowCount
                 ' Blank cells count as 0.
-                If GlsysGrid(i, j) = Nothing Then
+                If glsys(i, j) = Nothing Then
                     _cellValues(i, j) = 0
                 Else
-                    _cellValues(i, j) = CSng(GlsysGrid(i, j))
+                    _cellValues(i, j) = CSng(glsys(i, j))
                 End If
             Next
         Next
 
         For i = 1 To _columnCount2
-            ValueList(i) = CSng(GlsysGrid(i, _rowCount + 1))
+            ValueList(i) = CSng(glsys(i, _rowCount + 1))
         Next
 
         ' The order column after the last machine is read only when changes are pending.
         If _hasPendingChanges Then
             For i = 1 To _rowCount
-                _columnIndices(i) = CInt(GlsysGrid(_columnCount2 + 1, i))
+                _columnIndices(i) = CInt(glsys(_columnCount2 + 1, i))
             Next
         End If
 
@@ -65,14 +65,14 @@ Partial Public Class MainForm3
     Public Sub gantt()
     End Sub
 
-    Private Sub AutoSizeColumns(a As Object, b As System.EventArgs)
+    Private Sub AutoSizeColumns(a As Object, b As System.EventArgs) Handles Me.Resize
         Dim kspalte As Integer
         Dim spAnzahl As Integer
 
         Try
             ' The sizer row is made tall enough for the machine rows plus two more. For example, 5
             ' machines at 20 px gives 140 px.
-            C1Sizer1.Grid.Rows(1).Size = GlsysGrid.Rows(0).HeightDisplay * (_columnCount2 + 2)
+            C1Sizer1.Grid.Rows(1).Size = glsys.Rows(0).HeightDisplay * (_columnCount2 + 2)
         Catch ex As Exception
         End Try
 
@@ -83,7 +83,7 @@ Partial Public Class MainForm3
         End If
         spAnzahl = Math.Min(_rowCount + 1, 20)
 
-        With GlsysGrid
+        With glsys
             .Cols(0).Width = 150
             For kspalte = 1 To .Cols.Count - 1
                 ' Width is shared by row count plus one, capped at 20 slots, not by the column
@@ -103,7 +103,7 @@ Partial Public Class MainForm3
         End With
     End Sub
 
-    Private Sub SetupForm(a As Object, b As System.EventArgs)
+    Private Sub SetupForm(a As Object, b As System.EventArgs) Handles NAUF.Leave
         _rowCount = CInt(Nauf.Text)
         ' Only 1 to 20 orders are accepted. Out-of-range input returns before any rebuild.
         If _rowCount <= 0 Then
@@ -130,22 +130,22 @@ Partial Public Class MainForm3
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub ApplyGridSettings(a As Object, b As System.EventArgs)
+    Private Sub ApplyGridSettings(a As Object, b As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         InvokeLateBoundPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceText(2540))
     End Sub
 
-    Private Sub ResetGridSettings(a As Object, b As System.EventArgs)
+    Private Sub ResetGridSettings(a As Object, b As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         InvokeLateBoundCall(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceText(2540))
     End Sub
 
-    Private Sub RefreshGridLayout(a As Object, b As System.EventArgs)
+    Private Sub RefreshGridLayout(a As Object, b As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
 
         ' If the clicked grid matches neither name, rows and cols stay 0.
         If ContextMenuStrip1.SourceControl.Name = GetResourceText(1318) Then
-            rows = GlsysGrid.Rows.Count
-            cols = GlsysGrid.Cols.Count
+            rows = glsys.Rows.Count
+            cols = glsys.Cols.Count
         End If
         If ContextMenuStrip1.SourceControl.Name = GetResourceText(32502) Then
             rows = List1.Rows.Count
@@ -154,13 +154,13 @@ Partial Public Class MainForm3
         SetLateBoundRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub RefreshGridSizes(a As Object, b As System.EventArgs)
+    Private Sub RefreshGridSizes(a As Object, b As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
 
         If ContextMenuStrip1.SourceControl.Name = GetResourceText(1318) Then
-            rows = GlsysGrid.Rows.Count
-            cols = GlsysGrid.Cols.Count
+            rows = glsys.Rows.Count
+            cols = glsys.Cols.Count
         End If
         If ContextMenuStrip1.SourceControl.Name = GetResourceText(32502) Then
             rows = List1.Rows.Count

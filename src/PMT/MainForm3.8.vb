@@ -101,7 +101,7 @@ Namespace PMT
                     valueText = FitText(ValueList(index).ToString(GetResourceText(5492), Global.Helpers.FlexGridHelpers.Culture), 10)
                     ' The cell values below get the same text replacement, so both sections stay
                     ' consistent.
-                    valueText = ReplaceText(valueText, GetResourceText(5734), GetResourceText(7844))
+                    valueText = ReplaceText(valueText, GetResourceText(5734), GetResourceText(7844), 1, -1, CompareMethod.Binary)
                     line = ConcatStrings(line, valueText)
                     WriteTextLine(writer, line)
                 Next
@@ -135,7 +135,7 @@ Namespace PMT
                         ' _cellValues is indexed column first, then row. Swapping the indexes
                         ' would transpose the table.
                         cellText = _cellValues(column, index).ToString(GetResourceText(5492), Global.Helpers.FlexGridHelpers.Culture)
-                        cellText = ReplaceText(cellText, GetResourceText(5734), GetResourceText(7844))
+                        cellText = ReplaceText(cellText, GetResourceText(5734), GetResourceText(7844), 1, -1, CompareMethod.Binary)
                         cellText = PadTextLeft(cellText, 8)
                         line = ConcatStrings(line, cellText)
                     Next

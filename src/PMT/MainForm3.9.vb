@@ -9,7 +9,7 @@ Namespace PMT
 Partial Public Class MainForm3
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnExportButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnExportButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles AMPLDateilokalErzeugenToolStripMenuItem.Click
         AMPLDatdateischreiben()
     End Sub
 
@@ -167,7 +167,7 @@ Partial Public Class MainForm3
     End Sub
 
 
-    Private Sub OnRunModelButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnRunModelButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles PythonModellToolStripMenuItem.Click
 
         Try
             ' An exception from either call ends the action with no message. If the chart refresh

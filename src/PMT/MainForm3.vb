@@ -526,7 +526,7 @@ Partial Public Class MainForm3
         SetToolStripItemSize(GetGamsResultImportMenuItem(Me), New System.Drawing.Size(158, 22))
         SetToolStripItemText(GetGamsResultImportMenuItem(Me), GetResourceText(98290))
         '
-        'PythonSeparator
+        'PythonToolStripSeparator
         '
         SetToolStripItemName(GetPythonSeparator(Me), GetResourceText(4130))
         SetToolStripItemSize(GetPythonSeparator(Me), New System.Drawing.Size(155, 6))

@@ -286,4 +286,40 @@ Public Class Issue16Tests
             f.Close()
         End Try
     End Sub
+    Private Shared Function OpenIslands() As PMT.MainForm3
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MainForm3 = DirectCast(Helpers.FlexGridHelpers.GetMmsView(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm3)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub ProductionIslandsOpenOnTheirFirstExample()
+        Dim f = OpenIslands()
+        Try
+            ' Example 1: four orders on two machines, processed in the order 3, 1, 2, 4.
+            Assert.Equal({"1", "2", "3", "4"}, Enumerable.Range(1, 4).Select(Function(c) CStr(f.glsys(0, c))).ToArray())
+            Assert.Equal({"3", "1", "2", "4"}, Enumerable.Range(1, 4).Select(Function(c) CStr(f.glsys(3, c))).ToArray())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProductionIslandsTakeAtMostTwentyOrders()
+        Dim f = OpenIslands()
+        Try
+            f.NAUF.Text = "25"
+            Using closer As New MessageBoxCloser()
+                ' Leaving the order-count box checks it (its Leave handler).
+                f.GetType().GetMethod("SetupForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.NAUF, EventArgs.Empty})
+                Application.DoEvents()
+                Assert.Single(closer.Texts)
+            End Using
+            Assert.Equal("20", f.NAUF.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
