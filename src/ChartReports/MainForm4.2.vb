@@ -64,10 +64,10 @@ Partial Public Class MainForm4
             Categories(2) = 1
             Categories(3) = 1
             Categories(4) = 1
-            UiDefaults.ShowFlags(1) = 0
-            UiDefaults.ShowFlags(2) = 0
-            UiDefaults.ShowFlags(3) = 1
-            UiDefaults.ShowFlags(4) = 1
+            UiDefaults.Kinds(1) = 0
+            UiDefaults.Kinds(2) = 0
+            UiDefaults.Kinds(3) = 1
+            UiDefaults.Kinds(4) = 1
             _flags(1) = 1
             _flags(2) = 1
             ' Mode 0 lays out and draws here with the 2 × 2 data. The common tail resizes the
@@ -278,15 +278,15 @@ Partial Public Class MainForm4
             UiDefaults.ChildCounts(9) = 0
             ' Row nodes get 0 and column nodes get 1, the same split in every mode that sets these
             ' flags.
-            UiDefaults.ShowFlags(1) = 0
-            UiDefaults.ShowFlags(2) = 0
-            UiDefaults.ShowFlags(3) = 0
-            UiDefaults.ShowFlags(4) = 0
-            UiDefaults.ShowFlags(5) = 1
-            UiDefaults.ShowFlags(6) = 1
-            UiDefaults.ShowFlags(7) = 1
-            UiDefaults.ShowFlags(8) = 1
-            UiDefaults.ShowFlags(9) = 1
+            UiDefaults.Kinds(1) = 0
+            UiDefaults.Kinds(2) = 0
+            UiDefaults.Kinds(3) = 0
+            UiDefaults.Kinds(4) = 0
+            UiDefaults.Kinds(5) = 1
+            UiDefaults.Kinds(6) = 1
+            UiDefaults.Kinds(7) = 1
+            UiDefaults.Kinds(8) = 1
+            UiDefaults.Kinds(9) = 1
             _flags(1) = 1
             _flags(2) = 1
             _flags(3) = 1
@@ -560,18 +560,18 @@ Partial Public Class MainForm4
             UiDefaults.ChildCounts(10) = 0
             UiDefaults.ChildCounts(11) = 0
             UiDefaults.ChildCounts(12) = 0
-            UiDefaults.ShowFlags(1) = 0
-            UiDefaults.ShowFlags(2) = 0
-            UiDefaults.ShowFlags(3) = 0
-            UiDefaults.ShowFlags(4) = 0
-            UiDefaults.ShowFlags(5) = 0
-            UiDefaults.ShowFlags(6) = 0
-            UiDefaults.ShowFlags(7) = 1
-            UiDefaults.ShowFlags(8) = 1
-            UiDefaults.ShowFlags(9) = 1
-            UiDefaults.ShowFlags(10) = 1
-            UiDefaults.ShowFlags(11) = 1
-            UiDefaults.ShowFlags(12) = 1
+            UiDefaults.Kinds(1) = 0
+            UiDefaults.Kinds(2) = 0
+            UiDefaults.Kinds(3) = 0
+            UiDefaults.Kinds(4) = 0
+            UiDefaults.Kinds(5) = 0
+            UiDefaults.Kinds(6) = 0
+            UiDefaults.Kinds(7) = 1
+            UiDefaults.Kinds(8) = 1
+            UiDefaults.Kinds(9) = 1
+            UiDefaults.Kinds(10) = 1
+            UiDefaults.Kinds(11) = 1
+            UiDefaults.Kinds(12) = 1
         End If
 
         If mode = 3 Then
@@ -691,13 +691,13 @@ Partial Public Class MainForm4
             UiDefaults.ChildCounts(5) = 0
             UiDefaults.ChildCounts(6) = 0
             UiDefaults.ChildCounts(7) = 0
-            UiDefaults.ShowFlags(1) = 0
-            UiDefaults.ShowFlags(2) = 0
-            UiDefaults.ShowFlags(3) = 0
-            UiDefaults.ShowFlags(4) = 1
-            UiDefaults.ShowFlags(5) = 1
-            UiDefaults.ShowFlags(6) = 1
-            UiDefaults.ShowFlags(7) = 1
+            UiDefaults.Kinds(1) = 0
+            UiDefaults.Kinds(2) = 0
+            UiDefaults.Kinds(3) = 0
+            UiDefaults.Kinds(4) = 1
+            UiDefaults.Kinds(5) = 1
+            UiDefaults.Kinds(6) = 1
+            UiDefaults.Kinds(7) = 1
             For _columnIndex2 = 1 To _rowCount
                 UiDefaults.LabelTexts(_columnIndex2) = ConcatStrings(ResolveLocalizedText(5336), _columnIndex2.ToString())
             Next

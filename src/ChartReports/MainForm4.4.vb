@@ -24,7 +24,7 @@ Partial Public Class MainForm4
 
         ' Only FileName is read back from the dialog, and the dialog is never shown, so the user
         ' picks no path.
-        SFD = SFD_Save
+        SFD = SaveFileDialog1
         SFD.DefaultExt = ResolveLocalizedText(19402)
         SFD.Filter = "Table Files|*.csv|All Files|*.*"
         SFD.Title = ResolveLocalizedText(19470)

@@ -77,7 +77,7 @@ Partial Public Class MainForm4
             PrintLine(FNr, ResolveLocalizedText(33960) & UiDefaults.LabelTexts(i) & ResolveLocalizedText(46280))
             PrintLine(FNr, ResolveLocalizedText(34016) & Format(UiDefaults.Sizes(i, 1), ResolveLocalizedText(2440)) & ResolveLocalizedText(47298))
             PrintLine(FNr, ResolveLocalizedText(34092) & Format(UiDefaults.Sizes(i, 2), ResolveLocalizedText(2440)) & ResolveLocalizedText(47338))
-            PrintLine(FNr, ResolveLocalizedText(274296) & Format(UiDefaults.ColumnFlags(i), ResolveLocalizedText(2254)) & ResolveLocalizedText(274332))
+            PrintLine(FNr, ResolveLocalizedText(274296) & Format(UiDefaults.Kinds(i), ResolveLocalizedText(2254)) & ResolveLocalizedText(274332))
             PrintLine(FNr, ResolveLocalizedText(34168) & Format(Categories(i), ResolveLocalizedText(2254)) & ResolveLocalizedText(274362))
             PrintLine(FNr, ResolveLocalizedText(274396) & Format(ColumnWidths2(i), ResolveLocalizedText(2254)) & ResolveLocalizedText(274444))
             PrintLine(FNr, ResolveLocalizedText(34228))

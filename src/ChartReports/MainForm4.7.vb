@@ -53,11 +53,11 @@ Partial Public Class MainForm4
         '!!header
         lStrHeader = ResolveLocalizedText(35810)
 
-        lImageSize = FP1.Extent
+        lImageSize = AddFlow1.Extent
         ' CInt rounds to the nearest integer, with halves going to the even number, so an extent
         ' of 640.5 by 480.7 gives 640 by 481.
         lWidth = CInt(lImageSize.Width)
-        lImageSize = FP1.Extent
+        lImageSize = AddFlow1.Extent
         lHeigth = CInt(lImageSize.Height)
 
         lStrSvg = ResolveLocalizedText(35856) + lWidth.ToString + ResolveLocalizedText(22480) + lHeigth.ToString + ResolveLocalizedText(22504) + lWidth.ToString + ResolveLocalizedText(2248) + lHeigth.ToString + ResolveLocalizedText(35954)
@@ -105,12 +105,12 @@ Partial Public Class MainForm4
         lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
 
         '!!Flowchart
-        lNodes = FP1.Items.OfType(Of Lassalle.Flow.Node).ToList
+        lNodes = AddFlow1.Items.OfType(Of Lassalle.Flow.Node).ToList
 
         '!!Verbindung
-        lLinks = FP1.Items.OfType(Of Lassalle.Flow.Link).ToList
+        lLinks = AddFlow1.Items.OfType(Of Lassalle.Flow.Link).ToList
 
-        lCaption = FP1.Items.OfType(Of Lassalle.Flow.Caption).ToList
+        lCaption = AddFlow1.Items.OfType(Of Lassalle.Flow.Caption).ToList
 
         For i = 0 To lNodes.Count - 1
             node = lNodes(i)

@@ -780,5 +780,16 @@ Partial Module FlexGridHelpers
     Friend Sub ShowMessage(text As Object, style As MsgBoxStyle, title As Object)
         MsgBox(text, style, title)
     End Sub
+
+    Friend Function ResolveLocalizedText(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
+    ' Options of the discrete location screen (MainForm4): show the network, keep data as XML,
+    ' highlight the chosen cells, allow the network editor.
+    Public ShowNetwork As Boolean
+    Public UseXmlFormat As Boolean
+    Public HighlightCells As Boolean
+    Public EditorEnabled As Boolean
 End Module
 End Namespace

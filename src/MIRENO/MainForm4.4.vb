@@ -69,16 +69,16 @@ Partial Public Class MainForm4
                 .Font = New Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
                 AddHandler HelpMenuItem.Click, AddressOf HelpMenuClick
             End With
-            Dim ItemCount As Integer = MainMenu.Items.Count
+            Dim ItemCount As Integer = MenuStrip1.Items.Count
             ' Insert at Count - 1 puts the help entry just before the last existing item. On an
             ' empty menu the index is -1, which throws and leaves the form without the entry.
-            MainMenu.Items.Insert(ItemCount - 1, HelpMenuItem)
+            MenuStrip1.Items.Insert(ItemCount - 1, HelpMenuItem)
         Catch ex As Exception
         End Try
 
         Me.Text = Localization.SharedState.FormTitle
-        LocationCountLabel.Text = Localization.SharedState.LocationCountText & ResolveLocalizedText(2656)
-        DemandCountLabel.Text = Localization.SharedState.DemandCountText & ResolveLocalizedText(2656)
+        lblAnzahlStandorte.Text = Localization.SharedState.LocationCountText & ResolveLocalizedText(2656)
+        lblAnzahlNachfrageorte.Text = Localization.SharedState.DemandCountText & ResolveLocalizedText(2656)
         ExitMenuItem.Text = Localization.SharedState.ExitText
         ExamplesMenuItem.Text = Localization.SharedState.ExamplesText
         Example1MenuItem.Text = Localization.SharedState.Example1Text
@@ -103,19 +103,19 @@ Partial Public Class MainForm4
         ImageSaveWmfMenuItem.Text = Localization.SharedState.SaveAsText & ResolveLocalizedText(39158)
         ImageCopyMenuItem.Text = Localization.SharedState.ImageCopyText
         DisplayOptionsMenuItem.Text = Localization.SharedState.DisplayOptionsText
-        MapMenuItem.Text = Localization.SharedState.MapText
-        ' When the editor is disabled, MapMenuItem.Checked keeps its designer value.
+        MitLandkarteToolStripMenuItem.Text = Localization.SharedState.MapText
+        ' When the editor is disabled, MitLandkarteToolStripMenuItem.Checked keeps its designer value.
         If Helpers.FlexGridHelpers.EditorEnabled Then
             EditorMenuItem.Visible = True
-            MapMenuItem.Checked = True
+            MitLandkarteToolStripMenuItem.Checked = True
         Else
             EditorMenuItem.Visible = False
         End If
-        ActionButton.Text = Localization.SharedState.ActionButtonText
+        Button1.Text = Localization.SharedState.ActionButtonText
     End Sub
 
     Private Sub OnRefreshRequested(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        LocationCountLabel.Select()
+        lblAnzahlStandorte.Select()
     End Sub
 
     Private Sub HandleZoomKey(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)

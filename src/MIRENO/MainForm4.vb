@@ -147,7 +147,7 @@ Partial Public Class MainForm4
         Dim sHilfeString As String
 
         sHilfeString = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(11200)), String)
-        Call ShowHelpTopic(Me, sHilfeString)
+        Call ShowContextHelp(Me, sHilfeString)
     End Sub
 
     Private Sub HandleHelpRequest(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
@@ -157,7 +157,7 @@ Partial Public Class MainForm4
         ' opens by topic ID within the content topic.
         If Helpers.FlexGridHelpers.IsReady Then
             sHilfeString = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(11200)), String)
-            Call ShowHelpTopic(Me, sHilfeString)
+            Call ShowContextHelp(Me, sHilfeString)
         Else
             Call ShowHelpNavigation(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, ResolveLocalizedText(268478))
         End If

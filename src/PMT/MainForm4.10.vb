@@ -33,7 +33,7 @@ Namespace PMT
                     Geometry.UiDefaults.NullValue = FilePath
                     Me.Text = Geometry.UiDefaults.EmptyValue & ResolveLocalizedText(2414) & Geometry.UiDefaults.NullValue
                     IsLoaded = False
-                    ActionButton.Text = Localization.SharedState.ActionButtonText
+                    Button1.Text = Localization.SharedState.ActionButtonText
                     NetzBild()
                 End If
             Else
@@ -52,8 +52,8 @@ Namespace PMT
                 If Len(textDialog.FileName) = 0 Then Exit Sub
 
                 FilePath = textDialog.FileName
-                SupplyGrid.BeginUpdate()
-                LocationGrid.BeginUpdate()
+                glsys.BeginUpdate()
+                ergeb.BeginUpdate()
                 Geometry.UiDefaults.NullValue = FilePath
                 Me.Text = Geometry.UiDefaults.EmptyValue & ResolveLocalizedText(2414) & Geometry.UiDefaults.NullValue
 
@@ -130,18 +130,18 @@ Namespace PMT
                 ' BaseOffset must match the row offset used for the column labels and Slots above.
                 BaseOffset = _rowCount
                 ItemCount = _columnCount
-                SupplyGrid.Clear(ClearFlags.All)
+                glsys.Clear(ClearFlags.All)
                 PopulateGrid()
-                DemandList.Rows.Count = 1
+                list2.Rows.Count = 1
                 ResetMatrix()
-                ActionButton.Text = Localization.SharedState.ActionButtonText
-                SupplyGrid.EndUpdate()
-                LocationGrid.EndUpdate()
+                Button1.Text = Localization.SharedState.ActionButtonText
+                glsys.EndUpdate()
+                ergeb.EndUpdate()
                 IsLoaded = False
                 ComputeLayout()
                 Bild()
-                SupplyGrid.EndUpdate()
-                LocationGrid.EndUpdate()
+                glsys.EndUpdate()
+                ergeb.EndUpdate()
                 FileClose(i)
             End If
 

@@ -14,8 +14,8 @@ Partial Public Class MainForm4
 
         ' The XML flag chooses the export format. Both branches reuse the same save dialog and
         ' remember the chosen path as the default for the next export.
-        If Helpers.FlexGridHelpers.XmlExport Then
-            XD = SFLP1_SaveDialog
+        If Helpers.FlexGridHelpers.UseXmlFormat Then
+            XD = SaveFileDialog1
             With XD
                 .DefaultExt = ResolveLocalizedText(25320)
                 .Filter = ResolveLocalizedText(268678)
@@ -34,7 +34,7 @@ Partial Public Class MainForm4
             Geometry.UiDefaults.MaxIndex = _columnCount + _rowCount
             SaveXMLFile(XFN)
         Else
-            FD = SFLP1_SaveDialog
+            FD = SaveFileDialog1
             With FD
                 .DefaultExt = ResolveLocalizedText(268528)
                 .Filter = ResolveLocalizedText(268538)
@@ -58,17 +58,17 @@ Partial Public Class MainForm4
             ' for values outside the Integer range.
             For RN = 1 To _rowCount
                 For CN = 1 To _maxColumn
-                    CellValues(RN, CN) = CInt(Val(SFLP1_GD(RN, CN)))
+                    CellValues(RN, CN) = CInt(Val(glsys(RN, CN)))
                 Next
             Next
             ' The row after the last data row holds the per-column figures.
             For CN = 1 To _maxColumn
-                RowValues(CN) = CInt(Val(SFLP1_GD(_rowCount + 1, CN)))
+                RowValues(CN) = CInt(Val(glsys(_rowCount + 1, CN)))
             Next
             ' The two columns after the last data column hold two figures per row.
             For RN = 1 To _rowCount
-                ColumnWidths(RN) = CInt(Val(SFLP1_GD(RN, _maxColumn + 1)))
-                ColumnWidths2(RN) = CInt(Val(SFLP1_GD(RN, _maxColumn + 2)))
+                ColumnWidths(RN) = CInt(Val(glsys(RN, _maxColumn + 1)))
+                ColumnWidths2(RN) = CInt(Val(glsys(RN, _maxColumn + 2)))
             Next
 
             F = FreeFile()
@@ -103,15 +103,15 @@ Partial Public Class MainForm4
         Dim F As C1.Win.C1FlexGrid.C1FlexGrid
         Dim CR As C1.Win.C1FlexGrid.CellRange
 
-        F = SFLP1_Title
+        F = list2
         ' Clearing the rows makes AddItem produce row 0 as the only row, which the cell range then
         ' styles.
         F.Rows.Count = 0
         F.Rows.Fixed = 0
         F.Cols.Count = 1
         F.Cols.Fixed = 0
-        SFLP1_Title.AddItem(GridText)
-        CR = SFLP1_Title.GetCellRange(0, F.Rows.Count - 1, 0, F.Cols.Count - 1)
+        list2.AddItem(GridText)
+        CR = list2.GetCellRange(0, F.Rows.Count - 1, 0, F.Cols.Count - 1)
         CR.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
         CR.StyleNew.ForeColor = Color.Blue
 

@@ -39,15 +39,15 @@ Partial Public Class MainForm4
     ''' </summary>
     Private Sub OnGridValidateEdit(sender As Object, e As ValidateEditEventArgs)  '' Flex.ValidateEdit
         Dim g, i, j As Integer
-        Dim Flex As C1FlexGrid = CType(flex1, C1FlexGrid)
+        Dim Flex As C1FlexGrid = CType(glsys, C1FlexGrid)
         g = e.Row
         i = e.Col
         If e.Col = 0 Then
             _labels(g) = Flex.Editor.Text
             Geometry.UiDefaults.LabelTexts(g) = Flex.Editor.Text
-            flex1.SetData(g, 0, Flex.Editor.Text)
-            flex2.SetData(g, 0, Flex.Editor.Text)
-            If Helpers.FlexGridHelpers.ShowNet Then
+            glsys.SetData(g, 0, Flex.Editor.Text)
+            ergeb.SetData(g, 0, Flex.Editor.Text)
+            If Helpers.FlexGridHelpers.ShowNetwork Then
                 NetzBild()
             Else
                 Bild()
@@ -59,9 +59,9 @@ Partial Public Class MainForm4
             ' LabelTexts keeps row labels at 1.._rowCount and column labels after them, so with
             ' _rowCount = 5, column 3 lands at index 8.
             Geometry.UiDefaults.LabelTexts(_rowCount + i) = Flex.Editor.Text
-            flex1.SetData(0, e.Col, Flex.Editor.Text)
-            flex2.SetData(0, e.Col, Flex.Editor.Text)
-            If Helpers.FlexGridHelpers.ShowNet Then
+            glsys.SetData(0, e.Col, Flex.Editor.Text)
+            ergeb.SetData(0, e.Col, Flex.Editor.Text)
+            If Helpers.FlexGridHelpers.ShowNetwork Then
                 NetzBild()
             Else
                 Bild()
@@ -69,7 +69,7 @@ Partial Public Class MainForm4
             Exit Sub
         End If
 
-        ErrorProvider1.SetError(flex1, "")
+        ErrorProvider1.SetError(glsys, "")
         IsLoaded = False
         If e.Row <= BaseOffset And e.Col <= ItemCount Then
             ' CDbl parses with the current culture and throws on text that is not a number. The
@@ -77,11 +77,11 @@ Partial Public Class MainForm4
             _cellValues(e.Row, e.Col) = CInt(CDbl(Flex.Editor.Text))
         Else
             For i = 1 To TotalColumnCount
-                flex2.SetData(0, 0, ResolveLocalizedText(268462))
+                ergeb.SetData(0, 0, ResolveLocalizedText(268462))
                 If i <= _maxColumn Then
-                    flex2.SetData(0, i, Geometry.UiDefaults.LabelTexts(_rowCount + i))
+                    ergeb.SetData(0, i, Geometry.UiDefaults.LabelTexts(_rowCount + i))
                 Else
-                    flex2.SetData(0, i, "")
+                    ergeb.SetData(0, i, "")
                 End If
             Next
             For g = 1 To TotalRowCount
@@ -89,19 +89,19 @@ Partial Public Class MainForm4
                     ' When _totalRowMode is -1, the last label row shows a fixed localized caption
                     ' instead of its own label.
                     If g = _rowCount And _totalRowMode = -1 Then
-                        flex2.SetData(g, 0, ResolveLocalizedText(268452))
+                        ergeb.SetData(g, 0, ResolveLocalizedText(268452))
                     Else
-                        flex2.SetData(g, 0, Geometry.UiDefaults.LabelTexts(g))
+                        ergeb.SetData(g, 0, Geometry.UiDefaults.LabelTexts(g))
                     End If
                 Else
-                    flex2.SetData(g, 0, "")
+                    ergeb.SetData(g, 0, "")
                 End If
             Next
-            ' Every body cell of flex2 gets the same localized text, replacing whatever values it
+            ' Every body cell of ergeb gets the same localized text, replacing whatever values it
             ' showed.
             For g = 1 To _rowCount
                 For i = 1 To _maxColumn
-                    flex2.SetData(g, i, ResolveLocalizedText(33012))
+                    ergeb.SetData(g, i, ResolveLocalizedText(33012))
                 Next
             Next
 
@@ -139,8 +139,8 @@ Partial Public Class MainForm4
 
         ' This runs after all arrays are updated and before the chart is redrawn.
         ResetMatrix()
-        cmdApply.Text = Localization.SharedState.ApplyCaption
-        If Helpers.FlexGridHelpers.ShowNet Then
+        Button1.Text = Localization.SharedState.ApplyCaption
+        If Helpers.FlexGridHelpers.ShowNetwork Then
             ' g and i were overwritten by the loops above, so they are reloaded from the event
             ' before indexing Slots.
             g = e.Row

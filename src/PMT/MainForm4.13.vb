@@ -69,15 +69,15 @@ Partial Public Class MainForm4
         betrag = CSng(Ergebnis)
 
         FormatGrid(CStr(Localization.SharedState.GridFormat))
-        DemandList.AddItem(Localization.SharedState.ResultTitle & CStr(ResolveLocalizedText(64242)))
-        DemandList.AddItem(Localization.SharedState.TotalLabel & CStr(ResolveLocalizedText(2432)) & Format(betrag, CStr(ResolveLocalizedText(2254))))
+        list2.AddItem(Localization.SharedState.ResultTitle & CStr(ResolveLocalizedText(64242)))
+        list2.AddItem(Localization.SharedState.TotalLabel & CStr(ResolveLocalizedText(2432)) & Format(betrag, CStr(ResolveLocalizedText(2254))))
 
         For i = 1 To _rowCount
             ' Usage flags go into the column three places after the last data column.
-            SupplyGrid(i, _maxColumn + 3) = _flags(i)
+            glsys(i, _maxColumn + 3) = _flags(i)
         Next
         FirstPassDone = 1
-        If Helpers.FlexGridHelpers.NetworkViewEnabled Then
+        If Helpers.FlexGridHelpers.ShowNetwork Then
             IsLoaded = True
             NetzBild()
         Else
@@ -87,21 +87,21 @@ Partial Public Class MainForm4
 
         For i = 1 To _rowCount
             For Spalte = 1 To _maxColumn
-                LocationGrid.Row = i
-                LocationGrid.Col = Spalte
+                ergeb.Row = i
+                ergeb.Col = Spalte
                 ' Zero cells show placeholder text instead of a formatted 0.
                 If _cellValues2(i, Spalte) <> 0 Then
-                    LocationGrid(i, Spalte) = Format(_cellValues2(i, Spalte), CStr(ResolveLocalizedText(2254)))
+                    ergeb(i, Spalte) = Format(_cellValues2(i, Spalte), CStr(ResolveLocalizedText(2254)))
                 Else
-                    LocationGrid(i, Spalte) = CStr(ResolveLocalizedText(33012))
+                    ergeb(i, Spalte) = CStr(ResolveLocalizedText(33012))
                 End If
             Next
-            LocationGrid.Col = 0
+            ergeb.Col = 0
         Next
 
         ' Any failure while colouring is ignored, so PopulateGrid still runs.
         Try
-            LocationGrid.GetCellRange(1, 1, _rowCount, _columnCount).StyleNew.ForeColor = Color.Red
+            ergeb.GetCellRange(1, 1, _rowCount, _columnCount).StyleNew.ForeColor = Color.Red
         Catch ex As Exception
         End Try
         PopulateGrid(Nothing, Nothing)
@@ -131,33 +131,33 @@ Partial Public Class MainForm4
         ' This hides the menu only when all three flags are false. Nothing here makes it visible
         ' again.
         If Not Geometry.UiDefaults.IsLockedFlag And Not Geometry.UiDefaults.IsActiveFlag And Not Geometry.UiDefaults.IsDirtyFlag Then
-            Me.OptimizationMenuItem.Visible = False
+            Me.OptimierungToolStripMenuItem.Visible = False
         End If
         If Geometry.UiDefaults.IsLockedFlag Then
-            Me.AmplLocalFileMenuItem.Visible = True
-            Me.AmplNeosFileMenuItem.Visible = True
-            Me.OnlineOptimizeMenuItem.Visible = True
+            Me.AMPLDateilokalErzeugenToolStripMenuItem.Visible = True
+            Me.AMPLDateiNeosErzeugenToolStripMenuItem.Visible = True
+            Me.OnlineOptimierenToolStripMenuItem.Visible = True
         Else
-            Me.AmplLocalFileMenuItem.Visible = False
-            Me.AmplNeosFileMenuItem.Visible = False
-            Me.OnlineOptimizeMenuItem.Visible = False
+            Me.AMPLDateilokalErzeugenToolStripMenuItem.Visible = False
+            Me.AMPLDateiNeosErzeugenToolStripMenuItem.Visible = False
+            Me.OnlineOptimierenToolStripMenuItem.Visible = False
         End If
         If Geometry.UiDefaults.IsActiveFlag Then
-            Me.GamsFileMenuItem.Visible = True
-            Me.GamsResultImportMenuItem.Visible = True
+            Me.GAMSDateiErzeugenToolStripMenuItem.Visible = True
+            Me.GAMSResultEinlesenToolStripMenuItem2.Visible = True
         Else
-            Me.GamsFileMenuItem.Visible = False
-            Me.GamsResultImportMenuItem.Visible = False
+            Me.GAMSDateiErzeugenToolStripMenuItem.Visible = False
+            Me.GAMSResultEinlesenToolStripMenuItem2.Visible = False
         End If
         ' The separator is hidden here or when IsDirtyFlag is false. Nothing here ever shows it.
         If Not Geometry.UiDefaults.IsLockedFlag And Not Geometry.UiDefaults.IsActiveFlag Then
-            Me.PythonSeparator.Visible = False
+            Me.PythonToolStripSeparator.Visible = False
         End If
         If Geometry.UiDefaults.IsDirtyFlag Then
-            Me.PythonModelMenuItem.Visible = True
+            Me.PythonModellToolStripMenuItem.Visible = True
         Else
-            Me.PythonSeparator.Visible = False
-            Me.PythonModelMenuItem.Visible = False
+            Me.PythonToolStripSeparator.Visible = False
+            Me.PythonModellToolStripMenuItem.Visible = False
         End If
     End Sub
 End Class

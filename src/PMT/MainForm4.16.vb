@@ -88,7 +88,7 @@ Partial Public Class MainForm4
             ' written to the model.
             For i = 1 To _rowCount
                 Kopie = Space(12)
-                Kopie = Format(i, ResolveLocalizedText(2254)) & ResolveLocalizedText(5734)
+                Kopie = Microsoft.VisualBasic.Format(i, ResolveLocalizedText(2254)) & ResolveLocalizedText(5734)
                 ' RSet pads on the left to the given width and cuts longer text to that width.
                 Zeile = Zeile & RSet(Kopie, 4)
             Next
@@ -104,7 +104,7 @@ Partial Public Class MainForm4
             Zeile = Kopie
             For i = 1 To _columnCount
                 Kopie = Space(12)
-                Kopie = Format(i, ResolveLocalizedText(2254)) & ResolveLocalizedText(5734)
+                Kopie = Microsoft.VisualBasic.Format(i, ResolveLocalizedText(2254)) & ResolveLocalizedText(5734)
                 Zeile = Zeile & RSet(Kopie, 4)
             Next
             Zeile = Zeile & ResolveLocalizedText(14346)
@@ -118,7 +118,7 @@ Partial Public Class MainForm4
             Zeile = Kopie
             For i = 1 To _rowCount
                 Kopie = Space(12)
-                Kopie = Format(ColumnValues(i), ResolveLocalizedText(2254)) & ResolveLocalizedText(5734)
+                Kopie = Microsoft.VisualBasic.Format(ColumnValues(i), ResolveLocalizedText(2254)) & ResolveLocalizedText(5734)
                 Zeile = Zeile & RSet(Kopie, 8)
             Next
             Zeile = Zeile & ResolveLocalizedText(14346)
@@ -132,7 +132,7 @@ Partial Public Class MainForm4
             Zeile = Kopie
             For i = 1 To _columnCount
                 Kopie = Space(12)
-                Kopie = RSet(Format(ColumnIndices(i), ResolveLocalizedText(2254)), 6) & ResolveLocalizedText(5734)
+                Kopie = RSet(Microsoft.VisualBasic.Format(ColumnIndices(i), ResolveLocalizedText(2254)), 6) & ResolveLocalizedText(5734)
                 Zeile = Zeile & Kopie
             Next
             Zeile = Zeile & ResolveLocalizedText(14346)
@@ -146,7 +146,7 @@ Partial Public Class MainForm4
             Zeile = Kopie
             For i = 1 To _rowCount
                 Kopie = Space(12)
-                Kopie = RSet(Format(ColumnWidths2(i), ResolveLocalizedText(2254)), 8) & ResolveLocalizedText(5734)
+                Kopie = RSet(Microsoft.VisualBasic.Format(ColumnWidths2(i), ResolveLocalizedText(2254)), 8) & ResolveLocalizedText(5734)
                 Zeile = Zeile & Kopie
             Next
             Zeile = Zeile & ResolveLocalizedText(14346)
@@ -163,7 +163,7 @@ Partial Public Class MainForm4
                 Zeile = Kopie & ResolveLocalizedText(14340)
                 For d = 1 To _columnCount
                     Kopie = Space(7)
-                    Kopie = RSet(ResolveLocalizedText(5734) & Format(_cellValues(i, d), ResolveLocalizedText(2254)), 7)
+                    Kopie = RSet(ResolveLocalizedText(5734) & Microsoft.VisualBasic.Format(_cellValues(i, d), ResolveLocalizedText(2254)), 7)
                     Zeile = Zeile & Kopie
                 Next
                 ' The last matrix row gets a different terminator from the rows before it.
@@ -343,7 +343,7 @@ Partial Public Class MainForm4
 
             FirstPassDone = 1
 
-            If FlexGridHelpers.ShowNetworkImage Then
+            If FlexGridHelpers.ShowNetwork Then
 
                 IsLoaded = True
                 NetzBild()
@@ -365,7 +365,7 @@ Partial Public Class MainForm4
                         SetCellValue(GetLocationGrid(Me), i, _columnIndex3, ResolveLocalizedText(33012))
 
                     Else
-                        SetCellValue(GetLocationGrid(Me), i, _columnIndex3, Format(_cellValues2(i, _columnIndex3), ResolveLocalizedText(2254)))
+                        SetCellValue(GetLocationGrid(Me), i, _columnIndex3, Microsoft.VisualBasic.Format(_cellValues2(i, _columnIndex3), ResolveLocalizedText(2254)))
 
                     End If
                 Next

@@ -61,7 +61,7 @@ Partial Public Class MainForm4
 
                         If input.Contains("digraph") Then
 
-                            DemandList.Items.Add(Localization.SharedState.FLUSS_NULL & "")
+                            list2.AddItem(Localization.SharedState.FLUSS_NULL & "")
 
                             ' Any failure while adding the map name is swallowed so the node parse
                             ' below still runs.
@@ -70,27 +70,27 @@ Partial Public Class MainForm4
                                 mapName = Localization.SharedState.FLUSS_NAME & ""
                                 result = Replace(result, "", mapName)
                                 result = Replace(result, Chr(34), "")
-                                DemandList.Items.Add(result)
+                                list2.AddItem(result)
                             Catch ex As Exception
                             End Try
                         Else
                             If input.Contains("node show mapmatrix") Then
 
-                                DemandList.Items.Add(Localization.SharedState.FLUSS_MAP_MATRIX)
+                                list2.AddItem(Localization.SharedState.FLUSS_MAP_MATRIX)
 
                                 ' k is reused below as the starting index of the search for the
                                 ' first node line.
                                 For k = 1 To erg.Length - 1
                                     If erg(k).Contains("#Settings") Then
-                                        DemandList.Items.Add(erg(k))
-                                        DemandList.Items.Add(erg(k + 1))
+                                        list2.AddItem(erg(k))
+                                        list2.AddItem(erg(k + 1))
                                     End If
                                 Next
 
                             Else
 
                                 If input.Contains("node show errormatrix") Then
-                                    DemandList.Items.Add(Localization.SharedState.FLUSS_ERR_MATRIX)
+                                    list2.AddItem(Localization.SharedState.FLUSS_ERR_MATRIX)
                                     ' Leaving here still disposes the reader and the process, but
                                     ' skips the grid fill and the final PopulateGrid call.
                                     Exit Sub
@@ -103,7 +103,7 @@ Partial Public Class MainForm4
                     End Try
 
                     ' If no line contains "Node  1", the index runs past the array and the outer
-                    ' handler adds the exception text to DemandList.
+                    ' handler adds the exception text to list2.
                     Do While erg(k).Contains("Node  1") = False
                         k = k + 1
                     Loop
@@ -139,7 +139,7 @@ Partial Public Class MainForm4
                     For k = 1 To _rowCount
 
                         ' The flag column sits three columns after the last matrix column.
-                        SupplyGrid(k, _maxColumn + 3) = _flags(k)
+                        glsys(k, _maxColumn + 3) = _flags(k)
 
                     Next
                     FirstPassDone = 1
@@ -154,20 +154,20 @@ Partial Public Class MainForm4
 
                     For k = 1 To _rowCount
                         For _columnIndex3 = 1 To _maxColumn
-                            LocationGrid.Row = k
-                            LocationGrid.Col = _columnIndex3
+                            ergeb.Row = k
+                            ergeb.Col = _columnIndex3
                             ' A zero value and a missing pair both show as an empty cell.
                             If _cellValues2(k, _columnIndex3) = 0 Then
-                                LocationGrid(k, _columnIndex3) = ""
+                                ergeb(k, _columnIndex3) = ""
                             Else
-                                LocationGrid(k, _columnIndex3) = Format(_cellValues2(k, _columnIndex3), "")
+                                ergeb(k, _columnIndex3) = Format(_cellValues2(k, _columnIndex3), "")
                             End If
                         Next
-                        LocationGrid.Col = 0
+                        ergeb.Col = 0
                     Next
 
                     Try
-                        LocationGrid.GetCellRange(1, 1, _rowCount, _columnCount).StyleNew.ForeColor = Color.Red
+                        ergeb.GetCellRange(1, 1, _rowCount, _columnCount).StyleNew.ForeColor = Color.Red
                     Catch ex As Exception
                     End Try
 
@@ -176,7 +176,7 @@ Partial Public Class MainForm4
         Catch ex As Exception
             Dim s As String
             s = Localization.SharedState.TEXT_63 & "" & ex.ToString()
-            DemandList.Items.Add(s)
+            list2.AddItem(s)
         End Try
 
         ' PopulateGrid also runs after a failed run, so the grid is refreshed either way.
@@ -190,7 +190,7 @@ Partial Public Class MainForm4
             Try
                 input = sr.ReadToEnd()
                 If input <> "" Then
-                    DemandList.Items.Add(input)
+                    list2.AddItem(input)
                 End If
             Catch ex As Exception
             End Try
@@ -211,12 +211,12 @@ Partial Public Class MainForm4
     Public Sub ChartClipboard()
         Dim tmpMetafile As Metafile
         ' Every item is selected only for the export and deselected afterwards.
-        For Each flowItem As Item In FlowChart.Items
+        For Each flowItem As Item In AddFlow1.Items
             flowItem.Selected = True
         Next
-        tmpMetafile = FlowChart.ExportMetafile(True, True, False)
+        tmpMetafile = AddFlow1.ExportMetafile(True, True, False)
         PutMetafileOnClipboard(Me.Handle, tmpMetafile)
-        For Each flowItem As Item In FlowChart.Items
+        For Each flowItem As Item In AddFlow1.Items
             flowItem.Selected = False
         Next
     End Sub
@@ -226,8 +226,8 @@ Partial Public Class MainForm4
         prn.FitToPage = True
         Dim pageSize As SizeF = getSize()
         prn.PageSetup()
-        prn.Print(FlowChart)
-        FlowChart.Refresh()
+        prn.Print(AddFlow1)
+        AddFlow1.Refresh()
     End Sub
 
     Public Function getSize() As Size
@@ -252,14 +252,14 @@ Partial Public Class MainForm4
         Catch ex As Exception
             rt.X = 0
             rt.Y = 0
-            If FlowChart.Visible = True Then
-                rt.Width = FlowChart.Width
-                rt.Height = FlowChart.Height
+            If AddFlow1.Visible = True Then
+                rt.Width = AddFlow1.Width
+                rt.Height = AddFlow1.Height
 
             Else
-                rt.Width = FlowChart.Width
+                rt.Width = AddFlow1.Width
 
-                rt.Height = FlowChart.Height
+                rt.Height = AddFlow1.Height
 
             End If
         End Try
@@ -271,14 +271,14 @@ Partial Public Class MainForm4
     ''' the graph data before drawing.
     ''' </summary>
     Private Sub UpdateChartOptions(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
-        If MapMenuItem.Checked = True Then
+        If MitLandkarteToolStripMenuItem.Checked = True Then
             Helpers.FlexGridHelpers.ShowNetwork = False
-            MapMenuItem.Checked = False
+            MitLandkarteToolStripMenuItem.Checked = False
             ComputeLayout()
             Bild()
         Else
             Helpers.FlexGridHelpers.ShowNetwork = True
-            MapMenuItem.Checked = True
+            MitLandkarteToolStripMenuItem.Checked = True
         End If
 
         If Helpers.FlexGridHelpers.ShowNetwork = True Then
@@ -295,16 +295,16 @@ Partial Public Class MainForm4
         IsLoaded = False
         DatenUebergabe()
         Geometry.UiDefaults.EmptyText = ""
-        ' ShowDialog blocks until the editor closes, so the chart and SupplyGrid are cleared and
+        ' ShowDialog blocks until the editor closes, so the chart and glsys are cleared and
         ' rebuilt only after editing ends.
         Editor.ShowDialog(Me)
-        FlowChart.Items.Clear()
-        SupplyGrid.BeginUpdate()
-        SupplyGrid.Clear(C1.Win.C1FlexGrid.ClearFlags.Content)
-        SupplyGrid.EndUpdate()
+        AddFlow1.Items.Clear()
+        glsys.BeginUpdate()
+        glsys.Clear(C1.Win.C1FlexGrid.ClearFlags.Content)
+        glsys.EndUpdate()
         NetzBild()
         DatenUebernahme()
-        ActionButton.Text = Localization.SharedState.TEXT_BUTTON
+        Button1.Text = Localization.SharedState.TEXT_BUTTON
         PopulateGrid(Nothing, Nothing)
     End Sub
 

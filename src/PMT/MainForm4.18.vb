@@ -113,7 +113,7 @@ Partial Public Class MainForm4
 
                 ' State 0 is green, or orange-red once data is loaded and the flag isn't 1. Any
                 ' other state is pale blue.
-                If UiDefaults.NodeStates(i) = 0 Then
+                If UiDefaults.Kinds(i) = 0 Then
                     SetItemFillColor(B, Color.LightGreen)
                     If IsLoaded Then
                         If _flags(i) = 1 Then
@@ -128,7 +128,7 @@ Partial Public Class MainForm4
 
                 SetCaptionShapeFamily(N7, CType(1, ShapeFamily))
                 SetItemDrawColor(N7, Color.Transparent)
-                SetTextColor(N7, Color.Blue)
+                SetItemTextColor(N7, Color.Blue)
                 SetItemFont(N7, New Font(CStr(GetFontName(GetItemFont(N7))), _captionFontSize, GetFontStyle(GetItemFont(N7)), GetFontUnit(GetItemFont(N7))))
                 SetItemThickness(N7, 0)
                 SetIsSelectable(N7, False)

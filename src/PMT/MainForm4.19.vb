@@ -140,8 +140,8 @@ Namespace PMT
             NaBox.Text = Format(_rowCount)
             NbBox.Text = Format(_columnCount)
             PopulateGrid()
-            SupplyGrid.Focus()
-            ActionButton.Text = ResolveLocalizedText(109322)
+            glsys.Focus()
+            Button1.Text = ResolveLocalizedText(109322)
             AddFlow.Items.Clear()
             IsLoaded = False
             PopulateGrid(Nothing, Nothing)

@@ -19,14 +19,14 @@ Partial Public Class MainForm4
         MIPanschalten()
         TotalColumnCount = 10
         TotalRowCount = 10
-        SupplyGrid.Cols.Count = 20
-        SupplyGrid.Rows.Count = 20
+        glsys.Cols.Count = 20
+        glsys.Rows.Count = 20
         _activeIndex = 0
         HasErrors = False
         _currentRow = 0
-        AddFlow1.ContextMenuStrip = FlowContextMenu
+        AddFlow1.ContextMenuStrip = AddflowContextMenuStrip
 
-        With DemandList
+        With list2
             ' The list starts empty with no header row. Rows added later are all data rows.
             .Rows.Count = 0
             .Rows.Fixed = 0
@@ -50,10 +50,10 @@ Partial Public Class MainForm4
             .AllowMerging = AllowMergingEnum.Spill
             .AllowEditing = False
             .AllowSorting = AllowSortingEnum.None
-            .ContextMenuStrip = GridContextMenu
+            .ContextMenuStrip = FlexgridContextMenuStrip
         End With
 
-        With SupplyGrid
+        With glsys
             .Rows.Fixed = 0
             .Cols.Fixed = 0
             With .Styles
@@ -66,10 +66,10 @@ Partial Public Class MainForm4
             .HighLight = HighLightEnum.Never
             .AllowMerging = AllowMergingEnum.None
             .AllowSorting = AllowSortingEnum.None
-            .ContextMenuStrip = GridContextMenu
+            .ContextMenuStrip = FlexgridContextMenuStrip
         End With
 
-        With LocationGrid
+        With ergeb
             .Rows.Fixed = 0
             .Cols.Fixed = 0
             With .Styles
@@ -83,22 +83,22 @@ Partial Public Class MainForm4
             .AllowMerging = AllowMergingEnum.Spill
             .AllowEditing = False
             .AllowSorting = AllowSortingEnum.None
-            .ContextMenuStrip = GridContextMenu
+            .ContextMenuStrip = FlexgridContextMenuStrip
         End With
 
         RunWorkflow(0)
 
-        With MainMenu1
+        With MenuStrip1
             ' Name, style and unit are kept. Only the size changes to Scale10.
             .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
             .AutoSize = True
         End With
 
-        LeftSizer.SplitterWidth = 8
+        C1Sizer1.SplitterWidth = 8
 
-        ' Only direct children of LayoutPanel that are labels or text boxes get the new size.
+        ' Only direct children of TableLayoutPanel1 that are labels or text boxes get the new size.
         ' Nested controls keep their font.
-        For Each ctl In LayoutPanel.Controls
+        For Each ctl In TableLayoutPanel1.Controls
             If TypeOf ctl Is Label Then
                 With ctl
                     .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
@@ -111,22 +111,22 @@ Partial Public Class MainForm4
             End If
         Next
 
-        With SupplyGrid
+        With glsys
             .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
-        With LocationGrid
+        With ergeb
             .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
-        With DemandList
+        With list2
             .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
 
-        With ActionButton
+        With Button1
             .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
             .AutoSize = True
         End With
 
-        With ActionButton
+        With Button1
             .UseVisualStyleBackColor = False
             .FlatStyle = FlatStyle.Flat
             .FlatAppearance.BorderSize = 1
@@ -142,21 +142,21 @@ Partial Public Class MainForm4
             AddHandler .MouseLeave, AddressOf Helpers.FlexGridHelpers.ButtonMouseLeave
         End With
 
-        AddHandler SupplyGrid.KeyPressEdit, AddressOf NumeinFG
+        AddHandler glsys.KeyPressEdit, AddressOf NumeinFG
 
         ' The net result is that row 0 is left resizable.
-        LeftSizer.Grid.Rows(0).IsFixedSize = True
-        LeftSizer.Grid.Rows(0).IsFixedSize = False
+        C1Sizer1.Grid.Rows(0).IsFixedSize = True
+        C1Sizer1.Grid.Rows(0).IsFixedSize = False
     End Sub
 
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
 
-        ErrorProvider1.SetError(SupplyGrid.Editor, "")
-        ' Row 0 and column 0 are not checked and accept any key, even though SupplyGrid has no
+        ErrorProvider1.SetError(glsys.Editor, "")
+        ' Row 0 and column 0 are not checked and accept any key, even though glsys has no
         ' fixed rows or columns.
         If e.Col > 0 And e.Row > 0 Then
             If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar)) Then
-                ErrorProvider1.SetError(SupplyGrid.Editor, Localization.SharedState.DigitsOnlyText)
+                ErrorProvider1.SetError(glsys.Editor, Localization.SharedState.DigitsOnlyText)
                 ' Marking the key as handled drops it, so the wrong character never reaches the
                 ' cell editor.
                 e.Handled = True

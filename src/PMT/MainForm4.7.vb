@@ -72,7 +72,7 @@ Namespace PMT
             ' An exception while drawing is discarded, so the diagram below is still sized to the
             ' demand list and supply grid.
             Try
-                If Global.Helpers.FlexGridHelpers.UseNetworkView Then
+                If Global.Helpers.FlexGridHelpers.ShowNetwork Then
                     NetzBild()
                 Else
                     ComputeLayout()
@@ -91,7 +91,7 @@ Namespace PMT
             SetColumnWidth(GetColumnAt2(GetGridColumns(demandGrid), 0), GetClientSize(demandGrid).Width)
             demandGrid = Nothing
 
-            If Global.Helpers.FlexGridHelpers.UseNetworkView Then
+            If Global.Helpers.FlexGridHelpers.ShowNetwork Then
                 NetzBild()
             Else
                 Bild()
@@ -157,7 +157,7 @@ Namespace PMT
             _auxCounter = 0
             NamenAktualisieren()
 
-            If Global.Helpers.FlexGridHelpers.UseNetworkView Then
+            If Global.Helpers.FlexGridHelpers.ShowNetwork Then
                 GraphDatenErzeugen()
                 NetzBild()
             Else
@@ -224,7 +224,7 @@ Namespace PMT
             _maxColumn = _columnCount
             HasErrors = False
 
-            If Global.Helpers.FlexGridHelpers.UseNetworkView Then
+            If Global.Helpers.FlexGridHelpers.ShowNetwork Then
                 GraphDatenErzeugen()
                 NetzBild()
             Else

@@ -55,9 +55,9 @@ Partial Public Class MainForm4
         Next
 
         AbwBild = Abweichung()
-        DemandList.AddItem("" & Abweichung().ToString)
+        list2.AddItem("" & Abweichung().ToString)
         Bild = Abweichung()
-        DemandList.AddItem(Bild.ToString & "< < BEST : " & AbwBild.ToString)
+        list2.AddItem(Bild.ToString & "< < BEST : " & AbwBild.ToString)
 
         For RwA = 1 To 1000
             For RW = 1 To _rowCount
@@ -74,7 +74,7 @@ Partial Public Class MainForm4
             Next
 
             Bild = Abweichung()
-            DemandList.AddItem(Bild.ToString & "< < BEST : " & AbwBild.ToString)
+            list2.AddItem(Bild.ToString & "< < BEST : " & AbwBild.ToString)
 
             ' Strict comparison keeps the earlier layout on a tie; _colorTable must hold at least
             ' _grid.Length elements.
