@@ -91,7 +91,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetMultRegression(ByVal forms As Object) As Object
-        Return forms.MultRegression
+        Return DirectCast(forms, My.MyProject.MyForms).MultRegression
     End Function
 
     Friend Function GetDisposTf(ByVal forms As Object) As Object

@@ -617,5 +617,50 @@ Partial Module FlexGridHelpers
     End Function
 #End Region
 
+#Region "MultRegression"
+    Friend Function GetResourceObject(ByVal index As Integer) As Object
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function ParseInteger(value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Sub SetRowCount(rows As Object, value As Integer)
+        rows.Count = value
+    End Sub
+
+    ''' <summary>
+    ''' Puts the grid's cursor on the cell (an index past the end lands on the last row or column).
+    ''' </summary>
+    Friend Sub ApplyRangeOperation(grid As Object, row As Integer, col As Integer)
+        DirectCast(grid, C1FlexGrid).Select(row, col)
+    End Sub
+
+    Friend Sub ClearGrid(grid As Object, flags As ClearFlags)
+        DirectCast(grid, C1FlexGrid).Clear(flags)
+    End Sub
+
+    Friend Function GetComboItems(combo As Object) As Object
+        Return DirectCast(combo, ComboBox).Items
+    End Function
+
+    Friend Sub ClearComboItems(items As Object)
+        DirectCast(items, ComboBox.ObjectCollection).Clear()
+    End Sub
+
+    Friend Sub SelectTabIndex(tabs As Object, index As Integer)
+        DirectCast(tabs, TabControl).SelectedIndex = index
+    End Sub
+
+    ''' <summary>
+    ''' How often the separator occurs in the text (the pasted column's line count).
+    ''' </summary>
+    Friend Function CompareValues(text As Object, separator As Object) As Object
+        Dim s As String = CStr(text), sep As String = CStr(separator)
+        Return (Len(s) - Len(Replace(s, sep, ""))) \ Len(sep)
+    End Function
+#End Region
+
 End Module
 End Namespace

@@ -4,21 +4,15 @@ Namespace PMT
 Partial Public Class MultRegression
     Inherits Form
 
-    Private _xValues(,) As Double
-    Private PredictorCount As Integer
-    Private _rowCount As Integer
-    Private _yValues() As Double
+    Private _xValues(2000, 50) As Double
     Private _selectedRow As Integer
     Private _selectedCol As Integer
-    Private _fileNumber As Integer
-    Private _fileName As String
-    Private _isCalculating As Boolean
 
     Private Sub HandleLoadEvent(ByVal a As Object, ByVal b As EventArgs)
 
     End Sub
 
-    Private Sub ExportData(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub ExportData(ByVal a As Object, ByVal b As EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim SD As SaveFileDialog
         Dim value As Double
         Dim row As Integer, col As Integer
@@ -46,7 +40,7 @@ Partial Public Class MultRegression
         _fileNumber = FreeFile()
         FileOpen(_fileNumber, _fileName, OpenMode.Output)
 
-        PredictorCount = CInt(UnabVariable.Text)
+        PredictorCount = CInt(TbUnabVariablen.Text)
         ' The file begins with a header holding the row count and predictor count, followed by one
         ' record per observation.
         Print(_fileNumber, CStr(_rowCount) & Global.Geometry.UiDefaults.delimiter)
@@ -69,14 +63,14 @@ Partial Public Class MultRegression
     Private Sub ResetGrid(ByVal a As Object, ByVal b As EventArgs)
         Dim range1 As CellRange
 
-        PredictorCount = CInt(UnabVariable.Text)
+        PredictorCount = CInt(TbUnabVariablen.Text)
         ' Styles are cleared while the old column count still applies, so any result columns
         ' beyond the new width are included in the range.
         range1 = Ergeb.GetCellRange(1, PredictorCount + 2, _rowCount, Ergeb.Cols.Count - 1)
         range1.Clear(ClearFlags.Style)
         ' This layout has a row-header column, the y column, one column per predictor, and four
         ' more. For example, 3 predictors give 9 columns.
-        Ergeb.Cols.Count = 2 + CInt(UnabVariable.Text) + 1 + 3
+        Ergeb.Cols.Count = 2 + CInt(TbUnabVariablen.Text) + 1 + 3
         FormatGridColumns()
     End Sub
 
@@ -84,7 +78,7 @@ Partial Public Class MultRegression
 
     End Sub
 
-    Private Sub HandleGridMouseDown(ByVal a As Object, ByVal b As MouseEventArgs)
+    Private Sub HandleGridMouseDown(ByVal a As Object, ByVal b As MouseEventArgs) Handles Ergeb.MouseDown
         Dim count As Integer, clipText As String
         Dim col As Integer, j As Integer
         Dim range1 As CellRange
@@ -118,7 +112,7 @@ Partial Public Class MultRegression
 
                 _selectedRow = -1
                 _selectedCol = 0
-                Observations.Text = CStr(_rowCount)
+                TbBeobachtungen.Text = CStr(_rowCount)
                 range1 = Ergeb.GetCellRange(_rowCount + 1, 0, _rowCount + 1, Ergeb.Cols.Count - 1)
                 range1.Clear(ClearFlags.Style)
             End If
@@ -126,7 +120,7 @@ Partial Public Class MultRegression
         End Try
     End Sub
 
-    Private Sub ValidateGridEdit(ByVal a As Object, ByVal b As ValidateEditEventArgs)
+    Private Sub ValidateGridEdit(ByVal a As Object, ByVal b As ValidateEditEventArgs) Handles Ergeb.ValidateEdit
         Dim range1 As CellRange
         Dim i As Integer
 
@@ -172,41 +166,41 @@ Partial Public Class MultRegression
         End If
     End Sub
 
-    Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As EventArgs)
-        ApplyObjectPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceObject(2540))
+    Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGridReport(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub RefreshGridLayout(ByVal a As Object, ByVal b As EventArgs)
-        ForwardObjectPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceObject(2540))
+    Private Sub RefreshGridLayout(ByVal a As Object, ByVal b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        ExportGridToFile(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub MergeGridCells(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub MergeGridCells(ByVal a As Object, ByVal b As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer, cols As Integer
 
         If ContextMenuStrip1.SourceControl.Name = GetResourceObject(4756) Then
             rows = Ergeb.Rows.Count
             cols = Ergeb.Cols.Count
-            ApplyIntPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
+            fgKopieren(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
         End If
         If ContextMenuStrip1.SourceControl.Name = GetResourceObject(32454) Then
             rows = List2.Rows.Count
             cols = List2.Cols.Count
-            ApplyIntPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
+            fgKopieren(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
         End If
     End Sub
 
-    Private Sub UnmergeGridCells(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub UnmergeGridCells(ByVal a As Object, ByVal b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows As Integer, cols As Integer
 
         If ContextMenuStrip1.SourceControl.Name = GetResourceObject(4756) Then
             rows = Ergeb.Rows.Count
             cols = Ergeb.Cols.Count
-            ForwardIntPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
+            fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
         End If
         If ContextMenuStrip1.SourceControl.Name = GetResourceObject(32454) Then
             rows = List2.Rows.Count
             cols = List2.Cols.Count
-            ForwardIntPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
+            fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
         End If
     End Sub
 

@@ -2,7 +2,7 @@ Namespace PMT
     Partial Public Class MultRegression
         Inherits Form
 
-        Private Sub ImportFile(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ImportFile(ByVal sender As Object, ByVal e As EventArgs) Handles OeffnenToolStripMenuItem.Click
             Dim ProzessNow, ProzessLast As Long
             Dim tmpstring As String
             Dim temp As String()
@@ -102,8 +102,8 @@ Namespace PMT
                     Next
                 End While
                 _rowCount = CInt(ProzessNow)
-                ObservationsTextBox.Text = Format(_rowCount, CStr(GetResourceObject(2254)))
-                UnabVariableTextBox.Text = Format(PredictorCount, CStr(GetResourceObject(2254)))
+                TbBeobachtungen.Text = Format(_rowCount, CStr(GetResourceObject(2254)))
+                TbUnabVariablen.Text = Format(PredictorCount, CStr(GetResourceObject(2254)))
                 For ProzessNow = 1 To _rowCount
                     ' Columns 0 to PredictorCount cover this layout. With three fields,
                     ' PredictorCount is 3 and the highest predictor column is 2+1 = 3.
@@ -142,8 +142,8 @@ Namespace PMT
                     _yValues(ProzessNow) = CSng(temp(0))
                 End While
                 _rowCount = CInt(ProzessNow)
-                ObservationsTextBox.Text = Format(_rowCount, CStr(GetResourceObject(2254)))
-                UnabVariableTextBox.Text = Format(PredictorCount, CStr(GetResourceObject(2254)))
+                TbBeobachtungen.Text = Format(_rowCount, CStr(GetResourceObject(2254)))
+                TbUnabVariablen.Text = Format(PredictorCount, CStr(GetResourceObject(2254)))
                 For ProzessNow = 1 To _rowCount
                     For ProzessLast = 0 To PredictorCount
                         _coefficientMatrix(ProzessNow, ProzessLast) = _dataMatrix(ProzessNow, ProzessLast)
@@ -166,8 +166,8 @@ Namespace PMT
                     ' than two fields or a non-integer ends up in the Catch.
                     _rowCount = CInt(temp(0))
                     PredictorCount = CInt(temp(1))
-                    ObservationsTextBox.Text = Format(_rowCount, CStr(GetResourceObject(2254)))
-                    UnabVariableTextBox.Text = Format(PredictorCount, CStr(GetResourceObject(2254)))
+                    TbBeobachtungen.Text = Format(_rowCount, CStr(GetResourceObject(2254)))
+                    TbUnabVariablen.Text = Format(PredictorCount, CStr(GetResourceObject(2254)))
                 Catch ex As Exception
                     MsgBox(CStr(GetResourceObject(200912)), MsgBoxStyle.Critical, Me.Text)
                     GoTo FormatResult
@@ -272,7 +272,7 @@ FormatResult:
             bild0()
             _imageIndex = 0
             _imageOffset = 0
-            CoordInfoLabel.Visible = False
+            LabCoordInfo.Visible = False
             ErgebnisReset()
             Ergeb.EndUpdate()
             Button1.Text = Localization.SharedState.CalculateButtonText

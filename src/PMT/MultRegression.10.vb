@@ -321,7 +321,7 @@ Partial Public Class MultRegression
     End Sub
 
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles LineGraphikToolStripMenuItem.Click
 
         GetLineGraphMenuItem(Me).Checked = True
         GetColumnGraphMenuItem(Me).Checked = False

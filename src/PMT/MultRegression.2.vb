@@ -3,7 +3,7 @@ Namespace PMT
 Partial Public Class MultRegression
     Inherits Form
 
-    Private Sub ShowTopicHelp(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub ShowTopicHelp(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
         Dim helpPath As String
         If Not Helpers.FlexGridHelpers.IsReady Then
             ' Local help is not ready, so open the topic in the main help file.
@@ -14,7 +14,7 @@ Partial Public Class MultRegression
         End If
     End Sub
 
-    Private Sub ZoomGridFontOnKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub ZoomGridFontOnKeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         Dim fontSize As Double
         Dim key As Char
         ' Escape leaves before any change or refit.

@@ -6,8 +6,8 @@ Namespace PMT
 Partial Public Class MultRegression
     Inherits System.Windows.Forms.Form
 
-    Dim AI(,) As Double
-    Dim _yValues() As Double
+    Dim AI(2000, 50) As Double
+    Dim _yValues(2000) As Double
     Dim _scratchInt9 As Integer
     Dim _scratchInt10 As Integer
 

@@ -41,24 +41,24 @@ Partial Public Class MultRegression
         Dim varColumn As Column
         Dim headerRange As CellRange
 
-        If IsNumeric(ObservationsTextBox.Text) Then
-            _rowCount = CInt(ObservationsTextBox.Text)
+        If IsNumeric(TbBeobachtungen.Text) Then
+            _rowCount = CInt(TbBeobachtungen.Text)
         Else
-            ObservationsTextBox.Text = ""
+            TbBeobachtungen.Text = ""
             _rowCount = 10
         End If
 
-        If IsNumeric(UnabVariableTextBox.Text) Then
-            PredictorCount = CInt(UnabVariableTextBox.Text)
+        If IsNumeric(TbUnabVariablen.Text) Then
+            PredictorCount = CInt(TbUnabVariablen.Text)
         Else
-            UnabVariableTextBox.Text = ""
+            TbUnabVariablen.Text = ""
             PredictorCount = 2
         End If
 
-        Ergeb.Cols.Count = 2 + CInt(UnabVariableTextBox.Text) + 1 + 1 + 3
+        Ergeb.Cols.Count = 2 + CInt(TbUnabVariablen.Text) + 1 + 1 + 3
         ' Row 0 is the header, so observation i is on grid row i.
         Ergeb.Rows.Count = _rowCount + 1
-        List2.Cols.Count = 1 + CInt(UnabVariableTextBox.Text)
+        List2.Cols.Count = 1 + CInt(TbUnabVariablen.Text)
         ' Runs after the column counts are set, so the widths are split over the new columns.
         ResizeColumnsToFit(Nothing, Nothing)
 
@@ -103,9 +103,9 @@ Partial Public Class MultRegression
                 Case Else
                     fmtColumn.Format = ""
             End Select
-            ' dblPredictY and _coefficientMatrix are read from index 1, so they must reach index
+            ' _yValues and _coefficientMatrix are read from index 1, so they must reach index
             ' _rowCount and PredictorCount.
-            Ergeb(i, 1) = dblPredictY(i)
+            Ergeb(i, 1) = _yValues(i)
         Next
 
         Ergeb.Row = 0
@@ -162,15 +162,15 @@ Partial Public Class MultRegression
         End With
     End Sub
 
-    Private Sub OnFirstOptionClicked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnFirstOptionClicked(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         RunRegression(1)
     End Sub
 
-    Private Sub OnSecondOptionClicked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSecondOptionClicked(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         RunRegression(2)
     End Sub
 
-    Private Sub OnThirdOptionClicked(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnThirdOptionClicked(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         RunRegression(3)
     End Sub
 
@@ -179,7 +179,7 @@ Partial Public Class MultRegression
     ''' columns, and further columns scroll. For example, a 1160 px width with 12 columns gives 100
     ''' px each.
     ''' </summary>
-    Private Sub ResizeColumnsToFit(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ResizeColumnsToFit(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         Dim i As Integer
         Dim visibleCols As Integer
 

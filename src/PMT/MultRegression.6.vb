@@ -21,13 +21,13 @@ Partial Class MultRegression
         ser = New C1.Win.Chart.Series
         ' Source arrays are read 1-based (index 0 is never read), so they need an upper bound of
         ' at least _rowCount. The plot arrays are 0-based. For example, _rowCount = 3 gives x = 1,
-        ' 2, 3 and y = PrimaryValues(1..3).
+        ' 2, 3 and y = _yValues(1..3).
         ReDim x(_rowCount - 1)
         ReDim y(_rowCount - 1)
 
         For i = 1 To _rowCount
             x(i - 1) = i
-            y(i - 1) = PrimaryValues(i)
+            y(i - 1) = _yValues(i)
         Next
 
         ' line1 refers to the same object as ser, so the settings below apply to the series that
@@ -94,7 +94,7 @@ Partial Class MultRegression
         If Not IsSplitMode Then
             For i = 1 To _rowCount
                 x(i - 1) = i
-                y(i - 1) = PrimaryValues(i)
+                y(i - 1) = _yValues(i)
             Next
 
             line1 = ser

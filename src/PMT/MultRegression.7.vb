@@ -12,7 +12,7 @@ Namespace PMT
         ''' Toggles on the button caption: in reset mode it clears the grids and leaves, otherwise
         ''' it fits y on the ticked columns by least squares and fills both grids with the results.
         ''' </summary>
-        Private Sub RunRegressionAnalysis(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RunRegressionAnalysis(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim r, c, t, varNo As Integer
             Dim fitted As Double
             Dim line As String
@@ -37,7 +37,7 @@ Namespace PMT
 
             ' One List2 column per variable plus a label column, with at least 7 so the ANOVA and
             ' coefficient rows fit. CInt throws if the text box is not a whole number.
-            List2.Cols.Count = 1 + CInt(UnabVariableTextBox.Text)
+            List2.Cols.Count = 1 + CInt(TbUnabVariablen.Text)
             If List2.Cols.Count < 7 Then
                 List2.Cols.Count = 7
             End If
@@ -234,8 +234,8 @@ Namespace PMT
             ' the coefficient variances.
             For r = 1 To nSel
                 For c = 1 To nSel
-                    _normalMatrix(r, c) = _covarianceMatrix(r, c)
-                    _inverseMatrix(r, c) = _normalMatrix(r, c)
+                    matR(r, c) = _covarianceMatrix(r, c)
+                    _inverseMatrix(r, c) = matR(r, c)
                 Next
                 _bounds(r, 1) = 0
             Next
@@ -244,7 +244,7 @@ Namespace PMT
             ' aborts before reduction. _matrixSize and _order must be set before ReduceMatrix, and
             ' a positive _loadStage afterwards also means failure.
             If determinant(nSel) <= 0.00000001 Then GoTo ShowMatrixError
-            _matrixSize = nSel
+            j0 = nSel
             _order = 1
             ReduceMatrix()
             If _loadStage > 0 Then GoTo ShowMatrixError
@@ -254,7 +254,7 @@ Namespace PMT
                 c = r
                 _coefficients(r) = 0
                 For t = 1 To nSel
-                    _coefficients(r) = _coefficients(r) + _normalMatrix(r, t) * _xtyVector(t)
+                    _coefficients(r) = _coefficients(r) + matR(r, t) * _xtyVector(t)
                 Next
                 ' c now holds the original predictor number, used only for labels.
                 c = _pivotIndices(r)
@@ -277,7 +277,7 @@ Namespace PMT
                 For t = 1 To nSel
                     _designMatrix(r, t) = 0
                     For c = 1 To nSel
-                        _designMatrix(r, t) = _designMatrix(r, t) + _xData(r, c) * _normalMatrix(c, t)
+                        _designMatrix(r, t) = _designMatrix(r, t) + _xData(r, c) * matR(c, t)
                     Next
                 Next
             Next
@@ -337,7 +337,7 @@ Namespace PMT
                     varNo = _pivotIndices(c)
                     line = CStr(GetResourceObject(199874)) & Format(varNo, CStr(GetResourceObject(2254))) & CStr(GetResourceObject(5740))
                     For t = 1 To nSel
-                        line = line & CStr(GetResourceObject(5522)) & Format(_normalMatrix(c, t), CStr(GetResourceObject(31814)))
+                        line = line & CStr(GetResourceObject(5522)) & Format(matR(c, t), CStr(GetResourceObject(31814)))
                     Next
                     List2.AddItem(line)
                 Next
@@ -473,7 +473,7 @@ Namespace PMT
                     line = CStr(GetResourceObject(199874)) & Format(varNo, CStr(GetResourceObject(2254))) & CStr(GetResourceObject(5740))
                     For t = 1 To nSel
                         ' Coefficient covariance = MSres·(X'X)⁻¹.
-                        line = line & CStr(GetResourceObject(5522)) & Format(msRes * _normalMatrix(c, t), CStr(GetResourceObject(6982)))
+                        line = line & CStr(GetResourceObject(5522)) & Format(msRes * matR(c, t), CStr(GetResourceObject(6982)))
                     Next
                     List2.AddItem(line)
                 Next
@@ -491,7 +491,7 @@ Namespace PMT
             For r = 1 To nSel
                 c = _pivotIndices(r)
                 ' t = b / SE(b), where SE(b) = √(MSres·(X'X)⁻¹ᵢᵢ) and uses the residual df n − p.
-                tValue = _coefficients(r) / Math.Sqrt(msRes * _normalMatrix(r, r))
+                tValue = _coefficients(r) / Math.Sqrt(msRes * matR(r, r))
                 Call TDistribution(tValue, _rowCount - nSel)
                 pT = 0
                 If tValue > 0 Then
@@ -499,7 +499,7 @@ Namespace PMT
                 Else
                     pT = CDbl(TDistribution(tValue, _rowCount - nSel))
                 End If
-                List2.AddItem(CStr(GetResourceObject(199874)) & CStr(c) & CStr(GetResourceObject(98784)) & _coefficients(r).ToString(CStr(GetResourceObject(109960))) & CStr(GetResourceObject(5522)) & Math.Sqrt(msRes * _normalMatrix(r, r)).ToString(CStr(GetResourceObject(72840))) & CStr(GetResourceObject(5522)) & tValue.ToString(CStr(GetResourceObject(72840))) & CStr(GetResourceObject(5522)) & pT.ToString(CStr(GetResourceObject(72840))))
+                List2.AddItem(CStr(GetResourceObject(199874)) & CStr(c) & CStr(GetResourceObject(98784)) & _coefficients(r).ToString(CStr(GetResourceObject(109960))) & CStr(GetResourceObject(5522)) & Math.Sqrt(msRes * matR(r, r)).ToString(CStr(GetResourceObject(72840))) & CStr(GetResourceObject(5522)) & tValue.ToString(CStr(GetResourceObject(72840))) & CStr(GetResourceObject(5522)) & pT.ToString(CStr(GetResourceObject(72840))))
                 With List2
                     .GetCellRange(.Rows.Count - 1, 0, .Rows.Count - 1, .Cols.Count - 1).StyleNew.TextAlign = TextAlignEnum.CenterCenter
                 End With

@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class MultRegression
     Inherits Form
 
-    Dim matR(,) As Double
+    Dim matR(50, 50) As Double
     Dim j0 As Integer
     Dim nColP1 As Integer
     Dim NcolVarX As Integer
@@ -168,7 +168,7 @@ Partial Public Class MultRegression
         ResizeColumnsToFit(Nothing, Nothing)
     End Sub
 
-    Private Sub PollForReady(sender As Object, e As EventArgs)
+    Private Sub PollForReady(sender As Object, e As EventArgs) Handles TbBeobachtungen.Leave, TbUnabVariablen.Leave
         Dim minCount As Integer
 
         If ParseInteger(GetTextBoxText(GetObservationsTextBox(Me))) < minCount Then

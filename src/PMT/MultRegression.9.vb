@@ -54,16 +54,16 @@ Partial Public Class MultRegression
         cp.Print(C1.Chart.Printing.ChartPrinter.PrintScale.ScaleToFit, CType(druckbereich, Rectangle), ps, False, True)
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
 
     End Sub
 
-    Private Sub OnClipboardClick(sender As Object, e As EventArgs)
+    Private Sub OnClipboardClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
     Sub SetupRangeSelector()
@@ -86,11 +86,11 @@ Partial Public Class MultRegression
     Private Sub OnNoOpEvent(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnChartRender(sender As Object, e As C1.Win.Chart.RenderEventArgs)
+    Private Sub OnChartRender(sender As Object, e As C1.Win.Chart.RenderEventArgs) Handles FlexChart1.Rendered
         SetupRangeSelector()
     End Sub
 
-    Private Sub UpdateRangeState(sender As Object, e As EventArgs)
+    Private Sub UpdateRangeState(sender As Object, e As EventArgs) Handles ResiduenToolStripMenuItem.Click
         ' The last three grid columns are shown or hidden together with the Residuen menu check.
         For spalte = Ergeb.Cols.Count - 3 To Ergeb.Cols.Count - 1
             Ergeb.Cols(spalte).Visible = ResiduenToolStripMenuItem.Checked
@@ -111,7 +111,7 @@ Partial Public Class MultRegression
         End If
     End Sub
 
-    Private Sub OnPredictionErrorsClick(sender As Object, e As EventArgs)
+    Private Sub OnPredictionErrorsClick(sender As Object, e As EventArgs) Handles PrognosefehlerToolStripMenuItem.Click
         PrognosewerteToolStripMenuItem.Checked = False
         ResiduenToolStripMenuItem.Checked = False
         PrognosefehlerToolStripMenuItem.Checked = True
@@ -122,7 +122,7 @@ Partial Public Class MultRegression
         End If
     End Sub
 
-    Private Sub SyncScrollbarVisibility(sender As Object, e As EventArgs)
+    Private Sub SyncScrollbarVisibility(sender As Object, e As EventArgs) Handles PrognosewerteToolStripMenuItem.Click
         PrognosewerteToolStripMenuItem.Checked = True
         PrognosefehlerToolStripMenuItem.Checked = False
         ResiduenToolStripMenuItem.Checked = False
@@ -139,7 +139,7 @@ Partial Public Class MultRegression
     Private Sub OnChartMouseMove(sender As Object, e As MouseEventArgs)
     End Sub
 
-    Private Sub FillGridColumns(sender As Object, e As EventArgs)
+    Private Sub FillGridColumns(sender As Object, e As EventArgs) Handles XvariablenVerbergenToolStripMenuItem1.Click
         ' Predictor columns run from 2 to PredictorCount + 1; with 3 predictors that is columns 2,
         ' 3 and 4.
         For spalte = 2 To PredictorCount + 1
@@ -147,7 +147,7 @@ Partial Public Class MultRegression
         Next
     End Sub
 
-    Private Sub OnChartPaint(sender As Object, e As PaintEventArgs)
+    Private Sub OnChartPaint(sender As Object, e As PaintEventArgs) Handles FlexChart1.Paint
 
         Dim MYPEN As New Pen(Color.Blue, 2)
         Try

@@ -77,18 +77,18 @@ Partial Public Class MultRegression
         PrognosefehlerToolStripMenuItem.Text = Localization.SharedState.ForecastErrorsMenuText
         XvariablenVerbergenToolStripMenuItem1.Text = Localization.SharedState.HideXVariablesMenuText
         ResiduenToolStripMenuItem.Text = Localization.SharedState.ResidualsMenuText
-        CopyMenuItem.Text = Localization.SharedState.CopyMenuText
-        TeXFormatClipboardMenuItem.Text = Localization.SharedState.TeXClipboardMenuText
-        ExcelSaveMenuItem.Text = Localization.SharedState.ExcelSaveMenuText
-        PrintMenuItem.Text = Localization.SharedState.PrintMenuText
-        PrintImageMenuItem.Text = Localization.SharedState.PrintImageMenuText
-        SaveImageMenuItem.Text = Localization.SharedState.SaveImageMenuText
-        CopyImageMenuItem.Text = Localization.SharedState.CopyImageMenuText
+        KopierenToolStripMenuItem.Text = Localization.SharedState.CopyMenuText
+        TeXFormatInsClipboardToolStripMenuItem.Text = Localization.SharedState.TeXClipboardMenuText
+        ExcelDateiSpeichernToolStripMenuItem.Text = Localization.SharedState.ExcelSaveMenuText
+        DruckenToolStripMenuItem.Text = Localization.SharedState.PrintMenuText
+        BildDruckenToolStripMenuItem.Text = Localization.SharedState.PrintImageMenuText
+        BildSpeichernToolStripMenuItem.Text = Localization.SharedState.SaveImageMenuText
+        BildKopierenToolStripMenuItem.Text = Localization.SharedState.CopyImageMenuText
         ModeIndex = 0
         LineGraphikToolStripMenuItem.Checked = True
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

@@ -225,4 +225,45 @@ Public Class Issue7Tests
     End Sub
 #End Region
 
+#Region "MultRegression"
+    <Fact>
+    Public Sub MultRegressionFitsInterceptAndTrend()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MultRegression = DirectCast(Helpers.FlexGridHelpers.GetMultRegression(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MultRegression)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' Five observations, predictors x1 = 1 (intercept) and x2 = t, y = 5, 8, 9, 10, 13:
+            ' slope Sxy / Sxx = 18 / 10 = 1.8, intercept 9 - 1.8 * 3 = 3.6; fitted 5.4, 7.2, 9, 10.8,
+            ' 12.6; residuals -0.4, 0.8, 0, -0.8, 0.4.
+            f.TbUnabVariablen.Text = "2"
+            f.TbBeobachtungen.Text = "5"
+            f.TbBeobachtungen.Focus()
+            f.Button1.Focus()
+            Application.DoEvents()
+            Dim g = f.Ergeb
+            Assert.Equal(6, g.Rows.Count)
+            Assert.Equal(9, g.Cols.Count)
+            Dim y = {5, 8, 9, 10, 13}
+            For t = 1 To 5
+                g(t, 1) = y(t - 1).ToString()
+                g(t, 2) = "1"
+                g(t, 3) = t.ToString()
+            Next
+            f.Button1.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(3.6, CDbl(g(0, 2)), 4)
+            Assert.StartsWith("1.8", CStr(g(0, 3)))
+            Assert.Equal(5.4, Num(g, 1, 4), 4)
+            Assert.Equal(12.6, Num(g, 5, 4), 4)
+            Assert.Equal(0.8, Num(g, 2, 5), 4)
+            Assert.Equal(-0.8, Num(g, 4, 5), 4)
+            Assert.Equal(Localization.SharedState.ResetCaption, f.Button1.Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+#End Region
+
 End Class
