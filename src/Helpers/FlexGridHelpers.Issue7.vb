@@ -549,7 +549,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Sub SetSeriesData(series As Object, x As Double(), y As Double()())
-        DirectCast(series, C1.Win.Chart.Series).SetData(x, y(0))
+        DirectCast(series, C1.Win.Chart.Series).SetData(x, y)
     End Sub
 
     Friend Sub SetChartStyleStroke(style As Object, value As Color)

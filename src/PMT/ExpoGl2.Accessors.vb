@@ -32,6 +32,13 @@ Partial Public Class ExpoGl2
     Friend WithEvents ExcelSaveMenuItem As ToolStripMenuItem
     Friend WithEvents PrintMenuItem As ToolStripMenuItem
 
+    ''' <summary>
+    ''' The row bands of the sizer's grid (the helpers' GetGridRows reads a flex grid's rows).
+    ''' </summary>
+    Friend Shared Function GetGridRows(grid As Object) As Object
+        Return DirectCast(grid, C1.Win.C1Sizer.Grid).Rows
+    End Function
+
     Friend Sub SetSaveFileDialog(value As SaveFileDialog)
         SaveFileDialog1 = value
     End Sub

@@ -266,4 +266,131 @@ Public Class Issue7Tests
     End Sub
 #End Region
 
+#Region "Rules and branches"
+    <Fact>
+    Public Sub ExpoGl1WaitsForThreePeriodsAndResmoothsWhenTheSliderMoves()
+        Dim f = OpenExpoGl1()
+        Try
+            f.YStartTextBox.Text = "10"
+            f.Alpha.Text = "0.5"
+            Dim rowsBefore = f.C1FlexGrid1.Rows.Count
+            Observe(f, "20")
+            Observe(f, "10")
+            ' Fewer than three periods: nothing is smoothed or shown yet.
+            Assert.Equal(rowsBefore, f.C1FlexGrid1.Rows.Count)
+            Observe(f, "30")
+            Assert.Equal(6, f.C1FlexGrid1.Rows.Count)
+            ' The slider gives alpha in hundredths: 100 is alpha 1, so each forecast is the last
+            ' actual value: 10, 20, 10, next 30; errors 10, -10, 20; MSE 600 / 3 = 200.
+            f.HScrollBar1.Value = 100
+            Application.DoEvents()
+            Assert.Equal("1", f.Alpha.Text)
+            Assert.Equal(20.0, Num(f.C1FlexGrid1, 2, 2))
+            Assert.Equal(30.0, Num(f.C1FlexGrid1, 4, 2))
+            Assert.Equal(200.0, Num(f.C1FlexGrid1, 5, 1), 3)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExpoGl2CountsErrorsInClassesOfTheChosenWidth()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.ExpoGl2 = DirectCast(Helpers.FlexGridHelpers.GetExpoGl2(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.ExpoGl2)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.BinZeroTextBox.Text = "100"
+            f.BinOneTextBox.Text = "10"
+            f.AlphaTextBox.Text = "0.5"
+            f.YtTextBox.Text = "120"
+            f.Button1.PerformClick()
+            ' Error 10 in classes of width 5: one class [10, 15), centre 12.5.
+            Assert.Equal(New Double() {12.5}, f.FlexChart2.Series(0).GetValues(1))
+            ' Bin width plus doubles the width to 10; errors 10 and -5 fall in [-10, 0) and [10, 20).
+            f.BinWidthPlusMenuItem.PerformClick()
+            f.YtTextBox.Text = "125"
+            f.Button1.PerformClick()
+            Assert.Equal(New Double() {-5, 5, 15}, f.FlexChart2.Series(0).GetValues(1))
+            Assert.Equal(New Double() {1, 0, 1}, f.FlexChart2.Series(0).GetValues(0))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WintersTakesOnlySeasonsOfFourOrTwelve()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.Winters = DirectCast(Helpers.FlexGridHelpers.GetWinters(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Winters)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.NZein.Focus()
+            f.NZein.Text = "7"
+            f.YT.Focus()
+            Application.DoEvents()
+            Assert.Equal("4", f.NZein.Text)
+            Assert.False(f.Sf5.Visible)
+            f.NZein.Focus()
+            f.NZein.Text = "12"
+            f.YT.Focus()
+            Application.DoEvents()
+            Assert.True(f.Sf12.Visible)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ZeitReihExampleTwoLoadsThreeYearsOfMonths()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.ZeitReih = DirectCast(Helpers.FlexGridHelpers.GetTimeRange(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.ZeitReih)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.Beispiel2ToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(37, f.Ergeb.Rows.Count)
+            ' The button starts the step sequence again at its first step.
+            Assert.Equal(Helpers.FlexGridHelpers.BoxInt(5418) & Localization.SharedState.DetailTitle, f.Button1.Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MultRegressionSecondClickResets()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MultRegression = DirectCast(Helpers.FlexGridHelpers.GetMultRegression(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MultRegression)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.TbUnabVariablen.Text = "2"
+            f.TbBeobachtungen.Text = "4"
+            f.TbBeobachtungen.Focus()
+            f.Button1.Focus()
+            Application.DoEvents()
+            Dim y = {3, 5, 8, 8}
+            For t = 1 To 4
+                f.Ergeb(t, 1) = y(t - 1).ToString()
+                f.Ergeb(t, 2) = "1"
+                f.Ergeb(t, 3) = t.ToString()
+            Next
+            f.Button1.PerformClick()
+            ' Slope (Sxy / Sxx) = 9 / 5 = 1.8, intercept 6 - 1.8 * 2.5 = 1.5.
+            Assert.Equal(1.5, CDbl(f.Ergeb(0, 2)), 4)
+            Assert.Equal(Localization.SharedState.ResetCaption, f.Button1.Text)
+            f.Button1.PerformClick()
+            Assert.Equal(Localization.SharedState.CalculateCaption, f.Button1.Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+#End Region
+
 End Class
