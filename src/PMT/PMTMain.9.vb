@@ -99,6 +99,10 @@ Partial Public Class PMTMain
             Helpers.FlexGridHelpers.AutoSave = False
             Helpers.FlexGridHelpers.HelpFilePath = "<help-file-2>"
         End If
+        ' The help topics of the modules (HilfeAufrufen: HelpFilePath & ColorNames(topic)).
+        Helpers.FlexGridHelpers.FillColorNames()
+        ' The tile colours of the options dialog.
+        Helpers.FlexGridHelpers.FillTileColorNames()
 
         ' This call is required by the designer.
         InitializeComponent()
