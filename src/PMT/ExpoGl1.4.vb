@@ -42,9 +42,10 @@ Namespace PMT
             SetTextBoxReadOnly(GetYtControl(Me), False)
             SetControlEnabled(GetAlphaControl(Me), True)
             SetTextBoxText(GetAlphaControl(Me), FormatValue(0.15, ResolveResource(5492)))
-            ' The slider holds alpha as a whole percentage, read back from the text just written,
-            ' so 0.15 gives position 15 and the slider agrees with the displayed text.
-            SetScrollValue(GetHorizontalScrollBar(Me), CInt(RoundValue(ToSingleValue(GetTextBoxText(GetAlphaControl(Me))) * 100.0F)))
+            ' The slider holds alpha as a whole percentage, so 0.15 gives position 15. It is taken
+            ' from the value, not read back from the text: the text's format comes from the string
+            ' pool, whose stand-in gives a placeholder that is no number.
+            SetScrollValue(GetHorizontalScrollBar(Me), CInt(RoundValue(0.15 * 100.0F)))
             SetScrollLargeChange(GetHorizontalScrollBar(Me), 1)
             SetScrollMaximum(GetHorizontalScrollBar(Me), 100)
             SetScrollMinimum(GetHorizontalScrollBar(Me), 0)

@@ -280,6 +280,11 @@ Public Class Issue7Tests
             Assert.Equal(rowsBefore, f.C1FlexGrid1.Rows.Count)
             Observe(f, "30")
             Assert.Equal(6, f.C1FlexGrid1.Rows.Count)
+            ' The sensitivity option shows the alpha slider, which starts at 15 (alpha 0.15).
+            Assert.Equal(15, f.HScrollBar1.Value)
+            Assert.False(f.HScrollBar1.Visible)
+            f.SensitivitaetsanalyseMenuItem.PerformClick()
+            Assert.True(f.HScrollBar1.Visible)
             ' The slider gives alpha in hundredths: 100 is alpha 1, so each forecast is the last
             ' actual value: 10, 20, 10, next 30; errors 10, -10, 20; MSE 600 / 3 = 200.
             f.HScrollBar1.Value = 100
@@ -390,6 +395,42 @@ Public Class Issue7Tests
             f.Close()
             f.Dispose()
         End Try
+    End Sub
+#End Region
+
+#Region "Launcher"
+    ''' <summary>
+    ''' Each forecasting and statistics tile opens its module; the module's window is closed again
+    ''' as soon as it shows.
+    ''' </summary>
+    <Fact>
+    Public Sub TheirTilesOpenTheModules()
+        TestApp.StartWithoutArguments()
+        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
+        Dim cases As New Dictionary(Of Integer, Type) From {
+            {239214, GetType(PMT.ExpoGl1)}, {239196, GetType(PMT.ExpoGl2)}, {239184, GetType(PMT.Holt)},
+            {239166, GetType(PMT.Winters)}, {239232, GetType(PMT.ZeitReih)}, {239584, GetType(PMT.MultRegression)}}
+        Using main As New PMT.PMTMain()
+            main.Show()
+            Application.DoEvents()
+            Dim tiles = main.C1TileControl1.Groups.Cast(Of C1.Win.C1Tile.Group)().SelectMany(Function(g) g.Tiles.Cast(Of C1.Win.C1Tile.Tile)()).ToList()
+            For Each c In cases
+                Dim opened As Form = Nothing
+                Dim wanted = c.Value
+                Dim closer As New Timer With {.Interval = 100}
+                AddHandler closer.Tick, Sub()
+                                            Dim found = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) wanted.IsInstanceOfType(f))
+                                            If found IsNot Nothing Then
+                                                opened = found
+                                                found.Close()
+                                            End If
+                                        End Sub
+                closer.Start()
+                tiles.First(Function(t) t.Text = Helpers.FlexGridHelpers.GetItemByIndex(c.Key)).PerformClick()
+                closer.Stop()
+                Assert.IsType(wanted, opened)
+            Next
+        End Using
     End Sub
 #End Region
 
