@@ -885,5 +885,389 @@ Partial Module FlexGridHelpers
     End Sub
 #End Region
 
+#Region "Dynamic lot sizing screen"
+    Friend Function GetFileDialogFileName(dialog As Object) As String
+        Return DirectCast(dialog, FileDialog).FileName
+    End Function
+
+    Friend Function OpenSaveFile(dialog As Object) As System.IO.Stream
+        Return DirectCast(dialog, SaveFileDialog).OpenFile()
+    End Function
+
+    Friend Function ParseEnumValue(enumType As Type, value As String, ignoreCase As Boolean) As Object
+        Return [Enum].Parse(enumType, value, ignoreCase)
+    End Function
+
+    Friend Sub SaveChartImage(chart As Object, stream As System.IO.Stream, format As C1.Win.Chart.ImageFormat, width As Integer, height As Integer)
+        DirectCast(chart, C1.Win.Chart.FlexChartBase).SaveImage(stream, format, width, height)
+    End Sub
+
+    Friend Function LoadImageFromStream(stream As System.IO.Stream) As Image
+        Return Image.FromStream(stream)
+    End Function
+
+    Friend Sub CopyImageToClipboard(image As Image)
+        Clipboard.SetImage(image)
+    End Sub
+
+    Friend Function ConcatStringArray(parts As String()) As Object
+        Return String.Concat(parts)
+    End Function
+
+    Friend Function ConvertToString2(value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ComputeScaleValue(value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function GetObjectValueCopy(value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+
+    Friend Function GetTypeFromHandleValue(handle As RuntimeTypeHandle) As Type
+        Return Type.GetTypeFromHandle(handle)
+    End Function
+
+    Friend Function ChangeObjectType(value As Object, target As Type) As Object
+        Return Conversions.ChangeType(value, target)
+    End Function
+
+    Friend Sub LateSetComplexMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal optimisticSet As Boolean, ByVal rValueBase As Boolean)
+        NewLateBinding.LateSetComplex(instance, type, CStr(memberName), arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
+    End Sub
+
+    Friend Function CreateRedColor() As Color
+        Return Color.Red
+    End Function
+
+    Friend Function GetDarkBlueColor() As Color
+        Return Color.DarkBlue
+    End Function
+
+    Friend Function GetLightBlueColor() As Color
+        Return Color.LightBlue
+    End Function
+
+    Friend Sub RunHelperOnObject(form As Object)
+        ExecuteHelperAction(form)
+    End Sub
+
+    Friend Sub DisposeHelperObject(chart As Object)
+        ExecuteHelperCleanup(chart)
+    End Sub
+
+    ''' <summary>Selects the whole text of an entry box.</summary>
+    Friend Sub InvokeHelperOnObject(textBox As Object)
+        DirectCast(textBox, TextBoxBase).SelectAll()
+    End Sub
+
+    Friend Sub LabelAutosizer(label As Object)
+        ut.Umbruch(label)
+    End Sub
+
+    Friend Sub SetHelperValue(grid As Object, title As Object)
+        AddSharedHandler(grid, title)
+    End Sub
+
+    Friend Sub BindHelperValue(grid As Object, workbook As Object)
+        RemoveSharedHandler(grid, workbook)
+    End Sub
+
+    Friend Sub SetHelperRange(grid As Object, rows As Integer, cols As Integer)
+        ApplyColumnRange(grid, rows, cols)
+    End Sub
+
+    Friend Sub AddKeyPressHandler2(control As Object, handler As KeyPressEventHandler)
+        AddHandler DirectCast(control, Control).KeyPress, handler
+    End Sub
+
+    Friend Sub AddToolStripItemClick(item As Object, handler As EventHandler)
+        AddHandler DirectCast(item, ToolStripItem).Click, handler
+    End Sub
+
+    Friend Sub SetToolStripItemVisible(item As Object, value As Boolean)
+        DirectCast(item, ToolStripItem).Visible = value
+    End Sub
+
+    Friend Sub AddChildControl(controls As Object, control As Object)
+        DirectCast(controls, Control.ControlCollection).Add(DirectCast(control, Control))
+    End Sub
+
+    Friend Function AddTableColumnStyle(styles As Object, style As ColumnStyle) As Integer
+        Return DirectCast(styles, TableLayoutColumnStyleCollection).Add(style)
+    End Function
+
+    Friend Function AddTableRowStyle(styles As Object, style As RowStyle) As Integer
+        Return DirectCast(styles, TableLayoutRowStyleCollection).Add(style)
+    End Function
+
+    Friend Sub FinishInitialization(target As Object)
+        DirectCast(target, System.ComponentModel.ISupportInitialize).EndInit()
+    End Sub
+
+    Friend Sub PerformContainerLayout(control As Object)
+        DirectCast(control, Control).PerformLayout()
+    End Sub
+
+    Friend Sub SuspendHostLayout(control As Object)
+        DirectCast(control, Control).SuspendLayout()
+    End Sub
+
+    Friend Sub SetButtonVisualStyleBackColor(button As Object, value As Boolean)
+        DirectCast(button, ButtonBase).UseVisualStyleBackColor = value
+    End Sub
+
+    Friend Sub SetFormAutoScaleDimensions(form As Object, value As SizeF)
+        DirectCast(form, ContainerControl).AutoScaleDimensions = value
+    End Sub
+
+    Friend Sub SetFormAutoScaleMode(form As Object, value As AutoScaleMode)
+        DirectCast(form, ContainerControl).AutoScaleMode = value
+    End Sub
+
+    Friend Sub SetFormMainMenuStrip(form As Object, menu As Object)
+        DirectCast(form, Form).MainMenuStrip = DirectCast(menu, MenuStrip)
+    End Sub
+
+    Friend Function GetStyles(grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Styles
+    End Function
+
+    Friend Sub SetCellTextAlign(column As Object, value As TextAlignEnum)
+        DirectCast(column, Column).TextAlign = value
+    End Sub
+
+    Friend Sub SetCellTextAlignFixed(column As Object, value As TextAlignEnum)
+        DirectCast(column, Column).TextAlignFixed = value
+    End Sub
+
+    Friend Sub SetFixedRows(rows As Object, value As Integer)
+        DirectCast(rows, RowCollection).Fixed = value
+    End Sub
+
+    Friend Function GetGridRowCount(rows As Object) As Integer
+        Return DirectCast(rows, RowCollection).Count
+    End Function
+
+    Friend Sub SetHighLightMode(grid As Object, value As HighLightEnum)
+        DirectCast(grid, C1FlexGridBase).HighLight = value
+    End Sub
+
+    Friend Sub SelectRange(grid As Object, row As Integer, col As Integer)
+        DirectCast(grid, C1FlexGridBase).Select(row, col)
+    End Sub
+
+    ''' <summary>The grid's outline tree (C1FlexGrid.Tree; late bound).</summary>
+    Friend Function GetGridTree(grid As Object) As Object
+        Return grid.Tree
+    End Function
+
+    Friend Sub SetTreeColumn(tree As Object, value As Integer)
+        tree.Column = value
+    End Sub
+
+    Friend Sub SetTreeStyle(tree As Object, value As Object)
+        tree.Style = value
+    End Sub
+
+    Friend Sub SetTreeLineStyle(tree As Object, value As System.Drawing.Drawing2D.DashStyle)
+        tree.LineStyle = value
+    End Sub
+
+    Friend Sub SetTreeLineColor(tree As Object, value As Color)
+        tree.LineColor = value
+    End Sub
+
+    Friend Function GetRowIsNode(row As Object) As Boolean
+        Return row.IsNode
+    End Function
+
+    Friend Sub SetRowIsNode(row As Object, value As Boolean)
+        row.IsNode = value
+    End Sub
+
+    Friend Function GetRowNode(row As Object) As Object
+        Return row.Node
+    End Function
+
+    Friend Sub SetNodeCollapsed(node As Object, value As Boolean)
+        node.Collapsed = value
+    End Sub
+
+    Friend Function GetChartDataLabel(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).DataLabel
+    End Function
+
+    Friend Function GetChartAnimationLoad(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).AnimationLoad
+    End Function
+
+    Friend Function GetChartAnimationUpdate(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).AnimationUpdate
+    End Function
+
+    Friend Function GetChartOptions(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).Options
+    End Function
+
+    Friend Function GetChartSelectionStyle(chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).SelectionStyle
+    End Function
+
+    Friend Sub SetChartAnimationSettings(chart As Object, value As C1.Chart.AnimationSettings)
+        DirectCast(chart, C1.Win.Chart.FlexChart).AnimationSettings = value
+    End Sub
+
+    Friend Sub SetChartClusterSize(options As Object, value As C1.Chart.ElementSize)
+        DirectCast(options, C1.Win.Chart.ChartOptions).ClusterSize = value
+    End Sub
+
+    Friend Sub SetChartPlotMargin(chart As Object, value As Padding)
+        DirectCast(chart, C1.Win.Chart.FlexChart).PlotMargin = value
+    End Sub
+
+    Friend Sub SetChartSelectedSeries(chart As Object, value As C1.Win.Chart.Series)
+        DirectCast(chart, C1.Win.Chart.FlexChart).SelectedSeries = value
+    End Sub
+
+    Friend Sub SetElementSizeType(size As Object, value As C1.Chart.ElementSizeType)
+        DirectCast(size, C1.Chart.ElementSize).SizeType = value
+    End Sub
+
+    Friend Sub SetElementSizeValue(size As Object, value As Double)
+        DirectCast(size, C1.Chart.ElementSize).Value = value
+    End Sub
+
+    Friend Sub SetAnimationDuration(animation As Object, value As Integer)
+        animation.Duration = value
+    End Sub
+
+    Friend Sub SetAnimationEasing(animation As Object, value As C1.Chart.Easing)
+        animation.Easing = value
+    End Sub
+
+    Friend Sub SetAnimationType(animation As Object, value As C1.Chart.AnimationType)
+        animation.Type = value
+    End Sub
+
+    Friend Sub SetAnimationLoadDirection(animation As Object, value As C1.Chart.AnimationDirection)
+        animation.Direction = value
+    End Sub
+
+    Friend Sub SetAxisChart(axis As Object, chart As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).Chart = DirectCast(chart, C1.Win.Chart.FlexChart)
+    End Sub
+
+    Friend Sub SetAxisDataSource(axis As Object, value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).DataSource = value
+    End Sub
+
+    Friend Sub SetAxisGroupProvider(axis As Object, value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).GroupProvider = value
+    End Sub
+
+    Friend Sub SetAxisGroupSeparator(axis As Object, value As C1.Chart.AxisGroupSeparator)
+        DirectCast(axis, C1.Win.Chart.Axis).GroupSeparator = value
+    End Sub
+
+    Friend Sub SetAxisGroupTitleAlignment(axis As Object, value As C1.Chart.AxisLabelAlignment)
+        DirectCast(axis, C1.Win.Chart.Axis).GroupTitleAlignment = value
+    End Sub
+
+    Friend Sub SetAxisGroupVisibilityLevel(axis As Object, value As Integer)
+        DirectCast(axis, C1.Win.Chart.Axis).GroupVisibilityLevel = value
+    End Sub
+
+    Friend Sub SetAxisLabelMax(axis As Object, value As Boolean)
+        DirectCast(axis, C1.Win.Chart.Axis).LabelMax = value
+    End Sub
+
+    Friend Sub SetAxisLabelMin(axis As Object, value As Boolean)
+        DirectCast(axis, C1.Win.Chart.Axis).LabelMin = value
+    End Sub
+
+    Friend Sub SetAxisPlotAreaName(axis As Object, value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).PlotAreaName = CStr(value)
+    End Sub
+
+    Friend Sub SetAxisPosition(axis As Object, value As C1.Chart.Position)
+        DirectCast(axis, C1.Win.Chart.Axis).Position = value
+    End Sub
+
+    Friend Sub SetAxisTimeUnit(axis As Object, value As C1.Chart.TimeUnits)
+        DirectCast(axis, C1.Win.Chart.Axis).TimeUnit = value
+    End Sub
+
+    Friend Sub SetDataLabelAngle(label As Object, value As Integer)
+        DirectCast(label, C1.Win.Chart.DataLabel).Angle = value
+    End Sub
+
+    Friend Sub SetDataLabelBorder(label As Object, value As Boolean)
+        DirectCast(label, C1.Win.Chart.DataLabelBase).Border = value
+    End Sub
+
+    Friend Sub SetDataLabelContentOptions(label As Object, value As C1.Chart.ContentOptions)
+        DirectCast(label, C1.Win.Chart.DataLabel).ContentOptions = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxAutoLabels(label As Object, value As Integer)
+        DirectCast(label, C1.Win.Chart.DataLabel).MaxAutoLabels = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxLines(label As Object, value As Integer)
+        DirectCast(label, C1.Win.Chart.DataLabel).MaxLines = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxWidth(label As Object, value As Integer)
+        DirectCast(label, C1.Win.Chart.DataLabel).MaxWidth = value
+    End Sub
+
+    Friend Sub SetDataLabelOverlapping(label As Object, value As C1.Chart.LabelOverlapping)
+        DirectCast(label, C1.Win.Chart.DataLabel).Overlapping = value
+    End Sub
+
+    Friend Sub SetDataLabelOverlappingOptions(label As Object, value As C1.Chart.LabelOverlappingOptions)
+        DirectCast(label, C1.Win.Chart.DataLabel).OverlappingOptions = value
+    End Sub
+
+    Friend Sub SetLegendItemMaxWidth(legend As Object, value As Integer)
+        DirectCast(legend, C1.Win.Chart.Legend).ItemMaxWidth = value
+    End Sub
+
+    Friend Sub SetLegendOrientation(legend As Object, value As C1.Chart.Orientation)
+        DirectCast(legend, C1.Win.Chart.Legend).Orientation = value
+    End Sub
+
+    Friend Sub SetLegendReversed(legend As Object, value As Boolean)
+        DirectCast(legend, C1.Win.Chart.Legend).Reversed = value
+    End Sub
+
+    Friend Sub SetLegendScrollBars(legend As Object, value As C1.Chart.LegendScrollBars)
+        DirectCast(legend, C1.Win.Chart.Legend).ScrollBars = value
+    End Sub
+
+    Friend Sub SetLegendTextWrapping(legend As Object, value As C1.Chart.TextWrapping)
+        DirectCast(legend, C1.Win.Chart.Legend).TextWrapping = value
+    End Sub
+
+    Friend Sub SetLegendTitle(legend As Object, value As Object)
+        DirectCast(legend, C1.Win.Chart.Legend).Title = CStr(value)
+    End Sub
+
+    Friend Sub SetSeriesDataLabel(series As Object, value As C1.Win.Chart.DataLabel)
+        DirectCast(series, C1.Win.Chart.Series).DataLabel = value
+    End Sub
+
+    Friend Sub SetSeriesStackingGroup(series As Object, value As Integer)
+        DirectCast(series, C1.Win.Chart.Series).StackingGroup = value
+    End Sub
+
+    Friend Sub SetSeriesTooltip(series As Object, value As Object)
+        DirectCast(series, C1.Win.Chart.Series).Tooltip = CStr(value)
+    End Sub
+#End Region
+
 End Module
 End Namespace

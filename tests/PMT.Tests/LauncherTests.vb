@@ -14,7 +14,7 @@ Public Class LauncherTests
         Using main As New PMT.PMTMain()
             main.Show()
             Application.DoEvents()
-            Dim tiles = ModuleTiles(main)
+            Dim tiles = main.C1TileControl1.Groups(1).Tiles.Cast(Of Tile)().ToList()
             Assert.Equal(71, tiles.Count)
             Assert.Contains(tiles, Function(t) t.Text = Helpers.FlexGridHelpers.GetItemByIndex(2158))
         End Using
@@ -40,6 +40,28 @@ Public Class LauncherTests
             closer.Stop()
             Assert.IsType(Of PMT.QualKon)(opened)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub FavouritesAreKeptInTheSettingsFileAndShownAsTiles()
+        TestApp.StartWithoutArguments()
+        Dim favourite As String = Helpers.FlexGridHelpers.GetItemByIndex(238816)
+        Using main As New PMT.PMTMain()
+            main.Show()
+            Application.DoEvents()
+            Geometry.UiDefaults.Favorites.Clear()
+            Geometry.UiDefaults.Favorites.Add(favourite, favourite.ToUpper())
+            main.Close()
+        End Using
+        Geometry.UiDefaults.Favorites.Clear()
+        Using main As New PMT.PMTMain()
+            main.Show()
+            Application.DoEvents()
+            Assert.Equal(1, Geometry.UiDefaults.Favorites.Count)
+            Dim favourites As Group = main.C1TileControl1.Groups(0)
+            Assert.Equal(favourite, favourites.Tiles.Cast(Of Tile)().Single().Text)
+        End Using
+        Geometry.UiDefaults.Favorites.Clear()
     End Sub
 
     <Fact>
