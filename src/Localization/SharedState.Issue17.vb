@@ -11,5 +11,9 @@ Partial Module SharedState
     Public WidthCaption, HeightCaption, SvgFactorCaption, FitCaption, NoneCaption
     Public AmplCaption, OplCaption, GamsCaption
     Public OptimizationGroupText, PythonTimeText, PythonHintText
+    ''' <summary>
+    ''' The captions of the help tiles (frmHilfeKachel).
+    ''' </summary>
+    Public HelpTitle, HelpGroupTitle, BackText, TutorialsText, SupportText, UserGuideText
 End Module
 End Namespace

@@ -147,7 +147,7 @@ Partial Public Class PMTMain
     End Sub
 
     Private Sub OnViewModeChanged(ByVal sender As Object, ByVal e As EventArgs)
-        GetOptionen(GetDefaultScreen()).OptionTabs.TabIndex = 2
+        GetOptionen(GetDefaultScreen()).OptionTabs.SelectedIndex = 2
         ShowDialogForm(GetOptionen(GetDefaultScreen()))
 
     End Sub

@@ -161,4 +161,71 @@ Public Class Issue17Tests
         Assert.Equal(Helpers.FlexGridHelpers.History.IndexOf("LightYellow"), Geometry.UiDefaults.PaddingValue)
         Assert.True(Geometry.UiDefaults.ScaleToFitFlag)
     End Sub
+
+    ' The help screen: a navigation group (back, language) and a help group (about, tutorials,
+    ' support, user guide); the back tile closes it.
+    <Fact>
+    Public Sub HelpTilesShowTheirGroupsAndBackCloses()
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetHelpTile(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.frmHilfeKachel)
+        f.Show()
+        Application.DoEvents()
+        Assert.Equal(2, f.C1TileControl1.Groups.Count)
+        Assert.Equal(2, f.C1TileControl1.Groups(0).Tiles.Count)
+        Assert.Equal(4, f.C1TileControl1.Groups(1).Tiles.Count)
+        Assert.Equal("Info", f.C1TileControl1.Groups(1).Tiles(0).Text)
+        Assert.Equal(Geometry.UiDefaults.RedColor.ToArgb(), f.C1TileControl1.Groups(1).Tiles(3).BackColor.ToArgb())
+        f.C1TileControl1.Groups(0).Tiles(0).PerformClick()
+        Application.DoEvents()
+        Assert.True(f.IsDisposed OrElse Not f.Visible)
+    End Sub
+
+    ' About box and splash show the version of the program (1.0.0.0).
+    <Fact>
+    Public Sub AboutBoxAndSplashShowTheVersion()
+        TestApp.StartWithoutArguments()
+        Using about = DirectCast(Helpers.FlexGridHelpers.GetAboutBox1(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.AboutBox1)
+            about.Show()
+            Application.DoEvents()
+            Assert.Equal("Version 1.0.0.0", about.LabelVersion.Text)
+            Assert.False(about.TextBoxDescription.Visible)
+        End Using
+        Using splash As New PMT.SplashScreen1()
+            splash.Show()
+            Application.DoEvents()
+            Assert.StartsWith("Version 1.0.0.0", splash.Version.Text)
+            Assert.Equal("Label1", splash.ApplicationTitle1.Text)
+        End Using
+    End Sub
+
+    ' Help opens the help file at the module's topic: HelpFilePath and the topic's entry of the
+    ' topic table, which the launcher's start fills. Mono hands them to the help viewer that
+    ' MONO_HELP_VIEWER names; here a script that writes down what it was given.
+    <Fact>
+    Public Sub HelpOpensTheModulesTopic()
+        TestApp.StartWithoutArguments()
+        Helpers.FlexGridHelpers.FillColorNames()
+        Assert.Equal(Helpers.FlexGridHelpers.GetResourceString(245554), Helpers.FlexGridHelpers.ColorNames(31100))
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "pmt-help-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Dim viewer = IO.Path.Combine(dir, "viewer.sh")
+        Dim seen = IO.Path.Combine(dir, "seen.txt")
+        IO.File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & seen & "'" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & viewer).WaitForExit()
+        Dim before = Environment.GetEnvironmentVariable("MONO_HELP_VIEWER")
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", viewer)
+        Dim f = OpenQualKon()
+        Try
+            f.HilfeAufrufen()
+            For i = 1 To 50
+                If IO.File.Exists(seen) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal(CStr(Helpers.FlexGridHelpers.HelpFilePath) & Helpers.FlexGridHelpers.ColorNames(31100), IO.File.ReadAllText(seen).Trim())
+        Finally
+            f.Close()
+            Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", before)
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
