@@ -228,4 +228,62 @@ Public Class Issue17Tests
             IO.Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' QualKon's "parameters n and c" opens NCForm as its dialog; the plan found there (c = 2,
+    ' n = 88, see above) becomes QualKon's plan. A timer plays the user in the modal dialog.
+    <Fact>
+    Public Sub QualKonTakesThePlanFoundInNCForm()
+        Dim f = OpenQualKon()
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each open As Form In Application.OpenForms
+                                   If TypeOf open Is PMT.NCForm AndAlso open.Visible Then
+                                       t.Stop()
+                                       DirectCast(open, PMT.NCForm).Button1.PerformClick()
+                                       open.Close()
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        Try
+            t.Start()
+            f.ParameterNUndCToolStripMenuItem.PerformClick()
+            Assert.Equal(88D, f.NumericUpDown2.Value)
+            Assert.Equal(2D, f.NumericUpDown1.Value)
+            ' p = 10 * 3 / 88 * 10 / 200 at row 11; n p = 1.5 again, so Pa is e^-1.5 * 3.625.
+            Assert.Equal(0.80885, CDbl(f.list1(11, 1)), 4)
+        Finally
+            t.Dispose()
+            f.Close()
+        End Try
+    End Sub
+
+    ' A sample size outside 2 to 10 is put back to the nearest bound and marked; data saved with
+    ' Speichern reads back with Lesen.
+    <Fact>
+    Public Sub ProzkonRulesOfSampleSizeAndDataFiles()
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetProzkon(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.prozkon)
+        f.Show()
+        Application.DoEvents()
+        Dim path = IO.Path.GetTempFileName()
+        Dim again = IO.Path.GetTempFileName()
+        Try
+            f.NPBox.Text = "12"
+            f.Button1.PerformClick()
+            Assert.Equal("10", f.NPBox.Text)
+            Assert.NotEqual("", f.ErrorProvider1.GetError(f.NPBox))
+            f.NPBox.Text = "1"
+            f.Button1.PerformClick()
+            Assert.Equal("2", f.NPBox.Text)
+            IO.File.WriteAllText(path, "7" & vbCrLf & "2;3" & vbCrLf & "1.5;4" & vbCrLf & "2.5;6" & vbCrLf & "3.5;5" & vbCrLf)
+            f.Lesen(path)
+            f.Speichern(again)
+            Assert.Equal("7" & vbCrLf & "2;3" & vbCrLf & "1.500000;4.000000" & vbCrLf & "2.500000;6.000000" & vbCrLf & "3.500000;5.000000" & vbCrLf, IO.File.ReadAllText(again))
+        Finally
+            f.Close()
+            IO.File.Delete(path)
+            IO.File.Delete(again)
+        End Try
+    End Sub
 End Class
