@@ -5,7 +5,7 @@ Namespace PMT
     Partial Public Class ChartForm
         Inherits Form
 
-        Private Sub RebuildChart(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RebuildChart(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim gridLine As String
             Dim stepTotal As String
             Dim summaryLine As String
@@ -187,7 +187,7 @@ Namespace PMT
             LateSetMember(averageSeries, Nothing, GetResourceObject(51016), New Object() {ResourceKeys.CellText.SecondSeriesName}, Nothing, Nothing)
             chart.Series.Add(CType(averageSeries, Series))
 
-            SetChartTitleContent(GetChartHeader(GetChartView(Me)), ConcatStringArray(New String() {CStr(ResourceKeys.CellText.FirstSeriesName), CStr(GetResourceObject(2248)), CStr(ResourceKeys.CellText.HeaderMiddleText), CStr(GetResourceObject(2248)), CStr(ResourceKeys.CellText.SecondSeriesName)}))
+            SetChartTitleContent(GetFlexChartHeader(GetChartView(Me)), ConcatStringArray(New String() {CStr(ResourceKeys.CellText.FirstSeriesName), CStr(GetResourceObject(2248)), CStr(ResourceKeys.CellText.HeaderMiddleText), CStr(GetResourceObject(2248)), CStr(ResourceKeys.CellText.SecondSeriesName)}))
             SetContextMenu(chart, GetChartContextMenu(Me))
             SetControlMargin(chart, New Padding(50))
             SetLegendPosition(GetChartLegend(chart), CType(3, C1.Chart.Position))

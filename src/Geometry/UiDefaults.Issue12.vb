@@ -1,0 +1,19 @@
+Namespace Geometry
+
+Partial Module UiDefaults
+
+    ''' <summary>
+    ''' Name of the module screen last loaded (issue 12: queueing screens set it on Load).
+    ''' </summary>
+    Public ActiveFormName As String = ""
+
+    ''' <summary>
+    ''' Key of the module screen last loaded (markov sets it on Load).
+    ''' </summary>
+    Public CurrentKey As String = ""
+
+    Public ActiveScreenName As String = ""
+
+End Module
+
+End Namespace
