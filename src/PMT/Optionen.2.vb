@@ -67,7 +67,8 @@ Namespace PMT
                 ' Font is immutable, so the size change needs a new Font that keeps the old name,
                 ' style and unit.
                 .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
-                .SelectedIndex = 0
+                ' The page stays the one its opener chose (the launcher's and the help tiles'
+                ' option handlers choose it before the dialog opens).
             End With
             ' Only direct children of the panel are visited; labels or text boxes nested deeper
             ' keep their size.

@@ -135,9 +135,12 @@ Public Class Issue17Tests
         Geometry.UiDefaults.Scale10 = 12
         Geometry.UiDefaults.PaddingValue = Helpers.FlexGridHelpers.History.IndexOf("Red")
         Dim f = DirectCast(Helpers.FlexGridHelpers.GetOptionen(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Optionen)
+        ' The opener chooses the page (the launcher's options handler the third) before it opens.
+        f.OptionTabs.SelectedIndex = 2
         f.Show()
         Application.DoEvents()
         Try
+            Assert.Same(f.TabPage3, f.TabControl1.SelectedTab)
             Assert.Equal("12", f.txtMenuFontsize.Text)
             Assert.Equal("Red", CStr(f.CB_Tilecolor.SelectedItem))
             Assert.Equal(Color.White.ToArgb(), f.lblFarbTest.ForeColor.ToArgb())
@@ -152,8 +155,6 @@ Public Class Issue17Tests
             Assert.False(Geometry.UiDefaults.ScaleNoneFlag)
             f.CB_Tilecolor.SelectedItem = "LightYellow"
             Assert.Equal(Color.Black.ToArgb(), f.lblFarbTest.ForeColor.ToArgb())
-            f.OptionTabs.SelectedIndex = 2
-            Assert.Same(f.TabPage3, f.TabControl1.SelectedTab)
         Finally
             f.Close()
         End Try
