@@ -319,5 +319,26 @@ Partial Module FlexGridHelpers
     End Function
 #End Region
 
+#Region "MultRegression"
+    ''' <summary>
+    ''' Puts the grid's cursor on the cell (an index past the end lands on the last row or column).
+    ''' </summary>
+    Friend Sub ApplyRangeOperation(grid As Object, row As Integer, col As Integer)
+        DirectCast(grid, C1FlexGrid).Select(row, col)
+    End Sub
+
+    Friend Sub SelectTabIndex(tabs As Object, index As Integer)
+        DirectCast(tabs, TabControl).SelectedIndex = index
+    End Sub
+
+    ''' <summary>
+    ''' How often the separator occurs in the text (the pasted column's line count).
+    ''' </summary>
+    Friend Function CompareValues(text As Object, separator As Object) As Object
+        Dim s As String = CStr(text), sep As String = CStr(separator)
+        Return (Len(s) - Len(Replace(s, sep, ""))) \ Len(sep)
+    End Function
+#End Region
+
 End Module
 End Namespace
