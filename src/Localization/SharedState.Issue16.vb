@@ -76,7 +76,6 @@ Partial Module SharedState
     Public AmplNeosFileText As String = "[AmplNeosFileText]"
     Public ApplyCaption As String = "[ApplyCaption]"
     Public BalanceErrorText As String = "[BalanceErrorText]"
-    Public CalculateCaption As String = "[CalculateCaption]"
     Public CategoryModeText As String = "[CategoryModeText]"
     Public DataStartColumnText As String = "[DataStartColumnText]"
     Public DemandCountText As String = "[DemandCountText]"
