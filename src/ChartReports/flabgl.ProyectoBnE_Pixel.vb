@@ -22,8 +22,8 @@ Namespace PMT
             ' The canvas and viewBox use the same numbers, so one SVG unit equals one diagram unit
             ' and item coordinates can be written unchanged. CInt rounds the content size to a
             ' whole number.
-            ancho = CInt(thisAddFlow.ContentSizeF.Width)
-            alto = CInt(thisAddFlow.ContentSizeF.Height)
+            ancho = CInt(AddFlow1.ContentSizeF.Width)
+            alto = CInt(AddFlow1.ContentSizeF.Height)
             Dim StrDimensiones As String
             StrDimensiones = "<svg xmlns=""http://www.w3.org/2000/svg"" xmlns:xlink=""http://www.w3.org/1999/xlink"" width=""" & ancho.ToString & """ height=""" & alto.ToString & """ viewBox=""0 0 " & ancho.ToString & " " & alto.ToString & """>"
 
@@ -88,9 +88,9 @@ Namespace PMT
             strLinea = "</defs>"
             StrImagen = StrImagen & vbCrLf & strLinea
 
-            Dim ListNodes As List(Of Node) = thisAddFlow.Items.OfType(Of Node).ToList
-            Dim ListLinks As List(Of Link) = thisAddFlow.Items.OfType(Of Link).ToList
-            Dim ListCaptions As List(Of Caption) = thisAddFlow.Items.OfType(Of Caption).ToList
+            Dim ListNodes As List(Of Node) = AddFlow1.Items.OfType(Of Node).ToList
+            Dim ListLinks As List(Of Link) = AddFlow1.Items.OfType(Of Link).ToList
+            Dim ListCaptions As List(Of Caption) = AddFlow1.Items.OfType(Of Caption).ToList
             Dim num As Integer
             Dim item As Node
             Dim strColor As String

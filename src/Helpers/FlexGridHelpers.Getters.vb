@@ -167,7 +167,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetFlabgl(ByVal forms As Object) As Object
-        Return forms.flabgl
+        Return DirectCast(forms, My.MyProject.MyForms).flabgl
     End Function
 
     Friend Function GetService(ByVal forms As Object) As Object

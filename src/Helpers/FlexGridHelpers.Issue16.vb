@@ -791,5 +791,231 @@ Partial Module FlexGridHelpers
     Public UseXmlFormat As Boolean
     Public HighlightCells As Boolean
     Public EditorEnabled As Boolean
+
+    Friend Function GetLookupItem(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
+    Friend Function GetMatrixCell(table As Object, row As Integer, col As Integer) As Single
+        Return CSng(table(row, col))
+    End Function
+
+    Friend Sub SetMatrixCell(table As Object, row As Integer, col As Integer, value As Object)
+        table(row, col) = value
+    End Sub
+
+    Friend Function GetArrayValue2D(table As Object, row As Integer, col As Integer) As Object
+        Return table(row, col)
+    End Function
+
+    Friend Sub SetArrayValue2D(table As Object, row As Integer, col As Integer, value As Object)
+        table(row, col) = value
+    End Sub
+
+    Friend Sub SetSingleArrayItem(table As Object, row As Integer, col As Integer, value As Object)
+        table(row, col) = CSng(value)
+    End Sub
+
+    Friend Function GetRankValue(table As Object, row As Integer, col As Integer) As Integer
+        Return CInt(table(row, col))
+    End Function
+
+    Friend Function GetLinkIndex(table As Object, row As Integer, col As Integer) As Integer
+        Return CInt(table(row, col))
+    End Function
+
+    ' Reading an XML data file (flabgl).
+    Friend Sub LoadXmlFile(document As Object, path As Object)
+        DirectCast(document, System.Xml.XmlDocument).Load(CStr(path))
+    End Sub
+
+    Friend Function GetRootElement(document As Object) As System.Xml.XmlElement
+        Return DirectCast(document, System.Xml.XmlDocument).DocumentElement
+    End Function
+
+    Friend Function SelectFirstNode(node As Object, xpath As Object) As System.Xml.XmlNode
+        Return DirectCast(node, System.Xml.XmlNode).SelectSingleNode(CStr(xpath))
+    End Function
+
+    Friend Function GetChildNodes(node As Object) As System.Xml.XmlNodeList
+        Return DirectCast(node, System.Xml.XmlNode).ChildNodes
+    End Function
+
+    Friend Function GetNodeAt(nodes As Object, index As Integer) As System.Xml.XmlNode
+        Return DirectCast(nodes, System.Xml.XmlNodeList)(index)
+    End Function
+
+    Friend Function GetInnerText(node As Object) As String
+        Return DirectCast(node, System.Xml.XmlNode).InnerText
+    End Function
+
+    Friend Function GetNodeName(node As Object) As String
+        Return DirectCast(node, System.Xml.XmlNode).Name
+    End Function
+
+    Friend Function LeftJustify(text As Object, width As Integer) As String
+        Return CStr(text).PadRight(width)
+    End Function
+
+    Friend Function RightJustify(text As Object, width As Integer) As String
+        Return CStr(text).PadLeft(width)
+    End Function
+
+    Friend Sub EndInitialization(component As Object)
+        DirectCast(component, System.ComponentModel.ISupportInitialize).EndInit()
+    End Sub
+
+    Friend Function ShowDialogOwned(dialog As Object, owner As Object) As DialogResult
+        Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
+    End Function
+
+    Friend Sub SetToolStripImageScale(strip As Object, value As Size)
+        DirectCast(strip, ToolStrip).ImageScalingSize = value
+    End Sub
+
+    Friend Function GetGridColumnCount(cols As Object) As Integer
+        Return DirectCast(cols, ColumnCollection).Count
+    End Function
+
+    Friend Function GetGridCell(grid As Object, row As Integer, col As Integer) As Object
+        Return DirectCast(grid, C1FlexGridBase)(row, col)
+    End Function
+
+    Friend Function GetCellStyleByName(styles As Object, name As Object) As CellStyle
+        Return DirectCast(styles, CellStyleCollection)(CStr(name))
+    End Function
+
+    Friend Function ConvertToStr(value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ComputeLayoutScale(text As Object) As Single
+        Return CSng(text)
+    End Function
+
+    Friend Function TransformViaHelper(value As Object) As Object
+        Return value
+    End Function
+
+    Friend Function ReadHelperValue(value As Object) As Object
+        Return value
+    End Function
+
+    Friend Function ReadHelperDouble(text As Object) As Double
+        Return CDbl(text)
+    End Function
+
+    Friend Function FloatToText(value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function DFF1(value As Object) As Double
+        Return Val(value)
+    End Function
+
+    Friend Sub SetVisible(control As Object, value As Boolean)
+        DirectCast(control, Control).Visible = value
+    End Sub
+
+    Friend Sub SetTabPageVisualStyleBackColor(page As Object, value As Boolean)
+        DirectCast(page, TabPage).UseVisualStyleBackColor = value
+    End Sub
+
+    Friend Function GetParentDirectory(path As Object) As String
+        Return System.IO.Path.GetDirectoryName(CStr(path))
+    End Function
+
+    Friend Function GetFileStem(path As Object) As String
+        Return System.IO.Path.GetFileNameWithoutExtension(CStr(path))
+    End Function
+
+    Friend Function GetFolderPath(folder As Environment.SpecialFolder) As String
+        Return Environment.GetFolderPath(folder)
+    End Function
+
+    Friend Sub ClearGridContents(grid As Object)
+        DirectCast(grid, C1FlexGridBase).Clear(ClearFlags.Content)
+    End Sub
+
+    Friend Function TrimWhitespace(text As Object) As String
+        Return Trim(CStr(text))
+    End Function
+
+    Friend Sub SuspendLayoutOfControl(control As Object)
+        DirectCast(control, Control).SuspendLayout()
+    End Sub
+
+    Friend Sub PerformContentLayout(control As Object)
+        DirectCast(control, Control).PerformLayout()
+    End Sub
+
+    Friend Sub SetTextReadOnly(box As Object, value As Boolean)
+        DirectCast(box, TextBoxBase).ReadOnly = value
+    End Sub
+
+    Friend Sub SetRowsDefaultSize(rows As Object, value As Integer)
+        DirectCast(rows, RowCollection).DefaultSize = value
+    End Sub
+
+    Friend Sub SetMainMenuStrip(form As Object, strip As Object)
+        DirectCast(form, Form).MainMenuStrip = DirectCast(strip, MenuStrip)
+    End Sub
+
+    Friend Sub SetIsXSizeable(item As Object, value As Boolean)
+        item.XSizeable = value
+    End Sub
+
+    Friend Sub SetIsYSizeable(item As Object, value As Boolean)
+        item.YSizeable = value
+    End Sub
+
+    Friend Sub SetIsStretchable(item As Object, value As Boolean)
+        DirectCast(item, Lassalle.Flow.Link).Stretchable = value
+    End Sub
+
+    Friend Sub SetIsSelectable(item As Object, value As Boolean)
+        DirectCast(item, Lassalle.Flow.Item).IsSelectable = value
+    End Sub
+
+    Friend Sub SetGridStyle(flow As Object, value As Lassalle.Flow.GridStyle)
+        DirectCast(flow, Lassalle.Flow.AddFlow).GridStyle = value
+    End Sub
+
+    Friend Function IsFocused(control As Object) As Boolean
+        Return DirectCast(control, Control).Focused
+    End Function
+
+    Friend Function GetDefaultFillColor() As Color
+        Return Color.White
+    End Function
+
+    Friend Sub CloseWindow(form As Object)
+        DirectCast(form, Form).Close()
+    End Sub
+
+    Friend Sub CloseFileHandles(numbers As Integer())
+        FileClose(numbers)
+    End Sub
+
+    Friend Sub ApplyFlowDefaults(chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub ApplyDefaultLayout(form As Object)
+        PMT.pomall.Zentrier(form)
+    End Sub
+
+    ' flabgl's grid jobs: copy with counts, save as Excel.
+    Friend Sub ApplyHelperOffset(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub SetHelperTarget(grid As Object, workbook As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
+
+    Friend Sub PrintToFile(fileNumber As Integer, text As String)
+        Print(fileNumber, text)
+    End Sub
 End Module
 End Namespace

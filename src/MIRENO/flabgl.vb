@@ -6,7 +6,6 @@ Namespace PMT
 Partial Public Class flabgl
 	Inherits System.Windows.Forms.Form
 	
-	Private ValueGrid(,) As Single
 	
 	
 	Private Sub HandleFormLoad2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
@@ -55,9 +54,9 @@ Partial Public Class flabgl
 			LabelValues(Index) = 0
 			RowStates(Index) = 0
 			For i = 1 To 30
-				ValueGrid(Index, i) = 0
+				Coefficients(Index, i) = 0
 				Geometry.UiDefaults.Ranks(Index, i) = 0
-				Geometry.UiDefaults.linkTable(Index, i) = 0
+				Geometry.UiDefaults.LinkTargets(Index, i) = 0
 			Next 
 		Next 
 		

@@ -2,7 +2,7 @@ Namespace PMT
     Partial Public Class flabgl
         Inherits Form
 
-        Private Sub OpenFileClick(sender As Object, e As EventArgs)
+        Private Sub OpenFileClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
             Dim fileName As String
             Dim dialog As OpenFileDialog
 
@@ -49,7 +49,7 @@ Namespace PMT
             SetControlEnabled(GetTimeBox(Me), True)
             SetControlEnabled(GetNpBox(Me), True)
 
-            SetButtonText(GetPrimaryButton(Me), ConcatStrings(GetLookupItem(5418), Localization.SharedState.ButtonCaption))
+            SetButtonText(GetPrimaryButton(Me), ConcatStrings(GetLookupItem(5418), Localization.SharedState.CalculateCaption))
 
             FocusControl(GetCycleTimeBox(Me))
             SelectAllText(GetCycleTimeBox(Me))
@@ -87,56 +87,56 @@ Namespace PMT
             ' because it picks the slot.
             Geometry.UiDefaults.Durations(1) = 0
             Geometry.UiDefaults.Durations(2) = 1
-            SetArrayItem(Geometry.UiDefaults.linkTable, 2, Geometry.UiDefaults.Durations(2), 1)
+            SetArrayItem(Geometry.UiDefaults.LinkTargets, 2, Geometry.UiDefaults.Durations(2), 1)
             Geometry.UiDefaults.ChildCounts(1) = 1
             SetArrayItem(Geometry.UiDefaults.Ranks, 1, Geometry.UiDefaults.ChildCounts(1), 2)
 
             Geometry.UiDefaults.Durations(3) = 1
-            SetArrayItem(Geometry.UiDefaults.linkTable, 3, Geometry.UiDefaults.Durations(3), 1)
+            SetArrayItem(Geometry.UiDefaults.LinkTargets, 3, Geometry.UiDefaults.Durations(3), 1)
             Geometry.UiDefaults.ChildCounts(1) = 2
             SetArrayItem(Geometry.UiDefaults.Ranks, 1, Geometry.UiDefaults.ChildCounts(1), 3)
 
             Geometry.UiDefaults.Durations(4) = 1
-            SetArrayItem(Geometry.UiDefaults.linkTable, 4, Geometry.UiDefaults.Durations(4), 1)
+            SetArrayItem(Geometry.UiDefaults.LinkTargets, 4, Geometry.UiDefaults.Durations(4), 1)
             Geometry.UiDefaults.ChildCounts(1) = 3
             SetArrayItem(Geometry.UiDefaults.Ranks, 1, Geometry.UiDefaults.ChildCounts(1), 4)
 
             Geometry.UiDefaults.Durations(5) = 1
-            SetArrayItem(Geometry.UiDefaults.linkTable, 5, Geometry.UiDefaults.Durations(5), 2)
+            SetArrayItem(Geometry.UiDefaults.LinkTargets, 5, Geometry.UiDefaults.Durations(5), 2)
             Geometry.UiDefaults.ChildCounts(2) = 1
             SetArrayItem(Geometry.UiDefaults.Ranks, 2, Geometry.UiDefaults.ChildCounts(2), 5)
 
             Geometry.UiDefaults.Durations(6) = 1
-            SetArrayItem(Geometry.UiDefaults.linkTable, 6, Geometry.UiDefaults.Durations(6), 2)
+            SetArrayItem(Geometry.UiDefaults.LinkTargets, 6, Geometry.UiDefaults.Durations(6), 2)
             Geometry.UiDefaults.ChildCounts(2) = 2
             SetArrayItem(Geometry.UiDefaults.Ranks, 2, Geometry.UiDefaults.ChildCounts(2), 6)
 
             ' Durations(6) goes on to 2 so item 3 lands in the second slot; setting it to 1 again
             ' would overwrite the link from item 2.
             Geometry.UiDefaults.Durations(6) = 2
-            SetArrayItem(Geometry.UiDefaults.linkTable, 6, Geometry.UiDefaults.Durations(6), 3)
+            SetArrayItem(Geometry.UiDefaults.LinkTargets, 6, Geometry.UiDefaults.Durations(6), 3)
             Geometry.UiDefaults.ChildCounts(3) = 1
             SetArrayItem(Geometry.UiDefaults.Ranks, 3, Geometry.UiDefaults.ChildCounts(3), 6)
 
             Geometry.UiDefaults.Durations(7) = 1
-            SetArrayItem(Geometry.UiDefaults.linkTable, 7, Geometry.UiDefaults.Durations(7), 4)
+            SetArrayItem(Geometry.UiDefaults.LinkTargets, 7, Geometry.UiDefaults.Durations(7), 4)
             Geometry.UiDefaults.ChildCounts(4) = 1
             SetArrayItem(Geometry.UiDefaults.Ranks, 4, Geometry.UiDefaults.ChildCounts(4), 7)
 
             Geometry.UiDefaults.Durations(8) = 1
-            SetArrayItem(Geometry.UiDefaults.linkTable, 8, Geometry.UiDefaults.Durations(8), 5)
+            SetArrayItem(Geometry.UiDefaults.LinkTargets, 8, Geometry.UiDefaults.Durations(8), 5)
             Geometry.UiDefaults.ChildCounts(5) = 1
             SetArrayItem(Geometry.UiDefaults.Ranks, 5, Geometry.UiDefaults.ChildCounts(5), 8)
 
             Geometry.UiDefaults.Durations(8) = 2
-            SetArrayItem(Geometry.UiDefaults.linkTable, 8, Geometry.UiDefaults.Durations(8), 6)
+            SetArrayItem(Geometry.UiDefaults.LinkTargets, 8, Geometry.UiDefaults.Durations(8), 6)
             Geometry.UiDefaults.ChildCounts(6) = 1
             SetArrayItem(Geometry.UiDefaults.Ranks, 6, Geometry.UiDefaults.ChildCounts(6), 8)
 
             ' After this block item 8 holds three links: linkTable(8,1..3) = 5, 6, 7.
             ' Ranks(1,1..3) holds 2, 3, 4.
             Geometry.UiDefaults.Durations(8) = 3
-            SetArrayItem(Geometry.UiDefaults.linkTable, 8, Geometry.UiDefaults.Durations(8), 7)
+            SetArrayItem(Geometry.UiDefaults.LinkTargets, 8, Geometry.UiDefaults.Durations(8), 7)
             Geometry.UiDefaults.ChildCounts(7) = 1
             SetArrayItem(Geometry.UiDefaults.Ranks, 7, Geometry.UiDefaults.ChildCounts(7), 8)
 

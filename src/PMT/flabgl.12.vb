@@ -4,27 +4,27 @@ Namespace PMT
     Partial Public Class flabgl
         Inherits System.Windows.Forms.Form
 
-        Private Sub OnTransferClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnTransferClick(ByVal sender As Object, ByVal e As EventArgs) Handles VorranggraphToolStripMenuItem.Click
             Geometry.UiDefaults.MaxIndex = _maxIndex
             ClearFlow(AddFlow1)
             ResetChartData()
             DatenUebergabe()
             Geometry.UiDefaults.EmptyText = GetLookupItem(53966)
-            My.Forms.frmEditor.ShowDialog(Me)
+            GetEditor(My.Forms).ShowDialog(Me)
             ' Once the dialog closes, the diagram is cleared and the edited data is read back.
             AddFlow1.Items.Clear()
             DatenUebernahme()
             ShowValues = -1
             ' The result grids keep only their header row, and the input grid keeps one data row.
-            grdProtocol.Rows.Count = 1
-            grdOutput.Rows.Count = 1
-            grdInput.Rows.Count = 2
-            txtQuantity.Enabled = True
-            txtCycleTime.Enabled = True
-            txtTime.Enabled = True
-            txtNp.Enabled = True
-            btnPrimary.Text = GetLookupItem(5418) & Localization.SharedState.XRfBuxOOhxQ
-            btnPrimary.Focus()
+            fgProt.Rows.Count = 1
+            list2.Rows.Count = 1
+            list1.Rows.Count = 2
+            MengBox.Enabled = True
+            TaktBox.Enabled = True
+            ZeitBox.Enabled = True
+            NPbox.Enabled = True
+            Button1.Text = GetLookupItem(5418) & Localization.SharedState.XRfBuxOOhxQ
+            Button1.Focus()
         End Sub
 
         Sub DatenUebergabe()
@@ -38,30 +38,30 @@ Namespace PMT
             Dim Z As Integer
             Dim S As Integer
             Dim Wert As Single
-            Grd = Me.grdFlaBGL
+            Grd = Me.glsys
             Z = b.Row
             S = b.Col
 
             ' Column 0 holds the label and column 1 the factor. Rows above _maxIndex are not
             ' handled.
             If b.Col = 0 And b.Row <= _maxIndex Then
-                grdFlaBGL.SetData(Z, 0, Grd.Editor.Text)
+                glsys.SetData(Z, 0, Grd.Editor.Text)
                 Geometry.UiDefaults.LabelTexts(b.Row) = Grd.Editor.Text
                 bild3()
                 For Z = 1 To _maxIndex
                     ' Columns from 2 onward show the labels of the linked steps. Durations(Z)
                     ' gives how many links row Z has.
                     For S = 1 To Geometry.UiDefaults.Durations(Z)
-                        grdFlaBGL.SetData(Z, S + 1, Geometry.UiDefaults.LabelTexts(Geometry.UiDefaults.linkTable(Z, S)))
+                        glsys.SetData(Z, S + 1, Geometry.UiDefaults.LabelTexts(Geometry.UiDefaults.LinkTargets(Z, S)))
                     Next
                 Next
             Else
-                ErrorProvider1.SetError(grdFlaBGL, "")
-                If grdFlaBGL.Col = 1 And grdFlaBGL.Row <= _maxIndex Then
-                    If IsNumeric(grdFlaBGL.Editor.Text) Then
-                        Wert = CSng(grdFlaBGL.Editor.Text)
+                ErrorProvider1.SetError(glsys, "")
+                If glsys.Col = 1 And glsys.Row <= _maxIndex Then
+                    If IsNumeric(glsys.Editor.Text) Then
+                        Wert = CSng(glsys.Editor.Text)
                         If Wert >= 0 Then
-                            Geometry.UiDefaults.Factors(grdFlaBGL.Row) = Wert
+                            Geometry.UiDefaults.Factors(glsys.Row) = Wert
                             bild3()
                             Exit Sub
                         End If
@@ -69,16 +69,16 @@ Namespace PMT
                     ' Non-numeric or negative factors end here. The edit is cancelled so the value
                     ' is not committed.
                     MsgBox(GetLookupItem(61152), MsgBoxStyle.Critical, Me.Text)
-                    grdFlaBGL.Editor.Text = ""
+                    glsys.Editor.Text = ""
                     b.Cancel = True
                 End If
             End If
         End Sub
 
-        Private Sub RecalculateValues(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RecalculateValues(ByVal sender As Object, ByVal e As EventArgs) Handles TaktBox.Leave
             Dim I As Integer
             Dim MaxWert As Object
-            _threshold2 = CSng(txtCycleTime.Text)
+            _threshold2 = CSng(TaktBox.Text)
             MaxWert = -1
             For I = 1 To _maxIndex
                 If Geometry.UiDefaults.Factors(I) > MaxWert Then
@@ -91,15 +91,15 @@ Namespace PMT
             For I = 1 To _maxIndex
                 If MaxWert > _threshold2 Then
                     _threshold2 = CSng(MaxWert)
-                    WriteHelperDouble(txtCycleTime, ReadHelperDouble(CStr(MaxWert)))
-                    txtCycleTime.Text = Format(MaxWert, GetLookupItem(5492))
+                    WriteHelperDouble(TaktBox, ReadHelperDouble(CStr(MaxWert)))
+                    TaktBox.Text = Format(MaxWert, GetLookupItem(5492))
                 End If
             Next
-            _threshold2 = CSng(txtCycleTime.Text)
+            _threshold2 = CSng(TaktBox.Text)
             ' Quantity is total time divided by cycle time, for example 480 / 60 = 8. BottomMargin
-            ' holds the last value read from txtTime.
+            ' holds the last value read from ZeitBox.
             TopMargin = BottomMargin / _threshold2
-            txtQuantity.Text = CStr(TopMargin)
+            MengBox.Text = CStr(TopMargin)
             For I = 1 To 30
                 HiddenFlags(I) = 0
                 LabelValues(I) = 0
@@ -109,32 +109,32 @@ Namespace PMT
             Next
             _selectedIndex = 0
             ThresholdIndex = 0
-            grdProtocol.Rows.Count = 1
-            grdOutput.Rows.Count = 1
+            fgProt.Rows.Count = 1
+            list2.Rows.Count = 1
             ShowValues = -1
-            btnPrimary.Enabled = True
+            Button1.Enabled = True
         End Sub
 
-        Private Sub UpdateRatio(ByVal sender As Object, ByVal e As EventArgs)
-            BottomMargin = CSng(txtTime.Text)
+        Private Sub UpdateRatio(ByVal sender As Object, ByVal e As EventArgs) Handles ZeitBox.Leave
+            BottomMargin = CSng(ZeitBox.Text)
             TopMargin = BottomMargin / _threshold2
-            txtQuantity.Text = Format(TopMargin, GetLookupItem(5492))
+            MengBox.Text = Format(TopMargin, GetLookupItem(5492))
         End Sub
 
-        Private Sub ResetGridState(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ResetGridState(ByVal sender As Object, ByVal e As EventArgs) Handles MengBox.Leave
             Dim I As Integer
-            TopMargin = CSng(txtQuantity.Text)
+            TopMargin = CSng(MengBox.Text)
             ' A quantity near zero is rejected before it is used as a divisor.
             If TopMargin < 0.00000001 Then
                 MsgBox(GetLookupItem(61222), MsgBoxStyle.Critical, Me.Text)
-                txtQuantity.Text = GetLookupItem(28086)
+                MengBox.Text = GetLookupItem(28086)
                 ' Dividing by 1 makes the cycle time fall back to the total time.
-                _threshold2 = CSng(txtTime.Text) / 1
-                txtQuantity.Focus()
+                _threshold2 = CSng(ZeitBox.Text) / 1
+                MengBox.Focus()
             Else
                 ' Cycle time is total time divided by quantity, for example 480 / 8 = 60.
-                _threshold2 = CSng(txtTime.Text) / TopMargin
-                txtCycleTime.Text = CStr(_threshold2)
+                _threshold2 = CSng(ZeitBox.Text) / TopMargin
+                TaktBox.Text = CStr(_threshold2)
                 For I = 1 To 20
                     HiddenFlags(I) = 0
                     LabelValues(I) = 0
@@ -143,10 +143,10 @@ Namespace PMT
                 Next
                 _selectedIndex = 0
                 ThresholdIndex = 0
-                grdProtocol.Rows.Count = 1
-                grdOutput.Rows.Count = 1
+                fgProt.Rows.Count = 1
+                list2.Rows.Count = 1
                 ShowValues = -1
-                btnPrimary.Enabled = True
+                Button1.Enabled = True
             End If
         End Sub
     End Class

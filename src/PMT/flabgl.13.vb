@@ -143,53 +143,53 @@ Partial Public Class flabgl
 
     End Sub
 
-    Private Sub OnSaveChartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnGridHeaderClick(sender As Object, e As EventArgs)
-        SetHelperValue(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), GetLookupItem(2540))
+    Private Sub OnGridHeaderClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+        SetHelperValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupItem(2540))
     End Sub
 
-    Private Sub OnGridFooterClick(sender As Object, e As EventArgs)
-        SetHelperTarget(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), GetLookupItem(2540))
+    Private Sub OnGridFooterClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        SetHelperTarget(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupItem(2540))
     End Sub
 
-    Private Sub OnGridRowActionClick(sender As Object, e As EventArgs)
+    Private Sub OnGridRowActionClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         ' The name is upper-cased before matching, so the lookup texts only match in upper case. A
         ' name that matches no case does nothing.
-        Dim S As String = GridContextMenuStrip.SourceControl.Name.ToUpper()
+        Dim S As String = ContextMenuStrip1.SourceControl.Name.ToUpper()
         Select Case S
             Case CStr(GetLookupItem(61274))
-                ApplyHelperRange(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), _maxIndex + 1, _maxIndex + 2)
+                ApplyHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), _maxIndex + 1, _maxIndex + 2)
             Case CStr(GetLookupItem(61288))
-                ApplyHelperRange(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), _maxIndex + 1, 3)
+                ApplyHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), _maxIndex + 1, 3)
             Case CStr(GetLookupItem(61302))
-                ApplyHelperRange(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), OutputGrid.Rows.Count, OutputGrid.Cols.Count)
+                ApplyHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), list2.Rows.Count, list2.Cols.Count)
             Case CStr(GetLookupItem(61316))
-                ApplyHelperRange(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), OutputGrid.Rows.Count, ProtocolGrid.Cols.Count)
+                ApplyHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), list2.Rows.Count, fgProt.Cols.Count)
         End Select
     End Sub
 
-    Private Sub OnGridColumnActionClick(sender As Object, e As EventArgs)
-        Dim S As String = GridContextMenuStrip.SourceControl.Name.ToUpper()
+    Private Sub OnGridColumnActionClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+        Dim S As String = ContextMenuStrip1.SourceControl.Name.ToUpper()
         Select Case S
             Case CStr(GetLookupItem(61274))
-                ApplyHelperOffset(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), _maxIndex + 1, _maxIndex + 2)
+                ApplyHelperOffset(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), _maxIndex + 1, _maxIndex + 2)
             Case CStr(GetLookupItem(61288))
-                ApplyHelperOffset(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), InputGrid.Rows.Count, InputGrid.Cols.Count)
+                ApplyHelperOffset(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), list1.Rows.Count, list1.Cols.Count)
             Case CStr(GetLookupItem(61302))
-                ApplyHelperOffset(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), OutputGrid.Rows.Count, OutputGrid.Cols.Count)
+                ApplyHelperOffset(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), list2.Rows.Count, list2.Cols.Count)
             Case CStr(GetLookupItem(61316))
-                ApplyHelperOffset(CType(GridContextMenuStrip.SourceControl, C1FlexGrid), OutputGrid.Rows.Count, ProtocolGrid.Cols.Count)
+                ApplyHelperOffset(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), list2.Rows.Count, fgProt.Cols.Count)
         End Select
     End Sub
 
@@ -203,14 +203,14 @@ Partial Public Class flabgl
 
         ' Every item ends up unlocked and unselected after the copy, whatever its state was
         ' before. If the export throws, the items stay locked and selected.
-        For Each i As Lassalle.Flow.Item In af.Items
+        For Each i As Lassalle.Flow.Item In AddFlow1.Items
             i.Locked = True
             i.Selected = True
         Next
-        met = af.ExportMetafile(True, True, False)
+        met = AddFlow1.ExportMetafile(True, True, False)
 
         CopyMetafileToClipboard(Me.Handle, met)
-        For Each i As Lassalle.Flow.Item In af.Items
+        For Each i As Lassalle.Flow.Item In AddFlow1.Items
             i.Selected = False
             i.Locked = False
         Next
@@ -270,8 +270,8 @@ Partial Public Class flabgl
         ' The page setup dialog is shown before printing, and FitToPage scales the diagram to the
         ' chosen page.
         printer.ShowPageSetup()
-        printer.PrintFlow(af)
-        af.Invalidate()
+        printer.PrintFlow(AddFlow1)
+        AddFlow1.Invalidate()
     End Sub
 
 End Class

@@ -5,22 +5,22 @@ Namespace PMT
         ''' <summary>
         ''' Menu handlers only delegate; sender and e are ignored.
         ''' </summary>
-        Private Sub SaveChartClick(sender As Object, e As EventArgs)
+        Private Sub SaveChartClick(sender As Object, e As EventArgs) Handles AddflowSpeichernImWMFFormatToolStripMenuItem.Click
             afChartSpeichern()
         End Sub
 
-        Private Sub CopyChartClick(sender As Object, e As EventArgs)
+        Private Sub CopyChartClick(sender As Object, e As EventArgs) Handles AddflowKopierenToolStripMenuItem.Click
             afChartClipboard()
         End Sub
 
-        Private Sub PrintChartClick(sender As Object, e As EventArgs)
+        Private Sub PrintChartClick(sender As Object, e As EventArgs) Handles AddflowDruckenToolStripMenuItem.Click
             afChartDrucken()
         End Sub
 
         Private Sub NoOpClick(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub WriteGamsModelClick(sender As Object, e As EventArgs)
+        Private Sub WriteGamsModelClick(sender As Object, e As EventArgs) Handles GAMSDateiErzeugenToolStripMenuItem.Click
             ' CStr converts GetLookupItem's result; a value that cannot become a String throws
             ' InvalidCastException here.
             GAMSModellSchreiben(CStr(GetLookupItem(7058)))

@@ -112,7 +112,7 @@ Partial Public Class flabgl
                 ' Every link separator in the formatted number is turned into the piece placed
                 ' between link ends. The threshold below goes through the same step, so both kinds
                 ' of value come out alike.
-                sWert = ReplaceText(sWert, GetLookupItem(5734), GetLookupItem(7844))
+                sWert = ReplaceText(sWert, GetLookupItem(5734), GetLookupItem(7844), 1, -1, CompareMethod.Binary)
                 sOef = ConcatStrings(sOef, sWert)
                 WriteTextLine(strSW, sOef)
             Next
@@ -122,7 +122,7 @@ Partial Public Class flabgl
             sOef = GetLookupItem(62342)
             sWert = MakeSpaces(12)
             sWert = RightJustify(FormatValue(_threshold2, GetLookupItem(5492)), 10)
-            sWert = ReplaceText(sWert, GetLookupItem(5734), GetLookupItem(7844))
+            sWert = ReplaceText(sWert, GetLookupItem(5734), GetLookupItem(7844), 1, -1, CompareMethod.Binary)
             sOef = ConcatThreeStrings(sOef, sWert, GetLookupItem(7656))
             WriteTextLine(strSW, sOef)
             sOef = GetLookupItem(6976)

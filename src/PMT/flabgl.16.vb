@@ -7,9 +7,9 @@ Namespace PMT
     Partial Public Class flabgl
         Inherits System.Windows.Forms.Form
 
-        Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+        Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles GAMSResultEinlesenToolStripMenuItem2.Click
             ResetGrid(CStr(SharedState.GridCaption))
-            C1FlexGrid1.AddItem(SharedState.ResultHeader & "")
+            list2.AddItem(SharedState.ResultHeader & "")
             GAMSErgebnisEinlesen()
         End Sub
 
@@ -35,7 +35,7 @@ Namespace PMT
             Dim Teile() As String
             Dim flexG As C1.Win.C1FlexGrid.C1FlexGrid
 
-            dlg = Me.OpenD1
+            dlg = Me.OpenFileDialog1
             dlg.DefaultExt = ""
             dlg.Filter = ""
             dlg.Title = ""
@@ -143,7 +143,7 @@ Namespace PMT
             Next i
             ThresholdIndex = Anzahl
 
-            C1FlexGrid1.AddItem("" & Format(ThresholdIndex, ""))
+            list2.AddItem("" & Format(ThresholdIndex, ""))
             For i = 1 To _maxIndex
                 ColorIndices(i) = Zuordnung(i)
             Next i
@@ -152,7 +152,7 @@ Namespace PMT
                 txt = "" & i.ToString()
                 txt = txt & "" & SharedState.DifferenceLabel & "" & (_threshold2 - Thresholds(i)).ToString("")
                 txt = txt & "" & SharedState.ValueLabel & "" & Thresholds(i).ToString("")
-                C1FlexGrid1.AddItem(txt)
+                list2.AddItem(txt)
                 txt = ""
                 For m = 1 To _maxIndex
                     ' Row i lists the jobs whose compacted machine number equals i.
@@ -165,7 +165,7 @@ Namespace PMT
                     End If
                 Next m
                 txt = txt & ""
-                flexG = C1FlexGrid1
+                flexG = list2
                 flexG.AddItem(txt)
                 ' Covers every column of the row just added. _rowColors needs an entry for each
                 ' index up to ThresholdIndex.
@@ -174,7 +174,7 @@ Namespace PMT
                 flexG = Nothing
             Next i
 
-            C1FlexGrid1.EndUpdate()
+            list2.EndUpdate()
             LastBild()
             bild3()
         End Sub
@@ -183,44 +183,44 @@ Namespace PMT
             ' This item is only ever hidden here, never shown, so it keeps its earlier state
             ' unless all four flags are off.
             If Not UiDefaults.IsLockedFlag And Not UiDefaults.IsActiveFlag And Not UiDefaults.IsVisibleFlag And Not UiDefaults.IsDirtyFlag Then
-                OptimierungMenuItem.Visible = False
+                OptimierungToolStripMenuItem.Visible = False
             End If
 
             If UiDefaults.IsLockedFlag Then
-                AmplDateilokalMenuItem.Visible = True
-                AmplDateiNeosMenuItem.Visible = True
-                OnlineOptimierenMenuItem.Visible = True
+                AMPLDateilokalErzeugenToolStripMenuItem.Visible = True
+                AMPLDateiNeosErzeugenToolStripMenuItem.Visible = True
+                OnlineOptimierenToolStripMenuItem.Visible = True
             Else
-                AmplDateilokalMenuItem.Visible = False
-                AmplDateiNeosMenuItem.Visible = False
-                OnlineOptimierenMenuItem.Visible = False
+                AMPLDateilokalErzeugenToolStripMenuItem.Visible = False
+                AMPLDateiNeosErzeugenToolStripMenuItem.Visible = False
+                OnlineOptimierenToolStripMenuItem.Visible = False
             End If
 
             If UiDefaults.IsActiveFlag Then
-                GamsDateiErzeugenMenuItem.Visible = True
-                GamsResultImportMenuItem.Visible = True
+                GAMSDateiErzeugenToolStripMenuItem.Visible = True
+                GAMSResultEinlesenToolStripMenuItem2.Visible = True
             Else
-                GamsDateiErzeugenMenuItem.Visible = False
-                GamsResultImportMenuItem.Visible = False
+                GAMSDateiErzeugenToolStripMenuItem.Visible = False
+                GAMSResultEinlesenToolStripMenuItem2.Visible = False
             End If
 
             ' The separator is likewise only hidden here.
             If Not UiDefaults.IsLockedFlag And Not UiDefaults.IsActiveFlag Then
-                PythonSeparator.Visible = False
+                PythonToolStripSeparator.Visible = False
             End If
 
             If UiDefaults.IsDirtyFlag Then
-                PythonModelMenuItem.Visible = True
+                PythonModellToolStripMenuItem.Visible = True
             Else
-                PythonModelMenuItem.Visible = False
+                PythonModellToolStripMenuItem.Visible = False
             End If
         End Sub
 
-        Private Sub OnSaveAmplClick(sender As Object, e As EventArgs)
+        Private Sub OnSaveAmplClick(sender As Object, e As EventArgs) Handles AMPLDateilokalErzeugenToolStripMenuItem.Click
             AMPLDateiSchreiben(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Maschinenauftraege.txt")
         End Sub
 
-        Private Sub OnExportAmplClick(sender As Object, e As EventArgs)
+        Private Sub OnExportAmplClick(sender As Object, e As EventArgs) Handles AMPLDateiNeosErzeugenToolStripMenuItem.Click
             AMPLDateiSchreiben(My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\ml.txt")
         End Sub
 

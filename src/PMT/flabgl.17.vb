@@ -7,7 +7,7 @@ Namespace PMT
         ''' <summary>
         ''' Any exception while starting the process is discarded, and the user sees no message.
         ''' </summary>
-        Private Sub OnExportClick(sender As Object, e As EventArgs)
+        Private Sub OnExportClick(sender As Object, e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
             Try
                 StartProcess2(GetLookupItem(7084))
             Catch ex As Exception
@@ -106,7 +106,7 @@ Namespace PMT
                     ' Factors and _threshold2 are formatted with Helpers.FlexGridHelpers.Culture,
                     ' not the thread culture. Changing that culture changes the decimal separator
                     ' the solver reads.
-                    cell = Geometry.UiDefaults.Factors(index).ToString(CStr(GetLookupItem(2440)), Helpers.FlexGridHelpers.Culture)
+                    cell = CSng(Geometry.UiDefaults.Factors(index)).ToString(CStr(GetLookupItem(2440)), Helpers.FlexGridHelpers.Culture)
                     cell = RightJustify(cell, 6)
                     line = ConcatStrings(line, cell)
                 Next
@@ -188,7 +188,7 @@ Namespace PMT
         ''' Values are recalculated on load only when the cycle time box has focus. A failure in
         ''' PythonModellerzeugen is discarded, so loading continues.
         ''' </summary>
-        Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles PythonModellToolStripMenuItem.Click
             If IsFocused(GetCycleTimeBox(Me)) Then
                 RecalculateValues(Nothing, Nothing)
             End If

@@ -54,7 +54,7 @@ Partial Public Class flabgl
             WriteTextLine(sw, strline)
 
             strwer = FormatValue(_threshold2, GetLookupItem(5492))
-            strwer = ReplaceText(strwer, GetLookupItem(5734), GetLookupItem(7844))
+            strwer = ReplaceText(strwer, GetLookupItem(5734), GetLookupItem(7844), 1, -1, CompareMethod.Binary)
             strline = ConcatStrings(GetLookupItem(67076), RightJustify(strwer, 10))
             WriteTextLine(sw, strline)
             WriteTextLine(sw, GetLookupItem(64870))
@@ -66,12 +66,12 @@ Partial Public Class flabgl
             ' culture, not the thread culture, then padded to 6 characters, e.g. "  1.25".
             For i = 1 To _maxIndex
                 strwer = MakeSpaces(10)
-                strwer = Geometry.UiDefaults.Factors(i).ToString(CStr(GetLookupItem(2440)), Helpers.FlexGridHelpers.Culture)
+                strwer = CSng(Geometry.UiDefaults.Factors(i)).ToString(CStr(GetLookupItem(2440)), Helpers.FlexGridHelpers.Culture)
                 strwer = RightJustify(strwer, 6)
                 strline = ConcatThreeStrings(strline, strwer, GetLookupItem(5734))
             Next
             strline = ConcatStrings(strline, GetLookupItem(14346))
-            strline = ReplaceText(strline, GetLookupItem(16768), GetLookupItem(14346))
+            strline = ReplaceText(strline, GetLookupItem(16768), GetLookupItem(14346), 1, -1, CompareMethod.Binary)
             WriteTextLine(sw, strline)
             WriteTextLine(sw, GetLookupItem(67116))
 
@@ -89,9 +89,9 @@ Partial Public Class flabgl
                     strline = ConcatThreeStrings(strline, (GetRankValue(Geometry.UiDefaults.Ranks, i, j) - 1).ToString(), GetLookupItem(5734))
                 Next
                 strline = ConcatStrings(strline, GetLookupItem(16906))
-                strline = ReplaceText(strline, GetLookupItem(16768), GetLookupItem(14346))
+                strline = ReplaceText(strline, GetLookupItem(16768), GetLookupItem(14346), 1, -1, CompareMethod.Binary)
                 If i = _maxIndex - 1 AndAlso j = Geometry.UiDefaults.ChildCounts(i) Then
-                    strline = ReplaceText(strline, GetLookupItem(16906), GetLookupItem(14346))
+                    strline = ReplaceText(strline, GetLookupItem(16906), GetLookupItem(14346), 1, -1, CompareMethod.Binary)
                 End If
                 WriteTextLine(sw, strline)
             Next

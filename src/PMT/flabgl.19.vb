@@ -45,28 +45,28 @@ Partial Public Class flabgl
                         ' Like with a trailing * matches only when the solver output begins with
                         ' this word.
                         If output Like "INFEASIBLE*" Then
-                            die1.AddItem(Localization.SharedState.Fehler1 & "")
+                            list2.AddItem(Localization.SharedState.Fehler1 & "")
                             Try
                                 Dim ml As String = Array.Find(lines, Function(d) d Like "MAX IMI. SLACK*")
                                 Dim slackText As String = Localization.SharedState.SlackLabel & ""
                                 s = Replace(ml, "", slackText)
                                 s = Replace(s, "", "")
-                                die1.AddItem(s)
+                                list2.AddItem(s)
                             Catch ex As Exception
                             End Try
                         ElseIf output Like "VOTCESBUS*" Then
-                            die1.AddItem(Localization.SharedState.OutputLEER1)
+                            list2.AddItem(Localization.SharedState.OutputLEER1)
                             Dim XY As Integer = lines.Length - 1
 
                             For i = 1 To XY
                                 ' Each "X(" line is listed together with the line that follows it.
                                 If lines(i) Like "X(*" Then
-                                    die1.AddItem(lines(i))
-                                    die1.AddItem(lines(i + 1))
+                                    list2.AddItem(lines(i))
+                                    list2.AddItem(lines(i + 1))
                                 End If
                             Next i
                         ElseIf output Like "OPTIMAL*" Then
-                            die1.AddItem(Localization.SharedState.OutputOPT1)
+                            list2.AddItem(Localization.SharedState.OutputOPT1)
                             ' Leaving here also skips resetting ShowValues and calling bild3.
                             Exit Sub
                         End If
@@ -176,7 +176,7 @@ Partial Public Class flabgl
                         ' 5.00.
                         s = s + "" + Localization.SharedState.GapLabel + "" + (_threshold2 - Thresholds(j)).ToString("0.00")
                         s = s + "" + Localization.SharedState.PriceLabel + "" + Thresholds(j).ToString("0.00")
-                        die1.AddItem(s)
+                        list2.AddItem(s)
 
                         s = ""
 
@@ -192,9 +192,9 @@ Partial Public Class flabgl
                         Next i
                         s = s + ""
 
-                        With die1
+                        With list2
                             .AddItem(s)
-                            die1.EndUpdate()
+                            list2.EndUpdate()
                             ' Colours the row just added. _rowColors needs an entry for every
                             ' group index up to ThresholdIndex.
                             _highlightRange = .GetCellRange(.Rows.Count - 1, 0, .Rows.Count - 1, .Cols.Count - 1)
@@ -233,7 +233,7 @@ Partial Public Class flabgl
     Private Sub ResetGrid(ByVal header As String)
         Dim bereich As CellRange
         Try
-            With die1
+            With list2
                 .Rows.Count = 0
                 .Rows.Fixed = 0
                 .Cols.Count = 1
@@ -255,24 +255,24 @@ Partial Public Class flabgl
 
     End Sub
 
-    Private Sub FlowKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub FlowKeyDown(sender As Object, e As KeyEventArgs) Handles AddFlow1.KeyDown
 
         Select Case e.KeyData
             Case Keys.N
                 Dim rp As RectangleF
                 ' Zooms so that the whole diagram extent fits into view.
-                rp = New RectangleF(New PointF(0, 0), Flow.Extent)
-                Flow.ZoomRectangle(rp)
+                rp = New RectangleF(New PointF(0, 0), AddFlow1.Extent)
+                AddFlow1.ZoomRectangle(rp)
                 Return
             Case Keys.L
-                With Flow
+                With AddFlow1
                     .Zoom = 1.0F
                     .Refresh()
                     .Focus()
                 End With
                 Return
             Case Keys.A
-                With Flow
+                With AddFlow1
                     .Zoom = CSng(.Zoom * 1.1)
                     .Refresh()
                     .AutoScroll = True
@@ -280,7 +280,7 @@ Partial Public Class flabgl
                 End With
                 Return
             Case Keys.B
-                With Flow
+                With AddFlow1
                     ' Dividing by the same 1.1 means A followed by B returns to the previous zoom,
                     ' apart from rounding.
                     .Zoom = CSng(.Zoom / 1.1)
@@ -294,21 +294,21 @@ Partial Public Class flabgl
 
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles BerechnenToolStripMenuItem.Click
         CalculateClick(Nothing, Nothing)
     End Sub
 
     Private Sub AdjustScrollBars()
-        Dim spalte As Rectangle = Fitnu.Grid.Columns(0).Bounds
-        Dim ort As Point = Panel1.Location
-        Dim rechterRand As Double = ort.X + Panel1.Width
+        Dim spalte As Rectangle = C1Sizer1.Grid.Columns(0).Bounds
+        Dim ort As Point = TableLayoutPanel1.Location
+        Dim rechterRand As Double = ort.X + TableLayoutPanel1.Width
         If spalte.Width < rechterRand Then
-            Panel1.Visible = False
+            TableLayoutPanel1.Visible = False
             BerechnenToolStripMenuItem.Visible = True
             ' Shrinks the panel so it ends at the column's right edge.
-            Panel1.Width = Fitnu.Grid.Columns(0).Bounds.Right - Panel1.Left
+            TableLayoutPanel1.Width = C1Sizer1.Grid.Columns(0).Bounds.Right - TableLayoutPanel1.Left
         Else
-            Panel1.Visible = True
+            TableLayoutPanel1.Visible = True
             BerechnenToolStripMenuItem.Visible = False
         End If
     End Sub

@@ -6,7 +6,7 @@ Partial Public Class flabgl
     ''' This sub has no Handles clause, so it runs only once AddHandler attaches it to an event. It
     ''' ignores sender and e.
     ''' </summary>
-    Private Sub HandleFormAction(sender As Object, e As EventArgs)
+    Private Sub HandleFormAction(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         CloseWindow(Me)
     End Sub
 End Class

@@ -13,9 +13,9 @@ Partial Public Class flabgl
 
 #Region "Initialisierung: Form"
     ''' <summary>
-    ''' Visual Basic bounds are inclusive, so each array holds 31 entries, and m_ds is 31 by 31.
+    ''' Visual Basic bounds are inclusive, so each array holds 31 entries, and Coefficients is 31 by 31.
     ''' </summary>
-    Dim m_ds(30, 30) As Single
+    Dim Coefficients(30, 30) As Single
     Dim PairFloatGrid(30, 1) As Single
     Dim ItemCounts(30) As Integer
     Dim LabelValues(30) As Single
@@ -28,7 +28,7 @@ Partial Public Class flabgl
     Dim Timestamps(30) As Long
     Dim Ratios(30) As Single
     Dim Anchors(30) As Integer
-    Dim m_hH(30) As Integer
+    Dim PivotRows(30) As Integer
     Dim Markers(30) As Integer
 
     Public Sub New()
@@ -46,7 +46,7 @@ Partial Public Class flabgl
             With p_Strip1
                 .Text = "?"
                 ' The font is 2 units larger in its own unit, and its name and style are kept.
-                .Font = New Drawing.Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
+                .Font = New System.Drawing.Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
                 AddHandler p_Strip1.Click, AddressOf HilfeAufrufen
             End With
             p_iIndex = Me.MenuStrip1.Items.Count
@@ -63,23 +63,23 @@ Partial Public Class flabgl
         Me.Text = Localization.SharedState.W2FBTla2rDB
         Me.EndeToolStripMenuItem.Text = Localization.SharedState.vJKButEenGY
         Me.DateiToolStripMenuItem.Text = Localization.SharedState.mvmBtNigJqj
-        Me.OeffnenToolStripMenuItem.Text = Localization.SharedState.FileFilter
+        Me.ÖffnenToolStripMenuItem.Text = Localization.SharedState.FileFilter
         Me.SpeichernToolStripMenuItem.Text = Localization.SharedState.XmlFilter
         Me.VorranggraphToolStripMenuItem.Text = Localization.SharedState.KH9BBO0KZhV
         Me.SortierkriteriumToolStripMenuItem.Text = Localization.SharedState.goMBBeS7OA2
         Me.OptimierungToolStripMenuItem.Text = Localization.SharedState.BBGBuu5pOpk
-        Me.PythonModelToolStripMenuItem.Text = Localization.SharedState.DYjBuIWF4Dd
+        Me.PythonModellToolStripMenuItem.Text = Localization.SharedState.DYjBuIWF4Dd
         Me.BerechnenToolStripMenuItem.Text = Localization.SharedState.CIFBuyNGQZZ
         Me.RangwertToolStripMenuItem.Text = Localization.SharedState.LCiBBJHSmwX
         Me.AnzahlNachfolgerToolStripMenuItem.Text = Localization.SharedState.GDjBB4Zwkiq
         Me.ElementzeitToolStripMenuItem.Text = Localization.SharedState.XHwBBd6oxSU
         Me.PositionswertToolStripMenuItem.Text = Localization.SharedState.kHyBBAOL0Df
         ' Concatenating with "" turns a Nothing text into an empty string.
-        Me.WorkItemCountLabel.Text = Localization.SharedState.FYIBBzWUPxH & ""
-        Me.PeriodLengthLabel.Text = Localization.SharedState.O00BBsPvZAn & ""
-        Me.CycleTimeLabel.Text = Localization.SharedState.XXpBB3GGEXN & ""
-        Me.ProductionAmountLabel.Text = Localization.SharedState.cl3BBcxfu4Z & ""
-        Me.PrimaryButton.Text = "" & Localization.SharedState.XRfBuxOOhxQ
+        Me.lblAnzahlArbeitselemente.Text = Localization.SharedState.FYIBBzWUPxH & ""
+        Me.lblPeriodenlänge.Text = Localization.SharedState.O00BBsPvZAn & ""
+        Me.lblTaktzeit.Text = Localization.SharedState.XXpBB3GGEXN & ""
+        Me.lblProduktionsmenge.Text = Localization.SharedState.cl3BBcxfu4Z & ""
+        Me.Button1.Text = "" & Localization.SharedState.XRfBuxOOhxQ
         Me.TabPage1.Text = Localization.SharedState.KH9BBO0KZhV
         Me.TabPage2.Text = Localization.SharedState.GBXBj5FDhDf
         Me.KopierenToolStripMenuItem.Text = Localization.SharedState.YegBjFFWKwt
@@ -90,14 +90,14 @@ Partial Public Class flabgl
         Me.BildSpeichernToolStripMenuItem.Text = Localization.SharedState.pTqBj1nGIM8
         Me.BildKopierenToolStripMenuItem.Text = Localization.SharedState.MAbBjWPchBI
         Me.AddFlowSvgToolStripMenuItem.Text = Localization.SharedState.pTqBj1nGIM8 & ""
-        Me.AddFlowStorageToolStripMenuItem.Text = Localization.SharedState.pTqBj1nGIM8 & ""
-        Me.AddFlowCopyToolStripMenuItem.Text = Localization.SharedState.MAbBjWPchBI
-        Me.AddFlowPrintToolStripMenuItem.Text = Localization.SharedState.EH9BjfS1Dmk
+        Me.AddflowSpeichernImWMFFormatToolStripMenuItem.Text = Localization.SharedState.pTqBj1nGIM8 & ""
+        Me.AddflowKopierenToolStripMenuItem.Text = Localization.SharedState.MAbBjWPchBI
+        Me.AddflowDruckenToolStripMenuItem.Text = Localization.SharedState.EH9BjfS1Dmk
         Me.OnlineOptimierenToolStripMenuItem.Text = Localization.SharedState.r1pBuGA1IPN
-        Me.AmplDateilokalToolStripMenuItem.Text = Localization.SharedState.zvFBjaSJJh2
-        Me.AmplDateiNeosToolStripMenuItem.Text = Localization.SharedState.ixSBjzHF3O6
+        Me.AMPLDateilokalErzeugenToolStripMenuItem.Text = Localization.SharedState.zvFBjaSJJh2
+        Me.AMPLDateiNeosErzeugenToolStripMenuItem.Text = Localization.SharedState.ixSBjzHF3O6
         Me.GamsDateiErzeugenToolStripMenuItem.Text = Localization.SharedState.GXuBuVqFQFV
-        Me.GamsResultImportToolStripMenuItem.Text = Localization.SharedState.acxBurvQCLg
+        Me.GAMSResultEinlesenToolStripMenuItem2.Text = Localization.SharedState.acxBurvQCLg
         ' <--
     End Sub
 

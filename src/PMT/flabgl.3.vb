@@ -11,7 +11,7 @@ Namespace PMT
         ''' station 1, next station assigns one task or opens a station, and reset restores the
         ''' input state.
         ''' </summary>
-        Private Sub CalculateClick(sender As Object, e As EventArgs)
+        Private Sub CalculateClick(sender As Object, e As EventArgs) Handles Button1.Click
             Dim idx, jdx, task, best As Integer
             Dim limit, total As Single
             ' The arrays hold indices 0 to 30, so _maxIndex must not exceed 30. groupStart is read
@@ -95,16 +95,16 @@ Namespace PMT
                     For idx = 1 To _maxIndex
                         PairFloatGrid(idx, 1) = 1
                         For jdx = 1 To _maxIndex
-                            PrecedenceMatrix(idx, jdx) = 0
+                            Coefficients(idx, jdx) = 0
                             If idx = jdx Then
-                                PrecedenceMatrix(idx, jdx) = 1
+                                Coefficients(idx, jdx) = 1
                             End If
                         Next
                     Next
                     For idx = 1 To _maxIndex
                         For jdx = 1 To UiDefaults.ChildCounts(idx)
                             best = UiDefaults.Ranks(idx, jdx)
-                            PrecedenceMatrix(idx, best) = -1
+                            Coefficients(idx, best) = -1
                         Next
                     Next
                     _stationCount = 1
@@ -113,7 +113,7 @@ Namespace PMT
                         HiddenFlags(idx) = 0
                         RowStates(idx) = 1
                         For jdx = 1 To _maxIndex
-                            If PrecedenceMatrix(idx, jdx) > 0 Then
+                            If Coefficients(idx, jdx) > 0 Then
                                 ' Counts the positive entries in the task's row.
                                 LabelValues(idx) = LabelValues(idx) + 1
                             End If
@@ -125,16 +125,16 @@ Namespace PMT
                     For idx = 1 To _maxIndex
                         PairFloatGrid(idx, 1) = 1
                         For jdx = 1 To _maxIndex
-                            PrecedenceMatrix(idx, jdx) = 0
+                            Coefficients(idx, jdx) = 0
                             If idx = jdx Then
-                                PrecedenceMatrix(idx, jdx) = 1
+                                Coefficients(idx, jdx) = 1
                             End If
                         Next
                     Next
                     For idx = 1 To _maxIndex
                         For jdx = 1 To UiDefaults.ChildCounts(idx)
                             best = UiDefaults.Ranks(idx, jdx)
-                            PrecedenceMatrix(idx, best) = -1
+                            Coefficients(idx, best) = -1
                         Next
                     Next
                     _stationCount = 1
@@ -143,7 +143,7 @@ Namespace PMT
                         HiddenFlags(idx) = 0
                         RowStates(idx) = 1
                         For jdx = 1 To _maxIndex
-                            If PrecedenceMatrix(idx, jdx) > 0 Then
+                            If Coefficients(idx, jdx) > 0 Then
                                 ' Adds the times of all tasks with a positive entry in the task's
                                 ' row.
                                 LabelValues(idx) = LabelValues(idx) + UiDefaults.Factors(jdx)

@@ -26,7 +26,7 @@ Namespace PMT
             Help.ShowHelp(Me, HilfeThema)
         End Sub
 
-        Private Sub HandleHelpRequested(sender As Object, hevent As HelpEventArgs)
+        Private Sub HandleHelpRequested(sender As Object, hevent As HelpEventArgs) Handles Me.HelpRequested
             Dim HilfeThema As String
 
             If FlexGridHelpers.IsReady = False Then
@@ -40,7 +40,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub HandleKeyPressFontZoom(sender As Object, e As KeyPressEventArgs)
+        Private Sub HandleKeyPressFontZoom(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
             ''==========================================================================================
             ''Routine:		HandleKeyPressFontZoom
             ''

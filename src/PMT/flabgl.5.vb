@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class flabgl
         Inherits Form
 
-        Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub MainForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 
             Dim idx As Integer
             Dim g As Control

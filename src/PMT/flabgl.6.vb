@@ -8,7 +8,6 @@ Namespace PMT
 Partial Public Class flabgl
     Inherits System.Windows.Forms.Form
 
-    Private Valori(,) As Single
 
     Public Sub NumeinFG(sender As Object, e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
 
@@ -66,7 +65,7 @@ Partial Public Class flabgl
             RowStates(i) = 0
 
             For j = 1 To 30
-                Valori(i, j) = 0
+                Coefficients(i, j) = 0
             Next
         Next
 
@@ -78,14 +77,14 @@ Partial Public Class flabgl
     Private Sub OnNoOpEvent(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
-    Private Sub BuildGridLayout(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub BuildGridLayout(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Resize
 
         Dim totwidth As Double
         Dim col As Integer
 
         ' Any failure here leaves column 0 at its existing width.
         Try
-            Dim headerText As String = CStr(GlobalSystemGrid(0, 0))
+            Dim headerText As String = CStr(glsys(0, 0))
             Dim lblsize As New System.Windows.Forms.TextBox
 
             With lblsize
@@ -95,17 +94,17 @@ Partial Public Class flabgl
 
             totwidth = lblsize.Width
 
-            GlobalSystemGrid.Cols(0).Width = CInt(totwidth)
+            glsys.Cols(0).Width = CInt(totwidth)
         Catch ex As Exception
         End Try
 
-        With GlobalSystemGrid
+        With glsys
 
             .Cols(0).TextAlign = TextAlignEnum.CenterCenter
             .Cols(1).TextAlign = TextAlignEnum.CenterCenter
             .Cols(2).TextAlign = TextAlignEnum.CenterCenter
 
-            For col = 2 To GlobalSystemGrid.Cols.Count - 1
+            For col = 2 To glsys.Cols.Count - 1
 
                 .Cols(col).TextAlign = TextAlignEnum.LeftCenter
 
@@ -119,7 +118,7 @@ Partial Public Class flabgl
 
         End With
 
-        With InputGrid
+        With list1
 
             ' For example, a client width of 301 gives 100 per column.
             .Cols(0).Width = CInt(.ClientSize.Width / 3)
@@ -128,13 +127,13 @@ Partial Public Class flabgl
 
         End With
 
-        With OutputGrid
+        With list2
 
             .Cols(0).Width = .ClientSize.Width
 
         End With
 
-        With ProtocolGrid
+        With fgProt
 
             .Cols(0).Width = CInt(.ClientSize.Width / 3)
 

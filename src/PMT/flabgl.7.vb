@@ -67,7 +67,7 @@ Partial Public Class flabgl
         End If
         ' With fit off the scale is 1, but positions are still shifted by the minimum, so the
         ' leftmost and topmost task lands at 20, 20.
-        If Not UiDefaults.ScaleToFit Then
+        If Not UiDefaults.ScaleToFitFlag Then
             rx = 1.0!
             ry = 1.0!
         End If
@@ -145,38 +145,38 @@ Partial Public Class flabgl
         AdjustScrollBars()
     End Sub
 
-    Private Sub UpdateControlStates(sender As Object, e As EventArgs)
+    Private Sub UpdateControlStates(sender As Object, e As EventArgs) Handles AnzahlNachfolgerToolStripMenuItem.Click
         ' Exactly one of the four criterion items ends up checked, and all four handlers reset the
         ' button caption the same way.
         SetMenuItemChecked(GetAnzahlNachfolgerMenuItem(Me), True)
         SetMenuItemChecked(GetRangwertMenuItem(Me), False)
         SetMenuItemChecked(GetElementzeitMenuItem(Me), False)
         SetMenuItemChecked(GetPositionswertMenuItem(Me), False)
-        SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CaptionSuffix)
+        SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CalculateCaption)
     End Sub
 
-    Private Sub RefreshControlStates(sender As Object, e As EventArgs)
+    Private Sub RefreshControlStates(sender As Object, e As EventArgs) Handles RangwertToolStripMenuItem.Click
         SetMenuItemChecked(GetRangwertMenuItem(Me), True)
         SetMenuItemChecked(GetAnzahlNachfolgerMenuItem(Me), False)
         SetMenuItemChecked(GetElementzeitMenuItem(Me), False)
         SetMenuItemChecked(GetPositionswertMenuItem(Me), False)
-        SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CaptionSuffix)
+        SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CalculateCaption)
     End Sub
 
-    Private Sub SetToolbarEnabled(sender As Object, e As EventArgs)
+    Private Sub SetToolbarEnabled(sender As Object, e As EventArgs) Handles ElementzeitToolStripMenuItem.Click
         SetMenuItemChecked(GetElementzeitMenuItem(Me), True)
         SetMenuItemChecked(GetRangwertMenuItem(Me), False)
         SetMenuItemChecked(GetPositionswertMenuItem(Me), False)
         SetMenuItemChecked(GetAnzahlNachfolgerMenuItem(Me), False)
-        SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CaptionSuffix)
+        SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CalculateCaption)
     End Sub
 
-    Private Sub ToggleControlState(sender As Object, e As EventArgs)
+    Private Sub ToggleControlState(sender As Object, e As EventArgs) Handles PositionswertToolStripMenuItem.Click
         SetMenuItemChecked(GetPositionswertMenuItem(Me), True)
         SetMenuItemChecked(GetRangwertMenuItem(Me), False)
         SetMenuItemChecked(GetElementzeitMenuItem(Me), False)
         SetMenuItemChecked(GetAnzahlNachfolgerMenuItem(Me), False)
-        SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CaptionSuffix)
+        SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CalculateCaption)
     End Sub
 End Class
 End Namespace

@@ -8,8 +8,6 @@ Namespace PMT
 Partial Public Class flabgl
     Inherits Form
 
-    Private Coefficients(,) As Single
-    Private PivotRows() As Integer
     Private _outputIndex As Integer
     Private _pivotIndex As Integer
     Private _sourceIndex As Integer
@@ -178,12 +176,12 @@ Partial Public Class flabgl
                 For j = 1 To UiDefaults.Durations(i)
                     ' Relation j of item i goes to column j+1, after the label and value columns;
                     ' item 3's second relation lands in column 3.
-                    SetGridCellValue(GetGlobalSystemGrid(Me), i, j + 1, UiDefaults.LabelTexts(GetLinkIndex(UiDefaults.linkTable, i, j)))
+                    SetGridCellValue(GetGlobalSystemGrid(Me), i, j + 1, UiDefaults.LabelTexts(GetLinkIndex(UiDefaults.LinkTargets, i, j)))
                 Next j
             Next i
 
             EndGridUpdate(GetGlobalSystemGrid(Me))
-            SetButtonText(GetPrimaryButton(Me), ConcatStrings(GetLookupItem(5418), SharedState.ButtonCaption))
+            SetButtonText(GetPrimaryButton(Me), ConcatStrings(GetLookupItem(5418), SharedState.CalculateCaption))
         End If
 
         For i = 1 To _maxIndex
@@ -201,7 +199,7 @@ Partial Public Class flabgl
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub ExportToXmlFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExportToXmlFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim td As SaveFileDialog
         Dim AdresseFürDaten As String
 

@@ -322,4 +322,55 @@ Public Class Issue16Tests
             f.Close()
         End Try
     End Sub
+    Private Shared Function OpenLineBalancing() As PMT.flabgl
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.flabgl = DirectCast(Helpers.FlexGridHelpers.GetFlabgl(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.flabgl)
+        f.Show()
+        Application.DoEvents()
+        ' The opening example: eight work elements; 2, 3, 4 follow 1, 5 follows 2, 6 follows 2 and
+        ' 3, 7 follows 4, 8 follows 5, 6 and 7. Their times and the cycle time are typed in.
+        f.TaktBox.Text = "10" : f.ZeitBox.Text = "480" : f.MengBox.Text = "48"
+        Dim times = {5, 3, 4, 6, 8, 3, 8, 5}
+        For r = 1 To 8
+            f.glsys(r, 1) = times(r - 1).ToString()
+        Next
+        Return f
+    End Function
+
+    Private Shared Function Priorities(f As PMT.flabgl) As Single()
+        Return DirectCast(Field(f, "LabelValues"), Single()).Skip(1).Take(8).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub LineBalancingRanksWorkElementsByTheirWeight()
+        Dim f = OpenLineBalancing()
+        Try
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+            End Using
+            ' Rank weight: an element's time plus those of its direct followers, e.g. 5 + 3 + 4 + 6
+            ' = 18 for element 1 and 6 + 8 = 14 for element 4.
+            Assert.Equal(New Single() {18, 14, 7, 14, 13, 8, 13, 5}, Priorities(f))
+            Assert.Equal(Helpers.FlexGridHelpers.GetLookupItem(5418) & Localization.SharedState.NextStationCaption, f.Button1.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LineBalancingCountsAllFollowersThroughTheInvertedPrecedenceMatrix()
+        Dim f = OpenLineBalancing()
+        Try
+            f.AnzahlNachfolgerToolStripMenuItem.PerformClick()
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+            End Using
+            ' Number of followers, direct or not: 1 is followed by all seven others, 2 by 5, 6, 8.
+            Assert.Equal(New Single() {7, 3, 2, 2, 1, 1, 1, 0}, Priorities(f))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
