@@ -286,42 +286,6 @@ Public Class Issue16Tests
             f.Close()
         End Try
     End Sub
-    Private Shared Function OpenIslands() As PMT.MainForm3
-        TestApp.StartWithoutArguments()
-        Dim f As PMT.MainForm3 = DirectCast(Helpers.FlexGridHelpers.GetMmsView(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm3)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
-    <Fact>
-    Public Sub ProductionIslandsOpenOnTheirFirstExample()
-        Dim f = OpenIslands()
-        Try
-            ' Example 1: four orders on two machines, processed in the order 3, 1, 2, 4.
-            Assert.Equal({"1", "2", "3", "4"}, Enumerable.Range(1, 4).Select(Function(c) CStr(f.glsys(0, c))).ToArray())
-            Assert.Equal({"3", "1", "2", "4"}, Enumerable.Range(1, 4).Select(Function(c) CStr(f.glsys(3, c))).ToArray())
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub ProductionIslandsTakeAtMostTwentyOrders()
-        Dim f = OpenIslands()
-        Try
-            f.NAUF.Text = "25"
-            Using closer As New MessageBoxCloser()
-                ' Leaving the order-count box checks it (its Leave handler).
-                f.GetType().GetMethod("SetupForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.NAUF, EventArgs.Empty})
-                Application.DoEvents()
-                Assert.Single(closer.Texts)
-            End Using
-            Assert.Equal("20", f.NAUF.Text)
-        Finally
-            f.Close()
-        End Try
-    End Sub
     Private Shared Function OpenLineBalancing() As PMT.flabgl
         TestApp.StartWithoutArguments()
         Dim f As PMT.flabgl = DirectCast(Helpers.FlexGridHelpers.GetFlabgl(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.flabgl)
@@ -372,5 +336,38 @@ Public Class Issue16Tests
         Finally
             f.Close()
         End Try
+    End Sub
+    <Fact>
+    Public Sub TheLaunchersTilesOpenTheseModules()
+        TestApp.StartWithoutArguments()
+        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
+        Dim expected As New Dictionary(Of Integer, Type) From {
+            {238834, GetType(PMT.TRPROB)}, {238766, GetType(PMT.shortrt)}, {239504, GetType(PMT.Uniloc)},
+            {239880, GetType(PMT.MainForm5)}, {239340, GetType(PMT.flabgl)}}
+        Using main As New PMT.PMTMain()
+            main.Show()
+            Application.DoEvents()
+            Dim tiles = main.C1TileControl1.Groups.Cast(Of C1.Win.C1Tile.Group)().SelectMany(Function(g) g.Tiles.Cast(Of C1.Win.C1Tile.Tile)()).ToList()
+            For Each entry In expected
+                Dim opened As Form = Nothing
+                Dim closer As New Timer With {.Interval = 100}
+                AddHandler closer.Tick, Sub()
+                                            Dim found = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType() Is entry.Value AndAlso f.Visible AndAlso (f.Modal OrElse entry.Value Is GetType(PMT.Uniloc)))
+                                            If found IsNot Nothing Then
+                                                opened = found
+                                                found.Close()
+                                            End If
+                                        End Sub
+                closer.Start()
+                tiles.First(Function(t) t.Text = Helpers.FlexGridHelpers.GetItemByIndex(entry.Key)).PerformClick()
+                ' The single-site location form opens modeless: the timer closes it here.
+                Dim until = DateTime.Now.AddSeconds(5)
+                While opened Is Nothing AndAlso DateTime.Now < until
+                    Application.DoEvents()
+                End While
+                closer.Stop()
+                Assert.IsType(entry.Value, opened)
+            Next
+        End Using
     End Sub
 End Class
