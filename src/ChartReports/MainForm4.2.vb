@@ -959,7 +959,7 @@ Partial Public Class MainForm4
         PopulateGrid()
         SetRowCount(GetGridRows2(GetDemandList(Me)), 1)
         ResetMatrix()
-        SetButtonText(GetActionButton(Me), Localization.SharedState.StartCaption)
+        SetButtonText(GetActionButton(Me), Localization.SharedState.CalculateCaption)
         ' The supply grid leaves update mode before the location grid is restyled. The location
         ' grid leaves it only after the restyling.
         EndGridUpdate(GetSupplyGrid(Me))
@@ -979,7 +979,7 @@ Partial Public Class MainForm4
         ' first-pass marker are reset and the button shows the start caption.
         IsLoaded = False
         FirstPassDone = 0
-        SetButtonText(GetActionButton(Me), Localization.SharedState.StartCaption)
+        SetButtonText(GetActionButton(Me), Localization.SharedState.CalculateCaption)
         ' The final layout and drawing run after both grids have their size and colours, using the
         ' data the mode block set.
         If Helpers.FlexGridHelpers.ShowNetwork Then

@@ -25,11 +25,11 @@ Partial Public Class MainForm4
         End If
     End Sub
 
-    Private Sub OnSaveChartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartClick(sender As Object, e As EventArgs) Handles BildSpeichernImWMFFormatToolStripMenuItem.Click
         Call ChartSpeichern()
     End Sub
 
-    Private Sub OnExportImageClick(sender As Object, e As EventArgs)
+    Private Sub OnExportImageClick(sender As Object, e As EventArgs) Handles afSVGToolStripMenuItem1.Click
         Dim saveChartDialog As SaveFileDialog
         saveChartDialog = New SaveFileDialog
         saveChartDialog.Filter = "PNG (*.png)|*.png"

@@ -226,23 +226,23 @@ Partial Public Class MainForm4
 
     End Sub
 
-    Private Sub CopyChartClick(sender As Object, e As EventArgs)
+    Private Sub CopyChartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
 
         ChartClipboard()
     End Sub
 
-    Private Sub PrintChartClick(sender As Object, e As EventArgs)
+    Private Sub PrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
 
         ChartDrucken()
     End Sub
 
-    Private Sub ExportGridClick(sender As Object, e As EventArgs)
+    Private Sub ExportGridClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
         ' CType throws InvalidCastException if the control found is not a C1FlexGrid.
         AssignObject(CType(GetSourceControl(GetHostControl(Me)), C1FlexGrid), ResolveLocalizedText(2540))
     End Sub
 
-    Private Sub PrintGridClick(sender As Object, e As EventArgs)
+    Private Sub PrintGridClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
 
         ' Uses the same lookup and cast as the export click, so it fails the same way if the
         ' control is not a C1FlexGrid.

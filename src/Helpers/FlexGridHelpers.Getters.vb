@@ -323,7 +323,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetSfLp1(ByVal forms As Object) As Object
-        Return forms.MainForm4
+        Return DirectCast(forms, My.MyProject.MyForms).MainForm4
     End Function
 
     Friend Function GetDetailForm(ByVal forms As Object) As Object

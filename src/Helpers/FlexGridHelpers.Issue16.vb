@@ -1017,5 +1017,215 @@ Partial Module FlexGridHelpers
     Friend Sub PrintToFile(fileNumber As Integer, text As String)
         Print(fileNumber, text)
     End Sub
+    Friend Sub ApplyControlLayout(target As Object)
+        ' Same effect as PerformControlLayout.
+        DirectCast(target, System.Windows.Forms.Control).PerformLayout()
+    End Sub
+
+    Friend Function ConvertToDouble(value As Object) As Double
+        ' CDbl parses strings with the current culture and throws on text that isn't numeric.
+        ' Nothing gives 0.
+        Return CDbl(value)
+    End Function
+
+    Friend Function GetArrayLength(values As Array) As Integer
+        Return values.Length
+    End Function
+
+    Friend Sub SetItemZOrder(a As Object, b As Integer)
+        DirectCast(a, Lassalle.Flow.Item).ZOrder = b
+    End Sub
+
+    Friend Function ShowDialogWithOwner(ByVal dialog As Object, ByVal owner As Object) As DialogResult
+        Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
+    End Function
+
+    Friend Sub WriteLineToWriter(writer As Object, text As Object)
+        DirectCast(writer, System.IO.TextWriter).WriteLine(CStr(text))
+    End Sub
+
+    Friend Sub StartInitialize(component As Object)
+        DirectCast(component, System.ComponentModel.ISupportInitialize).BeginInit()
+    End Sub
+
+    Friend Sub SetActiveColumn(grid As Object, col As Integer)
+        DirectCast(grid, C1FlexGridBase).Col = col
+    End Sub
+
+    Friend Sub SetActiveRow(grid As Object, row As Integer)
+        DirectCast(grid, C1FlexGridBase).Row = row
+    End Sub
+
+    ' Puts the grid's cursor on the cell.
+    Friend Sub SetCellPosition(grid As Object, row As Integer, col As Integer)
+        DirectCast(grid, C1FlexGridBase).Row = row
+        DirectCast(grid, C1FlexGridBase).Col = col
+    End Sub
+
+    Friend Sub ClearAddFlow(flow As Object)
+        DirectCast(flow, Lassalle.Flow.AddFlow).Items.Clear()
+    End Sub
+
+    Friend Sub ClearItems(items As Object)
+        items.Clear()
+    End Sub
+
+    Friend Sub SetItemXSizeable(item As Object, value As Boolean)
+        item.XSizeable = value
+    End Sub
+
+    Friend Sub SetItemYSizeable(item As Object, value As Boolean)
+        item.YSizeable = value
+    End Sub
+
+    Friend Function RoundUp(value As Double) As Double
+        Return Math.Ceiling(value)
+    End Function
+
+    Friend Function FindCellRange(grid As Object, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(row1, col1, row2, col2)
+    End Function
+
+    Friend Sub SetCaptionShapeFamily(caption As Object, value As Lassalle.Flow.ShapeFamily)
+        caption.ShapeFamily = value
+    End Sub
+
+    Friend Function PadLeftText(text As Object, width As Integer) As String
+        Return CStr(text).PadLeft(width)
+    End Function
+
+    Friend Function SpaceString(count As Integer) As String
+        Return Space(count)
+    End Function
+
+    Friend Sub AddFlowCaption(flow As Object, caption As Object)
+        DirectCast(flow, Lassalle.Flow.AddFlow).AddCaption(DirectCast(caption, Lassalle.Flow.Caption))
+    End Sub
+
+    Friend Sub SetTextAlignment(column As Object, value As TextAlignEnum)
+        DirectCast(column, Column).TextAlign = value
+    End Sub
+
+    Friend Sub SetFixedTextAlignment(column As Object, value As TextAlignEnum)
+        DirectCast(column, Column).TextAlignFixed = value
+    End Sub
+
+    Friend Sub SetPageUnit(flow As Object, value As GraphicsUnit)
+        flow.PageUnit = value
+    End Sub
+
+    Friend Sub SetPageScale(flow As Object, value As Single)
+        flow.PageScale = value
+    End Sub
+
+    Friend Sub SetGridSize(flow As Object, value As Size)
+        DirectCast(flow, Lassalle.Flow.AddFlow).GridSize = value
+    End Sub
+
+    Friend Sub SetGridDraw(flow As Object, value As Boolean)
+        DirectCast(flow, Lassalle.Flow.AddFlow).GridDraw = value
+    End Sub
+
+    Friend Sub SetGridColor(flow As Object, value As Color)
+        DirectCast(flow, Lassalle.Flow.AddFlow).GridColor = value
+    End Sub
+
+    Friend Sub SetBackMode(item As Object, value As Lassalle.Flow.BackMode)
+        item.BackMode = value
+    End Sub
+
+    Friend Function GetClientRectangle(control As Object) As Rectangle
+        Return DirectCast(control, Control).ClientRectangle
+    End Function
+
+    Friend Function GetControlBounds(control As Object) As Rectangle
+        Return DirectCast(control, Control).Bounds
+    End Function
+
+    Friend Sub ShowHelpNavigation(parent As Object, url As Object, navigator As HelpNavigator, parameter As Object)
+        Help.ShowHelp(DirectCast(parent, Control), CStr(url), navigator, parameter)
+    End Sub
+
+    Friend Sub SetRowSize(row As Object, value As Integer)
+        row.Size = value
+    End Sub
+
+    Friend Sub SetColumnSize(column As Object, value As Integer)
+        column.Size = value
+    End Sub
+
+    Friend Sub SetGridText(grid As Object, value As Object)
+        DirectCast(grid, Control).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetFormIdentifier(form As Object, value As Object)
+        DirectCast(form, Form).Name = CStr(value)
+    End Sub
+
+    Friend Sub ResumeControlLayoutDeferred(control As Object, performLayout As Boolean)
+        DirectCast(control, Control).ResumeLayout(performLayout)
+    End Sub
+
+    Friend Sub RefreshControlLayout(control As Object)
+        DirectCast(control, Control).PerformLayout()
+    End Sub
+
+    Friend Function GetLarger(first As Integer, second As Integer) As Integer
+        Return Math.Max(first, second)
+    End Function
+
+    Friend Function GetLargerValue(first As Single, second As Single) As Single
+        Return Math.Max(first, second)
+    End Function
+
+    Friend Function CopyString(text As Object) As String
+        Return CStr(text)
+    End Function
+
+    Friend Function GetHelperResult(value As Object) As Object
+        Return value
+    End Function
+
+    Friend Function GetDirectoryPath(path As Object) As String
+        Return System.IO.Path.GetDirectoryName(CStr(path))
+    End Function
+
+    Friend Function GetFileNameWithoutExtension(path As Object) As String
+        Return System.IO.Path.GetFileNameWithoutExtension(CStr(path))
+    End Function
+
+    ' Too many / too few places (MainForm4): pomall's messages.
+    Friend Sub ForwardCellUpdate(box As Object, maximum As Integer, caption As Object)
+        PMT.pomall.MaxMeld(box, maximum, caption)
+    End Sub
+
+    Friend Sub ForwardCellValue(box As Object, minimum As Integer, caption As Object)
+        PMT.pomall.MinMeld(box, minimum, caption)
+    End Sub
+
+    Friend Sub ProcessFlowControl(form As Object)
+        PMT.pomall.Zentrier(form)
+    End Sub
+
+    ' MainForm4's grid jobs: copy, copy as TeX, save as Excel, print.
+    Friend Sub MoveItem(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ResizeItem(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    Friend Sub AssignObject(grid As Object, workbook As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
+
+    Friend Sub InvokeHelperAction(grid As Object, title As Object)
+        PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Function GetItemFont(item As Object) As Font
+        Return DirectCast(item, Lassalle.Flow.Item).Font
+    End Function
 End Module
 End Namespace

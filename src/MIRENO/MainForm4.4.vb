@@ -79,57 +79,57 @@ Partial Public Class MainForm4
         Me.Text = Localization.SharedState.FormTitle
         lblAnzahlStandorte.Text = Localization.SharedState.LocationCountText & ResolveLocalizedText(2656)
         lblAnzahlNachfrageorte.Text = Localization.SharedState.DemandCountText & ResolveLocalizedText(2656)
-        ExitMenuItem.Text = Localization.SharedState.ExitText
-        ExamplesMenuItem.Text = Localization.SharedState.ExamplesText
-        Example1MenuItem.Text = Localization.SharedState.Example1Text
-        Example2MenuItem.Text = Localization.SharedState.Example2Text
-        Example3MenuItem.Text = Localization.SharedState.Example3Text
-        FileMenuItem.Text = Localization.SharedState.FileText
-        OpenToolStripMenuItem.Text = Localization.SharedState.FileFilter
-        SaveToolStripMenuItem.Text = Localization.SharedState.XmlFilter
-        EditorMenuItem.Text = Localization.SharedState.EditorText
-        CopyMenuItem.Text = Localization.SharedState.CopyText
-        TeXClipboardMenuItem.Text = Localization.SharedState.TeXClipboardText
-        ExcelSaveMenuItem.Text = Localization.SharedState.ExcelSaveText
-        PrintMenuItem.Text = Localization.SharedState.PrintText
-        OptimizationMenuItem.Text = Localization.SharedState.OptimizationText
-        GamsFileMenuItem.Text = Localization.SharedState.GamsFileText
-        GamsResultImportMenuItem.Text = Localization.SharedState.GamsResultImportText
-        OnlineOptimizeMenuItem.Text = Localization.SharedState.OnlineOptimizeText
-        AmplLocalFileMenuItem.Text = Localization.SharedState.AmplLocalFileText
-        AmplNeosFileMenuItem.Text = Localization.SharedState.AmplNeosFileText
-        PythonModelMenuItem.Text = Localization.SharedState.PythonModelText
-        AfSvgMenuItem.Text = Localization.SharedState.SaveAsText & ResolveLocalizedText(26748)
-        ImageSaveWmfMenuItem.Text = Localization.SharedState.SaveAsText & ResolveLocalizedText(39158)
-        ImageCopyMenuItem.Text = Localization.SharedState.ImageCopyText
-        DisplayOptionsMenuItem.Text = Localization.SharedState.DisplayOptionsText
+        EndeToolStripMenuItem.Text = Localization.SharedState.ExitText
+        BeispieleToolStripMenuItem.Text = Localization.SharedState.ExamplesText
+        Beispiel1ToolStripMenuItem.Text = Localization.SharedState.Example1Text
+        Beispiel2ToolStripMenuItem.Text = Localization.SharedState.Example2Text
+        Beispiel3ToolStripMenuItem.Text = Localization.SharedState.Example3Text
+        DateiToolStripMenuItem.Text = Localization.SharedState.FileText
+        ÖffnenToolStripMenuItem.Text = Localization.SharedState.FileFilter
+        SpeichernToolStripMenuItem.Text = Localization.SharedState.XmlFilter
+        EditorToolStripMenuItem.Text = Localization.SharedState.EditorText
+        KopierenToolStripMenuItem.Text = Localization.SharedState.CopyText
+        TeXFormatInsClipboardToolStripMenuItem.Text = Localization.SharedState.TeXClipboardText
+        ExcelDateiSpeichernToolStripMenuItem.Text = Localization.SharedState.ExcelSaveText
+        DruckenToolStripMenuItem.Text = Localization.SharedState.PrintText
+        OptimierungToolStripMenuItem.Text = Localization.SharedState.OptimizationText
+        GAMSDateiErzeugenToolStripMenuItem.Text = Localization.SharedState.GamsFileText
+        GAMSResultEinlesenToolStripMenuItem2.Text = Localization.SharedState.GamsResultImportText
+        OnlineOptimierenToolStripMenuItem.Text = Localization.SharedState.OnlineOptimizeText
+        AMPLDateilokalErzeugenToolStripMenuItem.Text = Localization.SharedState.AmplLocalFileText
+        AMPLDateiNeosErzeugenToolStripMenuItem.Text = Localization.SharedState.AmplNeosFileText
+        PythonModellToolStripMenuItem.Text = Localization.SharedState.PythonModelText
+        afSVGToolStripMenuItem1.Text = Localization.SharedState.SaveAsText & ResolveLocalizedText(26748)
+        BildSpeichernImWMFFormatToolStripMenuItem.Text = Localization.SharedState.SaveAsText & ResolveLocalizedText(39158)
+        BildKopierenToolStripMenuItem.Text = Localization.SharedState.ImageCopyText
+        DarstellungOptionenToolStripMenuItem.Text = Localization.SharedState.DisplayOptionsText
         MitLandkarteToolStripMenuItem.Text = Localization.SharedState.MapText
         ' When the editor is disabled, MitLandkarteToolStripMenuItem.Checked keeps its designer value.
         If Helpers.FlexGridHelpers.EditorEnabled Then
-            EditorMenuItem.Visible = True
+            EditorToolStripMenuItem.Visible = True
             MitLandkarteToolStripMenuItem.Checked = True
         Else
-            EditorMenuItem.Visible = False
+            EditorToolStripMenuItem.Visible = False
         End If
-        Button1.Text = Localization.SharedState.ActionButtonText
+        Button1.Text = Localization.SharedState.CalculateCaption
     End Sub
 
-    Private Sub OnRefreshRequested(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshRequested(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         lblAnzahlStandorte.Select()
     End Sub
 
-    Private Sub HandleZoomKey(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleZoomKey(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles AddFlow1.KeyDown
         Dim KeyName As Keys
         Dim ZoomRect As RectangleF
         ' Zoom keys act only while the diagram has focus, so the same letters can still be typed
         ' into other controls.
-        If AddFlow.Focused Then
+        If AddFlow1.Focused Then
             ' KeyData carries the modifier keys too, so only the plain letters match; Shift+A or
             ' Ctrl+B fall through and do nothing.
             KeyName = e.KeyData
             Select Case KeyName
                 Case Keys.B
-                    With AddFlow
+                    With AddFlow1
                         ' B and A scale zoom and caption font by the same 1.1 factor, so captions
                         ' keep their size relative to the nodes. Example: zoom 1 gives 1.1 after A
                         ' and about 1 again after B.
@@ -139,28 +139,28 @@ Partial Public Class MainForm4
                     End With
                     Exit Sub
                 Case Keys.A
-                    With AddFlow
+                    With AddFlow1
                         .Zoom = CSng(.Zoom * 1.1)
                         _captionFontSize = CSng(_captionFontSize * 1.1)
                         .Refresh()
                     End With
                     Exit Sub
                 Case Keys.L
-                    With AddFlow
+                    With AddFlow1
                         .Zoom = 1
                         .Refresh()
                     End With
                     Exit Sub
                 Case Keys.N
                     ' N fits the whole diagram extent, measured from the origin, into the view.
-                    ZoomRect = New RectangleF(New PointF(0, 0), AddFlow.Extent)
-                    AddFlow.ZoomRectangle(ZoomRect)
+                    ZoomRect = New RectangleF(New PointF(0, 0), AddFlow1.Extent)
+                    AddFlow1.ZoomRectangle(ZoomRect)
                     Exit Sub
             End Select
         End If
     End Sub
 
-    Private Sub LoadResults(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LoadResults(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GAMSResultEinlesenToolStripMenuItem2.Click
         GAMSErgebnisEinlesen()
     End Sub
 

@@ -150,7 +150,7 @@ Partial Public Class MainForm4
         Call ShowContextHelp(Me, sHilfeString)
     End Sub
 
-    Private Sub HandleHelpRequest(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub HandleHelpRequest(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim sHilfeString As String
 
         ' When IsReady is set, the help file topic is shown, as in HilfeAufrufen. Otherwise help

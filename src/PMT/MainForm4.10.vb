@@ -8,7 +8,7 @@ Namespace PMT
 #Region "Class Fields"
 #End Region
 
-        Private Sub OpenButton_Click(sender As Object, e As EventArgs)
+        Private Sub OpenButton_Click(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
             Dim row, col, i As Integer
             Dim parts() As String
             Dim textDialog As OpenFileDialog
@@ -33,7 +33,7 @@ Namespace PMT
                     Geometry.UiDefaults.NullValue = FilePath
                     Me.Text = Geometry.UiDefaults.EmptyValue & ResolveLocalizedText(2414) & Geometry.UiDefaults.NullValue
                     IsLoaded = False
-                    Button1.Text = Localization.SharedState.ActionButtonText
+                    Button1.Text = Localization.SharedState.CalculateCaption
                     NetzBild()
                 End If
             Else
@@ -134,7 +134,7 @@ Namespace PMT
                 PopulateGrid()
                 list2.Rows.Count = 1
                 ResetMatrix()
-                Button1.Text = Localization.SharedState.ActionButtonText
+                Button1.Text = Localization.SharedState.CalculateCaption
                 glsys.EndUpdate()
                 ergeb.EndUpdate()
                 IsLoaded = False

@@ -37,7 +37,7 @@ Partial Public Class MainForm4
     ''' Header cells only relabel both grids and redraw, then leave early. Body cells go either into
     ''' _cellValues or into the per-row and per-column arrays, and the result is redrawn.
     ''' </summary>
-    Private Sub OnGridValidateEdit(sender As Object, e As ValidateEditEventArgs)  '' Flex.ValidateEdit
+    Private Sub OnGridValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles glsys.ValidateEdit '' Flex.ValidateEdit
         Dim g, i, j As Integer
         Dim Flex As C1FlexGrid = CType(glsys, C1FlexGrid)
         g = e.Row
@@ -139,7 +139,7 @@ Partial Public Class MainForm4
 
         ' This runs after all arrays are updated and before the chart is redrawn.
         ResetMatrix()
-        Button1.Text = Localization.SharedState.ApplyCaption
+        Button1.Text = Localization.SharedState.CalculateCaption
         If Helpers.FlexGridHelpers.ShowNetwork Then
             ' g and i were overwritten by the loops above, so they are reloaded from the event
             ' before indexing Slots.

@@ -107,15 +107,15 @@ Partial Public Class MainForm4
         PopulateGrid(Nothing, Nothing)
     End Sub
 
-    Private Sub HandleAmplExportClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleAmplExportClick(ByVal sender As Object, ByVal e As EventArgs) Handles AMPLDateilokalErzeugenToolStripMenuItem.Click
         AMPLDateiSchreiben(CStr(ResolveLocalizedText(7058)))
     End Sub
 
-    Private Sub HandleAmplExportAltClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleAmplExportAltClick(ByVal sender As Object, ByVal e As EventArgs) Handles AMPLDateiNeosErzeugenToolStripMenuItem.Click
         AMPLDateiSchreiben(CStr(ResolveLocalizedText(7072)))
     End Sub
 
-    Private Sub HandleRunClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleRunClick(ByVal sender As Object, ByVal e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
         ' A failed start is ignored without a message.
         Try
             Process.Start(CStr(ResolveLocalizedText(7084)))
@@ -123,7 +123,7 @@ Partial Public Class MainForm4
         End Try
     End Sub
 
-    Private Sub HandleGamsModelExportClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleGamsModelExportClick(ByVal sender As Object, ByVal e As EventArgs) Handles GAMSDateiErzeugenToolStripMenuItem.Click
         GAMSModellSchreiben(CStr(ResolveLocalizedText(7058)))
     End Sub
 

@@ -18,7 +18,7 @@ Partial Public Class MainForm4
     ''' Any exception from model generation is swallowed, so a failed run leaves no trace from this
     ''' handler.
     ''' </summary>
-    Private Sub OnGenerateClicked(ByVal a As System.Object, ByVal b As System.EventArgs)
+    Private Sub OnGenerateClicked(ByVal a As System.Object, ByVal b As System.EventArgs) Handles PythonModellToolStripMenuItem.Click
 
         FormatGrid(CStr(SharedState.GridFormatText))
         Try

@@ -270,7 +270,7 @@ Partial Public Class MainForm4
     ''' Turning the network view off rebuilds the standard layout at once; turning it on regenerates
     ''' the graph data before drawing.
     ''' </summary>
-    Private Sub UpdateChartOptions(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub UpdateChartOptions(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MitLandkarteToolStripMenuItem.Click
         If MitLandkarteToolStripMenuItem.Checked = True Then
             Helpers.FlexGridHelpers.ShowNetwork = False
             MitLandkarteToolStripMenuItem.Checked = False
@@ -282,16 +282,16 @@ Partial Public Class MainForm4
         End If
 
         If Helpers.FlexGridHelpers.ShowNetwork = True Then
-            EditorMenuItem.Visible = True
+            EditorToolStripMenuItem.Visible = True
             GraphDatenErzeugen()
             NetzBild()
         Else
-            EditorMenuItem.Visible = False
+            EditorToolStripMenuItem.Visible = False
         End If
     End Sub
 
 
-    Private Sub RefreshChartData(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub RefreshChartData(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditorToolStripMenuItem.Click
         IsLoaded = False
         DatenUebergabe()
         Geometry.UiDefaults.EmptyText = ""
@@ -304,7 +304,7 @@ Partial Public Class MainForm4
         glsys.EndUpdate()
         NetzBild()
         DatenUebernahme()
-        Button1.Text = Localization.SharedState.TEXT_BUTTON
+        Button1.Text = Localization.SharedState.CalculateCaption
         PopulateGrid(Nothing, Nothing)
     End Sub
 

@@ -142,7 +142,7 @@ Partial Public Class MainForm4
         Catch ex As Exception
         End Try
 
-        KONTEN = CType(GetAddFlow(Me), AddFlow).Items.OfType(Of Node).ToList
+        KONTEN = CType(GetAddFlow(Me), Lassalle.Flow.AddFlow).Items.OfType(Of Node).ToList
         slotsAnzeigen = False
 
         ' verbindungen (links) zeichnen

@@ -142,7 +142,7 @@ Namespace PMT
             PopulateGrid()
             glsys.Focus()
             Button1.Text = ResolveLocalizedText(109322)
-            AddFlow.Items.Clear()
+            AddFlow1.Items.Clear()
             IsLoaded = False
             PopulateGrid(Nothing, Nothing)
         End Sub

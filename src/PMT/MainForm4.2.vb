@@ -11,15 +11,15 @@ Partial Public Class MainForm4
   ''' <summary>
   ''' The three labelling handlers differ only in the mode number passed to RunWorkflow.
   ''' </summary>
-  Private Sub HandleModeOneClick(sender As Object, e As EventArgs)
+  Private Sub HandleModeOneClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
     Call RunWorkflow(1)
   End Sub
 
-  Private Sub HandleModeTwoClick(sender As Object, e As EventArgs)
+  Private Sub HandleModeTwoClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
     Call RunWorkflow(2)
   End Sub
 
-  Private Sub HandleModeThreeClick(sender As Object, e As EventArgs)
+  Private Sub HandleModeThreeClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
     Call RunWorkflow(3)
   End Sub
 

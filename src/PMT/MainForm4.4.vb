@@ -8,7 +8,7 @@ Partial Public Class MainForm4
     ''' Font-size and zoom shortcuts. Keys not listed below leave e.Handled unset and reach the
     ''' control as usual.
     ''' </summary>
-    Private Sub HandleGridKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleGridKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         Dim NS As Single
         ' Escape returns before the setting check, so it is never consumed here.

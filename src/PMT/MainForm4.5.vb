@@ -7,7 +7,7 @@ Partial Public Class MainForm4
 
     Dim _activeIndex As Integer
 
-    Private Sub InitializeGrids(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub InitializeGrids(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim ctl As Control
 
         ProcessFlowControl(Me)

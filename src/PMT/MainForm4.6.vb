@@ -32,7 +32,7 @@ Namespace PMT
             Next
         End Sub
 
-        Private Sub HandleCalculate(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub HandleCalculate(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim message As String
             Dim columnTotal, rowTotal, usedTotal, productSum, found As Integer
 

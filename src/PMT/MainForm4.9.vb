@@ -101,7 +101,7 @@ Partial Public Class MainForm4
             YB = (_bottomEdges(i) - _minY) * YFaktor + 2 * _margin
             ' Labels for the second group continue at BaseOffset + i, so LabelTexts must reach
             ' BaseOffset + ItemCount.
-            KnotenName = New Node(XB, YB, _nodeSize, _nodeSize, CStr(Geometry.UiDefaults.LabelTexts(i)), CType(GetAddFlow(Me), AddFlow))
+            KnotenName = New Node(XB, YB, _nodeSize, _nodeSize, CStr(Geometry.UiDefaults.LabelTexts(i)), CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
             SetNodeShapeFamily(KnotenName, CType(1, ShapeFamily))
             AddFlowNode(GetAddFlow(Me), KnotenName)
 
@@ -118,7 +118,7 @@ Partial Public Class MainForm4
 
             ' The caption sits to the right of its node at half its height, and is 0.8 node sizes
             ' wide.
-            Infotext = New Caption(XB + _nodeSize, YB + _nodeSize / 2, Breite, _nodeSize / 2, CStr(FormatValue(ColumnValues(i), "")), KnotenName, CType(GetAddFlow(Me), AddFlow))
+            Infotext = New Caption(XB + _nodeSize, YB + _nodeSize / 2, Breite, _nodeSize / 2, CStr(FormatValue(ColumnValues(i), "")), KnotenName, CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
             SetCaptionShapeFamily(Infotext, CType(1, ShapeFamily))
             SetItemFont(Infotext, New System.Drawing.Font(CStr(ResolveLocalizedText(20818)), 6, GetFontStyle(GetItemFont(Infotext)), GetFontUnit(GetItemFont(Infotext))))
             AddFlowCaption(GetAddFlow(Me), Infotext)
@@ -128,12 +128,12 @@ Partial Public Class MainForm4
         For i = 1 To ItemCount
             XB = (_angleValues(i) - _currentLevel) * XFaktor + 2 * _margin
             YB = (_buffer(i) - _minY) * YFaktor + 2 * _margin
-            KnotenName = New Node(XB, YB, _nodeSize, _nodeSize, CStr(Geometry.UiDefaults.LabelTexts(BaseOffset + i)), CType(GetAddFlow(Me), AddFlow))
+            KnotenName = New Node(XB, YB, _nodeSize, _nodeSize, CStr(Geometry.UiDefaults.LabelTexts(BaseOffset + i)), CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
             SetNodeShapeFamily(KnotenName, CType(0, ShapeFamily))
             SetItemFont(KnotenName, New System.Drawing.Font(CStr(ResolveLocalizedText(20818)), 10, GetFontStyle(GetControlFont(GetAddFlow(Me))), GetFontUnit(GetControlFont(GetAddFlow(Me)))))
             AddFlowNode(GetAddFlow(Me), KnotenName)
 
-            Infotext = New Caption(XB + _nodeSize, YB + _nodeSize / 4, Breite, _nodeSize / 2, CStr(FormatValue(ColumnIndices(i), "")), KnotenName, CType(GetAddFlow(Me), AddFlow))
+            Infotext = New Caption(XB + _nodeSize, YB + _nodeSize / 4, Breite, _nodeSize / 2, CStr(FormatValue(ColumnIndices(i), "")), KnotenName, CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
             AddFlowCaption(GetAddFlow(Me), Infotext)
             SetCaptionShapeFamily(Infotext, CType(1, ShapeFamily))
             SetItemFont(Infotext, New System.Drawing.Font(CStr(ResolveLocalizedText(20818)), 6, GetFontStyle(GetItemFont(Infotext)), GetFontUnit(GetItemFont(Infotext))))
@@ -145,7 +145,7 @@ Partial Public Class MainForm4
         Next
 
         ' Verbindungen zeichnen
-        Knotenliste = CType(GetAddFlow(Me), AddFlow).Items.OfType(Of Node)().ToList()
+        Knotenliste = CType(GetAddFlow(Me), Lassalle.Flow.AddFlow).Items.OfType(Of Node)().ToList()
 
         For i = 1 To BaseOffset
             For _columnIndex3 = 1 To ItemCount
@@ -156,7 +156,7 @@ Partial Public Class MainForm4
                 If _cellValues2(i, _columnIndex3) > 0 Then
                     KnotenName = Knotenliste(i - 1)
                     VorhKnotenName = Knotenliste(BaseOffset + _columnIndex3 - 1)
-                    Linkname = New Link(KnotenName, VorhKnotenName, "", CType(GetAddFlow(Me), AddFlow))
+                    Linkname = New Link(KnotenName, VorhKnotenName, "", CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
                     AddFlowLink(GetAddFlow(Me), Linkname)
 
                     SetItemDrawColor(Linkname, Color.Red)
@@ -169,7 +169,7 @@ Partial Public Class MainForm4
                         If _cellValues(i, _columnIndex3) <> 99999 Then
                             KnotenName = Knotenliste(i - 1)
                             VorhKnotenName = Knotenliste(BaseOffset + _columnIndex3 - 1)
-                            Linkname = New Link(KnotenName, VorhKnotenName, "", CType(GetAddFlow(Me), AddFlow))
+                            Linkname = New Link(KnotenName, VorhKnotenName, "", CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
                             AddFlowLink(GetAddFlow(Me), Linkname)
 
                             SetItemDrawColor(Linkname, Color.LightGray)

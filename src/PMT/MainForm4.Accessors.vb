@@ -2,6 +2,7 @@ Namespace PMT
 Partial Class MainForm4
 
     Private ItemCount As Integer
+    Private _currentStep As Integer
 
     Friend Shared Sub SetMainMenu(target As Object, value As Object)
         DirectCast(target, MainForm4).MenuStrip1 = DirectCast(value, MenuStrip)
@@ -43,7 +44,7 @@ Partial Class MainForm4
         DirectCast(target, MainForm4).DarstellungOptionenToolStripMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
-    Friend Shared Sub SetWithMitLandkarteToolStripMenuItem(target As Object, value As Object)
+    Friend Shared Sub SetWithMapMenuItem(target As Object, value As Object)
         DirectCast(target, MainForm4).MitLandkarteToolStripMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
@@ -279,7 +280,7 @@ Partial Class MainForm4
         Return DirectCast(target, MainForm4).OnlineOptimierenToolStripMenuItem
     End Function
 
-    Friend Shared Function GetMitLandkarteToolStripMenuItem(target As Object) As ToolStripMenuItem
+    Friend Shared Function GetMapMenuItem(target As Object) As ToolStripMenuItem
         Return DirectCast(target, MainForm4).MitLandkarteToolStripMenuItem
     End Function
 
@@ -353,6 +354,82 @@ Partial Class MainForm4
 
     Friend Shared Function GetOpenFileDialog(target As Object) As OpenFileDialog
         Return DirectCast(target, MainForm4).OpenFileDialog1
+    End Function
+    Friend Shared Function RunFormAction(target As Object) As SaveFileDialog
+        Return DirectCast(target, MainForm4).SaveFileDialog1
+    End Function
+
+    Friend Shared Sub ApplyErrorProvider(target As Object, value As Object)
+        DirectCast(target, MainForm4).ErrorProvider1 = DirectCast(value, ErrorProvider)
+    End Sub
+
+    ''' <summary>
+    ''' Takes the network back from the network editor: the mirror of DatenUebergabe. Link weights
+    ''' return into Slots, node quantities from Factors into Categories, and from there into the
+    ''' supplies (first BaseOffset nodes) and demands (the ItemCount nodes after them).
+    ''' </summary>
+    Public Sub DatenUebernahme()
+        Dim iZ, [iS] As Integer
+        For iZ = 1 To UiDefaults.LinkCount
+            UiDefaults.Slots(UiDefaults.LinkTable(iZ, 1), UiDefaults.LinkTable(iZ, 2)) = UiDefaults.LinkValues(iZ, 1)
+        Next
+        For iZ = 1 To UiDefaults.MaxIndex
+            Categories(iZ) = UiDefaults.Factors(iZ)
+        Next
+        For iZ = 1 To BaseOffset
+            ColumnValues(iZ) = Categories(iZ)
+        Next
+        For [iS] = 1 To ItemCount
+            ColumnIndices([iS]) = Categories(BaseOffset + [iS])
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The view its handler (ReadRelatedClassComboToolStripMenuItem_Click) opens is not in the
+    ''' tree, and no menu item of the form carries that handler.
+    ''' </summary>
+    Private Sub RelationView(form As Object)
+    End Sub
+
+    ' Line tests for the solver's output (RunExternalProcess, PythonModellerzeugenUndLoesen): the
+    ' error marker the next check looks for, the line holding the error location that the code
+    ' then rewrites, and the graph output that the parse after it looks for.
+    Private Function StartsWithKeyOne(line As String) As Boolean
+        Return line IsNot Nothing AndAlso line.Contains(ResolveLocalizedText(19218))
+    End Function
+
+    Private Function StartsWithKeyTwo(line As String) As Boolean
+        Return line IsNot Nothing AndAlso line.Contains(ResolveLocalizedText(19254))
+    End Function
+
+    Private Function Auswerten(line As String) As Boolean
+        Return line IsNot Nothing AndAlso line.Contains("digraph")
+    End Function
+
+    ' The form asks both its grids and its sizer's band grid for rows and columns.
+    Friend Shared Function GetGridRows(target As Object) As Object
+        Return target.Rows
+    End Function
+
+    Friend Shared Function GetGridColumns2(target As Object) As Object
+        If TypeOf target Is C1.Win.C1Sizer.Grid Then
+            Return DirectCast(target, C1.Win.C1Sizer.Grid).Columns
+        End If
+        Return target.Cols
+    End Function
+
+    Friend Shared Function GetColumnAt(cols As Object, index As Integer) As Object
+        Return cols(index)
+    End Function
+
+    ' The diagram's user properties by name (the shared GetPropertyValue of another screen reads
+    ' WMI objects).
+    Friend Shared Function GetPropertyValue(properties As Object, name As Object) As Object
+        Return DirectCast(properties, Lassalle.Flow.PropertyCollection)(CStr(name))
+    End Function
+
+    Friend Shared Function GetPropertyValue(prop As Object) As Object
+        Return prop.Value
     End Function
 End Class
 End Namespace

@@ -342,7 +342,7 @@ Public Class Issue16Tests
         TestApp.StartWithoutArguments()
         Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
         Dim expected As New Dictionary(Of Integer, Type) From {
-            {238834, GetType(PMT.TRPROB)}, {238766, GetType(PMT.shortrt)}, {239504, GetType(PMT.Uniloc)},
+            {238834, GetType(PMT.TRPROB)}, {238766, GetType(PMT.shortrt)}, {239504, GetType(PMT.Uniloc)}, {239538, GetType(PMT.MainForm4)},
             {239880, GetType(PMT.MainForm5)}, {239340, GetType(PMT.flabgl)}}
         Using main As New PMT.PMTMain()
             main.Show()
@@ -369,5 +369,55 @@ Public Class Issue16Tests
                 Assert.IsType(entry.Value, opened)
             Next
         End Using
+    End Sub
+    Private Shared Function OpenLocation() As PMT.MainForm4
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MainForm4 = DirectCast(Helpers.FlexGridHelpers.GetSfLp1(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm4)
+        f.Show()
+        Application.DoEvents()
+        ' Example 1 has two locations and two customers. Typed in: transport costs 4, 6 / 5, 3,
+        ' capacities 10 and 10, fixed costs 100 and 50, demands 6 and 7; both locations open.
+        f.glsys(1, 1) = "4" : f.glsys(1, 2) = "6" : f.glsys(1, 3) = "10" : f.glsys(1, 4) = "100"
+        f.glsys(2, 1) = "5" : f.glsys(2, 2) = "3" : f.glsys(2, 3) = "10" : f.glsys(2, 4) = "50"
+        f.glsys(3, 1) = "6" : f.glsys(3, 2) = "7"
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub DiscreteLocationAllocatesDemandToTheOpenLocations()
+        Dim f = OpenLocation()
+        Try
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+                Assert.Empty(closer.Texts)
+            End Using
+            ' Customer 1 is served from location 1 (cost 4), customer 2 from location 2 (cost 3):
+            ' transport 6 * 4 + 7 * 3 = 45.
+            Dim flows = DirectCast(Field(f, "_cellValues2"), Integer(,))
+            Assert.Equal({6, 0, 0, 7}, {flows(1, 1), flows(1, 2), flows(2, 1), flows(2, 2)})
+            Assert.Equal(45, CInt(f.GetType().GetMethod("SumProducts", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)))
+            Assert.Equal(Helpers.FlexGridHelpers.ResolveLocalizedText(33012), CStr(f.ergeb(1, 2)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DiscreteLocationRefusesWhenTheOpenLocationsCannotMeetDemand()
+        Dim f = OpenLocation()
+        Try
+            ' Capacities 5 and 5 for 13 units of demand.
+            f.glsys(1, 3) = "5" : f.glsys(2, 3) = "5"
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+                Assert.Single(closer.Texts)
+            End Using
+            Dim flows = DirectCast(Field(f, "_cellValues2"), Integer(,))
+            Assert.Equal(0, flows(2, 2))
+        Finally
+            f.Close()
+        End Try
     End Sub
 End Class
