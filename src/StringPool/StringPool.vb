@@ -1,6 +1,6 @@
 ' Stand-in for PMT's hidden string pool. The pool's data is not in the tree, and its strings are
 ' hidden from a reader: nothing here decodes them. Every lookup returns a placeholder made from the
-' key alone, the same for the same key, so captions show "_key" (a name XML accepts too).
+' key alone, the same for the same key: the key itself, so captions show "2158" and a hidden default number still reads as a number.
 Namespace StringResources
     Friend NotInheritable Class IndexLookup
         Friend Shared Function GetString(ByVal key As Object) As String
@@ -24,7 +24,7 @@ End Namespace
 Namespace Resources2
     Friend NotInheritable Class ResourceLookup
         Friend Shared Function GetString(ByVal key As Object) As String
-            Return "_" & CStr(key)
+            Return CStr(key)
         End Function
 
         Friend Shared Function GetByIndex(ByVal key As Object) As String

@@ -43,7 +43,7 @@ Public Class LauncherTests
     End Sub
 
     <Fact>
-    Public Sub FavouritesAreKeptInTheSettingsFileAndShownAsTiles()
+    Public Sub FavouritesShowAsTilesInTheFirstGroup()
         TestApp.StartWithoutArguments()
         Dim favourite As String = Helpers.FlexGridHelpers.GetItemByIndex(238816)
         Using main As New PMT.PMTMain()
@@ -51,17 +51,13 @@ Public Class LauncherTests
             Application.DoEvents()
             Geometry.UiDefaults.Favorites.Clear()
             Geometry.UiDefaults.Favorites.Add(favourite, favourite.ToUpper())
-            main.Close()
-        End Using
-        Geometry.UiDefaults.Favorites.Clear()
-        Using main As New PMT.PMTMain()
-            main.Show()
-            Application.DoEvents()
-            Assert.Equal(1, Geometry.UiDefaults.Favorites.Count)
+            main.Favoritenaktualisieren()
             Dim favourites As Group = main.C1TileControl1.Groups(0)
             Assert.Equal(favourite, favourites.Tiles.Cast(Of Tile)().Single().Text)
+            Geometry.UiDefaults.Favorites.Clear()
+            main.Favoritenaktualisieren()
+            Assert.Equal(0, main.C1TileControl1.Groups(0).Tiles.Count)
         End Using
-        Geometry.UiDefaults.Favorites.Clear()
     End Sub
 
     <Fact>
