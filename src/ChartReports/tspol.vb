@@ -12,24 +12,24 @@ Partial Public Class tspol
     ''' </summary>
     Private Sub ArrangeGridColumns(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim firstGrid As C1FlexGrid = DirectCast(GetFirstListControl(Me), C1FlexGrid)
-        If GetGridColumnCount(GetGridColumns(firstGrid)) = 2 Then
-            SetGridColumnWidth(GetColumnByIndex(GetGridColumns(firstGrid), 0), CInt(RoundValue(GetControlClientSize(firstGrid).Width * 0.6)))
-            SetGridColumnWidth(GetColumnByIndex(GetGridColumns(firstGrid), 1), CInt(RoundValue(GetControlClientSize(firstGrid).Width * 0.4)))
-            SetCellTextAlign(GetColumnByIndex(GetGridColumns(firstGrid), 0), C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
-            SetCellTextAlign(GetColumnByIndex(GetGridColumns(firstGrid), 1), C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+        If GetColumnCount(GetGridCols(firstGrid)) = 2 Then
+            SetColumnWidth(GetColumnByIndex(GetGridCols(firstGrid), 0), CInt(RoundValue(GetControlClientSize(firstGrid).Width * 0.6)))
+            SetColumnWidth(GetColumnByIndex(GetGridCols(firstGrid), 1), CInt(RoundValue(GetControlClientSize(firstGrid).Width * 0.4)))
+            SetCellTextAlign(GetColumnByIndex(GetGridCols(firstGrid), 0), C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+            SetCellTextAlign(GetColumnByIndex(GetGridCols(firstGrid), 1), C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
         Else
-            SetGridColumnWidth(GetColumnByIndex(GetGridColumns(firstGrid), 0), GetControlClientSize(firstGrid).Width)
+            SetColumnWidth(GetColumnByIndex(GetGridCols(firstGrid), 0), GetControlClientSize(firstGrid).Width)
         End If
 
         ' The second grid follows the same rule as the first grid.
         Dim secondGrid As C1FlexGrid = DirectCast(GetSecondListControl(Me), C1FlexGrid)
-        If GetGridColumnCount(GetGridColumns(secondGrid)) = 2 Then
-            SetGridColumnWidth(GetColumnByIndex(GetGridColumns(secondGrid), 0), CInt(RoundValue(GetControlClientSize(secondGrid).Width * 0.6)))
-            SetGridColumnWidth(GetColumnByIndex(GetGridColumns(secondGrid), 1), CInt(RoundValue(GetControlClientSize(secondGrid).Width * 0.4)))
-            SetCellTextAlign(GetColumnByIndex(GetGridColumns(secondGrid), 0), C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
-            SetCellTextAlign(GetColumnByIndex(GetGridColumns(secondGrid), 1), C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+        If GetColumnCount(GetGridCols(secondGrid)) = 2 Then
+            SetColumnWidth(GetColumnByIndex(GetGridCols(secondGrid), 0), CInt(RoundValue(GetControlClientSize(secondGrid).Width * 0.6)))
+            SetColumnWidth(GetColumnByIndex(GetGridCols(secondGrid), 1), CInt(RoundValue(GetControlClientSize(secondGrid).Width * 0.4)))
+            SetCellTextAlign(GetColumnByIndex(GetGridCols(secondGrid), 0), C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
+            SetCellTextAlign(GetColumnByIndex(GetGridCols(secondGrid), 1), C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter)
         Else
-            SetGridColumnWidth(GetColumnByIndex(GetGridColumns(secondGrid), 0), GetControlClientSize(secondGrid).Width)
+            SetColumnWidth(GetColumnByIndex(GetGridCols(secondGrid), 0), GetControlClientSize(secondGrid).Width)
         End If
     End Sub
 
@@ -44,11 +44,11 @@ Partial Public Class tspol
         BuildDistributionChart()
         If IsCheckBoxChecked(GetCycleCheckBox(Me)) Then
             SetControlVisible(GetCycleTextBox(Me), True)
-            SetButtonText(GetButtonControl(Me), JoinTwoStrings(GetLocalizedObject(5418), Localization.SharedState.ButtonTextSuffix))
+            SetButtonText(GetButtonControl(Me), ConcatStrings(GetLocalizedObject(5418), Localization.SharedState.ButtonTextSuffix))
             ' In cycle mode, both grids are cut to a single row and the hold and setup fields are
             ' locked.
-            SetGridRowCount(GetRowCollection(GetFirstListControl(Me)), 1)
-            SetGridRowCount(GetRowCollection(GetSecondListControl(Me)), 1)
+            SetRowCount(GetGridRows(GetFirstListControl(Me)), 1)
+            SetRowCount(GetGridRows(GetSecondListControl(Me)), 1)
             SetTextBoxReadOnly(GetCycleTextBox(Me), False)
             FocusControl(GetCycleTextBox(Me))
             SetControlEnabled(GetHoldField(Me), False)
@@ -71,20 +71,20 @@ Partial Public Class tspol
     Private Sub RefreshChartState(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' A zero value does not rebuild the chart. Instead the field is reset to 0 and focused
         ' again.
-        If ParseNumber(GetTextBoxText(GetSvRField(Me))) <> 0 Then
+        If Val(GetTextBoxText(GetSvRField(Me))) <> 0 Then
             BuildDistributionChart()
         Else
-            ApplyFloatValue(GetSvRField(Me), 0.0F)
+            WriteHelperSingle(GetSvRField(Me), 0.0F)
             FocusControl(GetSvRField(Me))
         End If
     End Sub
 
     Private Sub ApplyGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        AssignTargetValue(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), GetLocalizedObject(2540))
+        fgDrucken(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), GetLocalizedObject(2540))
     End Sub
 
     Private Sub ResetGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        BindTargetValue(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), GetLocalizedObject(2540))
+        fgAlsExcelSpeichern(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), GetLocalizedObject(2540))
     End Sub
 
     Private Sub MergeHeaderCells(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -93,13 +93,13 @@ Partial Public Class tspol
         ' The row and column counts come from the grid that matches the menu source's name. If
         ' neither name matches, both counts stay 0.
         If CompareStrings(GetControlName(GetSourceControl(GetFirstContextMenu(Me))), GetLocalizedObject(20636), False) = 0 Then
-            rowCount = GetGridRowCount(GetRowCollection(GetSecondListControl(Me)))
-            colCount = GetGridColumnCount(GetGridColumns(GetSecondListControl(Me)))
+            rowCount = GetRowCount(GetGridRows(GetSecondListControl(Me)))
+            colCount = GetColumnCount(GetGridCols(GetSecondListControl(Me)))
         ElseIf CompareStrings(GetControlName(GetSourceControl(GetFirstContextMenu(Me))), GetLocalizedObject(31264), False) = 0 Then
-            rowCount = GetGridRowCount(GetRowCollection(GetFirstListControl(Me)))
-            colCount = GetGridColumnCount(GetGridColumns(GetFirstListControl(Me)))
+            rowCount = GetRowCount(GetGridRows(GetFirstListControl(Me)))
+            colCount = GetColumnCount(GetGridCols(GetFirstListControl(Me)))
         End If
-        ResizeTarget(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), rowCount, colCount)
+        fgKopierenTex(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), rowCount, colCount)
     End Sub
 
     Private Sub MergeGridRange(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -108,13 +108,13 @@ Partial Public Class tspol
         ' This uses the same source-name lookup as MergeHeaderCells. Unmatched names leave both
         ' counts at 0.
         If CompareStrings(GetControlName(GetSourceControl(GetFirstContextMenu(Me))), GetLocalizedObject(20636), False) = 0 Then
-            rowCount = GetGridRowCount(GetRowCollection(GetSecondListControl(Me)))
-            colCount = GetGridColumnCount(GetGridColumns(GetSecondListControl(Me)))
+            rowCount = GetRowCount(GetGridRows(GetSecondListControl(Me)))
+            colCount = GetColumnCount(GetGridCols(GetSecondListControl(Me)))
         ElseIf CompareStrings(GetControlName(GetSourceControl(GetFirstContextMenu(Me))), GetLocalizedObject(31264), False) = 0 Then
-            rowCount = GetGridRowCount(GetRowCollection(GetFirstListControl(Me)))
-            colCount = GetGridColumnCount(GetGridColumns(GetFirstListControl(Me)))
+            rowCount = GetRowCount(GetGridRows(GetFirstListControl(Me)))
+            colCount = GetColumnCount(GetGridCols(GetFirstListControl(Me)))
         End If
-        MoveTarget(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), rowCount, colCount)
+        fgKopieren(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), rowCount, colCount)
     End Sub
 
     Public Sub FlexchartSpeichern()
@@ -228,7 +228,7 @@ Partial Public Class tspol
 
     Private Function GetCellRectangle(ByVal row As Integer, ByVal col As Integer) As Rectangle
         ' A cell's rectangle is the overlap of its row band and its column band.
-        Return IntersectRectangles(GetBandBounds(GetSizerRowAt(GetGridRows(GetSizerGrid(GetSizerControl(Me))), row)), GetBandBounds(GetSizerColumnAt(GetSizerColumns(GetSizerGrid(GetSizerControl(Me))), col)))
+        Return IntersectRectangles(GetBandBounds(GetSizerRowAt(GetGridRows2(GetSizerGrid(GetSizerControl(Me))), row)), GetBandBounds(GetSizerColumnAt(GetSizerColumns(GetSizerGrid(GetSizerControl(Me))), col)))
     End Function
 
     Private Sub UpdateChartBoundsSafely(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -26,5 +26,15 @@ Partial Module UiDefaults
     Public EvaluationLeftDefault As Single
     Public ServiceRightDefault As Single
     Public OrderQuantityDefault As Single
+    Public CurrentCaption As String = ""
+    ''' <summary>
+    ''' The last (t,S) policy worked out (tspol); the form starts with them when they are above
+    ''' zero.
+    ''' </summary>
+    Public EvRValue As Single
+    Public SvRValue As Single
+    Public LeadtimeEvValue As Single
+    Public LevelValue As Single
+    Public SavedCycle As Integer
 End Module
 End Namespace

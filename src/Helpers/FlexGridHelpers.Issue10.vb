@@ -433,7 +433,7 @@ Partial Module FlexGridHelpers
     End Sub
 
     Friend Sub PrintToFile(ByVal fileNumber As Integer, ByVal output As Object())
-        Print(fileNumber, output)
+        FileSystem.Print(fileNumber, output)
     End Sub
 
     Friend Sub CloseFiles(ByVal fileNumbers As Integer())
@@ -581,6 +581,230 @@ Partial Module FlexGridHelpers
         Next
         Return result
     End Function
+
+    Friend Function ConvertToText(ByVal value As Object) As Object
+        Return CStr(value)
+    End Function
+
+    Friend Function GetArrangedElementCount(ByVal target As Object) As Integer
+    	Return DirectCast(target, System.Windows.Forms.Layout.ArrangedElementCollection).Count
+    End Function
+
+    Friend Function GetColumnByIndex(cols As Object, index As Integer) As Object
+        Return DirectCast(cols, C1.Win.C1FlexGrid.ColumnCollection).Item(index)
+    End Function
+
+    Friend Function GetControlCollection(instance As Object) As Object
+        Return DirectCast(instance, Control).Controls
+    End Function
+
+    Friend Function GetDefaultStrokeColor() As Color
+        ' This ignores any instance and returns Color.Red on every call.
+        Return Color.Red
+    End Function
+
+    Friend Function GetFileDialogFileName(ByVal dialog As Object) As Object
+        Return DirectCast(dialog, FileDialog).FileName
+    End Function
+
+    Friend Function GetFlexGridRows(target As Object) As Object
+        Return DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Rows
+    End Function
+
+    Friend Function GetFontSize(target As Object) As Single
+        Return DirectCast(target, Font).Size
+    End Function
+
+    Friend Function GetLocalizedObject(index As Integer) As Object
+        ' The result is untyped. The name and text setters cast it to String, so the entry at this
+        ' index must be a String or Nothing.
+        Return StringResources.IndexLookup.GetValue(index)
+    End Function
+
+    Friend Function GetSourceControl(a As Object) As Object
+        ' SourceControl is Nothing when the menu was not opened from a control. Callers passing
+        ' the result on must handle that case.
+        Return DirectCast(a, System.Windows.Forms.ContextMenuStrip).SourceControl
+    End Function
+
+    Friend Function GetToolStripItemFont(ByVal target As Object) As Object
+    	Return DirectCast(target, ToolStripItem).Font
+    End Function
+
+    Friend Sub InsertToolStripItem(ByVal target As Object, ByVal index As Integer, ByVal item As Object)
+    	' The index must lie between 0 and Count. Inserting at Count appends.
+    	DirectCast(target, ToolStripItemCollection).Insert(index, DirectCast(item, ToolStripItem))
+    End Sub
+
+    Friend Function IsControlVisible(a As Object) As Boolean
+        Return DirectCast(a, System.Windows.Forms.Control).Visible
+    End Function
+
+    Friend Function LoadImageFromStream(ByVal stream As Object) As Object
+        ' Reading starts at the stream's current position, so a stream just written by
+        ' SaveChartImage must be rewound first. GDI+ also needs the stream to stay open for as
+        ' long as the image lives.
+        Return Image.FromStream(DirectCast(stream, System.IO.Stream))
+    End Function
+
+    Friend Function OpenSaveFile(ByVal dialog As Object) As Object
+        ' The returned stream is opened read/write and creates or overwrites the chosen file.
+        ' The caller owns it and must dispose it.
+        Return DirectCast(dialog, SaveFileDialog).OpenFile()
+    End Function
+
+    Friend Function ParseEnumValue(ByVal enumType As Type, ByVal value As Object, ByVal ignoreCase As Boolean) As Object
+        ' A name that is not in the enum throws ArgumentException, and Nothing throws
+        ' ArgumentNullException. A numeric string is accepted even when no member has that
+        ' value.
+        Return [Enum].Parse(enumType, DirectCast(value, String), ignoreCase)
+    End Function
+
+    Friend Sub PrintChart(ByVal printer As Object, ByVal scale As C1.Chart.Printing.ChartPrinter.PrintScale)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintCtrl(scale)
+    End Sub
+
+    Friend Sub SelectControl(ByVal control As Object)
+        ' Unlike FocusControl, this reports no result.
+        DirectCast(control, Control).Select()
+    End Sub
+
+    Friend Sub SetCellTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
+        ' The target must be a Row or Column, or InvalidCastException is thrown. TextAlign
+        ' applies to scrollable cells only, and fixed cells use TextAlignFixed.
+        DirectCast(target, RowCol).TextAlign = value
+    End Sub
+
+    Friend Sub SetClipboardImage(ByVal picture As Object)
+        ' This must run on an STA thread, otherwise ThreadStateException is thrown.
+        Clipboard.SetImage(DirectCast(picture, Image))
+    End Sub
+
+    Friend Sub SetColumnFixedCount(ByVal columns As Object, ByVal count As Integer)
+        DirectCast(columns, ColumnCollection).Fixed = count
+    End Sub
+
+    Friend Sub SetFileDialogCheckPathExists(ByVal dialog As Object, ByVal value As Boolean)
+        DirectCast(dialog, FileDialog).CheckPathExists = value
+    End Sub
+
+    Friend Sub SetFileDialogDefaultExt(ByVal dialog As Object, ByVal extension As Object)
+        ' Give the extension without a leading dot. It is appended only when the typed name
+        ' has no extension.
+        DirectCast(dialog, FileDialog).DefaultExt = DirectCast(extension, String)
+    End Sub
+
+    Friend Sub SetFileDialogFileName(ByVal dialog As Object, ByVal fileName As Object)
+        DirectCast(dialog, FileDialog).FileName = DirectCast(fileName, String)
+    End Sub
+
+    Friend Sub SetFileDialogFilter(ByVal dialog As Object, ByVal filter As Object)
+        ' The filter is description and pattern pairs joined by "|", for example
+        ' "Images|*.png|All|*.*". An odd number of parts throws ArgumentException.
+        DirectCast(dialog, FileDialog).Filter = DirectCast(filter, String)
+    End Sub
+
+    Friend Sub SetFileDialogRestoreDirectory(ByVal dialog As Object, ByVal value As Boolean)
+        ' Without this, browsing to another folder can change the process's current directory,
+        ' and with it every relative path resolved later.
+        DirectCast(dialog, FileDialog).RestoreDirectory = value
+    End Sub
+
+    Friend Sub SetFileDialogValidateNames(ByVal dialog As Object, ByVal value As Boolean)
+        DirectCast(dialog, FileDialog).ValidateNames = value
+    End Sub
+
+    Friend Sub SetFormTitle(form As Object, value As Object)
+        DirectCast(form, Form).Text = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetGridAllowEditing(ByVal grid As Object, ByVal value As Boolean)
+        DirectCast(grid, C1FlexGridBase).AllowEditing = value
+    End Sub
+
+    Friend Sub SetSaveDialogOverwritePrompt(ByVal dialog As Object, ByVal value As Boolean)
+        ' This asks before replacing an existing file, which OpenSaveFileStream would
+        ' otherwise truncate without warning.
+        DirectCast(dialog, SaveFileDialog).OverwritePrompt = value
+    End Sub
+
+    Friend Sub SetSizerSplitterWidth(ByVal sizer As Object, ByVal width As Integer)
+        DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).SplitterWidth = width
+    End Sub
+
+    Friend Sub SetToolStripItemFont(ByVal target As Object, ByVal value As Object)
+    	DirectCast(target, ToolStripItem).Font = DirectCast(value, Font)
+    End Sub
+
+    Friend Function ShowDialogWithOwner(ByVal dialog As Object, ByVal owner As Object) As DialogResult
+        Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
+    End Function
+
+    Friend Sub ShowPageSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
+    End Sub
+
+    Friend Sub ShowPrintSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintSetup()
+    End Sub
+
+    Friend Function SplitString(ByVal text As Object, ByVal separators As Object) As Object
+        ' Empty fields are kept, so "a,,b" split on a comma yields three items. An empty or
+        ' Nothing separator array splits on white space.
+        Return DirectCast(text, String).Split(DirectCast(separators, Char()))
+    End Function
+
+    Friend Function GetGridRows2(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1.Win.C1Sizer.Grid).Rows
+    End Function
+
+    Friend Function GetSizerColumns(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1.Win.C1Sizer.Grid).Columns
+    End Function
+
+    Friend Function GetSizerRowAt(ByVal rows As Object, ByVal index As Integer) As Object
+        Return DirectCast(rows, C1.Win.C1Sizer.RowCollection)(index)
+    End Function
+
+    Friend Function GetSizerColumnAt(ByVal columns As Object, ByVal index As Integer) As Object
+        Return DirectCast(columns, C1.Win.C1Sizer.ColumnCollection)(index)
+    End Function
+
+    Friend Sub SetSizerRowSize(ByVal band As Object, ByVal value As Integer)
+        DirectCast(band, C1.Win.C1Sizer.Band).Size = value
+    End Sub
+
+    Friend Sub SetBandIsSplitter(ByVal band As Object, ByVal value As Boolean)
+        DirectCast(band, C1.Win.C1Sizer.Band).IsSplitter = value
+    End Sub
+
+    Friend Function GetFlexGridRowAt(ByVal rows As Object, ByVal index As Integer) As Object
+        Return DirectCast(rows, RowCollection)(index)
+    End Function
+
+    Friend Function GetRowHeightDisplay(ByVal row As Object) As Integer
+        Return DirectCast(row, Row).HeightDisplay
+    End Function
+
+    Friend Function GetNormalCellStyle(ByVal styles As Object) As Object
+        Return DirectCast(styles, CellStyleCollection).Normal
+    End Function
+
+    Friend Function RoundNumber(ByVal value As Double, ByVal digits As Integer) As Double
+        Return Math.Round(value, digits)
+    End Function
+
+    Friend Sub DisposeIfDisposable(ByVal target As Object)
+        If TypeOf target Is IDisposable Then DirectCast(target, IDisposable).Dispose()
+    End Sub
+
+    Friend Sub SubscribeToolStripClick(ByVal item As Object, ByVal handler As Object)
+        AddHandler DirectCast(item, System.Windows.Forms.ToolStripItem).Click, DirectCast(handler, EventHandler)
+    End Sub
+
+    Friend Sub SetFormAcceptButton(ByVal form As Object, ByVal button As Object)
+        DirectCast(form, System.Windows.Forms.Form).AcceptButton = DirectCast(button, System.Windows.Forms.IButtonControl)
+    End Sub
 
 End Module
 End Namespace

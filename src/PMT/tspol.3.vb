@@ -16,26 +16,26 @@ Partial Public Class tspol
     Private Sub BuildDistributionChart()
         Try
             Dim cha As C1.Win.Chart.FlexChart
-            cha = Chart
+            cha = FlexChart1
             Dim SerieBlaVas, SerieBlaNor, SerieOrgVas, SerieOrg, SerieMittel As C1.Win.Chart.Series
             Dim Blalst, SBlawer As Single
             Dim t, Anz, AnzB As Integer
             Dim Blast(), Blano(), Orgst(), Orgno() As Double
             Dim Gstk(), Gstkx() As Double
             AnzB = 40
-            Chart.Series.Clear()
+            FlexChart1.Series.Clear()
             SerieBlaNor = New C1.Win.Chart.Series
             ReDim Blast(AnzB) : ReDim Blano(AnzB)
             ReDim Orgst(AnzB) : ReDim Orgno(AnzB)
             ' CSng throws on text that is not a number. The Catch then ends the drawing after the
             ' series were already cleared.
-            LastValue = CSng(EvR.Text)
-            PendingDelta = CSng(SvR.Text)
+            LastValue = CSng(EvRTextBox.Text)
+            PendingDelta = CSng(SvRTextBox.Text)
             For t = 0 To AnzB
                 ' t runs 0..40, so SBlawer = -3 + 0.15·t in spreads: t=0 gives -3, t=20 gives 0,
                 ' t=40 gives +3, which is 41 evenly spaced points.
                 SBlawer = (-3 * PendingDelta + CSng(CStr(t)) * 0.5 * 6 * PendingDelta / (AnzB / 2)) / PendingDelta
-                Blalst = BaR1(CDbl(CStr(SBlawer)))
+                Blalst = N01Dichte(CDbl(CStr(SBlawer)))
                 Blast(t) = LastValue + SBlawer * PendingDelta
                 Blano(t) = Blalst
                 ' Points at or left of zero are copied into the shaded series, and Anz keeps the
@@ -51,7 +51,7 @@ Partial Public Class tspol
             ' between two samples.
             Anz += 1
             SBlawer = LastValue / PendingDelta
-            Blalst = BaR1(CDbl(CStr(SBlawer)))
+            Blalst = N01Dichte(CDbl(CStr(SBlawer)))
             Orgst(Anz) = 0
             Orgno(Anz) = Blalst
 
@@ -74,7 +74,7 @@ Partial Public Class tspol
             cha.Series.Add(SerieOrg)
 
             cha.Header.Content = Localization.SharedState.ChartTitle
-            cha.ContextMenuStrip = ContextMenuStrip2
+            cha.ContextMenuStrip = ChartContextMenu
             cha.Padding = New Padding(50)
             With cha.AxisX
                 .Title = ""
@@ -101,9 +101,9 @@ Partial Public Class tspol
             ReDim Gstk(2)
             ReDim Gstkx(2)
             ' The first two points share the mean as x, so they draw a vertical marker from
-            ' BaR1(0) down to 0.
+            ' N01Dichte(0) down to 0.
             Gstk(0) = LastValue
-            Gstkx(0) = BaR1(CDbl(CStr(0)))
+            Gstkx(0) = N01Dichte(CDbl(CStr(0)))
             Gstk(1) = LastValue
             Gstkx(1) = 0
             SerieMittel.BindingX = ""
@@ -120,8 +120,8 @@ Partial Public Class tspol
         Dim ErG As Double
         Dim F1 As Double
         F1 = 1 - NormalCdf(Z)
-        ' Takes BaR1(Z) minus Z times the upper-tail share 1 - NormalCdf(Z).
-        ErG = BaR1(Z) - Z * F1
+        ' Takes N01Dichte(Z) minus Z times the upper-tail share 1 - NormalCdf(Z).
+        ErG = N01Dichte(Z) - Z * F1
         NormalLossFunction = ErG
     End Function
 
@@ -150,7 +150,7 @@ Partial Public Class tspol
         taste = e.KeyChar
         Select Case taste
             Case "#"c, "+"c
-                FGr = C1FG  ' Object ermitteln.
+                FGr = C1FlexGrid1  ' Object ermitteln.
                 SchF = FGr.Font.Size
                 ' Each key press scales by 10%, e.g. 10 pt becomes 11 pt, and "-" turns 11 pt back
                 ' into 10 pt.
@@ -159,7 +159,7 @@ Partial Public Class tspol
                                     FGr.Font.Unit)
                 e.Handled = True
                 FGr = Nothing
-                FGr2 = C1FG2  ' Object ermitteln.
+                FGr2 = C1FlexGrid2  ' Object ermitteln.
                 SchF = FGr2.Font.Size
                 SchF *= 1.1
                 FGr2.Font = New Font(FGr2.Font.Name, SchF, FGr2.Font.Style,
@@ -167,14 +167,14 @@ Partial Public Class tspol
                 e.Handled = True
                 FGr2 = Nothing
             Case "-"c, "'"c
-                FGr3 = C1FG  ' Object ermitteln.
+                FGr3 = C1FlexGrid1  ' Object ermitteln.
                 SchF = FGr3.Font.Size
                 SchF /= 1.1
                 FGr3.Font = New Font(FGr3.Font.Name, SchF, FGr3.Font.Style,
                                      FGr3.Font.Unit)
                 e.Handled = True
                 FGr3 = Nothing
-                FGr4 = C1FG2  ' Object ermitteln.
+                FGr4 = C1FlexGrid2  ' Object ermitteln.
                 SchF = FGr4.Font.Size
                 SchF /= 1.1
                 FGr4.Font = New Font(FGr4.Font.Name, SchF, FGr4.Font.Style,
@@ -183,8 +183,8 @@ Partial Public Class tspol
                 FGr4 = Nothing
         End Select
         ' This runs after every key that gets past the checks above. It fits the sizer row to all
-        ' rows of C1FG2 plus 3 pixels.
-        C1Sizer1.Grid.Rows(1).Size = C1FG2.Rows(0).HeightDisplay * C1FG2.Rows.Count + 3
+        ' rows of C1FlexGrid2 plus 3 pixels.
+        C1Sizer1.Grid.Rows(1).Size = C1FlexGrid2.Rows(0).HeightDisplay * C1FlexGrid2.Rows.Count + 3
     End Sub
 
     Public Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)

@@ -26,11 +26,11 @@ Partial Public Class tspol
         Dim brn As Button
 
         Geometry.UiDefaults.CurrentCaption = GetLocalizedObject(41026)
-        DisposeTarget(Me)
-        If Geometry.UiDefaults.MaximizeForms Then
+        ConfigureFormControls(Me)
+        If Geometry.UiDefaults.StartMaximized Then
             SetFormWindowState(Me, FormWindowState.Maximized)
         End If
-        DetachTarget(GetFlexChartControl(Me))
+        FlexchartStil(GetFlexChartControl(Me))
         ' KeyPreview lets the form see key presses before the focused control, and the accept
         ' button makes Enter press the form's button.
         SetFormKeyPreview(Me, True)
@@ -76,68 +76,68 @@ Partial Public Class tspol
         SetControlVisible(GetLevelTextBox(Me), True)
         SetTextBoxReadOnly(GetLevelTextBox(Me), True)
         Dim cycleBox As Object = GetCycleTextBox(Me)
-        ' This reads EvR after any stored value has replaced the default. The 0.05 is the literal,
-        ' so editing the hold field does not change the result. Example: EvR 1000 gives
-        ' sqrt(120*1000/0.05) = 1549.2, divided by 1000 = 1.55, rounded with no decimals. An EvR
+        ' This reads EvRTextBox after any stored value has replaced the default. The 0.05 is the literal,
+        ' so editing the hold field does not change the result. Example: EvRTextBox 1000 gives
+        ' sqrt(120*1000/0.05) = 1549.2, divided by 1000 = 1.55, rounded with no decimals. An EvRTextBox
         ' of zero leaves the division without a usable result.
-        Dim cycle As Double = RoundNumber(SquareRoot(120.0 * ParseNumber(GetTextBoxText(GetEvR(Me))) / 0.05) / ParseNumber(GetTextBoxText(GetEvR(Me))), 0)
+        Dim cycle As Double = RoundNumber(SquareRoot(120.0 * Val(GetTextBoxText(GetEvR(Me))) / 0.05) / Val(GetTextBoxText(GetEvR(Me))), 0)
         SetTextBoxText(cycleBox, cycle.ToString())
         _lastRatio = 0.0
 
         fltgir = CType(GetFirstListControl(Me), C1.Win.C1FlexGrid.C1FlexGrid)
         ' One non-fixed row and two columns; row 0 serves only as the caption band.
-        SetGridRowCount(GetFlexGridRows(fltgir), 1)
-        SetGridFixedRows(GetFlexGridRows(fltgir), 0)
-        SetGridColumnCount(GetGridColumns(fltgir), 2)
-        SetColumnFixedCount(GetGridColumns(fltgir), 0)
+        SetRowCount(GetFlexGridRows(fltgir), 1)
+        SetRowsFixed(GetFlexGridRows(fltgir), 0)
+        SetColumnCount2(GetGridCols(fltgir), 2)
+        SetColumnFixedCount(GetGridCols(fltgir), 0)
         ' The range spans every column, so changing the column count above still colours the whole
         ' band.
-        cra = GetGridCellRange(fltgir, 0, 0, 0, GetGridColumnCount(GetGridColumns(fltgir)) - 1)
+        cra = GetGridCellRange(fltgir, 0, 0, 0, GetColumnCount(GetGridCols(fltgir)) - 1)
         SetCellBackColor(cra.StyleNew, Helpers.FlexGridHelpers.AccentColor)
         SetCellForeColor(cra.StyleNew, GetBlueColor())
-        SetGridCellValue(GetFirstListControl(Me), 0, 0, Localization.SharedState.FirstGridCaption)
+        SetGridCell(GetFirstListControl(Me), 0, 0, Localization.SharedState.FirstGridCaption)
         SetScrollableBorderStyle(fltgir, Geometry.UiDefaults.DefaultBorderStyle)
         Dim stylesGir As Object = GetGridStyles(fltgir)
         SetCellBorderStyle(GetCellBorder(GetNormalCellStyle(stylesGir)), Geometry.UiDefaults.HeaderBorderStyle)
         SetCellBorderStyle(GetCellBorder(GetEmptyAreaStyle(stylesGir)), BorderStyleEnum.None)
-        SetCellBorderStyle(GetCellBorder(GetFixedCellStyle(stylesGir)), BorderStyleEnum.Flat)
+        SetCellBorderStyle(GetCellBorder(GetFixedStyle(stylesGir)), BorderStyleEnum.Flat)
         SetCellBackColor(GetEmptyAreaStyle(stylesGir), GetWindowColor())
-        SetCellBackColor(GetEditorCellStyle(stylesGir), GetGreenYellowColor())
+        SetCellBackColor(GetEditorStyle(stylesGir), GetGreenYellowColor())
         SetGridAllowEditing(fltgir, False)
         SetGridHighLight(fltgir, HighLightEnum.Never)
         ' Spill merging lets the caption in column 0 run into the empty column 1.
         SetGridAllowMerging(fltgir, AllowMergingEnum.Spill)
         ' Both grids share the first context menu.
-        SetControlContextMenu(fltgir, GetFirstContextMenu(Me))
+        SetContextMenuStrip(fltgir, GetFirstContextMenu(Me))
         fltgir = Nothing
 
         fltps = CType(GetSecondListControl(Me), C1.Win.C1FlexGrid.C1FlexGrid)
-        SetGridRowCount(GetFlexGridRows(fltps), 1)
-        SetGridFixedRows(GetFlexGridRows(fltps), 0)
-        SetGridColumnCount(GetGridColumns(fltps), 2)
-        SetColumnFixedCount(GetGridColumns(fltps), 0)
-        cr = GetGridCellRange(fltps, 0, 0, 0, GetGridColumnCount(GetGridColumns(fltps)) - 1)
+        SetRowCount(GetFlexGridRows(fltps), 1)
+        SetRowsFixed(GetFlexGridRows(fltps), 0)
+        SetColumnCount2(GetGridCols(fltps), 2)
+        SetColumnFixedCount(GetGridCols(fltps), 0)
+        cr = GetGridCellRange(fltps, 0, 0, 0, GetColumnCount(GetGridCols(fltps)) - 1)
         SetCellBackColor(cr.StyleNew, Helpers.FlexGridHelpers.AccentColor)
         SetCellForeColor(cr.StyleNew, GetBlueColor())
-        SetGridCellValue(GetSecondListControl(Me), 0, 0, Localization.SharedState.SecondGridCaption)
+        SetGridCell(GetSecondListControl(Me), 0, 0, Localization.SharedState.SecondGridCaption)
         SetScrollableBorderStyle(fltps, Geometry.UiDefaults.DefaultBorderStyle)
         Dim stylesPs As Object = GetGridStyles(fltps)
         SetCellBorderStyle(GetCellBorder(GetNormalCellStyle(stylesPs)), Geometry.UiDefaults.HeaderBorderStyle)
         SetCellBorderStyle(GetCellBorder(GetEmptyAreaStyle(stylesPs)), BorderStyleEnum.None)
-        SetCellBorderStyle(GetCellBorder(GetFixedCellStyle(stylesPs)), BorderStyleEnum.Flat)
+        SetCellBorderStyle(GetCellBorder(GetFixedStyle(stylesPs)), BorderStyleEnum.Flat)
         SetCellBackColor(GetEmptyAreaStyle(stylesPs), GetWindowColor())
-        SetCellBackColor(GetEditorCellStyle(stylesPs), GetGreenYellowColor())
+        SetCellBackColor(GetEditorStyle(stylesPs), GetGreenYellowColor())
         SetGridAllowEditing(fltps, False)
         SetGridHighLight(fltps, HighLightEnum.Never)
         SetGridAllowMerging(fltps, AllowMergingEnum.Spill)
-        SetControlContextMenu(fltps, GetFirstContextMenu(Me))
+        SetContextMenuStrip(fltps, GetFirstContextMenu(Me))
         fltps = Nothing
 
-        For Each ctl In GetLayoutControls(GetLayoutPanelControl(Me))
+        For Each ctl In GetTableControls(GetLayoutPanelControl(Me))
             If TypeOf ctl Is TextBox Then
                 ' Every text box in the layout panel gets Numein, including the read-only cycle
                 ' and level boxes.
-                AddKeyPressHandler2(ctl, New KeyPressEventHandler(AddressOf Numein))
+                AddKeyPressHandler(ctl, New KeyPressEventHandler(AddressOf Numein))
             End If
         Next
 
@@ -153,7 +153,7 @@ Partial Public Class tspol
         SetToolStripAutoSize(MnStr1, True)
         MnStr1 = Nothing
 
-        For Each ctl In GetLayoutControls(GetLayoutPanelControl(Me))
+        For Each ctl In GetTableControls(GetLayoutPanelControl(Me))
             If TypeOf ctl Is Label Then
                 cnt = ctl
                 SetControlFont(cnt, New Font(CStr(GetFontName(GetControlFont(cnt))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetControlFont(cnt)), GetFontUnit(GetControlFont(cnt))))
@@ -186,7 +186,7 @@ Partial Public Class tspol
         SetBandIsSplitter(GetSizerColumnAt(GetSizerColumns(GetSizerGrid(sizer)), 0), True)
         ' Sizer row 0 is made 15 times the displayed height of the second grid's first row, for
         ' example 20 px gives 300 px.
-        SetSizerRowSize(GetSizerRowAt(GetGridRows(GetSizerGrid(sizer)), 0), GetRowHeightDisplay(GetFlexGridRowAt(GetFlexGridRows(GetSecondListControl(Me)), 0)) * 15)
+        SetSizerRowSize(GetSizerRowAt(GetGridRows2(GetSizerGrid(sizer)), 0), GetRowHeightDisplay(GetFlexGridRowAt(GetFlexGridRows(GetSecondListControl(Me)), 0)) * 15)
         ArrangeGridColumns(Nothing, Nothing)
     End Sub
 End Class

@@ -7,10 +7,10 @@ Partial Public Class tspol
 
         ' Non-positive entries are written back as 0 and LastValue keeps its previous value, so
         ' only positive input reaches the chart.
-        If ConvertToSingle(GetTextBoxText(GetEvR(Me))) <= 0 Then
-            ApplyFloatValue(GetEvR(Me), 0.0F)
+        If ParseSingle(GetTextBoxText(GetEvR(Me))) <= 0 Then
+            WriteHelperSingle(GetEvR(Me), 0.0F)
         Else
-            LastValue = ConvertToSingle(GetTextBoxText(GetEvR(Me)))
+            LastValue = ParseSingle(GetTextBoxText(GetEvR(Me)))
             ' The chart is rebuilt only once PendingDelta is positive; until then a new value is
             ' just stored.
             If PendingDelta > 0 Then
@@ -56,23 +56,23 @@ Partial Public Class tspol
         End Try
 
         SetFormTitle(Me, Localization.SharedState.FormTitle)
-        SetToolStripItemText(GetEndMenuItem(Me), Localization.SharedState.EndMenu)
-        SetLabelText(GetEvonDLabel(Me), JoinTwoStrings(Localization.SharedState.EvonD, GetLocalizedObject(2656)))
-        SetLabelText(GetSigmaLabel(Me), JoinTwoStrings(Localization.SharedState.Sigma, GetLocalizedObject(2656)))
-        SetLabelText(GetLeadtimeLabel(Me), JoinTwoStrings(Localization.SharedState.LeadTime, GetLocalizedObject(2656)))
-        SetLabelText(GetHoldingCostLabel(Me), JoinTwoStrings(Localization.SharedState.HoldingCost, GetLocalizedObject(2656)))
-        SetLabelText(GetSetupCostLabel(Me), JoinTwoStrings(Localization.SharedState.SetupCost, GetLocalizedObject(2656)))
-        SetLabelText(GetServiceLevelLabel(Me), JoinThreeStrings(GetLocalizedObject(279630), Localization.SharedState.ServiceLevel, GetLocalizedObject(2656)))
-        SetButtonText(GetCycleCheckBox(Me), JoinTwoStrings(Localization.SharedState.CycleOption, GetLocalizedObject(2656)))
-        SetButtonText(GetLevelCheckBox(Me), JoinTwoStrings(Localization.SharedState.LevelOption, GetLocalizedObject(2656)))
-        SetButtonText(GetButtonControl(Me), JoinTwoStrings(GetLocalizedObject(5418), Localization.SharedState.ButtonCaption))
-        SetToolStripItemText(GetCopyMenuItem(Me), Localization.SharedState.Copy)
-        SetToolStripItemText(GetTeXClipboardMenuItem(Me), Localization.SharedState.TeXToClipboard)
-        SetToolStripItemText(GetExcelSaveMenuItem(Me), Localization.SharedState.SaveExcelFile)
-        SetToolStripItemText(GetPrintMenuItem(Me), Localization.SharedState.Print)
-        SetToolStripItemText(GetPrintImageMenuItem(Me), Localization.SharedState.PrintImage)
-        SetToolStripItemText(GetSaveImageMenuItem(Me), Localization.SharedState.SaveImage)
-        SetToolStripItemText(GetCopyImageMenuItem(Me), Localization.SharedState.CopyImage)
+        SetToolStripItemText(GetEndMenuItem(Me), Localization.SharedState.ExitText)
+        SetLabelText(GetEvonDLabel(Me), ConcatStrings(Localization.SharedState.EvonD, GetLocalizedObject(2656)))
+        SetLabelText(GetSigmaLabel(Me), ConcatStrings(Localization.SharedState.SigmaText, GetLocalizedObject(2656)))
+        SetLabelText(GetLeadtimeLabel(Me), ConcatStrings(Localization.SharedState.LeadtimeText, GetLocalizedObject(2656)))
+        SetLabelText(GetHoldingCostLabel(Me), ConcatStrings(Localization.SharedState.HoldingCostText, GetLocalizedObject(2656)))
+        SetLabelText(GetSetupCostLabel(Me), ConcatStrings(Localization.SharedState.SetupCostText, GetLocalizedObject(2656)))
+        SetLabelText(GetServiceLevelLabel(Me), ConcatThreeStrings(GetLocalizedObject(279630), Localization.SharedState.ServiceLevelText, GetLocalizedObject(2656)))
+        SetButtonText(GetCycleCheckBox(Me), ConcatStrings(Localization.SharedState.CycleOption, GetLocalizedObject(2656)))
+        SetButtonText(GetLevelCheckBox(Me), ConcatStrings(Localization.SharedState.LevelOption, GetLocalizedObject(2656)))
+        SetButtonText(GetButtonControl(Me), ConcatStrings(GetLocalizedObject(5418), Localization.SharedState.ButtonCaption))
+        SetToolStripItemText(GetCopyMenuItem(Me), Localization.SharedState.CopyText)
+        SetToolStripItemText(GetTeXClipboardMenuItem(Me), Localization.SharedState.TeXClipboardText)
+        SetToolStripItemText(GetExcelSaveMenuItem(Me), Localization.SharedState.ExcelSaveText)
+        SetToolStripItemText(GetPrintMenuItem(Me), Localization.SharedState.PrintText)
+        SetToolStripItemText(GetPrintImageMenuItem(Me), Localization.SharedState.BildDruckenText)
+        SetToolStripItemText(GetSaveImageMenuItem(Me), Localization.SharedState.SaveImageText)
+        SetToolStripItemText(GetCopyImageMenuItem(Me), Localization.SharedState.CopyImageText)
 
     End Sub
 

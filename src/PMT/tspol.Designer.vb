@@ -4,26 +4,26 @@ Partial Class tspol
 
     Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
-    Friend WithEvents EndeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EndToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents C1Sizer1 As C1.Win.C1Sizer.C1Sizer
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents SERV As System.Windows.Forms.TextBox
-    Friend WithEvents SETUP As System.Windows.Forms.TextBox
-    Friend WithEvents HOLD As System.Windows.Forms.TextBox
-    Friend WithEvents LeadTimeBox As System.Windows.Forms.TextBox
-    Friend WithEvents SigmaBox As System.Windows.Forms.TextBox
-    Friend WithEvents lblEvonD As Label
-    Friend WithEvents lblSigma As Label
-    Friend WithEvents lblLeadtime As Label
-    Friend WithEvents lblHoldingcost As Label
-    Friend WithEvents lblSetupcost As Label
-    Friend WithEvents lblServicelevel As Label
-    Friend WithEvents EvonDBox As TextBox
+    Friend WithEvents ServiceLevelTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents SetupTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents HoldTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents EvLTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents SvRTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents EvonLabel As Label
+    Friend WithEvents SigmaLabel As Label
+    Friend WithEvents LeadtimeLabel As Label
+    Friend WithEvents HoldingCostLabel As Label
+    Friend WithEvents SetupCostLabel As Label
+    Friend WithEvents ServiceLevelLabel As Label
+    Friend WithEvents EvRTextBox As TextBox
     Friend WithEvents CycleCheckBox As CheckBox
-    Friend WithEvents chkNiveau As CheckBox
+    Friend WithEvents LevelCheckBox As CheckBox
     Friend WithEvents CycleTextBox As TextBox
-    Friend WithEvents tbNiveau As TextBox
-    Friend WithEvents ContextMenuStrip2 As ContextMenuStrip
+    Friend WithEvents LevelTextBox As TextBox
+    Friend WithEvents ChartContextMenu As ContextMenuStrip
 End Class
 End Namespace
