@@ -10,7 +10,7 @@ Partial Public Class tspol
     ''' 180 and 120. Any other column count gives column 0 the full width and leaves the other
     ''' columns unchanged.
     ''' </summary>
-    Private Sub ArrangeGridColumns(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ArrangeGridColumns(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim firstGrid As C1FlexGrid = DirectCast(GetFirstListControl(Me), C1FlexGrid)
         If GetColumnCount(GetGridCols(firstGrid)) = 2 Then
             SetColumnWidth(GetColumnByIndex(GetGridCols(firstGrid), 0), CInt(RoundValue(GetControlClientSize(firstGrid).Width * 0.6)))
@@ -33,12 +33,12 @@ Partial Public Class tspol
         End If
     End Sub
 
-    Private Sub OnSizerResized(ByVal sender As System.Object, ByVal e As C1SizerEventArgs)
+    Private Sub OnSizerResized(ByVal sender As System.Object, ByVal e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' ArrangeGridColumns ignores its sender and e, so Nothing is passed for both.
         Me.ArrangeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub UpdateControlVisibility(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateControlVisibility(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CycleCheckBox.CheckedChanged
         ' The chart is rebuilt before the check box is read, so it is redrawn whether the box is
         ' checked or not.
         BuildDistributionChart()
@@ -68,7 +68,7 @@ Partial Public Class tspol
         End If
     End Sub
 
-    Private Sub RefreshChartState(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RefreshChartState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SvRTextBox.Leave
         ' A zero value does not rebuild the chart. Instead the field is reset to 0 and focused
         ' again.
         If Val(GetTextBoxText(GetSvRField(Me))) <> 0 Then
@@ -79,15 +79,15 @@ Partial Public Class tspol
         End If
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ApplyGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
         fgDrucken(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), GetLocalizedObject(2540))
     End Sub
 
-    Private Sub ResetGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ResetGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelSaveToolStripMenuItem.Click
         fgAlsExcelSpeichern(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), GetLocalizedObject(2540))
     End Sub
 
-    Private Sub MergeHeaderCells(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MergeHeaderCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' The row and column counts come from the grid that matches the menu source's name. If
@@ -102,7 +102,7 @@ Partial Public Class tspol
         fgKopierenTex(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub MergeGridRange(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MergeGridRange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' This uses the same source-name lookup as MergeHeaderCells. Unmatched names leave both
@@ -190,15 +190,15 @@ Partial Public Class tspol
         PrintChart(cp, chartScale)
     End Sub
 
-    Private Sub SaveMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveImageToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub ClipboardMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClipboardMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyImageToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub PrintMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PrintMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintImageToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
@@ -231,7 +231,7 @@ Partial Public Class tspol
         Return IntersectRectangles(GetBandBounds(GetSizerRowAt(GetGridRows2(GetSizerGrid(GetSizerControl(Me))), row)), GetBandBounds(GetSizerColumnAt(GetSizerColumns(GetSizerGrid(GetSizerControl(Me))), col)))
     End Function
 
-    Private Sub UpdateChartBoundsSafely(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateChartBoundsSafely(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ClientSizeChanged
         ' Any exception from the layout is discarded, so a failed resize leaves the previous
         ' bounds in place.
         Try

@@ -13,7 +13,7 @@ Partial Public Class tspol
     ''' derives the cycle (EOQ unless fixed), the safety factor and the order level, then reports
     ''' shortage, stock and costs.
     ''' </summary>
-    Private Sub UpdateReport(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim leadDemand, variance, leadVariance, leadStdDev, cycleVariance, cycleStdDev As Single
         Dim line As String
         Dim shortage, period, periods, stockSum, lossSum, avgStock As Single

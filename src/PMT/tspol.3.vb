@@ -7,10 +7,12 @@ Partial Public Class tspol
 
     Function NormalCdf(ByVal XK As Double) As Double
         Dim xphi As Double
-        xphi = 1 - 0.5 * (1 + 0.049867347 * XK + 0.0211410061 * (XK ^ 2) + 0.0032776263 * (XK ^ 3) + 0.0000380036 * (XK ^ 4) + 0.0000488906 * (XK ^ 5) + 0.000005383 * (XK ^ 6)) ^ -16
-        If XK > 0 Then
+        ' The series holds for |XK| and gives P(Z <= |XK|); a negative XK takes the complement.
+        xphi = 1 - 0.5 * (1 + 0.049867347 * Math.Abs(XK) + 0.0211410061 * (Math.Abs(XK) ^ 2) + 0.0032776263 * (Math.Abs(XK) ^ 3) + 0.0000380036 * (Math.Abs(XK) ^ 4) + 0.0000488906 * (Math.Abs(XK) ^ 5) + 0.000005383 * (Math.Abs(XK) ^ 6)) ^ -16
+        If XK < 0 Then
             xphi = 1 - xphi
         End If
+        NormalCdf = xphi
     End Function
 
     Private Sub BuildDistributionChart()
@@ -131,7 +133,7 @@ Partial Public Class tspol
         Help.ShowHelp(Me, a)
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim a As String
         If Not Helpers.FlexGridHelpers.IsReady Then
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, CStr(1))
@@ -141,7 +143,7 @@ Partial Public Class tspol
         End If
     End Sub
 
-    Private Sub AdjustGridFontOnKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub AdjustGridFontOnKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim FGr, FGr2, FGr3, FGr4 As C1.Win.C1FlexGrid.C1FlexGrid
         Dim SchF As Single
         Dim taste As Char

@@ -10,7 +10,7 @@ Partial Public Class tspol
     ''' Prepares the form on load: default or stored inputs, the suggested cycle, two one-row
     ''' caption grids, number-only text boxes, fonts scaled to Scale10 and the sizer layout.
     ''' </summary>
-    Private Sub InitializeGrids(sender As Object, e As EventArgs)
+    Private Sub InitializeGrids(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ctl As Control
         Dim fltgir As C1.Win.C1FlexGrid.C1FlexGrid
         Dim cra As CellRange

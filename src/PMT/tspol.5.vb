@@ -3,7 +3,7 @@ Partial Public Class tspol
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub RecalculateCosts(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RecalculateCosts(ByVal sender As Object, ByVal e As System.EventArgs) Handles EvRTextBox.Leave
 
         ' Non-positive entries are written back as 0 and LastValue keeps its previous value, so
         ' only positive input reaches the chart.
@@ -19,7 +19,7 @@ Partial Public Class tspol
         End If
     End Sub
 
-    Private Sub ShowRowNumbers(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowRowNumbers(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         ' Each pass writes the lead time into its field and rebuilds the report, so the report
         ' runs 13 times and the field ends at 13.
@@ -111,7 +111,7 @@ Partial Public Class tspol
     End Sub
 
 
-    Private Sub EnableCycleFields(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EnableCycleFields(ByVal sender As Object, ByVal e As System.EventArgs) Handles CycleTextBox.DoubleClick
 
         SetCheckBoxChecked(GetCycleCheckBox(Me), True)
         SetControlEnabled(GetCycleTextBox(Me), True)
@@ -119,7 +119,7 @@ Partial Public Class tspol
     End Sub
 
 
-    Private Sub EnableLevelFields(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EnableLevelFields(ByVal sender As Object, ByVal e As System.EventArgs) Handles LevelTextBox.DoubleClick
 
         SetCheckBoxChecked(GetLevelCheckBox(Me), True)
         SetControlEnabled(GetLevelTextBox(Me), True)

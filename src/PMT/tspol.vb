@@ -20,11 +20,11 @@ Partial Public Class tspol
     Private _scaleFactor As Single
 
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles EndToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub ApplyGridLayout(sender As Object, e As EventArgs)
+    Private Sub ApplyGridLayout(sender As Object, e As EventArgs) Handles LevelCheckBox.CheckedChanged
         Dim i As Integer
 
         If GetLevelCheckBox(Me).Checked Then

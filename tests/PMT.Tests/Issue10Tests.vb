@@ -174,4 +174,43 @@ Public Class Issue10Tests
         End Try
     End Sub
 
+    ' --- tspol: (t,S) policy, periodic review ---
+
+    <Fact>
+    Public Sub TsPolFindsTheCycleAndOrderLevel()
+        Dim f = Open(Of PMT.tspol)(AddressOf Helpers.FlexGridHelpers.GetTsPol)
+        Try
+            ' Demand 100 a period (deviation 20), lead time 2, holding cost 1, order cost 50,
+            ' fill rate 0.95.
+            f.EvRTextBox.Text = "100"
+            f.SvRTextBox.Text = "20"
+            f.EvLTextBox.Text = "2"
+            f.HoldTextBox.Text = "1"
+            f.SetupTextBox.Text = "50"
+            f.ServiceLevelTextBox.Text = "0.95"
+            f.Button1.PerformClick()
+            ' EOQ sqrt(2 * 100 * 50 / 1) = 100, cycle 1. Over T + L = 3: mean 300, deviation
+            ' sqrt(1200) = 34.64. G(z) = 0.05 * 100 / 34.64 = 0.1443 gives z = 0.694, so
+            ' S = 300 + 0.694 * 34.64 = 324.04.
+            Assert.Equal(1, Geometry.UiDefaults.SavedCycle)
+            Assert.Equal(324.04F, Geometry.UiDefaults.LevelValue, 1)
+            Assert.Equal(100.0F, Geometry.UiDefaults.EvRValue)
+            Assert.Equal(2.0F, Geometry.UiDefaults.LeadtimeEvValue)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TsPolNormalCdfAndLossFunction()
+        TestApp.StartWithoutArguments()
+        Using f As New PMT.tspol()
+            ' P(Z <= 1) = 0.8413, P(Z <= -1) = 0.1587; G(0) = 0.3989, G(1) = 0.0833.
+            Assert.Equal(0.8413, f.NormalCdf(1.0), 3)
+            Assert.Equal(0.1587, f.NormalCdf(-1.0), 3)
+            Assert.Equal(0.3989, f.NormalLossFunction(0.0), 3)
+            Assert.Equal(0.0833, f.NormalLossFunction(1.0), 3)
+        End Using
+    End Sub
+
 End Class
