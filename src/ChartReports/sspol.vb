@@ -27,10 +27,10 @@ Partial Public Class sspol
     'Wird vom Windows Form-Designer benötigt.
     Private _components As System.ComponentModel.IContainer
 
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents List2 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents List1 As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents ExcelSaveMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DruckenMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResultGrid As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents ServiceLevelGrid As C1.Win.C1FlexGrid.C1FlexGrid
 
     ''' <summary>
     ''' In a comma list every name takes the trailing type, so both are Integer. Class-level Dim

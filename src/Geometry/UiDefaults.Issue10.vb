@@ -36,5 +36,12 @@ Partial Module UiDefaults
     Public LeadtimeEvValue As Single
     Public LevelValue As Single
     Public SavedCycle As Integer
+    Public OrderUpToLevel As Single
+    Public ActiveModule As String = ""
+    ''' <summary>
+    ''' Separators of a report line that a grid's AddItem splits into cells (sspol).
+    ''' </summary>
+    Public ColumnSeparator As String = vbTab
+    Public ValueSeparator As String = vbTab
 End Module
 End Namespace

@@ -806,5 +806,16 @@ Partial Module FlexGridHelpers
         DirectCast(form, System.Windows.Forms.Form).AcceptButton = DirectCast(button, System.Windows.Forms.IButtonControl)
     End Sub
 
+    Friend Function AddObjects(ByVal a As Object, ByVal b As Object) As Object
+        Return a + b
+    End Function
+
+    ''' <summary>
+    ''' A string-pool lookup under another name: the placeholder made from the key.
+    ''' </summary>
+    Friend Function ResolveObjectByIndex(ByVal key As Integer) As Object
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
 End Module
 End Namespace

@@ -12,20 +12,20 @@ Namespace PMT
             Dim cellRange As CellRange
             Dim grid As C1FlexGrid
 
-            _valueA = GetSingleValue(GetTextBoxText(GetHoldingInput(Me)))
-            _valueB = GetSingleValue(GetTextBoxText(GetSetupInput(Me)))
-            _floatSetting4 = GetSingleValue(GetTextBoxText(GetResultInput(Me)))
-            _valueC = 1.0 - GetSingleValue(GetTextBoxText(GetServiceInput(Me)))
+            _valueA = ParseSingle(GetTextBoxText(GetHoldingInput(Me)))
+            _valueB = ParseSingle(GetTextBoxText(GetSetupInput(Me)))
+            _floatSetting4 = ParseSingle(GetTextBoxText(GetResultInput(Me)))
+            _valueC = 1.0 - ParseSingle(GetTextBoxText(GetServiceInput(Me)))
 
             ' Accepted service levels lie strictly between 0 and 0.9999. Alpha is 1 minus the
             ' service level, and both ends are rejected before any grid is touched, so a bad entry
             ' leaves the previous results on screen.
             If _valueC <= 0.0001 Then
-                ShowMessageBox(ConcatTwoStrings(ResolveObjectByIndex(280770), Localization.SharedState.ServiceTooHighText), MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
+                ShowMessageBox(ConcatStrings(ResolveObjectByIndex(280770), Localization.SharedState.ServiceTooHighText), MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
                 FocusControl(GetServiceInput(Me))
                 Exit Sub
             ElseIf _valueC >= 1.0 Then
-                ShowMessageBox(ConcatTwoStrings(ResolveObjectByIndex(280770), Localization.SharedState.ServiceTooLowText), MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
+                ShowMessageBox(ConcatStrings(ResolveObjectByIndex(280770), Localization.SharedState.ServiceTooLowText), MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
                 FocusControl(GetServiceInput(Me))
                 Exit Sub
             End If
@@ -34,9 +34,9 @@ Namespace PMT
             ' Cutting each grid back to one row makes every run replace the earlier listing
             ' instead of adding to it.
             SetRowCount(GetGridRows(GetServiceLevelGrid(Me)), 1)
-            _floatSetting13 = GetSingleValue(GetTextBoxText(GetLowerBoundInput(Me)))
-            _floatSetting4 = GetSingleValue(GetTextBoxText(GetResultInput(Me)))
-            _floatSetting6 = GetSingleValue(GetTextBoxText(GetUpperBoundInput(Me)))
+            _floatSetting13 = ParseSingle(GetTextBoxText(GetLowerBoundInput(Me)))
+            _floatSetting4 = ParseSingle(GetTextBoxText(GetResultInput(Me)))
+            _floatSetting6 = ParseSingle(GetTextBoxText(GetUpperBoundInput(Me)))
             _floatSetting5 = _floatSetting6 * _floatSetting6
             ' Demand is taken over lead time plus one period. With L=1, D=100 and sd 20 the mean
             ' is 200, the variance is 800 and the spread is about 28.28. These three values drive
@@ -76,21 +76,21 @@ Namespace PMT
             ' with D=100, K=50 and h=1 it is sqrt(10000) = 100. The positive-value check runs only
             ' on the EOQ branch, where the division by holding cost and the square root need it.
             If IsControlVisible(GetQeinInput(Me)) Then
-                _floatSetting2 = GetSingleValue(GetTextBoxText(GetQeinInput(Me)))
+                _floatSetting2 = ParseSingle(GetTextBoxText(GetQeinInput(Me)))
             Else
                 If Not (ParseDouble(GetTextBoxText(GetHoldingInput(Me))) > 0 And ParseDouble(GetTextBoxText(GetSetupInput(Me))) > 0 And ParseDouble(GetTextBoxText(GetResultInput(Me))) > 0) Then
                     ShowMessageBox(Localization.SharedState.PositiveValuesText, MsgBoxStyle.Critical, GetFormText(Me))
                     Exit Sub
                 End If
                 ' The inputs are read again only after they have passed the check above.
-                _valueA = GetSingleValue(GetTextBoxText(GetHoldingInput(Me)))
-                _valueB = GetSingleValue(GetTextBoxText(GetSetupInput(Me)))
-                _floatSetting4 = GetSingleValue(GetTextBoxText(GetResultInput(Me)))
+                _valueA = ParseSingle(GetTextBoxText(GetHoldingInput(Me)))
+                _valueB = ParseSingle(GetTextBoxText(GetSetupInput(Me)))
+                _floatSetting4 = ParseSingle(GetTextBoxText(GetResultInput(Me)))
                 _floatSetting2 = SquareRoot(2 * _floatSetting4 * _valueB / _valueA)
             End If
 
             If IsControlVisible(GetQeinInput(Me)) Then
-                line = ConcatTwoStrings(ResolveObjectByIndex(286626), FormatValue(_floatSetting2, ResolveObjectByIndex(5492)))
+                line = ConcatStrings(ResolveObjectByIndex(286626), FormatValue(_floatSetting2, ResolveObjectByIndex(5492)))
             Else
                 line = ConcatStringArray(New String() {ResolveObjectByIndex(286646), FormatValue(_floatSetting4, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5354), FormatValue(_valueB, ResolveObjectByIndex(5492)), ResolveObjectByIndex(7656), FormatValue(_valueA, ResolveObjectByIndex(5492)), ResolveObjectByIndex(6116), FormatValue(_floatSetting2, ResolveObjectByIndex(5492))})
             End If
@@ -98,9 +98,9 @@ Namespace PMT
             grid = GetResultGrid(Me)
             ' Row count minus 1 is the row just added. Each highlight block must directly follow
             ' the AddGridItem whose row it marks.
-            SetCellCheckState(grid, GetRowCount(GetGridRows(grid)) - 1, 0, CheckEnum.Checked)
+            SetGridCellCheck(grid, GetRowCount(GetGridRows(grid)) - 1, 0, CheckEnum.Checked)
             grid = GetResultGrid(Me)
-            cellRange = GetCellRange16(grid, GetRowCount(GetGridRows(grid)) - 1, 0, GetRowCount(GetGridRows(grid)) - 1, GetColumnCount(GetGridCols(grid)) - 1)
+            cellRange = GetGridCellRange(grid, GetRowCount(GetGridRows(grid)) - 1, 0, GetRowCount(GetGridRows(grid)) - 1, GetColumnCount(GetGridCols(grid)) - 1)
             SetCellBackColor(cellRange.StyleNew, Helpers.FlexGridHelpers.ShadowColor)
             SetCellForeColor(cellRange.StyleNew, GetBlueColor())
 
@@ -111,10 +111,10 @@ Namespace PMT
             line = ConcatFourStrings(line, ResolveObjectByIndex(286702), FormatValue(_floatSetting2, ResolveObjectByIndex(5492)), ResolveObjectByIndex(50796))
             AddGridItem(GetResultGrid(Me), line)
             line = ConcatStringArray(New String() {ResolveObjectByIndex(54468), FormatValue(_floatSetting4, ResolveObjectByIndex(5492)), ResolveObjectByIndex(286710), FormatValue(_floatSetting5, ResolveObjectByIndex(5492)), ResolveObjectByIndex(280660), FormatValue(_floatSetting4, ResolveObjectByIndex(5492)), ResolveObjectByIndex(286720)})
-            line = ConcatTwoStrings(line, FormatValue(_valueE, ResolveObjectByIndex(31726)))
+            line = ConcatStrings(line, FormatValue(_valueE, ResolveObjectByIndex(31726)))
             AddGridItem(GetResultGrid(Me), line)
             AddGridItem(GetResultGrid(Me), ResolveObjectByIndex(2248))
-            line = ConcatTwoStrings(Localization.SharedState.ShortageText, ResolveObjectByIndex(2656))
+            line = ConcatStrings(Localization.SharedState.ShortageText, ResolveObjectByIndex(2656))
             AddGridItem(GetResultGrid(Me), line)
 
             ' Step two divides the allowed shortage by the variance over L+1 periods. In the
@@ -142,46 +142,46 @@ Namespace PMT
             line = ConcatStringArray(New String() {line, ResolveObjectByIndex(286756), FormatValue(_floatSetting13, ResolveObjectByIndex(2254)), ResolveObjectByIndex(286744), FormatValue(_floatSetting5, ResolveObjectByIndex(5492)), ResolveObjectByIndex(286772)})
             AddGridItem(GetResultGrid(Me), line)
             grid = GetResultGrid(Me)
-            SetCellCheckState(grid, GetRowCount(GetGridRows(grid)) - 1, 0, CheckEnum.Checked)
+            SetGridCellCheck(grid, GetRowCount(GetGridRows(grid)) - 1, 0, CheckEnum.Checked)
             grid = GetResultGrid(Me)
-            cellRange = GetCellRange16(grid, GetRowCount(GetGridRows(grid)) - 1, 0, GetRowCount(GetGridRows(grid)) - 1, GetColumnCount(GetGridCols(grid)) - 1)
+            cellRange = GetGridCellRange(grid, GetRowCount(GetGridRows(grid)) - 1, 0, GetRowCount(GetGridRows(grid)) - 1, GetColumnCount(GetGridCols(grid)) - 1)
             SetCellBackColor(cellRange.StyleNew, Helpers.FlexGridHelpers.ShadowColor)
             SetCellForeColor(cellRange.StyleNew, GetBlueColor())
 
-            line = ConcatTwoStrings(ResolveObjectByIndex(19244), FormatValue(_valueD, ResolveObjectByIndex(5492)))
+            line = ConcatStrings(ResolveObjectByIndex(19244), FormatValue(_valueD, ResolveObjectByIndex(5492)))
             AddGridItem(GetResultGrid(Me), line)
             line = ConcatStringArray(New String() {ResolveObjectByIndex(286784), FormatValue(_valueD, ResolveObjectByIndex(5492)), ResolveObjectByIndex(50796), FormatValue(_floatSetting2, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244), FormatValue(_valueD + _floatSetting2, ResolveObjectByIndex(5492))})
             AddGridItem(GetResultGrid(Me), line)
             grid = GetResultGrid(Me)
-            SetCellCheckState(grid, GetRowCount(GetGridRows(grid)) - 1, 0, CheckEnum.Checked)
+            SetGridCellCheck(grid, GetRowCount(GetGridRows(grid)) - 1, 0, CheckEnum.Checked)
             grid = GetResultGrid(Me)
-            cellRange = GetCellRange16(grid, GetRowCount(GetGridRows(grid)) - 1, 0, GetRowCount(GetGridRows(grid)) - 1, GetColumnCount(GetGridCols(grid)) - 1)
+            cellRange = GetGridCellRange(grid, GetRowCount(GetGridRows(grid)) - 1, 0, GetRowCount(GetGridRows(grid)) - 1, GetColumnCount(GetGridCols(grid)) - 1)
             SetCellBackColor(cellRange.StyleNew, Helpers.FlexGridHelpers.ShadowColor)
             SetCellForeColor(cellRange.StyleNew, GetBlueColor())
 
             AddGridItem(GetResultGrid(Me), ResolveObjectByIndex(2248))
-            line = ConcatTwoStrings(Localization.SharedState.ReorderPointText, ResolveObjectByIndex(2656))
+            line = ConcatStrings(Localization.SharedState.ReorderPointText, ResolveObjectByIndex(2656))
             AddGridItem(GetResultGrid(Me), line)
-            line = ConcatTwoStrings(Localization.SharedState.OrderUpToText, ResolveObjectByIndex(2656))
+            line = ConcatStrings(Localization.SharedState.OrderUpToText, ResolveObjectByIndex(2656))
             AddGridItem(GetServiceLevelGrid(Me), line)
             ' Every later line reads _valueD after this call, including the stored reorder point
             ' and order-up-to level at the end.
             SolveMixtureLevel(_valueE, _valueD)
-            line = ConcatTwoStrings(ResolveObjectByIndex(280912), FormatValue(_valueD, ResolveObjectByIndex(5492)))
+            line = ConcatStrings(ResolveObjectByIndex(280912), FormatValue(_valueD, ResolveObjectByIndex(5492)))
             AddGridItem(GetResultGrid(Me), line)
             grid = GetResultGrid(Me)
-            SetCellCheckState(grid, GetRowCount(GetGridRows(grid)) - 1, 0, CheckEnum.Checked)
+            SetGridCellCheck(grid, GetRowCount(GetGridRows(grid)) - 1, 0, CheckEnum.Checked)
             grid = GetResultGrid(Me)
-            cellRange = GetCellRange16(grid, GetRowCount(GetGridRows(grid)) - 1, 0, GetRowCount(GetGridRows(grid)) - 1, GetColumnCount(GetGridCols(grid)) - 1)
+            cellRange = GetGridCellRange(grid, GetRowCount(GetGridRows(grid)) - 1, 0, GetRowCount(GetGridRows(grid)) - 1, GetColumnCount(GetGridCols(grid)) - 1)
             SetCellBackColor(cellRange.StyleNew, Helpers.FlexGridHelpers.ShadowColor)
             SetCellForeColor(cellRange.StyleNew, GetBlueColor())
 
             line = ConcatStringArray(New String() {ResolveObjectByIndex(286792), FormatValue(_valueD, ResolveObjectByIndex(5492)), ResolveObjectByIndex(50796), FormatValue(_floatSetting2, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244), FormatValue(_valueD + _floatSetting2, ResolveObjectByIndex(5492))})
             AddGridItem(GetResultGrid(Me), line)
             grid = GetResultGrid(Me)
-            SetCellCheckState(grid, GetRowCount(GetGridRows(grid)) - 1, 0, CheckEnum.Checked)
+            SetGridCellCheck(grid, GetRowCount(GetGridRows(grid)) - 1, 0, CheckEnum.Checked)
             grid = GetResultGrid(Me)
-            cellRange = GetCellRange16(grid, GetRowCount(GetGridRows(grid)) - 1, 0, GetRowCount(GetGridRows(grid)) - 1, GetColumnCount(GetGridCols(grid)) - 1)
+            cellRange = GetGridCellRange(grid, GetRowCount(GetGridRows(grid)) - 1, 0, GetRowCount(GetGridRows(grid)) - 1, GetColumnCount(GetGridCols(grid)) - 1)
             SetCellBackColor(cellRange.StyleNew, Helpers.FlexGridHelpers.ShadowColor)
             SetCellForeColor(cellRange.StyleNew, GetBlueColor())
 
@@ -215,21 +215,21 @@ Namespace PMT
             ' From here _valueE holds holding cost, not the shortage from step one.
             _valueE = averageStock * _valueA
 
-            line = ConcatTwoStrings(Localization.SharedState.CostText, ResolveObjectByIndex(2656))
+            line = ConcatStrings(Localization.SharedState.CostText, ResolveObjectByIndex(2656))
             AddGridItem(GetResultGrid(Me), line)
             line = ConcatStringArray(New String() {FormatValue(_floatSetting2, ResolveObjectByIndex(5492)), ResolveObjectByIndex(57698), FormatValue(_floatSetting2, ResolveObjectByIndex(5492)), ResolveObjectByIndex(286838), FormatValue(_floatSetting2, ResolveObjectByIndex(5492)), ResolveObjectByIndex(50796), FormatValue(varianceTerm, ResolveObjectByIndex(5492)), ResolveObjectByIndex(286852), FormatValue(_valueD, ResolveObjectByIndex(5492)), ResolveObjectByIndex(33012), FormatValue(_firstMean, ResolveObjectByIndex(5492)), ResolveObjectByIndex(57482), FormatValue(serviceFactor, ResolveObjectByIndex(5492)), ResolveObjectByIndex(57494), FormatValue(_floatSetting4, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244), FormatValue(averageStock, ResolveObjectByIndex(5492))})
             AddGridItem(GetResultGrid(Me), line)
-            line = ConcatTwoStrings(Localization.SharedState.HoldingCostText, ResolveObjectByIndex(19244))
+            line = ConcatStrings(Localization.SharedState.HoldingCostText, ResolveObjectByIndex(19244))
             line = ConcatStringArray(New String() {line, FormatValue(averageStock, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5354), FormatValue(_valueA, ResolveObjectByIndex(31726)), ResolveObjectByIndex(19244), FormatValue(_valueE, ResolveObjectByIndex(5492))})
             AddGridItem(GetResultGrid(Me), line)
-            line = ConcatTwoStrings(Localization.SharedState.SetupCostText, ResolveObjectByIndex(19244))
+            line = ConcatStrings(Localization.SharedState.SetupCostText, ResolveObjectByIndex(19244))
             line = ConcatStringArray(New String() {line, ResolveObjectByIndex(286864), FormatValue(cycleFactor, ResolveObjectByIndex(5492)), ResolveObjectByIndex(57494), FormatValue(_valueB, ResolveObjectByIndex(31726)), ResolveObjectByIndex(19244), FormatValue(_valueB / cycleFactor, ResolveObjectByIndex(5492))})
             AddGridItem(GetResultGrid(Me), line)
-            line = ConcatTwoStrings(Localization.SharedState.TotalCostText, ResolveObjectByIndex(19244))
+            line = ConcatStrings(Localization.SharedState.TotalCostText, ResolveObjectByIndex(19244))
             ' Total cost per period is holding plus setup. It divides by cycleFactor, so Q +
             ' varianceTerm must not be zero.
             _valueE = _valueA * averageStock + _valueB / cycleFactor
-            line = ConcatTwoStrings(line, FormatValue(_valueE, ResolveObjectByIndex(5492)))
+            line = ConcatStrings(line, FormatValue(_valueE, ResolveObjectByIndex(5492)))
             AddGridItem(GetResultGrid(Me), line)
 
             ' The inputs are enabled again after a successful run. Holding and setup cost stay
@@ -245,7 +245,7 @@ Namespace PMT
                 SetControlEnabled(GetHoldingInput(Me), True)
                 SetControlEnabled(GetSetupInput(Me), True)
             End If
-            SetButtonText(GetButton1(Me), ConcatTwoStrings(ResolveObjectByIndex(5418), Localization.SharedState.CalculateText))
+            SetButtonText(GetButton1(Me), ConcatStrings(ResolveObjectByIndex(5418), Localization.SharedState.CalculateText))
 
             ' The order-up-to level is stored as reorder point plus Q, in the same units shown in
             ' the grid.
@@ -253,8 +253,8 @@ Namespace PMT
             Geometry.UiDefaults.OrderQuantity = _floatSetting2
             Geometry.UiDefaults.ReorderPoint = _valueD
             Geometry.UiDefaults.LeadTime = _floatSetting13
-            Geometry.UiDefaults.DemandRate = _floatSetting4
-            Geometry.UiDefaults.DemandStdDev = _floatSetting6
+            Geometry.UiDefaults.Demand = _floatSetting4
+            Geometry.UiDefaults.DemandDeviation = _floatSetting6
         End Sub
     End Class
 End Namespace

@@ -3,12 +3,6 @@ Imports C1.Win.C1FlexGrid
 Namespace PMT
 Partial Public Class sspol
     Inherits System.Windows.Forms.Form
-    Private _floatSetting7 As Single
-    Private _floatSetting8 As Single
-    Private _floatSetting9 As Single
-    Private _firstMean As Single
-    Private _firstWeight As Single
-    Private _firstScale As Single
 
     Private Sub InverseNormal(ByVal p As Double, ByRef z As Double)
         Dim e As Double
@@ -78,7 +72,7 @@ Partial Public Class sspol
         Dim N1, N2 As Double
         N1 = Math.Abs(XK)
         N2 = 1 / Math.Sqrt(2)
-        PF = 0.5 + 0.5 * mFunction.erf(N1 * N2)
+        PF = 0.5 + 0.5 * N01HilfFunc(N1 * N2)
         ' The value is truncated to four decimals before the sign flip, e.g. x=1: Φ=0.841344
         ' becomes 0.8413, so PF=0.1587.
         PF = 0.0001 * Fix(10000 * PF)
@@ -88,7 +82,7 @@ Partial Public Class sspol
 
     Function FirstOrderLoss(ByVal Z As Double) As Double
         Dim An As Double
-        An = 1 - mFunction.N01Vert(Z)
+        An = 1 - DistrNormSubCDF(Z)
         ' Standard loss φ(z) − z·(1−Φ(z)); at z=0 this is about 0.3989.
         FirstOrderLoss = N01Dichte(Z) - Z * An
     End Function

@@ -5,18 +5,13 @@ Partial Public Class sspol
 
     Inherits System.Windows.Forms.Form
 
-    Private _intSetting1 As Integer
-    Private _intSetting2 As Integer
-    Private _floatSetting1 As Single
-    Private _doubleSetting1 As Double
-    Private _floatSetting3 As Single
 
     Private Sub ApplyGridFormatting(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Geometry.UiDefaults.ActiveModule = ""
-        ReleaseObject(Me)
+        ConfigureFormControls(Me)
 
-        If Geometry.UiDefaults.MaximizeForms Then
+        If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
 
@@ -59,16 +54,16 @@ Partial Public Class sspol
 
         ' A saved value replaces the default only when it is above zero, so zero or negative saved
         ' values leave 50, 4 and 10 in place.
-        If Geometry.UiDefaults.LastResult > 0 Then
-            ResultInput.Text = Format(Geometry.UiDefaults.LastResult, "")
+        If Geometry.UiDefaults.Demand > 0 Then
+            ResultInput.Text = Format(Geometry.UiDefaults.Demand, "")
         End If
 
-        If Geometry.UiDefaults.LastLowerBound > 0 Then
-            LowerBoundInput.Text = Format(Geometry.UiDefaults.LastLowerBound, "")
+        If Geometry.UiDefaults.LeadTime > 0 Then
+            LowerBoundInput.Text = Format(Geometry.UiDefaults.LeadTime, "")
         End If
 
-        If Geometry.UiDefaults.LastUpperBound > 0 Then
-            UpperBoundInput.Text = Format(Geometry.UiDefaults.LastUpperBound, "")
+        If Geometry.UiDefaults.DemandDeviation > 0 Then
+            UpperBoundInput.Text = Format(Geometry.UiDefaults.DemandDeviation, "")
         End If
 
         _intSetting2 = -1

@@ -6,7 +6,6 @@ Namespace PMT
 Partial Public Class sspol
     Inherits System.Windows.Forms.Form
 
-    Private _floatSetting4 As Single
 
     Public Sub New()
         InitializeComponent()
@@ -27,7 +26,7 @@ Partial Public Class sspol
         End Try
 
         Me.Text = SharedState.FormTitle
-        EndeToolStripMenuItem.Text = SharedState.ExitText
+        EndeMenuItem.Text = SharedState.ExitText
         lblEvonD.Text = SharedState.EvonDLabel & ResolveObjectByIndex(2656)
         lblSigma.Text = SharedState.SigmaLabel & ResolveObjectByIndex(2656)
         lblLeadtime.Text = SharedState.LeadTimeLabel & ResolveObjectByIndex(2656)
@@ -36,10 +35,10 @@ Partial Public Class sspol
         lblServicelevel.Text = ResolveObjectByIndex(279630) & SharedState.ServiceLevelLabel & ResolveObjectByIndex(2656)
         chkDiffSs.Text = SharedState.DiffSsText & ResolveObjectByIndex(2656)
         Button1.Text = ResolveObjectByIndex(5418) & SharedState.Button1Text
-        KopierenToolStripMenuItem.Text = SharedState.CopyText
-        TeXFormatToolStripMenuItem.Text = SharedState.TeXFormatText
-        ExcelSaveToolStripMenuItem.Text = SharedState.ExcelSaveText
-        DruckenToolStripMenuItem.Text = SharedState.PrintText
+        KopierenMenuItem.Text = SharedState.CopyText
+        TeXFormatMenuItem.Text = SharedState.TeXFormatText
+        ExcelSaveMenuItem.Text = SharedState.ExcelSaveText
+        DruckenMenuItem.Text = SharedState.PrintText
     End Sub
 
     Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
@@ -58,40 +57,40 @@ Partial Public Class sspol
         Dim holdingCost, setupCost As Single
 
         If chkDiffSs.Checked Then
-            txtQein.Visible = True
+            QeinInput.Visible = True
             ' All three inputs must be positive before calculating. This also keeps the holding
             ' cost away from zero in the division.
-            If txtHolding.Text > 0 And txtSetup.Text > 0 And txtResult.Text > 0 Then
-                holdingCost = CSng(txtHolding.Text)
-                setupCost = CSng(txtSetup.Text)
+            If HoldingInput.Text > 0 And SetupInput.Text > 0 And ResultInput.Text > 0 Then
+                holdingCost = CSng(HoldingInput.Text)
+                setupCost = CSng(SetupInput.Text)
                 ' Keeps the demand in the field that RecalculateZoomFactor also writes.
-                _floatSetting4 = CSng(txtResult.Text)
+                _floatSetting4 = CSng(ResultInput.Text)
                 ' Economic order quantity is sqrt(2·D·S/H). With D = 1000, S = 50 and H = 2, this
                 ' gives sqrt(50000) ≈ 223.6.
-                txtQein.Text = Format(Math.Sqrt(2 * _floatSetting4 * setupCost / holdingCost), ResolveObjectByIndex(5492))
+                QeinInput.Text = Format(Math.Sqrt(2 * _floatSetting4 * setupCost / holdingCost), ResolveObjectByIndex(5492))
             Else
-                txtQein.Text = ResolveObjectByIndex(286944)
+                QeinInput.Text = ResolveObjectByIndex(286944)
             End If
-            txtQein.Focus()
+            QeinInput.Focus()
             Button1.Text = ResolveObjectByIndex(672)
             ' Drops all but one row of the service-level grid.
-            grdServiceLevel.Rows.Count = 1
+            ServiceLevelGrid.Rows.Count = 1
             ' Holding and setup cost stay locked while the check box is set. They are re-enabled
             ' only when it is cleared.
-            txtHolding.Enabled = False
-            txtSetup.Enabled = False
+            HoldingInput.Enabled = False
+            SetupInput.Enabled = False
         Else
-            txtQein.Visible = False
-            txtHolding.Enabled = True
-            txtSetup.Enabled = True
+            QeinInput.Visible = False
+            HoldingInput.Enabled = True
+            SetupInput.Enabled = True
         End If
     End Sub
 
     Private Sub SyncGridColumnWidths(sender As System.Object, e As System.EventArgs) Handles MyBase.Resize
-        With grdServiceLevel
+        With ServiceLevelGrid
             .Cols(0).Width = .ClientSize.Width
         End With
-        With grdResult
+        With ResultGrid
             .Cols(0).Width = .ClientSize.Width
         End With
     End Sub
@@ -102,11 +101,11 @@ Partial Public Class sspol
     End Sub
 
     Private Sub ApplyGridFormat(sender As Object, e As EventArgs)
-        RegisterHandler(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), ResolveObjectByIndex(2540))
+        fgDrucken(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), ResolveObjectByIndex(2540))
     End Sub
 
     Private Sub ApplyGridStyle(sender As Object, e As EventArgs)
-        UnregisterHandler(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), ResolveObjectByIndex(2540))
+        fgAlsExcelSpeichern(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), ResolveObjectByIndex(2540))
     End Sub
 
     Private Sub UpdateGridRange(sender As Object, e As EventArgs)
@@ -115,42 +114,42 @@ Partial Public Class sspol
         ' Row and column counts come from the grid that opened the context menu. If neither name
         ' matches, both stay 0.
         If ContextMenuStrip1.SourceControl.Name = CStr(ResolveObjectByIndex(20636)) Then
-            rowCount = grdResult.Rows.Count
-            colCount = grdResult.Cols.Count
+            rowCount = ResultGrid.Rows.Count
+            colCount = ResultGrid.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(ResolveObjectByIndex(31264)) Then
-            rowCount = grdServiceLevel.Rows.Count
-            colCount = grdServiceLevel.Cols.Count
+            rowCount = ServiceLevelGrid.Rows.Count
+            colCount = ServiceLevelGrid.Cols.Count
         End If
-        SetPosition(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+        fgKopieren(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
     Private Sub RefreshGridRange(sender As Object, e As EventArgs)
         Dim rowCount, colCount As Integer
 
         If ContextMenuStrip1.SourceControl.Name = CStr(ResolveObjectByIndex(20636)) Then
-            rowCount = grdResult.Rows.Count
-            colCount = grdResult.Cols.Count
+            rowCount = ResultGrid.Rows.Count
+            colCount = ResultGrid.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(ResolveObjectByIndex(31264)) Then
-            rowCount = grdServiceLevel.Rows.Count
-            colCount = grdServiceLevel.Cols.Count
+            rowCount = ServiceLevelGrid.Rows.Count
+            colCount = ServiceLevelGrid.Cols.Count
         End If
-        SetSize(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+        fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
     Private Sub ResetZoomFactor(sender As Object, e As EventArgs)
         ' Val gives 0 for empty or non-numeric text, so those cases are handled here too.
-        If Val(txtUpperBound.Text) = 0 Then
-            txtUpperBound.Scale(0)
-            txtUpperBound.Focus()
+        If Val(UpperBoundInput.Text) = 0 Then
+            UpperBoundInput.Scale(0)
+            UpperBoundInput.Focus()
         End If
     End Sub
 
     Private Sub RecalculateZoomFactor(sender As Object, e As EventArgs)
         ' A non-positive value leaves the stored demand unchanged.
-        If CSng(txtResult.Text) <= 0 Then
-            txtResult.Scale(0)
+        If CSng(ResultInput.Text) <= 0 Then
+            ResultInput.Scale(0)
         Else
-            _floatSetting4 = CSng(txtResult.Text)
+            _floatSetting4 = CSng(ResultInput.Text)
         End If
     End Sub
 
