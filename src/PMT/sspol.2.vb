@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class sspol
         Inherits Form
 
-        Private Sub BuildPageLayout(sender As Object, e As EventArgs)
+        Private Sub BuildPageLayout(sender As Object, e As EventArgs) Handles Button1.Click
             Dim serviceFactor As Single
             Dim line As String
             Dim expectedShortage As Double
@@ -46,13 +46,13 @@ Namespace PMT
             _firstScale = SquareRoot(_firstWeight)
 
             line = ResolveObjectByIndex(286556)
-            line = ToStringValue(AddObjects(AddObjects(ConcatStringArray(New String() {line, FormatValue(_floatSetting13 + 1, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5354), FormatValue(_floatSetting4, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244)}), Geometry.UiDefaults.ValueSeparator), FormatValue(_firstMean, ResolveObjectByIndex(5492))))
+            line = ConvertToText(AddObjects(AddObjects(ConcatStringArray(New String() {line, FormatValue(_floatSetting13 + 1, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5354), FormatValue(_floatSetting4, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244)}), Geometry.UiDefaults.ValueSeparator), FormatValue(_firstMean, ResolveObjectByIndex(5492))))
             AddGridItem(GetServiceLevelGrid(Me), line)
             line = ResolveObjectByIndex(286574)
-            line = ToStringValue(AddObjects(AddObjects(ConcatStringArray(New String() {line, FormatValue(_floatSetting13 + 1, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5354), FormatValue(_floatSetting5, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244)}), Geometry.UiDefaults.ValueSeparator), FormatValue(_firstWeight, ResolveObjectByIndex(5492))))
+            line = ConvertToText(AddObjects(AddObjects(ConcatStringArray(New String() {line, FormatValue(_floatSetting13 + 1, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5354), FormatValue(_floatSetting5, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244)}), Geometry.UiDefaults.ValueSeparator), FormatValue(_firstWeight, ResolveObjectByIndex(5492))))
             AddGridItem(GetServiceLevelGrid(Me), line)
             line = ResolveObjectByIndex(286592)
-            line = ToStringValue(AddObjects(AddObjects(ConcatThreeStrings(line, FormatValue(_firstWeight, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5690)), Geometry.UiDefaults.ValueSeparator), FormatValue(_firstScale, ResolveObjectByIndex(5492))))
+            line = ConvertToText(AddObjects(AddObjects(ConcatThreeStrings(line, FormatValue(_firstWeight, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5690)), Geometry.UiDefaults.ValueSeparator), FormatValue(_firstScale, ResolveObjectByIndex(5492))))
             AddGridItem(GetServiceLevelGrid(Me), line)
 
             ' The lead-time-only figures are only listed. No later calculation reads them.
@@ -61,13 +61,13 @@ Namespace PMT
             _floatSetting9 = SquareRoot(_floatSetting8)
 
             line = ResolveObjectByIndex(280778)
-            line = ToStringValue(AddObjects(AddObjects(ConcatStringArray(New String() {line, FormatValue(_floatSetting13, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5354), FormatValue(_floatSetting4, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244)}), Geometry.UiDefaults.ValueSeparator), FormatValue(_floatSetting7, ResolveObjectByIndex(5492))))
+            line = ConvertToText(AddObjects(AddObjects(ConcatStringArray(New String() {line, FormatValue(_floatSetting13, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5354), FormatValue(_floatSetting4, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244)}), Geometry.UiDefaults.ValueSeparator), FormatValue(_floatSetting7, ResolveObjectByIndex(5492))))
             AddGridItem(GetServiceLevelGrid(Me), line)
             line = ResolveObjectByIndex(280562)
-            line = ToStringValue(AddObjects(AddObjects(ConcatStringArray(New String() {line, FormatValue(_floatSetting13, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5354), FormatValue(_floatSetting5, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244)}), Geometry.UiDefaults.ValueSeparator), FormatValue(_floatSetting8, ResolveObjectByIndex(5492))))
+            line = ConvertToText(AddObjects(AddObjects(ConcatStringArray(New String() {line, FormatValue(_floatSetting13, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5354), FormatValue(_floatSetting5, ResolveObjectByIndex(5492)), ResolveObjectByIndex(19244)}), Geometry.UiDefaults.ValueSeparator), FormatValue(_floatSetting8, ResolveObjectByIndex(5492))))
             AddGridItem(GetServiceLevelGrid(Me), line)
             line = ResolveObjectByIndex(280580)
-            line = ToStringValue(AddObjects(AddObjects(ConcatThreeStrings(line, FormatValue(_floatSetting8, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5690)), Geometry.UiDefaults.ValueSeparator), FormatValue(_floatSetting9, ResolveObjectByIndex(5492))))
+            line = ConvertToText(AddObjects(AddObjects(ConcatThreeStrings(line, FormatValue(_floatSetting8, ResolveObjectByIndex(5492)), ResolveObjectByIndex(5690)), Geometry.UiDefaults.ValueSeparator), FormatValue(_floatSetting9, ResolveObjectByIndex(5492))))
             AddGridItem(GetServiceLevelGrid(Me), line)
 
             SetRowCount(GetGridRows(GetResultGrid(Me)), 1)

@@ -107,7 +107,7 @@ Partial Public Class sspol
         System.Windows.Forms.Help.ShowHelp(Me, Hilfedatei)
     End Sub
 
-    Private Sub HandleHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub HandleHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim Hilfedatei As String
         If Not Helpers.FlexGridHelpers.IsReady Then
             ' Without a ready help file, topic id "10" of the content topic opens instead.
@@ -119,7 +119,7 @@ Partial Public Class sspol
         System.Windows.Forms.Help.ShowHelp(Me, Hilfedatei)
     End Sub
 
-    Private Sub Form_KeyPress(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Form_KeyPress(ByVal sender As Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         Dim OET As Single
         Dim keyAscii As Char

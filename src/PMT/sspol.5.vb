@@ -53,7 +53,7 @@ Partial Public Class sspol
 
     End Sub
 
-    Private Sub UpdateLayoutState(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateLayoutState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDiffSs.CheckedChanged
         Dim holdingCost, setupCost As Single
 
         If chkDiffSs.Checked Then
@@ -95,20 +95,20 @@ Partial Public Class sspol
         End With
     End Sub
 
-    Private Sub OnGridSizerChanged(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnGridSizerChanged(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' The resize handler ignores its arguments.
         SyncGridColumnWidths(Nothing, Nothing)
     End Sub
 
-    Private Sub ApplyGridFormat(sender As Object, e As EventArgs)
+    Private Sub ApplyGridFormat(sender As Object, e As EventArgs) Handles DruckenMenuItem.Click
         fgDrucken(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), ResolveObjectByIndex(2540))
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs)
+    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles ExcelSaveMenuItem.Click
         fgAlsExcelSpeichern(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), ResolveObjectByIndex(2540))
     End Sub
 
-    Private Sub UpdateGridRange(sender As Object, e As EventArgs)
+    Private Sub UpdateGridRange(sender As Object, e As EventArgs) Handles KopierenMenuItem.Click
         Dim rowCount, colCount As Integer
 
         ' Row and column counts come from the grid that opened the context menu. If neither name
@@ -123,7 +123,7 @@ Partial Public Class sspol
         fgKopieren(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub RefreshGridRange(sender As Object, e As EventArgs)
+    Private Sub RefreshGridRange(sender As Object, e As EventArgs) Handles TeXFormatMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If ContextMenuStrip1.SourceControl.Name = CStr(ResolveObjectByIndex(20636)) Then
@@ -136,7 +136,7 @@ Partial Public Class sspol
         fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub ResetZoomFactor(sender As Object, e As EventArgs)
+    Private Sub ResetZoomFactor(sender As Object, e As EventArgs) Handles UpperBoundInput.Leave
         ' Val gives 0 for empty or non-numeric text, so those cases are handled here too.
         If Val(UpperBoundInput.Text) = 0 Then
             UpperBoundInput.Scale(0)
@@ -144,7 +144,7 @@ Partial Public Class sspol
         End If
     End Sub
 
-    Private Sub RecalculateZoomFactor(sender As Object, e As EventArgs)
+    Private Sub RecalculateZoomFactor(sender As Object, e As EventArgs) Handles ResultInput.Leave
         ' A non-positive value leaves the stored demand unchanged.
         If CSng(ResultInput.Text) <= 0 Then
             ResultInput.Scale(0)

@@ -6,7 +6,7 @@ Partial Class sspol
     ''' <summary>
     ''' Has no Handles clause, so it runs only where attached with AddHandler.
     ''' </summary>
-    Private Sub OnFormEvent(sender As Object, e As EventArgs)
+    Private Sub OnFormEvent(sender As Object, e As EventArgs) Handles EndeMenuItem.Click
         CloseForm(Me)
     End Sub
 End Class

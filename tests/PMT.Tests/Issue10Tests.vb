@@ -213,4 +213,31 @@ Public Class Issue10Tests
         End Using
     End Sub
 
+    ' --- sspol: (s,S) policy ---
+
+    <Fact>
+    Public Sub SsPolFindsTheReorderPointAndOrderUpToLevel()
+        Dim f = Open(Of PMT.sspol)(AddressOf Helpers.FlexGridHelpers.GetSsPol)
+        Try
+            ' Demand 100 a period (deviation 30), lead time 2, holding cost 1, order cost 50,
+            ' fill rate 0.95; the quantity is the EOQ sqrt(2 * 100 * 50 / 1) = 100.
+            f.chkDiffSs.Checked = False
+            f.ResultInput.Text = "100"
+            f.UpperBoundInput.Text = "30"
+            f.LowerBoundInput.Text = "2"
+            f.HoldingInput.Text = "1"
+            f.SetupInput.Text = "50"
+            f.ServiceInput.Text = "0.95"
+            f.Button1.PerformClick()
+            ' Shortage allowed 0.05 * 2 * 100 * (100 + (100^2 + 30^2) / 200) = 1545 solves
+            ' 2700 H((s - 300) / 51.96) - 1800 H((s - 200) / 42.43) = 1545 with
+            ' H(x) = (1 + x^2) P(Z > x) - x phi(x): s = 295.4, S = s + 100 = 395.4.
+            Assert.Equal(100.0F, Geometry.UiDefaults.OrderQuantity, 1)
+            Assert.InRange(Geometry.UiDefaults.ReorderPoint, 294.4F, 296.4F)
+            Assert.InRange(Geometry.UiDefaults.OrderUpToLevel, 394.4F, 396.4F)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
