@@ -6,11 +6,6 @@ Partial Public Class TRPROB
     ''' Indexed from 1, with slot 0 unused. The presets need room for at least 3 rows and 7 columns,
     ''' and the supply and demand arrays need matching bounds.
     ''' </summary>
-    Dim CostMatrix(,) As Integer
-    Dim _rowValues() As Integer
-    Dim _columnValues() As Integer
-    Dim _baseValues() As Integer
-    Dim _defaultValues() As Integer
     Dim _rowCount As Integer
     Dim _columnCount As Integer
     Dim RowLimit As Integer
@@ -162,7 +157,7 @@ Partial Public Class TRPROB
         ColumnLimit = 0
         _currentValue = 0
         _bestValue = 0
-        SetButtonText(GetButton1(Me), ConcatStrings(GetResourceString(5418), Localization.SharedState.Caption))
+        SetButtonText(GetButton1(Me), ConcatStrings(GetResourceString(5418), Localization.SharedState.StartCaption))
     End Sub
 
 End Class
