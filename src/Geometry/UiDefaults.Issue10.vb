@@ -26,7 +26,6 @@ Partial Module UiDefaults
     Public EvaluationLeftDefault As Single
     Public ServiceRightDefault As Single
     Public OrderQuantityDefault As Single
-    Public CurrentCaption As String = ""
     ''' <summary>
     ''' The last (t,S) policy worked out (tspol); the form starts with them when they are above
     ''' zero.

@@ -246,18 +246,6 @@ Partial Module FlexGridHelpers
         Return CStr(value)
     End Function
 
-    Friend Function GetArrangedElementCount(ByVal target As Object) As Integer
-    	Return DirectCast(target, System.Windows.Forms.Layout.ArrangedElementCollection).Count
-    End Function
-
-    Friend Function GetColumnByIndex(cols As Object, index As Integer) As Object
-        Return DirectCast(cols, C1.Win.C1FlexGrid.ColumnCollection).Item(index)
-    End Function
-
-    Friend Function GetControlCollection(instance As Object) As Object
-        Return DirectCast(instance, Control).Controls
-    End Function
-
     Friend Function GetDefaultStrokeColor() As Color
         ' This ignores any instance and returns Color.Red on every call.
         Return Color.Red
@@ -267,34 +255,11 @@ Partial Module FlexGridHelpers
         Return DirectCast(dialog, FileDialog).FileName
     End Function
 
-    Friend Function GetFlexGridRows(target As Object) As Object
-        Return DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Rows
-    End Function
-
-    Friend Function GetFontSize(target As Object) As Single
-        Return DirectCast(target, Font).Size
-    End Function
-
     Friend Function GetLocalizedObject(index As Integer) As Object
         ' The result is untyped. The name and text setters cast it to String, so the entry at this
         ' index must be a String or Nothing.
         Return StringResources.IndexLookup.GetValue(index)
     End Function
-
-    Friend Function GetSourceControl(a As Object) As Object
-        ' SourceControl is Nothing when the menu was not opened from a control. Callers passing
-        ' the result on must handle that case.
-        Return DirectCast(a, System.Windows.Forms.ContextMenuStrip).SourceControl
-    End Function
-
-    Friend Function GetToolStripItemFont(ByVal target As Object) As Object
-    	Return DirectCast(target, ToolStripItem).Font
-    End Function
-
-    Friend Sub InsertToolStripItem(ByVal target As Object, ByVal index As Integer, ByVal item As Object)
-    	' The index must lie between 0 and Count. Inserting at Count appends.
-    	DirectCast(target, ToolStripItemCollection).Insert(index, DirectCast(item, ToolStripItem))
-    End Sub
 
     Friend Function IsControlVisible(a As Object) As Boolean
         Return DirectCast(a, System.Windows.Forms.Control).Visible
@@ -320,15 +285,6 @@ Partial Module FlexGridHelpers
         Return [Enum].Parse(enumType, DirectCast(value, String), ignoreCase)
     End Function
 
-    Friend Sub PrintChart(ByVal printer As Object, ByVal scale As C1.Chart.Printing.ChartPrinter.PrintScale)
-        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintCtrl(scale)
-    End Sub
-
-    Friend Sub SelectControl(ByVal control As Object)
-        ' Unlike FocusControl, this reports no result.
-        DirectCast(control, Control).Select()
-    End Sub
-
     Friend Sub SetCellTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
         ' The target must be a Row or Column, or InvalidCastException is thrown. TextAlign
         ' applies to scrollable cells only, and fixed cells use TextAlignFixed.
@@ -340,28 +296,8 @@ Partial Module FlexGridHelpers
         Clipboard.SetImage(DirectCast(picture, Image))
     End Sub
 
-    Friend Sub SetColumnFixedCount(ByVal columns As Object, ByVal count As Integer)
-        DirectCast(columns, ColumnCollection).Fixed = count
-    End Sub
-
     Friend Sub SetFileDialogCheckPathExists(ByVal dialog As Object, ByVal value As Boolean)
         DirectCast(dialog, FileDialog).CheckPathExists = value
-    End Sub
-
-    Friend Sub SetFileDialogDefaultExt(ByVal dialog As Object, ByVal extension As Object)
-        ' Give the extension without a leading dot. It is appended only when the typed name
-        ' has no extension.
-        DirectCast(dialog, FileDialog).DefaultExt = DirectCast(extension, String)
-    End Sub
-
-    Friend Sub SetFileDialogFileName(ByVal dialog As Object, ByVal fileName As Object)
-        DirectCast(dialog, FileDialog).FileName = DirectCast(fileName, String)
-    End Sub
-
-    Friend Sub SetFileDialogFilter(ByVal dialog As Object, ByVal filter As Object)
-        ' The filter is description and pattern pairs joined by "|", for example
-        ' "Images|*.png|All|*.*". An odd number of parts throws ArgumentException.
-        DirectCast(dialog, FileDialog).Filter = DirectCast(filter, String)
     End Sub
 
     Friend Sub SetFileDialogRestoreDirectory(ByVal dialog As Object, ByVal value As Boolean)
@@ -374,48 +310,20 @@ Partial Module FlexGridHelpers
         DirectCast(dialog, FileDialog).ValidateNames = value
     End Sub
 
-    Friend Sub SetFormTitle(form As Object, value As Object)
-        DirectCast(form, Form).Text = DirectCast(value, String)
-    End Sub
-
-    Friend Sub SetGridAllowEditing(ByVal grid As Object, ByVal value As Boolean)
-        DirectCast(grid, C1FlexGridBase).AllowEditing = value
-    End Sub
-
     Friend Sub SetSaveDialogOverwritePrompt(ByVal dialog As Object, ByVal value As Boolean)
         ' This asks before replacing an existing file, which OpenSaveFileStream would
         ' otherwise truncate without warning.
         DirectCast(dialog, SaveFileDialog).OverwritePrompt = value
     End Sub
 
-    Friend Sub SetSizerSplitterWidth(ByVal sizer As Object, ByVal width As Integer)
-        DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).SplitterWidth = width
-    End Sub
-
-    Friend Sub SetToolStripItemFont(ByVal target As Object, ByVal value As Object)
-    	DirectCast(target, ToolStripItem).Font = DirectCast(value, Font)
-    End Sub
-
     Friend Function ShowDialogWithOwner(ByVal dialog As Object, ByVal owner As Object) As DialogResult
         Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
     End Function
-
-    Friend Sub ShowPageSetup(ByVal printer As Object)
-        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
-    End Sub
-
-    Friend Sub ShowPrintSetup(ByVal printer As Object)
-        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintSetup()
-    End Sub
 
     Friend Function SplitString(ByVal text As Object, ByVal separators As Object) As Object
         ' Empty fields are kept, so "a,,b" split on a comma yields three items. An empty or
         ' Nothing separator array splits on white space.
         Return DirectCast(text, String).Split(DirectCast(separators, Char()))
-    End Function
-
-    Friend Function GetGridRows2(ByVal grid As Object) As Object
-        Return DirectCast(grid, C1.Win.C1Sizer.Grid).Rows
     End Function
 
     Friend Function GetSizerColumns(ByVal grid As Object) As Object
@@ -430,24 +338,12 @@ Partial Module FlexGridHelpers
         Return DirectCast(columns, C1.Win.C1Sizer.ColumnCollection)(index)
     End Function
 
-    Friend Sub SetSizerRowSize(ByVal band As Object, ByVal value As Integer)
-        DirectCast(band, C1.Win.C1Sizer.Band).Size = value
-    End Sub
-
     Friend Sub SetBandIsSplitter(ByVal band As Object, ByVal value As Boolean)
         DirectCast(band, C1.Win.C1Sizer.Band).IsSplitter = value
     End Sub
 
-    Friend Function GetFlexGridRowAt(ByVal rows As Object, ByVal index As Integer) As Object
-        Return DirectCast(rows, RowCollection)(index)
-    End Function
-
     Friend Function GetRowHeightDisplay(ByVal row As Object) As Integer
         Return DirectCast(row, Row).HeightDisplay
-    End Function
-
-    Friend Function GetNormalCellStyle(ByVal styles As Object) As Object
-        Return DirectCast(styles, CellStyleCollection).Normal
     End Function
 
     Friend Function RoundNumber(ByVal value As Double, ByVal digits As Integer) As Double
@@ -461,14 +357,6 @@ Partial Module FlexGridHelpers
     Friend Sub SubscribeToolStripClick(ByVal item As Object, ByVal handler As Object)
         AddHandler DirectCast(item, System.Windows.Forms.ToolStripItem).Click, DirectCast(handler, EventHandler)
     End Sub
-
-    Friend Sub SetFormAcceptButton(ByVal form As Object, ByVal button As Object)
-        DirectCast(form, System.Windows.Forms.Form).AcceptButton = DirectCast(button, System.Windows.Forms.IButtonControl)
-    End Sub
-
-    Friend Function AddObjects(ByVal a As Object, ByVal b As Object) As Object
-        Return a + b
-    End Function
 
     ''' <summary>
     ''' A string-pool lookup under another name: the placeholder made from the key.

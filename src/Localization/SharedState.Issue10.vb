@@ -117,7 +117,6 @@ Partial Module SharedState
     Public SumNotOneMessage As String = "[SumNotOneMessage]"
     Public TargetShortageLabel As String = "[TargetShortageLabel]"
     Public AverageStockLabel As String = "[AverageStockLabel]"
-    Public ButtonTextSuffix As String = "[ButtonTextSuffix]"
     Public ChartTitle As String = "[ChartTitle]"
     Public CycleLabel As String = "[CycleLabel]"
     Public CycleOption As String = "[CycleOption]"
@@ -139,7 +138,6 @@ Partial Module SharedState
     Public VariationLabel As String = "[VariationLabel]"
     Public AverageCycleText As String = "[AverageCycleText]"
     Public Button1Text As String = "[Button1Text]"
-    Public CalculateText As String = "[CalculateText]"
     Public CostText As String = "[CostText]"
     Public DiffSsText As String = "[DiffSsText]"
     Public EvonDLabel As String = "[EvonDLabel]"
@@ -149,7 +147,6 @@ Partial Module SharedState
     Public LeadTimeLabel As String = "[LeadTimeLabel]"
     Public OrderUpToText As String = "[OrderUpToText]"
     Public PositiveValuesText As String = "[PositiveValuesText]"
-    Public ResultHeader As String = "[ResultHeader]"
     Public SafetyFactorText As String = "[SafetyFactorText]"
     Public SecondStepText As String = "[SecondStepText]"
     Public ServiceLevelHeader As String = "[ServiceLevelHeader]"
@@ -157,7 +154,6 @@ Partial Module SharedState
     Public ServiceTooLowText As String = "[ServiceTooLowText]"
     Public ShortageText As String = "[ShortageText]"
     Public SigmaLabel As String = "[SigmaLabel]"
-    Public StepText As String = "[StepText]"
     Public TotalCostText As String = "[TotalCostText]"
 End Module
 End Namespace
