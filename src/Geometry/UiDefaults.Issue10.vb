@@ -36,6 +36,7 @@ Partial Module UiDefaults
     Public LevelValue As Single
     Public SavedCycle As Integer
     Public OrderUpToLevel As Single
+    Public CurrentFormCode As String = ""
     Public ActiveModule As String = ""
     ''' <summary>
     ''' Separators of a report line that a grid's AddItem splits into cells (sspol).

@@ -365,5 +365,9 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
+    Friend Sub ShowHelpNavigate(ByVal parent As Object, ByVal url As Object, ByVal navigator As HelpNavigator, ByVal parameter As Object)
+        Help.ShowHelp(DirectCast(parent, System.Windows.Forms.Control), CStr(url), navigator, parameter)
+    End Sub
+
 End Module
 End Namespace

@@ -9,26 +9,26 @@ Partial Public Class frmCompPoisson
         Dim ctl As Control
         Dim rango As CellRange
 
-        ApplyHelperToControl(Me)
-        Geometry.UiDefaults.CurrentFormCode = CreateComponent(41026)
+        ConfigureFormControls(Me)
+        Geometry.UiDefaults.CurrentFormCode = LookupResource(41026)
         If Geometry.UiDefaults.MaximizeForms Then
             Me.WindowState = FormWindowState.Maximized
         End If
-        ApplyHelperToForm(Me.FlexChart1)
+        FlexchartStil(Me.FlexChart1)
         ' The form receives key events before the focused control does.
         Me.KeyPreview = True
         ' Pressing Enter clicks Button1.
         Me.AcceptButton = Me.Button1
-        Me.txtLambda.Text = CStr(1)
-        Me.txtMr.Text = CStr(2)
+        Me.Lambda.Text = CStr(1)
+        Me.MR.Text = CStr(2)
         ' -1 marks that no row is selected yet.
         _previousIndex = -1
         _selectedIndex = -1
         Me.Button1.Enabled = True
-        _highlightStyle = Me.List1.Styles.Add(CreateComponent(42252))
+        _highlightStyle = Me.List1.Styles.Add(LookupResource(42252))
         _highlightStyle.BackColor = Color.Yellow
-        Me.VeinControl.Visible = False
-        Me.lblSearch.Visible = False
+        Me.Vein.Visible = False
+        Me.lblSuche.Visible = False
 
         With Me.List1
             .Rows.Count = 1
@@ -45,10 +45,10 @@ Partial Public Class frmCompPoisson
             .Cols(1).TextAlignFixed = TextAlignEnum.CenterCenter
             .Cols(2).TextAlignFixed = TextAlignEnum.CenterCenter
             .Cols(3).TextAlignFixed = TextAlignEnum.CenterCenter
-            Me.List1(0, 0) = CreateComponent(41082)
-            Me.List1(0, 1) = CreateComponent(41088)
-            Me.List1(0, 2) = CreateComponent(80572)
-            Me.List1(0, 3) = CreateComponent(80588)
+            Me.List1(0, 0) = LookupResource(41082)
+            Me.List1(0, 1) = LookupResource(41088)
+            Me.List1(0, 2) = LookupResource(80572)
+            Me.List1(0, 3) = LookupResource(80588)
             ' Widths come from the client size at load time and are not recalculated here. For
             ' example, 401 px / 4 = 100.25, which CInt rounds to 100.
             .Cols(0).Width = CInt(.ClientSize.Width / .Cols.Count)
@@ -76,15 +76,15 @@ Partial Public Class frmCompPoisson
 
         With Me.FlexChart1
             With .AxisX
-                .Title = CreateComponent(41082)
-                .Format = CreateComponent(2254)
+                .Title = LookupResource(41082)
+                .Format = LookupResource(2254)
                 .AxisLine = True
                 .MajorGrid = False
                 .MajorUnit = 1
             End With
             With .AxisY
-                .Title = CreateComponent(41088)
-                .Format = CreateComponent(31726)
+                .Title = LookupResource(41088)
+                .Format = LookupResource(31726)
                 .AxisLine = True
                 .LabelAlignment = AxisLabelAlignment.Center
                 .MajorGrid = False
@@ -93,8 +93,8 @@ Partial Public Class frmCompPoisson
             .Visible = True
         End With
 
-        Me.VeinControl.Visible = False
-        Me.lblSearch.Visible = False
+        Me.Vein.Visible = False
+        Me.lblSuche.Visible = False
 
         With Me.fgProb
             .Cols.Count = 2
@@ -170,7 +170,7 @@ Partial Public Class frmCompPoisson
         With Me.txtSumD
             .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
-        With Me.lblSumPanel
+        With Me.lblSumPA
             .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
 

@@ -50,22 +50,22 @@ Partial Public Class frmCompPoisson
         fgProb(0, 0) = ""
         fgProb(0, 1) = ""
         Panel1.Visible = True
-        If Not IsNumeric(txtMr.Text) Then
-            txtMr.Text = ""
+        If Not IsNumeric(MR.Text) Then
+            MR.Text = ""
         End If
-        _currentLevel = CInt(txtMr.Text)
+        _currentLevel = CInt(MR.Text)
         ' Out-of-range counts are clamped to 1 or 8 and the method returns without clearing or
         ' re-summing the grid.
         If _currentLevel <= 0 Then
             MsgBox(Localization.SharedState.MsgLevelTooLow & "", MsgBoxStyle.Exclamation, Me.Text)
             _currentLevel = 1
-            txtMr.Text = Str(1)
-            txtMr.Focus()
+            MR.Text = Str(1)
+            MR.Focus()
         ElseIf _currentLevel > 8 Then
             MsgBox(Localization.SharedState.MsgLevelTooHigh & "" & Format(8, "") & "", MsgBoxStyle.Exclamation, Me.Text)
             _currentLevel = 8
-            txtMr.Text = Str(8)
-            txtMr.Focus()
+            MR.Text = Str(8)
+            MR.Focus()
         Else
             ' Clears every row below the chosen class count so stale entries from a larger count
             ' are not left behind.
@@ -77,8 +77,8 @@ Partial Public Class frmCompPoisson
                 fgProb(1, 1) = Format(1.0, "")
             End If
             Summeausgeben()
-            lblVein.Visible = False
-            lblSearch.Visible = False
+            lblSuche.Visible = False
+            lblSuche.Visible = False
         End If
     End Sub
 
@@ -89,10 +89,10 @@ Partial Public Class frmCompPoisson
         Dim total As Single
         Dim notSorted As Single
 
-        If IsNumeric(txtMr.Text) Then
-            If IsNumeric(txtLambda.Text) Then
-                _maxValue = CSng(txtLambda.Text)
-                _currentLevel = CInt(txtMr.Text)
+        If IsNumeric(MR.Text) Then
+            If IsNumeric(Lambda.Text) Then
+                _maxValue = CSng(Lambda.Text)
+                _currentLevel = CInt(MR.Text)
                 total = 0
                 For index = 1 To _currentLevel
                     _factorialValues(index) = CLng(fgProb(index, 0))

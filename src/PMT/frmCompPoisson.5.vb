@@ -24,8 +24,8 @@ Partial Public Class frmCompPoisson
 
         Select Case iBeispiel
             Case 1
-                txtLambda.Text = ""
-                txtMr.Text = ""
+                Lambda.Text = ""
+                MR.Text = ""
                 ' _currentLevel is how many grid rows Summeausgeben adds up, so it must match the
                 ' rows set below. Rows past it keep older values but are left out of the total.
                 _currentLevel = 5
@@ -40,8 +40,8 @@ Partial Public Class frmCompPoisson
                 fgProb(5, 0) = ""
                 fgProb(5, 1) = Format(0.05, "")
             Case 2
-                txtLambda.Text = ""
-                txtMr.Text = ""
+                Lambda.Text = ""
+                MR.Text = ""
                 _currentLevel = 3
                 fgProb(1, 0) = ""
                 fgProb(1, 1) = Format(0.1, "")
@@ -50,8 +50,8 @@ Partial Public Class frmCompPoisson
                 fgProb(3, 0) = ""
                 fgProb(3, 1) = Format(0.5, "")
             Case 3
-                txtLambda.Text = ""
-                txtMr.Text = ""
+                Lambda.Text = ""
+                MR.Text = ""
                 _currentLevel = 7
                 fgProb(1, 0) = ""
                 ' These seven values add up to 1.0002. Scenario 1 gives 1.0 and scenario 2 gives
@@ -74,7 +74,7 @@ Partial Public Class frmCompPoisson
         CheckAktualisieren(iBeispiel)
         FlexChart1.Visible = False
         RecalculateGrid(Nothing, Nothing)
-        txtMr.Enabled = True
+        MR.Enabled = True
         Button1.Text = "" & Localization.SharedState.LabelSuffix
         Button1.Enabled = True
         iGPAREAktuell = -1
@@ -142,12 +142,12 @@ Partial Public Class frmCompPoisson
     End Sub
     '*****
     Private Sub OnGridResize(sender As Object, e As EventArgs)
-        txtLambda.Select(0, txtLambda.TextLength)
+        Lambda.Select(0, Lambda.TextLength)
     End Sub
 
     Private Sub RefreshTotal(sender As Object, e As EventArgs)
-        ' Throws if txtLambda is empty or not numeric.
-        _maxValue = CSng(txtLambda.Text)
+        ' Throws if Lambda is empty or not numeric.
+        _maxValue = CSng(Lambda.Text)
         Button1.Text = "" & Localization.SharedState.LabelSuffix
     End Sub
 

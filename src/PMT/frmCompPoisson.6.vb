@@ -37,11 +37,11 @@ Partial Public Class frmCompPoisson
 
         Me.Text = Localization.SharedState.PoissonFormTitle
         GroupBox1.Text = Localization.SharedState.GroupBoxText
-        OrderSizeCountLabel.Text = Localization.SharedState.OrderSizeCountText
+        lblAnzahlAuftragsgroesse.Text = Localization.SharedState.OrderSizeCountText
         ' Concatenating with & turns a Nothing caption into an empty string instead of failing.
-        FirstButton.Text = "" & Localization.SharedState.ButtonCaption
-        LambdaLabel.Text = Localization.SharedState.LambdaText
-        SumPanelLabel.Text = Localization.SharedState.SumLabelText
+        Button1.Text = "" & Localization.SharedState.ButtonCaption
+        lblLambda.Text = Localization.SharedState.LambdaText
+        lblSumPA.Text = Localization.SharedState.SumLabelText
         TabControl1.TabPages(0).Text = Localization.SharedState.TabPage1Text
         TabControl1.TabPages(1).Text = Localization.SharedState.TabPage2Text
         EndeToolStripMenuItem.Text = Localization.SharedState.ExitText
@@ -51,13 +51,13 @@ Partial Public Class frmCompPoisson
         Beispiel3ToolStripMenuItem.Text = Localization.SharedState.Example3Text
         OptionenToolStripMenuItem.Text = Localization.SharedState.OptionsText
         AutomatischeAnzeigeToolStripMenuItem.Text = Localization.SharedState.AutoDisplayText
-        CopyMenuItem.Text = Localization.SharedState.CopyText
-        TexClipboardMenuItem.Text = Localization.SharedState.TexClipboardText
-        ExcelSaveMenuItem.Text = Localization.SharedState.ExcelSaveText
-        PrintMenuItem.Text = Localization.SharedState.PrintText
-        PrintPictureMenuItem.Text = Localization.SharedState.PrintPictureText
+        KopierenToolStripMenuItem.Text = Localization.SharedState.CopyText
+        TeXFormatInsClipboardToolStripMenuItem.Text = Localization.SharedState.TexClipboardText
+        ExcelDateiSpeichernToolStripMenuItem.Text = Localization.SharedState.ExcelSaveText
+        DruckenToolStripMenuItem.Text = Localization.SharedState.PrintText
+        BildDruckenToolStripMenuItem.Text = Localization.SharedState.PrintPictureText
         BildSpeichernImWMFFormatToolStripMenuItem.Text = Localization.SharedState.SaveWmfText
-        CopyPictureMenuItem.Text = Localization.SharedState.CopyPictureText
+        BildKopierenToolStripMenuItem.Text = Localization.SharedState.CopyPictureText
     End Sub
 
     Private Sub HighlightCells(sender As Object, e As EventArgs)
@@ -67,7 +67,7 @@ Partial Public Class frmCompPoisson
         Dim rng As C1.Win.C1FlexGrid.CellRange
         Dim lastRow As Integer
 
-        str = VeinControl.Text
+        str = Vein.Text
         found = False
         rng = List1.GetCellRange(0, 0, List1.Rows.Count - 1, List1.Cols.Count - 1)
         ' Every cell is reset to the window colour first, so at most one row stays highlighted
@@ -99,11 +99,11 @@ Partial Public Class frmCompPoisson
     End Sub
 
     Private Sub OnGridButtonClick(sender As Object, e As EventArgs)
-        ForwardFirstPair(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
+        fgDrucken(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
     Private Sub OnGridResetClick(sender As Object, e As EventArgs)
-        ForwardSecondPair(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
+        fgAlsExcelSpeichern(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
     Private Sub FillGridValues(sender As Object, e As EventArgs)
@@ -117,7 +117,7 @@ Partial Public Class frmCompPoisson
             rowCount = _currentLevel + 1
             colCount = 2
         End If
-        ForwardIndexedOne(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
+        fgKopieren(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
     Private Sub FillGridRows(sender As Object, e As EventArgs)
@@ -130,7 +130,7 @@ Partial Public Class frmCompPoisson
             rowCount = _currentLevel + 1
             colCount = 2
         End If
-        ForwardIndexedTwo(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
+        fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
     '******************************Flexchart-Auswertung*********************************
@@ -219,7 +219,7 @@ Partial Public Class frmCompPoisson
 
     Private Sub LoadPoissonSeries(sender As Object, e As EventArgs)
         ' CSng throws on non-numeric text, and nothing here catches it.
-        _maxValue = CSng(LambdaField.Text)
+        _maxValue = CSng(Lambda.Text)
         With FlexChart1
             .BeginUpdate()
             .Series.Clear()
@@ -227,7 +227,7 @@ Partial Public Class frmCompPoisson
         End With
         ' Setting the count to 1 keeps only the header row.
         List1.Rows.Count = 1
-        FirstButton.Text = "" & Localization.SharedState.ButtonCaption
+        Button1.Text = "" & Localization.SharedState.ButtonCaption
     End Sub
 End Class
 End Namespace

@@ -43,7 +43,7 @@ Partial Public Class frmCompPoisson
         ' DirectCast needs ConcatStrings to return a String at runtime. Any other type throws
         ' InvalidCastException.
         Dim strHilfeNamespace As String = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(26305)), String)
-        ShowHelpTopic(Me, strHilfeNamespace)
+        ShowControlHelp(Me, strHilfeNamespace)
     End Sub
 
     Private Sub HandleHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
@@ -54,11 +54,11 @@ Partial Public Class frmCompPoisson
             ' This is built the same way as in HilfeAufrufen, so both paths open the same topic.
             ' Change both together.
             strHilfeNamespace = DirectCast(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(26305)), String)
-            ShowHelpTopic(Me, strHilfeNamespace)
+            ShowControlHelp(Me, strHilfeNamespace)
             Exit Sub
         End If
         ' This is reached only when IsReady is false.
-        ShowHelpNavigate(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, CreateComponent(80558))
+        ShowHelpNavigate(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, LookupResource(80558))
     End Sub
 
 #End Region
