@@ -170,5 +170,7 @@ Partial Module SharedState
     Public StateInvalid As String = "[StateInvalid]"
     Public StateValid As String = "[StateValid]"
     Public SumLabelText As String = "[SumLabelText]"
+    Public DemandMeanText As String = "[DemandMeanText]"
+    Public DemandVarianceText As String = "[DemandVarianceText]"
 End Module
 End Namespace

@@ -7,7 +7,7 @@ Partial Public Class frmCompPoisson
     ''' <summary>
     ''' Only plus, hash, minus and apostrophe resize both grids; other keys pass through unhandled.
     ''' </summary>
-    Private Sub HandleFontSizeKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleFontSizeKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim size As Single
         Dim key As Char
         Dim gList As C1.Win.C1FlexGrid.C1FlexGrid

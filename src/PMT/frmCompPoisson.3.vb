@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class frmCompPoisson
     Inherits Form
 
-    Private Sub frmCompPoisson_Load(sender As Object, e As EventArgs)
+    Private Sub frmCompPoisson_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ctl As Control
         Dim rango As CellRange
 

@@ -100,7 +100,7 @@ Partial Public Class frmCompPoisson
 
     End Sub
     '*******************************************************************************
-    Private Sub FormatGridColumns(sender As Object, e As EventArgs)
+    Private Sub FormatGridColumns(sender As Object, e As EventArgs) Handles MyBase.Resize
         Dim gCSpalte2 As C1FlexGrid
 
         gCSpalte2 = List1
@@ -141,25 +141,25 @@ Partial Public Class frmCompPoisson
 
     End Sub
     '*****
-    Private Sub OnGridResize(sender As Object, e As EventArgs)
+    Private Sub OnGridResize(sender As Object, e As EventArgs) Handles Lambda.Enter
         Lambda.Select(0, Lambda.TextLength)
     End Sub
 
-    Private Sub RefreshTotal(sender As Object, e As EventArgs)
+    Private Sub RefreshTotal(sender As Object, e As EventArgs) Handles Lambda.Leave
         ' Throws if Lambda is empty or not numeric.
         _maxValue = CSng(Lambda.Text)
         Button1.Text = "" & Localization.SharedState.LabelSuffix
     End Sub
 
-    Private Sub OnModeOneClick(sender As Object, e As EventArgs)
+    Private Sub OnModeOneClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         ApplyScenario(1)
     End Sub
 
-    Private Sub OnModeTwoClick(sender As Object, e As EventArgs)
+    Private Sub OnModeTwoClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         ApplyScenario(2)
     End Sub
 
-    Private Sub OnModeThreeClick(sender As Object, e As EventArgs)
+    Private Sub OnModeThreeClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         ApplyScenario(3)
     End Sub
     '*****

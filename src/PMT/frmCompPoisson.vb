@@ -46,7 +46,7 @@ Partial Public Class frmCompPoisson
         ShowControlHelp(Me, strHilfeNamespace)
     End Sub
 
-    Private Sub HandleHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub HandleHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim strHilfeNamespace As String
         ' When IsReady is true, this shows the same topic as HilfeAufrufen and returns. Otherwise
         ' it falls back to topic-ID navigation below.

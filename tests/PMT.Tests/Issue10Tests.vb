@@ -240,4 +240,35 @@ Public Class Issue10Tests
         End Try
     End Sub
 
+    ' --- frmCompPoisson: compound Poisson demand ---
+
+    <Fact>
+    Public Sub CompoundPoissonGivesTheDemandDistribution()
+        Dim f = Open(Of PMT.frmCompPoisson)(AddressOf Helpers.FlexGridHelpers.GetFrmCompPoisson)
+        Try
+            ' Two orders a period on average, each of size 1 or 2 with probability 0.5.
+            f.Lambda.Text = "2"
+            f.MR.Text = "2"
+            f.fgProb(1, 0) = 1
+            f.fgProb(1, 1) = 0.5
+            f.fgProb(2, 0) = 2
+            f.fgProb(2, 1) = 0.5
+            f.Button1.PerformClick()
+            ' P(0) = e^-2 = 0.1353; P(1) = 2 * 0.5 * P(0) = 0.1353; P(2) = (0.5 * P(1) + 2 * 0.5 *
+            ' P(0)) = 0.2030. Mean 2 * 1.5 = 3, variance 2 * (0.5 + 2) = 5; E[(Y - 1)+] =
+            ' 3 - (1 - 0.1353) = 2.1353.
+            Dim row = Function(r As Integer) Enumerable.Range(0, 4).Select(Function(c) CStr(f.List1(r, c))).ToArray()
+            Assert.Equal({"0", "0.1353", "0.1353", "3.0000"}, row(1))
+            Assert.Equal({"1", "0.1353", "0.2707", "2.1353"}, row(2))
+            Assert.Equal({"2", "0.2030", "0.4737", "1.4060"}, row(3))
+            Dim n = f.List1.Rows.Count
+            Assert.Equal("3.0000", CStr(f.List1(n - 2, 1)))
+            Assert.Equal("5.0000", CStr(f.List1(n - 1, 1)))
+            Assert.True(CDbl(f.List1(n - 3, 2)) >= 0.9999)
+            Assert.Equal(0.203, Points(f.FlexChart1).Y(2), 3)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
