@@ -18,14 +18,14 @@ Partial Class EFDiskr
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Vein As System.Windows.Forms.TextBox
     Friend WithEvents MenuStrip1 As MenuStrip
-    Friend WithEvents BeispieleToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents Beispiel1ToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents Beispiel2ToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents Beispiel3ToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents EndeToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents OptionenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents BestellpunktSToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents FehlmengeEFToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BeispieleMenuItem As ToolStripMenuItem
+    Friend WithEvents Beispiel1MenuItem As ToolStripMenuItem
+    Friend WithEvents Beispiel2MenuItem As ToolStripMenuItem
+    Friend WithEvents Beispiel3MenuItem As ToolStripMenuItem
+    Friend WithEvents EndeMenuItem As ToolStripMenuItem
+    Friend WithEvents OptionenMenuItem As ToolStripMenuItem
+    Friend WithEvents BestellpunktSMenuItem As ToolStripMenuItem
+    Friend WithEvents FehlmengeEFMenuItem As ToolStripMenuItem
     Friend WithEvents ContextMenuStrip2 As ContextMenuStrip
 End Class
 End Namespace

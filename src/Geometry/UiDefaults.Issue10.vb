@@ -37,6 +37,7 @@ Partial Module UiDefaults
     Public SavedCycle As Integer
     Public OrderUpToLevel As Single
     Public CurrentFormCode As String = ""
+    Public ime_tabl As String = ""
     Public ActiveModule As String = ""
     ''' <summary>
     ''' Separators of a report line that a grid's AddItem splits into cells (sspol).

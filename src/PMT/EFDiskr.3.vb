@@ -14,17 +14,17 @@ Partial Public Class EFDiskr
     ''' </summary>
     Private Sub OnFormLoad2(sender As Object, e As System.EventArgs)
         Dim ctrl As Control
-        ForwardToExternalHandler(Me)
+        ConfigureFormControls(Me)
         UiDefaults.ime_tabl = "EFDiskr"
 
-        If UiDefaults.PokUvedEF Then
+        If UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
 
         Me.KeyPreview = True
         ' Pressing Enter on the form clicks Button1.
         Me.AcceptButton = Me.Button1
-        ForwardToExternalCleanup(Me.FlexChart1)
+        FlexchartStil(Me.FlexChart1)
         ' A value of -1 marks that nothing is selected or counted yet.
         _selectedIndex = -1
         RowCount = -1

@@ -9,22 +9,22 @@ Partial Public Class EFDiskr
     'Pomocny soucet
 
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
-        FormContent.SetError(FgProb.Editor, "")
+        ErrorProvider1.SetError(FgProb.Editor, "")
         If e.Col = 0 AndAlso Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar)) Then
-            FormContent.SetError(FgProb.Editor, Localization.SharedState.InvalidCharMessage)
+            ErrorProvider1.SetError(FgProb.Editor, Localization.SharedState.InvalidCharMessage)
             e.Handled = True
         ElseIf Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = Geometry.UiDefaults.DefaultValue And FgProb.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1) Then
-            FormContent.SetError(FgProb.Editor, Localization.SharedState.OkOnly2)
+            ErrorProvider1.SetError(FgProb.Editor, Localization.SharedState.OkOnly2)
             e.Handled = True
         End If
     End Sub
 
     Public Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        FormContent.SetError(CType(sender, Control), "")
+        ErrorProvider1.SetError(CType(sender, Control), "")
         ' The cast to Control throws if sender is not a Control. The late-bound lookup accepts any
         ' sender type.
-        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, CreateCalculator(2510), CallType.Get), CreateCalculator(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1) Then
-            FormContent.SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, LookupResource(2510), CallType.Get), LookupResource(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1) Then
+            ErrorProvider1.SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
             e.Handled = True
         End If
     End Sub
@@ -56,26 +56,26 @@ Partial Public Class EFDiskr
         ' Only the header row is kept, so refilling the grid does not stack old rows.
         List1.Rows.Count = 1
         If BestellpunktSMenuItem.Checked Then
-            List1(0, 0) = CreateCalculator(56196)
-            List1(0, 1) = CreateCalculator(56202)
-            List1(0, 2) = CreateCalculator(56218)
+            List1(0, 0) = LookupResource(56196)
+            List1(0, 1) = LookupResource(56202)
+            List1(0, 2) = LookupResource(56218)
             ' The total row exists only for this column order. It is the sum of level*g(level).
             ServiceRate = 0
             For level = 0 To _maxIndex
                 ServiceRate = ServiceRate + level * g(level)
-                List1.AddItem(Format(level, CreateCalculator(2254)) & CreateCalculator(5522) & Format(g(level), CreateCalculator(6982)) & CreateCalculator(5522) & Format(LeadTimes(level), CreateCalculator(6982)))
+                List1.AddItem(Format(level, LookupResource(2254)) & LookupResource(5522) & Format(g(level), LookupResource(6982)) & LookupResource(5522) & Format(LeadTimes(level), LookupResource(6982)))
                 OrderQuantities(level) = level
                 StockLevels(level) = LeadTimes(level)
             Next level
-            List1.AddItem(CreateCalculator(56234) & Format(ServiceRate, CreateCalculator(6982)))
+            List1.AddItem(LookupResource(56234) & Format(ServiceRate, LookupResource(6982)))
         Else
-            List1(0, 0) = CreateCalculator(56218)
-            List1(0, 1) = CreateCalculator(56202)
-            List1(0, 2) = CreateCalculator(56196)
+            List1(0, 0) = LookupResource(56218)
+            List1(0, 1) = LookupResource(56202)
+            List1(0, 2) = LookupResource(56196)
             For level = 0 To _maxIndex
                 OrderQuantities(level) = level
                 StockLevels(level) = LeadTimes(level)
-                List1.AddItem(Format(LeadTimes(level), CreateCalculator(6982)) & CreateCalculator(5522) & Format(g(level), CreateCalculator(6982)) & CreateCalculator(5522) & Format(level, CreateCalculator(2254)))
+                List1.AddItem(Format(LeadTimes(level), LookupResource(6982)) & LookupResource(5522) & Format(g(level), LookupResource(6982)) & LookupResource(5522) & Format(level, LookupResource(2254)))
             Next level
         End If
         With List1
@@ -100,21 +100,21 @@ Partial Public Class EFDiskr
         Next period
         List1.Rows.Count = 1
         If BestellpunktSMenuItem.Checked Then
-            List1(0, 0) = CreateCalculator(56196)
-            List1(0, 1) = CreateCalculator(56202)
-            List1(0, 2) = CreateCalculator(56218)
+            List1(0, 0) = LookupResource(56196)
+            List1(0, 1) = LookupResource(56202)
+            List1(0, 2) = LookupResource(56218)
             ServiceRate = 0
             For period = 1 To PeriodCount
                 ServiceRate += Demands(period) * PLi(period)
-                List1.AddItem(Format(Demands(period), CreateCalculator(2254)) & CreateCalculator(5522) & Format(PLi(period), CreateCalculator(6982)) & CreateCalculator(5522) & Format(UnitCosts(period), CreateCalculator(6982)))
+                List1.AddItem(Format(Demands(period), LookupResource(2254)) & LookupResource(5522) & Format(PLi(period), LookupResource(6982)) & LookupResource(5522) & Format(UnitCosts(period), LookupResource(6982)))
             Next period
-            List1.AddItem(CreateCalculator(56234) & Format(ServiceRate, CreateCalculator(6982)))
+            List1.AddItem(LookupResource(56234) & Format(ServiceRate, LookupResource(6982)))
         Else
-            List1(0, 0) = CreateCalculator(56218)
-            List1(0, 1) = CreateCalculator(56202)
-            List1(0, 2) = CreateCalculator(56196)
+            List1(0, 0) = LookupResource(56218)
+            List1(0, 1) = LookupResource(56202)
+            List1(0, 2) = LookupResource(56196)
             For period = 1 To PeriodCount
-                List1.AddItem(Format(UnitCosts(period), CreateCalculator(6982)) & CreateCalculator(5522) & Format(PLi(period), CreateCalculator(6982)) & CreateCalculator(5522) & Format(Demands(period), CreateCalculator(2254)))
+                List1.AddItem(Format(UnitCosts(period), LookupResource(6982)) & LookupResource(5522) & Format(PLi(period), LookupResource(6982)) & LookupResource(5522) & Format(Demands(period), LookupResource(2254)))
             Next period
         End If
         With List1

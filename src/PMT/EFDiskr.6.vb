@@ -19,12 +19,12 @@ Namespace PMT
             ' Button1.Text doubles as the state flag. One caption means the grid still needs
             ' validating, the other means validation passed and the chart may be drawn. Any other
             ' caption does nothing.
-            If sCaption = CreateCalculator(5418) & Resources2.Keys2.Od4BIn2wbrL Then
+            If sCaption = LookupResource(5418) & Resources2.Keys2.Od4BIn2wbrL Then
                 CalculateValues()
                 Exit Sub
             End If
 
-            If sCaption <> CreateCalculator(5418) & Resources2.Keys2.CIFBuyNGQZZ Then
+            If sCaption <> LookupResource(5418) & Resources2.Keys2.CIFBuyNGQZZ Then
                 Exit Sub
             End If
 
@@ -54,13 +54,13 @@ Namespace PMT
             Next
 
             If BestellpunktSMenuItem.Checked Then
-                myChart.DataLabel.Content = CreateCalculator(1396)
+                myChart.DataLabel.Content = LookupResource(1396)
                 myChart.DataLabel.Position = C1.Chart.LabelPosition.Top
                 myChart.DataLabel.ConnectingLine = False
                 myChart.DataLabel.Style.StrokeColor = Color.Black
                 myChart.DataLabel.Offset = 0
             Else
-                myChart.DataLabel.Content = Resources2.Keys2.M3WBuRCrymX & CreateCalculator(56262)
+                myChart.DataLabel.Content = Resources2.Keys2.M3WBuRCrymX & LookupResource(56262)
                 myChart.DataLabel.Position = C1.Chart.LabelPosition.Right
                 myChart.DataLabel.ConnectingLine = False
                 myChart.DataLabel.Style.StrokeColor = Color.Black
@@ -88,14 +88,14 @@ Namespace PMT
 
             ax1 = myChart.AxisX
             If BestellpunktSMenuItem.Checked Then
-                ax1.Title = Resources2.Keys2.m6SBuoMQkI2 & CreateCalculator(56304)
-                ax1.Format = CreateCalculator(2254)
+                ax1.Title = Resources2.Keys2.m6SBuoMQkI2 & LookupResource(56304)
+                ax1.Format = LookupResource(2254)
                 ' Starting half a unit early keeps the first column whole. For example, a first
                 ' quantity of 20 puts the axis minimum at 19.5.
                 ax1.Min = OrderQuantities(0) - 0.5
             Else
-                ax1.Title = Resources2.Keys2.M3WBuRCrymX & CreateCalculator(56312)
-                ax1.Format = CreateCalculator(5492)
+                ax1.Title = Resources2.Keys2.M3WBuRCrymX & LookupResource(56312)
+                ax1.Format = LookupResource(5492)
                 ax1.Min = 0
             End If
             ax1.TitleStyle.Font = New Font("Arial", 12, FontStyle.Regular)
@@ -104,11 +104,11 @@ Namespace PMT
 
             ax2 = myChart.AxisY
             If BestellpunktSMenuItem.Checked Then
-                ax2.Title = Resources2.Keys2.M3WBuRCrymX & CreateCalculator(56312)
-                ax2.Format = CreateCalculator(5492)
+                ax2.Title = Resources2.Keys2.M3WBuRCrymX & LookupResource(56312)
+                ax2.Format = LookupResource(5492)
             Else
-                ax2.Title = Resources2.Keys2.m6SBuoMQkI2 & CreateCalculator(56304)
-                ax2.Format = CreateCalculator(2254)
+                ax2.Title = Resources2.Keys2.m6SBuoMQkI2 & LookupResource(56304)
+                ax2.Format = LookupResource(2254)
                 ax2.MinorTickMarks = C1.Chart.TickMark.Outside
             End If
             ax2.MajorGrid = False
@@ -152,23 +152,23 @@ Namespace PMT
             ' The sum is formatted and cut to its first five characters before the exact test
             ' against 1.0, so Single rounding noise, e.g. 0.9999999 after adding ten entries of
             ' 0.1, does not make a valid table fail.
-            lSumme = CSng(Strings.Left(Format(lSumme, CreateCalculator(6982)), 5))
+            lSumme = CSng(Strings.Left(Format(lSumme, LookupResource(6982)), 5))
 
             If lSumme = 1.0 Then
-                Button1.Text = CreateCalculator(5418) & Resources2.Keys2.CIFBuyNGQZZ
+                Button1.Text = LookupResource(5418) & Resources2.Keys2.CIFBuyNGQZZ
                 If lFehler = 1 Then
                     MsgBox(Resources2.Keys2.glQBIHpHlip, MsgBoxStyle.Critical, Me.Text)
-                    Button1.Text = CreateCalculator(5418) & Resources2.Keys2.Od4BIn2wbrL
+                    Button1.Text = LookupResource(5418) & Resources2.Keys2.Od4BIn2wbrL
                     ' -1 marks the input as invalid, and 0 marks it as accepted.
                     _selectedIndex = -1
                     Exit Sub
                 End If
-                Button1.Text = CreateCalculator(5418) & Resources2.Keys2.CIFBuyNGQZZ
+                Button1.Text = LookupResource(5418) & Resources2.Keys2.CIFBuyNGQZZ
                 _selectedIndex = 0
             Else
                 MsgBox(Resources2.Keys2.PCIBI7GrHUq, MsgBoxStyle.Critical, Me.Text)
                 _selectedIndex = -1
-                Button1.Text = CreateCalculator(5418) & Resources2.Keys2.Od4BIn2wbrL
+                Button1.Text = LookupResource(5418) & Resources2.Keys2.Od4BIn2wbrL
             End If
 
         End Sub
@@ -180,14 +180,14 @@ Namespace PMT
                 lWert += CSng(CStr(fgProb(i, 1)))
             Next
 
-            txtSumD.Text = Format(lWert, CreateCalculator(31726))
+            txtSumD.Text = Format(lWert, LookupResource(31726))
         End Sub
 
         Private Sub OnGridRowColChanged(ByVal sender As Object, ByVal c As C1.Win.C1FlexGrid.RowColEventArgs)
             Summeausgeben()
             ' Any grid edit resets the caption, so a chart cannot be drawn from data that has not
             ' been checked again.
-            Button1.Text = CreateCalculator(5418) & Resources2.Keys2.Od4BIn2wbrL
+            Button1.Text = LookupResource(5418) & Resources2.Keys2.Od4BIn2wbrL
         End Sub
         Private Sub RefreshGrid(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim nMax As Integer
@@ -198,14 +198,14 @@ Namespace PMT
             PeriodCount = CInt(ML.Text)
 
             If PeriodCount <= 0 Then
-                MsgBox(Resources2.Keys2.l2FBIRnu5Bu & CreateCalculator(41212), MsgBoxStyle.Critical, Me.Text)
+                MsgBox(Resources2.Keys2.l2FBIRnu5Bu & LookupResource(41212), MsgBoxStyle.Critical, Me.Text)
                 ML.Text = CStr(1)
                 ML.Focus()
                 Exit Sub
             End If
 
             If PeriodCount > nMax Then
-                MsgBox(Resources2.Keys2.MdNBIUgkfEB & CreateCalculator(19244) & Format(nMax, CreateCalculator(2254)), MsgBoxStyle.Critical, Me.Text)
+                MsgBox(Resources2.Keys2.MdNBIUgkfEB & LookupResource(19244) & Format(nMax, LookupResource(2254)), MsgBoxStyle.Critical, Me.Text)
                 PeriodCount = nMax
                 ML.Text = CStr(nMax)
                 ML.Focus()
@@ -214,7 +214,7 @@ Namespace PMT
 
             ' A single period must carry the whole probability.
             If PeriodCount = 1 Then
-                fgProb(1, 1) = Format(1.0, CreateCalculator(5492))
+                fgProb(1, 1) = Format(1.0, LookupResource(5492))
             End If
 
             ' This clears rows past the new count, so values left from a larger earlier count do

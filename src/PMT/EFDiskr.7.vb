@@ -38,24 +38,24 @@ Partial Public Class EFDiskr
         End Try
 
         Me.Text = Localization.SharedState.FormTitle
-        OptionenToolStripMenuItem.Text = Localization.SharedState.MenuOptions
-        EndeToolStripMenuItem.Text = Localization.SharedState.MenuExit
-        BeispieleToolStripMenuItem.Text = Localization.SharedState.MenuExamples
-        Beispiel1ToolStripMenuItem.Text = Localization.SharedState.MenuExample1
-        Beispiel2ToolStripMenuItem.Text = Localization.SharedState.MenuExample2
-        Beispiel3ToolStripMenuItem.Text = Localization.SharedState.MenuExample3
-        BestellpunktSToolStripMenuItem.Text = Localization.SharedState.MenuReorderPoint & ""
-        FehlmengeEFToolStripMenuItem.Text = Localization.SharedState.MenuShortage & ""
-        lblDemandCount.Text = Localization.SharedState.LabelDemandCount
+        OptionenMenuItem.Text = Localization.SharedState.MenuOptions
+        EndeMenuItem.Text = Localization.SharedState.MenuExit
+        BeispieleMenuItem.Text = Localization.SharedState.MenuExamples
+        Beispiel1MenuItem.Text = Localization.SharedState.MenuExample1
+        Beispiel2MenuItem.Text = Localization.SharedState.MenuExample2
+        Beispiel3MenuItem.Text = Localization.SharedState.MenuExample3
+        BestellpunktSMenuItem.Text = Localization.SharedState.MenuReorderPoint & ""
+        FehlmengeEFMenuItem.Text = Localization.SharedState.MenuShortage & ""
+        lblAnzahlNachfrage.Text = Localization.SharedState.LabelDemandCount
         GroupBox1.Text = Localization.SharedState.GroupBoxTitle
         Button1.Text = "" & Localization.SharedState.ButtonText
         lblSumPD.Text = Localization.SharedState.LabelSumPD
         TabControl1.TabPages(0).Text = Localization.SharedState.TabTable
         TabControl1.TabPages(1).Text = Localization.SharedState.TabChart
         KopierenToolStripMenuItem.Text = Localization.SharedState.MenuCopy
-        TeXFormatInsClipboardToolStripMenuItem.Text = Localization.SharedState.MenuTeXClipboard
+        TeXFormatInsClipboardMenuItem.Text = Localization.SharedState.MenuTeXClipboard
         ExcelDateiSpeichernToolStripMenuItem.Text = Localization.SharedState.MenuExcelSave
-        DruckenToolStripMenuItem.Text = Localization.SharedState.MenuPrint
+        DruckenMenuItem.Text = Localization.SharedState.MenuPrint
     End Sub
 
 
@@ -78,11 +78,11 @@ Partial Public Class EFDiskr
 
 
     Private Sub ApplyGridFormat(ByVal a As Object, ByVal b As System.EventArgs)
-        DelegateToHelperOne(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+        fgDrucken(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
     Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As System.EventArgs)
-        DelegateToHelperTwo(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+        fgAlsExcelSpeichern(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
     Private Sub RefreshGridValues(ByVal a As Object, ByVal b As System.EventArgs)

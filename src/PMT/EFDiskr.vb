@@ -32,43 +32,13 @@ Partial Public Class EFDiskr
     ''' WithEvents lets Handles clauses bind to these controls; assigning a new instance at runtime
     ''' moves the handlers to it.
     ''' </summary>
-    Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
-    Friend WithEvents _saveFileDialog As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents MainSizer As C1.Win.C1Sizer.C1Sizer
-    Friend WithEvents _tabControl As System.Windows.Forms.TabControl
-    Friend WithEvents TabPageFirst As System.Windows.Forms.TabPage
-    Friend WithEvents TabPageSecond As System.Windows.Forms.TabPage
-    Friend WithEvents GroupSummary As System.Windows.Forms.GroupBox
-    Friend WithEvents LabelSumPd As System.Windows.Forms.Label
-    Friend WithEvents TextBoxSumD As System.Windows.Forms.TextBox
-    Friend WithEvents LayoutPanel As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents LabelDemandCount As System.Windows.Forms.Label
-    Friend WithEvents ActionButton As System.Windows.Forms.Button
-    Friend WithEvents MlTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents SecondLabel As System.Windows.Forms.Label
-    Friend WithEvents VeinTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
-    Friend WithEvents ExamplesMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Example1MenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Example2MenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents Example3MenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents OptionsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ReorderPointMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ShortageMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ChartContextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents SaveImageMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CopyImageMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PrintImageMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents GridContextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents CopyMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExcelSaveMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ProbabilityGrid As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents ListGrid As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents SecondarySizer As C1.Win.C1Sizer.C1Sizer
-    Friend WithEvents DemandChart As C1.Win.Chart.FlexChart
+    Friend WithEvents BildSpeichernMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildKopierenMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BildDruckenMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KopierenMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TeXFormatInsClipboardMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExcelDateiSpeichernMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DruckenMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     ''' <summary>
     ''' Dim at class level declares Private fields, shared by every part of this partial class.

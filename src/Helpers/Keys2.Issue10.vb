@@ -1,0 +1,16 @@
+Namespace Resources2
+    ''' <summary>
+    ''' Named strings of the hidden pool: each a placeholder made from its own name.
+    ''' </summary>
+    Partial Friend NotInheritable Class Keys2
+        Friend Shared CaptionSuffix As String = "[CaptionSuffix]"
+        Friend Shared M3WBuRCrymX As String = "[M3WBuRCrymX]"
+        Friend Shared m6SBuoMQkI2 As String = "[m6SBuoMQkI2]"
+        Friend Shared CIFBuyNGQZZ As String = "[CIFBuyNGQZZ]"
+        Friend Shared glQBIHpHlip As String = "[glQBIHpHlip]"
+        Friend Shared Od4BIn2wbrL As String = "[Od4BIn2wbrL]"
+        Friend Shared PCIBI7GrHUq As String = "[PCIBI7GrHUq]"
+        Friend Shared MdNBIUgkfEB As String = "[MdNBIUgkfEB]"
+        Friend Shared l2FBIRnu5Bu As String = "[l2FBIRnu5Bu]"
+    End Class
+End Namespace
