@@ -3,7 +3,6 @@ Namespace Resources2
     ''' Named strings of the hidden pool: each a placeholder made from its own name.
     ''' </summary>
     Partial Friend NotInheritable Class Keys2
-        Friend Shared CaptionSuffix As String = "[CaptionSuffix]"
         Friend Shared M3WBuRCrymX As String = "[M3WBuRCrymX]"
         Friend Shared m6SBuoMQkI2 As String = "[m6SBuoMQkI2]"
         Friend Shared CIFBuyNGQZZ As String = "[CIFBuyNGQZZ]"
@@ -12,5 +11,10 @@ Namespace Resources2
         Friend Shared PCIBI7GrHUq As String = "[PCIBI7GrHUq]"
         Friend Shared MdNBIUgkfEB As String = "[MdNBIUgkfEB]"
         Friend Shared l2FBIRnu5Bu As String = "[l2FBIRnu5Bu]"
+        ''' <summary>
+        ''' The button caption after an example is loaded is the one that asks for a check of the
+        ''' grid (EFDiskr tells its state by the caption), so both share one placeholder.
+        ''' </summary>
+        Friend Shared CaptionSuffix As String = Od4BIn2wbrL
     End Class
 End Namespace

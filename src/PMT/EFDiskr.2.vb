@@ -4,18 +4,13 @@ Option Explicit On
 Namespace PMT
 Partial Public Class EFDiskr
     Inherits System.Windows.Forms.Form
-    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents fgProb As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents list1 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents C1Sizer2 As C1.Win.C1Sizer.C1Sizer
     Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
-    Private Sub CloseForm(sender As Object, e As EventArgs)
+    Private Sub CloseForm(sender As Object, e As EventArgs) Handles EndeMenuItem.Click
         Me.Close()
     End Sub
 
@@ -24,7 +19,7 @@ Partial Public Class EFDiskr
         Help.ShowHelp(Me, helpUrl)
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         Dim helpUrl As String
         ' Uses the same help target as HilfeAufrufen when IsReady holds. Otherwise it falls back
         ' to the ContentTopic topic id.
@@ -40,7 +35,7 @@ Partial Public Class EFDiskr
     ''' Escape returns before anything changes, so both grids keep their fonts. Zoom also needs
     ''' showHelpHints set. Only the four zoom keys mark the press as handled; other keys pass on.
     ''' </summary>
-    Private Sub OnKeyPressZoom(sender As Object, e As KeyPressEventArgs)
+    Private Sub OnKeyPressZoom(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim fontSize As Single
         Dim keyChar As Char
         If e.KeyChar = ChrW(27) Then Exit Sub

@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class EFDiskr
     Inherits System.Windows.Forms.Form
 
-    Dim PLi() As Single
+    Dim PLi(10) As Single
     'Pomocny soucet
 
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)

@@ -109,27 +109,27 @@ Namespace PMT
         ''' Load checks BestellpunktS, while Activated checks FehlmengeEF. Windows Forms raises Load
         ''' before Activated on first show, so Activated's state is the one that remains.
         ''' </summary>
-        Private Sub HandleFormLoad(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub HandleFormLoad(ByVal a As Object, ByVal b As System.EventArgs) Handles BestellpunktSMenuItem.Click
             SetToolStripMenuItemChecked(GetFehlmengeEFMenuItem(Me), False)
             SetToolStripMenuItemChecked(GetBestellpunktSMenuItem(Me), True)
             SolveLeastSquares()
         End Sub
 
-        Private Sub HandleActivated(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub HandleActivated(ByVal a As Object, ByVal b As System.EventArgs) Handles FehlmengeEFMenuItem.Click
             SetToolStripMenuItemChecked(GetFehlmengeEFMenuItem(Me), True)
             SetToolStripMenuItemChecked(GetBestellpunktSMenuItem(Me), False)
             SolveLeastSquares()
         End Sub
 
-        Private Sub OnStepOneClicked(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub OnStepOneClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel1MenuItem.Click
             RunWorkflow(1)
         End Sub
 
-        Private Sub OnStepTwoClicked(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub OnStepTwoClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel2MenuItem.Click
             RunWorkflow(2)
         End Sub
 
-        Private Sub OnStepThreeClicked(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub OnStepThreeClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel3MenuItem.Click
             RunWorkflow(3)
         End Sub
     End Class

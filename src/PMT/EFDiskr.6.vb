@@ -4,7 +4,7 @@ Namespace PMT
 
         Dim dataFirstMember() As Single
 
-        Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
             Dim i As Integer
             Dim sCaption As String
             Dim myChart As C1.Win.Chart.FlexChart
@@ -132,8 +132,8 @@ Namespace PMT
             ' PeriodCount + 1 elements.
             For i = 1 To PeriodCount
                 Demands(i) = CSng(CStr(fgProb(i, 0)))
-                dataFirstMember(i) = CSng(CStr(fgProb(i, 1)))
-                lSumme += dataFirstMember(i)
+                PLi(i) = CSng(CStr(fgProb(i, 1)))
+                lSumme += PLi(i)
             Next
 
             ' These take the first and last demand. They are the smallest and largest only when
@@ -183,13 +183,13 @@ Namespace PMT
             txtSumD.Text = Format(lWert, LookupResource(31726))
         End Sub
 
-        Private Sub OnGridRowColChanged(ByVal sender As Object, ByVal c As C1.Win.C1FlexGrid.RowColEventArgs)
+        Private Sub OnGridRowColChanged(ByVal sender As Object, ByVal c As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
             Summeausgeben()
             ' Any grid edit resets the caption, so a chart cannot be drawn from data that has not
             ' been checked again.
             Button1.Text = LookupResource(5418) & Resources2.Keys2.Od4BIn2wbrL
         End Sub
-        Private Sub RefreshGrid(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub RefreshGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles ML.Leave
             Dim nMax As Integer
             Dim cells As C1.Win.C1FlexGrid.CellRange
 

@@ -52,9 +52,9 @@ Partial Public Class EFDiskr
         lblSumPD.Text = Localization.SharedState.LabelSumPD
         TabControl1.TabPages(0).Text = Localization.SharedState.TabTable
         TabControl1.TabPages(1).Text = Localization.SharedState.TabChart
-        KopierenToolStripMenuItem.Text = Localization.SharedState.MenuCopy
+        KopierenMenuItem.Text = Localization.SharedState.MenuCopy
         TeXFormatInsClipboardMenuItem.Text = Localization.SharedState.MenuTeXClipboard
-        ExcelDateiSpeichernToolStripMenuItem.Text = Localization.SharedState.MenuExcelSave
+        ExcelDateiSpeichernMenuItem.Text = Localization.SharedState.MenuExcelSave
         DruckenMenuItem.Text = Localization.SharedState.MenuPrint
     End Sub
 
@@ -77,15 +77,15 @@ Partial Public Class EFDiskr
     End Sub
 
 
-    Private Sub ApplyGridFormat(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub ApplyGridFormat(ByVal a As Object, ByVal b As System.EventArgs) Handles DruckenMenuItem.Click
         fgDrucken(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As System.EventArgs) Handles ExcelDateiSpeichernMenuItem.Click
         fgAlsExcelSpeichern(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGridValues(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub RefreshGridValues(ByVal a As Object, ByVal b As System.EventArgs) Handles KopierenMenuItem.Click
         Dim z As Integer
         Dim s As Integer
         ' The row and column counts come from the grid whose context menu was opened. If no branch
@@ -97,11 +97,11 @@ Partial Public Class EFDiskr
             z = fgProb.Rows.Count
             s = fgProb.Cols.Count
         End If
-        CallPrimaryHelper(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), z, s)
+        fgKopieren(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), z, s)
     End Sub
 
 
-    Private Sub UpdateGridSums(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub UpdateGridSums(ByVal a As Object, ByVal b As System.EventArgs) Handles TeXFormatInsClipboardMenuItem.Click
         Dim z As Integer
         Dim s As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -111,7 +111,7 @@ Partial Public Class EFDiskr
             z = fgProb.Rows.Count
             s = fgProb.Cols.Count
         End If
-        CallSecondaryHelper(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), z, s)
+        fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), z, s)
     End Sub
 
 #End Region
@@ -177,15 +177,15 @@ Partial Public Class EFDiskr
     End Sub
 
 
-    Private Sub OnSaveClicked(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnSaveClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles BildSpeichernMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClicked(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnCopyClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles BildKopierenMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClicked(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnPrintClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles BildDruckenMenuItem.Click
         FlexchartDrucken()
     End Sub
 

@@ -271,4 +271,34 @@ Public Class Issue10Tests
         End Try
     End Sub
 
+    ' --- EFDiskr: expected shortage for a discrete demand distribution ---
+
+    Private Shared Sub SetField(target As Object, name As String, value As Object)
+        target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(target, value)
+    End Sub
+
+    <Fact>
+    Public Sub EFDiskrTabulatesTheExpectedShortagePerReorderPoint()
+        Dim f = Open(Of PMT.EFDiskr)(AddressOf Helpers.FlexGridHelpers.GetEfDiskr)
+        Try
+            ' The check of the grid rounds its sum with a format string from the hidden pool, so
+            ' the demand distribution goes in where the check leaves it: 1, 2 and 4 units with
+            ' probabilities 0.2, 0.5 and 0.3.
+            SetField(f, "PeriodCount", 3)
+            Dim demands = Field(Of Single())(f, "Demands")
+            Dim probs = Field(Of Single())(f, "PLi")
+            demands(1) = 1 : demands(2) = 2 : demands(3) = 4
+            probs(1) = 0.2F : probs(2) = 0.5F : probs(3) = 0.3F
+            f.BestellpunktSMenuItem.PerformClick()
+            ' EF(s) = sum over x > s of (x - s) P(x): EF(0) = 0.2 + 1.0 + 1.2 = 2.4, EF(1) = 1.4,
+            ' EF(2) = 0.6, EF(3) = 0.3, EF(4) = 0.
+            Dim ef = Field(Of Double())(f, "StockLevels")
+            Assert.Equal({2.4, 1.4, 0.6, 0.3, 0.0}, ef.Select(Function(v) Math.Round(v, 4)).ToArray())
+            Assert.True(f.BestellpunktSMenuItem.Checked)
+            Assert.Equal(7, f.List1.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
