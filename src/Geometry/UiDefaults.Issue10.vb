@@ -38,6 +38,7 @@ Partial Module UiDefaults
     Public OrderUpToLevel As Single
     Public CurrentFormCode As String = ""
     Public ime_tabl As String = ""
+    Public ActiveFormKey As String = ""
     Public ActiveModule As String = ""
     ''' <summary>
     ''' Separators of a report line that a grid's AddItem splits into cells (sspol).

@@ -369,5 +369,21 @@ Partial Module FlexGridHelpers
         Help.ShowHelp(DirectCast(parent, System.Windows.Forms.Control), CStr(url), navigator, parameter)
     End Sub
 
+    Friend Function GetNumericText(ByVal control As Object) As Object
+        Return DirectCast(control, System.Windows.Forms.Control).Text
+    End Function
+
+    Friend Function GetLightSalmonColor() As Color
+        Return Color.LightSalmon
+    End Function
+
+    Friend Function GetSkyBlueColor() As Color
+        Return Color.SkyBlue
+    End Function
+
+    Friend Sub ClearGrid(ByVal target As Object)
+        DirectCast(target, C1FlexGridBase).Clear()
+    End Sub
+
 End Module
 End Namespace

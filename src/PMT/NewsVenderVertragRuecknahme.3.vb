@@ -6,9 +6,9 @@ Namespace PMT
 Partial Class NewsVenderVertragRuecknahme
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(sender As System.Object, e As System.EventArgs)
+    Private Sub OnFormLoad(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         UiDefaults.ActiveFormKey = ""
-        TranslateClass.TranslateWinForm(Me)
+        RunHelperInit(Me)
         If UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
@@ -108,7 +108,7 @@ Partial Class NewsVenderVertragRuecknahme
     End Sub
 
 
-    Private Sub AdjustColumnWidths(sender As Object, e As EventArgs)
+    Private Sub AdjustColumnWidths(sender As Object, e As EventArgs) Handles MyBase.Resize
         ' Recalculates first, then re-splits the columns so they match the new width.
         berechnen()
         With Me.List1

@@ -63,7 +63,7 @@ Partial Public Class NewsVenderVertragRuecknahme
         'Kosten und Gewinn Handel
         profit = KostenHANDEL(_margin)
         ' Shown under the loss-function label and, in the same row, scaled by DemandStdDeviation.
-        lossFactor = NormalizeNumericValue(ZScore)
+        lossFactor = StandardNormalLoss(ZScore)
         AddGridItem(GetList1(Me), ConcatStringArray(New String() {Localization.SharedState.LossFunctionLabel, ResolveResource(19244), lossFactor.ToString(CStr(ResolveResource(72840))), ResolveResource(118318), DemandStdDeviation.ToString(), ResolveResource(5522), (DemandStdDeviation * lossFactor).ToString(CStr(ResolveResource(72840)))}))
         AddGridItem(GetList1(Me), ConcatThreeStrings(Localization.SharedState.Caption2, ResolveResource(205640), profit.ToString(CStr(ResolveResource(109660)))))
         AddGridItem(GetList1(Me), ConcatStringArray(New String() {ResolveResource(70528), UnitCost.ToString(), ResolveResource(205666), _margin.ToString(CStr(ResolveResource(109660))), ResolveResource(2414), OrderQuantity.ToString(), ResolveResource(205678), UnitCost.ToString(), ResolveResource(118328), OverageCost.ToString(), ResolveResource(205694), DemandStdDeviation.ToString(), ResolveResource(118318), lossFactor.ToString(CStr(ResolveResource(72840)))}))
@@ -172,19 +172,19 @@ Partial Public Class NewsVenderVertragRuecknahme
         'Gewinn Handel mit Vertrag
         contractRetailerProfit = GewinnHANDELmitVertrag(_margin)
         AddGridItem(GetList1(Me), ConcatStrings(ResolveResource(205962), contractRetailerProfit.ToString(CStr(ResolveResource(109660)))))
-        AddGridItem(GetList1(Me), ConcatStringArray(New String() {ResolveResource(70528), orderQuantityText, ResolveResource(205666), retailPriceText, ResolveResource(2414), wholesalePriceText, ResolveResource(205996), contractCostText, ResolveResource(205666), marginText, ResolveResource(2414), orderQuantityText, ResolveResource(205748), contractCostText, ResolveResource(118328), overageCostText, ResolveResource(205694), stdDeviationText, ResolveResource(118318), NormalizeNumericValue(ZScore).ToString(CStr(ResolveResource(72840)))}))
+        AddGridItem(GetList1(Me), ConcatStringArray(New String() {ResolveResource(70528), orderQuantityText, ResolveResource(205666), retailPriceText, ResolveResource(2414), wholesalePriceText, ResolveResource(205996), contractCostText, ResolveResource(205666), marginText, ResolveResource(2414), orderQuantityText, ResolveResource(205748), contractCostText, ResolveResource(118328), overageCostText, ResolveResource(205694), stdDeviationText, ResolveResource(118318), StandardNormalLoss(ZScore).ToString(CStr(ResolveResource(72840)))}))
 
         'Gewinn Hersteller mit Vertrag
         AddGridItem(GetList1(Me), Localization.SharedState.ProducerSection)
         _selectedRange = GetGridCellRange(GetList1(Me), GetRowCount(GetGridRows(GetList1(Me))) - 1, 0, GetRowCount(GetGridRows(GetList1(Me))) - 1, GetColumnCount(GetGridColumns2(GetList1(Me))) - 1)
         SetCellBackColor(_selectedRange.StyleNew, GetLightSalmonColor())
-        AddGridItem(GetList1(Me), ConcatStringArray(New String() {Localization.SharedState.LossFunctionLabel, ResolveResource(206008), NormalizeNumericValue(ZScore).ToString(CStr(ResolveResource(72840))), ResolveResource(118318), stdDeviationText, ResolveResource(5522), (NormalizeNumericValue(ZScore) * DemandStdDeviation).ToString(CStr(ResolveResource(72840)))}))
+        AddGridItem(GetList1(Me), ConcatStringArray(New String() {Localization.SharedState.LossFunctionLabel, ResolveResource(206008), StandardNormalLoss(ZScore).ToString(CStr(ResolveResource(72840))), ResolveResource(118318), stdDeviationText, ResolveResource(5522), (StandardNormalLoss(ZScore) * DemandStdDeviation).ToString(CStr(ResolveResource(72840)))}))
         ' Expected sales are the mean minus the expected shortfall. Example: 100 - 5 = 95.
-        AddGridItem(GetList1(Me), ConcatStringArray(New String() {Localization.SharedState.ExpectedSalesLabel, ResolveResource(206028), orderQuantityText, ResolveResource(2414), (NormalizeNumericValue(ZScore) * DemandStdDeviation).ToString(CStr(ResolveResource(72840))), ResolveResource(5522), (OrderQuantity - NormalizeNumericValue(ZScore) * DemandStdDeviation).ToString(CStr(ResolveResource(109660)))}))
-        NormalizeNumericValue(ZScore)
+        AddGridItem(GetList1(Me), ConcatStringArray(New String() {Localization.SharedState.ExpectedSalesLabel, ResolveResource(206028), orderQuantityText, ResolveResource(2414), (StandardNormalLoss(ZScore) * DemandStdDeviation).ToString(CStr(ResolveResource(72840))), ResolveResource(5522), (OrderQuantity - StandardNormalLoss(ZScore) * DemandStdDeviation).ToString(CStr(ResolveResource(109660)))}))
+        StandardNormalLoss(ZScore)
         ' Leftover is the contract order quantity minus expected sales. Example: 120 - 95 = 25.
-        expectedLeftover = _margin - (OrderQuantity - NormalizeNumericValue(ZScore) * DemandStdDeviation)
-        AddGridItem(GetList1(Me), ConcatStringArray(New String() {Localization.SharedState.ExpectedLeftoverLabel, ResolveResource(206048), marginText, ResolveResource(2414), (OrderQuantity - NormalizeNumericValue(ZScore) * DemandStdDeviation).ToString(CStr(ResolveResource(109660))), ResolveResource(5522), expectedLeftover.ToString(CStr(ResolveResource(109660)))}))
+        expectedLeftover = _margin - (OrderQuantity - StandardNormalLoss(ZScore) * DemandStdDeviation)
+        AddGridItem(GetList1(Me), ConcatStringArray(New String() {Localization.SharedState.ExpectedLeftoverLabel, ResolveResource(206048), marginText, ResolveResource(2414), (OrderQuantity - StandardNormalLoss(ZScore) * DemandStdDeviation).ToString(CStr(ResolveResource(109660))), ResolveResource(5522), expectedLeftover.ToString(CStr(ResolveResource(109660)))}))
         ' Producer profit is the margin on all units, less the net cost per returned unit times
         ' the leftover. Example: 120 * (6 - 3) - 25 * (6.43 + 1 - 2) = 360 - 135.75 = 224.25.
         contractProducerProfit = _margin * (WholesalePrice - ProductionCost) - expectedLeftover * (SalvageValue + BuybackPrice - BuybackShare)

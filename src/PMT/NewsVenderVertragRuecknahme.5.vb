@@ -25,13 +25,13 @@ Partial Public Class NewsVenderVertragRuecknahme
 
     Public Function KostenHANDEL(ByVal Sopt As Double) As Double
         ' This reads ZScore as it was last set by a contract or supply-chain calculation.
-        KostenHANDEL = UnitCost * (Sopt - OrderQuantity) + (UnitCost + OverageCost) * DemandStdDeviation * NormalizeNumericValue(ZScore)
+        KostenHANDEL = UnitCost * (Sopt - OrderQuantity) + (UnitCost + OverageCost) * DemandStdDeviation * StandardNormalLoss(ZScore)
     End Function
 
 
     Public Function GewinnHANDEL(ByVal Sopt As Double) As Double
         Dim x As Double
-        x = NormalizeNumericValue(ZScore)
+        x = StandardNormalLoss(ZScore)
         GewinnHANDEL = OrderQuantity * (RetailPrice - WholesalePrice) - (UnitCost * (Sopt - OrderQuantity) + (UnitCost + OverageCost) * DemandStdDeviation * x)
     End Function
 
@@ -50,7 +50,7 @@ Partial Public Class NewsVenderVertragRuecknahme
         ' This overwrites the shared ZScore field, so KostenHANDEL and GewinnHANDEL called
         ' afterwards use this contract-based value, not the earlier one.
         ZScore = norminv(VertragsPreisOptimum)
-        N = NormalizeNumericValue(ZScore)
+        N = StandardNormalLoss(ZScore)
 
         'erwarteter Nettogewinn Vertriebshandel mit Vertrag
         GewinnHANDELmitVertrag = OrderQuantity * (RetailPrice - WholesalePrice) - (Ao * (Sopt - OrderQuantity) + (Ao + OverageCost) * DemandStdDeviation * N)
@@ -76,7 +76,7 @@ Partial Public Class NewsVenderVertragRuecknahme
         ' This overwrites ZScore again, so the call order of GewinnHANDELmitVertrag and
         ' GewinnSupplyChain decides which value later cost and profit calls see.
         ZScore = norminv(CDbl(QuotientOptimalIdealguete))
-        QoAufgabeSO3 = NormalizeNumericValue(ZScore)
+        QoAufgabeSO3 = StandardNormalLoss(ZScore)
 
 
         Gewinn = OrderQuantity * (RetailPrice - ProductionCost) - (Guete * (Sopt - OrderQuantity) + (Guete + Ao) * DemandStdDeviation * QoAufgabeSO3)
@@ -97,7 +97,7 @@ Partial Public Class NewsVenderVertragRuecknahme
     End Function
 
 
-    Private Sub OnDecrementClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnDecrementClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbEinstandspreis.Enter
         ' Val yields 0 for non-numeric text, so an empty field sets the minimum to 0.
         tbEinstandspreis.Minimum = CDec(Val(tbProduktionskosten.Text))
         tbEinstandspreis.Maximum = CDec(Val(tbPreis.Text) - 1)
@@ -109,7 +109,7 @@ Partial Public Class NewsVenderVertragRuecknahme
         Help.ShowHelp(Me, VORWAHLAlt)
     End Sub
 
-    Private Sub HandleHelpRequest(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub HandleHelpRequest(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         Dim s As String
         ' Until the helper reports ready, the fixed content topic is shown instead of the
         ' helper-built path.
@@ -123,11 +123,11 @@ Partial Public Class NewsVenderVertragRuecknahme
         Help.ShowHelp(Me, s)
     End Sub
 
-    Private Sub HandleRecalculate(sender As Object, e As EventArgs)
+    Private Sub HandleRecalculate(sender As Object, e As EventArgs) Handles BerechnenToolStripMenuItem.Click
         berechnen()
     End Sub
 
-    Private Sub HandleGridLoad(sender As Object, e As EventArgs)
+    Private Sub HandleGridLoad(sender As Object, e As EventArgs) Handles List1.Resize
 
         With CType(List1, C1FlexGrid)
             ' Each column gets half the client width, and CInt rounds half to even, so a width of
@@ -139,7 +139,7 @@ Partial Public Class NewsVenderVertragRuecknahme
         End With
     End Sub
 
-    Private Sub HandleBuybackPriceChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleBuybackPriceChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbTransportkosten.ValueChanged
 
 
         ' The field is set before berechnen so the recalculation uses the new buyback price.
@@ -148,17 +148,17 @@ Partial Public Class NewsVenderVertragRuecknahme
     End Sub
 
 
-    Private Sub HandleTransferOut(sender As Object, e As EventArgs)
+    Private Sub HandleTransferOut(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
 
         Call ApplyHelperValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
-    Private Sub HandleGridFormatReset(sender As Object, e As EventArgs)
+    Private Sub HandleGridFormatReset(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
         Call ApplyHelperUpdate(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
 
     End Sub
 
-    Private Sub HandleGridFill(sender As Object, e As EventArgs)
+    Private Sub HandleGridFill(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim Row As Integer
         Dim Col As Integer
@@ -211,7 +211,7 @@ Partial Public Class NewsVenderVertragRuecknahme
     '' Formatierung Tabelle
 #Region "Set Format"
 
-    Private Sub HandleLayoutSafely(sender As Object, e As EventArgs)
+    Private Sub HandleLayoutSafely(sender As Object, e As EventArgs) Handles MyBase.ClientSizeChanged
 
         ' Layout errors are caught and ignored, so the tab control keeps its previous bounds.
         Try
@@ -221,12 +221,12 @@ Partial Public Class NewsVenderVertragRuecknahme
 
     End Sub
 
-    Private Sub HandleFormShown(sender As Object, e As EventArgs)
+    Private Sub HandleFormShown(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         ' The form closes itself as soon as it is shown.
         Me.Close()
     End Sub
 
-    Private Sub HandleInputChanged(sender As Object, e As EventArgs)
+    Private Sub HandleInputChanged(sender As Object, e As EventArgs) Handles tbEinstandspreis.ValueChanged
         berechnen()
     End Sub
 

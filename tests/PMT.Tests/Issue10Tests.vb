@@ -301,4 +301,36 @@ Public Class Issue10Tests
         End Try
     End Sub
 
+    ' --- NewsVenderVertragRuecknahme: newsvendor with a buy-back contract ---
+
+    <Fact>
+    Public Sub NewsVendorBuybackContractCoordinatesTheChain()
+        Dim f = Open(Of PMT.NewsVenderVertragRuecknahme)(AddressOf Helpers.FlexGridHelpers.GetNewsVendorReturn)
+        Try
+            ' Demand N(100, 20), price 10, wholesale price 6, production cost 2, salvage value 1.
+            f.tbEvonD.Text = "100"
+            f.tbSigD.Text = "20"
+            f.tbPreis.Text = "10"
+            f.tbProduktionskosten.Text = "2"
+            f.tbRestwert.Text = "1"
+            f.tbEinstandspreis.Maximum = 9
+            f.tbEinstandspreis.Minimum = 2
+            f.tbEinstandspreis.Value = 6
+            f.berechnen()
+            ' Retailer alone: critical ratio (10 - 6) / (10 - 1) = 0.4444. With the buy-back
+            ' contract the retailer's ratio becomes the chain's (10 - 2) / (10 - 1) = 0.8889,
+            ' z = 1.2206, so it orders 100 + 1.2206 * 20 = 124.41.
+            Assert.Equal(4.0 / 9.0, Field(Of Double)(f, "CriticalRatio"), 4)
+            Dim order = Field(Of Double)(f, "_margin")
+            Assert.Equal(124.41, order, 1)
+            ' Chain profit at that order: 100 * 8 - (1 * 24.41 + 9 * 20 * G(1.2206)) = 765.91.
+            Assert.Equal(765.91, f.GewinnSupplyChain(order), 0)
+            ' The producer earns (6 - 2) per unit ordered.
+            Assert.Equal(4 * order, f.GewinnProduzent(order), 6)
+            Assert.True(f.List1.Rows.Count > 10)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
