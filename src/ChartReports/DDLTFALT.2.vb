@@ -9,18 +9,18 @@ Partial Public Class DDLTFALT
         Dim rng As CellRange
         Dim rngP As CellRange
 
-        ForwardObjectToHelper(Me)
-        Geometry.UiDefaults.ReportCaption = GetResourceValue(41026)
+        ConfigureFormControls(Me)
+        Geometry.UiDefaults.ReportCaption = LookupResource(41026)
         If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
-        ForwardObjectToOtherHelper(GetFlexChart(Me))
+        FlexchartStil(GetFlexChart(Me))
         ' Lets the form see key presses before the focused control does.
         Me.KeyPreview = True
         ' Pressing Enter triggers Button1.
         Me.AcceptButton = GetButton1(Me)
         CType(GetButton1(Me), Button).Enabled = True
-        _headerCellStyle = CType(GetListGrid(Me), C1FlexGrid).Styles.Add(GetResourceValue(42252))
+        _headerCellStyle = CType(GetListGrid(Me), C1FlexGrid).Styles.Add(LookupResource(42252))
         _headerCellStyle.BackColor = Color.Yellow
         CType(GetVeinControl(Me), Control).Visible = False
         CType(GetLabel2(Me), Label).Visible = False
@@ -75,8 +75,8 @@ Partial Public Class DDLTFALT
             ' Rows.Fixed is 0, so the headings sit in ordinary row 0. They can be scrolled and
             ' edited like data. This relies on the grid already having a row 0, because Rows.Count
             ' is not set here.
-            CType(GetLeftProbabilityGrid(Me), C1FlexGrid).Item(0, 0) = GetResourceValue(41060)
-            CType(GetLeftProbabilityGrid(Me), C1FlexGrid).Item(0, 1) = GetResourceValue(41066)
+            CType(GetLeftProbabilityGrid(Me), C1FlexGrid).Item(0, 0) = LookupResource(41060)
+            CType(GetLeftProbabilityGrid(Me), C1FlexGrid).Item(0, 1) = LookupResource(41066)
             With .Styles
                 .EmptyArea.Border.Style = BorderStyleEnum.None
                 .Fixed.Border.Style = BorderStyleEnum.Flat
@@ -109,8 +109,8 @@ Partial Public Class DDLTFALT
             .Cols(1).TextAlign = TextAlignEnum.CenterCenter
             .Cols(0).TextAlignFixed = TextAlignEnum.CenterCenter
             .Cols(1).TextAlignFixed = TextAlignEnum.CenterCenter
-            CType(GetProbabilityGrid(Me), C1FlexGrid).Item(0, 0) = GetResourceValue(41082)
-            CType(GetProbabilityGrid(Me), C1FlexGrid).Item(0, 1) = GetResourceValue(41088)
+            CType(GetProbabilityGrid(Me), C1FlexGrid).Item(0, 0) = LookupResource(41082)
+            CType(GetProbabilityGrid(Me), C1FlexGrid).Item(0, 1) = LookupResource(41088)
             .Select(1, 0)
             With .Styles
                 .EmptyArea.Border.Style = BorderStyleEnum.None

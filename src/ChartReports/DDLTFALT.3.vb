@@ -29,31 +29,31 @@ Partial Public Class DDLTFALT
         Dim rowCount As Integer
         Dim colCount As Integer
 
-        If Me.ContextMenuStrip1.SourceControl.Name = GetResourceValue(31264) Then
-            rowCount = Me.fgList.Rows.Count
-            colCount = Me.fgList.Cols.Count
-        ElseIf Me.ContextMenuStrip1.SourceControl.Name = GetResourceValue(40176) Then
+        If Me.ContextMenuStrip1.SourceControl.Name = LookupResource(31264) Then
+            rowCount = Me.List1.Rows.Count
+            colCount = Me.List1.Cols.Count
+        ElseIf Me.ContextMenuStrip1.SourceControl.Name = LookupResource(40176) Then
             ' Text that is not numeric makes CDbl throw here, and this method has no handler. A
             ' value such as "12.6" rounds to 13 rows.
-            rowCount = CInt(CDbl(Me.txtMR.Text))
+            rowCount = CInt(CDbl(Me.MrTextBox.Text))
             colCount = Me.fgProb.Cols.Count
-        ElseIf Me.ContextMenuStrip1.SourceControl.Name = GetResourceValue(40292) Then
-            ' The same rule applies as for txtMR: the text must be numeric, and fractional values
+        ElseIf Me.ContextMenuStrip1.SourceControl.Name = LookupResource(40292) Then
+            ' The same rule applies as for MrTextBox: the text must be numeric, and fractional values
             ' round.
-            rowCount = CInt(CDbl(Me.txtML.Text))
+            rowCount = CInt(CDbl(Me.MlTextBox.Text))
             colCount = Me.fgProbL.Cols.Count
         End If
 
         ' When the source name matches none of the three branches, rowCount and colCount stay 0.
         ' The cast throws if the source control is not a C1FlexGrid.
-        CopyArrayRange(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
+        fgKopieren(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
 
     End Sub
     Public Sub FlexchartSpeichern()
         Dim myDialog As New SaveFileDialog
         myDialog.DefaultExt = "png"
         myDialog.Filter = "PNG-Image|*.png|EMF-MetaFile|*.emf|BMP-Bitmap|*.bmp|JPG-Bild|*.jpg;*.jpeg"
-        myDialog.FileName = GetResourceValue(2632)
+        myDialog.FileName = LookupResource(2632)
         myDialog.OverwritePrompt = True
         myDialog.CheckPathExists = True
         myDialog.RestoreDirectory = False
@@ -162,16 +162,16 @@ Partial Public Class DDLTFALT
         Me.Beispiel1ToolStripMenuItem.Text = Localization.SharedState.Example1MenuText
         Me.Beispiel2ToolStripMenuItem.Text = Localization.SharedState.Example2MenuText
         Me.Beispiel3ToolStripMenuItem.Text = Localization.SharedState.Example3MenuText
-        Me.lblDemandCount.Text = Localization.SharedState.DemandCountLabelText
-        Me.lblCountWBZ.Text = Localization.SharedState.CountWBZLabelText
+        Me.lblAnzahlNachfrage.Text = Localization.SharedState.DemandCountLabelText
+        Me.WbzCountLabel.Text = Localization.SharedState.CountWBZLabelText
         Me.GroupBox1.Text = Localization.SharedState.FirstGroupBoxText
         Me.GroupBox2.Text = Localization.SharedState.SecondGroupBoxText
-        Me.Button1.Text = GetResourceValue(5418) & Localization.SharedState.Button1Text
+        Me.Button1.Text = LookupResource(5418) & Localization.SharedState.Button1Text
         Me.TabControl1.TabPages(0).Text = Localization.SharedState.FirstTabText
         Me.TabControl1.TabPages(1).Text = Localization.SharedState.SecondTabText
         Me.lblSumPD.Text = Localization.SharedState.SumPDLabelText
-        Me.Label1.Text = Localization.SharedState.Label1Text
-        Me.DeficitCalculationToolStripMenuItem.Text = Localization.SharedState.DeficitCalculationMenuText
+        Me.Label2.Text = Localization.SharedState.Label1Text
+        Me.DefizitberechnenToolStripMenuItem.Text = Localization.SharedState.DeficitCalculationMenuText
 
     End Sub
 
@@ -215,7 +215,7 @@ Partial Public Class DDLTFALT
 
     Private Sub UpdateDirtyFlag(sender As System.Object, e As System.EventArgs)
 
-        If Me.DeficitCalculationToolStripMenuItem.Checked Then
+        If Me.DefizitberechnenToolStripMenuItem.Checked Then
             ' _isModified always mirrors the Checked state of the deficit menu item.
             _isModified = True
         Else

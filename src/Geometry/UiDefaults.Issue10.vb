@@ -39,6 +39,7 @@ Partial Module UiDefaults
     Public CurrentFormCode As String = ""
     Public ime_tabl As String = ""
     Public ActiveFormKey As String = ""
+    Public ReportCaption As String = ""
     Public ActiveModule As String = ""
     ''' <summary>
     ''' Separators of a report line that a grid's AddItem splits into cells (sspol).

@@ -385,5 +385,312 @@ Partial Module FlexGridHelpers
         DirectCast(target, C1FlexGridBase).Clear()
     End Sub
 
+    Friend Function ConvertToDouble(value As Object) As Double
+        ' CDbl parses strings with the current culture and throws on text that isn't numeric.
+        ' Nothing gives 0.
+        Return CDbl(value)
+    End Function
+
+    Friend Function GetAnimationLoad(target As Object) As Object
+        Return DirectCast(target, C1.Win.Chart.FlexChart).AnimationLoad
+    End Function
+
+    Friend Function GetAnimationUpdate(target As Object) As Object
+        Return DirectCast(target, C1.Win.Chart.FlexChart).AnimationUpdate
+    End Function
+
+    Friend Function GetGridCell(ByVal target As Object, ByVal row As Integer, ByVal col As Integer) As Object
+        Return DirectCast(target, C1FlexGridBase).Item(row, col)
+    End Function
+
+    Friend Function GetRedColor() As Color
+        Return Color.Red
+    End Function
+
+    Friend Function GetTableLayoutColumnStyles(target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).ColumnStyles
+    End Function
+
+    Friend Function GetTableLayoutRowStyles(target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowStyles
+    End Function
+
+    Friend Sub SetAnimationDirection(target As Object, value As C1.Chart.AnimationDirection)
+        DirectCast(target, C1.Chart.AnimationLoadOptions).Direction = value
+    End Sub
+
+    Friend Sub SetAnimationDuration(instance As Object, value As Integer)
+        ' Duration, easing and type accept any C1.Chart.AnimationOptions, so one helper serves
+        ' whichever options object the caller passes.
+        DirectCast(instance, C1.Chart.AnimationOptions).Duration = value
+    End Sub
+
+    Friend Sub SetAnimationEasing(instance As Object, value As C1.Chart.Easing)
+        DirectCast(instance, C1.Chart.AnimationOptions).Easing = value
+    End Sub
+
+    Friend Sub SetAnimationType(instance As Object, value As C1.Chart.AnimationType)
+        DirectCast(instance, C1.Chart.AnimationOptions).Type = value
+    End Sub
+
+    Friend Sub SetAxisChart(instance As Object, value As Object)
+        ' The value must implement C1.Chart.IChart. Nothing is accepted by the cast.
+        DirectCast(instance, C1.Win.Chart.Axis).Chart = DirectCast(value, C1.Chart.IChart)
+    End Sub
+
+    Friend Sub SetAxisDataSource(instance As Object, value As Object)
+        ' DataSource is assigned without a cast, so any object, including Nothing, reaches the
+        ' axis unchanged.
+        DirectCast(instance, C1.Win.Chart.Axis).DataSource = value
+    End Sub
+
+    Friend Sub SetAxisGroupProvider(instance As Object, value As Object)
+        ' The value must implement IAxisGroupProvider. Nothing passes through unchanged.
+        DirectCast(instance, C1.Win.Chart.Axis).GroupProvider = DirectCast(value, C1.Chart.IAxisGroupProvider)
+    End Sub
+
+    Friend Sub SetAxisGroupSeparator(instance As Object, value As C1.Chart.AxisGroupSeparator)
+        DirectCast(instance, C1.Win.Chart.Axis).GroupSeparator = value
+    End Sub
+
+    Friend Sub SetAxisGroupTitleAlignment(instance As Object, value As C1.Chart.AxisLabelAlignment)
+        DirectCast(instance, C1.Win.Chart.Axis).GroupTitleAlignment = value
+    End Sub
+
+    Friend Sub SetAxisGroupVisibilityLevel(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.Axis).GroupVisibilityLevel = value
+    End Sub
+
+    Friend Sub SetAxisLabelMax(instance As Object, value As Boolean)
+        ' LabelMax and LabelMin are set separately, so either end of the axis can be labelled on
+        ' its own.
+        DirectCast(instance, C1.Win.Chart.Axis).LabelMax = value
+    End Sub
+
+    Friend Sub SetAxisLabelMin(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.Axis).LabelMin = value
+    End Sub
+
+    Friend Sub SetAxisPlotAreaName(instance As Object, value As Object)
+        DirectCast(instance, C1.Win.Chart.Axis).PlotAreaName = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetAxisPosition(instance As Object, value As C1.Chart.Position)
+        DirectCast(instance, C1.Win.Chart.Axis).Position = value
+    End Sub
+
+    Friend Sub SetAxisTimeUnit(instance As Object, value As C1.Chart.TimeUnits)
+        DirectCast(instance, C1.Win.Chart.Axis).TimeUnit = value
+    End Sub
+
+    Friend Sub SetChartAnimationSettings(instance As Object, value As C1.Chart.AnimationSettings)
+        ' This replaces the chart's animation settings with the given enum value.
+        DirectCast(instance, C1.Win.Chart.FlexChart).AnimationSettings = value
+    End Sub
+
+    Friend Sub SetChartOptionsClusterSize(instance As Object, value As Object)
+        ' The value must be an ElementSize. Set its SizeType and Value first with the two helpers
+        ' above.
+        DirectCast(instance, C1.Win.Chart.ChartOptions).ClusterSize = DirectCast(value, C1.Chart.ElementSize)
+    End Sub
+
+    Friend Sub SetContainerAutoScaleDimensions(ByVal target As Object, ByVal value As System.Drawing.SizeF)
+        DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleDimensions = value
+    End Sub
+
+    Friend Sub SetContainerAutoScaleMode(ByVal target As Object, ByVal value As System.Windows.Forms.AutoScaleMode)
+        DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleMode = value
+    End Sub
+
+    Friend Sub SetDataLabelAngle(instance As Object, value As Integer)
+        ' Angle, ContentOptions, the Max* limits, Overlapping and Position need a DataLabel.
+        ' Border, ConnectingLine, Content and Offset accept any DataLabelBase.
+        DirectCast(instance, C1.Win.Chart.DataLabel).Angle = value
+    End Sub
+
+    Friend Sub SetDataLabelBorder(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.DataLabelBase).Border = value
+    End Sub
+
+    Friend Sub SetDataLabelContentOptions(instance As Object, value As C1.Chart.ContentOptions)
+        DirectCast(instance, C1.Win.Chart.DataLabel).ContentOptions = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxAutoLabels(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.DataLabel).MaxAutoLabels = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxLines(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.DataLabel).MaxLines = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxWidth(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.DataLabel).MaxWidth = value
+    End Sub
+
+    Friend Sub SetDataLabelOverlapping(instance As Object, value As C1.Chart.LabelOverlapping)
+        DirectCast(instance, C1.Win.Chart.DataLabel).Overlapping = value
+    End Sub
+
+    Friend Sub SetDataLabelOverlappingOptions(instance As Object, value As C1.Chart.LabelOverlappingOptions)
+        DirectCast(instance, C1.Win.Chart.DataLabel).OverlappingOptions = value
+    End Sub
+
+    Friend Sub SetDropDownMenuShowImageMargin(target As Object, value As Boolean)
+        ' Only a ToolStripDropDownMenu has this property; a plain ToolStripDropDown fails the
+        ' cast.
+        DirectCast(target, System.Windows.Forms.ToolStripDropDownMenu).ShowImageMargin = value
+    End Sub
+
+    Friend Sub SetElementSizeType(instance As Object, value As C1.Chart.ElementSizeType)
+        ' ElementSize.Value is read against its SizeType, so both must be set for the size to mean
+        ' what is intended.
+        DirectCast(instance, C1.Chart.ElementSize).SizeType = value
+    End Sub
+
+    Friend Sub SetElementSizeValue(instance As Object, value As Double)
+        DirectCast(instance, C1.Chart.ElementSize).Value = value
+    End Sub
+
+    Friend Sub SetLegendItemMaxWidth(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.Legend).ItemMaxWidth = value
+    End Sub
+
+    Friend Sub SetLegendOrientation(instance As Object, value As C1.Chart.Orientation)
+        DirectCast(instance, C1.Win.Chart.Legend).Orientation = value
+    End Sub
+
+    Friend Sub SetLegendReversed(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.Legend).Reversed = value
+    End Sub
+
+    Friend Sub SetLegendScrollBars(instance As Object, value As C1.Chart.LegendScrollBars)
+        DirectCast(instance, C1.Win.Chart.Legend).ScrollBars = value
+    End Sub
+
+    Friend Sub SetLegendTextWrapping(instance As Object, value As C1.Chart.TextWrapping)
+        DirectCast(instance, C1.Win.Chart.Legend).TextWrapping = value
+    End Sub
+
+    Friend Sub SetLegendTitle(instance As Object, value As Object)
+        DirectCast(instance, C1.Win.Chart.Legend).Title = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetSeriesBaseName(instance As Object, value As Object)
+        DirectCast(instance, C1.Chart.SeriesBase).Name = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetSeriesBaseStackingGroup(ByVal target As Object, ByVal value As Integer)
+        DirectCast(target, C1.Chart.SeriesBase).StackingGroup = value
+    End Sub
+
+    Friend Sub SetSeriesDataLabel(instance As Object, value As Object)
+        DirectCast(instance, C1.Win.Chart.Series).DataLabel = DirectCast(value, C1.Win.Chart.DataLabel)
+    End Sub
+
+    Friend Sub SetSeriesTooltip(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, C1.Win.Chart.Series).Tooltip = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetTableLayoutColumnCount(target As Object, value As Integer)
+        DirectCast(target, System.Windows.Forms.TableLayoutPanel).ColumnCount = value
+    End Sub
+
+    Friend Sub SetTableLayoutRowCount(target As Object, value As Integer)
+        DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowCount = value
+    End Sub
+
+    Friend Sub SetToolStripItemVisible(ByVal target As Object, ByVal value As Boolean)
+    	DirectCast(target, ToolStripItem).Visible = value
+    End Sub
+
+    Friend Sub SuspendPanelLayout(target As Object)
+        DirectCast(target, Control).SuspendLayout()
+    End Sub
+
+    Friend Function ToDouble(value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function GetArrayLength(ByVal values As Object) As Integer
+        Return DirectCast(values, Array).Length
+    End Function
+
+    Friend Function CopyArrayValues(ByVal source As Object, ByVal target As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Utils.CopyArray(DirectCast(source, Array), DirectCast(target, Array))
+    End Function
+
+    Friend Function ParseInt(ByVal text As Object) As Integer
+        Return CInt(text)
+    End Function
+
+    Friend Function ToInteger(ByVal value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Function ObjectToString(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Sub BeginInitializing(ByVal target As Object)
+        DirectCast(target, System.ComponentModel.ISupportInitialize).BeginInit()
+    End Sub
+
+    Friend Sub PerformPageLayout(ByVal target As Object)
+        DirectCast(target, System.Windows.Forms.Control).PerformLayout()
+    End Sub
+
+    Friend Sub ResumePageLayout(ByVal target As Object, ByVal performLayout As Boolean)
+        DirectCast(target, System.Windows.Forms.Control).ResumeLayout(performLayout)
+    End Sub
+
+    Friend Function GetTableLayoutPanelControls(ByVal panel As Object) As Object
+        Return DirectCast(panel, System.Windows.Forms.TableLayoutPanel).Controls
+    End Function
+
+    Friend Sub AddControlToLayout(ByVal controls As Object, ByVal control As Object, ByVal column As Integer, ByVal row As Integer)
+        DirectCast(controls, System.Windows.Forms.TableLayoutControlCollection).Add(DirectCast(control, System.Windows.Forms.Control), column, row)
+    End Sub
+
+    Friend Sub SetTabPageVisualStyleBackColor(ByVal page As Object, ByVal value As Boolean)
+        DirectCast(page, System.Windows.Forms.TabPage).UseVisualStyleBackColor = value
+    End Sub
+
+    Friend Sub SetToolStripMenuItemCheckOnClick(ByVal item As Object, ByVal value As Boolean)
+        DirectCast(item, System.Windows.Forms.ToolStripMenuItem).CheckOnClick = value
+    End Sub
+
+    Friend Function GetFlexChartBaseLegend(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).Legend
+    End Function
+
+    Friend Function GetFlexChartBaseSelectionStyle(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).SelectionStyle
+    End Function
+
+    Friend Function GetFlexChartBaseToolTip(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).ToolTip
+    End Function
+
+    Friend Function GetFlexChartDataLabel(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).DataLabel
+    End Function
+
+    Friend Function GetFlexChartOptions(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).Options
+    End Function
+
+    Friend Sub SetChartToolTipContent(ByVal tooltip As Object, ByVal content As Object)
+        tooltip.Content = content
+    End Sub
+
+    Friend Sub SetFlexChartPlotMargin(ByVal chart As Object, ByVal value As System.Windows.Forms.Padding)
+        DirectCast(chart, C1.Win.Chart.FlexChart).PlotMargin = value
+    End Sub
+
+    Friend Sub SetFlexChartSelectedSeries(ByVal chart As Object, ByVal value As Object)
+        DirectCast(chart, C1.Win.Chart.FlexChart).SelectedSeries = DirectCast(value, C1.Win.Chart.Series)
+    End Sub
+
 End Module
 End Namespace

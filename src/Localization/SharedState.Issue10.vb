@@ -210,5 +210,17 @@ Partial Module SharedState
     Public TradePriceText As String = "[TradePriceText]"
     Public TransportCostText As String = "[TransportCostText]"
     Public ZScoreLabel As String = "[ZScoreLabel]"
+    Public CountWBZLabelText As String = "[CountWBZLabelText]"
+    Public DeficitCalculationMenuText As String = "[DeficitCalculationMenuText]"
+    Public DemandCountLabelText As String = "[DemandCountLabelText]"
+    Public Example1MenuText As String = "[Example1MenuText]"
+    Public Example2MenuText As String = "[Example2MenuText]"
+    Public Example3MenuText As String = "[Example3MenuText]"
+    Public FirstGroupBoxText As String = "[FirstGroupBoxText]"
+    Public FirstTabText As String = "[FirstTabText]"
+    Public Label1Text As String = "[Label1Text]"
+    Public SecondGroupBoxText As String = "[SecondGroupBoxText]"
+    Public SecondTabText As String = "[SecondTabText]"
+    Public SumPDLabelText As String = "[SumPDLabelText]"
 End Module
 End Namespace

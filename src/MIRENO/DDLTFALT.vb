@@ -10,7 +10,7 @@ Namespace PMT
                 helpPath = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26310)
                 Help.ShowHelp(Me, helpPath)
             Else
-                Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceValue(42238))
+                Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, LookupResource(42238))
             End If
         End Sub
 #End Region

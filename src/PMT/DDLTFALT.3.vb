@@ -9,12 +9,12 @@ Partial Public Class DDLTFALT
 
     Public Sub NumeinFG(sender As Object, e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
         ' The marker is cleared on every keystroke, so it only reflects the latest rejected key.
-        ErrorProvider1.SetError(fg.Editor, "")
+        ErrorProvider1.SetError(fgProb.Editor, "")
         ' A separator key passes only while the editor text does not yet contain
         ' Geometry.UiDefaults.DefaultValue, so at most one can be typed; digits and control keys
         ' such as backspace always pass.
-        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And fg.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
-            ErrorProvider1.SetError(fg.Editor, Localization.SharedState.OkOnly2)
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And fgProb.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
+            ErrorProvider1.SetError(fgProb.Editor, Localization.SharedState.OkOnly2)
             ' Handled drops the key before it reaches the editor.
             e.Handled = True
         End If
@@ -22,38 +22,38 @@ Partial Public Class DDLTFALT
 
 
     Public Sub NumeinFGL(sender As Object, e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
-        ErrorProvider1.SetError(RfGL.Editor, "")
+        ErrorProvider1.SetError(fgProbL.Editor, "")
         ' Column 0 takes digits only. Exiting keeps the check below from replacing
         ' DigitsOnlyMessage with OkOnly2.
         If e.Col = 0 Then
             If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar)) Then
-                ErrorProvider1.SetError(RfGL.Editor, Localization.SharedState.DigitsOnlyMessage)
+                ErrorProvider1.SetError(fgProbL.Editor, Localization.SharedState.DigitsOnlyMessage)
                 e.Handled = True
                 Exit Sub
             End If
         End If
         ' The separator lookup is late-bound through CallByName with member names from
-        ' GetResourceValue, so it fails at run time if sender lacks those members.
-        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, GetResourceValue(2510), CallType.Get), GetResourceValue(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1)) Then
-            ErrorProvider1.SetError(RfGL.Editor, Localization.SharedState.OkOnly2)
+        ' LookupResource, so it fails at run time if sender lacks those members.
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, LookupResource(2510), CallType.Get), LookupResource(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1)) Then
+            ErrorProvider1.SetError(fgProbL.Editor, Localization.SharedState.OkOnly2)
             e.Handled = True
         End If
     End Sub
 
     Public Sub Numein(sender As Object, e As KeyPressEventArgs)
         ErrorProvider1.SetError(CType(sender, Control), "")
-        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, GetResourceValue(2510), CallType.Get), GetResourceValue(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1)) Then
+        If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, LookupResource(2510), CallType.Get), LookupResource(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1)) Then
             ErrorProvider1.SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
             e.Handled = True
         End If
     End Sub
 
     ''' <summary>
-    ''' Widths follow ClientSize only at the moment this runs. RfG needs at least four columns and
-    ''' fg and RfGL at least two.
+    ''' Widths follow ClientSize only at the moment this runs. fgProb needs at least four columns and
+    ''' fgProb and fgProbL at least two.
     ''' </summary>
     Private Sub AdjustGridColumnAlignment(a As Object, b As EventArgs)
-        With RfG
+        With fgProb
             ' CInt rounds half to even, for example 403 / 4 = 100.75 gives 101 per column, so the
             ' columns can total a few pixels more or less than the width.
             .Cols(0).Width = CInt(.ClientSize.Width / .Cols.Count)
@@ -69,7 +69,7 @@ Partial Public Class DDLTFALT
             .Cols(2).TextAlignFixed = TextAlignEnum.CenterCenter
             .Cols(3).TextAlignFixed = TextAlignEnum.CenterCenter
         End With
-        With fg
+        With fgProb
             .Cols(0).Width = CInt(.ClientSize.Width / 2)
             .Cols(1).Width = CInt(.ClientSize.Width / 2)
             .Cols(0).TextAlign = TextAlignEnum.CenterCenter
@@ -77,7 +77,7 @@ Partial Public Class DDLTFALT
             .Cols(0).TextAlignFixed = TextAlignEnum.CenterCenter
             .Cols(1).TextAlignFixed = TextAlignEnum.CenterCenter
         End With
-        With RfGL
+        With fgProbL
             .Cols(0).Width = CInt(.ClientSize.Width / 2)
             .Cols(1).Width = CInt(.ClientSize.Width / 2)
             .Cols(0).TextAlign = TextAlignEnum.CenterCenter

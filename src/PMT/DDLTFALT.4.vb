@@ -25,10 +25,10 @@ Namespace PMT
             keys = New Integer(10) {}
             order = New Integer(10) {}
             buttonText = GetButton1(Me).Text
-            If buttonText = GetResourceValue(5418) & ResourceKeys.CellText.CalculateCaption Then
+            If buttonText = LookupResource(5418) & ResourceKeys.CellText.CalculateCaption Then
                 GetListGrid(Me).Rows.Count = 0
                 Calculate()
-            ElseIf buttonText = GetResourceValue(5418) & ResourceKeys.CellText.SolveCaption Then
+            ElseIf buttonText = LookupResource(5418) & ResourceKeys.CellText.SolveCaption Then
                 For i = 1 To _inputCount
                     ' Each input restarts from the same base, rebuilt from Connectivity and
                     ' Weights. Index 0 is never used.
@@ -56,10 +56,10 @@ Namespace PMT
                         ' Over 1001 entries aborts the whole solve: the form is reset and the
                         ' button shows New, so nothing is charted, listed or stored.
                         If MaxIndex > 1001 Then
-                            MsgBox(GetResourceValue(42294), MsgBoxStyle.Critical, Text)
+                            MsgBox(LookupResource(42294), MsgBoxStyle.Critical, Text)
                             HandleValidateInput(Nothing, Nothing)
                             InitializeData(Nothing, Nothing)
-                            GetButton1(Me).Text = GetResourceValue(5418) & ResourceKeys.CellText.NewCaption
+                            GetButton1(Me).Text = LookupResource(5418) & ResourceKeys.CellText.NewCaption
                             Exit Sub
                         End If
                         order = New Integer(MaxIndex) {}
@@ -70,7 +70,7 @@ Namespace PMT
                         For j = 1 To MaxIndex
                             keys(j) = NodeMap(j)
                         Next
-                        ForwardThreeArgsToHelper(MaxIndex, keys, order)
+                        piksortup(MaxIndex, keys, order)
                         For j = 1 To MaxIndex
                             _countMatrix(j, i) = NodeMap(j)
                             _valueMatrix(j, i) = _nodeValues(j)
@@ -96,7 +96,7 @@ Namespace PMT
                             _bucketCounts(j) = _countMatrix(k, i)
                             ' Each value is scaled by its input's factor, e.g. 0.5 with a factor
                             ' of 4 gives 2.
-                            _partialSums(j) = _valueMatrix(k, i) * _inputFactors(i)
+                            _partialSums(j) = _valueMatrix(k, i) * _levelValues(i)
                         End If
                     Next
                 Next
@@ -112,7 +112,7 @@ Namespace PMT
                 Next
                 ' The grouping below merges equal counts only if order lists the indices by
                 ' ascending count.
-                ForwardThreeArgsToHelper(ElementCount, keys, order)
+                piksortup(ElementCount, keys, order)
 
                 k = 1
                 For i = 1 To ElementCount
@@ -157,15 +157,15 @@ Namespace PMT
                     .ContextMenuStrip = GetSecondContextMenu(Me)
                     .Margin = New Padding(50)
                     With .AxisX
-                        .Title = ResourceKeys.CellText.QuantityLabel & GetResourceValue(41156)
-                        .Format = GetResourceValue(2254)
+                        .Title = ResourceKeys.CellText.QuantityLabel & LookupResource(41156)
+                        .Format = LookupResource(2254)
                         .AxisLine = True
                         .MajorGrid = False
                         .MajorTickMarks = TickMark.Outside
                     End With
                     With .AxisY
-                        .Title = GetResourceValue(42400)
-                        .Format = GetResourceValue(6572)
+                        .Title = LookupResource(42400)
+                        .Format = LookupResource(6572)
                         .AxisLine = True
                         .LabelAlignment = AxisLabelAlignment.Center
                         .MajorGrid = False
@@ -189,17 +189,17 @@ Namespace PMT
                     Accumulated(j) = Accumulated(j + 1) + (NodeMap(j + 1) - NodeMap(j)) * Totals(j)
                 Next
 
-                GetListGrid(Me).AddItem(GetResourceValue(42416))
+                GetListGrid(Me).AddItem(LookupResource(42416))
                 ' Only the heading row just added is tinted, because it is the last row at this
                 ' point.
                 SummaryRange = GetListGrid(Me).GetCellRange(GetListGrid(Me).Rows.Count - 1, 0, GetListGrid(Me).Rows.Count - 1, GetListGrid(Me).Cols.Count - 1)
                 SummaryRange.StyleNew.BackColor = Color.PaleGreen
                 GetListGrid(Me).Visible = True
                 For i = 1 To ElementCount
-                    rowText = Format(NodeMap(i), GetResourceValue(2254)) & GetResourceValue(5522) & Format(_nodeValues(i), GetResourceValue(42464)) & GetResourceValue(5522) & Format(Totals(i), GetResourceValue(31814)) & GetResourceValue(5522) & Format(Accumulated(i), GetResourceValue(31814))
+                    rowText = Format(NodeMap(i), LookupResource(2254)) & LookupResource(5522) & Format(_nodeValues(i), LookupResource(42464)) & LookupResource(5522) & Format(Totals(i), LookupResource(31814)) & LookupResource(5522) & Format(Accumulated(i), LookupResource(31814))
                     GetListGrid(Me).AddItem(rowText)
                 Next
-                GetButton1(Me).Text = GetResourceValue(5418) & ResourceKeys.CellText.NewCaption
+                GetButton1(Me).Text = LookupResource(5418) & ResourceKeys.CellText.NewCaption
 
                 ' Results are written only in mode 0 and for at most ten groups. Otherwise the
                 ' stored results are left unchanged.
@@ -216,13 +216,13 @@ Namespace PMT
                     AppResources.FontDefaults.InputNodes(i) = Connectivity(i)
                     AppResources.FontDefaults.InputWeights(i) = CSng(Weights(i))
                 Next
-            ElseIf buttonText = GetResourceValue(5418) & ResourceKeys.CellText.NewCaption Then
+            ElseIf buttonText = LookupResource(5418) & ResourceKeys.CellText.NewCaption Then
                 GetMLControl(Me).Enabled = True
                 GetMRControl(Me).Enabled = True
                 HandleValidateInput(Nothing, Nothing)
                 InitializeData(Nothing, Nothing)
                 GetListGrid(Me).Rows.Count = 0
-                GetButton1(Me).Text = GetResourceValue(5418) & ResourceKeys.CellText.CalculateCaption
+                GetButton1(Me).Text = LookupResource(5418) & ResourceKeys.CellText.CalculateCaption
             End If
         End Sub
     End Class

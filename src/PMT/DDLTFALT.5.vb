@@ -2,25 +2,6 @@ Namespace PMT
     Partial Public Class DDLTFALT
         Inherits System.Windows.Forms.Form
 
-        Private _isModified As Boolean
-        Private CurrentStep As Integer
-        Private _inputCount As Integer
-        Private _demandCounts() As Integer
-        Private _leftProbabilities() As Double
-        Private Connectivity() As Integer
-        Private Weights() As Double
-        Private _lastRowIndex As Integer
-        Private NodeMap() As Integer
-        Private _intermediateValues() As Double
-        Private _countMatrix(,) As Integer
-        Private _valueMatrix(,) As Double
-        Private _bucketCounts() As Integer
-        Private _partialSums() As Double
-        Private Offsets() As Integer
-        Private Factors() As Double
-        Private LimitIndex As Integer
-        Private _exportPath As String
-        Private SummaryRange As C1.Win.C1FlexGrid.CellRange
 
         ''' <summary>
         ''' Exits without a message if either count box is not numeric. Table rows start at index 1
@@ -32,20 +13,20 @@ Namespace PMT
             Dim leftSum, rightSum, leftDescending, rightDescending, mean, secondMoment, thirdMoment, weightedSum As Double
             Dim cumulative() As Double
 
-            If Not IsNumericValue(GetTextBoxText(GetMLControl(Me))) Then
+            If Not IsNumeric(GetTextBoxText(GetMLControl(Me))) Then
                 Exit Sub
             End If
-            If Not IsNumericValue(GetTextBoxText(GetMRControl(Me))) Then
+            If Not IsNumeric(GetTextBoxText(GetMRControl(Me))) Then
                 Exit Sub
             End If
 
             ' Clearing first keeps entries from an earlier, longer table out of this run.
             ClearArray(_demandCounts, 0, _demandCounts.Length)
-            ClearArray(_leftProbabilities, 0, _leftProbabilities.Length)
+            ClearArray(_levelValues, 0, _levelValues.Length)
             ClearArray(Connectivity, 0, Connectivity.Length)
             ClearArray(Weights, 0, Weights.Length)
             ClearArray(NodeMap, 0, NodeMap.Length)
-            ClearArray(_intermediateValues, 0, _intermediateValues.Length)
+            ClearArray(_nodeValues, 0, _nodeValues.Length)
             ClearArray(_countMatrix, 0, GetArrayLength(_countMatrix))
             ClearArray(_valueMatrix, 0, GetArrayLength(_valueMatrix))
             ClearArray(_bucketCounts, 0, _bucketCounts.Length)
@@ -56,8 +37,8 @@ Namespace PMT
             leftSum = 0
             For rowIndex = 1 To _inputCount
                 _demandCounts(rowIndex) = ToInteger(GetGridCell(GetLeftProbabilityGrid(Me), rowIndex, 0))
-                _leftProbabilities(rowIndex) = ConvertToDouble(ObjectToString(GetGridCell(GetLeftProbabilityGrid(Me), rowIndex, 1)))
-                leftSum += _leftProbabilities(rowIndex)
+                _levelValues(rowIndex) = ConvertToDouble(ObjectToString(GetGridCell(GetLeftProbabilityGrid(Me), rowIndex, 1)))
+                leftSum += _levelValues(rowIndex)
             Next
 
             ' read the right table
@@ -86,45 +67,45 @@ Namespace PMT
             Next
 
             ' check the sums
-            _exportPath = CStr(GetLeftSubstring(FormatValue(leftSum + 0.00005, ""), 5))
+            _exportPath = CStr(Strings.Left(FormatValue(leftSum + 0.00005, ""), 5))
             leftSum = ConvertToDouble(_exportPath)
             ' Only the first failing check is reported. Sums are tested before order, and each
             ' failure exits before any results are written.
             If leftSum <> 1 Then
-                ShowMessageBox(ConcatThree(ResourceKeys.CellText.IkVBIYV3d7i, GetResourceValue(2248), FormatValue(leftSum, GetResourceValue(6982))), MsgBoxStyle.Critical, GetFormText(Me))
+                ShowMessageBox(ConcatThree(ResourceKeys.CellText.IkVBIYV3d7i, LookupResource(2248), FormatValue(leftSum, LookupResource(6982))), MsgBoxStyle.Critical, GetFormText(Me))
                 SetControlEnabled(GetMLControl(Me), False)
-                SetButtonText(GetButton1(Me), ConcatStrings(GetResourceValue(5418), ResourceKeys.CellText.Od4BIn2wbrL))
+                SetButtonText(GetButton1(Me), ConcatStrings(LookupResource(5418), ResourceKeys.CellText.Od4BIn2wbrL))
                 Exit Sub
             End If
             ' Each passing check resets the button caption, undoing a failure caption left by an
             ' earlier run.
-            SetButtonText(GetButton1(Me), ConcatStrings(GetResourceValue(5418), ResourceKeys.CellText.CIFBuyNGQZZ))
+            SetButtonText(GetButton1(Me), ConcatStrings(LookupResource(5418), ResourceKeys.CellText.CIFBuyNGQZZ))
 
-            _exportPath = CStr(GetLeftSubstring(FormatValue(rightSum + 0.00005, ""), 5))
+            _exportPath = CStr(Strings.Left(FormatValue(rightSum + 0.00005, ""), 5))
             rightSum = ConvertToDouble(_exportPath)
             If rightSum <> 1 Then
-                ShowMessageBox(ConcatThree(ResourceKeys.CellText.PwjBImAcbpU, GetResourceValue(2248), FormatValue(rightSum, GetResourceValue(6982))), MsgBoxStyle.Critical, GetFormText(Me))
-                SetButtonText(GetButton1(Me), ConcatStrings(GetResourceValue(5418), ResourceKeys.CellText.Od4BIn2wbrL))
+                ShowMessageBox(ConcatThree(ResourceKeys.CellText.PwjBImAcbpU, LookupResource(2248), FormatValue(rightSum, LookupResource(6982))), MsgBoxStyle.Critical, GetFormText(Me))
+                SetButtonText(GetButton1(Me), ConcatStrings(LookupResource(5418), ResourceKeys.CellText.Od4BIn2wbrL))
                 SetControlEnabled(GetMRControl(Me), False)
                 Exit Sub
             End If
-            SetButtonText(GetButton1(Me), ConcatStrings(GetResourceValue(5418), ResourceKeys.CellText.CIFBuyNGQZZ))
+            SetButtonText(GetButton1(Me), ConcatStrings(LookupResource(5418), ResourceKeys.CellText.CIFBuyNGQZZ))
 
             If leftDescending = 1 Then
                 ShowMessageBox(ResourceKeys.CellText.u8yBIk2KGbY, MsgBoxStyle.Critical, GetFormText(Me))
                 SetControlEnabled(GetMLControl(Me), False)
-                SetButtonText(GetButton1(Me), ConcatStrings(GetResourceValue(5418), ResourceKeys.CellText.Od4BIn2wbrL))
+                SetButtonText(GetButton1(Me), ConcatStrings(LookupResource(5418), ResourceKeys.CellText.Od4BIn2wbrL))
                 Exit Sub
             End If
-            SetButtonText(GetButton1(Me), ConcatStrings(GetResourceValue(5418), ResourceKeys.CellText.CIFBuyNGQZZ))
+            SetButtonText(GetButton1(Me), ConcatStrings(LookupResource(5418), ResourceKeys.CellText.CIFBuyNGQZZ))
 
             If rightDescending = 1 Then
                 ShowMessageBox(ResourceKeys.CellText.KOIBIQi7MBc, MsgBoxStyle.Critical, GetFormText(Me))
                 SetControlEnabled(GetMLControl(Me), False)
-                SetButtonText(GetButton1(Me), ConcatStrings(GetResourceValue(5418), ResourceKeys.CellText.Od4BIn2wbrL))
+                SetButtonText(GetButton1(Me), ConcatStrings(LookupResource(5418), ResourceKeys.CellText.Od4BIn2wbrL))
                 Exit Sub
             End If
-            SetButtonText(GetButton1(Me), ConcatStrings(GetResourceValue(5418), ResourceKeys.CellText.CIFBuyNGQZZ))
+            SetButtonText(GetButton1(Me), ConcatStrings(LookupResource(5418), ResourceKeys.CellText.CIFBuyNGQZZ))
 
             ' Validation runs even when nothing has changed, but then the results grid is just
             ' emptied.
@@ -179,7 +160,7 @@ Namespace PMT
             Next
 
             ' results
-            AddGridItem(GetListGrid(Me), ConcatFour(ResourceKeys.CellText.MktBuSZccij, GetResourceValue(42482), ResourceKeys.CellText.MktBuSZccij, GetResourceValue(42492)))
+            AddGridItem(GetListGrid(Me), ConcatFour(ResourceKeys.CellText.MktBuSZccij, LookupResource(42482), ResourceKeys.CellText.MktBuSZccij, LookupResource(42492)))
             ' Highlights the header row just added, which is the grid's last row.
             SummaryRange = GetGridCellRange(GetListGrid(Me), GetRowCount(GetGridRows(GetListGrid(Me))) - 1, 0, GetRowCount(GetGridRows(GetListGrid(Me))) - 1, GetColumnCount(GetGridColumns(GetListGrid(Me))) - 1)
             SetCellStyleBackColor(SummaryRange.StyleNew, GetPaleGreen())
@@ -191,7 +172,7 @@ Namespace PMT
                 ' This is Double division, so a zero mean gives infinity or NaN instead of an
                 ' exception. With the example above the factors are 0.5, 0.5 and 0.
                 Factors(factorIndex) = (1 - cumulative(factorIndex)) / mean
-                AddGridItem(GetListGrid(Me), ConcatThree(FormatValue(factorIndex, GetResourceValue(2254)), GetResourceValue(5522), FormatValue(Factors(factorIndex), GetResourceValue(6982))))
+                AddGridItem(GetListGrid(Me), ConcatThree(FormatValue(factorIndex, LookupResource(2254)), LookupResource(5522), FormatValue(Factors(factorIndex), LookupResource(6982))))
             Next
 
             weightedSum = 0
@@ -201,14 +182,14 @@ Namespace PMT
                 weightedSum += ConvertToDouble(IntToString(factorIndex)) * Factors(factorIndex)
             Next
 
-            AddGridItem(GetListGrid(Me), ConcatFour(GetResourceValue(42502), ResourceKeys.CellText.MktBuSZccij, GetResourceValue(42510), FormatValue(weightedSum, GetResourceValue(6982))))
+            AddGridItem(GetListGrid(Me), ConcatFour(LookupResource(42502), ResourceKeys.CellText.MktBuSZccij, LookupResource(42510), FormatValue(weightedSum, LookupResource(6982))))
             _lastRowIndex = -1
         End Sub
 
         Private Sub HandleValidateInput(sender As Object, e As EventArgs)
             ' Non-numeric input is replaced by a resource default before parsing.
-            If Not IsNumericValue(GetTextBoxText(GetMLControl(Me))) Then
-                SetTextBoxText(GetMLControl(Me), GetResourceValue(28086))
+            If Not IsNumeric(GetTextBoxText(GetMLControl(Me))) Then
+                SetTextBoxText(GetMLControl(Me), LookupResource(28086))
             End If
 
             _inputCount = ParseInt(GetTextBoxText(GetMLControl(Me)))
@@ -221,11 +202,11 @@ Namespace PMT
                     SetRowCount(GetGridRows(GetLeftProbabilityGrid(Me)), _inputCount + 1)
                     ' A single-row table gets probability 1 so it passes the sum check.
                     If _inputCount = 1 Then
-                        SetGridCell(GetLeftProbabilityGrid(Me), 1, 1, FormatValue(1.0, GetResourceValue(5492)))
+                        SetGridCell(GetLeftProbabilityGrid(Me), 1, 1, FormatValue(1.0, LookupResource(5492)))
                     End If
                     Summeausgeben()
                 Else
-                    ShowMessageBox(ConcatFour(ResourceKeys.CellText.MdNBIUgkfEB, GetResourceValue(19244), FormatValue(10, GetResourceValue(2254)), GetResourceValue(28152)), MsgBoxStyle.Exclamation, GetFormText(Me))
+                    ShowMessageBox(ConcatFour(ResourceKeys.CellText.MdNBIUgkfEB, LookupResource(19244), FormatValue(10, LookupResource(2254)), LookupResource(28152)), MsgBoxStyle.Exclamation, GetFormText(Me))
                     _inputCount = 10
                     SetTextBoxText(GetMLControl(Me), ToStr(10))
                     FocusControl(GetMLControl(Me))
@@ -233,7 +214,7 @@ Namespace PMT
                     SetControlEnabled(GetMRControl(Me), True)
                 End If
             Else
-                ShowMessageBox(ConcatStrings(ResourceKeys.CellText.l2FBIRnu5Bu, GetResourceValue(41212)), MsgBoxStyle.Exclamation, GetFormText(Me))
+                ShowMessageBox(ConcatStrings(ResourceKeys.CellText.l2FBIRnu5Bu, LookupResource(41212)), MsgBoxStyle.Exclamation, GetFormText(Me))
                 _inputCount = 1
                 SetTextBoxText(GetMLControl(Me), ToStr(1))
                 FocusControl(GetMLControl(Me))

@@ -2,21 +2,16 @@ Namespace PMT
 Partial Public Class DDLTFALT
 	Inherits System.Windows.Forms.Form
 
-	Dim ElementCount As Integer
-	Dim MaxIndex As Integer
 	Dim Coefficients() As Double
-	Dim Totals() As Double
-	Dim Accumulated() As Double
-	Dim ActiveMode As Long
 
 	Private Sub InitializeData(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		If Not IsNumericValue(GetTextBoxText(GetMRControl(Me))) Then
-			SetTextBoxText(GetMRControl(Me), GetResourceValue(28086))
+		If Not IsNumeric(GetTextBoxText(GetMRControl(Me))) Then
+			SetTextBoxText(GetMRControl(Me), LookupResource(28086))
 		End If
 		CurrentStep = ParseInt(GetTextBoxText(GetMRControl(Me)))
 		If CurrentStep > 0 Then
 			If CurrentStep > 10 Then
-				ShowMessageBox(ConcatFour(ResourceKeys.CellText.UpperLimitPrefix, GetResourceValue(19244), FormatValue(10, GetResourceValue(2254)), GetResourceValue(28152)), MsgBoxStyle.Exclamation, GetFormText(Me))
+				ShowMessageBox(ConcatFour(ResourceKeys.CellText.UpperLimitPrefix, LookupResource(19244), FormatValue(10, LookupResource(2254)), LookupResource(28152)), MsgBoxStyle.Exclamation, GetFormText(Me))
 				CurrentStep = 10
 				SetTextBoxText(GetMRControl(Me), ToStr(10))
 				FocusControl(GetMRControl(Me))
@@ -26,11 +21,11 @@ Partial Public Class DDLTFALT
 			' The extra row holds the header.
 			SetRowCount(GetGridRows(GetProbabilityGrid(Me)), CurrentStep + 1)
 			If CurrentStep = 1 Then
-				SetGridCell(GetProbabilityGrid(Me), 1, 1, FormatValue(1.0, GetResourceValue(5492)))
+				SetGridCell(GetProbabilityGrid(Me), 1, 1, FormatValue(1.0, LookupResource(5492)))
 			End If
 			Summeausgeben()
 		Else
-			ShowMessageBox(ConcatStrings(ResourceKeys.CellText.LowerLimitPrefix, GetResourceValue(41212)), MsgBoxStyle.Exclamation, GetFormText(Me))
+			ShowMessageBox(ConcatStrings(ResourceKeys.CellText.LowerLimitPrefix, LookupResource(41212)), MsgBoxStyle.Exclamation, GetFormText(Me))
 			CurrentStep = 1
 			SetTextBoxText(GetMRControl(Me), ToStr(1))
 			FocusControl(GetMRControl(Me))
@@ -120,7 +115,7 @@ Partial Public Class DDLTFALT
 		For a = 1 To j
 			p(a) = n(a)
 		Next
-		ForwardThreeArgsToHelper(j, p, o)
+		piksortup(j, p, o)
 
 		Totals = New Double(j) {}
 		Totals(j) = 0
@@ -138,7 +133,7 @@ Partial Public Class DDLTFALT
 			Accumulated(a) = Accumulated(a + 1) + (n(a + 1) - n(a)) * Totals(a)
 		Next
 
-		AddGridItem(GetListGrid(Me), GetResourceValue(42520))
+		AddGridItem(GetListGrid(Me), LookupResource(42520))
 		' The summary row is added before the value rows, so the last row at this moment is the
 		' one that gets highlighted.
 		SummaryRange = GetGridCellRange(GetListGrid(Me), GetRowCount(GetGridRows(GetListGrid(Me))) - 1, 0, GetRowCount(GetGridRows(GetListGrid(Me))) - 1, GetColumnCount(GetGridColumns(GetListGrid(Me))) - 1)
@@ -146,7 +141,7 @@ Partial Public Class DDLTFALT
 
 		s = 0
 		For a = 1 To j
-			AddGridItem(GetListGrid(Me), ConcatStrings(New String() {FormatValue(n(a), GetResourceValue(2254)), GetResourceValue(5522), FormatValue(k(a), GetResourceValue(31814)), GetResourceValue(5522), FormatValue(Totals(a), GetResourceValue(31814)), GetResourceValue(5522), FormatValue(Accumulated(a), GetResourceValue(31814))}))
+			AddGridItem(GetListGrid(Me), ConcatStrings(New String() {FormatValue(n(a), LookupResource(2254)), LookupResource(5522), FormatValue(k(a), LookupResource(31814)), LookupResource(5522), FormatValue(Totals(a), LookupResource(31814)), LookupResource(5522), FormatValue(Accumulated(a), LookupResource(31814))}))
 			s += k(a)
 		Next
 
@@ -190,31 +185,31 @@ Partial Public Class DDLTFALT
 	End Sub
 
 	Private Sub OnFormatGrid(ByVal sender As Object, ByVal e As System.EventArgs)
-		LateSetMember(GetListGrid(Me), GetResourceValue(4732))
+		fgDrucken(GetListGrid(Me), LookupResource(4732))
 	End Sub
 
 	Private Sub OnExportGrid(ByVal sender As Object, ByVal e As System.EventArgs)
-		LateAssign(CType(GetSourceControl(GetMainContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), GetResourceValue(2540))
+		fgAlsExcelSpeichern(CType(GetSourceControl(GetMainContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
 	End Sub
 
 	Private Sub OnPrintGrid(ByVal sender As Object, ByVal e As System.EventArgs)
-		LateSetMember(CType(GetSourceControl(GetMainContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), GetResourceValue(2540))
+		fgDrucken(CType(GetSourceControl(GetMainContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
 	End Sub
 
 	Private Sub InitializeGridStyles(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		Dim rowCount, colCount As Integer
 
-		If CompareStrings(GetControlName(GetSourceControl(GetMainContextMenu(Me))), GetResourceValue(31264), False) = 0 Then
+		If CompareStrings(GetControlName(GetSourceControl(GetMainContextMenu(Me))), LookupResource(31264), False) = 0 Then
 			rowCount = GetRowCount(GetGridRows(GetListGrid(Me)))
 			colCount = GetColumnCount(GetGridColumns(GetListGrid(Me)))
-		ElseIf CompareStrings(GetControlName(GetSourceControl(GetMainContextMenu(Me))), GetResourceValue(40176), False) = 0 Then
+		ElseIf CompareStrings(GetControlName(GetSourceControl(GetMainContextMenu(Me))), LookupResource(40176), False) = 0 Then
 			rowCount = CInt(RoundValue(ToDouble(GetTextBoxText(GetMRControl(Me)))))
 			colCount = GetColumnCount(GetGridColumns(GetProbabilityGrid(Me)))
-		ElseIf CompareStrings(GetControlName(GetSourceControl(GetMainContextMenu(Me))), GetResourceValue(40292), False) = 0 Then
+		ElseIf CompareStrings(GetControlName(GetSourceControl(GetMainContextMenu(Me))), LookupResource(40292), False) = 0 Then
 			rowCount = CInt(RoundValue(ToDouble(GetTextBoxText(GetMLControl(Me)))))
 			colCount = GetColumnCount(GetGridColumns(GetLeftProbabilityGrid(Me)))
 		End If
-		SetArrayRange(CType(GetSourceControl(GetMainContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
+		fgKopierenTex(CType(GetSourceControl(GetMainContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
 	End Sub
 
 End Class

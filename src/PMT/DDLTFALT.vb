@@ -78,41 +78,41 @@ Partial Public Class DDLTFALT
         '
         AddToolStripItems(GetToolStripItems(GetMainMenuStrip(Me)), New System.Windows.Forms.ToolStripItem() {GetExamplesMenuItem(Me), GetOptionsMenuItem(Me), GetExitMenuItem(Me)})
         SetControlLocation(GetMainMenuStrip(Me), New System.Drawing.Point(0, 0))
-        SetControlName2(GetMainMenuStrip(Me), GetResourceValue(58))
+        SetControlName2(GetMainMenuStrip(Me), LookupResource(58))
         SetControlSize(GetMainMenuStrip(Me), New System.Drawing.Size(989, 24))
         SetControlTabIndex(GetMainMenuStrip(Me), 3)
-        SetControlText(GetMainMenuStrip(Me), GetResourceValue(58))
+        SetControlText(GetMainMenuStrip(Me), LookupResource(58))
         '
         'ExamplesMenuItem
         '
         AddToolStripItems(GetDropDownItems(GetExamplesMenuItem(Me)), New System.Windows.Forms.ToolStripItem() {GetExample1MenuItem(Me), GetExample2MenuItem(Me), GetExample3MenuItem(Me)})
-        SetToolStripItemName(GetExamplesMenuItem(Me), GetResourceValue(290))
+        SetToolStripItemName(GetExamplesMenuItem(Me), LookupResource(290))
         SetToolStripItemSize(GetExamplesMenuItem(Me), New System.Drawing.Size(65, 20))
-        SetToolStripItemText(GetExamplesMenuItem(Me), GetResourceValue(346))
+        SetToolStripItemText(GetExamplesMenuItem(Me), LookupResource(346))
         '
         'Example1MenuItem
         '
-        SetToolStripItemName(GetExample1MenuItem(Me), GetResourceValue(370))
+        SetToolStripItemName(GetExample1MenuItem(Me), LookupResource(370))
         SetToolStripItemSize(GetExample1MenuItem(Me), New System.Drawing.Size(123, 22))
-        SetToolStripItemText(GetExample1MenuItem(Me), GetResourceValue(426))
+        SetToolStripItemText(GetExample1MenuItem(Me), LookupResource(426))
         '
         'Example2MenuItem
         '
-        SetToolStripItemName(GetExample2MenuItem(Me), GetResourceValue(452))
+        SetToolStripItemName(GetExample2MenuItem(Me), LookupResource(452))
         SetToolStripItemSize(GetExample2MenuItem(Me), New System.Drawing.Size(123, 22))
-        SetToolStripItemText(GetExample2MenuItem(Me), GetResourceValue(508))
+        SetToolStripItemText(GetExample2MenuItem(Me), LookupResource(508))
         '
         'Example3MenuItem
         '
-        SetToolStripItemName(GetExample3MenuItem(Me), GetResourceValue(534))
+        SetToolStripItemName(GetExample3MenuItem(Me), LookupResource(534))
         SetToolStripItemSize(GetExample3MenuItem(Me), New System.Drawing.Size(123, 22))
-        SetToolStripItemText(GetExample3MenuItem(Me), GetResourceValue(590))
+        SetToolStripItemText(GetExample3MenuItem(Me), LookupResource(590))
         '
         'ExitMenuItem
         '
-        SetToolStripItemName(GetExitMenuItem(Me), GetResourceValue(696))
+        SetToolStripItemName(GetExitMenuItem(Me), LookupResource(696))
         SetToolStripItemSize(GetExitMenuItem(Me), New System.Drawing.Size(45, 20))
-        SetToolStripItemText(GetExitMenuItem(Me), GetResourceValue(742))
+        SetToolStripItemText(GetExitMenuItem(Me), LookupResource(742))
         '
         'FirstSizer
         '
@@ -120,10 +120,10 @@ Partial Public Class DDLTFALT
         AddControl(GetControls(GetFirstSizer(Me)), GetMainTabControl(Me))
         AddControl(GetControls(GetFirstSizer(Me)), GetTableLayoutPanel(Me))
         SetControlDock(GetFirstSizer(Me), System.Windows.Forms.DockStyle.Fill)
-        SetSizerGridDefinition(GetFirstSizer(Me), GetResourceValue(41226))
+        SetSizerGridDefinition(GetFirstSizer(Me), LookupResource(41226))
         SetControlImeMode(GetFirstSizer(Me), System.Windows.Forms.ImeMode.NoControl)
         SetControlLocation(GetFirstSizer(Me), New System.Drawing.Point(0, 24))
-        SetControlName2(GetFirstSizer(Me), GetResourceValue(934))
+        SetControlName2(GetFirstSizer(Me), LookupResource(934))
         SetControlSize(GetFirstSizer(Me), New System.Drawing.Size(989, 663))
         SetControlTabIndex(GetFirstSizer(Me), 4)
         SetControlTabStop(GetFirstSizer(Me), False)
@@ -136,46 +136,46 @@ Partial Public Class DDLTFALT
         AddControl(GetControls(GetSecondSizer(Me)), GetSumLeftLabel(Me))
         AddControl(GetControls(GetSecondSizer(Me)), GetSumDTextBox(Me))
         AddControl(GetControls(GetSecondSizer(Me)), GetFirstGroupBox(Me))
-        SetSizerGridDefinition(GetSecondSizer(Me), GetResourceValue(41456))
+        SetSizerGridDefinition(GetSecondSizer(Me), LookupResource(41456))
         SetControlLocation(GetSecondSizer(Me), New System.Drawing.Point(4, 76))
-        SetControlName2(GetSecondSizer(Me), GetResourceValue(4914))
+        SetControlName2(GetSecondSizer(Me), LookupResource(4914))
         SetControlSize(GetSecondSizer(Me), New System.Drawing.Size(300, 583))
         SetControlTabIndex(GetSecondSizer(Me), 11)
-        SetControlText(GetSecondSizer(Me), GetResourceValue(4914))
+        SetControlText(GetSecondSizer(Me), LookupResource(4914))
         '
         'SumPDLabel
         '
         SetLabelAutoSize(GetSumPDLabel(Me), True)
         SetControlLocation(GetSumPDLabel(Me), New System.Drawing.Point(4, 191))
-        SetControlName2(GetSumPDLabel(Me), GetResourceValue(40396))
+        SetControlName2(GetSumPDLabel(Me), LookupResource(40396))
         SetControlSize(GetSumPDLabel(Me), New System.Drawing.Size(83, 13))
         SetControlTabIndex(GetSumPDLabel(Me), 10)
-        SetLabelText(GetSumPDLabel(Me), GetResourceValue(40416))
+        SetLabelText(GetSumPDLabel(Me), LookupResource(40416))
         '
         'SecondGroupBox
         '
         AddControl(GetControls(GetSecondGroupBox(Me)), GetLeftProbabilityGrid(Me))
         SetControlLocation(GetSecondGroupBox(Me), New System.Drawing.Point(4, 235))
-        SetControlName2(GetSecondGroupBox(Me), GetResourceValue(40192))
+        SetControlName2(GetSecondGroupBox(Me), LookupResource(40192))
         SetControlSize(GetSecondGroupBox(Me), New System.Drawing.Size(292, 199))
         SetControlTabIndex(GetSecondGroupBox(Me), 10)
         SetGroupBoxTabStop(GetSecondGroupBox(Me), False)
-        SetGroupBoxText(GetSecondGroupBox(Me), GetResourceValue(40214))
+        SetGroupBoxText(GetSecondGroupBox(Me), LookupResource(40214))
         '
         'LeftProbabilityGrid
         '
-        SetGridColumnInfo(GetLeftProbabilityGrid(Me), GetResourceValue(1268))
+        SetGridColumnInfo(GetLeftProbabilityGrid(Me), LookupResource(1268))
         SetControlDock(GetLeftProbabilityGrid(Me), System.Windows.Forms.DockStyle.Fill)
         SetControlLocation(GetLeftProbabilityGrid(Me), New System.Drawing.Point(3, 16))
         SetControlMargin(GetLeftProbabilityGrid(Me), New System.Windows.Forms.Padding(2))
-        SetControlName2(GetLeftProbabilityGrid(Me), GetResourceValue(40292))
+        SetControlName2(GetLeftProbabilityGrid(Me), LookupResource(40292))
         SetControlSize(GetLeftProbabilityGrid(Me), New System.Drawing.Size(286, 180))
         SetControlTabIndex(GetLeftProbabilityGrid(Me), 11)
         '
         'SumLTextBox
         '
         SetControlLocation(GetSumLTextBox(Me), New System.Drawing.Point(207, 438))
-        SetControlName2(GetSumLTextBox(Me), GetResourceValue(40378))
+        SetControlName2(GetSumLTextBox(Me), LookupResource(40378))
         SetControlSize(GetSumLTextBox(Me), New System.Drawing.Size(89, 20))
         SetControlTabIndex(GetSumLTextBox(Me), 1)
         '
@@ -183,15 +183,15 @@ Partial Public Class DDLTFALT
         '
         SetLabelAutoSize(GetSumLeftLabel(Me), True)
         SetControlLocation(GetSumLeftLabel(Me), New System.Drawing.Point(4, 438))
-        SetControlName2(GetSumLeftLabel(Me), GetResourceValue(41810))
+        SetControlName2(GetSumLeftLabel(Me), LookupResource(41810))
         SetControlSize(GetSumLeftLabel(Me), New System.Drawing.Size(77, 13))
         SetControlTabIndex(GetSumLeftLabel(Me), 10)
-        SetLabelText(GetSumLeftLabel(Me), GetResourceValue(40330))
+        SetLabelText(GetSumLeftLabel(Me), LookupResource(40330))
         '
         'SumDTextBox
         '
         SetControlLocation(GetSumDTextBox(Me), New System.Drawing.Point(207, 191))
-        SetControlName2(GetSumDTextBox(Me), GetResourceValue(40360))
+        SetControlName2(GetSumDTextBox(Me), LookupResource(40360))
         SetControlSize(GetSumDTextBox(Me), New System.Drawing.Size(89, 20))
         SetControlTabIndex(GetSumDTextBox(Me), 1)
         '
@@ -199,19 +199,19 @@ Partial Public Class DDLTFALT
         '
         AddControl(GetControls(GetFirstGroupBox(Me)), GetProbabilityGrid(Me))
         SetControlLocation(GetFirstGroupBox(Me), New System.Drawing.Point(4, 4))
-        SetControlName2(GetFirstGroupBox(Me), GetResourceValue(20212))
+        SetControlName2(GetFirstGroupBox(Me), LookupResource(20212))
         SetControlSize(GetFirstGroupBox(Me), New System.Drawing.Size(292, 183))
         SetControlTabIndex(GetFirstGroupBox(Me), 9)
         SetGroupBoxTabStop(GetFirstGroupBox(Me), False)
-        SetGroupBoxText(GetFirstGroupBox(Me), GetResourceValue(40114))
+        SetGroupBoxText(GetFirstGroupBox(Me), LookupResource(40114))
         '
         'ProbabilityGrid
         '
-        SetGridColumnInfo(GetProbabilityGrid(Me), GetResourceValue(1268))
+        SetGridColumnInfo(GetProbabilityGrid(Me), LookupResource(1268))
         SetControlDock(GetProbabilityGrid(Me), System.Windows.Forms.DockStyle.Fill)
         SetControlLocation(GetProbabilityGrid(Me), New System.Drawing.Point(3, 16))
         SetControlMargin(GetProbabilityGrid(Me), New System.Windows.Forms.Padding(2))
-        SetControlName2(GetProbabilityGrid(Me), GetResourceValue(40176))
+        SetControlName2(GetProbabilityGrid(Me), LookupResource(40176))
         SetControlSize(GetProbabilityGrid(Me), New System.Drawing.Size(286, 164))
         SetControlTabIndex(GetProbabilityGrid(Me), 11)
         '
@@ -220,7 +220,7 @@ Partial Public Class DDLTFALT
         AddControl(GetControls(GetMainTabControl(Me)), GetFirstTabPage(Me))
         AddControl(GetControls(GetMainTabControl(Me)), GetSecondTabPage(Me))
         SetControlLocation(GetMainTabControl(Me), New System.Drawing.Point(308, 76))
-        SetControlName2(GetMainTabControl(Me), GetResourceValue(1080))
+        SetControlName2(GetMainTabControl(Me), LookupResource(1080))
         SetTabControlSelectedIndex(GetMainTabControl(Me), 0)
         SetControlSize(GetMainTabControl(Me), New System.Drawing.Size(677, 583))
         SetControlTabIndex(GetMainTabControl(Me), 13)
@@ -229,11 +229,11 @@ Partial Public Class DDLTFALT
         '
         AddControl(GetControls(GetFirstTabPage(Me)), GetFlexChart(Me))
         SetTabPageLocation(GetFirstTabPage(Me), New System.Drawing.Point(4, 22))
-        SetControlName2(GetFirstTabPage(Me), GetResourceValue(1106))
+        SetControlName2(GetFirstTabPage(Me), LookupResource(1106))
         SetControlPadding(GetFirstTabPage(Me), New System.Windows.Forms.Padding(3))
         SetControlSize(GetFirstTabPage(Me), New System.Drawing.Size(669, 557))
         SetTabPageTabIndex(GetFirstTabPage(Me), 0)
-        SetTabPageText(GetFirstTabPage(Me), GetResourceValue(39608))
+        SetTabPageText(GetFirstTabPage(Me), LookupResource(39608))
         SetTabPageVisualStyleBackColor(GetFirstTabPage(Me), True)
         '
         'FlexChart
@@ -257,20 +257,20 @@ Partial Public Class DDLTFALT
         SetAxisPlotAreaName(GetAxisX(GetFlexChart(Me)), Nothing)
         SetAxisPosition(GetAxisX(GetFlexChart(Me)), C1.Chart.Position.Bottom)
         SetAxisTimeUnit(GetAxisX(GetFlexChart(Me)), C1.Chart.TimeUnits.Day)
-        SetAxisLine(GetFlexChartAxisY(GetFlexChart(Me)), False)
-        SetAxisChart(GetFlexChartAxisY(GetFlexChart(Me)), GetFlexChart(Me))
-        SetAxisDataSource(GetFlexChartAxisY(GetFlexChart(Me)), Nothing)
-        SetAxisGroupProvider(GetFlexChartAxisY(GetFlexChart(Me)), Nothing)
-        SetAxisGroupSeparator(GetFlexChartAxisY(GetFlexChart(Me)), C1.Chart.AxisGroupSeparator.None)
-        SetAxisGroupTitleAlignment(GetFlexChartAxisY(GetFlexChart(Me)), C1.Chart.AxisLabelAlignment.Center)
-        SetAxisGroupVisibilityLevel(GetFlexChartAxisY(GetFlexChart(Me)), 0)
-        SetAxisLabelMax(GetFlexChartAxisY(GetFlexChart(Me)), False)
-        SetAxisLabelMin(GetFlexChartAxisY(GetFlexChart(Me)), False)
-        SetAxisMajorGrid(GetFlexChartAxisY(GetFlexChart(Me)), True)
-        SetAxisMajorTickMarks(GetFlexChartAxisY(GetFlexChart(Me)), C1.Chart.TickMark.None)
-        SetAxisPlotAreaName(GetFlexChartAxisY(GetFlexChart(Me)), Nothing)
-        SetAxisPosition(GetFlexChartAxisY(GetFlexChart(Me)), C1.Chart.Position.Left)
-        SetAxisTimeUnit(GetFlexChartAxisY(GetFlexChart(Me)), C1.Chart.TimeUnits.Day)
+        SetAxisLine(GetAxisY(GetFlexChart(Me)), False)
+        SetAxisChart(GetAxisY(GetFlexChart(Me)), GetFlexChart(Me))
+        SetAxisDataSource(GetAxisY(GetFlexChart(Me)), Nothing)
+        SetAxisGroupProvider(GetAxisY(GetFlexChart(Me)), Nothing)
+        SetAxisGroupSeparator(GetAxisY(GetFlexChart(Me)), C1.Chart.AxisGroupSeparator.None)
+        SetAxisGroupTitleAlignment(GetAxisY(GetFlexChart(Me)), C1.Chart.AxisLabelAlignment.Center)
+        SetAxisGroupVisibilityLevel(GetAxisY(GetFlexChart(Me)), 0)
+        SetAxisLabelMax(GetAxisY(GetFlexChart(Me)), False)
+        SetAxisLabelMin(GetAxisY(GetFlexChart(Me)), False)
+        SetAxisMajorGrid(GetAxisY(GetFlexChart(Me)), True)
+        SetAxisMajorTickMarks(GetAxisY(GetFlexChart(Me)), C1.Chart.TickMark.None)
+        SetAxisPlotAreaName(GetAxisY(GetFlexChart(Me)), Nothing)
+        SetAxisPosition(GetAxisY(GetFlexChart(Me)), C1.Chart.Position.Left)
+        SetAxisTimeUnit(GetAxisY(GetFlexChart(Me)), C1.Chart.TimeUnits.Day)
         SetDataLabelAngle(GetFlexChartDataLabel(GetFlexChart(Me)), 0)
         SetDataLabelBorder(GetFlexChartDataLabel(GetFlexChart(Me)), False)
         SetDataLabelConnectingLine(GetFlexChartDataLabel(GetFlexChart(Me)), False)
@@ -293,7 +293,7 @@ Partial Public Class DDLTFALT
         SetLegendTitle(GetFlexChartBaseLegend(GetFlexChart(Me)), Nothing)
         SetControlLocation(GetFlexChart(Me), New System.Drawing.Point(3, 3))
         SetControlMargin(GetFlexChart(Me), New System.Windows.Forms.Padding(10))
-        SetControlName2(GetFlexChart(Me), GetResourceValue(1352))
+        SetControlName2(GetFlexChart(Me), LookupResource(1352))
         SetElementSizeType(ChartArea5, C1.Chart.ElementSizeType.Percentage)
         SetElementSizeValue(ChartArea5, 70.0R)
         SetChartOptionsClusterSize(GetFlexChartOptions(GetFlexChart(Me)), ChartArea5)
@@ -301,34 +301,34 @@ Partial Public Class DDLTFALT
         SetFlexChartSelectedSeries(GetFlexChart(Me), Nothing)
         SetChartStyleStrokeColor(GetFlexChartBaseSelectionStyle(GetFlexChart(Me)), GetRedColor())
         SetSeriesDataLabel(Series7, Nothing)
-        SetSeriesBaseName(Series7, GetResourceValue(1376))
+        SetSeriesBaseName(Series7, LookupResource(1376))
         SetSeriesBaseStackingGroup(Series7, -1)
         SetChartStyleStrokeWidth(GetSeriesStyle(Series7), 2.0!)
         SetSeriesTooltip(Series7, Nothing)
         GetFlexChart(Me).Series.Add(Series7)
         SetControlSize(GetFlexChart(Me), New System.Drawing.Size(663, 551))
         SetControlTabIndex(GetFlexChart(Me), 8)
-        SetControlText(GetFlexChart(Me), GetResourceValue(1352))
-        SetChartToolTipContent(GetFlexChartBaseToolTip(GetFlexChart(Me)), GetResourceValue(1396))
+        SetControlText(GetFlexChart(Me), LookupResource(1352))
+        SetChartToolTipContent(GetFlexChartBaseToolTip(GetFlexChart(Me)), LookupResource(1396))
         '
         'SecondTabPage
         '
         AddControl(GetControls(GetSecondTabPage(Me)), GetListGrid(Me))
         SetTabPageLocation(GetSecondTabPage(Me), New System.Drawing.Point(4, 22))
-        SetControlName2(GetSecondTabPage(Me), GetResourceValue(1332))
+        SetControlName2(GetSecondTabPage(Me), LookupResource(1332))
         SetControlPadding(GetSecondTabPage(Me), New System.Windows.Forms.Padding(3))
         SetControlSize(GetSecondTabPage(Me), New System.Drawing.Size(669, 557))
         SetTabPageTabIndex(GetSecondTabPage(Me), 1)
-        SetTabPageText(GetSecondTabPage(Me), GetResourceValue(2540))
+        SetTabPageText(GetSecondTabPage(Me), LookupResource(2540))
         SetTabPageVisualStyleBackColor(GetSecondTabPage(Me), True)
         '
         'ListGrid
         '
-        SetGridColumnInfo(GetListGrid(Me), GetResourceValue(1268))
+        SetGridColumnInfo(GetListGrid(Me), LookupResource(1268))
         SetControlDock(GetListGrid(Me), System.Windows.Forms.DockStyle.Fill)
         SetControlLocation(GetListGrid(Me), New System.Drawing.Point(3, 3))
         SetControlMargin(GetListGrid(Me), New System.Windows.Forms.Padding(2))
-        SetControlName2(GetListGrid(Me), GetResourceValue(31264))
+        SetControlName2(GetListGrid(Me), LookupResource(31264))
         SetControlSize(GetListGrid(Me), New System.Drawing.Size(663, 551))
         SetControlTabIndex(GetListGrid(Me), 0)
         '
@@ -350,7 +350,7 @@ Partial Public Class DDLTFALT
         AddControlToLayout(GetTableLayoutPanelControls(GetTableLayoutPanel(Me)), GetLabel2(Me), 3, 1)
         AddControlToLayout(GetTableLayoutPanelControls(GetTableLayoutPanel(Me)), GetVeinControl(Me), 4, 1)
         SetControlLocation(GetTableLayoutPanel(Me), New System.Drawing.Point(4, 4))
-        SetControlName2(GetTableLayoutPanel(Me), GetResourceValue(20258))
+        SetControlName2(GetTableLayoutPanel(Me), LookupResource(20258))
         SetTableLayoutRowCount(GetTableLayoutPanel(Me), 2)
         AddRowStyle(GetTableLayoutRowStyles(GetTableLayoutPanel(Me)), New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 38.0!))
         AddRowStyle(GetTableLayoutRowStyles(GetTableLayoutPanel(Me)), New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 12.0!))
@@ -362,16 +362,16 @@ Partial Public Class DDLTFALT
         SetControlAnchor(GetDemandCountLabel(Me), System.Windows.Forms.AnchorStyles.Left)
         SetLabelAutoSize(GetDemandCountLabel(Me), True)
         SetControlLocation(GetDemandCountLabel(Me), New System.Drawing.Point(3, 46))
-        SetControlName2(GetDemandCountLabel(Me), GetResourceValue(40618))
+        SetControlName2(GetDemandCountLabel(Me), LookupResource(40618))
         SetControlSize(GetDemandCountLabel(Me), New System.Drawing.Size(310, 13))
         SetControlTabIndex(GetDemandCountLabel(Me), 3)
-        SetLabelText(GetDemandCountLabel(Me), GetResourceValue(40658))
+        SetLabelText(GetDemandCountLabel(Me), LookupResource(40658))
         '
         'MLControl
         '
         SetControlAnchor(GetMLControl(Me), System.Windows.Forms.AnchorStyles.Left)
         SetControlLocation(GetMLControl(Me), New System.Drawing.Point(319, 9))
-        SetControlName2(GetMLControl(Me), GetResourceValue(40446))
+        SetControlName2(GetMLControl(Me), LookupResource(40446))
         SetControlSize(GetMLControl(Me), New System.Drawing.Size(31, 20))
         SetControlTabIndex(GetMLControl(Me), 1)
         '
@@ -380,16 +380,16 @@ Partial Public Class DDLTFALT
         SetControlAnchor(GetCountWBZLabel(Me), System.Windows.Forms.AnchorStyles.Left)
         SetLabelAutoSize(GetCountWBZLabel(Me), True)
         SetControlLocation(GetCountWBZLabel(Me), New System.Drawing.Point(3, 12))
-        SetControlName2(GetCountWBZLabel(Me), GetResourceValue(40454))
+        SetControlName2(GetCountWBZLabel(Me), LookupResource(40454))
         SetControlSize(GetCountWBZLabel(Me), New System.Drawing.Size(302, 13))
         SetControlTabIndex(GetCountWBZLabel(Me), 0)
-        SetLabelText(GetCountWBZLabel(Me), GetResourceValue(40482))
+        SetLabelText(GetCountWBZLabel(Me), LookupResource(40482))
         '
         'MRControl
         '
         SetControlAnchor(GetMRControl(Me), System.Windows.Forms.AnchorStyles.Left)
         SetControlLocation(GetMRControl(Me), New System.Drawing.Point(319, 43))
-        SetControlName2(GetMRControl(Me), GetResourceValue(40610))
+        SetControlName2(GetMRControl(Me), LookupResource(40610))
         SetControlSize(GetMRControl(Me), New System.Drawing.Size(31, 20))
         SetControlTabIndex(GetMRControl(Me), 4)
         '
@@ -397,10 +397,10 @@ Partial Public Class DDLTFALT
         '
         SetControlAnchor(GetButton1(Me), System.Windows.Forms.AnchorStyles.Left)
         SetControlLocation(GetButton1(Me), New System.Drawing.Point(376, 4))
-        SetControlName2(GetButton1(Me), GetResourceValue(5022))
+        SetControlName2(GetButton1(Me), LookupResource(5022))
         SetControlSize(GetButton1(Me), New System.Drawing.Size(88, 30))
         SetControlTabIndex(GetButton1(Me), 2)
-        SetButtonText(GetButton1(Me), GetResourceValue(41830))
+        SetButtonText(GetButton1(Me), LookupResource(41830))
         SetButtonUseVisualStyleBackColor(GetButton1(Me), True)
         '
         'Label2
@@ -408,41 +408,41 @@ Partial Public Class DDLTFALT
         SetControlAnchor(GetLabel2(Me), System.Windows.Forms.AnchorStyles.Left)
         SetLabelAutoSize(GetLabel2(Me), True)
         SetControlLocation(GetLabel2(Me), New System.Drawing.Point(376, 46))
-        SetControlName2(GetLabel2(Me), GetResourceValue(41848))
+        SetControlName2(GetLabel2(Me), LookupResource(41848))
         SetControlSize(GetLabel2(Me), New System.Drawing.Size(47, 13))
         SetControlTabIndex(GetLabel2(Me), 2)
-        SetLabelText(GetLabel2(Me), GetResourceValue(41864))
+        SetLabelText(GetLabel2(Me), LookupResource(41864))
         '
         'VeinControl
         '
         SetControlLocation(GetVeinControl(Me), New System.Drawing.Point(470, 41))
-        SetControlName2(GetVeinControl(Me), GetResourceValue(41882))
+        SetControlName2(GetVeinControl(Me), LookupResource(41882))
         SetControlSize(GetVeinControl(Me), New System.Drawing.Size(63, 20))
         SetControlTabIndex(GetVeinControl(Me), 0)
         '
         'SecondContextMenu
         '
         AddToolStripItems(GetToolStripItems(GetSecondContextMenu(Me)), New System.Windows.Forms.ToolStripItem() {GetSaveImageMenuItem(Me), GetCopyImageMenuItem(Me), GetPrintImageMenuItem(Me)})
-        SetControlName2(GetSecondContextMenu(Me), GetResourceValue(1414))
+        SetControlName2(GetSecondContextMenu(Me), LookupResource(1414))
         SetControlSize(GetSecondContextMenu(Me), New System.Drawing.Size(149, 70))
         '
         'SaveImageMenuItem
         '
-        SetToolStripItemName(GetSaveImageMenuItem(Me), GetResourceValue(1452))
+        SetToolStripItemName(GetSaveImageMenuItem(Me), LookupResource(1452))
         SetToolStripItemSize(GetSaveImageMenuItem(Me), New System.Drawing.Size(148, 22))
-        SetToolStripItemText(GetSaveImageMenuItem(Me), GetResourceValue(1516))
+        SetToolStripItemText(GetSaveImageMenuItem(Me), LookupResource(1516))
         '
         'CopyImageMenuItem
         '
-        SetToolStripItemName(GetCopyImageMenuItem(Me), GetResourceValue(1548))
+        SetToolStripItemName(GetCopyImageMenuItem(Me), LookupResource(1548))
         SetToolStripItemSize(GetCopyImageMenuItem(Me), New System.Drawing.Size(148, 22))
-        SetToolStripItemText(GetCopyImageMenuItem(Me), GetResourceValue(1610))
+        SetToolStripItemText(GetCopyImageMenuItem(Me), LookupResource(1610))
         '
         'PrintImageMenuItem
         '
-        SetToolStripItemName(GetPrintImageMenuItem(Me), GetResourceValue(1640))
+        SetToolStripItemName(GetPrintImageMenuItem(Me), LookupResource(1640))
         SetToolStripItemSize(GetPrintImageMenuItem(Me), New System.Drawing.Size(148, 22))
-        SetToolStripItemText(GetPrintImageMenuItem(Me), GetResourceValue(1700))
+        SetToolStripItemText(GetPrintImageMenuItem(Me), LookupResource(1700))
         SetToolStripItemVisible(GetPrintImageMenuItem(Me), False)
         '
         'ErrorProvider
@@ -452,47 +452,47 @@ Partial Public Class DDLTFALT
         'MainContextMenu
         '
         AddToolStripItems(GetToolStripItems(GetMainContextMenu(Me)), New System.Windows.Forms.ToolStripItem() {GetCopyMenuItem(Me), GetTeXFormatClipboardMenuItem(Me), GetExcelSaveMenuItem(Me), GetPrintMenuItem(Me)})
-        SetControlName2(GetMainContextMenu(Me), GetResourceValue(1728))
+        SetControlName2(GetMainContextMenu(Me), LookupResource(1728))
         SetDropDownMenuShowImageMargin(GetMainContextMenu(Me), False)
         SetControlSize(GetMainContextMenu(Me), New System.Drawing.Size(169, 92))
         '
         'CopyMenuItem
         '
-        SetToolStripItemName(GetCopyMenuItem(Me), GetResourceValue(1766))
+        SetToolStripItemName(GetCopyMenuItem(Me), LookupResource(1766))
         SetToolStripItemSize(GetCopyMenuItem(Me), New System.Drawing.Size(168, 22))
-        SetToolStripItemText(GetCopyMenuItem(Me), GetResourceValue(1820))
+        SetToolStripItemText(GetCopyMenuItem(Me), LookupResource(1820))
         '
         'TeXFormatClipboardMenuItem
         '
-        SetToolStripItemName(GetTeXFormatClipboardMenuItem(Me), GetResourceValue(1840))
+        SetToolStripItemName(GetTeXFormatClipboardMenuItem(Me), LookupResource(1840))
         SetToolStripItemSize(GetTeXFormatClipboardMenuItem(Me), New System.Drawing.Size(168, 22))
-        SetToolStripItemText(GetTeXFormatClipboardMenuItem(Me), GetResourceValue(1920))
+        SetToolStripItemText(GetTeXFormatClipboardMenuItem(Me), LookupResource(1920))
         '
         'ExcelSaveMenuItem
         '
-        SetToolStripItemName(GetExcelSaveMenuItem(Me), GetResourceValue(1966))
+        SetToolStripItemName(GetExcelSaveMenuItem(Me), LookupResource(1966))
         SetToolStripItemSize(GetExcelSaveMenuItem(Me), New System.Drawing.Size(168, 22))
-        SetToolStripItemText(GetExcelSaveMenuItem(Me), GetResourceValue(2042))
+        SetToolStripItemText(GetExcelSaveMenuItem(Me), LookupResource(2042))
         '
         'PrintMenuItem
         '
-        SetToolStripItemName(GetPrintMenuItem(Me), GetResourceValue(2088))
+        SetToolStripItemName(GetPrintMenuItem(Me), LookupResource(2088))
         SetToolStripItemSize(GetPrintMenuItem(Me), New System.Drawing.Size(168, 22))
-        SetToolStripItemText(GetPrintMenuItem(Me), GetResourceValue(2140))
+        SetToolStripItemText(GetPrintMenuItem(Me), LookupResource(2140))
         '
         'OptionsMenuItem
         '
         AddToolStripItems(GetDropDownItems(GetOptionsMenuItem(Me)), New System.Windows.Forms.ToolStripItem() {GetDeficitCalculationMenuItem(Me)})
-        SetToolStripItemName(GetOptionsMenuItem(Me), GetResourceValue(41894))
+        SetToolStripItemName(GetOptionsMenuItem(Me), LookupResource(41894))
         SetToolStripItemSize(GetOptionsMenuItem(Me), New System.Drawing.Size(69, 20))
-        SetToolStripItemText(GetOptionsMenuItem(Me), GetResourceValue(41948))
+        SetToolStripItemText(GetOptionsMenuItem(Me), LookupResource(41948))
         '
         'DeficitCalculationMenuItem
         '
         SetToolStripMenuItemCheckOnClick(GetDeficitCalculationMenuItem(Me), True)
-        SetToolStripItemName(GetDeficitCalculationMenuItem(Me), GetResourceValue(41968))
+        SetToolStripItemName(GetDeficitCalculationMenuItem(Me), LookupResource(41968))
         SetToolStripItemSize(GetDeficitCalculationMenuItem(Me), New System.Drawing.Size(180, 22))
-        SetToolStripItemText(GetDeficitCalculationMenuItem(Me), GetResourceValue(42038))
+        SetToolStripItemText(GetDeficitCalculationMenuItem(Me), LookupResource(42038))
         '
         'DDLTFALT
         '
@@ -501,8 +501,8 @@ Partial Public Class DDLTFALT
         SetFormClientSize(Me, New System.Drawing.Size(989, 687))
         AddControl(GetControlControls(Me), GetFirstSizer(Me))
         AddControl(GetControlControls(Me), GetMainMenuStrip(Me))
-        SetControlName(Me, GetResourceValue(42076))
-        SetFormText(Me, GetResourceValue(42096))
+        SetControlName(Me, LookupResource(42076))
+        SetFormText(Me, LookupResource(42096))
         ResumeControlLayout(GetMainMenuStrip(Me), False)
         PerformControlLayout(GetMainMenuStrip(Me))
         EndComponentInit(GetFirstSizer(Me))
