@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class DDLTFALT
     Inherits Form
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ctl As Control
         Dim rng As CellRange
         Dim rngP As CellRange

@@ -24,7 +24,7 @@ Partial Public Class DDLTFALT
     Dim _extendedTotals(1001) As Double
 
 
-    Private Sub RefreshGrid(sender As System.Object, e As System.EventArgs)
+    Private Sub RefreshGrid(sender As System.Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim rowCount As Integer
         Dim colCount As Integer
@@ -116,16 +116,16 @@ Partial Public Class DDLTFALT
     End Sub
 
 
-    Private Sub SaveChartClick(sender As Object, e As EventArgs)
+    Private Sub SaveChartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub KopiereInsClipboardToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub KopiereInsClipboardToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
 
-    Private Sub PrintChartClick(sender As Object, e As EventArgs)
+    Private Sub PrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 #Region "Init Dialog"
@@ -179,7 +179,7 @@ Partial Public Class DDLTFALT
 
 #Region "C1Sizer1_AfterResizeColumn"
     Private Sub OnSizerResized(sender As Object,
-               e As C1.Win.C1Sizer.C1SizerEventArgs)
+               e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' This passes Nothing for both arguments, so AdjustGridColumnAlignment must not rely on
         ' sender or e.
         AdjustGridColumnAlignment(Nothing, Nothing)
@@ -213,7 +213,7 @@ Partial Public Class DDLTFALT
         End Try
     End Sub
 
-    Private Sub UpdateDirtyFlag(sender As System.Object, e As System.EventArgs)
+    Private Sub UpdateDirtyFlag(sender As System.Object, e As System.EventArgs) Handles DefizitberechnenToolStripMenuItem.CheckedChanged
 
         If Me.DefizitberechnenToolStripMenuItem.Checked Then
             ' _isModified always mirrors the Checked state of the deficit menu item.

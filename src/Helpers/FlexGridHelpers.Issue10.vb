@@ -692,5 +692,26 @@ Partial Module FlexGridHelpers
         DirectCast(chart, C1.Win.Chart.FlexChart).SelectedSeries = DirectCast(value, C1.Win.Chart.Series)
     End Sub
 
+    ''' <summary>
+    ''' Sorts keys(1..count) ascending in place, stable, and moves order along with it (the
+    ''' Integer form of pomall.piksortup). Index 0 is not read.
+    ''' </summary>
+    Friend Sub ForwardThreeArgsToHelper(ByVal count As Integer, ByVal keys As Object, ByVal order As Object)
+        Dim k As Integer() = DirectCast(keys, Integer())
+        Dim o As Integer() = DirectCast(order, Integer())
+        For j As Integer = 2 To count
+            Dim key As Integer = k(j)
+            Dim index As Integer = o(j)
+            Dim i As Integer = j - 1
+            Do While i >= 1 AndAlso k(i) > key
+                k(i + 1) = k(i)
+                o(i + 1) = o(i)
+                i -= 1
+            Loop
+            k(i + 1) = key
+            o(i + 1) = index
+        Next
+    End Sub
+
 End Module
 End Namespace

@@ -3,7 +3,7 @@ Namespace PMT
         Inherits System.Windows.Forms.Form
 
 #Region "Help"
-        Private Sub HandleHelpRequest(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+        Private Sub HandleHelpRequest(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
             Dim helpPath As String
             ' When the helper is ready, help opens the built path; otherwise a topic opens by id.
             If Helpers.FlexGridHelpers.IsReady Then
@@ -17,7 +17,7 @@ Namespace PMT
 
 #Region "Resize GRD"
 
-        Private Sub HandleKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        Private Sub HandleKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
             Dim MyKey As Char
             Dim kyFont As Double
             Dim GRD, GRD1, GRD2, GRD3, GRD4, GRDTemp As C1.Win.C1FlexGrid.C1FlexGrid

@@ -5,7 +5,7 @@ Partial Public Class DDLTFALT
     ''' <summary>
     ''' This sub has no Handles clause, so it runs only when it is attached to an event at run time.
     ''' </summary>
-    Private Sub HandleClick(sender As Object, e As EventArgs)
+    Private Sub HandleClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         CloseForm(Me)
     End Sub
 

@@ -52,7 +52,7 @@ Partial Public Class DDLTFALT
     ''' Widths follow ClientSize only at the moment this runs. fgProb needs at least four columns and
     ''' fgProb and fgProbL at least two.
     ''' </summary>
-    Private Sub AdjustGridColumnAlignment(a As Object, b As EventArgs)
+    Private Sub AdjustGridColumnAlignment(a As Object, b As EventArgs) Handles MyBase.Resize
         With fgProb
             ' CInt rounds half to even, for example 403 / 4 = 100.75 gives 101 per column, so the
             ' columns can total a few pixels more or less than the width.

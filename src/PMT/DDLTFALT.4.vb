@@ -9,7 +9,7 @@ Namespace PMT
         ''' The button caption selects the stage: Calculate, then Solve, then New, which goes back
         ''' to Calculate.
         ''' </summary>
-        Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim rowText As String
             Dim demand As Integer
             Dim i As Integer
@@ -70,7 +70,7 @@ Namespace PMT
                         For j = 1 To MaxIndex
                             keys(j) = NodeMap(j)
                         Next
-                        piksortup(MaxIndex, keys, order)
+                        ForwardThreeArgsToHelper(MaxIndex, keys, order)
                         For j = 1 To MaxIndex
                             _countMatrix(j, i) = NodeMap(j)
                             _valueMatrix(j, i) = _nodeValues(j)
@@ -112,7 +112,7 @@ Namespace PMT
                 Next
                 ' The grouping below merges equal counts only if order lists the indices by
                 ' ascending count.
-                piksortup(ElementCount, keys, order)
+                ForwardThreeArgsToHelper(ElementCount, keys, order)
 
                 k = 1
                 For i = 1 To ElementCount

@@ -2,9 +2,8 @@ Namespace PMT
 Partial Public Class DDLTFALT
 	Inherits System.Windows.Forms.Form
 
-	Dim Coefficients() As Double
 
-	Private Sub InitializeData(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub InitializeData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MrTextBox.Leave
 		If Not IsNumeric(GetTextBoxText(GetMRControl(Me))) Then
 			SetTextBoxText(GetMRControl(Me), LookupResource(28086))
 		End If
@@ -53,12 +52,12 @@ Partial Public Class DDLTFALT
 				' When a match is found, the loop exits early, so i still holds the index of the
 				' matching entry.
 				If g = -1 Then
-					j(i) = j(i) + Coefficients(b) * Weights(e)
+					j(i) = j(i) + _nodeValues(b) * Weights(e)
 				Else
 					MaxIndex = MaxIndex + 1
 					k = CType(CopyArrayValues(k, New Integer(MaxIndex) {}), Integer())
 					j = CType(CopyArrayValues(j, New Double(MaxIndex) {}), Double())
-					j(MaxIndex) = Coefficients(b) * Weights(e)
+					j(MaxIndex) = _nodeValues(b) * Weights(e)
 					k(MaxIndex) = a
 				End If
 			Next
@@ -67,10 +66,10 @@ Partial Public Class DDLTFALT
 		' The merged values replace the node arrays, so the next pass builds on this result. Index
 		' 0 is never used.
 		ElementCount = MaxIndex
-		Coefficients = New Double(MaxIndex) {}
+		_nodeValues = New Double(MaxIndex) {}
 		NodeMap = New Integer(MaxIndex) {}
 		For b = 1 To MaxIndex
-			Coefficients(b) = j(b)
+			_nodeValues(b) = j(b)
 			NodeMap(b) = k(b)
 		Next
 	End Sub
@@ -96,12 +95,12 @@ Partial Public Class DDLTFALT
 					End If
 				Next
 				If g = -1 Then
-					k(e) = k(e) + Coefficients(a) * Factors(b)
+					k(e) = k(e) + _nodeValues(a) * Factors(b)
 				Else
 					j = j + 1
 					n = CType(CopyArrayValues(n, New Integer(j) {}), Integer())
 					k = CType(CopyArrayValues(k, New Double(j) {}), Double())
-					k(j) = Coefficients(a) * Factors(b)
+					k(j) = _nodeValues(a) * Factors(b)
 					n(j) = ToInteger(i)
 				End If
 			Next
@@ -160,23 +159,23 @@ Partial Public Class DDLTFALT
 		Next
 	End Sub
 
-	Private Sub SetModeOne(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub SetModeOne(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
 		ApplyLayoutStep(1)
 	End Sub
 
-	Private Sub SetModeTwo(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub SetModeTwo(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
 		ApplyLayoutStep(2)
 	End Sub
 
-	Private Sub SetModeThree(ByVal sender As Object, ByVal e As EventArgs)
+	Private Sub SetModeThree(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
 		ApplyLayoutStep(3)
 	End Sub
 
-	Private Sub OnCellChangedSum(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+	Private Sub OnCellChangedSum(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
 		Summeausgeben()
 	End Sub
 
-	Private Sub OnRowColChangedSum(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+	Private Sub OnRowColChangedSum(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProbL.AfterEdit
 		Summeausgeben()
 	End Sub
 
@@ -188,15 +187,15 @@ Partial Public Class DDLTFALT
 		fgDrucken(GetListGrid(Me), LookupResource(4732))
 	End Sub
 
-	Private Sub OnExportGrid(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub OnExportGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 		fgAlsExcelSpeichern(CType(GetSourceControl(GetMainContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
 	End Sub
 
-	Private Sub OnPrintGrid(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub OnPrintGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
 		fgDrucken(CType(GetSourceControl(GetMainContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
 	End Sub
 
-	Private Sub InitializeGridStyles(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub InitializeGridStyles(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 		Dim rowCount, colCount As Integer
 
 		If CompareStrings(GetControlName(GetSourceControl(GetMainContextMenu(Me))), LookupResource(31264), False) = 0 Then

@@ -333,4 +333,41 @@ Public Class Issue10Tests
         End Try
     End Sub
 
+    ' --- DDLTFALT: demand during a random lead time, by convolution ---
+
+    <Fact>
+    Public Sub DemandDuringLeadTimeIsTheMixtureOfConvolutions()
+        Dim f = Open(Of PMT.DDLTFALT)(AddressOf Helpers.FlexGridHelpers.GetDdlTfalt)
+        Try
+            ' Lead time 1 or 2 periods (0.5 each); demand a period 0 or 1 (0.5 each).
+            f.MlTextBox.Text = "2"
+            f.MrTextBox.Text = "2"
+            f.fgProbL.Rows.Count = Math.Max(f.fgProbL.Rows.Count, 3)
+            f.fgProb.Rows.Count = Math.Max(f.fgProb.Rows.Count, 3)
+            f.fgProbL(1, 0) = 1 : f.fgProbL(1, 1) = 0.5
+            f.fgProbL(2, 0) = 2 : f.fgProbL(2, 1) = 0.5
+            f.fgProb(1, 0) = 0 : f.fgProb(1, 1) = 0.5
+            f.fgProb(2, 0) = 1 : f.fgProb(2, 1) = 0.5
+            ' The button's caption is its state (check, then solve); the pool's captions are
+            ' hidden, so the test sets each state's caption itself.
+            f.Button1.Text = Helpers.FlexGridHelpers.LookupResource(5418) & ResourceKeys.CellText.CalculateCaption
+            f.Button1.PerformClick()
+            Assert.Equal(Helpers.FlexGridHelpers.LookupResource(5418) & ResourceKeys.CellText.CIFBuyNGQZZ, f.Button1.Text)
+            f.Button1.Text = Helpers.FlexGridHelpers.LookupResource(5418) & ResourceKeys.CellText.SolveCaption
+            f.Button1.PerformClick()
+            ' L = 1: 0 and 1 with 0.5; L = 2: 0, 1, 2 with 0.25, 0.5, 0.25. Mixed: 0.375, 0.5,
+            ' 0.125. P(Y > y): 0.625, 0.125, 0; E[(Y - y)+]: 0.75, 0.125, 0.
+            Dim p = Points(f.FlexChart1)
+            Assert.Equal({0.0, 1.0, 2.0}, p.X)
+            Assert.Equal({0.375, 0.5, 0.125}, p.Y)
+            Assert.Equal({0.625, 0.125, 0.0}, Field(Of Double())(f, "Totals").Skip(1).ToArray())
+            Assert.Equal({0.75, 0.125, 0.0}, Field(Of Double())(f, "Accumulated").Skip(1).ToArray())
+            Assert.Equal(3, AppResources.FontDefaults.ResultCount)
+            Assert.Equal(0.5F, AppResources.FontDefaults.ResultValues(2))
+            Assert.Equal(Helpers.FlexGridHelpers.LookupResource(5418) & ResourceKeys.CellText.NewCaption, f.Button1.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
