@@ -4,29 +4,27 @@ Namespace PMT
     Partial Class Inst1
         Inherits System.Windows.Forms.Form
 
-        Private _columnSums As Single()
         Private _columnValues As Single()
-        Private _finished As Boolean
 
         Private Sub ConfigureControls(sender As Object, e As EventArgs)
             Dim ctl As Control
 
-            ForwardToHelperA(Me)
+            ConfigureFormControls(Me)
 
-            Geometry.UiDefaults.CurrentCaption = BoxIntValue(119508)
+            Geometry.UiDefaults.CurrentCaption = LookupResource(119508)
 
             If Geometry.UiDefaults.StartMaximized Then
                 Me.WindowState = FormWindowState.Maximized
             End If
 
-            ForwardToHelperB(GetFlexChart1(Me))
+            FlexchartStil(GetFlexChart1(Me))
 
             ' The form receives key events before the focused control does.
             Me.KeyPreview = True
 
             _finished = True
 
-            SetTextBoxText(GetMLControl(Me), BoxIntValue(5348))
+            SetTextBoxText(GetMLControl(Me), LookupResource(5348))
 
             ' Indices 1 to 11 are cleared and index 0 is left as is, so both arrays must already
             ' exist with at least 12 elements before this runs.
@@ -58,7 +56,7 @@ Namespace PMT
                 ' The range covers the whole first row; with one column that is just cell (0,0).
                 Dim listHeader As CellRange = .GetCellRange(0, 0, 0, .Cols.Count - 1)
                 listHeader.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
-                listHeader.StyleNew.ForeColor = GetHeaderForeColor()
+                listHeader.StyleNew.ForeColor = GetBlueColor()
 
                 .Cols(0).TextAlign = TextAlignEnum.LeftCenter
                 .Cols(0).TextAlignFixed = TextAlignEnum.LeftCenter
@@ -94,8 +92,8 @@ Namespace PMT
                 ' Row 0 is not fixed, so with editing on it can be edited like the value rows.
                 .Cols.Fixed = 0
 
-                SetGridCell(GetFgProb(Me), 0, 0, BoxIntValue(41060))
-                SetGridCell(GetFgProb(Me), 0, 1, BoxIntValue(41066))
+                SetGridCell(GetFgProb(Me), 0, 0, LookupResource(41060))
+                SetGridCell(GetFgProb(Me), 0, 1, LookupResource(41066))
 
                 ' CInt rounds half to even: a client width of 401 gives 200.5 and so 200 for each
                 ' column.
@@ -125,14 +123,14 @@ Namespace PMT
 
                 Dim probHeader As CellRange = .GetCellRange(0, 0, 0, .Cols.Count - 1)
                 probHeader.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
-                probHeader.StyleNew.ForeColor = GetHeaderForeColor()
+                probHeader.StyleNew.ForeColor = GetBlueColor()
             End With
 
             Dim mainMenu As MenuStrip = CType(GetMenuStrip1(Me), MenuStrip)
             mainMenu.Font = New Font(mainMenu.Font.Name, CSng(Geometry.UiDefaults.Scale10), mainMenu.Font.Style, mainMenu.Font.Unit)
             SetMenuStripFlag(mainMenu, True)
 
-            SetSizerValue(GetC1Sizer1(Me), 8)
+            SetSplitterWidth(GetC1Sizer1(Me), 8)
 
             For Each ctl In GetTableLayoutPanelControls(GetTableLayoutPanel2(Me))
                 If TypeOf ctl Is Label Then
@@ -171,7 +169,7 @@ Namespace PMT
             firstButton.Font = New Font(firstButton.Font.Name, CSng(Geometry.UiDefaults.Scale10), firstButton.Font.Style, firstButton.Font.Unit)
             SetButtonFlag(firstButton, True)
 
-            UpdateView(1)
+            FillPresetTable(1)
 
             AutoSizeGridColumns(Nothing, Nothing)
 

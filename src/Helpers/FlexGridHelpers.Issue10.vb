@@ -713,5 +713,17 @@ Partial Module FlexGridHelpers
         Next
     End Sub
 
+    Friend Sub SetButtonFlag(ByVal button As Object, ByVal value As Boolean)
+        DirectCast(button, System.Windows.Forms.Control).AutoSize = value
+    End Sub
+
+    Friend Sub SetMenuStripFlag(ByVal menu As Object, ByVal value As Boolean)
+        DirectCast(menu, System.Windows.Forms.Control).AutoSize = value
+    End Sub
+
+    Friend Sub SetPanelFlag(ByVal panel As Object, ByVal value As Boolean)
+        DirectCast(panel, System.Windows.Forms.Control).Visible = value
+    End Sub
+
 End Module
 End Namespace

@@ -22,7 +22,7 @@ Partial Public Class Inst1
                 Me.Button1.Text = "" & Format(_index + 1, "")
             End If
         ElseIf itext = "" & Localization.SharedState.ResetCaption Then
-            Me.StatusLabel.Text = Nothing
+            Me.ToolStripStatusLabel1.Text = Nothing
             Me.List2.Rows.Count = 1
             _finished = True
             Me.Button1.Text = "" & Localization.SharedState.StartCaption
@@ -40,7 +40,7 @@ Partial Public Class Inst1
             Me.List2.AddItem(Localization.SharedState.UpperCaption & "" & _upperBound & "" & _resultValues(_index) & "" & _index)
             Me.List2.AddItem(Localization.SharedState.LowerCaption & "" & _lowerBound & "" & _columnCount & "" & _index)
             Me.List2.AddItem(Localization.SharedState.ResultCaption & "" & Format(_index, "") & "" & _computedValues(_index))
-            Me.StatusLabel.Text = Localization.SharedState.ResultCaption & "" & Format(_index, "") & "" & _computedValues(_index)
+            Me.ToolStripStatusLabel1.Text = Localization.SharedState.ResultCaption & "" & Format(_index, "") & "" & _computedValues(_index)
             ' The series is rebuilt from every step so far, so the chart always shows steps 1 to
             ' _index.
             Me.FlexChart1.Series.Clear()
@@ -95,13 +95,13 @@ Partial Public Class Inst1
 
     Private Sub OnLowerBoundChanged(sender As Object, e As System.EventArgs)
         ' The plotted values depend on this bound, so the old series is removed.
-        Me._lowerBound = SngFromString(Me.VorBox.Text)
+        Me._lowerBound = ParseSingle(Me.cVorbox.Text)
         Me.FlexChart1.Series.Clear()
     End Sub
 
     Private Sub OnUpperBoundChanged(sender As Object, e As System.EventArgs)
         ' The plotted values depend on this bound, so the old series is removed.
-        Me._upperBound = SngFromString(Me.RepBox.Text)
+        Me._upperBound = ParseSingle(Me.CRepBox.Text)
         Me.FlexChart1.Series.Clear()
     End Sub
 
@@ -110,11 +110,11 @@ Partial Public Class Inst1
     End Sub
 
     Private Sub OnGridLoad(sender As Object, e As EventArgs)
-        FDruckenRuf(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
+        fgDrucken(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
     End Sub
 
     Private Sub OnGridLayoutChanged(sender As Object, e As EventArgs)
-        SpaltenBreite(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
+        fgAlsExcelSpeichern(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
     End Sub
 
     Private Sub ApplyGridRange(sender As Object, e As EventArgs)
@@ -127,7 +127,7 @@ Partial Public Class Inst1
             rows = _itemCount + 1
             cols = 2
         End If
-        SetGridRange(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
+        fgKopierenTex(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
     End Sub
 
     Private Sub RefreshGridOutline(sender As Object, e As EventArgs)
@@ -140,7 +140,7 @@ Partial Public Class Inst1
             rows = _itemCount + 1
             cols = 2
         End If
-        OutlineGrid(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
+        fgKopieren(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
     End Sub
 
     Public Sub FlexchartSpeichern()

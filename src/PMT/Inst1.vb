@@ -34,7 +34,7 @@ Partial Class Inst1
         Me.TableLayoutPanel2 = New System.Windows.Forms.TableLayoutPanel()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.lblAnzahlLebensdauern = New System.Windows.Forms.Label()
-        Me.ML = New System.Windows.Forms.TextBox()
+        Me.MlTextBox = New System.Windows.Forms.TextBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.nAggregateBox = New System.Windows.Forms.TextBox()
@@ -324,7 +324,7 @@ Partial Class Inst1
         Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TableLayoutPanel2.Controls.Add(Me.Label4, 0, 3)
         Me.TableLayoutPanel2.Controls.Add(Me.lblAnzahlLebensdauern, 0, 0)
-        Me.TableLayoutPanel2.Controls.Add(Me.ML, 1, 0)
+        Me.TableLayoutPanel2.Controls.Add(Me.MlTextBox, 1, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.Label2, 0, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.Label3, 0, 2)
         Me.TableLayoutPanel2.Controls.Add(Me.nAggregateBox, 1, 1)
@@ -362,13 +362,13 @@ Partial Class Inst1
         Me.lblAnzahlLebensdauern.TabIndex = 3
         Me.lblAnzahlLebensdauern.Text = ""
         '
-        'ML
+        'MlTextBox
         '
-        Me.ML.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.ML.Location = New System.Drawing.Point(237, 8)
-        Me.ML.Name = ""
-        Me.ML.Size = New System.Drawing.Size(50, 20)
-        Me.ML.TabIndex = 4
+        Me.MlTextBox.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.MlTextBox.Location = New System.Drawing.Point(237, 8)
+        Me.MlTextBox.Name = ""
+        Me.MlTextBox.Size = New System.Drawing.Size(50, 20)
+        Me.MlTextBox.TabIndex = 4
         '
         'Label2
         '

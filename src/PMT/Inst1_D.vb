@@ -4,12 +4,12 @@ Partial Public Class Inst1
 
     Public Sub NumeinFG(ByVal sender As Object, e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
 
-        ErrorProvider1.SetError(FG_Prob.Editor, "")
+        ErrorProvider1.SetError(fgProb.Editor, "")
 
         'Erlaubt werden nur Ziffern, Steuerzeichen und ein einziges Trennzeichen
         If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or _
-            CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And FG_Prob.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1) Then
-            ErrorProvider1.SetError(FG_Prob.Editor, Localization.SharedState.OkOnly2)
+            CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And fgProb.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1) Then
+            ErrorProvider1.SetError(fgProb.Editor, Localization.SharedState.OkOnly2)
             ' Marking the key handled drops the character from the cell.
             e.Handled = True
         End If
@@ -51,13 +51,13 @@ Partial Public Class Inst1
 
     Private Sub ProcessCalculationSteps(ByVal sender As Object, ByVal e As EventArgs)
 
-        _itemCount = CInt(ML.Text)
+        _itemCount = CInt(MlTextBox.Text)
 
         If _itemCount <= 0 Then
             MsgBox("", MsgBoxStyle.Exclamation, Me.Text)
             _itemCount = 1
-            ML.Text = Format(1)
-            ML.Focus()
+            MlTextBox.Text = Format(1)
+            MlTextBox.Focus()
             Exit Sub
         End If
 
@@ -65,8 +65,8 @@ Partial Public Class Inst1
         If _itemCount > 30 Then
             MsgBox("" & Format(30, ""), MsgBoxStyle.Exclamation, Me.Text)
             _itemCount = 10
-            ML.Text = Format(10)
-            ML.Focus()
+            MlTextBox.Text = Format(10)
+            MlTextBox.Focus()
             Exit Sub
         End If
 
@@ -76,7 +76,7 @@ Partial Public Class Inst1
 
         List2.Rows.Count = 1
         ' Row 0 is the header, so item n sits in grid row n.
-        FG_Prob.Rows.Count = _itemCount + 1
+        fgProb.Rows.Count = _itemCount + 1
 
         FlexChart1.Series.Clear()
 
@@ -84,12 +84,12 @@ Partial Public Class Inst1
 
     Private Sub UpdateChartSeries(ByVal sender As Object, ByVal e As EventArgs)
 
-        _columnCount = CInt(AggregateBox.Text)
+        _columnCount = CInt(NAggregateBox.Text)
 
         If _columnCount <= 0 Then
             MsgBox(Localization.SharedState.InvalidCountMessage, MsgBoxStyle.Critical, Me.Text)
-            AggregateBox.Text = ""
-            AggregateBox.Focus()
+            NAggregateBox.Text = ""
+            NAggregateBox.Focus()
         End If
 
         FlexChart1.Series.Clear()
@@ -101,18 +101,18 @@ Partial Public Class Inst1
         Dim n As Integer
         Dim Summe, Fehler As Single
 
-        If Not IsNumeric(ML.Text) Then Exit Sub
+        If Not IsNumeric(MlTextBox.Text) Then Exit Sub
 
-        StatusLabel.Text = Nothing
+        ToolStripStatusLabel1.Text = Nothing
 
-        _itemCount = CInt(ML.Text)
+        _itemCount = CInt(MlTextBox.Text)
         _finished = False
 
         Summe = 0
 
         For n = 1 To _itemCount
-            _samples(n) = CSng(FG_Prob(n, 0).ToString)
-            _lifetimeValues(n) = CSng(FG_Prob(n, 1).ToString)
+            _samples(n) = CSng(fgProb(n, 0).ToString)
+            _lifetimeValues(n) = CSng(fgProb(n, 1).ToString)
             Summe = Summe + _lifetimeValues(n)
         Next
 
@@ -150,25 +150,25 @@ Partial Public Class Inst1
 
     Private Sub SelectOptionOne(ByVal sender As Object, ByVal e As EventArgs)
 
-        SelectOption(1)
+        FillPresetTable(1)
 
     End Sub
 
     Private Sub SelectOptionTwo(ByVal sender As Object, ByVal e As EventArgs)
 
-        SelectOption(2)
+        FillPresetTable(2)
 
     End Sub
 
     Private Sub SelectOptionThree(ByVal sender As Object, ByVal e As EventArgs)
 
-        SelectOption(3)
+        FillPresetTable(3)
 
     End Sub
 
     Private Sub SelectOptionFour(ByVal sender As Object, ByVal e As EventArgs)
 
-        SelectOption(4)
+        FillPresetTable(4)
 
     End Sub
 
@@ -178,11 +178,11 @@ Partial Public Class Inst1
 
         For x = 1 To _itemCount
 
-            Summe = Summe + CSng(FG_Prob(x, 1).ToString)
+            Summe = Summe + CSng(fgProb(x, 1).ToString)
 
         Next
 
-        SumTextBox.Text = Format(Summe, "")
+        txtSumD.Text = Format(Summe, "")
 
     End Sub
 
