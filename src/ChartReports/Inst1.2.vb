@@ -6,7 +6,7 @@ Namespace PMT
 
         Private _columnValues As Single()
 
-        Private Sub ConfigureControls(sender As Object, e As EventArgs)
+        Private Sub ConfigureControls(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim ctl As Control
 
             ConfigureFormControls(Me)

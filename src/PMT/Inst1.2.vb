@@ -8,7 +8,7 @@ Partial Public Class Inst1
         Help.ShowHelp(Me, strTopic)
     End Sub
 
-    Private Sub HandleHelpRequested(sender As System.Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub HandleHelpRequested(sender As System.Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim strTopic As String
 
         ' When ready, the configured page opens; otherwise the fixed topic ID does.
@@ -22,7 +22,7 @@ Partial Public Class Inst1
 
     End Sub
 
-    Private Sub HandleKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleKeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim Faktor As Single
 
         ' Escape is never consumed here.

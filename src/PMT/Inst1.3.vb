@@ -8,7 +8,7 @@ Partial Public Class Inst1
     ''' The button caption is the state: the start caption computes and restarts the sequence, the
     ''' reset caption clears everything, and any other caption advances one step.
     ''' </summary>
-    Private Sub BuildChart(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BuildChart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim itext As String = Me.Button1.Text
         If itext = "" & Localization.SharedState.StartCaption Then
             ComputeResults()
@@ -89,35 +89,35 @@ Partial Public Class Inst1
         End If
     End Sub
 
-    Private Sub OnGridRowColChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub OnGridRowColChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
         Summeausgeben()
     End Sub
 
-    Private Sub OnLowerBoundChanged(sender As Object, e As System.EventArgs)
+    Private Sub OnLowerBoundChanged(sender As Object, e As System.EventArgs) Handles cVorbox.Leave
         ' The plotted values depend on this bound, so the old series is removed.
         Me._lowerBound = ParseSingle(Me.cVorbox.Text)
         Me.FlexChart1.Series.Clear()
     End Sub
 
-    Private Sub OnUpperBoundChanged(sender As Object, e As System.EventArgs)
+    Private Sub OnUpperBoundChanged(sender As Object, e As System.EventArgs) Handles CRepBox.Leave
         ' The plotted values depend on this bound, so the old series is removed.
         Me._upperBound = ParseSingle(Me.CRepBox.Text)
         Me.FlexChart1.Series.Clear()
     End Sub
 
-    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         AutoSizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub OnGridLoad(sender As Object, e As EventArgs)
+    Private Sub OnGridLoad(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         fgDrucken(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
     End Sub
 
-    Private Sub OnGridLayoutChanged(sender As Object, e As EventArgs)
+    Private Sub OnGridLayoutChanged(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         fgAlsExcelSpeichern(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
     End Sub
 
-    Private Sub ApplyGridRange(sender As Object, e As EventArgs)
+    Private Sub ApplyGridRange(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = "" Then
@@ -130,7 +130,7 @@ Partial Public Class Inst1
         fgKopierenTex(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub RefreshGridOutline(sender As Object, e As EventArgs)
+    Private Sub RefreshGridOutline(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = "" Then
@@ -205,15 +205,15 @@ Partial Public Class Inst1
         cp.PrintPreview(xscale)
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 

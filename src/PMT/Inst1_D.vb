@@ -30,13 +30,13 @@ Partial Public Class Inst1
 
     End Sub
 
-    Private Sub ResetFormState(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ResetFormState(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
 
         Me.Close()
 
     End Sub
 
-    Private Sub AutoSizeGridColumns(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AutoSizeGridColumns(ByVal sender As Object, ByVal e As EventArgs) Handles List2.Resize
 
         Dim iG As C1.Win.C1FlexGrid.C1FlexGrid
 
@@ -49,7 +49,7 @@ Partial Public Class Inst1
 
     End Sub
 
-    Private Sub ProcessCalculationSteps(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ProcessCalculationSteps(ByVal sender As Object, ByVal e As EventArgs) Handles MlTextBox.Leave
 
         _itemCount = CInt(MlTextBox.Text)
 
@@ -82,7 +82,7 @@ Partial Public Class Inst1
 
     End Sub
 
-    Private Sub UpdateChartSeries(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateChartSeries(ByVal sender As Object, ByVal e As EventArgs) Handles NAggregateBox.Leave
 
         _columnCount = CInt(NAggregateBox.Text)
 
@@ -148,25 +148,25 @@ Partial Public Class Inst1
 
     End Sub
 
-    Private Sub SelectOptionOne(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SelectOptionOne(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
 
         FillPresetTable(1)
 
     End Sub
 
-    Private Sub SelectOptionTwo(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SelectOptionTwo(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
 
         FillPresetTable(2)
 
     End Sub
 
-    Private Sub SelectOptionThree(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SelectOptionThree(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
 
         FillPresetTable(3)
 
     End Sub
 
-    Private Sub SelectOptionFour(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SelectOptionFour(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
 
         FillPresetTable(4)
 

@@ -370,4 +370,45 @@ Public Class Issue10Tests
         End Try
     End Sub
 
+    ' --- Inst1: preventive maintenance by renewal recursion ---
+
+    Private Shared Sub Raise(target As Object, handler As String)
+        target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {target, EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub MaintenanceCostPerPeriodByRenewalRecursion()
+        Dim f = Open(Of PMT.Inst1)(AddressOf Helpers.FlexGridHelpers.GetInst1)
+        Try
+            ' Lifetimes 1, 2, 3 periods with 0.2, 0.3, 0.5; 10 units; preventive cost 1 a unit,
+            ' repair cost 5 a failure. The boxes take their values when they are left.
+            f.MlTextBox.Text = "3"
+            f.fgProb.Rows.Count = Math.Max(f.fgProb.Rows.Count, 4)
+            f.fgProb(1, 0) = 1 : f.fgProb(1, 1) = 0.2
+            f.fgProb(2, 0) = 2 : f.fgProb(2, 1) = 0.3
+            f.fgProb(3, 0) = 3 : f.fgProb(3, 1) = 0.5
+            f.NAggregateBox.Text = "10"
+            f.cVorbox.Text = "1"
+            f.CRepBox.Text = "5"
+            Raise(f, "UpdateChartSeries")
+            Raise(f, "OnLowerBoundChanged")
+            Raise(f, "OnUpperBoundChanged")
+            ' The button's caption is its state; the start caption is a hidden text.
+            f.Button1.Text = Localization.SharedState.StartCaption
+            f.Button1.PerformClick()
+            Assert.Equal("1", f.Button1.Text)
+            For i = 1 To 3
+                f.Button1.PerformClick()
+            Next
+            ' Failures R(1) = 10 * 0.2 = 2, R(2) = 10 * 0.5 + 0.2 * 2 = 5.4, R(3) = 10 + 0.2 * 5.4 +
+            ' 0.3 * 2 = 11.68; cost a period (5 R(t) + 1 * 10) / t = 20, 18.5, 22.8.
+            Dim p = Points(f.FlexChart1)
+            Assert.Equal({1.0, 2.0, 3.0}, p.X)
+            Assert.Equal({20.0, 18.5, 22.8}, p.Y.Select(Function(v) Math.Round(v, 3)).ToArray())
+            Assert.Equal("", f.Button1.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
