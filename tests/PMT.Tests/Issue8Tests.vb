@@ -104,6 +104,76 @@ Public Class Issue8Tests
             f.Close()
         End Try
     End Sub
+    <Fact>
+    Public Sub SilvMealGroffClosesTheLotAtTheLimit()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetSilvMeal), PMT.SilvMeal)
+        Try
+            ' The method menu resets the run; its last step styles the header through hidden
+            ' member names, which the string-pool stand-in cannot give.
+            Try
+                f.GroffMenuItem.PerformClick()
+            Catch ex As MissingMemberException
+            End Try
+            Assert.True(f.GroffMenuItem.Checked)
+            Assert.False(f.SilverMealMenuItem.Checked)
+            f.Cost3TextBox.Text = "100"
+            f.Cost1TextBox.Text = "1"
+            For Each d In {"50", "20", "30", "40"}
+                f.DataTextBox.Text = d
+                f.RunButton.PerformClick()
+            Next
+            ' Limit 2·100/1 = 200; d·k·(k+1): 20·1·2 = 40, 30·2·3 = 180, 40·3·4 = 480 > 200, so
+            ' the lot of period 1 covers 1-3 (100 units); cost 100 + 20 + 60 + 100 (new setup).
+            Dim lots = Field(Of Single())(f, "_columnWidths")
+            Assert.Equal(100.0!, lots(1))
+            Assert.Equal(40.0!, lots(4))
+            Assert.Equal(280.0!, Field(Of Single)(f, "_zoomFactor"))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SilvMealSlidingLotSizeClosesWhenTheUnitCostRises()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetSilvMeal), PMT.SilvMeal)
+        Try
+            Try
+                f.DynamicLotSizeMenuItem.PerformClick()
+            Catch ex As MissingMemberException
+            End Try
+            Assert.True(f.DynamicLotSizeMenuItem.Checked)
+            f.Cost3TextBox.Text = "100"
+            f.Cost1TextBox.Text = "1"
+            For Each d In {"50", "20", "30", "40"}
+                f.DataTextBox.Text = d
+                f.RunButton.PerformClick()
+            Next
+            ' Cost per unit: 100/50 = 2, (100+20)/70 = 1.71, (120+60)/100 = 1.8 > 1.71: the first lot
+            ' covers periods 1-2 (70 units); the next starts in period 3 at 100/30 = 3.33 and takes
+            ' period 4 at (100+40)/70 = 2 < 3.33. Cost 100 + 20 + 100 + 40 = 260.
+            Dim lots = Field(Of Single())(f, "_columnWidths")
+            Assert.Equal(70.0!, lots(1))
+            Assert.Equal(70.0!, lots(3))
+            Assert.Equal(260.0!, Field(Of Single)(f, "_zoomFactor"))
+            Assert.Equal(New Double() {2, 1.714, 3.333, 2}, Field(Of Double())(f, "_costValues").Take(4).Select(Function(v) Math.Round(v, 3)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SilvMealIgnoresAnEmptyDemand()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetSilvMeal), PMT.SilvMeal)
+        Try
+            f.DataTextBox.Text = ""
+            Dim rows = f.ResultGrid.Rows.Count
+            f.RunButton.PerformClick()
+            Assert.Equal(rows, f.ResultGrid.Rows.Count)
+            Assert.True(f.Cost1TextBox.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 #Region "COLMINPR (period × period allocation, step by step)"
