@@ -40,7 +40,6 @@ Partial Module UiDefaults
     Public ime_tabl As String = ""
     Public ActiveFormKey As String = ""
     Public ReportCaption As String = ""
-    Public ActiveModule As String = ""
     ''' <summary>
     ''' Separators of a report line that a grid's AddItem splits into cells (sspol).
     ''' </summary>

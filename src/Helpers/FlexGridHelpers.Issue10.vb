@@ -251,10 +251,6 @@ Partial Module FlexGridHelpers
         Return Color.Red
     End Function
 
-    Friend Function GetFileDialogFileName(ByVal dialog As Object) As Object
-        Return DirectCast(dialog, FileDialog).FileName
-    End Function
-
     Friend Function GetLocalizedObject(index As Integer) As Object
         ' The result is untyped. The name and text setters cast it to String, so the entry at this
         ' index must be a String or Nothing.
@@ -272,24 +268,12 @@ Partial Module FlexGridHelpers
         Return Image.FromStream(DirectCast(stream, System.IO.Stream))
     End Function
 
-    Friend Function OpenSaveFile(ByVal dialog As Object) As Object
-        ' The returned stream is opened read/write and creates or overwrites the chosen file.
-        ' The caller owns it and must dispose it.
-        Return DirectCast(dialog, SaveFileDialog).OpenFile()
-    End Function
-
     Friend Function ParseEnumValue(ByVal enumType As Type, ByVal value As Object, ByVal ignoreCase As Boolean) As Object
         ' A name that is not in the enum throws ArgumentException, and Nothing throws
         ' ArgumentNullException. A numeric string is accepted even when no member has that
         ' value.
         Return [Enum].Parse(enumType, DirectCast(value, String), ignoreCase)
     End Function
-
-    Friend Sub SetCellTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
-        ' The target must be a Row or Column, or InvalidCastException is thrown. TextAlign
-        ' applies to scrollable cells only, and fixed cells use TextAlignFixed.
-        DirectCast(target, RowCol).TextAlign = value
-    End Sub
 
     Friend Sub SetClipboardImage(ByVal picture As Object)
         ' This must run on an STA thread, otherwise ThreadStateException is thrown.
@@ -419,75 +403,6 @@ Partial Module FlexGridHelpers
         DirectCast(target, C1.Chart.AnimationLoadOptions).Direction = value
     End Sub
 
-    Friend Sub SetAnimationDuration(instance As Object, value As Integer)
-        ' Duration, easing and type accept any C1.Chart.AnimationOptions, so one helper serves
-        ' whichever options object the caller passes.
-        DirectCast(instance, C1.Chart.AnimationOptions).Duration = value
-    End Sub
-
-    Friend Sub SetAnimationEasing(instance As Object, value As C1.Chart.Easing)
-        DirectCast(instance, C1.Chart.AnimationOptions).Easing = value
-    End Sub
-
-    Friend Sub SetAnimationType(instance As Object, value As C1.Chart.AnimationType)
-        DirectCast(instance, C1.Chart.AnimationOptions).Type = value
-    End Sub
-
-    Friend Sub SetAxisChart(instance As Object, value As Object)
-        ' The value must implement C1.Chart.IChart. Nothing is accepted by the cast.
-        DirectCast(instance, C1.Win.Chart.Axis).Chart = DirectCast(value, C1.Chart.IChart)
-    End Sub
-
-    Friend Sub SetAxisDataSource(instance As Object, value As Object)
-        ' DataSource is assigned without a cast, so any object, including Nothing, reaches the
-        ' axis unchanged.
-        DirectCast(instance, C1.Win.Chart.Axis).DataSource = value
-    End Sub
-
-    Friend Sub SetAxisGroupProvider(instance As Object, value As Object)
-        ' The value must implement IAxisGroupProvider. Nothing passes through unchanged.
-        DirectCast(instance, C1.Win.Chart.Axis).GroupProvider = DirectCast(value, C1.Chart.IAxisGroupProvider)
-    End Sub
-
-    Friend Sub SetAxisGroupSeparator(instance As Object, value As C1.Chart.AxisGroupSeparator)
-        DirectCast(instance, C1.Win.Chart.Axis).GroupSeparator = value
-    End Sub
-
-    Friend Sub SetAxisGroupTitleAlignment(instance As Object, value As C1.Chart.AxisLabelAlignment)
-        DirectCast(instance, C1.Win.Chart.Axis).GroupTitleAlignment = value
-    End Sub
-
-    Friend Sub SetAxisGroupVisibilityLevel(instance As Object, value As Integer)
-        DirectCast(instance, C1.Win.Chart.Axis).GroupVisibilityLevel = value
-    End Sub
-
-    Friend Sub SetAxisLabelMax(instance As Object, value As Boolean)
-        ' LabelMax and LabelMin are set separately, so either end of the axis can be labelled on
-        ' its own.
-        DirectCast(instance, C1.Win.Chart.Axis).LabelMax = value
-    End Sub
-
-    Friend Sub SetAxisLabelMin(instance As Object, value As Boolean)
-        DirectCast(instance, C1.Win.Chart.Axis).LabelMin = value
-    End Sub
-
-    Friend Sub SetAxisPlotAreaName(instance As Object, value As Object)
-        DirectCast(instance, C1.Win.Chart.Axis).PlotAreaName = DirectCast(value, String)
-    End Sub
-
-    Friend Sub SetAxisPosition(instance As Object, value As C1.Chart.Position)
-        DirectCast(instance, C1.Win.Chart.Axis).Position = value
-    End Sub
-
-    Friend Sub SetAxisTimeUnit(instance As Object, value As C1.Chart.TimeUnits)
-        DirectCast(instance, C1.Win.Chart.Axis).TimeUnit = value
-    End Sub
-
-    Friend Sub SetChartAnimationSettings(instance As Object, value As C1.Chart.AnimationSettings)
-        ' This replaces the chart's animation settings with the given enum value.
-        DirectCast(instance, C1.Win.Chart.FlexChart).AnimationSettings = value
-    End Sub
-
     Friend Sub SetChartOptionsClusterSize(instance As Object, value As Object)
         ' The value must be an ElementSize. Set its SizeType and Value first with the two helpers
         ' above.
@@ -502,78 +417,10 @@ Partial Module FlexGridHelpers
         DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleMode = value
     End Sub
 
-    Friend Sub SetDataLabelAngle(instance As Object, value As Integer)
-        ' Angle, ContentOptions, the Max* limits, Overlapping and Position need a DataLabel.
-        ' Border, ConnectingLine, Content and Offset accept any DataLabelBase.
-        DirectCast(instance, C1.Win.Chart.DataLabel).Angle = value
-    End Sub
-
-    Friend Sub SetDataLabelBorder(instance As Object, value As Boolean)
-        DirectCast(instance, C1.Win.Chart.DataLabelBase).Border = value
-    End Sub
-
-    Friend Sub SetDataLabelContentOptions(instance As Object, value As C1.Chart.ContentOptions)
-        DirectCast(instance, C1.Win.Chart.DataLabel).ContentOptions = value
-    End Sub
-
-    Friend Sub SetDataLabelMaxAutoLabels(instance As Object, value As Integer)
-        DirectCast(instance, C1.Win.Chart.DataLabel).MaxAutoLabels = value
-    End Sub
-
-    Friend Sub SetDataLabelMaxLines(instance As Object, value As Integer)
-        DirectCast(instance, C1.Win.Chart.DataLabel).MaxLines = value
-    End Sub
-
-    Friend Sub SetDataLabelMaxWidth(instance As Object, value As Integer)
-        DirectCast(instance, C1.Win.Chart.DataLabel).MaxWidth = value
-    End Sub
-
-    Friend Sub SetDataLabelOverlapping(instance As Object, value As C1.Chart.LabelOverlapping)
-        DirectCast(instance, C1.Win.Chart.DataLabel).Overlapping = value
-    End Sub
-
-    Friend Sub SetDataLabelOverlappingOptions(instance As Object, value As C1.Chart.LabelOverlappingOptions)
-        DirectCast(instance, C1.Win.Chart.DataLabel).OverlappingOptions = value
-    End Sub
-
     Friend Sub SetDropDownMenuShowImageMargin(target As Object, value As Boolean)
         ' Only a ToolStripDropDownMenu has this property; a plain ToolStripDropDown fails the
         ' cast.
         DirectCast(target, System.Windows.Forms.ToolStripDropDownMenu).ShowImageMargin = value
-    End Sub
-
-    Friend Sub SetElementSizeType(instance As Object, value As C1.Chart.ElementSizeType)
-        ' ElementSize.Value is read against its SizeType, so both must be set for the size to mean
-        ' what is intended.
-        DirectCast(instance, C1.Chart.ElementSize).SizeType = value
-    End Sub
-
-    Friend Sub SetElementSizeValue(instance As Object, value As Double)
-        DirectCast(instance, C1.Chart.ElementSize).Value = value
-    End Sub
-
-    Friend Sub SetLegendItemMaxWidth(instance As Object, value As Integer)
-        DirectCast(instance, C1.Win.Chart.Legend).ItemMaxWidth = value
-    End Sub
-
-    Friend Sub SetLegendOrientation(instance As Object, value As C1.Chart.Orientation)
-        DirectCast(instance, C1.Win.Chart.Legend).Orientation = value
-    End Sub
-
-    Friend Sub SetLegendReversed(instance As Object, value As Boolean)
-        DirectCast(instance, C1.Win.Chart.Legend).Reversed = value
-    End Sub
-
-    Friend Sub SetLegendScrollBars(instance As Object, value As C1.Chart.LegendScrollBars)
-        DirectCast(instance, C1.Win.Chart.Legend).ScrollBars = value
-    End Sub
-
-    Friend Sub SetLegendTextWrapping(instance As Object, value As C1.Chart.TextWrapping)
-        DirectCast(instance, C1.Win.Chart.Legend).TextWrapping = value
-    End Sub
-
-    Friend Sub SetLegendTitle(instance As Object, value As Object)
-        DirectCast(instance, C1.Win.Chart.Legend).Title = DirectCast(value, String)
     End Sub
 
     Friend Sub SetSeriesBaseName(instance As Object, value As Object)
@@ -588,20 +435,12 @@ Partial Module FlexGridHelpers
         DirectCast(instance, C1.Win.Chart.Series).DataLabel = DirectCast(value, C1.Win.Chart.DataLabel)
     End Sub
 
-    Friend Sub SetSeriesTooltip(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, C1.Win.Chart.Series).Tooltip = DirectCast(value, String)
-    End Sub
-
     Friend Sub SetTableLayoutColumnCount(target As Object, value As Integer)
         DirectCast(target, System.Windows.Forms.TableLayoutPanel).ColumnCount = value
     End Sub
 
     Friend Sub SetTableLayoutRowCount(target As Object, value As Integer)
         DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowCount = value
-    End Sub
-
-    Friend Sub SetToolStripItemVisible(ByVal target As Object, ByVal value As Boolean)
-    	DirectCast(target, ToolStripItem).Visible = value
     End Sub
 
     Friend Sub SuspendPanelLayout(target As Object)
