@@ -4,7 +4,6 @@ Namespace PMT
     Partial Class Inst1
         Inherits System.Windows.Forms.Form
 
-        Private _columnValues As Single()
 
         Private Sub ConfigureControls(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim ctl As Control
@@ -30,7 +29,7 @@ Namespace PMT
             ' exist with at least 12 elements before this runs.
             For index As Integer = 1 To 11
                 _columnSums(index) = 0
-                _columnValues(index) = 0
+                _bufferValues(index) = 0
             Next
 
             With CType(GetStatusStrip1(Me), StatusStrip)

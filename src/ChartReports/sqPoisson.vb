@@ -242,7 +242,7 @@ Partial Public Class sqPoisson
         SummeausgebenL()
     End Sub
 
-    Private Sub OnRangeChanged(sender As Object, e As EventArgs) Handles MlTextBox.TextChanged
+    Private Sub OnRangeChanged(sender As Object, e As EventArgs) Handles MlTextBox.Leave
         _currentPageIndex = CInt(Val(MlTextBox.Text))
 
         ' The input is capped at 10. A larger value is reset to 10 and passed on instead of

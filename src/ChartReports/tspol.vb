@@ -228,7 +228,7 @@ Partial Public Class tspol
 
     Private Function GetCellRectangle(ByVal row As Integer, ByVal col As Integer) As Rectangle
         ' A cell's rectangle is the overlap of its row band and its column band.
-        Return IntersectRectangles(GetBandBounds(GetSizerRowAt(GetGridRows2(GetSizerGrid(GetSizerControl(Me))), row)), GetBandBounds(GetSizerColumnAt(GetSizerColumns(GetSizerGrid(GetSizerControl(Me))), col)))
+        Return IntersectRectangles(GetBandBounds(GetSizerRowAt(GetSizerRows(GetSizerGrid(GetSizerControl(Me))), row)), GetBandBounds(GetSizerColumnAt(GetSizerColumns(GetSizerGrid(GetSizerControl(Me))), col)))
     End Function
 
     Private Sub UpdateChartBoundsSafely(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.ClientSizeChanged

@@ -564,5 +564,9 @@ Partial Module FlexGridHelpers
         DirectCast(panel, System.Windows.Forms.Control).Visible = value
     End Sub
 
+    Friend Function GetSizerRows(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1.Win.C1Sizer.Grid).Rows
+    End Function
+
 End Module
 End Namespace

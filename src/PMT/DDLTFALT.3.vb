@@ -53,7 +53,7 @@ Partial Public Class DDLTFALT
     ''' fgProb and fgProbL at least two.
     ''' </summary>
     Private Sub AdjustGridColumnAlignment(a As Object, b As EventArgs) Handles MyBase.Resize
-        With fgProb
+        With List1
             ' CInt rounds half to even, for example 403 / 4 = 100.75 gives 101 per column, so the
             ' columns can total a few pixels more or less than the width.
             .Cols(0).Width = CInt(.ClientSize.Width / .Cols.Count)

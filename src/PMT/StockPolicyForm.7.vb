@@ -174,7 +174,7 @@ Partial Public Class StockPolicyForm
 
     Private Function GetCellBounds(ByVal nRow As Integer, ByVal nCol As Integer) As Rectangle
         ' A sizer cell is the overlap of its row band and its column band.
-        Return IntersectRectangles(GetBandBounds(GetRowAt(GetGridRows2(GetSizerGrid(GetSizerControl(Me))), nRow)), GetBandBounds(GetColumnAt(GetGridColumns2(GetSizerGrid(GetSizerControl(Me))), nCol)))
+        Return IntersectRectangles(GetBandBounds(GetSizerRowAt(GetSizerRows(GetSizerGrid(GetSizerControl(Me))), nRow)), GetBandBounds(GetSizerColumnAt(GetSizerColumns(GetSizerGrid(GetSizerControl(Me))), nCol)))
     End Function
 
     Private Sub OnLayoutRequested(ByVal sender As Object, ByVal e As EventArgs)

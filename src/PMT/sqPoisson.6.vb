@@ -35,7 +35,7 @@ Partial Public Class sqPoisson
     '=============================
     'Summenspalte
     '=============================
-    Private Sub SpalteMenge(sender As Object, e As System.EventArgs) Handles MlTextBox.Leave
+    Private Sub SpalteMenge(sender As Object, e As System.EventArgs) Handles MlTextBox.Validated
 
         ' Val returns 0 for non-numeric text, so only a value of 1 clears the column.
         _currentPageIndex = CInt(Val(GetMlTextBox(Me).Text))

@@ -186,7 +186,7 @@ Partial Public Class tspol
         SetBandIsSplitter(GetSizerColumnAt(GetSizerColumns(GetSizerGrid(sizer)), 0), True)
         ' Sizer row 0 is made 15 times the displayed height of the second grid's first row, for
         ' example 20 px gives 300 px.
-        SetSizerRowSize(GetSizerRowAt(GetGridRows2(GetSizerGrid(sizer)), 0), GetRowHeightDisplay(GetFlexGridRowAt(GetFlexGridRows(GetSecondListControl(Me)), 0)) * 15)
+        SetSizerRowSize(GetSizerRowAt(GetSizerRows(GetSizerGrid(sizer)), 0), GetRowHeightDisplay(GetFlexGridRowAt(GetFlexGridRows(GetSecondListControl(Me)), 0)) * 15)
         ArrangeGridColumns(Nothing, Nothing)
     End Sub
 End Class

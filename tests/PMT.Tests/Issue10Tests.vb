@@ -411,4 +411,93 @@ Public Class Issue10Tests
         End Try
     End Sub
 
+    ' --- Rules and branches ---
+
+    <Fact>
+    Public Sub StockPolicyEvaluatesAGivenReorderPointAndQuantity()
+        Dim f = Open(Of PMT.StockPolicyForm)(AddressOf Helpers.FlexGridHelpers.GetSqPolicy)
+        Try
+            ' With both boxes checked the typed s = 800 and Q = 1000 are evaluated once: lead-time
+            ' demand 800, deviation 84.85, so the shortage a cycle is 84.85 * (G(0) - G(11.79)) =
+            ' 33.85 and the fill rate 1 - 33.85 / 1000 = 0.9661.
+            f.OrderQuantityCheckBox.Checked = True
+            f.OrderQuantityTextBox.Text = "1000"
+            f.ReorderPointCheckBox.Checked = True
+            f.ReorderPointTextBox.Text = "800"
+            f.Button1.PerformClick()
+            Assert.Equal(1000.0F, Geometry.UiDefaults.OrderQuantity)
+            Assert.Equal(800.0F, Geometry.UiDefaults.ReorderPoint)
+            Dim g0 = Field(Of Single)(f, "_minHeight")
+            Dim gq = Field(Of Single)(f, "_maxWidth")
+            Assert.Equal(0.3989, g0, 3)
+            Assert.Equal(0.0, gq, 4)
+            Assert.Equal(0.9661, 1 - Math.Sqrt(7200) * (g0 - gq) / 1000, 3)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SqPoissonCapsTheShortageAtTheOrderQuantity()
+        Dim f = Open(Of PMT.sqPoisson)(AddressOf Helpers.FlexGridHelpers.GetSqPoisson)
+        Try
+            ' One period, demand Poisson(2), s = 0 and Q = 1 given: the shortage of a cycle is
+            ' at most Q, so E[min(Y, 1)] = 1 - e^-2 = 0.8647 and the fill rate 0.1353.
+            f.ProbabilityGrid(1, 0) = 1
+            f.ProbabilityGrid(1, 1) = 1
+            f.MlTextBox.Text = "1"
+            f.EvrTextBox.Text = "2"
+            f.OrderQuantityTextBox.Text = "1"
+            f.ServTextBox.Text = "0.95"
+            f.ReorderPointCheckBox.Checked = True
+            f.OrderQuantityCheckBox.Checked = True
+            f.PeinTextBox.Text = "0"
+            f.Button1.PerformClick()
+            Dim cells = Enumerable.Range(1, f.List2.Rows.Count - 1).Select(Function(r) CStr(f.List2(r, 1))).ToList()
+            Assert.Contains("0.8647", cells)
+            Assert.Contains("0.1353", cells)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ServiceQuantilesRestartAtThreeQuartersForAStartOfOneOrMore()
+        Dim f = Open(Of PMT.Service)(AddressOf Helpers.FlexGridHelpers.GetService)
+        Try
+            f.txtMu.Text = "0"
+            f.txtSigma.Text = "1"
+            f.VFFehlmengenToolStripMenuItem.PerformClick()
+            ' The menu sets start 0 and step 0.01; a start of 2 with step 0.05 restarts at 0.75,
+            ' so the table begins at 0.8 with z = -0.8416 (P(Z > z) = 0.8).
+            f.txtStart.Text = "2"
+            f.txtStep.Text = "0.05"
+            f.BerechnenToolStripMenuItem.PerformClick()
+            Dim p = Points(f.FlexChart1)
+            Assert.Equal(0.8, p.X(0), 4)
+            Assert.Equal(-0.8416, p.Y(0), 2)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DemandDuringLeadTimeNewCaptionStartsOver()
+        Dim f = Open(Of PMT.DDLTFALT)(AddressOf Helpers.FlexGridHelpers.GetDdlTfalt)
+        Try
+            f.MlTextBox.Text = "1"
+            f.MrTextBox.Text = "1"
+            f.fgProbL(1, 0) = 1 : f.fgProbL(1, 1) = 1
+            f.fgProb(1, 0) = 3 : f.fgProb(1, 1) = 1
+            f.List1.Rows.Count = 5
+            f.Button1.Text = Helpers.FlexGridHelpers.LookupResource(5418) & ResourceKeys.CellText.NewCaption
+            f.Button1.PerformClick()
+            Assert.Equal(0, f.List1.Rows.Count)
+            Assert.Equal(Helpers.FlexGridHelpers.LookupResource(5418) & ResourceKeys.CellText.CalculateCaption, f.Button1.Text)
+            Assert.True(f.MlTextBox.Enabled And f.MrTextBox.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
