@@ -49,7 +49,7 @@ Partial Public Class DDLTFALT
     End Sub
 
     ''' <summary>
-    ''' Widths follow ClientSize only at the moment this runs. fgProb needs at least four columns and
+    ''' Widths follow ClientSize only at the moment this runs. List1 needs at least four columns and
     ''' fgProb and fgProbL at least two.
     ''' </summary>
     Private Sub AdjustGridColumnAlignment(a As Object, b As EventArgs) Handles MyBase.Resize
