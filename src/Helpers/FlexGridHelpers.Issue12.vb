@@ -268,5 +268,145 @@ Partial Module FlexGridHelpers
         DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Row = row
     End Sub
 
+    Friend Function AddGridItem(grid As Object, item As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).AddItem(DirectCast(item, String))
+    End Function
+
+    Friend Sub EndChartUpdate(chartObject As Object)
+        DirectCast(chartObject, C1.Win.Chart.FlexChartBase).EndUpdate()
+    End Sub
+
+    Friend Function GetClientSize(control As Object) As Size
+        Return DirectCast(control, Control).ClientSize
+    End Function
+
+    Friend Function GetColumnAt(cols As Object, index As Integer) As Object
+        Return DirectCast(cols, ColumnCollection).Item(index)
+    End Function
+
+    Friend Function GetSeriesStyle(instance As Object) As Object
+        Return DirectCast(instance, C1.Win.Chart.Series).Style
+    End Function
+
+    Friend Function GetSourceControl(a As Object) As Object
+        ' SourceControl is Nothing when the menu was not opened from a control. Callers passing
+        ' the result on must handle that case.
+        Return DirectCast(a, System.Windows.Forms.ContextMenuStrip).SourceControl
+    End Function
+
+    Friend Sub SetAxisMajorGrid(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.Axis).MajorGrid = value
+    End Sub
+
+    Friend Sub SetAxisMajorTickMarks(instance As Object, value As C1.Chart.TickMark)
+        DirectCast(instance, C1.Win.Chart.Axis).MajorTickMarks = value
+    End Sub
+
+    Friend Sub SetChartStyleStrokeColor(instance As Object, value As Color)
+        ' The target is the style object, for example the one returned by GetChartSelectionStyle
+        ' or GetSeriesStyle, not the chart or series itself.
+        DirectCast(instance, C1.Win.Chart.ChartStyle).StrokeColor = value
+    End Sub
+
+    Friend Sub SetColumnWidth(column As Object, value As Integer)
+        DirectCast(column, Column).Width = value
+    End Sub
+
+    Friend Sub SetControlMargin(instance As Object, value As Padding)
+        DirectCast(instance, Control).Margin = value
+    End Sub
+
+    Friend Sub SetLabelText(label As Object, value As Object)
+        DirectCast(label, Label).Text = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetSeriesBaseName(instance As Object, value As Object)
+        DirectCast(instance, C1.Chart.SeriesBase).Name = DirectCast(value, String)
+    End Sub
+
+    Friend Function ReadFloatValue(ByVal text As Object) As Single
+        Return CSng(text)
+    End Function
+
+    Friend Sub SetFillColor(ByVal style As Object, ByVal value As Color)
+        DirectCast(style, C1.Win.Chart.ChartStyle).FillColor = value
+    End Sub
+
+    Friend Function GetLightBlueColor() As Color
+        Return Color.LightBlue
+    End Function
+
+    Friend Sub SetAxisTitle(ByVal axis As Object, ByVal value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).Title = CStr(value)
+    End Sub
+
+    Friend Sub SetAxisFormat(ByVal axis As Object, ByVal value As Object)
+        DirectCast(axis, C1.Win.Chart.Axis).Format = CStr(value)
+    End Sub
+
+    Friend Sub SetAxisMajorUnit(ByVal axis As Object, ByVal value As Double)
+        DirectCast(axis, C1.Win.Chart.Axis).MajorUnit = value
+    End Sub
+
+    Friend Function GetFlexChartAxisY(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).AxisY
+    End Function
+
+    Friend Function GetFlexChartBaseLegend(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).Legend
+    End Function
+
+    Friend Sub BeginChartUpdate(ByVal chart As Object)
+        DirectCast(chart, C1.Win.Chart.FlexChartBase).BeginUpdate()
+    End Sub
+
+    Friend Sub SetChartType(ByVal chart As Object, ByVal value As C1.Chart.ChartType)
+        DirectCast(chart, C1.Win.Chart.FlexChart).ChartType = value
+    End Sub
+
+    Friend Sub SetChartTitleText(ByVal title As Object, ByVal value As Object)
+        DirectCast(title, C1.Win.Chart.ChartTitle).Content = CStr(value)
+    End Sub
+
+    Friend Sub SetContextMenuStrip(ByVal target As Object, ByVal menu As Object)
+        DirectCast(target, Control).ContextMenuStrip = DirectCast(menu, ContextMenuStrip)
+    End Sub
+
+    ''' <summary>
+    ''' Marks the whole text of a box so the next entry replaces it.
+    ''' </summary>
+    Friend Sub NotifyHelper(ByVal target As Object)
+        DirectCast(target, TextBoxBase).SelectAll()
+    End Sub
+
+    Friend Sub SetEnabled(ByVal target As Object, ByVal value As Boolean)
+        DirectCast(target, Control).Enabled = value
+    End Sub
+
+    Friend Sub SetTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
+        DirectCast(target, RowCol).TextAlign = value
+    End Sub
+
+    Friend Sub SetTextAlignFixed(ByVal target As Object, ByVal value As TextAlignEnum)
+        DirectCast(target, RowCol).TextAlignFixed = value
+    End Sub
+
+    Friend Function GetColumns(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Cols
+    End Function
+
+    Friend Function GetRows(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Rows
+    End Function
+
+    ''' <summary>
+    ''' The string pool's lookup as FlowMMC's constructor names it.
+    ''' </summary>
+    Friend NotInheritable Class Translate
+        Friend Shared Function Trans(ByVal index As Integer) As String
+            Return StringResources.IndexLookup.GetString(index)
+        End Function
+    End Class
+
 End Module
 End Namespace

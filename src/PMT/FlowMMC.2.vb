@@ -3,11 +3,8 @@ Partial Public Class FlowMMC
     Inherits Form
 
     Dim i As Integer
-    Dim _amountValues() As Double
-    Dim _payments() As Double
-    Dim _balances() As Double
 
-    Private Sub BuildChart(sender As Object, e As EventArgs)
+    Private Sub BuildChart(sender As Object, e As EventArgs) Handles Button1.Click
         Dim rho, serviceTime, queueLength, waitTime As Single
         Dim runText, line, allText, rhoText As String
         Dim chart As C1.Win.Chart.FlexChart
@@ -95,7 +92,7 @@ Partial Public Class FlowMMC
             SetSeriesBaseName(balanceSeries, GetLocalizedText(73290))
             chart.Series.Add(balanceSeries)
 
-            SetChartTitleText(GetChartHeader(chart), ConcatThreeStrings(ResourceKeys.CellText.MainCaption, GetLocalizedText(7648), ResourceKeys.CellText.UnitCaption))
+            SetChartTitleText(Helpers.FlexGridHelpers.GetChartHeader(chart), ConcatThreeStrings(ResourceKeys.CellText.MainCaption, GetLocalizedText(7648), ResourceKeys.CellText.UnitCaption))
             SetContextMenuStrip(chart, GetSecondContextMenu(Me))
             SetControlMargin(chart, New Padding(50))
             SetLegendPosition(GetFlexChartBaseLegend(chart), C1.Chart.Position.Right)
@@ -123,7 +120,7 @@ Partial Public Class FlowMMC
         FocusControl(GetBmControl(Me))
     End Sub
 
-    Private Sub AlignGridColumns(sender As Object, e As EventArgs)
+    Private Sub AlignGridColumns(sender As Object, e As EventArgs) Handles MyBase.Resize
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
         Dim col As Integer
 
@@ -137,15 +134,15 @@ Partial Public Class FlowMMC
         Next
     End Sub
 
-    Private Sub ApplyGridLayout(sender As Object, e As EventArgs)
+    Private Sub ApplyGridLayout(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperPair(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), GetLocalizedText(2540))
     End Sub
 
-    Private Sub ResetGridLayout(sender As Object, e As EventArgs)
+    Private Sub ResetGridLayout(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         MergeHelperItems(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), GetLocalizedText(2540))
     End Sub
 
-    Private Sub ApplySelectedGridRange(sender As Object, e As EventArgs)
+    Private Sub ApplySelectedGridRange(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows, cols As Integer
 
         ' The counts come from whichever grid opened the menu. If neither name matches, rows and
@@ -160,7 +157,7 @@ Partial Public Class FlowMMC
         ApplyHelperRange(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub RefreshGridValues(sender As Object, e As EventArgs)
+    Private Sub RefreshGridValues(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows, cols As Integer
 
         If GetControlName(GetSourceControl(GetContextMenu(Me))) = GetLocalizedText(32502) Then

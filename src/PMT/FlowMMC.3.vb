@@ -80,19 +80,19 @@ Partial Public Class FlowMMC
 
 #End Region
 
-    Private Sub OnSaveFlexchartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveFlexchartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnClipboardClick(sender As Object, e As EventArgs)
+    Private Sub OnClipboardClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' Resizing the sizer changes the panel widths, so the grid columns are aligned again.
         AlignGridColumns(Nothing, Nothing)
     End Sub

@@ -330,30 +330,5 @@ Partial Class FlowMMC
 
     End Sub
 
-    Private _components As System.ComponentModel.IContainer
-    Private ErrorProvider As ErrorProvider
-    Friend WithEvents TopMenuStrip As MenuStrip
-    Friend WithEvents ExitMenuItem As ToolStripMenuItem
-    Friend WithEvents SizerControl As C1.Win.C1Sizer.C1Sizer
-    Friend WithEvents FlexChart As C1.Win.Chart.FlexChart
-    Friend WithEvents GridOne As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents GridTwo As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents SecondContextMenu As ContextMenuStrip
-    Friend WithEvents SaveImageMenuItem As ToolStripMenuItem
-    Friend WithEvents CopyImageMenuItem As ToolStripMenuItem
-    Friend WithEvents PrintImageMenuItem As ToolStripMenuItem
-    Friend WithEvents TableLayout As TableLayoutPanel
-    Friend WithEvents ButtonOne As Button
-    Friend WithEvents LambdaTextBox As TextBox
-    Friend WithEvents BmTextBox As TextBox
-    Friend WithEvents LabelOne As Label
-    Friend WithEvents BLabel As Label
-    Friend WithEvents FlowLayout As FlowLayoutPanel
-    Friend WithEvents SaveDialog As SaveFileDialog
-    Friend WithEvents MainContextMenu As ContextMenuStrip
-    Friend WithEvents CopyMenuItem As ToolStripMenuItem
-    Friend WithEvents TexClipboardMenuItem As ToolStripMenuItem
-    Friend WithEvents ExcelSaveMenuItem As ToolStripMenuItem
-    Friend WithEvents PrintMenuItem As ToolStripMenuItem
 End Class
 End Namespace

@@ -8,8 +8,6 @@ Partial Public Class FlowMMC
 #Region "Vars"
 
 
-    Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents FlexChart1 As FlexChart
 #End Region
 
 #Region "Constructor"
@@ -42,7 +40,7 @@ Partial Public Class FlowMMC
 
 #Region "Help"
 
-	Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
 
 		Me.Close()
 

@@ -212,4 +212,33 @@ Public Class Issue12Tests
     End Sub
 
 
+    ' ---- FlowMMC ----
+
+    <Fact>
+    Public Sub FlowMMCRunsAreChartedOneAfterAnother()
+        Dim f = Open(Of PMT.FlowMMC)(AddressOf Helpers.FlexGridHelpers.GetFlowMmc)
+        Try
+            ' Arrival rate 0.5, service time 1.2: rho = 0.6, Lq = 0.36/0.4 = 0.9, time in system
+            ' 1.2/0.4 = 3.
+            f.LAMBDA.Text = "0.5"
+            f.BmTextBox.Text = "1.2"
+            f.Button1.PerformClick()
+            Assert.False(f.LAMBDA.Enabled)
+            Assert.Equal(4, f.list2.Rows.Count)
+            ' Second run, service time 1.5: rho = 0.75, Lq = 2.25, time 6.
+            f.BmTextBox.Text = "1.5"
+            f.Button1.PerformClick()
+            Dim wait = f.FlexChart1.Series(0).GetValues(0)
+            Dim queue = f.FlexChart1.Series(1).GetValues(0)
+            Assert.Equal(2, wait.Length)
+            Assert.Equal(3.0, wait(0), 4)
+            Assert.Equal(6.0, wait(1), 4)
+            Assert.Equal(0.9, queue(0), 4)
+            Assert.Equal(2.25, queue(1), 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
 End Class
