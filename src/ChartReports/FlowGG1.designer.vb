@@ -402,37 +402,5 @@ Partial Class FlowGG1
         Me.PerformLayout()
 
     End Sub
-    Private _components As System.ComponentModel.IContainer
-    Friend WithEvents menuStrip1 As System.Windows.Forms.MenuStrip
-    Friend WithEvents neuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents optionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents sensitivityToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents exitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents c1Sizer1 As C1.Win.C1Sizer.C1Sizer
-    Friend WithEvents flexChart1 As C1.Win.Chart.FlexChart
-    Friend WithEvents c1sFlexGrid1 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents c1sFlexGrid2 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents syTableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents cvLabel As System.Windows.Forms.Label
-    Friend WithEvents lambdaTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents cvaTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents lambdaLabel As System.Windows.Forms.Label
-    Friend WithEvents bLabel As System.Windows.Forms.Label
-    Friend WithEvents cvaLabel As System.Windows.Forms.Label
-    Friend WithEvents bmTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents cvmTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents button1 As System.Windows.Forms.Button
-    Friend WithEvents flowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
-    Friend WithEvents contextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents saveImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents copyImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents printImageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents chartSaveFileDialog As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents errorProvider1 As System.Windows.Forms.ErrorProvider
-    Friend WithEvents contextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents copyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents texClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents saveExcelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents printToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class
 End Namespace

@@ -14,6 +14,8 @@ Partial Module UiDefaults
 
     Public ActiveScreenName As String = ""
 
+    Public StatusText As String = ""
+
 End Module
 
 End Namespace

@@ -408,5 +408,141 @@ Partial Module FlexGridHelpers
         End Function
     End Class
 
+    Friend Sub ApplyHelperPair(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, value)
+    End Sub
+
+    Friend Sub ApplyHelperRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    Friend Sub ApplyHelperValue(grid As Object, title As Object)
+        Global.Helpers.FlexGridHelpers.PrintGridReport(grid, title)
+    End Sub
+
+    Friend Sub ClearArrayRange(values As Object, index As Integer, length As Integer)
+        ' Sets the range to the element type's default (0 or Nothing). An index plus length that
+        ' runs past the array end throws.
+        Array.Clear(DirectCast(values, Array), index, length)
+    End Sub
+
+    Friend Sub CopyImageToClipboard(ByVal img As Object)
+            ' Clipboard calls need an STA thread and throw ThreadStateException on any other
+            ' thread.
+            Clipboard.SetImage(DirectCast(img, Image))
+        End Sub
+
+    Friend Function GetResourceObject(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function LateGetMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object, ByVal argumentNames As Object, ByVal typeArguments As Object, ByVal copyBack As Object) As Object
+		' copyBack receives, per argument, whether a ByRef value was written back. Every array
+		' must match arguments in length where given.
+		Return Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateGet(instance, type, DirectCast(memberName, String), DirectCast(arguments, Object()), DirectCast(argumentNames, String()), DirectCast(typeArguments, Type()), DirectCast(copyBack, Boolean()))
+	End Function
+
+    Friend Function LoadImageFromStream(ByVal stream As Object) As Object
+            ' Reading starts at the stream's current position, so a stream just written by
+            ' SaveChartImage must be rewound first. GDI+ also needs the stream to stay open for as
+            ' long as the image lives.
+            Return System.Drawing.Image.FromStream(DirectCast(stream, System.IO.Stream))
+        End Function
+
+    Friend Sub PrintChartWithScale(ByVal printer As Object, ByVal scale As C1.Chart.Printing.ChartPrinter.PrintScale)
+            DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintCtrl(scale)
+        End Sub
+
+    Friend Sub SaveChartImage(ByVal chart As Object, ByVal stream As Object, ByVal format As C1.Win.Chart.ImageFormat, ByVal width As Integer, ByVal height As Integer)
+            ' The image is written at the stream's current position. Width and height are in
+            ' pixels.
+            DirectCast(chart, C1.Win.Chart.FlexChartBase).SaveImage(DirectCast(stream, System.IO.Stream), format, width, height)
+        End Sub
+
+    Friend Sub SetButtonText(button As Object, value As Object)
+        DirectCast(button, ButtonBase).Text = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetMenuItemChecked(instance As Object, value As Boolean)
+        ' Checked and CheckState are linked, so setting either one updates the other. When both
+        ' helpers are called on one item, the later call decides the final state.
+        DirectCast(instance, ToolStripMenuItem).Checked = value
+    End Sub
+
+    Friend Sub SetTextBoxText(ByVal textBox As Object, ByVal text As Object)
+            DirectCast(textBox, TextBox).Text = DirectCast(text, String)
+        End Sub
+
+    Friend Sub ApplyHelperSpan(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Function DoubleToText(ByVal value As Double) As String
+        Return CStr(value)
+    End Function
+
+    Friend Sub ForwardFormEvent(ByVal target As Object)
+        PMT.pomall.Zentrier(target)
+    End Sub
+
+    Friend Sub RunHelperAction(ByVal chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Function GetCellRangeOf(ByVal grid As Object, ByVal row1 As Integer, ByVal col1 As Integer, ByVal row2 As Integer, ByVal col2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(row1, col1, row2, col2)
+    End Function
+
+    Friend Function GetCols(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Cols
+    End Function
+
+    Friend Function GetEmptyAreaColor() As Color
+        Return SystemColors.Window
+    End Function
+
+    Friend Function GetGridColumn(ByVal grid As Object) As Integer
+        Return DirectCast(grid, C1FlexGridBase).Col
+    End Function
+
+    Friend Function GetGridRow(ByVal grid As Object) As Integer
+        Return DirectCast(grid, C1FlexGridBase).Row
+    End Function
+
+    Friend Function GetHelperDouble(ByVal text As Object) As Double
+        Return CDbl(text)
+    End Function
+
+    Friend Function IsMenuItemChecked(ByVal item As Object) As Boolean
+        Return DirectCast(item, ToolStripMenuItem).Checked
+    End Function
+
+    ''' <summary>
+    ''' Marks the whole text of a box so the next entry replaces it.
+    ''' </summary>
+    Friend Sub ProcessHelperItem(ByVal target As Object)
+        DirectCast(target, TextBoxBase).SelectAll()
+    End Sub
+
+    Friend Function RaiseToPower(ByVal value As Double, ByVal power As Double) As Double
+        Return value ^ power
+    End Function
+
+    Friend Sub SetControlEnabled(ByVal target As Object, ByVal value As Boolean)
+        DirectCast(target, Control).Enabled = value
+    End Sub
+
+    Friend Sub SetCount(ByVal rows As Object, ByVal value As Integer)
+        DirectCast(rows, RowCollection).Count = value
+    End Sub
+
+    Friend Sub ShowChartPageSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
+    End Sub
+
+    Friend Sub ShowChartPrintSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrinterSetup()
+    End Sub
+
 End Module
 End Namespace

@@ -51,5 +51,12 @@ Partial Module SharedState
     Public CopyText
     Public CopyImageText
 
+    Public ButtonCaptionSuffix
+    Public SummaryTitle
+    Public WindowTitle
+    Public ExitMenuText
+    Public OptionsMenuText
+    Public ButtonSuffix
+
 End Module
 End Namespace

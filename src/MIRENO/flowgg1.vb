@@ -3,21 +3,14 @@ Namespace PMT
 Partial Public Class FlowGG1
     Inherits Form
 
-    Dim CurrentIndex As Integer
-    Dim RunningTotal As Single
-    Dim Accumulator As Single
-    Dim LastIndex As Integer
     Dim LastValue As Double
     Dim InputValues() As Double
-    Dim RawPeriods() As Double
     Dim Periods() As Double
     Dim SeriesFour() As Double
     Dim Accumulators() As Double
     Dim Outputs() As Double
-    Dim IsActive As Boolean
-    Dim BaseValue As Double
 
-    Private Sub BuildReport(a As Object, b As EventArgs)
+    Private Sub BuildReport(a As Object, b As EventArgs) Handles Button1.Click
         Dim bmValue As Double
         Dim lambdaValue As Double
         Dim startValue As Double
@@ -55,7 +48,7 @@ Partial Public Class FlowGG1
         lambdaValue = CDbl(Lambda.Text)
         cvmSquared = CDbl(Cvm.Text) ^ 2
         ' Only the first step reads CvFirst. Every later step starts from the previous step's
-        ' BaseValue, kept in SeriesFour, so the steps form a chain.
+        ' CurrentRate, kept in SeriesFour, so the steps form a chain.
         If CurrentIndex = 1 Then
             startValue = CDbl(CvFirst.Text)
             LastValue = startValue
@@ -65,25 +58,25 @@ Partial Public Class FlowGG1
         ' The arrays are indexed by step number starting at 1, so index 0 is never filled. Each
         ' accepted step grows them by one and keeps earlier entries.
         ReDim Preserve Periods(CurrentIndex)
-        ReDim Preserve RawPeriods(CurrentIndex)
+        ReDim Preserve SecondInputs(CurrentIndex)
         ReDim Preserve InputValues(CurrentIndex)
         ReDim Preserve SeriesFour(CurrentIndex)
-        RawPeriods(CurrentIndex) = CDbl(Cvm.Text)
+        SecondInputs(CurrentIndex) = CDbl(Cvm.Text)
         Periods(CurrentIndex) = cvmSquared
         InputValues(CurrentIndex) = bmValue
-        Global.Helpers.FlexGridHelpers.SolveRecurrence(bmValue * lambdaValue, cvmSquared, startValue, BaseValue, resultN, resultK, lambdaValue)
-        ' The BaseValue left after the call is stored here and becomes the next step's start
+        Global.Helpers.FlexGridHelpers.SolveRecurrence(bmValue * lambdaValue, cvmSquared, startValue, CurrentRate, resultN, resultK, lambdaValue)
+        ' The CurrentRate left after the call is stored here and becomes the next step's start
         ' value.
-        SeriesFour(CurrentIndex) = BaseValue
+        SeriesFour(CurrentIndex) = CurrentRate
         ' The totals are rounded to Single after every step, so they only keep single precision
         ' even though each step's values are Double.
-        RunningTotal = CSng(RunningTotal + resultK)
+        TotalValue = CSng(TotalValue + resultK)
         Accumulator = CSng(Accumulator + resultN)
 
         line = "" & indexText & "" & Format(startValue, "")
         Grid2.AddItem(line)
         summary = line
-        line = "" & indexText & "" & Format(BaseValue, "")
+        line = "" & indexText & "" & Format(CurrentRate, "")
         Grid2.AddItem(line)
         summary = summary & "" & line
         line = "" & indexText & "" & Format(resultN, "")
@@ -92,7 +85,7 @@ Partial Public Class FlowGG1
         line = "" & indexText & "" & Format(resultK, "")
         Grid2.AddItem(line)
         summary = summary & "" & line
-        line = "" & Format(RunningTotal, "")
+        line = "" & Format(TotalValue, "")
         Grid2.AddItem(line)
         summary = summary & "" & line
         line = "" & Format(Accumulator, "")
@@ -102,7 +95,7 @@ Partial Public Class FlowGG1
         ' The labels show the number of the next step to be entered.
         BLabel.Text = "" & Format(CurrentIndex + 1, "") & ""
         CvLabel.Text = "" & Format(CurrentIndex + 1, "") & ""
-        LastIndex = CurrentIndex
+        LastRow = CurrentIndex
 
         line = indexText
         line = line & "" & Format(bmValue, "")
@@ -110,7 +103,7 @@ Partial Public Class FlowGG1
         ' example, -0.5 becomes 0.25 and then 0.5.
         line = line & "" & Format(cvmSquared ^ 0.5, "")
         line = line & "" & Format(startValue, "")
-        line = line & "" & Format(BaseValue, "")
+        line = line & "" & Format(CurrentRate, "")
         line = line & "" & Format(resultK, "")
         line = line & "" & Format(resultN, "")
         Grid1.AddItem(line)
@@ -122,7 +115,7 @@ Partial Public Class FlowGG1
         ProcessHelperItem(Bm)
     End Sub
 
-    Private Sub AlignGridColumns(a As Object, b As EventArgs)
+    Private Sub AlignGridColumns(a As Object, b As EventArgs) Handles MyBase.Resize
         Dim j As Integer
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
         grid = Grid1
@@ -134,7 +127,7 @@ Partial Public Class FlowGG1
         grid = Nothing
     End Sub
 
-    Private Sub ResizeGridColumns(s As Object, d As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub ResizeGridColumns(s As Object, d As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         Dim j As Integer
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
         grid = Grid1
@@ -148,15 +141,15 @@ Partial Public Class FlowGG1
         grid = Nothing
     End Sub
 
-    Private Sub RefreshGridLayout(a As Object, b As EventArgs)
+    Private Sub RefreshGridLayout(a As Object, b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperPair(CType(ContextMenu1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub RedrawGridContents(a As Object, b As EventArgs)
+    Private Sub RedrawGridContents(a As Object, b As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperValue(CType(ContextMenu1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub StyleGridRows(a As Object, b As EventArgs)
+    Private Sub StyleGridRows(a As Object, b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenu1.SourceControl.Name = "" Then
@@ -169,7 +162,7 @@ Partial Public Class FlowGG1
         ApplyHelperRange(CType(ContextMenu1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub MergeGridRows(a As Object, b As EventArgs)
+    Private Sub MergeGridRows(a As Object, b As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenu1.SourceControl.Name = "" Then

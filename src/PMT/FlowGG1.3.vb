@@ -5,7 +5,7 @@ Partial Public Class FlowGG1
     Inherits Form
 
     'INTERFACE GERENCIAL_________________________________________________________________________________________________
-    Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim tamanho As Single
         Dim tecla As Char
         Dim gradeMaior1 As C1FlexGrid

@@ -17,7 +17,7 @@ Partial Public Class FlowGG1
             Dim st As Stream = New MemoryStream()
 
             'Save the chart to the stream.
-            SaveChartImage(GetFlexChart(Me), st, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            SaveChartImage(GetFlexChart(Me), st, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
             ' Load stream.
             CopyImageToClipboard(LoadImageFromStream(st))
@@ -48,19 +48,19 @@ Partial Public Class FlowGG1
         PrintChartWithScale(cp, Scale)
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub RecalculateChart(sender As Object, e As EventArgs)
+    Private Sub RecalculateChart(sender As Object, e As EventArgs) Handles SensitivitätsanalyseToolStripMenuItem.Click
         If IsMenuItemChecked(GetSensitivityMenuItem(Me)) Then
             ' With sensitivity checked but CurrentIndex still 0, nothing changes and IsActive
             ' keeps its value.
@@ -154,7 +154,7 @@ Partial Public Class FlowGG1
         Next k
     End Sub
 
-    Private Sub OnChartMouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub OnChartMouseDown(sender As Object, e As MouseEventArgs) Handles list1.MouseClick
         Dim column As Integer
 
         If IsActive Then
@@ -184,7 +184,7 @@ Partial Public Class FlowGG1
         End If
     End Sub
 
-    Private Sub OnInputValueChanged(sender As Object, e As EventArgs)
+    Private Sub OnInputValueChanged(sender As Object, e As EventArgs) Handles BM.TextChanged
         If IsActive Then
             ' Index 0 is never written, and with sensitivity off no change reaches the arrays.
             If CurrentIndex2 > 0 Then
@@ -194,7 +194,7 @@ Partial Public Class FlowGG1
         End If
     End Sub
 
-    Private Sub ComputeRates(sender As Object, e As EventArgs)
+    Private Sub ComputeRates(sender As Object, e As EventArgs) Handles CVM.TextChanged
         If IsActive Then
             If CurrentIndex2 > 0 Then
                 SecondInputs(CurrentIndex2) = GetHelperDouble(GetTextBoxText(GetCvmControl(Me)))
@@ -206,7 +206,7 @@ Partial Public Class FlowGG1
         End If
     End Sub
 
-    Private Sub OnResetClick(sender As Object, e As EventArgs)
+    Private Sub OnResetClick(sender As Object, e As EventArgs) Handles NeuToolStripMenuItem.Click
         ResetChartData()
     End Sub
 

@@ -39,7 +39,6 @@ Partial Public Class FlowGG1
     Friend WithEvents SensitivitätsanalyseToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents NeuToolStripMenuItem As ToolStripMenuItem
 
-    Private CurrentIndex As Integer
     ''' <summary>
     ''' These arrays are Nothing until assigned, so code that reads them before a calculation has
     ''' run must check for that.
@@ -48,16 +47,8 @@ Partial Public Class FlowGG1
     Private _values2 As Double()
     Private _values3 As Double()
     Private _floatValue As Single
-    Private Accumulator As Single
     Private _counter As Integer
-    Private LastValue As Double
-    Private InputValues As Double()
     Private _seriesValues As Double()
-    Private Periods As Double()
-    Private SeriesFour As Double()
-    Private Accumulators As Double()
-    Private Outputs As Double()
-    Private BaseValue As Double
     Private CurrentRate As Double
 End Class
 End Namespace

@@ -241,4 +241,37 @@ Public Class Issue12Tests
     End Sub
 
 
+    ' ---- FlowGG1 ----
+
+    <Fact>
+    Public Sub FlowGG1TwoStationsInSeries()
+        Dim f = Open(Of PMT.FlowGG1)(AddressOf Helpers.FlexGridHelpers.GetFlowGg1)
+        Try
+            ' Arrival rate 0.08, ca^2 = 1. Station 1: b = 10 (rho 0.8), cs = 0.1:
+            ' cd^2 = 0.36 + 0.0064 = 0.3664, L = 0.64*1.01/0.4 + 0.8 = 2.416, W = L/0.08 = 30.2.
+            f.LAMBDA.Text = "0.08"
+            f.CVa1.Text = "1"
+            f.BM.Text = "10"
+            f.CVM.Text = "0.1"
+            f.Button1.PerformClick()
+            Assert.False(f.LAMBDA.Enabled)
+            ' Station 2: b = 5 (rho 0.4), cs = 0.5, ca^2 = 0.3664:
+            ' L = 0.16*1.25/1.04 * 0.4064/1.2 + 0.4 = 0.465128, W = 5.8141.
+            f.BM.Text = "5"
+            f.CVM.Text = "0.5"
+            f.Button1.PerformClick()
+            Dim wip = f.FlexChart1.Series(0).GetValues(0)
+            Dim lead = f.FlexChart1.Series(1).GetValues(0)
+            Assert.Equal(2.416, wip(0), 4)
+            Assert.Equal(30.2, lead(0), 3)
+            Assert.Equal(0.465128, wip(1), 4)
+            Assert.Equal(5.8141, lead(1), 3)
+            Assert.Equal(2.881128, CSng(Field(f, "TotalValue")), 3)
+            Assert.Equal(3, f.list1.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
 End Class
