@@ -9,7 +9,7 @@ Partial Public Class GridEditorForm
 
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoadHandler(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoadHandler(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -93,7 +93,7 @@ Partial Public Class GridEditorForm
         ComputeRatio = E * (1 - (n + 1) * E ^ n + n * power) / ((1 - E) * (1 - power))
     End Function
 
-    Private Sub ProcessChartUpdate(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ProcessChartUpdate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim n As Single
 

@@ -69,7 +69,7 @@ Partial Public Class GridEditorForm
 
         ' The three series are stacked, so each bar shows center plus average plus left.
         SetChartStacking(chart, C1.Chart.Stacking.Stacked)
-        SetChartTitleContent(GetChartHeader(chart), Localization.SharedState.ChartHeaderText)
+        SetChartTitleContent(Helpers.FlexGridHelpers.GetChartHeader(chart), Localization.SharedState.ChartHeaderText)
         SetContextMenuStrip(chart, GetChartContextMenu(Me))
         SetControlMargin(chart, New Padding(50))
 
@@ -91,7 +91,7 @@ Partial Public Class GridEditorForm
         chart = Nothing
     End Sub
 
-    Private Sub HandleGridSelection(sender As Object, e As RangeEventArgs)
+    Private Sub HandleGridSelection(sender As Object, e As RangeEventArgs) Handles glsys.BeforeSelChange
         Dim p As CellRange
         p = GetRangeNewRange(e)
         ' Row 0 and column 0 are headers, so any range touching them is refused.
@@ -122,7 +122,7 @@ Partial Public Class GridEditorForm
         End Try
     End Sub
 
-    Private Sub ValidateCellEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub ValidateCellEdit(sender As Object, e As ValidateEditEventArgs) Handles glsys.ValidateEdit
         Dim row As Integer, col As Integer
         ' The earlier error is cleared first, so a valid edit removes it.
         SetControlError(GetLayoutState(Me), CType(sender, Control), "")
@@ -159,11 +159,11 @@ Partial Public Class GridEditorForm
         SetToolStripItemBackColor(GetToolStripStatusLabel1(Me), GetAliceBlueColor())
     End Sub
 
-    Private Sub OnRefreshRequested(sender As Object, e As EventArgs)
+    Private Sub OnRefreshRequested(sender As Object, e As EventArgs) Handles NPbox.Enter
         SelectAllText(GetNPbox(Me))
     End Sub
 
-    Private Sub PopulateGridFromData(sender As Object, e As EventArgs)
+    Private Sub PopulateGridFromData(sender As Object, e As EventArgs) Handles NPbox.LostFocus
         Dim n As Integer
         Dim firstValue As String, secondValue As String
         Dim range As CellRange

@@ -18,15 +18,15 @@ Partial Class GridEditorForm
     Private _centerValues(20) As Single
     Private _scaleFactors(20) As Single
 
-    Private Sub OnFlexGridFirstAction(sender As Object, e As EventArgs)
+    Private Sub OnFlexGridFirstAction(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         LinkWrappedObjects(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnFlexGridSecondAction(sender As Object, e As EventArgs)
+    Private Sub OnFlexGridSecondAction(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         BindWrappedObjects(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub FillGridColumns(sender As Object, e As EventArgs)
+    Private Sub FillGridColumns(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -41,7 +41,7 @@ Partial Class GridEditorForm
         SetWrappedGridRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub FillGridRows(sender As Object, e As EventArgs)
+    Private Sub FillGridRows(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -80,7 +80,7 @@ Partial Class GridEditorForm
                     Dim format As C1.Win.Chart.ImageFormat
                     format = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), extension, True)
 
-                    chart.SaveImage(stream, format, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+                    chart.SaveImage(stream, format, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
                 End Using
             End If
@@ -92,7 +92,7 @@ Partial Class GridEditorForm
         Try
             Dim stream As Object
             stream = New System.IO.MemoryStream()
-            chart.SaveImage(stream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            chart.SaveImage(stream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
             CType(stream, System.IO.Stream).Position = 0
             Clipboard.SetImage(Image.FromStream(stream))
         Catch ex As Exception
@@ -119,7 +119,7 @@ Partial Class GridEditorForm
         PrintChartWithScale(printer, scale)
     End Sub
 
-    Private Sub OnSaveChartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         Try
             If FlexChart1.Visible = True Then
                 Me.FlexchartSpeichern(FlexChart1)
@@ -128,7 +128,7 @@ Partial Class GridEditorForm
         End Try
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         Try
             If FlexChart1.Visible = True Then
                 Me.FlexchartClipboard(FlexChart1)
@@ -137,7 +137,7 @@ Partial Class GridEditorForm
         End Try
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         Me.FlexchartDrucken()
     End Sub
 
@@ -182,7 +182,7 @@ Partial Class GridEditorForm
 
     End Sub
 
-    Private Sub ApplySizerLabelFonts(sender As Object, e As EventArgs)
+    Private Sub ApplySizerLabelFonts(sender As Object, e As EventArgs) Handles MyBase.Shown
         '#### Formelgrößen
 
         Try

@@ -544,5 +544,194 @@ Partial Module FlexGridHelpers
         DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrinterSetup()
     End Sub
 
+    Friend Function ConcatFourStrings(first As Object, second As Object, third As Object, fourth As Object) As Object
+        Return DirectCast(first, String) & DirectCast(second, String) & DirectCast(third, String) & DirectCast(fourth, String)
+    End Function
+
+    Friend Function ConvertToString(ByVal value As Object) As Object
+		' Str puts a leading space before non-negative numbers and always uses a period as the
+		' decimal separator, so Str(5) gives " 5", Str(-5) gives "-5" and Str(2.5) gives " 2.5".
+		Return Str(value)
+	End Function
+
+    Friend Function GetAliceBlueColor() As Color
+		Return Color.AliceBlue
+	End Function
+
+    Friend Function GetChartAxisX(instance As Object) As Object
+        Return DirectCast(instance, C1.Win.Chart.FlexChart).AxisX
+    End Function
+
+    Friend Function GetChartAxisY(instance As Object) As Object
+        Return DirectCast(instance, C1.Win.Chart.FlexChart).AxisY
+    End Function
+
+    Friend Function GetGridCell(ByVal target As Object, ByVal row As Integer, ByVal col As Integer) As Object
+        Return DirectCast(target, C1FlexGridBase).Item(row, col)
+    End Function
+
+    Friend Sub SetChartStyleStrokeWidth(instance As Object, value As Single)
+        ' StrokeWidth is a Single, so Integer widths widen implicitly with no loss.
+        DirectCast(instance, C1.Win.Chart.ChartStyle).StrokeWidth = value
+    End Sub
+
+    Friend Sub SetToolStripItemText(target As Object, value As Object)
+        DirectCast(target, System.Windows.Forms.ToolStripItem).Text = DirectCast(value, String)
+    End Sub
+
+    Friend Sub ShowPageSetup(ByVal printer As Object)
+            DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
+        End Sub
+
+    Friend Sub ShowPrintSetup(ByVal printer As Object)
+            DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintSetup()
+        End Sub
+
+    Friend Function FindCellRange(ByVal grid As Object, ByVal row1 As Integer, ByVal col1 As Integer, ByVal row2 As Integer, ByVal col2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(row1, col1, row2, col2)
+    End Function
+
+    Friend Sub ForwardToHost(ByVal target As Object)
+        PMT.pomall.Zentrier(target)
+    End Sub
+
+    Friend Sub ForwardToOtherHost(ByVal chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Function GetAggregate(ByVal grid As Object, ByVal kind As AggregateEnum, ByVal row1 As Integer, ByVal col1 As Integer, ByVal row2 As Integer, ByVal col2 As Integer) As Double
+        Return DirectCast(grid, C1FlexGridBase).Aggregate(kind, row1, col1, row2, col2)
+    End Function
+
+    Friend Function GetColumn(ByVal cols As Object, ByVal index As Integer) As Object
+        Return DirectCast(cols, ColumnCollection)(index)
+    End Function
+
+    Friend Function GetColumnIndex(ByVal column As Object) As Integer
+        Return DirectCast(column, Column).Index
+    End Function
+
+    Friend Function GetFixedRowCount(ByVal rows As Object) As Integer
+        Return DirectCast(rows, RowCollection).Fixed
+    End Function
+
+    Friend Function GetInfoColor() As Color
+        Return SystemColors.Info
+    End Function
+
+    Friend Function GetLightGreenColor() As Color
+        Return Color.LightGreen
+    End Function
+
+    Friend Function GetLightYellowColor() As Color
+        Return Color.LightYellow
+    End Function
+
+    Friend Function GetRangeNewRange(ByVal e As Object) As CellRange
+        Return DirectCast(e, RangeEventArgs).NewRange
+    End Function
+
+    Friend Sub SetRangeCancel(ByVal e As Object, ByVal value As Boolean)
+        DirectCast(e, RangeEventArgs).Cancel = value
+    End Sub
+
+    Friend Function GetValidateEditCol(ByVal e As Object) As Integer
+        Return DirectCast(e, ValidateEditEventArgs).Col
+    End Function
+
+    Friend Function GetValidateEditRow(ByVal e As Object) As Integer
+        Return DirectCast(e, ValidateEditEventArgs).Row
+    End Function
+
+    Friend Sub SetValidateEditCancel(ByVal e As Object, ByVal value As Boolean)
+        DirectCast(e, ValidateEditEventArgs).Cancel = value
+    End Sub
+
+    Friend Sub LateSetMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object, ByVal argumentNames As Object, ByVal typeArguments As Object, ByVal optimisticSet As Boolean, ByVal rValueBase As Boolean)
+        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, DirectCast(memberName, String), DirectCast(arguments, Object()), DirectCast(argumentNames, String()), DirectCast(typeArguments, Type()), optimisticSet, rValueBase)
+    End Sub
+
+    Friend Function ParseFloat(ByVal text As Object) As Single
+        Return CSng(text)
+    End Function
+
+    Friend Function ParseVisualBasicValue(ByVal text As Object) As Double
+        Return Val(text)
+    End Function
+
+    Friend Function ReadWrappedDouble(ByVal text As Object) As Double
+        Return CDbl(text)
+    End Function
+
+    Friend Function ReadWrappedSingle(ByVal text As Object) As Single
+        Return CSng(text)
+    End Function
+
+    Friend Sub SelectAllText(ByVal target As Object)
+        DirectCast(target, TextBoxBase).SelectAll()
+    End Sub
+
+    Friend Sub SetAxisMinorGrid(ByVal axis As Object, ByVal value As Boolean)
+        DirectCast(axis, C1.Win.Chart.Axis).MinorGrid = value
+    End Sub
+
+    Friend Sub SetChartFillColor(ByVal style As Object, ByVal value As Color)
+        DirectCast(style, C1.Win.Chart.ChartStyle).FillColor = value
+    End Sub
+
+    Friend Sub SetChartStacking(ByVal chart As Object, ByVal value As C1.Chart.Stacking)
+        DirectCast(chart, C1.Win.Chart.FlexChart).Stacking = value
+    End Sub
+
+    Friend Sub SetChartTitleContent(ByVal title As Object, ByVal value As Object)
+        DirectCast(title, C1.Win.Chart.ChartTitle).Content = CStr(value)
+    End Sub
+
+    Friend Sub SetControlError(ByVal provider As Object, ByVal control As Object, ByVal message As Object)
+        DirectCast(provider, ErrorProvider).SetError(DirectCast(control, Control), CStr(message))
+    End Sub
+
+    Friend Sub SetDrawMode(ByVal grid As Object, ByVal value As DrawModeEnum)
+        DirectCast(grid, C1FlexGridBase).DrawMode = value
+    End Sub
+
+    Friend Sub SetRowColUserData(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, RowCol).UserData = value
+    End Sub
+
+    Friend Sub SetSeriesName(ByVal series As Object, ByVal value As Object)
+        DirectCast(series, C1.Chart.SeriesBase).Name = CStr(value)
+    End Sub
+
+    Friend Sub SetToolStripItemBackColor(ByVal item As Object, ByVal value As Color)
+        DirectCast(item, ToolStripItem).BackColor = value
+    End Sub
+
+    ' A box's value exceeded its limit: show the message and put the limit in (as ShowIndexError).
+    Friend Sub StoreCellValue(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    Friend Sub StoreRowData(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    ' Grid jobs of the grids' context menus (pomall).
+    Friend Sub LinkWrappedObjects(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, value)
+    End Sub
+
+    Friend Sub BindWrappedObjects(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgDrucken(grid, value)
+    End Sub
+
+    Friend Sub SetWrappedGridRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ResetWrappedGridRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
 End Module
 End Namespace

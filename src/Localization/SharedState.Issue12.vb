@@ -58,5 +58,42 @@ Partial Module SharedState
     Public OptionsMenuText
     Public ButtonSuffix
 
+    Public AverageSeriesName
+    Public AxisYTitle
+    Public BoundsHeader
+    Public ButtonText
+    Public CenterSeriesName
+    Public ChartHeaderText
+    Public CopyImageMenuText
+    Public CopyMenuText
+    Public Example1MenuText
+    Public Example2MenuText
+    Public Example3MenuText
+    Public ExamplesMenuText
+    Public ExcelSaveMenuText
+    Public FirstRowSymbol
+    Public FirstTabText
+    Public FormTitleText
+    Public FormulaPrefix
+    Public IndentText
+    Public InvalidInputMessage
+    Public IterationTitle
+    Public LastRowSymbol
+    Public LeftSeriesName
+    Public LimitPrefix
+    Public PrintImageMenuText
+    Public PrintMenuText
+    Public ResultTitle
+    Public RowCaption
+    Public SaveImageMenuText
+    Public SecondTabText
+    Public SeriesCountHint
+    Public StationCountLabelText
+    Public StatusPrefix
+    Public StepPrefix
+    Public StepSuffix
+    Public TexClipboardMenuText
+    Public ThirdTabText
+
 End Module
 End Namespace

@@ -2,19 +2,6 @@ Namespace PMT
 Partial Public Class GridEditorForm
     Inherits System.Windows.Forms.Form
 
-    Dim CellValues As Integer()
-    Dim SeriesCount As Integer
-    Dim SeriesWeights As Single()
-    Dim _currentValue As Single
-    Dim _marginsTop As Single()
-    Dim _lowerBounds As Single()
-    Dim _averageValues2 As Single()
-    Dim _deviationValues As Single()
-    Dim _firstRowIndex As Integer
-    Dim _lastRowIndex As Integer
-    Dim _averageValues As Single()
-    Dim _leftValues As Single()
-    Dim _centerValues As Single()
 
     Private Sub SolveCurve(ByRef PN1 As Single)
         Dim i As Integer
@@ -82,7 +69,7 @@ Partial Public Class GridEditorForm
         Call Help.ShowHelp(Me, HilfeDatei)
     End Sub
 
-    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         If Helpers.FlexGridHelpers.IsReady Then
             Dim HilfeDatei As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12230)
             Help.ShowHelp(Me, HilfeDatei)
@@ -91,7 +78,7 @@ Partial Public Class GridEditorForm
         End If
     End Sub
 
-    Private Sub OnGridKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Private Sub OnGridKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim sf As Single
 
         Select Case e.KeyChar

@@ -4,16 +4,15 @@ Namespace PMT
 Partial Public Class GridEditorForm
     Inherits Form
 
-    Private SelectedIndex As Integer
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim col As Integer
         Dim ctl As Control
         Dim headerRange As CellRange
 
         ForwardToHost(Me)
         Geometry.UiDefaults.ActiveFormName = ""
-        If Geometry.UiDefaults.MaximizeForms Then
+        If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
         Me.KeyPreview = True

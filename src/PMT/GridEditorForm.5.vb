@@ -4,8 +4,6 @@ Namespace PMT
 Partial Public Class GridEditorForm
     Inherits System.Windows.Forms.Form
 
-    Private ColumnCount As Integer
-    Private InverseWeights() As Single
 
     Private Sub BuildChartData(ByVal mode As Integer)
         Dim row, lastRow As Integer
@@ -185,19 +183,19 @@ Partial Public Class GridEditorForm
         range.StyleNew.BackColor = SystemColors.Info
     End Sub
 
-    Private Sub OnFirstModeClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFirstModeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         BuildChartData(1)
     End Sub
 
-    Private Sub OnSecondModeClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSecondModeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         BuildChartData(2)
     End Sub
 
-    Private Sub OnThirdModeClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnThirdModeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         BuildChartData(3)
     End Sub
 
-    Private Sub ResizeGridColumns(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResizeGridColumns(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim col As Integer
         Dim g As C1.Win.C1FlexGrid.C1FlexGrid
         Dim f As C1.Win.C1FlexGrid.C1FlexGrid

@@ -16,7 +16,7 @@ Partial Public Class GridEditorForm
             If b.Row < myGrid.Rows.Fixed Then Exit Sub
             Dim Val As Double
             If Not Double.TryParse(myGrid.GetDataDisplay(b.Row, b.Col), Globalization.NumberStyles.Any, Globalization.CultureInfo.CurrentCulture, Val) Then Exit Sub
-            Dim rct As Drawing.Rectangle = b.Bounds
+            Dim rct As System.Drawing.Rectangle = b.Bounds
             Dim FS As Double = CDbl(myGrid.Cols(b.Col).UserData)
             ' Bar width scales the column's display width by Val over the column maximum, e.g. 100
             ' px × 30 / 60 = 50 px.
