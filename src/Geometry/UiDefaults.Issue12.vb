@@ -16,6 +16,8 @@ Partial Module UiDefaults
 
     Public StatusText As String = ""
 
+    Public ActiveFormKey As String = ""
+
 End Module
 
 End Namespace

@@ -733,5 +733,42 @@ Partial Module FlexGridHelpers
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 
+    Friend Sub PrintChart(ByVal printer As Object, ByVal scale As C1.Chart.Printing.ChartPrinter.PrintScale)
+            DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintCtrl(scale)
+        End Sub
+
+    ' A box's value left its range: show the message and put the limit in (as ShowIndexError).
+    Friend Sub SetHelperValue(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    Friend Sub SetHelperItem(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    ''' <summary>
+    ''' Marks the whole text of a box so the next entry replaces it.
+    ''' </summary>
+    Friend Sub ClearHelperState(ByVal target As Object)
+        DirectCast(target, TextBoxBase).SelectAll()
+    End Sub
+
+    Friend Sub DisposeTarget(ByVal target As Object)
+        PMT.pomall.Zentrier(target)
+    End Sub
+
+    Friend Sub CleanUpObject(ByVal chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    ' Grid jobs of the grids' context menus (pomall).
+    Friend Sub ApplyHelperOption(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, value)
+    End Sub
+
+    Friend Sub MergeHelperRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
 End Module
 End Namespace

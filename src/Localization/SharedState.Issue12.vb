@@ -95,5 +95,28 @@ Partial Module SharedState
     Public TexClipboardMenuText
     Public ThirdTabText
 
+    Public AnzahlStationenText
+    Public BildDruckenText
+    Public BildKopierenText
+    Public BildSpeichernText
+    Public Button1Text
+    Public CaptionText
+    Public CornerCaption
+    Public CornerText
+    Public DruckenText
+    Public EndeText
+    Public ExcelSpeichernText
+    Public KopierenText
+    Public MaxPuffergroesseText
+    Public MstatRangeMessage
+    Public NmaxRangeMessage
+    Public OptionenText
+    Public TabPage1Text
+    Public TabPage2Text
+    Public TableHeader
+    Public VariationskoeffizientText
+    Public XAxisCaption
+    Public YAxisCaption
+
 End Module
 End Namespace

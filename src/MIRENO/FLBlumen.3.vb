@@ -23,7 +23,7 @@ Partial Public Class FLBlumen
 
     End Sub
 
-    Private Sub FAboutTheProgramm_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FAboutTheProgramm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
 
         With List1
             List1(0, 0) = SharedState.CornerCaption
@@ -38,7 +38,7 @@ Partial Public Class FLBlumen
 
     End Sub
 
-    Private Sub CheckMstatRange(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckMstatRange(ByVal sender As Object, ByVal e As EventArgs) Handles Mstat.LostFocus
 
         ' Mstat must convert with CInt. Below 2 it goes to SetHelperValue with 2, above 50 to
         ' SetHelperItem with 50, and 2 through 50 stay as typed.
@@ -50,7 +50,7 @@ Partial Public Class FLBlumen
 
     End Sub
 
-    Private Sub ClampGridScroll(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ClampGridScroll(ByVal sender As Object, ByVal e As EventArgs) Handles Nmax.LostFocus
 
         ' Same 2 to 50 rule as Mstat, here for Nmax.
         If CInt(Nmax.Text) < 2 Then
@@ -61,7 +61,7 @@ Partial Public Class FLBlumen
 
     End Sub
 
-    Private Sub CheckVkZero(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckVkZero(ByVal sender As Object, ByVal e As EventArgs) Handles VK.LostFocus
 
         ' CSng makes "0" and "0.0" both count as zero.
         If CSng(Vk.Text) = 0 Then
@@ -128,28 +128,28 @@ Partial Public Class FLBlumen
 
     End Sub
 
-    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPrintChartClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnGridUpdateClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnGridUpdateClick(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ' SourceControl is the grid that opened the menu, so one menu serves several grids.
         ApplyHelperValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnGridClearClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnGridClearClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperOption(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub AutoFitGridRange(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub AutoFitGridRange(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim rowCount, colCount As Integer
         ' Only the grid with this name sends List1's row and column counts. Any other grid sends 0
@@ -162,7 +162,7 @@ Partial Public Class FLBlumen
 
     End Sub
 
-    Private Sub ApplyGridRange(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyGridRange(ByVal sender As Object, ByVal e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim rowCount, colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then

@@ -32,42 +32,6 @@ Partial Public Class FLBlumen
     ''' WithEvents lets Handles clauses attach automatically. Assigning a new instance to one of
     ''' these fields moves those handlers to the new object and detaches them from the old one.
     ''' </summary>
-    Friend WithEvents MenuStrip1 As MenuStrip
-    Friend WithEvents EndeToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents C1Sizer1 As C1.Win.C1Sizer.C1Sizer
-    Friend WithEvents TableLayoutPanel1 As TableLayoutPanel
-    Friend WithEvents VK As TextBox
-    Friend WithEvents lblAnzahlStationen As Label
-    Friend WithEvents lblMaxPuffergröße As Label
-    Friend WithEvents lblVariationskoeffizient As Label
-    Friend WithEvents Mstat As TextBox
-    Friend WithEvents Nmax As TextBox
-    Friend WithEvents Button1 As Button
-    Friend WithEvents TabControl1 As TabControl
-    Friend WithEvents TabPage1 As TabPage
-    Friend WithEvents TabPage2 As TabPage
-    Friend WithEvents SaveFileDialog1 As SaveFileDialog
-    Friend WithEvents ErrorProvider1 As ErrorProvider
-    Friend WithEvents ContextMenuStrip2 As ContextMenuStrip
-    Friend WithEvents BildSpeichernToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents BildKopierenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents BildDruckenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
-    Friend WithEvents KopierenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents DruckenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents OptionenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents DToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents DToolStripMenuItem1 As ToolStripMenuItem
-    Friend WithEvents AndersonMoodieToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As ToolStripSeparator
-    Friend WithEvents BasuToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents BlumenfeldToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents KnottToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents MartinToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents list1 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
     Private _variationCoefficient As Single
     Private _rowCount As Integer

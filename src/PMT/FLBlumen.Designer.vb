@@ -2,7 +2,6 @@ Namespace PMT
     Partial Class FLBlumen
         Inherits System.Windows.Forms.Form
 
-        Private _components As System.ComponentModel.IContainer
         Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
         Friend WithEvents OptionenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
         Friend WithEvents DToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -4,13 +4,9 @@ Namespace PMT
 Partial Public Class FLBlumen
     Inherits System.Windows.Forms.Form
 
-    Dim _variationCoefficient As Single
-    Dim _rowCount As Integer
     Dim AnzahlNX As Integer
-    Dim _cellValues(,) As Single
-    Dim _hasResults As Boolean
 
-    Private Sub CalculateTable(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CalculateTable(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
         Dim index As Integer
         Dim inverseRatio, densityRatio, curveValue, complementRatio, fittedRatio As Single
 
@@ -52,7 +48,7 @@ Partial Public Class FLBlumen
         Help.ShowHelp(Me, Topic)
     End Sub
 
-    Private Overloads Sub OnHelpRequested(sender As System.Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Overloads Sub OnHelpRequested(sender As System.Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
 
         Dim helpstr As String
         'Hilfethema bestimmen und Hilfefenster anzeigen
@@ -64,7 +60,7 @@ Partial Public Class FLBlumen
         End If
 
     End Sub
-    Private Sub FontSize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub FontSize_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         'Ändert die Schriftgröße, wenn +,- in den grids gedrückt wird
         Dim Schriftgröße As Single
         Dim Taste As Char
@@ -97,7 +93,7 @@ Partial Public Class FLBlumen
         End Select
     End Sub
 
-    Private Sub InitializeLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub InitializeLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim g As Control
         Dim Bereich As CellRange

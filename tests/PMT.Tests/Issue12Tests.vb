@@ -274,4 +274,31 @@ Public Class Issue12Tests
     End Sub
 
 
+    ' ---- FLBlumen ----
+
+    <Fact>
+    Public Sub FLBlumenThreeStationsApproximations()
+        Dim f = Open(Of PMT.FLBlumen)(AddressOf Helpers.FlexGridHelpers.GetFlBlumen)
+        Try
+            f.Mstat.Text = "3"
+            f.Nmax.Text = "2"
+            f.VK.Text = "0.4"
+            f.Button1.PerformClick()
+            ' Header row, caption row and one row per buffer size 0..2.
+            Assert.Equal(1 + 1 + 3, f.List1.Rows.Count)
+            Dim v = DirectCast(Field(f, "_cellValues"), Single(,))
+            ' Blumenfeld: (N+1)M/((N+3)M-2) = 3/7, 6/10, 9/13.
+            Assert.Equal(3 / 7.0, v(2, 0), 5)
+            Assert.Equal(0.6, v(2, 1), 5)
+            Assert.Equal(9 / 13.0, v(2, 2), 5)
+            ' Knott, N = 0: 1/(1 + 1.67*2*0.4/(4 + 0.31*0.4)) = 0.755312.
+            Assert.Equal(0.755312, v(3, 0), 5)
+            ' Martin, N = 1: 1 - 0.18*2/(3 + 0.5319*3) = 0.921666.
+            Assert.Equal(0.921666, v(4, 1), 5)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
 End Class
