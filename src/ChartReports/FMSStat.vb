@@ -2,11 +2,6 @@ Namespace PMT
 Partial Public Class FMSStat
     Inherits Form
 
-    Private _currentIndex As Integer
-    Private _arrivalRates() As Single
-    Private _columnRatios() As Single
-    Private _bucketHits() As Integer
-    Private _selectedRow As Integer
 
     ''' <summary>
     ''' Modes 1, 2 and 3 fill slots 1 to 4, 6 and 3; slot 0 is never written, so each array needs at
@@ -74,15 +69,15 @@ Partial Public Class FMSStat
         SetGridRowCount(ReadGridRows(GetList2(Me)), 1)
     End Sub
 
-    Private Sub OnStatModeOne(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnStatModeOne(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         UpdateStatistics(1)
     End Sub
 
-    Private Sub OnStatModeTwo(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnStatModeTwo(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         UpdateStatistics(2)
     End Sub
 
-    Private Sub OnStatModeThree(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnStatModeThree(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         UpdateStatistics(3)
     End Sub
 End Class

@@ -6,25 +6,21 @@ Partial Public Class FMSStat
 #Region " User-defines "
 
     Public Sub HilfeAufrufen()
-        With Global.Helpers.FlexGridHelpers
-            Call ShowControlHelp(Me, CStr(JoinTwoStrings(.Format, .ColorNames(12110))))
-        End With
+        Call ShowControlHelp(Me, CStr(JoinTwoStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(12110))))
     End Sub
-    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim Helpfile As String
-        With Global.Helpers.FlexGridHelpers
             ' With help ready, the help file opens; otherwise a topic is shown by id.
             Select Case True
-                Case .IsReady
-                    Helpfile = CStr(JoinTwoStrings(.Format, .ColorNames(12110)))
+                Case Global.Helpers.FlexGridHelpers.IsReady
+                    Helpfile = CStr(JoinTwoStrings(Global.Helpers.FlexGridHelpers.HelpFilePath, Global.Helpers.FlexGridHelpers.ColorNames(12110)))
                     Call ShowControlHelp(Me, Helpfile)
                 Case Else
                     ShowControlHelpTopic(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetLookupEntry(75718))
             End Select
-        End With
     End Sub
 
-    Private Sub HandleKeyPressZoom(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleKeyPressZoom(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim FontSize As Single
         ' Escape returns before the hint check and is never marked handled.
         If ReadKeyPressChar(e) = ChrW(27) Then Exit Sub

@@ -18,6 +18,8 @@ Partial Module UiDefaults
 
     Public ActiveFormKey As String = ""
 
+    Public ScreenName As String = ""
+
 End Module
 
 End Namespace

@@ -215,7 +215,11 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetColumnCount(ByVal columns As Object, ByVal count As Integer)
             ' Lowering the count removes columns from the right end along with their data.
-            DirectCast(columns, ColumnCollection).Count = count
+            If TypeOf columns Is TableLayoutPanel Then
+                DirectCast(columns, TableLayoutPanel).ColumnCount = count
+            Else
+                DirectCast(columns, ColumnCollection).Count = count
+            End If
         End Sub
 
     Friend Sub SetCellForeColor(ByVal style As Object, ByVal color As Color)
@@ -769,6 +773,117 @@ Partial Module FlexGridHelpers
     Friend Sub MergeHelperRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
+
+    Friend Sub SetControlVisible(control As Object, value As Boolean)
+        DirectCast(control, Control).Visible = value
+    End Sub
+
+
+    Friend Function GetLookupEntry(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function FormatValueText(ByVal value As Object, ByVal style As Object) As String
+        Return Format(value, CStr(style))
+    End Function
+
+    Friend Sub WriteTextBoxText(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, Control).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetAnchor(ByVal target As Object, ByVal value As AnchorStyles)
+        DirectCast(target, Control).Anchor = value
+    End Sub
+
+    Friend Function JoinTwoStrings(ByVal first As Object, ByVal second As Object) As Object
+        Return String.Concat(first, second)
+    End Function
+
+    Friend Sub SetGridRowCount(ByVal rows As Object, ByVal value As Integer)
+        DirectCast(rows, RowCollection).Count = value
+    End Sub
+
+    Friend Function ReadGridRows(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).Rows
+    End Function
+
+    Friend Function ReadKeyPressChar(ByVal e As Object) As Char
+        Return DirectCast(e, KeyPressEventArgs).KeyChar
+    End Function
+
+    Friend Sub ShowControlHelpTopic(ByVal parent As Object, ByVal file As Object, ByVal navigator As HelpNavigator, ByVal topic As Object)
+        Help.ShowHelp(DirectCast(parent, Control), CStr(file), navigator, topic)
+    End Sub
+
+    Friend Function ParseStringToInt(ByVal text As Object) As Integer
+        Return CInt(text)
+    End Function
+
+    Friend Function ReadTextBoxText(ByVal target As Object) As Object
+        Return DirectCast(target, Control).Text
+    End Function
+
+    Friend Sub ForwardSingleArgToHelper(ByVal target As Object)
+        PMT.pomall.Zentrier(target)
+    End Sub
+
+    ' A box's value left its range: show the message and put the limit in (as ShowIndexError).
+    Friend Sub ForwardIndexedValueToHelper(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    Friend Sub ForwardIndexedAction(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    Friend Function FindTableCellControl(ByVal panel As Object, ByVal column As Integer, ByVal row As Integer) As Control
+        Return DirectCast(panel, TableLayoutPanel).GetControlFromPosition(column, row)
+    End Function
+
+    ' Grid jobs of the grids' context menus (pomall).
+    Friend Sub ForwardPairFirst(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, value)
+    End Sub
+
+    Friend Sub ForwardPairSecond(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgDrucken(grid, value)
+    End Sub
+
+    Friend Sub ForwardRangeFirst(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ForwardRangeSecond(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    Friend Sub SetKeyPressHandled(args As Object, value As Boolean)
+        DirectCast(args, KeyPressEventArgs).Handled = value
+    End Sub
+
+    Friend Sub SetGridFont(ByVal grid As Object, ByVal value As Object)
+            DirectCast(grid, C1FlexGrid).Font = DirectCast(value, System.Drawing.Font)
+        End Sub
+
+    Friend Function ReadGridFont(ByVal target As Object) As Object
+        Return DirectCast(target, Control).Font
+    End Function
+
+    Friend Function ReadFontSize(ByVal font As Object) As Single
+        Return DirectCast(font, Font).Size
+    End Function
+
+    Friend Function ReadFontName(ByVal font As Object) As Object
+        Return DirectCast(font, Font).Name
+    End Function
+
+    Friend Function ReadFontStyle(ByVal font As Object) As FontStyle
+        Return DirectCast(font, Font).Style
+    End Function
+
+    Friend Function ReadFontUnit(ByVal font As Object) As GraphicsUnit
+        Return DirectCast(font, Font).Unit
+    End Function
 
 End Module
 End Namespace

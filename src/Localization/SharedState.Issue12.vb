@@ -118,5 +118,32 @@ Partial Module SharedState
     Public XAxisCaption
     Public YAxisCaption
 
+    Public ArrivalProbability
+    Public GridCaption
+    Public GridTitle
+    Public LimitMessage
+    Public MeanProcessingTime
+    Public MenuExample1
+    Public MenuExample2
+    Public MenuExample3
+    Public MenuExamples
+    Public MenuExit
+    Public RateHeaderText
+    Public RatioSumError
+    Public ResetGridTitle
+    Public RestartButtonText
+    Public ResultPrefix
+    Public ServerCount
+    Public StartButtonText
+    Public StationCount
+    Public StatisticsTitle
+    Public Step2GridTitle
+    Public Step3GridTitle
+    Public Step3ListTitle
+    Public Step4GridTitle
+    Public Step4ListTitle
+    Public ValueHeaderText
+    Public ZeroRateError
+
 End Module
 End Namespace

@@ -8,7 +8,7 @@ Namespace PMT
         ''' Each click runs one stage, and the button caption decides which. Every stage ends by
         ''' setting the caption that the next Case matches.
         ''' </summary>
-        Private Sub RefreshStatistics(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub RefreshStatistics(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
             Dim ratioSum As Single
             Dim maxRate As Single
             Dim rate As Single

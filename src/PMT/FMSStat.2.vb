@@ -2,10 +2,10 @@ Namespace PMT
 Partial Class FMSStat
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ForwardSingleArgToHelper(Me)
         Geometry.UiDefaults.ScreenName = ""
-        If Geometry.UiDefaults.MaximizeForms Then
+        If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
         Me.KeyPreview = True
@@ -119,7 +119,7 @@ Partial Class FMSStat
 
         With Me.MenuStrip1
             ' Only the size changes. Name, style and unit are carried over from the current font.
-            .Font = New Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
+            .Font = New System.Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
             .AutoSize = True
         End With
 
@@ -128,12 +128,12 @@ Partial Class FMSStat
         For Each c1 In Me.TableLayoutPanel1.Controls
             If TypeOf c1 Is Label Then
                 With c1
-                    .Font = New Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
+                    .Font = New System.Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
                 End With
             End If
             If TypeOf c1 Is TextBox Then
                 With c1
-                    .Font = New Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
+                    .Font = New System.Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
                 End With
             End If
         Next
@@ -141,12 +141,12 @@ Partial Class FMSStat
         For Each c1 In Me.TableLayoutPanel2.Controls
             If TypeOf c1 Is Label Then
                 With c1
-                    .Font = New Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
+                    .Font = New System.Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
                 End With
             End If
             If TypeOf c1 Is TextBox Then
                 With c1
-                    .Font = New Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
+                    .Font = New System.Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
                     ' Only the text boxes in this panel are anchored left.
                     .Anchor = AnchorStyles.Left
                 End With
@@ -154,15 +154,15 @@ Partial Class FMSStat
         Next
 
         With Me.List1
-            .Font = New Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
+            .Font = New System.Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
 
         With Me.List2
-            .Font = New Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
+            .Font = New System.Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
 
         With Me.Button1
-            .Font = New Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
+            .Font = New System.Drawing.Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
         End With
         Me.Button1.TabStop = True
     End Sub

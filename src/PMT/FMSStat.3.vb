@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class FMSStat
     Inherits Form
 
-    Private Sub FormatGridColumns(sender As Object, e As EventArgs)
+    Private Sub FormatGridColumns(sender As Object, e As EventArgs) Handles MyBase.Resize
         With List1
             ' The columns split the width 30/40/30. A 500-pixel grid gets 150, 200 and 150.
             .Cols(0).Width = CInt(.ClientSize.Width * 0.3)
@@ -24,7 +24,7 @@ Partial Public Class FMSStat
         End With
     End Sub
 
-    Private Sub UpdateControlStates(sender As Object, e As EventArgs)
+    Private Sub UpdateControlStates(sender As Object, e As EventArgs) Handles NPbox.LostFocus
         Dim cell As Control
         ' CInt throws if NPbox holds empty or non-numeric text, so the count must be set before
         ' this runs.
@@ -140,19 +140,19 @@ Partial Public Class FMSStat
         End If
     End Sub
 
-    Private Sub HandleReset(sender As Object, e As EventArgs)
+    Private Sub HandleReset(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub ApplyGridAction(sender As Object, e As EventArgs)
+    Private Sub ApplyGridAction(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ForwardPairFirst(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupEntry(2540))
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs)
+    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ForwardPairSecond(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupEntry(2540))
     End Sub
 
-    Private Sub RefreshGridLayout(sender As Object, e As EventArgs)
+    Private Sub RefreshGridLayout(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = GetLookupEntry(32502) Then
