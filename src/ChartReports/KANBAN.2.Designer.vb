@@ -94,7 +94,7 @@ Partial Class KANBAN
         printer.PrintChart(scale)
     End Sub
 
-    Private Sub HandleSaveClick(sender As Object, e As System.EventArgs)
+    Private Sub HandleSaveClick(sender As Object, e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         Try
             If FlexChart1.Visible Then
                 FlexchartSpeichern(FlexChart1)
@@ -105,7 +105,7 @@ Partial Class KANBAN
         End Try
     End Sub
 
-    Private Sub HandleClipboardClick(sender As Object, e As System.EventArgs)
+    Private Sub HandleClipboardClick(sender As Object, e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         Try
             If FlexChart1.Visible Then
                 FlexchartClipboard(FlexChart1)
@@ -116,18 +116,18 @@ Partial Class KANBAN
         End Try
     End Sub
 
-    Private Sub HandlePrintClick(sender As Object, e As System.EventArgs)
+    Private Sub HandlePrintClick(sender As Object, e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub HandleExportClick(sender As Object, e As System.EventArgs)
+    Private Sub HandleExportClick(sender As Object, e As System.EventArgs) Handles MyBase.Shown
         Try
             lblAnzahlStationen.Select()
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub HandleOwnerDrawCell(sender As Object, e As C1.Win.C1FlexGrid.OwnerDrawCellEventArgs)
+    Private Sub HandleOwnerDrawCell(sender As Object, e As C1.Win.C1FlexGrid.OwnerDrawCellEventArgs) Handles list1.OwnerDrawCell
         Dim value As Double
         Dim rc As System.Drawing.Rectangle
         Dim maxValue As Double

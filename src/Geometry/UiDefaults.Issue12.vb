@@ -20,6 +20,9 @@ Partial Module UiDefaults
 
     Public ScreenName As String = ""
 
+    Public CurrentScreen As String = ""
+    Public ReadOnlyMode As Boolean
+
 End Module
 
 End Namespace

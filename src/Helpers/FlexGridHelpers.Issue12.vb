@@ -885,5 +885,97 @@ Partial Module FlexGridHelpers
         Return DirectCast(font, Font).Unit
     End Function
 
+    Friend Function GetColumnByIndex(cols As Object, index As Integer) As Object
+        Return DirectCast(cols, C1.Win.C1FlexGrid.ColumnCollection).Item(index)
+    End Function
+
+    Friend Function GetFlexGridRows(target As Object) As Object
+        Return DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Rows
+    End Function
+
+    Friend Sub RefreshControl(ByVal control As Object)
+            DirectCast(control, Control).Refresh()
+        End Sub
+
+    Friend Sub SetCellTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
+            ' The target must be a Row or Column, or InvalidCastException is thrown. TextAlign
+            ' applies to scrollable cells only, and fixed cells use TextAlignFixed.
+            DirectCast(target, RowCol).TextAlign = value
+        End Sub
+
+    Friend Sub SetControlDock(instance As Object, value As DockStyle)
+        DirectCast(instance, Control).Dock = value
+    End Sub
+
+    Friend Function ToIntegerValue(ByVal value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Function LookupResourceByIndex(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Sub ClearGridFlags(ByVal grid As Object, ByVal flags As ClearFlags)
+        DirectCast(grid, C1FlexGridBase).Clear(flags)
+    End Sub
+
+    Friend Function ConcatArray(ByVal parts As Object) As Object
+        Return String.Concat(DirectCast(parts, String()))
+    End Function
+
+    Friend Function GetAggregateValue(ByVal grid As Object, ByVal kind As AggregateEnum, ByVal row1 As Integer, ByVal col1 As Integer, ByVal row2 As Integer, ByVal col2 As Integer) As Double
+        Return DirectCast(grid, C1FlexGridBase).Aggregate(kind, row1, col1, row2, col2)
+    End Function
+
+    Friend Sub InvokeCompatAction(ByVal chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub SetCellUserData(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, RowCol).UserData = value
+    End Sub
+
+    Friend Sub SetFixedTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
+        DirectCast(target, RowCol).TextAlignFixed = value
+    End Sub
+
+    Friend Sub SetStatusLabelValue(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, ToolStripItem).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetStatusText(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, ToolStripItem).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetToolStripBackColor(ByVal target As Object, ByVal value As Color)
+        DirectCast(target, ToolStripItem).BackColor = value
+    End Sub
+
+    ' A box's value left its range: show the message and put the limit in (as ShowIndexError).
+    Friend Sub InvokeHelperWithIndex(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    Friend Sub InvokeHelperSetIndex(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    ' Grid jobs of the grids' context menus (pomall).
+    Friend Sub InvokeHelperPair(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, value)
+    End Sub
+
+    Friend Sub InvokeHelperAssign(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgDrucken(grid, value)
+    End Sub
+
+    Friend Sub InvokeHelperRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub InvokeHelperResize(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
 End Module
 End Namespace

@@ -145,5 +145,23 @@ Partial Module SharedState
     Public ValueHeaderText
     Public ZeroRateError
 
+    Public ColumnRangeMessage
+    Public DigitsOnly
+    Public EndMenuText
+    Public Example1Text
+    Public Example2Text
+    Public Example3Text
+    Public FormTitle
+    Public InvalidValueMessage
+    Public StationCountText
+    Public StationHeader
+    Public TabPage1Line1
+    Public TabPage1Line2
+    Public TabPage1Line3
+    Public TabPage3Text
+    Public TabPage4Line1
+    Public TabPage4Line2
+    Public TabPage4Line3
+
 End Module
 End Namespace

@@ -6,7 +6,7 @@ Namespace PMT
 
         Private Factors() As Single
 
-        Private Sub RunCalculation(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RunCalculation(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim result As Single
             Dim label As String
             Dim i As Integer

@@ -26,13 +26,13 @@ Partial Public Class KANBAN
 		' This is an absolute tolerance on the difference between the two end loads, not a
 		' relative one.
 		tolerance = 0.00001
-		' Seeds the starting state. Curvature(1) is never recomputed. i9Eshy7UEy(2..n) starts from
-		' Inputs and is overwritten by each backward sweep, except i9Eshy7UEy(_columnCount), which
+		' Seeds the starting state. Curvature(1) is never recomputed. Gradients(2..n) starts from
+		' Inputs and is overwritten by each backward sweep, except Gradients(_columnCount), which
 		' stays at Inputs(_columnCount).
 		Curvature(1) = Inputs(1)
 
 		For stage = 2 To _columnCount
-			i9Eshy7UEy(stage) = Inputs(stage)
+			Gradients(stage) = Inputs(stage)
 		Next stage
 
 		iteration = 0
@@ -70,13 +70,13 @@ Partial Public Class KANBAN
 			' Forward sweep
 			For stage = 2 To _columnCount - 1
 				' VB evaluates this as (1 / Curvature(stage - 1)) * term. It uses
-				' i9Eshy7UEy(stage) from the previous backward sweep, or the seed on the first
+				' Gradients(stage) from the previous backward sweep, or the seed on the first
 				' pass. With _columnCount = 2 neither sweep loop runs.
-				forwardSum = 1.0 / Inputs(stage) + 1.0 / Curvature(stage - 1) * CalculateAlternateTerm(Curvature(stage - 1), i9Eshy7UEy(stage), SegmentCounts(stage))
+				forwardSum = 1.0 / Inputs(stage) + 1.0 / Curvature(stage - 1) * CalculateAlternateTerm(Curvature(stage - 1), Gradients(stage), SegmentCounts(stage))
 				Curvature(stage) = 1.0 / forwardSum
 				' Uses SegmentCounts(stage) + 1, one more than the term in forwardSum.
-				factor = CalculateAlternateTerm(Curvature(stage - 1), i9Eshy7UEy(stage), SegmentCounts(stage) + 1)
-				stageLoad = i9Eshy7UEy(stage) * (1 - factor)
+				factor = CalculateAlternateTerm(Curvature(stage - 1), Gradients(stage), SegmentCounts(stage) + 1)
+				stageLoad = Gradients(stage) * (1 - factor)
 
 				rowText = LookupResourceByIndex(70450) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage + 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(14346)
 				GetStationList(Me).AddItem(rowText)
@@ -89,22 +89,22 @@ Partial Public Class KANBAN
 				GetStationList(Me).AddItem(rowText)
 
 				rowText = LookupResourceByIndex(70566) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5690) & Format(Curvature(stage - 1), LookupResourceByIndex(6982))
-				rowText &= LookupResourceByIndex(70582) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5690) & Format(i9Eshy7UEy(stage), LookupResourceByIndex(6982))
+				rowText &= LookupResourceByIndex(70582) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5690) & Format(Gradients(stage), LookupResourceByIndex(6982))
 				rowText &= LookupResourceByIndex(70598) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5690) & Format(SegmentCounts(stage) + 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(14346)
 				' Same arguments as factor, so this shows the value used for stageLoad.
-				rowText &= LookupResourceByIndex(70528) & Format(CalculateAlternateTerm(Curvature(stage - 1), i9Eshy7UEy(stage), SegmentCounts(stage) + 1), LookupResourceByIndex(42464))
+				rowText &= LookupResourceByIndex(70528) & Format(CalculateAlternateTerm(Curvature(stage - 1), Gradients(stage), SegmentCounts(stage) + 1), LookupResourceByIndex(42464))
 				GetStationList(Me).AddItem(rowText)
 
 				rowText = LookupResourceByIndex(29200) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5740)
-				rowText &= LookupResourceByIndex(19244) & Format(i9Eshy7UEy(stage), LookupResourceByIndex(6982)) & LookupResourceByIndex(57698) & Format(factor, LookupResourceByIndex(6982)) & LookupResourceByIndex(5740)
+				rowText &= LookupResourceByIndex(19244) & Format(Gradients(stage), LookupResourceByIndex(6982)) & LookupResourceByIndex(57698) & Format(factor, LookupResourceByIndex(6982)) & LookupResourceByIndex(5740)
 				rowText &= LookupResourceByIndex(70528) & Format(stageLoad, LookupResourceByIndex(6982))
 				GetStationList(Me).AddItem(rowText)
 
 				' Only displayed; balance does not take part in the convergence test.
-				balance = 1.0 / Inputs(stage) + 1.0 / stageLoad - 1 / i9Eshy7UEy(stage)
+				balance = 1.0 / Inputs(stage) + 1.0 / stageLoad - 1 / Gradients(stage)
 				rowText = LookupResourceByIndex(70618) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage + 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5690)
 				rowText &= LookupResourceByIndex(70632) & Format(Inputs(stage), LookupResourceByIndex(6982)) & LookupResourceByIndex(70640) & Format(stageLoad, LookupResourceByIndex(6982))
-				rowText &= LookupResourceByIndex(70652) & Format(i9Eshy7UEy(stage), "") & LookupResourceByIndex(5740)
+				rowText &= LookupResourceByIndex(70652) & Format(Gradients(stage), "") & LookupResourceByIndex(5740)
 				rowText &= LookupResourceByIndex(70528) & Format(balance, LookupResourceByIndex(6982))
 				GetStationList(Me).AddItem(rowText)
 
@@ -125,19 +125,19 @@ Partial Public Class KANBAN
 			cells.StyleNew.BackColor = Color.LightYellow
 			rowText = LookupResourceByIndex(59314) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(121990)
 			GetStationList(Me).AddItem(rowText)
-			rowText = LookupResourceByIndex(122040) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(70674) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(70504) & Format(i9Eshy7UEy(stage), LookupResourceByIndex(6982))
+			rowText = LookupResourceByIndex(122040) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(70674) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(70504) & Format(Gradients(stage), LookupResourceByIndex(6982))
 			GetStationList(Me).AddItem(rowText)
 
 			' Backward sweep
 			For stage = _columnCount - 1 To 2 Step -1
-				' The descending order matters. i9Eshy7UEy(stage + 1) has already been updated in
+				' The descending order matters. Gradients(stage + 1) has already been updated in
 				' this sweep, and Curvature(stage) comes from this pass's forward sweep.
-				backwardSum = 1.0 / Inputs(stage) + 1.0 / i9Eshy7UEy(stage + 1) * CalculateSeriesTerm(Curvature(stage), i9Eshy7UEy(stage + 1), SegmentCounts(stage + 1))
-				i9Eshy7UEy(stage) = 1.0 / backwardSum
+				backwardSum = 1.0 / Inputs(stage) + 1.0 / Gradients(stage + 1) * CalculateSeriesTerm(Curvature(stage), Gradients(stage + 1), SegmentCounts(stage + 1))
+				Gradients(stage) = 1.0 / backwardSum
 				' Stores the same series term that backwardSum uses.
-				Targets(stage) = CalculateSeriesTerm(Curvature(stage), i9Eshy7UEy(stage + 1), SegmentCounts(stage + 1))
-				factor = CalculateAlternateTerm(Curvature(stage), i9Eshy7UEy(stage + 1), SegmentCounts(stage + 1) + 1)
-				stageLoad = i9Eshy7UEy(stage + 1) * (1 - factor)
+				Targets(stage) = CalculateSeriesTerm(Curvature(stage), Gradients(stage + 1), SegmentCounts(stage + 1))
+				factor = CalculateAlternateTerm(Curvature(stage), Gradients(stage + 1), SegmentCounts(stage + 1) + 1)
+				stageLoad = Gradients(stage + 1) * (1 - factor)
 
 				rowText = LookupResourceByIndex(70450) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(14346)
 				GetStationList(Me).AddItem(rowText)
@@ -150,13 +150,13 @@ Partial Public Class KANBAN
 				GetStationList(Me).AddItem(rowText)
 
 				rowText = LookupResourceByIndex(70566) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage + 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5690) & Format(Curvature(stage), LookupResourceByIndex(6982))
-				rowText &= LookupResourceByIndex(70582) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage + 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5690) & Format(i9Eshy7UEy(stage + 1), LookupResourceByIndex(6982))
+				rowText &= LookupResourceByIndex(70582) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage + 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5690) & Format(Gradients(stage + 1), LookupResourceByIndex(6982))
 				rowText &= LookupResourceByIndex(70598) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage + 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5690) & Format(SegmentCounts(stage + 1) + 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(14346)
-				rowText &= LookupResourceByIndex(70528) & Format(CalculateAlternateTerm(Curvature(stage), i9Eshy7UEy(stage + 1), SegmentCounts(stage + 1) + 1), LookupResourceByIndex(42464))
+				rowText &= LookupResourceByIndex(70528) & Format(CalculateAlternateTerm(Curvature(stage), Gradients(stage + 1), SegmentCounts(stage + 1) + 1), LookupResourceByIndex(42464))
 				GetStationList(Me).AddItem(rowText)
 
 				rowText = LookupResourceByIndex(29200) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage + 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5740)
-				rowText &= LookupResourceByIndex(19244) & Format(i9Eshy7UEy(stage + 1), LookupResourceByIndex(6982)) & LookupResourceByIndex(57698) & Format(factor, LookupResourceByIndex(6982)) & LookupResourceByIndex(5740)
+				rowText &= LookupResourceByIndex(19244) & Format(Gradients(stage + 1), LookupResourceByIndex(6982)) & LookupResourceByIndex(57698) & Format(factor, LookupResourceByIndex(6982)) & LookupResourceByIndex(5740)
 				rowText &= LookupResourceByIndex(70528) & Format(stageLoad, LookupResourceByIndex(6982))
 				GetStationList(Me).AddItem(rowText)
 
@@ -167,18 +167,18 @@ Partial Public Class KANBAN
 				rowText &= LookupResourceByIndex(70528) & Format(balance, LookupResourceByIndex(6982))
 				GetStationList(Me).AddItem(rowText)
 
-				rowText = LookupResourceByIndex(122040) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(70674) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(70504) & Format(i9Eshy7UEy(stage), LookupResourceByIndex(6982))
+				rowText = LookupResourceByIndex(122040) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(70674) & Format(stage - 1, LookupResourceByIndex(2254)) & LookupResourceByIndex(5734) & Format(stage, LookupResourceByIndex(2254)) & LookupResourceByIndex(70504) & Format(Gradients(stage), LookupResourceByIndex(6982))
 				GetStationList(Me).AddItem(rowText)
 			Next stage
 
 			' Load at the first end. Inputs(1) stands in for Curvature(1), which was seeded to the
 			' same value. This end uses CalculateSeriesTerm, while the far end uses
 			' CalculateAlternateTerm.
-			forwardLoad = Inputs(1) * (1 - CalculateSeriesTerm(Inputs(1), i9Eshy7UEy(2), SegmentCounts(2) + 1))
+			forwardLoad = Inputs(1) * (1 - CalculateSeriesTerm(Inputs(1), Gradients(2), SegmentCounts(2) + 1))
 			' Load at the last end, built from the final forward Curvature and
-			' i9Eshy7UEy(_columnCount). The difference between this and forwardLoad is the loop
+			' Gradients(_columnCount). The difference between this and forwardLoad is the loop
 			' test.
-			stageLoad = Inputs(_columnCount) * (1 - CalculateAlternateTerm(Curvature(_columnCount - 1), i9Eshy7UEy(_columnCount), SegmentCounts(_columnCount) + 1))
+			stageLoad = Inputs(_columnCount) * (1 - CalculateAlternateTerm(Curvature(_columnCount - 1), Gradients(_columnCount), SegmentCounts(_columnCount) + 1))
 
 			rowText = LookupResourceByIndex(122118) & Format(forwardLoad, LookupResourceByIndex(42464))
 			GetStationList(Me).AddItem(rowText)

@@ -140,7 +140,7 @@ Partial Public Class KANBAN
     '*********************************************************************************
     ' Ruft die Hilfe zum Formular auf.
     '*********************************************************************************
-    Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim Datei As String
         ' If the help file is not ready, the topic ID is used instead.
         If Helpers.FlexGridHelpers.IsReady Then
@@ -151,7 +151,7 @@ Partial Public Class KANBAN
         End If
     End Sub
 
-    Private Sub OnKeyPressZoom(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub OnKeyPressZoom(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' Gridschrift vergrößern oder verkleinern
         Dim zeichen As Char
         Dim schriftgröße As Single

@@ -8,14 +8,14 @@ Partial Public Class KANBAN
     Inherits Form
 
 
-    Private Sub KANBAN_Load(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub KANBAN_Load(ByVal a As Object, ByVal b As EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim c As Control
         Dim gr, grStation As CellRange
 
         ReleaseResource(Me)
         Geometry.UiDefaults.CurrentScreen = ""
-        If Geometry.UiDefaults.MaximizeForms Then
+        If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
         Me.KeyPreview = True

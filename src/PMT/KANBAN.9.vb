@@ -11,7 +11,7 @@ Partial Public Class KANBAN
     Inherits System.Windows.Forms.Form
 
 #Region "Events_VorgabeTabelle"
-    Private Sub ValidateSelectionRange(sender As Object, e As RangeEventArgs)
+    Private Sub ValidateSelectionRange(sender As Object, e As RangeEventArgs) Handles glsys.BeforeSelChange
         Dim pos As Integer
 
         ' In read-only mode every selection is allowed unchanged.
@@ -53,7 +53,7 @@ Partial Public Class KANBAN
         End Try
     End Sub
 
-    Private Sub ValidateCellEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub ValidateCellEdit(sender As Object, e As ValidateEditEventArgs) Handles glsys.ValidateEdit
 
         Dim ZahlenWert As Single
         Dim PosNummer As Integer
@@ -102,12 +102,12 @@ Partial Public Class KANBAN
         ToolStripStatusLabel1.BackColor = Color.AliceBlue
     End Sub
 
-    Private Sub ResetGridLayout(sender As Object, e As EventArgs)
+    Private Sub ResetGridLayout(sender As Object, e As EventArgs) Handles NPbox.Enter
         NpBox.SelectAll()
     End Sub
 #End Region
 
-    Private Sub LoadBoardData(sender As Object, e As EventArgs)
+    Private Sub LoadBoardData(sender As Object, e As EventArgs) Handles NPbox.LostFocus
         Dim PosIndex As Integer
         Dim FillWert1 As String
         Dim FillWert2 As String
@@ -178,15 +178,15 @@ Partial Public Class KANBAN
         DirtyFlag = False
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs)
+    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         InvokeHelperPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResourceByIndex(2540))
     End Sub
 
-    Private Sub ResetGridStyle(sender As Object, e As EventArgs)
+    Private Sub ResetGridStyle(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         InvokeHelperAssign(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResourceByIndex(2540))
     End Sub
 
-    Private Sub SelectCellAt(sender As Object, e As EventArgs)
+    Private Sub SelectCellAt(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim AnzZeilen As Integer
         Dim AnzSpalten As Integer
 
@@ -202,7 +202,7 @@ Partial Public Class KANBAN
         InvokeHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), AnzZeilen, AnzSpalten)
     End Sub
 
-    Private Sub FocusCellAt(sender As Object, e As EventArgs)
+    Private Sub FocusCellAt(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim AnzZeilen As Integer
         Dim AnzSpalten As Integer
 

@@ -196,19 +196,19 @@ Partial Public Class KANBAN
         SetCellBackColor(range.StyleNew, GetInfoColor())
     End Sub
 
-    Private Sub HandleModeOne(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleModeOne(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         BuildGrid(1)
     End Sub
 
-    Private Sub HandleModeTwo(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleModeTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         BuildGrid(2)
     End Sub
 
-    Private Sub HandleModeThree(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleModeThree(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         BuildGrid(3)
     End Sub
 
-    Private Sub AutoSizeColumns(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AutoSizeColumns(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim col As Integer
         Dim stationGrid As C1FlexGrid
         Dim systemGrid As C1FlexGrid

@@ -21,23 +21,14 @@ Partial Public Class KANBAN
     ''' Reading an element before that throws a NullReferenceException, and a ReDim without Preserve
     ''' discards the values already held.
     ''' </summary>
-    Private SegmentCounts() As Integer
     Private _columnCount As Integer
-    Private Inputs() As Single
-    Private _heightRatios() As Single
     Private LoadValue As Single
     Private Slopes() As Single
-    Private Curvature() As Single
-    Private Deflections() As Single
-    Private Displacements() As Single
     Private CurrentValue As Single
     Private ErrorFlag As Integer
     Private IterationStep As Integer
     Private _selectedRow As Integer
     Private _activeIndex As Integer
-    Private Targets() As Single
-    Private MainDiagonal() As Single
-    Private Averages() As Single
     Private _variances() As Single
     Private _pageCount As Integer
     Private _currentPage As Integer
@@ -55,9 +46,6 @@ Partial Public Class KANBAN
     Private DirtyFlag As Boolean
     Private _title As String
     Private RowIndex As Integer
-    Private Forecasts() As Single
-    Private Residuals() As Single
-    Private _labels() As String
 #End Region
 
     'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
