@@ -26,25 +26,18 @@ Partial Public Class CONWIP
 
     Private _peakValue As Single
     Private _panOffset As Single
-    Private _gridValuesA As Single()
-    Private _errorSeries As Single()
     Private _rowCount As Integer
     Private _columnCount As Integer
-    Private _baseWeights As Single()
-    Private _barHeights2 As Single()
-    Private _adjustedWeights As Single()
-    Private _colOffsets As Single()
-    Private _factors As Single()
-    Private _stationValues As Single()
+    Private _stationValues(20) As Single
     Private _scaleFactor As Single
     Private _isLoaded As Boolean
     Private _locked As Boolean
 
-    Private Sub HandleRefreshClick(sender As Object, e As EventArgs)
+    Private Sub HandleRefreshClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub RecalculateStatistics(sender As Object, e As EventArgs)
+    Private Sub RecalculateStatistics(sender As Object, e As EventArgs) Handles Button1.Click
         Dim card As Integer
         Dim station As Integer
         Dim line As String

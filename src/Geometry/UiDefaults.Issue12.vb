@@ -23,6 +23,9 @@ Partial Module UiDefaults
     Public CurrentScreen As String = ""
     Public ReadOnlyMode As Boolean
 
+    Public SelectionLocked As Boolean
+    Public CurrentFormName As String = ""
+
 End Module
 
 End Namespace

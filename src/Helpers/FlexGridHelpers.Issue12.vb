@@ -977,5 +977,69 @@ Partial Module FlexGridHelpers
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 
+    Friend Function ConcatTwoStrings(first As Object, second As Object) As Object
+        Return DirectCast(first, String) & DirectCast(second, String)
+    End Function
+
+
+
+    Friend Function GetCachedBinder(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Sub ShowHelp(ByVal owner As Object, ByVal file As Object)
+        Help.ShowHelp(DirectCast(owner, Control), CStr(file))
+    End Sub
+
+    Friend Sub ShowHelpWithNavigator(ByVal owner As Object, ByVal file As Object, ByVal navigator As HelpNavigator, ByVal topic As Object)
+        Help.ShowHelp(DirectCast(owner, Control), CStr(file), navigator, topic)
+    End Sub
+
+    Friend Sub InvokeWindowHelper(ByVal target As Object)
+        PMT.pomall.Zentrier(target)
+    End Sub
+
+    Friend Function GetKeyChar(ByVal e As Object) As Char
+        Return DirectCast(e, KeyPressEventArgs).KeyChar
+    End Function
+
+    Friend Sub SetKeyPressHandled2(ByVal e As Object, ByVal value As Boolean)
+        DirectCast(e, KeyPressEventArgs).Handled = value
+    End Sub
+
+    Friend Function GetSkyBlueColor() As Color
+        Return Color.SkyBlue
+    End Function
+
+    Friend Function GetAquamarineColor() As Color
+        Return Color.Aquamarine
+    End Function
+
+    ' A box's value left its range: show the message and put the limit in (as ShowIndexError).
+    Friend Sub SetGridColumnValue(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    Friend Sub SetGridRowValue(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    ' Grid jobs of the grids' context menus (pomall).
+    Friend Sub ApplyDataSource(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, value)
+    End Sub
+
+    Friend Sub BindGridData(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgDrucken(grid, value)
+    End Sub
+
+    Friend Sub FillGridRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub MergeGridRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
 End Module
 End Namespace

@@ -163,5 +163,21 @@ Partial Module SharedState
     Public TabPage4Line2
     Public TabPage4Line3
 
+    Public Caption1
+    Public Caption3
+    Public Caption4
+    Public CardCountLabelText
+    Public CardCountMessage
+    Public HeaderJoinText
+    Public NumericMessage
+    Public StationCountMessage
+    Public Tab1Caption1
+    Public Tab1Caption2
+    Public Tab1Caption3
+    Public Tab2Caption
+    Public Tab3Caption1
+    Public Tab3Caption2
+    Public Tab3Caption3
+
 End Module
 End Namespace

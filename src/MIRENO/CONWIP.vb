@@ -4,11 +4,6 @@ Namespace PMT
 Partial Public Class CONWIP
     Inherits System.Windows.Forms.Form
 
-    Private _columnCount As Integer
-    Private _barHeights2() As Single
-    Private _adjustedWeights() As Single
-    Private _colOffsets() As Single
-    Private _rowTotals() As Single
 
     Private Sub InitializeGridValues()
         Dim n As Integer
@@ -27,7 +22,7 @@ Partial Public Class CONWIP
             Call SetGridCell(GetGlsys(Me), n, 2, FormatValue(_adjustedWeights(n), GetCachedBinder(6982)))
         Next
         For n = 1 To _columnCount
-            Call SetGridCell(GetGlsys(Me), n, 3, FormatValue(_rowTotals(n), GetCachedBinder(6982)))
+            Call SetGridCell(GetGlsys(Me), n, 3, FormatValue(_stationValues(n), GetCachedBinder(6982)))
         Next
         ' The offsets column stops one row short, so its last row stays blank but still gets
         ' coloured below.
@@ -53,7 +48,7 @@ Partial Public Class CONWIP
         Call ShowHelp(Me, SQ)
     End Sub
 
-    Private Sub ContWIP_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub ContWIP_HelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim PfadName As String
         ' Without the ready flag, the help opens by topic ID instead of the built path.
         If Helpers.FlexGridHelpers.IsReady = True Then
@@ -64,7 +59,7 @@ Partial Public Class CONWIP
         End If
     End Sub
 
-    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim akt_Font_Size As Single
         Dim akt_Char As Char
 

@@ -7,7 +7,7 @@ Namespace PMT
 Partial Public Class CONWIP
     Inherits Form
 
-    Private Sub FlexGridFormLoad(sender As Object, e As EventArgs)
+    Private Sub FlexGridFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim ctrl As Control
         Dim rangeTypeFG As CellRange
@@ -15,7 +15,7 @@ Partial Public Class CONWIP
 
         InvokeWindowHelper(Me)
         UiDefaults.CurrentFormName = ""
-        If UiDefaults.Maximiserecran = True Then
+        If UiDefaults.StartMaximized = True Then
             Me.WindowState = FormWindowState.Maximized
         End If
         Me.KeyPreview = True

@@ -144,19 +144,19 @@ Partial Public Class CONWIP
 
     End Sub
     '===================================
-    Private Sub OnLayoutModeOne(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnLayoutModeOne(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
 
         ApplyLayout(1)
 
     End Sub
     '===================================
-    Private Sub OnLayoutModeTwo(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnLayoutModeTwo(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
 
         ApplyLayout(2)
 
     End Sub
     '===================================
-    Private Sub OnLayoutModeThree(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnLayoutModeThree(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
 
         ApplyLayout(3)
 

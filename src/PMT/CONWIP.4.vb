@@ -61,7 +61,7 @@ Partial Public Class CONWIP
     ''' Only column 1 in rows 1.._columnCount stays selectable; header cells, columns from 2 and
     ''' rows past the station count cancel the range.
     ''' </summary>
-    Private Sub HandleBeforeRangeSelect(ByVal sender As Object, ByVal e As RangeEventArgs)
+    Private Sub HandleBeforeRangeSelect(ByVal sender As Object, ByVal e As RangeEventArgs) Handles glsys.BeforeSelChange
         Dim x As Integer
         ' While SelectionLocked is set, every range passes unchecked.
         If Geometry.UiDefaults.SelectionLocked Then Exit Sub
@@ -92,7 +92,7 @@ Partial Public Class CONWIP
     ''' The editor text must parse as Single, otherwise it is cleared and the edit cancelled. Only
     ''' column 1 in a station row updates the arrays, indexed by grid row.
     ''' </summary>
-    Private Sub HandleValidateEdit(ByVal sender As Object, ByVal e As ValidateEditEventArgs)
+    Private Sub HandleValidateEdit(ByVal sender As Object, ByVal e As ValidateEditEventArgs) Handles glsys.ValidateEdit
         Dim x, s As Integer
         LayoutHost.SetError(sender, "")
         Try
@@ -113,11 +113,11 @@ Partial Public Class CONWIP
         StatusLabel.BackColor = Color.AliceBlue
     End Sub
 
-    Private Sub HandleGridResize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleGridResize(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.Enter
         NpBox.SelectAll()
     End Sub
 
-    Private Sub HandleTimerTick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KartenTextbox.LostFocus
         Dim Bereich As CellRange
 
         _rowCount = CInt(CardTextBox.Text)
@@ -136,7 +136,7 @@ Partial Public Class CONWIP
         End Try
     End Sub
 
-    Private Sub HandleApplyClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleApplyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.LostFocus
         Dim y, x As Integer
         Dim s As String
         Dim Bereich As CellRange

@@ -24,20 +24,7 @@ Partial Class CONWIP
     'Wird vom Windows Form-Designer benötigt
     Private _components As System.ComponentModel.IContainer
 
-    Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents KopierenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
-    Friend WithEvents DruckenToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents SaveFileDialog1 As SaveFileDialog
-    Friend WithEvents lblAnzahlKarten As Label
-    Friend WithEvents KartenTextbox As TextBox
-    Friend WithEvents glsys As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents List1 As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
-    Private _peakValue As Single
-    Private _panOffset As Single
     Private _selectedStation As Integer
     Private _currentIndex As Integer
     Private _barValues() As Single
@@ -54,11 +41,7 @@ Partial Class CONWIP
     Private _totalPages As Integer
     Private _stepSize As Integer
     Private _isDirty As Boolean
-    Private _rowCount As Integer
-    Private _columnCount As Integer
     Private _partialSums() As Single
-    Private _scaleFactor As Single
-    Private _isLoaded As Boolean
     Private _isInitialized As Boolean
 End Class
 End Namespace

@@ -9,6 +9,11 @@ Public Class Issue12Tests
         Return f.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
     End Function
 
+    ' The box loses the focus as when the user leaves it (the form's LostFocus wiring runs).
+    Private Shared Sub LeaveBox(box As Control)
+        GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {EventArgs.Empty})
+    End Sub
+
     Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
         TestApp.StartWithoutArguments()
         Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
@@ -295,6 +300,32 @@ Public Class Issue12Tests
             Assert.Equal(0.755312, v(3, 0), 5)
             ' Martin, N = 1: 1 - 0.18*2/(3 + 0.5319*3) = 0.921666.
             Assert.Equal(0.921666, v(4, 1), 5)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+    ' ---- CONWIP ----
+
+    <Fact>
+    Public Sub ConwipMeanValueAnalysisTwoStations()
+        Dim f = Open(Of PMT.CONWIP)(AddressOf Helpers.FlexGridHelpers.GetConWip)
+        Try
+            ' Two stations (leaving the box applies the count and copies row 2's value, 1, to every
+            ' station), three cards. MVA: X(1) = 1/2, X(2) = 2/3, X(3) = 3/4.
+            f.glsys(2, 1) = "1"
+            f.NPbox.Text = "2"
+            LeaveBox(f.NPbox)
+            f.KartenTextbox.Text = "3"
+            f.Button1.PerformClick()
+            Dim x = DirectCast(Field(f, "_gridValuesA"), Single())
+            Assert.Equal(0.5, x(1), 5)
+            Assert.Equal(2 / 3.0, x(2), 5)
+            Assert.Equal(0.75, x(3), 5)
+            Assert.Equal(0.75F, CSng(Field(f, "_peakValue")), 5)
+            ' Header, caption and per card one line plus one line per station.
+            Assert.Equal(1 + 1 + 3 * (1 + 2), f.List1.Rows.Count)
         Finally
             f.Close()
         End Try
