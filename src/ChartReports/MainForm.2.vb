@@ -71,13 +71,13 @@ Partial Public Class MainForm
         SetRowCount(GetGridRows(GetList1(Me)), 1)
         SetRowCount(GetGridRows(GetList2(Me)), 1)
     End Sub
-    Private Sub OnScenarioOneClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnScenarioOneClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         ApplyScenario(1)
     End Sub
-    Private Sub OnScenarioTwoClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnScenarioTwoClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         ApplyScenario(2)
     End Sub
-    Private Sub OnScenarioThreeClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnScenarioThreeClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         ApplyScenario(3)
     End Sub
 End Class

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class MainForm
     Inherits Form
 
-    Private Sub RunSimulation(sender As Object, e As EventArgs)
+    Private Sub RunSimulation(sender As Object, e As EventArgs) Handles Button1.Click
         Dim I, J, Estilo As Integer
         Dim FINAL As String
         Dim SS As CellRange

@@ -7,7 +7,7 @@ Namespace PMT
     Partial Public Class MainForm
         Inherits Form
 
-        Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim objCtl As Control
             Dim rngList2 As CellRange
             Dim rngList1 As CellRange

@@ -26,6 +26,8 @@ Partial Module UiDefaults
     Public SelectionLocked As Boolean
     Public CurrentFormName As String = ""
 
+    Public CurrentView As String = ""
+
 End Module
 
 End Namespace

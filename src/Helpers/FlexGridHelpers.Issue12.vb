@@ -1041,5 +1041,455 @@ Partial Module FlexGridHelpers
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 
+    Friend Sub AddTableControl(target As Object, control As Object, column As Integer, row As Integer)
+        DirectCast(target, System.Windows.Forms.TableLayoutControlCollection).Add(DirectCast(control, System.Windows.Forms.Control), column, row)
+    End Sub
+
+    Friend Sub BeginInitObject(a As Object)
+        DirectCast(a, System.ComponentModel.ISupportInitialize).BeginInit()
+    End Sub
+
+    Friend Function GetAnimationLoad(target As Object) As Object
+        Return DirectCast(target, C1.Win.Chart.FlexChart).AnimationLoad
+    End Function
+
+    Friend Function GetAnimationUpdate(target As Object) As Object
+        Return DirectCast(target, C1.Win.Chart.FlexChart).AnimationUpdate
+    End Function
+
+    Friend Function GetChartOptions(instance As Object) As Object
+        Return DirectCast(instance, C1.Win.Chart.FlexChart).Options
+    End Function
+
+    Friend Function GetChartSelectionStyle(instance As Object) As Object
+        Return DirectCast(instance, C1.Win.Chart.FlexChartBase).SelectionStyle
+    End Function
+
+    Friend Function GetChartToolTip(ByVal target As Object) As Object
+        Return DirectCast(target, C1.Win.Chart.FlexChartBase).ToolTip
+    End Function
+
+    Friend Function GetDataLabel(target As Object) As Object
+        Return DirectCast(target, C1.Win.Chart.FlexChart).DataLabel
+    End Function
+
+    Friend Function GetFormTitle(form As Object) As Object
+        Return DirectCast(form, Form).Text
+    End Function
+
+    Friend Function GetGridStyles(ByVal grid As Object) As Object
+            Return DirectCast(grid, C1FlexGridBase).Styles
+        End Function
+
+    Friend Function GetRedColor() As System.Drawing.Color
+        Return System.Drawing.Color.Red
+    End Function
+
+    Friend Function GetTableControls(target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).Controls
+    End Function
+
+    Friend Sub PerformContainerLayout(control As Object)
+        DirectCast(control, Control).PerformLayout()
+    End Sub
+
+    Friend Sub PerformControlLayout(control As Object)
+        DirectCast(control, Control).PerformLayout()
+    End Sub
+
+    Friend Sub SetAnimationDirection(target As Object, value As C1.Chart.AnimationDirection)
+        DirectCast(target, C1.Chart.AnimationLoadOptions).Direction = value
+    End Sub
+
+    Friend Sub SetAnimationDuration(instance As Object, value As Integer)
+        ' Duration, easing and type accept any C1.Chart.AnimationOptions, so one helper serves
+        ' whichever options object the caller passes.
+        DirectCast(instance, C1.Chart.AnimationOptions).Duration = value
+    End Sub
+
+    Friend Sub SetAnimationEasing(instance As Object, value As C1.Chart.Easing)
+        DirectCast(instance, C1.Chart.AnimationOptions).Easing = value
+    End Sub
+
+    Friend Sub SetAnimationSettings(target As Object, value As C1.Chart.AnimationSettings)
+        DirectCast(target, C1.Win.Chart.FlexChart).AnimationSettings = value
+    End Sub
+
+    Friend Sub SetAnimationType(instance As Object, value As C1.Chart.AnimationType)
+        DirectCast(instance, C1.Chart.AnimationOptions).Type = value
+    End Sub
+
+    Friend Sub SetAutoScaleDimensions(container As Object, value As SizeF)
+        DirectCast(container, ContainerControl).AutoScaleDimensions = value
+    End Sub
+
+    Friend Sub SetAxisChart(instance As Object, value As Object)
+        ' The value must implement C1.Chart.IChart. Nothing is accepted by the cast.
+        DirectCast(instance, C1.Win.Chart.Axis).Chart = DirectCast(value, C1.Chart.IChart)
+    End Sub
+
+    Friend Sub SetAxisDataSource(instance As Object, value As Object)
+        ' DataSource is assigned without a cast, so any object, including Nothing, reaches the
+        ' axis unchanged.
+        DirectCast(instance, C1.Win.Chart.Axis).DataSource = value
+    End Sub
+
+    Friend Sub SetAxisGroupProvider(instance As Object, value As Object)
+        ' The value must implement IAxisGroupProvider. Nothing passes through unchanged.
+        DirectCast(instance, C1.Win.Chart.Axis).GroupProvider = DirectCast(value, C1.Chart.IAxisGroupProvider)
+    End Sub
+
+    Friend Sub SetAxisGroupSeparator(instance As Object, value As C1.Chart.AxisGroupSeparator)
+        DirectCast(instance, C1.Win.Chart.Axis).GroupSeparator = value
+    End Sub
+
+    Friend Sub SetAxisGroupTitleAlignment(instance As Object, value As C1.Chart.AxisLabelAlignment)
+        DirectCast(instance, C1.Win.Chart.Axis).GroupTitleAlignment = value
+    End Sub
+
+    Friend Sub SetAxisGroupVisibilityLevel(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.Axis).GroupVisibilityLevel = value
+    End Sub
+
+    Friend Sub SetAxisLabelMax(instance As Object, value As Boolean)
+        ' LabelMax and LabelMin are set separately, so either end of the axis can be labelled on
+        ' its own.
+        DirectCast(instance, C1.Win.Chart.Axis).LabelMax = value
+    End Sub
+
+    Friend Sub SetAxisLabelMin(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.Axis).LabelMin = value
+    End Sub
+
+    Friend Sub SetAxisPlotAreaName(instance As Object, value As Object)
+        DirectCast(instance, C1.Win.Chart.Axis).PlotAreaName = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetAxisPosition(instance As Object, value As C1.Chart.Position)
+        DirectCast(instance, C1.Win.Chart.Axis).Position = value
+    End Sub
+
+    Friend Sub SetAxisTimeUnit(instance As Object, value As C1.Chart.TimeUnits)
+        DirectCast(instance, C1.Win.Chart.Axis).TimeUnit = value
+    End Sub
+
+    Friend Sub SetButtonUseVisualStyleBackColor(target As Object, value As Boolean)
+        DirectCast(target, System.Windows.Forms.ButtonBase).UseVisualStyleBackColor = value
+    End Sub
+
+    Friend Sub SetChartOptionsClusterSize(instance As Object, value As Object)
+        ' The value must be an ElementSize. Set its SizeType and Value first with the two helpers
+        ' above.
+        DirectCast(instance, C1.Win.Chart.ChartOptions).ClusterSize = DirectCast(value, C1.Chart.ElementSize)
+    End Sub
+
+    Friend Sub SetChartPlotMargin(instance As Object, value As Padding)
+        ' Padding is a structure, so the chart gets its own copy and later changes to the caller's
+        ' variable have no effect.
+        DirectCast(instance, C1.Win.Chart.FlexChart).PlotMargin = value
+    End Sub
+
+    Friend Sub SetChartSelectedSeries(instance As Object, value As Object)
+        DirectCast(instance, C1.Win.Chart.FlexChart).SelectedSeries = DirectCast(value, C1.Win.Chart.Series)
+    End Sub
+
+    Friend Sub SetControlAnchor(a As Object, b As System.Windows.Forms.AnchorStyles)
+        ' Anchor and Dock exclude each other in Windows Forms; setting an anchor resets Dock to
+        ' None.
+        DirectCast(a, System.Windows.Forms.Control).Anchor = b
+    End Sub
+
+    Friend Sub SetControlPadding(target As Object, value As Padding)
+        DirectCast(target, Control).Padding = value
+    End Sub
+
+    Friend Sub SetDataLabelAngle(instance As Object, value As Integer)
+        ' Angle, ContentOptions, the Max* limits, Overlapping and Position need a DataLabel.
+        ' Border, ConnectingLine, Content and Offset accept any DataLabelBase.
+        DirectCast(instance, C1.Win.Chart.DataLabel).Angle = value
+    End Sub
+
+    Friend Sub SetDataLabelBorder(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.DataLabelBase).Border = value
+    End Sub
+
+    Friend Sub SetDataLabelConnectingLine(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.DataLabelBase).ConnectingLine = value
+    End Sub
+
+    Friend Sub SetDataLabelContent(instance As Object, value As Object)
+        ' The content is a template string that the chart interprets. This helper only checks that
+        ' it is a String.
+        DirectCast(instance, C1.Win.Chart.DataLabelBase).Content = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetDataLabelContentOptions(instance As Object, value As C1.Chart.ContentOptions)
+        DirectCast(instance, C1.Win.Chart.DataLabel).ContentOptions = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxAutoLabels(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.DataLabel).MaxAutoLabels = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxLines(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.DataLabel).MaxLines = value
+    End Sub
+
+    Friend Sub SetDataLabelMaxWidth(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.DataLabel).MaxWidth = value
+    End Sub
+
+    Friend Sub SetDataLabelOffset(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.DataLabelBase).Offset = value
+    End Sub
+
+    Friend Sub SetDataLabelOverlapping(instance As Object, value As C1.Chart.LabelOverlapping)
+        DirectCast(instance, C1.Win.Chart.DataLabel).Overlapping = value
+    End Sub
+
+    Friend Sub SetDataLabelOverlappingOptions(instance As Object, value As C1.Chart.LabelOverlappingOptions)
+        DirectCast(instance, C1.Win.Chart.DataLabel).OverlappingOptions = value
+    End Sub
+
+    Friend Sub SetDataLabelPosition(instance As Object, value As C1.Chart.LabelPosition)
+        DirectCast(instance, C1.Win.Chart.DataLabel).Position = value
+    End Sub
+
+    Friend Sub SetDock(target As Object, value As DockStyle)
+
+        DirectCast(target, Control).Dock = value
+    End Sub
+
+    Friend Sub SetElementSizeType(instance As Object, value As C1.Chart.ElementSizeType)
+        ' ElementSize.Value is read against its SizeType, so both must be set for the size to mean
+        ' what is intended.
+        DirectCast(instance, C1.Chart.ElementSize).SizeType = value
+    End Sub
+
+    Friend Sub SetElementSizeValue(instance As Object, value As Double)
+        DirectCast(instance, C1.Chart.ElementSize).Value = value
+    End Sub
+
+    Friend Sub SetFlexGridColumnInfo(target As Object, value As Object)
+        ' The grid parses the column layout string; it is passed through unchanged.
+        DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).ColumnInfo = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetFormTitle(form As Object, value As Object)
+        DirectCast(form, Form).Text = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetGridDefinition(a As Object, b As Object)
+        DirectCast(a, C1.Win.C1Sizer.C1Sizer).GridDefinition = DirectCast(b, String)
+    End Sub
+
+    Friend Sub SetLabelAutoSize(label As Object, value As Boolean)
+        DirectCast(label, Label).AutoSize = value
+    End Sub
+
+    Friend Sub SetLegendItemMaxWidth(instance As Object, value As Integer)
+        DirectCast(instance, C1.Win.Chart.Legend).ItemMaxWidth = value
+    End Sub
+
+    Friend Sub SetLegendOrientation(instance As Object, value As C1.Chart.Orientation)
+        DirectCast(instance, C1.Win.Chart.Legend).Orientation = value
+    End Sub
+
+    Friend Sub SetLegendReversed(instance As Object, value As Boolean)
+        DirectCast(instance, C1.Win.Chart.Legend).Reversed = value
+    End Sub
+
+    Friend Sub SetLegendScrollBars(instance As Object, value As C1.Chart.LegendScrollBars)
+        DirectCast(instance, C1.Win.Chart.Legend).ScrollBars = value
+    End Sub
+
+    Friend Sub SetLegendTextWrapping(instance As Object, value As C1.Chart.TextWrapping)
+        DirectCast(instance, C1.Win.Chart.Legend).TextWrapping = value
+    End Sub
+
+    Friend Sub SetLegendTitle(instance As Object, value As Object)
+        DirectCast(instance, C1.Win.Chart.Legend).Title = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetLocation(target As Object, value As Point)
+
+        DirectCast(target, Control).Location = value
+    End Sub
+
+    Friend Sub SetMargin(target As Object, value As Padding)
+
+        DirectCast(target, Control).Margin = value
+    End Sub
+
+    Friend Sub SetName(target As Object, value As Object)
+
+        DirectCast(target, Control).Name = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetSeriesDataLabel(instance As Object, value As Object)
+        DirectCast(instance, C1.Win.Chart.Series).DataLabel = DirectCast(value, C1.Win.Chart.DataLabel)
+    End Sub
+
+    Friend Sub SetSeriesStackingGroup(instance As Object, value As Integer)
+        ' Series that share a stacking group number are stacked together.
+        DirectCast(instance, C1.Chart.SeriesBase).StackingGroup = value
+    End Sub
+
+    Friend Sub SetSeriesTooltip(ByVal target As Object, ByVal value As Object)
+        DirectCast(target, C1.Win.Chart.Series).Tooltip = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
+        DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
+    End Sub
+
+    Friend Sub SetSize(target As Object, value As Size)
+
+        DirectCast(target, Control).Size = value
+    End Sub
+
+    Friend Sub SetTabIndex(target As Object, value As Integer)
+
+        DirectCast(target, Control).TabIndex = value
+    End Sub
+
+    Friend Sub SetTabPageLocation(target As Object, value As Point)
+        DirectCast(target, TabPage).Location = value
+    End Sub
+
+    Friend Sub SetTabPageTabIndex(target As Object, value As Integer)
+        DirectCast(target, TabPage).TabIndex = value
+    End Sub
+
+    Friend Sub SetTabPageText(target As Object, value As Object)
+        DirectCast(target, TabPage).Text = DirectCast(value, String)
+    End Sub
+
+    Friend Sub SetTableColumnCount(target As Object, value As Integer)
+        DirectCast(target, System.Windows.Forms.TableLayoutPanel).ColumnCount = value
+    End Sub
+
+    Friend Sub SetTableRowCount(target As Object, value As Integer)
+        DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowCount = value
+    End Sub
+
+    Friend Sub SetToolStripImageScalingSize(target As Object, value As System.Drawing.Size)
+        DirectCast(target, System.Windows.Forms.ToolStrip).ImageScalingSize = value
+    End Sub
+
+    Friend Sub SetToolStripItemSize(target As Object, value As System.Drawing.Size)
+        DirectCast(target, System.Windows.Forms.ToolStripItem).Size = value
+    End Sub
+
+    Friend Sub SetToolStripItemVisible(ByVal target As Object, ByVal value As Boolean)
+		DirectCast(target, ToolStripItem).Visible = value
+	End Sub
+
+    Friend Function CreateFromIndex(ByVal index As Integer) As String
+        Return StringResources.IndexLookup.GetString(index)
+    End Function
+
+    Friend Function GetTableColumnStyles(ByVal panel As Object) As Object
+        Return DirectCast(panel, TableLayoutPanel).ColumnStyles
+    End Function
+
+    Friend Function GetTableRowStyles(ByVal panel As Object) As Object
+        Return DirectCast(panel, TableLayoutPanel).RowStyles
+    End Function
+
+    Friend Function AddTableColumnStyle(ByVal styles As Object, ByVal style As Object) As Integer
+        Return DirectCast(styles, TableLayoutColumnStyleCollection).Add(DirectCast(style, ColumnStyle))
+    End Function
+
+    Friend Function AddTableRowStyle(ByVal styles As Object, ByVal style As Object) As Integer
+        Return DirectCast(styles, TableLayoutRowStyleCollection).Add(DirectCast(style, RowStyle))
+    End Function
+
+    Friend Sub ApplyLayoutUpdate(ByVal target As Object)
+        PMT.pomall.Zentrier(target)
+    End Sub
+
+    Friend Sub ReleaseFormState(ByVal chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Function GetControls2(ByVal target As Object) As Object
+        Return DirectCast(target, Control).Controls
+    End Function
+
+    Friend Function GetNamedCellStyle(ByVal styles As Object, ByVal name As Object) As CellStyle
+        Return DirectCast(styles, CellStyleCollection)(CStr(name))
+    End Function
+
+    Friend Function GetToolStripDropDownItems(ByVal item As Object) As Object
+        Return DirectCast(item, ToolStripDropDownItem).DropDownItems
+    End Function
+
+    Friend Function IsControlEnabled(ByVal target As Object) As Boolean
+        Return DirectCast(target, Control).Enabled
+    End Function
+
+    Friend Sub SetChartToolTipContent(ByVal tooltip As Object, ByVal value As Object)
+        DirectCast(tooltip, C1.Win.Chart.ChartTooltip).Content = CStr(value)
+    End Sub
+
+    Friend Sub SetClientSize(ByVal form As Object, ByVal value As Size)
+        DirectCast(form, Form).ClientSize = value
+    End Sub
+
+    Friend Sub SetErrorProviderContainerControl(ByVal provider As Object, ByVal value As Object)
+        DirectCast(provider, ErrorProvider).ContainerControl = DirectCast(value, ContainerControl)
+    End Sub
+
+    Friend Sub SetGridCellCheck(ByVal grid As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As CheckEnum)
+        DirectCast(grid, C1FlexGridBase).SetCellCheck(row, col, value)
+    End Sub
+
+    Friend Sub SetGridTopRow(ByVal grid As Object, ByVal row As Integer)
+        DirectCast(grid, C1FlexGridBase).TopRow = row
+    End Sub
+
+    Friend Sub SetImeMode(ByVal target As Object, ByVal value As ImeMode)
+        DirectCast(target, Control).ImeMode = value
+    End Sub
+
+    Friend Sub SetSizerPadding(ByVal target As Object, ByVal value As Padding)
+        DirectCast(target, Control).Padding = value
+    End Sub
+
+    Friend Sub SetTabControlSelectedIndex(ByVal target As Object, ByVal value As Integer)
+        DirectCast(target, TabControl).SelectedIndex = value
+    End Sub
+
+    Friend Sub SetTabPageUseVisualStyleBackColor(ByVal target As Object, ByVal value As Boolean)
+        DirectCast(target, TabPage).UseVisualStyleBackColor = value
+    End Sub
+
+    Friend Sub SetTabStop(ByVal target As Object, ByVal value As Boolean)
+        DirectCast(target, Control).TabStop = value
+    End Sub
+
+    Friend Sub SuspendControlLayoutSecond(ByVal target As Object)
+        DirectCast(target, Control).SuspendLayout()
+    End Sub
+
+    ' Grid jobs of the grids' context menus (pomall).
+    Friend Sub AssignControlValue(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, value)
+    End Sub
+
+    Friend Sub BindControlValue(ByVal grid As Object, ByVal value As Object)
+        PMT.pomall.fgDrucken(grid, value)
+    End Sub
+
+    Friend Sub SetGridRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    ' TeX job of a grid's context menu (pomall), as MainForm calls it.
+    Friend Sub SetGridCell(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
 End Module
 End Namespace

@@ -179,5 +179,25 @@ Partial Module SharedState
     Public Tab3Caption2
     Public Tab3Caption3
 
+    Public ChartCaption
+    Public NQhBuTJegsL
+    Public PDGBT3wlirB
+    Public RangeHint
+    Public TitleText
+    Public WGSBIZcbiuO
+    Public WKrBjPgBgEx
+    Public WeightSumError
+    Public XAxisLabel
+    Public YAxisLabel
+    Public YMgBjJ7bE6r
+    Public Yy5Bxj6nqP5
+    Public c0PBITsOsas
+    Public fFtBIjg9yIW
+    Public gOHBxZLuRW5
+    Public lDDBxGjyOnV
+    Public ri5BIrwcgjK
+    Public svdBIVwgJ3M
+    Public vrABtzTJ1w2
+
 End Module
 End Namespace

@@ -10,7 +10,7 @@ Partial Public Class MainForm
 
     Private IsConverged As Boolean
 
-    Private Sub FormatGridColumns(sender As Object, e As EventArgs)
+    Private Sub FormatGridColumns(sender As Object, e As EventArgs) Handles MyBase.Resize
         Dim colnumber As Integer
         Dim fg1 As C1FlexGrid
         Dim fg2 As C1FlexGrid
@@ -65,11 +65,11 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub ArrangeControls(sender As Object, e As EventArgs)
+    Private Sub ArrangeControls(sender As Object, e As EventArgs) Handles NPbox.LostFocus
         Dim i As Integer
         Dim ctrl As Control
 
@@ -142,7 +142,7 @@ Partial Public Class MainForm
     ''' A sizer layout changes the grid sizes, so the widths are recomputed from the new client
     ''' size.
     ''' </summary>
-    Private Sub OnSizerLayout(sender As Object, e As C1SizerEventArgs)
+    Private Sub OnSizerLayout(sender As Object, e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         FormatGridColumns(Nothing, Nothing)
     End Sub
 
@@ -211,24 +211,24 @@ Partial Public Class MainForm
         cp.PrintChart(eDruckart)
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnGridStateSave(sender As Object, e As EventArgs)
+    Private Sub OnGridStateSave(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' Acts on the grid the menu was opened over. Saving and loading must use the same key.
         AssignControlValue(DirectCast(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "Schichtverhältnis")
     End Sub
 
-    Private Sub OnGridStateLoad(sender As Object, e As EventArgs)
+    Private Sub OnGridStateLoad(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         BindControlValue(DirectCast(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "Schichtverhältnis")
     End Sub
 

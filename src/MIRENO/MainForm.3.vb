@@ -30,7 +30,7 @@ Partial Public Class MainForm
     ''' Sizes are taken from whichever of the three grids opened the context menu. If no name
     ''' matches, both counts stay 0 when passed on.
     ''' </summary>
-    Private Sub RefreshFirstGrid(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshFirstGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If Me.ContextMenuStrip1.SourceControl.Name = CreateFromIndex(32502) Then
@@ -52,7 +52,7 @@ Partial Public Class MainForm
     ''' Uses the same grid lookup as RefreshFirstGrid, then calls SetGridRange instead of
     ''' SetGridCell.
     ''' </summary>
-    Private Sub RefreshSecondGrid(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshSecondGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If Me.ContextMenuStrip1.SourceControl.Name = CreateFromIndex(32502) Then
@@ -69,7 +69,7 @@ Partial Public Class MainForm
         SetGridRange(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub ResetView(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetView(ByVal sender As Object, ByVal e As System.EventArgs) Handles NeuToolStripMenuItem1.Click
         ApplyScenario(0)
     End Sub
 
@@ -133,7 +133,7 @@ Partial Public Class MainForm
     ''' Only the first Label inside a TableLayoutPanel under a top-level C1Sizer is selected. The
     ''' method then returns, and later panels are left untouched.
     ''' </summary>
-    Private Sub ApplyLabelStylesToPanels(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyLabelStylesToPanels(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Dim p As Control
         Try
             Dim m As Control

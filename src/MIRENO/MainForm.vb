@@ -160,7 +160,7 @@ Namespace PMT
             Help.ShowHelp(Me, strHelpString)
         End Sub
 
-        Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+        Private Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
             '''
             '''''' Hilfefunktion
             '''

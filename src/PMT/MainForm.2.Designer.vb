@@ -1,8 +1,6 @@
 Namespace PMT
 Partial Class MainForm
     Inherits System.Windows.Forms.Form
-
-    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents ContextMenuStrip2 As ContextMenuStrip
     Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
     Friend WithEvents KopierenToolStripMenuItem As ToolStripMenuItem
@@ -13,7 +11,6 @@ Partial Class MainForm
     Friend WithEvents TabPage1 As TabPage
     Friend WithEvents TabPage2 As TabPage
     Friend WithEvents TabPage3 As TabPage
-    Friend WithEvents list2 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents list1 As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents list3 As C1.Win.C1FlexGrid.C1FlexGrid
 End Class

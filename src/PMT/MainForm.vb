@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class MainForm
     Inherits Form
 
-    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim fontSize As Single
         Dim keyChar As Char
         Dim enlargeGrid1, enlargeGrid2, enlargeGrid3 As C1FlexGrid
