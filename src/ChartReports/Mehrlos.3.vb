@@ -8,10 +8,6 @@ Namespace PMT
 Partial Public Class Mehrlos
     Inherits Form
 
-    Private _maxAllowedValue As Integer
-    Private _meanValues() As Single
-    Private _fillLevel As Single
-    Private _grid(,) As Double
 
     Public Sub Ganttchart()
         Dim o As Long
@@ -149,7 +145,7 @@ Partial Public Class Mehrlos
 
     End Sub
 
-    Private Sub AdjustColumnWidths(sender As System.Object, e As System.EventArgs)
+    Private Sub AdjustColumnWidths(sender As System.Object, e As System.EventArgs) Handles Me.Resize
         Dim f2 As C1.Win.C1FlexGrid.C1FlexGrid = GetGlsys(Me)
 
         ' Each of the six columns gets a sixth of the client width. For example, 600 px gives 100

@@ -14,7 +14,6 @@ Partial Module UiDefaults
 
     Public ActiveScreenName As String = ""
 
-    Public StatusText As String = ""
 
     Public ActiveFormKey As String = ""
 
@@ -24,9 +23,7 @@ Partial Module UiDefaults
     Public ReadOnlyMode As Boolean
 
     Public SelectionLocked As Boolean
-    Public CurrentFormName As String = ""
 
-    Public CurrentView As String = ""
 
 End Module
 

@@ -127,7 +127,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetExpoGl2(ByVal forms As Object) As Object
-        Return forms.ExpoGl2
+        Return DirectCast(forms, My.MyProject.MyForms).ExpoGl2
     End Function
 
     Friend Function GetPlsp(ByVal forms As Object) As Object
@@ -135,7 +135,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetExpoSetting(ByVal forms As Object) As Object
-        Return forms.ExpoGl1
+        Return DirectCast(forms, My.MyProject.MyForms).ExpoGl1
     End Function
 
     Friend Function GetProzkon(ByVal forms As Object) As Object
@@ -267,15 +267,15 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetHolt(ByVal forms As Object) As Object
-        Return forms.Holt
+        Return DirectCast(forms, My.MyProject.MyForms).Holt
     End Function
 
     Friend Function GetWinters(ByVal forms As Object) As Object
-        Return forms.Winters
+        Return DirectCast(forms, My.MyProject.MyForms).Winters
     End Function
 
     Friend Function GetTimeRange(ByVal forms As Object) As Object
-        Return forms.ZeitReih
+        Return DirectCast(forms, My.MyProject.MyForms).ZeitReih
     End Function
 
     Friend Function GetHpprGr(ByVal forms As Object) As Object
@@ -291,7 +291,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetTrprob(ByVal forms As Object) As Object
-        Return forms.TRPROB
+        Return DirectCast(forms, My.MyProject.MyForms).TRPROB
     End Function
 
     Friend Function GetJohn2(ByVal forms As Object) As Object

@@ -35,45 +35,24 @@ Partial Module SharedState
 
     Public ProcessText
     Public GroupBoxText
-    Public ButtonCaption
     Public BufferText
-    Public TeXClipboardText
     Public TabPageText
     Public TabPageSuffixText
-    Public SaveImageText
-    Public PrintText
     Public PrintImageText
     Public MarkovTitleText
     Public ListHeader
-    Public IntegersOnly
-    Public ExitText
-    Public ExcelSaveText
-    Public CopyText
-    Public CopyImageText
 
-    Public ButtonCaptionSuffix
     Public SummaryTitle
     Public WindowTitle
-    Public ExitMenuText
-    Public OptionsMenuText
-    Public ButtonSuffix
 
     Public AverageSeriesName
-    Public AxisYTitle
     Public BoundsHeader
-    Public ButtonText
     Public CenterSeriesName
-    Public ChartHeaderText
-    Public CopyImageMenuText
-    Public CopyMenuText
     Public Example1MenuText
     Public Example2MenuText
     Public Example3MenuText
-    Public ExamplesMenuText
-    Public ExcelSaveMenuText
     Public FirstRowSymbol
     Public FirstTabText
-    Public FormTitleText
     Public FormulaPrefix
     Public IndentText
     Public InvalidInputMessage
@@ -81,38 +60,22 @@ Partial Module SharedState
     Public LastRowSymbol
     Public LeftSeriesName
     Public LimitPrefix
-    Public PrintImageMenuText
-    Public PrintMenuText
     Public ResultTitle
     Public RowCaption
-    Public SaveImageMenuText
     Public SecondTabText
     Public SeriesCountHint
     Public StationCountLabelText
     Public StatusPrefix
     Public StepPrefix
     Public StepSuffix
-    Public TexClipboardMenuText
     Public ThirdTabText
 
     Public AnzahlStationenText
-    Public BildDruckenText
-    Public BildKopierenText
-    Public BildSpeichernText
     Public Button1Text
     Public CaptionText
-    Public CornerCaption
-    Public CornerText
-    Public DruckenText
-    Public EndeText
-    Public ExcelSpeichernText
-    Public KopierenText
     Public MaxPuffergroesseText
     Public MstatRangeMessage
     Public NmaxRangeMessage
-    Public OptionenText
-    Public TabPage1Text
-    Public TabPage2Text
     Public TableHeader
     Public VariationskoeffizientText
     Public XAxisCaption
@@ -147,24 +110,16 @@ Partial Module SharedState
 
     Public ColumnRangeMessage
     Public DigitsOnly
-    Public EndMenuText
-    Public Example1Text
-    Public Example2Text
-    Public Example3Text
-    Public FormTitle
-    Public InvalidValueMessage
     Public StationCountText
     Public StationHeader
     Public TabPage1Line1
     Public TabPage1Line2
     Public TabPage1Line3
-    Public TabPage3Text
     Public TabPage4Line1
     Public TabPage4Line2
     Public TabPage4Line3
 
     Public Caption1
-    Public Caption3
     Public Caption4
     Public CardCountLabelText
     Public CardCountMessage

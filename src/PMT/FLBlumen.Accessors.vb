@@ -66,5 +66,14 @@ Partial Public Class FLBlumen
     Private Sub RunStartupRoutine()
     End Sub
 
+    ' A box's value left its range: show the message and put the limit in (as ShowIndexError).
+    Friend Shared Sub SetHelperValue(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
+    Friend Shared Sub SetHelperItem(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+        Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
+    End Sub
+
 End Class
 End Namespace

@@ -9,15 +9,15 @@ Partial Public Class Talteno
 
 #Region "Context Menu"
 
-    Private Sub OnSetGridRowsClick(ByVal a As System.Object, ByVal b As System.EventArgs)
+    Private Sub OnSetGridRowsClick(ByVal a As System.Object, ByVal b As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyGridOption(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), CreateItemByIndex(2540))
     End Sub
 
-    Private Sub OnSetGridColumnsClick(ByVal a As System.Object, ByVal b As System.EventArgs)
+    Private Sub OnSetGridColumnsClick(ByVal a As System.Object, ByVal b As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyGridFormat(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), CreateItemByIndex(2540))
     End Sub
 
-    Private Sub OnGridRangeFormat(ByVal a As System.Object, ByVal b As System.EventArgs)
+    Private Sub OnGridRangeFormat(ByVal a As System.Object, ByVal b As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim zeile As Integer
         Dim spalte As Integer
 
@@ -33,7 +33,7 @@ Partial Public Class Talteno
         MergeGridCells(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), zeile, spalte)
     End Sub
 
-    Private Sub OnGridRangeReset(ByVal a As System.Object, ByVal b As System.EventArgs)
+    Private Sub OnGridRangeReset(ByVal a As System.Object, ByVal b As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim zeile As Integer
         Dim spalte As Integer
 
@@ -91,8 +91,8 @@ Partial Public Class Talteno
         InvalidateControl(GetAddFlow(Me))
     End Sub
 
-    Public Function getSize() As Drawing.Size
-        Dim m_Size As Drawing.Size = System.Drawing.Size.Empty
+    Public Function getSize() As System.Drawing.Size
+        Dim m_Size As System.Drawing.Size = System.Drawing.Size.Empty
         Try
             m_Size.Width = Geometry.UiDefaults.LevelCount
             m_Size.Height = Geometry.UiDefaults.SlotCount
@@ -104,8 +104,8 @@ Partial Public Class Talteno
         Return m_Size
     End Function
 
-    Public Function getRect() As Drawing.Rectangle
-        Dim rect As Drawing.Rectangle = System.Drawing.Rectangle.Empty
+    Public Function getRect() As System.Drawing.Rectangle
+        Dim rect As System.Drawing.Rectangle = System.Drawing.Rectangle.Empty
         Try
             rect.X = Geometry.UiDefaults.ColumnCount
             rect.Y = Geometry.UiDefaults.BatchSize
