@@ -332,4 +332,97 @@ Public Class Issue12Tests
     End Sub
 
 
+    ' ---- launcher getters and rules ----
+
+    <Fact>
+    Public Sub LauncherGettersOpenTheQueueingForms()
+        TestApp.StartWithoutArguments()
+        Dim forms = Helpers.FlexGridHelpers.GetDefaultScreen()
+        Dim expected As New Dictionary(Of Func(Of Object, Object), Type) From {
+            {AddressOf Helpers.FlexGridHelpers.GetWarte, GetType(PMT.Warte)},
+            {AddressOf Helpers.FlexGridHelpers.GetMachineReport, GetType(PMT.MaschRep)},
+            {AddressOf Helpers.FlexGridHelpers.GetTrasub, GetType(PMT.Trasub1)},
+            {AddressOf Helpers.FlexGridHelpers.GetMarkov, GetType(PMT.markov)},
+            {AddressOf Helpers.FlexGridHelpers.GetMarkov3, GetType(PMT.Markov3)},
+            {AddressOf Helpers.FlexGridHelpers.GetFlowMmc, GetType(PMT.FlowMMC)},
+            {AddressOf Helpers.FlexGridHelpers.GetFlowGg1, GetType(PMT.FlowGG1)},
+            {AddressOf Helpers.FlexGridHelpers.GetFlmm1Bl, GetType(PMT.GridEditorForm)},
+            {AddressOf Helpers.FlexGridHelpers.GetFlBlumen, GetType(PMT.FLBlumen)},
+            {AddressOf Helpers.FlexGridHelpers.GetKanban, GetType(PMT.KANBAN)},
+            {AddressOf Helpers.FlexGridHelpers.GetConWip, GetType(PMT.CONWIP)},
+            {AddressOf Helpers.FlexGridHelpers.GetFmsStatus, GetType(PMT.FMSStat)},
+            {AddressOf Helpers.FlexGridHelpers.GetMainForm, GetType(PMT.MainForm)},
+            {AddressOf Helpers.FlexGridHelpers.GetFmsMva, GetType(PMT.MainForm)}}
+        For Each pair In expected
+            Dim f = DirectCast(pair.Key(forms), Form)
+            Assert.IsType(pair.Value, f)
+            f.Dispose()
+        Next
+    End Sub
+
+
+    <Fact>
+    Public Sub WarteFiniteCapacityAtLoadOneUsesTheEqualTermsBranch()
+        Dim f = Open(Of PMT.Warte)(AddressOf Helpers.FlexGridHelpers.GetWarte)
+        Try
+            ' M/M/1/2 with lambda = mu = 1: the three states are equally likely, so P0 = 1/3 and
+            ' Lq = P2 = 1/3; a load of 1 is not refused for finite capacity.
+            f.Option1.Checked = True
+            Assert.True(f.MaximalCustomerCount.Enabled)
+            WarteInput(f, "1", "1", "1", "2")
+            f.Button1.PerformClick()
+            Assert.Equal(1 / 3.0F, CSng(Field(f, "_accumulator")), 4)
+            Assert.Equal(1 / 3.0F, CSng(Field(f, "_difference")), 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MarkovOneBufferPlaceGivesThreeQuartersThroughput()
+        Dim f = Open(Of PMT.markov)(AddressOf Helpers.FlexGridHelpers.GetMarkov)
+        Try
+            ' Equal rates 1, one buffer place: four states of a birth-death chain with equal
+            ' rates, each 1/4; throughput (1 - 1/4) * 1 = 3/4 = (B+2)/(B+3).
+            f.Ein1.Text = "1"
+            f.Ein2.Text = "1"
+            f.NPbox.Text = "1"
+            f.chkUnendlich.Checked = False
+            f.chkUnendlich.Checked = True
+            f.Button1.PerformClick()
+            f.Button1.PerformClick()
+            Assert.Equal(4, CInt(Field(f, "ColumnSplitCount")))
+            Dim p = DirectCast(Field(f, "EmissionMatrix"), Single(,))
+            For i = 1 To 4
+                Assert.Equal(0.25, p(i, 1), 4)
+            Next
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Trasub1CompleteModelAlsoSumsToOne()
+        Dim f = Open(Of PMT.Trasub1)(AddressOf Helpers.FlexGridHelpers.GetTrasub)
+        Try
+            f.radVollstaendig.Checked = True
+            f.PufBox.Text = "1"
+            LeaveBox(f.PufBox)
+            f.Button1.PerformClick()
+            ' Buffer 1: four blocks of two levels.
+            Assert.Equal(8, CInt(Field(f, "_columnCount2")))
+            f.Button1.PerformClick()
+            Dim a = DirectCast(Field(f, "_augmented"), Single(,))
+            Dim sum As Double = 0
+            For i = 1 To 8
+                Assert.True(a(i, 1) >= -0.000001)
+                sum += a(i, 1)
+            Next
+            Assert.Equal(1.0, sum, 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
 End Class
