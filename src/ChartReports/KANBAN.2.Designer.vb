@@ -127,7 +127,7 @@ Partial Class KANBAN
         End Try
     End Sub
 
-    Private Sub HandleOwnerDrawCell(sender As Object, e As C1.Win.C1FlexGrid.OwnerDrawCellEventArgs) Handles list1.OwnerDrawCell
+    Private Sub HandleOwnerDrawCell(sender As Object, e As C1.Win.C1FlexGrid.OwnerDrawCellEventArgs) Handles glsys.OwnerDrawCell
         Dim value As Double
         Dim rc As System.Drawing.Rectangle
         Dim maxValue As Double

@@ -8,7 +8,7 @@ Namespace PMT
 Partial Public Class GridEditorForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub DrawGridCell(ByVal a As Object, ByVal b As OwnerDrawCellEventArgs)
+    Private Sub DrawGridCell(ByVal a As Object, ByVal b As OwnerDrawCellEventArgs) Handles glsys.OwnerDrawCell
         Try
             Dim myGrid As C1FlexGrid = CType(a, C1FlexGrid)
             ' Only columns whose UserData holds a maximum get bars.
