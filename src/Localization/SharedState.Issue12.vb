@@ -48,9 +48,6 @@ Partial Module SharedState
     Public AverageSeriesName
     Public BoundsHeader
     Public CenterSeriesName
-    Public Example1MenuText
-    Public Example2MenuText
-    Public Example3MenuText
     Public FirstRowSymbol
     Public FirstTabText
     Public FormulaPrefix
