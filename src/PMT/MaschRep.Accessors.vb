@@ -211,6 +211,7 @@ Partial Public Class MaschRep
             .AddItem("Auslastung der Reparateure" & vbTab & Format((L - Lq) / c, "0.0000"))
             .AddItem("Verfügbarkeit einer Maschine" & vbTab & Format((N_ - L) / N_, "0.0000"))
         End With
+        ResizeGridColumns(Nothing, Nothing)
         BuildChart()
     End Sub
 
