@@ -242,10 +242,6 @@ Partial Module FlexGridHelpers
         Return result
     End Function
 
-    Friend Function ConvertToText(ByVal value As Object) As Object
-        Return CStr(value)
-    End Function
-
     Friend Function GetDefaultStrokeColor() As Color
         ' This ignores any instance and returns Color.Red on every call.
         Return Color.Red
@@ -259,13 +255,6 @@ Partial Module FlexGridHelpers
 
     Friend Function IsControlVisible(a As Object) As Boolean
         Return DirectCast(a, System.Windows.Forms.Control).Visible
-    End Function
-
-    Friend Function LoadImageFromStream(ByVal stream As Object) As Object
-        ' Reading starts at the stream's current position, so a stream just written by
-        ' SaveChartImage must be rewound first. GDI+ also needs the stream to stay open for as
-        ' long as the image lives.
-        Return Image.FromStream(DirectCast(stream, System.IO.Stream))
     End Function
 
     Friend Function ParseEnumValue(ByVal enumType As Type, ByVal value As Object, ByVal ignoreCase As Boolean) As Object
@@ -299,10 +288,6 @@ Partial Module FlexGridHelpers
         ' otherwise truncate without warning.
         DirectCast(dialog, SaveFileDialog).OverwritePrompt = value
     End Sub
-
-    Friend Function ShowDialogWithOwner(ByVal dialog As Object, ByVal owner As Object) As DialogResult
-        Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
-    End Function
 
     Friend Function SplitString(ByVal text As Object, ByVal separators As Object) As Object
         ' Empty fields are kept, so "a,,b" split on a comma yields three items. An empty or
@@ -361,35 +346,9 @@ Partial Module FlexGridHelpers
         Return Color.LightSalmon
     End Function
 
-    Friend Function GetSkyBlueColor() As Color
-        Return Color.SkyBlue
-    End Function
-
     Friend Sub ClearGrid(ByVal target As Object)
         DirectCast(target, C1FlexGridBase).Clear()
     End Sub
-
-    Friend Function ConvertToDouble(value As Object) As Double
-        ' CDbl parses strings with the current culture and throws on text that isn't numeric.
-        ' Nothing gives 0.
-        Return CDbl(value)
-    End Function
-
-    Friend Function GetAnimationLoad(target As Object) As Object
-        Return DirectCast(target, C1.Win.Chart.FlexChart).AnimationLoad
-    End Function
-
-    Friend Function GetAnimationUpdate(target As Object) As Object
-        Return DirectCast(target, C1.Win.Chart.FlexChart).AnimationUpdate
-    End Function
-
-    Friend Function GetGridCell(ByVal target As Object, ByVal row As Integer, ByVal col As Integer) As Object
-        Return DirectCast(target, C1FlexGridBase).Item(row, col)
-    End Function
-
-    Friend Function GetRedColor() As Color
-        Return Color.Red
-    End Function
 
     Friend Function GetTableLayoutColumnStyles(target As Object) As Object
         Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).ColumnStyles
@@ -398,16 +357,6 @@ Partial Module FlexGridHelpers
     Friend Function GetTableLayoutRowStyles(target As Object) As Object
         Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowStyles
     End Function
-
-    Friend Sub SetAnimationDirection(target As Object, value As C1.Chart.AnimationDirection)
-        DirectCast(target, C1.Chart.AnimationLoadOptions).Direction = value
-    End Sub
-
-    Friend Sub SetChartOptionsClusterSize(instance As Object, value As Object)
-        ' The value must be an ElementSize. Set its SizeType and Value first with the two helpers
-        ' above.
-        DirectCast(instance, C1.Win.Chart.ChartOptions).ClusterSize = DirectCast(value, C1.Chart.ElementSize)
-    End Sub
 
     Friend Sub SetContainerAutoScaleDimensions(ByVal target As Object, ByVal value As System.Drawing.SizeF)
         DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleDimensions = value
@@ -423,16 +372,8 @@ Partial Module FlexGridHelpers
         DirectCast(target, System.Windows.Forms.ToolStripDropDownMenu).ShowImageMargin = value
     End Sub
 
-    Friend Sub SetSeriesBaseName(instance As Object, value As Object)
-        DirectCast(instance, C1.Chart.SeriesBase).Name = DirectCast(value, String)
-    End Sub
-
     Friend Sub SetSeriesBaseStackingGroup(ByVal target As Object, ByVal value As Integer)
         DirectCast(target, C1.Chart.SeriesBase).StackingGroup = value
-    End Sub
-
-    Friend Sub SetSeriesDataLabel(instance As Object, value As Object)
-        DirectCast(instance, C1.Win.Chart.Series).DataLabel = DirectCast(value, C1.Win.Chart.DataLabel)
     End Sub
 
     Friend Sub SetTableLayoutColumnCount(target As Object, value As Integer)
@@ -491,17 +432,9 @@ Partial Module FlexGridHelpers
         DirectCast(controls, System.Windows.Forms.TableLayoutControlCollection).Add(DirectCast(control, System.Windows.Forms.Control), column, row)
     End Sub
 
-    Friend Sub SetTabPageVisualStyleBackColor(ByVal page As Object, ByVal value As Boolean)
-        DirectCast(page, System.Windows.Forms.TabPage).UseVisualStyleBackColor = value
-    End Sub
-
     Friend Sub SetToolStripMenuItemCheckOnClick(ByVal item As Object, ByVal value As Boolean)
         DirectCast(item, System.Windows.Forms.ToolStripMenuItem).CheckOnClick = value
     End Sub
-
-    Friend Function GetFlexChartBaseLegend(ByVal chart As Object) As Object
-        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).Legend
-    End Function
 
     Friend Function GetFlexChartBaseSelectionStyle(ByVal chart As Object) As Object
         Return DirectCast(chart, C1.Win.Chart.FlexChartBase).SelectionStyle
@@ -518,10 +451,6 @@ Partial Module FlexGridHelpers
     Friend Function GetFlexChartOptions(ByVal chart As Object) As Object
         Return DirectCast(chart, C1.Win.Chart.FlexChart).Options
     End Function
-
-    Friend Sub SetChartToolTipContent(ByVal tooltip As Object, ByVal content As Object)
-        tooltip.Content = content
-    End Sub
 
     Friend Sub SetFlexChartPlotMargin(ByVal chart As Object, ByVal value As System.Windows.Forms.Padding)
         DirectCast(chart, C1.Win.Chart.FlexChart).PlotMargin = value

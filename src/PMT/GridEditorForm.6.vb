@@ -8,7 +8,7 @@ Namespace PMT
 Partial Public Class GridEditorForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub DrawGridCell(ByVal a As Object, ByVal b As OwnerDrawCellEventArgs)
+    Private Sub DrawGridCell(ByVal a As Object, ByVal b As OwnerDrawCellEventArgs) Handles glsys.OwnerDrawCell
         Try
             Dim myGrid As C1FlexGrid = CType(a, C1FlexGrid)
             ' Only columns whose UserData holds a maximum get bars.
@@ -16,7 +16,7 @@ Partial Public Class GridEditorForm
             If b.Row < myGrid.Rows.Fixed Then Exit Sub
             Dim Val As Double
             If Not Double.TryParse(myGrid.GetDataDisplay(b.Row, b.Col), Globalization.NumberStyles.Any, Globalization.CultureInfo.CurrentCulture, Val) Then Exit Sub
-            Dim rct As Drawing.Rectangle = b.Bounds
+            Dim rct As System.Drawing.Rectangle = b.Bounds
             Dim FS As Double = CDbl(myGrid.Cols(b.Col).UserData)
             ' Bar width scales the column's display width by Val over the column maximum, e.g. 100
             ' px × 30 / 60 = 50 px.
