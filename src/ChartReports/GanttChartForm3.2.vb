@@ -5,11 +5,10 @@ Partial Public Class GanttChartForm3
     Inherits Form
 
 #Region "POM: subclasses, etc."
-    Private _columnIndex As Integer, _barCount As Integer, _isExporting As Boolean
 
 #Region "agp: grid"
     ' ==========================================================
-    Private Sub OnGridValidateEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub OnGridValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles glsys.ValidateEdit
 
         Dim tmpVal As Single
 
@@ -40,7 +39,7 @@ Partial Public Class GanttChartForm3
 #End Region
 
 #Region "Page: Exp. Calculation"
-    Private Sub ResizeColumnsToFit(sender As Object, e As EventArgs)
+    Private Sub ResizeColumnsToFit(sender As Object, e As EventArgs) Handles MyBase.Resize
 
         Dim colCount As Integer
         Dim i As Integer
@@ -75,7 +74,7 @@ Partial Public Class GanttChartForm3
         End With
     End Sub
 
-    Private Sub ApplyColumnCount(sender As Object, e As EventArgs)
+    Private Sub ApplyColumnCount(sender As Object, e As EventArgs) Handles NAUF.LostFocus
 
         Dim i As Integer
 
@@ -121,15 +120,15 @@ Partial Public Class GanttChartForm3
 #End Region
 
 #Region "Kontextmenü"
-    Private Sub OnGridActionPrimary(sender As Object, e As EventArgs)
+    Private Sub OnGridActionPrimary(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperOperation(CType(GridContextMenu.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub OnGridActionSecondary(sender As Object, e As EventArgs)
+    Private Sub OnGridActionSecondary(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperCommand(CType(GridContextMenu.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub UpdateGridRange(sender As Object, e As EventArgs)
+    Private Sub UpdateGridRange(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim rowCount As Integer, colCount As Integer
 
@@ -145,7 +144,7 @@ Partial Public Class GanttChartForm3
         ApplyHelperRange(CType(GridContextMenu.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub UpdateGridSelection(sender As Object, e As EventArgs)
+    Private Sub UpdateGridSelection(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim rowCount As Integer, colCount As Integer
 
@@ -161,12 +160,12 @@ Partial Public Class GanttChartForm3
     End Sub
 #End Region
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
         'Speichern
         POMGanttSpeichern()
     End Sub
 
-    Private Sub OnExportSvgClick(sender As Object, e As EventArgs)
+    Private Sub OnExportSvgClick(sender As Object, e As EventArgs) Handles GanttChartdruckenToolStripMenuItem.Click
 
         Dim fileName As Object
 
@@ -176,7 +175,7 @@ Partial Public Class GanttChartForm3
         WriteSvgReport(CStr(fileName))
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
         POMGanttKopieren()
     End Sub
 
@@ -184,7 +183,7 @@ Partial Public Class GanttChartForm3
         CopyChartToClipboard(GanttChart)
     End Sub
 
-    Private Sub ExportGanttImage(sender As Object, e As EventArgs)
+    Private Sub ExportGanttImage(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItemSVG.Click
         ' Speichern Als
         Dim dlg_SaveAs As SaveFileDialog = New SaveFileDialog
 

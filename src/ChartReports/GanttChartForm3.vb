@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class GanttChartForm3
     Inherits System.Windows.Forms.Form
 
-    Private Sub GridKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub GridKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         Dim myAsc As Char
         Dim zoomfont As Single

@@ -7,5 +7,8 @@ Partial Module UiDefaults
     Public CurrentFilePath As String = ""
     Public TitleText As String = ""
     Public ResourceText As Object = ""
+    Public ImageWidth As Integer
+    Public ImageHeight As Integer
+    Public ActiveTitle As Object = ""
 End Module
 End Namespace

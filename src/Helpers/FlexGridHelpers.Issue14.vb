@@ -202,6 +202,11 @@ Namespace Helpers
             DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Select(row, col)
         End Sub
         Friend Sub SetFixedColumns(grid As Object, value As Integer)
+            ' Called with a grid (Ablauf) or with its column collection (GanttChartForm3).
+            If TypeOf grid Is C1.Win.C1FlexGrid.ColumnCollection Then
+                DirectCast(grid, C1.Win.C1FlexGrid.ColumnCollection).Fixed = value
+                Return
+            End If
             DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Cols.Fixed = value
         End Sub
         Friend Sub SetGridAllowDragging(grid As Object, value As C1.Win.C1FlexGrid.AllowDraggingEnum)
@@ -253,8 +258,17 @@ Namespace Helpers
         Friend Sub SuspendRootLayout(target As Object)
             DirectCast(target, Control).SuspendLayout()
         End Sub
+        Friend Sub ReleaseResources(form As Object)
+            PMT.pomall.Zentrier(form)
+        End Sub
+        Friend Sub ClearGrid(ByVal target As Object)
+            DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Clear()
+        End Sub
         Friend Sub ForwardToHelper(form As Object)
             PMT.pomall.Zentrier(form)
+        End Sub
+        Friend Sub InvokeStartupRoutine()
+            PMT.pomall.UpdateClsMenuRendererColors()
         End Sub
         Friend Sub ResetHelperState()
             PMT.pomall.UpdateClsMenuRendererColors()
@@ -369,5 +383,345 @@ Namespace Helpers
         Friend Function GetResourceObject(key As Integer) As Object
             Return StringResources.IndexLookup.GetString(key)
         End Function
+        Friend Function CharToText(ByVal value As Char) As Object
+            Return CStr(value)
+        End Function
+        Friend Sub ClearGrid(ByVal target As Object, ByVal flags As C1.Win.C1FlexGrid.ClearFlags)
+            DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Clear(flags)
+        End Sub
+        Friend Sub CopyChartToClipboard(gantt As Object)
+            DirectCast(gantt, PMT.POMGantt).CopyToClipboard()
+        End Sub
+        Friend Function CreateGanttResource(a As Object, b As Object, c As Object) As Object
+            Return DirectCast(a, PMT.POMGantt).CreateResource(DirectCast(b, String), DirectCast(c, String))
+        End Function
+        Friend Function GetCellBorder(style As Object) As Object
+            Return DirectCast(style, C1.Win.C1FlexGrid.CellStyle).Border
+        End Function
+        Friend Function GetChartProperties(target As PMT.GanttProperties) As PMT.GanttProperties.ChartProperties
+            Return target.ChartStore
+        End Function
+        Friend Function GetColumnAt(cols As Object, index As Integer) As Object
+            Return DirectCast(cols, C1.Win.C1FlexGrid.ColumnCollection).Item(index)
+        End Function
+        Friend Function GetControlWidth(control As Object) As Integer
+            Return DirectCast(control, Control).Width
+        End Function
+        Friend Function GetEmptyAreaStyle(styles As Object) As Object
+            Return DirectCast(styles, C1.Win.C1FlexGrid.CellStyleCollection).EmptyArea
+        End Function
+        Friend Function GetFlexGridRows(target As Object) As Object
+            Return DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Rows
+        End Function
+        Friend Function GetGanttChart(properties As Object) As Object
+            Return DirectCast(properties, PMT.GanttProperties).Chart
+        End Function
+        Friend Function GetGridColumns(grid As Object) As Object
+            ' Both grids are called this way: a flex grid's columns, or a sizer grid's columns.
+            If TypeOf grid Is C1.Win.C1FlexGrid.C1FlexGridBase Then Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Cols
+            Return DirectCast(grid, C1.Win.C1Sizer.Grid).Columns
+        End Function
+        Friend Function GetGridFont(ByVal grid As Object) As Object
+            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Font
+        End Function
+        Friend Function GetGridStyles(ByVal grid As Object) As Object
+            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Styles
+        End Function
+        Friend Function GetKeyPressChar(args As Object) As Char
+            Return DirectCast(args, KeyPressEventArgs).KeyChar
+        End Function
+        Friend Function GetOperationStyle(target As Object) As Object
+            Return DirectCast(target, PMT.Operation).Style
+        End Function
+        Friend Function GetRedColor() As Color
+            Return Color.Red
+        End Function
+        Friend Function GetRedPen() As Object
+            Return Pens.Red
+        End Function
+        Friend Function GetResourceProperties(a As Object) As Object
+            Return DirectCast(a, PMT.GanttProperties).Resource
+        End Function
+        Friend Function GetTickGridPen(a As Object) As Object
+            ' SetPenWidth and SetPenColor can only change the returned pen if it is not one of the
+            ' read-only stock pens.
+            Return DirectCast(a, PMT.GanttProperties.TickStep).GridPen
+        End Function
+        Friend Function GetToolStripFont(ByVal toolStrip As Object) As Object
+            Return DirectCast(toolStrip, ToolStrip).Font
+        End Function
+        Friend Function GetWhiteBrush() As Object
+            ' Brushes.White and the pens below are shared system objects. They must not be disposed or
+            ' changed, and their properties cannot be set.
+            Return Brushes.White
+        End Function
+        Friend Function GetYellowGreenPen() As Object
+            Return Pens.YellowGreen
+        End Function
+        Friend Function IsControlChar(ByVal value As Char) As Boolean
+            ' Backspace arrives in KeyPress as a control character, so a key filter that rejects
+            ' everything but digits must also let these through.
+            Return Char.IsControl(value)
+        End Function
+        Friend Function IsDigitChar(ByVal value As Char) As Boolean
+            ' Char.IsDigit accepts every Unicode decimal digit, not only 0 to 9, so a digit filter
+            ' built on it also lets through other scripts' digits.
+            Return Char.IsDigit(value)
+        End Function
+        Friend Function LateGetMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object, ByVal argumentNames As Object, ByVal typeArguments As Object, ByVal copyBack As Object) As Object
+            ' copyBack receives, per argument, whether a ByRef value was written back. Every array
+            ' must match arguments in length where given.
+            Return Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateGet(instance, type, DirectCast(memberName, String), DirectCast(arguments, Object()), DirectCast(argumentNames, String()), DirectCast(typeArguments, Type()), DirectCast(copyBack, Boolean()))
+        End Function
+        Friend Sub RefreshGantt(gantt As Object)
+            DirectCast(gantt, PMT.POMGantt).Refresh()
+        End Sub
+        Friend Sub ResetGantt(gantt As Object)
+            DirectCast(gantt, PMT.POMGantt).Reset()
+        End Sub
+        Friend Sub SetCellBackColor(ByVal style As Object, ByVal color As Color)
+            DirectCast(style, C1.Win.C1FlexGrid.CellStyle).BackColor = color
+        End Sub
+        Friend Sub SetCellBorderStyle(ByVal border As Object, ByVal value As C1.Win.C1FlexGrid.BorderStyleEnum)
+            DirectCast(border, C1.Win.C1FlexGrid.CellBorder).Style = value
+        End Sub
+        Friend Sub SetChartAreaBrush(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).ChartAreaBrush = DirectCast(value, Brush)
+        End Sub
+        Friend Sub SetChartArrowWidth(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).ArrowWidth = value
+        End Sub
+        Friend Sub SetChartCaptionX(chart As Object, value As Object)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionX = DirectCast(value, String)
+        End Sub
+        Friend Sub SetChartCaptionY(chart As Object, value As Object)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionY = DirectCast(value, String)
+        End Sub
+        Friend Sub SetChartTickLabelSpacing(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLabelSpacing = value
+        End Sub
+        Friend Sub SetChartTickLengthX(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLengthX = value
+        End Sub
+        Friend Sub SetEvenPeriodBrush(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(value, SolidBrush)
+        End Sub
+        Friend Sub SetFixedRows(rows As Object, value As Integer)
+            DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).Fixed = value
+        End Sub
+        Friend Sub SetGridFont(ByVal grid As Object, ByVal value As Object)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Font = DirectCast(value, System.Drawing.Font)
+        End Sub
+        Friend Sub SetKeyPressHandled(args As Object, value As Boolean)
+            DirectCast(args, KeyPressEventArgs).Handled = value
+        End Sub
+        Friend Sub SetOddPeriodBrush(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
+        End Sub
+        Friend Sub SetOperationAllowDragging(operation As Object, value As PMT.POMGantt.DragTypes)
+            DirectCast(operation, PMT.GanttProperties.OperationProperties).AllowDragging = value
+        End Sub
+        Friend Sub SetOperationShadowWidth(operation As Object, value As Single)
+            DirectCast(operation, PMT.GanttProperties.OperationProperties).ShadowWidth = value
+        End Sub
+        Friend Sub SetOperationStyle(target As Object, value As Object)
+            DirectCast(target, PMT.Operation).Style = DirectCast(value, PMT.GanttProperties.OperationProperties)
+        End Sub
+        Friend Sub SetResourceCapacityPen(resource As Object, value As Object)
+            DirectCast(resource, PMT.GanttProperties.ResourceProperties).CapacityPen = DirectCast(value, Pen)
+        End Sub
+        Friend Sub SetResourceLoadPen(resource As Object, value As Object)
+            DirectCast(resource, PMT.GanttProperties.ResourceProperties).LoadPen = DirectCast(value, Pen)
+        End Sub
+        Friend Sub SetScrollableBorderStyle(ByVal control As Object, ByVal value As C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum)
+            ' This is the control-level border enum from Util.BaseControls, not the cell border
+            ' enum that SetCellBorderStyle takes.
+            DirectCast(control, C1.Win.C1FlexGrid.Util.BaseControls.ScrollableControl).BorderStyle = value
+        End Sub
+        Friend Sub SetTextBoxText(ByVal textBox As Object, ByVal text As Object)
+            DirectCast(textBox, TextBox).Text = DirectCast(text, String)
+        End Sub
+        Friend Sub SetTickDateFormat(tickStep As Object, value As Object)
+            DirectCast(tickStep, PMT.GanttProperties.TickStep).DateFormat = DirectCast(value, String)
+        End Sub
+        Friend Sub SetTickLabelFont(a As Object, b As Object)
+            DirectCast(a, PMT.GanttProperties.TickStep).LabelFont = DirectCast(b, System.Drawing.Font)
+        End Sub
+        Friend Sub SetTickLabelShift(tickStep As Object, value As Single)
+            DirectCast(tickStep, PMT.GanttProperties.TickStep).LabelShift = value
+        End Sub
+        Friend Sub SetTickTime(target As Object, value As Single)
+            DirectCast(target, PMT.GanttProperties.TickStep).Time = value
+        End Sub
+        Friend Sub SetToolStripAutoSize(ByVal toolStrip As Object, ByVal value As Boolean)
+            DirectCast(toolStrip, ToolStrip).AutoSize = value
+        End Sub
+        Friend Sub SetToolStripFont(ByVal toolStrip As Object, ByVal value As Object)
+            DirectCast(toolStrip, ToolStrip).Font = DirectCast(value, System.Drawing.Font)
+        End Sub
+        Friend Function StartProcess(a As Object) As Object
+            ' Process.Start returns Nothing when no new process is started, for example when a
+            ' document is handed to an instance that is already running. Callers must not assume a
+            ' Process object.
+            Return System.Diagnostics.Process.Start(DirectCast(a, String))
+        End Function
+
+        ' Wrappers of the two-machine (Johnson) screen
+        Friend Function ConcatStrings(first As Object, second As Object, third As Object) As Object
+            Return String.Concat(CStr(first), CStr(second), CStr(third))
+        End Function
+        Friend Sub AddKeyPressEditHandler(grid As Object, handler As C1.Win.C1FlexGrid.KeyPressEditEventHandler)
+            AddHandler DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).KeyPressEdit, handler
+        End Sub
+        Friend Sub ApplyHelperRange(grid As Object, rows As Integer, cols As Integer)
+            PMT.pomall.fgKopieren(grid, rows, cols)
+        End Sub
+        Friend Sub ApplyHelperSpan(grid As Object, rows As Integer, cols As Integer)
+            PMT.pomall.fgKopierenTex(grid, rows, cols)
+        End Sub
+        Friend Sub ApplyHelperOperation(grid As Object, title As Object)
+            PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        End Sub
+        Friend Sub ApplyHelperCommand(grid As Object, title As Object)
+            PMT.pomall.fgDrucken(grid, title)
+        End Sub
+        Friend Sub SetHelperIndexedProperty(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MaxMeld(box, limit, name)
+        End Sub
+        Friend Sub SetHelperProperty(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MinMeld(box, limit, name)
+        End Sub
+        Friend Function AquamarineColor() As Color
+            Return Color.Aquamarine
+        End Function
+        Friend Function BlueColor() As Color
+            Return Color.Blue
+        End Function
+        Friend Function LimeColor() As Color
+            Return Color.Lime
+        End Function
+        Friend Function GetAliceBlueBrush() As Brush
+            Return Brushes.AliceBlue
+        End Function
+        Friend Function CeilingOf(value As Double) As Double
+            Return Math.Ceiling(value)
+        End Function
+        Friend Function CompareTexts(a As Object, b As Object, textCompare As Boolean) As Integer
+            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(a), CStr(b), textCompare)
+        End Function
+        Friend Function FindTextIndex(text As Object, value As Object) As Integer
+            Return CStr(text).IndexOf(CStr(value))
+        End Function
+        Friend Function FetchCellRange(grid As Object, row As Integer, col As Integer) As C1.Win.C1FlexGrid.CellRange
+            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).GetCellRange(row, col)
+        End Function
+        Friend Function GetButtonText(button As Object) As Object
+            Return DirectCast(button, Control).Text
+        End Function
+        Friend Function GetEditorStyle(styles As Object) As Object
+            Return DirectCast(styles, C1.Win.C1FlexGrid.CellStyleCollection).Editor
+        End Function
+        Friend Function GetFixedStyle(styles As Object) As Object
+            Return DirectCast(styles, C1.Win.C1FlexGrid.CellStyleCollection).Fixed
+        End Function
+        Friend Function GetKeyPressColumn(e As Object) As Integer
+            Return DirectCast(e, C1.Win.C1FlexGrid.KeyPressEditEventArgs).Col
+        End Function
+        Friend Function GetMajorTickStep(chart As Object) As Object
+            Return DirectCast(chart, PMT.GanttProperties.ChartProperties).MajorTickStepStore
+        End Function
+        Friend Function GetMinorTickStep(chart As Object) As Object
+            Return DirectCast(chart, PMT.GanttProperties.ChartProperties).MinorTickStepStore
+        End Function
+        Friend Function GetOperationProperties(defaults As Object) As Object
+            Return DirectCast(defaults, PMT.GanttProperties).OperationStore
+        End Function
+        Friend Function GetMatrixValue(matrix As Single(,), row As Integer, col As Integer) As Single
+            Return matrix(row, col)
+        End Function
+        Friend Sub SetMatrixValue(matrix As Single(,), row As Integer, col As Integer, value As Single)
+            matrix(row, col) = value
+        End Sub
+        Friend Function GetRowHeightDisplay(row As Object) As Integer
+            Return DirectCast(row, C1.Win.C1FlexGrid.Row).HeightDisplay
+        End Function
+        Friend Function ParseInteger(value As Object) As Integer
+            Return CInt(value)
+        End Function
+        Friend Function ParseNumericValue(value As Object) As Double
+            Return Val(value)
+        End Function
+        Friend Function ParseValText(value As Object) As Double
+            Return Val(value)
+        End Function
+        Friend Function ToObjectValue(value As Object) As Object
+            Return value
+        End Function
+        Friend Function StringToText(value As Object) As String
+            Return CStr(value)
+        End Function
+        Friend Sub SetAllowEditing(grid As Object, value As Boolean)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).AllowEditing = value
+        End Sub
+        Friend Sub SetAllowSorting(grid As Object, value As C1.Win.C1FlexGrid.AllowSortingEnum)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).AllowSorting = value
+        End Sub
+        Friend Sub SetHighLight(grid As Object, value As C1.Win.C1FlexGrid.HighLightEnum)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).HighLight = value
+        End Sub
+        Friend Sub SetScrollBars(grid As Object, value As ScrollBars)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).ScrollBars = value
+        End Sub
+        Friend Sub SetCurrentColumn(grid As Object, value As Integer)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Col = value
+        End Sub
+        Friend Sub SetRowCount2(rows As Object, value As Integer)
+            DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).Count = value
+        End Sub
+        Friend Sub SetDefaultRowColSize(rowCols As Object, value As Integer)
+            DirectCast(rowCols, C1.Win.C1FlexGrid.RowCollection).DefaultSize = value
+        End Sub
+        Friend Sub SetRowSize(row As Object, value As Integer)
+            DirectCast(row, C1.Win.C1Sizer.Band).Size = value
+        End Sub
+        Friend Sub SetTextAlign(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
+            DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlign = value
+        End Sub
+        Friend Sub SetFixedTextAlign(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
+            DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
+        End Sub
+        Friend Sub SetContextMenuStrip(control As Object, value As Object)
+            DirectCast(control, Control).ContextMenuStrip = DirectCast(value, ContextMenuStrip)
+        End Sub
+        Friend Sub SetControlEnabled(control As Object, value As Boolean)
+            DirectCast(control, Control).Enabled = value
+        End Sub
+        Friend Sub SetKeyPreview(form As Object, value As Boolean)
+            DirectCast(form, Form).KeyPreview = value
+        End Sub
+        Friend Sub SetSelectedTab(tabs As Object, page As Object)
+            DirectCast(tabs, TabControl).SelectedTab = DirectCast(page, TabPage)
+        End Sub
+        Friend Sub ShowFieldError(provider As Object, control As Object, text As Object)
+            DirectCast(provider, ErrorProvider).SetError(DirectCast(control, Control), CStr(text))
+        End Sub
+        Friend Sub SetChartDateUnits(chart As Object, value As PMT.GanttProperties.DateUnits)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).Units = value
+        End Sub
+        Friend Sub SetChartHorizontalScrollBarMode(chart As Object, value As PMT.GanttProperties.ScrollBarMode)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).HScrollBarMode = value
+        End Sub
+        Friend Sub SetChartLabelFont(chart As Object, value As Font)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).LabelFontY = value
+        End Sub
+        Friend Sub SetGanttOption(gantt As Object, value As Boolean)
+            DirectCast(gantt, PMT.POMGantt).Visible = value
+        End Sub
+        Friend Sub SetStartDate(gantt As Object, value As Double)
+            DirectCast(gantt, PMT.POMGantt).StartDate = value
+        End Sub
+        Friend Sub SetTimeSpan(gantt As Object, value As Double)
+            DirectCast(gantt, PMT.POMGantt).TimeSpan = value
+        End Sub
     End Module
 End Namespace

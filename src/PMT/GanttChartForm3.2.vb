@@ -9,7 +9,7 @@ Namespace PMT
         ''' keystroke filter. Headings and column counts depend on the number in the text box at the
         ''' time it runs.
         ''' </summary>
-        Private Sub InitializeGrids(a As Object, b As EventArgs)
+        Private Sub InitializeGrids(a As Object, b As EventArgs) Handles MyBase.Load
             Dim i As Integer
             Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
             Dim listGrid As C1.Win.C1FlexGrid.C1FlexGrid

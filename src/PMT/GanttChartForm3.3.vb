@@ -173,20 +173,20 @@ Namespace PMT
             SetRowSize(GetRowAt(GetGridRows(GetSizerGrid(GetSizerPanel(Me))), 1), GetRowHeightDisplay(GetFlexGridRowAt(GetFlexGridRows(GetMainGrid(Me)), 0)) * 3)
             ' These handlers are called directly with Nothing for sender and e, so they must not
             ' rely on either argument.
-            bUr1vctoLk(Nothing, Nothing)
+            ApplyColumnCount(Nothing, Nothing)
             ' Runs last so the fit uses the final column count, alignment and row size.
             ResizeColumnsToFit(Nothing, Nothing)
         End Sub
 
-        Private Sub OnStepOneClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnStepOneClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
             Call RunSetupSteps(1)
         End Sub
 
-        Private Sub OnStepTwoClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnStepTwoClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
             Call RunSetupSteps(2)
         End Sub
 
-        Private Sub OnStepThreeClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnStepThreeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
             Call RunSetupSteps(3)
         End Sub
     End Class

@@ -2,11 +2,11 @@ Namespace PMT
     Partial Public Class GanttChartForm3
         Inherits Form
 
-        Private Sub HandleRefreshClick2(sender As Object, e As EventArgs)
+        Private Sub HandleRefreshClick2(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
             RunSetupSteps(4)
         End Sub
 
-        Private Sub FillGrid(sender As Object, e As EventArgs)
+        Private Sub FillGrid(sender As Object, e As EventArgs) Handles Button1.Click
             Dim minTime As Single
             Dim minJob, machine, job, col As Integer
             Dim range As C1.Win.C1FlexGrid.CellRange

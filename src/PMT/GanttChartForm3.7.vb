@@ -101,7 +101,7 @@ Namespace PMT
                 barStart = leftMargin + _rowHeights(index) / _approximation(_columnIndex) * chartWidth
                 barEnd = leftMargin + _columnWidths(index) / _approximation(_columnIndex) * chartWidth
                 barLabel = CStr(CType(Helpers.FlexGridHelpers.Labels, Object())(_dayIndexes(index)))
-                If Not Geometry.UiDefaults.ShowBarLabels Then
+                If Not Geometry.UiDefaults.UseColors Then
                     barLabel = GetResourceObject(120430)
                 End If
                 barY = 0

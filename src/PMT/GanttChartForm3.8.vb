@@ -76,7 +76,7 @@ Partial Public Class GanttChartForm3
                 .Text = "Online Hilfe"
                 ' The font keeps the menu's font name, style and unit but is two units larger, so
                 ' the help entry stands out from the other menu captions.
-                .Font = New Drawing.Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
+                .Font = New System.Drawing.Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
                 ' The click handler is attached here, inside the With block. The item is only
                 ' added to the menu afterwards, so a failed insert leaves a handler on an item
                 ' that is never shown.
@@ -123,7 +123,7 @@ Partial Public Class GanttChartForm3
     ''' <summary>
     ''' Any exception from moving the focus is swallowed, so a failed Select never reaches the user.
     ''' </summary>
-    Private Sub HandleRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
             lblAnzahlAuftrage.Select()
         Catch ex As Exception

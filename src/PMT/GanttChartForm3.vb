@@ -10,7 +10,7 @@ Partial Public Class GanttChartForm3
 #Region "Menu und Toolbar"
 
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call ToolbarSeite55(Me)
         Call Menuseite55(Me)
 
@@ -22,7 +22,7 @@ Partial Public Class GanttChartForm3
         'Hilfe nicht über help sondern per Tastenklick da der Inhalt sonst nicht direkt dargestellt wird
         HilfeZuspringen(HilfeID)
     End Sub
-    Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal e As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal e As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         ' When HelpAktiv is True, the topic read from the registry is opened through
         ' HilfeZuspringen and the standard viewer below is skipped.
         If HelpAktiv = True Then

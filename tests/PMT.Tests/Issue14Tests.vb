@@ -51,4 +51,26 @@ Public Class Issue14Tests
         f.Close()
     End Sub
 
+    ' Example 1 of the two-machine screen, times on machine 1 / 2: 4/6 8/3 7/6 8/4 2/6 1/5 3/7 9/2.
+    ' Johnson's rule, one job a click: 6 5 _ _ _ _ _ _, then 6 5 _ _ _ _ _ 8, ... and finally
+    ' 6 5 7 1 3 4 2 8, whose makespan is 44 (machine 1 ends at 42, job 8 then needs 2 on machine 2).
+    <Fact>
+    Public Sub JohnsonPlacesOneJobAClick()
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetJohn2(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.GanttChartForm3)
+        f.Show()
+        Application.DoEvents()
+        f.Beispiel1ToolStripMenuItem.PerformClick()
+        f.Button1.PerformClick()
+        For i = 1 To 8
+            f.Button1.PerformClick()
+        Next
+        Assert.Equal(8, f.list1.Rows.Count)
+        Assert.Same(f.TabPage2, f.TabControl1.SelectedTab)
+        Assert.Equal(New String() {"6", "5", "7", "1", "3", "4", "2", "8"}, Enumerable.Range(1, 8).Select(Function(k) f.PomGantt1.Operations(CStr(k)).Caption).ToArray())
+        Assert.Equal(42.0, f.PomGantt1.Operations("8").EndDate)
+        Assert.Equal(44.0, f.PomGantt1.Operations("16").EndDate)
+        f.Close()
+    End Sub
+
 End Class
