@@ -1,24 +1,7 @@
 Namespace Helpers
     Partial Module FlexGridHelpers
-        Friend Function AddColumnStyle(target As Object, style As Object) As Integer
-            Return DirectCast(target, System.Windows.Forms.TableLayoutColumnStyleCollection).Add(DirectCast(style, System.Windows.Forms.ColumnStyle))
-        End Function
-        Friend Sub AddControl(a As Object, b As Object)
-            ' A control has only one parent, so adding it here takes it out of any collection it was
-            ' in before.
-            DirectCast(a, System.Windows.Forms.Control.ControlCollection).Add(DirectCast(b, System.Windows.Forms.Control))
-        End Sub
-        Friend Function AddRowStyle(styles As Object, style As Object) As Integer
-            Return DirectCast(styles, TableLayoutRowStyleCollection).Add(DirectCast(style, RowStyle))
-        End Function
-        Friend Sub AddTableControl(target As Object, control As Object, column As Integer, row As Integer)
-            DirectCast(target, System.Windows.Forms.TableLayoutControlCollection).Add(DirectCast(control, System.Windows.Forms.Control), column, row)
-        End Sub
         Friend Sub AdjustGanttFontSizes(a As Object, sizeFactor As Double)
             DirectCast(a, PMT.POMGantt).AdjustFontSizes(sizeFactor)
-        End Sub
-        Friend Sub BeginComponentInit(target As Object)
-            DirectCast(target, System.ComponentModel.ISupportInitialize).BeginInit()
         End Sub
         Friend Function CreateGanttOperation(a As Object, b As Object, c As Object, d As Object, e As Object, operationStartDate As Double, operationEndDate As Double, typeId As Integer) As Object
             Return DirectCast(a, PMT.POMGantt).CreateOperation(DirectCast(b, String), DirectCast(c, String), DirectCast(d, String), DirectCast(e, String), operationStartDate, operationEndDate, typeId)
@@ -32,18 +15,8 @@ Namespace Helpers
         Friend Function GetContextMenuSourceControl(ByVal menu As Object) As Object
             Return DirectCast(menu, ContextMenuStrip).SourceControl
         End Function
-        Friend Function GetControlHeight(control As Object) As Integer
-            Return DirectCast(control, Control).Height
-        End Function
         Friend Function GetControlText(ByVal target As Object) As Object
             Return DirectCast(target, Control).Text
-        End Function
-        Friend Function GetDropDownItems(instance As Object) As Object
-            ' The target may be any ToolStripDropDownItem, such as a menu item or a drop-down button.
-            Return DirectCast(instance, ToolStripDropDownItem).DropDownItems
-        End Function
-        Friend Function GetGridRows2(grid As Object) As Object
-            Return DirectCast(grid, C1.Win.C1Sizer.Grid).Rows
         End Function
         Friend Function GetOperationTypeId(target As Object) As Integer
             Return DirectCast(target, PMT.GanttProperties.OperationType).Id
@@ -51,51 +24,9 @@ Namespace Helpers
         Friend Function GetRedBrush() As Object
             Return Brushes.Red
         End Function
-        Friend Function GetRowAt(rows As Object, index As Integer) As Object
-            Return DirectCast(rows, C1.Win.C1Sizer.RowCollection)(index)
-        End Function
         Friend Function GetRowStyles(panel As Object) As Object
             Return DirectCast(panel, TableLayoutPanel).RowStyles
         End Function
-        Friend Function GetSizerGrid(sizer As Object) As Object
-            Return DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).Grid
-        End Function
-        Friend Function GetTableControls(target As Object) As Object
-            Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).Controls
-        End Function
-        Friend Function GetTextBoxText(ByVal target As Object) As Object
-            Return DirectCast(target, System.Windows.Forms.TextBox).Text
-        End Function
-        Friend Sub SetButtonAutoSize(ByVal button As Object, ByVal value As Boolean)
-            DirectCast(button, ButtonBase).AutoSize = value
-        End Sub
-        Friend Sub SetButtonText(button As Object, value As Object)
-            DirectCast(button, ButtonBase).Text = DirectCast(value, String)
-        End Sub
-        Friend Sub SetButtonUseVisualStyleBackColor(target As Object, value As Boolean)
-            DirectCast(target, System.Windows.Forms.ButtonBase).UseVisualStyleBackColor = value
-        End Sub
-        Friend Sub SetColumnCount(ByVal columns As Object, ByVal count As Integer)
-            ' Lowering the count removes columns from the right end along with their data.
-            DirectCast(columns, C1.Win.C1FlexGrid.ColumnCollection).Count = count
-        End Sub
-        Friend Sub SetControlAnchor(a As Object, b As System.Windows.Forms.AnchorStyles)
-            ' Anchor and Dock exclude each other in Windows Forms; setting an anchor resets Dock to
-            ' None.
-            DirectCast(a, System.Windows.Forms.Control).Anchor = b
-        End Sub
-        Friend Sub SetControlDock(instance As Object, value As DockStyle)
-            DirectCast(instance, Control).Dock = value
-        End Sub
-        Friend Sub SetControlImeMode(instance As Object, value As ImeMode)
-            DirectCast(instance, Control).ImeMode = value
-        End Sub
-        Friend Sub SetControlLocation(instance As Object, value As Point)
-            DirectCast(instance, Control).Location = value
-        End Sub
-        Friend Sub SetControlMargin(instance As Object, value As Padding)
-            DirectCast(instance, Control).Margin = value
-        End Sub
         Friend Sub SetControlName2(ByVal target As Object, ByVal value As Object)
             ' CStr turns Nothing into Nothing rather than raising an error.
             DirectCast(target, Control).Name = CStr(value)
@@ -103,29 +34,11 @@ Namespace Helpers
         Friend Sub SetControlPadding(target As Object, value As Padding)
             DirectCast(target, Control).Padding = value
         End Sub
-        Friend Sub SetControlSize(instance As Object, value As Size)
-            DirectCast(instance, Control).Size = value
-        End Sub
-        Friend Sub SetControlTabIndex(instance As Object, value As Integer)
-            DirectCast(instance, Control).TabIndex = value
-        End Sub
-        Friend Sub SetControlTabStop(instance As Object, value As Boolean)
-            DirectCast(instance, Control).TabStop = value
-        End Sub
         Friend Sub SetGridColumnInfo(target As Object, value As Object)
             DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).ColumnInfo = DirectCast(value, String)
         End Sub
         Friend Sub SetGroupBoxTabStop(box As Object, value As Boolean)
             DirectCast(box, GroupBox).TabStop = value
-        End Sub
-        Friend Sub SetGroupBoxText(box As Object, value As Object)
-            DirectCast(box, GroupBox).Text = DirectCast(value, String)
-        End Sub
-        Friend Sub SetLabelAutoSize(label As Object, value As Boolean)
-            DirectCast(label, Label).AutoSize = value
-        End Sub
-        Friend Sub SetLabelText(label As Object, value As Object)
-            DirectCast(label, Label).Text = DirectCast(value, String)
         End Sub
         Friend Sub SetOperationCaptionFont(a As Object, b As Object)
             DirectCast(a, PMT.GanttProperties.OperationProperties).CaptionFont = DirectCast(b, System.Drawing.Font)
@@ -148,18 +61,6 @@ Namespace Helpers
         Friend Sub SetTabPageText(target As Object, value As Object)
             DirectCast(target, TabPage).Text = DirectCast(value, String)
         End Sub
-        Friend Sub SetTableColumnCount(target As Object, value As Integer)
-            DirectCast(target, System.Windows.Forms.TableLayoutPanel).ColumnCount = value
-        End Sub
-        Friend Sub SetTableRowCount(target As Object, value As Integer)
-            DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowCount = value
-        End Sub
-        Friend Sub SetToolStripItemSize(target As Object, value As System.Drawing.Size)
-            DirectCast(target, System.Windows.Forms.ToolStripItem).Size = value
-        End Sub
-        Friend Sub SetToolStripItemText(target As Object, value As Object)
-            DirectCast(target, System.Windows.Forms.ToolStripItem).Text = DirectCast(value, String)
-        End Sub
 
         ' Grid, text and number wrappers
         Friend Sub ClearGridFlags(grid As Object, flags As C1.Win.C1FlexGrid.ClearFlags)
@@ -170,9 +71,6 @@ Namespace Helpers
         End Function
         Friend Function ParseFloat(value As Object) As Single
             Return Single.Parse(CStr(value))
-        End Function
-        Friend Function GetGridEditor(grid As Object) As Object
-            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Editor
         End Function
         Friend Function GetValidateEditColumn(e As Object) As Integer
             Return DirectCast(e, C1.Win.C1FlexGrid.ValidateEditEventArgs).Col
@@ -219,9 +117,6 @@ Namespace Helpers
                 target.EditOptions = value
             Catch ex As MissingMemberException
             End Try
-        End Sub
-        Friend Sub SetRowColTextAlignFixed(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
-            DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
         End Sub
         Friend Function GetGanttValue(text As Object) As String
             Return CStr(text)
@@ -379,56 +274,17 @@ Namespace Helpers
             DirectCast(props, PMT.GanttProperties.ResourceProperties).LoadFormat = CStr(value)
         End Sub
 
-        ' String pool
-        Friend Function GetResourceObject(key As Integer) As Object
-            Return StringResources.IndexLookup.GetString(key)
-        End Function
-        Friend Function CharToText(ByVal value As Char) As Object
-            Return CStr(value)
-        End Function
-        Friend Sub ClearGrid(ByVal target As Object, ByVal flags As C1.Win.C1FlexGrid.ClearFlags)
-            DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Clear(flags)
-        End Sub
         Friend Sub CopyChartToClipboard(gantt As Object)
             DirectCast(gantt, PMT.POMGantt).CopyToClipboard()
         End Sub
         Friend Function CreateGanttResource(a As Object, b As Object, c As Object) As Object
             Return DirectCast(a, PMT.POMGantt).CreateResource(DirectCast(b, String), DirectCast(c, String))
         End Function
-        Friend Function GetCellBorder(style As Object) As Object
-            Return DirectCast(style, C1.Win.C1FlexGrid.CellStyle).Border
-        End Function
         Friend Function GetChartProperties(target As PMT.GanttProperties) As PMT.GanttProperties.ChartProperties
             Return target.ChartStore
         End Function
-        Friend Function GetColumnAt(cols As Object, index As Integer) As Object
-            Return DirectCast(cols, C1.Win.C1FlexGrid.ColumnCollection).Item(index)
-        End Function
-        Friend Function GetControlWidth(control As Object) As Integer
-            Return DirectCast(control, Control).Width
-        End Function
-        Friend Function GetEmptyAreaStyle(styles As Object) As Object
-            Return DirectCast(styles, C1.Win.C1FlexGrid.CellStyleCollection).EmptyArea
-        End Function
-        Friend Function GetFlexGridRows(target As Object) As Object
-            Return DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Rows
-        End Function
         Friend Function GetGanttChart(properties As Object) As Object
             Return DirectCast(properties, PMT.GanttProperties).Chart
-        End Function
-        Friend Function GetGridColumns(grid As Object) As Object
-            ' Both grids are called this way: a flex grid's columns, or a sizer grid's columns.
-            If TypeOf grid Is C1.Win.C1FlexGrid.C1FlexGridBase Then Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Cols
-            Return DirectCast(grid, C1.Win.C1Sizer.Grid).Columns
-        End Function
-        Friend Function GetGridFont(ByVal grid As Object) As Object
-            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Font
-        End Function
-        Friend Function GetGridStyles(ByVal grid As Object) As Object
-            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Styles
-        End Function
-        Friend Function GetKeyPressChar(args As Object) As Char
-            Return DirectCast(args, KeyPressEventArgs).KeyChar
         End Function
         Friend Function GetOperationStyle(target As Object) As Object
             Return DirectCast(target, PMT.Operation).Style
@@ -447,9 +303,6 @@ Namespace Helpers
             ' read-only stock pens.
             Return DirectCast(a, PMT.GanttProperties.TickStep).GridPen
         End Function
-        Friend Function GetToolStripFont(ByVal toolStrip As Object) As Object
-            Return DirectCast(toolStrip, ToolStrip).Font
-        End Function
         Friend Function GetWhiteBrush() As Object
             ' Brushes.White and the pens below are shared system objects. They must not be disposed or
             ' changed, and their properties cannot be set.
@@ -458,32 +311,11 @@ Namespace Helpers
         Friend Function GetYellowGreenPen() As Object
             Return Pens.YellowGreen
         End Function
-        Friend Function IsControlChar(ByVal value As Char) As Boolean
-            ' Backspace arrives in KeyPress as a control character, so a key filter that rejects
-            ' everything but digits must also let these through.
-            Return Char.IsControl(value)
-        End Function
-        Friend Function IsDigitChar(ByVal value As Char) As Boolean
-            ' Char.IsDigit accepts every Unicode decimal digit, not only 0 to 9, so a digit filter
-            ' built on it also lets through other scripts' digits.
-            Return Char.IsDigit(value)
-        End Function
-        Friend Function LateGetMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object, ByVal argumentNames As Object, ByVal typeArguments As Object, ByVal copyBack As Object) As Object
-            ' copyBack receives, per argument, whether a ByRef value was written back. Every array
-            ' must match arguments in length where given.
-            Return Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateGet(instance, type, DirectCast(memberName, String), DirectCast(arguments, Object()), DirectCast(argumentNames, String()), DirectCast(typeArguments, Type()), DirectCast(copyBack, Boolean()))
-        End Function
         Friend Sub RefreshGantt(gantt As Object)
             DirectCast(gantt, PMT.POMGantt).Refresh()
         End Sub
         Friend Sub ResetGantt(gantt As Object)
             DirectCast(gantt, PMT.POMGantt).Reset()
-        End Sub
-        Friend Sub SetCellBackColor(ByVal style As Object, ByVal color As Color)
-            DirectCast(style, C1.Win.C1FlexGrid.CellStyle).BackColor = color
-        End Sub
-        Friend Sub SetCellBorderStyle(ByVal border As Object, ByVal value As C1.Win.C1FlexGrid.BorderStyleEnum)
-            DirectCast(border, C1.Win.C1FlexGrid.CellBorder).Style = value
         End Sub
         Friend Sub SetChartAreaBrush(target As Object, value As Object)
             DirectCast(target, PMT.GanttProperties.ChartProperties).ChartAreaBrush = DirectCast(value, Brush)
@@ -509,12 +341,6 @@ Namespace Helpers
         Friend Sub SetFixedRows(rows As Object, value As Integer)
             DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).Fixed = value
         End Sub
-        Friend Sub SetGridFont(ByVal grid As Object, ByVal value As Object)
-            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).Font = DirectCast(value, System.Drawing.Font)
-        End Sub
-        Friend Sub SetKeyPressHandled(args As Object, value As Boolean)
-            DirectCast(args, KeyPressEventArgs).Handled = value
-        End Sub
         Friend Sub SetOddPeriodBrush(target As Object, value As Object)
             DirectCast(target, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
         End Sub
@@ -533,14 +359,6 @@ Namespace Helpers
         Friend Sub SetResourceLoadPen(resource As Object, value As Object)
             DirectCast(resource, PMT.GanttProperties.ResourceProperties).LoadPen = DirectCast(value, Pen)
         End Sub
-        Friend Sub SetScrollableBorderStyle(ByVal control As Object, ByVal value As C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum)
-            ' This is the control-level border enum from Util.BaseControls, not the cell border
-            ' enum that SetCellBorderStyle takes.
-            DirectCast(control, C1.Win.C1FlexGrid.Util.BaseControls.ScrollableControl).BorderStyle = value
-        End Sub
-        Friend Sub SetTextBoxText(ByVal textBox As Object, ByVal text As Object)
-            DirectCast(textBox, TextBox).Text = DirectCast(text, String)
-        End Sub
         Friend Sub SetTickDateFormat(tickStep As Object, value As Object)
             DirectCast(tickStep, PMT.GanttProperties.TickStep).DateFormat = DirectCast(value, String)
         End Sub
@@ -553,32 +371,8 @@ Namespace Helpers
         Friend Sub SetTickTime(target As Object, value As Single)
             DirectCast(target, PMT.GanttProperties.TickStep).Time = value
         End Sub
-        Friend Sub SetToolStripAutoSize(ByVal toolStrip As Object, ByVal value As Boolean)
-            DirectCast(toolStrip, ToolStrip).AutoSize = value
-        End Sub
-        Friend Sub SetToolStripFont(ByVal toolStrip As Object, ByVal value As Object)
-            DirectCast(toolStrip, ToolStrip).Font = DirectCast(value, System.Drawing.Font)
-        End Sub
-        Friend Function StartProcess(a As Object) As Object
-            ' Process.Start returns Nothing when no new process is started, for example when a
-            ' document is handed to an instance that is already running. Callers must not assume a
-            ' Process object.
-            Return System.Diagnostics.Process.Start(DirectCast(a, String))
-        End Function
 
         ' Wrappers of the two-machine (Johnson) screen
-        Friend Function ConcatStrings(first As Object, second As Object, third As Object) As Object
-            Return String.Concat(CStr(first), CStr(second), CStr(third))
-        End Function
-        Friend Sub AddKeyPressEditHandler(grid As Object, handler As C1.Win.C1FlexGrid.KeyPressEditEventHandler)
-            AddHandler DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).KeyPressEdit, handler
-        End Sub
-        Friend Sub ApplyHelperRange(grid As Object, rows As Integer, cols As Integer)
-            PMT.pomall.fgKopieren(grid, rows, cols)
-        End Sub
-        Friend Sub ApplyHelperSpan(grid As Object, rows As Integer, cols As Integer)
-            PMT.pomall.fgKopierenTex(grid, rows, cols)
-        End Sub
         Friend Sub ApplyHelperOperation(grid As Object, title As Object)
             PMT.pomall.fgAlsExcelSpeichern(grid, title)
         End Sub
@@ -615,15 +409,6 @@ Namespace Helpers
         Friend Function FetchCellRange(grid As Object, row As Integer, col As Integer) As C1.Win.C1FlexGrid.CellRange
             Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).GetCellRange(row, col)
         End Function
-        Friend Function GetButtonText(button As Object) As Object
-            Return DirectCast(button, Control).Text
-        End Function
-        Friend Function GetEditorStyle(styles As Object) As Object
-            Return DirectCast(styles, C1.Win.C1FlexGrid.CellStyleCollection).Editor
-        End Function
-        Friend Function GetFixedStyle(styles As Object) As Object
-            Return DirectCast(styles, C1.Win.C1FlexGrid.CellStyleCollection).Fixed
-        End Function
         Friend Function GetKeyPressColumn(e As Object) As Integer
             Return DirectCast(e, C1.Win.C1FlexGrid.KeyPressEditEventArgs).Col
         End Function
@@ -645,12 +430,6 @@ Namespace Helpers
         Friend Function GetRowHeightDisplay(row As Object) As Integer
             Return DirectCast(row, C1.Win.C1FlexGrid.Row).HeightDisplay
         End Function
-        Friend Function ParseInteger(value As Object) As Integer
-            Return CInt(value)
-        End Function
-        Friend Function ParseNumericValue(value As Object) As Double
-            Return Val(value)
-        End Function
         Friend Function ParseValText(value As Object) As Double
             Return Val(value)
         End Function
@@ -660,23 +439,8 @@ Namespace Helpers
         Friend Function StringToText(value As Object) As String
             Return CStr(value)
         End Function
-        Friend Sub SetAllowEditing(grid As Object, value As Boolean)
-            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).AllowEditing = value
-        End Sub
-        Friend Sub SetAllowSorting(grid As Object, value As C1.Win.C1FlexGrid.AllowSortingEnum)
-            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).AllowSorting = value
-        End Sub
-        Friend Sub SetHighLight(grid As Object, value As C1.Win.C1FlexGrid.HighLightEnum)
-            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).HighLight = value
-        End Sub
-        Friend Sub SetScrollBars(grid As Object, value As ScrollBars)
-            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).ScrollBars = value
-        End Sub
         Friend Sub SetCurrentColumn(grid As Object, value As Integer)
             DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Col = value
-        End Sub
-        Friend Sub SetRowCount2(rows As Object, value As Integer)
-            DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).Count = value
         End Sub
         Friend Sub SetDefaultRowColSize(rowCols As Object, value As Integer)
             DirectCast(rowCols, C1.Win.C1FlexGrid.RowCollection).DefaultSize = value
@@ -689,15 +453,6 @@ Namespace Helpers
         End Sub
         Friend Sub SetFixedTextAlign(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
             DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
-        End Sub
-        Friend Sub SetContextMenuStrip(control As Object, value As Object)
-            DirectCast(control, Control).ContextMenuStrip = DirectCast(value, ContextMenuStrip)
-        End Sub
-        Friend Sub SetControlEnabled(control As Object, value As Boolean)
-            DirectCast(control, Control).Enabled = value
-        End Sub
-        Friend Sub SetKeyPreview(form As Object, value As Boolean)
-            DirectCast(form, Form).KeyPreview = value
         End Sub
         Friend Sub SetSelectedTab(tabs As Object, page As Object)
             DirectCast(tabs, TabControl).SelectedTab = DirectCast(page, TabPage)

@@ -37,7 +37,7 @@ Namespace PMT
                 SetCellValue(GetMainGrid(Me), 0, i, i.ToString())
             Next
 
-            SetButtonText(GetButton1(Me), ConcatStrings(GetResourceObject(5418), Localization.SharedState.ButtonSuffix))
+            SetButtonText(GetButton1(Me), ConcatStrings(GetResourceObject(5418), ResourceKeys.CellText.StartSuffix))
             _barCount = -1
 
             grid = GetMainGrid(Me)

@@ -316,5 +316,13 @@ Partial Public Class GanttChartForm3
     Friend Shared Sub Menuseite55(f As GanttChartForm3)
     End Sub
 
+    ' Copy and TeX copy of the grid the context menu was opened on (pomall).
+    Friend Shared Sub ApplyHelperRange(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+    Friend Shared Sub ApplyHelperSpan(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
 End Class
 End Namespace
