@@ -7,7 +7,6 @@ Partial Public Class GanttChartForm
     ''' Holds the chart height at the last rescale, not a ratio; UpdateScaleFactor divides the new
     ''' height by it.
     ''' </summary>
-    Private _scaleFactor As Double
 
     ''' <summary>
     ''' Printing happens in OnSvgDocumentCompleted once the page has loaded. Datei must be an
@@ -115,7 +114,7 @@ Partial Public Class GanttChartForm
     ''' Enlarges all seven chart fonts by 2 in each font's Size. The two resource fonts are rebuilt
     ''' without a unit argument, so they come back in points. The other five keep their own Unit.
     ''' </summary>
-    Private Sub ApplyFontDefaults(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyFontDefaults(ByVal sender As Object, ByVal e As System.EventArgs) Handles _zoomInMenuItem.Click
         Dim newfontsize As Single
         Dim fontResourceLoad As Font
         Dim fontResource As Font
@@ -128,43 +127,43 @@ Partial Public Class GanttChartForm
         fontResourceLoad = GetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontResourceLoad.Size
         newfontsize += 2
-        SetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontResourceLoad.Name, newfontsize, fontResourceLoad.Style))
+        SetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontResourceLoad.Name, newfontsize, fontResourceLoad.Style))
         fontResourceLoad = Nothing
 
         fontResource = GetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontResource.Size
         newfontsize += 2
-        SetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontResource.Name, newfontsize, fontResource.Style))
+        SetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontResource.Name, newfontsize, fontResource.Style))
         fontResource = Nothing
 
         fontTickStep = GetTickStepLabelFont(GetMajorTickStep(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults)))
         newfontsize = fontTickStep.Size
         newfontsize += 2
-        SetTickLabelFont(GetMajorTickStep(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults)), New Drawing.Font(fontTickStep.Name, newfontsize, fontTickStep.Style, fontTickStep.Unit))
+        SetTickLabelFont(GetMajorTickStep(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults)), New System.Drawing.Font(fontTickStep.Name, newfontsize, fontTickStep.Style, fontTickStep.Unit))
         fontTickStep = Nothing
 
         fontLabelY = GetChartLabelFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontLabelY.Size
         newfontsize += 2
-        SetLabelFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontLabelY.Name, newfontsize, fontLabelY.Style, fontLabelY.Unit))
+        SetLabelFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontLabelY.Name, newfontsize, fontLabelY.Style, fontLabelY.Unit))
         fontLabelY = Nothing
 
         fontCaptionX = GetChartCaptionFontX(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontCaptionX.Size
         newfontsize += 2
-        SetCaptionFontX(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontCaptionX.Name, newfontsize, fontCaptionX.Style, fontCaptionX.Unit))
+        SetCaptionFontX(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontCaptionX.Name, newfontsize, fontCaptionX.Style, fontCaptionX.Unit))
         fontCaptionX = Nothing
 
         fontCaptionY = GetChartCaptionFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontCaptionY.Size
         newfontsize += 2
-        SetCaptionFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontCaptionY.Name, newfontsize, fontCaptionY.Style, fontCaptionY.Unit))
+        SetCaptionFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontCaptionY.Name, newfontsize, fontCaptionY.Style, fontCaptionY.Unit))
         fontCaptionY = Nothing
 
         fontOperation = GetOperationCaptionFont(GetOperation(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontOperation.Size
         newfontsize += 2
-        SetOperationCaptionFont(GetOperation(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontOperation.Name, newfontsize, fontOperation.Style, fontOperation.Unit))
+        SetOperationCaptionFont(GetOperation(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontOperation.Name, newfontsize, fontOperation.Style, fontOperation.Unit))
         fontOperation = Nothing
 
         RefreshGantt(GetPomGantt(Me))
@@ -176,7 +175,7 @@ Partial Public Class GanttChartForm
     ''' pt. A font at 1 pt or less gives a size of zero or below, which the Font constructor rejects
     ''' with an exception.
     ''' </summary>
-    Private Sub ResetFontDefaults(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetFontDefaults(ByVal sender As Object, ByVal e As System.EventArgs) Handles _zoomOutMenuItem.Click
         Dim newfontsize As Single
         Dim fontResourceLoad As Font
         Dim fontResource As Font
@@ -189,43 +188,43 @@ Partial Public Class GanttChartForm
         fontResourceLoad = GetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontResourceLoad.SizeInPoints
         newfontsize -= 1
-        SetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontResourceLoad.Name, newfontsize, fontResourceLoad.Style))
+        SetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontResourceLoad.Name, newfontsize, fontResourceLoad.Style))
         fontResourceLoad = Nothing
 
         fontResource = GetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontResource.SizeInPoints
         newfontsize -= 1
-        SetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontResource.Name, newfontsize, fontResource.Style))
+        SetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontResource.Name, newfontsize, fontResource.Style))
         fontResource = Nothing
 
         fontTickStep = GetTickStepLabelFont(GetMajorTickStep(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults)))
         newfontsize = fontTickStep.SizeInPoints
         newfontsize -= 1
-        SetTickLabelFont(GetMajorTickStep(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults)), New Drawing.Font(fontTickStep.Name, newfontsize, fontTickStep.Style))
+        SetTickLabelFont(GetMajorTickStep(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults)), New System.Drawing.Font(fontTickStep.Name, newfontsize, fontTickStep.Style))
         fontTickStep = Nothing
 
         fontLabelY = GetChartLabelFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontLabelY.SizeInPoints
         newfontsize -= 1
-        SetLabelFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontLabelY.Name, newfontsize, fontLabelY.Style))
+        SetLabelFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontLabelY.Name, newfontsize, fontLabelY.Style))
         fontLabelY = Nothing
 
         fontCaptionX = GetChartCaptionFontX(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontCaptionX.SizeInPoints
         newfontsize -= 1
-        SetCaptionFontX(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontCaptionX.Name, newfontsize, fontCaptionX.Style))
+        SetCaptionFontX(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontCaptionX.Name, newfontsize, fontCaptionX.Style))
         fontCaptionX = Nothing
 
         fontCaptionY = GetChartCaptionFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontCaptionY.SizeInPoints
         newfontsize -= 1
-        SetCaptionFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontCaptionY.Name, newfontsize, fontCaptionY.Style))
+        SetCaptionFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontCaptionY.Name, newfontsize, fontCaptionY.Style))
         fontCaptionY = Nothing
 
         fontOperation = GetOperationCaptionFont(GetOperation(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontOperation.SizeInPoints
         newfontsize -= 1
-        SetOperationCaptionFont(GetOperation(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New Drawing.Font(fontOperation.Name, newfontsize, fontOperation.Style))
+        SetOperationCaptionFont(GetOperation(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontOperation.Name, newfontsize, fontOperation.Style))
         fontOperation = Nothing
 
         RefreshGantt(GetPomGantt(Me))
@@ -237,7 +236,7 @@ Partial Public Class GanttChartForm
     ''' Any mouse button opens the rename prompt with the current caption filled in. InputBox
     ''' returns an empty string on Cancel, and that empty string is stored as the caption.
     ''' </summary>
-    Private Sub OnOperationMouseDown(oper As Operation, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnOperationMouseDown(oper As Operation, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _ganttChart.OperationDblClick
         SetOperationCaption(oper, InputBox(GetLookupItem(203024), Me.Text, GetOperationCaption(oper)))
         RefreshGantt(GetPomGantt(Me))
     End Sub
@@ -246,7 +245,7 @@ Partial Public Class GanttChartForm
     ''' Rescales fonts by the ratio of the new height to the previous one. For example, a change
     ''' from 400 to 600 gives 1.5.
     ''' </summary>
-    Private Sub UpdateScaleFactor(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateScaleFactor(ByVal sender As Object, ByVal e As System.EventArgs) Handles _ganttChart.Resize
         Dim zoomfaktor As Double
         Dim neueHoehe As Double
 

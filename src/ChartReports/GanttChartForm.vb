@@ -4,16 +4,6 @@ Namespace PMT
     Partial Public Class GanttChartForm
         Inherits Form
 
-        Private _fixedRows As Integer
-        Private _rowCount As Integer
-        Private Values(,) As Single
-        Private _machineCount As Integer
-        Private _currentIndex As Integer
-        Private _breakpoints() As Integer
-        Private _costMatrix(,) As Single
-        Private _capacityMatrix(,) As Single
-        Private LoadSucceeded As Boolean
-        Private ColumnFactors() As Single
 
         Public Function Interpolate(ByVal nK As Object, ByVal Prot As Object) As Single
 

@@ -10,5 +10,8 @@ Partial Module UiDefaults
     Public ImageWidth As Integer
     Public ImageHeight As Integer
     Public ActiveTitle As Object = ""
+    Public ExportWidth As Integer
+    Public ExportHeight As Integer
+    Public ActiveFormCaption As Object = ""
 End Module
 End Namespace

@@ -478,5 +478,278 @@ Namespace Helpers
         Friend Sub SetTimeSpan(gantt As Object, value As Double)
             DirectCast(gantt, PMT.POMGantt).TimeSpan = value
         End Sub
+        Friend Sub CopyGanttToClipboard(a As Object)
+            DirectCast(a, PMT.POMGantt).CopyToClipboard()
+        End Sub
+        Friend Sub CopyGanttToClipboard(a As Object, imageWidth As Integer, imageHeight As Integer)
+            DirectCast(a, PMT.POMGantt).CopyToClipboard(imageWidth, imageHeight)
+        End Sub
+        Friend Function CreateOperationType(a As Object) As Object
+            Return DirectCast(a, PMT.POMGantt).CreateType()
+        End Function
+        Friend Function GetFileDialogFileName(ByVal dialog As Object) As Object
+            Return DirectCast(dialog, FileDialog).FileName
+        End Function
+        Friend Function GetFillColors(target As Object) As Object
+            Return DirectCast(target, PMT.GanttProperties.OperationProperties).FillColors
+        End Function
+        Friend Function GetGridCell(ByVal target As Object, ByVal row As Integer, ByVal col As Integer) As Object
+            Return DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Item(row, col)
+        End Function
+        Friend Function GetGridPen(target As Object) As Object
+            Return DirectCast(target, PMT.GanttProperties.TickStep).GridPen
+        End Function
+        Friend Function GetOperationCaptionFont(a As Object) As Object
+            Return DirectCast(a, PMT.GanttProperties.OperationProperties).CaptionFont
+        End Function
+        Friend Function GetResourceLabelFont(a As Object) As Object
+            Return DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont
+        End Function
+        Friend Function GetResourceLoadLabelFont(target As Object) As Object
+            Return DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont
+        End Function
+        Friend Sub PerformChildLayout(control As Object)
+            DirectCast(control, Control).PerformLayout()
+        End Sub
+        Friend Sub ResumeChildLayout(control As Object, performLayout As Boolean)
+            DirectCast(control, Control).ResumeLayout(performLayout)
+        End Sub
+        Friend Sub SaveGanttImage(a As Object, b As Object, imageWidth As Integer, imageHeight As Integer, c As Object)
+            DirectCast(a, PMT.POMGantt).SaveImage(DirectCast(b, String), imageWidth, imageHeight, DirectCast(c, System.Drawing.Imaging.ImageFormat))
+        End Sub
+        Friend Sub SetAllowDragging(target As Object, value As PMT.POMGantt.DragTypes)
+            DirectCast(target, PMT.GanttProperties.OperationProperties).AllowDragging = value
+        End Sub
+        Friend Sub SetArrowWidth(target As Object, value As Single)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).ArrowWidth = value
+        End Sub
+        Friend Sub SetButtonVisualStyleBackColor(button As Object, value As Boolean)
+            DirectCast(button, ButtonBase).UseVisualStyleBackColor = value
+        End Sub
+        Friend Sub SetCapacityPen(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).CapacityPen = DirectCast(value, Pen)
+        End Sub
+        Friend Sub SetCaptionFontX(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).CaptionFontX = DirectCast(value, Font)
+        End Sub
+        Friend Sub SetCaptionFontY(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).CaptionFontY = DirectCast(value, Font)
+        End Sub
+        Friend Sub SetCaptionY(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).CaptionY = DirectCast(value, String)
+        End Sub
+        Friend Sub SetChartUnits(chart As Object, value As PMT.GanttProperties.DateUnits)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).Units = value
+        End Sub
+        Friend Sub SetContainerAutoScaleDimensions(ByVal target As Object, ByVal value As System.Drawing.SizeF)
+            DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleDimensions = value
+        End Sub
+        Friend Sub SetContainerAutoScaleMode(ByVal target As Object, ByVal value As System.Windows.Forms.AutoScaleMode)
+            DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleMode = value
+        End Sub
+        Friend Sub SetInvalidLoadBrush(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).InvalidLoadBrush = DirectCast(value, Brush)
+        End Sub
+        Friend Sub SetInvalidLoadPen(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).InvalidLoadPen = DirectCast(value, Pen)
+        End Sub
+        Friend Sub SetLabelFontY(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).LabelFontY = DirectCast(value, Font)
+        End Sub
+        Friend Sub SetLoadBrush(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadBrush = DirectCast(value, Brush)
+        End Sub
+        Friend Sub SetLoadFormat(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadFormat = DirectCast(value, String)
+        End Sub
+        Friend Sub SetLoadPen(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadPen = DirectCast(value, Pen)
+        End Sub
+        Friend Sub SetResourceLabelFont(a As Object, b As Object)
+            DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont = DirectCast(b, System.Drawing.Font)
+        End Sub
+        Friend Sub SetResourceLoadLabelFont(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont = DirectCast(value, Font)
+        End Sub
+        Friend Sub SetTickLengthX(target As Object, value As Single)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).TickLengthX = value
+        End Sub
+        Friend Function ShowDialogWithOwner(ByVal dialog As Object, ByVal owner As Object) As DialogResult
+            Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
+        End Function
+        Friend Sub SuspendChildLayout(a As Object)
+            DirectCast(a, System.Windows.Forms.Control).SuspendLayout()
+        End Sub
+
+        ' Wrappers of the NEH screens
+        Friend Function GetLookupItem(key As Integer) As Object
+            Return StringResources.IndexLookup.GetString(key)
+        End Function
+        Friend Function ConcatenateObjects(first As Object, second As Object) As Object
+            Return String.Concat(CStr(first), CStr(second))
+        End Function
+        Friend Sub AddTableColumnStyle(styles As Object, style As Object)
+            DirectCast(styles, TableLayoutColumnStyleCollection).Add(DirectCast(style, ColumnStyle))
+        End Sub
+        Friend Sub AddTableRowStyle(styles As Object, style As Object)
+            DirectCast(styles, TableLayoutRowStyleCollection).Add(DirectCast(style, RowStyle))
+        End Sub
+        Friend Function AliceBlueColor() As Color
+            Return Color.AliceBlue
+        End Function
+        Friend Function GetGreenColor() As Color
+            Return Color.Green
+        End Function
+        Friend Function RedBrush() As Brush
+            Return Brushes.Red
+        End Function
+        Friend Function RedPen() As Pen
+            Return Pens.Red
+        End Function
+        Friend Function WhiteBrush() As Brush
+            Return Brushes.White
+        End Function
+        Friend Function YellowGreenPen() As Pen
+            Return Pens.YellowGreen
+        End Function
+        Friend Sub ApplySizing(form As Object)
+            PMT.pomall.Zentrier(form)
+        End Sub
+        Friend Sub RunStartupSetup()
+            PMT.pomall.UpdateClsMenuRendererColors()
+        End Sub
+        Friend Sub ClearCellStyle(style As Object)
+            DirectCast(style, C1.Win.C1FlexGrid.CellStyle).Clear()
+        End Sub
+        Friend Sub ClearGridWithFlags(grid As Object, flags As C1.Win.C1FlexGrid.ClearFlags)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Clear(flags)
+        End Sub
+        Friend Sub CopyArray(source As Array, destination As Array, length As Integer)
+            Array.Copy(source, destination, length)
+        End Sub
+        Friend Function CreateOperationItem(gantt As Object, key As Object, resourceKey As Object, jobKey As Object, caption As Object, startDate As Double, endDate As Double, typeId As Integer) As Object
+            Return DirectCast(gantt, PMT.POMGantt).CreateOperation(CStr(key), CStr(resourceKey), CStr(jobKey), CStr(caption), startDate, endDate, typeId)
+        End Function
+        Friend Function CreateResourceItem(gantt As Object, key As Object, caption As Object) As Object
+            Return DirectCast(gantt, PMT.POMGantt).CreateResource(CStr(key), CStr(caption))
+        End Function
+        Friend Function ExceptionToText(ex As Exception) As String
+            Return ex.Message
+        End Function
+        Friend Function GetCellRangeBox(grid As Object, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer) As C1.Win.C1FlexGrid.CellRange
+            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).GetCellRange(row1, col1, row2, col2)
+        End Function
+        Friend Function GetCellRangeSpan(grid As Object, row As Integer, col As Integer) As C1.Win.C1FlexGrid.CellRange
+            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).GetCellRange(row, col)
+        End Function
+        Friend Function GetChartCaptionFontX(chart As Object) As Font
+            Return DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionFontX
+        End Function
+        Friend Function GetChartCaptionFontY(chart As Object) As Font
+            Return DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionFontY
+        End Function
+        Friend Function GetChartLabelFontY(chart As Object) As Font
+            Return DirectCast(chart, PMT.GanttProperties.ChartProperties).LabelFontY
+        End Function
+        Friend Function GetOperation(defaults As Object) As Object
+            Return DirectCast(defaults, PMT.GanttProperties).Operation
+        End Function
+        Friend Function GetResource(defaults As Object) As Object
+            Return DirectCast(defaults, PMT.GanttProperties).Resource
+        End Function
+        Friend Function GetOperationCaption(operation As Object) As String
+            Return DirectCast(operation, PMT.Operation).Caption
+        End Function
+        Friend Sub SetOperationCaption(operation As Object, value As Object)
+            DirectCast(operation, PMT.Operation).Caption = CStr(value)
+        End Sub
+        Friend Function GetTickStepLabelFont(tickStep As Object) As Font
+            Return DirectCast(tickStep, PMT.GanttProperties.TickStep).LabelFont
+        End Function
+        Friend Sub SetShadowWidth(props As Object, value As Single)
+            DirectCast(props, PMT.GanttProperties.OperationProperties).ShadowWidth = value
+        End Sub
+        Friend Sub SetCaptionX(chart As Object, value As Object)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionX = CStr(value)
+        End Sub
+        Friend Sub SetTickLabelSpacing(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLabelSpacing = value
+        End Sub
+        Friend Function GetKeyPressEditChar(e As Object) As Char
+            Return DirectCast(e, C1.Win.C1FlexGrid.KeyPressEditEventArgs).KeyChar
+        End Function
+        Friend Function GetKeyPressEditCol(e As Object) As Integer
+            Return DirectCast(e, C1.Win.C1FlexGrid.KeyPressEditEventArgs).Col
+        End Function
+        Friend Sub SetKeyPressEditHandled(e As Object, value As Boolean)
+            DirectCast(e, C1.Win.C1FlexGrid.KeyPressEditEventArgs).Handled = value
+        End Sub
+        Friend Function IndexOfText(text As Object, value As Object) As Integer
+            Return CStr(text).IndexOf(CStr(value))
+        End Function
+        Friend Function IsNumericValue(value As Object) As Boolean
+            Return IsNumeric(value)
+        End Function
+        Friend Function MakeSpaces(count As Integer) As String
+            Return Space(count)
+        End Function
+        Friend Function MaxFloat(a As Single, b As Single) As Single
+            Return Math.Max(a, b)
+        End Function
+        Friend Function ParseInt(value As Object) As Integer
+            Return CInt(value)
+        End Function
+        Friend Function ParseStringToInt(value As Object) As Integer
+            Return CInt(value)
+        End Function
+        Friend Function InvokeExternalHelper(value As Object) As Object
+            Return value
+        End Function
+        Friend Sub InvokeHelperAction(count As Integer, values As Object, indices As Object)
+            PMT.pomall.piksort2down(count, values, indices)
+        End Sub
+        Friend Sub ResetGridCell(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MaxMeld(box, limit, name)
+        End Sub
+        Friend Sub SetGridCellValue(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MinMeld(box, limit, name)
+        End Sub
+        Friend Sub SetFileDialogTitle(dialog As Object, value As Object)
+            DirectCast(dialog, FileDialog).Title = CStr(value)
+        End Sub
+        Friend Sub SetFormControlName(control As Object, value As Object)
+            DirectCast(control, Control).Name = CStr(value)
+        End Sub
+        Friend Sub SetMenuItemCheckOnClick(item As Object, value As Boolean)
+            DirectCast(item, ToolStripMenuItem).CheckOnClick = value
+        End Sub
+        Friend Sub SetTabPageVisualStyleBackColor(page As Object, value As Boolean)
+            DirectCast(page, TabPage).UseVisualStyleBackColor = value
+        End Sub
+        Friend Sub SetTextAlignFixed(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
+            DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
+        End Sub
+        ' XML
+        Friend Sub LoadXmlDocument(document As Object, path As Object)
+            DirectCast(document, System.Xml.XmlDocument).Load(CStr(path))
+        End Sub
+        Friend Function GetChildNodes(node As Object) As Object
+            Return DirectCast(node, System.Xml.XmlNode).ChildNodes
+        End Function
+        Friend Function GetDocumentElement(document As Object) As Object
+            Return DirectCast(document, System.Xml.XmlDocument).DocumentElement
+        End Function
+        Friend Function GetXmlNodeAt(nodes As Object, index As Integer) As Object
+            Return DirectCast(nodes, System.Xml.XmlNodeList).Item(index)
+        End Function
+        Friend Function GetXmlNodeInnerText(node As Object) As String
+            Return DirectCast(node, System.Xml.XmlNode).InnerText
+        End Function
+        Friend Function GetXmlNodeName(node As Object) As String
+            Return DirectCast(node, System.Xml.XmlNode).Name
+        End Function
+        Friend Function SelectXmlNode(node As Object, xpath As Object) As Object
+            Return DirectCast(node, System.Xml.XmlNode).SelectSingleNode(CStr(xpath))
+        End Function
     End Module
 End Namespace

@@ -6,7 +6,7 @@ Partial Public Class GanttChartForm
 
 #Region "Berechnen"
 
-    Private Sub PopulateGrid(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub PopulateGrid(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _machineCountBox.LostFocus
         Dim i As Integer
         Dim Z As Integer
         Dim J As Integer
@@ -31,7 +31,7 @@ Partial Public Class GanttChartForm
         End If
 
         SetControlEnabled(GetFirstButton(Me), True)
-        SetButtonText(GetFirstButton(Me), GetLookupItem(5418) & Localization.SharedState.ButtonSuffix)
+        SetButtonText(GetFirstButton(Me), GetLookupItem(32438))
         ' Row 0 holds the headers, rows 1 to _rowCount the machines, and the last row the column
         ' factors. For example, 3 machines give 5 rows, with the factor row at index 4.
         SetRowCount(GetGridRows(GetGlsys(Me)), _rowCount + 2)
@@ -158,7 +158,7 @@ Partial Public Class GanttChartForm
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 
-    Private Sub OnExportClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnExportClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _saveMenuItem.Click
         Dim Pfaddateiname As String
         Dim SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
         SaveFileDialog1 = CType(GetFormValue(Me), System.Windows.Forms.SaveFileDialog)

@@ -5,7 +5,7 @@ Namespace PMT
     Partial Public Class GanttChartForm
         Inherits Form
 
-        Private Sub OpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _openMenuItem.Click
 
             Dim dialog As OpenFileDialog
             Dim fileName As String
@@ -166,7 +166,7 @@ Namespace PMT
             SetTextBoxText(GetMachinesControl(Me), FormatValue(_rowCount, GetLookupItem(2254)))
 
             SetControlEnabled(GetFirstButton(Me), True)
-            SetButtonText(GetFirstButton(Me), ConcatStrings(GetLookupItem(5418), Localization.SharedState.ButtonCaption))
+            SetButtonText(GetFirstButton(Me), GetLookupItem(32438))
 
             ClearGridWithFlags(GetGlsys(Me), ClearFlags.All)
             SetToolStripItemText(GetToolStripStatusLabel1(Me), "")

@@ -61,7 +61,7 @@ Partial Public Class GanttChartForm
         AnkunftszeitenToolstripMenuItem.Text = Localization.SharedState.ArrivalTimesMenuText
         lblAnzahlAuftrage.Text = Localization.SharedState.OrderCountText & GetLookupItem(2656)
         lblAnzahlMaschinen.Text = Localization.SharedState.MachineCountText & GetLookupItem(2656)
-        Button1.Text = GetLookupItem(5418) & Localization.SharedState.ButtonText
+        Button1.Text = GetLookupItem(32438)
         TabPage1.Text = Localization.SharedState.ListTabText
         TabPage2.Text = Localization.SharedState.GanttTabText
         KopierenToolStripMenuItem.Text = Localization.SharedState.CopyMenuText
@@ -76,7 +76,7 @@ Partial Public Class GanttChartForm
         ZeichenVergrößernToolStripMenuItem.Text = Localization.SharedState.ZoomInMenuText
     End Sub
 
-    Private Sub RunDataImport(sender As Object, e As EventArgs)
+    Private Sub RunDataImport(sender As Object, e As EventArgs) Handles _actionButton.Click
         Try
             lblAnzahlAuftrage.Select()
         Catch ex As Exception
@@ -87,7 +87,7 @@ Partial Public Class GanttChartForm
     ''' Flips LoadSucceeded and keeps the arrival-times menu check equal to it, so the flag and the
     ''' tick never disagree.
     ''' </summary>
-    Private Sub OnFilterToggled(sender As Object, e As EventArgs)
+    Private Sub OnFilterToggled(sender As Object, e As EventArgs) Handles _arrivalTimesMenuItem.Click
         If LoadSucceeded Then
             LoadSucceeded = False
             AnkunftszeitenToolstripMenuItem.Checked = False

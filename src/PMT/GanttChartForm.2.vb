@@ -5,13 +5,9 @@ Namespace PMT
 Partial Public Class GanttChartForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents AnkunftszeitenToolstripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents GanttChartSpeichernToolStripMenuItemSVG As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
 
 
-    Private Sub RefreshChartLayout(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshChartLayout(ByVal sender As Object, ByVal e As System.EventArgs) Handles _exitMenuItem.Click
         Call Me.Dispose()
         Call Me.Close()
     End Sub
@@ -25,7 +21,7 @@ Partial Public Class GanttChartForm
         Dim strSeite As String = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(25230))
         Help.ShowHelp(Me, strSeite)
     End Sub
-    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim strSeite As String
 
         If Not Helpers.FlexGridHelpers.IsReady Then
@@ -42,7 +38,7 @@ Partial Public Class GanttChartForm
     ''' Grows or shrinks the fonts of both grids together, then resizes the sizer row to fit the
     ''' first grid's new row height.
     ''' </summary>
-    Private Sub fgGrid_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub fgGrid_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         Dim fontSize As Single
         Dim t As Char

@@ -328,7 +328,7 @@ Namespace PMT
             ' No item is selected after a sample is loaded.
             SelectedIndex = -1
             SetControlEnabled(GetFirstButton(Me), True)
-            SetButtonText(GetFirstButton(Me), ConcatStrings(GetLookupItem(5418), ResourceKeys.CellText.Suffix))
+            SetButtonText(GetFirstButton(Me), GetLookupItem(32438))
             ' Results from the previous problem are dropped. The list keeps no rows until it is
             ' filled again.
             SetRowCount(GetGridRows(GetListControl(Me)), 0)

@@ -11,7 +11,7 @@ Partial Public Class GanttChartForm
     ''' reset caption clears everything, the caption from GetLookupItem(32438) starts a run with the
     ''' first two jobs, and the next-step caption inserts one more job per click.
     ''' </summary>
-    Private Sub RefreshGanttGrid(sender As Object, e As EventArgs)
+    Private Sub RefreshGanttGrid(sender As Object, e As EventArgs) Handles _actionButton.Click
         Dim range As CellRange
         Dim recalc As Boolean
         Dim info As String
@@ -31,7 +31,7 @@ Partial Public Class GanttChartForm
         buttonText = CStr(GetButtonText(GetFirstButton(Me)))
 
         If CompareStrings(buttonText, ConcatStrings(GetLookupItem(5418), SharedState.ResetCaption), False) = 0 Then
-            SetButtonText(GetFirstButton(Me), ConcatStrings(GetLookupItem(5418), SharedState.StartCaption))
+            SetButtonText(GetFirstButton(Me), GetLookupItem(32438))
             SetToolStripItemText(GetToolStripStatusLabel1(Me), "")
             SetRowCount(GetGridRows(GetListControl(Me)), 0)
             ResetGantt(GetPomGantt(Me))
@@ -64,7 +64,7 @@ Partial Public Class GanttChartForm
             ' Setting this back to -1 makes the next click call FillGrid at the top before the
             ' start branch runs.
             SelectedIndex = -1
-            SetButtonText(GetFirstButton(Me), ConcatStrings(GetLookupItem(5418), SharedState.StartCaption))
+            SetButtonText(GetFirstButton(Me), GetLookupItem(32438))
             Return
 
         ElseIf CompareStrings(buttonText, GetLookupItem(32438), False) = 0 Then

@@ -121,12 +121,12 @@ Namespace PMT
                 For index = 1 To _currentIndex2
                     Try
                         ' A bar is drawn only when capacity exceeds cost for that order and
-                        ' period. It runs from cost-1 to capacity-1 hours, so cost 3 and capacity
-                        ' 7 gives a bar from 2 to 6.
+                        ' period. It runs from cost to capacity hours (start and completion
+                        ' time), so cost 3 and capacity 7 gives a bar from 3 to 7.
                         If GetMatrixValue(_capacityMatrix, _orderIndices(index), period) - GetMatrixValue(_costMatrix, _orderIndices(index), period) > 0.0! Then
                             operationCount += 1
-                            startValue = GetMatrixValue(_costMatrix, _orderIndices(index), period) - 1.0!
-                            endValue = GetMatrixValue(_capacityMatrix, _orderIndices(index), period) - 1.0!
+                            startValue = GetMatrixValue(_costMatrix, _orderIndices(index), period)
+                            endValue = GetMatrixValue(_capacityMatrix, _orderIndices(index), period)
                             ' The scale is fixed at 1, so hours map to axis units one to one.
                             currentOperation = CreateOperationItem(chart, IntToText(operationCount), IntToText(period), IntToText(index), _orderIndices(index).ToString(), startValue * scale, endValue * scale, GetOperationTypeId(operationType))
                             SetOperationStyle(currentOperation, New GanttProperties.OperationProperties())
@@ -159,7 +159,7 @@ Namespace PMT
         ''' Accepts only non-negative numbers in columns 1 to _fixedRows and rows up to _rowCount+2.
         ''' Rows past _rowCount set the per-column factor, and lower rows set a matrix cell.
         ''' </summary>
-        Private Sub ValidateCellEdit(ByVal sender As Object, ByVal e As ValidateEditEventArgs)
+        Private Sub ValidateCellEdit(ByVal sender As Object, ByVal e As ValidateEditEventArgs) Handles _glsysGrid.ValidateEdit
             Dim value As Single
             If GetValidateEditColumn(e) > 0 And GetValidateEditColumn(e) <= _fixedRows And GetValidateEditRow(e) <= _rowCount + 2 Then
                 If IsNumericValue(GetControlText(GetGridEditor(GetGlsys(Me)))) Then

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class GanttChartForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub FitGridColumns(sender As Object, e As EventArgs)
+    Private Sub FitGridColumns(sender As Object, e As EventArgs) Handles MyBase.Resize
         Dim visibleColumns, col As Integer
         Try
             If LoadSucceeded Then
@@ -43,7 +43,7 @@ Partial Public Class GanttChartForm
     ''' Rebuilds both grids for the column count typed in Orders and clears the Gantt chart and the
     ''' selection.
     ''' </summary>
-    Private Sub FillGridCells(sender As Object, e As EventArgs)
+    Private Sub FillGridCells(sender As Object, e As EventArgs) Handles _orderCountTextBox.LostFocus
         Dim i, j As Integer
         Dim cellRange As CellRange
         ' Val yields 0 for text that does not start with a number, so such input takes the reset
@@ -52,7 +52,7 @@ Partial Public Class GanttChartForm
         If _fixedRows > 0 Then
             If _fixedRows <= 20 Then
                 Button1.Enabled = True
-                Button1.Text = GetLookupItem(5418) & Localization.SharedState.TextSuffix
+                Button1.Text = GetLookupItem(32438)
                 ' One header row, then _rowCount data rows, then one footer row.
                 Glsys.Rows.Count = _rowCount + 2
                 Glsys(0, 0) = Localization.SharedState.HeaderText
@@ -102,8 +102,8 @@ Partial Public Class GanttChartForm
                 ToolStripStatusLabel1.Text = ""
                 ListGrid.Rows.Count = 0
                 ListGrid.Cols.Count = _fixedRows + 1
-                ResetGantt(PomGantt)
-                RefreshGantt(PomGantt)
+                ResetGantt(_ganttChart)
+                RefreshGantt(_ganttChart)
                 ListGrid.Rows.Count = 0
                 SelectedIndex = -1
                 ' Runs after the column counts change so the widths match the new count.
@@ -121,15 +121,15 @@ Partial Public Class GanttChartForm
         End If
     End Sub
 
-    Private Sub ConfigureGrid(sender As Object, e As EventArgs)
+    Private Sub ConfigureGrid(sender As Object, e As EventArgs) Handles _excelSaveMenuItem.Click
         BindGridEvent(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupItem(2540))
     End Sub
 
-    Private Sub ResetGridLayout(sender As Object, e As EventArgs)
+    Private Sub ResetGridLayout(sender As Object, e As EventArgs) Handles _printMenuItem.Click
         ReleaseGridBinding(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupItem(2540))
     End Sub
 
-    Private Sub ApplyGridRange(sender As Object, e As EventArgs)
+    Private Sub ApplyGridRange(sender As Object, e As EventArgs) Handles _copyMenuItem.Click
         Dim rows, cols As Integer
         ' If the menu opened on neither grid, rows and cols stay 0.
         If ContextMenuStrip1.SourceControl.Name = GetLookupItem(32502) Then
@@ -142,7 +142,7 @@ Partial Public Class GanttChartForm
         ApplyGridRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub ApplyGridSelection(sender As Object, e As EventArgs)
+    Private Sub ApplyGridSelection(sender As Object, e As EventArgs) Handles _texFormatInsClipboardMenuItem.Click
         Dim rows, cols As Integer
         If ContextMenuStrip1.SourceControl.Name = GetLookupItem(32502) Then
             rows = ListGrid.Rows.Count
@@ -154,7 +154,7 @@ Partial Public Class GanttChartForm
         FormatGridCells(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub ExportToDocuments(sender As Object, e As EventArgs)
+    Private Sub ExportToDocuments(sender As Object, e As EventArgs) Handles _ganttPrintMenuItem.Click
         Dim reportPath As Object
         _exportRequested = True
         ' The folder path and the looked-up name are joined without a separator.
@@ -162,16 +162,16 @@ Partial Public Class GanttChartForm
         WriteReport(CStr(reportPath))
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles _ganttSaveMenuItem.Click
         POMGanttSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles _copyGanttMenuItem.Click
         POMGanttKopieren()
     End Sub
 
     Public Sub POMGanttKopieren()
-        CopyGanttToClipboard(PomGantt)
+        CopyGanttToClipboard(_ganttChart)
     End Sub
 End Class
 End Namespace

@@ -6,7 +6,7 @@ Partial Public Class GanttChartForm
     Inherits Form
 
 #Region "Events"
-    Private Sub OnSaveClick2(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick2(sender As Object, e As EventArgs) Handles _ganttChartSaveMenuItem.Click
         Dim dlg As SaveFileDialog
         dlg = New SaveFileDialog
         _exportRequested = False

@@ -8,7 +8,7 @@ Partial Public Class GanttChartForm
     ''' Runs when the form opens. It sizes both grids from the order and machine counts, so those
     ''' text boxes must already hold their values.
     ''' </summary>
-    Private Sub InitializeGrids(sender As System.Object, e As System.EventArgs)
+    Private Sub InitializeGrids(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         ApplySizing(Me)
         Geometry.UiDefaults.ActiveFormCaption = GetLookupItem(98456)
@@ -106,9 +106,9 @@ Partial Public Class GanttChartForm
         End With
 
         RunStartupSetup()
-        PomGantt.ContextMenuStrip = ContextMenuStrip4
+        _ganttChart.ContextMenuStrip = ContextMenuStrip4
         ' Taken from PomGantt's width at this point, so later resizes do not change it here.
-        _scaleFactor = 0.75 * PomGantt.Width
+        _scaleFactor = 0.75 * _ganttChart.Width
         ToolStripStatusLabel1.Text = Nothing
 
         With MenuStrip1

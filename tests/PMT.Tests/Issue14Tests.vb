@@ -73,4 +73,24 @@ Public Class Issue14Tests
         f.Close()
     End Sub
 
+    ' Example 1 of the NEH screen: 4 jobs on 5 machines, total times 33 31 32 29, so the jobs go in
+    ' as 1 3 2 4. Best partial orders: 3 1 (42), 3 1 2 (50), 4 3 1 2 (54): the first click orders
+    ' the jobs and places two, each further click inserts one.
+    <Fact>
+    Public Sub NehInsertsJobsOneAClick()
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetNeh(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.GanttChartForm)
+        f.Show()
+        Application.DoEvents()
+        f.Beispiel1ToolStripMenuItem.PerformClick()
+        For i = 1 To 3
+            f.Button1.PerformClick()
+        Next
+        Dim ops = Enumerable.Range(1, 20).Select(Function(k) f.PomGantt1.Operations(CStr(k))).ToList()
+        Assert.Equal(New String() {"4", "3", "1", "2"}, ops.Where(Function(o) o.Resource = "1").OrderBy(Function(o) o.StartDate).Select(Function(o) o.Caption).ToArray())
+        Assert.Equal(0.0, ops.Min(Function(o) o.StartDate))
+        Assert.Equal(54.0, ops.Max(Function(o) o.EndDate))
+        f.Close()
+    End Sub
+
 End Class
