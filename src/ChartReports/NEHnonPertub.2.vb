@@ -62,7 +62,7 @@ Partial Class NEHnonPertub
       Me.ArrivalTimesMenuItem.Text = Localization.SharedState.ArrivalTimesText
       Me.OrderCountLabel.Text = Localization.SharedState.OrderCountText & ""
       Me.MachineCountLabel.Text = Localization.SharedState.MachineCountText & ""
-      Me.Button1.Text = "" & Localization.SharedState.Button1Text
+      Me.Button1.Text = LookupByIndex(32438)
       Me.TabPage1.Text = Localization.SharedState.TabPage1Text
       Me.TabPage2.Text = Localization.SharedState.TabPage2Text
       Me.KopierenToolStripMenuItem.Text = Localization.SharedState.CopyText
@@ -77,7 +77,7 @@ Partial Class NEHnonPertub
 
    End Sub
 
-   Private Sub SafeRefreshForm(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub SafeRefreshForm(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
 
       Try
          Me.OrderCountLabel.Select()
@@ -88,7 +88,7 @@ Partial Class NEHnonPertub
 
    End Sub
 
-   Private Sub UpdateButtonState(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub UpdateButtonState(ByVal sender As Object, ByVal e As System.EventArgs) Handles AnkunftszeitenToolstripMenuItem.Click
 
       If Not IsExportEnabled Then
          IsExportEnabled = True
@@ -103,7 +103,7 @@ Partial Class NEHnonPertub
 
    End Sub
 
-   Private Sub FillGridRows(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub FillGridRows(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnPlanaendern.Click
       Dim SourceCol As Integer
       Dim TargetCol As Integer
       Dim StartRow As Integer
@@ -124,7 +124,7 @@ Partial Class NEHnonPertub
 
    End Sub
 
-   Private Sub UpdateValueLabel(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub UpdateValueLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnNPBerechnen.Click
       Dim ValueText As String
 
       ConfigureGrid()
@@ -134,13 +134,13 @@ Partial Class NEHnonPertub
       LastValue = ZyklusNonPertub()
 
       ValueText = LastValue.ToString()
-      Me.List1.Items.Add(Localization.SharedState.ResultText & "" & ValueText)
+      Me.List1.AddItem(Localization.SharedState.ResultText & "" & ValueText)
 
       Me.StatusLabel.Text = Localization.SharedState.ResultText & "" & CStr(LastValue)
 
    End Sub
 
-   Private Sub RunSimulation(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub RunSimulation(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
       Dim Machine As Integer
       Dim Product As Integer
       Dim Row As Integer

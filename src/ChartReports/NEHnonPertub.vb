@@ -37,7 +37,7 @@ Partial Public Class NEHnonPertub
         toolbox.Defaults.Chart.MajorTickStep.DateFormat = ""
         toolbox.Defaults.Chart.TickLabelSpacing = 7
         toolbox.Defaults.Chart.CaptionX = Localization.SharedState.XCaption
-        toolbox.Defaults.Chart.AreaBrush = Brushes.AliceBlue
+        toolbox.Defaults.Chart.ChartAreaBrush = Brushes.AliceBlue
         toolbox.Defaults.Chart.CaptionY = Localization.SharedState.YCaption
         toolbox.Defaults.Chart.ArrowWidth = 10
         toolbox.Defaults.Chart.TickLengthX = 4
@@ -65,7 +65,7 @@ Partial Public Class NEHnonPertub
             toolbox.Defaults.Operation.FillColors(1) = Color.White
             toolbox.Defaults.Chart.EvenPeriodBrush = Brushes.White
             toolbox.Defaults.Chart.OddPeriodBrush = Helpers.FlexGridHelpers.Context
-            toolbox.Defaults.Chart.AreaBrush = Brushes.White
+            toolbox.Defaults.Chart.ChartAreaBrush = Brushes.White
             toolbox.Defaults.Chart.MinorTickStep.GridPen.Width = 0.1
             toolbox.Defaults.Chart.MinorTickStep.GridPen.Color = Nothing
         End If
@@ -130,10 +130,10 @@ Partial Public Class NEHnonPertub
                     ' skipped, so opn numbers just the bars actually drawn.
                     If ResultMatrix(_rowIndices(k), j) - ForwardMatrix(_rowIndices(k), j) > 0 Then
                         opn = opn + 1
-                        ' Matrix times are shifted down by one to sit on an axis that starts at 0;
-                        ' e.g. start 1 and finish 4 give a bar from 0 to 3.
-                        ltm1 = ForwardMatrix(_rowIndices(k), j) - 1
-                        ltm2 = ResultMatrix(_rowIndices(k), j) - 1
+                        ' Matrix times are start and completion times on an axis that starts at 0;
+                        ' e.g. start 1 and finish 4 give a bar from 1 to 4.
+                        ltm1 = ForwardMatrix(_rowIndices(k), j)
+                        ltm2 = ResultMatrix(_rowIndices(k), j)
                         ' The resource key CStr(j) must match a name added in the machine loop,
                         ' and sfac of 1 maps each time unit to one hour.
                         JB = toolbox.AddOperation(CStr(opn), CStr(j), CStr(k), _rowIndices(k).ToString(), ltm1 * sfac, ltm2 * sfac, print.Id)

@@ -12,6 +12,5 @@ Partial Module UiDefaults
     Public ActiveTitle As Object = ""
     Public ExportWidth As Integer
     Public ExportHeight As Integer
-    Public ActiveFormCaption As Object = ""
 End Module
 End Namespace

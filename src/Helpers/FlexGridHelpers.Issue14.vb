@@ -751,5 +751,54 @@ Namespace Helpers
         Friend Function SelectXmlNode(node As Object, xpath As Object) As Object
             Return DirectCast(node, System.Xml.XmlNode).SelectSingleNode(CStr(xpath))
         End Function
+
+        ' Wrappers of the NEH screen without perturbation
+        Friend Function LookupByIndex(key As Integer) As Object
+            Return StringResources.IndexLookup.GetString(key)
+        End Function
+        Friend Function ReadGridCellValue(value As Object) As Object
+            Return value
+        End Function
+        Friend Sub DispatchGridCellChange(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MaxMeld(box, limit, name)
+        End Sub
+        Friend Sub ApplyGridCellChange(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MinMeld(box, limit, name)
+        End Sub
+        Friend Sub ReleaseExternalInstance(form As Object)
+            PMT.pomall.Zentrier(form)
+        End Sub
+        Friend Sub CallGanttHelperOperation()
+            PMT.pomall.UpdateClsMenuRendererColors()
+        End Sub
+        Friend Sub InvokeGanttHelper(count As Integer, values As Object, indices As Object)
+            PMT.pomall.piksort2down(count, values, indices)
+        End Sub
+        Friend Sub ProcessGridIndexE(grid As Object, rows As Integer, cols As Integer)
+            PMT.pomall.fgKopieren(grid, rows, cols)
+        End Sub
+        Friend Sub ProcessGridIndexD(grid As Object, rows As Integer, cols As Integer)
+            PMT.pomall.fgKopierenTex(grid, rows, cols)
+        End Sub
+        Friend Sub ProcessGridEventB(grid As Object, title As Object)
+            PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        End Sub
+        Friend Sub ProcessGridEventC(grid As Object, title As Object)
+            PMT.pomall.fgDrucken(grid, title)
+        End Sub
+
+        ' A sizer whose grid definition is a pool text holding no band gets one row per child
+        ' control in equal parts and one column, so the rows the NEH screens size (row 1: the
+        ' input grid) exist.
+        Friend Sub SetSizerGridDefinitionOrBands(sizer As Object, value As Object)
+            Dim definition As String = CStr(value)
+            Dim target As C1.Win.C1Sizer.C1Sizer = DirectCast(sizer, C1.Win.C1Sizer.C1Sizer)
+            If definition Is Nothing OrElse Not definition.Contains(":") Then
+                Dim n As Integer = Math.Max(1, target.Controls.Count)
+                Dim share As String = (100.0 / n).ToString(Globalization.CultureInfo.InvariantCulture)
+                definition = String.Concat(Enumerable.Repeat(share & ":False:False;", n)) & vbTab & "100:False:False;"
+            End If
+            target.GridDefinition = definition
+        End Sub
     End Module
 End Namespace

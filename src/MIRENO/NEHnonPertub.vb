@@ -7,15 +7,6 @@ Namespace PMT
 Partial Public Class NEHnonPertub
     Inherits System.Windows.Forms.Form
 
-    Private _columnCount As Integer
-    Private ColumnCount As Integer
-    Private _cellValues(,) As Single
-    Private _currentIndex As Integer
-    Private IndexMatrix(,) As Integer
-    Private _rowIndices() As Integer
-    Private ForwardMatrix(,) As Single
-    Private ResultMatrix(,) As Single
-    Private RowValues() As Single
 
 #Region "Gantt"
     ''' <summary>
@@ -82,23 +73,23 @@ Partial Public Class NEHnonPertub
         ' 10, and anything longer gives major 20 with minor 4. For example, 75 gives major 10 and
         ' minor 1.
         If makespan <= 10 Then
-            gantt.Defaults.Chart.MajorTickStep.TickStepTime = 1
-            gantt.Defaults.Chart.MinorTickStep.TickStepTime = 1
+            gantt.Defaults.Chart.MajorTickStep.Time = 1
+            gantt.Defaults.Chart.MinorTickStep.Time = 1
         ElseIf makespan <= 20 Then
-            gantt.Defaults.Chart.MajorTickStep.TickStepTime = 1
-            gantt.Defaults.Chart.MinorTickStep.TickStepTime = 1
+            gantt.Defaults.Chart.MajorTickStep.Time = 1
+            gantt.Defaults.Chart.MinorTickStep.Time = 1
         ElseIf makespan <= 50 Then
-            gantt.Defaults.Chart.MajorTickStep.TickStepTime = 5
-            gantt.Defaults.Chart.MinorTickStep.TickStepTime = 1
+            gantt.Defaults.Chart.MajorTickStep.Time = 5
+            gantt.Defaults.Chart.MinorTickStep.Time = 1
         ElseIf makespan < 100 Then
-            gantt.Defaults.Chart.MajorTickStep.TickStepTime = 10
-            gantt.Defaults.Chart.MinorTickStep.TickStepTime = 1
+            gantt.Defaults.Chart.MajorTickStep.Time = 10
+            gantt.Defaults.Chart.MinorTickStep.Time = 1
         ElseIf makespan < 200 Then
-            gantt.Defaults.Chart.MajorTickStep.TickStepTime = 20
-            gantt.Defaults.Chart.MinorTickStep.TickStepTime = 4
+            gantt.Defaults.Chart.MajorTickStep.Time = 20
+            gantt.Defaults.Chart.MinorTickStep.Time = 4
         Else
-            gantt.Defaults.Chart.MajorTickStep.TickStepTime = 20
-            gantt.Defaults.Chart.MinorTickStep.TickStepTime = 4
+            gantt.Defaults.Chart.MajorTickStep.Time = 20
+            gantt.Defaults.Chart.MinorTickStep.Time = 4
         End If
 
         ' Resource keys are the machine numbers as strings, and AddOperation below must pass the
@@ -129,10 +120,10 @@ Partial Public Class NEHnonPertub
                     ' operations get no bar and no key.
                     If ResultMatrix(IndexMatrix(machine, index), machine) - ForwardMatrix(IndexMatrix(machine, index), machine) > 0 Then
                         opCount = opCount + 1
-                        ' Both times are shifted down by one against StartDate 0. For example,
-                        ' start 1 and end 4 draw from 0 to 3.
-                        startTime = ForwardMatrix(IndexMatrix(machine, index), machine) - 1
-                        endTime = ResultMatrix(IndexMatrix(machine, index), machine) - 1
+                        ' Both times are start and completion times against StartDate 0. For
+                        ' example, start 1 and end 4 draw from 1 to 4.
+                        startTime = ForwardMatrix(IndexMatrix(machine, index), machine)
+                        endTime = ResultMatrix(IndexMatrix(machine, index), machine)
                         ' opCount counts only drawn bars, so the keys run 1, 2, 3 and so on
                         ' without gaps.
                         op = gantt.AddOperation(CStr(opCount), CStr(machine), CStr(index), IndexMatrix(machine, index).ToString(), startTime * scale, endTime * scale, opType.Id)
@@ -163,7 +154,7 @@ Partial Public Class NEHnonPertub
     End Sub
 #End Region
 
-    Private Sub OnGridValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub OnGridValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles GridSystem.ValidateEdit
         Dim value As Single
         ' Only cells in columns 1 to _columnCount and rows up to ColumnCount + 2 are checked;
         ' other cells pass unchecked.

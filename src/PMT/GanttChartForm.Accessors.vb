@@ -666,18 +666,9 @@ Partial Public Class GanttChartForm
             _statusBar = value
         End Set
     End Property
-    ' The sizer's grid definition is a pool text (MIRENO designer). When that text holds no band,
-    ' the sizer gets one row per child control in equal parts and one column, so the rows the
-    ' form sizes (row 1: the input grid) exist.
+    ' The sizer's grid definition is a pool text (MIRENO designer).
     Friend Shared Sub SetSizerGridDefinition(sizer As Object, value As Object)
-        Dim definition As String = CStr(value)
-        Dim target As C1.Win.C1Sizer.C1Sizer = DirectCast(sizer, C1.Win.C1Sizer.C1Sizer)
-        If definition Is Nothing OrElse Not definition.Contains(":") Then
-            Dim n As Integer = Math.Max(1, target.Controls.Count)
-            Dim share As String = (100.0 / n).ToString(Globalization.CultureInfo.InvariantCulture)
-            definition = String.Concat(Enumerable.Repeat(share & ":False:False;", n)) & vbTab & "100:False:False;"
-        End If
-        target.GridDefinition = definition
+        SetSizerGridDefinitionOrBands(sizer, value)
     End Sub
 
 End Class

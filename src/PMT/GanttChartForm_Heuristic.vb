@@ -11,7 +11,7 @@ Partial Public Class GanttChartForm
     Private Sub InitializeGrids(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         ApplySizing(Me)
-        Geometry.UiDefaults.ActiveFormCaption = GetLookupItem(98456)
+        Geometry.UiDefaults.ActiveTitle = GetLookupItem(98456)
         If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If

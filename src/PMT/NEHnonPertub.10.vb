@@ -9,7 +9,7 @@ Namespace PMT
 Partial Public Class NEHnonPertub
     Inherits System.Windows.Forms.Form
 
-    Private Sub PopulateGrid2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PopulateGrid2(ByVal sender As Object, ByVal e As System.EventArgs) Handles NMASCH.LostFocus
         '-------------------------------
         ' Declare variables and objects
         '------------------------------
@@ -34,7 +34,7 @@ Partial Public Class NEHnonPertub
         End If
 
         Me.Button1.Enabled = True
-        Me.Button1.Text = LookupByIndex(5418) & Localization.SharedState.ButtonCaption
+        Me.Button1.Text = LookupByIndex(32438)
 
         ' One header row, one row per machine, and a last row for totals; 3 machines give 5 rows
         ' (0 header, 1-3 machines, 4 totals).
@@ -118,7 +118,7 @@ Partial Public Class NEHnonPertub
         ResizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub SaveGridToFile(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveGridToFile(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim filename As String
         Dim Savefiledialog1 As SaveFileDialog
 

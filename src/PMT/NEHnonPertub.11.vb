@@ -55,7 +55,7 @@ Partial Public Class NEHnonPertub
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 
-    Private Sub OnOpenButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles OeffnenToolStripMenuItem.Click
         Dim Datafile As String, FileDialog As OpenFileDialog
 
         FileDialog = GetOpenFileDialog(Me)

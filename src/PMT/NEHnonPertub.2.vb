@@ -6,7 +6,7 @@ Namespace PMT
 Partial Public Class NEHnonPertub
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Dispose()
         Me.Close()
     End Sub
@@ -20,7 +20,7 @@ Partial Public Class NEHnonPertub
 
     '+++ Fenster ++++++++++++++++++++++++++++++++++++++++++++++++++++++++
 
-    Private Sub HandleHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub HandleHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         Dim sName As String
 
         ' Chooses between two help sources based on AutoSave.
@@ -32,7 +32,7 @@ Partial Public Class NEHnonPertub
         End If
     End Sub
 
-    Private Sub HandleGridKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleGridKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim newFontSize As Single
         Dim zeichen As Char
         Dim ctFg1, ctFg As C1FlexGrid

@@ -6,13 +6,13 @@ Partial Public Class NEHnonPertub
 
 #Region "Generer l'affichage de la GRID 1"
 
-    Private Sub OnFormLoad2(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnFormLoad2(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         ReleaseExternalInstance(Me)
 
-        Geometry.UiDefaults.LoadedText = LookupByIndex(98456)
+        Geometry.UiDefaults.ActiveTitle = LookupByIndex(98456)
 
-        If Geometry.UiDefaults.MaximizeOnLoad Then
+        If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
 

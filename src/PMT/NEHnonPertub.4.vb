@@ -327,7 +327,7 @@ Partial Public Class NEHnonPertub
 
         SelectedIndex = -1
         SetControlEnabled(GetButton1Accessor(Me), True)
-        SetButtonBaseText(GetButton1Accessor(Me), ConcatStrings(LookupByIndex(5418), ResourceKeys.CellText.XRfBuxOOhxQ))
+        SetButtonBaseText(GetButton1Accessor(Me), LookupByIndex(32438))
         ' List1 loses all rows but gets one column per job plus the label column, matching the
         ' loaded sample.
         SetRowCount(GetGridRows(GetList1(Me)), 0)

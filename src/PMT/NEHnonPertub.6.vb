@@ -6,7 +6,7 @@ Namespace PMT
 Partial Public Class NEHnonPertub
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleGridRefresh(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleGridRefresh(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
         Dim idx, jdx As Integer
         Dim rng As CellRange
         Dim pos As Integer
@@ -28,7 +28,7 @@ Partial Public Class NEHnonPertub
         btnText = Button1.Text
         ' Restart branch: clears results, styles and the chart, and re-enables Nauf and Nmasch.
         If btnText = LookupByIndex(5418) & SharedState.RestartText Then
-            Button1.Text = LookupByIndex(5418) & SharedState.StartText
+            Button1.Text = LookupByIndex(32438)
             StatusLabel.Text = ""
             List1.Rows.Count = 0
             PomGantt1.Reset()
@@ -60,7 +60,7 @@ Partial Public Class NEHnonPertub
             ' Set back to -1 so that the next Start click passes through the rebuild block at the
             ' top.
             SelectedIndex = -1
-            Button1.Text = LookupByIndex(5418) & SharedState.StartText
+            Button1.Text = LookupByIndex(32438)
 
         ElseIf btnText = LookupByIndex(32438) Then
             Array.Clear(_processTimes, 0, _processTimes.Length)
@@ -107,7 +107,7 @@ Partial Public Class NEHnonPertub
             ' Best-so-far sentinel: any real cycle time below it replaces it. A value at or above
             ' it never updates _rowIndices.
             _ganttScale = 100000000.0F
-            LastValue = ComputeCycle(_currentIndex, cycleFlag)
+            LastValue = Zyklus(_currentIndex, cycleFlag)
             If LastValue < _ganttScale Then
                 _ganttScale = LastValue
                 ' The arrays are indexed from 1, so copying _currentIndex + 1 elements covers
@@ -119,7 +119,7 @@ Partial Public Class NEHnonPertub
             secondJob = _keyRow(1)
             SortOrder(1) = firstJob
             SortOrder(2) = secondJob
-            LastValue = ComputeCycle(_currentIndex, cycleFlag)
+            LastValue = Zyklus(_currentIndex, cycleFlag)
             ' Strict less-than means that on a tie the order _keyRow(1), _keyRow(2) from the first
             ' try is kept.
             If LastValue < _ganttScale Then
@@ -131,7 +131,7 @@ Partial Public Class NEHnonPertub
             ' winner so that the False call reports that sequence's cycle time.
             Array.Copy(_rowIndices, _flagRow, _currentIndex + 1)
             Array.Copy(_rowIndices, SortOrder, _currentIndex + 1)
-            LastValue = ComputeCycle(_currentIndex, False)
+            LastValue = Zyklus(_currentIndex, False)
             ' Lists the job numbers in sequence order. Slot 1 comes first and needs no leading
             ' separator.
             seqText = _rowIndices(1).ToString()
@@ -265,7 +265,7 @@ Partial Public Class NEHnonPertub
                             SortOrder(PivotIndex) = _flagRow(PivotIndex - 1)
                     End Select
                 Next
-                LastValue = ComputeCycle(_currentIndex, cycleFlag)
+                LastValue = Zyklus(_currentIndex, cycleFlag)
                 ' A candidate wins only if it is strictly shorter, so on a tie the earliest
                 ' insertion position is kept.
                 If LastValue < _ganttScale Then
@@ -278,7 +278,7 @@ Partial Public Class NEHnonPertub
             ' recompute its cycle time for display.
             Array.Copy(_rowIndices, _flagRow, _currentIndex + 1)
             Array.Copy(_rowIndices, SortOrder, _currentIndex + 1)
-            LastValue = ComputeCycle(_currentIndex, False)
+            LastValue = Zyklus(_currentIndex, False)
             seqText = _rowIndices(1).ToString()
             For PivotIndex = 2 To _currentIndex
                 seqText = seqText & LookupByIndex(2414) & _rowIndices(PivotIndex).ToString()

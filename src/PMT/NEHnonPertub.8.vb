@@ -7,7 +7,7 @@ Partial Public Class NEHnonPertub
 #Region "Subroutines"
 
 
-    Private Sub ResizeGridColumns(sender As Object, e As EventArgs)
+    Private Sub ResizeGridColumns(sender As Object, e As EventArgs) Handles MyBase.Resize
 
         Dim colDivisor As Integer
         Dim cridx As Integer
@@ -52,7 +52,7 @@ Partial Public Class NEHnonPertub
     End Sub
 
 
-    Private Sub PopulateGrid3(sender As Object, e As EventArgs)
+    Private Sub PopulateGrid3(sender As Object, e As EventArgs) Handles NAUF.LostFocus
 
         Dim cidx As Integer
         Dim ridx As Integer
@@ -74,7 +74,7 @@ Partial Public Class NEHnonPertub
         End If
 
         Button1.Enabled = True
-        Button1.Text = "" & Localization.SharedState.ButtonCaption
+        Button1.Text = LookupByIndex(32438)
 
         ' The rows are the header, one row per ColumnCount entry and a result row. This uses
         ' ColumnCount, not _columnCount.
@@ -159,15 +159,15 @@ Partial Public Class NEHnonPertub
     End Sub
 
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs)
+    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ProcessGridEventB(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ResetGridStyle(sender As Object, e As EventArgs)
+    Private Sub ResetGridStyle(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ProcessGridEventC(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub SelectGridRange(sender As Object, e As EventArgs)
+    Private Sub SelectGridRange(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim rowCount As Integer
         Dim colCount As Integer

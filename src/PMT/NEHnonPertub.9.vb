@@ -9,7 +9,7 @@ Namespace PMT
 Partial Public Class NEHnonPertub
     Inherits System.Windows.Forms.Form
 
-    Private Sub PopulateGrid(a As Object, b As EventArgs)
+    Private Sub PopulateGrid(a As Object, b As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
         If ContextMenuStrip1.SourceControl.Name = LookupByIndex(32502) Then
@@ -24,11 +24,11 @@ Partial Public Class NEHnonPertub
         ProcessGridIndexE(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub OnSaveClick(a As Object, b As EventArgs)
+    Private Sub OnSaveClick(a As Object, b As EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
         POMGanttSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(a As Object, b As EventArgs)
+    Private Sub OnCopyClick(a As Object, b As EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
         POMGanttKopieren()
     End Sub
 
@@ -40,36 +40,36 @@ Partial Public Class NEHnonPertub
         POMsaveImageAs()
     End Sub
 
-    Private Function GetImageFormat(ByVal selBoxIndex As Integer) As Drawing.Imaging.ImageFormat
+    Private Function GetImageFormat(ByVal selBoxIndex As Integer) As System.Drawing.Imaging.ImageFormat
         ' FilterIndex "1" = PNG
         ' FilterIndex "2" = Gif
         ' FilterIndex "3" = JPEG
         ' FilterIndex "4" = Bmp
         ' FilterIndex "5" = Emf
         ' any other FilterIndex = PNG
-        Dim format As Drawing.Imaging.ImageFormat
+        Dim format As System.Drawing.Imaging.ImageFormat
         Dim index As Integer
         index = selBoxIndex
         Select Case (index)
             Case 1
-                format = Drawing.Imaging.ImageFormat.Png
+                format = System.Drawing.Imaging.ImageFormat.Png
             Case 2
-                format = Drawing.Imaging.ImageFormat.Gif
+                format = System.Drawing.Imaging.ImageFormat.Gif
             Case 3
-                format = Drawing.Imaging.ImageFormat.Jpeg
+                format = System.Drawing.Imaging.ImageFormat.Jpeg
             Case 4
-                format = Drawing.Imaging.ImageFormat.Bmp
+                format = System.Drawing.Imaging.ImageFormat.Bmp
             Case 5
-                format = Drawing.Imaging.ImageFormat.Emf
+                format = System.Drawing.Imaging.ImageFormat.Emf
             Case Else
-                format = Drawing.Imaging.ImageFormat.Png
+                format = System.Drawing.Imaging.ImageFormat.Png
         End Select
         Return format
     End Function
 
     Public Sub POMsaveImageAs()
         Dim dlg As New SaveFileDialog
-        Dim format As Drawing.Imaging.ImageFormat
+        Dim format As System.Drawing.Imaging.ImageFormat
         With dlg
             .Filter = LookupByIndex(24948)
             .DefaultExt = LookupByIndex(2622)
@@ -94,7 +94,7 @@ Partial Public Class NEHnonPertub
 
     End Sub
 
-    Private Sub ApplyDefaultFonts(a As Object, b As EventArgs)
+    Private Sub ApplyDefaultFonts(a As Object, b As EventArgs) Handles ZeichenVergroessernToolStripMenuItem.Click
 
         Dim schriftgr As Single
         Dim defaultfont As Font
@@ -161,7 +161,7 @@ Partial Public Class NEHnonPertub
 
     End Sub
 
-    Private Sub ShrinkDefaultFonts(a As Object, b As EventArgs)
+    Private Sub ShrinkDefaultFonts(a As Object, b As EventArgs) Handles ZeichenVerkleinernToolStripMenuItem.Click
         Dim schriftgr As Single
         Dim defaultfont As Font
         Dim labelfont As Font
@@ -233,14 +233,14 @@ Partial Public Class NEHnonPertub
 
     End Sub
 
-    Private Sub HandleOperationMouseDown(a As Operation, b As MouseEventArgs)
+    Private Sub HandleOperationMouseDown(a As Operation, b As MouseEventArgs) Handles PomGantt1.OperationDblClick
         ' InputBox returns an empty string on Cancel, and that string becomes the caption. Passing
         ' -1 for both positions keeps the default placement.
         a.Caption = InputBox(LookupByIndex(203024), Me.Text, a.Caption, -1, -1)
         PomGantt1.Refresh()
     End Sub
 
-    Private Sub ApplyZoom(a As Object, b As EventArgs)
+    Private Sub ApplyZoom(a As Object, b As EventArgs) Handles PomGantt1.Resize
         Dim factor As Double
         Dim newHeight As Double
         newHeight = PomGantt1.Height

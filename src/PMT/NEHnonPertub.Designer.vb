@@ -103,7 +103,7 @@ Partial Class NEHnonPertub
         Me.C1Sizer1.Controls.Add(Me.TabControl1)
         Me.C1Sizer1.Controls.Add(Me.TableLayoutPanel3)
         Me.C1Sizer1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.C1Sizer1.GridDefinition = LookupByIndex(202454)
+        SetSizerGridDefinitionOrBands(Me.C1Sizer1, LookupByIndex(202454))
         Me.C1Sizer1.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.C1Sizer1.Location = New System.Drawing.Point(0, 24)
         Me.C1Sizer1.Name = "C1Sizer1"

@@ -27,43 +27,25 @@ Partial Public Class NEHnonPertub
     ''' assigned.
     ''' </summary>
     Private _rowCount As Integer
-    Private _columnCount As Integer
     ''' <summary>
     ''' ColumnCount and _columnCount are separate fields; setting one does not change the other.
     ''' </summary>
-    Private ColumnCount As Integer
     ''' <summary>
     ''' Array fields stay Nothing until sized with ReDim or assigned, so indexing them earlier
     ''' throws a NullReferenceException.
     ''' </summary>
-    Private _cellValues(,) As Single
     Private SelectedIndex As Integer
     Private PivotIndex As Integer
     Private PivotColumn As Integer
     Private _startHour As Integer
-    Private _currentIndex As Integer
-    Private IndexMatrix(,) As Integer
-    Private _indexGrid(,) As Integer
-    Private _processTimes() As Single
-    Private _keyRow() As Integer
-    Private _setupTimes() As Single
-    Private SortOrder() As Integer
-    Private _rowIndices() As Integer
-    Private _flagRow() As Integer
     Private _ganttScale As Single
     Private _isDirty As Boolean
     Private _startTicks As Long
     Private _endTicks As Long
     Private _isCalculated As Boolean
-    Private ForwardMatrix(,) As Single
-    Private ResultMatrix(,) As Single
-    Private LastValue As Single
-    Private _averageLoad As Single
     Private _lastFilePath As String
     Private _loadFailed As Boolean
     Private _fontScale As Double
-    Private IsExportEnabled As Boolean
-    Private RowValues() As Single
 
 End Class
 End Namespace

@@ -393,5 +393,24 @@ Partial Public Class POMGantt
 
 #End Region
 
+#Region "Add methods under the names the scheduling screens call them"
+
+    ''' <summary>Creates a resource (NEHnonPertub: AddResource).</summary>
+    Public Function AddResource(ByVal resourceKey As String, ByVal resourceCaption As String) As Resource
+        Return CreateResource(resourceKey, resourceCaption)
+    End Function
+
+    ''' <summary>Creates an operation type (NEHnonPertub: AddOperationType).</summary>
+    Public Function AddOperationType() As GanttProperties.OperationType
+        Return CreateType()
+    End Function
+
+    ''' <summary>Creates an operation (NEHnonPertub: AddOperation).</summary>
+    Public Function AddOperation(operationKey As String, resourceKey As String, jobKey As String, operationName As String, operationStartDate As Double, operationEndDate As Double, typeId As Integer) As Operation
+        Return CreateOperation(operationKey, resourceKey, jobKey, operationName, operationStartDate, operationEndDate, typeId)
+    End Function
+
+#End Region
+
 End Class
 End Namespace

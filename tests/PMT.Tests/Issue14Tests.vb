@@ -93,4 +93,22 @@ Public Class Issue14Tests
         f.Close()
     End Sub
 
+    ' The same example on the NEH screen without perturbation gives the same order and makespan.
+    <Fact>
+    Public Sub NehWithoutPerturbationInsertsJobsOneAClick()
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetNehNoPerturb(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.NEHnonPertub)
+        f.Show()
+        Application.DoEvents()
+        f.Beispiel1ToolStripMenuItem.PerformClick()
+        For i = 1 To 3
+            f.Button1.PerformClick()
+        Next
+        Dim ops = Enumerable.Range(1, 20).Select(Function(k) f.PomGantt1.Operations(CStr(k))).ToList()
+        Assert.Equal(New String() {"4", "3", "1", "2"}, ops.Where(Function(o) o.Resource = "1").OrderBy(Function(o) o.StartDate).Select(Function(o) o.Caption).ToArray())
+        Assert.Equal(0.0, ops.Min(Function(o) o.StartDate))
+        Assert.Equal(54.0, ops.Max(Function(o) o.EndDate))
+        f.Close()
+    End Sub
+
 End Class
