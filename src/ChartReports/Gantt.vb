@@ -2,7 +2,6 @@ Namespace PMT
 Partial Public Class Gantt
     Inherits System.Windows.Forms.Form
 
-    Dim _tasks As List(Of Geometry.UiDefaults.ProductionOrder)
 
     Public Sub Daten()
         Dim b As Geometry.UiDefaults.ProductionOrder

@@ -338,9 +338,6 @@ Namespace Helpers
         Friend Sub SetEvenPeriodBrush(target As Object, value As Object)
             DirectCast(target, PMT.GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(value, SolidBrush)
         End Sub
-        Friend Sub SetFixedRows(rows As Object, value As Integer)
-            DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).Fixed = value
-        End Sub
         Friend Sub SetOddPeriodBrush(target As Object, value As Object)
             DirectCast(target, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
         End Sub
@@ -487,9 +484,6 @@ Namespace Helpers
         Friend Function CreateOperationType(a As Object) As Object
             Return DirectCast(a, PMT.POMGantt).CreateType()
         End Function
-        Friend Function GetFileDialogFileName(ByVal dialog As Object) As Object
-            Return DirectCast(dialog, FileDialog).FileName
-        End Function
         Friend Function GetFillColors(target As Object) As Object
             Return DirectCast(target, PMT.GanttProperties.OperationProperties).FillColors
         End Function
@@ -522,9 +516,6 @@ Namespace Helpers
         End Sub
         Friend Sub SetArrowWidth(target As Object, value As Single)
             DirectCast(target, PMT.GanttProperties.ChartProperties).ArrowWidth = value
-        End Sub
-        Friend Sub SetButtonVisualStyleBackColor(button As Object, value As Boolean)
-            DirectCast(button, ButtonBase).UseVisualStyleBackColor = value
         End Sub
         Friend Sub SetCapacityPen(target As Object, value As Object)
             DirectCast(target, PMT.GanttProperties.ResourceProperties).CapacityPen = DirectCast(value, Pen)
@@ -799,6 +790,143 @@ Namespace Helpers
                 definition = String.Concat(Enumerable.Repeat(share & ":False:False;", n)) & vbTab & "100:False:False;"
             End If
             target.GridDefinition = definition
+        End Sub
+
+        ' Wrappers of the Gantt result viewer
+        Friend Function LoadObjectByIndex(key As Integer) As Object
+            Return StringResources.IndexLookup.GetString(key)
+        End Function
+        Friend Function ConcatObjects(first As Object, second As Object) As Object
+            Return String.Concat(CStr(first), CStr(second))
+        End Function
+        Friend Function ConvertSingleToString(value As Single) As String
+            Return value.ToString()
+        End Function
+        Friend Function CountItems(items As Object) As Integer
+            Return DirectCast(items, System.Collections.ICollection).Count
+        End Function
+        Friend Function IsEqualObject(a As Object, b As Object, textCompare As Boolean) As Boolean
+            Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
+        End Function
+        Friend Function GetLimeColor() As Color
+            Return Color.Lime
+        End Function
+        Friend Function GetCheckBoxChecked(box As Object) As Boolean
+            Return DirectCast(box, CheckBox).Checked
+        End Function
+        Friend Sub AddControlAt(controls As Object, control As Object, column As Integer, row As Integer)
+            DirectCast(controls, TableLayoutControlCollection).Add(DirectCast(control, Control), column, row)
+        End Sub
+        Friend Sub BeginInitialization(target As Object)
+            DirectCast(target, System.ComponentModel.ISupportInitialize).BeginInit()
+        End Sub
+        Friend Sub EndInitializing(target As Object)
+            DirectCast(target, System.ComponentModel.ISupportInitialize).EndInit()
+        End Sub
+        Friend Sub SuspendDisplayLayout(target As Object)
+            DirectCast(target, Control).SuspendLayout()
+        End Sub
+        Friend Sub SetName(target As Object, value As Object)
+            DirectCast(target, Control).Name = CStr(value)
+        End Sub
+        Friend Sub SetText(target As Object, value As Object)
+            DirectCast(target, Control).Text = CStr(value)
+        End Sub
+        Friend Sub SetSize(target As Object, value As Size)
+            DirectCast(target, Control).Size = value
+        End Sub
+        Friend Sub SetLocation(target As Object, value As Point)
+            DirectCast(target, Control).Location = value
+        End Sub
+        Friend Sub SetTabIndex(target As Object, value As Integer)
+            DirectCast(target, Control).TabIndex = value
+        End Sub
+        Friend Sub SetDock(target As Object, value As DockStyle)
+            DirectCast(target, Control).Dock = value
+        End Sub
+        Friend Sub SetAnchor(target As Object, value As AnchorStyles)
+            DirectCast(target, Control).Anchor = value
+        End Sub
+        Friend Sub SetPadding(target As Object, value As Padding)
+            DirectCast(target, Control).Padding = value
+        End Sub
+        Friend Sub SetDefaultSize(rows As Object, value As Integer)
+            DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).DefaultSize = value
+        End Sub
+        Friend Sub SetSelectedTabIndex(tabs As Object, value As Integer)
+            DirectCast(tabs, TabControl).SelectedIndex = value
+        End Sub
+        Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
+            DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
+        End Sub
+        Friend Sub SetGridDefinition(sizer As Object, value As Object)
+            SetSizerGridDefinitionOrBands(sizer, value)
+        End Sub
+        Friend Sub subTabellenReset(grid As Object)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Clear()
+        End Sub
+        Friend Function GetChart(defaults As Object) As Object
+            Return DirectCast(defaults, PMT.GanttProperties).Chart
+        End Function
+        Friend Sub SetChartAllowZoom(chart As Object, value As Boolean)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).AllowZoom = value
+        End Sub
+        Friend Sub SetChartPadding(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).Padding = value
+        End Sub
+        Friend Sub SetChartSpacing(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).Spacing = value
+        End Sub
+        Friend Sub SetChartOddPeriodBrush(chart As Object, value As Object)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
+        End Sub
+        Friend Sub SetChartEvenPeriodBrush(chart As Object, value As Object)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(value, SolidBrush)
+        End Sub
+        Friend Sub SetHorizontalScrollBarMode(chart As Object, value As PMT.GanttProperties.ScrollBarMode)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).HScrollBarMode = value
+        End Sub
+        Friend Sub SetTickStepTime(tickStep As Object, value As Single)
+            DirectCast(tickStep, PMT.GanttProperties.TickStep).Time = value
+        End Sub
+        Friend Sub SetTickStepDateFormat(tickStep As Object, value As Object)
+            DirectCast(tickStep, PMT.GanttProperties.TickStep).DateFormat = CStr(value)
+        End Sub
+        Friend Sub SetTickStepLabelShift(tickStep As Object, value As Single)
+            DirectCast(tickStep, PMT.GanttProperties.TickStep).LabelShift = value
+        End Sub
+        Friend Function CreateOperation2(gantt As Object, key As Object, resourceKey As Object, jobKey As Object, caption As Object, startDate As Double, endDate As Double, typeId As Integer) As Object
+            Return DirectCast(gantt, PMT.POMGantt).CreateOperation(CStr(key), CStr(resourceKey), CStr(jobKey), CStr(caption), startDate, endDate, typeId)
+        End Function
+        Friend Function CreateResource2(gantt As Object, key As Object, caption As Object) As Object
+            Return DirectCast(gantt, PMT.POMGantt).CreateResource(CStr(key), CStr(caption))
+        End Function
+        Friend Function IsChartAvailable(gantt As Object) As Boolean
+            Return DirectCast(gantt, Control).Visible
+        End Function
+        Friend Sub ResetChart(gantt As Object)
+            DirectCast(gantt, PMT.POMGantt).Reset()
+        End Sub
+        Friend Sub RefreshChart(gantt As Object)
+            DirectCast(gantt, PMT.POMGantt).Refresh()
+        End Sub
+        Friend Sub SetConnectorsVisible(gantt As Object, value As PMT.POMGantt.ConnectorVisibility)
+            DirectCast(gantt, PMT.POMGantt).ConnectorsVisible = value
+        End Sub
+        Friend Sub SetEarliestDate(gantt As Object, value As Double)
+            DirectCast(gantt, PMT.POMGantt).EarliestDate = value
+        End Sub
+        Friend Sub SetLatestDate(gantt As Object, value As Double)
+            DirectCast(gantt, PMT.POMGantt).LatestDate = value
+        End Sub
+        Friend Sub SetFirstVisibleResource(gantt As Object, value As Integer)
+            DirectCast(gantt, PMT.POMGantt).FirstVisibleResource = value
+        End Sub
+        Friend Sub SetResourceSpan(gantt As Object, value As Integer)
+            DirectCast(gantt, PMT.POMGantt).ResourceSpan = value
+        End Sub
+        Friend Sub SetSnapToPeriod(gantt As Object, value As Boolean)
+            DirectCast(gantt, PMT.POMGantt).SnapToPeriod = value
         End Sub
     End Module
 End Namespace

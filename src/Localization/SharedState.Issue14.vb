@@ -64,8 +64,6 @@ Partial Module SharedState
     Public TeXToClipboardMenu As String = "[TeXToClipboardMenu]"
     Public ZoomIn As String = "[ZoomIn]"
     Public ZoomOut As String = "[ZoomOut]"
-    Public ChartCaptionX As String = "[ChartCaptionX]"
-    Public ChartCaptionY As String = "[ChartCaptionY]"
     Public GanttFormTitle As String = "[GanttFormTitle]"
     Public MenuCopy As String = "[MenuCopy]"
     Public MenuCopyGanttChart As String = "[MenuCopyGanttChart]"

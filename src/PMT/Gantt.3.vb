@@ -6,7 +6,7 @@ Namespace PMT
 Partial Public Class Gantt
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnOpenFileClick(sender As Object, e As EventArgs)
+    Private Sub OnOpenFileClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
         Dim file As String
         Dim OpenDatDataSingleProject As OpenFileDialog
         Dim tmpCell As String

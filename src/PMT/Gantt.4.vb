@@ -89,11 +89,11 @@ Partial Public Class Gantt
         End Try
     End Sub
 
-    Private Sub OnSaveClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
         POMGanttSpeichern()
     End Sub
 
-    Private Sub OnCopyClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCopyClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
         POMGanttKopieren()
     End Sub
     Public Sub POMGanttKopieren()
@@ -121,9 +121,9 @@ Partial Public Class Gantt
                     ImF = GetImageFormat(.FilterIndex)
                     Dim nav_obj As Object = PomGantt1
                     ' These shared fields are overwritten on every save before being passed on.
-                    Geometry.UiDefaults.NPGrid_CAICR_Sx6BY = Geometry.UiDefaults.LevelCount
-                    Geometry.UiDefaults.NPGrid_CAICR_Sy6BY = Geometry.UiDefaults.SlotCount
-                    SaveChartImage(nav_obj, .FileName, Geometry.UiDefaults.NPGrid_CAICR_Sx6BY, Geometry.UiDefaults.NPGrid_CAICR_Sy6BY, ImF)
+                    Geometry.UiDefaults.ImageResolutionX = Geometry.UiDefaults.LevelCount
+                    Geometry.UiDefaults.ImageResolutionY = Geometry.UiDefaults.SlotCount
+                    SaveChartImage(nav_obj, .FileName, Geometry.UiDefaults.ImageResolutionX, Geometry.UiDefaults.ImageResolutionY, ImF)
                 End If
             End If
 
@@ -151,16 +151,16 @@ Partial Public Class Gantt
         Return F
     End Function
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Dispose()
         Me.Close()
     End Sub
 
-    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles NeuZeichnenToolStripMenuItem.Click
         gantt()
     End Sub
 
-    Private Sub UpdateZoomLevel(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateZoomLevel(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFenster.LostFocus
         Try
             ' With no tasks, the zoom is left unchanged and nothing is redrawn.
             If _tasks.Count <> 0 Then
@@ -178,15 +178,15 @@ Partial Public Class Gantt
         End Try
     End Sub
 
-    Private Sub OnGridMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnGridMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperPair(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub ApplyGridSettings(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyGridSettings(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperValue(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGridCells(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshGridCells(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
         ' For any other source control name, both counts stay 0.
@@ -197,7 +197,7 @@ Partial Public Class Gantt
         ApplyHelperRange(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilen, Spalten)
     End Sub
 
-    Private Sub UpdateGridCells(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub UpdateGridCells(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
         If MainContextMenu.SourceControl.Name = "" Then
@@ -207,7 +207,7 @@ Partial Public Class Gantt
         ApplyHelperIndex(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilen, Spalten)
     End Sub
 
-    Private Sub OnDetailsChecked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnDetailsChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDetails.CheckedChanged
         ' Details need the products shown, so checking it also checks products before the redraw.
         If chkDetails.CheckState = CheckState.Checked Then
             chkProdukte.CheckState = CheckState.Checked
@@ -215,11 +215,11 @@ Partial Public Class Gantt
         gantt()
     End Sub
 
-    Private Sub OnFilterChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnFilterChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkProdukte.CheckedChanged
         gantt()
     End Sub
 
-    Private Sub OnSettingsChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSettingsChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMengen.CheckedChanged
         gantt()
     End Sub
 End Class

@@ -7,10 +7,10 @@ Partial Public Class Gantt
     ''' <summary>
     ''' Sets window state, scale text, grid layout, colours and context menus.
     ''' </summary>
-    Private Sub OnLoadForm(sender As Object, e As EventArgs)
+    Private Sub OnLoadForm(sender As Object, e As EventArgs) Handles MyBase.Load
         subTabellenReset(tabGantt)
 
-        If AppResources.FontDefaults.StartMaximized Then
+        If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
 

@@ -111,4 +111,28 @@ Public Class Issue14Tests
         f.Close()
     End Sub
 
+    ' A result file: machine 1 makes product 1 (3 h) in period 1 and product 2 (5 h) in period 2,
+    ' machine 2 makes product 1 (4 h) in period 1; periods are 8 h long (first line), so period 2
+    ' starts at 8.
+    <Fact>
+    Public Sub GanttViewerDrawsAResultFile()
+        TestApp.StartWithoutArguments()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "issue14-result.dat")
+        IO.File.WriteAllText(file, "8" & vbCrLf & "1" & vbTab & "1" & vbTab & "1" & vbTab & "3" & vbTab & "0" & vbTab & "1" & vbTab & "1" & vbTab & "1" & vbCrLf &
+                                   "1" & vbTab & "2" & vbTab & "2" & vbTab & "5" & vbTab & "0" & vbTab & "1" & vbTab & "1" & vbTab & "1" & vbCrLf &
+                                   "2" & vbTab & "1" & vbTab & "1" & vbTab & "4" & vbTab & "0" & vbTab & "1" & vbTab & "1" & vbTab & "1" & vbCrLf & vbCrLf)
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetGanttView(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Gantt)
+        f.Show()
+        Application.DoEvents()
+        f.OpenDATFile(file)
+        f.NeuZeichnenToolStripMenuItem.PerformClick()
+        Assert.Equal("2", f.txtFenster.Text)
+        Assert.Equal("8", f.txtPeriodenlaenge.Text)
+        Dim o1 = f.PomGantt1.Operations("1"), o2 = f.PomGantt1.Operations("2"), o3 = f.PomGantt1.Operations("3")
+        Assert.Equal(New Object() {"1", 0.0, 3.0}, New Object() {o1.Resource, o1.StartDate, o1.EndDate})
+        Assert.Equal(New Object() {"2", 0.0, 4.0}, New Object() {o2.Resource, o2.StartDate, o2.EndDate})
+        Assert.Equal(New Object() {"1", 8.0, 13.0}, New Object() {o3.Resource, o3.StartDate, o3.EndDate})
+        f.Close()
+    End Sub
+
 End Class
