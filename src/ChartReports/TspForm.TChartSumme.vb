@@ -87,7 +87,7 @@ Namespace PMT
             x.Save(dialog.FileName, y)
         End Sub
 
-        Private Sub OnSaveImageClick(sender As Object, e As EventArgs)
+        Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles AddFlowSvgMenuItem.Click
             Dim dialog As SaveFileDialog
             dialog = New SaveFileDialog()
             dialog.Filter = "JPEG-Dateien (*.jpg)"

@@ -34,51 +34,13 @@ Partial Public Class TspForm
     End Sub
 
     'Wird vom Windows Form-Designer benötigt.
-    Private _components As System.ComponentModel.IContainer
 
     ''' <summary>
     ''' WithEvents lets Handles clauses bind to these fields; assigning a new object to a field
     ''' moves its Handles-bound handlers to that object.
     ''' </summary>
-    Friend WithEvents _mainMenu As System.Windows.Forms.MenuStrip
-    Friend WithEvents _errorProvider As System.Windows.Forms.ErrorProvider
-    Friend WithEvents _exampleMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _sizer As C1.Win.C1Sizer.C1Sizer
-    Friend WithEvents _tableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
-    Friend WithEvents _nbTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _actionButton As System.Windows.Forms.Button
-    Friend WithEvents _countLabel As System.Windows.Forms.Label
-    Friend WithEvents _infoLabel As System.Windows.Forms.Label
-    Friend WithEvents _naTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents _addFlow As Lassalle.Flow.AddFlow
-    Friend WithEvents _routeGrid As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents _tabControl As System.Windows.Forms.TabControl
-    Friend WithEvents _firstTabPage As System.Windows.Forms.TabPage
-    Friend WithEvents _secondTabPage As System.Windows.Forms.TabPage
-    Friend WithEvents _example1MenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _example2MenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _example3MenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _optionsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _endMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _closestInsertionMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _farthestInsertionItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _contextMenu3 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents _addflowSaveWmfItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _addflowCopyItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _addflowPrintItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _contextMenu1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents _copyItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _texClipboardMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _excelSaveItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _printItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _resultGrid As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents _addFlowSvgItem As System.Windows.Forms.ToolStripMenuItem
 
-    Private Distances(,) As Integer
     Private CityCount As Integer
-    Private Parents() As Integer
-    Private MinCosts() As Integer
-    Private Path() As Integer
     Private Rounds As Integer
     ''' <summary>
     ''' Declared Long while each distance is Integer, so a sum of many Integer distances can exceed

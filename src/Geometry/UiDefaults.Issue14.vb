@@ -10,6 +10,7 @@ Partial Module UiDefaults
     Public ImageWidth As Integer
     Public ImageHeight As Integer
     Public ActiveTitle As Object = ""
+    Public LayoutValue As Long
     Public ExportWidth As Integer
     Public ExportHeight As Integer
 End Module

@@ -137,5 +137,6 @@ Partial Module SharedState
     Public TotalTimeText As String = "[TotalTimeText]"
     Public XCaption As String = "[XCaption]"
     Public YCaption As String = "[YCaption]"
+    Public NumericInputError As String = "[NumericInputError]"
 End Module
 End Namespace

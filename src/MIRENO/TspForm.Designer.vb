@@ -163,7 +163,7 @@ Partial Class TspForm
         Me.C1Sizer1.Controls.Add(Me.SystemGrid)
         Me.C1Sizer1.Controls.Add(Me.TableLayoutPanel1)
         Me.C1Sizer1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.C1Sizer1.GridDefinition = ""
+        SetSizerGridDefinitionOrBands(Me.C1Sizer1, "")
         Me.C1Sizer1.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.C1Sizer1.Location = New System.Drawing.Point(0, 24)
         Me.C1Sizer1.Name = ""

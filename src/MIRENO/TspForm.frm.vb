@@ -7,16 +7,6 @@ Namespace PMT
 
 #Region "Deklaration"
 
-        Private Distances(,) As Integer     'Bewertungsmatrix
-        Private CityCount As Integer        'Größe der Matrix, bzw. anzahl an Orten
-        Private Parents() As Integer
-        Private MinCosts() As Integer
-        Private Path() As Integer
-        Private Rounds As Integer
-        Private TotalCost As Long
-        Private Iteration As Integer
-        Private Candidate As Integer
-        Private CurrentStep As Integer
 
 #End Region
 
@@ -144,11 +134,11 @@ Namespace PMT
 #End Region
 
 #Region "Form_Size"
-        Private Sub OnSizerResize(ByVal sender As Object, ByVal e As C1SizerEventArgs)
+        Private Sub OnSizerResize(ByVal sender As Object, ByVal e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
             BuildGraph()
         End Sub
 
-        Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs)
+        Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles SystemGrid.ValidateEdit
             ' Row 0 and column 0 are headers, so only cells from 1 to CityCount are stored.
             If e.Col <= CityCount And e.Row <= CityCount Then
                 SetControlError(GetComponents(Me), GetSystemGrid(Me), "")
@@ -175,7 +165,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub AdjustGridColumnWidth(sender As Object, e As EventArgs)
+        Private Sub AdjustGridColumnWidth(sender As Object, e As EventArgs) Handles MyBase.Resize
             With CType(GetListGrid(Me), C1FlexGrid)
                 ' The single log column is stretched to the grid's full width.
                 .Cols(0).Width = .ClientSize.Width
@@ -191,15 +181,15 @@ Namespace PMT
 
 #Region "TspForm.ctx"
 
-        Private Sub ApplyGridHeader(sender As Object, e As EventArgs)
+        Private Sub ApplyGridHeader(sender As Object, e As EventArgs) Handles ExcelSaveMenuItem.Click
             ForwardGridValue(CType(GetContextMenuStrip(Me).SourceControl, C1FlexGrid), GetImageByIndex(2540))
         End Sub
 
-        Private Sub ApplyGridFooter(sender As Object, e As EventArgs)
+        Private Sub ApplyGridFooter(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
             ForwardGridPair(CType(GetContextMenuStrip(Me).SourceControl, C1FlexGrid), GetImageByIndex(2540))
         End Sub
 
-        Private Sub OnApplyGridRange(sender As Object, e As EventArgs)
+        Private Sub OnApplyGridRange(sender As Object, e As EventArgs) Handles CopyMenuItem.Click
             Dim rowCount, colCount As Integer
             If GetContextMenuStrip(Me).SourceControl.Name = GetImageByIndex(32454) Then
                 rowCount = GetListGrid(Me).Rows.Count
@@ -212,7 +202,7 @@ Namespace PMT
             ApplyGridRange(CType(GetContextMenuStrip(Me).SourceControl, C1FlexGrid), rowCount, colCount)
         End Sub
 
-        Private Sub OnApplyGridSpan(sender As Object, e As EventArgs)
+        Private Sub OnApplyGridSpan(sender As Object, e As EventArgs) Handles TexClipboardMenuItem.Click
             Dim rowCount, colCount As Integer
             If GetContextMenuStrip(Me).SourceControl.Name = GetImageByIndex(32454) Then
                 rowCount = GetListGrid(Me).Rows.Count

@@ -4,12 +4,6 @@ Namespace PMT
 Partial Public Class TspForm
     Inherits System.Windows.Forms.Form
 
-    Private CityCount As Integer
-    Private Rounds As Integer
-    Private Iteration As Integer
-    Private Candidate As Integer
-    Private CurrentStep As Integer
-    Private IsRunning As Boolean
 
     ''' <summary>
     ''' Digits and control keys such as Backspace pass. Any other key is dropped and flagged. The
@@ -71,7 +65,7 @@ Partial Public Class TspForm
         IsRunning = False
     End Sub
 
-    Private Sub RunSolver(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RunSolver(ByVal sender As Object, ByVal e As EventArgs) Handles NaTextBox.LostFocus
         ' Val yields 0 for non-numeric text, so an empty box is refused as below 2.
         CityCount = CInt(Val(NaBox.Text))
         If CityCount < 2 Then
@@ -93,7 +87,7 @@ Partial Public Class TspForm
         End If
     End Sub
 
-    Private Sub UpdateProgress(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateProgress(ByVal sender As Object, ByVal e As EventArgs) Handles NbTextBox.LostFocus
         ButtonOne.Enabled = True
         Rounds = CInt(Val(NbBox.Text))
         ' Unlike RunSolver, an out-of-range start falls back to 1 here.
@@ -105,19 +99,19 @@ Partial Public Class TspForm
     End Sub
 
 #Region "von Menu"
-    Private Sub SelectAlgorithmOne(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SelectAlgorithmOne(ByVal sender As Object, ByVal e As EventArgs) Handles ExampleOneMenuItem.Click
         ConfigureFormControls(1)
     End Sub
-    Private Sub SelectAlgorithmTwo(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SelectAlgorithmTwo(ByVal sender As Object, ByVal e As EventArgs) Handles ExampleTwoMenuItem.Click
         ConfigureFormControls(2)
     End Sub
-    Private Sub SelectAlgorithmThree(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SelectAlgorithmThree(ByVal sender As Object, ByVal e As EventArgs) Handles ExampleThreeMenuItem.Click
         ConfigureFormControls(3)
     End Sub
-    Private Sub ShowAboutBox(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowAboutBox(ByVal sender As Object, ByVal e As EventArgs) Handles EndMenuItem.Click
         Me.Close()
     End Sub
-    Private Sub ToggleRunState(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToggleRunState(ByVal sender As Object, ByVal e As EventArgs) Handles ClosestInsertionMenuItem.Click
         ListGrid.Rows.Count = 1
         ClosestInsertionMenuItem.Checked = True
         FarthestInsertionMenuItem.Checked = False
@@ -125,7 +119,7 @@ Partial Public Class TspForm
         ' exactly one menu item checked.
         CurrentStep = 0
     End Sub
-    Private Sub StopRun(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub StopRun(ByVal sender As Object, ByVal e As EventArgs) Handles FarthestInsertionMenuItem.Click
         ListGrid.Rows.Count = 1
         ClosestInsertionMenuItem.Checked = False
         FarthestInsertionMenuItem.Checked = True
@@ -139,7 +133,7 @@ Partial Public Class TspForm
     End Sub
 
 #Region "Textänderungen"
-    Private Overloads Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Overloads Sub OnHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim helpFile As String
         If Helpers.FlexGridHelpers.IsReady Then
             helpFile = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(25220)

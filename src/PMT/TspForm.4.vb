@@ -9,7 +9,7 @@ Namespace PMT
 Partial Public Class TspForm
     Inherits Form
 
-    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MyBase.KeyPress
         ' Esc returns before the resize and redraw at the end.
         If AscW(e.KeyChar) = 27 Then Exit Sub
         ' Zoom keys only work while help hints are on.
@@ -52,7 +52,7 @@ Partial Public Class TspForm
         BuildGraph()
     End Sub
 
-    Private Sub ApplyFontToControls(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyFontToControls(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ReleaseResource(Me)
         UiDefaults.ActiveModule = ""
         If UiDefaults.StartMaximized Then

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class TspForm
     Inherits Form
 
-    Private Sub SolveButtonClick(sender As Object, e As EventArgs)
+    Private Sub SolveButtonClick(sender As Object, e As EventArgs) Handles Button1.Click
         Dim sum As Single
         Dim rng As C1.Win.C1FlexGrid.CellRange
 

@@ -212,25 +212,25 @@ Partial Public Class TspForm
 
     End Sub
 
-    Private Sub OnSaveChartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartClick(sender As Object, e As EventArgs) Handles AddFlowSaveImageMenuItem.Click
 
         Me.afChartSpeichern()
 
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles AddFlowCopyMenuItem.Click
 
         Me.afChartClipboard()
 
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles AddFlowPrintMenuItem.Click
 
         Me.afChartDrucken()
 
     End Sub
 
-    Private Sub OnRenderChartClick(sender As Object, e As EventArgs)
+    Private Sub OnRenderChartClick(sender As Object, e As EventArgs) Handles Button1.Click
 
         Try
             SelectControl(GetOrderCountLabel(Me))

@@ -135,4 +135,32 @@ Public Class Issue14Tests
         f.Close()
     End Sub
 
+    ' Four cities, d(1,2)=2 d(1,3)=9 d(1,4)=10 d(2,3)=6 d(2,4)=4 d(3,4)=3, closest insertion from
+    ' city 1: 2 goes in (tour 1-2-1), then 4 (1-4-2-1, +12), then 3 between 1 and 4 (+2):
+    ' 1 3 4 2 with legs 9 3 4, listed as a tour of 16 (the way back to city 1 is not counted).
+    <Fact>
+    Public Sub TspInsertsTheClosestCity()
+        TestApp.StartWithoutArguments()
+        Using f As New PMT.TspForm()
+            f.Show()
+            Application.DoEvents()
+            f.NaTextBox.Text = "4"
+            f.NaTextBox.Focus()
+            f.NbTextBox.Focus()
+            Application.DoEvents()
+            f.NbTextBox.Text = "1"
+            f.NaTextBox.Focus()
+            Application.DoEvents()
+            Dim d = {{0, 2, 9, 10}, {2, 0, 6, 4}, {9, 6, 0, 3}, {10, 4, 3, 0}}
+            For i = 1 To 4
+                For j = 1 To 4
+                    f.SystemGrid(i, j) = d(i - 1, j - 1).ToString()
+                Next
+            Next
+            f.Button1.PerformClick()
+            Dim rows = Enumerable.Range(0, f.ListGrid.Rows.Count).Select(Function(r) CStr(f.ListGrid(r, 0))).ToList()
+            Assert.Equal(New String() {"1", "3 of cost 9", "4 of cost 3", "2 of cost 4", "Tour: 16"}, rows.Skip(rows.Count - 5).ToArray())
+        End Using
+    End Sub
+
 End Class
