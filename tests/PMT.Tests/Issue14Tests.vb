@@ -163,4 +163,53 @@ Public Class Issue14Tests
         End Using
     End Sub
 
+    ' Operations 0-3 (machine 1) and 3-7 (machine 2). A zoom from 2 over 3 periods onto machine 2
+    ' shows 2..5 and reports it; a span past the last date is cut to what is left (7 - 2 = 5).
+    <Fact>
+    Public Sub GanttControlZoomsIntoAWindow()
+        TestApp.StartWithoutArguments()
+        Using f As New Form()
+            f.Size = New Size(700, 400)
+            Dim g As New PMT.POMGantt()
+            g.Dock = DockStyle.Fill
+            f.Controls.Add(g)
+            f.Show()
+            g.CreateResource("M1", "Machine 1")
+            g.CreateResource("M2", "Machine 2")
+            g.CreateOperation("O1", "M1", "J1", "A", 0, 3)
+            g.CreateOperation("O2", "M2", "J1", "B", 3, 7)
+            g.Refresh()
+            Dim reported As Double() = Nothing
+            AddHandler g.OnZoom, Sub(s1 As Double, e1 As Double, r1 As Integer, r2 As Integer) reported = {s1, e1, r1, r2}
+            g.Zoom(2, 3, 2, 1)
+            Application.DoEvents()
+            Assert.Equal(New Double() {2, 5, 2, 3}, reported)
+            Assert.Equal(2.0, g.StartDate)
+            Assert.Equal(3.0, g.TimeSpan)
+            Assert.Equal(1, g.ResourceSpan)
+            g.Zoom(2, 10, 1, 2)
+            Assert.Equal(5.0, g.TimeSpan)
+        End Using
+    End Sub
+
+    ' Shortest processing time first on example 2: 3 5 1 4 2, completions 1 4 8 14 21.
+    ' Hodgson/Moore: in due-date order 3 1 2 4 5 job 4 is the first late one, the longest job up
+    ' to it (2, 7 h) goes to the end: 3 1 4 5 2, completions 1 5 11 14 21, only job 2 late.
+    <Fact>
+    Public Sub ScheduleRulesShortestFirstAndHodgson()
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetSchedule(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Ablauf)
+        f.Show()
+        Application.DoEvents()
+        f.Beispiel2ToolStripMenuItem.PerformClick()
+        f.radKOZ.PerformClick()
+        Assert.Equal(New String() {"3", "5", "1", "4", "2"}, Enumerable.Range(1, 5).Select(Function(r) Cell(f.ergeb, r, 0)).ToArray())
+        Assert.Equal(New String() {"1", "4", "8", "14", "21"}, Enumerable.Range(1, 5).Select(Function(r) Cell(f.ergeb, r, 3)).ToArray())
+        f.radHodgson.PerformClick()
+        Assert.Equal(New String() {"3", "1", "4", "5", "2"}, Enumerable.Range(1, 5).Select(Function(r) Cell(f.ergeb, r, 0)).ToArray())
+        Assert.Equal(New String() {"1", "5", "11", "14", "21"}, Enumerable.Range(1, 5).Select(Function(r) Cell(f.ergeb, r, 3)).ToArray())
+        Assert.Equal(New String() {"0", "0", "0", "0"}, Enumerable.Range(1, 4).Select(Function(r) Cell(f.ergeb, r, 4)).ToArray())
+        f.Close()
+    End Sub
+
 End Class
