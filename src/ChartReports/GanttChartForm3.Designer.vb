@@ -107,7 +107,7 @@ Partial Class GanttChartForm3
         Me.SizerPanel.Controls.Add(Me.MainTabControl)
         Me.SizerPanel.Controls.Add(Me.LayoutPanel)
         Me.SizerPanel.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.SizerPanel.GridDefinition = GetResourceObject(119852)
+        SetSizerGridDefinitionOrBands(Me.SizerPanel, GetResourceObject(119852))
         Me.SizerPanel.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.SizerPanel.Location = New System.Drawing.Point(0, 24)
         Me.SizerPanel.Name = GetResourceObject(934)

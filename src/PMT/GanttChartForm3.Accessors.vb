@@ -281,16 +281,6 @@ Partial Public Class GanttChartForm3
         If TypeOf grid Is C1.Win.C1Sizer.Grid Then Return DirectCast(grid, C1.Win.C1Sizer.Grid).Rows
         Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Rows
     End Function
-    ' The sizer's grid definition is a pool text (designer), so the stand-in lays it out as one
-    ' row and one column; a band the definition would have made is then absent (Nothing) and
-    ' sizing it does nothing.
-    Friend Shared Function GetRowAt(rows As Object, index As Integer) As Object
-        If TypeOf rows Is C1.Win.C1Sizer.BandCollection AndAlso index >= DirectCast(rows, C1.Win.C1Sizer.BandCollection).Count Then Return Nothing
-        Return Helpers.FlexGridHelpers.GetRowAt(rows, index)
-    End Function
-    Friend Shared Sub SetRowSize(row As Object, value As Integer)
-        If row IsNot Nothing Then Helpers.FlexGridHelpers.SetRowSize(row, value)
-    End Sub
     Friend Shared Function WhiteColor() As Color
         Return Color.White
     End Function
