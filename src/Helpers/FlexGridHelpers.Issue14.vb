@@ -61,6 +61,7 @@ Namespace Helpers
         Friend Sub SetTabPageText(target As Object, value As Object)
             DirectCast(target, TabPage).Text = DirectCast(value, String)
         End Sub
+
         ' Grid, text and number wrappers
         Friend Sub ClearGridFlags(grid As Object, flags As C1.Win.C1FlexGrid.ClearFlags)
             DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Clear(flags)
@@ -99,6 +100,11 @@ Namespace Helpers
             DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Select(row, col)
         End Sub
         Friend Sub SetFixedColumns(grid As Object, value As Integer)
+            ' Called with a grid (Ablauf) or with its column collection (GanttChartForm3).
+            If TypeOf grid Is C1.Win.C1FlexGrid.ColumnCollection Then
+                DirectCast(grid, C1.Win.C1FlexGrid.ColumnCollection).Fixed = value
+                Return
+            End If
             DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Cols.Fixed = value
         End Sub
         Friend Sub SetGridAllowDragging(grid As Object, value As C1.Win.C1FlexGrid.AllowDraggingEnum)
@@ -147,8 +153,17 @@ Namespace Helpers
         Friend Sub SuspendRootLayout(target As Object)
             DirectCast(target, Control).SuspendLayout()
         End Sub
+        Friend Sub ReleaseResources(form As Object)
+            PMT.pomall.Zentrier(form)
+        End Sub
+        Friend Sub ClearGrid(ByVal target As Object)
+            DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Clear()
+        End Sub
         Friend Sub ForwardToHelper(form As Object)
             PMT.pomall.Zentrier(form)
+        End Sub
+        Friend Sub InvokeStartupRoutine()
+            PMT.pomall.UpdateClsMenuRendererColors()
         End Sub
         Friend Sub ResetHelperState()
             PMT.pomall.UpdateClsMenuRendererColors()
@@ -259,6 +274,659 @@ Namespace Helpers
             DirectCast(props, PMT.GanttProperties.ResourceProperties).LoadFormat = CStr(value)
         End Sub
 
-        ' String pool
+        Friend Sub CopyChartToClipboard(gantt As Object)
+            DirectCast(gantt, PMT.POMGantt).CopyToClipboard()
+        End Sub
+        Friend Function CreateGanttResource(a As Object, b As Object, c As Object) As Object
+            Return DirectCast(a, PMT.POMGantt).CreateResource(DirectCast(b, String), DirectCast(c, String))
+        End Function
+        Friend Function GetChartProperties(target As PMT.GanttProperties) As PMT.GanttProperties.ChartProperties
+            Return target.ChartStore
+        End Function
+        Friend Function GetGanttChart(properties As Object) As Object
+            Return DirectCast(properties, PMT.GanttProperties).Chart
+        End Function
+        Friend Function GetOperationStyle(target As Object) As Object
+            Return DirectCast(target, PMT.Operation).Style
+        End Function
+        Friend Function GetRedColor() As Color
+            Return Color.Red
+        End Function
+        Friend Function GetRedPen() As Object
+            Return Pens.Red
+        End Function
+        Friend Function GetResourceProperties(a As Object) As Object
+            Return DirectCast(a, PMT.GanttProperties).Resource
+        End Function
+        Friend Function GetTickGridPen(a As Object) As Object
+            ' SetPenWidth and SetPenColor can only change the returned pen if it is not one of the
+            ' read-only stock pens.
+            Return DirectCast(a, PMT.GanttProperties.TickStep).GridPen
+        End Function
+        Friend Function GetWhiteBrush() As Object
+            ' Brushes.White and the pens below are shared system objects. They must not be disposed or
+            ' changed, and their properties cannot be set.
+            Return Brushes.White
+        End Function
+        Friend Function GetYellowGreenPen() As Object
+            Return Pens.YellowGreen
+        End Function
+        Friend Sub RefreshGantt(gantt As Object)
+            DirectCast(gantt, PMT.POMGantt).Refresh()
+        End Sub
+        Friend Sub ResetGantt(gantt As Object)
+            DirectCast(gantt, PMT.POMGantt).Reset()
+        End Sub
+        Friend Sub SetChartAreaBrush(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).ChartAreaBrush = DirectCast(value, Brush)
+        End Sub
+        Friend Sub SetChartArrowWidth(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).ArrowWidth = value
+        End Sub
+        Friend Sub SetChartCaptionX(chart As Object, value As Object)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionX = DirectCast(value, String)
+        End Sub
+        Friend Sub SetChartCaptionY(chart As Object, value As Object)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionY = DirectCast(value, String)
+        End Sub
+        Friend Sub SetChartTickLabelSpacing(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLabelSpacing = value
+        End Sub
+        Friend Sub SetChartTickLengthX(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLengthX = value
+        End Sub
+        Friend Sub SetEvenPeriodBrush(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(value, SolidBrush)
+        End Sub
+        Friend Sub SetOddPeriodBrush(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
+        End Sub
+        Friend Sub SetOperationAllowDragging(operation As Object, value As PMT.POMGantt.DragTypes)
+            DirectCast(operation, PMT.GanttProperties.OperationProperties).AllowDragging = value
+        End Sub
+        Friend Sub SetOperationShadowWidth(operation As Object, value As Single)
+            DirectCast(operation, PMT.GanttProperties.OperationProperties).ShadowWidth = value
+        End Sub
+        Friend Sub SetOperationStyle(target As Object, value As Object)
+            DirectCast(target, PMT.Operation).Style = DirectCast(value, PMT.GanttProperties.OperationProperties)
+        End Sub
+        Friend Sub SetResourceCapacityPen(resource As Object, value As Object)
+            DirectCast(resource, PMT.GanttProperties.ResourceProperties).CapacityPen = DirectCast(value, Pen)
+        End Sub
+        Friend Sub SetResourceLoadPen(resource As Object, value As Object)
+            DirectCast(resource, PMT.GanttProperties.ResourceProperties).LoadPen = DirectCast(value, Pen)
+        End Sub
+        Friend Sub SetTickDateFormat(tickStep As Object, value As Object)
+            DirectCast(tickStep, PMT.GanttProperties.TickStep).DateFormat = DirectCast(value, String)
+        End Sub
+        Friend Sub SetTickLabelFont(a As Object, b As Object)
+            DirectCast(a, PMT.GanttProperties.TickStep).LabelFont = DirectCast(b, System.Drawing.Font)
+        End Sub
+        Friend Sub SetTickLabelShift(tickStep As Object, value As Single)
+            DirectCast(tickStep, PMT.GanttProperties.TickStep).LabelShift = value
+        End Sub
+        Friend Sub SetTickTime(target As Object, value As Single)
+            DirectCast(target, PMT.GanttProperties.TickStep).Time = value
+        End Sub
+
+        ' Wrappers of the two-machine (Johnson) screen
+        Friend Sub ApplyHelperOperation(grid As Object, title As Object)
+            PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        End Sub
+        Friend Sub ApplyHelperCommand(grid As Object, title As Object)
+            PMT.pomall.fgDrucken(grid, title)
+        End Sub
+        Friend Sub SetHelperIndexedProperty(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MaxMeld(box, limit, name)
+        End Sub
+        Friend Sub SetHelperProperty(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MinMeld(box, limit, name)
+        End Sub
+        Friend Function AquamarineColor() As Color
+            Return Color.Aquamarine
+        End Function
+        Friend Function BlueColor() As Color
+            Return Color.Blue
+        End Function
+        Friend Function LimeColor() As Color
+            Return Color.Lime
+        End Function
+        Friend Function GetAliceBlueBrush() As Brush
+            Return Brushes.AliceBlue
+        End Function
+        Friend Function CeilingOf(value As Double) As Double
+            Return Math.Ceiling(value)
+        End Function
+        Friend Function CompareTexts(a As Object, b As Object, textCompare As Boolean) As Integer
+            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(a), CStr(b), textCompare)
+        End Function
+        Friend Function FindTextIndex(text As Object, value As Object) As Integer
+            Return CStr(text).IndexOf(CStr(value))
+        End Function
+        Friend Function FetchCellRange(grid As Object, row As Integer, col As Integer) As C1.Win.C1FlexGrid.CellRange
+            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).GetCellRange(row, col)
+        End Function
+        Friend Function GetKeyPressColumn(e As Object) As Integer
+            Return DirectCast(e, C1.Win.C1FlexGrid.KeyPressEditEventArgs).Col
+        End Function
+        Friend Function GetMajorTickStep(chart As Object) As Object
+            Return DirectCast(chart, PMT.GanttProperties.ChartProperties).MajorTickStepStore
+        End Function
+        Friend Function GetMinorTickStep(chart As Object) As Object
+            Return DirectCast(chart, PMT.GanttProperties.ChartProperties).MinorTickStepStore
+        End Function
+        Friend Function GetOperationProperties(defaults As Object) As Object
+            Return DirectCast(defaults, PMT.GanttProperties).OperationStore
+        End Function
+        Friend Function GetMatrixValue(matrix As Single(,), row As Integer, col As Integer) As Single
+            Return matrix(row, col)
+        End Function
+        Friend Sub SetMatrixValue(matrix As Single(,), row As Integer, col As Integer, value As Single)
+            matrix(row, col) = value
+        End Sub
+        Friend Function GetRowHeightDisplay(row As Object) As Integer
+            Return DirectCast(row, C1.Win.C1FlexGrid.Row).HeightDisplay
+        End Function
+        Friend Function ParseValText(value As Object) As Double
+            Return Val(value)
+        End Function
+        Friend Function ToObjectValue(value As Object) As Object
+            Return value
+        End Function
+        Friend Function StringToText(value As Object) As String
+            Return CStr(value)
+        End Function
+        Friend Sub SetCurrentColumn(grid As Object, value As Integer)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Col = value
+        End Sub
+        Friend Sub SetDefaultRowColSize(rowCols As Object, value As Integer)
+            DirectCast(rowCols, C1.Win.C1FlexGrid.RowCollection).DefaultSize = value
+        End Sub
+        Friend Sub SetRowSize(row As Object, value As Integer)
+            DirectCast(row, C1.Win.C1Sizer.Band).Size = value
+        End Sub
+        Friend Sub SetTextAlign(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
+            DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlign = value
+        End Sub
+        Friend Sub SetFixedTextAlign(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
+            DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
+        End Sub
+        Friend Sub SetSelectedTab(tabs As Object, page As Object)
+            DirectCast(tabs, TabControl).SelectedTab = DirectCast(page, TabPage)
+        End Sub
+        Friend Sub ShowFieldError(provider As Object, control As Object, text As Object)
+            DirectCast(provider, ErrorProvider).SetError(DirectCast(control, Control), CStr(text))
+        End Sub
+        Friend Sub SetChartDateUnits(chart As Object, value As PMT.GanttProperties.DateUnits)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).Units = value
+        End Sub
+        Friend Sub SetChartHorizontalScrollBarMode(chart As Object, value As PMT.GanttProperties.ScrollBarMode)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).HScrollBarMode = value
+        End Sub
+        Friend Sub SetChartLabelFont(chart As Object, value As Font)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).LabelFontY = value
+        End Sub
+        Friend Sub SetGanttOption(gantt As Object, value As Boolean)
+            DirectCast(gantt, PMT.POMGantt).Visible = value
+        End Sub
+        Friend Sub SetStartDate(gantt As Object, value As Double)
+            DirectCast(gantt, PMT.POMGantt).StartDate = value
+        End Sub
+        Friend Sub SetTimeSpan(gantt As Object, value As Double)
+            DirectCast(gantt, PMT.POMGantt).TimeSpan = value
+        End Sub
+        Friend Sub CopyGanttToClipboard(a As Object)
+            DirectCast(a, PMT.POMGantt).CopyToClipboard()
+        End Sub
+        Friend Sub CopyGanttToClipboard(a As Object, imageWidth As Integer, imageHeight As Integer)
+            DirectCast(a, PMT.POMGantt).CopyToClipboard(imageWidth, imageHeight)
+        End Sub
+        Friend Function CreateOperationType(a As Object) As Object
+            Return DirectCast(a, PMT.POMGantt).CreateType()
+        End Function
+        Friend Function GetFillColors(target As Object) As Object
+            Return DirectCast(target, PMT.GanttProperties.OperationProperties).FillColors
+        End Function
+        Friend Function GetGridCell(ByVal target As Object, ByVal row As Integer, ByVal col As Integer) As Object
+            Return DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Item(row, col)
+        End Function
+        Friend Function GetGridPen(target As Object) As Object
+            Return DirectCast(target, PMT.GanttProperties.TickStep).GridPen
+        End Function
+        Friend Function GetOperationCaptionFont(a As Object) As Object
+            Return DirectCast(a, PMT.GanttProperties.OperationProperties).CaptionFont
+        End Function
+        Friend Function GetResourceLabelFont(a As Object) As Object
+            Return DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont
+        End Function
+        Friend Function GetResourceLoadLabelFont(target As Object) As Object
+            Return DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont
+        End Function
+        Friend Sub PerformChildLayout(control As Object)
+            DirectCast(control, Control).PerformLayout()
+        End Sub
+        Friend Sub ResumeChildLayout(control As Object, performLayout As Boolean)
+            DirectCast(control, Control).ResumeLayout(performLayout)
+        End Sub
+        Friend Sub SaveGanttImage(a As Object, b As Object, imageWidth As Integer, imageHeight As Integer, c As Object)
+            DirectCast(a, PMT.POMGantt).SaveImage(DirectCast(b, String), imageWidth, imageHeight, DirectCast(c, System.Drawing.Imaging.ImageFormat))
+        End Sub
+        Friend Sub SetAllowDragging(target As Object, value As PMT.POMGantt.DragTypes)
+            DirectCast(target, PMT.GanttProperties.OperationProperties).AllowDragging = value
+        End Sub
+        Friend Sub SetArrowWidth(target As Object, value As Single)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).ArrowWidth = value
+        End Sub
+        Friend Sub SetCapacityPen(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).CapacityPen = DirectCast(value, Pen)
+        End Sub
+        Friend Sub SetCaptionFontX(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).CaptionFontX = DirectCast(value, Font)
+        End Sub
+        Friend Sub SetCaptionFontY(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).CaptionFontY = DirectCast(value, Font)
+        End Sub
+        Friend Sub SetCaptionY(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).CaptionY = DirectCast(value, String)
+        End Sub
+        Friend Sub SetChartUnits(chart As Object, value As PMT.GanttProperties.DateUnits)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).Units = value
+        End Sub
+        Friend Sub SetContainerAutoScaleDimensions(ByVal target As Object, ByVal value As System.Drawing.SizeF)
+            DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleDimensions = value
+        End Sub
+        Friend Sub SetContainerAutoScaleMode(ByVal target As Object, ByVal value As System.Windows.Forms.AutoScaleMode)
+            DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleMode = value
+        End Sub
+        Friend Sub SetInvalidLoadBrush(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).InvalidLoadBrush = DirectCast(value, Brush)
+        End Sub
+        Friend Sub SetInvalidLoadPen(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).InvalidLoadPen = DirectCast(value, Pen)
+        End Sub
+        Friend Sub SetLabelFontY(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).LabelFontY = DirectCast(value, Font)
+        End Sub
+        Friend Sub SetLoadBrush(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadBrush = DirectCast(value, Brush)
+        End Sub
+        Friend Sub SetLoadFormat(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadFormat = DirectCast(value, String)
+        End Sub
+        Friend Sub SetLoadPen(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadPen = DirectCast(value, Pen)
+        End Sub
+        Friend Sub SetResourceLabelFont(a As Object, b As Object)
+            DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont = DirectCast(b, System.Drawing.Font)
+        End Sub
+        Friend Sub SetResourceLoadLabelFont(target As Object, value As Object)
+            DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont = DirectCast(value, Font)
+        End Sub
+        Friend Sub SetTickLengthX(target As Object, value As Single)
+            DirectCast(target, PMT.GanttProperties.ChartProperties).TickLengthX = value
+        End Sub
+        Friend Function ShowDialogWithOwner(ByVal dialog As Object, ByVal owner As Object) As DialogResult
+            Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
+        End Function
+        Friend Sub SuspendChildLayout(a As Object)
+            DirectCast(a, System.Windows.Forms.Control).SuspendLayout()
+        End Sub
+
+        ' Wrappers of the NEH screens
+        Friend Function GetLookupItem(key As Integer) As Object
+            Return StringResources.IndexLookup.GetString(key)
+        End Function
+        Friend Function ConcatenateObjects(first As Object, second As Object) As Object
+            Return String.Concat(CStr(first), CStr(second))
+        End Function
+        Friend Sub AddTableColumnStyle(styles As Object, style As Object)
+            DirectCast(styles, TableLayoutColumnStyleCollection).Add(DirectCast(style, ColumnStyle))
+        End Sub
+        Friend Sub AddTableRowStyle(styles As Object, style As Object)
+            DirectCast(styles, TableLayoutRowStyleCollection).Add(DirectCast(style, RowStyle))
+        End Sub
+        Friend Function AliceBlueColor() As Color
+            Return Color.AliceBlue
+        End Function
+        Friend Function GetGreenColor() As Color
+            Return Color.Green
+        End Function
+        Friend Function RedBrush() As Brush
+            Return Brushes.Red
+        End Function
+        Friend Function RedPen() As Pen
+            Return Pens.Red
+        End Function
+        Friend Function WhiteBrush() As Brush
+            Return Brushes.White
+        End Function
+        Friend Function YellowGreenPen() As Pen
+            Return Pens.YellowGreen
+        End Function
+        Friend Sub ApplySizing(form As Object)
+            PMT.pomall.Zentrier(form)
+        End Sub
+        Friend Sub RunStartupSetup()
+            PMT.pomall.UpdateClsMenuRendererColors()
+        End Sub
+        Friend Sub ClearCellStyle(style As Object)
+            DirectCast(style, C1.Win.C1FlexGrid.CellStyle).Clear()
+        End Sub
+        Friend Sub ClearGridWithFlags(grid As Object, flags As C1.Win.C1FlexGrid.ClearFlags)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Clear(flags)
+        End Sub
+        Friend Sub CopyArray(source As Array, destination As Array, length As Integer)
+            Array.Copy(source, destination, length)
+        End Sub
+        Friend Function CreateOperationItem(gantt As Object, key As Object, resourceKey As Object, jobKey As Object, caption As Object, startDate As Double, endDate As Double, typeId As Integer) As Object
+            Return DirectCast(gantt, PMT.POMGantt).CreateOperation(CStr(key), CStr(resourceKey), CStr(jobKey), CStr(caption), startDate, endDate, typeId)
+        End Function
+        Friend Function CreateResourceItem(gantt As Object, key As Object, caption As Object) As Object
+            Return DirectCast(gantt, PMT.POMGantt).CreateResource(CStr(key), CStr(caption))
+        End Function
+        Friend Function ExceptionToText(ex As Exception) As String
+            Return ex.Message
+        End Function
+        Friend Function GetCellRangeBox(grid As Object, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer) As C1.Win.C1FlexGrid.CellRange
+            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).GetCellRange(row1, col1, row2, col2)
+        End Function
+        Friend Function GetCellRangeSpan(grid As Object, row As Integer, col As Integer) As C1.Win.C1FlexGrid.CellRange
+            Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).GetCellRange(row, col)
+        End Function
+        Friend Function GetChartCaptionFontX(chart As Object) As Font
+            Return DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionFontX
+        End Function
+        Friend Function GetChartCaptionFontY(chart As Object) As Font
+            Return DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionFontY
+        End Function
+        Friend Function GetChartLabelFontY(chart As Object) As Font
+            Return DirectCast(chart, PMT.GanttProperties.ChartProperties).LabelFontY
+        End Function
+        Friend Function GetOperation(defaults As Object) As Object
+            Return DirectCast(defaults, PMT.GanttProperties).Operation
+        End Function
+        Friend Function GetResource(defaults As Object) As Object
+            Return DirectCast(defaults, PMT.GanttProperties).Resource
+        End Function
+        Friend Function GetOperationCaption(operation As Object) As String
+            Return DirectCast(operation, PMT.Operation).Caption
+        End Function
+        Friend Sub SetOperationCaption(operation As Object, value As Object)
+            DirectCast(operation, PMT.Operation).Caption = CStr(value)
+        End Sub
+        Friend Function GetTickStepLabelFont(tickStep As Object) As Font
+            Return DirectCast(tickStep, PMT.GanttProperties.TickStep).LabelFont
+        End Function
+        Friend Sub SetShadowWidth(props As Object, value As Single)
+            DirectCast(props, PMT.GanttProperties.OperationProperties).ShadowWidth = value
+        End Sub
+        Friend Sub SetCaptionX(chart As Object, value As Object)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionX = CStr(value)
+        End Sub
+        Friend Sub SetTickLabelSpacing(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLabelSpacing = value
+        End Sub
+        Friend Function GetKeyPressEditChar(e As Object) As Char
+            Return DirectCast(e, C1.Win.C1FlexGrid.KeyPressEditEventArgs).KeyChar
+        End Function
+        Friend Function GetKeyPressEditCol(e As Object) As Integer
+            Return DirectCast(e, C1.Win.C1FlexGrid.KeyPressEditEventArgs).Col
+        End Function
+        Friend Sub SetKeyPressEditHandled(e As Object, value As Boolean)
+            DirectCast(e, C1.Win.C1FlexGrid.KeyPressEditEventArgs).Handled = value
+        End Sub
+        Friend Function IndexOfText(text As Object, value As Object) As Integer
+            Return CStr(text).IndexOf(CStr(value))
+        End Function
+        Friend Function IsNumericValue(value As Object) As Boolean
+            Return IsNumeric(value)
+        End Function
+        Friend Function MakeSpaces(count As Integer) As String
+            Return Space(count)
+        End Function
+        Friend Function MaxFloat(a As Single, b As Single) As Single
+            Return Math.Max(a, b)
+        End Function
+        Friend Function ParseInt(value As Object) As Integer
+            Return CInt(value)
+        End Function
+        Friend Function ParseStringToInt(value As Object) As Integer
+            Return CInt(value)
+        End Function
+        Friend Function InvokeExternalHelper(value As Object) As Object
+            Return value
+        End Function
+        Friend Sub InvokeHelperAction(count As Integer, values As Object, indices As Object)
+            PMT.pomall.piksort2down(count, values, indices)
+        End Sub
+        Friend Sub ResetGridCell(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MaxMeld(box, limit, name)
+        End Sub
+        Friend Sub SetGridCellValue(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MinMeld(box, limit, name)
+        End Sub
+        Friend Sub SetFileDialogTitle(dialog As Object, value As Object)
+            DirectCast(dialog, FileDialog).Title = CStr(value)
+        End Sub
+        Friend Sub SetFormControlName(control As Object, value As Object)
+            DirectCast(control, Control).Name = CStr(value)
+        End Sub
+        Friend Sub SetMenuItemCheckOnClick(item As Object, value As Boolean)
+            DirectCast(item, ToolStripMenuItem).CheckOnClick = value
+        End Sub
+        Friend Sub SetTabPageVisualStyleBackColor(page As Object, value As Boolean)
+            DirectCast(page, TabPage).UseVisualStyleBackColor = value
+        End Sub
+        Friend Sub SetTextAlignFixed(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
+            DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
+        End Sub
+        ' XML
+        Friend Sub LoadXmlDocument(document As Object, path As Object)
+            DirectCast(document, System.Xml.XmlDocument).Load(CStr(path))
+        End Sub
+        Friend Function GetChildNodes(node As Object) As Object
+            Return DirectCast(node, System.Xml.XmlNode).ChildNodes
+        End Function
+        Friend Function GetDocumentElement(document As Object) As Object
+            Return DirectCast(document, System.Xml.XmlDocument).DocumentElement
+        End Function
+        Friend Function GetXmlNodeAt(nodes As Object, index As Integer) As Object
+            Return DirectCast(nodes, System.Xml.XmlNodeList).Item(index)
+        End Function
+        Friend Function GetXmlNodeInnerText(node As Object) As String
+            Return DirectCast(node, System.Xml.XmlNode).InnerText
+        End Function
+        Friend Function GetXmlNodeName(node As Object) As String
+            Return DirectCast(node, System.Xml.XmlNode).Name
+        End Function
+        Friend Function SelectXmlNode(node As Object, xpath As Object) As Object
+            Return DirectCast(node, System.Xml.XmlNode).SelectSingleNode(CStr(xpath))
+        End Function
+
+        ' Wrappers of the NEH screen without perturbation
+        Friend Function LookupByIndex(key As Integer) As Object
+            Return StringResources.IndexLookup.GetString(key)
+        End Function
+        Friend Function ReadGridCellValue(value As Object) As Object
+            Return value
+        End Function
+        Friend Sub DispatchGridCellChange(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MaxMeld(box, limit, name)
+        End Sub
+        Friend Sub ApplyGridCellChange(box As Object, limit As Integer, name As Object)
+            PMT.pomall.MinMeld(box, limit, name)
+        End Sub
+        Friend Sub ReleaseExternalInstance(form As Object)
+            PMT.pomall.Zentrier(form)
+        End Sub
+        Friend Sub CallGanttHelperOperation()
+            PMT.pomall.UpdateClsMenuRendererColors()
+        End Sub
+        Friend Sub InvokeGanttHelper(count As Integer, values As Object, indices As Object)
+            PMT.pomall.piksort2down(count, values, indices)
+        End Sub
+        Friend Sub ProcessGridIndexE(grid As Object, rows As Integer, cols As Integer)
+            PMT.pomall.fgKopieren(grid, rows, cols)
+        End Sub
+        Friend Sub ProcessGridIndexD(grid As Object, rows As Integer, cols As Integer)
+            PMT.pomall.fgKopierenTex(grid, rows, cols)
+        End Sub
+        Friend Sub ProcessGridEventB(grid As Object, title As Object)
+            PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        End Sub
+        Friend Sub ProcessGridEventC(grid As Object, title As Object)
+            PMT.pomall.fgDrucken(grid, title)
+        End Sub
+
+        ' A sizer whose grid definition is a pool text holding no band gets one row per child
+        ' control in equal parts and one column, so the rows the NEH screens size (row 1: the
+        ' input grid) exist.
+        Friend Sub SetSizerGridDefinitionOrBands(sizer As Object, value As Object)
+            Dim definition As String = CStr(value)
+            Dim target As C1.Win.C1Sizer.C1Sizer = DirectCast(sizer, C1.Win.C1Sizer.C1Sizer)
+            If definition Is Nothing OrElse Not definition.Contains(":") Then
+                Dim n As Integer = Math.Max(1, target.Controls.Count)
+                Dim share As String = (100.0 / n).ToString(Globalization.CultureInfo.InvariantCulture)
+                definition = String.Concat(Enumerable.Repeat(share & ":False:False;", n)) & vbTab & "100:False:False;"
+            End If
+            target.GridDefinition = definition
+        End Sub
+
+        ' Wrappers of the Gantt result viewer
+        Friend Function LoadObjectByIndex(key As Integer) As Object
+            Return StringResources.IndexLookup.GetString(key)
+        End Function
+        Friend Function ConcatObjects(first As Object, second As Object) As Object
+            Return String.Concat(CStr(first), CStr(second))
+        End Function
+        Friend Function ConvertSingleToString(value As Single) As String
+            Return value.ToString()
+        End Function
+        Friend Function CountItems(items As Object) As Integer
+            Return DirectCast(items, System.Collections.ICollection).Count
+        End Function
+        Friend Function IsEqualObject(a As Object, b As Object, textCompare As Boolean) As Boolean
+            Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
+        End Function
+        Friend Function GetLimeColor() As Color
+            Return Color.Lime
+        End Function
+        Friend Function GetCheckBoxChecked(box As Object) As Boolean
+            Return DirectCast(box, CheckBox).Checked
+        End Function
+        Friend Sub AddControlAt(controls As Object, control As Object, column As Integer, row As Integer)
+            DirectCast(controls, TableLayoutControlCollection).Add(DirectCast(control, Control), column, row)
+        End Sub
+        Friend Sub BeginInitialization(target As Object)
+            DirectCast(target, System.ComponentModel.ISupportInitialize).BeginInit()
+        End Sub
+        Friend Sub EndInitializing(target As Object)
+            DirectCast(target, System.ComponentModel.ISupportInitialize).EndInit()
+        End Sub
+        Friend Sub SuspendDisplayLayout(target As Object)
+            DirectCast(target, Control).SuspendLayout()
+        End Sub
+        Friend Sub SetName(target As Object, value As Object)
+            DirectCast(target, Control).Name = CStr(value)
+        End Sub
+        Friend Sub SetText(target As Object, value As Object)
+            DirectCast(target, Control).Text = CStr(value)
+        End Sub
+        Friend Sub SetSize(target As Object, value As Size)
+            DirectCast(target, Control).Size = value
+        End Sub
+        Friend Sub SetLocation(target As Object, value As Point)
+            DirectCast(target, Control).Location = value
+        End Sub
+        Friend Sub SetTabIndex(target As Object, value As Integer)
+            DirectCast(target, Control).TabIndex = value
+        End Sub
+        Friend Sub SetDock(target As Object, value As DockStyle)
+            DirectCast(target, Control).Dock = value
+        End Sub
+        Friend Sub SetAnchor(target As Object, value As AnchorStyles)
+            DirectCast(target, Control).Anchor = value
+        End Sub
+        Friend Sub SetPadding(target As Object, value As Padding)
+            DirectCast(target, Control).Padding = value
+        End Sub
+        Friend Sub SetDefaultSize(rows As Object, value As Integer)
+            DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).DefaultSize = value
+        End Sub
+        Friend Sub SetSelectedTabIndex(tabs As Object, value As Integer)
+            DirectCast(tabs, TabControl).SelectedIndex = value
+        End Sub
+        Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
+            DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
+        End Sub
+        Friend Sub SetGridDefinition(sizer As Object, value As Object)
+            SetSizerGridDefinitionOrBands(sizer, value)
+        End Sub
+        Friend Sub subTabellenReset(grid As Object)
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Clear()
+        End Sub
+        Friend Function GetChart(defaults As Object) As Object
+            Return DirectCast(defaults, PMT.GanttProperties).Chart
+        End Function
+        Friend Sub SetChartAllowZoom(chart As Object, value As Boolean)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).AllowZoom = value
+        End Sub
+        Friend Sub SetChartPadding(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).Padding = value
+        End Sub
+        Friend Sub SetChartSpacing(chart As Object, value As Single)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).Spacing = value
+        End Sub
+        Friend Sub SetChartOddPeriodBrush(chart As Object, value As Object)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
+        End Sub
+        Friend Sub SetChartEvenPeriodBrush(chart As Object, value As Object)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(value, SolidBrush)
+        End Sub
+        Friend Sub SetHorizontalScrollBarMode(chart As Object, value As PMT.GanttProperties.ScrollBarMode)
+            DirectCast(chart, PMT.GanttProperties.ChartProperties).HScrollBarMode = value
+        End Sub
+        Friend Sub SetTickStepTime(tickStep As Object, value As Single)
+            DirectCast(tickStep, PMT.GanttProperties.TickStep).Time = value
+        End Sub
+        Friend Sub SetTickStepDateFormat(tickStep As Object, value As Object)
+            DirectCast(tickStep, PMT.GanttProperties.TickStep).DateFormat = CStr(value)
+        End Sub
+        Friend Sub SetTickStepLabelShift(tickStep As Object, value As Single)
+            DirectCast(tickStep, PMT.GanttProperties.TickStep).LabelShift = value
+        End Sub
+        Friend Function CreateOperation2(gantt As Object, key As Object, resourceKey As Object, jobKey As Object, caption As Object, startDate As Double, endDate As Double, typeId As Integer) As Object
+            Return DirectCast(gantt, PMT.POMGantt).CreateOperation(CStr(key), CStr(resourceKey), CStr(jobKey), CStr(caption), startDate, endDate, typeId)
+        End Function
+        Friend Function CreateResource2(gantt As Object, key As Object, caption As Object) As Object
+            Return DirectCast(gantt, PMT.POMGantt).CreateResource(CStr(key), CStr(caption))
+        End Function
+        Friend Function IsChartAvailable(gantt As Object) As Boolean
+            Return DirectCast(gantt, Control).Visible
+        End Function
+        Friend Sub ResetChart(gantt As Object)
+            DirectCast(gantt, PMT.POMGantt).Reset()
+        End Sub
+        Friend Sub RefreshChart(gantt As Object)
+            DirectCast(gantt, PMT.POMGantt).Refresh()
+        End Sub
+        Friend Sub SetConnectorsVisible(gantt As Object, value As PMT.POMGantt.ConnectorVisibility)
+            DirectCast(gantt, PMT.POMGantt).ConnectorsVisible = value
+        End Sub
+        Friend Sub SetEarliestDate(gantt As Object, value As Double)
+            DirectCast(gantt, PMT.POMGantt).EarliestDate = value
+        End Sub
+        Friend Sub SetLatestDate(gantt As Object, value As Double)
+            DirectCast(gantt, PMT.POMGantt).LatestDate = value
+        End Sub
+        Friend Sub SetFirstVisibleResource(gantt As Object, value As Integer)
+            DirectCast(gantt, PMT.POMGantt).FirstVisibleResource = value
+        End Sub
+        Friend Sub SetResourceSpan(gantt As Object, value As Integer)
+            DirectCast(gantt, PMT.POMGantt).ResourceSpan = value
+        End Sub
+        Friend Sub SetSnapToPeriod(gantt As Object, value As Boolean)
+            DirectCast(gantt, PMT.POMGantt).SnapToPeriod = value
+        End Sub
     End Module
 End Namespace
