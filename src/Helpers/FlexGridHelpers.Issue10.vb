@@ -311,10 +311,6 @@ Partial Module FlexGridHelpers
         DirectCast(band, C1.Win.C1Sizer.Band).IsSplitter = value
     End Sub
 
-    Friend Function GetRowHeightDisplay(ByVal row As Object) As Integer
-        Return DirectCast(row, Row).HeightDisplay
-    End Function
-
     Friend Function RoundNumber(ByVal value As Double, ByVal digits As Integer) As Double
         Return Math.Round(value, digits)
     End Function
@@ -346,10 +342,6 @@ Partial Module FlexGridHelpers
         Return Color.LightSalmon
     End Function
 
-    Friend Sub ClearGrid(ByVal target As Object)
-        DirectCast(target, C1FlexGridBase).Clear()
-    End Sub
-
     Friend Function GetTableLayoutColumnStyles(target As Object) As Object
         Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).ColumnStyles
     End Function
@@ -357,14 +349,6 @@ Partial Module FlexGridHelpers
     Friend Function GetTableLayoutRowStyles(target As Object) As Object
         Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowStyles
     End Function
-
-    Friend Sub SetContainerAutoScaleDimensions(ByVal target As Object, ByVal value As System.Drawing.SizeF)
-        DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleDimensions = value
-    End Sub
-
-    Friend Sub SetContainerAutoScaleMode(ByVal target As Object, ByVal value As System.Windows.Forms.AutoScaleMode)
-        DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleMode = value
-    End Sub
 
     Friend Sub SetDropDownMenuShowImageMargin(target As Object, value As Boolean)
         ' Only a ToolStripDropDownMenu has this property; a plain ToolStripDropDown fails the
@@ -398,10 +382,6 @@ Partial Module FlexGridHelpers
 
     Friend Function CopyArrayValues(ByVal source As Object, ByVal target As Object) As Object
         Return Microsoft.VisualBasic.CompilerServices.Utils.CopyArray(DirectCast(source, Array), DirectCast(target, Array))
-    End Function
-
-    Friend Function ParseInt(ByVal text As Object) As Integer
-        Return CInt(text)
     End Function
 
     Friend Function ToInteger(ByVal value As Object) As Integer

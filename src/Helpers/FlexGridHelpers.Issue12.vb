@@ -176,12 +176,6 @@ Partial Module FlexGridHelpers
     Friend Sub SetEnabled(ByVal target As Object, ByVal value As Boolean)
         DirectCast(target, Control).Enabled = value
     End Sub
-    Friend Sub SetTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
-        DirectCast(target, RowCol).TextAlign = value
-    End Sub
-    Friend Sub SetTextAlignFixed(ByVal target As Object, ByVal value As TextAlignEnum)
-        DirectCast(target, RowCol).TextAlignFixed = value
-    End Sub
     ''' <summary>
     ''' The string pool's lookup as FlowMMC's constructor names it.
     ''' </summary>
@@ -395,9 +389,6 @@ Partial Module FlexGridHelpers
     End Sub
     Friend Sub SetCellUserData(ByVal target As Object, ByVal value As Object)
         DirectCast(target, RowCol).UserData = value
-    End Sub
-    Friend Sub SetFixedTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
-        DirectCast(target, RowCol).TextAlignFixed = value
     End Sub
     Friend Sub SetStatusLabelValue(ByVal target As Object, ByVal value As Object)
         DirectCast(target, ToolStripItem).Text = CStr(value)

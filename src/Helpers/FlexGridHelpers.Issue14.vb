@@ -289,9 +289,6 @@ Namespace Helpers
         Friend Function GetOperationStyle(target As Object) As Object
             Return DirectCast(target, PMT.Operation).Style
         End Function
-        Friend Function GetRedColor() As Color
-            Return Color.Red
-        End Function
         Friend Function GetRedPen() As Object
             Return Pens.Red
         End Function
@@ -397,9 +394,6 @@ Namespace Helpers
         Friend Function CeilingOf(value As Double) As Double
             Return Math.Ceiling(value)
         End Function
-        Friend Function CompareTexts(a As Object, b As Object, textCompare As Boolean) As Integer
-            Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(a), CStr(b), textCompare)
-        End Function
         Friend Function FindTextIndex(text As Object, value As Object) As Integer
             Return CStr(text).IndexOf(CStr(value))
         End Function
@@ -442,9 +436,6 @@ Namespace Helpers
         Friend Sub SetDefaultRowColSize(rowCols As Object, value As Integer)
             DirectCast(rowCols, C1.Win.C1FlexGrid.RowCollection).DefaultSize = value
         End Sub
-        Friend Sub SetRowSize(row As Object, value As Integer)
-            DirectCast(row, C1.Win.C1Sizer.Band).Size = value
-        End Sub
         Friend Sub SetTextAlign(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
             DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlign = value
         End Sub
@@ -486,9 +477,6 @@ Namespace Helpers
         End Function
         Friend Function GetFillColors(target As Object) As Object
             Return DirectCast(target, PMT.GanttProperties.OperationProperties).FillColors
-        End Function
-        Friend Function GetGridCell(ByVal target As Object, ByVal row As Integer, ByVal col As Integer) As Object
-            Return DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Item(row, col)
         End Function
         Friend Function GetGridPen(target As Object) As Object
             Return DirectCast(target, PMT.GanttProperties.TickStep).GridPen
@@ -565,26 +553,14 @@ Namespace Helpers
         Friend Sub SetTickLengthX(target As Object, value As Single)
             DirectCast(target, PMT.GanttProperties.ChartProperties).TickLengthX = value
         End Sub
-        Friend Function ShowDialogWithOwner(ByVal dialog As Object, ByVal owner As Object) As DialogResult
-            Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
-        End Function
         Friend Sub SuspendChildLayout(a As Object)
             DirectCast(a, System.Windows.Forms.Control).SuspendLayout()
         End Sub
 
         ' Wrappers of the NEH screens
-        Friend Function GetLookupItem(key As Integer) As Object
-            Return StringResources.IndexLookup.GetString(key)
-        End Function
         Friend Function ConcatenateObjects(first As Object, second As Object) As Object
             Return String.Concat(CStr(first), CStr(second))
         End Function
-        Friend Sub AddTableColumnStyle(styles As Object, style As Object)
-            DirectCast(styles, TableLayoutColumnStyleCollection).Add(DirectCast(style, ColumnStyle))
-        End Sub
-        Friend Sub AddTableRowStyle(styles As Object, style As Object)
-            DirectCast(styles, TableLayoutRowStyleCollection).Add(DirectCast(style, RowStyle))
-        End Sub
         Friend Function AliceBlueColor() As Color
             Return Color.AliceBlue
         End Function
@@ -678,19 +654,10 @@ Namespace Helpers
         Friend Function IndexOfText(text As Object, value As Object) As Integer
             Return CStr(text).IndexOf(CStr(value))
         End Function
-        Friend Function IsNumericValue(value As Object) As Boolean
-            Return IsNumeric(value)
-        End Function
-        Friend Function MakeSpaces(count As Integer) As String
-            Return Space(count)
-        End Function
         Friend Function MaxFloat(a As Single, b As Single) As Single
             Return Math.Max(a, b)
         End Function
         Friend Function ParseInt(value As Object) As Integer
-            Return CInt(value)
-        End Function
-        Friend Function ParseStringToInt(value As Object) As Integer
             Return CInt(value)
         End Function
         Friend Function InvokeExternalHelper(value As Object) As Object
@@ -714,9 +681,6 @@ Namespace Helpers
         Friend Sub SetMenuItemCheckOnClick(item As Object, value As Boolean)
             DirectCast(item, ToolStripMenuItem).CheckOnClick = value
         End Sub
-        Friend Sub SetTabPageVisualStyleBackColor(page As Object, value As Boolean)
-            DirectCast(page, TabPage).UseVisualStyleBackColor = value
-        End Sub
         Friend Sub SetTextAlignFixed(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
             DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
         End Sub
@@ -724,9 +688,6 @@ Namespace Helpers
         Friend Sub LoadXmlDocument(document As Object, path As Object)
             DirectCast(document, System.Xml.XmlDocument).Load(CStr(path))
         End Sub
-        Friend Function GetChildNodes(node As Object) As Object
-            Return DirectCast(node, System.Xml.XmlNode).ChildNodes
-        End Function
         Friend Function GetDocumentElement(document As Object) As Object
             Return DirectCast(document, System.Xml.XmlDocument).DocumentElement
         End Function
@@ -814,9 +775,6 @@ Namespace Helpers
         Friend Function GetCheckBoxChecked(box As Object) As Boolean
             Return DirectCast(box, CheckBox).Checked
         End Function
-        Friend Sub AddControlAt(controls As Object, control As Object, column As Integer, row As Integer)
-            DirectCast(controls, TableLayoutControlCollection).Add(DirectCast(control, Control), column, row)
-        End Sub
         Friend Sub BeginInitialization(target As Object)
             DirectCast(target, System.ComponentModel.ISupportInitialize).BeginInit()
         End Sub
@@ -826,41 +784,11 @@ Namespace Helpers
         Friend Sub SuspendDisplayLayout(target As Object)
             DirectCast(target, Control).SuspendLayout()
         End Sub
-        Friend Sub SetName(target As Object, value As Object)
-            DirectCast(target, Control).Name = CStr(value)
-        End Sub
         Friend Sub SetText(target As Object, value As Object)
             DirectCast(target, Control).Text = CStr(value)
         End Sub
-        Friend Sub SetSize(target As Object, value As Size)
-            DirectCast(target, Control).Size = value
-        End Sub
-        Friend Sub SetLocation(target As Object, value As Point)
-            DirectCast(target, Control).Location = value
-        End Sub
-        Friend Sub SetTabIndex(target As Object, value As Integer)
-            DirectCast(target, Control).TabIndex = value
-        End Sub
-        Friend Sub SetDock(target As Object, value As DockStyle)
-            DirectCast(target, Control).Dock = value
-        End Sub
-        Friend Sub SetAnchor(target As Object, value As AnchorStyles)
-            DirectCast(target, Control).Anchor = value
-        End Sub
-        Friend Sub SetPadding(target As Object, value As Padding)
-            DirectCast(target, Control).Padding = value
-        End Sub
         Friend Sub SetDefaultSize(rows As Object, value As Integer)
             DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).DefaultSize = value
-        End Sub
-        Friend Sub SetSelectedTabIndex(tabs As Object, value As Integer)
-            DirectCast(tabs, TabControl).SelectedIndex = value
-        End Sub
-        Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
-            DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
-        End Sub
-        Friend Sub SetGridDefinition(sizer As Object, value As Object)
-            SetSizerGridDefinitionOrBands(sizer, value)
         End Sub
         Friend Sub subTabellenReset(grid As Object)
             DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Clear()

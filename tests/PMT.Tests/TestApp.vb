@@ -12,12 +12,19 @@ Public Module TestApp
         Dim app As Object = myProject.GetProperty("Application", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
         Dim commandLine As PropertyInfo = GetType(Microsoft.VisualBasic.ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance)
         commandLine.SetValue(app, New ReadOnlyCollection(Of String)(New List(Of String)))
-        ' A message box the program shows on its way (a hidden default that fails a check, say) is
-        ' answered with its default button, as a person would, so that the test goes on.
-        Dim answer As New Timer With {.Interval = 50}
+        ' A message box the program shows on its way (a hidden default that fails a check, say) and
+        ' that the test itself leaves open is answered after a second with its default button, as a
+        ' person would, so that the test goes on.
+        Dim seen As New Dictionary(Of Form, DateTime)
+        Dim answer As New Timer With {.Interval = 200}
         AddHandler answer.Tick, Sub()
                                     For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-                                        box.Close()
+                                        If Not seen.ContainsKey(box) Then
+                                            seen(box) = DateTime.Now
+                                        ElseIf (DateTime.Now - seen(box)).TotalSeconds > 1 Then
+                                            seen.Remove(box)
+                                            box.Close()
+                                        End If
                                     Next
                                 End Sub
         answer.Start()
