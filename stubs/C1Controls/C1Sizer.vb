@@ -664,6 +664,23 @@ Namespace Global.C1.Win.C1Sizer
                 If Not _quiet Then _sizer.RequestGridLayout()
             End Sub
 
+            ''' <summary>
+            ''' The band at an index. The grid's layout string is often one of the program's hidden
+            ''' strings, which holds no bands here; a band that code reaches beyond the ones there are
+            ''' is added (sharing the space with the others), so that the code can size it.
+            ''' </summary>
+            Default Public Shadows Property Item(index As Integer) As Band
+                Get
+                    While index >= Count
+                        Add(New Band(100.0R, False, False))
+                    End While
+                    Return MyBase.Item(index)
+                End Get
+                Set(value As Band)
+                    MyBase.Item(index) = value
+                End Set
+            End Property
+
             Friend Sub AddBand(b As Band)
                 _quiet = True
                 Try
