@@ -154,5 +154,12 @@ Partial Public Class FMSStat
         Return AnchorStyles.Left
     End Function
 
+    ''' <summary>
+    ''' Column count of the table of rate, ratio and count boxes (here a TableLayoutPanel, not a grid's Cols).
+    ''' </summary>
+    Friend Shared Sub SetColumnCount(ByVal panel As Object, ByVal value As Integer)
+        DirectCast(panel, TableLayoutPanel).ColumnCount = value
+    End Sub
+
 End Class
 End Namespace

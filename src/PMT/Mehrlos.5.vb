@@ -21,22 +21,22 @@ Partial Public Class Mehrlos
         Try
             ' Parse only as a check: non-numeric text throws and jumps to Catch before any array
             ' is written. Parsing follows the current culture's number format.
-            Single.Parse(CStr(CallByName(CallByName(sender, "", CallType.Get), "", CallType.Get)))
+            Single.Parse(CStr(CallByName(CallByName(sender, "Editor", CallType.Get), "Text", CallType.Get)))
             Zeile = e.Row
             Spalte = e.Col
             ' The column chooses the target array and the row is the index into it. Columns other
             ' than 1 to 5 store nothing but still reset the charts below.
             Select Case Spalte
                 Case 1
-                    _columnWidths(Zeile) = CSng(CStr(CallByName(CallByName(sender, "", CallType.Get), "", CallType.Get)))
+                    _columnWidths(Zeile) = CSng(CStr(CallByName(CallByName(sender, "Editor", CallType.Get), "Text", CallType.Get)))
                 Case 2
-                    _baseValues(Zeile) = CSng(CStr(CallByName(CallByName(sender, "", CallType.Get), "", CallType.Get)))
+                    _baseValues(Zeile) = CSng(CStr(CallByName(CallByName(sender, "Editor", CallType.Get), "Text", CallType.Get)))
                 Case 3
-                    _meanValues(Zeile) = CSng(CStr(CallByName(CallByName(sender, "", CallType.Get), "", CallType.Get)))
+                    _meanValues(Zeile) = CSng(CStr(CallByName(CallByName(sender, "Editor", CallType.Get), "Text", CallType.Get)))
                 Case 4
-                    _medianValues(Zeile) = CSng(CStr(CallByName(CallByName(sender, "", CallType.Get), "", CallType.Get)))
+                    _medianValues(Zeile) = CSng(CStr(CallByName(CallByName(sender, "Editor", CallType.Get), "Text", CallType.Get)))
                 Case 5
-                    _rangeValues(Zeile) = CSng(CStr(CallByName(CallByName(sender, "", CallType.Get), "", CallType.Get)))
+                    _rangeValues(Zeile) = CSng(CStr(CallByName(CallByName(sender, "Editor", CallType.Get), "Text", CallType.Get)))
             End Select
             ' A stored value makes every chart stale: the Gantt chart is reset and hidden and the
             ' data series are cleared. The export handlers check Button1.Text for the export
@@ -49,7 +49,7 @@ Partial Public Class Mehrlos
         Catch ex As Exception
             ' Clear the cell and cancel the edit so the rejected text is not committed.
             ErrorProvider1.SetError(CType(sender, Control), Localization.SharedState.InvalidValueMessage)
-            CallByName(CallByName(sender, "", CallType.Get), "", CallType.Let, "")
+            CallByName(CallByName(sender, "Editor", CallType.Get), "Text", CallType.Let, "")
             e.Cancel = True
         End Try
     End Sub

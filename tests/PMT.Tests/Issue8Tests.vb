@@ -281,4 +281,47 @@ Public Class Issue8Tests
     End Sub
 #End Region
 
+#Region "Mehrlos (several products on one machine)"
+    <Fact>
+    Public Sub MehrlosGivesEachProductItsOwnLotAndSchedule()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMehrlos), PMT.Mehrlos)
+        Try
+            ' Two products; leaving the count box lays out the grid.
+            f.NPbox.Text = "2"
+            GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.NPbox, New Object() {EventArgs.Empty})
+            Assert.Equal(3, f.glsys.Rows.Count)
+            ' The grid takes the focus first (the count box's leaving lays the grid out anew).
+            f.glsys.Focus()
+            ' Columns: demand rate, production rate, setup time, setup cost, holding cost.
+            Dim rows = {New String() {"100", "200", "1", "50", "2"}, New String() {"50", "250", "1", "40", "1"}}
+            For r = 1 To 2
+                For c = 1 To 5
+                    f.glsys.StartEditing(r, c)
+                    f.glsys.Editor.Text = rows(r - 1)(c - 1)
+                    f.glsys.FinishEditing()
+                Next
+            Next
+            ' The button's caption is its mode; the captions are hidden texts, so the test sets the
+            ' individual-lots one.
+            f.Button1.Text = Helpers.FlexGridHelpers.GetResourceObject(5418) & Localization.SharedState.IndividualLotsCaption
+            f.Button1.PerformClick()
+            ' Lot sqrt(2 s d / (h (1 - d/p))): sqrt(2*50*100 / (2*0.5)) = 100; sqrt(2*40*50 / (1*0.8)) = 70.7107.
+            Dim lots = Field(Of Single())(f, "_gains")
+            Assert.Equal(100.0, lots(1), 3)
+            Assert.Equal(70.7107, lots(2), 3)
+            ' Schedule: product 1 sets up 0..1, produces 1..1.5 (100/200); product 2 sets up
+            ' 1.5..2.5, produces until 2.5 + 70.71/250 = 2.7828; cycles 100/100 = 1 and 70.71/50 = 1.4142.
+            Dim g = Field(Of Double(,))(f, "_grid")
+            Assert.Equal({0.0, 1.0, 1.5, 1.0}, {g(1, 1), g(1, 2), g(1, 3), g(1, 4)})
+            Assert.Equal(1.5, g(2, 1), 4)
+            Assert.Equal(2.5, g(2, 2), 4)
+            Assert.Equal(2.7828, g(2, 3), 4)
+            Assert.Equal(1.4142, g(2, 4), 4)
+            Assert.True(f.list1.Rows.Count > 6)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
