@@ -23,8 +23,8 @@ Namespace PMT
             '''
             Me.chtMonEZ.Series.Clear()
             Bondreihe = New C1.Win.Chart.Series()
-            ReDim logreihe(nWerte(1))
-            ReDim reihe(nWerte(1))
+            ReDim logreihe(nWerte - 1)
+            ReDim reihe(nWerte - 1)
             AnzReihen = nWerte
             ' Point i - 1 gets x = i and History(i), so the chart starts at x = 1 and needs
             ' History filled up to AnzReihen.

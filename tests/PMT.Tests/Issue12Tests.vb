@@ -22,6 +22,19 @@ Public Class Issue12Tests
         Return f
     End Function
 
+    ' Opens a form whose Load stops on a hidden example text, as a person who answers the
+    ' program's error dialog with Continue: the window stays open and takes typed input.
+    Private Shared Function OpenPastLoadError(Of T As Form)(getter As Func(Of Object, Object)) As T
+        Dim goOn As Threading.ThreadExceptionEventHandler = Sub(s, e)
+                                                            End Sub
+        AddHandler Application.ThreadException, goOn
+        Try
+            Return Open(Of T)(getter)
+        Finally
+            RemoveHandler Application.ThreadException, goOn
+        End Try
+    End Function
+
     ' ---- Warte ----
 
     Private Shared Sub WarteInput(f As PMT.Warte, lambda As String, mu As String, c As String, n As String)
@@ -326,6 +339,43 @@ Public Class Issue12Tests
             Assert.Equal(0.75F, CSng(Field(f, "_peakValue")), 5)
             ' Header, caption and per card one line plus one line per station.
             Assert.Equal(1 + 1 + 3 * (1 + 2), f.List1.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+    ' ---- MainForm (FMS, mean-value analysis) ----
+
+    <Fact>
+    Public Sub FmsMeanValueAnalysisStepsOneWorkpieceAtATime()
+        ' The example's station count is written with a hidden format and reads as no count, so
+        ' Load stops; the count typed into its box lays the stations out again.
+        Dim f = OpenPastLoadError(Of PMT.MainForm)(AddressOf Helpers.FlexGridHelpers.GetMainForm)
+        Try
+            Dim run = DirectCast(PMT.MainForm.GetButton1(f), Button)
+            f.NPbox.Text = "3"
+            LeaveBox(f.NPbox)
+            ' Two machines (2 and 4 time units, each visited with probability 0.5) and the transport
+            ' station (1 time unit, every trip); one pallet each.
+            f.TextBox1.Text = "2" : f.TextBox11.Text = "0.5" : f.TextBox21.Text = "1"
+            f.TextBox2.Text = "4" : f.TextBox12.Text = "0.5" : f.TextBox22.Text = "1"
+            f.TextBox3.Text = "1" : f.TextBox13.Text = "1" : f.TextBox23.Text = "1"
+            run.PerformClick()
+            ' One workpiece: cycle 2*0.5 + 4*0.5 + 1 = 4, throughputs 0.5/4 = 0.125 and 1/4 = 0.25,
+            ' queue lengths 0.25, 0.5, 0.25.
+            Dim x = DirectCast(Field(f, "Ratios"), Single())
+            Dim q = DirectCast(Field(f, "Feedback"), Single())
+            Assert.Equal({0.125, 0.125, 0.25}, {CDbl(x(1)), CDbl(x(2)), CDbl(x(3))})
+            Assert.Equal({0.25, 0.5, 0.25}, {CDbl(q(1)), CDbl(q(2)), CDbl(q(3))})
+            run.PerformClick()
+            ' Two: times 2*1.25, 4*1.5, 1*1.25; cycle 1.25 + 3 + 1.25 = 5.5; throughputs
+            ' 0.5*2/5.5 = 0.1818 and 2/5.5 = 0.3636; queues 0.4545, 1.0909, 0.4545 (adding up to 2).
+            Assert.Equal(1 / 5.5, x(1), 5)
+            Assert.Equal(2 / 5.5, x(3), 5)
+            Assert.Equal(2.5 / 5.5, q(1), 5)
+            Assert.Equal(6 / 5.5, q(2), 5)
+            Assert.Equal(2.0, q(1) + q(2) + q(3), 5)
         Finally
             f.Close()
         End Try
