@@ -382,6 +382,40 @@ Public Class Issue12Tests
     End Sub
 
 
+    ' ---- FMSStat (FMS, bottleneck analysis) ----
+
+    <Fact>
+    Public Sub FmsBottleneckGivesThroughputsAndUtilisations()
+        Dim f = OpenPastLoadError(Of PMT.FMSStat)(AddressOf Helpers.FlexGridHelpers.GetFmsStatus)
+        Try
+            f.NPbox.Text = "3"
+            LeaveBox(f.NPbox)
+            ' Machines of 2 and 4 time units, each visited with probability 0.5, one server each;
+            ' the transport station (1 time unit, every trip, one server). Its locked visit box and
+            ' the button's start caption are hidden texts, so the test writes them.
+            f.TextBox1.Text = "2" : f.TextBox11.Text = "0.5" : f.TextBox21.Text = "1"
+            f.TextBox2.Text = "4" : f.TextBox12.Text = "0.5" : f.TextBox22.Text = "1"
+            f.TextBox3.Text = "1" : f.TextBox13.Text = "1" : f.TextBox23.Text = "1"
+            f.Button1.Text = Helpers.FlexGridHelpers.GetLookupEntry(5418) & Localization.SharedState.StartButtonText
+            ' Loads 0.5*2 = 1, 0.5*4 = 2, 1*1 = 1: station 2 is the bottleneck.
+            f.Button1.PerformClick()
+            Assert.Equal(2, CInt(Field(f, "_updateCounter")))
+            ' Its throughput 1 server / 4 = 0.25; the others by their visits: 0.25, 0.25, 0.5.
+            f.Button1.PerformClick()
+            f.Button1.PerformClick()
+            Dim x = DirectCast(Field(f, "_fifthBuckets"), Single())
+            Assert.Equal({0.25, 0.25, 0.5}, {CDbl(x(1)), CDbl(x(2)), CDbl(x(3))})
+            ' Utilisations X t / servers: 0.5, 1, 0.5.
+            f.Button1.PerformClick()
+            Dim u = DirectCast(Field(f, "_fourthBuckets"), Single())
+            Assert.Equal({0.5, 1.0, 0.5}, {CDbl(u(1)), CDbl(u(2)), CDbl(u(3))})
+            Assert.Equal(1 + 1 + 3, f.List2.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
     ' ---- launcher getters and rules ----
 
     <Fact>
