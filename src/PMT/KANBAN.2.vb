@@ -132,7 +132,7 @@ Partial Public Class KANBAN
 
 #Region "Eigen Quelltext"
 
-    Private ColumnValues() As Single
+    Private ColumnValues(20) As Single
 
 #End Region
 

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class KANBAN
         Inherits Form
 
-        Private Factors() As Single
+        Private Factors(20) As Single
 
         Private Sub RunCalculation(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim result As Single

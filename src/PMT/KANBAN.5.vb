@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class KANBAN
     Inherits System.Windows.Forms.Form
 
-    Private Rates() As Single
+    Private Rates(20) As Single
 
     ' Rückgabeparameter
 

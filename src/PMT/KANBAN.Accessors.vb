@@ -64,5 +64,10 @@ Partial Public Class KANBAN
         Return DirectCast(target, KANBAN).TableLayoutPanel1
     End Function
 
+    ''' <summary>Back colour of the status bar's label (a ToolStripItem here, not a ToolStrip).</summary>
+    Friend Shared Sub SetToolStripBackColor(ByVal item As Object, ByVal value As Color)
+        DirectCast(item, ToolStripItem).BackColor = value
+    End Sub
+
 End Class
 End Namespace

@@ -416,6 +416,30 @@ Public Class Issue12Tests
     End Sub
 
 
+    ' ---- KANBAN (flow line controlled by kanbans) ----
+
+    <Fact>
+    Public Sub KanbanTwoStationsOneCardBetween()
+        Dim f = OpenPastLoadError(Of PMT.KANBAN)(AddressOf Helpers.FlexGridHelpers.GetKanban)
+        Try
+            f.NPbox.Text = "2"
+            LeaveBox(f.NPbox)
+            f.glsys.Focus()
+            ' One card between the stations; rates 1 and 2.
+            For Each cell In {(1, 1, "1"), (1, 2, "1"), (2, 2, "2")}
+                f.glsys.StartEditing(cell.Item1, cell.Item2)
+                f.glsys.Editor.Text = cell.Item3
+                f.glsys.FinishEditing()
+            Next
+            f.Button1.PerformClick()
+            ' Ratio r = 1/2, N = 1: X = 1 - (1 - r) r^2 / (1 - r^3) = 1 - 0.125/0.875 = 6/7.
+            Assert.Equal(6 / 7.0, CSng(Field(f, "LoadValue")), 5)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
     ' ---- launcher getters and rules ----
 
     <Fact>
