@@ -440,6 +440,29 @@ Public Class Issue12Tests
     End Sub
 
 
+    ' ---- GridEditorForm (flow line, M/M/1 stations with blocking) ----
+
+    <Fact>
+    Public Sub FlowLineWithBlockingTwoStations()
+        Dim f = OpenPastLoadError(Of PMT.GridEditorForm)(AddressOf Helpers.FlexGridHelpers.GetFlmm1Bl)
+        Try
+            ' The grid's edit check reads the editor through hidden member names, so the values
+            ' go into row 2, which leaving the count box copies to every station.
+            f.glsys(2, 1) = "1"
+            f.glsys(2, 2) = "2"
+            f.NPbox.Text = "2"
+            LeaveBox(f.NPbox)
+            f.Button1.PerformClick()
+            ' Two stations of rate 2, N = 1 between them: equal rates give X = mu (1 - 1/(N + 2))
+            ' = 2 * 2/3.
+            Assert.Equal(4 / 3.0, CSng(Field(f, "_currentValue")), 5)
+            Assert.True(f.N3ncolCad.Rows.Count > 1)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
     ' ---- launcher getters and rules ----
 
     <Fact>
