@@ -420,4 +420,39 @@ Public Class Issue16Tests
             f.Close()
         End Try
     End Sub
+    <Fact>
+    Public Sub ProductionIslandsSumTheOverflowOfTheSequence()
+        ' The example's counts are written with a hidden format and read back as no count, so Load
+        ' stops (the error dialog's Continue keeps the window) and leaving a count box does the same:
+        ' the counts are typed and the button pressed.
+        TestApp.StartWithoutArguments()
+        Dim goOn As Threading.ThreadExceptionEventHandler = Sub(s, e)
+                                                            End Sub
+        AddHandler Application.ThreadException, goOn
+        Dim f As PMT.MainForm3 = DirectCast(Helpers.FlexGridHelpers.GetMmsView(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm3)
+        Try
+            f.Show()
+            Application.DoEvents()
+            RemoveHandler Application.ThreadException, goOn
+            ' One station of length 60, takt 50; orders of 70 and 50 units of work, in that order.
+            f.NAUF.Text = "2" : f.NMASCH.Text = "1" : f.txtTaktzeit.Text = "50"
+            f.glsys(1, 1) = "70" : f.glsys(1, 2) = "50" : f.glsys(1, 3) = "60"
+            f.glsys(2, 1) = "1" : f.glsys(2, 2) = "2"
+            Try
+                f.Button1.PerformClick()
+            Catch ex As MissingMemberException
+                ' The chart's series members are named by hidden texts.
+            End Try
+            ' Slot 1: 0 + 70 - 60 = 10 over the station, 70 - 50 - 10 = 10 carried on; slot 2:
+            ' 10 + 50 - 60 = 0. Total 10.
+            Dim over = DirectCast(Field(f, "_matrixB"), Single(,))
+            Assert.Equal(10.0F, over(1, 1))
+            Assert.Equal(0.0F, over(2, 1))
+            Assert.Equal(10.0F, DirectCast(Field(f, "_efficiencyTable"), Single(,))(2, 1))
+            Assert.Equal(10.0F, CSng(Field(f, "_runningTotal")))
+        Finally
+            RemoveHandler Application.ThreadException, goOn
+            f.Close()
+        End Try
+    End Sub
 End Class
