@@ -4,9 +4,10 @@ Imports System.Reflection
 ' getter and run through its own buttons and menus. The program writes its numbers with format
 ' strings from the hidden string pool, which the stand-in answers with placeholders, so the tests
 ' read the figures where the program keeps them as numbers: chart series, shared results, fields.
-' Service, sqPoisson, frmCompPoisson, EFDiskr and Inst1 fill their example inputs from the pool at
-' Load and then read them as numbers; that fails on the placeholders, and Mono then closes the
-' window. Their tests run the form's handlers on the form object all the same.
+' Service, sqPoisson, EFDiskr and Inst1 fill their example inputs from the pool at Load and read
+' them as numbers; the placeholders are the keys themselves, so they open. frmCompPoisson's
+' example texts are blank in the tree: its Load fails, Mono closes the window, and its test runs
+' the form's handlers on the form object all the same.
 Public Class Issue10Tests
 
     Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
