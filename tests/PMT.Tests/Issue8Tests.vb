@@ -283,7 +283,7 @@ Public Class Issue8Tests
 
 #Region "Mehrlos (several products on one machine)"
     <Fact>
-    Public Sub MehrlosGivesEachProductItsOwnLotAndSchedule()
+    Public Sub MehrlosGivesIndividualLotsThenACommonCycle()
         Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMehrlos), PMT.Mehrlos)
         Try
             ' Two products; leaving the count box lays out the grid.
@@ -318,6 +318,13 @@ Public Class Issue8Tests
             Assert.Equal(2.7828, g(2, 3), 4)
             Assert.Equal(1.4142, g(2, 4), 4)
             Assert.True(f.list1.Rows.Count > 6)
+            ' The caption now names the common cycle: the next click plans one cycle for both.
+            f.Button1.PerformClick()
+            ' Shortest cycle for the setups 2 / (1 - 0.5 - 0.2) = 6.667 beats sqrt(2*90 / (100 + 40))
+            ' = 1.134; lots 6.667 * 100 and 6.667 * 50.
+            Assert.Equal(20 / 3.0, Field(Of Single)(f, "_fillLevel"), 3)
+            Assert.Equal(2000 / 3.0, lots(1), 2)
+            Assert.Equal(1000 / 3.0, lots(2), 2)
         Finally
             f.Close()
         End Try
