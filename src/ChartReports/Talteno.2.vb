@@ -4,7 +4,6 @@ Namespace PMT
 Partial Public Class Talteno
     Inherits System.Windows.Forms.Form
 
-    Private K As Integer
     Private DataPath As String
 
 

@@ -37,8 +37,9 @@ Partial Module SharedState
     Public FileText As String = ""
     Public GozintographText As String = ""
     Public MessagePrefix As String = ""
-    Public SetupText As String = ""
-    Public SolveText As String = ""
+    ' Talteno's button shows the setup step first: its text at load is pool string 5418.
+    Public SetupText As String = StringResources.IndexLookup.GetString(5418)
+    Public SolveText As String = "[SolveText]"
     Public TexClipboardText As String = ""
     Public BranchCaption As String = ""
     Public ConnectorCaption As String = ""

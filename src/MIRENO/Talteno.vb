@@ -6,7 +6,6 @@ Namespace PMT
 Partial Public Class Talteno
     Inherits System.Windows.Forms.Form
 
-    Private iFlx As Integer
 
     'für Grid1 Parameterdefinition
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)

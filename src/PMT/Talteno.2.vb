@@ -142,7 +142,7 @@ Partial Public Class Talteno
             For i = 1 To _matrixSize
                 ' A blank right-side cell keeps the previous InverseMatrix(i, 1) value, and
                 ' Factors(i) still receives it. CSng throws on non-numeric text.
-                If Me.C1FlexGridSystem(i, _matrixSize + 1) <> "" Then
+                If CStr(Me.C1FlexGridSystem(i, _matrixSize + 1)) <> "" Then
                     InverseMatrix(i, 1) = CSng(Me.C1FlexGridSystem(i, _matrixSize + 1))
                 End If
                 UiDefaults.Factors(i) = InverseMatrix(i, 1)
@@ -154,14 +154,14 @@ Partial Public Class Talteno
                     If j = i Then
                         Coefficients(i, j) = 1
                     Else
-                        If Me.C1FlexGridSystem(i, j) <> "" Then
+                        If CStr(Me.C1FlexGridSystem(i, j)) <> "" Then
                             ' Slots keeps the grid value with its original sign, and a blank cell
                             ' gives 0. Only Coefficients gets the negated value.
                             UiDefaults.Slots(i, j) = CSng(Me.C1FlexGridSystem(i, j))
                         Else
                             UiDefaults.Slots(i, j) = 0
                         End If
-                        If Me.C1FlexGridSystem(i, j) <> "" Then
+                        If CStr(Me.C1FlexGridSystem(i, j)) <> "" Then
                             Coefficients(i, j) = -CSng(Me.C1FlexGridSystem(i, j))
                         End If
                     End If

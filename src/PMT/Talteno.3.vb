@@ -18,7 +18,6 @@ Namespace PMT
 Partial Public Class Talteno
     Inherits System.Windows.Forms.Form
 
-    Private MatrixSize As Integer
     Private ArrayIndex As Integer
     Private PivotIndex As Integer
     Private RowIndex As Integer

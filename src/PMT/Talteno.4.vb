@@ -8,7 +8,6 @@ Namespace PMT
 Partial Public Class Talteno
     Inherits System.Windows.Forms.Form
 
-    Dim _itemCount As Integer
     Dim _captionSpacing As Single
 
     Public Sub bild3()

@@ -7,7 +7,60 @@ Namespace PMT
 ''' </summary>
 Partial Public Class Talteno
 
-    Private ItemCount As Integer
+    ' The pieces name the number of equations (items) differently; all are _matrixSize.
+    Private Property ItemCount As Integer
+        Get
+            Return _matrixSize
+        End Get
+        Set(value As Integer)
+            _matrixSize = value
+        End Set
+    End Property
+
+    Private Property MatrixSize As Integer
+        Get
+            Return _matrixSize
+        End Get
+        Set(value As Integer)
+            _matrixSize = value
+        End Set
+    End Property
+
+    Private Property K As Integer
+        Get
+            Return _matrixSize
+        End Get
+        Set(value As Integer)
+            _matrixSize = value
+        End Set
+    End Property
+
+    Private Property NodeCount As Integer
+        Get
+            Return _matrixSize
+        End Get
+        Set(value As Integer)
+            _matrixSize = value
+        End Set
+    End Property
+
+    Private Property iFlx As Integer
+        Get
+            Return _matrixSize
+        End Get
+        Set(value As Integer)
+            _matrixSize = value
+        End Set
+    End Property
+
+    Private Property _itemCount As Integer
+        Get
+            Return _matrixSize
+        End Get
+        Set(value As Integer)
+            _matrixSize = value
+        End Set
+    End Property
 
 #Region "Designer and code names"
     Friend Property SystemGrid As C1.Win.C1FlexGrid.C1FlexGrid

@@ -4,7 +4,6 @@ Option Explicit On
 Namespace PMT
 Partial Public Class Talteno
 	Inherits System.Windows.Forms.Form
-    Private NodeCount As Integer
     Public Sub OpenXMLFile(ByVal Pfaddateiname As String)
         Dim xDocument As System.Xml.XmlDocument
         Dim xNodes As System.Xml.XmlNode

@@ -57,4 +57,20 @@ Public Class Issue9Tests
         Assert.Equal(164.0, f.FlexChart1.Series(0).GetValues(0)(0), 3)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub GrossRequirementsSolveTheGozintoEquations()
+        Dim f As PMT.Talteno = Helpers.FlexGridHelpers.GetTalteno(Forms())
+        f.Show()
+        Application.DoEvents()
+        ' Sample: product 1 (demand 10) needs 3 of part 2; part 3 goes 2 into 1 and 1 into 2.
+        ' x1 = 10, x2 = 3*x1 = 30, x3 = 2*x1 + x2 = 50.
+        f.Button1.PerformClick()
+        f.Button1.PerformClick()
+        Dim r = f.ergeb
+        Assert.Equal(10.0, CDbl(r(1, 4)), 3)
+        Assert.Equal(30.0, CDbl(r(2, 4)), 3)
+        Assert.Equal(50.0, CDbl(r(3, 4)), 3)
+        f.Close()
+    End Sub
 End Class
