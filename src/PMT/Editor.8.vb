@@ -123,7 +123,7 @@ Partial Public Class Editor
 				If UiDefaults.LinkTable(j, 2) = y Then
 					UiDefaults.Durations(y) += 1
 					i += 1
-					UiDefaults.linkTable(y, i) = UiDefaults.LinkTable(j, 1)
+					UiDefaults.IncomingLinkTable(y, i) = UiDefaults.LinkTable(j, 1)
 				End If
 			Next j
 			UiDefaults.Durations(y) = i
