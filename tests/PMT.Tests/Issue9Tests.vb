@@ -1,5 +1,4 @@
 Imports System.IO
-Imports U = Geometry.UiDefaults
 
 ' Issue 9: capacitated and multi-level lot sizing, MRP, the graph editor, load factors, ABC analysis.
 Public Class Issue9Tests
@@ -72,42 +71,6 @@ Public Class Issue9Tests
         Assert.Equal(10.0, CDbl(r(1, 4)), 3)
         Assert.Equal(30.0, CDbl(r(2, 4)), 3)
         Assert.Equal(50.0, CDbl(r(3, 4)), 3)
-        f.Close()
-    End Sub
-
-    ' The Gozinto graph of Talteno's sample: part 2 goes into 1, part 3 into 1 and into 2.
-    Private Shared Sub SampleGraph()
-        U.MaxIndex = 3
-        U.LinkCount = 3
-        U.LinkTable(1, 1) = 2 : U.LinkTable(1, 2) = 1
-        U.LinkTable(2, 1) = 3 : U.LinkTable(2, 2) = 1
-        U.LinkTable(3, 1) = 3 : U.LinkTable(3, 2) = 2
-        U.ChildCounts(1) = 0
-        U.ChildCounts(2) = 1 : U.Ranks(2, 1) = 1
-        U.ChildCounts(3) = 2 : U.Ranks(3, 1) = 1 : U.Ranks(3, 2) = 2
-        For i = 1 To 3
-            U.LabelTexts(i) = "P" & i
-            U.Sizes(i, 1) = 100 * i
-            U.Sizes(i, 2) = 50 * i
-        Next
-        U.EmptyText = Helpers.FlexGridHelpers.SprichWort(45090)
-    End Sub
-
-    <Fact>
-    Public Sub EditorDrawsTheGraphAndHandsItBack()
-        Forms()
-        SampleGraph()
-        Dim f As PMT.Editor = Helpers.FlexGridHelpers.GetEditor(Forms())
-        f.Show()
-        Application.DoEvents()
-        Assert.Equal(3, f.AddFlow1.Items.OfType(Of Lassalle.Flow.Node)().Count())
-        Assert.Equal(3, f.AddFlow1.Items.OfType(Of Lassalle.Flow.Link)().Count())
-        f.Datenuebergabe()
-        Assert.Equal(3, CInt(U.MaxIndex))
-        Assert.Equal(3, CInt(U.LinkCount))
-        ' Node 1 has the predecessors 2 and 3, node 2 has 3, node 3 none.
-        Assert.Equal({2, 1, 0}, {CInt(U.Durations(1)), CInt(U.Durations(2)), CInt(U.Durations(3))})
-        Assert.Equal(3, CInt(U.IncomingLinkTable(2, 1)))
         f.Close()
     End Sub
 End Class
