@@ -43,6 +43,7 @@ Partial Public Class DISPOSTF
 
     Public Sub New()
         InitializeComponent()
+        JoinDesignerNames()
 
         ' Any failure while building or inserting the help item is swallowed, so the localized
         ' texts below are still assigned.

@@ -23,5 +23,12 @@ Partial Module UiDefaults
     End Property
     ''' <summary>Number of each node of the graph (the editor's node property), by node.</summary>
     Public NodeNumbers As Object = New Integer(30) {}
+    ''' <summary>Number of periods of the last MRP run (DISPOSTF), offered again at the next start.</summary>
+    Public EntryCount As Integer
+    Public CurrentFilePath As String = ""
+    Public TitleText As String = ""
+    Public CurrentFormName As String = ""
+    ''' <summary>Net requirements by item and period of the MRP screen (CellTable(item, period)).</summary>
+    Public CellTable As Object = New Double(30, 31) {}
 End Module
 End Namespace

@@ -834,5 +834,241 @@ Partial Module FlexGridHelpers
         DirectCast(grid, C1FlexGrid).Select(row, col)
     End Sub
 #End Region
+#Region "Written again from other classes' helper pieces"
+    ' As PMT/FlowGG1BL.4.vb
+    Friend Sub ClearGrid(ByVal target As Object, ByVal flags As ClearFlags)
+        DirectCast(target, C1FlexGridBase).Clear(flags)
+    End Sub
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function DoubleToString(value As Double) As Object
+        Return CStr(value)
+    End Function
+
+    ' As PMT/Uniloc.8.vb
+    Friend Function GetControlText(ByVal target As Object) As Object
+    	Return DirectCast(target, Control).Text
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetFontSize(target As Object) As Single
+        Return DirectCast(target, Font).Size
+    End Function
+
+    ' As PMT/QualKon.3.vb
+    Friend Function GetGridFont(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1FlexGrid).Font
+    End Function
+
+    ' As ChartReports/TraSub1.2.vb
+    Friend Function GetKeyPressChar(args As Object) As Char
+        Return DirectCast(args, KeyPressEventArgs).KeyChar
+    End Function
+
+    ' As PMT/Uniloc.8.vb
+    Friend Function IsControlChar(ByVal value As Char) As Boolean
+    	' Backspace arrives in KeyPress as a control character, so a key filter that rejects
+    	' everything but digits must also let these through.
+    	Return Char.IsControl(value)
+    End Function
+
+    ' As PMT/Uniloc.8.vb
+    Friend Function IsDigitChar(ByVal value As Char) As Boolean
+    	' Char.IsDigit accepts every Unicode decimal digit, not only 0 to 9, so a digit filter
+    	' built on it also lets through other scripts' digits.
+    	Return Char.IsDigit(value)
+    End Function
+
+    ' As ChartReports/TraSub1.2.vb
+    Friend Sub SetButtonText(button As Object, value As Object)
+        DirectCast(button, ButtonBase).Text = DirectCast(value, String)
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetColumnCount(ByVal columns As Object, ByVal count As Integer)
+        ' Lowering the count removes columns from the right end along with their data.
+        DirectCast(columns, ColumnCollection).Count = count
+    End Sub
+
+    ' As ChartReports/TraSub1.2.vb
+    Friend Sub SetKeyPressHandled(args As Object, value As Boolean)
+        DirectCast(args, KeyPressEventArgs).Handled = value
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetTextBoxText(ByVal textBox As Object, ByVal text As Object)
+        DirectCast(textBox, TextBox).Text = DirectCast(text, String)
+    End Sub
+#End Region
+
+#Region "MRP screen (DISPOSTF)"
+    Friend Function GetSharedValue() As Object
+        Return GetDefaultScreen()
+    End Function
+
+    Friend Function GetDialogEditor(ByVal forms As Object) As Object
+        Return forms.Editor
+    End Function
+
+    Friend Function GetDiaMessage(ByVal forms As Object) As Object
+        Return forms.diaMessage
+    End Function
+
+    Friend Sub ShowDialogOwned(ByVal form As Object, ByVal owner As Object)
+        DirectCast(form, Form).ShowDialog(DirectCast(owner, IWin32Window))
+    End Sub
+
+    Friend Sub ShowModalDialog(ByVal form As Object)
+        DirectCast(form, Form).ShowDialog()
+    End Sub
+
+    Friend Function GetNumericValue(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function IntegerToString(ByVal value As Integer) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function CharToString(ByVal value As Char) As String
+        Return value.ToString()
+    End Function
+
+    Friend Function IndexOfText(ByVal text As Object, ByVal value As Object) As Integer
+        Return CStr(text).IndexOf(CStr(value))
+    End Function
+
+    Friend Function TrimLeadingText(ByVal value As Object) As Object
+        Return LTrim(CStr(value))
+    End Function
+
+    Friend Function CreateSpaces(ByVal count As Integer) As String
+        Return Space(count)
+    End Function
+
+    Friend Function ParseLong2(ByVal value As Object) As Long
+        Return CLng(value)
+    End Function
+
+    ''' <summary>A number read back from a data file, handed on as text.</summary>
+    Friend Function ResolveHelperValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ResolveDisplayValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function GetTabPages(ByVal tabs As Object) As Object
+        Return DirectCast(tabs, TabControl).TabPages
+    End Function
+
+    Friend Function GetTabPageAt(ByVal pages As Object, ByVal index As Integer) As Object
+        Return DirectCast(pages, TabControl.TabPageCollection)(index)
+    End Function
+
+    Friend Sub SetTabPageText(ByVal page As Object, ByVal text As Object)
+        DirectCast(page, TabPage).Text = CStr(text)
+    End Sub
+
+    Friend Sub SetControlEnabled(ByVal target As Object, ByVal value As Boolean)
+        DirectCast(target, Control).Enabled = value
+    End Sub
+
+    Friend Sub SetControlError(ByVal provider As Object, ByVal target As Object, ByVal text As Object)
+        DirectCast(provider, ErrorProvider).SetError(DirectCast(target, Control), CStr(text))
+    End Sub
+
+    Friend Sub SetSeriesData(ByVal series As Object, ByVal x As Object, ByVal y As Object)
+        series.SetData(x, y)
+    End Sub
+
+    Friend Function MeasureTextSize(ByVal text As Object, ByVal font As Font) As Size
+        Return TextRenderer.MeasureText(CStr(text), font)
+    End Function
+
+    Friend Function GetFlowExtent(ByVal flow As Object) As SizeF
+        Return DirectCast(flow, AddFlow).Extent
+    End Function
+
+    Friend Function GetKeyPressColumn(ByVal e As KeyPressEditEventArgs) As Integer
+        Return e.Col
+    End Function
+
+    ''' <summary>Selects a cell of the grid.</summary>
+    Friend Sub ApplyGridAction(ByVal grid As Object, ByVal row As Integer, ByVal col As Integer)
+        DirectCast(grid, C1FlexGrid).Select(row, col)
+    End Sub
+
+    ''' <summary>Puts a count box back to its upper limit and says why.</summary>
+    Friend Sub ApplyIndexedItem(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetUpperLimit(box, limit, message)
+    End Sub
+
+    ''' <summary>Puts a count box back to its lower limit and says why.</summary>
+    Friend Sub ApplyIndexedValue(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetLowerLimit(box, limit, message)
+    End Sub
+
+    Friend Function GetElement2D(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Object
+        Return table(row, col)
+    End Function
+
+    Friend Function GetValue2D(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Object
+        Return table(row, col)
+    End Function
+
+    Friend Function GetLongElement(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Long
+        Return CLng(table(row, col))
+    End Function
+
+    Friend Function GetLinkIndex(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Integer
+        Return CInt(table(row, col))
+    End Function
+
+    Friend Sub InvokeSupportAction(ByVal chart As Object)
+        'PENDING-POMALL PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub InvokeSupportHelper(ByVal form As Object)
+        'PENDING-POMALL PMT.pomall.Zentrier(form)
+    End Sub
+#End Region
+
+#Region "Files"
+    Friend Function GetFreeFileNumber() As Integer
+        Return FreeFile()
+    End Function
+
+    Friend Sub OpenFileHandle(ByVal fileNumber As Integer, ByVal path As String, ByVal mode As OpenMode, ByVal access As OpenAccess, ByVal share As OpenShare, ByVal recordLength As Integer)
+        FileOpen(fileNumber, path, mode, access, share, recordLength)
+    End Sub
+
+    Friend Sub PrintToFile(ByVal fileNumber As Integer, ByVal output As Object())
+        PrintLine(fileNumber, output)
+    End Sub
+
+    Friend Sub CloseFileHandles(ByVal fileNumbers As Integer())
+        FileClose(fileNumbers)
+    End Sub
+#End Region
+
+#Region "Grid jobs of the context menus (MRP names)"
+    Friend Sub ApplyPairValue(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+    End Sub
+
+    Friend Sub BindPairValue(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub ApplyRangeFlag(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ApplyRangeValue(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+#End Region
 End Module
 End Namespace

@@ -199,7 +199,7 @@ Partial Public Class DISPOSTF
                 If UiDefaults.LinkTable(column, 2) = row Then
                     UiDefaults.Durations(row) = UiDefaults.Durations(row) + 1
                     i = i + 1
-                    UiDefaults.ReverseLinkTable(row, i) = UiDefaults.LinkTable(column, 1)
+                    UiDefaults.IncomingLinkTable(row, i) = UiDefaults.LinkTable(column, 1)
                 End If
             Next column
         Next row

@@ -62,7 +62,7 @@ Partial Public Class DISPOSTF
 
             ' Without ScaleNet, coordinates are drawn unscaled on an axis where the control is
             ' wider or taller than the largest coordinate.
-            If Not UiDefaults.ScaleNet Then
+            If Not UiDefaults.FitToView Then
                 If AddFlow1.Width > x Then
                     sc1 = 1.0
                 End If

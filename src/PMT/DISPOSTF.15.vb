@@ -149,7 +149,7 @@ Namespace PMT
             ' CInt throws if the text is not numeric.
             RowCount = CInt(NpBox.Text)
             ' ExecutionCount receives the entered value before the upper limit of 30 is applied.
-            Geometry.UiDefaults.ExecutionCount = RowCount
+            Geometry.UiDefaults.EntryCount = RowCount
             If RowCount < 1 Then
                 ApplyIndexedValue(NpBox, 1, GetResourceByIndex(6828))
             ElseIf RowCount > 30 Then

@@ -12,7 +12,7 @@ Partial Public Class DISPOSTF
         Geometry.UiDefaults.CurrentFormName = GetResourceByIndex(44590)
         InvokeSupportHelper(Me)
 
-        If Geometry.UiDefaults.MaximizeOnLoad Then
+        If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
 

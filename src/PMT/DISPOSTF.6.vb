@@ -3,24 +3,6 @@ Partial Public Class DISPOSTF
     Inherits System.Windows.Forms.Form
 
     Private RowCount%
-    Private _demandQuantities%()
-    Private _columnFlags%()
-    Private _cellValues&(,)
-    Private _rowTotals&()
-    Private _columnTotals&()
-    Private _minimumCostTable&(,)
-    Private _detailGrid&(,)
-    Private _auxGrid&(,)
-    Private CostMatrix&(,)
-    Private _dynamicCostTable&(,)
-    Private _backwardCostTable&(,)
-    Private _initialRates!()
-    Private _baseRates!()
-    Private Weights!()
-    Private Scales!()
-    Private Marks%()
-    Private _balanceValues!()
-    Private _cumulativeDemands%()
     Private SeriesCount%
 
     Private Sub ResetValues()
