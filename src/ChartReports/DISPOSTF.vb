@@ -98,7 +98,7 @@ Partial Public Class DISPOSTF
         ActionButton.Text = "" & SharedState.ActionButtonText
     End Sub
 
-    Private Sub UpdateDirtyFlag(sender As Object, e As EventArgs)
+    Private Sub UpdateDirtyFlag(sender As Object, e As EventArgs) Handles InteraktivCheckBox.CheckedChanged
         ' Mirrors the checkbox state exactly: checked sets the flag, unchecked clears it.
         If InteraktivCheckBox.Checked Then
             _isCalculated2 = True

@@ -5,7 +5,7 @@ Partial Public Class DISPOSTF
     Private _dispatchState As Integer
     Private _currentPeriod As Integer
 
-    Private Sub ResetMenuChecks(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetMenuChecks(ByVal sender As Object, ByVal e As System.EventArgs) Handles WagnerWhitinMenuItem.Click
         ' Every entry under the lot-size menu must be a ToolStripMenuItem, or the loop's cast
         ' throws.
         For Each MenuChild As ToolStripMenuItem In Me.LotSizesToolStripMenuItem.DropDownItems
@@ -22,7 +22,7 @@ Partial Public Class DISPOSTF
         Call System.Windows.Forms.Help.ShowHelp(Me, filename)
     End Sub
 
-    Private Sub HandleHelpRequest(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub HandleHelpRequest(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim filename As String
         ' Until the helpers are ready, help opens the content topic by topic ID instead of the
         ' help file.
@@ -34,7 +34,7 @@ Partial Public Class DISPOSTF
         End If
     End Sub
 
-    Private Sub HandleFontZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleFontZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         Dim fArial As Single
         Dim Mustertext As String

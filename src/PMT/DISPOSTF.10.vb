@@ -18,7 +18,7 @@ Partial Public Class DISPOSTF
         Return caption
     End Function
 
-    Private Sub ResizeGridColumns(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub ResizeGridColumns(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         Dim i As Integer
 
         With Me.Flex2
@@ -51,7 +51,7 @@ Partial Public Class DISPOSTF
         bild3(0, 0)
     End Sub
 
-    Private Sub OnOpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OeffnenMenuItem.Click
         Dim FileName As String
         With Me.OpenFileDialog1
             .DefaultExt = ""
@@ -80,7 +80,7 @@ Partial Public Class DISPOSTF
         CType(Me.FlexChart1, C1.Win.Chart.FlexChart).Series.Clear()
     End Sub
 
-    Private Sub OnSaveFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernMenuItem.Click
         Dim FileName As String
         With Me.SaveFileDialog1
             .DefaultExt = ""

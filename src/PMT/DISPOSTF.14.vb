@@ -9,7 +9,7 @@ Namespace PMT
         ''' totals, 4 amounts, 5 per-row settings in columns 1 to 8. Arrays use grid coordinates, so
         ''' index 0 lines up with the fixed header and is never written here.
         ''' </summary>
-        Private Sub OnGridValidateEdit2(ByVal sender As Object, ByVal e As ValidateEditEventArgs)
+        Private Sub OnGridValidateEdit2(ByVal sender As Object, ByVal e As ValidateEditEventArgs) Handles ErgebGrid.ValidateEdit
             Dim row As Integer
             Dim col As Integer
             Dim cellValue As Long
@@ -174,7 +174,7 @@ Namespace PMT
         Private Sub OnPlaceholderEvent(ByVal sender As Object, ByVal e As EventArgs)
         End Sub
 
-        Private Sub FitColumnWidths(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub FitColumnWidths(ByVal sender As Object, ByVal e As EventArgs) Handles TabControl1.SelectedIndexChanged
             Dim grid As C1FlexGrid
             Dim j As Integer
 

@@ -8,7 +8,7 @@ Namespace PMT
 Partial Public Class DISPOSTF
     Inherits Form
 
-    Private Sub FormLoad(a As Object, b As EventArgs)
+    Private Sub FormLoad(a As Object, b As EventArgs) Handles CopyMenuItem.Click
 
         Dim rowTotal As Integer
         Dim colTotal As Integer
@@ -105,18 +105,18 @@ Partial Public Class DISPOSTF
 
     End Sub
 
-    Private Sub OnSaveChartClick(a As Object, b As EventArgs)
+    Private Sub OnSaveChartClick(a As Object, b As EventArgs) Handles BildSaveMenuItem.Click
 
         FlexchartSpeichern()
     End Sub
 
 
-    Private Sub OnCopyChartClick(a As Object, b As EventArgs)
+    Private Sub OnCopyChartClick(a As Object, b As EventArgs) Handles BildCopyMenuItem.Click
 
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(a As Object, b As EventArgs)
+    Private Sub OnPrintChartClick(a As Object, b As EventArgs) Handles BildPrintMenuItem.Click
 
         FlexchartDrucken()
 
@@ -175,7 +175,7 @@ Partial Public Class DISPOSTF
 
     End Sub
 
-    Private Sub OnExportChartClick(a As Object, b As EventArgs)
+    Private Sub OnExportChartClick(a As Object, b As EventArgs) Handles AddFlowSvgMenuItem.Click
 
         Dim SaveFileDlg As New SaveFileDialog
         SaveFileDlg.Filter = GetResourceByIndex(35726)

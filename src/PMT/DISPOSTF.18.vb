@@ -65,15 +65,15 @@ Partial Public Class DISPOSTF
         End If
     End Sub
 
-    Private Sub OnSaveChartClicked(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartClicked(sender As Object, e As EventArgs) Handles AddFlowSaveMenuItem.Click
         Call afChartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClicked(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClicked(sender As Object, e As EventArgs) Handles AddFlowCopyMenuItem.Click
         Call afChartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClicked(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClicked(sender As Object, e As EventArgs) Handles AddFlowPrintMenuItem.Click
         Call afChartDrucken()
     End Sub
 
@@ -81,7 +81,7 @@ Partial Public Class DISPOSTF
 
 #Region "Events"
 
-    Private Sub OnGridValidateEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub OnGridValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles GlsysGrid.ValidateEdit
         Dim intRow As Integer
         Dim intCol As Integer
 
@@ -103,7 +103,7 @@ Partial Public Class DISPOSTF
         End If
     End Sub
 
-    Private Sub OnChartKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub OnChartKeyDown(sender As Object, e As KeyEventArgs) Handles AddFlow1.KeyDown
         Dim rcFormRect As RectangleF
         Select Case e.KeyData
 
@@ -131,7 +131,7 @@ Partial Public Class DISPOSTF
 
     End Sub
 
-    Private Sub OnMenuOpening(sender As Object, e As EventArgs)
+    Private Sub OnMenuOpening(sender As Object, e As EventArgs) Handles FesteLosgroesseMenuItem.Click
         Dim objItem As ToolStripMenuItem
         ' This loop unchecks every drop-down entry, so the fixed-size choice must be checked after
         ' it. Otherwise it would be cleared again if it sits in the same list.

@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class DISPOSTF
     Inherits Form
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         Dim idx As Integer
         Dim rng As CellRange
 

@@ -66,7 +66,7 @@ Partial Public Class DISPOSTF
         Textbreite = bsize.Width
         MeasureTextWidth = Textbreite
     End Function
-    Private Sub InitializeForm(sender As Object, ee As System.EventArgs)
+    Private Sub InitializeForm(sender As Object, ee As System.EventArgs) Handles GozintographMenuItem.Click
         _isCalculated = False
         ' The form's arrays go to the shared tables first, so the dialog editor opens on the
         ' current data. DatenUebernahme then reads the edited values back.
@@ -162,14 +162,14 @@ Partial Public Class DISPOSTF
         EndGridUpdate(GetGlsysGrid(Me))
         ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.DoneText)
     End Sub
-    Private Sub SelectModeOne(sender As Object, e As System.EventArgs)
+    Private Sub SelectModeOne(sender As Object, e As System.EventArgs) Handles Beispiel1MenuItem.Click
         RunSequence(1)
     End Sub
-    Private Sub SelectModeTwo(sender As Object, e As System.EventArgs)
+    Private Sub SelectModeTwo(sender As Object, e As System.EventArgs) Handles Beispiel2MenuItem.Click
         RunSequence(2)
     End Sub
 
-    Private Sub SelectModeThree(sender As Object, e As System.EventArgs)
+    Private Sub SelectModeThree(sender As Object, e As System.EventArgs) Handles Beispiel3MenuItem.Click
         RunSequence(3)
     End Sub
 
