@@ -96,7 +96,7 @@ Partial Public Class DISPOSTF
             ' to Durations(N).
             For intRow = 1 To SeriesCount
                 For intCol = 1 To Geometry.UiDefaults.Durations(intRow)
-                    glsysGrid(intRow, intCol) = Geometry.UiDefaults.LabelTexts(Geometry.UiDefaults.linkTable(intRow, intCol))
+                    glsysGrid(intRow, intCol) = Geometry.UiDefaults.LabelTexts(Geometry.UiDefaults.IncomingLinkTable(intRow, intCol))
                 Next
             Next
 

@@ -41,8 +41,8 @@ Partial Public Class DISPOSTF
 
             Geometry.UiDefaults.ChildCounts(1) = 0
             Geometry.UiDefaults.Durations(1) = 2
-            Geometry.UiDefaults.linkTable(1, 1) = 2
-            Geometry.UiDefaults.linkTable(1, 2) = 3
+            Geometry.UiDefaults.IncomingLinkTable(1, 1) = 2
+            Geometry.UiDefaults.IncomingLinkTable(1, 2) = 3
             Geometry.UiDefaults.Slots(2, 1) = 2.0F
             Geometry.UiDefaults.LinkTable(1, 1) = 2
             Geometry.UiDefaults.LinkTable(1, 2) = 1
@@ -53,8 +53,8 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(2) = 1
             Geometry.UiDefaults.Ranks(2, 1) = 1
             Geometry.UiDefaults.Durations(2) = 2
-            Geometry.UiDefaults.linkTable(2, 1) = 4
-            Geometry.UiDefaults.linkTable(2, 2) = 5
+            Geometry.UiDefaults.IncomingLinkTable(2, 1) = 4
+            Geometry.UiDefaults.IncomingLinkTable(2, 2) = 5
             Geometry.UiDefaults.Slots(4, 2) = 2.0F
             Geometry.UiDefaults.LinkTable(3, 1) = 4
             Geometry.UiDefaults.LinkTable(3, 2) = 2
@@ -65,8 +65,8 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(3) = 1
             Geometry.UiDefaults.Ranks(3, 1) = 1
             Geometry.UiDefaults.Durations(3) = 2
-            Geometry.UiDefaults.linkTable(3, 1) = 5
-            Geometry.UiDefaults.linkTable(3, 2) = 6
+            Geometry.UiDefaults.IncomingLinkTable(3, 1) = 5
+            Geometry.UiDefaults.IncomingLinkTable(3, 2) = 6
             Geometry.UiDefaults.Slots(5, 3) = 1.0F
             Geometry.UiDefaults.LinkTable(5, 1) = 5
             Geometry.UiDefaults.LinkTable(5, 2) = 3
@@ -87,11 +87,11 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(6) = 1
             Geometry.UiDefaults.Ranks(6, 1) = 3
             Geometry.UiDefaults.Durations(6) = 2
-            Geometry.UiDefaults.linkTable(6, 1) = 4
+            Geometry.UiDefaults.IncomingLinkTable(6, 1) = 4
             Geometry.UiDefaults.Slots(4, 6) = 2.0F
             Geometry.UiDefaults.LinkTable(7, 1) = 4
             Geometry.UiDefaults.LinkTable(7, 2) = 6
-            Geometry.UiDefaults.linkTable(6, 2) = 7
+            Geometry.UiDefaults.IncomingLinkTable(6, 2) = 7
             Geometry.UiDefaults.Slots(7, 6) = 1.0F
 
             Geometry.UiDefaults.ChildCounts(7) = 1
@@ -239,9 +239,9 @@ Partial Public Class DISPOSTF
 
             Geometry.UiDefaults.ChildCounts(1) = 0
             Geometry.UiDefaults.Durations(1) = 3
-            Geometry.UiDefaults.linkTable(1, 1) = 3
-            Geometry.UiDefaults.linkTable(1, 2) = 4
-            Geometry.UiDefaults.linkTable(1, 3) = 2
+            Geometry.UiDefaults.IncomingLinkTable(1, 1) = 3
+            Geometry.UiDefaults.IncomingLinkTable(1, 2) = 4
+            Geometry.UiDefaults.IncomingLinkTable(1, 3) = 2
             Geometry.UiDefaults.Slots(3, 1) = 1.0F
             Geometry.UiDefaults.LinkTable(1, 1) = 3
             Geometry.UiDefaults.LinkTable(1, 2) = 1
@@ -255,8 +255,8 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(2) = 1
             Geometry.UiDefaults.Ranks(2, 1) = 1
             Geometry.UiDefaults.Durations(2) = 2
-            Geometry.UiDefaults.linkTable(2, 1) = 4
-            Geometry.UiDefaults.linkTable(2, 2) = 5
+            Geometry.UiDefaults.IncomingLinkTable(2, 1) = 4
+            Geometry.UiDefaults.IncomingLinkTable(2, 2) = 5
             Geometry.UiDefaults.Slots(4, 2) = 1.0F
             Geometry.UiDefaults.LinkTable(4, 1) = 4
             Geometry.UiDefaults.LinkTable(4, 2) = 2
@@ -372,9 +372,9 @@ Partial Public Class DISPOSTF
             ' other node lists at least one Rank.
             Geometry.UiDefaults.ChildCounts(1) = 0
             Geometry.UiDefaults.Durations(1) = 3
-            Geometry.UiDefaults.linkTable(1, 1) = 3
-            Geometry.UiDefaults.linkTable(1, 2) = 4
-            Geometry.UiDefaults.linkTable(1, 3) = 5
+            Geometry.UiDefaults.IncomingLinkTable(1, 1) = 3
+            Geometry.UiDefaults.IncomingLinkTable(1, 2) = 4
+            Geometry.UiDefaults.IncomingLinkTable(1, 3) = 5
             Geometry.UiDefaults.Slots(3, 1) = 1.0F
             Geometry.UiDefaults.LinkTable(1, 1) = 3
             Geometry.UiDefaults.LinkTable(1, 2) = 1
@@ -387,9 +387,9 @@ Partial Public Class DISPOSTF
 
             Geometry.UiDefaults.ChildCounts(2) = 0
             Geometry.UiDefaults.Durations(2) = 3
-            Geometry.UiDefaults.linkTable(2, 1) = 5
-            Geometry.UiDefaults.linkTable(2, 2) = 6
-            Geometry.UiDefaults.linkTable(2, 3) = 7
+            Geometry.UiDefaults.IncomingLinkTable(2, 1) = 5
+            Geometry.UiDefaults.IncomingLinkTable(2, 2) = 6
+            Geometry.UiDefaults.IncomingLinkTable(2, 3) = 7
             Geometry.UiDefaults.Slots(5, 2) = 1.0F
             Geometry.UiDefaults.LinkTable(4, 1) = 5
             Geometry.UiDefaults.LinkTable(4, 2) = 2
@@ -403,7 +403,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(3) = 1
             Geometry.UiDefaults.Ranks(3, 1) = 1
             Geometry.UiDefaults.Durations(3) = 1
-            Geometry.UiDefaults.linkTable(3, 1) = 8
+            Geometry.UiDefaults.IncomingLinkTable(3, 1) = 8
             Geometry.UiDefaults.Slots(8, 3) = 1.0F
             Geometry.UiDefaults.LinkTable(7, 1) = 8
             Geometry.UiDefaults.LinkTable(7, 2) = 3
@@ -411,7 +411,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(4) = 1
             Geometry.UiDefaults.Ranks(4, 1) = 1
             Geometry.UiDefaults.Durations(4) = 1
-            Geometry.UiDefaults.linkTable(4, 1) = 9
+            Geometry.UiDefaults.IncomingLinkTable(4, 1) = 9
             Geometry.UiDefaults.Slots(9, 4) = 1.0F
             Geometry.UiDefaults.LinkTable(8, 1) = 9
             Geometry.UiDefaults.LinkTable(8, 2) = 4
@@ -420,7 +420,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.Ranks(5, 1) = 1
             Geometry.UiDefaults.Ranks(5, 2) = 2
             Geometry.UiDefaults.Durations(5) = 1
-            Geometry.UiDefaults.linkTable(5, 1) = 10
+            Geometry.UiDefaults.IncomingLinkTable(5, 1) = 10
             Geometry.UiDefaults.Slots(10, 5) = 1.0F
             Geometry.UiDefaults.LinkTable(9, 1) = 10
             Geometry.UiDefaults.LinkTable(9, 2) = 5
@@ -428,7 +428,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(6) = 1
             Geometry.UiDefaults.Ranks(6, 1) = 2
             Geometry.UiDefaults.Durations(6) = 1
-            Geometry.UiDefaults.linkTable(6, 1) = 11
+            Geometry.UiDefaults.IncomingLinkTable(6, 1) = 11
             Geometry.UiDefaults.Slots(11, 6) = 1.0F
             Geometry.UiDefaults.LinkTable(10, 1) = 11
             Geometry.UiDefaults.LinkTable(10, 2) = 6
@@ -436,8 +436,8 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(7) = 1
             Geometry.UiDefaults.Ranks(7, 1) = 2
             Geometry.UiDefaults.Durations(7) = 2
-            Geometry.UiDefaults.linkTable(7, 1) = 12
-            Geometry.UiDefaults.linkTable(7, 2) = 11
+            Geometry.UiDefaults.IncomingLinkTable(7, 1) = 12
+            Geometry.UiDefaults.IncomingLinkTable(7, 2) = 11
             Geometry.UiDefaults.Slots(12, 7) = 1.0F
             Geometry.UiDefaults.LinkTable(11, 1) = 12
             Geometry.UiDefaults.LinkTable(11, 2) = 7
@@ -448,7 +448,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(8) = 1
             Geometry.UiDefaults.Ranks(8, 1) = 3
             Geometry.UiDefaults.Durations(8) = 1
-            Geometry.UiDefaults.linkTable(8, 1) = 13
+            Geometry.UiDefaults.IncomingLinkTable(8, 1) = 13
             Geometry.UiDefaults.Slots(13, 8) = 1.0F
             Geometry.UiDefaults.LinkTable(13, 1) = 13
             Geometry.UiDefaults.LinkTable(13, 2) = 8
@@ -456,7 +456,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(9) = 1
             Geometry.UiDefaults.Ranks(9, 1) = 4
             Geometry.UiDefaults.Durations(9) = 1
-            Geometry.UiDefaults.linkTable(9, 1) = 14
+            Geometry.UiDefaults.IncomingLinkTable(9, 1) = 14
             Geometry.UiDefaults.Slots(14, 9) = 1.0F
             Geometry.UiDefaults.LinkTable(14, 1) = 14
             Geometry.UiDefaults.LinkTable(14, 2) = 9
@@ -464,7 +464,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(10) = 1
             Geometry.UiDefaults.Ranks(10, 1) = 5
             Geometry.UiDefaults.Durations(10) = 1
-            Geometry.UiDefaults.linkTable(10, 1) = 14
+            Geometry.UiDefaults.IncomingLinkTable(10, 1) = 14
             Geometry.UiDefaults.Slots(14, 10) = 2.0F
             Geometry.UiDefaults.LinkTable(15, 1) = 14
             Geometry.UiDefaults.LinkTable(15, 2) = 10
@@ -473,7 +473,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.Ranks(11, 1) = 6
             Geometry.UiDefaults.Ranks(11, 2) = 7
             Geometry.UiDefaults.Durations(11) = 1
-            Geometry.UiDefaults.linkTable(11, 1) = 15
+            Geometry.UiDefaults.IncomingLinkTable(11, 1) = 15
             Geometry.UiDefaults.Slots(15, 11) = 3.0F
             Geometry.UiDefaults.LinkTable(16, 1) = 15
             Geometry.UiDefaults.LinkTable(16, 2) = 11
@@ -481,7 +481,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(12) = 1
             Geometry.UiDefaults.Ranks(12, 1) = 7
             Geometry.UiDefaults.Durations(12) = 1
-            Geometry.UiDefaults.linkTable(12, 1) = 16
+            Geometry.UiDefaults.IncomingLinkTable(12, 1) = 16
             Geometry.UiDefaults.Slots(16, 12) = 1.0F
             Geometry.UiDefaults.LinkTable(17, 1) = 16
             Geometry.UiDefaults.LinkTable(17, 2) = 12
@@ -489,7 +489,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(13) = 1
             Geometry.UiDefaults.Ranks(13, 1) = 8
             Geometry.UiDefaults.Durations(13) = 1
-            Geometry.UiDefaults.linkTable(13, 1) = 17
+            Geometry.UiDefaults.IncomingLinkTable(13, 1) = 17
             Geometry.UiDefaults.Slots(17, 13) = 1.0F
             Geometry.UiDefaults.LinkTable(18, 1) = 17
             Geometry.UiDefaults.LinkTable(18, 2) = 13
@@ -498,7 +498,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.Ranks(14, 1) = 9
             Geometry.UiDefaults.Ranks(14, 2) = 10
             Geometry.UiDefaults.Durations(14) = 1
-            Geometry.UiDefaults.linkTable(14, 1) = 18
+            Geometry.UiDefaults.IncomingLinkTable(14, 1) = 18
             Geometry.UiDefaults.Slots(18, 14) = 1.0F
             Geometry.UiDefaults.LinkTable(19, 1) = 18
             Geometry.UiDefaults.LinkTable(19, 2) = 14
@@ -506,8 +506,8 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(15) = 1
             Geometry.UiDefaults.Ranks(15, 1) = 11
             Geometry.UiDefaults.Durations(15) = 2
-            Geometry.UiDefaults.linkTable(15, 1) = 19
-            Geometry.UiDefaults.linkTable(15, 2) = 20
+            Geometry.UiDefaults.IncomingLinkTable(15, 1) = 19
+            Geometry.UiDefaults.IncomingLinkTable(15, 2) = 20
             Geometry.UiDefaults.Slots(19, 15) = 1.0F
             Geometry.UiDefaults.LinkTable(20, 1) = 19
             Geometry.UiDefaults.LinkTable(20, 2) = 15
@@ -518,7 +518,7 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.ChildCounts(16) = 1
             Geometry.UiDefaults.Ranks(16, 1) = 12
             Geometry.UiDefaults.Durations(16) = 1
-            Geometry.UiDefaults.linkTable(16, 1) = 20
+            Geometry.UiDefaults.IncomingLinkTable(16, 1) = 20
             Geometry.UiDefaults.Slots(20, 16) = 1.0F
             Geometry.UiDefaults.LinkTable(22, 1) = 20
             Geometry.UiDefaults.LinkTable(22, 2) = 16

@@ -73,7 +73,7 @@ Namespace PMT
                     ' Each step shows the label of the series that linkTable links to. Columns
                     ' past this series' duration are blanked up to the last column.
                     For e = 1 To UiDefaults.Durations(b)
-                        Glsys(b, e) = UiDefaults.LabelTexts(UiDefaults.linkTable(b, e))
+                        Glsys(b, e) = UiDefaults.LabelTexts(UiDefaults.IncomingLinkTable(b, e))
                     Next e
                     For e = UiDefaults.Durations(b) + 1 To Glsys.Cols.Count - 1
                         Glsys(b, e) = ""

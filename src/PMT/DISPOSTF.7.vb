@@ -65,7 +65,7 @@ Partial Public Class DISPOSTF
                         If Geometry.UiDefaults.Durations(_pageIndex) > 0 Then
                             List2Grid.AddItem(Localization.SharedState.NodeLabel & GetResourceByIndex(44706) & Geometry.UiDefaults.LabelTexts(_pageIndex))
                             For _pageSize = 1 To Geometry.UiDefaults.Durations(_pageIndex)
-                                target = Geometry.UiDefaults.linkTable(_pageIndex, _pageSize)
+                                target = Geometry.UiDefaults.IncomingLinkTable(_pageIndex, _pageSize)
                                 List2Grid.AddItem(Localization.SharedState.SuccessorLabel & GetResourceByIndex(44716) & Geometry.UiDefaults.LabelTexts(target))
                                 ' A successor is pushed to one above its parent whenever it is not
                                 ' already higher, so each node ends at its longest path from a
@@ -163,8 +163,8 @@ Partial Public Class DISPOSTF
                 _editMode = 4
                 ErgebGrid.Enabled = True
                 PopulateGrid(4)
-                ActionButton.Text = GetResourceByIndex(5418) & Localization.SharedState.Caption2
-            ElseIf ActionButton.Text = GetResourceByIndex(5418) & Localization.SharedState.Caption2 Then
+                ActionButton.Text = GetResourceByIndex(5418) & Localization.SharedState.StepText5
+            ElseIf ActionButton.Text = GetResourceByIndex(5418) & Localization.SharedState.StepText5 Then
                 TabControl1.TabPages(0).Text = Localization.SharedState.TabText5
                 _editMode = 5
                 ErgebGrid.Enabled = True

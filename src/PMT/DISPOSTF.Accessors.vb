@@ -239,5 +239,13 @@ Partial Public Class DISPOSTF
     End Function
 #End Region
 
+    ''' <summary>In this screen the pieces pass their Long tables, not grids.</summary>
+    Friend Shared Sub SetCellValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
+        table(row, col) = value
+    End Sub
+
+    Friend Shared Function GetCellValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Object
+        Return table(row, col)
+    End Function
 End Class
 End Namespace

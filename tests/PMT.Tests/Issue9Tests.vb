@@ -61,6 +61,10 @@ Public Class Issue9Tests
     <Fact>
     Public Sub GrossRequirementsSolveTheGozintoEquations()
         Dim f As PMT.Talteno = Helpers.FlexGridHelpers.GetTalteno(Forms())
+        ' The sample sets only the first right-hand side; the others are shared with the other
+        ' MRP screens, as at a fresh start they are 0.
+        Geometry.UiDefaults.Factors(2) = 0
+        Geometry.UiDefaults.Factors(3) = 0
         f.Show()
         Application.DoEvents()
         ' Sample: product 1 (demand 10) needs 3 of part 2; part 3 goes 2 into 1 and 1 into 2.
@@ -71,6 +75,57 @@ Public Class Issue9Tests
         Assert.Equal(10.0, CDbl(r(1, 4)), 3)
         Assert.Equal(30.0, CDbl(r(2, 4)), 3)
         Assert.Equal(50.0, CDbl(r(3, 4)), 3)
+        f.Close()
+    End Sub
+
+    ' Closes the message boxes a calculation shows at its end (a modal box would block the test).
+    Private Shared Function CloseMessageBoxes(texts As List(Of String)) As Timer
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each o As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If o.GetType().Name = "MessageBoxForm" Then texts.Add(o.Text) : o.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Return closer
+    End Function
+
+    Private Shared Function Field(Of T)(o As Object, name As String) As T
+        Return CType(o.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o), T)
+    End Function
+
+    <Fact>
+    Public Sub MrpLotForLotOffsetsNetRequirementsByLeadTime()
+        Dim f As PMT.DISPOSTF = Helpers.FlexGridHelpers.GetDisposTf(Forms())
+        f.Show()
+        Application.DoEvents()
+        f.Beispiel1MenuItem.PerformClick()
+        ' The sample's period count comes from the hidden string pool: type it.
+        f.NpBox.Text = "8"
+        f.LotForLotMenuItem.PerformClick()
+        Dim shown As New List(Of String)
+        Dim closer = CloseMessageBoxes(shown)
+        ' Steps: low-level codes, demand, stock, safety stock, two more inputs, then the run.
+        For k = 1 To 7
+            f.Button1.PerformClick()
+        Next
+        closer.Stop()
+        Assert.Single(shown)
+        ' Planned orders (the grid shows them in a hidden format): item 1 needs 35 in period 8,
+        ' has 10 - 5 safety = 5, lead time 1: 30 in period 7. Item 2 (2 per item 1, stock 15 - 5,
+        ' lead time 2): 60 - 10 = 50 in period 5. Item 6 (2 per item 3, lead time 3): 2 * 75 - 5
+        ' = 145 in period 3. Item 4 (2 per item 2 and 2 per item 6): 290 - 5 = 285 in period 2 and
+        ' 100 in period 4.
+        Dim orders = Field(Of Long(,))(f, "CostMatrix")
+        Assert.Equal(30L, orders(1, 7))
+        Assert.Equal(50L, orders(2, 5))
+        Assert.Equal(75L, orders(3, 6))
+        Assert.Equal(285L, orders(4, 2))
+        Assert.Equal(100L, orders(4, 4))
+        Assert.Equal(145L, orders(5, 3))
+        Assert.Equal(75L, orders(5, 4))
+        Assert.Equal(145L, orders(6, 3))
+        Assert.Equal(120L, orders(7, 1))
         f.Close()
     End Sub
 End Class
