@@ -2,16 +2,7 @@ Namespace PMT
 Partial Public Class NIPPA
     Inherits Form
 
-    Private _valueMatrix As Single(,)
-    Private _columnScores As Single(,)
-    Private _hasChanges As Integer
-    Private _rowLimit As Integer
     Private _calculationMode As Integer
-    Private _columnLimit As Integer
-    Private _cellValues As Single(,)
-    Private _labelXValues As Single()
-    Private _columnOffsets As Single()
-    Private _currentValue As Integer
 
     ''' <summary>
     ''' Loads sample setup k; only k = 1 fills any data. Any other k leaves the three cleared arrays

@@ -4,7 +4,6 @@ Namespace PMT
 Partial Public Class NIPPA
     Inherits System.Windows.Forms.Form
 
-    Dim _currentFilePath As String
 
     ''' <summary>
     ''' Mode 0 rebuilds both grids from the stored arrays. Any other mode relays the result grid as

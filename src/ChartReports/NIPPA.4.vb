@@ -4,7 +4,6 @@ Namespace PMT
 Partial Public Class NIPPA
     Inherits Form
 
-    Private _fileLoaded As Boolean
 
     Private Sub OnOpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim sDateiname As String
@@ -136,7 +135,7 @@ Partial Public Class NIPPA
                 If Geometry.UiDefaults.LinkTable(iSpalte, 2) = iZeile Then
                     Geometry.UiDefaults.Durations(iZeile) = Geometry.UiDefaults.Durations(iZeile) + 1
                     iZaehler = iZaehler + 1
-                    Geometry.UiDefaults.ParentLinks(iZeile, iZaehler) = Geometry.UiDefaults.LinkTable(iSpalte, 1)
+                    Geometry.UiDefaults.IncomingLinkTable(iZeile, iZaehler) = Geometry.UiDefaults.LinkTable(iSpalte, 1)
                 End If
             Next
         Next

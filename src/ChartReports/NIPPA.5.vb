@@ -6,8 +6,6 @@ Namespace PMT
 Partial Public Class NIPPA
     Inherits System.Windows.Forms.Form
 
-    Dim _nodeSize As Single
-    Dim _columnOrder() As Integer
 
     Public Sub bild2()
 
@@ -59,7 +57,7 @@ Partial Public Class NIPPA
 
         ' Unless AlwaysScale is set, raw coordinates are used when the largest value already lies
         ' inside the control. The x and y axes are tested separately.
-        If Not UiDefaults.AlwaysScale Then
+        If Not UiDefaults.FitToView Then
             If AddFlow1.Width > maxx Then xch = 1
             If AddFlow1.Height > ymax Then ych = 1
         End If

@@ -41,7 +41,7 @@ Namespace PMT
             With StatusStrip1
                 .BackColor = Geometry.UiDefaults.LightBlueColor
                 .ForeColor = Color.White
-                .Font = New Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
+                .Font = New System.Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
             End With
 
             ' Row counts must be set before Beispiel(1) and PopulateGrid(0) run, so the rows they
@@ -233,7 +233,7 @@ Namespace PMT
             StatusLabel.Text = Nothing
 
             With MenuStrip1
-                .Font = New Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
+                .Font = New System.Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
                 .AutoSize = True
             End With
 
@@ -245,13 +245,13 @@ Namespace PMT
 
                 If TypeOf ctl Is Label Then
                     With ctl
-                        .Font = New Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
+                        .Font = New System.Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
                     End With
                 End If
 
                 If TypeOf ctl Is TextBox Then
                     With ctl
-                        .Font = New Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
+                        .Font = New System.Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
                     End With
                 End If
 
@@ -260,23 +260,23 @@ Namespace PMT
             ' A new Font is built each time because a Font cannot be changed in place. The name,
             ' style and unit are kept, and only the size comes from Scale10.
             With SystemGrid
-                .Font = New Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
+                .Font = New System.Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
             End With
 
             With ListGrid
-                .Font = New Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
+                .Font = New System.Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
             End With
 
             With SecondGrid
-                .Font = New Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
+                .Font = New System.Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
             End With
 
             With ResultGrid
-                .Font = New Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
+                .Font = New System.Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
             End With
 
             With FirstButton
-                .Font = New Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
+                .Font = New System.Drawing.Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
                 .AutoSize = True
             End With
 

@@ -30,5 +30,9 @@ Partial Module UiDefaults
     Public CurrentFormName As String = ""
     ''' <summary>Net requirements by item and period of the MRP screen (CellTable(item, period)).</summary>
     Public CellTable As Object = New Double(30, 31) {}
+    ''' <summary>Number of periods of the multi-level lot sizing screen (NIPPA).</summary>
+    Public ColumnLimit As Integer
+    ''' <summary>Demand by item and period kept across the graph editor (NIPPA).</summary>
+    Public Coefficients As Object = New Single(30, 20) {}
 End Module
 End Namespace

@@ -1070,5 +1070,279 @@ Partial Module FlexGridHelpers
         'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 #End Region
+#Region "Grid cells"
+    Friend Sub SetGridCell(ByVal grid As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
+        DirectCast(grid, C1FlexGrid)(row, col) = value
+    End Sub
+#End Region
+#Region "Written again from other classes' helper pieces"
+    ' As PMT/Ablauf.9.vb
+    Friend Function AddGridItem(grid As Object, item As Object) As Object
+        Return DirectCast(grid, C1FlexGridBase).AddItem(DirectCast(item, String))
+    End Function
+
+    ' As PMT/Uniloc.8.vb
+    Friend Function AndObjects(ByVal left As Object, ByVal right As Object) As Object
+    	' Both operands are evaluated before the call, so nothing short-circuits. Booleans give a
+    	' logical result and integers a bitwise one, so AndObjects(6, 3) returns 2.
+    	Return left And right
+    End Function
+
+    ' As PMT/FlowGG1BL.4.vb
+    Friend Sub ClearArray(ByVal target As Object, ByVal index As Integer, ByVal length As Integer)
+        System.Array.Clear(DirectCast(target, System.Array), index, length)
+    End Sub
+
+    ' As ChartReports/TraSub1.2.vb
+    Friend Function ConcatFourStrings(first As Object, second As Object, third As Object, fourth As Object) As Object
+        Return DirectCast(first, String) & DirectCast(second, String) & DirectCast(third, String) & DirectCast(fourth, String)
+    End Function
+
+    ' As PMT/Uniloc.8.vb
+    Friend Function ExportFlowMetafile(ByVal target As Object, ByVal first As Boolean, ByVal second As Boolean, ByVal third As Boolean) As Object
+    	Return DirectCast(target, AddFlow).ExportMetafile(first, second, third)
+    End Function
+
+    ' As PMT/FlowGG1BL.4.vb
+    Friend Function GetTextBoxText(ByVal target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TextBox).Text
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Function IntToString(value As Integer) As Object
+        ' CStr follows the current culture, unlike Str, so under a German culture 1.5 becomes
+        ' "1,5". Do not mix the two when the text is parsed again later.
+        Return CStr(value)
+    End Function
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub RefreshControl(ByVal control As Object)
+        DirectCast(control, Control).Refresh()
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SelectControl(ByVal control As Object)
+        ' Unlike FocusControl, this reports no result.
+        DirectCast(control, Control).Select()
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetCellForeColor(ByVal style As Object, ByVal color As Color)
+        DirectCast(style, CellStyle).ForeColor = color
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub ShowPageSetup(ByVal printer As Object)
+        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
+    End Sub
+
+    ' As PMT/Uniloc.8.vb
+    Friend Function ToBooleanValue(ByVal value As Object) As Boolean
+    	' Numbers convert as nonzero to True and zero to False. Strings must read as a Boolean or
+    	' a number, or the conversion throws.
+    	Return CBool(value)
+    End Function
+
+    ' As PMT/FlowGG1BL.4.vb
+    Friend Function ToDoubleValue(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+#End Region
+
+#Region "Multi-level lot sizing (NIPPA)"
+    Friend Function GetDefaultSource() As Object
+        Return GetDefaultScreen()
+    End Function
+
+    Friend Function GetExternalEditor(ByVal forms As Object) As Object
+        Return forms.Editor
+    End Function
+
+    Friend Function BlueColor() As Color
+        Return Color.Blue
+    End Function
+
+    Friend Function YellowColor() As Color
+        Return Color.Yellow
+    End Function
+
+    Friend Function GreenYellowColor() As Color
+        Return Color.GreenYellow
+    End Function
+
+    Friend Function LightGreenColor() As Color
+        Return Color.LightGreen
+    End Function
+
+    Friend Function GetSteelBlueColor() As Color
+        Return Color.SteelBlue
+    End Function
+
+    Friend Function GetRowHighlightColor() As Color
+        Return Color.LightYellow
+    End Function
+
+    Friend Function CompareObjectEquality(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+
+    Friend Function SubtractObjects(ByVal left As Object, ByVal right As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.SubtractObject(left, right)
+    End Function
+
+    Friend Function GetObjectCopy(ByVal value As Object) As Object
+        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
+    End Function
+
+    Friend Function ConvertSizeToSizeF(ByVal value As Size) As SizeF
+        Return value
+    End Function
+
+    Friend Function CopyMetafileToClipboard(ByVal hWnd As IntPtr, ByVal metafile As Object) As Boolean
+        Clipboard.SetImage(DirectCast(metafile, System.Drawing.Imaging.Metafile))
+        Return True
+    End Function
+
+    Friend Sub SaveImageToFile(ByVal image As Object, ByVal fileName As String, ByVal format As System.Drawing.Imaging.ImageFormat)
+        DirectCast(image, Image).Save(fileName, format)
+    End Sub
+
+    Friend Sub SetPrintFitToPage(ByVal printer As Object, ByVal value As Boolean)
+        DirectCast(printer, Lassalle.PrnFlow.PrnFlow).FitToPage = value
+    End Sub
+
+    Friend Function GetButtonText(ByVal button As Object) As String
+        Return DirectCast(button, Control).Text
+    End Function
+
+    Friend Function GetCellStyleByName(ByVal styles As Object, ByVal name As Object) As Object
+        Return DirectCast(styles, CellStyleCollection)(CStr(name))
+    End Function
+
+    Friend Function GetGridCol(ByVal grid As Object) As Integer
+        Return DirectCast(grid, C1FlexGrid).Col
+    End Function
+
+    Friend Function GetGridRow(ByVal grid As Object) As Integer
+        Return DirectCast(grid, C1FlexGrid).Row
+    End Function
+
+    Friend Sub SetGridColumn(ByVal grid As Object, ByVal value As Integer)
+        DirectCast(grid, C1FlexGrid).Col = value
+    End Sub
+
+    Friend Sub SetGridRow(ByVal grid As Object, ByVal value As Integer)
+        DirectCast(grid, C1FlexGrid).Row = value
+    End Sub
+
+    Friend Sub SetGridTopRow(ByVal grid As Object, ByVal value As Integer)
+        DirectCast(grid, C1FlexGrid).TopRow = value
+    End Sub
+
+    Friend Function GetGridEditor(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1FlexGrid).Editor
+    End Function
+
+    Friend Sub SetAllowEditing(ByVal grid As Object, ByVal value As Boolean)
+        DirectCast(grid, C1FlexGrid).AllowEditing = value
+    End Sub
+
+    Friend Sub SetColumnCount2(ByVal cols As Object, ByVal value As Integer)
+        cols.Count = value
+    End Sub
+
+    Friend Sub SetTextAlign(ByVal rowCol As Object, ByVal value As TextAlignEnum)
+        rowCol.TextAlign = value
+    End Sub
+
+    Friend Sub SetTextAlignFixed(ByVal rowCol As Object, ByVal value As TextAlignEnum)
+        rowCol.TextAlignFixed = value
+    End Sub
+
+    Friend Function GetValidateEditCol(ByVal e As ValidateEditEventArgs) As Integer
+        Return e.Col
+    End Function
+
+    Friend Function GetValidateEditRow(ByVal e As ValidateEditEventArgs) As Integer
+        Return e.Row
+    End Function
+
+    Friend Sub SetValidateEditCancel(ByVal e As ValidateEditEventArgs, ByVal value As Boolean)
+        e.Cancel = value
+    End Sub
+
+    Friend Sub SetFileDialogTitle(ByVal dialog As Object, ByVal value As Object)
+        DirectCast(dialog, FileDialog).Title = CStr(value)
+    End Sub
+
+    Friend Function GetItemFont(ByVal item As Object) As Font
+        Return DirectCast(item, Item).Font
+    End Function
+
+    Friend Function GetPropertyBagValue(ByVal properties As Object, ByVal name As Object) As Object
+        Return DirectCast(properties, PropertyCollection)(CStr(name))
+    End Function
+
+    Friend Function GetMatrixValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Single
+        Return CSng(table(row, col))
+    End Function
+
+    Friend Sub SetMatrixValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Single)
+        table(row, col) = value
+    End Sub
+
+    Friend Function GetIntMatrixValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Integer
+        Return CInt(table(row, col))
+    End Function
+
+    Friend Sub SetIntMatrixValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Integer)
+        table(row, col) = value
+    End Sub
+
+    Friend Function MinimumValue(ByVal first As Integer, ByVal second As Integer) As Integer
+        Return Math.Min(first, second)
+    End Function
+
+    Friend Function ParseFloat(ByVal value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function ParseNumber(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function ParseStringToDouble(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    ''' <summary>A number read back from a data file, handed on as text.</summary>
+    Friend Function ResolveLookupValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ResolveSingleValue(ByVal value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function RoundValueToDigits(ByVal value As Double, ByVal digits As Integer) As Double
+        Return Math.Round(value, digits)
+    End Function
+
+    Friend Sub ForwardPairOperation(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+    End Sub
+
+    Friend Sub ForwardPairUpdate(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub ForwardRangeChange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ForwardRangeUpdate(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+#End Region
 End Module
 End Namespace

@@ -139,5 +139,13 @@ Partial Module SharedState
     Public TotalLabel As String = ""
     Public WagnerWhitinText As String = ""
     Public WarningText As String = ""
+    Public ButtonCaption As String = ""
+    Public ButtonSuffix1 As String = ""
+    Public ButtonSuffix2 As String = ""
+    Public ButtonSuffix3 As String = ""
+    Public FirstColumnCaption As String = ""
+    Public ListHeader As String = ""
+    Public SecondColumnCaption As String = ""
+    Public StatusSuffix As String = ""
 End Module
 End Namespace

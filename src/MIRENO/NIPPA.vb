@@ -4,7 +4,6 @@ Namespace PMT
     Partial Public Class NIPPA
         Inherits System.Windows.Forms.Form
 
-        Private _nodeSize As Single
 
         Private Sub HandleSizerResize(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
             AutoSizeColumns(Nothing, Nothing)
@@ -66,7 +65,7 @@ Namespace PMT
                 heightfactor = 1
             End If
 
-            If Not Geometry.UiDefaults.StretchToFit Then
+            If Not Geometry.UiDefaults.FitToView Then
                 ' Without stretching, scaling is dropped only if the raw coordinates already fit.
                 ' Larger layouts are still shrunk.
                 If GetControlWidth(GetAddFlowControl(Me)) > maxx Then widthfactor = 1

@@ -339,7 +339,7 @@ Namespace PMT
                                 SetCellForeColor(rng.StyleNew, GetLightGrayColor())
                                 SetCellBackColor(rng.StyleNew, GetWhiteColor())
                             Else
-                                SetGridText(GetResultGrid(Me), FormatValue(GetMatrixValue(_matrixG, r, i), GetResourceByIndex(31726)))
+                                SetGridCell(GetResultGrid(Me), r, i, FormatValue(GetMatrixValue(_matrixG, r, i), GetResourceByIndex(31726)))
                             End If
                         Next
                     Next
