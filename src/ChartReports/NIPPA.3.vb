@@ -154,7 +154,7 @@ Partial Public Class NIPPA
 
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
 
         Dim saveFileDialog1 As SaveFileDialog
         Dim Rt As String

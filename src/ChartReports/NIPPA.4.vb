@@ -5,7 +5,7 @@ Partial Public Class NIPPA
     Inherits Form
 
 
-    Private Sub OnOpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         Dim sDateiname As String
         With ofdImportDialog
             .DefaultExt = GetResourceByIndex(25320)

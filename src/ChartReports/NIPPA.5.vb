@@ -182,18 +182,18 @@ Partial Public Class NIPPA
 
     End Sub
 
-    Private Sub OnGridRefreshRequested(sender As System.Object, e As System.EventArgs)
+    Private Sub OnGridRefreshRequested(sender As System.Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ForwardPairOperation(ContextMenuStrip1.SourceControl, "A4:I125")
 
     End Sub
 
-    Private Sub OnGridUpdateRequested(sender As System.Object, e As System.EventArgs)
+    Private Sub OnGridUpdateRequested(sender As System.Object, e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
 
         ForwardPairUpdate(ContextMenuStrip1.SourceControl, "A4:I125")
 
     End Sub
 
-    Private Sub FillGridCells(sender As System.Object, e As System.EventArgs)
+    Private Sub FillGridCells(sender As System.Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim zeilind As Integer
         Dim colind As Integer
 
@@ -216,7 +216,7 @@ Partial Public Class NIPPA
 
     End Sub
 
-    Private Sub FillGridRowValues(sender As System.Object, e As System.EventArgs)
+    Private Sub FillGridRowValues(sender As System.Object, e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim zeilind As Integer
         Dim colind As Integer

@@ -139,7 +139,7 @@ Partial Public Class NIPPA
         Next
     End Sub
 
-    Private Sub TransferData(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub TransferData(ByVal a As Object, ByVal b As EventArgs) Handles GozintographToolStripMenuItem.Click
         DatenUebergabe()
         Geometry.UiDefaults.EmptyText = "31.12"
         ShowFormDialog(GetExternalEditor(GetDefaultSource()), Me)

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class NIPPA
 	Inherits Form
 
-	Private Sub ShowCellDetails(sender As Object, e As EventArgs)
+	Private Sub ShowCellDetails(sender As Object, e As EventArgs) Handles ergeb.Click
 		Dim row, col, i As Integer
 		Dim detail As String
 		Dim range As CellRange
@@ -106,7 +106,7 @@ Partial Public Class NIPPA
 		End If
 	End Sub
 
-	Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs)
+	Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles ergeb.ValidateEdit
 		Dim row As Integer
 		Dim col As Integer
 

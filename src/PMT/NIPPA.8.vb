@@ -199,7 +199,7 @@ Partial Public Class NIPPA
 
     End Sub
 
-    Private Sub ValidateCellEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub ValidateCellEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles glsys.ValidateEdit
 
         Dim row, col, i As Integer
         Dim isolated As Boolean

@@ -37,15 +37,15 @@ Partial Class NIPPA
     ''' The chart handlers only forward to the chart routines, so every menu entry that uses them
     ''' shares one code path.
     ''' </summary>
-    Private Sub OnSaveChartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartClick(sender As Object, e As EventArgs) Handles BildSpeichernImWMFFormatToolStripMenuItem.Click
         ChartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         ChartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         ChartDrucken()
     End Sub
 
