@@ -8,6 +8,25 @@ Public Class Issue9Tests
         Return Helpers.FlexGridHelpers.GetDefaultScreen()
     End Function
 
+    ' The MRP screens share the product structure (Geometry.UiDefaults) as the program does;
+    ' a test starts from the state of a fresh start.
+    Private Shared Sub FreshStructure()
+        For i = 0 To 30
+            For j = 0 To 30
+                Geometry.UiDefaults.Slots(i, j) = 0
+            Next
+            Geometry.UiDefaults.Factors(i) = 0
+            Geometry.UiDefaults.ChildCounts(i) = 0
+            Geometry.UiDefaults.Durations(i) = 0
+        Next
+        For k = 0 To 900
+            Geometry.UiDefaults.LinkTable(k, 1) = 0
+            Geometry.UiDefaults.LinkTable(k, 2) = 0
+        Next
+        Geometry.UiDefaults.MaxIndex = 0
+        Geometry.UiDefaults.LinkCount = 0
+    End Sub
+
     Private Shared Sub ShowForm(f As Form)
         Try
             f.Show()
@@ -60,11 +79,9 @@ Public Class Issue9Tests
 
     <Fact>
     Public Sub GrossRequirementsSolveTheGozintoEquations()
+        Forms()
+        FreshStructure()
         Dim f As PMT.Talteno = Helpers.FlexGridHelpers.GetTalteno(Forms())
-        ' The sample sets only the first right-hand side; the others are shared with the other
-        ' MRP screens, as at a fresh start they are 0.
-        Geometry.UiDefaults.Factors(2) = 0
-        Geometry.UiDefaults.Factors(3) = 0
         f.Show()
         Application.DoEvents()
         ' Sample: product 1 (demand 10) needs 3 of part 2; part 3 goes 2 into 1 and 1 into 2.
@@ -96,6 +113,8 @@ Public Class Issue9Tests
 
     <Fact>
     Public Sub MrpLotForLotOffsetsNetRequirementsByLeadTime()
+        Forms()
+        FreshStructure()
         Dim f As PMT.DISPOSTF = Helpers.FlexGridHelpers.GetDisposTf(Forms())
         f.Show()
         Application.DoEvents()
@@ -126,6 +145,35 @@ Public Class Issue9Tests
         Assert.Equal(75L, orders(5, 4))
         Assert.Equal(145L, orders(6, 3))
         Assert.Equal(120L, orders(7, 1))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub MultiLevelLotSizingMergesTheCheapestLotFirst()
+        Forms()
+        FreshStructure()
+        Dim f As PMT.NIPPA = Helpers.FlexGridHelpers.GetFavoriteForm1(Forms())
+        Dim shown As New List(Of String)
+        Dim closer = CloseMessageBoxes(shown)
+        f.Show()
+        Application.DoEvents()
+        ' Sample: item 1 (setup 400, holding 1) has lots 5 12 8 9 7 19 11 9 in periods 1-8; item 3
+        ' needs one per item 1 on top of its own 38 45 34 40 42 48 35 38.
+        f.Button1.PerformClick()
+        Dim g = f.glsys
+        Assert.Equal("[5418][ButtonSuffix3]", f.Button1.Text)
+        ' The next step shows the lots; then each step merges one lot. First: the lot of 7 in
+        ' period 5 goes into period 4 (7 units held one period, the cheapest merge); item 3
+        ' follows it: 49 + 7 and 49 - 7.
+        f.Button1.PerformClick()
+        Assert.Equal({"9", "7"}, {CStr(g(1, 4)), CStr(g(1, 5))})
+        f.Button1.PerformClick()
+        Assert.Equal({"16", "0"}, {CStr(g(1, 4)), CStr(g(1, 5))})
+        Assert.Equal({"56", "42"}, {CStr(g(3, 4)), CStr(g(3, 5))})
+        ' Second step: the lot of 8 in period 3 goes into period 2 (12 + 8).
+        f.Button1.PerformClick()
+        Assert.Equal({"20", "0"}, {CStr(g(1, 2)), CStr(g(1, 3))})
+        closer.Stop()
         f.Close()
     End Sub
 End Class
