@@ -3,12 +3,6 @@ Imports System.Text.RegularExpressions
 Namespace PMT
 Partial Class ABCLOT
     Inherits System.Windows.Forms.Form
-    Private _isInitialized As Boolean
-    Private _columnCount As Integer
-    Private _productCount As Integer
-    Private _costMatrix(,) As Single
-    Private _totalCost2 As Single
-    Private _costRange As C1.Win.C1FlexGrid.CellRange
 
     Private Sub HandleImportClick(a As Object, b As System.EventArgs)
         GAMSErgebnisEinlesen()

@@ -147,5 +147,18 @@ Partial Module SharedState
     Public ListHeader As String = ""
     Public SecondColumnCaption As String = ""
     Public StatusSuffix As String = ""
+    Public AmplLocalFileText As String = ""
+    Public Caption1 As String = ""
+    Public Caption3 As String = ""
+    Public Caption4 As String = ""
+    Public FirstRowText As String = ""
+    Public GamsFileText As String = ""
+    Public GamsResultImportText As String = ""
+    Public GridCornerText As String = ""
+    Public OptimizationText As String = ""
+    Public PythonModelText As String = ""
+    Public Suffix As String = ""
+    Public TabPage1Text As String = ""
+    Public TabPage2Text As String = ""
 End Module
 End Namespace

@@ -4,13 +4,6 @@ Namespace PMT
     Partial Class ABCLOT
         Inherits System.Windows.Forms.Form
 
-        Private _cellValues As Single(,)
-        Private VectorB As Single()
-        Private VectorC As Single()
-        Private Thresholds As Single()
-        Private Values As Single()
-        Private WeightsC As Single()
-        Private _costRange As CellRange
 
         ''' <summary>
         ''' Mode 0 builds the option-by-criteria matrix, its bottom row and the cost table, and any

@@ -6,12 +6,6 @@ Namespace PMT
 Partial Public Class ABCLOT
     Inherits System.Windows.Forms.Form
 
-    Dim _columnCount As Integer
-    Dim _productCount As Integer
-    Dim _endPeriod As Integer
-    Dim _isLoaded As Integer
-    Dim _defaultColumnWidth As Single
-    Dim Labels() As String
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim index As Integer
