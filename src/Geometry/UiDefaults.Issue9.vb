@@ -1,13 +1,7 @@
 Namespace Geometry
 ''' <summary>Settings the lot-sizing and MRP screens (issue 9) read.</summary>
 Partial Module UiDefaults
-    ''' <summary>Width and height of a saved chart picture (0: the chart's own size).</summary>
-    Public DefaultDpi As Integer
-    Public DefaultDpiY As Integer
     Public StatusText As String = ""
-    Public CurrentTitle As String = ""
-    Public HeaderText As String = ""
-    Public ButtonBorderColor As Color = SystemColors.ControlDark
     ''' <summary>The Gozinto graph is scaled to fill its view (Talteno.bild3).</summary>
     Public FitToView As Boolean = True
     ''' <summary>Predecessors of each node of the graph, in file order (IncomingLinkTable(node, k)).</summary>
@@ -25,14 +19,12 @@ Partial Module UiDefaults
     Public NodeNumbers As Object = New Integer(30) {}
     ''' <summary>Number of periods of the last MRP run (DISPOSTF), offered again at the next start.</summary>
     Public EntryCount As Integer
-    Public CurrentFilePath As String = ""
-    Public TitleText As String = ""
-    Public CurrentFormName As String = ""
     ''' <summary>Net requirements by item and period of the MRP screen (CellTable(item, period)).</summary>
     Public CellTable As Object = New Double(30, 31) {}
     ''' <summary>Number of periods of the multi-level lot sizing screen (NIPPA).</summary>
     Public ColumnLimit As Integer
     ''' <summary>Demand by item and period kept across the graph editor (NIPPA).</summary>
     Public Coefficients As Object = New Single(30, 20) {}
+    Public HeaderText As String = ""
 End Module
 End Namespace

@@ -835,70 +835,6 @@ Partial Module FlexGridHelpers
     End Sub
 #End Region
 #Region "Written again from other classes' helper pieces"
-    ' As PMT/FlowGG1BL.4.vb
-    Friend Sub ClearGrid(ByVal target As Object, ByVal flags As ClearFlags)
-        DirectCast(target, C1FlexGridBase).Clear(flags)
-    End Sub
-
-    ' As PMT/RCPSPinventory.34.vb
-    Friend Function DoubleToString(value As Double) As Object
-        Return CStr(value)
-    End Function
-
-    ' As PMT/Uniloc.8.vb
-    Friend Function GetControlText(ByVal target As Object) As Object
-    	Return DirectCast(target, Control).Text
-    End Function
-
-    ' As PMT/RCPSPinventory.34.vb
-    Friend Function GetFontSize(target As Object) As Single
-        Return DirectCast(target, Font).Size
-    End Function
-
-    ' As PMT/QualKon.3.vb
-    Friend Function GetGridFont(ByVal grid As Object) As Object
-        Return DirectCast(grid, C1FlexGrid).Font
-    End Function
-
-    ' As ChartReports/TraSub1.2.vb
-    Friend Function GetKeyPressChar(args As Object) As Char
-        Return DirectCast(args, KeyPressEventArgs).KeyChar
-    End Function
-
-    ' As PMT/Uniloc.8.vb
-    Friend Function IsControlChar(ByVal value As Char) As Boolean
-    	' Backspace arrives in KeyPress as a control character, so a key filter that rejects
-    	' everything but digits must also let these through.
-    	Return Char.IsControl(value)
-    End Function
-
-    ' As PMT/Uniloc.8.vb
-    Friend Function IsDigitChar(ByVal value As Char) As Boolean
-    	' Char.IsDigit accepts every Unicode decimal digit, not only 0 to 9, so a digit filter
-    	' built on it also lets through other scripts' digits.
-    	Return Char.IsDigit(value)
-    End Function
-
-    ' As ChartReports/TraSub1.2.vb
-    Friend Sub SetButtonText(button As Object, value As Object)
-        DirectCast(button, ButtonBase).Text = DirectCast(value, String)
-    End Sub
-
-    ' As PMT/QualKon.3.vb
-    Friend Sub SetColumnCount(ByVal columns As Object, ByVal count As Integer)
-        ' Lowering the count removes columns from the right end along with their data.
-        DirectCast(columns, ColumnCollection).Count = count
-    End Sub
-
-    ' As ChartReports/TraSub1.2.vb
-    Friend Sub SetKeyPressHandled(args As Object, value As Boolean)
-        DirectCast(args, KeyPressEventArgs).Handled = value
-    End Sub
-
-    ' As PMT/QualKon.3.vb
-    Friend Sub SetTextBoxText(ByVal textBox As Object, ByVal text As Object)
-        DirectCast(textBox, TextBox).Text = DirectCast(text, String)
-    End Sub
 #End Region
 
 #Region "MRP screen (DISPOSTF)"
@@ -930,20 +866,12 @@ Partial Module FlexGridHelpers
         Return CStr(value)
     End Function
 
-    Friend Function CharToString(ByVal value As Char) As String
-        Return value.ToString()
-    End Function
-
     Friend Function IndexOfText(ByVal text As Object, ByVal value As Object) As Integer
         Return CStr(text).IndexOf(CStr(value))
     End Function
 
     Friend Function TrimLeadingText(ByVal value As Object) As Object
         Return LTrim(CStr(value))
-    End Function
-
-    Friend Function CreateSpaces(ByVal count As Integer) As String
-        Return Space(count)
     End Function
 
     Friend Function ParseLong2(ByVal value As Object) As Long
@@ -966,22 +894,6 @@ Partial Module FlexGridHelpers
     Friend Function GetTabPageAt(ByVal pages As Object, ByVal index As Integer) As Object
         Return DirectCast(pages, TabControl.TabPageCollection)(index)
     End Function
-
-    Friend Sub SetTabPageText(ByVal page As Object, ByVal text As Object)
-        DirectCast(page, TabPage).Text = CStr(text)
-    End Sub
-
-    Friend Sub SetControlEnabled(ByVal target As Object, ByVal value As Boolean)
-        DirectCast(target, Control).Enabled = value
-    End Sub
-
-    Friend Sub SetControlError(ByVal provider As Object, ByVal target As Object, ByVal text As Object)
-        DirectCast(provider, ErrorProvider).SetError(DirectCast(target, Control), CStr(text))
-    End Sub
-
-    Friend Sub SetSeriesData(ByVal series As Object, ByVal x As Object, ByVal y As Object)
-        series.SetData(x, y)
-    End Sub
 
     Friend Function MeasureTextSize(ByVal text As Object, ByVal font As Font) As Size
         Return TextRenderer.MeasureText(CStr(text), font)
@@ -1036,18 +948,6 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "Files"
-    Friend Function GetFreeFileNumber() As Integer
-        Return FreeFile()
-    End Function
-
-    Friend Sub OpenFileHandle(ByVal fileNumber As Integer, ByVal path As String, ByVal mode As OpenMode, ByVal access As OpenAccess, ByVal share As OpenShare, ByVal recordLength As Integer)
-        FileOpen(fileNumber, path, mode, access, share, recordLength)
-    End Sub
-
-    Friend Sub PrintToFile(ByVal fileNumber As Integer, ByVal output As Object())
-        PrintLine(fileNumber, output)
-    End Sub
-
     Friend Sub CloseFileHandles(ByVal fileNumbers As Integer())
         FileClose(fileNumbers)
     End Sub
@@ -1071,16 +971,8 @@ Partial Module FlexGridHelpers
     End Sub
 #End Region
 #Region "Grid cells"
-    Friend Sub SetGridCell(ByVal grid As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
-        DirectCast(grid, C1FlexGrid)(row, col) = value
-    End Sub
 #End Region
 #Region "Written again from other classes' helper pieces"
-    ' As PMT/Ablauf.9.vb
-    Friend Function AddGridItem(grid As Object, item As Object) As Object
-        Return DirectCast(grid, C1FlexGridBase).AddItem(DirectCast(item, String))
-    End Function
-
     ' As PMT/Uniloc.8.vb
     Friend Function AndObjects(ByVal left As Object, ByVal right As Object) As Object
     	' Both operands are evaluated before the call, so nothing short-circuits. Booleans give a
@@ -1088,52 +980,14 @@ Partial Module FlexGridHelpers
     	Return left And right
     End Function
 
-    ' As PMT/FlowGG1BL.4.vb
-    Friend Sub ClearArray(ByVal target As Object, ByVal index As Integer, ByVal length As Integer)
-        System.Array.Clear(DirectCast(target, System.Array), index, length)
-    End Sub
-
-    ' As ChartReports/TraSub1.2.vb
-    Friend Function ConcatFourStrings(first As Object, second As Object, third As Object, fourth As Object) As Object
-        Return DirectCast(first, String) & DirectCast(second, String) & DirectCast(third, String) & DirectCast(fourth, String)
-    End Function
-
     ' As PMT/Uniloc.8.vb
     Friend Function ExportFlowMetafile(ByVal target As Object, ByVal first As Boolean, ByVal second As Boolean, ByVal third As Boolean) As Object
     	Return DirectCast(target, AddFlow).ExportMetafile(first, second, third)
     End Function
 
-    ' As PMT/FlowGG1BL.4.vb
-    Friend Function GetTextBoxText(ByVal target As Object) As Object
-        Return DirectCast(target, System.Windows.Forms.TextBox).Text
-    End Function
-
-    ' As PMT/Ablauf.9.vb
-    Friend Function IntToString(value As Integer) As Object
-        ' CStr follows the current culture, unlike Str, so under a German culture 1.5 becomes
-        ' "1,5". Do not mix the two when the text is parsed again later.
-        Return CStr(value)
-    End Function
-
     ' As PMT/QualKon.3.vb
     Friend Sub RefreshControl(ByVal control As Object)
         DirectCast(control, Control).Refresh()
-    End Sub
-
-    ' As PMT/QualKon.3.vb
-    Friend Sub SelectControl(ByVal control As Object)
-        ' Unlike FocusControl, this reports no result.
-        DirectCast(control, Control).Select()
-    End Sub
-
-    ' As PMT/QualKon.3.vb
-    Friend Sub SetCellForeColor(ByVal style As Object, ByVal color As Color)
-        DirectCast(style, CellStyle).ForeColor = color
-    End Sub
-
-    ' As PMT/QualKon.3.vb
-    Friend Sub ShowPageSetup(ByVal printer As Object)
-        DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
     End Sub
 
     ' As PMT/Uniloc.8.vb
@@ -1143,10 +997,6 @@ Partial Module FlexGridHelpers
     	Return CBool(value)
     End Function
 
-    ' As PMT/FlowGG1BL.4.vb
-    Friend Function ToDoubleValue(ByVal value As Object) As Double
-        Return CDbl(value)
-    End Function
 #End Region
 
 #Region "Multi-level lot sizing (NIPPA)"
@@ -1166,32 +1016,12 @@ Partial Module FlexGridHelpers
         Return Color.Yellow
     End Function
 
-    Friend Function GreenYellowColor() As Color
-        Return Color.GreenYellow
-    End Function
-
-    Friend Function LightGreenColor() As Color
-        Return Color.LightGreen
-    End Function
-
-    Friend Function GetSteelBlueColor() As Color
-        Return Color.SteelBlue
-    End Function
-
     Friend Function GetRowHighlightColor() As Color
         Return Color.LightYellow
     End Function
 
     Friend Function CompareObjectEquality(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
         Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(left, right, textCompare)
-    End Function
-
-    Friend Function SubtractObjects(ByVal left As Object, ByVal right As Object) As Object
-        Return Microsoft.VisualBasic.CompilerServices.Operators.SubtractObject(left, right)
-    End Function
-
-    Friend Function GetObjectCopy(ByVal value As Object) As Object
-        Return System.Runtime.CompilerServices.RuntimeHelpers.GetObjectValue(value)
     End Function
 
     Friend Function ConvertSizeToSizeF(ByVal value As Size) As SizeF
@@ -1211,10 +1041,6 @@ Partial Module FlexGridHelpers
         DirectCast(printer, Lassalle.PrnFlow.PrnFlow).FitToPage = value
     End Sub
 
-    Friend Function GetButtonText(ByVal button As Object) As String
-        Return DirectCast(button, Control).Text
-    End Function
-
     Friend Function GetCellStyleByName(ByVal styles As Object, ByVal name As Object) As Object
         Return DirectCast(styles, CellStyleCollection)(CStr(name))
     End Function
@@ -1229,26 +1055,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetGridColumn(ByVal grid As Object, ByVal value As Integer)
         DirectCast(grid, C1FlexGrid).Col = value
-    End Sub
-
-    Friend Sub SetGridRow(ByVal grid As Object, ByVal value As Integer)
-        DirectCast(grid, C1FlexGrid).Row = value
-    End Sub
-
-    Friend Sub SetGridTopRow(ByVal grid As Object, ByVal value As Integer)
-        DirectCast(grid, C1FlexGrid).TopRow = value
-    End Sub
-
-    Friend Function GetGridEditor(ByVal grid As Object) As Object
-        Return DirectCast(grid, C1FlexGrid).Editor
-    End Function
-
-    Friend Sub SetAllowEditing(ByVal grid As Object, ByVal value As Boolean)
-        DirectCast(grid, C1FlexGrid).AllowEditing = value
-    End Sub
-
-    Friend Sub SetColumnCount2(ByVal cols As Object, ByVal value As Integer)
-        cols.Count = value
     End Sub
 
     Friend Sub SetTextAlign(ByVal rowCol As Object, ByVal value As TextAlignEnum)
@@ -1283,10 +1089,6 @@ Partial Module FlexGridHelpers
         Return DirectCast(properties, PropertyCollection)(CStr(name))
     End Function
 
-    Friend Function GetMatrixValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Single
-        Return CSng(table(row, col))
-    End Function
-
     Friend Sub SetMatrixValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Single)
         table(row, col) = value
     End Sub
@@ -1301,14 +1103,6 @@ Partial Module FlexGridHelpers
 
     Friend Function MinimumValue(ByVal first As Integer, ByVal second As Integer) As Integer
         Return Math.Min(first, second)
-    End Function
-
-    Friend Function ParseFloat(ByVal value As Object) As Single
-        Return CSng(value)
-    End Function
-
-    Friend Function ParseNumber(ByVal value As Object) As Double
-        Return CDbl(value)
     End Function
 
     Friend Function ParseStringToDouble(ByVal value As Object) As Double
