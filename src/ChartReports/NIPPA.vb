@@ -56,7 +56,7 @@ Namespace PMT
 
             Geometry.UiDefaults.ColumnLimit = _columnLimit
 
-            FirstButton.Text = GetResourceByIndex(5418) & Localization.SharedState.ButtonSuffix
+            FirstButton.Text = GetResourceByIndex(5418) & Localization.SharedState.ButtonSuffix1
 
             PopulateGrid(0)
 

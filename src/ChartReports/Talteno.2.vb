@@ -42,7 +42,7 @@ Partial Public Class Talteno
 
         Geometry.UiDefaults.NullValue = DataPath
         Me.Text = Geometry.UiDefaults.EmptyValue & SprichWort(2414) & Geometry.UiDefaults.NullValue
-        Button1.Text = SprichWort(5418) & Localization.SharedState.DisplaySuffix
+        Button1.Text = SprichWort(5418) & Localization.SharedState.ButtonSuffix
 
     End Sub
 

@@ -19,8 +19,13 @@ Partial Module SharedState
     Public ChartHeader As String = ""
     Public DisplaySuffix As String = ""
     Public GozintographText As String = ""
-    ' Talteno's button shows the setup step first: its text at load is pool string 5418.
-    Public SetupText As String = StringResources.IndexLookup.GetString(5418)
+    ' Talteno's button shows the setup step first: its text at load is pool string 5418 with the
+    ' button suffix, and the setup step compares the button with SetupText alone.
+    Public ReadOnly Property SetupText As String
+        Get
+            Return StringResources.IndexLookup.GetString(5418) & ButtonSuffix
+        End Get
+    End Property
     Public SolveText As String = "[SolveText]"
     Public BranchCaption As String = ""
     Public ConnectorCaption As String = ""
@@ -108,7 +113,7 @@ Partial Module SharedState
     Public TotalLabel As String = ""
     Public WagnerWhitinText As String = ""
     Public WarningText As String = ""
-    Public ButtonSuffix1 As String = ""
+    Public ButtonSuffix1 As String = "[ButtonSuffix1]"
     Public ButtonSuffix2 As String = "[ButtonSuffix2]"
     Public ButtonSuffix3 As String = "[ButtonSuffix3]"
     Public FirstColumnCaption As String = ""

@@ -132,7 +132,7 @@ Partial Public Class Talteno
             End With
             F1Parameter.EndUpdate()
 
-            Button1.Text = CreateItemByIndex(5418) & SharedState.CaptionSuffix
+            Button1.Text = CreateItemByIndex(5418) & SharedState.ButtonSuffix
         End If
 
     End Sub

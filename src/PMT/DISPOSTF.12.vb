@@ -131,7 +131,7 @@ Partial Public Class DISPOSTF
             SetTextBoxText(GetNpBox(Me), IntegerToString(10))
         End If
         PopulateGrid(0)
-        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.CaptionText))
+        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.CalculateText))
         SetControlEnabled(GetActionButton(Me), True)
     End Sub
 End Class

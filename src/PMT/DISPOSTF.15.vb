@@ -181,7 +181,7 @@ Namespace PMT
                 cols = List2.Cols.Count
             ElseIf ContextMenuStrip1.SourceControl.Name = GetResourceByIndex(4756) Then
                 rows = Ergeb.Rows.Count
-                If ActionButton.Text = GetResourceByIndex(5418) & Localization.SharedState.ButtonSuffix Then
+                If ActionButton.Text = GetResourceByIndex(5418) & Localization.SharedState.CalculateText Then
                     cols = RowCount + 1
                 Else
                     cols = Ergeb.Cols.Count

@@ -33,7 +33,7 @@ Partial Public Class DISPOSTF
 
             ' Which column total applies depends on the button caption matching this resource text
             ' plus the shared suffix.
-            If ActionButton.Text = GetResourceByIndex(5418) & SharedState.TextSuffix Then
+            If ActionButton.Text = GetResourceByIndex(5418) & SharedState.CalculateText Then
                 colTotal = RowCount + 1
             Else
                 colTotal = ErgebGrid.Cols.Count

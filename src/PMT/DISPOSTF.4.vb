@@ -701,7 +701,7 @@ Partial Public Class DISPOSTF
         SetColumnCount(GetGridColumns(GetErgebGrid(Me)), 21)
         SetRowCount(GetGridRows(GetList2Grid(Me)), 1)
         SetControlEnabled(GetActionButton(Me), True)
-        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.CaptionSuffix))
+        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.CalculateText))
         PopulateGrid(0)
         ' Runs after PopulateGrid, so the widths are fitted once the scenario's values are in the
         ' grid.

@@ -78,7 +78,7 @@ Partial Public Class DISPOSTF
         DatenUebernahme()
         PopulateGrid(0)
         bild3(0, 0)
-        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.ReadyText))
+        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.CalculateText))
     End Sub
     Public Sub DatenUebergabe()
         Dim PersNum%, Sdx%, Datum%

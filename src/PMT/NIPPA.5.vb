@@ -118,7 +118,7 @@ Namespace PMT
                 BeginGridUpdate(GetSystemGrid(Me))
                 PopulateGrid(0)
                 EndGridUpdate(GetSystemGrid(Me))
-                SetButtonText(GetFirstButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.StatusSuffix))
+                SetButtonText(GetFirstButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.ButtonSuffix1))
             End If
 
             ' This reload runs after the grid refresh, so the grid shows the cleared rows while

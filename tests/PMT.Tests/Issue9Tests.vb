@@ -161,7 +161,7 @@ Public Class Issue9Tests
         ' needs one per item 1 on top of its own 38 45 34 40 42 48 35 38.
         f.Button1.PerformClick()
         Dim g = f.glsys
-        Assert.Equal("[5418][ButtonSuffix3]", f.Button1.Text)
+        Assert.Equal(Helpers.FlexGridHelpers.GetObjectByIndex(5418) & Localization.SharedState.ButtonSuffix3, f.Button1.Text)
         ' The next step shows the lots; then each step merges one lot. First: the lot of 7 in
         ' period 5 goes into period 4 (7 units held one period, the cheapest merge); item 3
         ' follows it: 49 + 7 and 49 - 7.
