@@ -1138,5 +1138,190 @@ Partial Module FlexGridHelpers
         'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 #End Region
+#Region "Written again from other classes' helper pieces"
+    ' As ChartReports/shortrt.4.vb
+    Friend Function GetControlChildren(target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.Control).Controls
+    End Function
+
+    ' As PMT/POMGantt.Accessors.vb
+    Friend Function GetRedColor() As Color
+        Return Color.Red
+    End Function
+
+    ' As PMT/FlowGG1BL.4.vb
+    Friend Function ParseValue(ByVal text As Object) As Double
+        Return Val(DirectCast(text, String))
+    End Function
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetCellFixedTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
+        DirectCast(target, RowCol).TextAlignFixed = value
+    End Sub
+
+    ' As PMT/ChartForm.Accessors.vb
+    Friend Sub SetMainMenuStrip(form As Object, value As System.Windows.Forms.MenuStrip)
+        form.MenuStrip1 = value
+    End Sub
+
+    ' As PMT/DISPOSTF.19.vb
+    Friend Sub SetToolStripImageScalingSize(target As Object, value As System.Drawing.Size)
+        DirectCast(target, System.Windows.Forms.ToolStrip).ImageScalingSize = value
+    End Sub
+#End Region
+
+#Region "Capacitated lot sizing (ABCLOT)"
+    Friend Function MakeSpaces(ByVal count As Integer) As String
+        Return Space(count)
+    End Function
+
+    Friend Function RightAlignText(ByVal text As Object, ByVal width As Integer) As String
+        Return RSet(CStr(text), width)
+    End Function
+
+    Friend Function PadRightText(ByVal text As Object, ByVal width As Integer) As String
+        Return LSet(CStr(text), width)
+    End Function
+
+    Friend Function RegexReplace(ByVal text As Object, ByVal pattern As Object, ByVal replacement As Object) As String
+        Return System.Text.RegularExpressions.Regex.Replace(CStr(text), CStr(pattern), CStr(replacement))
+    End Function
+
+    Friend Function ReplaceTextRange(ByVal text As Object, ByVal find As Object, ByVal replacement As Object, ByVal start As Integer, ByVal count As Integer, ByVal compare As CompareMethod) As String
+        Return Replace(CStr(text), CStr(find), CStr(replacement), start, count, compare)
+    End Function
+
+    Friend Function ObjectToString(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function GetBridgeFloat(ByVal value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    ''' <summary>A number read from a solver's result, handed on as text.</summary>
+    Friend Function GetBridgeValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function SubstringFrom(ByVal text As Object, ByVal start As Integer) As String
+        Return CStr(text).Substring(start)
+    End Function
+
+    Friend Function CompareTexts(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(left), CStr(right), textCompare)
+    End Function
+
+    Friend Sub AddPanelControl(ByVal controls As Object, ByVal control As Object, ByVal column As Integer, ByVal row As Integer)
+        DirectCast(controls, TableLayoutControlCollection).Add(DirectCast(control, Control), column, row)
+    End Sub
+
+    Friend Function GetKeyChar(ByVal e As Object) As Char
+        Return e.KeyChar
+    End Function
+
+    Friend Sub SetKeyHandled(ByVal e As KeyPressEventArgs, ByVal value As Boolean)
+        e.Handled = value
+    End Sub
+
+    ''' <summary>Puts a count box back to its upper limit and says why.</summary>
+    Friend Sub SetIndexedField(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetUpperLimit(box, limit, message)
+    End Sub
+
+    ''' <summary>Puts a count box back to its lower limit and says why.</summary>
+    Friend Sub SetIndexedItem(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetLowerLimit(box, limit, message)
+    End Sub
+
+    Friend Sub SetAxisLabelAngle(ByVal axis As Object, ByVal value As Double)
+        axis.LabelAngle = value
+    End Sub
+
+    Friend Function MaxOf(ByVal first As Single, ByVal second As Single) As Single
+        Return Math.Max(first, second)
+    End Function
+
+    Friend Function GetLightSeaGreenColor() As Color
+        Return Color.LightSeaGreen
+    End Function
+
+    Friend Function GetDeepSkyBlueColor() As Color
+        Return Color.DeepSkyBlue
+    End Function
+
+    Friend Function GetChartreuseColor() As Color
+        Return Color.Chartreuse
+    End Function
+
+    Friend Sub ShowMessage(ByVal text As Object, ByVal style As MsgBoxStyle, ByVal title As Object)
+        MsgBox(text, style, title)
+    End Sub
+
+    Friend Sub LateSetMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal optimisticSet As Boolean, ByVal rValueBase As Boolean)
+        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, CStr(memberName), arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
+    End Sub
+
+    Friend Sub SetStarWidth(ByVal col As Object, ByVal value As Object)
+        col.StarWidth = value
+    End Sub
+
+    Friend Sub SetSelectedSeries(ByVal chart As Object, ByVal value As Object)
+        chart.SelectedSeries = value
+    End Sub
+
+    Friend Sub SetPlotMargin(ByVal chart As Object, ByVal value As Padding)
+        chart.PlotMargin = value
+    End Sub
+
+    Friend Function GetSelectionStyle(ByVal chart As Object) As Object
+        Return chart.SelectionStyle
+    End Function
+
+    ''' <summary>Writes the report's heading into the grid's first cell.</summary>
+    Friend Sub SetGridText(ByVal grid As Object, ByVal text As Object)
+        DirectCast(grid, C1FlexGrid)(0, 0) = text
+    End Sub
+
+    Friend Sub SetClientSize(ByVal form As Object, ByVal value As Size)
+        DirectCast(form, Form).ClientSize = value
+    End Sub
+
+    Friend Sub ResumeControlLayoutWithFlag(ByVal target As Object, ByVal performLayout As Boolean)
+        DirectCast(target, Control).ResumeLayout(performLayout)
+    End Sub
+
+    Friend Sub PerformControlLayoutNow(ByVal target As Object)
+        DirectCast(target, Control).PerformLayout()
+    End Sub
+
+    Friend Sub InvokeSetup(ByVal form As Object)
+        'PENDING-POMALL PMT.pomall.Zentrier(form)
+    End Sub
+
+    Friend Sub InvokeTeardown(ByVal chart As Object)
+        'PENDING-POMALL PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Function GetFileNameWithoutExtension(ByVal path As Object) As String
+        Return IO.Path.GetFileNameWithoutExtension(CStr(path))
+    End Function
+
+    Friend Sub AssignBridgeValue(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+    End Sub
+
+    Friend Sub SetBridgeTarget(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub SetBridgeCell(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ResetBridgeCell(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+#End Region
 End Module
 End Namespace

@@ -129,5 +129,12 @@ Partial Module SharedState
     Public OptimizationText As String = ""
     Public PythonModelText As String = ""
     Public Suffix As String = ""
+    ' Labels that start the lines of a solver's result which ABCLOT reads back.
+    Public SolverFirstLabel As String = "[SolverFirstLabel]"
+    Public SolverSecondLabel As String = "[SolverSecondLabel]"
+    Public SolverThirdLabel As String = "[SolverThirdLabel]"
+    Public SolverFourthLabel As String = "[SolverFourthLabel]"
+    Public SolverFifthLabel As String = "[SolverFifthLabel]"
+    Public SolverSixthLabel As String = "[SolverSixthLabel]"
 End Module
 End Namespace
