@@ -1220,7 +1220,7 @@ Partial Module FlexGridHelpers
         Return e.KeyChar
     End Function
 
-    Friend Sub SetKeyHandled(ByVal e As KeyPressEventArgs, ByVal value As Boolean)
+    Friend Sub SetKeyHandled(ByVal e As Object, ByVal value As Boolean)
         e.Handled = value
     End Sub
 
