@@ -78,29 +78,29 @@ Partial Class ABCLOT
         End If
     End Sub
 
-    Private Sub OnWriteAmplFilesClick(sender As Object, e As EventArgs)
+    Private Sub OnWriteAmplFilesClick(sender As Object, e As EventArgs) Handles AMPLDateilokalErzeugenToolStripMenuItem.Click
         AMPLDateienSchreiben("Ascii")
     End Sub
 
     ''' <summary>
     ''' Both AMPL entries share one writer and differ only in the mode string.
     ''' </summary>
-    Private Sub OnExportAmplModelClick(sender As Object, e As EventArgs)
+    Private Sub OnExportAmplModelClick(sender As Object, e As EventArgs) Handles AMPLDateiNeosErzeugenToolStripMenuItem.Click
         AMPLDateienSchreiben("BIN")
     End Sub
 
-    Private Sub OnRunScriptClick(sender As Object, e As EventArgs)
+    Private Sub OnRunScriptClick(sender As Object, e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
         Try
             Process.Start("")
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub OnWriteOplFilesClick(sender As Object, e As EventArgs)
+    Private Sub OnWriteOplFilesClick(sender As Object, e As EventArgs) Handles OPLDateiErzeugenToolStripMenuItem.Click
         OPLDateienSchreiben()
     End Sub
 
-    Private Sub OnWriteGamsModelClick(sender As Object, e As EventArgs)
+    Private Sub OnWriteGamsModelClick(sender As Object, e As EventArgs) Handles GAMSDateiErzeugenToolStripMenuItem.Click
         GAMSModellSchreiben("Ascii")
     End Sub
 End Class

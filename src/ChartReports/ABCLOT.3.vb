@@ -4,7 +4,7 @@ Namespace PMT
 Partial Class ABCLOT
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleImportClick(a As Object, b As System.EventArgs)
+    Private Sub HandleImportClick(a As Object, b As System.EventArgs) Handles GAMSResultEinlesenToolStripMenuItem2.Click
         GAMSErgebnisEinlesen()
 
     End Sub

@@ -7,7 +7,7 @@ Partial Public Class ABCLOT
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim index As Integer
 
         UiDefaults.CurrentFormName = ""

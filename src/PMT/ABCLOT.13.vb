@@ -7,7 +7,7 @@ Namespace PMT
 Partial Public Class ABCLOT
         Inherits System.Windows.Forms.Form
 
-    Private Sub OnGenerateClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnGenerateClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PythonModellToolStripMenuItem.Click
 		Try
 			PythonModellerzeugen()
 		Catch ex As Exception

@@ -138,7 +138,7 @@ Partial Public Class ABCLOT
 
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, e As EventArgs)
+    Private Sub OnHelpRequested(sender As Object, e As EventArgs) Handles Me.HelpRequested
         HilfeAufrufen()
     End Sub
 

@@ -122,15 +122,15 @@ Partial Public Class ABCLOT
         ResultsField.EndUpdate()
     End Sub
 
-    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         Beispiel(1)
     End Sub
 
-    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         Beispiel(2)
     End Sub
 
-    Private Sub OnExample3Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnExample3Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         Beispiel(3)
     End Sub
 
@@ -175,34 +175,34 @@ Partial Public Class ABCLOT
     ''' <summary>
     ''' These three handlers keep exactly one criterion checked, and _endPeriod records which one.
     ''' </summary>
-    Private Sub OnOptionAChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOptionAChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SilverMealKriteriumToolStripMenuItem.Click
         SilverMealCriteriaMenuItem.Checked = True
         UnitCostMenuItem.Checked = False
         HoldingCostMenuItem.Checked = False
         _endPeriod = 1
     End Sub
 
-    Private Sub OnOptionBChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOptionBChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StückkostenToolStripMenuItem.Click
         SilverMealCriteriaMenuItem.Checked = False
         UnitCostMenuItem.Checked = True
         HoldingCostMenuItem.Checked = False
         _endPeriod = 2
     End Sub
 
-    Private Sub OnOptionCChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOptionCChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LagerkostenToolStripMenuItem.Click
         SilverMealCriteriaMenuItem.Checked = False
         UnitCostMenuItem.Checked = False
         HoldingCostMenuItem.Checked = True
         _endPeriod = 3
     End Sub
 
-    Private Sub OnOptionDChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOptionDChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OstenToolStripMenuItem.Click
         EastMenuItem.Checked = True
         SouthMenuItem.Checked = False
         _isLoaded = 1
     End Sub
 
-    Private Sub OnOptionEChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOptionEChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SüdenToolStripMenuItem.Click
         EastMenuItem.Checked = False
         SouthMenuItem.Checked = True
         _isLoaded = 2

@@ -56,16 +56,16 @@ Partial Public Class ABCLOT
         End If
         Druck.Print(Skalierung)
     End Sub
-    Private Sub OnSaveImageClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
-    Private Sub OnCopyClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
-    Private Sub OnPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
-    Private Sub OnOpenDataClick(sender As Object, e As EventArgs)
+    Private Sub OnOpenDataClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
         Dim Dialog As OpenFileDialog = OpenFileDialog1
         Dialog.DefaultExt = "txt"
         Dialog.Filter = "Textdateien (*.txt)|*.txt|Alle Dateien (*.*)|*.*"
@@ -87,7 +87,7 @@ Partial Public Class ABCLOT
             End If
         End If
     End Sub
-    Private Sub OnSaveDataClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveDataClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim Dialog As SaveFileDialog = DateiDialog()
         Dialog.DefaultExt = "txt"
         Dialog.Filter = "Textdateien (*.txt)|*.txt|Alle Dateien (*.*)|*.*"
