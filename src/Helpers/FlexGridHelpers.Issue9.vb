@@ -1159,9 +1159,8 @@ Partial Module FlexGridHelpers
         DirectCast(target, RowCol).TextAlignFixed = value
     End Sub
 
-    ' As PMT/ChartForm.Accessors.vb
     Friend Sub SetMainMenuStrip(form As Object, value As System.Windows.Forms.MenuStrip)
-        form.MenuStrip1 = value
+        DirectCast(form, Form).MainMenuStrip = value
     End Sub
 
     ' As PMT/DISPOSTF.19.vb

@@ -542,5 +542,14 @@ Partial Public Class ABCLOT
     Friend Shared Function ReplaceText(ByVal text As Object, ByVal find As Object, ByVal replacement As Object) As Object
         Return Replace(CStr(text), CStr(find), CStr(replacement))
     End Function
+
+    ' Here the count setters size the table layout panel, not a grid's columns.
+    Friend Shared Sub SetColumnCount2(ByVal target As Object, ByVal count As Integer)
+        DirectCast(target, TableLayoutPanel).ColumnCount = count
+    End Sub
+
+    Friend Shared Sub SetRowCount2(ByVal target As Object, ByVal count As Integer)
+        DirectCast(target, TableLayoutPanel).RowCount = count
+    End Sub
 End Class
 End Namespace

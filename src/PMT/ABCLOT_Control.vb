@@ -39,7 +39,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub RunOptimization(sender As Object, e As EventArgs) Handles Button1.Click
+        Private Sub RunOptimization(sender As Object, e As EventArgs) Handles BearbeitenToolStripMenuItem.Click
             Dim invalid As Integer
             Dim limit As Single
             Dim i, col As Integer

@@ -176,4 +176,24 @@ Public Class Issue9Tests
         closer.Stop()
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub CapacitatedLotSizingAbcHeuristicKeepsCapacityAndMergesCheapLots()
+        Dim f As PMT.ABCLOT = Helpers.FlexGridHelpers.GetAbcLot(Forms())
+        ' The sizer's layout is a hidden pool string; the test gives it one of three rows.
+        f.C1Sizer1.GridDefinition = "10:False:False;45:False:False;45:False:False" & vbTab & "100:False:False"
+        f.Show()
+        Application.DoEvents()
+        ' Sample 1: product 1 (setup 100, holding 4) needs 110 49 0 82 40 65, product 2 (setup 50,
+        ' holding 1) 48 75 15 10 15 70; capacity 160 in periods 1-4 and 120 in 5-6, one unit each.
+        Assert.Equal("110", CStr(f.glsys(1, 1)))
+        f.BearbeitenToolStripMenuItem.PerformClick()
+        Dim lots = Field(Of Single(,))(f, "_costMatrix")
+        ' Product 1 stays lot-for-lot: holding 49 units a period (196) costs more than a setup.
+        Assert.Equal({110.0F, 49, 0, 82, 40, 65}, {lots(1, 1), lots(1, 2), lots(1, 3), lots(1, 4), lots(1, 5), lots(1, 6)})
+        ' Product 2: periods 3 and 4 join period 2 (holding 15 + 2 * 10 = 35 < setup 50), and 15 of
+        ' period 6 move to period 5, as period 6 needs 65 + 70 = 135 > 120.
+        Assert.Equal({48.0F, 100, 0, 0, 30, 55}, {lots(2, 1), lots(2, 2), lots(2, 3), lots(2, 4), lots(2, 5), lots(2, 6)})
+        f.Close()
+    End Sub
 End Class
