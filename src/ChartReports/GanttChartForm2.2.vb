@@ -4,11 +4,6 @@ Namespace PMT
 Partial Public Class GanttChartForm2
     Inherits System.Windows.Forms.Form
 
-    Dim _hasData As Boolean
-    Dim _columnCount As Integer
-    Dim _rowCount As Integer
-    Dim _iterationCount As Integer
-    Dim _horizon As Integer
 
 
     ''' <summary>

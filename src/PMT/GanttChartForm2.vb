@@ -29,9 +29,7 @@ Partial Public Class GanttChartForm2
     Friend WithEvents _leftSizer As C1.Win.C1Sizer.C1Sizer
     Friend WithEvents _rightSizer As C1.Win.C1Sizer.C1Sizer
     Friend WithEvents _layoutPanel As TableLayoutPanel
-    Friend WithEvents _ntBox As TextBox
     Friend WithEvents _npTextBox As TextBox
-    Friend WithEvents _label2 As Label
     Friend WithEvents _firstLabel As Label
     Friend WithEvents _beispielMenuItem As ToolStripMenuItem
     Friend WithEvents _mainTabControl As TabControl
@@ -54,8 +52,6 @@ Partial Public Class GanttChartForm2
     Friend WithEvents _openFileDialog As OpenFileDialog
     Friend WithEvents _ganttChart As POMGantt
     Friend WithEvents _resultGrid As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents _deltaBox As TextBox
-    Friend WithEvents _label5 As Label
     Friend WithEvents _amplLocalMenuItem As ToolStripMenuItem
     Friend WithEvents _amplNeosMenuItem As ToolStripMenuItem
     Friend WithEvents _onlineOptimizeMenuItem As ToolStripMenuItem
