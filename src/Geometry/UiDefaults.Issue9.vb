@@ -26,5 +26,11 @@ Partial Module UiDefaults
     ''' <summary>Demand by item and period kept across the graph editor (NIPPA).</summary>
     Public Coefficients As Object = New Single(30, 20) {}
     Public HeaderText As String = ""
+    ''' <summary>The PLSP Gantt chart draws its periods in alternating colours.</summary>
+    Public UseAlternateColors As Boolean = True
+    ''' <summary>Width and height of an exported Gantt picture.</summary>
+    Public ExportWidth As Integer
+    Public ExportHeight As Integer
+    Public ContextText As String = ""
 End Module
 End Namespace

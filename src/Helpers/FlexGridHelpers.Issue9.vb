@@ -1144,7 +1144,7 @@ Partial Module FlexGridHelpers
         Return DirectCast(target, System.Windows.Forms.Control).Controls
     End Function
 
-    ' As PMT/POMGantt.Accessors.vb
+    ' As PMT/PMT.POMGantt.Accessors.vb
     Friend Function GetRedColor() As Color
         Return Color.Red
     End Function
@@ -1320,6 +1320,403 @@ Partial Module FlexGridHelpers
 
     Friend Sub ResetBridgeCell(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+#End Region
+#Region "Written again from other classes' helper pieces"
+    ' As PMT/Mehrlos.Accessors.vb
+    Friend Sub CopyGanttToClipboard(gantt As Object)
+        DirectCast(gantt, PMT.POMGantt).CopyToClipboard()
+    End Sub
+
+    ' As PMT/rcpsp.30.vb
+    Friend Function CreateGanttResource(a As Object, b As Object, c As Object) As Object
+        Return DirectCast(a, PMT.POMGantt).CreateResource(DirectCast(b, String), DirectCast(c, String))
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Function GetGanttOperation(properties As Object) As Object
+        Return DirectCast(properties, PMT.GanttProperties).Operation
+    End Function
+
+    ' As PMT/rcpsp.30.vb
+    Friend Function GetOperationCaptionFont(a As Object) As Object
+        Return DirectCast(a, PMT.GanttProperties.OperationProperties).CaptionFont
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub RefreshGantt(gantt As Object)
+        DirectCast(gantt, PMT.POMGantt).Refresh()
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub ResetGantt(gantt As Object)
+        DirectCast(gantt, PMT.POMGantt).Reset()
+    End Sub
+
+    ' As PMT/rcpsp.30.vb
+    Friend Sub SaveGanttImage(a As Object, b As Object, imageWidth As Integer, imageHeight As Integer, c As Object)
+        DirectCast(a, PMT.POMGantt).SaveImage(DirectCast(b, String), imageWidth, imageHeight, DirectCast(c, System.Drawing.Imaging.ImageFormat))
+    End Sub
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Sub SetArrowWidth(target As Object, value As Single)
+        DirectCast(target, PMT.GanttProperties.ChartProperties).ArrowWidth = value
+    End Sub
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Sub SetChartAreaBrush(target As Object, value As Object)
+        DirectCast(target, PMT.GanttProperties.ChartProperties).ChartAreaBrush = DirectCast(value, Brush)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartCaptionX(chart As Object, value As Object)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionX = DirectCast(value, String)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartCaptionY(chart As Object, value As Object)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionY = DirectCast(value, String)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartEvenPeriodBrush(chart As Object, value As Object)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(value, SolidBrush)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartOddPeriodBrush(chart As Object, value As Object)
+        ' Only a SolidBrush is accepted here, while SetChartAreaBrush takes any Brush. A hatch or
+        ' gradient brush throws InvalidCastException.
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartTickLabelSpacing(chart As Object, value As Single)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLabelSpacing = value
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartTickLengthX(chart As Object, value As Single)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLengthX = value
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartUnits(chart As Object, value As PMT.GanttProperties.DateUnits)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).Units = value
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetOperationAllowDragging(operation As Object, value As PMT.POMGantt.DragTypes)
+        DirectCast(operation, PMT.GanttProperties.OperationProperties).AllowDragging = value
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetOperationShadowWidth(operation As Object, value As Single)
+        DirectCast(operation, PMT.GanttProperties.OperationProperties).ShadowWidth = value
+    End Sub
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Sub SetOperationStyle(target As Object, value As Object)
+        DirectCast(target, PMT.Operation).Style = DirectCast(value, PMT.GanttProperties.OperationProperties)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetResourceCapacityPen(resource As Object, value As Object)
+        DirectCast(resource, PMT.GanttProperties.ResourceProperties).CapacityPen = DirectCast(value, Pen)
+    End Sub
+
+    ' As PMT/rcpsp.30.vb
+    Friend Sub SetResourceLabelFont(a As Object, b As Object)
+        DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont = DirectCast(b, System.Drawing.Font)
+    End Sub
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Sub SetResourceLoadLabelFont(target As Object, value As Object)
+        DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont = DirectCast(value, Font)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetResourceLoadPen(resource As Object, value As Object)
+        DirectCast(resource, PMT.GanttProperties.ResourceProperties).LoadPen = DirectCast(value, Pen)
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetSaveDialogOverwritePrompt(ByVal dialog As Object, ByVal value As Boolean)
+        ' This asks before replacing an existing file, which OpenSaveFileStream would
+        ' otherwise truncate without warning.
+        DirectCast(dialog, SaveFileDialog).OverwritePrompt = value
+    End Sub
+
+    ' As PMT/Mehrlos.Accessors.vb
+    Friend Sub SetTickStepTime(tickStep As Object, value As Single)
+        DirectCast(tickStep, PMT.GanttProperties.TickStep).Time = value
+    End Sub
+
+    ' As ChartReports/FlowMMC.vb
+    Friend Function ConvertToText(ByVal value As Object) As Object
+        Return CStr(value)
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Function GetChartMajorTickStep(chart As Object) As Object
+        Return DirectCast(chart, PMT.GanttProperties.ChartProperties).MajorTickStep
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Function GetChartMinorTickStep(chart As Object) As Object
+        Return DirectCast(chart, PMT.GanttProperties.ChartProperties).MinorTickStep
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetFileDialogFilterIndex(target As Object) As Integer
+        Return DirectCast(target, FileDialog).FilterIndex
+    End Function
+
+    ' As PMT/rcpsp.30.vb
+    Friend Function GetFontSizeInPoints(a As Object) As Single
+        ' SizeInPoints converts from the font's own unit. For example, a 16-pixel font on a 96 dpi
+        ' display reports 12 points.
+        Return DirectCast(a, System.Drawing.Font).SizeInPoints
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetOperationStyle(target As Object) As Object
+        Return DirectCast(target, PMT.Operation).Style
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetRedPen() As Object
+        Return Pens.Red
+    End Function
+
+    ' As PMT/rcpsp.30.vb
+    Friend Function GetResourceLabelFont(a As Object) As Object
+        Return DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetResourceLoadLabelFont(target As Object) As Object
+        Return DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont
+    End Function
+
+    ' As PMT/PMT.POMGantt.Accessors.vb
+    Friend Function GetTickStepLabelFont(target As PMT.GanttProperties.TickStep) As Font
+        Return target.LabelFont
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Function GetWhiteBrush() As Object
+        ' Brushes.White and the pens below are shared system objects. They must not be disposed or
+        ' changed, and their properties cannot be set.
+        Return Brushes.White
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetYellowGreenPen() As Object
+        Return Pens.YellowGreen
+    End Function
+
+    ' As PMT/Uniloc.8.vb
+    Friend Sub RunStartupTask()
+    	Global.Bootstrap.Bootstrapper.WarmUp()
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetFileDialogCheckPathExists(ByVal dialog As Object, ByVal value As Boolean)
+        DirectCast(dialog, FileDialog).CheckPathExists = value
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetFileDialogRestoreDirectory(ByVal dialog As Object, ByVal value As Boolean)
+        ' Without this, browsing to another folder can change the process's current directory,
+        ' and with it every relative path resolved later.
+        DirectCast(dialog, FileDialog).RestoreDirectory = value
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetFileDialogValidateNames(ByVal dialog As Object, ByVal value As Boolean)
+        DirectCast(dialog, FileDialog).ValidateNames = value
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
+        DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
+    End Sub
+
+    ' As PMT/ABCLOT.16.vb
+    Friend Sub SuspendPanelLayout(target As Object)
+        DirectCast(target, Control).SuspendLayout()
+    End Sub
+#End Region
+
+#Region "PLSP screen (GanttChartForm2)"
+    Friend Function GetSettingsResource(ByVal defaults As Object) As Object
+        Return DirectCast(defaults, PMT.GanttProperties).Resource
+    End Function
+
+    Friend Function GetGridColumnCount(ByVal cols As Object) As Integer
+        Return cols.Count
+    End Function
+
+    Friend Sub SetTabPageVisualStyle(ByVal page As Object, ByVal value As Boolean)
+        DirectCast(page, TabPage).UseVisualStyleBackColor = value
+    End Sub
+
+    Friend Sub SetTabPageIndex(ByVal page As Object, ByVal value As Integer)
+        DirectCast(page, TabPage).TabIndex = value
+    End Sub
+
+    ''' <summary>A number read from a result file, handed on as text.</summary>
+    Friend Function ResolveValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ParseVbNumber(ByVal value As Object) As Double
+        Return Val(value)
+    End Function
+
+    Friend Function BoxSingle(ByVal value As Object) As Object
+        Return CSng(value)
+    End Function
+
+    Friend Sub RefreshGrid(ByVal grid As Object)
+        DirectCast(grid, Control).Refresh()
+    End Sub
+
+    Friend Function ParseStringToSingle(ByVal value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function PadTextLeft(ByVal text As Object, ByVal width As Integer) As String
+        Return RSet(CStr(text), width)
+    End Function
+
+    Friend Function MaxSingle(ByVal first As Single, ByVal second As Single) As Single
+        Return Math.Max(first, second)
+    End Function
+
+    Friend Function ConvertTextToDouble(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Sub SetTickStepLabelShift(ByVal tickStep As Object, ByVal value As Integer)
+        tickStep.LabelShift = value
+    End Sub
+
+    Friend Sub SetTickStepDateFormat(ByVal tickStep As Object, ByVal value As Object)
+        tickStep.DateFormat = value
+    End Sub
+
+    Friend Sub SetRowSize(ByVal band As Object, ByVal value As Integer)
+        band.Size = value
+    End Sub
+
+    Friend Function GetSizerRowAt(ByVal rows As Object, ByVal index As Integer) As Object
+        Return rows(index)
+    End Function
+
+    Friend Function GetLimeColor() As Color
+        Return Color.Lime
+    End Function
+
+    Friend Function GetChartLabelFontY(ByVal chart As Object) As Object
+        Return chart.LabelFontY
+    End Function
+
+    Friend Function GetChartCaptionFontY(ByVal chart As Object) As Object
+        Return chart.CaptionFontY
+    End Function
+
+    Friend Function GetChartCaptionFontX(ByVal chart As Object) As Object
+        Return chart.CaptionFontX
+    End Function
+
+    ''' <summary>Puts a count box back to its upper limit and says why.</summary>
+    Friend Sub ForwardIndexedValueToHelperB(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetUpperLimit(box, limit, message)
+    End Sub
+
+    ''' <summary>Puts a count box back to its lower limit and says why.</summary>
+    Friend Sub ForwardIndexedValueToHelperA(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetLowerLimit(box, limit, message)
+    End Sub
+
+    Friend Sub AddGridKeyPressEdit(ByVal grid As Object, ByVal handler As KeyPressEditEventHandler)
+        AddHandler DirectCast(grid, C1FlexGrid).KeyPressEdit, handler
+    End Sub
+
+    Friend Sub ResumeFormLayout(ByVal target As Object, ByVal performLayout As Boolean)
+        DirectCast(target, Control).ResumeLayout(performLayout)
+    End Sub
+
+    Friend Sub PerformControlRelayout(ByVal target As Object)
+        DirectCast(target, Control).PerformLayout()
+    End Sub
+
+    ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
+    Friend Sub ReleaseObject(ByVal form As Object)
+        'PENDING-POMALL PMT.pomall.Zentrier(form)
+    End Sub
+
+    Friend Function ParseIntegerString(ByVal value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Function GetRowHeightDisplay(ByVal row As Object) As Object
+        Return row.HeightDisplay
+    End Function
+
+    Friend Function GetRandomValue() As Single
+        Return Rnd()
+    End Function
+
+    Friend Function GetHorizontalScrollBarHeight() As Double
+        Return SystemInformation.HorizontalScrollBarHeight
+    End Function
+
+    Friend Function GetFileNameStem(ByVal path As Object) As String
+        Return IO.Path.GetFileNameWithoutExtension(CStr(path))
+    End Function
+
+    Friend Function GetFileDirectory(ByVal path As Object) As String
+        Return IO.Path.GetDirectoryName(CStr(path))
+    End Function
+
+    Friend Sub ForwardValueToHelper(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+    End Sub
+
+    Friend Sub ForwardSecondaryToHelper(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub ForwardRangeToHelperA(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ForwardRangeToHelperB(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+#End Region
+#Region "PLSP screen (more)"
+    Friend Function ShowInputBox(ByVal prompt As Object, ByVal title As Object, ByVal defaultResponse As Object, ByVal xPos As Integer, ByVal yPos As Integer) As String
+        Return InputBox(CStr(prompt), CStr(title), CStr(defaultResponse), xPos, yPos)
+    End Function
+
+    Friend Sub FinishGridSetup(ByVal grid As Object)
+        DirectCast(grid, C1FlexGrid).EndUpdate()
+    End Sub
+
+    Friend Function ConvertObjectToText(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function BoxFloat(ByVal value As Object) As Object
+        Return CSng(value)
+    End Function
+
+    Friend Sub AddControlKeyPress(ByVal target As Object, ByVal handler As KeyPressEventHandler)
+        AddHandler DirectCast(target, Control).KeyPress, handler
     End Sub
 #End Region
 End Module

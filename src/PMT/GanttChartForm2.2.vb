@@ -77,6 +77,7 @@ Partial Public Class GanttChartForm2
 
         ' Aufruf ist für den Windows Form - Designer erforderlich.
         InitializeComponent()
+        JoinDesignerNames()
 
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
 

@@ -1,4 +1,4 @@
-Imports GanttProperties
+Imports PMT.GanttProperties
 
 Namespace PMT
     Partial Public Class GanttChartForm2
