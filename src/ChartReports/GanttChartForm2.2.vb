@@ -88,28 +88,28 @@ Partial Public Class GanttChartForm2
         RefreshGrid(GetResultGrid(Me))
 
     End Sub
-    Private Sub RunAddExample(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RunAddExample(ByVal sender As Object, ByVal e As EventArgs) Handles _bearbeitenMenuItem.Click
         BACADD()
     End Sub
 
-    Private Sub RunExampleOne(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RunExampleOne(ByVal sender As Object, ByVal e As EventArgs) Handles _beispiel1MenuItem.Click
         Beispiel(1)
 
     End Sub
 
-    Private Sub RunExampleTwo(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RunExampleTwo(ByVal sender As Object, ByVal e As EventArgs) Handles _beispiel2MenuItem.Click
         Beispiel(2)
     End Sub
 
-    Private Sub RunExampleThree(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RunExampleThree(ByVal sender As Object, ByVal e As EventArgs) Handles _beispiel3MenuItem.Click
         Beispiel(3)
     End Sub
 
-    Private Sub RunExampleFour(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RunExampleFour(ByVal sender As Object, ByVal e As EventArgs) Handles _beispielMenuItem.Click
         Beispiel(4)
 
     End Sub
-    Private Sub UpdateEnabledState(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateEnabledState(ByVal sender As Object, ByVal e As EventArgs) Handles _protocolMenuItem.Click
 
         ' Toggles the menu check, and _horizon follows it: 1 when checked, 0 when not.
         If GetMenuItemChecked(GetLogMenuItem(Me)) Then

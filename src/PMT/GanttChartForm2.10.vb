@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class GanttChartForm2
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleGridValidateEdit(ByVal a As Object, ByVal b As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub HandleGridValidateEdit(ByVal a As Object, ByVal b As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles _demandGrid.ValidateEdit
         Dim i As Integer
         Dim c As Integer
 
@@ -52,7 +52,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub LoadGanttValues(ByVal a As Object, ByVal b As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub LoadGanttValues(ByVal a As Object, ByVal b As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles _costGrid.ValidateEdit
         Dim i As Integer
         Dim c As Integer
 
@@ -75,15 +75,15 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub ApplyGridSettings(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub ApplyGridSettings(ByVal a As Object, ByVal b As System.EventArgs) Handles _excelSaveMenuItem.Click
         ForwardValueToHelper(CType(GetContextMenuStripOne(Me).SourceControl, C1FlexGrid), ResolveLookupValue(2540))
     End Sub
 
-    Private Sub ResetGridLayout(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub ResetGridLayout(ByVal a As Object, ByVal b As System.EventArgs) Handles _druckenMenuItem.Click
         ForwardSecondaryToHelper(CType(GetContextMenuStripOne(Me).SourceControl, C1FlexGrid), ResolveLookupValue(2540))
     End Sub
 
-    Private Sub UpdateGridCell(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub UpdateGridCell(ByVal a As Object, ByVal b As System.EventArgs) Handles _copyMenuItem.Click
         Dim ZeilenAnz As Integer
         Dim SpaltenAnz As Integer
 
@@ -100,7 +100,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub RefreshGridCell(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub RefreshGridCell(ByVal a As Object, ByVal b As System.EventArgs) Handles _texClipboardMenuItem.Click
         Dim ZeilenAnz As Integer
         Dim SpaltenAnz As Integer
 
@@ -116,7 +116,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub SetDefaultExportPath(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub SetDefaultExportPath(ByVal a As Object, ByVal b As System.EventArgs) Handles _ganttPrintMenuItem.Click
         _isDirty = True
 
         ' The folder sits under the user's Documents folder, and the trailing backslash lets a
@@ -126,12 +126,12 @@ Partial Public Class GanttChartForm2
         WriteReport(Pfad)
     End Sub
 
-    Private Sub OnSaveClick(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnSaveClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _ganttSaveMenuItem.Click
         POMGanttSpeichern()
 
     End Sub
 
-    Private Sub OnCopyClick(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub OnCopyClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _ganttCopyMenuItem.Click
         POMGanttKopieren()
     End Sub
 
@@ -139,7 +139,7 @@ Partial Public Class GanttChartForm2
         CopyGanttToClipboard(GetGanttControl(Me))
     End Sub
 
-    Private Sub OnExportImageClick(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub OnExportImageClick(ByVal a As Object, ByVal b As EventArgs) Handles _ganttSaveSvgMenuItem.Click
         Dim sfd As SaveFileDialog = New SaveFileDialog()
 
         _isDirty = False

@@ -6,7 +6,7 @@ Partial Public Class GanttChartForm2
 
 #End Region
 
-    Private Sub RefreshControls(sender As Object, e As EventArgs)
+    Private Sub RefreshControls(sender As Object, e As EventArgs) Handles _manualProductSelectMenuItem.Click
 
         ' _isMinimizing always mirrors the menu check state after a toggle.
         If GetMenuItemChecked(GetManualSelectionMenuItem(Me)) Then

@@ -133,7 +133,7 @@ Partial Public Class GanttChartForm2
         Reader.Close()
     End Sub
 
-    Private Sub OnOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _openMenuItem.Click
         Dim OpenFileDialog1 As OpenFileDialog = Me.OpenFileDialog1
         With OpenFileDialog1
             .DefaultExt = ResolveLookupValue(219538)
@@ -162,7 +162,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub OnOpenDialogClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenDialogClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _openWithSolutionMenuItem.Click
         Dim OpenFileDialog1 As OpenFileDialog = Me.OpenFileDialog1
         With OpenFileDialog1
             .DefaultExt = ResolveLookupValue(219538)
@@ -188,7 +188,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub OnSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _saveMenuItem.Click
         Dim SaveFileDialog1 As SaveFileDialog = Me.SaveFileDialog1
         With SaveFileDialog1
             .DefaultExt = ResolveLookupValue(219538)
@@ -210,7 +210,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub OnGenerateClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnGenerateClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _pythonModelMenuItem.Click
         Try
             PythonModellerzeugen()
         Catch err As Exception

@@ -169,7 +169,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Overloads Sub OnHelpRequested(ByVal name As Object, ByVal e As System.Windows.Forms.HelpEventArgs)
+    Private Overloads Sub OnHelpRequested(ByVal name As Object, ByVal e As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         If Not Helpers.FlexGridHelpers.IsReady Then
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic,
                           System.Windows.Forms.HelpNavigator.TopicId, ResolveLookupValue(212656))

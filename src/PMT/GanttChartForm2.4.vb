@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class GanttChartForm2
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         Dim fontSize As Single
         ' Escape returns before the resize below; every other key still resizes.
         If e.KeyChar = ChrW(27) Then

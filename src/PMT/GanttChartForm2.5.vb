@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class GanttChartForm2
         Inherits Form
 
-        Private Sub FormLoad(sender As Object, e As EventArgs)
+        Private Sub FormLoad(sender As Object, e As EventArgs) Handles Me.Load
             Dim index As Integer
             Dim ctl As Control
 
