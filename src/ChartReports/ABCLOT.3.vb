@@ -3,14 +3,8 @@ Imports System.Text.RegularExpressions
 Namespace PMT
 Partial Class ABCLOT
     Inherits System.Windows.Forms.Form
-    Private _isInitialized As Boolean
-    Private _columnCount As Integer
-    Private _productCount As Integer
-    Private _costMatrix(,) As Single
-    Private _totalCost2 As Single
-    Private _costRange As C1.Win.C1FlexGrid.CellRange
 
-    Private Sub HandleImportClick(a As Object, b As System.EventArgs)
+    Private Sub HandleImportClick(a As Object, b As System.EventArgs) Handles GAMSResultEinlesenToolStripMenuItem2.Click
         GAMSErgebnisEinlesen()
 
     End Sub

@@ -43,6 +43,7 @@ Partial Public Class DISPOSTF
 
     Public Sub New()
         InitializeComponent()
+        JoinDesignerNames()
 
         ' Any failure while building or inserting the help item is swallowed, so the localized
         ' texts below are still assigned.
@@ -97,7 +98,7 @@ Partial Public Class DISPOSTF
         ActionButton.Text = "" & SharedState.ActionButtonText
     End Sub
 
-    Private Sub UpdateDirtyFlag(sender As Object, e As EventArgs)
+    Private Sub UpdateDirtyFlag(sender As Object, e As EventArgs) Handles InteraktivCheckBox.CheckedChanged
         ' Mirrors the checkbox state exactly: checked sets the flag, unchecked clears it.
         If InteraktivCheckBox.Checked Then
             _isCalculated2 = True

@@ -3,24 +3,6 @@ Partial Public Class DISPOSTF
     Inherits System.Windows.Forms.Form
 
     Private RowCount%
-    Private _demandQuantities%()
-    Private _columnFlags%()
-    Private _cellValues&(,)
-    Private _rowTotals&()
-    Private _columnTotals&()
-    Private _minimumCostTable&(,)
-    Private _detailGrid&(,)
-    Private _auxGrid&(,)
-    Private CostMatrix&(,)
-    Private _dynamicCostTable&(,)
-    Private _backwardCostTable&(,)
-    Private _initialRates!()
-    Private _baseRates!()
-    Private Weights!()
-    Private Scales!()
-    Private Marks%()
-    Private _balanceValues!()
-    Private _cumulativeDemands%()
     Private SeriesCount%
 
     Private Sub ResetValues()
@@ -84,7 +66,7 @@ Partial Public Class DISPOSTF
         Textbreite = bsize.Width
         MeasureTextWidth = Textbreite
     End Function
-    Private Sub InitializeForm(sender As Object, ee As System.EventArgs)
+    Private Sub InitializeForm(sender As Object, ee As System.EventArgs) Handles GozintographMenuItem.Click
         _isCalculated = False
         ' The form's arrays go to the shared tables first, so the dialog editor opens on the
         ' current data. DatenUebernahme then reads the edited values back.
@@ -96,7 +78,7 @@ Partial Public Class DISPOSTF
         DatenUebernahme()
         PopulateGrid(0)
         bild3(0, 0)
-        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.ReadyText))
+        SetButtonText(GetActionButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.CalculateText))
     End Sub
     Public Sub DatenUebergabe()
         Dim PersNum%, Sdx%, Datum%
@@ -180,14 +162,14 @@ Partial Public Class DISPOSTF
         EndGridUpdate(GetGlsysGrid(Me))
         ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.DoneText)
     End Sub
-    Private Sub SelectModeOne(sender As Object, e As System.EventArgs)
+    Private Sub SelectModeOne(sender As Object, e As System.EventArgs) Handles Beispiel1MenuItem.Click
         RunSequence(1)
     End Sub
-    Private Sub SelectModeTwo(sender As Object, e As System.EventArgs)
+    Private Sub SelectModeTwo(sender As Object, e As System.EventArgs) Handles Beispiel2MenuItem.Click
         RunSequence(2)
     End Sub
 
-    Private Sub SelectModeThree(sender As Object, e As System.EventArgs)
+    Private Sub SelectModeThree(sender As Object, e As System.EventArgs) Handles Beispiel3MenuItem.Click
         RunSequence(3)
     End Sub
 
