@@ -215,7 +215,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetSqSimul(ByVal forms As Object) As Object
-        Return forms.sqsimul
+        Return DirectCast(forms, My.MyProject.MyForms).sqsimul
     End Function
 
     Friend Function GetSsSimul(ByVal forms As Object) As Object

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class sqsimul
         Inherits System.Windows.Forms.Form
 
-        Private Sub ApplyLayoutAndFonts(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub ApplyLayoutAndFonts(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
             Dim ctl As System.Windows.Forms.Control
             Dim g As Integer
             Dim rng As CellRange

@@ -6,7 +6,7 @@ Namespace PMT
         ''' Handles both button states: the start caption sets up a run without advancing a period,
         ''' and the continue caption advances one period, or keeps advancing while _runCount is -1.
         ''' </summary>
-        Private Sub RunSimulation(sender As Object, args As EventArgs)
+        Private Sub RunSimulation(sender As Object, args As EventArgs) Handles Button1.Click
             Dim demand As Single
             Dim ordersPlaced, i, j As Integer
             Dim orderQuantity As Single
@@ -323,7 +323,7 @@ Namespace PMT
                     Else
                         SetTextBoxText(GetAktR(Me), GetCaqrcObject(207476))
                         SetTextBoxBackColor(GetAktR(Me), GetWindowColor())
-                        SetTextBoxForeColor(GetAktR(Me), BlackColor())
+                        SetTextBoxForeColor(GetAktR(Me), GetBlackColor())
                     End If
 
                     ' Inventory position is net inventory plus the quantity on order.

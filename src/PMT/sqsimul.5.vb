@@ -81,11 +81,11 @@ Namespace PMT
                 SlotIndexes(index) = 0
                 SlotCounts(index) = 0
             Next
-            GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.XRfBuxOOhxQ
+            GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.StartCaption
             ' Any exception here is swallowed, so the text boxes below are still cleared.
             Try
                 RecordList.Clear()
-                Array.Clear(Geometry.UiDefaults.CqLBoxSdEMF, 0, CType(Geometry.UiDefaults.CqLBoxSdEMF, Array).Length)
+                Array.Clear(Geometry.UiDefaults.WaitingHistogram, 0, CType(Geometry.UiDefaults.WaitingHistogram, Array).Length)
             Catch ex As Exception
             End Try
             For Each ctrl In GetTableLayoutPanel4(Me).Controls
@@ -124,7 +124,7 @@ Namespace PMT
             Loop
         End Sub
 
-        Private Sub OnRunButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnRunButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles NormalverteilungToolStripMenuItem.Click
             GetNormalDistributionMenuItem(Me).Checked = True
             GetDiskreteDistributionMenuItem(Me).Checked = False
             GetGammaDistributionMenuItem(Me).Checked = False
@@ -137,10 +137,10 @@ Namespace PMT
             GetMrControl(Me).Enabled = False
             ResetBuffers()
             ChartReset()
-            GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.XRfBuxOOhxQ
+            GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.StartCaption
         End Sub
 
-        Private Sub OnStatusUpdate(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnStatusUpdate(ByVal sender As Object, ByVal e As EventArgs) Handles DiskreteVerteilungToolStripMenuItem.Click
             GetNormalDistributionMenuItem(Me).Checked = False
             GetDiskreteDistributionMenuItem(Me).Checked = True
             GetGammaDistributionMenuItem(Me).Checked = False
@@ -174,10 +174,10 @@ Namespace PMT
             _bestRun = CInt(GetMrControl(Me).Text)
             ResetBuffers()
             ChartReset()
-            GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.XRfBuxOOhxQ
+            GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.StartCaption
         End Sub
 
-        Private Sub OnStopButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnStopButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles GammaverteilungToolStripMenuItem.Click
             GetNormalDistributionMenuItem(Me).Checked = False
             GetDiskreteDistributionMenuItem(Me).Checked = False
             GetGammaDistributionMenuItem(Me).Checked = True
@@ -189,7 +189,7 @@ Namespace PMT
             GetMrControl(Me).Enabled = False
             ResetBuffers()
             ChartReset()
-            GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.XRfBuxOOhxQ
+            GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.StartCaption
         End Sub
 
     End Class

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class sqsimul
         Inherits Form
 
-        Private Sub OnRefreshRequested2(sender As Object, e As EventArgs)
+        Private Sub OnRefreshRequested2(sender As Object, e As EventArgs) Handles ExterneDateiToolStripMenuItem.Click
             ' Only the external file menu item stays checked, so the distribution choices remain
             ' mutually exclusive.
             SetMenuItemChecked(GetNormalDistributionMenuItem(Me), False)
@@ -17,14 +17,14 @@ Namespace PMT
             SetControlEnabled(GetMrControl(Me), False)
             ResetBuffers()
             ChartReset()
-            SetButtonText(GetFirstButton(Me), ConcatStrings(GetCaqrcObject(5418), Localization.SharedState.TitleSuffix))
+            SetButtonText(GetFirstButton(Me), ConcatStrings(GetCaqrcObject(5418), Localization.SharedState.StartCaption))
         End Sub
 
-        Private Sub OnExportRequested(sender As Object, e As EventArgs)
+        Private Sub OnExportRequested(sender As Object, e As EventArgs) Handles Timer1.Tick
             StopTimer(GetSimulationState(Me))
         End Sub
 
-        Private Sub OnScaleChanged(sender As Object, e As EventArgs)
+        Private Sub OnScaleChanged(sender As Object, e As EventArgs) Handles Text1.TextChanged
             ' A scale of zero or less stops the timer and sets the period count to 0.
             If ParseDouble(GetTextBoxText(GetText1Box(Me))) > 0 Then
                 SetTimerEnabled(GetSimulationState(Me), True)
@@ -36,7 +36,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnSortToggled(sender As Object, e As EventArgs)
+        Private Sub OnSortToggled(sender As Object, e As EventArgs) Handles chkAutomatisch.CheckedChanged
             If IsCheckBoxChecked(GetAutomaticCheckBox(Me)) Then
                 ' Automatic mode uses -1 as the run count while the timer runs; manual mode resets
                 ' it to 0 and stops the timer.
@@ -48,7 +48,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnResizeGridColumns(sender As Object, e As EventArgs)
+        Private Sub OnResizeGridColumns(sender As Object, e As EventArgs) Handles GraphikToolStripMenuItem.Click
             ' Each call flips the graph menu item between checked and unchecked.
             If IsMenuChecked(GetGraphMenuItem(Me)) Then
                 SetMenuItemChecked(GetGraphMenuItem(Me), False)
@@ -57,7 +57,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnLayoutColumns(sender As Object, e As EventArgs)
+        Private Sub OnLayoutColumns(sender As Object, e As EventArgs) Handles MyBase.Resize
             Dim gridSize As Size
             Dim column As Object
 
@@ -93,11 +93,11 @@ Namespace PMT
             waitGrid = Nothing
         End Sub
 
-        Private Sub OnRowColChanged(sender As Object, e As RowColEventArgs)
+        Private Sub OnRowColChanged(sender As Object, e As RowColEventArgs) Handles fgProb.AfterEdit
             Summeausgeben()
         End Sub
 
-        Private Sub OnRowColChangedLast(sender As Object, e As RowColEventArgs)
+        Private Sub OnRowColChangedLast(sender As Object, e As RowColEventArgs) Handles fgProbL.AfterEdit
             SummeausgebenL()
         End Sub
 
@@ -127,7 +127,7 @@ Namespace PMT
             SetTextBoxText(GetSumLTextBox(Me), FormatValue(sum, GetCaqrcObject(31726)))
         End Sub
 
-        Private Sub OnGridUpdate(sender As Object, e As EventArgs)
+        Private Sub OnGridUpdate(sender As Object, e As EventArgs) Handles ML.Leave
             Dim range As CellRange
 
             ' Counts below 1 after rounding are rejected; the text box is refilled and selected so
@@ -153,7 +153,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnGridRefresh2(sender As Object, e As EventArgs)
+        Private Sub OnGridRefresh2(sender As Object, e As EventArgs) Handles MarginResultBox.Leave
             Dim range As CellRange
 
             If CInt(RoundValue(ParseDouble(GetTextBoxText(GetMrControl(Me))))) >= 1 Then
@@ -176,7 +176,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnChartSettingsChanged(sender As Object, e As EventArgs)
+        Private Sub OnChartSettingsChanged(sender As Object, e As EventArgs) Handles ExpectedValueBox.TextChanged
             Geometry.UiDefaults.EvRValue = ConvertToFloat(GetTextBoxText(GetEvRControl(Me)))
             ' Buffers are reset before the chart series are cleared, so the next redraw starts
             ' from empty data.
@@ -184,18 +184,18 @@ Namespace PMT
             ChartReset()
         End Sub
 
-        Private Sub OnPaymentSettingsChanged(sender As Object, e As EventArgs)
+        Private Sub OnPaymentSettingsChanged(sender As Object, e As EventArgs) Handles SigmaValueBox.TextChanged
             Geometry.UiDefaults.PaymentValue = ConvertToFloat(GetTextBoxText(GetPaymentTextBox(Me)))
             ResetBuffers()
             ChartReset()
         End Sub
 
-        Private Sub OnReloadChart(sender As Object, e As EventArgs)
+        Private Sub OnReloadChart(sender As Object, e As EventArgs) Handles BMenge.TextChanged
             ResetBuffers()
             ChartReset()
         End Sub
 
-        Private Sub OnRedrawChart(sender As Object, e As EventArgs)
+        Private Sub OnRedrawChart(sender As Object, e As EventArgs) Handles Bpunkt.TextChanged
             ResetBuffers()
             ChartReset()
         End Sub
@@ -204,7 +204,7 @@ Namespace PMT
             ClearSeries(CType(GetFlexChart1(Me), C1.Win.Chart.FlexChart).Series)
         End Sub
 
-        Private Sub OnPanelPaint(sender As Object, e As PaintEventArgs)
+        Private Sub OnPanelPaint(sender As Object, e As PaintEventArgs) Handles Panel1.Paint
         End Sub
     End Class
 End Namespace

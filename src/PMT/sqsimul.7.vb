@@ -111,7 +111,7 @@ Partial Public Class sqsimul
         CopyImageMenuItem.Text = SharedState.CopyImageText
     End Sub
 
-    Private Sub OnGridFlagsChanged(sender As Object, e As EventArgs)
+    Private Sub OnGridFlagsChanged(sender As Object, e As EventArgs) Handles WartezeitverteilungToolStripMenuItem.CheckedChanged
         If WaitTimeDistributionMenuItem.Checked Then
             UiDefaults.ShowWaitTimes = True
         Else
@@ -121,7 +121,7 @@ Partial Public Class sqsimul
         End If
     End Sub
 
-    Private Sub OnRefreshRequested(sender As Object, e As EventArgs)
+    Private Sub OnRefreshRequested(sender As Object, e As EventArgs) Handles WartezeitverteilungToolStripMenuItem.Click
         If WaitTimeDistributionMenuItem.Checked Then
             UiDefaults.ShowWaitTimes = True
             UiDefaults.RefreshWaitTimes = True
@@ -131,17 +131,17 @@ Partial Public Class sqsimul
         End If
     End Sub
 
-    Private Sub OnGridReset(sender As Object, e As EventArgs)
+    Private Sub OnGridReset(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' The context menu must have been opened on a C1FlexGrid, or CType throws
         ' InvalidCastException.
         AttachItem(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnGridRefresh(sender As Object, e As EventArgs)
+    Private Sub OnGridRefresh(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         DetachItem(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnGridUpdate2(sender As Object, e As EventArgs)
+    Private Sub OnGridUpdate2(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then

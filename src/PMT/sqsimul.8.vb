@@ -7,7 +7,7 @@ Namespace PMT
     Partial Public Class sqsimul
         Inherits System.Windows.Forms.Form
 
-        Private Sub UpdateGridSizing(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub UpdateGridSizing(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
             Dim rowCount As Integer
             Dim colCount As Integer
 
@@ -20,7 +20,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub SelectEvonDLabel(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub SelectEvonDLabel(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
             Try
                 EvonDLabel.Select()
             Catch ex As Exception
@@ -105,13 +105,13 @@ Namespace PMT
 
             printer.Print(scale)
         End Sub
-        Private Sub OnSaveImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnSaveImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
             FlexchartSpeichern()
         End Sub
-        Private Sub OnCopyImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnCopyImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
             FlexchartClipboard()
         End Sub
-        Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
             FlexchartDrucken()
         End Sub
         ''' <summary>
@@ -136,7 +136,7 @@ Namespace PMT
             ' origin top-left and its size non-negative.
             engine.DrawRect(Math.Min(p1.X, p2.X), Math.Min(p1.Y, p2.Y), Math.Abs(p2.X - p1.X), Math.Abs(p2.Y - p1.Y))
         End Sub
-        Private Sub OnChartRender(sender As Object, e As RenderEventArgs)
+        Private Sub OnChartRender(sender As Object, e As RenderEventArgs) Handles FlexChart1.Rendering
             'Render Event von Flexchart überschreiben
             Dim renderEngine As Object
             Dim chart As Object
@@ -165,7 +165,7 @@ Namespace PMT
                 End If
             End If
         End Sub
-        Private Sub OnOwnerDrawCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.OwnerDrawCellEventArgs)
+        Private Sub OnOwnerDrawCell(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.OwnerDrawCellEventArgs) Handles fgWarten.OwnerDrawCell
             'Flexgrid beschriftung 
 
             Dim maxValue As Double
@@ -223,7 +223,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub UpdateMenuState(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub UpdateMenuState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtReview.Leave
             ' Val reads the leading number, so empty or non-numeric text gives 0, and CInt rounds
             ' 0.5 down to 0, so both trigger processing.
             If CInt(Val(ReviewTextBox.Text)) < 1 Then

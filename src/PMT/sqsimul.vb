@@ -7,7 +7,7 @@ Partial Public Class sqsimul
     ''' <summary>
     ''' The elapsed count is set to zero before CloseForm runs.
     ''' </summary>
-    Private Sub ResetElapsed(sender As Object, e As EventArgs)
+    Private Sub ResetElapsed(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         _elapsedTicks2 = 0
         CloseForm(Me)
     End Sub
@@ -20,7 +20,7 @@ Partial Public Class sqsimul
         ShowControlHelp(Me, HilfeText)
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, e As HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, e As HelpEventArgs) Handles MyBase.HelpRequested
         Dim HilfeText As String
         ' Until the helpers report ready, help opens by topic id. Afterwards it shows the same
         ' composed text as HilfeAufrufen.

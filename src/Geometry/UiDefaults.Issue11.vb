@@ -1,0 +1,35 @@
+Namespace Geometry
+''' <summary>Settings the stochastic inventory simulation screens (issue 11) read and keep.</summary>
+Partial Module UiDefaults
+    Public ModeText As Object = ""
+    Public SimulationFormOpen As Boolean
+    ''' <summary>Inputs kept from an earlier run; a quantity of zero means none are kept.</summary>
+    Public SavedQuantity As Single
+    Public SavedEvR As Single
+    Public SavedParameter As Single
+    Public SavedReorderPoint As Single
+    Public SavedReviewValue As Integer
+    ''' <summary>Kept lead-time distribution: values and probabilities in slots 1 to 10.</summary>
+    Public DistributionValues As Single() = New Single(10) {}
+    Public DistributionProbabilities As Single() = New Single(10) {}
+    Public SingleValue As Single
+    Public ResultBuffer As Single()
+    Public DataFileName As Object = ""
+    Public EvRValue As Single
+    Public PaymentValue As Single
+    ''' <summary>Whether the waiting-time grid and its menu entry are shown.</summary>
+    Public ShowWaitTimes As Boolean
+    ''' <summary>Whether waiting times of backorders are recorded (menu "waiting-time distribution").</summary>
+    Public RefreshWaitTimes As Boolean
+    ''' <summary>Whether the waiting-time histogram counts backorders instead of summing quantities.</summary>
+    Public CountOrders As Boolean
+    ''' <summary>Periods waited (index) against backordered quantity or count.</summary>
+    Public WaitingHistogram As Single() = New Single(0) {}
+
+    Public ReadOnly Property TrackWaiting As Boolean
+        Get
+            Return RefreshWaitTimes
+        End Get
+    End Property
+End Module
+End Namespace

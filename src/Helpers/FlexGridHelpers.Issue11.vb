@@ -1,0 +1,173 @@
+Imports C1.Win.C1FlexGrid
+
+Namespace Helpers
+''' <summary>
+''' One-line helpers the stochastic inventory and simulation screens (issue 11) call and no piece
+''' in the build held.
+''' </summary>
+Partial Module FlexGridHelpers
+
+#Region "String pool"
+    Friend Function GetCaqrcObject(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+#End Region
+
+#Region "Forms and dialogs"
+    Friend Sub RunExternalSetup(target As Object)
+        ConfigureFormControls(target)
+    End Sub
+
+    ''' <summary>Gives a chart the program's chart style (pomall.FlexchartStil).</summary>
+    Friend Sub RunExternalTeardown(chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub SetDialogDefaultExt(dialog As Object, value As Object)
+        DirectCast(dialog, FileDialog).DefaultExt = CStr(value)
+    End Sub
+
+    Friend Sub SetDialogFilter(dialog As Object, filter As Object)
+        DirectCast(dialog, FileDialog).Filter = CStr(filter)
+    End Sub
+
+    Friend Function ShowDialogWithOwner(dialog As Object, owner As Object) As DialogResult
+        Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
+    End Function
+
+    Friend Sub ShowControlHelpWithNavigator(parent As Object, url As Object, navigator As HelpNavigator, param As Object)
+        Help.ShowHelp(DirectCast(parent, Control), CStr(url), navigator, param)
+    End Sub
+
+    Friend Sub DoEventsOnApp(app As Object)
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
+    Friend Function GetDefaultSetting() As Object
+        Return Nothing
+    End Function
+
+    ''' <summary>Puts the focus back on a box whose entry was refused.</summary>
+    Friend Sub ProcessSimulationItem(control As Object)
+        DirectCast(control, Control).Focus()
+    End Sub
+
+    Friend Sub SetTextBoxBackColor(box As Object, value As Color)
+        DirectCast(box, Control).BackColor = value
+    End Sub
+
+    Friend Sub SetTextBoxForeColor(box As Object, value As Color)
+        DirectCast(box, Control).ForeColor = value
+    End Sub
+
+    Friend Function IsMenuChecked(item As Object) As Boolean
+        Return DirectCast(item, ToolStripMenuItem).Checked
+    End Function
+
+    Friend Sub StopTimer(timer As Object)
+        DirectCast(timer, Timer).Stop()
+    End Sub
+
+    Friend Sub SetTimerEnabled(timer As Object, value As Boolean)
+        DirectCast(timer, Timer).Enabled = value
+    End Sub
+#End Region
+
+#Region "Files"
+    Friend Sub OpenFileForAccess(fileNumber As Integer, fileName As String, mode As OpenMode, access As OpenAccess, share As OpenShare, recordLength As Integer)
+        FileSystem.FileOpen(fileNumber, fileName, mode, access, share, recordLength)
+    End Sub
+
+    Friend Function IsFileAtEnd(fileNumber As Integer) As Boolean
+        Return FileSystem.EOF(fileNumber)
+    End Function
+#End Region
+
+#Region "Strings and numbers"
+    Friend Function FloatToString(value As Single) As Object
+        Return CStr(value)
+    End Function
+
+    Friend Function ToStringValue2(value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function IsNumericValue(value As Object) As Boolean
+        Return Information.IsNumeric(value)
+    End Function
+
+    Friend Function ParseDoubleText(value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function ParseInt(value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Function ParseLongText(value As Object) As Long
+        Return CLng(value)
+    End Function
+
+    Friend Function MaxLong(a As Long, b As Long) As Long
+        Return Math.Max(a, b)
+    End Function
+#End Region
+
+#Region "Grids"
+    Friend Function GetListCount(target As System.Collections.ICollection) As Integer
+        Return target.Count
+    End Function
+
+    Friend Function GetFixedRowCount(rows As Object) As Integer
+        Return DirectCast(rows, RowCollection).Fixed
+    End Function
+
+    Friend Function GetGridColumnCount(grid As Object) As ColumnCollection
+        Return DirectCast(grid, C1FlexGridBase).Cols
+    End Function
+
+    Friend Function GetColumnIndex(column As Object) As Integer
+        Return DirectCast(column, Column).Index
+    End Function
+
+    Friend Function AggregateRange(grid As Object, func As AggregateEnum, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer) As Double
+        Return DirectCast(grid, C1FlexGridBase).Aggregate(func, r1, c1, r2, c2)
+    End Function
+
+    Friend Sub SetRowUserData(target As Object, value As Object)
+        DirectCast(target, RowCol).UserData = value
+    End Sub
+
+    Friend Sub SetDrawMode(grid As Object, value As DrawModeEnum)
+        DirectCast(grid, C1FlexGridBase).DrawMode = value
+    End Sub
+
+    Friend Function GetCellRange15(grid As Object, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(r1, c1, r2, c2)
+    End Function
+#End Region
+
+#Region "Charts"
+    Friend Sub SetFillColor(style As Object, value As Color)
+        DirectCast(style, C1.Win.Chart.ChartStyle).FillColor = value
+    End Sub
+
+    Friend Function SteelBlueColor() As Color
+        Return Color.SteelBlue
+    End Function
+
+    Friend Function GreenColor() As Color
+        Return Color.Green
+    End Function
+
+    Friend Sub SetTitleContent(title As Object, value As Object)
+        DirectCast(title, C1.Win.Chart.ChartTitle).Content = CStr(value)
+    End Sub
+
+    Friend Sub SetAxisMin(axis As Object, value As Double)
+        DirectCast(axis, C1.Win.Chart.Axis).Min = value
+    End Sub
+#End Region
+
+End Module
+End Namespace
