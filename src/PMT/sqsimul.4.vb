@@ -487,7 +487,7 @@ Namespace PMT
                         SetStrokeColor(GetSeriesStyle(residualSeries), GreenColor())
                         chart.Series.Add(residualSeries)
 
-                        SetTitleContent(GetChartHeader(chart), "")
+                        SetTitleContent(Helpers.FlexGridHelpers.GetChartHeader(chart), "")
                         SetContextMenuStrip(chart, GetContextMenuStrip2(Me))
                         SetLegendPosition(GetChartLegend(chart), C1.Chart.Position.Right)
                         SetControlMargin(chart, New Padding(50))
