@@ -85,7 +85,7 @@ Namespace PMT
                 IntTableA(i) = 0
             Next
 
-            Button1.Text = "" & Localization.SharedState.ButtonCaption
+            Button1.Text = GetLocalizedResource(5418) & ResourceKeys.CellText.StartText
 
             For Each ctl In tblStatus.Controls
                 If TypeOf ctl Is TextBox Then
@@ -133,7 +133,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub OnModeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnModeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NormalverteilungToolStripMenuItem.Click
 
             mnuNormalDistribution.Checked = True
             mnuDiscreteDistribution.Checked = False
@@ -150,11 +150,11 @@ Namespace PMT
             ResetState()
             ChartReset()
 
-            Button1.Text = "" & Localization.SharedState.ButtonCaption
+            Button1.Text = GetLocalizedResource(5418) & ResourceKeys.CellText.StartText
 
         End Sub
 
-        Private Sub OnDiscreteModeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnDiscreteModeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DiskreteVerteilungToolStripMenuItem.Click
 
             mnuNormalDistribution.Checked = False
             mnuDiscreteDistribution.Checked = True
@@ -180,11 +180,11 @@ Namespace PMT
             ResetState()
             ChartReset()
 
-            Button1.Text = "" & Localization.SharedState.ButtonCaption
+            Button1.Text = GetLocalizedResource(5418) & ResourceKeys.CellText.StartText
 
         End Sub
 
-        Private Sub OnStepChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnStepChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GammaverteilungToolStripMenuItem.Click
 
             mnuNormalDistribution.Checked = False
             mnuDiscreteDistribution.Checked = False
@@ -200,11 +200,11 @@ Namespace PMT
             ResetState()
             ChartReset()
 
-            Button1.Text = "" & Localization.SharedState.ButtonCaption
+            Button1.Text = GetLocalizedResource(5418) & ResourceKeys.CellText.StartText
 
         End Sub
 
-        Private Sub OnStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExterneDateiToolStripMenuItem.Click
 
             mnuNormalDistribution.Checked = False
             mnuDiscreteDistribution.Checked = False
@@ -219,17 +219,17 @@ Namespace PMT
             ResetState()
             ChartReset()
 
-            Button1.Text = "" & Localization.SharedState.ButtonCaption
+            Button1.Text = GetLocalizedResource(5418) & ResourceKeys.CellText.StartText
 
         End Sub
 
-        Private Sub OnExportClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnExportClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
             Timer1.Stop()
 
         End Sub
 
-        Private Sub OnScaleChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnScaleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text1.TextChanged
 
             If Val(TextBox1.Text) > 0 Then
                 Timer1.Enabled = True

@@ -26,6 +26,13 @@ Partial Module UiDefaults
     ''' <summary>Periods waited (index) against backordered quantity or count.</summary>
     Public WaitingHistogram As Single() = New Single(0) {}
 
+    ''' <summary>Inputs of the (s,S) simulation kept from an earlier run; an order level of zero means none.</summary>
+    Public BLevelDefault As Single
+    Public EvrDefault As Single
+    Public SvrDefault As Single
+    Public BPointDefault As Single
+    Public LowProbabilityDefault As Single
+
     Public ReadOnly Property TrackWaiting As Boolean
         Get
             Return RefreshWaitTimes

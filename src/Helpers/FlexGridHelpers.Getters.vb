@@ -219,7 +219,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetSsSimul(ByVal forms As Object) As Object
-        Return forms.SSSimul
+        Return DirectCast(forms, My.MyProject.MyForms).SSSimul
     End Function
 
     Friend Function GetTsSimul(ByVal forms As Object) As Object

@@ -11,9 +11,43 @@ Partial Module FlexGridHelpers
     Friend Function GetCaqrcObject(key As Integer) As String
         Return StringResources.IndexLookup.GetString(key)
     End Function
+
+    Friend Function GetLocalizedResource(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
 #End Region
 
 #Region "Forms and dialogs"
+    Friend Sub ReleaseSupportObject(target As Object)
+        ConfigureFormControls(target)
+    End Sub
+
+    ''' <summary>Gives a chart the program's chart style (pomall.FlexchartStil).</summary>
+    Friend Sub ResetSupportObject(chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub ShowControlHelpNavigated(parent As Object, url As Object, navigator As HelpNavigator, param As Object)
+        Help.ShowHelp(DirectCast(parent, Control), DirectCast(url, String), navigator, param)
+    End Sub
+
+    ''' <summary>Puts the focus back on a box whose entry was refused.</summary>
+    Friend Sub ProcessHelperItem(control As Object)
+        DirectCast(control, Control).Focus()
+    End Sub
+
+    Friend Sub AssignMenuItemChecked(item As Object, value As Boolean)
+        DirectCast(item, ToolStripMenuItem).Checked = value
+    End Sub
+
+    Friend Sub AttachKeyPress(control As Object, handler As KeyPressEventHandler)
+        AddHandler DirectCast(control, Control).KeyPress, handler
+    End Sub
+
+    Friend Sub AttachGridKeyPressEdit(grid As Object, handler As KeyPressEditEventHandler)
+        AddHandler DirectCast(grid, C1FlexGridBase).KeyPressEdit, handler
+    End Sub
+
     Friend Sub RunExternalSetup(target As Object)
         ConfigureFormControls(target)
     End Sub
@@ -88,6 +122,10 @@ Partial Module FlexGridHelpers
         Return CStr(value)
     End Function
 
+    Friend Function FormatText(value As Object, style As Object) As String
+        Return Format(value, CStr(style))
+    End Function
+
     Friend Function ToStringValue2(value As Object) As String
         Return CStr(value)
     End Function
@@ -114,6 +152,17 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "Grids"
+    Friend Function GetGridCellValue(grid As Object, row As Integer, col As Integer) As Object
+        Return DirectCast(grid, C1FlexGridBase)(row, col)
+    End Function
+
+    Friend Sub SelectGridCells(grid As Object, row As Integer, col As Integer)
+        DirectCast(grid, C1FlexGridBase).Select(row, col)
+    End Sub
+
+    Friend Sub SetAutoClipboard(grid As Object, value As Boolean)
+        DirectCast(grid, C1FlexGridBase).AutoClipboard = value
+    End Sub
     Friend Function GetListCount(target As System.Collections.ICollection) As Integer
         Return target.Count
     End Function

@@ -5,7 +5,7 @@ Namespace PMT
     Partial Public Class SSSimul
         Inherits Form
 
-        Private Sub OnChartRender(sender As Object, e As RenderEventArgs)
+        Private Sub OnChartRender(sender As Object, e As RenderEventArgs) Handles FlexChart1.Rendering
             Dim engine As Object = e.Engine
             Dim chart As Object = TryCast(sender, FlexChart)
 

@@ -11,28 +11,15 @@ Partial Public Class SSSimul
     ''' Visual Basic array bounds are upper indices, so these arrays hold 51 elements, indexed 0 to
     ''' 50.
     ''' </summary>
-    Dim IntTableA(50) As Integer
-    Dim IntTableB(50) As Integer
 
-    Dim SampleBuffer(50) As Single
     ''' <summary>
     ''' Each array holds 11 elements, indexed 0 to 10.
     ''' </summary>
-    Dim ShortValuesA(10) As Single
-    Dim ShortValuesB(10) As Single
-    Dim ShortValuesC(10) As Single
-    Dim ShortValuesD(10) As Single
-    Dim ShortValuesE(10) As Single
-    Dim ShortValuesF(10) As Single
 
     ''' <summary>
     ''' Each array holds 31 elements, indexed 0 to 30.
     ''' </summary>
-    Dim MediumValuesA(30) As Single
-    Dim MediumValuesB(30) As Single
-    Dim MediumValuesC(30) As Single
 
-    Dim ScaleFactor As Single = 1.0F
 
     Public Sub New()
 
@@ -70,7 +57,7 @@ Partial Public Class SSSimul
         ExternalFileMenuItem.Text = Localization.SharedState.ExternalFileText
         GraphMenuItem.Text = Localization.SharedState.GraphMenuText
 
-        FirstButton.Text = GetLocalizedResource(5418) & Localization.SharedState.FirstButtonText
+        FirstButton.Text = GetLocalizedResource(5418) & ResourceKeys.CellText.StartText
 
         EvonDLabel.Text = Localization.SharedState.DemandText & GetLocalizedResource(2656)
         SigmaDLabel.Text = Localization.SharedState.SigmaDText & GetLocalizedResource(2656)
@@ -119,7 +106,7 @@ Partial Public Class SSSimul
     ''' <summary>
     ''' A failed refresh is ignored.
     ''' </summary>
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles MyBase.Shown
 
         Try
 
@@ -207,19 +194,19 @@ Partial Public Class SSSimul
 
     End Sub
 
-    Private Sub OnFlexchartSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnFlexchartSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
 
         FlexchartSpeichern()
 
     End Sub
 
-    Private Sub OnFlexchartClipboardClick(sender As Object, e As EventArgs)
+    Private Sub OnFlexchartClipboardClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
 
         FlexchartClipboard()
 
     End Sub
 
-    Private Sub OnFlexchartPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnFlexchartPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
 
         FlexchartDrucken()
 

@@ -5,7 +5,7 @@ Namespace PMT
     Partial Public Class SSSimul
         Inherits Form
 
-        Private Sub LoadFileAndChart(sender As Object, e As EventArgs)
+        Private Sub LoadFileAndChart(sender As Object, e As EventArgs) Handles Button1.Click
             Dim demand As Single
             Dim orderCount As Integer
             Dim i As Integer
@@ -190,7 +190,7 @@ NextStep:
             ' Unmet demand for the period. With positive stock only the excess over stock counts;
             ' with stock at or below zero the whole demand is unmet.
             If _floatValue6 > 0 Then
-                If _floatValue6 > demand Then
+                If _floatValue6 >= demand Then
                     _floatValue8 = 0
                 End If
                 If _floatValue6 < demand Then

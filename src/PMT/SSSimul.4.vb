@@ -8,15 +8,12 @@ Namespace PMT
         ''' Row count kept in the low grid and summed by SummeausgebenL; 0 until a count is entered,
         ''' so its sum stays 0.
         ''' </summary>
-        Private _intValue2 As Integer
-        Private _intValue4 As Integer
         ''' <summary>
         ''' Row count kept in the main grid and summed by Summeausgeben; 0 until a count is entered,
         ''' so its sum stays 0.
         ''' </summary>
-        Private _intValue5 As Integer
 
-        Private Sub OnToggleEditing(sender As Object, e As EventArgs)
+        Private Sub OnToggleEditing(sender As Object, e As EventArgs) Handles chkAutomatisch.CheckedChanged
             If (IsCheckBoxChecked(GetAutomaticCheckBox(Me))) Then
                 ' -1 while automatic refresh is on, 0 while it is off; the timer follows the same
                 ' check box.
@@ -28,7 +25,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnRefreshGridState(sender As Object, e As EventArgs)
+        Private Sub OnRefreshGridState(sender As Object, e As EventArgs) Handles GraphikToolStripMenuItem.Click
             If (IsMenuItemChecked(GetGraphMenuItem(Me))) Then
                 AssignMenuItemChecked(GetGraphMenuItem(Me), False)
             Else
@@ -36,7 +33,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnCenterCells(sender As Object, e As EventArgs)
+        Private Sub OnCenterCells(sender As Object, e As EventArgs) Handles MyBase.Resize
             Dim lowGrid As C1FlexGrid
             Dim grid As C1FlexGrid
             Dim size As Size
@@ -62,11 +59,11 @@ Namespace PMT
         '*************************************
         ' Anzeige des Summenwertes
         '
-        Private Sub OnSelectionChangedSum(sender As Object, e As RowColEventArgs)
+        Private Sub OnSelectionChangedSum(sender As Object, e As RowColEventArgs) Handles fgProb.AfterEdit
             Summeausgeben()
         End Sub
 
-        Private Sub OnSelectionChangedSumLocal(sender As Object, e As RowColEventArgs)
+        Private Sub OnSelectionChangedSumLocal(sender As Object, e As RowColEventArgs) Handles fgProbL.AfterEdit
             SummeausgebenL()
         End Sub
 
@@ -91,11 +88,11 @@ Namespace PMT
             SetTextBoxText(GetSumLTextBox(Me), FormatText(Summe, GetLocalizedResource(31726)))
         End Sub
 
-        Private Sub OnResetLayout(sender As Object, e As EventArgs)
+        Private Sub OnResetLayout(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             CloseForm(Me)
         End Sub
 
-        Private Sub OnMergeCellsAndClear(sender As Object, e As EventArgs)
+        Private Sub OnMergeCellsAndClear(sender As Object, e As EventArgs) Handles ML.Leave
             Dim range As CellRange
             ' A count below 1 is refused: the box is refilled with a resource text and selected
             ' for re-entry.
@@ -111,7 +108,7 @@ Namespace PMT
                 End If
                 ' The sum is recomputed after trimming so the total matches the remaining rows.
                 SummeausgebenL()
-                SetButtonText(GetFirstButton(Me), ConcatStrings(GetLocalizedResource(5418), ResourceKeys.CellText.Caption))
+                SetButtonText(GetFirstButton(Me), ConcatStrings(GetLocalizedResource(5418), ResourceKeys.CellText.StartText))
                 ResetState()
             Else
                 ProcessHelperItem(GetMLControl(Me))
@@ -120,7 +117,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnRebuildMergedGrid(sender As Object, e As EventArgs)
+        Private Sub OnRebuildMergedGrid(sender As Object, e As EventArgs) Handles MR.Leave
             Dim range As CellRange
             If (CInt(ParseNumericValue(GetTextBoxText(GetMrValue(Me)))) >= 1) Then
                 _intValue5 = ParseInteger(GetTextBoxText(GetMrValue(Me)))
@@ -130,7 +127,7 @@ Namespace PMT
                     SetGridCell(GetProbabilityGrid(Me), 1, 1, 1.0)
                 End If
                 Summeausgeben()
-                SetButtonText(GetFirstButton(Me), ConcatStrings(GetLocalizedResource(5418), ResourceKeys.CellText.Caption))
+                SetButtonText(GetFirstButton(Me), ConcatStrings(GetLocalizedResource(5418), ResourceKeys.CellText.StartText))
                 ResetState()
             Else
                 ProcessHelperItem(GetMrValue(Me))
@@ -139,19 +136,19 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnRefreshChart(sender As Object, e As EventArgs)
+        Private Sub OnRefreshChart(sender As Object, e As EventArgs) Handles EvR.TextChanged
             AppResources.FontDefaults.Evr = ConvertToFloat(GetTextBoxText(GetEvrValue(Me)))
             ResetState()
             ChartReset()
         End Sub
 
-        Private Sub OnUpdateChartSeries(sender As Object, e As EventArgs)
+        Private Sub OnUpdateChartSeries(sender As Object, e As EventArgs) Handles SvR.TextChanged
             AppResources.FontDefaults.Svr = ConvertToFloat(GetTextBoxText(GetSvrValue(Me)))
             ResetState()
             ChartReset()
         End Sub
 
-        Private Sub OnPaginateChart(sender As Object, e As EventArgs)
+        Private Sub OnPaginateChart(sender As Object, e As EventArgs) Handles BNiveau.Leave
             ' Keeps BLevel above BPoint: with BPoint 10 and Evr 2, a BLevel of 8 becomes 12.
             If (ParseNumericValue(GetTextBoxText(GetBLevelControl(Me))) <= ParseNumericValue(GetTextBoxText(GetBPointControl(Me)))) Then
                 SetTextBoxText(GetBLevelControl(Me), DoubleToString(ParseNumericValue(GetTextBoxText(GetBPointControl(Me))) + ParseDouble(GetTextBoxText(GetEvrValue(Me)))))
@@ -160,7 +157,7 @@ Namespace PMT
             ChartReset()
         End Sub
 
-        Private Sub OnDecrementPage(sender As Object, e As EventArgs)
+        Private Sub OnDecrementPage(sender As Object, e As EventArgs) Handles Bpunkt.Leave
             ' Keeps BPoint below BLevel: with BLevel 12, a BPoint of 15 becomes 11.
             If (ParseNumericValue(GetTextBoxText(GetBPointControl(Me))) >= ParseNumericValue(GetTextBoxText(GetBLevelControl(Me)))) Then
                 SetTextBoxText(GetBPointControl(Me), DoubleToString(ParseNumericValue(GetTextBoxText(GetBLevelControl(Me))) - 1.0))

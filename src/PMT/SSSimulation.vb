@@ -9,13 +9,6 @@ Namespace PMT
 Partial Public Class SSSimul
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents EvR As System.Windows.Forms.TextBox
-    Friend WithEvents SvR As System.Windows.Forms.TextBox
-    Friend WithEvents MR As System.Windows.Forms.TextBox
-    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents BildSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildKopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents BildDruckenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     Public Sub HilfeAufrufen()
         ' The help path joins the help file path with topic table entry 26900. OnHelpRequested
@@ -24,7 +17,7 @@ Partial Public Class SSSimul
         ShowControlHelp(Me, helpUrl)
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim helpUrl As String
         ' With AutoSave set, F1 opens the same topic as HilfeAufrufen. Otherwise the topic is
         ' chosen by ID from localized resource 287480 through HelpNavigator.TopicId.
