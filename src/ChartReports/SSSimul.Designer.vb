@@ -101,9 +101,6 @@ Partial Public Class SSSimul
     Private _floatValue2 As Single
     Private _floatValue3 As Single
     Private _floatValue4 As Single
-    Private IntTableA() As Integer
-    Private IntTableB() As Integer
-    Private SampleBuffer() As Single
     Private _floatValue5 As Single
     Private _floatValue6 As Single
     Private _floatValue7 As Single
@@ -112,13 +109,7 @@ Partial Public Class SSSimul
     Private _intValue1 As Integer
     Private _intValue2 As Integer
     Private _intValue3 As Integer
-    Private ShortValuesA() As Single
-    Private ShortValuesB() As Single
-    Private ShortValuesC() As Single
     Private _intValue4 As Integer
-    Private ShortValuesD() As Single
-    Private ShortValuesE() As Single
-    Private ShortValuesF() As Single
     Private _floatValue9 As Single
     Private _floatValue10 As Single
     Private _intValue5 As Integer
@@ -133,10 +124,6 @@ Partial Public Class SSSimul
     Private _floatValue12 As Single
     Private _floatValue13 As Single
     Private _intValue8 As Integer
-    Private MediumValuesA() As Single
-    Private MediumValuesB() As Single
-    Private MediumValuesC() As Single
-    Private ScaleFactor As Single
     Private _doubleArray1() As Double
     Private _doubleArray2() As Double
     Private _doubleArray3() As Double

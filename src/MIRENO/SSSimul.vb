@@ -11,15 +11,28 @@ Partial Public Class SSSimul
     ''' Visual Basic array bounds are upper indices, so these arrays hold 51 elements, indexed 0 to
     ''' 50.
     ''' </summary>
+    Dim IntTableA(50) As Integer
+    Dim IntTableB(50) As Integer
 
+    Dim SampleBuffer(50) As Single
     ''' <summary>
     ''' Each array holds 11 elements, indexed 0 to 10.
     ''' </summary>
+    Dim ShortValuesA(10) As Single
+    Dim ShortValuesB(10) As Single
+    Dim ShortValuesC(10) As Single
+    Dim ShortValuesD(10) As Single
+    Dim ShortValuesE(10) As Single
+    Dim ShortValuesF(10) As Single
 
     ''' <summary>
     ''' Each array holds 31 elements, indexed 0 to 30.
     ''' </summary>
+    Dim MediumValuesA(30) As Single
+    Dim MediumValuesB(30) As Single
+    Dim MediumValuesC(30) As Single
 
+    Dim ScaleFactor As Single = 1.0F
 
     Public Sub New()
 

@@ -105,4 +105,78 @@ Public Class Issue11Tests
     End Sub
 #End Region
 
+#Region "SSSimul ((s,S) policy)"
+    ''' <summary>
+    ''' As for sqsimul: the start click's check of the lead-time table needs a hidden format
+    ''' string, so the test sets up what it would (one lead time with probability 1, stock
+    ''' (S + s) / 2) and presses the button in its next-period state.
+    ''' </summary>
+    Private Shared Sub StartSs(f As PMT.SSSimul, mean As String, bigS As String, smallS As String, leadTime As Single)
+        f.Text1.Text = "0"
+        f.NormalverteilungToolStripMenuItem.PerformClick()
+        f.EvR.Text = mean
+        f.SvR.Text = "0"
+        f.BNiveau.Text = bigS
+        f.Bpunkt.Text = smallS
+        Field(Of Single())(f, "ShortValuesD")(1) = leadTime
+        Field(Of Single())(f, "ShortValuesF")(1) = 1
+        SetField(f, "_intValue4", 1)
+        SetField(f, "_floatValue13", 0.000001F)
+        SetField(f, "_floatValue10", 999999.0F)
+        SetField(f, "_floatValue5", CSng((Val(bigS) + Val(smallS)) / 2))
+        SetField(f, "_floatValue6", CSng((Val(bigS) + Val(smallS)) / 2))
+        f.Button1.Text = "_5418" & ResourceKeys.CellText.NextText
+    End Sub
+
+    <Fact>
+    Public Sub SsSimulOrdersUpToTheOrderLevel()
+        Dim f = Open(Of PMT.SSSimul)(AddressOf Helpers.FlexGridHelpers.GetSsSimul)
+        Try
+            ' Demand 10 (sigma 0), S = 50, s = 20, lead time 1: stock 35 falls to 15 in period 2,
+            ' when S - 15 = 35 are ordered; they arrive in period 4, and period 5 orders 30.
+            StartSs(f, "10", "50", "20", 1)
+            For i = 1 To 5
+                f.Button1.PerformClick()
+            Next
+            Assert.Equal(5L, Field(Of Long)(f, "_elapsedTicks"))
+            Assert.Equal(20.0!, Field(Of Single)(f, "_floatValue6"))
+            Assert.Equal(30.0!, Field(Of Single)(f, "_floatValue7"))
+            Assert.Equal(50.0!, Field(Of Single)(f, "_baseValue"))
+            Assert.Equal(0.0!, Field(Of Single)(f, "_floatValue2"))
+            Assert.Equal(25 + 15 + 5 + 30 + 20, CInt(Field(Of Single)(f, "_floatValue3")))
+            ' Lowest and highest inventory position.
+            Assert.Equal(25.0!, Field(Of Single)(f, "_floatValue10"))
+            Assert.Equal(50.0!, Field(Of Single)(f, "_floatValue9"))
+            Assert.Equal(2, f.FlexChart1.Series.Count)
+            Assert.Equal(New Double() {25, 50, 40, 30, 50}, f.FlexChart1.Series(0).GetValues(0))
+            Assert.Equal(New Double() {25, 15, 5, 30, 20}, f.FlexChart1.Series(1).GetValues(0))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SsSimulBackordersAndCountsTheServiceLevels()
+        Dim f = Open(Of PMT.SSSimul)(AddressOf Helpers.FlexGridHelpers.GetSsSimul)
+        Try
+            ' Demand 10, S = 20, s = 5, lead time 2: stock 12.5 gives 2.5, -7.5, -17.5; the 17.5
+            ' ordered in period 1 arrive in period 4 to a backlog (stock 0, then -10).
+            StartSs(f, "10", "20", "5", 2)
+            For i = 1 To 4
+                f.Button1.PerformClick()
+            Next
+            Assert.Equal(-10.0!, Field(Of Single)(f, "_floatValue6"))
+            Assert.Equal(40.0!, Field(Of Single)(f, "_baseValue"))
+            ' Unserved 7.5 + 10 + 10; backlog summed 7.5 + 17.5 + 10; three periods without stock;
+            ' one arrival of one found no stock.
+            Assert.Equal(27.5!, Field(Of Single)(f, "_floatValue2"))
+            Assert.Equal(35.0!, Field(Of Single)(f, "_floatValue4"))
+            Assert.Equal(3.0!, Field(Of Single)(f, "_floatValue11"))
+            Assert.Equal(1.0!, Field(Of Single)(f, "_floatValue12"))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
