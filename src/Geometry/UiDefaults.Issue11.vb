@@ -2,6 +2,7 @@ Namespace Geometry
 ''' <summary>Settings the stochastic inventory simulation screens (issue 11) read and keep.</summary>
 Partial Module UiDefaults
     Public ModeText As Object = ""
+    Public FormCaption As Object = ""
     Public SimulationFormOpen As Boolean
     ''' <summary>Inputs kept from an earlier run; a quantity of zero means none are kept.</summary>
     Public SavedQuantity As Single

@@ -79,7 +79,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetDdlt(ByVal forms As Object) As Object
-        Return forms.SampleSizeForm
+        Return DirectCast(forms, My.MyProject.MyForms).SampleSizeForm
     End Function
 
     Friend Function GetMpm1(ByVal forms As Object) As Object

@@ -12,12 +12,25 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
+    Friend Function BoxInteger(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
     Friend Function GetLocalizedResource(key As Integer) As String
         Return StringResources.IndexLookup.GetString(key)
     End Function
 #End Region
 
 #Region "Forms and dialogs"
+    Friend Sub DisplayViewHelper(target As Object)
+        ConfigureFormControls(target)
+    End Sub
+
+    ''' <summary>Gives a chart the program's chart style (pomall.FlexchartStil).</summary>
+    Friend Sub ReleaseViewHelper(chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
     Friend Sub ReleaseSupportObject(target As Object)
         ConfigureFormControls(target)
     End Sub
@@ -122,6 +135,42 @@ Partial Module FlexGridHelpers
         Return CStr(value)
     End Function
 
+    Friend Function ComputePower(value As Object, power As Double) As Double
+        Return CDbl(value) ^ power
+    End Function
+
+    Friend Function ConvertStringToInteger(value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Function ParseStringValue(value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function ParseValue(value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function TruncateSingle(value As Object) As Single
+        Return CSng(Fix(value))
+    End Function
+
+    Friend Function ConvertObjectToInteger(value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Function ConvertObjectToString(value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function GetLeftCharacters(text As Object, length As Integer) As String
+        Return Left(CStr(text), length)
+    End Function
+
+    Friend Function GetOrangeRed() As Color
+        Return Color.OrangeRed
+    End Function
+
     Friend Function FormatText(value As Object, style As Object) As String
         Return Format(value, CStr(style))
     End Function
@@ -152,6 +201,25 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "Grids"
+    ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
+    Friend Sub ApplyHelperSetting(grid As Object, workbook As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
+
+    ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
+    Friend Sub ApplyHelperOption(grid As Object, title As Object)
+        PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    ''' <summary>Copies the grid's rows × columns to the clipboard as a TeX table (pomall.fgKopierenTex).</summary>
+    Friend Sub ApplyHelperSize(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    Friend Function GetGridCell(grid As Object, row As Integer, col As Integer) As Object
+        Return DirectCast(grid, C1FlexGridBase)(row, col)
+    End Function
+
     Friend Function GetGridCellValue(grid As Object, row As Integer, col As Integer) As Object
         Return DirectCast(grid, C1FlexGridBase)(row, col)
     End Function

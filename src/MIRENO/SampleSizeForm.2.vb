@@ -4,15 +4,8 @@ Namespace PMT
 Partial Class SampleSizeForm
     Inherits Form
 
-    Dim _elapsedTicks As Long
-    Dim ChartMode As Integer
-    Dim Totals() As Single
-    Dim _selectedRow As Integer
-    Dim _chartState As Integer
-    Dim _columnIndex As Integer
-    Dim Spread As Single
 
-    Private Sub ApplyGridLayout(sender As Object, e As EventArgs)
+    Private Sub ApplyGridLayout(sender As Object, e As EventArgs) Handles MyBase.Resize
         Dim primaryGrid As C1FlexGrid
         Dim secondaryGrid As C1FlexGrid
         Dim probabilityGrid As C1FlexGrid
@@ -58,7 +51,7 @@ Partial Class SampleSizeForm
         probabilityGridLeft = Nothing
     End Sub
 
-    Private Sub HandleLeftRecalculate(sender As Object, e As EventArgs)
+    Private Sub HandleLeftRecalculate(sender As Object, e As EventArgs) Handles ML.Leave
         ' The reset runs before validation, so results are cleared even when the entry is
         ' rejected.
         Allesinit()
@@ -109,7 +102,7 @@ Partial Class SampleSizeForm
     ''' This differs from WriteReportFooter only in the Phase value. Both set the count box to 1 and
     ''' write row 1 from BaseValue and Spread.
     ''' </summary>
-    Private Sub ResetToPhaseTwo(sender As Object, e As EventArgs)
+    Private Sub ResetToPhaseTwo(sender As Object, e As EventArgs) Handles RadioButton2.Click
         Allesinit()
         Phase = 2
         SetTextBoxText(GetMRControl(Me), IntToString(1))
@@ -126,7 +119,7 @@ Partial Class SampleSizeForm
     ''' <summary>
     ''' This is the same as ResetToPhaseTwo but with Phase 3.
     ''' </summary>
-    Private Sub WriteReportFooter(sender As Object, e As EventArgs)
+    Private Sub WriteReportFooter(sender As Object, e As EventArgs) Handles RadioButton3.Click
         Allesinit()
         Phase = 3
         SetTextBoxText(GetMRControl(Me), IntToString(1))
@@ -140,7 +133,7 @@ Partial Class SampleSizeForm
         SetGridCell(GetProbabilityGrid(Me), 1, 1, ComputePower(Spread, ParseDouble((2).ToString())))
     End Sub
 
-    Private Sub HandleRecalculate(sender As Object, e As EventArgs)
+    Private Sub HandleRecalculate(sender As Object, e As EventArgs) Handles MR.Leave
         Allesinit()
 
         If Not IsNumericValue(GetTextBoxText(GetMRControl(Me))) Then
@@ -183,11 +176,11 @@ Partial Class SampleSizeForm
     ''' <summary>
     ''' The sum is recomputed after every row or column change in the grid.
     ''' </summary>
-    Private Sub OnGridRowChanged(sender As Object, e As RowColEventArgs)
+    Private Sub OnGridRowChanged(sender As Object, e As RowColEventArgs) Handles ProbabilityGridLeft.AfterEdit
         Summeausgeben()
     End Sub
 
-    Private Sub OnGridColumnChanged(sender As Object, e As RowColEventArgs)
+    Private Sub OnGridColumnChanged(sender As Object, e As RowColEventArgs) Handles ProbabilityGrid.AfterEdit
         Summeausgeben()
     End Sub
 
@@ -217,19 +210,19 @@ Partial Class SampleSizeForm
         Next
     End Sub
 
-    Private Sub OnFirstPageClick(sender As Object, e As EventArgs)
+    Private Sub OnFirstPageClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         RunChartUpdate(1)
     End Sub
 
-    Private Sub OnSecondPageClick(sender As Object, e As EventArgs)
+    Private Sub OnSecondPageClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         RunChartUpdate(2)
     End Sub
 
-    Private Sub OnThirdPageClick(sender As Object, e As EventArgs)
+    Private Sub OnThirdPageClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         RunChartUpdate(3)
     End Sub
 
-    Private Sub OnLayoutClick(sender As Object, e As EventArgs)
+    Private Sub OnLayoutClick(sender As Object, e As EventArgs) Handles MainTabControl.SelectedIndexChanged
         ' sender and e are unused, so passing Nothing is fine.
         ApplyGridLayout(Nothing, Nothing)
     End Sub

@@ -6,25 +6,10 @@ Partial Public Class SampleSizeForm
 	Inherits System.Windows.Forms.Form
 
     Friend WithEvents fgProb As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents CountLabel As System.Windows.Forms.Label
     Friend WithEvents C1Sizer3 As C1.Win.C1Sizer.C1Sizer
     Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
-    Dim CurrentBin As Integer
-    Dim GridLimit As Integer
-    Dim SampleCount As Integer
-    Dim RawValues As Single()
-    Dim Deviations As Single()
-    Dim Weights As Single()
-    Dim Offsets As Single()
-    Dim State As Integer
-    Dim _minValue As Single
-    Dim _maxValue As Single
     Dim _stepWidth As Single
-    Dim Thresholds As Single()
-    Dim _currentFileName As String
-    Dim Phase As Integer
-    Dim BaseValue As Single
 
 Public Sub Recalculate()
 	Dim index As Integer

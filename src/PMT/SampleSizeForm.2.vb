@@ -8,7 +8,7 @@ Namespace PMT
         ''' Sets up grids, fonts and key filters on load. Handlers are added on every call, so a
         ''' second Load would attach Numein and the grid filters twice.
         ''' </summary>
-        Private Sub SampleSizeForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub SampleSizeForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
             Dim ctl As System.Windows.Forms.Control
             Dim leftHeaderRange As CellRange
             Dim headerRange As CellRange

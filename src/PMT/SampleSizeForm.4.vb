@@ -8,25 +8,6 @@ Partial Public Class SampleSizeForm
 
 #Region "Private Variables"
 
-    Private CurrentBin As Integer
-    Private GridLimit As Integer
-    Private SampleCount As Integer
-    Private RawValues() As Single
-    Private Deviations() As Single
-    Private Weights() As Single
-    Private Offsets() As Single
-    Private State As Integer
-    Private _elapsedTicks As Long
-    Private ChartMode As Integer
-    Private LowerBounds() As Single
-    Private UpperBounds() As Single
-    Private Thresholds() As Single
-    Private Totals() As Single
-    Private Phase As Integer
-    Private Scale As Single
-    Private InverseScale As Single
-    Private BaseValue As Single
-    Private Spread As Single
 
 #End Region
 
@@ -34,7 +15,7 @@ Partial Public Class SampleSizeForm
     ''' Draws random samples, totals each one and bins the totals. The button caption decides
     ''' whether parameters are re-read or more runs are added to the running counts.
     ''' </summary>
-    Private Sub BuildChartReport(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BuildChartReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim sampleSize As Integer
         Dim rowText As String
         Dim upperSum As Single
@@ -64,7 +45,7 @@ Partial Public Class SampleSizeForm
 
         ' With the setup caption, only the distribution parameters are re-read and recalculated;
         ' no runs are drawn.
-        If buttonText = BoxInteger(5418) & SharedState.SetupCaption Then
+        If buttonText = BoxInteger(5418) & ResourceKeys.CellText.ButtonCaption Then
             Select Case Phase
                 Case 2
                     ' Cell (1,1) is read as a variance, so Spread is its square root.
@@ -80,7 +61,7 @@ Partial Public Class SampleSizeForm
             End Select
             Recalculate()
             ApplyGridLayout(Nothing, Nothing)
-        ElseIf buttonText <> BoxInteger(5418) & SharedState.IdleCaption Then
+        ElseIf buttonText <> BoxInteger(5418) & ResourceKeys.CellText.InvalidSuffix Then
             ' A State of -1 means the cumulative bounds must be rebuilt. Setting it to 0
             ' afterwards lets later clicks reuse them.
             If State = -1 Then

@@ -7,8 +7,6 @@ Namespace PMT
 Partial Public Class SampleSizeForm
     Inherits Form
 
-    Private _selectedRow As Integer
-    Private _chartState As Integer
 
     ''' <summary>
     ''' Loads one of three preset probability tables into the two grids, then resets the run state
@@ -92,7 +90,7 @@ Partial Public Class SampleSizeForm
         End Select
         SetControlEnabled(GetMLControl(Me), True)
         SetControlEnabled(GetMRControl(Me), True)
-        SetButtonText(GetButton1(Me), ConcatTwoStrings(BoxInteger(5418), Global.Localization.SharedState.CaptionSuffix))
+        SetButtonText(GetButton1(Me), ConcatTwoStrings(BoxInteger(5418), ResourceKeys.CellText.ButtonCaption))
         SetControlEnabled(GetButton1(Me), True)
         ' The counters are reset to -1 only after the new table is in place, so nothing reads a
         ' mix of old state and new rows.

@@ -35,18 +35,13 @@ Namespace PMT
         Friend WithEvents C1Sizer1 As C1.Win.C1Sizer.C1Sizer
         Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
         Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
-        Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
         Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
-        Friend WithEvents C1Sizer2 As C1.Win.C1Sizer.C1Sizer
         Friend WithEvents List2 As C1.Win.C1FlexGrid.C1FlexGrid
         Friend WithEvents List1 As C1.Win.C1FlexGrid.C1FlexGrid
-        Friend WithEvents C1Sizer3 As C1.Win.C1Sizer.C1Sizer
-        Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
         Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
         Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
         Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
         Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-        Friend WithEvents fgProb As C1.Win.C1FlexGrid.C1FlexGrid
         Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
         Friend WithEvents fgProbL As C1.Win.C1FlexGrid.C1FlexGrid
         Friend WithEvents lblSumPL As System.Windows.Forms.Label
@@ -54,14 +49,9 @@ Namespace PMT
         Friend WithEvents txtSumL As System.Windows.Forms.TextBox
         Friend WithEvents lblSumPD As System.Windows.Forms.Label
         Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
-        Friend WithEvents LeftTextBox As System.Windows.Forms.TextBox
-        Friend WithEvents CountLabel As System.Windows.Forms.Label
-        Friend WithEvents RightTextBox As System.Windows.Forms.TextBox
         Friend WithEvents lblAnzahlNachfrage As System.Windows.Forms.Label
         Friend WithEvents lblStichprobenumfang As System.Windows.Forms.Label
-        Friend WithEvents Button1 As System.Windows.Forms.Button
         Friend WithEvents Nbox As System.Windows.Forms.TextBox
-        Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
         Friend WithEvents KopierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
         Friend WithEvents TeXFormatInsClipboardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
         Friend WithEvents ExcelDateiSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -74,7 +64,7 @@ Namespace PMT
         ''' sits directly on the form. Panels placed on the form itself, or nested any deeper, are
         ''' not searched.
         ''' </summary>
-        Private Sub CheckLayoutLabels(sender As Object, e As EventArgs)
+        Private Sub CheckLayoutLabels(sender As Object, e As EventArgs) Handles MyBase.Shown
             ' Any exception from the walk or from SelectControl is swallowed. The handler then
             ' returns silently, and whatever SelectControl already did stays in place.
             Try

@@ -81,7 +81,7 @@ Partial Public Class SampleSizeForm
     End Sub
 
 
-    Private Sub HandleHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub HandleHelpRequested(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim HelpFile As String
 
         If Global.Helpers.FlexGridHelpers.IsReady Then
@@ -93,7 +93,7 @@ Partial Public Class SampleSizeForm
         End If
     End Sub
 
-    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim schriftG As Single
         Dim Key As Char
         Dim fld As C1FlexGrid
