@@ -195,7 +195,7 @@ Partial Public Class SampleSizeForm
             SetChartStyleFillColor(GetSeriesStyle(ChartSeries), GetOrangeRed())
             ChartSeries = Nothing
             Chart.Series.Add(ChartData)
-            SetChartTitleContent(GetChartHeader(Chart), SharedState.ValueCaption & BoxInteger(41132) & SharedState.RunsCaption & BoxInteger(41142) & _elapsedTicks.ToString())
+            SetChartTitleContent(Helpers.FlexGridHelpers.GetChartHeader(Chart), SharedState.ValueCaption & BoxInteger(41132) & SharedState.RunsCaption & BoxInteger(41142) & _elapsedTicks.ToString())
             SetControlContextMenu(Chart, GetChartContextMenu(Me))
             SetMargin(Chart, New System.Windows.Forms.Padding(50))
 

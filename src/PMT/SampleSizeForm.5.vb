@@ -95,7 +95,7 @@ Partial Public Class SampleSizeForm
         ' The counters are reset to -1 only after the new table is in place, so nothing reads a
         ' mix of old state and new rows.
         _elapsedTicks = 0
-        SetChartTitleContent(GetChartHeader(GetResultChart(Me)), "")
+        SetChartTitleContent(Helpers.FlexGridHelpers.GetChartHeader(GetResultChart(Me)), "")
         State = -1
         _selectedRow = -1
         _chartState = -1

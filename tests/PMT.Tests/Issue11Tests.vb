@@ -179,4 +179,40 @@ Public Class Issue11Tests
     End Sub
 #End Region
 
+#Region "SampleSizeForm (demand during lead time)"
+    <Fact>
+    Public Sub SampleSizeFormCountsTheLeadTimeDemandInItsBins()
+        Dim f = Open(Of PMT.SampleSizeForm)(AddressOf Helpers.FlexGridHelpers.GetDdlt)
+        Try
+            ' Discrete method: lead time 1 or 2 periods (0.5 each), demand 5 a period, so the
+            ' demand during lead time is 5 or 10. Its largest value 10 gives bins 1 wide from 0
+            ' (thresholds 0, 1, ..., 19): 5 falls in bin 6, 10 in bin 11.
+            f.Nbox.Text = "200"
+            f.RadioButton1.PerformClick()
+            f.ML.Text = "2"
+            f.MR.Text = "1"
+            f.ProbabilityGridLeft.Rows.Count = 3
+            f.ProbabilityGridLeft(1, 0) = "1" : f.ProbabilityGridLeft(1, 1) = "0.5"
+            f.ProbabilityGridLeft(2, 0) = "2" : f.ProbabilityGridLeft(2, 1) = "0.5"
+            f.ProbabilityGrid.Rows.Count = 2
+            f.ProbabilityGrid(1, 0) = "5" : f.ProbabilityGrid(1, 1) = "1"
+            f.Button1.PerformClick()
+            Dim thresholds = Field(Of Single())(f, "Thresholds")
+            Assert.Equal(0.0!, thresholds(1))
+            Assert.Equal(19.0!, thresholds(20))
+            f.Button1.PerformClick()
+            Dim totals = Field(Of Single())(f, "Totals")
+            Assert.Equal(200L, Field(Of Long)(f, "_elapsedTicks"))
+            Assert.Equal(200.0!, totals(6) + totals(11))
+            Assert.InRange(totals(6), 60.0!, 140.0!)
+            ' Chart: the share of runs in each of the 20 bins.
+            Dim shares = f.ResultChart.Series(0).GetValues(0)
+            Assert.Equal(20, shares.Length)
+            Assert.Equal(1.0, shares(5) + shares(10), 6)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
