@@ -7,24 +7,9 @@ Namespace PMT
 Partial Public Class StaticUncertainty
     Inherits System.Windows.Forms.Form
 
-    Private _runningTotal As Double
     Private PeriodCount As Integer
-    Private BaseValues() As Double
-    Private Capacities() As Double
-    Private Visited() As Integer
-    Private IsEnabled As Boolean
-    Private Amounts() As Double
-    Private SelectedIndex As Integer
-    Private SecondColumn As Integer
-    Private FirstColumn As Integer
-    Private SampleCount As Integer
-    Private FourthColumn As Integer
-    Private StockColumn As Integer
-    Private ProductionColumn As Integer
-    Private NoteColumn As Integer
-    Private HeaderColumn As Integer
 
-    Private Sub OnSimulationTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSimulationTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         Dim AktTab As Integer
 
         ' Only tabs 0 and 1 switch the controls. Any other index only refits the columns.
@@ -49,15 +34,15 @@ Partial Public Class StaticUncertainty
         AutoFitGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub OnGridSetup(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnGridSetup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         SetHelperValue(CType(GetContextSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResource(2540))
     End Sub
 
-    Private Sub OnGridRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnGridRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         SetHelperItem(CType(GetContextSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResource(2540))
     End Sub
 
-    Private Sub RecalculateGridRows(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RecalculateGridRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim AnzZeilen As Integer
         Dim AnzSpalten As Integer
 
@@ -73,7 +58,7 @@ Partial Public Class StaticUncertainty
         SetHelperRange(CType(GetContextSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), AnzZeilen, AnzSpalten)
     End Sub
 
-    Private Sub FillGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FillGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim AnzZeilen As Integer
         Dim AnzSpalten As Integer
 
@@ -172,7 +157,7 @@ Partial Public Class StaticUncertainty
         gw = Nothing
     End Sub
 
-    Private Sub OnResetClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnResetClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AusbeutefaktorToolStripMenuItem.Click
         ' The three reset handlers are identical: each selects tab 0, then calls Reset. Keep them
         ' matching if one changes.
         SetTabControlSelectedIndex(GetTabControl1(Me), 0)
@@ -187,7 +172,7 @@ Partial Public Class StaticUncertainty
     Private Sub OnIgnoredEventOne(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub OnResetMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnResetMenuItemClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExternerSicherheitsbestandToolStripMenuItem.Click
         SetTabControlSelectedIndex(GetTabControl1(Me), 0)
         Reset()
     End Sub

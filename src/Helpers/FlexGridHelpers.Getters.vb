@@ -155,11 +155,11 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetFavoriteForm4(ByVal forms As Object) As Object
-        Return forms.StaticUncertainty
+        Return DirectCast(forms, My.MyProject.MyForms).StaticUncertainty
     End Function
 
     Friend Function GetReportFifteenForm(ByVal forms As Object) As Object
-        Return forms.StaticUncertainty
+        Return DirectCast(forms, My.MyProject.MyForms).StaticUncertainty
     End Function
 
     Friend Function GetSchedule(ByVal forms As Object) As Object

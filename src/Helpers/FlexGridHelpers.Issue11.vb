@@ -16,6 +16,10 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
+    Friend Function GetResource(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
     Friend Function GetLocalizedResource(key As Integer) As String
         Return StringResources.IndexLookup.GetString(key)
     End Function
@@ -29,6 +33,72 @@ Partial Module FlexGridHelpers
     ''' <summary>Gives a chart the program's chart style (pomall.FlexchartStil).</summary>
     Friend Sub ReleaseViewHelper(chart As Object)
         PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub RunHelperAction(target As Object)
+        ConfigureFormControls(target)
+    End Sub
+
+    ''' <summary>Gives a chart the program's chart style (pomall.FlexchartStil).</summary>
+    Friend Sub ProcessWithHelper(chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub RefreshControl(control As Object)
+        DirectCast(control, Control).Refresh()
+    End Sub
+
+    Friend Sub UpdateStatusBar(control As Object)
+        DirectCast(control, Control).Refresh()
+    End Sub
+
+    Friend Function GetSelectedTabIndex(tabs As Object) As Integer
+        Return DirectCast(tabs, TabControl).SelectedIndex
+    End Function
+
+    Friend Function GetTabPages(tabs As Object) As TabControl.TabPageCollection
+        Return DirectCast(tabs, TabControl).TabPages
+    End Function
+
+    Friend Sub RemoveTabPage(pages As Object, page As Object)
+        DirectCast(pages, TabControl.TabPageCollection).Remove(DirectCast(page, TabPage))
+    End Sub
+
+    Friend Sub SetTabPageVisible(page As Object, value As Boolean)
+        DirectCast(page, Control).Visible = value
+    End Sub
+
+    Friend Sub SetProgressMaximum(bar As Object, value As Integer)
+        DirectCast(bar, ToolStripProgressBar).Maximum = value
+    End Sub
+
+    Friend Sub SetProgressValue(bar As Object, value As Integer)
+        DirectCast(bar, ToolStripProgressBar).Value = value
+    End Sub
+
+    Friend Sub IncrementProgress(bar As Object, value As Integer)
+        DirectCast(bar, ToolStripProgressBar).Increment(value)
+    End Sub
+
+    Friend Function GetFontFamilyName(font As Object) As String
+        Return DirectCast(font, Font).FontFamily.Name
+    End Function
+
+    Friend Sub AddGridKeyPressEditHandler(grid As Object, handler As KeyPressEditEventHandler)
+        AddHandler DirectCast(grid, C1FlexGridBase).KeyPressEdit, handler
+    End Sub
+
+    ''' <summary>Shows a refused count's bound in the box (the box's own text follows).</summary>
+    Friend Sub StoreHelperValue(box As Object, value As Object, style As Object)
+        DirectCast(box, Control).Text = Format(value, CStr(style))
+    End Sub
+
+    Friend Sub PersistHelperValue(box As Object, value As Object, style As Object)
+        DirectCast(box, Control).Text = Format(value, CStr(style))
+    End Sub
+
+    Friend Sub SetLateBoundProperty(instance As Object, type As Type, memberName As Object, arguments As Object(), argumentNames As String(), typeArguments As Type(), optimisticSet As Boolean, rValueBase As Boolean)
+        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, CStr(memberName), arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
     End Sub
 
     Friend Sub ReleaseSupportObject(target As Object)
@@ -171,6 +241,47 @@ Partial Module FlexGridHelpers
         Return Color.OrangeRed
     End Function
 
+    Friend Function ConvertHelperToDouble(value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function ParseDoubleString(value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function ConvertToStringValue(value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ValueOfText(value As Object) As Double
+        Return Val(value)
+    End Function
+
+    Friend Function SquareRootValue(value As Double) As Double
+        Return Math.Sqrt(value)
+    End Function
+
+    Friend Function MinValue(a As Double, b As Double) As Double
+        Return Math.Min(a, b)
+    End Function
+
+    ''' <summary>The text of a data file's element (pomall.XMLPolishOut writes it as it is read).</summary>
+    Friend Function ReadHelperValue(text As Object) As String
+        Return CStr(text)
+    End Function
+
+    Friend Function ReadHelperState(text As Object) As String
+        Return CStr(text)
+    End Function
+
+    Friend Function GetGreenColor() As Color
+        Return Color.Green
+    End Function
+
+    Friend Function GetRedColor() As Color
+        Return Color.Red
+    End Function
+
     Friend Function FormatText(value As Object, style As Object) As String
         Return Format(value, CStr(style))
     End Function
@@ -201,6 +312,57 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "Grids"
+    ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
+    Friend Sub SetHelperItem(grid As Object, workbook As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
+
+    ''' <summary>Copies the grid's rows × columns to the clipboard (pomall.fgKopieren).</summary>
+    Friend Sub SetHelperCells(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ClearGrid(grid As Object)
+        DirectCast(grid, C1FlexGridBase).Clear()
+    End Sub
+
+    ''' <summary>Fits a grid's columns to their contents before the caller sets its widths.</summary>
+    Friend Sub PrepareGrid(grid As Object)
+        DirectCast(grid, C1FlexGridBase).AutoSizeCols()
+    End Sub
+
+    Friend Function GetRowCollectionCount(rows As Object) As Integer
+        Return DirectCast(rows, RowCollection).Count
+    End Function
+
+    Friend Function GetRangeEventNewRange(e As Object) As CellRange
+        Return DirectCast(e, RangeEventArgs).NewRange
+    End Function
+
+    Friend Sub SetRangeCancel(e As Object, value As Boolean)
+        DirectCast(e, RangeEventArgs).Cancel = value
+    End Sub
+
+    Friend Function GetValidateEditCol(e As Object) As Integer
+        Return DirectCast(e, ValidateEditEventArgs).Col
+    End Function
+
+    Friend Function AddCellStyleByName(styles As Object, name As Object) As CellStyle
+        Return DirectCast(styles, CellStyleCollection).Add(CStr(name))
+    End Function
+
+    Friend Sub SetRowColDefaultSize(rowsOrCols As Object, value As Integer)
+        DirectCast(rowsOrCols, RowColCollection).DefaultSize = value
+    End Sub
+
+    Friend Sub SetColumnFixed(cols As Object, value As Integer)
+        DirectCast(cols, RowColCollection).Fixed = value
+    End Sub
+
+    Friend Sub SetGridAutoClipboard(grid As Object, value As Boolean)
+        DirectCast(grid, C1FlexGridBase).AutoClipboard = value
+    End Sub
+
     ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
     Friend Sub ApplyHelperSetting(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)

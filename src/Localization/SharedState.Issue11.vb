@@ -95,5 +95,64 @@ Partial Module SharedState
     Public RunsCaption As String = ""
     Public ProbabilityCaption As String = ""
     Public SampleSizeCaption As String = ""
+    Public TrialsLabel As String = ""
+    Public SuccessesLabel As String = ""
+    Public StepsLabel As String = ""
+    Public SurplusStepsLabel As String = ""
+    Public TotalShortfallLabel As String = ""
+    Public TotalDemandLabel As String = ""
+    Public ExpectedCostLabel As String = ""
+    Public StaticUncertaintyTitle As String = ""
+    Public ExitCaption As String = ""
+    Public ExamplesCaption As String = ""
+    Public Example1Caption As String = ""
+    Public Example2Caption As String = ""
+    Public Example3Caption As String = ""
+    Public FileCaption As String = ""
+    Public OptimizeCaption As String = ""
+    Public OptionsCaption As String = ""
+    Public ExternalSafetyStockCaption As String = ""
+    Public YieldFactorCaption As String = ""
+    Public PeriodCountCaption As String = ""
+    Public ServiceLevelCaption As String = ""
+    Public VariationCaption As String = ""
+    Public StockBalanceCaption As String = ""
+    Public OrderCostCaption As String = ""
+    Public StorageCostCaption As String = ""
+    Public ReplicationsCaption As String = ""
+    Public FirstTabCaption As String = ""
+    Public SecondTabCaption As String = ""
+    Public CopyCaption As String = ""
+    Public TeXFormatCaption As String = ""
+    Public ExcelSaveCaption As String = ""
+    Public PrintCaption As String = ""
+    Public AmountsSeriesText As String = ""
+    Public AdjustmentsSeriesText As String = ""
+    Public BufferSeriesText As String = ""
+    Public XAxisTitleText As String = ""
+    Public YAxisTitleText As String = ""
+    Public TotalText As String = ""
+    Public SumCaption As String = ""
+    ''' <summary>StaticUncertainty's button: "optimize" on the plan tab, "simulate" on the simulation tab.</summary>
+    Public FirstTabSuffix As String = "[FirstTabSuffix]"
+    Public SecondTabSuffix As String = "[SecondTabSuffix]"
+
+    Public ReadOnly Property UnitSuffix As String
+        Get
+            Return FirstTabSuffix
+        End Get
+    End Property
+
+    Public ReadOnly Property UncertaintyMode As String
+        Get
+            Return FirstTabSuffix
+        End Get
+    End Property
+
+    Public ReadOnly Property ReportMode As String
+        Get
+            Return SecondTabSuffix
+        End Get
+    End Property
 End Module
 End Namespace

@@ -7,10 +7,6 @@ Namespace PMT
 Partial Public Class StaticUncertainty
     Inherits System.Windows.Forms.Form
 
-    Private PeriodCount As Integer
-    Private BaseValues() As Double
-    Private Capacities() As Double
-    Private Amounts() As Double
 
     Public Sub Numein(ByVal sender As Object, ByVal e As KeyPressEventArgs)
 
@@ -82,7 +78,7 @@ Partial Public Class StaticUncertainty
         Next
     End Sub
 
-    Private Sub AutoFitGridColumns(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AutoFitGridColumns(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim i As Integer
         Dim vg As C1FlexGrid
         Dim lastCol As Integer

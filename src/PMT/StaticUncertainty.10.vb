@@ -4,11 +4,11 @@ Namespace PMT
     Partial Public Class StaticUncertainty
         Inherits Form
 
-        Private Sub UpdateFactor(sender As Object, e As EventArgs)
+        Private Sub UpdateFactor(sender As Object, e As EventArgs) Handles hbox.TextChanged
             Factor = ConvertHelperToDouble(GetTextBoxText(GetHoldingCostBox(Me)))
         End Sub
 
-        Private Sub ResultGrid_BeforeSelChange(sender As Object, e As RangeEventArgs)
+        Private Sub ResultGrid_BeforeSelChange(sender As Object, e As RangeEventArgs) Handles fg3.BeforeSelChange
             Dim row As Integer
             Dim col As Integer
 
@@ -42,7 +42,7 @@ Namespace PMT
             Next
         End Sub
 
-        Private Sub ResultGrid_ValidateEdit(sender As Object, e As ValidateEditEventArgs)
+        Private Sub ResultGrid_ValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles fg3.ValidateEdit
             Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
             Dim range As CellRange
             Dim index As Integer
@@ -164,7 +164,7 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub InputGrid_BeforeSelChange(sender As Object, e As RangeEventArgs)
+        Private Sub InputGrid_BeforeSelChange(sender As Object, e As RangeEventArgs) Handles fg1.BeforeSelChange
             Dim row As Integer
 
             ' Rows 0 and 1 are blocked, as are rows past PeriodCount + 1.
@@ -179,7 +179,7 @@ Namespace PMT
             Next
         End Sub
 
-        Private Sub InputGrid_ValidateEdit(sender As Object, e As ValidateEditEventArgs)
+        Private Sub InputGrid_ValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles fg1.ValidateEdit
             Dim index As Integer
             Dim value As Double
 

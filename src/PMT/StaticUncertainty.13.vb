@@ -284,7 +284,7 @@ Partial Public Class StaticUncertainty
 
                 Next
 
-                UpdateWeightsChart()
+                FunktionZeichnen()
 
             End If
 

@@ -60,7 +60,7 @@ Partial Public Class StaticUncertainty
             With item
                 .Text = GetResource(2650)
                 .Font = New Font(.Font.Name, .Font.Size + 2.0F, .Font.Style, .Font.Unit)
-                AddHandler .Click, AddressOf nu
+                AddHandler .Click, AddressOf Hilfe_Click
             End With
             Dim count As Integer = MenuStrip1.Items.Count
             ' Inserting at Count - 1 puts the new item before the last menu entry. With an empty
@@ -98,7 +98,7 @@ Partial Public Class StaticUncertainty
         DruckenToolStripMenuItem.Text = Localization.SharedState.PrintCaption
     End Sub
 
-    Private Sub HandleKeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub HandleKeyDown(sender As Object, e As KeyEventArgs) Handles fg3.KeyDown
         Dim copy As Boolean
         Dim paste As Boolean
         Dim row As Integer
@@ -162,7 +162,7 @@ Partial Public Class StaticUncertainty
         End Try
     End Sub
 
-    Private Sub RefreshGrid(sender As Object, e As EventArgs)
+    Private Sub RefreshGrid(sender As Object, e As EventArgs) Handles ßcServicegradToolStripMenuItem.Click
         ' Each call flips the mode and relabels both the menu item and the header cell of
         ' NoteColumn.
         If IsEnabled Then
@@ -176,13 +176,13 @@ Partial Public Class StaticUncertainty
         End If
     End Sub
 
-    Private Sub UpdateConfidence(sender As Object, e As EventArgs)
+    Private Sub UpdateConfidence(sender As Object, e As EventArgs) Handles SBBox.TextChanged
         ' Unlike RecalculateConfidence, this has no clamp and no Catch. Text that is not numeric
         ' raises an error here.
         Scale = CDbl(StockBalanceBox.Text)
     End Sub
 
-    Private Sub RecalculateConfidence(sender As Object, e As EventArgs)
+    Private Sub RecalculateConfidence(sender As Object, e As EventArgs) Handles SBBox.Leave
         Try
             Scale = CDbl(StockBalanceBox.Text)
             PreviousScale = Scale
@@ -199,7 +199,7 @@ Partial Public Class StaticUncertainty
         End Try
     End Sub
 
-    Private Sub RunCleanup(sender As Object, e As EventArgs)
+    Private Sub RunCleanup(sender As Object, e As EventArgs) Handles MyBase.Shown
         Try
             ' Any failure to move focus is ignored.
             LblAnzahlPerioden.Select()

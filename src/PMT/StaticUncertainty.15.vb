@@ -13,7 +13,7 @@ Partial Class StaticUncertainty
     ''' the row number followed by the values for columns n down to 1, so later columns stay empty
     ''' on early rows.
     ''' </summary>
-    Private Sub RecalculateResults(ByVal quelle As System.Object, ByVal e As System.EventArgs)
+    Private Sub RecalculateResults(ByVal quelle As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim iZeile As Integer
         Dim iSpalte As Integer
         Dim dWert As Double
@@ -45,7 +45,7 @@ Partial Class StaticUncertainty
         Next
     End Sub
 
-    Private Sub RunSimulation(ByVal quelle As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunSimulation(ByVal quelle As System.Object, ByVal e As System.EventArgs) Handles CVBox.Leave
         Dim iSpalte As Integer
 
         ' A value of exactly 1 returns before Reset, so capacities and the shown tab stay
@@ -77,7 +77,7 @@ Partial Class StaticUncertainty
         Me.TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub ValidateSelectedCell(ByVal quelle As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub ValidateSelectedCell(ByVal quelle As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fg3.BeforeEdit
         ' Auto scaling is on only while the current cell is row 1 in column FourthColumn.
         If e.Row = 1 And e.Col = FourthColumn Then
             _autoScale = True
@@ -86,7 +86,7 @@ Partial Class StaticUncertainty
         End If
     End Sub
 
-    Private Sub StyleGridCell(ByVal quelle As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub StyleGridCell(ByVal quelle As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fg3.AfterEdit
         Dim iSpalte As Integer
         Dim iZeile As Integer
         Dim hlStyle As C1.Win.C1FlexGrid.CellStyle
@@ -171,15 +171,15 @@ Partial Class StaticUncertainty
 
 #End Region
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 

@@ -9,7 +9,7 @@ Partial Public Class StaticUncertainty
     ''' Lays out the uncertainty screen. Each run attaches another copy of the key-press handlers at
     ''' the end, so it is meant to run once per form.
     ''' </summary>
-    Private Sub ConfigureFlexGrids(sender As Object, e As EventArgs)
+    Private Sub ConfigureFlexGrids(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim idx As Integer
         Dim g As Control
         Dim i As C1FlexGrid
@@ -79,7 +79,7 @@ Partial Public Class StaticUncertainty
         SetColumnFixed(GetGridCols(n), 0)
         SetRowFixed(GetGridRows(n), 0)
         SetGridAutoClipboard(n, True)
-        SetGridClipboardCopyMode(n, ClipboardCopyModeEnum.[Default])
+        'PENDING-STUB (the C1FlexGrid stand-in has no ClipboardCopyMode): SetGridClipboardCopyMode(n, ClipboardCopyModeEnum.[Default])
         SetScrollableBorderStyle(n, Geometry.UiDefaults.DefaultBorderStyle)
         styles = GetGridStyles(n)
         SetCellBorderStyle(GetCellStyleBorder(GetCellStyleEmptyArea(styles)), BorderStyleEnum.None)

@@ -10,7 +10,7 @@ Namespace PMT
         ''' builds the report. The caption text must match the resource plus mode string exactly, or
         ''' neither branch runs.
         ''' </summary>
-        Private Sub ComputeUncertaintyGrid(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ComputeUncertaintyGrid(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim period As Integer
             Dim index As Integer
             Dim totalCost As Double
@@ -24,7 +24,7 @@ Namespace PMT
                 SetToolStripItemText(GetStatusLabel(Me), Nothing)
                 SetToolStripItemVisible(GetProgressBar(Me), False)
                 RefreshControl(GetStatusBar(Me))
-                BetaTargetValue = ConvertHelperToDouble(GetTextBoxText(GetBetaTarget(Me)))
+                ServiceLevel = ConvertHelperToDouble(GetTextBoxText(GetBetaTarget(Me)))
                 PeriodCount = CInt(RoundValue(ConvertHelperToDouble(GetTextBoxText(GetNpBox(Me)))))
                 Bound = ConvertHelperToDouble(GetTextBoxText(GetVariationBox(Me)))
                 ExpectedValue = ConvertHelperToDouble(GetTextBoxText(GetSafetyBox(Me)))

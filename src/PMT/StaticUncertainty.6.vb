@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class StaticUncertainty
         Inherits System.Windows.Forms.Form
 
-        Private Sub RunUncertaintyCalculation(sender As Object, e As EventArgs)
+        Private Sub RunUncertaintyCalculation(sender As Object, e As EventArgs) Handles Button2.Click
             Dim idx As Integer
             Dim period As Integer
             Dim range As CellRange

@@ -216,7 +216,7 @@ Partial Public Class StaticUncertainty
 
     End Sub
 
-    Private Sub RefreshResults(sender As Object, e As EventArgs)
+    Private Sub RefreshResults(sender As Object, e As EventArgs) Handles NPbox.Leave
 
         ' CInt throws on non-numeric text.
         PeriodCount = CInt(NpBox.Text)
@@ -245,13 +245,13 @@ Partial Public Class StaticUncertainty
     Private Sub OnNoOpEvent(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnYieldChanged(sender As Object, e As EventArgs)
+    Private Sub OnYieldChanged(sender As Object, e As EventArgs) Handles betaziel.TextChanged
         ' CDbl throws on non-numeric text.
         BetaValue = CDbl(BetaTarget.Text)
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub OnTargetChanged(sender As Object, e As EventArgs)
+    Private Sub OnTargetChanged(sender As Object, e As EventArgs) Handles sbox.TextChanged
         ExpectedValue = CDbl(SafetyBox.Text)
     End Sub
 

@@ -31,7 +31,6 @@ Partial Public Class StaticUncertainty
     Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
     Private _secondTotal As Double
-    Private PeriodCount As Integer
     Private Bound As Double
     Private ExpectedValue As Double
     Private Factor As Double

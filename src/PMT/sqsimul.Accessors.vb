@@ -473,46 +473,23 @@ Partial Public Class sqsimul
     End Sub
 #End Region
 
-#Region "Random draws"
-    ''' <summary>A standard normal draw (Box-Muller from two uniform numbers of Rnd).</summary>
+#Region "Random draws (pomall's generators)"
+    ''' <summary>A standard normal draw (pomall.N01Gen).</summary>
     Friend Shared Function ReadTimeStep() As Single
-        Dim u1 As Double = Rnd()
-        Dim u2 As Double = Rnd()
-        If u1 <= 0 Then u1 = 0.0000001
-        Return CSng(Math.Sqrt(-2 * Math.Log(u1)) * Math.Cos(2 * Math.PI * u2))
+        Return pomall.N01Gen()
     End Function
 
     ''' <summary>
     ''' A draw from a discrete distribution: values(1..n) with cumulative probabilities
-    ''' cumulative(0..n), cumulative(0) = 0. Returns the first value whose cumulative probability
-    ''' reaches a uniform number.
+    ''' cumulative(1..n) (pomall.disc).
     ''' </summary>
     Friend Shared Function ComputeMetric(values As Single(), cumulative As Single(), n As Integer) As Single
-        Dim u As Single = Rnd()
-        For k As Integer = 1 To n
-            If u <= cumulative(k) Then Return values(k)
-        Next
-        Return values(n)
+        Return pomall.disc(values, cumulative, n)
     End Function
 
-    ''' <summary>A gamma draw with shape k and scale theta (Marsaglia-Tsang, normal and uniform draws of Rnd).</summary>
-    Friend Shared Function MakePair(shape As Single, scale As Single) As Double
-        Dim k As Double = shape
-        Dim boost As Double = 1
-        If k < 1 Then
-            boost = Math.Pow(Math.Max(Rnd(), 0.0000001), 1 / k)
-            k += 1
-        End If
-        Dim d As Double = k - 1 / 3
-        Dim c As Double = 1 / Math.Sqrt(9 * d)
-        Do
-            Dim x As Double = ReadTimeStep()
-            Dim v As Double = 1 + c * x
-            If v <= 0 Then Continue Do
-            v = v * v * v
-            Dim u As Double = Math.Max(Rnd(), 0.0000001)
-            If Math.Log(u) < 0.5 * x * x + d - d * v + d * Math.Log(v) Then Return d * v * boost * scale
-        Loop
+    ''' <summary>A gamma draw with shape and scale (pomall.GamGen).</summary>
+    Friend Shared Function MakePair(shape As Single, scale As Single) As Object
+        Return pomall.GamGen(shape, scale)
     End Function
 #End Region
 
