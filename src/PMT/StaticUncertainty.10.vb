@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class StaticUncertainty
         Inherits Form
 
-        Private Sub UpdateFactor(sender As Object, e As EventArgs) Handles hbox.TextChanged
+        Private Sub UpdateFactor(sender As Object, e As EventArgs) Handles hbox.Leave
             Factor = ConvertHelperToDouble(GetTextBoxText(GetHoldingCostBox(Me)))
         End Sub
 

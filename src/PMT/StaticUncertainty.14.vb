@@ -176,7 +176,7 @@ Partial Public Class StaticUncertainty
         End If
     End Sub
 
-    Private Sub UpdateConfidence(sender As Object, e As EventArgs) Handles SBBox.TextChanged
+    Private Sub UpdateConfidence(sender As Object, e As EventArgs) Handles SBBox.Validated
         ' Unlike RecalculateConfidence, this has no clamp and no Catch. Text that is not numeric
         ' raises an error here.
         Scale = CDbl(StockBalanceBox.Text)

@@ -245,13 +245,13 @@ Partial Public Class StaticUncertainty
     Private Sub OnNoOpEvent(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnYieldChanged(sender As Object, e As EventArgs) Handles betaziel.TextChanged
+    Private Sub OnYieldChanged(sender As Object, e As EventArgs) Handles betaziel.Leave
         ' CDbl throws on non-numeric text.
         BetaValue = CDbl(BetaTarget.Text)
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub OnTargetChanged(sender As Object, e As EventArgs) Handles sbox.TextChanged
+    Private Sub OnTargetChanged(sender As Object, e As EventArgs) Handles sbox.Leave
         ExpectedValue = CDbl(SafetyBox.Text)
     End Sub
 

@@ -357,9 +357,9 @@ Partial Public Class StaticUncertainty
 #End Region
 
 #Region "Normal distribution (pomall)"
-    ''' <summary>The standard normal first-order loss function E[(Z - z)+] (pomall.N01ErwFehl).</summary>
+    ''' <summary>The standard normal first-order loss function E[(Z - z)+] = φ(z) − z·(1 − Φ(z)) (FlexGridHelpers.StandardNormalLoss; pomall.N01ErwFehl subtracts z·Φ(z) instead).</summary>
     Friend Shared Function TransformHelperValue(z As Double) As Double
-        Return pomall.N01ErwFehl(z)
+        Return Helpers.FlexGridHelpers.StandardNormalLoss(z)
     End Function
     ''' <summary>A standard normal draw (pomall.N01Gen).</summary>
     Friend Shared Function ReadHelperRatio() As Single

@@ -215,4 +215,61 @@ Public Class Issue11Tests
     End Sub
 #End Region
 
+#Region "StaticUncertainty (static-uncertainty strategy, beta service level)"
+    Private Shared Function OpenSu(periods As Integer, beta As String, variation As String) As PMT.StaticUncertainty
+        Dim f = Open(Of PMT.StaticUncertainty)(AddressOf Helpers.FlexGridHelpers.GetFavoriteForm4)
+        f.NPbox.Text = CStr(periods)
+        f.betaziel.Text = beta
+        f.CVBox.Text = variation
+        f.sbox.Text = "100"
+        f.hbox.Text = "1"
+        f.fg3.Rows.Count = Math.Max(f.fg3.Rows.Count, periods + 3)
+        f.fg3.Cols.Count = Math.Max(f.fg3.Cols.Count, 12)
+        f.fg3(1, 7) = "0"
+        f.Button1.Text = "_5418" & Localization.SharedState.FirstTabSuffix
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub StaticUncertaintyOrdersEachSegmentsDemandWithoutUncertainty()
+        ' Demands 100, 50, 80, set-ups in periods 1 and 3, no uncertainty (variation 0, standard
+        ' deviations 0): period 1 orders 100 + 50, period 3 orders 80.
+        Dim f = OpenSu(3, "0.95", "0")
+        Try
+            Dim visited = Field(Of Integer())(f, "Visited")
+            Array.Clear(visited, 0, visited.Length)
+            visited(1) = 1 : visited(3) = 1
+            For t = 1 To 3
+                f.fg3(t + 1, 1) = CStr(New Integer() {100, 50, 80}(t - 1))
+                f.fg3(t + 1, 2) = "0"
+            Next
+            f.Button1.PerformClick()
+            Dim amounts = Field(Of Double())(f, "Amounts")
+            Assert.Equal(150.0, amounts(1), 6)
+            Assert.Equal(0.0, amounts(2), 6)
+            Assert.Equal(80.0, amounts(3), 6)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaticUncertaintyMeetsTheFillRateWithTheLossFunction()
+        ' One period, demand 100, standard deviation 0.2 · 100 = 20, beta 0.95: the expected
+        ' shortage 20 · G(z) must be 5, G(z) = 0.25 gives z = 0.345 and Q = 100 + 0.345 · 20 = 106.9.
+        Dim f = OpenSu(1, "0.95", "0.2")
+        Try
+            Dim visited = Field(Of Integer())(f, "Visited")
+            Array.Clear(visited, 0, visited.Length)
+            visited(1) = 1
+            f.fg3(2, 1) = "100"
+            f.Button1.PerformClick()
+            Dim amounts = Field(Of Double())(f, "Amounts")
+            Assert.InRange(amounts(1), 106.5, 107.3)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
