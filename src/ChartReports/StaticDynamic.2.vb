@@ -6,7 +6,7 @@ Namespace PMT
         ''' The caption of Button1 selects the mode: one caption computes the plan and fills the
         ''' grids, the other resets the status strip and the chart.
         ''' </summary>
-        Private Sub RunSimulation(sender As Object, e As EventArgs)
+        Private Sub RunSimulation(sender As Object, e As EventArgs) Handles Button1.Click
             Dim t, g, i, j As Integer
             ' Tables are indexed from 1 and use column i + 1 up to _periodCount + 1, and the
             ' summary arrays below end at index 20. _periodCount must therefore not exceed 20.
@@ -766,7 +766,7 @@ Namespace PMT
                 ToolStripStatusLabel1.Visible = False
                 StatusStrip1.Refresh()
                 FlexChart1.Series.Clear()
-                ResetChart()
+                RunSimulation()
             End If
         End Sub
     End Class

@@ -52,7 +52,7 @@ Partial Public Class StaticDynamic
 
 	End Sub
 
-	Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+	Private Sub HandleKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles GridThree.KeyDown
 		Dim copyFlag As Boolean, pasteFlag As Boolean
 		Dim clipText As String = String.Empty
 		Dim row As Integer, col As Integer
@@ -113,7 +113,7 @@ Partial Public Class StaticDynamic
 		End Try
 	End Sub
 
-	Private Sub RefreshChart(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub RefreshChart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 		Try
 			' This only moves focus to the label; no chart is rebuilt here.
 			PeriodCountLabel.Select()

@@ -243,7 +243,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetStaticDynamic(ByVal forms As Object) As Object
-        Return forms.StaticDynamic
+        Return DirectCast(forms, My.MyProject.MyForms).StaticDynamic
     End Function
 
     Friend Function GetStaticUncertaintyRollend(ByVal forms As Object) As Object

@@ -101,6 +101,38 @@ Partial Module FlexGridHelpers
         Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, CStr(memberName), arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
     End Sub
 
+    Friend Sub InvokeExternalOperation(target As Object)
+        ConfigureFormControls(target)
+    End Sub
+
+    ''' <summary>Gives a chart the program's chart style (pomall.FlexchartStil).</summary>
+    Friend Sub InvokeBridgeHelper(chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub ApplyDialogSetting(dialog As Object, extension As Object)
+        DirectCast(dialog, FileDialog).DefaultExt = CStr(extension)
+    End Sub
+
+    ''' <summary>Shows a refused count's bound in the box.</summary>
+    Friend Sub ApplyGridValueOperation(box As Object, value As Object, style As Object)
+        DirectCast(box, Control).Text = Format(value, CStr(style))
+    End Sub
+
+    Friend Sub ApplyGridObjectOperation(box As Object, value As Object, style As Object)
+        DirectCast(box, Control).Text = Format(value, CStr(style))
+    End Sub
+
+    ''' <summary>Copies the grid's rows × columns to the clipboard (pomall.fgKopieren).</summary>
+    Friend Sub ApplyGridRowOperation(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    ''' <summary>Copies the grid's rows × columns to the clipboard as a TeX table (pomall.fgKopierenTex).</summary>
+    Friend Sub ApplyGridColumnOperation(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
     Friend Sub ReleaseSupportObject(target As Object)
         ConfigureFormControls(target)
     End Sub

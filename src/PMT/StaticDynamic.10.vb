@@ -3,7 +3,6 @@ Namespace PMT
         Inherits System.Windows.Forms.Form
 
 #Region "Deklarationen"
-        Private _chartSeries As Single()
 #End Region
 
         ''' <summary>

@@ -11,7 +11,7 @@ Namespace PMT
         ''' Form setup handler: lays out three grids, the chart, menus, fonts and status strip, then
         ''' attaches keystroke checks to the entry fields.
         ''' </summary>
-        Private Sub ConfigureGrids(sender As Object, e As EventArgs)
+        Private Sub ConfigureGrids(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim col As Integer
             Dim ctrl As Control
 
@@ -35,7 +35,7 @@ Namespace PMT
 
             RefreshSeries(1)
             _pendingState = 1
-            GetButton1(Me).Text = LookupResource(5418) & SharedState.ButtonCaption
+            GetButton1(Me).Text = LookupResource(5418) & SharedState.StartCaption
             _scrollPosition = 0
             _lastPosition = 0
 

@@ -33,7 +33,7 @@ Partial Public Class StaticDynamic
         End If
     End Sub
 
-    Private Sub DistributeColumnWidths(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DistributeColumnWidths(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Dim col As Integer
 
         Dim C1FlexGridVar As C1.Win.C1FlexGrid.C1FlexGrid = CType(Me.FGRendVar, C1.Win.C1FlexGrid.C1FlexGrid)

@@ -6,22 +6,16 @@ Namespace PMT
 Partial Public Class StaticDynamic
     Inherits System.Windows.Forms.Form
 
-    Dim _periodCount As Integer
-    Dim _baseValues() As Single
-    Dim _scaledValues() As Single
-    Dim _rowCounts() As Integer
-    Dim _minimumStock As Single
-    Dim _buffer() As Single
 
-    Private Sub OnModeOneClick(sender As Object, e As EventArgs)
+    Private Sub OnModeOneClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         RefreshSeries(1)
     End Sub
 
-    Private Sub OnModeTwoClick(sender As Object, e As EventArgs)
+    Private Sub OnModeTwoClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         RefreshSeries(2)
     End Sub
 
-    Private Sub OnModeThreeClick(sender As Object, e As EventArgs)
+    Private Sub OnModeThreeClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         RefreshSeries(3)
     End Sub
 

@@ -7,15 +7,8 @@ Namespace PMT
 Partial Public Class StaticDynamic
     Inherits System.Windows.Forms.Form
 
-    Private _firstValue As Single
-    Private _maximumStock As Single
-    Private _averageValue As Single
-    Private _costMatrix As Single(,)
-    Private _distances As Single()
-    Private _markerIndices As Integer()
-    Private _defaultFileName As String
 
-    Private Sub RecalculateScaledValues(sender As Object, e As EventArgs)
+    Private Sub RecalculateScaledValues(sender As Object, e As EventArgs) Handles CVBox.Leave
         Dim n As Integer
         ' Val yields 0 for non-numeric text, so such text, zero or a negative factor leaves the
         ' scaled values unchanged. Example: base 2.5 with factor 4 gives 10.
@@ -33,7 +26,7 @@ Partial Public Class StaticDynamic
 
     End Sub
 
-    Private Sub ValidateGridEdit(sender As Object, e As ValidateEditEventArgs)
+    Private Sub ValidateGridEdit(sender As Object, e As ValidateEditEventArgs) Handles GridThree.ValidateEdit
 
         Dim r As C1.Win.C1FlexGrid.CellRange
         Dim Value As Single
@@ -166,7 +159,7 @@ tastfehler:
         Loop
     End Sub
 
-    Private Sub OnExportButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnExportButtonClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
 
         Dim dlg As New SaveFileDialog()
         Dim DateiPfadname As String = ""

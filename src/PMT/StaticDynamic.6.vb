@@ -6,9 +6,8 @@ Namespace PMT
 Partial Public Class StaticDynamic
     Inherits Form
 
-    Private _hasLoadError As Boolean
 
-    Private Sub HandleImportClick(sender As Object, e As EventArgs)
+    Private Sub HandleImportClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
 
         Dim systemuebergabe As String
         Dim dialog As OpenFileDialog = Me.OpenFileDialog1

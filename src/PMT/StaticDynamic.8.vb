@@ -9,27 +9,27 @@ Namespace PMT
 Partial Public Class StaticDynamic
     Inherits Form
 
-    Private Sub UpdateControlStates(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateControlStates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
         Select Case Me.TabControl1.SelectedIndex
 
             Case 0
 
-                Me.Button1.Text = LookupResource(5418) & SharedState.StandardSuffix
+                Me.Button1.Text = LookupResource(5418) & SharedState.StartCaption
                 Me.RepBox.Visible = False
                 Me.ReplicationLabel.Visible = False
                 Me.ToolStripProgressBar1.Visible = False
 
             Case 1
 
-                Me.Button1.Text = LookupResource(5418) & SharedState.StandardSuffix
+                Me.Button1.Text = LookupResource(5418) & SharedState.StartCaption
                 Me.RepBox.Visible = False
                 Me.ReplicationLabel.Visible = False
                 Me.ToolStripProgressBar1.Visible = False
 
             Case 2
 
-                Me.Button1.Text = LookupResource(5418) & SharedState.ReplicationSuffix
+                Me.Button1.Text = LookupResource(5418) & SharedState.ResetCaption
                 Me.RepBox.Visible = True
                 Me.ReplicationLabel.Visible = True
                 ' The status text is cleared and the strip repainted at once, so the replication
@@ -109,27 +109,27 @@ Partial Public Class StaticDynamic
         print.Print(scale)
     End Sub
 
-    Private Sub OnSaveChartClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveChartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs)
+    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs)
+    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperSetting(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResource(2540))
     End Sub
 
-    Private Sub ClearGridStyle(sender As Object, e As EventArgs)
+    Private Sub ClearGridStyle(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperOption(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResource(2540))
     End Sub
 
-    Private Sub ApplyGridSelection(sender As Object, e As EventArgs)
+    Private Sub ApplyGridSelection(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim r, c As Integer
 
@@ -150,7 +150,7 @@ Partial Public Class StaticDynamic
 
     End Sub
 
-    Private Sub ClearGridSelection(sender As Object, e As EventArgs)
+    Private Sub ClearGridSelection(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim r, c As Integer
 
@@ -175,7 +175,7 @@ Partial Public Class StaticDynamic
 
     End Sub
 
-    Private Sub OnValidateGridEdit(sender As Object, e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub OnValidateGridEdit(sender As Object, e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles GridOne.ValidateEdit
 
 
         Dim value As Single
@@ -228,7 +228,7 @@ Partial Public Class StaticDynamic
 
     End Sub
 
-    Private Sub ConfigureGridColumns(sender As Object, e As EventArgs)
+    Private Sub ConfigureGridColumns(sender As Object, e As EventArgs) Handles NPbox.Leave
         ' Val reads only the leading number, so empty or non-numeric text gives 0 and takes the
         ' lower bound branch.
         Me._periodCount = CInt(Val(Me.NPBox.Text))

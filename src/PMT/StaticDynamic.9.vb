@@ -11,15 +11,7 @@ Partial Public Class StaticDynamic
     Inherits System.Windows.Forms.Form
 
     Private _accumulatedPosition As Single
-    Private _serviceLevel As Single
-    Private _offsetX As Single
     Private _accumulatedVelocity As Single
-    Private _elapsedTicks As Long
-    Private _startTicks As Long
-    Private _scrollPosition As Long
-    Private _lastPosition As Long
-    Private _isCalculating As Boolean
-    Private _pendingState As Integer
 
     'reset
     Public Sub Reset()
@@ -96,19 +88,19 @@ Partial Public Class StaticDynamic
         DistributeColumnWidths(Nothing, Nothing)
     End Sub
 
-    Private Sub HandleResetEvent(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleResetEvent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles betaziel.Leave
         Array.Clear(_buffer, 0, _buffer.Length)
         Reset()
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleRefreshTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleRefreshTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbox.Leave
         Array.Clear(_buffer, 0, _buffer.Length)
         Reset()
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleStateChange(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleStateChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles hbox.Leave
         Array.Clear(_buffer, 0, _buffer.Length)
         Reset()
         TabControl1.SelectedIndex = 0
@@ -120,7 +112,7 @@ Partial Public Class StaticDynamic
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleVisibilityChange(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleVisibilityChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BetaServicegradToolStripMenuItem.Click
         ' Leaves the other mode items as they are when this one is already checked; only an
         ' unchecked item unchecks the other two.
         If Not BetaServiceGradMenuItem.Checked Then
@@ -136,7 +128,7 @@ Partial Public Class StaticDynamic
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlphaServicegradToolStripMenuItem.Click
         If Not AlphaServiceGradMenuItem.Checked Then
             AlphaServiceGradMenuItem.Checked = True
             BetaServiceGradMenuItem.Checked = False
@@ -149,7 +141,7 @@ Partial Public Class StaticDynamic
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleCellEdit(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleCellEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlphaCToolStripMenuItem.Click
         If Not AlphaCMenuItem.Checked Then
             AlphaServiceGradMenuItem.Checked = False
             BetaServiceGradMenuItem.Checked = False
@@ -174,7 +166,7 @@ Partial Public Class StaticDynamic
         _accumulatedVelocity = 0
     End Sub
 
-    Private Sub HandleDirtyCheck(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleDirtyCheck(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MengenBestimmenToolStripMenuItem.Click
         ' The flag is read before Reset, so Reset already sees the current menu state.
         _isCalculating = DetermineQuantityMenuItem.Checked
         Reset()

@@ -2,20 +2,8 @@ Namespace PMT
     Partial Class StaticDynamic
         Inherits System.Windows.Forms.Form
 
-        Friend WithEvents BetaServicegradToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents AlphaServicegradToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
-        Friend WithEvents ToolStripProgressBar1 As ToolStripProgressBar
-        Friend WithEvents MengenBestimmenToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents ToolStripMenuItem2 As ToolStripSeparator
-        Friend WithEvents AlphaCToolStripMenuItem As ToolStripMenuItem
-        Friend WithEvents GridOne As C1.Win.C1FlexGrid.C1FlexGrid
-        Friend WithEvents GridThree As C1.Win.C1FlexGrid.C1FlexGrid
-        Friend WithEvents fgProt As C1.Win.C1FlexGrid.C1FlexGrid
-        Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
-        Friend WithEvents FlexChart1 As C1.Win.Chart.FlexChart
 
-        Private Sub OnFormLoad(sender As Object, e As EventArgs)
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             Me.Close()
         End Sub
 
@@ -26,7 +14,7 @@ Namespace PMT
             Help.ShowHelp(Me, helpUrl)
         End Sub
 
-        Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+        Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
             Dim helpUrl As String
             ' When IsReady is false, help falls back to the ContentTopic ID instead of the built
             ' path.
@@ -38,7 +26,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs)
+        Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
             Dim fontSize As Single
             Select Case e.KeyChar
                 ' "#" and "'" act as alternate keys for enlarge and shrink; only GridThree and
