@@ -272,4 +272,38 @@ Public Class Issue11Tests
     End Sub
 #End Region
 
+#Region "StaticDynamic (static-dynamic strategy)"
+    <Fact>
+    Public Sub StaticDynamicSetsTheOrderLevelByTheInverseLossFunction()
+        Dim f = Open(Of PMT.StaticDynamic)(AddressOf Helpers.FlexGridHelpers.GetStaticDynamic)
+        Try
+            ' Beta service level 0.95, one period, demand 100, variation 0.2 (sigma 20): the
+            ' order level meets G(z) = (1 - 0.95) · 100 / 20 = 0.25, z = 0.345, S = 106.9.
+            f.BetaServicegradToolStripMenuItem.PerformClick()
+            f.NPbox.Text = "1"
+            f.CVBox.Text = "0.2"
+            f.sbox.Text = "100"
+            f.hbox.Text = "1"
+            f.betaziel.Text = "0.95"
+            f.GridThree.Rows.Count = 2
+            f.GridThree(1, 1) = "100"
+            f.Button1.Text = "_5418" & Localization.SharedState.StartCaption
+            f.Button1.PerformClick()
+            Dim levels = Field(Of Single())(f, "_buffer")
+            Assert.InRange(levels(1), 106.5!, 107.3!)
+            Assert.Equal(20.0!, Field(Of Single())(f, "_scaledValues")(1), 3)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaticDynamicInverseLossFunctionInvertsTheLossFunction()
+        For Each z In {-1.0, 0.0, 0.345, 1.5}
+            Dim g = Helpers.FlexGridHelpers.StandardNormalLoss(z)
+            Assert.Equal(z, PMT.StaticDynamic.InvokeBridgeDoubleHelper(g), 2)
+        Next
+    End Sub
+#End Region
+
 End Class
