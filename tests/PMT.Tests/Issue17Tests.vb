@@ -135,9 +135,12 @@ Public Class Issue17Tests
         Geometry.UiDefaults.Scale10 = 12
         Geometry.UiDefaults.PaddingValue = Helpers.FlexGridHelpers.History.IndexOf("Red")
         Dim f = DirectCast(Helpers.FlexGridHelpers.GetOptionen(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Optionen)
+        ' The opener chooses the page (the launcher's options handler the third) before it opens.
+        f.OptionTabs.SelectedIndex = 2
         f.Show()
         Application.DoEvents()
         Try
+            Assert.Same(f.TabPage3, f.TabControl1.SelectedTab)
             Assert.Equal("12", f.txtMenuFontsize.Text)
             Assert.Equal("Red", CStr(f.CB_Tilecolor.SelectedItem))
             Assert.Equal(Color.White.ToArgb(), f.lblFarbTest.ForeColor.ToArgb())
@@ -152,13 +155,136 @@ Public Class Issue17Tests
             Assert.False(Geometry.UiDefaults.ScaleNoneFlag)
             f.CB_Tilecolor.SelectedItem = "LightYellow"
             Assert.Equal(Color.Black.ToArgb(), f.lblFarbTest.ForeColor.ToArgb())
-            f.OptionTabs.SelectedIndex = 2
-            Assert.Same(f.TabPage3, f.TabControl1.SelectedTab)
         Finally
             f.Close()
         End Try
         Assert.Equal(Color.LightYellow.ToArgb(), Helpers.FlexGridHelpers.HighlightColor.ToArgb())
         Assert.Equal(Helpers.FlexGridHelpers.History.IndexOf("LightYellow"), Geometry.UiDefaults.PaddingValue)
         Assert.True(Geometry.UiDefaults.ScaleToFitFlag)
+    End Sub
+
+    ' The help screen: a navigation group (back, language) and a help group (about, tutorials,
+    ' support, user guide); the back tile closes it.
+    <Fact>
+    Public Sub HelpTilesShowTheirGroupsAndBackCloses()
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetHelpTile(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.frmHilfeKachel)
+        f.Show()
+        Application.DoEvents()
+        Assert.Equal(2, f.C1TileControl1.Groups.Count)
+        Assert.Equal(2, f.C1TileControl1.Groups(0).Tiles.Count)
+        Assert.Equal(4, f.C1TileControl1.Groups(1).Tiles.Count)
+        Assert.Equal("Info", f.C1TileControl1.Groups(1).Tiles(0).Text)
+        Assert.Equal(Geometry.UiDefaults.RedColor.ToArgb(), f.C1TileControl1.Groups(1).Tiles(3).BackColor.ToArgb())
+        f.C1TileControl1.Groups(0).Tiles(0).PerformClick()
+        Application.DoEvents()
+        Assert.True(f.IsDisposed OrElse Not f.Visible)
+    End Sub
+
+    ' About box and splash show the version of the program (1.0.0.0).
+    <Fact>
+    Public Sub AboutBoxAndSplashShowTheVersion()
+        TestApp.StartWithoutArguments()
+        Using about = DirectCast(Helpers.FlexGridHelpers.GetAboutBox1(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.AboutBox1)
+            about.Show()
+            Application.DoEvents()
+            Assert.Equal("Version 1.0.0.0", about.LabelVersion.Text)
+            Assert.False(about.TextBoxDescription.Visible)
+        End Using
+        Using splash As New PMT.SplashScreen1()
+            splash.Show()
+            Application.DoEvents()
+            Assert.StartsWith("Version 1.0.0.0", splash.Version.Text)
+            Assert.Equal("Label1", splash.ApplicationTitle1.Text)
+        End Using
+    End Sub
+
+    ' Help opens the help file at the module's topic: HelpFilePath and the topic's entry of the
+    ' topic table, which the launcher's start fills. Mono hands them to the help viewer that
+    ' MONO_HELP_VIEWER names; here a script that writes down what it was given.
+    <Fact>
+    Public Sub HelpOpensTheModulesTopic()
+        TestApp.StartWithoutArguments()
+        Helpers.FlexGridHelpers.FillColorNames()
+        Assert.Equal(Helpers.FlexGridHelpers.GetResourceString(245554), Helpers.FlexGridHelpers.ColorNames(31100))
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "pmt-help-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Dim viewer = IO.Path.Combine(dir, "viewer.sh")
+        Dim seen = IO.Path.Combine(dir, "seen.txt")
+        IO.File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & seen & "'" & vbLf)
+        Diagnostics.Process.Start("chmod", "+x " & viewer).WaitForExit()
+        Dim before = Environment.GetEnvironmentVariable("MONO_HELP_VIEWER")
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", viewer)
+        Dim f = OpenQualKon()
+        Try
+            f.HilfeAufrufen()
+            For i = 1 To 50
+                If IO.File.Exists(seen) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.Equal(CStr(Helpers.FlexGridHelpers.HelpFilePath) & Helpers.FlexGridHelpers.ColorNames(31100), IO.File.ReadAllText(seen).Trim())
+        Finally
+            f.Close()
+            Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", before)
+            IO.Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' QualKon's "parameters n and c" opens NCForm as its dialog; the plan found there (c = 2,
+    ' n = 88, see above) becomes QualKon's plan. A timer plays the user in the modal dialog.
+    <Fact>
+    Public Sub QualKonTakesThePlanFoundInNCForm()
+        Dim f = OpenQualKon()
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each open As Form In Application.OpenForms
+                                   If TypeOf open Is PMT.NCForm AndAlso open.Visible Then
+                                       t.Stop()
+                                       DirectCast(open, PMT.NCForm).Button1.PerformClick()
+                                       open.Close()
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        Try
+            t.Start()
+            f.ParameterNUndCToolStripMenuItem.PerformClick()
+            Assert.Equal(88D, f.NumericUpDown2.Value)
+            Assert.Equal(2D, f.NumericUpDown1.Value)
+            ' p = 10 * 3 / 88 * 10 / 200 at row 11; n p = 1.5 again, so Pa is e^-1.5 * 3.625.
+            Assert.Equal(0.80885, CDbl(f.list1(11, 1)), 4)
+        Finally
+            t.Dispose()
+            f.Close()
+        End Try
+    End Sub
+
+    ' A sample size outside 2 to 10 is put back to the nearest bound and marked; data saved with
+    ' Speichern reads back with Lesen.
+    <Fact>
+    Public Sub ProzkonRulesOfSampleSizeAndDataFiles()
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetProzkon(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.prozkon)
+        f.Show()
+        Application.DoEvents()
+        Dim path = IO.Path.GetTempFileName()
+        Dim again = IO.Path.GetTempFileName()
+        Try
+            f.NPBox.Text = "12"
+            f.Button1.PerformClick()
+            Assert.Equal("10", f.NPBox.Text)
+            Assert.NotEqual("", f.ErrorProvider1.GetError(f.NPBox))
+            f.NPBox.Text = "1"
+            f.Button1.PerformClick()
+            Assert.Equal("2", f.NPBox.Text)
+            IO.File.WriteAllText(path, "7" & vbCrLf & "2;3" & vbCrLf & "1.5;4" & vbCrLf & "2.5;6" & vbCrLf & "3.5;5" & vbCrLf)
+            f.Lesen(path)
+            f.Speichern(again)
+            Assert.Equal("7" & vbCrLf & "2;3" & vbCrLf & "1.500000;4.000000" & vbCrLf & "2.500000;6.000000" & vbCrLf & "3.500000;5.000000" & vbCrLf, IO.File.ReadAllText(again))
+        Finally
+            f.Close()
+            IO.File.Delete(path)
+            IO.File.Delete(again)
+        End Try
     End Sub
 End Class

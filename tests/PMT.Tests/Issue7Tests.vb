@@ -225,4 +225,213 @@ Public Class Issue7Tests
     End Sub
 #End Region
 
+#Region "MultRegression"
+    <Fact>
+    Public Sub MultRegressionFitsInterceptAndTrend()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MultRegression = DirectCast(Helpers.FlexGridHelpers.GetMultRegression(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MultRegression)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' Five observations, predictors x1 = 1 (intercept) and x2 = t, y = 5, 8, 9, 10, 13:
+            ' slope Sxy / Sxx = 18 / 10 = 1.8, intercept 9 - 1.8 * 3 = 3.6; fitted 5.4, 7.2, 9, 10.8,
+            ' 12.6; residuals -0.4, 0.8, 0, -0.8, 0.4.
+            f.TbUnabVariablen.Text = "2"
+            f.TbBeobachtungen.Text = "5"
+            f.TbBeobachtungen.Focus()
+            f.Button1.Focus()
+            Application.DoEvents()
+            Dim g = f.Ergeb
+            Assert.Equal(6, g.Rows.Count)
+            Assert.Equal(9, g.Cols.Count)
+            Dim y = {5, 8, 9, 10, 13}
+            For t = 1 To 5
+                g(t, 1) = y(t - 1).ToString()
+                g(t, 2) = "1"
+                g(t, 3) = t.ToString()
+            Next
+            f.Button1.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(3.6, CDbl(g(0, 2)), 4)
+            Assert.StartsWith("1.8", CStr(g(0, 3)))
+            Assert.Equal(5.4, Num(g, 1, 4), 4)
+            Assert.Equal(12.6, Num(g, 5, 4), 4)
+            Assert.Equal(0.8, Num(g, 2, 5), 4)
+            Assert.Equal(-0.8, Num(g, 4, 5), 4)
+            Assert.Equal(Localization.SharedState.ResetCaption, f.Button1.Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+#End Region
+
+#Region "Rules and branches"
+    <Fact>
+    Public Sub ExpoGl1WaitsForThreePeriodsAndResmoothsWhenTheSliderMoves()
+        Dim f = OpenExpoGl1()
+        Try
+            f.YStartTextBox.Text = "10"
+            f.Alpha.Text = "0.5"
+            Dim rowsBefore = f.C1FlexGrid1.Rows.Count
+            Observe(f, "20")
+            Observe(f, "10")
+            ' Fewer than three periods: nothing is smoothed or shown yet.
+            Assert.Equal(rowsBefore, f.C1FlexGrid1.Rows.Count)
+            Observe(f, "30")
+            Assert.Equal(6, f.C1FlexGrid1.Rows.Count)
+            ' The sensitivity option shows the alpha slider, which starts at 15 (alpha 0.15).
+            Assert.Equal(15, f.HScrollBar1.Value)
+            Assert.False(f.HScrollBar1.Visible)
+            f.SensitivitaetsanalyseMenuItem.PerformClick()
+            Assert.True(f.HScrollBar1.Visible)
+            ' The slider gives alpha in hundredths: 100 is alpha 1, so each forecast is the last
+            ' actual value: 10, 20, 10, next 30; errors 10, -10, 20; MSE 600 / 3 = 200.
+            f.HScrollBar1.Value = 100
+            Application.DoEvents()
+            Assert.Equal("1", f.Alpha.Text)
+            Assert.Equal(20.0, Num(f.C1FlexGrid1, 2, 2))
+            Assert.Equal(30.0, Num(f.C1FlexGrid1, 4, 2))
+            Assert.Equal(200.0, Num(f.C1FlexGrid1, 5, 1), 3)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExpoGl2CountsErrorsInClassesOfTheChosenWidth()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.ExpoGl2 = DirectCast(Helpers.FlexGridHelpers.GetExpoGl2(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.ExpoGl2)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.BinZeroTextBox.Text = "100"
+            f.BinOneTextBox.Text = "10"
+            f.AlphaTextBox.Text = "0.5"
+            f.YtTextBox.Text = "120"
+            f.Button1.PerformClick()
+            ' Error 10 in classes of width 5: one class [10, 15), centre 12.5.
+            Assert.Equal(New Double() {12.5}, f.FlexChart2.Series(0).GetValues(1))
+            ' Bin width plus doubles the width to 10; errors 10 and -5 fall in [-10, 0) and [10, 20).
+            f.BinWidthPlusMenuItem.PerformClick()
+            f.YtTextBox.Text = "125"
+            f.Button1.PerformClick()
+            Assert.Equal(New Double() {-5, 5, 15}, f.FlexChart2.Series(0).GetValues(1))
+            Assert.Equal(New Double() {1, 0, 1}, f.FlexChart2.Series(0).GetValues(0))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WintersTakesOnlySeasonsOfFourOrTwelve()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.Winters = DirectCast(Helpers.FlexGridHelpers.GetWinters(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Winters)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.NZein.Focus()
+            f.NZein.Text = "7"
+            f.YT.Focus()
+            Application.DoEvents()
+            Assert.Equal("4", f.NZein.Text)
+            Assert.False(f.Sf5.Visible)
+            f.NZein.Focus()
+            f.NZein.Text = "12"
+            f.YT.Focus()
+            Application.DoEvents()
+            Assert.True(f.Sf12.Visible)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ZeitReihExampleTwoLoadsThreeYearsOfMonths()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.ZeitReih = DirectCast(Helpers.FlexGridHelpers.GetTimeRange(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.ZeitReih)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.Beispiel2ToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(37, f.Ergeb.Rows.Count)
+            ' The button starts the step sequence again at its first step.
+            Assert.Equal(Helpers.FlexGridHelpers.BoxInt(5418) & Localization.SharedState.DetailTitle, f.Button1.Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MultRegressionSecondClickResets()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MultRegression = DirectCast(Helpers.FlexGridHelpers.GetMultRegression(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MultRegression)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.TbUnabVariablen.Text = "2"
+            f.TbBeobachtungen.Text = "4"
+            f.TbBeobachtungen.Focus()
+            f.Button1.Focus()
+            Application.DoEvents()
+            Dim y = {3, 5, 8, 8}
+            For t = 1 To 4
+                f.Ergeb(t, 1) = y(t - 1).ToString()
+                f.Ergeb(t, 2) = "1"
+                f.Ergeb(t, 3) = t.ToString()
+            Next
+            f.Button1.PerformClick()
+            ' Slope (Sxy / Sxx) = 9 / 5 = 1.8, intercept 6 - 1.8 * 2.5 = 1.5.
+            Assert.Equal(1.5, CDbl(f.Ergeb(0, 2)), 4)
+            Assert.Equal(Localization.SharedState.ResetCaption, f.Button1.Text)
+            f.Button1.PerformClick()
+            Assert.Equal(Localization.SharedState.CalculateCaption, f.Button1.Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+#End Region
+
+#Region "Launcher"
+    ''' <summary>
+    ''' Each forecasting and statistics tile opens its module; the module's window is closed again
+    ''' as soon as it shows.
+    ''' </summary>
+    <Fact>
+    Public Sub TheirTilesOpenTheModules()
+        TestApp.StartWithoutArguments()
+        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
+        Dim cases As New Dictionary(Of Integer, Type) From {
+            {239214, GetType(PMT.ExpoGl1)}, {239196, GetType(PMT.ExpoGl2)}, {239184, GetType(PMT.Holt)},
+            {239166, GetType(PMT.Winters)}, {239232, GetType(PMT.ZeitReih)}, {239584, GetType(PMT.MultRegression)}}
+        Using main As New PMT.PMTMain()
+            main.Show()
+            Application.DoEvents()
+            Dim tiles = main.C1TileControl1.Groups.Cast(Of C1.Win.C1Tile.Group)().SelectMany(Function(g) g.Tiles.Cast(Of C1.Win.C1Tile.Tile)()).ToList()
+            For Each c In cases
+                Dim opened As Form = Nothing
+                Dim wanted = c.Value
+                Dim closer As New Timer With {.Interval = 100}
+                AddHandler closer.Tick, Sub()
+                                            Dim found = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) wanted.IsInstanceOfType(f))
+                                            If found IsNot Nothing Then
+                                                opened = found
+                                                found.Close()
+                                            End If
+                                        End Sub
+                closer.Start()
+                tiles.First(Function(t) t.Text = Helpers.FlexGridHelpers.GetItemByIndex(c.Key)).PerformClick()
+                closer.Stop()
+                Assert.IsType(wanted, opened)
+            Next
+        End Using
+    End Sub
+#End Region
+
 End Class
