@@ -131,7 +131,6 @@ Partial Module SharedState
     Public BufferSeriesText As String = ""
     Public XAxisTitleText As String = ""
     Public YAxisTitleText As String = ""
-    Public TotalText As String = ""
     Public SumCaption As String = ""
     Public Caption4 As String = ""
     Public Caption5 As String = ""
