@@ -7,12 +7,7 @@ Partial Public Class StaticWarte
 #Region "WZ"
 
     Private _periodCount As Integer
-    Private FirstColumnValues() As Single
-    Private SecondColumnValues() As Single
-    Private ThirdColumnCodes() As Integer
-    Private LastColumnValues() As Single
     Private _bestCost As Single
-    Private _bufferLevels() As Single
 
 #End Region
 

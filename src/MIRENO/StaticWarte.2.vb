@@ -3,20 +3,9 @@ Partial Public Class StaticWarte
     Inherits System.Windows.Forms.Form
 
     Dim _replicationCount As Integer
-    Dim _counts() As Integer
-    Dim _adjustedValues() As Single
-    Dim _delays() As Single
-    Dim _cumulativeSurplus() As Single
-    Dim _bestSolution() As Single
-    Dim _bufferLevels() As Single
-    Dim _minimumStock() As Single
-    Dim _lowerLimits() As Single
     Dim _priorBacklog As Single
     Dim _currentOutput As Single
-    Dim _errors() As Single
-    Dim _backlog() As Single
     Dim _penalty As Single
-    Dim Scales() As Single
     Dim SelectedIndex As Integer
 
     Private Sub RunStartupSequence(sender As Object, e As EventArgs)

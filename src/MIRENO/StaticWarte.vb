@@ -6,11 +6,6 @@ Partial Public Class StaticWarte
     Inherits System.Windows.Forms.Form
 
     Private Threshold As Single
-    Private _periodCount As Integer
-    Private FirstColumnValues() As Single
-    Private SecondColumnValues() As Single
-    Private ThirdColumnCodes() As Integer
-    Private LastColumnValues() As Single
     Private Tolerance As Single
     Private Offset As Single
     Private _isCancelled As Boolean

@@ -74,8 +74,6 @@ Partial Class StaticWarte
     Friend WithEvents Label11 As System.Windows.Forms.Label
 
     Private _alphaValue As Single
-    Private Threshold As Single
-    Private _periodCount As Integer
     Private _setupCost As Single
     Private _storageCost As Single
     Private _serviceLevel As Single
@@ -84,26 +82,16 @@ Partial Class StaticWarte
     Private _elapsedTicks As Long
     Private _seedValue As Long
     Private _totalTicks As Long
-    Private _replicationCount As Integer
     Private IsReady As Boolean
-    Private _bestCost As Single
-    Private Tolerance As Single
-    Private Offset As Single
     Private _logText As String
     Private _currentFilePath As String
-    Private _isCancelled As Boolean
     Private _previousOutput As Single
-    Private _currentOutput As Single
-    Private _penalty As Single
     Private IsPaused As Boolean
     Private MaxIterations As Integer
     Private UpperBound As Single
     Private LowerBound As Single
     Private _iterationCount As Integer
-    Private SelectedIndex As Integer
     Private _lastUpdateTicks As Long
-    Private _refreshState As Integer
-    Private _columnCount As Integer
     Private HasError As Boolean
 
     'Form überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
