@@ -197,15 +197,15 @@ Partial Public Class StaticWarte
 
     End Sub
 
-    Private Sub OnFirstStageEvent(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnFirstStageEvent(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         RunStage(1)
     End Sub
 
-    Private Sub OnSecondStageEvent(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSecondStageEvent(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         RunStage(2)
     End Sub
 
-    Private Sub OnThirdStageEvent(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnThirdStageEvent(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         RunStage(3)
     End Sub
 

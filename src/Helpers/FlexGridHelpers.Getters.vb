@@ -251,7 +251,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetStaticWarte(ByVal forms As Object) As Object
-        Return forms.StaticWarte
+        Return DirectCast(forms, My.MyProject.MyForms).StaticWarte
     End Function
 
     Friend Function GetStochLosHeuristiken(ByVal forms As Object) As Object

@@ -133,6 +133,28 @@ Partial Module FlexGridHelpers
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 
+    Friend Sub FormularInitialisieren(target As Object)
+        ConfigureFormControls(target)
+    End Sub
+
+    ''' <summary>Shows a refused count's bound in the box.</summary>
+    Friend Sub ApplyHelperItem(box As Object, value As Object, style As Object)
+        DirectCast(box, Control).Text = Format(value, CStr(style))
+    End Sub
+
+    Friend Sub ApplyHelperValue(box As Object, value As Object, style As Object)
+        DirectCast(box, Control).Text = Format(value, CStr(style))
+    End Sub
+
+    ''' <summary>Copies the grid's rows × columns to the clipboard as a TeX table (pomall.fgKopierenTex).</summary>
+    Friend Sub ApplyHelperCells(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    Friend Sub SetScrollableControlBorderStyle(grid As Object, style As Object)
+        DirectCast(grid, C1FlexGridBase).BorderStyle = style
+    End Sub
+
     Friend Sub ReleaseSupportObject(target As Object)
         ConfigureFormControls(target)
     End Sub

@@ -8,7 +8,7 @@ Partial Public Class StaticWarte
     Dim _penalty As Single
     Dim SelectedIndex As Integer
 
-    Private Sub RunStartupSequence(sender As Object, e As EventArgs)
+    Private Sub RunStartupSequence(sender As Object, e As EventArgs) Handles BetaServicegradToolStripMenuItem.Click
         If AlphaServicegradToolStripMenuItem.Checked Then
             AlphaServicegradToolStripMenuItem.Checked = False
             BetaServicegradToolStripMenuItem.Checked = True
@@ -104,7 +104,7 @@ Partial Public Class StaticWarte
     Private Sub OnUnusedEvent(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnLoadRebalance(sender As Object, e As EventArgs)
+    Private Sub OnLoadRebalance(sender As Object, e As EventArgs) Handles NumericUpDnWithUpDnBtnEventHandlers1.DownButtonClicked
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -127,11 +127,11 @@ Partial Public Class StaticWarte
 
         LastColumnValues(iZ) -= Val(TxtIncrement.Text)
         LastColumnValues(iR) += Val(TxtIncrement.Text)
-        CalculateWaitTimes(Nothing, Nothing)
+        CalculateResultGrid(Nothing, Nothing)
         Grid3.EndUpdate()
     End Sub
 
-    Private Sub OnStockAdjustment(sender As Object, e As EventArgs)
+    Private Sub OnStockAdjustment(sender As Object, e As EventArgs) Handles NumericUpDnWithUpDnBtnEventHandlers1.UpButtonClicked
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -152,11 +152,11 @@ Partial Public Class StaticWarte
 
         LastColumnValues(iZ) += Val(TxtIncrement.Text)
         LastColumnValues(iR) -= Val(TxtIncrement.Text)
-        CalculateWaitTimes(Nothing, Nothing)
+        CalculateResultGrid(Nothing, Nothing)
         Grid3.EndUpdate()
     End Sub
 
-    Private Sub OnCapacityCheck(sender As Object, e As EventArgs)
+    Private Sub OnCapacityCheck(sender As Object, e As EventArgs) Handles NumericUpIsoliert.ValueChanged
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -170,11 +170,11 @@ Partial Public Class StaticWarte
 
         ' Only the selected period changes. iR is found only to set SelectedIndex.
         LastColumnValues(iZ) += 1
-        CalculateWaitTimes(Nothing, Nothing)
+        CalculateResultGrid(Nothing, Nothing)
         Grid3.EndUpdate()
     End Sub
 
-    Private Sub OnBufferRefresh(sender As Object, e As EventArgs)
+    Private Sub OnBufferRefresh(sender As Object, e As EventArgs) Handles NumericDownIsoliert.ValueChanged
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -187,11 +187,11 @@ Partial Public Class StaticWarte
         SelectedIndex = iR
 
         LastColumnValues(iZ) -= 1
-        CalculateWaitTimes(Nothing, Nothing)
+        CalculateResultGrid(Nothing, Nothing)
         Grid3.EndUpdate()
     End Sub
 
-    Private Sub OnBacklogUpdate(sender As Object, e As EventArgs)
+    Private Sub OnBacklogUpdate(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -206,11 +206,11 @@ Partial Public Class StaticWarte
         ' One unit moves from iR to iZ, so the total planned quantity stays the same.
         LastColumnValues(iZ) += 1
         LastColumnValues(iR) -= 1
-        CalculateWaitTimes(Nothing, Nothing)
+        CalculateResultGrid(Nothing, Nothing)
         Grid3.EndUpdate()
     End Sub
 
-    Private Sub OnScheduleAdvance(sender As Object, e As EventArgs)
+    Private Sub OnScheduleAdvance(sender As Object, e As EventArgs) Handles NumericUpDown2.ValueChanged
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -224,7 +224,7 @@ Partial Public Class StaticWarte
 
         LastColumnValues(iZ) -= 1
         LastColumnValues(iR) += 1
-        CalculateWaitTimes(Nothing, Nothing)
+        CalculateResultGrid(Nothing, Nothing)
         Grid3.EndUpdate()
     End Sub
 

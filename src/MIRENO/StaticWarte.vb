@@ -109,7 +109,7 @@ Partial Public Class StaticWarte
         End Try
     End Sub
 
-    Private Sub FormatGridStyles(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FormatGridStyles(ByVal sender As Object, ByVal e As EventArgs) Handles TabControl1.SelectedIndexChanged
         Dim crg As CellRange
         Dim g As Integer
         Dim selectedTab As Integer
@@ -118,12 +118,12 @@ Partial Public Class StaticWarte
 
         Select Case selectedTab
             Case 0
-                Button1.Text = "Start " & ResourceKeys.CellText.Suffix
+                Button1.Text = GetResourceObject(5418) & ResourceKeys.CellText.StartSuffix
                 RepBox.Visible = False
                 lblReplikationen.Visible = False
                 ToolStripProgressBar1.Visible = False
             Case 1
-                Button1.Text = "Start " & ResourceKeys.CellText.Suffix
+                Button1.Text = GetResourceObject(5418) & ResourceKeys.CellText.StartSuffix
                 RepBox.Visible = False
                 lblReplikationen.Visible = False
                 ToolStripProgressBar1.Visible = False
@@ -185,15 +185,15 @@ Partial Public Class StaticWarte
         AutoSizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub ResetGridContent(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ResetGridContent(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperSetting(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Tabelle")
     End Sub
 
-    Private Sub ApplyGridSettings(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyGridSettings(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperOption(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Tabelle")
     End Sub
 
-    Private Sub FillGridCells(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FillGridCells(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 

@@ -6,7 +6,7 @@ Partial Class StaticWarte
     ''' Each grid scales from its own current size, so grids of different sizes keep their ratio,
     ''' e.g. 10 pt becomes 11 pt and 8 pt becomes 8.8 pt.
     ''' </summary>
-    Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim fontSize As Single
         Dim keyChar As Char
 

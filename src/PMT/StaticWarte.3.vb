@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class StaticWarte
         Inherits System.Windows.Forms.Form
 
-        Private Sub StaticWarte_Load(sender As Object, e As EventArgs)
+        Private Sub StaticWarte_Load(sender As Object, e As EventArgs) Handles MyBase.Load
             ' Centring comes before maximising, so a maximised window restores to the centred
             ' position.
             Me.CenterToScreen()
@@ -14,7 +14,7 @@ Namespace PMT
             End If
             Me.KeyPreview = True
             RunStage(1)
-            Button1.Text = GetResourceObject(5418) & Localization.SharedState.VersionText
+            Button1.Text = GetResourceObject(5418) & ResourceKeys.CellText.StartSuffix
             rbAktLosOptimieren.Checked = True
             ToolStripStatusLabel1.Text = Nothing
             ToolStripProgressBar1.Visible = False

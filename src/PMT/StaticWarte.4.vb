@@ -25,7 +25,7 @@ Partial Public Class StaticWarte
         End If
     End Sub
 
-    Private Sub AutoSizeGridColumns(sender As Object, e As EventArgs)
+    Private Sub AutoSizeGridColumns(sender As Object, e As EventArgs) Handles MyBase.Resize
 
         Dim i As Integer
 

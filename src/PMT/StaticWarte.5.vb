@@ -4,7 +4,7 @@ Partial Public Class StaticWarte
     Inherits Form
 
 
-    Private Sub LoadGridData(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub LoadGridData(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.Leave
         Dim iRow As Int32
         _periodCount = CInt(Val(Me.NPbox.Text))
         ' The period count must lie in 2..30. Values outside this range go to the helper with the
@@ -42,7 +42,7 @@ Partial Public Class StaticWarte
     End Sub
 
 
-    Private Sub ApplyScaleToWeights(sender As Object, e As EventArgs)
+    Private Sub ApplyScaleToWeights(sender As Object, e As EventArgs) Handles CVBox.Leave
         _bestCost = Val(Me.CVBox.Text)
         Try
             ' Only a positive factor rescales. For example, a first value of 4 with factor 1.5
@@ -58,7 +58,7 @@ Partial Public Class StaticWarte
 
     End Sub
 
-    Private Sub ReadScaleFactor(sender As Object, e As EventArgs)
+    Private Sub ReadScaleFactor(sender As Object, e As EventArgs) Handles Betaziel.Leave
 
         Threshold = Val(Me.Betaziel.Text)
         Me.Grid3.Rows.Count = 3
@@ -71,13 +71,13 @@ Partial Public Class StaticWarte
     End Sub
 
 
-    Private Sub OnGridMouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub OnGridMouseDown(sender As Object, e As MouseEventArgs) Handles MainGrid.MouseDown
         If Me.Grid3.MouseCol > 0 And Me.Grid3.MouseRow <= _periodCount And Me.Grid3.MouseCol = 6 Then
             Me.PeriodenAuswahl.Text = CStr(Me.Grid3.MouseRow)
         End If
     End Sub
 
-    Private Sub OnGridValidateEdit(sender As Object, e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub OnGridValidateEdit(sender As Object, e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles MainGrid.ValidateEdit
         Dim crCell As CellRange
         Dim _sngWert As Single
         ' Edits outside data rows 1.._periodCount or in the header column are accepted unchecked.
@@ -193,7 +193,7 @@ Partial Public Class StaticWarte
         Loop
     End Sub
 
-    Private Sub OnExportClick(sender As Object, e As EventArgs)
+    Private Sub OnExportClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim sFileName As String
         Dim dlgSave As SaveFileDialog = CType(InvokeWaitFormHelper(Me), SaveFileDialog)
         dlgSave.DefaultExt = ""

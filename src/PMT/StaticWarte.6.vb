@@ -68,13 +68,13 @@ Partial Public Class StaticWarte
     ''' <summary>
     ''' Loads a chosen file, then rebuilds ProtGrid, Grid3 and Grid1 from the loaded fields.
     ''' </summary>
-    Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         Dim sPfadDateiName As String
         Dim fdMittelwert As System.Windows.Forms.OpenFileDialog
         Dim i As Integer
         Dim rng As C1.Win.C1FlexGrid.CellRange
 
-        fdMittelwert = OpenFileDialog
+        fdMittelwert = OpenFileDialog1
         fdMittelwert.DefaultExt = GetResourceObject(25320)
         fdMittelwert.Filter = GetResourceObject(289250)
         fdMittelwert.Title = Localization.SharedState.FileFilter

@@ -168,7 +168,7 @@ Partial Public Class StaticWarte
 
     End Function
 
-    Private Sub OnToggleRunState(sender As Object, e As EventArgs)
+    Private Sub OnToggleRunState(sender As Object, e As EventArgs) Handles ProtokollToolStripMenuItem.Click
 
         ' The menu check mark and IsPaused are always set to the same state.
         If ProtokollToolStripMenuItem.Checked Then
@@ -181,7 +181,7 @@ Partial Public Class StaticWarte
 
     End Sub
 
-    Private Sub RunSimulation(sender As Object, e As EventArgs)
+    Private Sub RunSimulation(sender As Object, e As EventArgs) Handles Button2.Click
 
         Dim nextIndex, periodIndex, index As Integer
         Dim previousValue, difference As Single

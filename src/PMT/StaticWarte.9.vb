@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class StaticWarte
         Inherits Form
 
-        Private Sub CalculateResultGrid(sender As Object, args As EventArgs)
+        Private Sub CalculateResultGrid(sender As Object, args As EventArgs) Handles Button1.Click
             Dim e, g, i, j, k, n As Integer
             Dim line As String
             Dim buffer(,) As Single
@@ -391,7 +391,7 @@ Namespace PMT
                 ' value the green row further down shows.
                 LowerBound = 0
                 For e = 0 To MaxIterations
-                    LowerBound += _matrixE(e, _selectedColumn)
+                    LowerBound += _matrixE(e, CurrentIndex)
                 Next
 
                 If ProtGrid.Cols.Count < g + 1 Then
@@ -495,7 +495,7 @@ Namespace PMT
                 ToolStripStatusLabel1.Text = Nothing
                 ToolStripStatusLabel1.Visible = False
                 StatusStrip1.Refresh()
-                CalculateAlternative()
+                BewerteProduktionsPlan()
             End If
         End Sub
 
