@@ -306,4 +306,43 @@ Public Class Issue11Tests
     End Sub
 #End Region
 
+#Region "StaticWarte (waiting-time view) and its spin control"
+    <Fact>
+    Public Sub StaticWarteSpinButtonsMoveQuantityBetweenLots()
+        Dim f = Open(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
+        Try
+            ' Lots of 50 (period 1) and 30 (period 3), step 10: the up button moves 10 from the next
+            ' lot into the selected one, the down button moves it back.
+            SetField(f, "_periodCount", 3)
+            Dim lots = Field(Of Single())(f, "LastColumnValues")
+            lots(1) = 50 : lots(2) = 0 : lots(3) = 30
+            f.PeriodenAuswahl.Text = "1"
+            f.txtIncrement.Text = "10"
+            f.Button1.Text = "-"
+            f.NumericUpDnWithUpDnBtnEventHandlers1.UpButton()
+            Assert.Equal(60.0!, lots(1))
+            Assert.Equal(20.0!, lots(3))
+            f.NumericUpDnWithUpDnBtnEventHandlers1.DownButton()
+            f.NumericUpDnWithUpDnBtnEventHandlers1.DownButton()
+            Assert.Equal(40.0!, lots(1))
+            Assert.Equal(40.0!, lots(3))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SpinControlReportsEachButton()
+        Dim c As New PMT.DeviceCtrlLibrary.NumericUpDnWithUpDnBtnEventHandlers()
+        Dim ups = 0, downs = 0
+        AddHandler c.UpButtonClicked, Sub() ups += 1
+        AddHandler c.DownButtonClicked, Sub() downs += 1
+        c.Value = 5
+        c.UpButton() : c.UpButton() : c.DownButton()
+        Assert.Equal(2, ups)
+        Assert.Equal(1, downs)
+        Assert.Equal(6D, c.Value)
+    End Sub
+#End Region
+
 End Class
