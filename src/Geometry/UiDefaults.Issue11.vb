@@ -35,6 +35,21 @@ Partial Module UiDefaults
     Public BPointDefault As Single
     Public LowProbabilityDefault As Single
 
+    ''' <summary>Kept by the (t,S) simulation: its inputs, kept lead-time distribution and switches.</summary>
+    Public SampleTable As Single() = New Single(0) {}
+    Public SimulationResults As Single()
+    Public WaitPerUnitEnabled As Boolean
+    Public SimulationInitialized As Boolean
+    Public SavedCycles As Integer
+    Public SavedInitialValue As Single
+    Public SavedServiceRate As Single
+    Public SavedLevel As Single
+    Public Quantities As Single() = New Single(10) {}
+    Public Probabilities As Single() = New Single(10) {}
+    Public SavedDefaultQuantity As Single
+    Public WaitingTimeDistributionActive As Boolean
+    Public WaitingTimeSettingsActive As Boolean
+
     Public ReadOnly Property TrackWaiting As Boolean
         Get
             Return RefreshWaitTimes

@@ -155,6 +155,98 @@ Partial Module FlexGridHelpers
         DirectCast(grid, C1FlexGridBase).BorderStyle = style
     End Sub
 
+    Friend Sub SetTimerInterval(timer As Object, value As Integer)
+        DirectCast(timer, Timer).Interval = value
+    End Sub
+
+    Friend Sub StartTimer(timer As Object)
+        DirectCast(timer, Timer).Start()
+    End Sub
+
+    Friend Function IsTimerEnabled(timer As Object) As Boolean
+        Return DirectCast(timer, Timer).Enabled
+    End Function
+
+    Friend Sub ProcessPendingEvents(app As Object)
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
+    Friend Function GetEditColumn(e As Object) As Integer
+        Return DirectCast(e, KeyPressEditEventArgs).Col
+    End Function
+
+    Friend Function GetEditKeyChar(e As Object) As Char
+        Return DirectCast(e, KeyPressEditEventArgs).KeyChar
+    End Function
+
+    Friend Sub SetEditHandled(e As Object, value As Boolean)
+        DirectCast(e, KeyPressEditEventArgs).Handled = value
+    End Sub
+
+    Friend Function GetPressedKey(e As Object) As Char
+        Return DirectCast(e, KeyPressEventArgs).KeyChar
+    End Function
+
+    Friend Function IndexOfText(text As Object, value As Object) As Integer
+        Return CStr(text).IndexOf(CStr(value))
+    End Function
+
+    Friend Sub ClearArrivals(list As Object)
+        DirectCast(list, System.Collections.IList).Clear()
+    End Sub
+
+    Friend Sub ClearScheduleEntries(list As Object)
+        DirectCast(list, System.Collections.IList).Clear()
+    End Sub
+
+    Friend Sub ApplyFormStyling(target As Object)
+        ConfigureFormControls(target)
+    End Sub
+
+    ''' <summary>Gives a chart the program's chart style (pomall.FlexchartStil).</summary>
+    Friend Sub ApplyFormBehavior(chart As Object)
+        PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Function GetToolStripFont2(strip As Object) As Font
+        Return DirectCast(strip, ToolStrip).Font
+    End Function
+
+    Friend Sub SetToolStripFont2(strip As Object, value As Font)
+        DirectCast(strip, ToolStrip).Font = value
+    End Sub
+
+    Friend Sub SetMenuCheckOnClick(item As Object, value As Boolean)
+        DirectCast(item, ToolStripMenuItem).CheckOnClick = value
+    End Sub
+
+    Friend Sub SetControlVisibility(control As Object, value As Boolean)
+        DirectCast(control, Control).Visible = value
+    End Sub
+
+    Friend Sub HookToolStripItemClickHandler(item As Object, handler As EventHandler)
+        AddHandler DirectCast(item, ToolStripItem).Click, handler
+    End Sub
+
+    Friend Function GetTabPageAt(pages As Object, index As Integer) As Object
+        Return DirectCast(pages, TabControl.TabPageCollection)(index)
+    End Function
+
+    ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
+    Friend Sub RegisterControlPair(grid As Object, workbook As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
+
+    ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
+    Friend Sub UnregisterControlPair(grid As Object, title As Object)
+        PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    ''' <summary>Copies the grid's rows × columns to the clipboard (pomall.fgKopieren).</summary>
+    Friend Sub ApplyRowColRange(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
     Friend Sub ReleaseSupportObject(target As Object)
         ConfigureFormControls(target)
     End Sub
@@ -336,6 +428,10 @@ Partial Module FlexGridHelpers
         Return Color.Red
     End Function
 
+    Friend Function ConvertIntToText(value As Integer) As String
+        Return CStr(value)
+    End Function
+
     Friend Function FormatText(value As Object, style As Object) As String
         Return Format(value, CStr(style))
     End Function
@@ -366,6 +462,34 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "Grids"
+    Friend Sub SetFixedRowCount(rows As Object, value As Integer)
+        DirectCast(rows, RowColCollection).Fixed = value
+    End Sub
+
+    Friend Sub SetFixedColumnCount(cols As Object, value As Integer)
+        DirectCast(cols, RowColCollection).Fixed = value
+    End Sub
+
+    Friend Function GetGridColumnAt(cols As Object, index As Integer) As Column
+        Return DirectCast(cols, ColumnCollection)(index)
+    End Function
+
+    Friend Sub SetRowCellTextAlign(column As Object, value As TextAlignEnum)
+        DirectCast(column, RowCol).TextAlign = value
+    End Sub
+
+    Friend Sub SetRowCellFixedTextAlign(column As Object, value As TextAlignEnum)
+        DirectCast(column, RowCol).TextAlignFixed = value
+    End Sub
+
+    Friend Function FetchCellRange(grid As Object, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(r1, c1, r2, c2)
+    End Function
+
+    Friend Sub ClearGridWithFlags(grid As Object, flags As ClearFlags)
+        DirectCast(grid, C1FlexGridBase).Clear(flags)
+    End Sub
+
     ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
     Friend Sub SetHelperItem(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)

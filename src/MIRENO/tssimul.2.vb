@@ -3,9 +3,6 @@ Namespace PMT
 Partial Public Class tssimul
     Inherits System.Windows.Forms.Form
 
-    Private _demandSamples() As Single
-    Private _arrivalSamples() As Single
-    Private _humidityReadings() As Single
     Private _rowLimit As Integer
     Private _columnLimit As Integer
 
@@ -167,13 +164,13 @@ Partial Public Class tssimul
     End Sub
 
     Private Sub HandleChartSetupOne(ByVal sender As Object, ByVal e As EventArgs)
-        AppResources.FontDefaults.wCFBw0Lhgfb = CSng(Me.svL.Text)
+        AppResources.FontDefaults.Evr = CSng(Me.svL.Text)
         ResetSimulationState()
         ChartReset()
     End Sub
 
     Private Sub HandleChartSetupTwo(ByVal sender As Object, ByVal e As EventArgs)
-        AppResources.FontDefaults.DIfBwhkQy8F = CSng(Me.svR.Text)
+        AppResources.FontDefaults.Svr = CSng(Me.svR.Text)
         ResetSimulationState()
         ChartReset()
     End Sub

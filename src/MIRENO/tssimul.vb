@@ -3,16 +3,6 @@ Namespace PMT
 Partial Public Class tssimul
     Inherits System.Windows.Forms.Form
 
-    Private _demandSpreadA, _demandSpreadB As Single
-    Private _cellIndexBuffer, _rowIndexBuffer As Integer()
-    Private _peakValue, _baseOffset, _gainFactor As Single
-    Private _currentStage, _activeRow As Integer
-    Private _evMean, _startDelay, _endDelay As Single
-    Private _evSeries() As Single
-    Private _outputBuffer() As Single
-    Private _massSamples() As Single
-    Private _demandRecords As List(Of Geometry.UiDefaults.ArrivalTimes)
-    Private _gridColumns As List(Of Geometry.UiDefaults.Point3)
 
     Public Sub NumeinFG(sender As Object, e As KeyPressEditEventArgs)
         ' Clear any earlier hint on every key press, so a message stays only while the rejected

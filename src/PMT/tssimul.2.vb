@@ -10,7 +10,7 @@ Partial Public Class tssimul
         Dim itmp As String
 
         itmp = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26800)
-        Call ShowHelpTopic(Me, itmp)
+        Call ShowControlHelp(Me, itmp)
 
     End Sub
     Private Sub ShowHelpForRequest(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
@@ -20,9 +20,9 @@ Partial Public Class tssimul
         ' to ContentTopic by topic id.
         If Helpers.FlexGridHelpers.IsReady Then
             itmp = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26800)
-            Call ShowHelpTopic(Me, itmp)
+            Call ShowControlHelp(Me, itmp)
         Else
-            Call ShowHelpNavigated(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceByIndex(302964))
+            Call ShowControlHelpNavigated(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceByIndex(302964))
         End If
 
 

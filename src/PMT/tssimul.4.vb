@@ -14,7 +14,7 @@ Partial Public Class tssimul
         SetControlEnabled(GetMrControl(Me), False)
         ResetSimulationState()
         ChartReset()
-        SetButtonText(GetFirstButton(Me), ConcatenateStrings(GetResourceByIndex(5418), ResourceKeys.CellText.ButtonSuffix))
+        SetButtonText(GetFirstButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.StartCaptionSuffix))
     End Sub
 
     Private Sub OnSettingsChanged(sender As Object, e As EventArgs)

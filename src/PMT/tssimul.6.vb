@@ -14,7 +14,7 @@ Partial Public Class tssimul
         fd = New SaveFileDialog
 
         With fd
-            .Filter = ressourcen.Filechart
+            .Filter = GetResourceByIndex(2558)
             .DefaultExt = ""
             .FileName = ""
             .OverwritePrompt = True
@@ -55,7 +55,7 @@ Partial Public Class tssimul
             FlexChart1.SaveImage(CType(s, Stream), ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
             ' Rewind the stream after SaveImage so FromStream reads the image from its first byte.
             CType(s, Stream).Position = 0
-            My.Computer.Clipboard.SetImage(Drawing.Image.FromStream(CType(s, Stream)))
+            My.Computer.Clipboard.SetImage(Image.FromStream(CType(s, Stream)))
 
         Catch ex As Exception
         End Try

@@ -119,10 +119,8 @@ Partial Class tssimul
     Private _currentStage As Integer
     Private _periodCount As Integer
     Private _warmupCount As Integer
-    Private _rowLimit As Integer
     Private _meanDemand As Single
     Private _demandDeviation As Single
-    Private _columnLimit As Integer
     Private _activeRow As Integer
     Private _unitLabel As String
     Private _distributionName As String
