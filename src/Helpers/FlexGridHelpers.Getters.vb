@@ -223,7 +223,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetTsSimul(ByVal forms As Object) As Object
-        Return forms.tssimul
+        Return DirectCast(forms, My.MyProject.MyForms).tssimul
     End Function
 
     Friend Function GetFrmSnp(ByVal forms As Object) As Object

@@ -6,7 +6,7 @@ Partial Public Class tssimul
     Private _rowLimit As Integer
     Private _columnLimit As Integer
 
-    Private Sub ToggleSeriesVisibility(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToggleSeriesVisibility(ByVal sender As Object, ByVal e As EventArgs) Handles GraphikToolStripMenuItem.Click
         ' Each call flips the check mark on the chart menu item.
         If Me.GraphikToolStripMenuItem.Checked = False Then
             Me.GraphikToolStripMenuItem.Checked = True
@@ -71,11 +71,11 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub RefreshSummary(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshSummary(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub ResizeGridColumns(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ResizeGridColumns(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
         With Me.fgProbL
             .Cols(0).Width = CInt(.ClientSize.Width / 2)
             .Cols(1).Width = CInt(.ClientSize.Width / 2)
@@ -91,11 +91,11 @@ Partial Public Class tssimul
         End With
     End Sub
 
-    Private Sub HandleRowColChanged(ByVal sender As Object, ByVal e As RowColEventArgs)
+    Private Sub HandleRowColChanged(ByVal sender As Object, ByVal e As RowColEventArgs) Handles fgProb.AfterEdit
         Summeausgeben()
     End Sub
 
-    Private Sub HandleColumnChanged(ByVal sender As Object, ByVal e As RowColEventArgs)
+    Private Sub HandleColumnChanged(ByVal sender As Object, ByVal e As RowColEventArgs) Handles fgProbL.AfterEdit
         SummeausgebenL()
     End Sub
 
@@ -121,7 +121,7 @@ Partial Public Class tssimul
         Me.sumL.Text = Format(sum, "")
     End Sub
 
-    Private Sub HandleClearGridCells(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleClearGridCells(ByVal sender As Object, ByVal e As EventArgs) Handles ReorderPointBox.Leave
         Dim rng As CellRange
         ' A count below one empties the box and selects it for new input.
         If CInt(Val(Me.ml.Text)) >= 1 Then
@@ -144,7 +144,7 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub HandleGridReset(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleGridReset(ByVal sender As Object, ByVal e As EventArgs) Handles RateInput.Leave
         Dim rng As CellRange
         If CInt(Val(Me.mr.Text)) >= 1 Then
             _columnLimit = CInt(Me.mr.Text)
@@ -163,24 +163,24 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub HandleChartSetupOne(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleChartSetupOne(ByVal sender As Object, ByVal e As EventArgs) Handles ExpectedValueBox.Leave
         AppResources.FontDefaults.Evr = CSng(Me.svL.Text)
         ResetSimulationState()
         ChartReset()
     End Sub
 
-    Private Sub HandleChartSetupTwo(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleChartSetupTwo(ByVal sender As Object, ByVal e As EventArgs) Handles ServerInput.Leave
         AppResources.FontDefaults.Svr = CSng(Me.svR.Text)
         ResetSimulationState()
         ChartReset()
     End Sub
 
-    Private Sub HandleClearAndReset(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleClearAndReset(ByVal sender As Object, ByVal e As EventArgs) Handles OrderLevelBox.Leave
         ResetSimulationState()
         ChartReset()
     End Sub
 
-    Private Sub HandleGridChartSetup(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleGridChartSetup(ByVal sender As Object, ByVal e As EventArgs) Handles OrderCycleBox.Leave
         If CInt(Val(Me.bzykl.Text)) >= 1 Then
             ResetSimulationState()
             ChartReset()

@@ -113,7 +113,7 @@ Partial Public Class tssimul
         Loop
     End Sub
 
-    Private Sub HandleModeChange(sender As Object, e As EventArgs)
+    Private Sub HandleModeChange(sender As Object, e As EventArgs) Handles NormalverteilungToolStripMenuItem.Click
         SetMenuItemChecked(GetNormalverteilungMenuItem(Me), True)
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), False)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), False)
@@ -128,7 +128,7 @@ Partial Public Class tssimul
         SetButtonText(GetFirstButton(Me), GetResourceByIndex(5418) & Localization.SharedState.StartCaptionSuffix)
     End Sub
 
-    Private Sub HandleStartClick(sender As Object, e As EventArgs)
+    Private Sub HandleStartClick(sender As Object, e As EventArgs) Handles DiskreteVerteilungToolStripMenuItem.Click
         SetMenuItemChecked(GetNormalverteilungMenuItem(Me), False)
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), True)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), False)
@@ -151,7 +151,7 @@ Partial Public Class tssimul
         SetButtonText(GetFirstButton(Me), GetResourceByIndex(5418) & Localization.SharedState.StartCaptionSuffix)
     End Sub
 
-    Private Sub HandleStopClick(sender As Object, e As EventArgs)
+    Private Sub HandleStopClick(sender As Object, e As EventArgs) Handles GammaverteilungToolStripMenuItem.Click
         SetMenuItemChecked(GetNormalverteilungMenuItem(Me), False)
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), False)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), True)

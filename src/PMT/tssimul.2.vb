@@ -13,7 +13,7 @@ Partial Public Class tssimul
         Call ShowControlHelp(Me, itmp)
 
     End Sub
-    Private Sub ShowHelpForRequest(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub ShowHelpForRequest(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim itmp As String
 
         ' When IsReady is true, this opens the same topic as HilfeAufrufen; otherwise it navigates

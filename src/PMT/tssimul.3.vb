@@ -8,7 +8,7 @@ Namespace PMT
 Partial Public Class tssimul
     Inherits System.Windows.Forms.Form
 
-    Private Sub InitializeLayout(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub InitializeLayout(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim ctl As Control
         Dim g As Integer
         Dim gridProbL As C1FlexGrid

@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class tssimul
     Inherits Form
 
-    Private Sub OnStartButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnStartButtonClick(sender As Object, e As EventArgs) Handles ExterneDateiToolStripMenuItem.Click
         ' Clear the other distribution items so that only the external file entry stays checked.
         SetMenuItemChecked(GetNormalverteilungMenuItem(Me), False)
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), False)
@@ -17,11 +17,11 @@ Partial Public Class tssimul
         SetButtonText(GetFirstButton(Me), ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.StartCaptionSuffix))
     End Sub
 
-    Private Sub OnSettingsChanged(sender As Object, e As EventArgs)
+    Private Sub OnSettingsChanged(sender As Object, e As EventArgs) Handles Timer1.Tick
         StopTimer(InvokeStateGetter(Me))
     End Sub
 
-    Private Sub OnSimulationTick(sender As Object, e As EventArgs)
+    Private Sub OnSimulationTick(sender As Object, e As EventArgs) Handles Text1.Leave
         ' Zero or negative speed stops the timer and clears _currentRun; only a positive value
         ' starts it.
         If ParseDouble(GetTextBoxText(GetFirstTextBox(Me))) > 0 Then
@@ -34,7 +34,7 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub OnStopButtonClick(sender As Object, e As EventArgs)
+    Private Sub OnStopButtonClick(sender As Object, e As EventArgs) Handles chkAutomatisch.CheckedChanged
         If IsCheckBoxChecked(GetAutomaticCheckBox(Me)) Then
             ' Automatic mode pairs a counter of -1 with a running timer, and manual mode pairs 0
             ' with a stopped one.

@@ -85,19 +85,19 @@ Partial Public Class tssimul
 
 #End Region
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnClipboardClick(sender As Object, e As EventArgs)
+    Private Sub OnClipboardClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnSettingsClick(sender As Object, e As EventArgs)
+    Private Sub OnSettingsClick(sender As Object, e As EventArgs) Handles MyBase.Shown
 
         Try
             EvonDLabel.Focus()
@@ -121,7 +121,7 @@ Partial Public Class tssimul
         er.DrawRect(Min(pt0.X, pt.X), Min(pt0.Y, pt.Y), Abs(pt.X - pt0.X), Abs(pt.Y - pt0.Y))
     End Sub
 
-    Private Sub OnChartRender(sender As Object, e As RenderEventArgs)
+    Private Sub OnChartRender(sender As Object, e As RenderEventArgs) Handles FlexChart1.Rendering
         Dim er As Object = e.Engine
         Dim fc As Object = TryCast(sender, FlexChart)
         Dim value As Object
@@ -147,7 +147,7 @@ Partial Public Class tssimul
 
     End Sub
 
-    Private Sub OnOwnerDrawCell(sender As Object, e As OwnerDrawCellEventArgs)
+    Private Sub OnOwnerDrawCell(sender As Object, e As OwnerDrawCellEventArgs) Handles fgWarten.OwnerDrawCell
         If e.Row < fgWarten.Rows.Count Then
 
             Try

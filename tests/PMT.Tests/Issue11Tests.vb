@@ -345,4 +345,66 @@ Public Class Issue11Tests
     End Sub
 #End Region
 
+#Region "tssimul ((t,S) policy)"
+    Private Shared Function StartTs(mean As String, cycle As String, level As String, leadTime As String) As PMT.tssimul
+        Dim f = Open(Of PMT.tssimul)(AddressOf Helpers.FlexGridHelpers.GetTsSimul)
+        f.NormalverteilungToolStripMenuItem.PerformClick()
+        f.ExpectedValueBox.Text = mean
+        f.ServerInput.Text = "0"
+        f.OrderCycleBox.Text = cycle
+        f.OrderLevelBox.Text = level
+        f.ReorderPointBox.Text = "1"
+        f.fgProbL(1, 0) = leadTime
+        f.fgProbL(1, 1) = "1"
+        f.Button1.PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub TsSimulOrdersUpToTheLevelEveryCycle()
+        ' Demand 10 (sigma 0), t = 2, S = 40, lead time 1: stock 40; periods 2 and 4 order S minus
+        ' the position (20 each), the first arriving in period 4 (order count L + 1 = 2).
+        Dim f = StartTs("10", "2", "40", "1")
+        Try
+            For i = 1 To 5
+                f.Button1.PerformClick()
+            Next
+            Assert.Equal(5L, Field(Of Long)(f, "_elapsedPeriods"))
+            Assert.Equal(10.0!, Field(Of Single)(f, "_peakValue"))
+            Assert.Equal(20.0!, Field(Of Single)(f, "_baseOffset"))
+            Assert.Equal(50.0!, Field(Of Single)(f, "_demandSpreadA"))
+            Assert.Equal(0.0!, Field(Of Single)(f, "_demandSpreadB"))
+            Assert.Equal(30 + 20 + 10 + 20 + 10, CInt(Field(Of Single)(f, "_stockSum")))
+            ' Chart: position before the period's order, net stock, order level.
+            Assert.Equal(New Double() {30, 20, 30, 20, 30}, f.FlexChart1.Series(0).GetValues(0))
+            Assert.Equal(New Double() {30, 20, 10, 20, 10}, f.FlexChart1.Series(1).GetValues(0))
+            Assert.Equal(New Double() {40, 40, 40, 40, 40}, f.FlexChart1.Series(2).GetValues(0))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TsSimulBackordersWhatTheStockCannotServe()
+        ' Demand 10, t = 1, S = 15, lead time 2: stock 15 gives 5, -5, -15; the first order of 10
+        ' arrives in period 4 to a backlog (-5, then -15 after its demand).
+        Dim f = StartTs("10", "1", "15", "2")
+        Try
+            For i = 1 To 4
+                f.Button1.PerformClick()
+            Next
+            Assert.Equal(-15.0!, Field(Of Single)(f, "_peakValue"))
+            Assert.Equal(40.0!, Field(Of Single)(f, "_demandSpreadA"))
+            ' Unserved 5 + 10 + 10 of 40; three periods end without stock; backlog summed
+            ' 5 + 15 + 15; the one arrival found no stock.
+            Assert.Equal(25.0!, Field(Of Single)(f, "_demandSpreadB"))
+            Assert.Equal(3.0!, Field(Of Single)(f, "_evMean"))
+            Assert.Equal(35.0!, Field(Of Single)(f, "_backlogSum"))
+            Assert.Equal(1.0!, Field(Of Single)(f, "_startDelay"))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
