@@ -2,16 +2,9 @@ Namespace PMT
 Partial Public Class StochLosHeuristiken
     Inherits Form
 
-    Private Marked As Integer()
     Private Increment As Single
     Private AverageValue As Single
-    Private Capacities As Single()
-    Private Breakpoints As Integer()
     Private Iterations As Integer
-    Private Costs As Single()
-    Private _costMatrix As Single(,)
-    Private Distances As Single()
-    Private Parents As Integer()
     Private FileName As String
     Private ShowDetails As Boolean
 
@@ -198,11 +191,11 @@ Partial Public Class StochLosHeuristiken
         Loop
     End Sub
 
-    Private Sub OnOptimizeClick(sender As Object, e As EventArgs)
+    Private Sub OnOptimizeClick(sender As Object, e As EventArgs) Handles OptimierenToolStripMenuItem.Click
         Optimieren()
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
 
         Dim SpeicherPfad As String
         Dim SFD As SaveFileDialog

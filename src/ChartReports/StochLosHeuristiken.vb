@@ -4,22 +4,8 @@ Partial Public Class StochLosHeuristiken
     Inherits System.Windows.Forms.Form
 
     Dim IterationCount As Integer
-    Dim BaseValues() As Single
-    Dim MaxStocks() As Single
     Dim integ() As Integer
     Dim ScaleFactor As Single
-    Dim Buffer() As Single
-    Dim DataColumn As Integer
-    Dim LastRow As Integer
-    Dim SummaryRow As Integer
-    Dim SummaryColumn As Integer
-    Dim TitleRow As Integer
-    Dim FooterRow As Integer
-    Dim CodeColumn As Integer
-    Dim DescriptionColumn As Integer
-    Dim ShareColumn As Integer
-    Dim NoteRow As Integer
-    Dim AmountColumn As Integer
 
     Private Sub PopulateGrid(ByVal example As Integer)
         Dim row As Integer
@@ -206,7 +192,7 @@ Partial Public Class StochLosHeuristiken
         FgProt.Rows.Count = 0
     End Sub
 
-    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         ' A refresh always reloads scenario 1, whichever scenario was shown before.
         PopulateGrid(1)
     End Sub

@@ -3,6 +3,7 @@ Namespace Geometry
 Partial Module UiDefaults
     Public ModeText As Object = ""
     Public FormCaption As Object = ""
+    Public FormTitle As Object = ""
     Public CurrentModuleName As Object = ""
     Public SimulationFormOpen As Boolean
     ''' <summary>Inputs kept from an earlier run; a quantity of zero means none are kept.</summary>

@@ -255,7 +255,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetStochLosHeuristiken(ByVal forms As Object) As Object
-        Return forms.StochLosHeuristiken
+        Return DirectCast(forms, My.MyProject.MyForms).StochLosHeuristiken
     End Function
 
     Friend Function GetHelpTile(ByVal forms As Object) As Object

@@ -20,6 +20,10 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
+    Friend Function ResolveIndexedValue(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
     Friend Function GetLocalizedResource(key As Integer) As String
         Return StringResources.IndexLookup.GetString(key)
     End Function
@@ -247,6 +251,31 @@ Partial Module FlexGridHelpers
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
+    Friend Function GetKeyCode(e As Object) As Keys
+        Return DirectCast(e, KeyEventArgs).KeyCode
+    End Function
+
+    Friend Function GetKeyModifiers(e As Object) As Keys
+        Return DirectCast(e, KeyEventArgs).Modifiers
+    End Function
+
+    Friend Sub SetKeyHandled(e As Object, value As Boolean)
+        DirectCast(e, KeyEventArgs).Handled = value
+    End Sub
+
+    Friend Function GetClipboardText() As Object
+        Return Clipboard.GetText()
+    End Function
+
+    ''' <summary>Shows a refused count's bound in the box.</summary>
+    Friend Sub StoreHelperIndexed(box As Object, value As Object, style As Object)
+        DirectCast(box, Control).Text = Format(value, CStr(style))
+    End Sub
+
+    Friend Sub OpenFileStream(fileNumber As Integer, fileName As String, mode As OpenMode, access As OpenAccess, share As OpenShare, recordLength As Integer)
+        FileSystem.FileOpen(fileNumber, fileName, mode, access, share, recordLength)
+    End Sub
+
     Friend Sub ReleaseSupportObject(target As Object)
         ConfigureFormControls(target)
     End Sub
@@ -432,6 +461,30 @@ Partial Module FlexGridHelpers
         Return CStr(value)
     End Function
 
+    Friend Function FixedToSingle(value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function FloatToText(value As Single) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ObjectToInteger(value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Function SubtractValues(a As Object, b As Object) As Object
+        Return a - b
+    End Function
+
+    Friend Function GetLightSkyBlueColor() As Color
+        Return Color.LightSkyBlue
+    End Function
+
+    Friend Function GetOrangeColor() As Color
+        Return Color.Orange
+    End Function
+
     Friend Function FormatText(value As Object, style As Object) As String
         Return Format(value, CStr(style))
     End Function
@@ -462,6 +515,42 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "Grids"
+    ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
+    Friend Sub AssignHelperValues(grid As Object, workbook As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
+
+    ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
+    Friend Sub ApplyHelperPair(grid As Object, title As Object)
+        PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    ''' <summary>Copies the grid's rows × columns to the clipboard (pomall.fgKopieren).</summary>
+    Friend Sub ClearHelperRange(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    ''' <summary>Copies the grid's rows × columns to the clipboard as a TeX table (pomall.fgKopierenTex).</summary>
+    Friend Sub FillHelperRange(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    Friend Function GetCellRange11(grid As Object, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(r1, c1, r2, c2)
+    End Function
+
+    Friend Function GetMouseRow(grid As Object) As Integer
+        Return DirectCast(grid, C1FlexGridBase).MouseRow
+    End Function
+
+    Friend Function GetMouseColumn(grid As Object) As Integer
+        Return DirectCast(grid, C1FlexGridBase).MouseCol
+    End Function
+
+    Friend Function GetGridClip(grid As Object) As String
+        Return DirectCast(grid, C1FlexGridBase).Clip
+    End Function
+
     Friend Sub SetFixedRowCount(rows As Object, value As Integer)
         DirectCast(rows, RowColCollection).Fixed = value
     End Sub

@@ -2,16 +2,8 @@ Namespace PMT
     Partial Public Class StochLosHeuristiken
         Inherits System.Windows.Forms.Form
 
-        Private InitialTemperature As Single
-        Private IterationCount As Integer
-        Private BaseValues() As Single
-        Private MaxStocks() As Single
-        Private ScaleFactor As Single
-        Private ShowDetails As Boolean
-        Private SummaryRow As Integer
-        Private TitleRow As Integer
 
-        Private Sub RecalculateGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub RecalculateGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles betaziel.Leave
             Dim BereichFg3, BereichFg1 As C1.Win.C1FlexGrid.CellRange
             InitialTemperature = ConvertToFloat(GetTextBoxText(GetBetaziel(Me)))
             ' Row 1 onward is cleared so the header row stays; Fg3 keeps the columns before
@@ -23,7 +15,7 @@ Namespace PMT
             SetTabControlSelectedIndex(GetTabControl1(Me), 0)
         End Sub
 
-        Private Sub ProcessSelectedRange(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub ProcessSelectedRange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbox.Leave
             Dim BereichFg3, BereichFg1 As C1.Win.C1FlexGrid.CellRange
             BereichFg3 = GetCellRange11(GetFg3(Me), 1, TitleRow, GetRowCount(GetGridRows(GetFg3(Me))) - 1, GetColumnCount(GetGridColumns(GetFg3(Me))) - 1)
             BereichFg3.Clear(C1.Win.C1FlexGrid.ClearFlags.All)
@@ -32,7 +24,7 @@ Namespace PMT
             SetTabControlSelectedIndex(GetTabControl1(Me), 0)
         End Sub
 
-        Private Sub ClearSelectedCells(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub ClearSelectedCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles hbox.Leave
             Dim BereichFg3, BereichFg1 As C1.Win.C1FlexGrid.CellRange
             BereichFg3 = GetCellRange11(GetFg3(Me), 1, TitleRow, GetRowCount(GetGridRows(GetFg3(Me))) - 1, GetColumnCount(GetGridColumns(GetFg3(Me))) - 1)
             BereichFg3.Clear(C1.Win.C1FlexGrid.ClearFlags.All)
@@ -41,7 +33,7 @@ Namespace PMT
             SetTabControlSelectedIndex(GetTabControl1(Me), 0)
         End Sub
 
-        Private Sub RunIterationLoop(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub RunIterationLoop(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NPbox.Leave
             Dim von As Integer
             Dim Bereich As C1.Win.C1FlexGrid.CellRange
             IterationCount = ConvertToInteger(GetTextBoxText(GetNPbox(Me)))
@@ -69,7 +61,7 @@ Namespace PMT
             SetTabControlSelectedIndex(GetTabControl1(Me), 0)
         End Sub
 
-        Private Sub SetButtonEnabledStates(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub SetButtonEnabledStates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SilverMealToolStripMenuItem.Click
             ' The four sizing heuristics are exclusive: each handler checks one item and unchecks
             ' the other three.
             SetMenuItemChecked(GetSilverMealMenuItem(Me), True)
@@ -78,21 +70,21 @@ Namespace PMT
             SetMenuItemChecked(GetGroffMenuItem(Me), False)
         End Sub
 
-        Private Sub UpdateMenuItems(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub UpdateMenuItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StückkostenToolStripMenuItem.Click
             SetMenuItemChecked(GetUnitCostMenuItem(Me), True)
             SetMenuItemChecked(GetSilverMealMenuItem(Me), False)
             SetMenuItemChecked(GetTotalCostMenuItem(Me), False)
             SetMenuItemChecked(GetGroffMenuItem(Me), False)
         End Sub
 
-        Private Sub RefreshControlStates(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub RefreshControlStates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GesamtkostenverfahrenToolStripMenuItem.Click
             SetMenuItemChecked(GetTotalCostMenuItem(Me), True)
             SetMenuItemChecked(GetUnitCostMenuItem(Me), False)
             SetMenuItemChecked(GetSilverMealMenuItem(Me), False)
             SetMenuItemChecked(GetGroffMenuItem(Me), False)
         End Sub
 
-        Private Sub ToggleLockState(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub ToggleLockState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProtokollToolStripMenuItem1.Click
             ' ShowDetails always mirrors the check state of the log item.
             If IsMenuItemChecked(GetLog2MenuItem(Me)) Then
                 SetMenuItemChecked(GetLog2MenuItem(Me), False)
@@ -103,7 +95,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub UpdateToolStripItems(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub UpdateToolStripItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroffToolStripMenuItem.Click
             SetMenuItemChecked(GetTotalCostMenuItem(Me), False)
             SetMenuItemChecked(GetUnitCostMenuItem(Me), False)
             SetMenuItemChecked(GetSilverMealMenuItem(Me), False)
@@ -114,7 +106,7 @@ Namespace PMT
         ''' Derives each period's buffer stock as the capped variation factor times its base value,
         ''' e.g. factor 0.25 and base 200 give 50. Arrays are read from index 1 to IterationCount.
         ''' </summary>
-        Private Sub ComputeScaledResults(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub ComputeScaledResults(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CVBox.Leave
             Dim von, ii As Integer
             Dim BereichFg3, BereichFg1 As C1.Win.C1FlexGrid.CellRange
             ScaleFactor = ConvertToFloat(GetTextBoxText(GetCVBox(Me)))
@@ -142,7 +134,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub HandleGridKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        Private Sub HandleGridKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles fg3.KeyDown
             Dim Kopieren, Einfuegen As Boolean
             Dim gewählterInhalt As String
             Dim Pos_Zeile, Pos_Spalte As Integer
@@ -197,7 +189,7 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub HandleSaveRequest(ByVal sender As Object, ByVal e As System.EventArgs)
+        Private Sub HandleSaveRequest(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
             Try
                 SelectControl(GetLblAnzahlPerioden(Me))
             Catch ex As Exception

@@ -8,7 +8,7 @@ Partial Public Class StochLosHeuristiken
     ''' The button caption selects the mode: one caption runs the full lot-sizing plan, and the
     ''' other resets the result grid.
     ''' </summary>
-    Private Sub CalculateLossTable(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CalculateLossTable(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim period As Integer
         Dim row As Integer

@@ -76,7 +76,7 @@ Partial Public Class StochLosHeuristiken
         lblRuestkosten.Text = SharedState.SetupCostText & ResolveIndexedValue(285942)
         LagerkostenLabel.Text = SharedState.HoldingCostText & ResolveIndexedValue(290570)
         ReplikationenLabel.Text = SharedState.ReplicationsText & ResolveIndexedValue(2656)
-        Button1.Text = ResolveIndexedValue(5418) & SharedState.ButtonText
+        Button1.Text = ResolveIndexedValue(5418) & SharedState.ButtonCaption
         TabControl1.TabPages(0).Text = SharedState.TabPage1Text
         TabControl1.TabPages(1).Text = SharedState.TabPage2Text
         TabControl1.TabPages(2).Text = SharedState.TabPage3Text
@@ -86,7 +86,7 @@ Partial Public Class StochLosHeuristiken
         PrintMenuItem.Text = SharedState.PrintText
     End Sub
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

@@ -18,7 +18,7 @@ Partial Public Class StochLosHeuristiken
     ''' The selected tab picks the grid: 0 is fg3, 1 is fgProt and 2 is fg1. On any other tab, or
     ''' for any other key, nothing changes and the key is not consumed.
     ''' </summary>
-    Private Sub HandleFontZoomKeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub HandleFontZoomKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim newHeight As Single
         Select Case TabControl1.SelectedIndex
             Case 0

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Class StochLosHeuristiken
         Inherits System.Windows.Forms.Form
 
-        Private Sub ConfigureLayout(sender As Object, e As EventArgs)
+        Private Sub ConfigureLayout(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim i As Integer
             Dim g As Control
 

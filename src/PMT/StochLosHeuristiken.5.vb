@@ -43,7 +43,7 @@ Partial Public Class StochLosHeuristiken
 
 #Region "Berechnungen"
 
-    Private Sub AutoSizeGridColumns(sender As Object, e As EventArgs)
+    Private Sub AutoSizeGridColumns(sender As Object, e As EventArgs) Handles MyBase.Resize
         Dim i As Integer
         Dim currentgrid As C1FlexGrid
         Dim secondgrid As C1FlexGrid

@@ -2,15 +2,14 @@ Namespace PMT
 Partial Public Class StochLosHeuristiken
     Inherits System.Windows.Forms.Form
 
-    Dim SetupFlags As Integer()
 
-    Private Sub HandleStepTwoClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleStepTwoClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         PopulateGrid(2)
     End Sub
-    Private Sub HandleStepThreeClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleStepThreeClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         PopulateGrid(3)
     End Sub
-    Private Sub HandleStepFourClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HandleStepFourClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
         PopulateGrid(4)
     End Sub
     Public Sub Optimieren()

@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class StochLosHeuristiken
     Inherits Form
 
-    Dim Markers() As Integer
+    Dim Markers(51) As Integer
 
     Public Sub FindLotSize()
         Dim rangeIndex, period, startPeriod, endPeriod As Integer

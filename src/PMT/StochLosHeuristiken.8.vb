@@ -54,7 +54,7 @@ Partial Public Class StochLosHeuristiken
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 
-    Private Sub OnOpenFileClick(sender As Object, e As System.EventArgs)
+    Private Sub OnOpenFileClick(sender As Object, e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         Dim selectedFile As String
         Dim dialog As System.Windows.Forms.OpenFileDialog
         Dim i As Integer

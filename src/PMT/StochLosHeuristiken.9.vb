@@ -8,14 +8,14 @@ Partial Public Class StochLosHeuristiken
     ''' Indexes 0 and 1 hide the replication inputs and tab 2 shows them. Any other index leaves the
     ''' caption and visibility as they were.
     ''' </summary>
-    Private Sub RunInitialLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunInitialLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         Select Case TabControl1.SelectedIndex
             Case 0, 1
-                Button1.Text = "" & ResourceKeys.CellText.Suffix
+                Button1.Text = ResolveIndexedValue(5418) & Localization.SharedState.ButtonCaption
                 RepBox.Visible = False
                 ReplikationenLabel.Visible = False
             Case 2
-                Button1.Text = ""
+                Button1.Text = ResolveIndexedValue(294796)
                 RepBox.Visible = True
                 ReplikationenLabel.Visible = True
         End Select
@@ -23,16 +23,16 @@ Partial Public Class StochLosHeuristiken
         AutoSizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub ApplyGridStyle(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ApplyGridStyle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' CType fails if the menu was opened on a control that is not a C1FlexGrid.
         AssignHelperValues(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ReapplyGridStyle(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReapplyGridStyle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub FillGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FillGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim zeilen As Integer
         Dim spalten As Integer
 
@@ -57,7 +57,7 @@ Partial Public Class StochLosHeuristiken
         ClearHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), zeilen, spalten)
     End Sub
 
-    Private Sub UpdateGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim zeilen As Integer
         Dim spalten As Integer
 

@@ -26,19 +26,10 @@ Partial Public Class StochLosHeuristiken
     ''' At class level Dim declares private fields. They keep their values for the lifetime of this
     ''' form instance, across repeated runs, unless code resets them.
     ''' </summary>
-    Dim InitialTemperature As Single
-    Dim IterationCount As Integer
     Dim Indices() As Integer
-    Dim ScaleFactor As Single
-    Dim Increment As Single
-    Dim AverageValue As Single
     Dim CostBound As Single
     Dim CostLimit As Single
     Dim DemandRate As Single
-    Dim Iterations As Integer
-    Dim FileName As String
-    Dim IsDirty As Boolean
-    Dim ShowDetails As Boolean
     Dim _showProtocol As Boolean
     Dim _elapsedTicks As Long
     Dim _periodIndex As Integer
