@@ -4,7 +4,6 @@ Partial Public Class StochLosHeuristiken
     Inherits System.Windows.Forms.Form
 
     Dim IterationCount As Integer
-    Dim integ() As Integer
     Dim ScaleFactor As Single
 
     Private Sub PopulateGrid(ByVal example As Integer)

@@ -30,6 +30,12 @@ Partial Public Class StochLosHeuristiken
         End Get
     End Property
 
+    Private ReadOnly Property integ As Integer()
+        Get
+            Return Markers
+        End Get
+    End Property
+
     Private ReadOnly Property PeriodMarkers As Integer()
         Get
             Return Markers

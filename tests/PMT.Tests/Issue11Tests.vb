@@ -407,4 +407,36 @@ Public Class Issue11Tests
     End Sub
 #End Region
 
+#Region "StochLosHeuristiken (heuristics and the optimal plan under a fill-rate target)"
+    <Fact>
+    Public Sub StochLosHeuristikenSizesTheLotForTheFillRate()
+        Dim f = Open(Of PMT.StochLosHeuristiken)(AddressOf Helpers.FlexGridHelpers.GetStochLosHeuristiken)
+        Try
+            ' One period, demand 100, variation 0.2 (sigma 20), beta 0.95: the lot leaves an
+            ' expected shortage of 5, G(z) = 0.25, z = 0.345, lot 106.9; the expected stock at the
+            ' end is 6.9 + 5 = 11.9.
+            f.NPbox.Text = "1"
+            f.CVBox.Text = "0.2"
+            f.betaziel.Text = "0.95"
+            f.sbox.Text = "100"
+            f.hbox.Text = "1"
+            f.fg3.Rows.Count = Math.Max(f.fg3.Rows.Count, 3)
+            f.fg3.Cols.Count = Math.Max(f.fg3.Cols.Count, 12)
+            f.fg3(1, 1) = "100"
+            f.Button1.Text = "_5418" & Localization.SharedState.ButtonCaption
+            f.Button1.PerformClick()
+            Dim lots = Field(Of Single())(f, "Buffer")
+            Assert.InRange(lots(1), 106.5!, 107.3!)
+            ' The optimal plan (shortest path over the set-up periods) finds the same lot.
+            Array.Clear(lots, 0, lots.Length)
+            f.OptimierenToolStripMenuItem.PerformClick()
+            Assert.InRange(lots(1), 106.5!, 107.3!)
+            Assert.InRange(Field(Of Single())(f, "Costs")(1), 11.5!, 12.3!)
+            Assert.Equal(1, Field(Of Integer())(f, "Markers")(1))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
