@@ -10,14 +10,14 @@ Partial Public Class StaticUncertaintyRollend
         ' are, but the cells are still filled.
         selectedTab = GetSelectedTabIndex(GetTabControl(Me))
         If selectedTab = 0 Then
-            SetButtonText(GetFirstButton(Me), ConcatStrings(GetString(5418), Localization.SharedState.FirstTabCaption))
+            SetButtonText(GetFirstButton(Me), ConcatStrings("", Localization.SharedState.CalculateCaption))
             SetControlVisible(GetRepBox(Me), False)
             SetControlVisible(GetReplicationsLabel(Me), False)
             SetMemberByName(_actionButton2, Nothing, GetString(293030), New Object() {True}, Nothing, Nothing)
             SetToolStripItemVisible(GetProgressBar(Me), False)
             SetControlVisible(GetFirstButton(Me), False)
         ElseIf selectedTab = 1 Then
-            SetButtonText(GetFirstButton(Me), ConcatStrings(GetString(5418), Localization.SharedState.SecondTabCaption))
+            SetButtonText(GetFirstButton(Me), ConcatStrings("", Localization.SharedState.UncertaintyCaption))
             SetControlVisible(GetRepBox(Me), True)
             SetControlVisible(GetReplicationsLabel(Me), True)
             SetMemberByName(_actionButton2, Nothing, GetString(293030), New Object() {False}, Nothing, Nothing)

@@ -66,12 +66,6 @@ Partial Public Class StaticUncertaintyRollend
     Friend WithEvents lblTBEnde As System.Windows.Forms.Label
     Friend WithEvents ZeitreihenErzeugenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
-    Private _actionButton2 As Object
-    Private _holdingCostRate As Single
-    Private _adjustedTotal As Single
-    Private _periodCount2 As Integer
-    Private _accumulator As Single
-    Private _runningSum As Single
     Private _savedWidth As Single
     Private _demandMean As Single
     Private CostFactor As Single
@@ -80,47 +74,24 @@ Partial Public Class StaticUncertaintyRollend
     ''' Array fields declared without bounds stay Nothing until they are allocated, so indexing one
     ''' earlier throws a NullReferenceException.
     ''' </summary>
-    Private Values() As Single
-    Private Demand() As Single
-    Private Deviation() As Single
-    Private CumulativeDemand() As Single
-    Private CumulativeVariance() As Single
-    Private StandardDeviation() As Single
-    Private ChangeFlags() As Integer
     Private SafetyFactor As Single
     Private Budget As Single
     Private MaxCapacity As Single
     Private Reserve As Single
-    Private Margin As Single
     Private Penalty As Single
-    Private Surplus() As Single
-    Private Slack() As Single
     Private Gradient As Single
-    Private Capacity() As Single
-    Private LinkIndex() As Integer
     Private Horizon As Integer
-    Private Deficit() As Single
-    Private Cost() As Single
-    Private CumulativeCost() As Single
-    Private Target() As Single
-    Private Availability() As Single
     ''' <summary>
     ''' Two-dimensional array that is likewise Nothing until it is given bounds.
     ''' </summary>
-    Private _costMatrix(,) As Single
-    Private Schedule() As Single
-    Private PeriodIndex() As Integer
     Private _exportFilePath As String
     Private LoadFailed As Boolean
-    Private _elapsedTicks As Long
-    Private _bufferedValues() As Single
     Private _startIndex As Integer
     Private EndPeriod As Integer
     ''' <summary>
     ''' Until assigned, Boolean fields start False, numeric fields start at zero and String fields
     ''' start as Nothing.
     ''' </summary>
-    Private _isDirty As Boolean
 
     'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -3,6 +3,9 @@ Namespace Geometry
 Partial Module UiDefaults
     Public ModeText As Object = ""
     Public FormCaption As Object = ""
+    ''' <summary>Font size and start state of the rolling-horizon screen.</summary>
+    Public FontSize As Single = 10
+    Public MaximizeOnStart As Boolean
     Public FormTitle As Object = ""
     Public CurrentModuleName As Object = ""
     Public SimulationFormOpen As Boolean

@@ -24,6 +24,10 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
+    Friend Function LookupString(key As Integer) As String
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
     Friend Function GetLocalizedResource(key As Integer) As String
         Return StringResources.IndexLookup.GetString(key)
     End Function
@@ -276,6 +280,131 @@ Partial Module FlexGridHelpers
         FileSystem.FileOpen(fileNumber, fileName, mode, access, share, recordLength)
     End Sub
 
+    Friend Sub ForwardToProxy(target As Object)
+        ConfigureFormControls(target)
+    End Sub
+
+    Friend Sub SetImageScalingSize(strip As Object, value As Size)
+        DirectCast(strip, ToolStrip).ImageScalingSize = value
+    End Sub
+
+    Friend Sub SetTabIndex(target As Object, value As Integer)
+        DirectCast(target, Control).TabIndex = value
+    End Sub
+
+    Friend Sub SetItemName(item As Object, value As Object)
+        DirectCast(item, ToolStripItem).Name = CStr(value)
+    End Sub
+
+    Friend Sub SetItemSize(item As Object, value As Size)
+        DirectCast(item, ToolStripItem).Size = value
+    End Sub
+
+    Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
+        DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
+    End Sub
+
+    Friend Sub SetImeMode(target As Object, value As ImeMode)
+        DirectCast(target, Control).ImeMode = value
+    End Sub
+
+    Friend Sub SetTabStop(target As Object, value As Boolean)
+        DirectCast(target, Control).TabStop = value
+    End Sub
+
+    Friend Sub SetTextBoxAcceptsReturn(box As Object, value As Boolean)
+        DirectCast(box, TextBox).AcceptsReturn = value
+    End Sub
+
+    Friend Sub SetTextBoxScrollBars(box As Object, value As ScrollBars)
+        DirectCast(box, TextBox).ScrollBars = value
+    End Sub
+
+    Friend Sub SetTabPageIndex(page As Object, value As Integer)
+        DirectCast(page, Control).TabIndex = value
+    End Sub
+
+    Friend Sub SetTabPageTitle(page As Object, value As Object)
+        DirectCast(page, TabPage).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetTabPageVisualStyle(page As Object, value As Boolean)
+        DirectCast(page, TabPage).UseVisualStyleBackColor = value
+    End Sub
+
+    Friend Sub SetToolStripHostSize(item As Object, value As Size)
+        DirectCast(item, ToolStripItem).Size = value
+    End Sub
+
+    Friend Sub SetContainerScaleDimensions(target As Object, value As SizeF)
+        DirectCast(target, ContainerControl).AutoScaleDimensions = value
+    End Sub
+
+    Friend Sub BeginInitializing(target As Object)
+        DirectCast(target, System.ComponentModel.ISupportInitialize).BeginInit()
+    End Sub
+
+    Friend Sub EndInitializing(target As Object)
+        DirectCast(target, System.ComponentModel.ISupportInitialize).EndInit()
+    End Sub
+
+    Friend Sub SuspendFormLayout(target As Object)
+        DirectCast(target, Control).SuspendLayout()
+    End Sub
+
+    Friend Sub ApplyResumeLayout(target As Object, performLayout As Boolean)
+        DirectCast(target, Control).ResumeLayout(performLayout)
+    End Sub
+
+    Friend Sub ReapplyControlLayout(target As Object)
+        DirectCast(target, Control).PerformLayout()
+    End Sub
+
+    Friend Sub SetErrorContainer(provider As Object, container As Object)
+        DirectCast(provider, ErrorProvider).ContainerControl = DirectCast(container, ContainerControl)
+    End Sub
+
+    Friend Sub SetTabSelectedIndex(tabs As Object, value As Integer)
+        DirectCast(tabs, TabControl).SelectedIndex = value
+    End Sub
+
+    Friend Sub SetStatusText(item As Object, value As Object)
+        DirectCast(item, ToolStripItem).Text = CStr(value)
+    End Sub
+
+    Friend Sub SetMemberByName(instance As Object, type As Type, memberName As Object, arguments As Object(), argumentNames As String(), typeArguments As Type())
+        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSet(instance, type, CStr(memberName), arguments, argumentNames, typeArguments)
+    End Sub
+
+    ''' <summary>Shows a refused count's bound in the box.</summary>
+    Friend Sub SetItemOnTarget(box As Object, value As Object, style As Object)
+        DirectCast(box, Control).Text = Format(value, CStr(style))
+    End Sub
+
+    Friend Sub SetItemAt(box As Object, value As Object, style As Object)
+        DirectCast(box, Control).Text = Format(value, CStr(style))
+    End Sub
+
+    ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
+    Friend Sub AssignObjectValue(grid As Object, title As Object)
+        PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
+    Friend Sub SetObjectReference(grid As Object, workbook As Object)
+        PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
+    End Sub
+
+    ''' <summary>Copies the grid's rows × columns to the clipboard as a TeX table (pomall.fgKopierenTex).</summary>
+    Friend Sub InvokeWithIntPair(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+
+    ''' <summary>Copies the grid's rows × columns to the clipboard (pomall.fgKopieren).</summary>
+    Friend Sub ProcessIntPair(grid As Object, rows As Integer, cols As Integer)
+        PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
     Friend Sub ReleaseSupportObject(target As Object)
         ConfigureFormControls(target)
     End Sub
@@ -485,6 +614,14 @@ Partial Module FlexGridHelpers
         Return Color.Orange
     End Function
 
+    Friend Function ValFromString(value As Object) As Double
+        Return Val(value)
+    End Function
+
+    Friend Function ToIntegerFromString(value As Object) As Integer
+        Return CInt(value)
+    End Function
+
     Friend Function FormatText(value As Object, style As Object) As String
         Return Format(value, CStr(style))
     End Function
@@ -515,6 +652,14 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "Grids"
+    Friend Function GetCellRange9(grid As Object, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer) As CellRange
+        Return DirectCast(grid, C1FlexGridBase).GetCellRange(r1, c1, r2, c2)
+    End Function
+
+    Friend Sub SetCellTextAlign2(column As Object, value As TextAlignEnum)
+        DirectCast(column, RowCol).TextAlign = value
+    End Sub
+
     ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
     Friend Sub AssignHelperValues(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)

@@ -75,7 +75,7 @@ Partial Public Class StaticUncertaintyRollend
         SetupCostLabel.Text = Localization.SharedState.SetupCostText & ""
         HoldingCostLabel.Text = Localization.SharedState.HoldingCostText & ""
         ReplicationsLabel.Text = Localization.SharedState.ReplicationsText & ""
-        FirstButton.Text = "" & Localization.SharedState.ButtonText
+        FirstButton.Text = "" & Localization.SharedState.CalculateCaption
         TabControl1.TabPages(0).Text = Localization.SharedState.TabPage1Text
         TabControl1.TabPages(1).Text = Localization.SharedState.TabPage2Text
         ToolStripMenuItem11.Text = Localization.SharedState.MenuText8

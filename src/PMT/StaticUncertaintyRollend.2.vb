@@ -2,7 +2,6 @@ Namespace PMT
 Partial Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form
 
-    Private _startIndex As Integer
 
     Private Sub OnFormLoad2(sender As Object, e As EventArgs)
         Dim ctrl As Control
@@ -19,7 +18,7 @@ Partial Class StaticUncertaintyRollend
         Me.KeyPreview = True
         Me.ToolStripStatusLabel1.Text = Nothing
         ApplyGridStyles(1)
-        Me.Button1.Text = "" & Localization.SharedState.ButtonCaption
+        Me.Button1.Text = "" & Localization.SharedState.CalculateCaption
         Me.ToolStripStatusLabel1.Text = Nothing
         Me.ToolStripProgressBar1.Visible = False
         Me.StatusStrip1.Refresh()

@@ -4,13 +4,6 @@ Namespace PMT
 Partial Public Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form
 
-    Private CostFactor As Single
-    Private _periodCount As Integer
-    Private SafetyFactor As Single
-    Private Budget As Single
-    Private MaxCapacity As Single
-    Private Horizon As Integer
-    Private EndPeriod As Integer
 
     Private Sub RefreshPlanGrid(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim Zeile, Periode As Integer

@@ -4,10 +4,7 @@ Namespace PMT
 Partial Public Class StaticUncertaintyRollend
     Inherits Form
 
-    Private Reserve As Single
     Private Shadows Margin As Single
-    Private Penalty As Single
-    Private Gradient As Single
 
     Public Sub Optimieren()
         Dim previous, period As Integer

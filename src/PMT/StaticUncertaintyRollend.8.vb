@@ -4,7 +4,6 @@ Namespace PMT
 Partial Public Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form
 
-    Private _exportFilePath As String
 
     Private Sub ProcessGridRangeRows(a As Object, b As RangeEventArgs)
         Dim cellRange As CellRange

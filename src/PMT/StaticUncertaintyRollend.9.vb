@@ -5,9 +5,7 @@ Namespace PMT
 Partial Public Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form
 
-    Dim _demandMean As Single
 
-    Dim LoadFailed As Boolean
 
 #Region "XML-SAVE"
     ''' <summary>
