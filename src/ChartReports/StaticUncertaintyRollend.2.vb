@@ -8,7 +8,7 @@ Partial Public Class StaticUncertaintyRollend
     ''' Handles the main button; what it does depends on the button's current caption, and any other
     ''' caption does nothing.
     ''' </summary>
-    Private Sub RunCalculation(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunCalculation(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim period As Integer
         Dim row As Integer
         Dim total As Single

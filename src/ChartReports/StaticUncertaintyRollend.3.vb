@@ -3,7 +3,7 @@ Namespace PMT
 Partial Public Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         Dim selectedTab As Integer
 
         ' Only tabs 0 and 1 change control visibility. Any other index leaves the controls as they
@@ -29,15 +29,15 @@ Partial Public Class StaticUncertaintyRollend
         FillGridCells(Nothing, Nothing)
     End Sub
 
-    Private Sub ApplyGridSetting(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ApplyGridSetting(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         AssignObjectValue(CType(GetSourceControl(GetGridHost(Me)), C1FlexGrid), GetString(2540))
     End Sub
 
-    Private Sub RefreshGridSetting(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshGridSetting(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         SetObjectReference(CType(GetSourceControl(GetGridHost(Me)), C1FlexGrid), GetString(2540))
     End Sub
 
-    Private Sub RestoreColumnWidths(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RestoreColumnWidths(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim gr, nr As Integer
 
         ' The row count comes from the entered count, rounded and plus one. An entry of 12 gives
@@ -52,7 +52,7 @@ Partial Public Class StaticUncertaintyRollend
         InvokeWithIntPair(CType(GetSourceControl(GetGridHost(Me)), C1FlexGrid), nr, gr)
     End Sub
 
-    Private Sub RestoreRowHeights(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RestoreRowHeights(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim gr, nr As Integer
 
         If CompareStrings(GetControlName(GetSourceControl(GetGridHost(Me))), GetString(288680), False) <> 0 Then
@@ -119,23 +119,23 @@ Partial Public Class StaticUncertaintyRollend
         _demandMean = 0
     End Sub
 
-    Private Sub OnResetButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnResetButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SInput.Leave
         ' Each of these handlers returns to the first tab before rebuilding the grids.
         SetTabSelectedIndex(GetTabControl(Me), 0)
         Reset()
     End Sub
 
-    Private Sub OnDefaultButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnDefaultButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HInput.Leave
         SetTabSelectedIndex(GetTabControl(Me), 0)
         Reset()
     End Sub
 
-    Private Sub OnClearButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnClearButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles In0Box.Leave
         SetTabSelectedIndex(GetTabControl(Me), 0)
         Reset()
     End Sub
 
-    Private Sub CaptureOriginalSizes(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CaptureOriginalSizes(ByVal sender As Object, ByVal e As System.EventArgs) Handles betaziel.Leave
         ' Both fields take the same parsed value from the same text box.
         _savedWidth = ConvertToFloat(GetTextBoxText(GetBetaTarget(Me)))
         CostFactor = ConvertToFloat(GetTextBoxText(GetBetaTarget(Me)))

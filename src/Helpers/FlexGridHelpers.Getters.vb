@@ -247,7 +247,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetStaticUncertaintyRollend(ByVal forms As Object) As Object
-        Return forms.StaticUncertaintyRollend
+        Return DirectCast(forms, My.MyProject.MyForms).StaticUncertaintyRollend
     End Function
 
     Friend Function GetStaticWarte(ByVal forms As Object) As Object

@@ -86,7 +86,7 @@ Partial Public Class StaticUncertaintyRollend
 #End Region
 
 #Region "Berechnung"
-    Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As EventArgs) Handles ZeitreihenErzeugenToolStripMenuItem.Click
         Dim mean, spread As Single
         Dim period As Integer
         Dim sample As Single
@@ -116,7 +116,7 @@ Partial Public Class StaticUncertaintyRollend
         End Try
     End Sub
 
-    Private Sub OnComputeDifference(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnComputeDifference(ByVal sender As Object, ByVal e As EventArgs) Handles tbStart.Leave
         Dim difference As Single
         Try
             _startIndex = CInt(TbStart.Text)
@@ -150,7 +150,7 @@ Partial Public Class StaticUncertaintyRollend
 #End Region
 
 #Region "Sonstiges"
-    Private Sub OnResetClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnResetClick(ByVal sender As Object, ByVal e As EventArgs) Handles GenerierenToolStripMenuItem.Click
         Array.Clear(Values, 0, Values.Length)
         TbStart.Text = ""
         In0Box.Text = ""
@@ -159,7 +159,7 @@ Partial Public Class StaticUncertaintyRollend
         RunTransform()
     End Sub
 
-    Private Sub OnSaveImageClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSaveImageClick(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         Try
             PeriodCountLabel.Select()
         Catch ex As Exception

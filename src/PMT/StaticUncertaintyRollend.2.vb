@@ -3,7 +3,7 @@ Partial Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ctrl As Control
         Dim i As Int32
 

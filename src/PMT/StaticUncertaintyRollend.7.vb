@@ -172,7 +172,7 @@ Partial Public Class StaticUncertaintyRollend
         Next period
     End Sub
 
-    Private Sub RefreshGrid(sender As System.Object, e As System.EventArgs)
+    Private Sub RefreshGrid(sender As System.Object, e As System.EventArgs) Handles NPbox.Leave
         Dim row As Integer
 
         ' Val gives 0 for non-numeric text, so bad input falls into the branch for counts below 1.
@@ -196,7 +196,7 @@ Partial Public Class StaticUncertaintyRollend
         End If
     End Sub
 
-    Private Sub ComputeScaledDemand(sender As System.Object, e As System.EventArgs)
+    Private Sub ComputeScaledDemand(sender As System.Object, e As System.EventArgs) Handles CVBox.Leave
         Dim period As Integer
 
         SafetyFactor = CSng(cvBox.Text)

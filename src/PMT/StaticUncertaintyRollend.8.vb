@@ -215,13 +215,13 @@ Partial Public Class StaticUncertaintyRollend
         Loop
     End Sub
 
-    Private Sub OnOptimizeClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnOptimizeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptimierenToolStripMenuItem.Click
         TabControl1.SelectedIndex = 0
         Call OptimierenRollend()
 
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim tfilename As String
         DialogSaveXML.DefaultExt = ""
         DialogSaveXML.Filter = ""

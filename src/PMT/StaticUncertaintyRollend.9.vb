@@ -68,7 +68,7 @@ Partial Public Class StaticUncertaintyRollend
 
 #Region "XML-OPEN"
 
-    Private Sub HandleLoadClick(sender As Object, e As System.EventArgs)
+    Private Sub HandleLoadClick(sender As Object, e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         Dim SFile As String
         Dim OpenDlg As OpenFileDialog
         Dim i As Integer

@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnExitClick(sender As Object, e As EventArgs)
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -19,7 +19,7 @@ Partial Class StaticUncertaintyRollend
     ''' F1 handler: uses the same path as HilfeAufrufen once FlexGridHelpers.IsReady is true;
     ''' otherwise it falls back to the fixed UiDefaults.ContentTopic, opened by topic ID.
     ''' </summary>
-    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         If Helpers.FlexGridHelpers.IsReady Then
             Dim helpPath As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27110)
             Help.ShowHelp(Me, helpPath)
