@@ -374,7 +374,7 @@ Partial Public Class StaticUncertaintyRollend
 
     Friend ReadOnly Property ResultGrid As C1FlexGrid
         Get
-            Return PrimaryGrid
+            Return SecondaryGrid
         End Get
     End Property
 
@@ -622,10 +622,10 @@ Partial Public Class StaticUncertaintyRollend
     End Property
 
     Friend Shared Function GetDataGrid(f As StaticUncertaintyRollend) As C1FlexGrid
-        Return f.SecondaryGrid
+        Return f.PrimaryGrid
     End Function
     Friend Shared Function GetResultGrid(f As StaticUncertaintyRollend) As C1FlexGrid
-        Return f.PrimaryGrid
+        Return f.SecondaryGrid
     End Function
     Friend Shared Function GetGrid(f As StaticUncertaintyRollend) As C1FlexGrid
         Return f.PrimaryGrid
@@ -637,6 +637,11 @@ Partial Public Class StaticUncertaintyRollend
         Return f.ContextMenuStrip1
     End Function
 #End Region
+
+    ''' <summary>The designer's menu texts (the module's SetItemText sets AddFlow items).</summary>
+    Friend Shared Sub SetItemText(item As Object, text As Object)
+        DirectCast(item, ToolStripItem).Text = CStr(text)
+    End Sub
 
     ''' <summary>A standard normal draw (pomall.N01Gen).</summary>
     Friend Shared Function GetSingleValue() As Single

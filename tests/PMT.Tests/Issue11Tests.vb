@@ -439,4 +439,37 @@ Public Class Issue11Tests
     End Sub
 #End Region
 
+#Region "StaticUncertaintyRollend (rolling static-uncertainty plan)"
+    <Fact>
+    Public Sub StaticUncertaintyRollendPlansTheWindowForTheFillRate()
+        Dim f = Open(Of PMT.StaticUncertaintyRollend)(AddressOf Helpers.FlexGridHelpers.GetStaticUncertaintyRollend)
+        Try
+            ' Window period 1 to 1, no opening stock, demand 100, variation 0.2 (sigma 20), beta
+            ' 0.95: the lot in period 1 is 100 + 0.345 · 20 = 106.9, as in the static plan.
+            f.NPbox.Text = "1"
+            f.CVBox.Text = "0.2"
+            f.betaziel.Text = "0.95"
+            f.SInput.Text = "100"
+            f.HInput.Text = "1"
+            f.tbStart.Text = "1"
+            f.tbEnde.Text = "1"
+            f.In0Box.Text = "0"
+            f.PrimaryGrid.Rows.Count = Math.Max(f.PrimaryGrid.Rows.Count, 3)
+            f.PrimaryGrid.Cols.Count = Math.Max(f.PrimaryGrid.Cols.Count, 11)
+            f.PrimaryGrid(1, 1) = "100"
+            Dim setups = Field(Of Integer())(f, "ChangeFlags")
+            Array.Clear(setups, 0, setups.Length)
+            setups(1) = 1
+            ' The plan tab hides the calculate button; its menu's "optimize" plans the window from
+            ' the period data the grid or an example put in place.
+            Field(Of Single())(f, "Demand")(1) = 100
+            Field(Of Single())(f, "Deviation")(1) = 20
+            f.OptimierenToolStripMenuItem.PerformClick()
+            Assert.InRange(Field(Of Single())(f, "Availability")(1), 106.5!, 107.3!)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
 End Class
