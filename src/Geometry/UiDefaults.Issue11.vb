@@ -21,7 +21,6 @@ Partial Module UiDefaults
     Public SingleValue As Single
     Public ResultBuffer As Single()
     Public DataFileName As Object = ""
-    Public EvRValue As Single
     Public PaymentValue As Single
     ''' <summary>Whether the waiting-time grid and its menu entry are shown.</summary>
     Public ShowWaitTimes As Boolean

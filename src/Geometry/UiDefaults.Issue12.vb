@@ -14,6 +14,16 @@ Partial Module UiDefaults
 
     Public ActiveScreenName As String = ""
 
+
+
+    Public ScreenName As String = ""
+
+    Public CurrentScreen As String = ""
+    Public ReadOnlyMode As Boolean
+
+    Public SelectionLocked As Boolean
+
+
 End Module
 
 End Namespace

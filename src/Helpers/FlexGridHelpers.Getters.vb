@@ -67,11 +67,11 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetMmsView(ByVal forms As Object) As Object
-        Return forms.MainForm3
+        Return DirectCast(forms, My.MyProject.MyForms).MainForm3
     End Function
 
     Friend Function GetCwvrp(ByVal forms As Object) As Object
-        Return forms.MainForm5
+        Return DirectCast(forms, My.MyProject.MyForms).MainForm5
     End Function
 
     Friend Function GetMpm0(ByVal forms As Object) As Object
@@ -167,7 +167,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetFlabgl(ByVal forms As Object) As Object
-        Return forms.flabgl
+        Return DirectCast(forms, My.MyProject.MyForms).flabgl
     End Function
 
     Friend Function GetService(ByVal forms As Object) As Object
@@ -179,7 +179,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetShortRt(ByVal forms As Object) As Object
-        Return forms.shortrt
+        Return DirectCast(forms, My.MyProject.MyForms).shortrt
     End Function
 
     Friend Function GetFlmm1Bl(ByVal forms As Object) As Object
@@ -299,7 +299,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetUnitLocation(ByVal forms As Object) As Object
-        Return forms.Uniloc
+        Return DirectCast(forms, My.MyProject.MyForms).Uniloc
     End Function
 
     Friend Function GetKanban(ByVal forms As Object) As Object
@@ -323,7 +323,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetSfLp1(ByVal forms As Object) As Object
-        Return forms.MainForm4
+        Return DirectCast(forms, My.MyProject.MyForms).MainForm4
     End Function
 
     Friend Function GetDetailForm(ByVal forms As Object) As Object

@@ -43,17 +43,9 @@ Partial Module FlexGridHelpers
         PMT.pomall.FlexchartStil(chart)
     End Sub
 
-    Friend Sub RunHelperAction(target As Object)
-        ConfigureFormControls(target)
-    End Sub
-
     ''' <summary>Gives a chart the program's chart style (pomall.FlexchartStil).</summary>
     Friend Sub ProcessWithHelper(chart As Object)
         PMT.pomall.FlexchartStil(chart)
-    End Sub
-
-    Friend Sub RefreshControl(control As Object)
-        DirectCast(control, Control).Refresh()
     End Sub
 
     Friend Sub UpdateStatusBar(control As Object)
@@ -195,10 +187,6 @@ Partial Module FlexGridHelpers
         Return DirectCast(e, KeyPressEventArgs).KeyChar
     End Function
 
-    Friend Function IndexOfText(text As Object, value As Object) As Integer
-        Return CStr(text).IndexOf(CStr(value))
-    End Function
-
     Friend Sub ClearArrivals(list As Object)
         DirectCast(list, System.Collections.IList).Clear()
     End Sub
@@ -288,10 +276,6 @@ Partial Module FlexGridHelpers
         DirectCast(strip, ToolStrip).ImageScalingSize = value
     End Sub
 
-    Friend Sub SetTabIndex(target As Object, value As Integer)
-        DirectCast(target, Control).TabIndex = value
-    End Sub
-
     Friend Sub SetItemName(item As Object, value As Object)
         DirectCast(item, ToolStripItem).Name = CStr(value)
     End Sub
@@ -300,28 +284,12 @@ Partial Module FlexGridHelpers
         DirectCast(item, ToolStripItem).Size = value
     End Sub
 
-    Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
-        DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
-    End Sub
-
-    Friend Sub SetImeMode(target As Object, value As ImeMode)
-        DirectCast(target, Control).ImeMode = value
-    End Sub
-
-    Friend Sub SetTabStop(target As Object, value As Boolean)
-        DirectCast(target, Control).TabStop = value
-    End Sub
-
     Friend Sub SetTextBoxAcceptsReturn(box As Object, value As Boolean)
         DirectCast(box, TextBox).AcceptsReturn = value
     End Sub
 
     Friend Sub SetTextBoxScrollBars(box As Object, value As ScrollBars)
         DirectCast(box, TextBox).ScrollBars = value
-    End Sub
-
-    Friend Sub SetTabPageIndex(page As Object, value As Integer)
-        DirectCast(page, Control).TabIndex = value
     End Sub
 
     Friend Sub SetTabPageTitle(page As Object, value As Object)
@@ -338,14 +306,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetContainerScaleDimensions(target As Object, value As SizeF)
         DirectCast(target, ContainerControl).AutoScaleDimensions = value
-    End Sub
-
-    Friend Sub BeginInitializing(target As Object)
-        DirectCast(target, System.ComponentModel.ISupportInitialize).BeginInit()
-    End Sub
-
-    Friend Sub EndInitializing(target As Object)
-        DirectCast(target, System.ComponentModel.ISupportInitialize).EndInit()
     End Sub
 
     Friend Sub SuspendFormLayout(target As Object)
@@ -366,10 +326,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetTabSelectedIndex(tabs As Object, value As Integer)
         DirectCast(tabs, TabControl).SelectedIndex = value
-    End Sub
-
-    Friend Sub SetStatusText(item As Object, value As Object)
-        DirectCast(item, ToolStripItem).Text = CStr(value)
     End Sub
 
     Friend Sub SetMemberByName(instance As Object, type As Type, memberName As Object, arguments As Object(), argumentNames As String(), typeArguments As Type())
@@ -418,11 +374,6 @@ Partial Module FlexGridHelpers
         Help.ShowHelp(DirectCast(parent, Control), DirectCast(url, String), navigator, param)
     End Sub
 
-    ''' <summary>Puts the focus back on a box whose entry was refused.</summary>
-    Friend Sub ProcessHelperItem(control As Object)
-        DirectCast(control, Control).Focus()
-    End Sub
-
     Friend Sub AssignMenuItemChecked(item As Object, value As Boolean)
         DirectCast(item, ToolStripMenuItem).Checked = value
     End Sub
@@ -443,18 +394,6 @@ Partial Module FlexGridHelpers
     Friend Sub RunExternalTeardown(chart As Object)
         PMT.pomall.FlexchartStil(chart)
     End Sub
-
-    Friend Sub SetDialogDefaultExt(dialog As Object, value As Object)
-        DirectCast(dialog, FileDialog).DefaultExt = CStr(value)
-    End Sub
-
-    Friend Sub SetDialogFilter(dialog As Object, filter As Object)
-        DirectCast(dialog, FileDialog).Filter = CStr(filter)
-    End Sub
-
-    Friend Function ShowDialogWithOwner(dialog As Object, owner As Object) As DialogResult
-        Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
-    End Function
 
     Friend Sub ShowControlHelpWithNavigator(parent As Object, url As Object, navigator As HelpNavigator, param As Object)
         Help.ShowHelp(DirectCast(parent, Control), CStr(url), navigator, param)
@@ -569,21 +508,8 @@ Partial Module FlexGridHelpers
         Return Math.Min(a, b)
     End Function
 
-    ''' <summary>The text of a data file's element (pomall.XMLPolishOut writes it as it is read).</summary>
-    Friend Function ReadHelperValue(text As Object) As String
-        Return CStr(text)
-    End Function
-
     Friend Function ReadHelperState(text As Object) As String
         Return CStr(text)
-    End Function
-
-    Friend Function GetGreenColor() As Color
-        Return Color.Green
-    End Function
-
-    Friend Function GetRedColor() As Color
-        Return Color.Red
     End Function
 
     Friend Function ConvertIntToText(value As Integer) As String
@@ -630,16 +556,8 @@ Partial Module FlexGridHelpers
         Return CStr(value)
     End Function
 
-    Friend Function IsNumericValue(value As Object) As Boolean
-        Return Information.IsNumeric(value)
-    End Function
-
     Friend Function ParseDoubleText(value As Object) As Double
         Return CDbl(value)
-    End Function
-
-    Friend Function ParseInt(value As Object) As Integer
-        Return CInt(value)
     End Function
 
     Friend Function ParseLongText(value As Object) As Long
@@ -663,11 +581,6 @@ Partial Module FlexGridHelpers
     ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
     Friend Sub AssignHelperValues(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
-    End Sub
-
-    ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
-    Friend Sub ApplyHelperPair(grid As Object, title As Object)
-        PMT.pomall.fgDrucken(grid, title)
     End Sub
 
     ''' <summary>Copies the grid's rows × columns to the clipboard (pomall.fgKopieren).</summary>
@@ -720,10 +633,6 @@ Partial Module FlexGridHelpers
         Return DirectCast(grid, C1FlexGridBase).GetCellRange(r1, c1, r2, c2)
     End Function
 
-    Friend Sub ClearGridWithFlags(grid As Object, flags As ClearFlags)
-        DirectCast(grid, C1FlexGridBase).Clear(flags)
-    End Sub
-
     ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
     Friend Sub SetHelperItem(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
@@ -734,10 +643,6 @@ Partial Module FlexGridHelpers
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
-    Friend Sub ClearGrid(grid As Object)
-        DirectCast(grid, C1FlexGridBase).Clear()
-    End Sub
-
     ''' <summary>Fits a grid's columns to their contents before the caller sets its widths.</summary>
     Friend Sub PrepareGrid(grid As Object)
         DirectCast(grid, C1FlexGridBase).AutoSizeCols()
@@ -745,18 +650,6 @@ Partial Module FlexGridHelpers
 
     Friend Function GetRowCollectionCount(rows As Object) As Integer
         Return DirectCast(rows, RowCollection).Count
-    End Function
-
-    Friend Function GetRangeEventNewRange(e As Object) As CellRange
-        Return DirectCast(e, RangeEventArgs).NewRange
-    End Function
-
-    Friend Sub SetRangeCancel(e As Object, value As Boolean)
-        DirectCast(e, RangeEventArgs).Cancel = value
-    End Sub
-
-    Friend Function GetValidateEditCol(e As Object) As Integer
-        Return DirectCast(e, ValidateEditEventArgs).Col
     End Function
 
     Friend Function AddCellStyleByName(styles As Object, name As Object) As CellStyle
@@ -780,19 +673,10 @@ Partial Module FlexGridHelpers
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
 
-    ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
-    Friend Sub ApplyHelperOption(grid As Object, title As Object)
-        PMT.pomall.fgDrucken(grid, title)
-    End Sub
-
     ''' <summary>Copies the grid's rows × columns to the clipboard as a TeX table (pomall.fgKopierenTex).</summary>
     Friend Sub ApplyHelperSize(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
-
-    Friend Function GetGridCell(grid As Object, row As Integer, col As Integer) As Object
-        Return DirectCast(grid, C1FlexGridBase)(row, col)
-    End Function
 
     Friend Function GetGridCellValue(grid As Object, row As Integer, col As Integer) As Object
         Return DirectCast(grid, C1FlexGridBase)(row, col)
@@ -805,22 +689,6 @@ Partial Module FlexGridHelpers
     Friend Sub SetAutoClipboard(grid As Object, value As Boolean)
         DirectCast(grid, C1FlexGridBase).AutoClipboard = value
     End Sub
-    Friend Function GetListCount(target As System.Collections.ICollection) As Integer
-        Return target.Count
-    End Function
-
-    Friend Function GetFixedRowCount(rows As Object) As Integer
-        Return DirectCast(rows, RowCollection).Fixed
-    End Function
-
-    Friend Function GetGridColumnCount(grid As Object) As ColumnCollection
-        Return DirectCast(grid, C1FlexGridBase).Cols
-    End Function
-
-    Friend Function GetColumnIndex(column As Object) As Integer
-        Return DirectCast(column, Column).Index
-    End Function
-
     Friend Function AggregateRange(grid As Object, func As AggregateEnum, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer) As Double
         Return DirectCast(grid, C1FlexGridBase).Aggregate(func, r1, c1, r2, c2)
     End Function
@@ -829,20 +697,12 @@ Partial Module FlexGridHelpers
         DirectCast(target, RowCol).UserData = value
     End Sub
 
-    Friend Sub SetDrawMode(grid As Object, value As DrawModeEnum)
-        DirectCast(grid, C1FlexGridBase).DrawMode = value
-    End Sub
-
     Friend Function GetCellRange15(grid As Object, r1 As Integer, c1 As Integer, r2 As Integer, c2 As Integer) As CellRange
         Return DirectCast(grid, C1FlexGridBase).GetCellRange(r1, c1, r2, c2)
     End Function
 #End Region
 
 #Region "Charts"
-    Friend Sub SetFillColor(style As Object, value As Color)
-        DirectCast(style, C1.Win.Chart.ChartStyle).FillColor = value
-    End Sub
-
     Friend Function SteelBlueColor() As Color
         Return Color.SteelBlue
     End Function

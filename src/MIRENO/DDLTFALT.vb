@@ -3,21 +3,21 @@ Namespace PMT
         Inherits System.Windows.Forms.Form
 
 #Region "Help"
-        Private Sub HandleHelpRequest(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs)
+        Private Sub HandleHelpRequest(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
             Dim helpPath As String
             ' When the helper is ready, help opens the built path; otherwise a topic opens by id.
             If Helpers.FlexGridHelpers.IsReady Then
                 helpPath = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26310)
                 Help.ShowHelp(Me, helpPath)
             Else
-                Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceValue(42238))
+                Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, LookupResource(42238))
             End If
         End Sub
 #End Region
 
 #Region "Resize GRD"
 
-        Private Sub HandleKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        Private Sub HandleKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
             Dim MyKey As Char
             Dim kyFont As Double
             Dim GRD, GRD1, GRD2, GRD3, GRD4, GRDTemp As C1.Win.C1FlexGrid.C1FlexGrid

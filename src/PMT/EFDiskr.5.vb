@@ -9,72 +9,72 @@ Namespace PMT
             ' this, going from sample 1 (nine rows) to sample 3 (five rows) would leave old values
             ' in rows 6 to 9.
             ClearGrid(GetFgProb(Me), ClearFlags.Content)
-            SetCellValue(GetFgProb(Me), 0, 0, CreateCalculator(56248))
-            SetCellValue(GetFgProb(Me), 0, 1, CreateCalculator(42400))
+            SetCellValue(GetFgProb(Me), 0, 0, LookupResource(56248))
+            SetCellValue(GetFgProb(Me), 0, 1, LookupResource(42400))
             ' For a value other than 1, 2 or 3, only the header row is filled, PeriodCount keeps
             ' its previous value and the menu checks stay unchanged.
             If a = 1 Then
-                SetTextBoxText(GetMLControl(Me), CreateCalculator(42272))
+                SetTextBoxText(GetMLControl(Me), LookupResource(42272))
                 ' Nine periods, matching the nine data rows below.
                 PeriodCount = 9
-                SetCellValue(GetFgProb(Me), 1, 0, CreateCalculator(2254))
+                SetCellValue(GetFgProb(Me), 1, 0, LookupResource(2254))
                 ' The shares in this sample add up to 1: 0.1351 + 0.2707 + 0.2708 + 0.1806 +
                 ' 0.0902 + 0.0361 + 0.012 + 0.0034 + 0.0011 = 1.0000.
-                SetCellValue(GetFgProb(Me), 1, 1, FormatValue(0.1351, CreateCalculator(6982)))
-                SetCellValue(GetFgProb(Me), 2, 0, CreateCalculator(28086))
-                SetCellValue(GetFgProb(Me), 2, 1, FormatValue(0.2707, CreateCalculator(6982)))
-                SetCellValue(GetFgProb(Me), 3, 0, CreateCalculator(5342))
-                SetCellValue(GetFgProb(Me), 3, 1, FormatValue(0.2708, CreateCalculator(6982)))
-                SetCellValue(GetFgProb(Me), 4, 0, CreateCalculator(41182))
-                SetCellValue(GetFgProb(Me), 4, 1, FormatValue(0.1806, CreateCalculator(6982)))
-                SetCellValue(GetFgProb(Me), 5, 0, CreateCalculator(5348))
-                SetCellValue(GetFgProb(Me), 5, 1, FormatValue(0.0902, CreateCalculator(6982)))
-                SetCellValue(GetFgProb(Me), 6, 0, CreateCalculator(21934))
-                SetCellValue(GetFgProb(Me), 6, 1, FormatValue(0.0361, CreateCalculator(6982)))
-                SetCellValue(GetFgProb(Me), 7, 0, CreateCalculator(31782))
-                SetCellValue(GetFgProb(Me), 7, 1, FormatValue(0.012, CreateCalculator(6982)))
-                SetCellValue(GetFgProb(Me), 8, 0, CreateCalculator(21928))
-                SetCellValue(GetFgProb(Me), 8, 1, FormatValue(0.0034, CreateCalculator(6982)))
-                SetCellValue(GetFgProb(Me), 9, 0, CreateCalculator(2194))
-                SetCellValue(GetFgProb(Me), 9, 1, FormatValue(0.0011, CreateCalculator(6982)))
+                SetCellValue(GetFgProb(Me), 1, 1, FormatValue(0.1351, LookupResource(6982)))
+                SetCellValue(GetFgProb(Me), 2, 0, LookupResource(28086))
+                SetCellValue(GetFgProb(Me), 2, 1, FormatValue(0.2707, LookupResource(6982)))
+                SetCellValue(GetFgProb(Me), 3, 0, LookupResource(5342))
+                SetCellValue(GetFgProb(Me), 3, 1, FormatValue(0.2708, LookupResource(6982)))
+                SetCellValue(GetFgProb(Me), 4, 0, LookupResource(41182))
+                SetCellValue(GetFgProb(Me), 4, 1, FormatValue(0.1806, LookupResource(6982)))
+                SetCellValue(GetFgProb(Me), 5, 0, LookupResource(5348))
+                SetCellValue(GetFgProb(Me), 5, 1, FormatValue(0.0902, LookupResource(6982)))
+                SetCellValue(GetFgProb(Me), 6, 0, LookupResource(21934))
+                SetCellValue(GetFgProb(Me), 6, 1, FormatValue(0.0361, LookupResource(6982)))
+                SetCellValue(GetFgProb(Me), 7, 0, LookupResource(31782))
+                SetCellValue(GetFgProb(Me), 7, 1, FormatValue(0.012, LookupResource(6982)))
+                SetCellValue(GetFgProb(Me), 8, 0, LookupResource(21928))
+                SetCellValue(GetFgProb(Me), 8, 1, FormatValue(0.0034, LookupResource(6982)))
+                SetCellValue(GetFgProb(Me), 9, 0, LookupResource(2194))
+                SetCellValue(GetFgProb(Me), 9, 1, FormatValue(0.0011, LookupResource(6982)))
             ElseIf a = 2 Then
-                SetTextBoxText(GetMLControl(Me), CreateCalculator(21928))
+                SetTextBoxText(GetMLControl(Me), LookupResource(21928))
                 PeriodCount = 7
-                SetCellValue(GetFgProb(Me), 1, 0, CreateCalculator(28086))
+                SetCellValue(GetFgProb(Me), 1, 0, LookupResource(28086))
                 ' The seven shares here also add up to 1: 0.01 + 0.04 + 0.11 + 0.14 + 0.44 + 0.16
                 ' + 0.1 = 1.00.
-                SetCellValue(GetFgProb(Me), 1, 1, FormatValue(0.01, CreateCalculator(5492)))
-                SetCellValue(GetFgProb(Me), 2, 0, CreateCalculator(21934))
-                SetCellValue(GetFgProb(Me), 2, 1, FormatValue(0.04, CreateCalculator(5492)))
-                SetCellValue(GetFgProb(Me), 3, 0, CreateCalculator(21928))
-                SetCellValue(GetFgProb(Me), 3, 1, FormatValue(0.11, CreateCalculator(5492)))
-                SetCellValue(GetFgProb(Me), 4, 0, CreateCalculator(2194))
-                SetCellValue(GetFgProb(Me), 4, 1, FormatValue(0.14, CreateCalculator(5492)))
-                SetCellValue(GetFgProb(Me), 5, 0, CreateCalculator(42278))
-                SetCellValue(GetFgProb(Me), 5, 1, FormatValue(0.44, CreateCalculator(5492)))
-                SetCellValue(GetFgProb(Me), 6, 0, CreateCalculator(42286))
-                SetCellValue(GetFgProb(Me), 6, 1, FormatValue(0.16, CreateCalculator(5492)))
-                SetCellValue(GetFgProb(Me), 7, 0, CreateCalculator(56254))
-                SetCellValue(GetFgProb(Me), 7, 1, FormatValue(0.1, CreateCalculator(5492)))
+                SetCellValue(GetFgProb(Me), 1, 1, FormatValue(0.01, LookupResource(5492)))
+                SetCellValue(GetFgProb(Me), 2, 0, LookupResource(21934))
+                SetCellValue(GetFgProb(Me), 2, 1, FormatValue(0.04, LookupResource(5492)))
+                SetCellValue(GetFgProb(Me), 3, 0, LookupResource(21928))
+                SetCellValue(GetFgProb(Me), 3, 1, FormatValue(0.11, LookupResource(5492)))
+                SetCellValue(GetFgProb(Me), 4, 0, LookupResource(2194))
+                SetCellValue(GetFgProb(Me), 4, 1, FormatValue(0.14, LookupResource(5492)))
+                SetCellValue(GetFgProb(Me), 5, 0, LookupResource(42278))
+                SetCellValue(GetFgProb(Me), 5, 1, FormatValue(0.44, LookupResource(5492)))
+                SetCellValue(GetFgProb(Me), 6, 0, LookupResource(42286))
+                SetCellValue(GetFgProb(Me), 6, 1, FormatValue(0.16, LookupResource(5492)))
+                SetCellValue(GetFgProb(Me), 7, 0, LookupResource(56254))
+                SetCellValue(GetFgProb(Me), 7, 1, FormatValue(0.1, LookupResource(5492)))
             ElseIf a = 3 Then
-                SetTextBoxText(GetMLControl(Me), CreateCalculator(21934))
+                SetTextBoxText(GetMLControl(Me), LookupResource(21934))
                 PeriodCount = 8
-                SetCellValue(GetFgProb(Me), 1, 0, CreateCalculator(2254))
+                SetCellValue(GetFgProb(Me), 1, 0, LookupResource(2254))
                 ' The five shares here add up to 1: 0.14 + 0.54 + 0.27 + 0.04 + 0.01 = 1.00.
-                SetCellValue(GetFgProb(Me), 1, 1, FormatValue(0.14, CreateCalculator(5492)))
-                SetCellValue(GetFgProb(Me), 2, 0, CreateCalculator(28086))
-                SetCellValue(GetFgProb(Me), 2, 1, FormatValue(0.54, CreateCalculator(5492)))
-                SetCellValue(GetFgProb(Me), 3, 0, CreateCalculator(5348))
-                SetCellValue(GetFgProb(Me), 3, 1, FormatValue(0.27, CreateCalculator(5492)))
-                SetCellValue(GetFgProb(Me), 4, 0, CreateCalculator(21934))
-                SetCellValue(GetFgProb(Me), 4, 1, FormatValue(0.04, CreateCalculator(5492)))
-                SetCellValue(GetFgProb(Me), 5, 0, CreateCalculator(31782))
-                SetCellValue(GetFgProb(Me), 5, 1, FormatValue(0.01, CreateCalculator(5492)))
+                SetCellValue(GetFgProb(Me), 1, 1, FormatValue(0.14, LookupResource(5492)))
+                SetCellValue(GetFgProb(Me), 2, 0, LookupResource(28086))
+                SetCellValue(GetFgProb(Me), 2, 1, FormatValue(0.54, LookupResource(5492)))
+                SetCellValue(GetFgProb(Me), 3, 0, LookupResource(5348))
+                SetCellValue(GetFgProb(Me), 3, 1, FormatValue(0.27, LookupResource(5492)))
+                SetCellValue(GetFgProb(Me), 4, 0, LookupResource(21934))
+                SetCellValue(GetFgProb(Me), 4, 1, FormatValue(0.04, LookupResource(5492)))
+                SetCellValue(GetFgProb(Me), 5, 0, LookupResource(31782))
+                SetCellValue(GetFgProb(Me), 5, 1, FormatValue(0.01, LookupResource(5492)))
             End If
             ' The menu is marked only after the grid holds the chosen sample.
             CheckAktualisieren(a)
             SetRowCount(GetGridRows(GetList1(Me)), 1)
-            SetButtonBaseText(GetButton1Control(Me), ConcatStrings(CreateCalculator(5418), Resources2.Keys2.CaptionSuffix))
+            SetButtonBaseText(GetButton1Control(Me), ConcatStrings(LookupResource(5418), Resources2.Keys2.CaptionSuffix))
             SetControlEnabled(GetMLControl(Me), True)
             _selectedIndex = -1
             ' The last two steps run after the grid values and PeriodCount are set, so they work
@@ -109,27 +109,27 @@ Namespace PMT
         ''' Load checks BestellpunktS, while Activated checks FehlmengeEF. Windows Forms raises Load
         ''' before Activated on first show, so Activated's state is the one that remains.
         ''' </summary>
-        Private Sub HandleFormLoad(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub HandleFormLoad(ByVal a As Object, ByVal b As System.EventArgs) Handles BestellpunktSMenuItem.Click
             SetToolStripMenuItemChecked(GetFehlmengeEFMenuItem(Me), False)
             SetToolStripMenuItemChecked(GetBestellpunktSMenuItem(Me), True)
             SolveLeastSquares()
         End Sub
 
-        Private Sub HandleActivated(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub HandleActivated(ByVal a As Object, ByVal b As System.EventArgs) Handles FehlmengeEFMenuItem.Click
             SetToolStripMenuItemChecked(GetFehlmengeEFMenuItem(Me), True)
             SetToolStripMenuItemChecked(GetBestellpunktSMenuItem(Me), False)
             SolveLeastSquares()
         End Sub
 
-        Private Sub OnStepOneClicked(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub OnStepOneClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel1MenuItem.Click
             RunWorkflow(1)
         End Sub
 
-        Private Sub OnStepTwoClicked(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub OnStepTwoClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel2MenuItem.Click
             RunWorkflow(2)
         End Sub
 
-        Private Sub OnStepThreeClicked(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub OnStepThreeClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel3MenuItem.Click
             RunWorkflow(3)
         End Sub
     End Class

@@ -9,7 +9,7 @@ Namespace PMT
         ''' keystroke filter. Headings and column counts depend on the number in the text box at the
         ''' time it runs.
         ''' </summary>
-        Private Sub InitializeGrids(a As Object, b As EventArgs)
+        Private Sub InitializeGrids(a As Object, b As EventArgs) Handles MyBase.Load
             Dim i As Integer
             Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
             Dim listGrid As C1.Win.C1FlexGrid.C1FlexGrid
@@ -37,7 +37,7 @@ Namespace PMT
                 SetCellValue(GetMainGrid(Me), 0, i, i.ToString())
             Next
 
-            SetButtonText(GetButton1(Me), ConcatStrings(GetResourceObject(5418), Localization.SharedState.ButtonSuffix))
+            SetButtonText(GetButton1(Me), ConcatStrings(GetResourceObject(5418), ResourceKeys.CellText.StartSuffix))
             _barCount = -1
 
             grid = GetMainGrid(Me)

@@ -8,7 +8,7 @@ Partial Public Class Inst1
     ''' The button caption is the state: the start caption computes and restarts the sequence, the
     ''' reset caption clears everything, and any other caption advances one step.
     ''' </summary>
-    Private Sub BuildChart(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub BuildChart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim itext As String = Me.Button1.Text
         If itext = "" & Localization.SharedState.StartCaption Then
             ComputeResults()
@@ -22,7 +22,7 @@ Partial Public Class Inst1
                 Me.Button1.Text = "" & Format(_index + 1, "")
             End If
         ElseIf itext = "" & Localization.SharedState.ResetCaption Then
-            Me.StatusLabel.Text = Nothing
+            Me.ToolStripStatusLabel1.Text = Nothing
             Me.List2.Rows.Count = 1
             _finished = True
             Me.Button1.Text = "" & Localization.SharedState.StartCaption
@@ -40,7 +40,7 @@ Partial Public Class Inst1
             Me.List2.AddItem(Localization.SharedState.UpperCaption & "" & _upperBound & "" & _resultValues(_index) & "" & _index)
             Me.List2.AddItem(Localization.SharedState.LowerCaption & "" & _lowerBound & "" & _columnCount & "" & _index)
             Me.List2.AddItem(Localization.SharedState.ResultCaption & "" & Format(_index, "") & "" & _computedValues(_index))
-            Me.StatusLabel.Text = Localization.SharedState.ResultCaption & "" & Format(_index, "") & "" & _computedValues(_index)
+            Me.ToolStripStatusLabel1.Text = Localization.SharedState.ResultCaption & "" & Format(_index, "") & "" & _computedValues(_index)
             ' The series is rebuilt from every step so far, so the chart always shows steps 1 to
             ' _index.
             Me.FlexChart1.Series.Clear()
@@ -89,35 +89,35 @@ Partial Public Class Inst1
         End If
     End Sub
 
-    Private Sub OnGridRowColChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs)
+    Private Sub OnGridRowColChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
         Summeausgeben()
     End Sub
 
-    Private Sub OnLowerBoundChanged(sender As Object, e As System.EventArgs)
+    Private Sub OnLowerBoundChanged(sender As Object, e As System.EventArgs) Handles cVorbox.Leave
         ' The plotted values depend on this bound, so the old series is removed.
-        Me._lowerBound = SngFromString(Me.VorBox.Text)
+        Me._lowerBound = ParseSingle(Me.cVorbox.Text)
         Me.FlexChart1.Series.Clear()
     End Sub
 
-    Private Sub OnUpperBoundChanged(sender As Object, e As System.EventArgs)
+    Private Sub OnUpperBoundChanged(sender As Object, e As System.EventArgs) Handles CRepBox.Leave
         ' The plotted values depend on this bound, so the old series is removed.
-        Me._upperBound = SngFromString(Me.RepBox.Text)
+        Me._upperBound = ParseSingle(Me.CRepBox.Text)
         Me.FlexChart1.Series.Clear()
     End Sub
 
-    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         AutoSizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub OnGridLoad(sender As Object, e As EventArgs)
-        FDruckenRuf(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
+    Private Sub OnGridLoad(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+        fgDrucken(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
     End Sub
 
-    Private Sub OnGridLayoutChanged(sender As Object, e As EventArgs)
-        SpaltenBreite(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
+    Private Sub OnGridLayoutChanged(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        fgAlsExcelSpeichern(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
     End Sub
 
-    Private Sub ApplyGridRange(sender As Object, e As EventArgs)
+    Private Sub ApplyGridRange(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = "" Then
@@ -127,10 +127,10 @@ Partial Public Class Inst1
             rows = _itemCount + 1
             cols = 2
         End If
-        SetGridRange(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
+        fgKopierenTex(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub RefreshGridOutline(sender As Object, e As EventArgs)
+    Private Sub RefreshGridOutline(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = "" Then
@@ -140,7 +140,7 @@ Partial Public Class Inst1
             rows = _itemCount + 1
             cols = 2
         End If
-        OutlineGrid(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
+        fgKopieren(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
     End Sub
 
     Public Sub FlexchartSpeichern()
@@ -205,15 +205,15 @@ Partial Public Class Inst1
         cp.PrintPreview(xscale)
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 

@@ -140,9 +140,9 @@ Namespace PMT
             NaBox.Text = Format(_rowCount)
             NbBox.Text = Format(_columnCount)
             PopulateGrid()
-            SupplyGrid.Focus()
-            ActionButton.Text = ResolveLocalizedText(109322)
-            AddFlow.Items.Clear()
+            glsys.Focus()
+            Button1.Text = ResolveLocalizedText(109322)
+            AddFlow1.Items.Clear()
             IsLoaded = False
             PopulateGrid(Nothing, Nothing)
         End Sub

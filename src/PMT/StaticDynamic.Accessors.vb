@@ -496,5 +496,10 @@ Partial Public Class StaticDynamic
     End Function
 #End Region
 
+    ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
+    Friend Shared Sub ApplyHelperOption(grid As Object, title As Object)
+        PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
 End Class
 End Namespace

@@ -367,5 +367,9 @@ Partial Public Class StaticUncertainty
     End Function
 #End Region
 
+    Friend Shared Sub RunHelperAction(target As Object)
+        ConfigureFormControls(target)
+    End Sub
+
 End Class
 End Namespace

@@ -148,5 +148,10 @@ Partial Public Class StaticWarte
         Return Helpers.FlexGridHelpers.StandardNormalLoss(z)
     End Function
 
+    ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
+    Friend Shared Sub ApplyHelperOption(grid As Object, title As Object)
+        PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
 End Class
 End Namespace

@@ -515,5 +515,9 @@ Partial Public Class sqsimul
     Private Sub DisposeFormBase(disposing As Boolean)
         MyBase.Dispose(disposing)
     End Sub
+    Friend Shared Function GetGridColumnCount(grid As Object) As ColumnCollection
+        Return DirectCast(grid, C1FlexGridBase).Cols
+    End Function
+
 End Class
 End Namespace

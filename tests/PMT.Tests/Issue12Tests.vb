@@ -9,6 +9,11 @@ Public Class Issue12Tests
         Return f.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
     End Function
 
+    ' The box loses the focus as when the user leaves it (the form's LostFocus wiring runs).
+    Private Shared Sub LeaveBox(box As Control)
+        GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {EventArgs.Empty})
+    End Sub
+
     Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
         TestApp.StartWithoutArguments()
         Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
@@ -206,6 +211,214 @@ Public Class Issue12Tests
             Assert.Equal(8, n)
             Assert.Equal(1.0, sum, 4)
             Assert.Equal(22 / 39.0, 1 - idle3, 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+    ' ---- FlowMMC ----
+
+    <Fact>
+    Public Sub FlowMMCRunsAreChartedOneAfterAnother()
+        Dim f = Open(Of PMT.FlowMMC)(AddressOf Helpers.FlexGridHelpers.GetFlowMmc)
+        Try
+            ' Arrival rate 0.5, service time 1.2: rho = 0.6, Lq = 0.36/0.4 = 0.9, time in system
+            ' 1.2/0.4 = 3.
+            f.LAMBDA.Text = "0.5"
+            f.BmTextBox.Text = "1.2"
+            f.Button1.PerformClick()
+            Assert.False(f.LAMBDA.Enabled)
+            Assert.Equal(4, f.list2.Rows.Count)
+            ' Second run, service time 1.5: rho = 0.75, Lq = 2.25, time 6.
+            f.BmTextBox.Text = "1.5"
+            f.Button1.PerformClick()
+            Dim wait = f.FlexChart1.Series(0).GetValues(0)
+            Dim queue = f.FlexChart1.Series(1).GetValues(0)
+            Assert.Equal(2, wait.Length)
+            Assert.Equal(3.0, wait(0), 4)
+            Assert.Equal(6.0, wait(1), 4)
+            Assert.Equal(0.9, queue(0), 4)
+            Assert.Equal(2.25, queue(1), 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+    ' ---- FlowGG1 ----
+
+    <Fact>
+    Public Sub FlowGG1TwoStationsInSeries()
+        Dim f = Open(Of PMT.FlowGG1)(AddressOf Helpers.FlexGridHelpers.GetFlowGg1)
+        Try
+            ' Arrival rate 0.08, ca^2 = 1. Station 1: b = 10 (rho 0.8), cs = 0.1:
+            ' cd^2 = 0.36 + 0.0064 = 0.3664, L = 0.64*1.01/0.4 + 0.8 = 2.416, W = L/0.08 = 30.2.
+            f.LAMBDA.Text = "0.08"
+            f.CVa1.Text = "1"
+            f.BM.Text = "10"
+            f.CVM.Text = "0.1"
+            f.Button1.PerformClick()
+            Assert.False(f.LAMBDA.Enabled)
+            ' Station 2: b = 5 (rho 0.4), cs = 0.5, ca^2 = 0.3664:
+            ' L = 0.16*1.25/1.04 * 0.4064/1.2 + 0.4 = 0.465128, W = 5.8141.
+            f.BM.Text = "5"
+            f.CVM.Text = "0.5"
+            f.Button1.PerformClick()
+            Dim wip = f.FlexChart1.Series(0).GetValues(0)
+            Dim lead = f.FlexChart1.Series(1).GetValues(0)
+            Assert.Equal(2.416, wip(0), 4)
+            Assert.Equal(30.2, lead(0), 3)
+            Assert.Equal(0.465128, wip(1), 4)
+            Assert.Equal(5.8141, lead(1), 3)
+            Assert.Equal(2.881128, CSng(Field(f, "TotalValue")), 3)
+            Assert.Equal(3, f.list1.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+    ' ---- FLBlumen ----
+
+    <Fact>
+    Public Sub FLBlumenThreeStationsApproximations()
+        Dim f = Open(Of PMT.FLBlumen)(AddressOf Helpers.FlexGridHelpers.GetFlBlumen)
+        Try
+            f.Mstat.Text = "3"
+            f.Nmax.Text = "2"
+            f.VK.Text = "0.4"
+            f.Button1.PerformClick()
+            ' Header row, caption row and one row per buffer size 0..2.
+            Assert.Equal(1 + 1 + 3, f.List1.Rows.Count)
+            Dim v = DirectCast(Field(f, "_cellValues"), Single(,))
+            ' Blumenfeld: (N+1)M/((N+3)M-2) = 3/7, 6/10, 9/13.
+            Assert.Equal(3 / 7.0, v(2, 0), 5)
+            Assert.Equal(0.6, v(2, 1), 5)
+            Assert.Equal(9 / 13.0, v(2, 2), 5)
+            ' Knott, N = 0: 1/(1 + 1.67*2*0.4/(4 + 0.31*0.4)) = 0.755312.
+            Assert.Equal(0.755312, v(3, 0), 5)
+            ' Martin, N = 1: 1 - 0.18*2/(3 + 0.5319*3) = 0.921666.
+            Assert.Equal(0.921666, v(4, 1), 5)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+    ' ---- CONWIP ----
+
+    <Fact>
+    Public Sub ConwipMeanValueAnalysisTwoStations()
+        Dim f = Open(Of PMT.CONWIP)(AddressOf Helpers.FlexGridHelpers.GetConWip)
+        Try
+            ' Two stations (leaving the box applies the count and copies row 2's value, 1, to every
+            ' station), three cards. MVA: X(1) = 1/2, X(2) = 2/3, X(3) = 3/4.
+            f.glsys(2, 1) = "1"
+            f.NPbox.Text = "2"
+            LeaveBox(f.NPbox)
+            f.KartenTextbox.Text = "3"
+            f.Button1.PerformClick()
+            Dim x = DirectCast(Field(f, "_gridValuesA"), Single())
+            Assert.Equal(0.5, x(1), 5)
+            Assert.Equal(2 / 3.0, x(2), 5)
+            Assert.Equal(0.75, x(3), 5)
+            Assert.Equal(0.75F, CSng(Field(f, "_peakValue")), 5)
+            ' Header, caption and per card one line plus one line per station.
+            Assert.Equal(1 + 1 + 3 * (1 + 2), f.List1.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+    ' ---- launcher getters and rules ----
+
+    <Fact>
+    Public Sub LauncherGettersOpenTheQueueingForms()
+        TestApp.StartWithoutArguments()
+        Dim forms = Helpers.FlexGridHelpers.GetDefaultScreen()
+        Dim expected As New Dictionary(Of Func(Of Object, Object), Type) From {
+            {AddressOf Helpers.FlexGridHelpers.GetWarte, GetType(PMT.Warte)},
+            {AddressOf Helpers.FlexGridHelpers.GetMachineReport, GetType(PMT.MaschRep)},
+            {AddressOf Helpers.FlexGridHelpers.GetTrasub, GetType(PMT.Trasub1)},
+            {AddressOf Helpers.FlexGridHelpers.GetMarkov, GetType(PMT.markov)},
+            {AddressOf Helpers.FlexGridHelpers.GetMarkov3, GetType(PMT.Markov3)},
+            {AddressOf Helpers.FlexGridHelpers.GetFlowMmc, GetType(PMT.FlowMMC)},
+            {AddressOf Helpers.FlexGridHelpers.GetFlowGg1, GetType(PMT.FlowGG1)},
+            {AddressOf Helpers.FlexGridHelpers.GetFlmm1Bl, GetType(PMT.GridEditorForm)},
+            {AddressOf Helpers.FlexGridHelpers.GetFlBlumen, GetType(PMT.FLBlumen)},
+            {AddressOf Helpers.FlexGridHelpers.GetKanban, GetType(PMT.KANBAN)},
+            {AddressOf Helpers.FlexGridHelpers.GetConWip, GetType(PMT.CONWIP)},
+            {AddressOf Helpers.FlexGridHelpers.GetFmsStatus, GetType(PMT.FMSStat)},
+            {AddressOf Helpers.FlexGridHelpers.GetMainForm, GetType(PMT.MainForm)},
+            {AddressOf Helpers.FlexGridHelpers.GetFmsMva, GetType(PMT.MainForm)}}
+        For Each pair In expected
+            Dim f = DirectCast(pair.Key(forms), Form)
+            Assert.IsType(pair.Value, f)
+            f.Dispose()
+        Next
+    End Sub
+
+
+    <Fact>
+    Public Sub WarteFiniteCapacityAtLoadOneUsesTheEqualTermsBranch()
+        Dim f = Open(Of PMT.Warte)(AddressOf Helpers.FlexGridHelpers.GetWarte)
+        Try
+            ' M/M/1/2 with lambda = mu = 1: the three states are equally likely, so P0 = 1/3 and
+            ' Lq = P2 = 1/3; a load of 1 is not refused for finite capacity.
+            f.Option1.Checked = True
+            Assert.True(f.MaximalCustomerCount.Enabled)
+            WarteInput(f, "1", "1", "1", "2")
+            f.Button1.PerformClick()
+            Assert.Equal(1 / 3.0F, CSng(Field(f, "_accumulator")), 4)
+            Assert.Equal(1 / 3.0F, CSng(Field(f, "_difference")), 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MarkovOneBufferPlaceGivesThreeQuartersThroughput()
+        Dim f = Open(Of PMT.markov)(AddressOf Helpers.FlexGridHelpers.GetMarkov)
+        Try
+            ' Equal rates 1, one buffer place: four states of a birth-death chain with equal
+            ' rates, each 1/4; throughput (1 - 1/4) * 1 = 3/4 = (B+2)/(B+3).
+            f.Ein1.Text = "1"
+            f.Ein2.Text = "1"
+            f.NPbox.Text = "1"
+            f.chkUnendlich.Checked = False
+            f.chkUnendlich.Checked = True
+            f.Button1.PerformClick()
+            f.Button1.PerformClick()
+            Assert.Equal(4, CInt(Field(f, "ColumnSplitCount")))
+            Dim p = DirectCast(Field(f, "EmissionMatrix"), Single(,))
+            For i = 1 To 4
+                Assert.Equal(0.25, p(i, 1), 4)
+            Next
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Trasub1CompleteModelAlsoSumsToOne()
+        Dim f = Open(Of PMT.Trasub1)(AddressOf Helpers.FlexGridHelpers.GetTrasub)
+        Try
+            f.radVollstaendig.Checked = True
+            f.PufBox.Text = "1"
+            LeaveBox(f.PufBox)
+            f.Button1.PerformClick()
+            ' Buffer 1: four blocks of two levels.
+            Assert.Equal(8, CInt(Field(f, "_columnCount2")))
+            f.Button1.PerformClick()
+            Dim a = DirectCast(Field(f, "_augmented"), Single(,))
+            Dim sum As Double = 0
+            For i = 1 To 8
+                Assert.True(a(i, 1) >= -0.000001)
+                sum += a(i, 1)
+            Next
+            Assert.Equal(1.0, sum, 4)
         Finally
             f.Close()
         End Try
