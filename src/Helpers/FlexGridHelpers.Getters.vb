@@ -79,7 +79,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetDdlt(ByVal forms As Object) As Object
-        Return forms.SampleSizeForm
+        Return DirectCast(forms, My.MyProject.MyForms).SampleSizeForm
     End Function
 
     Friend Function GetMpm1(ByVal forms As Object) As Object
@@ -155,11 +155,11 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetFavoriteForm4(ByVal forms As Object) As Object
-        Return forms.StaticUncertainty
+        Return DirectCast(forms, My.MyProject.MyForms).StaticUncertainty
     End Function
 
     Friend Function GetReportFifteenForm(ByVal forms As Object) As Object
-        Return forms.StaticUncertainty
+        Return DirectCast(forms, My.MyProject.MyForms).StaticUncertainty
     End Function
 
     Friend Function GetSchedule(ByVal forms As Object) As Object
@@ -215,15 +215,15 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetSqSimul(ByVal forms As Object) As Object
-        Return forms.sqsimul
+        Return DirectCast(forms, My.MyProject.MyForms).sqsimul
     End Function
 
     Friend Function GetSsSimul(ByVal forms As Object) As Object
-        Return forms.SSSimul
+        Return DirectCast(forms, My.MyProject.MyForms).SSSimul
     End Function
 
     Friend Function GetTsSimul(ByVal forms As Object) As Object
-        Return forms.tssimul
+        Return DirectCast(forms, My.MyProject.MyForms).tssimul
     End Function
 
     Friend Function GetFrmSnp(ByVal forms As Object) As Object
@@ -243,19 +243,19 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetStaticDynamic(ByVal forms As Object) As Object
-        Return forms.StaticDynamic
+        Return DirectCast(forms, My.MyProject.MyForms).StaticDynamic
     End Function
 
     Friend Function GetStaticUncertaintyRollend(ByVal forms As Object) As Object
-        Return forms.StaticUncertaintyRollend
+        Return DirectCast(forms, My.MyProject.MyForms).StaticUncertaintyRollend
     End Function
 
     Friend Function GetStaticWarte(ByVal forms As Object) As Object
-        Return forms.StaticWarte
+        Return DirectCast(forms, My.MyProject.MyForms).StaticWarte
     End Function
 
     Friend Function GetStochLosHeuristiken(ByVal forms As Object) As Object
-        Return forms.StochLosHeuristiken
+        Return DirectCast(forms, My.MyProject.MyForms).StochLosHeuristiken
     End Function
 
     Friend Function GetHelpTile(ByVal forms As Object) As Object

@@ -10,19 +10,19 @@ Partial Public Class tssimul
         Dim itmp As String
 
         itmp = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26800)
-        Call ShowHelpTopic(Me, itmp)
+        Call ShowControlHelp(Me, itmp)
 
     End Sub
-    Private Sub ShowHelpForRequest(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub ShowHelpForRequest(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim itmp As String
 
         ' When IsReady is true, this opens the same topic as HilfeAufrufen; otherwise it navigates
         ' to ContentTopic by topic id.
         If Helpers.FlexGridHelpers.IsReady Then
             itmp = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26800)
-            Call ShowHelpTopic(Me, itmp)
+            Call ShowControlHelp(Me, itmp)
         Else
-            Call ShowHelpNavigated(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceByIndex(302964))
+            Call ShowControlHelpNavigated(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, GetResourceByIndex(302964))
         End If
 
 
