@@ -2,12 +2,6 @@ Namespace PMT
 Partial Public Class frmMain
     Inherits Form
 
-    Private LabelsVisible As Boolean
-    Private ConnectModeActive As Boolean
-    Public Buffers As List(Of Buffer)
-    Private _state As States
-    Private _currentStation As Station
-    Private _currentBuffer As Buffer
 
 #Region "Action"
 

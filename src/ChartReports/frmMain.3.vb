@@ -7,17 +7,6 @@ Partial Public Class frmMain
   Inherits Form
 
 #Region "Variables"
-  Private _zoomLevel As Single
-  Private GridEnabled As Boolean
-  Private OutlineEnabled As Boolean
-  Private ControlState As Integer
-  Private TrailEnabled As Boolean
-  Private _smoothingMode As SmoothingMode
-  Private BrushLevel As Integer
-  Private BrushColor As Color
-  Private DarkBrush As SolidBrush
-  Private LightBrush As SolidBrush
-  Private _selectionState As frmMain.States
 #End Region
 
   Private Sub SubmitRatio(ByVal a As Object, ByVal b As EventArgs)

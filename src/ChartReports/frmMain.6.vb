@@ -8,7 +8,6 @@ Namespace PMT
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private staten As States
 
     ''' <summary>
     ''' Redoes the most recently undone group of edits, reselects what it touched, moves the group

@@ -2,20 +2,8 @@ Namespace PMT
 Partial Public Class frmMain
     Inherits Form
 
-    Private MouseLocation As Point
-    Public Stations As List(Of Station)
-    Private _selectedStations As List(Of Station)
-    Private _selectedBuffers As List(Of Buffer)
-    Private DragStart As Point
-    Private MoveAnchor As Point
-    Private _selectedStation As Station
-    Private _hoveredStation As Station
-    Private IdCounter As Integer
 
-    Private currentState As States
 
-    Private _undoStack As Stack(Of Stack(Of UserAction))
-    Private _redoStack As Stack(Of Stack(Of UserAction))
 
     Private Sub HandleCanvasMouseDown2(sender As Object, e As MouseEventArgs)
         ' This runs before any state check, so open panel values are applied while the earlier

@@ -2,47 +2,18 @@ Namespace PMT
 Partial Public Class frmMain
   Inherits System.Windows.Forms.Form
 
-  Friend WithEvents mnuPageSetup As System.Windows.Forms.ToolStripMenuItem
-  Friend WithEvents dlgPageSetup As PageSetupDialog
 
-  Friend WithEvents ErrorProvider1 As System.Windows.Forms.ErrorProvider
-  Friend WithEvents EndeToolStripMenuItem As ToolStripMenuItem
 #Region """Station Inputs for the now selected RD"""
   '
-  Dim _zoomLevel As Single
-  Dim AutoScrollOffset As Point
-  Dim ControlState As Integer
-  Dim TrailEnabled As Boolean
 
-  Dim _basePen As Pen
-  Dim PenRedRailTrack As Pen
-  Dim _accentPen As Pen
-  Dim PenSelFrame As Pen
+  Dim PenRedRailTrack As Pen = New Pen(Color.FromArgb(152, 148, 133))
+  Dim PenSelFrame As Pen = New Pen(Color.FromArgb(49, 106, 197))
 
-  Dim _bufferBrush As SolidBrush
-  Dim _baseBrush As SolidBrush
-  Dim DarkBrush As SolidBrush
-  Dim _dotBrush As SolidBrush
-  Dim _highlightBrush As SolidBrush
-  Dim LightBrush As SolidBrush
-  Dim _captionBrush As SolidBrush
 
-  Dim _titleFont As Font
-  Dim _labelFont As Font
-  Dim _captionFont As Font
-  Dim _nameFont As Font
 
-  Dim _centerFormat As StringFormat
-  Dim _farFormat As StringFormat
 
-  Dim _errorBrush As SolidBrush
-  Dim _subTextBrush As SolidBrush
-  Dim _disabledBrush As SolidBrush
   '
-  Public Stations As List(Of Station)
-  Public Buffers As List(Of Buffer)
   '
-  Dim _currentStation As Station
 #End Region
 
   Private Sub DrawStation(location As Point, caption As String, valueTop As Decimal, valueBottom As Decimal, fillA As Decimal, fillB As Decimal, marked As Boolean, ByRef gr As Graphics, selected As Boolean)

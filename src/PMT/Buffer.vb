@@ -2,7 +2,7 @@ Namespace PMT
 ''' <summary>
 ''' Holds a buffer's ID, capacity and display offset, plus the two stations it sits between.
 ''' </summary>
-Public Class Buffer
+Partial Public Class Buffer
 
 #Region "Fields"
 

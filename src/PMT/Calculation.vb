@@ -739,7 +739,7 @@ Public Class Calculation
 
     Public Sub AutomaticCalculation()
         Dim begin As Date
-        Dim dauer As TimeSpan
+        Dim dauer As System.TimeSpan
         begin = Date.Now
         ' Finished and cancellation are checked only between whole iterations.
         While Not Finished And Not CancelRequested

@@ -1,5 +1,5 @@
 Namespace PMT
-Public Class Simulation
+Partial Public Class Simulation
     Private FutureEventList As New EventQueue
     Private _SimulationTime As Decimal = 0
     Private _LastResetTime As Decimal

@@ -2,7 +2,7 @@ Namespace PMT
 ''' <summary>
 ''' Represents a Station in the network
 ''' </summary>
-Public Class Station
+Partial Public Class Station
     ''' <summary>
     ''' Creates a PMT-Station
     ''' </summary>

@@ -4,7 +4,6 @@ Partial Public Class frmMain
 
 #Region "Buffers Dragging"
 
-    Private _selectionState As States
 
 #End Region
 

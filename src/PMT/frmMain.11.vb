@@ -124,7 +124,7 @@ Partial Public Class frmMain
         SetStringAlignment(_farFormat, StringAlignment.Far)
         SetStringTrimming(_farFormat, StringTrimming.EllipsisCharacter)
         Dim menuBar As MenuStrip = GetMenuStrip1(Me)
-        SetToolStripFont(menuBar, New System.Drawing.Font(GetFontName(GetToolStripFont(menuBar)), Geometry.UiDefaults.Scale10, GetFontStyle(GetToolStripFont(menuBar)), GetFontUnit(GetToolStripFont(menuBar))))
+        SetToolStripFont(menuBar, New System.Drawing.Font(CStr(GetFontName(GetToolStripFont(menuBar))), Geometry.UiDefaults.Scale10, GetFontStyle(GetToolStripFont(menuBar)), GetFontUnit(GetToolStripFont(menuBar))))
         SetToolStripAutoSize(menuBar, True)
         Dim ctrl As Control
         ' Only text boxes already in the station properties panel at load get the Numein key

@@ -9,7 +9,6 @@ Namespace PMT
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Dim Status As States
 
     Private Function GetBuffersInArea(x1 As Integer, y1 As Integer, x2 As Integer, y2 As Integer) As List(Of Buffer)
         Dim result As New List(Of Buffer)

@@ -2,7 +2,6 @@ Namespace PMT
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private _state As States
 
     ''' <summary>
     ''' Add new station.

@@ -7,7 +7,6 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
 #Region "Fields"
-    Private mState As States
 #End Region
 #Region "Subs and Functions"
 #Region "Others"

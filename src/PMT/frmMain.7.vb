@@ -2,7 +2,6 @@ Namespace PMT
 Partial Public Class frmMain
     Inherits Form
 
-    Private state As States
 
     Private Sub HandlePaste(sender As Object, e As EventArgs)
         Dim tbox As TextBox

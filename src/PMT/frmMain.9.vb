@@ -12,7 +12,6 @@ Partial Public Class frmMain
 
 #Region "Variables"
 
-    Private currentState As States
 
 #End Region
 

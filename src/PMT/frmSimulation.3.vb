@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class frmSimulation
         Inherits Form
 
-        Private Sub DrawSimulation(sender As Object, e As PaintEventArgs)
+        Private Sub DrawSimulation(sender As Object, e As PaintEventArgs) Handles pbSimulation.Paint
 
             Dim simulationTime As Decimal
             Dim currentBuffer As Buffer

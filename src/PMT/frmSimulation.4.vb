@@ -6,7 +6,7 @@ Namespace PMT
 Partial Public Class frmSimulation
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnStartButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnStartButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPause.Click
 
         ProcessPendingMessages()
 
@@ -19,19 +19,19 @@ Partial Public Class frmSimulation
 
     End Sub
 
-    Private Sub OnSimulationScrollV(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub OnSimulationScrollV(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles scrlSimulationV.Scroll
         InvalidateControl(pbSimulation)
     End Sub
 
-    Private Sub OnSimulationScrollH(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub OnSimulationScrollH(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles scrlSimulationH.Scroll
         InvalidateControl(pbSimulation)
     End Sub
 
-    Private Sub OnPrintResultsClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintResultsClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopyReportToClipboard.Click
         ErgebnisTabelledrucken(Nothing, Nothing)
     End Sub
 
-    Private Sub OnSimulationMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnSimulationMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbSimulation.MouseDown
 
         ' Clearing both first means a click on empty space leaves nothing selected.
         _selectedStation = Nothing
@@ -70,7 +70,7 @@ Partial Public Class frmSimulation
 
     End Sub
 
-    Private Sub OnSpeedColorsPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub OnSpeedColorsPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlSpeedColors.Paint
 
         FillGraphicsRectangle(GetPaintGraphics(e), New LinearGradientBrush(New Point(0, 0), New Point(CInt(RoundValue(GetControlWidth(GetSpeedColorsPanel(Me)) / 2)), 0), GetGreenColor(), GetYellowColor()), 0, 0, ConvertToShort(GetControlWidth(GetSpeedColorsPanel(Me)) / 2), GetControlHeight(GetSpeedColorsPanel(Me)))
         ' Right half runs yellow to red, starting one pixel past the midpoint; e.g. width 200
@@ -82,7 +82,7 @@ Partial Public Class frmSimulation
 
     End Sub
 
-    Private Sub nudResetStatisticsAt_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub nudResetStatisticsAt_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudResetStatisticsAt.ValueChanged
 
     End Sub
 End Class

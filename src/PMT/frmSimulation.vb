@@ -4,13 +4,7 @@ Namespace PMT
 Partial Public Class frmSimulation
     Inherits System.Windows.Forms.Form
 
-    Dim _simulation As Simulation
-    Dim _elapsedTime As Decimal
 
-    Dim _isRunning As Boolean
-    Dim _selectedStation As Station
-    Dim _selectedBuffer As Buffer
-    Dim _centeredFormat As StringFormat, _farFormat As StringFormat
 
     Private Sub RunSimulation(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim minX, maxX, minY, maxY As Integer
@@ -58,7 +52,7 @@ Partial Public Class frmSimulation
         picSimulation.Invalidate()
     End Sub
 
-    Private Sub ResetView(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetView(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load, btnReset.Click
         RefreshViewHelper(Me)
         btnStart.Enabled = False
         btnPause.Enabled = False
@@ -75,7 +69,7 @@ Partial Public Class frmSimulation
         RunSimulation(Nothing, Nothing)
     End Sub
 
-    Private Sub ShowReport(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowReport(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStart.Click
         nudResetStatistics.Enabled = False
         nudSimulationDuration.Enabled = False
         nudSeed.Enabled = False
