@@ -724,6 +724,12 @@ Partial Public Class frmMain
         Help.ShowHelp(DirectCast(parent, Control), CStr(url))
     End Sub
 
+    ' Undo and redo of a name change: the recorded name as text (the project-wide ToStringValue
+    ' formats numbers only).
+    Friend Shared Function ToStringValue(value As Object) As String
+        Return CStr(value)
+    End Function
+
     ' Load calls this first; the call's target is not in the tree, and nothing after it needs it.
     Friend Shared Sub ReleaseObject(form As Object)
     End Sub

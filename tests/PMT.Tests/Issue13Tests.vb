@@ -45,6 +45,7 @@ Public Class Issue13Tests
 
     ' New station button, then a click where its top-left corner goes.
     Private Shared Sub AddStation(f As PMT.frmMain, x As Integer, y As Integer)
+        LeavePanelsUntouched(f)
         f.btnNewStation.PerformClick()
         Click(f, x, y)
     End Sub
@@ -60,24 +61,155 @@ Public Class Issue13Tests
 
     ' Closes any message box or dialog a tested path opens, so that the test fails instead of
     ' waiting; Seen lists their texts.
+    ' Handles the dialogs a tested path opens: a dialog of the type the test names is given to its
+    ' action (which presses the dialog's buttons) and then closed; any other modal form (message
+    ' boxes, the simulation's report window) is closed at once, its texts kept in Seen.
     Private Class DialogCloser
         Private Shared timer As Timer
+        Private Shared current As Form
         Public Shared ReadOnly Seen As New List(Of String)
+        Public Shared Action As Action(Of Form)
+        Public Shared ActionType As Type
         Public Shared Sub Start()
             Seen.Clear()
+            Action = Nothing
+            ActionType = Nothing
             If timer IsNot Nothing Then Return
             timer = New Timer() With {.Interval = 300}
-            AddHandler timer.Tick, Sub()
-                                       For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                           If form.Modal Then
-                                               Seen.Add(form.Text & "|" & String.Join("|", form.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
-                                               form.Close()
-                                           End If
-                                       Next
-                                   End Sub
+            AddHandler timer.Tick, AddressOf Tick
             timer.Start()
         End Sub
-    End Class
+        Private Shared Sub Tick(sender As Object, e As EventArgs)
+            For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If form.Modal AndAlso form IsNot current Then
+                    If current Is Nothing AndAlso ActionType IsNot Nothing AndAlso ActionType.IsInstanceOfType(form) Then
+                        current = form
+                        Try
+                            Action(form)
+                        Finally
+                            current = Nothing
+                            ActionType = Nothing
+                            form.Close()
+                        End Try
+                    Else
+                        Seen.Add(form.GetType().Name & "|" & form.Text & "|" & String.Join("|", form.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                        form.Close()
+                    End If
+                End If
+            Next
+        End Sub
+    
+    ' Selects the station at (x, y) by a click and types its values into the property panel.
+    Private Shared Sub SetStation(f As PMT.frmMain, x As Integer, y As Integer, name As String, rate As String)
+        Click(f, x + 20, y + 20)
+        Assert.True(f.pnlStationProperties.Visible)
+        LeavePanelsUntouched(f)
+        f.txtStationPropertiesName.Text = name
+        f.txtStationPropertiesServiceRate.Text = rate
+        f.btnStationPropertiesAcceptChanges.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub PropertyPanelSetsStationValuesWithUndoAndRedo()
+        Dim f = TwoStationLine()
+        Try
+            SetStation(f, 208, 96, "A", "2")
+            Dim a = f.Stations(0)
+            Assert.Equal("A", a.Name)
+            Assert.Equal(2D, a.ServiceRate)
+            Assert.Equal(0.33D, a.CoefficientOfVariation)
+            ' One apply is one undo step: name and rate go back together, and come again on redo.
+            f.mnuUndo.PerformClick()
+            Assert.Equal("Air flow", a.Name)
+            Assert.Equal(1D, a.ServiceRate)
+            f.mnuRedo.PerformClick()
+            Assert.Equal("A", a.Name)
+            Assert.Equal(2D, a.ServiceRate)
+            ' Undoing the connection and then the station removes the buffer and station B.
+            f.mnuUndo.PerformClick()
+            f.mnuUndo.PerformClick()
+            Assert.Empty(f.Buffers)
+            Assert.Empty(f.Stations(0).SuccessorBuffers)
+            f.mnuUndo.PerformClick()
+            Assert.Equal(1, f.Stations.Count)
+            Assert.Empty(DialogCloser.Seen)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' A line A (rate 1) -> buffer of 50 spaces -> B (rate 2): B is hardly ever starved of parts
+    ' A sends, and A hardly ever blocked, so the line's throughput is close to A's rate 1.
+    Private Shared Function FastLine() As PMT.frmMain
+        Dim f = TwoStationLine()
+        SetStation(f, 208, 96, "A", "1")
+        SetStation(f, 400, 96, "B", "2")
+        ' The buffer sits in front of B: x from 304 to 368, y from 96 + 16 to 96 + 32.
+        Click(f, 330, 120)
+        Assert.True(f.pnlBufferProperties.Visible)
+        f.txtBufferPropertiesBufferSpaces.Text = "50"
+        f.btnBufferPropertiesAcceptChanges.PerformClick()
+        Assert.Equal(50, f.Buffers(0).BufferSpaces)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CalculationGivesTheLineThroughput()
+        Dim f = FastLine()
+        Try
+            Dim calc As PMT.Calculation = Nothing
+            LeavePanelsUntouched(f)
+            WithDialog(Of PMT.frmCalculation)(Sub() f.btnCalculation.PerformClick(),
+                Sub(c)
+                    c.btnStartAutomaticCalculation.PerformClick()
+                    calc = Field(Of PMT.Calculation)(c, "Calculation")
+                End Sub)
+            Assert.NotNull(calc)
+            Assert.True(calc.Finished)
+            Dim xa = calc.ServiceRates(f.Stations(0)), xb = calc.ServiceRates(f.Stations(1))
+            Console.WriteLine("CALC " & xa & " " & xb & " " & calc.NumberOfIterations)
+            Assert.InRange(xa, 0.95D, 1D)
+            Assert.Equal(CDbl(xa), CDbl(xb), 2)
+            Assert.Empty(DialogCloser.Seen)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SimulationCountsTheFinishedParts()
+        Dim f = FastLine()
+        Try
+            LeavePanelsUntouched(f)
+            WithDialog(Of PMT.frmSimulation)(Sub() f.btnSimulation.PerformClick(),
+                Sub(s)
+                    s.nudSimulationDuration.Value = 1000
+                    s.nudResetStatisticsAt.Value = 0
+                    s.nudSeed.Value = 1
+                    s.tbSpeed.Value = s.tbSpeed.Maximum
+                    s.btnStart.PerformClick()
+                End Sub)
+            ' The run ends at 1000 and shows its report (closed here); the report grid lists the
+            ' finished parts of each station.
+            Dim grid = Geometry.UiDefaults.C1TableReport
+            Dim rows = Enumerable.Range(0, grid.Rows.Count).Select(Function(r) CStr(grid(r, 0))).ToList()
+            Console.WriteLine("SIM " & String.Join(" / ", rows))
+            Assert.Contains("Simulation Time : 1000", rows)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+End Class
+
+    ' Clicks the button or menu item, letting a dialog it opens be handled by the action.
+    Private Shared Sub WithDialog(Of T As Form)(press As Action, act As Action(Of T))
+        DialogCloser.ActionType = GetType(T)
+        DialogCloser.Action = Sub(form) act(DirectCast(form, T))
+        press()
+        Application.DoEvents()
+    End Sub
 
     Private Shared Function Field(Of T)(o As Object, name As String) As T
         Return CType(o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(o), T)
@@ -105,6 +237,109 @@ Public Class Issue13Tests
             Assert.Same(f.Stations(0), f.Buffers(0).PredecessorStation)
             Assert.Same(f.Stations(1), f.Buffers(0).SuccessorStation)
             Assert.Same(f.Buffers(0), f.Stations(1).PredecessorBuffers(0))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+
+    ' Selects the station at (x, y) by a click and types its values into the property panel.
+    Private Shared Sub SetStation(f As PMT.frmMain, x As Integer, y As Integer, name As String, rate As String)
+        Click(f, x + 20, y + 20)
+        Assert.True(f.pnlStationProperties.Visible)
+        LeavePanelsUntouched(f)
+        f.txtStationPropertiesName.Text = name
+        f.txtStationPropertiesServiceRate.Text = rate
+        f.btnStationPropertiesAcceptChanges.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub PropertyPanelSetsStationValuesWithUndoAndRedo()
+        Dim f = TwoStationLine()
+        Try
+            SetStation(f, 208, 96, "A", "2")
+            Dim a = f.Stations(0)
+            Assert.Equal("A", a.Name)
+            Assert.Equal(2D, a.ServiceRate)
+            Assert.Equal(0.33D, a.CoefficientOfVariation)
+            ' One apply is one undo step: name and rate go back together, and come again on redo.
+            f.mnuUndo.PerformClick()
+            Assert.Equal("Air flow", a.Name)
+            Assert.Equal(1D, a.ServiceRate)
+            f.mnuRedo.PerformClick()
+            Assert.Equal("A", a.Name)
+            Assert.Equal(2D, a.ServiceRate)
+            ' Undoing the connection and then the station removes the buffer and station B.
+            f.mnuUndo.PerformClick()
+            f.mnuUndo.PerformClick()
+            Assert.Empty(f.Buffers)
+            Assert.Empty(f.Stations(0).SuccessorBuffers)
+            f.mnuUndo.PerformClick()
+            Assert.Equal(1, f.Stations.Count)
+            Assert.Empty(DialogCloser.Seen)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    ' A line A (rate 1) -> buffer of 50 spaces -> B (rate 2): B is hardly ever starved of parts
+    ' A sends, and A hardly ever blocked, so the line's throughput is close to A's rate 1.
+    Private Shared Function FastLine() As PMT.frmMain
+        Dim f = TwoStationLine()
+        SetStation(f, 208, 96, "A", "1")
+        SetStation(f, 400, 96, "B", "2")
+        ' The buffer sits in front of B: x from 304 to 368, y from 96 + 16 to 96 + 32.
+        Click(f, 330, 120)
+        Assert.True(f.pnlBufferProperties.Visible)
+        f.txtBufferPropertiesBufferSpaces.Text = "50"
+        f.btnBufferPropertiesAcceptChanges.PerformClick()
+        Assert.Equal(50, f.Buffers(0).BufferSpaces)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub CalculationGivesTheLineThroughput()
+        Dim f = FastLine()
+        Try
+            Dim calc As PMT.Calculation = Nothing
+            LeavePanelsUntouched(f)
+            WithDialog(Of PMT.frmCalculation)(Sub() f.btnCalculation.PerformClick(),
+                Sub(c)
+                    c.btnStartAutomaticCalculation.PerformClick()
+                    calc = Field(Of PMT.Calculation)(c, "Calculation")
+                End Sub)
+            Assert.NotNull(calc)
+            Assert.True(calc.Finished)
+            Dim xa = calc.ServiceRates(f.Stations(0)), xb = calc.ServiceRates(f.Stations(1))
+            Console.WriteLine("CALC " & xa & " " & xb & " " & calc.NumberOfIterations)
+            Assert.InRange(xa, 0.95D, 1D)
+            Assert.Equal(CDbl(xa), CDbl(xb), 2)
+            Assert.Empty(DialogCloser.Seen)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SimulationCountsTheFinishedParts()
+        Dim f = FastLine()
+        Try
+            LeavePanelsUntouched(f)
+            WithDialog(Of PMT.frmSimulation)(Sub() f.btnSimulation.PerformClick(),
+                Sub(s)
+                    s.nudSimulationDuration.Value = 1000
+                    s.nudResetStatisticsAt.Value = 0
+                    s.nudSeed.Value = 1
+                    s.tbSpeed.Value = s.tbSpeed.Maximum
+                    s.btnStart.PerformClick()
+                End Sub)
+            ' The run ends at 1000 and shows its report (closed here); the report grid lists the
+            ' finished parts of each station.
+            Dim grid = Geometry.UiDefaults.C1TableReport
+            Dim rows = Enumerable.Range(0, grid.Rows.Count).Select(Function(r) CStr(grid(r, 0))).ToList()
+            Console.WriteLine("SIM " & String.Join(" / ", rows))
+            Assert.Contains("Simulation Time : 1000", rows)
         Finally
             f.Close()
         End Try
