@@ -98,116 +98,23 @@ Public Class Issue13Tests
                 End If
             Next
         End Sub
-    
-    ' Selects the station at (x, y) by a click and types its values into the property panel.
-    Private Shared Sub SetStation(f As PMT.frmMain, x As Integer, y As Integer, name As String, rate As String)
-        Click(f, x + 20, y + 20)
-        Assert.True(f.pnlStationProperties.Visible)
-        LeavePanelsUntouched(f)
-        f.txtStationPropertiesName.Text = name
-        f.txtStationPropertiesServiceRate.Text = rate
-        f.btnStationPropertiesAcceptChanges.PerformClick()
-        Application.DoEvents()
-    End Sub
+    End Class
 
-    <Fact>
-    Public Sub PropertyPanelSetsStationValuesWithUndoAndRedo()
-        Dim f = TwoStationLine()
-        Try
-            SetStation(f, 208, 96, "A", "2")
-            Dim a = f.Stations(0)
-            Assert.Equal("A", a.Name)
-            Assert.Equal(2D, a.ServiceRate)
-            Assert.Equal(0.33D, a.CoefficientOfVariation)
-            ' One apply is one undo step: name and rate go back together, and come again on redo.
-            f.mnuUndo.PerformClick()
-            Assert.Equal("Air flow", a.Name)
-            Assert.Equal(1D, a.ServiceRate)
-            f.mnuRedo.PerformClick()
-            Assert.Equal("A", a.Name)
-            Assert.Equal(2D, a.ServiceRate)
-            ' Undoing the connection and then the station removes the buffer and station B.
-            f.mnuUndo.PerformClick()
-            f.mnuUndo.PerformClick()
-            Assert.Empty(f.Buffers)
-            Assert.Empty(f.Stations(0).SuccessorBuffers)
-            f.mnuUndo.PerformClick()
-            Assert.Equal(1, f.Stations.Count)
-            Assert.Empty(DialogCloser.Seen)
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
-    ' A line A (rate 1) -> buffer of 50 spaces -> B (rate 2): B is hardly ever starved of parts
-    ' A sends, and A hardly ever blocked, so the line's throughput is close to A's rate 1.
-    Private Shared Function FastLine() As PMT.frmMain
-        Dim f = TwoStationLine()
-        SetStation(f, 208, 96, "A", "1")
-        SetStation(f, 400, 96, "B", "2")
-        ' The buffer sits in front of B: x from 304 to 368, y from 96 + 16 to 96 + 32.
-        Click(f, 330, 120)
-        Assert.True(f.pnlBufferProperties.Visible)
-        f.txtBufferPropertiesBufferSpaces.Text = "50"
-        f.btnBufferPropertiesAcceptChanges.PerformClick()
-        Assert.Equal(50, f.Buffers(0).BufferSpaces)
-        Return f
-    End Function
-
-    <Fact>
-    Public Sub CalculationGivesTheLineThroughput()
-        Dim f = FastLine()
-        Try
-            Dim calc As PMT.Calculation = Nothing
-            LeavePanelsUntouched(f)
-            WithDialog(Of PMT.frmCalculation)(Sub() f.btnCalculation.PerformClick(),
-                Sub(c)
-                    c.btnStartAutomaticCalculation.PerformClick()
-                    calc = Field(Of PMT.Calculation)(c, "Calculation")
-                End Sub)
-            Assert.NotNull(calc)
-            Assert.True(calc.Finished)
-            Dim xa = calc.ServiceRates(f.Stations(0)), xb = calc.ServiceRates(f.Stations(1))
-            Console.WriteLine("CALC " & xa & " " & xb & " " & calc.NumberOfIterations)
-            Assert.InRange(xa, 0.95D, 1D)
-            Assert.Equal(CDbl(xa), CDbl(xb), 2)
-            Assert.Empty(DialogCloser.Seen)
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub SimulationCountsTheFinishedParts()
-        Dim f = FastLine()
-        Try
-            LeavePanelsUntouched(f)
-            WithDialog(Of PMT.frmSimulation)(Sub() f.btnSimulation.PerformClick(),
-                Sub(s)
-                    s.nudSimulationDuration.Value = 1000
-                    s.nudResetStatisticsAt.Value = 0
-                    s.nudSeed.Value = 1
-                    s.tbSpeed.Value = s.tbSpeed.Maximum
-                    s.btnStart.PerformClick()
-                End Sub)
-            ' The run ends at 1000 and shows its report (closed here); the report grid lists the
-            ' finished parts of each station.
-            Dim grid = Geometry.UiDefaults.C1TableReport
-            Dim rows = Enumerable.Range(0, grid.Rows.Count).Select(Function(r) CStr(grid(r, 0))).ToList()
-            Console.WriteLine("SIM " & String.Join(" / ", rows))
-            Assert.Contains("Simulation Time : 1000", rows)
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
-End Class
 
     ' Clicks the button or menu item, letting a dialog it opens be handled by the action.
     Private Shared Sub WithDialog(Of T As Form)(press As Action, act As Action(Of T))
         DialogCloser.ActionType = GetType(T)
         DialogCloser.Action = Sub(form) act(DirectCast(form, T))
         press()
+        Application.DoEvents()
+    End Sub
+
+    ' Closing asks to save a model that is not empty; the test's model is emptied first, so the
+    ' form closes (and is disposed) without asking.
+    Private Shared Sub Finish(f As PMT.frmMain)
+        f.Stations.Clear()
+        f.Buffers.Clear()
+        f.Close()
         Application.DoEvents()
     End Sub
 
@@ -238,7 +145,7 @@ End Class
             Assert.Same(f.Stations(1), f.Buffers(0).SuccessorStation)
             Assert.Same(f.Buffers(0), f.Stations(1).PredecessorBuffers(0))
         Finally
-            f.Close()
+            Finish(f)
         End Try
     End Sub
 
@@ -279,7 +186,7 @@ End Class
             Assert.Equal(1, f.Stations.Count)
             Assert.Empty(DialogCloser.Seen)
         Finally
-            f.Close()
+            Finish(f)
         End Try
     End Sub
 
@@ -311,13 +218,16 @@ End Class
                 End Sub)
             Assert.NotNull(calc)
             Assert.True(calc.Finished)
-            Dim xa = calc.ServiceRates(f.Stations(0)), xb = calc.ServiceRates(f.Stations(1))
-            Console.WriteLine("CALC " & xa & " " & xb & " " & calc.NumberOfIterations)
-            Assert.InRange(xa, 0.95D, 1D)
-            Assert.Equal(CDbl(xa), CDbl(xb), 2)
+            ' The line's throughput is the rate X of its end station B: B (rate 2) works half the time
+            ' on A's parts (rate 1) and is starved the other half; the buffer of 50 never blocks A.
+            ' X = 2 * (1 - 0.5) = 1, found in the second iteration.
+            Assert.Equal(1D, calc.ServiceRates(f.Stations(1)))
+            Assert.Equal(2, calc.NumberOfIterations)
+            Assert.Contains("      Starving probability = 0.5", calc.LogMessages)
+            Assert.Contains("      Blocking probability = 0", calc.LogMessages)
             Assert.Empty(DialogCloser.Seen)
         Finally
-            f.Close()
+            Finish(f)
         End Try
     End Sub
 
@@ -341,7 +251,7 @@ End Class
             Console.WriteLine("SIM " & String.Join(" / ", rows))
             Assert.Contains("Simulation Time : 1000", rows)
         Finally
-            f.Close()
+            Finish(f)
         End Try
     End Sub
 
