@@ -65,7 +65,7 @@ Public Class Issue13Tests
     ' action (which presses the dialog's buttons) and then closed; any other modal form (message
     ' boxes, the simulation's report window) is closed at once, its texts kept in Seen.
     Private Class DialogCloser
-        Private Shared timer As Timer
+        Private Shared actionTimer, closeTimer As Timer
         Private Shared current As Form
         Public Shared ReadOnly Seen As New List(Of String)
         Public Shared Action As Action(Of Form)
@@ -74,27 +74,38 @@ Public Class Issue13Tests
             Seen.Clear()
             Action = Nothing
             ActionType = Nothing
-            If timer IsNot Nothing Then Return
-            timer = New Timer() With {.Interval = 300}
-            AddHandler timer.Tick, AddressOf Tick
-            timer.Start()
+            If actionTimer IsNot Nothing Then Return
+            ' Two timers: the action runs inside one tick, and the other still closes the forms its
+            ' dialog opens meanwhile.
+            actionTimer = New Timer() With {.Interval = 300}
+            AddHandler actionTimer.Tick, AddressOf RunAction
+            actionTimer.Start()
+            closeTimer = New Timer() With {.Interval = 300}
+            AddHandler closeTimer.Tick, AddressOf CloseOthers
+            closeTimer.Start()
         End Sub
-        Private Shared Sub Tick(sender As Object, e As EventArgs)
+        Private Shared Function Pending(form As Form) As Boolean
+            Return current Is Nothing AndAlso ActionType IsNot Nothing AndAlso ActionType.IsInstanceOfType(form)
+        End Function
+        Private Shared Sub RunAction(sender As Object, e As EventArgs)
             For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                If form.Modal AndAlso form IsNot current Then
-                    If current Is Nothing AndAlso ActionType IsNot Nothing AndAlso ActionType.IsInstanceOfType(form) Then
-                        current = form
-                        Try
-                            Action(form)
-                        Finally
-                            current = Nothing
-                            ActionType = Nothing
-                            form.Close()
-                        End Try
-                    Else
-                        Seen.Add(form.GetType().Name & "|" & form.Text & "|" & String.Join("|", form.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                If form.Modal AndAlso Pending(form) Then
+                    current = form
+                    Try
+                        Action(form)
+                    Finally
+                        current = Nothing
+                        ActionType = Nothing
                         form.Close()
-                    End If
+                    End Try
+                End If
+            Next
+        End Sub
+        Private Shared Sub CloseOthers(sender As Object, e As EventArgs)
+            For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If form.Modal AndAlso form IsNot current AndAlso Not Pending(form) Then
+                    Seen.Add(form.GetType().Name & "|" & form.Text & "|" & String.Join("|", form.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                    form.Close()
                 End If
             Next
         End Sub
@@ -248,8 +259,24 @@ Public Class Issue13Tests
             ' finished parts of each station.
             Dim grid = Geometry.UiDefaults.C1TableReport
             Dim rows = Enumerable.Range(0, grid.Rows.Count).Select(Function(r) CStr(grid(r, 0))).ToList()
-            Console.WriteLine("SIM " & String.Join(" / ", rows))
             Assert.Contains("Simulation Time : 1000", rows)
+            Assert.Contains("Last Reset : 0", rows)
+            ' A (rate 1, variation 0.33) finishes about 1000 parts in 1000 time units, and B, never
+            ' faster than A feeds it, as many less the few still on their way.
+            Dim finished = rows.IndexOf("Finished Parts")
+            Assert.Equal("A", CStr(grid(finished + 2, 0)))
+            Dim partsA = CInt(grid(finished + 2, 1)), partsB = CInt(grid(finished + 3, 1))
+            Assert.InRange(partsA, 950, 1000)
+            Assert.InRange(partsB, partsA - 3, partsA)
+            ' The rate column is parts per time: parts / 1000.
+            Assert.Equal(partsA / 1000.0, CDbl(grid(finished + 2, 2)), 3)
+            ' Station status in percent of the time: A is never starved (first station) and never
+            ' blocked (50 spaces); B is starved about half the time.
+            Dim status = rows.IndexOf("Station Status")
+            Assert.Equal("100.00", CStr(grid(status + 1, 1)))
+            Assert.InRange(CDbl(grid(status + 2, 4)), 40.0, 60.0)
+            ' The report window was shown (and closed here).
+            Assert.Contains(DialogCloser.Seen, Function(t) t.StartsWith("Form|"))
         Finally
             Finish(f)
         End Try
