@@ -13,10 +13,10 @@ Partial Public Class frmMain
 
     Private Function ParseStations(ByVal data As String) As List(Of Station)
         Dim lstParsedStations As New List(Of Station)
-        Dim reStation As New Regex("stationaddrobj = (.*?)\[\]", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        Dim reStation As New Regex("<(Item)>(.*?)</Item>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         Dim mStation As Match = reStation.Match(data)
 
-        Dim reStationItems As New Regex("(.*?) = (.*?);", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        Dim reStationItems As New Regex("<(\w+)>([^<]*)</\1>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
 
         ' StationID and the decimal values are declared outside the loop, so a station block
         ' missing one of these keys keeps the previous station's value. Name, position and
@@ -40,20 +40,20 @@ Partial Public Class frmMain
             While mStationItems.Success
                 ' Convert.ToInt16 throws FormatException on non-numeric text and OverflowException
                 ' outside -32768..32767.
-                If UCase(mStationItems.Groups(1).Value) = "STATION_LOCATION_ID" Then StationID = Convert.ToInt16(mStationItems.Groups(2).Value)
+                If UCase(mStationItems.Groups(1).Value) = "ID" Then StationID = Convert.ToInt16(mStationItems.Groups(2).Value)
                 If UCase(mStationItems.Groups(1).Value) = "NAME" Then StationName = mStationItems.Groups(2).Value
-                If UCase(mStationItems.Groups(1).Value) = "LENGTH" Then Length = ParseAmount(mStationItems.Groups(2).Value)
-                If UCase(mStationItems.Groups(1).Value) = "WIDTH" Then Width = ParseAmount(mStationItems.Groups(2).Value)
-                If UCase(mStationItems.Groups(1).Value) = "HEIGHT" Then Height = ParseAmount(mStationItems.Groups(2).Value)
-                If UCase(mStationItems.Groups(1).Value) = "SPACE_BUFFER_ABOVE" Then Buffer1 = ParseAmount(mStationItems.Groups(2).Value)
-                If UCase(mStationItems.Groups(1).Value) = "SPACE_BUFFER_BELOW" Then Buffer2 = ParseAmount(mStationItems.Groups(2).Value)
+                If UCase(mStationItems.Groups(1).Value) = "SERVICERATE" Then Length = ParseAmount(mStationItems.Groups(2).Value)
+                If UCase(mStationItems.Groups(1).Value) = "COEFVARSERTIME" Then Width = ParseAmount(mStationItems.Groups(2).Value)
+                If UCase(mStationItems.Groups(1).Value) = "MTTF" Then Height = ParseAmount(mStationItems.Groups(2).Value)
+                If UCase(mStationItems.Groups(1).Value) = "MTTR" Then Buffer1 = ParseAmount(mStationItems.Groups(2).Value)
+                If UCase(mStationItems.Groups(1).Value) = "COEFVARREPTIME" Then Buffer2 = ParseAmount(mStationItems.Groups(2).Value)
                 If UCase(mStationItems.Groups(1).Value) = GetLocalizedValue(94172) Then ExtraValue = ParseAmount(mStationItems.Groups(2).Value)
-                If UCase(mStationItems.Groups(1).Value) = "ISBUFFER" And UCase(mStationItems.Groups(2).Value) = "TRUE" Then hasBuffer = True
+                If UCase(mStationItems.Groups(1).Value) = "ISCONTROLSTATION" And UCase(mStationItems.Groups(2).Value) = "TRUE" Then hasBuffer = True
 
-                If UCase(mStationItems.Groups(1).Value) = "WORLDLEFT" Then
+                If UCase(mStationItems.Groups(1).Value) = "X" Then
                     positionStation.X = Convert.ToInt16(mStationItems.Groups(2).Value)
                 End If
-                If UCase(mStationItems.Groups(1).Value) = "WORLDTOP" Then
+                If UCase(mStationItems.Groups(1).Value) = "Y" Then
                     positionStation.Y = Convert.ToInt16(mStationItems.Groups(2).Value)
                 End If
 
@@ -72,12 +72,12 @@ Partial Public Class frmMain
 
     Private Function ParseBufferInfos(ByVal data As String) As List(Of Dictionary(Of BufferInfos, Integer))
         Dim lstBuffers As New List(Of Dictionary(Of BufferInfos, Integer))
-        Dim reStation As New Regex("Spirent: VIModel:   " &
-                                    "\{(.*?)\}[\r\n]+",
+        Dim reStation As New Regex("<(Buffer)>" &
+                                    "(.*?)</Buffer>",
                                     RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         Dim mStation As Match = reStation.Match(data)
 
-        Dim reStationItems As New Regex("(.*?) = (.*?);", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        Dim reStationItems As New Regex("<(\w+)>([^<]*)</\1>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
 
         While mStation.Success
             Dim mStationItems = reStationItems.Match(mStation.Groups(2).Value)
@@ -86,12 +86,12 @@ Partial Public Class frmMain
             While mStationItems.Success
                 ' Dictionary.Add throws ArgumentException if a key appears twice in one block.
                 ' Absent keys are simply missing, so readers must check ContainsKey.
-                If UCase(mStationItems.Groups(1).Value) = "STATION_LOCATION_ID" Then bufferData.Add(BufferInfos.ID, Convert.ToInt16(mStationItems.Groups(2).Value))
-                If UCase(mStationItems.Groups(1).Value) = "BUFFER_LOCATION_ID" Then bufferData.Add(BufferInfos.BufferSpaces, Convert.ToInt16(mStationItems.Groups(2).Value))
+                If UCase(mStationItems.Groups(1).Value) = "ID" Then bufferData.Add(BufferInfos.ID, Convert.ToInt16(mStationItems.Groups(2).Value))
+                If UCase(mStationItems.Groups(1).Value) = "BUFFERSPACES" Then bufferData.Add(BufferInfos.BufferSpaces, Convert.ToInt16(mStationItems.Groups(2).Value))
 
-                If UCase(mStationItems.Groups(1).Value) = "TOSTATION" Then bufferData.Add(BufferInfos.SuccessorStationID, Convert.ToInt16(mStationItems.Groups(2).Value))
-                If UCase(mStationItems.Groups(1).Value) = "FROMSTATION" Then bufferData.Add(BufferInfos.PredecessorStationID, Convert.ToInt16(mStationItems.Groups(2).Value))
-                If UCase(mStationItems.Groups(1).Value) = "VERTICAL_OFFSET" Then bufferData.Add(BufferInfos.VerticalOffset, Convert.ToInt16(mStationItems.Groups(2).Value))
+                If UCase(mStationItems.Groups(1).Value) = "SUCCESSORSTATIONID" Then bufferData.Add(BufferInfos.SuccessorStationID, Convert.ToInt16(mStationItems.Groups(2).Value))
+                If UCase(mStationItems.Groups(1).Value) = "PREDECESSORSTATIONID" Then bufferData.Add(BufferInfos.PredecessorStationID, Convert.ToInt16(mStationItems.Groups(2).Value))
+                If UCase(mStationItems.Groups(1).Value) = "VERTICALOFFSETPOSITION" Then bufferData.Add(BufferInfos.VerticalOffset, Convert.ToInt16(mStationItems.Groups(2).Value))
 
                 mStationItems = mStationItems.NextMatch
             End While

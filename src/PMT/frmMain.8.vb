@@ -115,7 +115,7 @@ Partial Public Class frmMain
             match = New Regex("<Stations>(.*)</Stations>", RegexOptions.IgnoreCase Or RegexOptions.Singleline).Match(code)
 
             If match.Success Then
-                xml = match.Groups(2).Value
+                xml = match.Groups(1).Value
 
                 Stations = ParseStations(xml)
                 Me.Refresh()

@@ -70,10 +70,12 @@ Public Class Issue13Tests
         Public Shared ReadOnly Seen As New List(Of String)
         Public Shared Action As Action(Of Form)
         Public Shared ActionType As Type
+        Public Shared ActionFilter As Func(Of Form, Boolean)
         Public Shared Sub Start()
             Seen.Clear()
             Action = Nothing
             ActionType = Nothing
+            ActionFilter = Nothing
             If actionTimer IsNot Nothing Then Return
             ' Two timers: the action runs inside one tick, and the other still closes the forms its
             ' dialog opens meanwhile.
@@ -85,7 +87,7 @@ Public Class Issue13Tests
             closeTimer.Start()
         End Sub
         Private Shared Function Pending(form As Form) As Boolean
-            Return current Is Nothing AndAlso ActionType IsNot Nothing AndAlso ActionType.IsInstanceOfType(form)
+            Return current Is Nothing AndAlso ((ActionType IsNot Nothing AndAlso ActionType.IsInstanceOfType(form)) OrElse (ActionFilter IsNot Nothing AndAlso ActionFilter(form)))
         End Function
         Private Shared Sub RunAction(sender As Object, e As EventArgs)
             For Each form As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -96,6 +98,7 @@ Public Class Issue13Tests
                     Finally
                         current = Nothing
                         ActionType = Nothing
+                        ActionFilter = Nothing
                         form.Close()
                     End Try
                 End If
@@ -109,7 +112,9 @@ Public Class Issue13Tests
                 End If
             Next
         End Sub
+    
     End Class
+
 
 
     ' Clicks the button or menu item, letting a dialog it opens be handled by the action.
@@ -119,6 +124,28 @@ Public Class Issue13Tests
         press()
         Application.DoEvents()
     End Sub
+
+    ' Open's file dialog (Mono's own form): the file name is typed into its name box and its
+    ' accept button pressed.
+    Private Shared Sub WithFileDialog(press As Action, path As String)
+        DialogCloser.ActionFilter = Function(form) Not TypeOf form Is PMT.frmMain AndAlso form.GetType().Name = "DialogForm"
+        DialogCloser.Action = Sub(form)
+                                  Dim all = AllControls(form).ToList()
+                                  all.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = path
+                                  all.OfType(Of Button)().First(Function(c) c.Text = "Open").PerformClick()
+                              End Sub
+        press()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Iterator Function AllControls(parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            Yield c
+            For Each d In AllControls(c)
+                Yield d
+            Next
+        Next
+    End Function
 
     ' Closing asks to save a model that is not empty; the test's model is emptied first, so the
     ' form closes (and is disposed) without asking.
@@ -277,6 +304,42 @@ Public Class Issue13Tests
             Assert.InRange(CDbl(grid(status + 2, 4)), 40.0, 60.0)
             ' The report window was shown (and closed here).
             Assert.Contains(DialogCloser.Seen, Function(t) t.StartsWith("Form|"))
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
+
+    <Fact>
+    Public Sub SavesTheLineAndOpensItAgain()
+        Dim f = FastLine()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "issue13-line.pmt")
+        Try
+            f.dlgSaveAs.FileName = path
+            f.mnuSave.PerformClick()
+            ' The file holds each station as an Item and each buffer with its two stations' IDs.
+            Dim text = IO.File.ReadAllText(path)
+            Assert.StartsWith("<PMT>", text)
+            Assert.Contains("<Item><ID>1</ID><Name>A</Name><ServiceRate>1</ServiceRate>", text)
+            Assert.Contains("<Item><ID>2</ID><Name>B</Name><ServiceRate>2</ServiceRate>", text)
+            Assert.Contains("<Buffer><ID>3</ID><PredecessorStationID>1</PredecessorStationID><SuccessorStationID>2</SuccessorStationID><BufferSpaces>50</BufferSpaces><VerticalOffsetPosition>16</VerticalOffsetPosition></Buffer>", text)
+            ' An empty model opens without asking; the file comes back as it was drawn.
+            f.Stations.Clear()
+            f.Buffers.Clear()
+            WithFileDialog(Sub() f.mnuOpen.PerformClick(), path)
+            Assert.Empty(DialogCloser.Seen)
+            Assert.Equal(New String() {"A", "B"}, f.Stations.Select(Function(s) s.Name).ToArray())
+            Assert.Equal(New Point(208, 96), f.Stations(0).Position)
+            Assert.Equal(New Point(400, 96), f.Stations(1).Position)
+            Assert.Equal(2D, f.Stations(1).ServiceRate)
+            Assert.Equal(1, f.Buffers.Count)
+            Assert.Same(f.Stations(0), f.Buffers(0).PredecessorStation)
+            Assert.Same(f.Stations(1), f.Buffers(0).SuccessorStation)
+            Assert.Equal(50, f.Buffers(0).BufferSpaces)
+            Assert.Equal(16, f.Buffers(0).VerticalOffsetPosition)
+            Assert.Equal(3, f.Buffers(0).ID)
+            ' Later saves go to the file just opened.
+            Assert.Equal(path, f.dlgSaveAs.FileName)
         Finally
             Finish(f)
         End Try
