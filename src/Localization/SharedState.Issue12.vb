@@ -42,5 +42,106 @@ Partial Module SharedState
     Public MarkovTitleText
     Public ListHeader
 
+    Public SummaryTitle
+    Public WindowTitle
+
+    Public AverageSeriesName
+    Public BoundsHeader
+    Public CenterSeriesName
+    Public FirstRowSymbol
+    Public FormulaPrefix
+    Public IndentText
+    Public InvalidInputMessage
+    Public IterationTitle
+    Public LastRowSymbol
+    Public LeftSeriesName
+    Public LimitPrefix
+    Public ResultTitle
+    Public RowCaption
+    Public SeriesCountHint
+    Public StationCountLabelText
+    Public StatusPrefix
+    Public StepPrefix
+    Public StepSuffix
+    Public ThirdTabText
+
+    Public AnzahlStationenText
+    Public CaptionText
+    Public MaxPuffergroesseText
+    Public MstatRangeMessage
+    Public NmaxRangeMessage
+    Public TableHeader
+    Public VariationskoeffizientText
+    Public XAxisCaption
+    Public YAxisCaption
+
+    Public ArrivalProbability
+    Public GridCaption
+    Public GridTitle
+    Public LimitMessage
+    Public MeanProcessingTime
+    Public RateHeaderText
+    Public RatioSumError
+    Public ResetGridTitle
+    Public RestartButtonText
+    Public ResultPrefix
+    Public ServerCount
+    Public StartButtonText
+    Public StationCount
+    Public StatisticsTitle
+    Public Step2GridTitle
+    Public Step3GridTitle
+    Public Step3ListTitle
+    Public Step4GridTitle
+    Public Step4ListTitle
+    Public ValueHeaderText
+    Public ZeroRateError
+
+    Public ColumnRangeMessage
+    Public DigitsOnly
+    Public StationCountText
+    Public StationHeader
+    Public TabPage1Line1
+    Public TabPage1Line2
+    Public TabPage1Line3
+    Public TabPage4Line1
+    Public TabPage4Line2
+    Public TabPage4Line3
+
+    Public Caption1
+    Public Caption4
+    Public CardCountLabelText
+    Public CardCountMessage
+    Public HeaderJoinText
+    Public NumericMessage
+    Public StationCountMessage
+    Public Tab1Caption1
+    Public Tab1Caption2
+    Public Tab1Caption3
+    Public Tab2Caption
+    Public Tab3Caption1
+    Public Tab3Caption2
+    Public Tab3Caption3
+
+    Public ChartCaption
+    Public NQhBuTJegsL
+    Public PDGBT3wlirB
+    Public RangeHint
+    Public TitleText
+    Public WGSBIZcbiuO
+    Public WKrBjPgBgEx
+    Public WeightSumError
+    Public XAxisLabel
+    Public YAxisLabel
+    Public YMgBjJ7bE6r
+    Public Yy5Bxj6nqP5
+    Public c0PBITsOsas
+    Public fFtBIjg9yIW
+    Public gOHBxZLuRW5
+    Public lDDBxGjyOnV
+    Public ri5BIrwcgjK
+    Public svdBIVwgJ3M
+    Public vrABtzTJ1w2
+
 End Module
 End Namespace
