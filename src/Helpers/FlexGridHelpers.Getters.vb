@@ -335,7 +335,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetFlowView(ByVal forms As Object) As Object
-        Return forms.frmMain
+        Return DirectCast(forms, My.MyProject.MyForms).frmMain
     End Function
 
     Friend Function GetTransferReportForm(ByVal forms As Object) As Object

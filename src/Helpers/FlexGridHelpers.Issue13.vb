@@ -303,10 +303,6 @@ Partial Module FlexGridHelpers
         Return Control.ModifierKeys
     End Function
 
-    Friend Sub RedrawControl(control As Object)
-        control.Refresh()
-    End Sub
-
     Friend Sub RedrawRegion(control As Object, area As Rectangle)
         control.Invalidate(area)
     End Sub
@@ -400,18 +396,6 @@ Partial Module FlexGridHelpers
     Friend Sub FillGraphicsRectangle(g As Graphics, brush As Brush, x As Integer, y As Integer, width As Integer, height As Integer)
         g.FillRectangle(brush, x, y, width, height)
     End Sub
-
-    Friend Function GetWhiteBrush() As Brush
-        Return Brushes.White
-    End Function
-
-    Friend Function GetGreenColor() As Color
-        Return Color.Green
-    End Function
-
-    Friend Function GetRedColor() As Color
-        Return Color.Red
-    End Function
 
     Friend Sub SetStringAlignment(format As StringFormat, value As StringAlignment)
         format.Alignment = value

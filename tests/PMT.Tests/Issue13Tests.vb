@@ -345,4 +345,101 @@ Public Class Issue13Tests
         End Try
     End Sub
 
+#Region "Rules"
+    ' The message boxes' captions are hidden strings: their placeholders are the keys.
+    Private Shared Function Captions() As String()
+        Return DialogCloser.Seen.Select(Function(t) t.Split("|"c)(1)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub CalculationNeedsTwoConnectedStationsAndSimulationOne()
+        Dim f = Open()
+        Try
+            f.Stations.Clear()
+            f.Buffers.Clear()
+            ' No station: the simulation refuses (caption 28842), and so does the calculation (89088).
+            LeavePanelsUntouched(f)
+            f.btnSimulation.PerformClick()
+            f.btnCalculation.PerformClick()
+            ' One station: still too few for the calculation.
+            AddStation(f, 208, 96)
+            LeavePanelsUntouched(f)
+            f.btnCalculation.PerformClick()
+            ' Two stations without a buffer: not connected (91062).
+            AddStation(f, 400, 96)
+            LeavePanelsUntouched(f)
+            f.btnCalculation.PerformClick()
+            Assert.Equal(New String() {"28842", "89088", "89088", "91062"}, Captions())
+            Assert.DoesNotContain(Application.OpenForms.Cast(Of Form)(), Function(x) TypeOf x Is PMT.frmCalculation AndAlso x.Visible)
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AtMostSixStations()
+        Dim f = Open()
+        Try
+            f.Stations.Clear()
+            f.Buffers.Clear()
+            For i = 0 To 5
+                AddStation(f, 208 + 96 * i, 96)
+            Next
+            Assert.Equal(6, f.Stations.Count)
+            Assert.Empty(DialogCloser.Seen)
+            ' The seventh press only shows the message (caption 88716); add mode is not entered.
+            LeavePanelsUntouched(f)
+            f.btnNewStation.PerformClick()
+            Assert.Equal(New String() {"88716"}, Captions())
+            Assert.Equal(CheckState.Unchecked, f.btnNewStation.CheckState)
+            Assert.Equal(6, f.Stations.Count)
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAStationTakesItsBuffersAndUndoBringsThemBack()
+        Dim f = TwoStationLine()
+        Try
+            ' Click B, delete: B and the buffer A -> B go; a single station is deleted without asking.
+            Click(f, 420, 116)
+            f.mnuDelete.PerformClick()
+            Assert.Equal(1, f.Stations.Count)
+            Assert.Empty(f.Buffers)
+            Assert.Empty(f.Stations(0).SuccessorStations)
+            f.mnuUndo.PerformClick()
+            Assert.Equal(2, f.Stations.Count)
+            Assert.Equal(1, f.Buffers.Count)
+            Assert.Same(f.Stations(1), f.Stations(0).SuccessorStations(0))
+            Assert.Empty(DialogCloser.Seen)
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ConnectorsAutoLocateTheBuffersInFrontOfAStation()
+        Dim f = Open()
+        Try
+            f.Stations.Clear()
+            f.Buffers.Clear()
+            ' A and B both feed C: C's two buffers are stacked 32 apart and centred on C,
+            ' (0 - (2 * 32 - 16)) / 2 + 24 = 0 and 32.
+            AddStation(f, 208, 32)
+            AddStation(f, 208, 160)
+            AddStation(f, 400, 96)
+            Connect(f, 208, 32, 400, 96)
+            Connect(f, 208, 160, 400, 96)
+            Assert.Equal(2, f.Buffers.Count)
+            Assert.Equal(New Integer() {0, 32}, f.Stations(2).PredecessorBuffers.Select(Function(b) b.VerticalOffsetPosition).OrderBy(Function(v) v).ToArray())
+            ' A second connection between the same two stations is refused.
+            Connect(f, 208, 32, 400, 96)
+            Assert.Equal(2, f.Buffers.Count)
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+#End Region
+
 End Class
