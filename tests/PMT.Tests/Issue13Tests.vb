@@ -86,6 +86,15 @@ Public Class Issue13Tests
             AddHandler closeTimer.Tick, AddressOf CloseOthers
             closeTimer.Start()
         End Sub
+        ' Other tests' dialogs are left alone: the timers stop when a test closes its form.
+        Public Shared Sub [Stop]()
+            If actionTimer Is Nothing Then Return
+            actionTimer.Dispose()
+            closeTimer.Dispose()
+            actionTimer = Nothing
+            closeTimer = Nothing
+        End Sub
+
         Private Shared Function Pending(form As Form) As Boolean
             Return current Is Nothing AndAlso ((ActionType IsNot Nothing AndAlso ActionType.IsInstanceOfType(form)) OrElse (ActionFilter IsNot Nothing AndAlso ActionFilter(form)))
         End Function
@@ -154,6 +163,7 @@ Public Class Issue13Tests
         f.Buffers.Clear()
         f.Close()
         Application.DoEvents()
+        DialogCloser.Stop()
     End Sub
 
     Private Shared Function Field(Of T)(o As Object, name As String) As T
