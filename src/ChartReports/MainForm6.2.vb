@@ -21,7 +21,7 @@ Partial Public Class MainForm6
             ' rewritten for every row, one per entry up to that row's Durations count.
             For row = 1 To Me.ItemCount
                 For col = 1 To Geometry.UiDefaults.Durations(row)
-                    SetGridCell(ReadSystemPanel(Me), row, col + 1, Geometry.UiDefaults.LabelTexts(GetLinkIndex(Geometry.UiDefaults.linkTable, row, col)))
+                    SetGridCell(ReadSystemPanel(Me), row, col + 1, Geometry.UiDefaults.LabelTexts(GetLinkIndex(Geometry.UiDefaults.PredecessorTable, row, col)))
                 Next
             Next
             ' Keeps a label edit from also reaching the duration check.

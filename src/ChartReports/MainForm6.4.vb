@@ -63,6 +63,7 @@ Partial Public Class MainForm6
         Dim itemCount As Integer
 
         InitializeComponent()
+        WireEvents()
 
         ' Any failure while building the help item is ignored on purpose, so the window never
         ' fails to open because of it.
@@ -118,7 +119,7 @@ Partial Public Class MainForm6
         lblAnzahlArbeitsgaenge.Text = Localization.SharedState.TaskCountText & ""
         TabPage1.Text = Localization.SharedState.NetworkPlanText
         TabPage2.Text = Localization.SharedState.GanttText
-        GetFormTitle()
+        GetFormTitle(Me)
     End Sub
 
     Private Sub OnStartup(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -132,7 +133,7 @@ Partial Public Class MainForm6
     ''' Attached with AddHandler in the constructor, not through Handles, because the help item is
     ''' created in code.
     ''' </summary>
-    Private Sub OnHelpRequested(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Overloads Sub OnHelpRequested(ByVal sender As Object, ByVal e As System.EventArgs)
         HilfeAufrufen()
     End Sub
 End Class

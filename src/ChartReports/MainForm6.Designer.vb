@@ -10,62 +10,62 @@ Partial Class MainForm6
         Me._components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MainForm6))
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
-        Me.DateiMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OeffnenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SpeichernMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.NetzplanMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OptionenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.FruehestmoeglichMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SpaetestzulaessigMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.BeidesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.EndeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DateiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ÖffnenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NetzplanToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.OptionenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FrühestmöglichToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SpätestzulässigToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BeidesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.EndeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.C1Sizer1 = New C1.Win.C1Sizer.C1Sizer()
-        Me.List2Grid = New C1.Win.C1FlexGrid.C1FlexGrid()
-        Me.ErgebGrid = New C1.Win.C1FlexGrid.C1FlexGrid()
-        Me.GlsysGrid = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.list2 = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.ergeb = New C1.Win.C1FlexGrid.C1FlexGrid()
+        Me.glsys = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
         Me.AddFlow1 = New Lassalle.Flow.AddFlow()
-        Me.PrimaryContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.AfSvgMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AddflowSpeichernMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AddflowKopierenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AddflowDruckenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Separator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.AddflowKnotenVergroessernItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AddflowKnotenVerkleinernItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.AddflowKnotenGroesseBox = New System.Windows.Forms.ToolStripComboBox()
+        Me.ContextMenuStrip3 = New System.Windows.Forms.ContextMenuStrip(Me._components)
+        Me.afSVGToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddflowSpeichernImWMFFormatToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddflowKopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddflowDruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.AddflowKnotenVergrößern = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddflowKnotenVerkleinern = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddflowKnotenGroesse = New System.Windows.Forms.ToolStripComboBox()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
-        Me.PomGantt = New POMGantt()
+        Me.PomGantt1 = New POMGantt()
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
-        Me.AnzahlArbeitsgaengeLabel = New System.Windows.Forms.Label()
+        Me.lblAnzahlArbeitsgaenge = New System.Windows.Forms.Label()
         Me.NPbox = New System.Windows.Forms.TextBox()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.KopierenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.TeXFormatMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExcelSpeichernMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.DruckenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.KopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TeXFormatInsClipboardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExcelDateiSpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ContextMenuStrip4 = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.GanttSpeichernSvgMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.GanttSpeichernMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.GanttKopierenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.GanttDruckenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ZeichenVergroessernMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ZeichenVerkleinernMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GanttChartSpeichernToolStripMenuItemSVG = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GanttChartSpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GanttChartkopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GanttChartdruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ZeichenVergrößernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ZeichenVerkleinernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me._components)
         Me.MenuStrip1.SuspendLayout()
         Me.C1Sizer1.SuspendLayout()
         CType(Me.C1Sizer1, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.List2Grid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ErgebGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.GlsysGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.list2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ergeb, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.glsys, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.TabControl1.SuspendLayout()
         Me.TabPage1.SuspendLayout()
-        Me.PrimaryContextMenu.SuspendLayout()
+        Me.ContextMenuStrip3.SuspendLayout()
         Me.TabPage2.SuspendLayout()
         Me.TableLayoutPanel1.SuspendLayout()
         Me.ContextMenuStrip1.SuspendLayout()
@@ -75,7 +75,7 @@ Partial Class MainForm6
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DateiMenuItem, Me.NetzplanMenuItem, Me.OptionenMenuItem, Me.EndeMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.DateiToolStripMenuItem, Me.NetzplanToolStripMenuItem, Me.OptionenToolStripMenuItem, Me.EndeToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(840, 24)
@@ -84,67 +84,67 @@ Partial Class MainForm6
         '
         'DateiMenuItem
         '
-        Me.DateiMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OeffnenMenuItem, Me.SpeichernMenuItem})
-        Me.DateiMenuItem.Name = "DateiMenuItem"
-        Me.DateiMenuItem.Size = New System.Drawing.Size(46, 20)
-        Me.DateiMenuItem.Text = ""
+        Me.DateiToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ÖffnenToolStripMenuItem, Me.SpeichernToolStripMenuItem})
+        Me.DateiToolStripMenuItem.Name = "DateiMenuItem"
+        Me.DateiToolStripMenuItem.Size = New System.Drawing.Size(46, 20)
+        Me.DateiToolStripMenuItem.Text = ""
         '
         'OeffnenMenuItem
         '
-        Me.OeffnenMenuItem.Name = "OeffnenMenuItem"
-        Me.OeffnenMenuItem.Size = New System.Drawing.Size(126, 22)
-        Me.OeffnenMenuItem.Text = ""
+        Me.ÖffnenToolStripMenuItem.Name = "OeffnenMenuItem"
+        Me.ÖffnenToolStripMenuItem.Size = New System.Drawing.Size(126, 22)
+        Me.ÖffnenToolStripMenuItem.Text = ""
         '
         'SpeichernMenuItem
         '
-        Me.SpeichernMenuItem.Name = "SpeichernMenuItem"
-        Me.SpeichernMenuItem.Size = New System.Drawing.Size(126, 22)
-        Me.SpeichernMenuItem.Text = ""
+        Me.SpeichernToolStripMenuItem.Name = "SpeichernMenuItem"
+        Me.SpeichernToolStripMenuItem.Size = New System.Drawing.Size(126, 22)
+        Me.SpeichernToolStripMenuItem.Text = ""
         '
         'NetzplanMenuItem
         '
-        Me.NetzplanMenuItem.Name = "NetzplanMenuItem"
-        Me.NetzplanMenuItem.Size = New System.Drawing.Size(66, 20)
-        Me.NetzplanMenuItem.Text = ""
+        Me.NetzplanToolStripMenuItem.Name = "NetzplanMenuItem"
+        Me.NetzplanToolStripMenuItem.Size = New System.Drawing.Size(66, 20)
+        Me.NetzplanToolStripMenuItem.Text = ""
         '
         'OptionenMenuItem
         '
-        Me.OptionenMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FruehestmoeglichMenuItem, Me.SpaetestzulaessigMenuItem, Me.BeidesMenuItem})
-        Me.OptionenMenuItem.Name = "OptionenMenuItem"
-        Me.OptionenMenuItem.Size = New System.Drawing.Size(69, 20)
-        Me.OptionenMenuItem.Text = ""
+        Me.OptionenToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FrühestmöglichToolStripMenuItem, Me.SpätestzulässigToolStripMenuItem, Me.BeidesToolStripMenuItem})
+        Me.OptionenToolStripMenuItem.Name = "OptionenMenuItem"
+        Me.OptionenToolStripMenuItem.Size = New System.Drawing.Size(69, 20)
+        Me.OptionenToolStripMenuItem.Text = ""
         '
         'FruehestmoeglichMenuItem
         '
-        Me.FruehestmoeglichMenuItem.Checked = True
-        Me.FruehestmoeglichMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.FruehestmoeglichMenuItem.Name = "FruehestmoeglichMenuItem"
-        Me.FruehestmoeglichMenuItem.Size = New System.Drawing.Size(157, 22)
-        Me.FruehestmoeglichMenuItem.Text = ""
+        Me.FrühestmöglichToolStripMenuItem.Checked = True
+        Me.FrühestmöglichToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.FrühestmöglichToolStripMenuItem.Name = "FruehestmoeglichMenuItem"
+        Me.FrühestmöglichToolStripMenuItem.Size = New System.Drawing.Size(157, 22)
+        Me.FrühestmöglichToolStripMenuItem.Text = ""
         '
         'SpaetestzulaessigMenuItem
         '
-        Me.SpaetestzulaessigMenuItem.Name = "SpaetestzulaessigMenuItem"
-        Me.SpaetestzulaessigMenuItem.Size = New System.Drawing.Size(157, 22)
-        Me.SpaetestzulaessigMenuItem.Text = ""
+        Me.SpätestzulässigToolStripMenuItem.Name = "SpaetestzulaessigMenuItem"
+        Me.SpätestzulässigToolStripMenuItem.Size = New System.Drawing.Size(157, 22)
+        Me.SpätestzulässigToolStripMenuItem.Text = ""
         '
         'BeidesMenuItem
         '
-        Me.BeidesMenuItem.Name = "BeidesMenuItem"
-        Me.BeidesMenuItem.Size = New System.Drawing.Size(157, 22)
-        Me.BeidesMenuItem.Text = ""
+        Me.BeidesToolStripMenuItem.Name = "BeidesMenuItem"
+        Me.BeidesToolStripMenuItem.Size = New System.Drawing.Size(157, 22)
+        Me.BeidesToolStripMenuItem.Text = ""
         '
         'EndeMenuItem
         '
-        Me.EndeMenuItem.Name = "EndeMenuItem"
-        Me.EndeMenuItem.Size = New System.Drawing.Size(45, 20)
-        Me.EndeMenuItem.Text = ""
+        Me.EndeToolStripMenuItem.Name = "EndeMenuItem"
+        Me.EndeToolStripMenuItem.Size = New System.Drawing.Size(45, 20)
+        Me.EndeToolStripMenuItem.Text = ""
         '
         'C1Sizer1
         '
-        Me.C1Sizer1.Controls.Add(Me.List2Grid)
-        Me.C1Sizer1.Controls.Add(Me.ErgebGrid)
-        Me.C1Sizer1.Controls.Add(Me.GlsysGrid)
+        Me.C1Sizer1.Controls.Add(Me.list2)
+        Me.C1Sizer1.Controls.Add(Me.ergeb)
+        Me.C1Sizer1.Controls.Add(Me.glsys)
         Me.C1Sizer1.Controls.Add(Me.TabControl1)
         Me.C1Sizer1.Controls.Add(Me.TableLayoutPanel1)
         Me.C1Sizer1.Dock = System.Windows.Forms.DockStyle.Fill
@@ -159,30 +159,30 @@ Partial Class MainForm6
         '
         'List2Grid
         '
-        Me.List2Grid.ColumnInfo = "11,3,0,0,0,90,Columns:0{Visible:=False;}"
-        Me.List2Grid.Location = New System.Drawing.Point(527, 361)
-        Me.List2Grid.Margin = New System.Windows.Forms.Padding(2)
-        Me.List2Grid.Name = "List2Grid"
-        Me.List2Grid.Size = New System.Drawing.Size(309, 246)
-        Me.List2Grid.TabIndex = 14
+        Me.list2.ColumnInfo = "11,3,0,0,0,90,Columns:0{Visible:=False;}"
+        Me.list2.Location = New System.Drawing.Point(527, 361)
+        Me.list2.Margin = New System.Windows.Forms.Padding(2)
+        Me.list2.Name = "List2Grid"
+        Me.list2.Size = New System.Drawing.Size(309, 246)
+        Me.list2.TabIndex = 14
         '
         'ErgebGrid
         '
-        Me.ErgebGrid.ColumnInfo = "11,3,0,0,0,90,Columns:0{Visible:=False;}"
-        Me.ErgebGrid.Location = New System.Drawing.Point(4, 361)
-        Me.ErgebGrid.Margin = New System.Windows.Forms.Padding(2)
-        Me.ErgebGrid.Name = "ErgebGrid"
-        Me.ErgebGrid.Size = New System.Drawing.Size(518, 246)
-        Me.ErgebGrid.TabIndex = 13
+        Me.ergeb.ColumnInfo = "11,3,0,0,0,90,Columns:0{Visible:=False;}"
+        Me.ergeb.Location = New System.Drawing.Point(4, 361)
+        Me.ergeb.Margin = New System.Windows.Forms.Padding(2)
+        Me.ergeb.Name = "ErgebGrid"
+        Me.ergeb.Size = New System.Drawing.Size(518, 246)
+        Me.ergeb.TabIndex = 13
         '
         'GlsysGrid
         '
-        Me.GlsysGrid.ColumnInfo = "11,3,0,0,0,90,Columns:0{Visible:=False;}"
-        Me.GlsysGrid.Location = New System.Drawing.Point(4, 50)
-        Me.GlsysGrid.Margin = New System.Windows.Forms.Padding(2)
-        Me.GlsysGrid.Name = "GlsysGrid"
-        Me.GlsysGrid.Size = New System.Drawing.Size(201, 306)
-        Me.GlsysGrid.TabIndex = 12
+        Me.glsys.ColumnInfo = "11,3,0,0,0,90,Columns:0{Visible:=False;}"
+        Me.glsys.Location = New System.Drawing.Point(4, 50)
+        Me.glsys.Margin = New System.Windows.Forms.Padding(2)
+        Me.glsys.Name = "GlsysGrid"
+        Me.glsys.Size = New System.Drawing.Size(201, 306)
+        Me.glsys.TabIndex = 12
         '
         'TabControl1
         '
@@ -217,7 +217,7 @@ Partial Class MainForm6
         Me.AddFlow1.CaptionModel.Tag = Nothing
         Me.AddFlow1.CaptionModel.Thickness = 1.0!
         Me.AddFlow1.CaptionModel.ZOrder = -1
-        Me.AddFlow1.ContextMenuStrip = Me.PrimaryContextMenu
+        Me.AddFlow1.ContextMenuStrip = Me.ContextMenuStrip3
         Me.AddFlow1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.AddFlow1.LinkSelectionWidth = 6.0!
         Me.AddFlow1.Location = New System.Drawing.Point(3, 3)
@@ -236,65 +236,65 @@ Partial Class MainForm6
         '
         'PrimaryContextMenu
         '
-        Me.PrimaryContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AfSvgMenuItem, Me.AddflowSpeichernMenuItem, Me.AddflowKopierenMenuItem, Me.AddflowDruckenMenuItem, Me.Separator1, Me.AddflowKnotenVergroessernItem, Me.AddflowKnotenVerkleinernItem, Me.AddflowKnotenGroesseBox})
-        Me.PrimaryContextMenu.Name = "PrimaryContextMenu"
-        Me.PrimaryContextMenu.Size = New System.Drawing.Size(182, 169)
+        Me.ContextMenuStrip3.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.afSVGToolStripMenuItem1, Me.AddflowSpeichernImWMFFormatToolStripMenuItem, Me.AddflowKopierenToolStripMenuItem, Me.AddflowDruckenToolStripMenuItem, Me.ToolStripSeparator1, Me.AddflowKnotenVergrößern, Me.AddflowKnotenVerkleinern, Me.AddflowKnotenGroesse})
+        Me.ContextMenuStrip3.Name = "PrimaryContextMenu"
+        Me.ContextMenuStrip3.Size = New System.Drawing.Size(182, 169)
         '
         'AfSvgMenuItem
         '
-        Me.AfSvgMenuItem.Name = "AfSvgMenuItem"
-        Me.AfSvgMenuItem.Size = New System.Drawing.Size(181, 22)
-        Me.AfSvgMenuItem.Text = ""
+        Me.afSVGToolStripMenuItem1.Name = "AfSvgMenuItem"
+        Me.afSVGToolStripMenuItem1.Size = New System.Drawing.Size(181, 22)
+        Me.afSVGToolStripMenuItem1.Text = ""
         '
         'AddflowSpeichernMenuItem
         '
-        Me.AddflowSpeichernMenuItem.Name = "AddflowSpeichernMenuItem"
-        Me.AddflowSpeichernMenuItem.Size = New System.Drawing.Size(181, 22)
-        Me.AddflowSpeichernMenuItem.Text = ""
+        Me.AddflowSpeichernImWMFFormatToolStripMenuItem.Name = "AddflowSpeichernMenuItem"
+        Me.AddflowSpeichernImWMFFormatToolStripMenuItem.Size = New System.Drawing.Size(181, 22)
+        Me.AddflowSpeichernImWMFFormatToolStripMenuItem.Text = ""
         '
         'AddflowKopierenMenuItem
         '
-        Me.AddflowKopierenMenuItem.Name = "AddflowKopierenMenuItem"
-        Me.AddflowKopierenMenuItem.Size = New System.Drawing.Size(181, 22)
-        Me.AddflowKopierenMenuItem.Text = ""
+        Me.AddflowKopierenToolStripMenuItem.Name = "AddflowKopierenMenuItem"
+        Me.AddflowKopierenToolStripMenuItem.Size = New System.Drawing.Size(181, 22)
+        Me.AddflowKopierenToolStripMenuItem.Text = ""
         '
         'AddflowDruckenMenuItem
         '
-        Me.AddflowDruckenMenuItem.Name = "AddflowDruckenMenuItem"
-        Me.AddflowDruckenMenuItem.Size = New System.Drawing.Size(181, 22)
-        Me.AddflowDruckenMenuItem.Text = ""
+        Me.AddflowDruckenToolStripMenuItem.Name = "AddflowDruckenMenuItem"
+        Me.AddflowDruckenToolStripMenuItem.Size = New System.Drawing.Size(181, 22)
+        Me.AddflowDruckenToolStripMenuItem.Text = ""
         '
         'Separator1
         '
-        Me.Separator1.Name = "Separator1"
-        Me.Separator1.Size = New System.Drawing.Size(178, 6)
-        Me.Separator1.Visible = False
+        Me.ToolStripSeparator1.Name = "Separator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(178, 6)
+        Me.ToolStripSeparator1.Visible = False
         '
         'AddflowKnotenVergroessernItem
         '
-        Me.AddflowKnotenVergroessernItem.Name = "AddflowKnotenVergroessernItem"
-        Me.AddflowKnotenVergroessernItem.Size = New System.Drawing.Size(181, 22)
-        Me.AddflowKnotenVergroessernItem.Text = ""
-        Me.AddflowKnotenVergroessernItem.Visible = False
+        Me.AddflowKnotenVergrößern.Name = "AddflowKnotenVergroessernItem"
+        Me.AddflowKnotenVergrößern.Size = New System.Drawing.Size(181, 22)
+        Me.AddflowKnotenVergrößern.Text = ""
+        Me.AddflowKnotenVergrößern.Visible = False
         '
         'AddflowKnotenVerkleinernItem
         '
-        Me.AddflowKnotenVerkleinernItem.Name = "AddflowKnotenVerkleinernItem"
-        Me.AddflowKnotenVerkleinernItem.Size = New System.Drawing.Size(181, 22)
-        Me.AddflowKnotenVerkleinernItem.Text = ""
-        Me.AddflowKnotenVerkleinernItem.Visible = False
+        Me.AddflowKnotenVerkleinern.Name = "AddflowKnotenVerkleinernItem"
+        Me.AddflowKnotenVerkleinern.Size = New System.Drawing.Size(181, 22)
+        Me.AddflowKnotenVerkleinern.Text = ""
+        Me.AddflowKnotenVerkleinern.Visible = False
         '
         'AddflowKnotenGroesseBox
         '
-        Me.AddflowKnotenGroesseBox.Items.AddRange(New Object() {"01/01/1997 00:07", "02/01/1997 00:07", "03/01/1997 00:07", "04/01/1997 00:07", "05/01/1997 00:07", "06/01/1997 00:07", "07/01/1997 00:07", "08/01/1997 00:07", "09/01/1997 00:07"})
-        Me.AddflowKnotenGroesseBox.Name = "AddflowKnotenGroesseBox"
-        Me.AddflowKnotenGroesseBox.Size = New System.Drawing.Size(121, 23)
-        Me.AddflowKnotenGroesseBox.ToolTipText = ""
-        Me.AddflowKnotenGroesseBox.Visible = False
+        Me.AddflowKnotenGroesse.Items.AddRange(New Object() {"01/01/1997 00:07", "02/01/1997 00:07", "03/01/1997 00:07", "04/01/1997 00:07", "05/01/1997 00:07", "06/01/1997 00:07", "07/01/1997 00:07", "08/01/1997 00:07", "09/01/1997 00:07"})
+        Me.AddflowKnotenGroesse.Name = "AddflowKnotenGroesseBox"
+        Me.AddflowKnotenGroesse.Size = New System.Drawing.Size(121, 23)
+        Me.AddflowKnotenGroesse.ToolTipText = ""
+        Me.AddflowKnotenGroesse.Visible = False
         '
         'TabPage2
         '
-        Me.TabPage2.Controls.Add(Me.PomGantt)
+        Me.TabPage2.Controls.Add(Me.PomGantt1)
         Me.TabPage2.Location = New System.Drawing.Point(4, 22)
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.Padding = New System.Windows.Forms.Padding(3)
@@ -305,21 +305,21 @@ Partial Class MainForm6
         '
         'PomGantt
         '
-        Me.PomGantt.BackColor = System.Drawing.SystemColors.Window
-        Me.PomGantt.ConnectorsVisible = POMGantt.ConnectorVisibility.Never
-        Me.PomGantt.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.PomGantt.EarliestDate = Double.NaN
-        Me.PomGantt.FirstVisibleResource = 1
-        Me.PomGantt.LatestDate = Double.NaN
-        Me.PomGantt.Location = New System.Drawing.Point(3, 3)
-        Me.PomGantt.Margin = New System.Windows.Forms.Padding(0)
-        Me.PomGantt.Name = "PomGantt"
-        Me.PomGantt.ResourceSpan = 0
-        Me.PomGantt.Size = New System.Drawing.Size(612, 261)
-        Me.PomGantt.SnapToPeriod = True
-        Me.PomGantt.StartDate = Double.NaN
-        Me.PomGantt.TabIndex = 0
-        Me.PomGantt.TimeSpan = Double.NaN
+        Me.PomGantt1.BackColor = System.Drawing.SystemColors.Window
+        Me.PomGantt1.ConnectorsVisible = POMGantt.ConnectorVisibility.Never
+        Me.PomGantt1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.PomGantt1.EarliestDate = Double.NaN
+        Me.PomGantt1.FirstVisibleResource = 1
+        Me.PomGantt1.LatestDate = Double.NaN
+        Me.PomGantt1.Location = New System.Drawing.Point(3, 3)
+        Me.PomGantt1.Margin = New System.Windows.Forms.Padding(0)
+        Me.PomGantt1.Name = "PomGantt"
+        Me.PomGantt1.ResourceSpan = 0
+        Me.PomGantt1.Size = New System.Drawing.Size(612, 261)
+        Me.PomGantt1.SnapToPeriod = True
+        Me.PomGantt1.StartDate = Double.NaN
+        Me.PomGantt1.TabIndex = 0
+        Me.PomGantt1.TimeSpan = Double.NaN
         '
         'TableLayoutPanel1
         '
@@ -332,7 +332,7 @@ Partial Class MainForm6
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 40.0!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 633.0!))
-        Me.TableLayoutPanel1.Controls.Add(Me.AnzahlArbeitsgaengeLabel, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.lblAnzahlArbeitsgaenge, 0, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.NPbox, 2, 0)
         Me.TableLayoutPanel1.Controls.Add(Me.Button1, 6, 0)
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(4, 15)
@@ -345,13 +345,13 @@ Partial Class MainForm6
         '
         'AnzahlArbeitsgaengeLabel
         '
-        Me.AnzahlArbeitsgaengeLabel.Anchor = System.Windows.Forms.AnchorStyles.Left
-        Me.AnzahlArbeitsgaengeLabel.AutoSize = True
-        Me.AnzahlArbeitsgaengeLabel.Location = New System.Drawing.Point(3, 11)
-        Me.AnzahlArbeitsgaengeLabel.Name = "AnzahlArbeitsgaengeLabel"
-        Me.AnzahlArbeitsgaengeLabel.Size = New System.Drawing.Size(107, 13)
-        Me.AnzahlArbeitsgaengeLabel.TabIndex = 0
-        Me.AnzahlArbeitsgaengeLabel.Text = ""
+        Me.lblAnzahlArbeitsgaenge.Anchor = System.Windows.Forms.AnchorStyles.Left
+        Me.lblAnzahlArbeitsgaenge.AutoSize = True
+        Me.lblAnzahlArbeitsgaenge.Location = New System.Drawing.Point(3, 11)
+        Me.lblAnzahlArbeitsgaenge.Name = "AnzahlArbeitsgaengeLabel"
+        Me.lblAnzahlArbeitsgaenge.Size = New System.Drawing.Size(107, 13)
+        Me.lblAnzahlArbeitsgaenge.TabIndex = 0
+        Me.lblAnzahlArbeitsgaenge.Text = ""
         '
         'NPbox
         '
@@ -374,81 +374,81 @@ Partial Class MainForm6
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KopierenMenuItem, Me.TeXFormatMenuItem, Me.ExcelSpeichernMenuItem, Me.DruckenMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KopierenToolStripMenuItem, Me.TeXFormatInsClipboardToolStripMenuItem, Me.ExcelDateiSpeichernToolStripMenuItem, Me.DruckenToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.ShowImageMargin = False
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(169, 92)
         '
         'KopierenMenuItem
         '
-        Me.KopierenMenuItem.Name = "KopierenMenuItem"
-        Me.KopierenMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.KopierenMenuItem.Text = ""
+        Me.KopierenToolStripMenuItem.Name = "KopierenMenuItem"
+        Me.KopierenToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.KopierenToolStripMenuItem.Text = ""
         '
         'TeXFormatMenuItem
         '
-        Me.TeXFormatMenuItem.Name = "TeXFormatMenuItem"
-        Me.TeXFormatMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.TeXFormatMenuItem.Text = ""
+        Me.TeXFormatInsClipboardToolStripMenuItem.Name = "TeXFormatMenuItem"
+        Me.TeXFormatInsClipboardToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.TeXFormatInsClipboardToolStripMenuItem.Text = ""
         '
         'ExcelSpeichernMenuItem
         '
-        Me.ExcelSpeichernMenuItem.Name = "ExcelSpeichernMenuItem"
-        Me.ExcelSpeichernMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.ExcelSpeichernMenuItem.Text = ""
+        Me.ExcelDateiSpeichernToolStripMenuItem.Name = "ExcelSpeichernMenuItem"
+        Me.ExcelDateiSpeichernToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.ExcelDateiSpeichernToolStripMenuItem.Text = ""
         '
         'DruckenMenuItem
         '
-        Me.DruckenMenuItem.Name = "DruckenMenuItem"
-        Me.DruckenMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.DruckenMenuItem.Text = ""
+        Me.DruckenToolStripMenuItem.Name = "DruckenMenuItem"
+        Me.DruckenToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.DruckenToolStripMenuItem.Text = ""
         '
         'ContextMenuStrip4
         '
-        Me.ContextMenuStrip4.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GanttSpeichernSvgMenuItem, Me.GanttSpeichernMenuItem, Me.GanttKopierenMenuItem, Me.GanttDruckenMenuItem, Me.ToolStripSeparator1, Me.ZeichenVergroessernMenuItem, Me.ZeichenVerkleinernMenuItem})
+        Me.ContextMenuStrip4.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GanttChartSpeichernToolStripMenuItemSVG, Me.GanttChartSpeichernToolStripMenuItem, Me.GanttChartkopierenToolStripMenuItem, Me.GanttChartdruckenToolStripMenuItem, Me.ToolStripMenuItem1, Me.ZeichenVergrößernToolStripMenuItem, Me.ZeichenVerkleinernToolStripMenuItem})
         Me.ContextMenuStrip4.Name = "ContextMenuStrip4"
         Me.ContextMenuStrip4.Size = New System.Drawing.Size(241, 142)
         '
         'GanttSpeichernSvgMenuItem
         '
-        Me.GanttSpeichernSvgMenuItem.Name = "GanttSpeichernSvgMenuItem"
-        Me.GanttSpeichernSvgMenuItem.Size = New System.Drawing.Size(240, 22)
-        Me.GanttSpeichernSvgMenuItem.Text = ""
+        Me.GanttChartSpeichernToolStripMenuItemSVG.Name = "GanttSpeichernSvgMenuItem"
+        Me.GanttChartSpeichernToolStripMenuItemSVG.Size = New System.Drawing.Size(240, 22)
+        Me.GanttChartSpeichernToolStripMenuItemSVG.Text = ""
         '
         'GanttSpeichernMenuItem
         '
-        Me.GanttSpeichernMenuItem.Name = "GanttSpeichernMenuItem"
-        Me.GanttSpeichernMenuItem.Size = New System.Drawing.Size(240, 22)
-        Me.GanttSpeichernMenuItem.Text = ""
+        Me.GanttChartSpeichernToolStripMenuItem.Name = "GanttSpeichernMenuItem"
+        Me.GanttChartSpeichernToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
+        Me.GanttChartSpeichernToolStripMenuItem.Text = ""
         '
         'GanttKopierenMenuItem
         '
-        Me.GanttKopierenMenuItem.Name = "GanttKopierenMenuItem"
-        Me.GanttKopierenMenuItem.Size = New System.Drawing.Size(240, 22)
-        Me.GanttKopierenMenuItem.Text = ""
+        Me.GanttChartkopierenToolStripMenuItem.Name = "GanttKopierenMenuItem"
+        Me.GanttChartkopierenToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
+        Me.GanttChartkopierenToolStripMenuItem.Text = ""
         '
         'GanttDruckenMenuItem
         '
-        Me.GanttDruckenMenuItem.Name = "GanttDruckenMenuItem"
-        Me.GanttDruckenMenuItem.Size = New System.Drawing.Size(240, 22)
-        Me.GanttDruckenMenuItem.Text = ""
+        Me.GanttChartdruckenToolStripMenuItem.Name = "GanttDruckenMenuItem"
+        Me.GanttChartdruckenToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
+        Me.GanttChartdruckenToolStripMenuItem.Text = ""
         '
         'ToolStripSeparator1
         '
-        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
-        Me.ToolStripSeparator1.Size = New System.Drawing.Size(237, 6)
+        Me.ToolStripMenuItem1.Name = "ToolStripSeparator1"
+        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(237, 6)
         '
         'ZeichenVergroessernMenuItem
         '
-        Me.ZeichenVergroessernMenuItem.Name = "ZeichenVergroessernMenuItem"
-        Me.ZeichenVergroessernMenuItem.Size = New System.Drawing.Size(240, 22)
-        Me.ZeichenVergroessernMenuItem.Text = ""
+        Me.ZeichenVergrößernToolStripMenuItem.Name = "ZeichenVergroessernMenuItem"
+        Me.ZeichenVergrößernToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
+        Me.ZeichenVergrößernToolStripMenuItem.Text = ""
         '
         'ZeichenVerkleinernMenuItem
         '
-        Me.ZeichenVerkleinernMenuItem.Name = "ZeichenVerkleinernMenuItem"
-        Me.ZeichenVerkleinernMenuItem.Size = New System.Drawing.Size(240, 22)
-        Me.ZeichenVerkleinernMenuItem.Text = ""
+        Me.ZeichenVerkleinernToolStripMenuItem.Name = "ZeichenVerkleinernMenuItem"
+        Me.ZeichenVerkleinernToolStripMenuItem.Size = New System.Drawing.Size(240, 22)
+        Me.ZeichenVerkleinernToolStripMenuItem.Text = ""
         '
         'OpenFileDialog1
         '
@@ -472,12 +472,12 @@ Partial Class MainForm6
         Me.MenuStrip1.PerformLayout()
         CType(Me.C1Sizer1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.C1Sizer1.ResumeLayout(False)
-        CType(Me.List2Grid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ErgebGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.GlsysGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.list2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ergeb, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.glsys, System.ComponentModel.ISupportInitialize).EndInit()
         Me.TabControl1.ResumeLayout(False)
         Me.TabPage1.ResumeLayout(False)
-        Me.PrimaryContextMenu.ResumeLayout(False)
+        Me.ContextMenuStrip3.ResumeLayout(False)
         Me.TabPage2.ResumeLayout(False)
         Me.TableLayoutPanel1.ResumeLayout(False)
         Me.TableLayoutPanel1.PerformLayout()

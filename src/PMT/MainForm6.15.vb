@@ -34,7 +34,7 @@ Partial Public Class MainForm6
                         child = gantVu.GetOperation(j)
                         ' A new style built from the defaults replaces any earlier style on the
                         ' linked operation before recoloring.
-                        child.Style = New GanttProperties.OperationProperties(gantVu.Defaults.OperationProperties)
+                        child.Style = New GanttProperties.OperationProperties(gantVu.Defaults.Operation)
                         child.Style.FillColors(0) = opColor
                         child.Style.FillColors(1) = opColor
                         child.Style.AllowDragging = POMGantt.DragTypes.UnRestricted
@@ -50,9 +50,9 @@ Partial Public Class MainForm6
                     o = CInt(Val(op.Key) - (ItemCount + 1))
                     u = Geometry.UiDefaults.Durations(o)
                     For s = 1 To u
-                        p = Geometry.UiDefaults.linkTable(o, s) + (ItemCount + 1)
+                        p = Geometry.UiDefaults.PredecessorTable(o, s) + (ItemCount + 1)
                         child = gantVu.GetOperation(p - (ItemCount + 1))
-                        child.Style = New GanttProperties.OperationProperties(gantVu.Defaults.OperationProperties)
+                        child.Style = New GanttProperties.OperationProperties(gantVu.Defaults.Operation)
                         child.Style.FillColors(0) = opColor
                         child.Style.FillColors(1) = opColor
                         child.Style.AllowDragging = POMGantt.DragTypes.UnRestricted

@@ -104,16 +104,16 @@ Partial Public Class MainForm6
 
         ' Row i holds up to two linked tasks, filled from column 1. Tasks 4, 7 and 8 use both
         ' columns.
-        SetArrayItem(UiDefaults.linkTable, 2, 1, 1)
-        SetArrayItem(UiDefaults.linkTable, 3, 1, 1)
-        SetArrayItem(UiDefaults.linkTable, 4, 1, 2)
-        SetArrayItem(UiDefaults.linkTable, 4, 2, 3)
-        SetArrayItem(UiDefaults.linkTable, 5, 1, 1)
-        SetArrayItem(UiDefaults.linkTable, 6, 1, 1)
-        SetArrayItem(UiDefaults.linkTable, 7, 1, 5)
-        SetArrayItem(UiDefaults.linkTable, 7, 2, 6)
-        SetArrayItem(UiDefaults.linkTable, 8, 1, 4)
-        SetArrayItem(UiDefaults.linkTable, 8, 2, 7)
+        SetArrayItem(UiDefaults.PredecessorTable, 2, 1, 1)
+        SetArrayItem(UiDefaults.PredecessorTable, 3, 1, 1)
+        SetArrayItem(UiDefaults.PredecessorTable, 4, 1, 2)
+        SetArrayItem(UiDefaults.PredecessorTable, 4, 2, 3)
+        SetArrayItem(UiDefaults.PredecessorTable, 5, 1, 1)
+        SetArrayItem(UiDefaults.PredecessorTable, 6, 1, 1)
+        SetArrayItem(UiDefaults.PredecessorTable, 7, 1, 5)
+        SetArrayItem(UiDefaults.PredecessorTable, 7, 2, 6)
+        SetArrayItem(UiDefaults.PredecessorTable, 8, 1, 4)
+        SetArrayItem(UiDefaults.PredecessorTable, 8, 2, 7)
 
         UiDefaults.ChildCounts(1) = 4
         UiDefaults.ChildCounts(2) = 1

@@ -139,7 +139,7 @@ Partial Public Class MainForm6
 
             ' Without stretching, the scale drops back to 1 when the control is already larger
             ' than the largest coordinate; the computed scale stays otherwise.
-            If UiDefaults.StretchToFit = False Then
+            If UiDefaults.FitToView = False Then
 
                 If AddFlow1.Width > BreiM Then faktB = 1
                 If AddFlow1.Height > HoeM Then faktL = 1

@@ -64,8 +64,8 @@ Namespace PMT
             ' their paths from the format name, so each format keeps its data under its own
             ' element.
             If CompareStrings(formatName, ResolveExternalObject(53980), False) = 0 Then
-                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ResolveExternalObject(175930)), XmlNode)
-                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(ResolveExternalObject(176046), formatName, ResolveExternalObject(176114))), XmlNode)
+                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ResolveExternalObject(175930)).Item(0), XmlNode)
+                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(ResolveExternalObject(176046), formatName, ResolveExternalObject(176114))).Item(0), XmlNode)
                 ' Counts above 30 are refused. The accepted count becomes MaxIndex and ItemCount,
                 ' which bound every later loop over activities.
                 If ParseIntegerText(GetXmlInnerText(xmlKn2)) > 30 Then
@@ -109,7 +109,7 @@ Namespace PMT
             ElseIf CompareStrings(formatName, formatKey2, False) = 0 OrElse
                    CompareStrings(formatName, formatKey3, False) = 0 OrElse
                    CompareStrings(formatName, formatKey4, False) = 0 Then
-                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(ResolveExternalObject(176046), formatName, ResolveExternalObject(176114))), XmlNode)
+                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(ResolveExternalObject(176046), formatName, ResolveExternalObject(176114))).Item(0), XmlNode)
                 If ParseIntegerText(GetXmlInnerText(xmlKn2)) > 30 Then
                     ShowMessageBox(ResolveExternalObject(176158), MsgBoxStyle.Critical, GetFormTitle(Me))
                     Exit Sub

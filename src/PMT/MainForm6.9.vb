@@ -53,7 +53,7 @@ Namespace PMT
                     ' needs every predecessor's early finish already computed, and the backward
                     ' pass needs every successor's late start.
                     For peer = 1 To UiDefaults.Durations(activity)
-                        If UiDefaults.linkTable(activity, peer) >= activity Then
+                        If UiDefaults.PredecessorTable(activity, peer) >= activity Then
                             message = CStr(ResolveExternalObject(176718))
                             ShowMessageBox(message, MsgBoxStyle.Critical, GetFormTitle(Me))
                             Exit Sub
@@ -112,7 +112,7 @@ Namespace PMT
                     AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.ComputeHeading, ResolveExternalObject(2248), SharedState.EarlyStartLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(57464)}))
                 End If
                 For linkNo = 1 To UiDefaults.Durations(LastIndex)
-                    peer = UiDefaults.linkTable(LastIndex, linkNo)
+                    peer = UiDefaults.PredecessorTable(LastIndex, linkNo)
                     AddGridItem(ReadSecondList(Me), ConcatFourStrings(SharedState.PredecessorLabel, ResolveExternalObject(2248), UiDefaults.LabelTexts(peer), ResolveExternalObject(2656)))
                     ' For a negative lag, the text piece placed between the finish and the lag is
                     ' left out, and the formatted lag keeps its own sign.
@@ -254,7 +254,7 @@ Namespace PMT
                 For activity = 1 To ItemCount
                     ' The early start and finish of each activity are copied into the arrays
                     ' before gantt() runs.
-                    SavedStarts(activity) = ColumnStarts(activity)
+                    EarlyStart(activity) = ColumnStarts(activity)
                     Finish(activity) = BottomLeftValues(activity)
                 Next
                 gantt()

@@ -7,10 +7,8 @@ Partial Class MainForm6
     Friend WithEvents EndMenuItem As Global.System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LayoutSizer As C1.Win.C1Sizer.C1Sizer
     Friend WithEvents MainTabs As System.Windows.Forms.TabControl
-    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents FlowDiagram As Lassalle.Flow.AddFlow
     Friend WithEvents DetailsTabPage As System.Windows.Forms.TabPage
-    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents OperationCountLabel As Windows.Forms.Label
     Friend WithEvents NetworkPlanTextBox As Windows.Forms.TextBox
     Friend WithEvents ActionButton As Windows.Forms.Button

@@ -22,7 +22,6 @@ Partial Public Class MainForm6
     ''' The fields below start as False, 0 or Nothing until code sets them, so any read before a
     ''' plan is loaded sees these defaults.
     ''' </summary>
-    Private SaveRequested As Boolean
     Private _nodeWidth As Single
     Private _nodeHeight As Single
     Private _horizontalSpacing As Single
@@ -36,25 +35,13 @@ Partial Public Class MainForm6
     ''' These arrays are Nothing, not empty, until assigned, so reading Length or an element before
     ''' then throws.
     ''' </summary>
-    Private ColumnStarts As Single()
-    Private BottomLeftValues As Single()
-    Private LateStart As Single()
-    Private BottomRightValues As Single()
-    Private TotalFloat As Single()
-    Private FreeFloat As Single()
-    Private Finish As Single()
     Private LastIndex As Integer
     Private _showGrid As Boolean
     Private _showLabels As Boolean
-    Private _columnSpans As Integer()
     Private _criticalCount As Integer
     Private _rowCount As Integer
     Private _columnCount As Integer
     Private _highlightLeftColumn As Boolean
-    Private ItemCount As Integer
-    Private _colorPalette As Color()
-    Private _dayCounts As Long()
-    Private _weightValues As Single()
     Private _totalLength As Single
     Private ScheduleMode As Integer
     Private _currentFilePath As String
@@ -63,7 +50,6 @@ Partial Public Class MainForm6
     Private _cellWidth As Single
     Private _fontScale As Single
     Private _maxValue As Single
-    Private _lineSpacing As Single
 
     'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
     <System.Diagnostics.DebuggerNonUserCode()> _
