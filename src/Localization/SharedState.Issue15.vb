@@ -50,7 +50,18 @@ Partial Module SharedState
     Public ToggleCaption As String = "[ToggleCaption]"
     Public TooFewItemsMessage As String = "[TooFewItemsMessage]"
     Public TotalLabel As String = "[TotalLabel]"
-    Public VersionText As String = "[VersionText]"
+    ''' <summary>
+    ''' The caption MainForm6's button gets at load. Its next click tests it against StartCaption,
+    ''' so it is the start caption under another name.
+    ''' </summary>
+    Public Property VersionText As String
+        Get
+            Return StartCaption
+        End Get
+        Set(value As String)
+            StartCaption = value
+        End Set
+    End Property
     Public XAxisCaption As String = "[XAxisCaption]"
     Public YAxisCaption As String = "[YAxisCaption]"
 End Module

@@ -179,6 +179,10 @@ Partial Public Class MainForm6
     Friend Shared Function DelegateToHelper(text As Object) As String
         Return CStr(text).Replace(",", ".")
     End Function
+    ''' <summary>A prompt, title or number as the input box takes it.</summary>
+    Friend Shared Function ToStringValue(value As Object) As String
+        Return CStr(value)
+    End Function
     Friend Shared Function StringToText(value As Object) As String
         Return CStr(value)
     End Function
@@ -280,6 +284,10 @@ Partial Public Class MainForm6
     Friend Shared Function GetCellStyleByName(styles As Object, name As Object) As CellStyle
         Return DirectCast(styles, CellStyleCollection)(CStr(name))
     End Function
+    ''' <summary>The node-size box is a ToolStripComboBox.</summary>
+    Friend Shared Sub SetComboSelectedIndex(combo As Object, index As Integer)
+        combo.SelectedIndex = index
+    End Sub
     Friend Shared Sub SetMenuChecked(item As Object, value As Boolean)
         DirectCast(item, ToolStripMenuItem).Checked = value
     End Sub
