@@ -163,7 +163,7 @@ Partial Public Class GanttForm
 
         ' Scheme 1 is applied at construction, before the form is shown.
         _colorIndex = 1
-        ApplyColorScheme(_colorIndex)
+        RankActivities(_colorIndex)
 
     End Sub
 

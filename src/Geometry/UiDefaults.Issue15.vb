@@ -25,5 +25,21 @@ Partial Module UiDefaults
             IncomingLinkTable = value
         End Set
     End Property
+    ''' <summary>Capacity demand of each activity, per resource (GanttForm: RatioTable(activity, 1)).</summary>
+    Public RatioTable As Object = New Single(30, 6) {}
+    ''' <summary>The same table as GanttForm reads it back after the editor.</summary>
+    Public Property FillValues As Object
+        Get
+            Return RatioTable
+        End Get
+        Set(value As Object)
+            RatioTable = value
+        End Set
+    End Property
+    ''' <summary>Size of a saved Gantt picture (GanttForm).</summary>
+    Public ImageWidth As Integer
+    Public ImageHeight As Integer
+    ''' <summary>Whether the HTML Gantt labels its bars with the level names.</summary>
+    Public UseLevelLabels As Boolean
 End Module
 End Namespace

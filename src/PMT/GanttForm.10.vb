@@ -232,7 +232,7 @@ Partial Public Class GanttForm
                 If UiDefaults.LinkTable(zeile, 2) = stet Then
                     UiDefaults.Durations(stet) = UiDefaults.Durations(stet) + 1
                     rang = rang + 1
-                    UiDefaults.linkTable(stet, rang) = UiDefaults.LinkTable(zeile, 1)
+                    UiDefaults.PredecessorTable(stet, rang) = UiDefaults.LinkTable(zeile, 1)
                 End If
             Next
         Next

@@ -34,7 +34,7 @@ Partial Public Class GanttForm
             ' indices. The start is raised to the latest linked end plus the gap in _gridValues.
             ' For example, an end of 5 and a gap of 2 give a start of at least 7.
             For itx = 1 To DirectCast(Global.Geometry.UiDefaults.Durations, Integer())(irx1)
-                tmp = DirectCast(Global.Geometry.UiDefaults.linkTable, Integer(,))(irx1, itx)
+                tmp = DirectCast(Global.Geometry.UiDefaults.PredecessorTable, Integer(,))(irx1, itx)
 
                 If _values(tmp) + _gridValues(tmp, irx1) > GetOperationStartDate(N) Then
                     SetOperationStartDate(N, _values(tmp) + _gridValues(tmp, irx1))
@@ -59,7 +59,7 @@ Partial Public Class GanttForm
                 End If
 
                 For itx = 1 To DirectCast(Global.Geometry.UiDefaults.Durations, Integer())(irx1)
-                    tmp = DirectCast(Global.Geometry.UiDefaults.linkTable, Integer(,))(irx1, itx)
+                    tmp = DirectCast(Global.Geometry.UiDefaults.PredecessorTable, Integer(,))(irx1, itx)
 
                     ' A start only moves later here, because an earlier linked end never lowers
                     ' it.

@@ -110,7 +110,7 @@ Namespace PMT
                     sVon = CStr(Geometry.UiDefaults.LabelTexts(i))
                     sZeile = CStr(GetResourceObject(62238))
                     For k = 1 To Geometry.UiDefaults.Durations(i)
-                        nZiel = Geometry.UiDefaults.linkTable(i, k)
+                        nZiel = Geometry.UiDefaults.PredecessorTable(i, k)
                         sNach = CStr(Geometry.UiDefaults.LabelTexts(nZiel))
                         ' The last link has no trailing separator.
                         If k = Geometry.UiDefaults.Durations(i) Then

@@ -30,7 +30,7 @@ Partial Public Class GanttForm
             Geometry.UiDefaults.Durations(i) = 0
             Geometry.UiDefaults.ChildCounts(i) = 0
             For j = 1 To 20
-                Geometry.UiDefaults.linkTable(i, j) = 0
+                Geometry.UiDefaults.PredecessorTable(i, j) = 0
                 Geometry.UiDefaults.Ranks(i, j) = 0
             Next
         Next

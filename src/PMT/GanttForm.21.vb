@@ -35,7 +35,7 @@ Partial Public Class GanttForm
             ' the earliest start for i. For example, finish 3, lag 1 and duration 2 give an
             ' earliest finish of 6.
             For e = 1 To UiDefaults.Durations(CInt(i))
-                b = UiDefaults.linkTable(CInt(i), e)
+                b = UiDefaults.PredecessorTable(CInt(i), e)
                 If _values(b) + _gridValues(b, CInt(i)) > _deviations(CInt(i)) Then
                     _deviations(CInt(i)) = _values(b) + _gridValues(b, CInt(i))
                 End If

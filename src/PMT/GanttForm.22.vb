@@ -134,13 +134,13 @@ Namespace PMT
                             If spalte = 1 Then
                                 ' The index returned by GetLinkIndex is used directly as a label
                                 ' index, so it must fall within the filled part of sf.
-                                ersterIndex = GetLinkIndex(Geometry.UiDefaults.linkTable, zae, spalte)
+                                ersterIndex = GetLinkIndex(Geometry.UiDefaults.PredecessorTable, zae, spalte)
                                 Teil = sf(ersterIndex)
                                 Zeile = CStr(ConcatStrings(Zeile, PadStringLeft(Teil, 6)))
                             Else
                                 ' The separator is prepended before padding, so it counts toward
                                 ' the width of 6 for every entry after the first.
-                                weitererIndex = GetLinkIndex(Geometry.UiDefaults.linkTable, zae, spalte)
+                                weitererIndex = GetLinkIndex(Geometry.UiDefaults.PredecessorTable, zae, spalte)
                                 Teil = CStr(ConcatStrings(GetResourceObject(7648), sf(weitererIndex)))
                                 Zeile = CStr(ConcatStrings(Zeile, PadStringLeft(Teil, 6)))
                             End If

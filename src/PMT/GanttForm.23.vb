@@ -90,7 +90,7 @@ Namespace PMT
                     ' row with zero writes no line at all.
                     If UiDefaults.Durations(row) > 0 Then
                         For col = 1 To UiDefaults.Durations(row)
-                            linkIndex = UiDefaults.linkTable(row, col)
+                            linkIndex = UiDefaults.PredecessorTable(row, col)
                             cell = UiDefaults.LabelTexts(linkIndex)
                             ' RSet right-aligns to exactly 6 characters: "A12" becomes "   A12",
                             ' and a longer label is cut to its first 6 characters.

@@ -97,16 +97,16 @@ Namespace PMT
 
             ' Row i of linkTable lists the activities that link into i. Activity 1 has no entry,
             ' and activities 4, 7 and 8 each have two.
-            SetArrayElement(Geometry.UiDefaults.linkTable, 2, 1, 1)
-            SetArrayElement(Geometry.UiDefaults.linkTable, 3, 1, 1)
-            SetArrayElement(Geometry.UiDefaults.linkTable, 4, 1, 2)
-            SetArrayElement(Geometry.UiDefaults.linkTable, 4, 2, 3)
-            SetArrayElement(Geometry.UiDefaults.linkTable, 5, 1, 1)
-            SetArrayElement(Geometry.UiDefaults.linkTable, 6, 1, 1)
-            SetArrayElement(Geometry.UiDefaults.linkTable, 7, 1, 5)
-            SetArrayElement(Geometry.UiDefaults.linkTable, 7, 2, 6)
-            SetArrayElement(Geometry.UiDefaults.linkTable, 8, 1, 4)
-            SetArrayElement(Geometry.UiDefaults.linkTable, 8, 2, 7)
+            SetArrayElement(Geometry.UiDefaults.PredecessorTable, 2, 1, 1)
+            SetArrayElement(Geometry.UiDefaults.PredecessorTable, 3, 1, 1)
+            SetArrayElement(Geometry.UiDefaults.PredecessorTable, 4, 1, 2)
+            SetArrayElement(Geometry.UiDefaults.PredecessorTable, 4, 2, 3)
+            SetArrayElement(Geometry.UiDefaults.PredecessorTable, 5, 1, 1)
+            SetArrayElement(Geometry.UiDefaults.PredecessorTable, 6, 1, 1)
+            SetArrayElement(Geometry.UiDefaults.PredecessorTable, 7, 1, 5)
+            SetArrayElement(Geometry.UiDefaults.PredecessorTable, 7, 2, 6)
+            SetArrayElement(Geometry.UiDefaults.PredecessorTable, 8, 1, 4)
+            SetArrayElement(Geometry.UiDefaults.PredecessorTable, 8, 2, 7)
 
             ' Each value must equal the number of entries in the matching Ranks row below.
             ' Activity 1 has four entries, activity 8 has none.

@@ -73,7 +73,7 @@ Namespace PMT
 
             ' Unless the scale is fixed, an axis whose largest raw coordinate already fits the
             ' control is drawn unscaled.
-            If Not UiDefaults.FixedScale Then
+            If Not UiDefaults.FitToView Then
                 If GetControlWidth(GetAddFlowControl(Me)) > maxX Then
                     scaleX = 1.0F
                 End If

@@ -89,7 +89,7 @@ Namespace PMT
 
             Do While _colorIndex > 7
             Loop
-            ApplyColorScheme(_colorIndex)
+            RankActivities(_colorIndex)
             If Not UiDefaults.IsDebugMode Then
                 ' Only indexes 1 to 7 log a color name; any other index adds no line.
                 Select Case _colorIndex
@@ -133,7 +133,7 @@ Namespace PMT
                     If UiDefaults.Durations(act) <> 0 Then
                         hits = 0
                         For pos = 1 To UiDefaults.Durations(act)
-                            other = GetLinkValue(UiDefaults.linkTable, act, pos)
+                            other = GetLinkValue(UiDefaults.PredecessorTable, act, pos)
                             If ObjectsEqual(finishedCount, 0, False) Then
                                 ready = 0
                                 Exit For

@@ -99,7 +99,7 @@ Namespace PMT
                 Next
                 Do While _colorIndex > 7
                 Loop
-                ApplyColorIndex(_colorIndex)
+                RankActivities(_colorIndex)
                 Select Case _colorIndex
                     Case 1
                         AddGridItem(GetList2(Me), SharedState.TextModePrefix & GetResourceObject(2432) & SharedState.TextMode1)
@@ -149,7 +149,7 @@ Namespace PMT
                             state = -1
                             matched = 0
                             For b = 1 To UiDefaults.Durations(a)
-                                j = UiDefaults.linkTable(a, b)
+                                j = UiDefaults.PredecessorTable(a, b)
                                 ' If nothing has finished yet, no predecessor can be done. Any
                                 ' activity that has predecessors is therefore not ready, and the
                                 ' predecessor scan is skipped.

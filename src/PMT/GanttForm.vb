@@ -10,28 +10,28 @@ Namespace PMT
             Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me._components)
             Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
             Me.DateiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.OeffnenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.ÖffnenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.SpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.NetzplanToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.OptionenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.BerechnungenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.VollstToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.SchrittweiseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.PrioritaetsregelnToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.KuerzesteOperationszeitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.LaengsteOperationszeitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.PrioritätsregelnToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.KürzesteOperationszeitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.LängsteOperationszeitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.AnzahlDirekterNachfolgerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.GesamtPufferzeitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.KapazitaetsbedarfToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.KapazitätsbedarfToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.PositionswertToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.GesamtanzahlAllerNachfolgerToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.OptimierungToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.AMPLDateilokalErzeugenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.AMPLDateiNeosErzeugenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.OnlineOptimierungToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.OnlineOptimierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.OPLDateiErzeugenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.GAMSDateiErzeugenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-            Me.GAMSResultEinlesenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.GAMSResultEinlesenToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
             Me.PythonToolStripSeparator = New System.Windows.Forms.ToolStripSeparator()
             Me.PythonModellToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.EndeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -45,7 +45,7 @@ Namespace PMT
             Me.Glsys = New C1.Win.C1FlexGrid.C1FlexGrid()
             Me.TabPage2 = New System.Windows.Forms.TabPage()
             Me.AddFlow1 = New Lassalle.Flow.AddFlow()
-            Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me._components)
+            Me.ContextMenuStrip3 = New System.Windows.Forms.ContextMenuStrip(Me._components)
             Me.AfSVGToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
             Me.AddflowSpeichernImWMFFormatToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.AddflowKopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -65,7 +65,7 @@ Namespace PMT
             Me.GanttChartdruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.GanttChartLatexToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
-            Me.ZeichenVergroesserernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+            Me.ZeichenVergrößernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.ZeichenVerkleinernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
             Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me._components)
             Me.KopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -82,7 +82,7 @@ Namespace PMT
             Me.TabPage1.SuspendLayout()
             CType(Me.Glsys, System.ComponentModel.ISupportInitialize).BeginInit()
             Me.TabPage2.SuspendLayout()
-            Me.ContextMenuStrip2.SuspendLayout()
+            Me.ContextMenuStrip3.SuspendLayout()
             Me.TabPage3.SuspendLayout()
             Me.TableLayoutPanel1.SuspendLayout()
             Me.ContextMenuStrip4.SuspendLayout()
@@ -104,16 +104,16 @@ Namespace PMT
             '
             'DateiToolStripMenuItem
             '
-            Me.DateiToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OeffnenToolStripMenuItem, Me.SpeichernToolStripMenuItem})
+            Me.DateiToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ÖffnenToolStripMenuItem, Me.SpeichernToolStripMenuItem})
             Me.DateiToolStripMenuItem.Name = GetResourceObject(82)
             Me.DateiToolStripMenuItem.Size = New System.Drawing.Size(46, 20)
             Me.DateiToolStripMenuItem.Text = GetResourceObject(130)
             '
             'OeffnenToolStripMenuItem
             '
-            Me.OeffnenToolStripMenuItem.Name = GetResourceObject(146)
-            Me.OeffnenToolStripMenuItem.Size = New System.Drawing.Size(126, 22)
-            Me.OeffnenToolStripMenuItem.Text = GetResourceObject(2662)
+            Me.ÖffnenToolStripMenuItem.Name = GetResourceObject(146)
+            Me.ÖffnenToolStripMenuItem.Size = New System.Drawing.Size(126, 22)
+            Me.ÖffnenToolStripMenuItem.Text = GetResourceObject(2662)
             '
             'SpeichernToolStripMenuItem
             '
@@ -129,7 +129,7 @@ Namespace PMT
             '
             'OptionenToolStripMenuItem
             '
-            Me.OptionenToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BerechnungenToolStripMenuItem, Me.PrioritaetsregelnToolStripMenuItem})
+            Me.OptionenToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BerechnungenToolStripMenuItem, Me.PrioritätsregelnToolStripMenuItem})
             Me.OptionenToolStripMenuItem.Name = GetResourceObject(41894)
             Me.OptionenToolStripMenuItem.Size = New System.Drawing.Size(69, 20)
             Me.OptionenToolStripMenuItem.Text = GetResourceObject(3420)
@@ -157,24 +157,24 @@ Namespace PMT
             '
             'PrioritaetsregelnToolStripMenuItem
             '
-            Me.PrioritaetsregelnToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KuerzesteOperationszeitToolStripMenuItem, Me.LaengsteOperationszeitToolStripMenuItem, Me.AnzahlDirekterNachfolgerToolStripMenuItem, Me.GesamtPufferzeitToolStripMenuItem, Me.KapazitaetsbedarfToolStripMenuItem, Me.PositionswertToolStripMenuItem, Me.GesamtanzahlAllerNachfolgerToolStripMenuItem})
-            Me.PrioritaetsregelnToolStripMenuItem.Name = GetResourceObject(179042)
-            Me.PrioritaetsregelnToolStripMenuItem.Size = New System.Drawing.Size(154, 22)
-            Me.PrioritaetsregelnToolStripMenuItem.Text = GetResourceObject(179112)
+            Me.PrioritätsregelnToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KürzesteOperationszeitToolStripMenuItem, Me.LängsteOperationszeitToolStripMenuItem, Me.AnzahlDirekterNachfolgerToolStripMenuItem, Me.GesamtPufferzeitToolStripMenuItem, Me.KapazitätsbedarfToolStripMenuItem, Me.PositionswertToolStripMenuItem, Me.GesamtanzahlAllerNachfolgerToolStripMenuItem})
+            Me.PrioritätsregelnToolStripMenuItem.Name = GetResourceObject(179042)
+            Me.PrioritätsregelnToolStripMenuItem.Size = New System.Drawing.Size(154, 22)
+            Me.PrioritätsregelnToolStripMenuItem.Text = GetResourceObject(179112)
             '
             'KuerzesteOperationszeitToolStripMenuItem
             '
-            Me.KuerzesteOperationszeitToolStripMenuItem.Checked = True
-            Me.KuerzesteOperationszeitToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
-            Me.KuerzesteOperationszeitToolStripMenuItem.Name = GetResourceObject(179150)
-            Me.KuerzesteOperationszeitToolStripMenuItem.Size = New System.Drawing.Size(235, 22)
-            Me.KuerzesteOperationszeitToolStripMenuItem.Text = GetResourceObject(179232)
+            Me.KürzesteOperationszeitToolStripMenuItem.Checked = True
+            Me.KürzesteOperationszeitToolStripMenuItem.CheckState = System.Windows.Forms.CheckState.Checked
+            Me.KürzesteOperationszeitToolStripMenuItem.Name = GetResourceObject(179150)
+            Me.KürzesteOperationszeitToolStripMenuItem.Size = New System.Drawing.Size(235, 22)
+            Me.KürzesteOperationszeitToolStripMenuItem.Text = GetResourceObject(179232)
             '
             'LaengsteOperationszeitToolStripMenuItem
             '
-            Me.LaengsteOperationszeitToolStripMenuItem.Name = GetResourceObject(179284)
-            Me.LaengsteOperationszeitToolStripMenuItem.Size = New System.Drawing.Size(235, 22)
-            Me.LaengsteOperationszeitToolStripMenuItem.Text = GetResourceObject(179364)
+            Me.LängsteOperationszeitToolStripMenuItem.Name = GetResourceObject(179284)
+            Me.LängsteOperationszeitToolStripMenuItem.Size = New System.Drawing.Size(235, 22)
+            Me.LängsteOperationszeitToolStripMenuItem.Text = GetResourceObject(179364)
             '
             'AnzahlDirekterNachfolgerToolStripMenuItem
             '
@@ -190,9 +190,9 @@ Namespace PMT
             '
             'KapazitaetsbedarfToolStripMenuItem
             '
-            Me.KapazitaetsbedarfToolStripMenuItem.Name = GetResourceObject(179668)
-            Me.KapazitaetsbedarfToolStripMenuItem.Size = New System.Drawing.Size(235, 22)
-            Me.KapazitaetsbedarfToolStripMenuItem.Text = GetResourceObject(179738)
+            Me.KapazitätsbedarfToolStripMenuItem.Name = GetResourceObject(179668)
+            Me.KapazitätsbedarfToolStripMenuItem.Size = New System.Drawing.Size(235, 22)
+            Me.KapazitätsbedarfToolStripMenuItem.Text = GetResourceObject(179738)
             '
             'PositionswertToolStripMenuItem
             '
@@ -208,7 +208,7 @@ Namespace PMT
             '
             'OptimierungToolStripMenuItem
             '
-            Me.OptimierungToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AMPLDateilokalErzeugenToolStripMenuItem, Me.AMPLDateiNeosErzeugenToolStripMenuItem, Me.OnlineOptimierungToolStripMenuItem, Me.OPLDateiErzeugenToolStripMenuItem, Me.GAMSDateiErzeugenToolStripMenuItem, Me.GAMSResultEinlesenToolStripMenuItem, Me.PythonToolStripSeparator, Me.PythonModellToolStripMenuItem})
+            Me.OptimierungToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AMPLDateilokalErzeugenToolStripMenuItem, Me.AMPLDateiNeosErzeugenToolStripMenuItem, Me.OnlineOptimierenToolStripMenuItem, Me.OPLDateiErzeugenToolStripMenuItem, Me.GAMSDateiErzeugenToolStripMenuItem, Me.GAMSResultEinlesenToolStripMenuItem2, Me.PythonToolStripSeparator, Me.PythonModellToolStripMenuItem})
             Me.OptimierungToolStripMenuItem.Name = GetResourceObject(3360)
             Me.OptimierungToolStripMenuItem.Size = New System.Drawing.Size(90, 20)
             Me.OptimierungToolStripMenuItem.Text = GetResourceObject(179966)
@@ -227,9 +227,9 @@ Namespace PMT
             '
             'OnlineOptimierungToolStripMenuItem
             '
-            Me.OnlineOptimierungToolStripMenuItem.Name = GetResourceObject(3722)
-            Me.OnlineOptimierungToolStripMenuItem.Size = New System.Drawing.Size(309, 22)
-            Me.OnlineOptimierungToolStripMenuItem.Text = GetResourceObject(3722)
+            Me.OnlineOptimierenToolStripMenuItem.Name = GetResourceObject(3722)
+            Me.OnlineOptimierenToolStripMenuItem.Size = New System.Drawing.Size(309, 22)
+            Me.OnlineOptimierenToolStripMenuItem.Text = GetResourceObject(3722)
             '
             'OPLDateiErzeugenToolStripMenuItem
             '
@@ -245,9 +245,9 @@ Namespace PMT
             '
             'GAMSResultEinlesenToolStripMenuItem
             '
-            Me.GAMSResultEinlesenToolStripMenuItem.Name = GetResourceObject(4026)
-            Me.GAMSResultEinlesenToolStripMenuItem.Size = New System.Drawing.Size(309, 22)
-            Me.GAMSResultEinlesenToolStripMenuItem.Text = GetResourceObject(179994)
+            Me.GAMSResultEinlesenToolStripMenuItem2.Name = GetResourceObject(4026)
+            Me.GAMSResultEinlesenToolStripMenuItem2.Size = New System.Drawing.Size(309, 22)
+            Me.GAMSResultEinlesenToolStripMenuItem2.Text = GetResourceObject(179994)
             '
             'PythonToolStripSeparator
             '
@@ -368,7 +368,7 @@ Namespace PMT
             Me.AddFlow1.CaptionModel.Thickness = 1.0!
             Me.AddFlow1.CaptionModel.ZOrder = -1
             Me.AddFlow1.CausesValidation = False
-            Me.AddFlow1.ContextMenuStrip = Me.ContextMenuStrip2
+            Me.AddFlow1.ContextMenuStrip = Me.ContextMenuStrip3
             Me.AddFlow1.Dock = System.Windows.Forms.DockStyle.Fill
             Me.AddFlow1.LinkSelectionAreaWidth = 6.0!
             Me.AddFlow1.Location = New System.Drawing.Point(3, 3)
@@ -387,9 +387,9 @@ Namespace PMT
             '
             'ContextMenuStrip2
             '
-            Me.ContextMenuStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AfSVGToolStripMenuItem1, Me.AddflowSpeichernImWMFFormatToolStripMenuItem, Me.AddflowKopierenToolStripMenuItem, Me.AddflowDruckenToolStripMenuItem})
-            Me.ContextMenuStrip2.Name = GetResourceObject(1414)
-            Me.ContextMenuStrip2.Size = New System.Drawing.Size(149, 92)
+            Me.ContextMenuStrip3.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AfSVGToolStripMenuItem1, Me.AddflowSpeichernImWMFFormatToolStripMenuItem, Me.AddflowKopierenToolStripMenuItem, Me.AddflowDruckenToolStripMenuItem})
+            Me.ContextMenuStrip3.Name = GetResourceObject(1414)
+            Me.ContextMenuStrip3.Size = New System.Drawing.Size(149, 92)
             '
             'AfSVGToolStripMenuItem1
             '
@@ -519,7 +519,7 @@ Namespace PMT
             '
             'ContextMenuStrip4
             '
-            Me.ContextMenuStrip4.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GanttChartSpeichernToolStripMenuItemSVG, Me.GanttChartSpeichernToolStripMenuItem, Me.GanttChartkopierenToolStripMenuItem, Me.GanttChartdruckenToolStripMenuItem, Me.GanttChartLatexToolStripMenuItem, Me.ToolStripMenuItem1, Me.ZeichenVergroesserernToolStripMenuItem, Me.ZeichenVerkleinernToolStripMenuItem})
+            Me.ContextMenuStrip4.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GanttChartSpeichernToolStripMenuItemSVG, Me.GanttChartSpeichernToolStripMenuItem, Me.GanttChartkopierenToolStripMenuItem, Me.GanttChartdruckenToolStripMenuItem, Me.GanttChartLatexToolStripMenuItem, Me.ToolStripMenuItem1, Me.ZeichenVergrößernToolStripMenuItem, Me.ZeichenVerkleinernToolStripMenuItem})
             Me.ContextMenuStrip4.Name = GetResourceObject(20854)
             Me.ContextMenuStrip4.Size = New System.Drawing.Size(245, 164)
             '
@@ -561,9 +561,9 @@ Namespace PMT
             '
             'ZeichenVergroesserernToolStripMenuItem
             '
-            Me.ZeichenVergroesserernToolStripMenuItem.Name = GetResourceObject(21422)
-            Me.ZeichenVergroesserernToolStripMenuItem.Size = New System.Drawing.Size(244, 22)
-            Me.ZeichenVergroesserernToolStripMenuItem.Text = GetResourceObject(21494)
+            Me.ZeichenVergrößernToolStripMenuItem.Name = GetResourceObject(21422)
+            Me.ZeichenVergrößernToolStripMenuItem.Size = New System.Drawing.Size(244, 22)
+            Me.ZeichenVergrößernToolStripMenuItem.Text = GetResourceObject(21494)
             '
             'ZeichenVerkleinernToolStripMenuItem
             '
@@ -623,7 +623,7 @@ Namespace PMT
             Me.TabPage1.ResumeLayout(False)
             CType(Me.Glsys, System.ComponentModel.ISupportInitialize).EndInit()
             Me.TabPage2.ResumeLayout(False)
-            Me.ContextMenuStrip2.ResumeLayout(False)
+            Me.ContextMenuStrip3.ResumeLayout(False)
             Me.TabPage3.ResumeLayout(False)
             Me.TableLayoutPanel1.ResumeLayout(False)
             Me.TableLayoutPanel1.PerformLayout()
