@@ -90,6 +90,7 @@ Partial Public Class GanttForm
 
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
+        WireEvents()
 
         Dim i As Integer
         Try

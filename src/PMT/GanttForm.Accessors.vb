@@ -17,6 +17,75 @@ Partial Public Class GanttForm
     Private _markers As List(Of Tuple(Of Single, Single)) = New List(Of Tuple(Of Single, Single))
 #End Region
 
+#Region "Event wiring"
+    ''' <summary>Joins the form's handlers to its controls, as the designer's Handles clauses did.</summary>
+    Private Sub WireEvents()
+        AddHandler Me.Load, AddressOf InitializeLayout
+        AddHandler Me.Shown, AddressOf HandleProcessClick
+        AddHandler Me.FormClosed, AddressOf OnFormClosed
+        AddHandler Me.KeyPress, AddressOf AdjustFontSizeOnKeyPress
+        AddHandler Button1.Click, AddressOf OnButton1Click
+        AddHandler cmdWeiter.Click, AddressOf HandleInteractiveClick
+        AddHandler NetzplanToolStripMenuItem.Click, AddressOf OnFormLoad
+        AddHandler EndeToolStripMenuItem.Click, AddressOf OnFormLoad2
+        AddHandler ÖffnenToolStripMenuItem.Click, AddressOf OnOpenFileClick
+        AddHandler SpeichernToolStripMenuItem.Click, AddressOf OnSaveFileClick
+        AddHandler VollstToolStripMenuItem.Click, AddressOf UpdateButtonStates
+        AddHandler SchrittweiseToolStripMenuItem.Click, AddressOf ApplyLayoutState
+        AddHandler KürzesteOperationszeitToolStripMenuItem.Click, AddressOf RefreshCommandStates
+        AddHandler LängsteOperationszeitToolStripMenuItem.Click, AddressOf RefreshToolbarStates
+        AddHandler AnzahlDirekterNachfolgerToolStripMenuItem.Click, AddressOf SyncMenuStates
+        AddHandler GesamtPufferzeitToolStripMenuItem.Click, AddressOf ResetControlStates
+        AddHandler KapazitätsbedarfToolStripMenuItem.Click, AddressOf UpdateExportStates
+        AddHandler PositionswertToolStripMenuItem.Click, AddressOf RefreshViewStates
+        AddHandler GesamtanzahlAllerNachfolgerToolStripMenuItem.Click, AddressOf RefreshPrintStates
+        ' Model files for the solvers.
+        AddHandler AMPLDateilokalErzeugenToolStripMenuItem.Click, AddressOf OnExportAmplClick
+        AddHandler AMPLDateiNeosErzeugenToolStripMenuItem.Click, AddressOf OnExportAmplAltClick
+        AddHandler OPLDateiErzeugenToolStripMenuItem.Click, AddressOf OnExportOplClick
+        AddHandler OnlineOptimierenToolStripMenuItem.Click, AddressOf OnRunClick
+        AddHandler GAMSDateiErzeugenToolStripMenuItem.Click, AddressOf OnWriteModelClick
+        AddHandler GAMSResultEinlesenToolStripMenuItem2.Click, AddressOf OnReadResultsClick
+        AddHandler PythonModellToolStripMenuItem.Click, AddressOf OnGenerateClick
+        AddHandler Glsys.ValidateEdit, AddressOf OnValidateEdit
+        AddHandler C1Sizer1.SplitterMoved, AddressOf CoressTableLayout
+        ' Grid context menu: copy, copy as TeX, save as Excel, print.
+        AddHandler KopierenToolStripMenuItem.Click, AddressOf UpdateGridCells
+        AddHandler TeXFormatInsClipboardToolStripMenuItem.Click, AddressOf FillGridValues
+        AddHandler ExcelDateiSpeichernToolStripMenuItem.Click, AddressOf HandleGridResize
+        AddHandler DruckenToolStripMenuItem.Click, AddressOf HandleGridRefresh
+        ' Network diagram context menu.
+        AddHandler afSVGToolStripMenuItem1.Click, AddressOf OnSaveImageClick
+        AddHandler AddflowSpeichernImWMFFormatToolStripMenuItem.Click, AddressOf OnChartSaveClick
+        AddHandler AddflowKopierenToolStripMenuItem.Click, AddressOf OnChartCopyClick
+        AddHandler AddflowDruckenToolStripMenuItem.Click, AddressOf OnChartPrintClick
+        AddHandler AddFlow1.KeyDown, AddressOf HandleShortcutKeyDown
+        ' Gantt context menu.
+        AddHandler GanttChartSpeichernToolStripMenuItemSVG.Click, AddressOf SaveFileWithDialog
+        AddHandler GanttChartSpeichernToolStripMenuItem.Click, AddressOf OnGanttSaveClick
+        AddHandler GanttChartkopierenToolStripMenuItem.Click, AddressOf OnGanttCopyClick
+        AddHandler GanttChartdruckenToolStripMenuItem.Click, AddressOf ExportToDocumentsFolder
+        AddHandler GanttChartLatexToolStripMenuItem.Click, AddressOf OnSaveAsLatexClicked
+        AddHandler ZeichenVergrößernToolStripMenuItem.Click, AddressOf IncreaseFontSizes
+        AddHandler ZeichenVerkleinernToolStripMenuItem.Click, AddressOf DecreaseFontSizes
+        AddHandler PomGantt1.OperationClick, AddressOf HandleOperationClick
+        AddHandler PomGantt1.AfterOperationMove, AddressOf CalculateSchedule
+        AddHandler PomGantt1.Resize, AddressOf UpdateScaleFactor
+    End Sub
+
+    ''' <summary>
+    ''' The start button: the full run schedules all activities at once (PopulateGrid); in step
+    ''' mode it starts the step-by-step run that the next button continues (PSSInteraktiv).
+    ''' </summary>
+    Private Sub OnButton1Click(sender As Object, e As EventArgs)
+        If SchrittweiseToolStripMenuItem.Checked Then
+            PSSInteraktiv()
+        Else
+            PopulateGrid()
+        End If
+    End Sub
+#End Region
+
 #Region "Controls"
     Friend Shared Function GetList2(form As GanttForm) As Object
         Return form.List2
@@ -520,7 +589,7 @@ Partial Public Class GanttForm
         ' CInt parses with the current culture and rounds fractions to even, so "2.5" gives 2.
         ' Non-numeric text throws InvalidCastException, and values beyond the Int32 range throw
         ' OverflowException.
-        Return CInt(DirectCast(value, String))
+        Return CInt(value)
     End Function
 
 #End Region
@@ -717,10 +786,10 @@ Partial Public Class GanttForm
     End Sub
     ' Orders of the priority rules and of the load steps (pomall's index sorts).
     Friend Shared Sub SetGridValue(count As Integer, values As Object, order As Object)
-        PMT.pomall.piksortup(count, values, order)
+        PMT.pomall.piksort2up(count, values, order)
     End Sub
     Friend Shared Sub ApplyGridStyle(count As Integer, values As Object, order As Object)
-        PMT.pomall.piksortdown(count, values, order)
+        PMT.pomall.piksort2down(count, values, order)
     End Sub
     Friend Shared Sub ApplyBridgeAction(count As Integer, values As Object, order As Object)
         PMT.pomall.piksortup(count, values, order)

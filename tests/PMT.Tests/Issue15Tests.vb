@@ -65,4 +65,74 @@ Public Class Issue15Tests
     End Sub
 #End Region
 
+#Region "GanttForm (RCPSP, priority rules)"
+    ' Its runs (full and step mode) name grid members and number the diagram's nodes through hidden
+    ' pool strings, so they stop there; what is tested is what reaches no hidden name.
+    <Fact>
+    Public Sub GanttFormLoadsTheExampleProjectWithShortestProcessingTimeChosen()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm1), PMT.GanttForm)
+        Try
+            ' The example: the same 8 activities as MainForm6, durations 0,3,9,4,7,6,5,0;
+            ' resource 1 has capacity 3, resource 2 capacity 1 (activities 3 and 6 use it).
+            Dim durations = {0, 3, 9, 4, 7, 6, 5, 0}
+            Assert.Equal(9, f.Glsys.Rows.Count)
+            For r = 1 To 8
+                Assert.Equal(CStr(durations(r - 1)), CStr(f.Glsys(r, 1)))
+            Next
+            Assert.Equal("1", CStr(f.Glsys(1, 4)).Trim())
+            Assert.Equal("3", CStr(f.Glsys(1, 5)).Trim())
+            Assert.Equal("2", CStr(f.Glsys(2, 4)).Trim())
+            Assert.Equal("1", CStr(f.Glsys(2, 5)).Trim())
+            ' Full mode and the shortest-processing-time rule are the defaults.
+            Assert.True(f.VollstToolStripMenuItem.Checked)
+            Assert.False(f.SchrittweiseToolStripMenuItem.Checked)
+            Assert.True(f.KürzesteOperationszeitToolStripMenuItem.Checked)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GanttFormRuleMenusCheckOneRuleAndStepModeShowsTheNextButton()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm1), PMT.GanttForm)
+        Try
+            f.LängsteOperationszeitToolStripMenuItem.PerformClick()
+            Assert.True(f.LängsteOperationszeitToolStripMenuItem.Checked)
+            Assert.False(f.KürzesteOperationszeitToolStripMenuItem.Checked)
+            f.PositionswertToolStripMenuItem.PerformClick()
+            Assert.True(f.PositionswertToolStripMenuItem.Checked)
+            Assert.False(f.LängsteOperationszeitToolStripMenuItem.Checked)
+            ' Step mode: the next button appears, disabled until the first step.
+            f.SchrittweiseToolStripMenuItem.PerformClick()
+            Assert.True(f.SchrittweiseToolStripMenuItem.Checked)
+            Assert.False(f.VollstToolStripMenuItem.Checked)
+            Assert.True(f.cmdWeiter.Visible)
+            Assert.False(f.cmdWeiter.Enabled)
+            f.VollstToolStripMenuItem.PerformClick()
+            Assert.False(f.cmdWeiter.Visible)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GanttFormWritesThePythonModelOfTheProject()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm1), PMT.GanttForm)
+        Dim path = Environment.GetFolderPath(Environment.SpecialFolder.InternetCache) & "_186376"
+        Try
+            f.PythonModellerzeugen()
+            Dim lines = IO.File.ReadAllLines(path)
+            Assert.Contains("d = {1: 0, 2: 3, 3: 9, 4: 4, 5: 7, 6: 6, 7: 5, 8: 0, }", lines)
+            Assert.Contains("pred = {1: [], 2: [1, ], 3: [1, ], 4: [2, 3, ], 5: [1, ], 6: [1, ], 7: [5, 6, ], 8: [4, 7, ], }", lines)
+            Assert.Contains("res = {1: 1, 2: 1, 3: 2, 4: 1, 5: 1, 6: 2, 7: 1, 8: 1, }", lines)
+            Assert.Contains("cap = {1: 3, 2: 1, }", lines)
+            ' Horizon: the sum of all durations, 34, so periods 0 to 34.
+            Assert.Contains("T = range(35)", lines)
+        Finally
+            f.Close()
+            IO.File.Delete(path)
+        End Try
+    End Sub
+#End Region
+
 End Class
