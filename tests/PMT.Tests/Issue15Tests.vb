@@ -65,6 +65,76 @@ Public Class Issue15Tests
     End Sub
 #End Region
 
+    ''' <summary>Start, one click per activity forward and backward, floats, critical path.</summary>
+    Private Shared Sub RunAllSteps(f As PMT.MainForm6)
+        For i = 1 To 19
+            f.Button1.PerformClick()
+            Application.DoEvents()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub MainForm6TimeLagDelaysTheSuccessorAndItsFloatsFollow()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm0), PMT.MainForm6)
+        Dim t = CloseDialogs(f)
+        Try
+            ' MPM: a minimum lag of 2 from 3 to 4. ES4 = max(3, 9 + 2) = 11, EF4 = 15, ES8 = 15;
+            ' backward LF3 = LS4 - 2 = 9, so 3 stays critical; float of 2 = 11 - 3 = 8.
+            Geometry.UiDefaults.Slots(3, 4) = 2.0F
+            RunAllSteps(f)
+            Assert.Equal("11", CStr(f.ergeb(4, 1)))
+            Assert.Equal("15", CStr(f.ergeb(4, 2)))
+            Assert.Equal("15", CStr(f.ergeb(8, 1)))
+            Assert.Equal("9", CStr(f.ergeb(3, 4)))
+            Dim floats = {0, 8, 0, 0, 3, 4, 3, 0}
+            For r = 1 To 8
+                Assert.Equal(CStr(floats(r - 1)), CStr(f.ergeb(r, 5)))
+            Next
+        Finally
+            Geometry.UiDefaults.Slots(3, 4) = 0.0F
+            t.Stop()
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MainForm6LatestModeDrawsTheLateBars()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm0), PMT.MainForm6)
+        Dim t = CloseDialogs(f)
+        Try
+            RunAllSteps(f)
+            f.SpätestzulässigToolStripMenuItem.PerformClick()
+            Assert.True(f.SpätestzulässigToolStripMenuItem.Checked)
+            Assert.False(f.FrühestmöglichToolStripMenuItem.Checked)
+            Assert.False(f.BeidesToolStripMenuItem.Checked)
+            ' Late bars: activity 2 from LS 6 to LF 9, activity 8 at 13.
+            Dim op2 = f.PomGantt1.GetOperation(2)
+            Dim op8 = f.PomGantt1.GetOperation(8)
+            Assert.Equal(6.0 / 13.0, op2.StartDate / op8.StartDate, 3)
+            Assert.Equal(9.0 / 13.0, op2.EndDate / op8.StartDate, 3)
+        Finally
+            t.Stop()
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MainForm6RefusesAPredecessorNumberedAfterItsActivity()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm0), PMT.MainForm6)
+        Dim t = CloseDialogs(f)
+        Try
+            ' Activity 2 given predecessor 3: the start step shows its message and stays put.
+            Geometry.UiDefaults.PredecessorTable(2, 1) = 3
+            f.Button1.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(PMT.MainForm6.ResolveExternalObject(5418) & Localization.SharedState.StartCaption, f.Button1.Text)
+        Finally
+            Geometry.UiDefaults.PredecessorTable(2, 1) = 1
+            t.Stop()
+            f.Close()
+        End Try
+    End Sub
+
 #Region "GanttForm (RCPSP, priority rules)"
     ' Its runs (full and step mode) name grid members and number the diagram's nodes through hidden
     ' pool strings, so they stop there; what is tested is what reaches no hidden name.
