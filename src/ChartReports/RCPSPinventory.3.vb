@@ -76,7 +76,7 @@ Schrittabfrage:
             ' Requiring lower predecessor numbers lets the forward pass run in index order, with
             ' every predecessor's finish already computed.
             For Nummer = 1 To UiDefaults.Durations(Aktivitaet)
-                If UiDefaults.linkTable(Aktivitaet, Nummer) >= Aktivitaet Then
+                If UiDefaults.PredecessorTable(Aktivitaet, Nummer) >= Aktivitaet Then
                     Meldung = SharedState.MsgInvalidOrder & GetResourceByIndex(28152)
                     MsgBox(Meldung, MsgBoxStyle.Critical)
                     Exit Sub
@@ -119,7 +119,7 @@ Vorwaerts:
         End If
 
         For i = 1 To UiDefaults.Durations(ResultCount)
-            Nachbar = UiDefaults.linkTable(ResultCount, i)
+            Nachbar = UiDefaults.PredecessorTable(ResultCount, i)
             ' Earliest start is the maximum of predecessor finish plus Slots. Finishes 5 and 8
             ' with Slots 2 and 0 give max(7, 8) = 8.
             If _finishTimes(Nachbar) + UiDefaults.Slots(Nachbar, ResultCount) > _startTimes(ResultCount) Then

@@ -109,7 +109,7 @@ Partial Public Class RCPSPinventory
                 For position = 1 To Geometry.UiDefaults.Durations(activity)
                     ' Subtracting one turns the 1-based activity numbers into 0-based ones. For
                     ' example, link 5 is written as 4.
-                    str = str & (Geometry.UiDefaults.linkTable(activity, position) - 1).ToString() & GetResourceByIndex(5734)
+                    str = str & (Geometry.UiDefaults.PredecessorTable(activity, position) - 1).ToString() & GetResourceByIndex(5734)
                 Next
                 str = str & GetResourceByIndex(16906)
                 str = Replace(str, GetResourceByIndex(16768), GetResourceByIndex(14346))

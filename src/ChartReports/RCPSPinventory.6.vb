@@ -70,9 +70,9 @@ Partial Public Class RCPSPinventory
     ''' <summary>
     ''' True selects BMP and False selects EMF.
     ''' </summary>
-    Public Function getFormat(ByVal Flag As Boolean) As Drawing.Imaging.ImageFormat
+    Public Function getFormat(ByVal Flag As Boolean) As System.Drawing.Imaging.ImageFormat
 
-        Dim format1 As Drawing.Imaging.ImageFormat
+        Dim format1 As System.Drawing.Imaging.ImageFormat
         If Flag Then
             format1 = ImageFormat.Bmp
         Else

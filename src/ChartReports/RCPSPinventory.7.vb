@@ -106,7 +106,7 @@ Partial Public Class RCPSPinventory
                 ' are taken as successor indices into LabelTexts. When that count is zero, only
                 ' the opening text is written for this activity.
                 For Kante = 1 To Geometry.UiDefaults.Durations(Nknoten)
-                    Nachfolger = Geometry.UiDefaults.linkTable(Nknoten, Kante)
+                    Nachfolger = Geometry.UiDefaults.PredecessorTable(Nknoten, Kante)
                     MyNachfolger = Geometry.UiDefaults.LabelTexts(Nachfolger)
                     ' The separator goes after every link except the last one, so the list has no
                     ' trailing separator.

@@ -5,7 +5,6 @@ Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits Form
 
-    Private _iterationCount As Integer
 
     Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs)
         Dim index As Integer

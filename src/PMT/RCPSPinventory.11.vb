@@ -89,7 +89,7 @@ Partial Public Class RCPSPinventory
 
         Do
         Loop While _bestValue > 7
-        ApplyPriorityRule(_bestValue)
+        RankActivities(_bestValue)
 
         If Not UiDefaults.IsDebugMode Then
             Select Case _bestValue
@@ -138,7 +138,7 @@ Partial Public Class RCPSPinventory
                         _itemCount = -1
                         found = 0
                         For row = 1 To UiDefaults.Durations(activity)
-                            slot = UiDefaults.linkTable(activity, row)
+                            slot = UiDefaults.PredecessorTable(activity, row)
                             ' Before anything has finished, any activity with at least one
                             ' linkTable entry is ruled out at once.
                             If _pageIndex = 0 Then

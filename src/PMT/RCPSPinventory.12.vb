@@ -77,7 +77,7 @@ Namespace PMT
 
             Do While _bestValue > 7
             Loop
-            ComputePriorities(_bestValue)
+            RankActivities(_bestValue)
 
             Select Case _bestValue
                 Case 1
@@ -122,7 +122,7 @@ Namespace PMT
                             ok = -1
                             predDone = 0
                             For pred = 1 To Geometry.UiDefaults.Durations(act)
-                                pos = Geometry.UiDefaults.linkTable(act, pred)
+                                pos = Geometry.UiDefaults.PredecessorTable(act, pred)
                                 If finishedCount = 0 Then
                                     ok = 0
                                     Exit For
@@ -256,7 +256,7 @@ Namespace PMT
                             GridResult(act, 1) = Format(_startTimes(act), "")
                             GridResult(act, 2) = Format(_finishTimes(act), "")
                         Next
-                        Gantt1.Clear()
+                        Gantt1.Reset()
                         Gantt1.Refresh()
                         RessourcenBelastung()
                         gantt()

@@ -113,7 +113,7 @@ Namespace PMT
             Do While _bestValue > 7
             Loop
 
-            RunPriorityRule(_bestValue)
+            RankActivities(_bestValue)
 
             ' The chosen rule is logged once. A value outside 1..7 logs nothing.
             Select Case _bestValue
@@ -170,10 +170,10 @@ Namespace PMT
                             flag = -1
                             doneCount = 0
                             ' UiDefaults.Durations(act) is used here as the number of predecessor
-                            ' entries in row act of UiDefaults.linkTable. An activity is eligible
+                            ' entries in row act of UiDefaults.PredecessorTable. An activity is eligible
                             ' only if every one of those predecessors is in finished().
                             For pred = 1 To UiDefaults.Durations(act)
-                                pos = GetMatrixValue(UiDefaults.linkTable, act, pred)
+                                pos = GetMatrixValue(UiDefaults.PredecessorTable, act, pred)
                                 ' If no activity has finished yet, any predecessor blocks the
                                 ' start.
                                 If CompareObjectEqual(finishedCount, 0, False) Then

@@ -6,7 +6,6 @@ Imports System.Management
 Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits System.Windows.Forms.Form
-    Dim Usage(,) As Integer
     Dim _abortScheduling As Boolean
 
     Private Sub RunScheduling()
@@ -46,7 +45,7 @@ Partial Public Class RCPSPinventory
                 ' lags(n, k) is round(Factors(n) + Slots(n, k)) for each n in k's link table;
                 ' Factors 3 and Slots 2 give a lag of 5.
                 For d As Integer = 1 To Geometry.UiDefaults.Durations(k)
-                    n = GetIntMatrixValue(Geometry.UiDefaults.linkTable, k, d)
+                    n = GetIntMatrixValue(Geometry.UiDefaults.PredecessorTable, k, d)
                     SetIntMatrixValue(lags, n, k, CInt(RoundValue(Geometry.UiDefaults.Factors(n) + GetFloatMatrixValue(Geometry.UiDefaults.Slots, n, k))))
                 Next
             Next
@@ -74,7 +73,7 @@ Partial Public Class RCPSPinventory
                 allDone = True
                 k = unscheduled(p)
                 For q As Integer = 1 To Geometry.UiDefaults.Durations(k)
-                    act = GetIntMatrixValue(Geometry.UiDefaults.linkTable, k, q)
+                    act = GetIntMatrixValue(Geometry.UiDefaults.PredecessorTable, k, q)
                     ' Find returns 0 when nothing matches, which works only because activity
                     ' numbers start at 1.
                     If scheduled.Find(Function(m) m = act) = 0 Then

@@ -103,7 +103,7 @@ Namespace PMT
 
             ' _bestValue from 1 to 7 picks the priority rule, and the caption below names the same
             ' rule.
-            ApplyPriorityRule(_bestValue)
+            RankActivities(_bestValue)
 
             If Not UiDefaults.IsDebugMode Then
                 Select Case _bestValue
@@ -157,7 +157,7 @@ Namespace PMT
                             isEligible = -1
                             finishedPreds = 0
                             For item = 1 To UiDefaults.Durations(act)
-                                pos = GetLinkValue(UiDefaults.linkTable, act, item)
+                                pos = GetLinkValue(UiDefaults.PredecessorTable, act, item)
                                 ' Before anything has finished, an activity with predecessors
                                 ' cannot be eligible.
                                 If finishedCount = 0 Then

@@ -102,7 +102,7 @@ Partial Public Class RCPSPinventory
                 Do While _bestValue > 7
                 Loop
 
-                ShowSolution(_bestValue)
+                RankActivities(_bestValue)
 
                 ' Only values 1 to 7 add a status line. Any other value adds nothing.
                 Select Case _bestValue
@@ -166,7 +166,7 @@ Partial Public Class RCPSPinventory
                         _lastIndex = -1
                         linkedCount = 0
                         For b = 1 To UiDefaults.Durations(a)
-                            j = GetLinkEntry(UiDefaults.linkTable, a, b)
+                            j = GetLinkEntry(UiDefaults.PredecessorTable, a, b)
                             ' While nothing has finished, any predecessor blocks the activity. The
                             ' jump skips the rest of the predecessor count.
                             If _visibleCount = 0 Then

@@ -4,8 +4,6 @@ Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits System.Windows.Forms.Form
 
-    Dim _bestValue As Integer
-    Dim _inventoryFilePath As String
 
     Private Sub ClearGridCells(g As C1FlexGrid, von As Integer, bis As Integer)
         Dim i As Integer

@@ -5,8 +5,6 @@ Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits System.Windows.Forms.Form
 
-    Dim _ganttEnabled As Boolean
-    Dim _currentStep As Integer
 
     ''' <summary>
     ''' Runs the external solver, lists its status in the message grid and, on success, fills the

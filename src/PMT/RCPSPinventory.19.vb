@@ -277,7 +277,7 @@ Partial Public Class RCPSPinventory
                 If UiDefaults.LinkTable(j, 2) = i Then
                     UiDefaults.Durations(i) = UiDefaults.Durations(i) + 1
                     intStelle = intStelle + 1
-                    UiDefaults.PredecessorLinks(i, intStelle) = UiDefaults.LinkTable(j, 1)
+                    UiDefaults.PredecessorTable(i, intStelle) = UiDefaults.LinkTable(j, 1)
                 End If
 
             Next

@@ -11,17 +11,6 @@ Partial Public Class RCPSPinventory
     Inherits System.Windows.Forms.Form
 
 #Region " RCPSP-Variables "
-    Private _startTimes() As Single
-    Private _finishTimes() As Single
-    Private Averages() As Single
-    Private Variances() As Single
-    Private Residuals() As Single
-    Private ResultCount As Integer
-    Private _resourceCount As Integer
-    Private _precedenceMatrix(,) As Integer
-    Private ActivityDurations() As Integer
-    Private Amounts() As Integer
-    Private _activityCount As Integer
 #End Region
 
 #Region "Subs and Functions RCPSP"
@@ -40,7 +29,7 @@ Partial Public Class RCPSPinventory
             UiDefaults.ChildCounts(row) = 0
 
             For col = 1 To 20
-                UiDefaults.linkTable(row, col) = 0
+                UiDefaults.PredecessorTable(row, col) = 0
                 UiDefaults.Ranks(row, col) = 0
             Next col
         Next row

@@ -13,21 +13,20 @@ Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits System.Windows.Forms.Form
 
-    Private ResourceTypes As Integer()
 
     Public Sub gantt2()
         collG.Reset()
         collG.Refresh()
         Dim perc As Single = 1
         With collG
-            .Defaults.Chart.MinorTick.LabelShift = 999999
-            .Defaults.Operation.Alpha = 0
+            .Defaults.Chart.MinorTickStep.LabelShift = 999999
+            .Defaults.Operation.ShadowWidth = 0
             .Defaults.Chart.Units = GanttProperties.DateUnits.Hours
-            .Defaults.Chart.MajorTick.DateFormat = GetResourceByIndex(21776)
+            .Defaults.Chart.MajorTickStep.DateFormat = GetResourceByIndex(21776)
             .Defaults.Chart.TickLabelSpacing = 7
             .Defaults.Chart.CaptionX = Localization.SharedState.AxisXCaption
-            .Defaults.Chart.MajorTick.LabelShift = 0
-            .Defaults.Chart.AreaBrush = Brushes.White
+            .Defaults.Chart.MajorTickStep.LabelShift = 0
+            .Defaults.Chart.ChartAreaBrush = Brushes.White
             .Defaults.Chart.CaptionY = Localization.SharedState.AxisYCaption
             .Defaults.Chart.ArrowWidth = 10
             .Defaults.Chart.TickLengthX = 4
@@ -43,7 +42,7 @@ Partial Public Class RCPSPinventory
             .Defaults.Operation.AllowDragging = POMGantt.DragTypes.NotAllowed
             .Defaults.Chart.CaptionFontX = New Font(.Font.Name, 10.0F, .Font.Style, .Font.Unit)
             .Defaults.Chart.CaptionFontY = New Font(.Font.Name, 10.0F, .Font.Style, .Font.Unit)
-            .Defaults.Chart.MajorTick.LabelFont = New Font(.Font.Name, 9.0F, .Font.Style, .Font.Unit)
+            .Defaults.Chart.MajorTickStep.LabelFont = New Font(.Font.Name, 9.0F, .Font.Style, .Font.Unit)
             .Defaults.Chart.LabelFontY = New Font(.Font.Name, 9.0F, .Font.Style, .Font.Unit)
             ' Caption font shrinks as rows multiply: under 5 activities gives 12 pt, 5 to 9 gives
             ' 11 pt, and 10 or more gives 9 pt.
@@ -60,52 +59,52 @@ Partial Public Class RCPSPinventory
             ' steps. For example, 35 gives major ticks every 5 and minor ticks every 1.
             Select Case _finishTimes(_activityCount)
                 Case Is <= 5
-                    .Defaults.Chart.MajorTick.Time = 1
-                    .Defaults.Chart.MinorTick.Time = 1
+                    .Defaults.Chart.MajorTickStep.Time = 1
+                    .Defaults.Chart.MinorTickStep.Time = 1
                 Case Is <= 10
-                    .Defaults.Chart.MajorTick.Time = 1
-                    .Defaults.Chart.MinorTick.Time = 1
+                    .Defaults.Chart.MajorTickStep.Time = 1
+                    .Defaults.Chart.MinorTickStep.Time = 1
                 Case Is <= 20
-                    .Defaults.Chart.MajorTick.Time = 1
-                    .Defaults.Chart.MinorTick.Time = 1
+                    .Defaults.Chart.MajorTickStep.Time = 1
+                    .Defaults.Chart.MinorTickStep.Time = 1
                 Case Is <= 50
-                    .Defaults.Chart.MajorTick.Time = 5
-                    .Defaults.Chart.MinorTick.Time = 1
+                    .Defaults.Chart.MajorTickStep.Time = 5
+                    .Defaults.Chart.MinorTickStep.Time = 1
                 Case Is < 100
-                    .Defaults.Chart.MajorTick.Time = 10
-                    .Defaults.Chart.MinorTick.Time = 5
+                    .Defaults.Chart.MajorTickStep.Time = 10
+                    .Defaults.Chart.MinorTickStep.Time = 5
                 Case Is < 200
-                    .Defaults.Chart.MajorTick.Time = 20
-                    .Defaults.Chart.MinorTick.Time = 5
+                    .Defaults.Chart.MajorTickStep.Time = 20
+                    .Defaults.Chart.MinorTickStep.Time = 5
             End Select
             ' Resource keys CStr(i) must exist before the operations below reference them, giving
             ' one row per activity.
             For i As Int32 = 1 To _activityCount
                 .CreateResource(CStr(i), Geometry.UiDefaults.LabelTexts(i))
             Next
-            Dim gTask1 As GanttProperties.OperationType = .CreateOperationType()
+            Dim gTask1 As GanttProperties.OperationType = .CreateType()
             With gTask1
-                .BrushColors(0) = Color.Orange
-                .BrushColors(1) = Color.Orange
-                .Alpha = 0
+                .FillColors(0) = Color.Orange
+                .FillColors(1) = Color.Orange
+                .ShadowWidth = 0
                 .Height = 1
-                .Alpha = 0
+                .ShadowWidth = 0
             End With
-            Dim gTask2 As GanttProperties.OperationType = .CreateOperationType()
+            Dim gTask2 As GanttProperties.OperationType = .CreateType()
             With gTask2
-                .BrushColors(0) = Color.Aqua
-                .BrushColors(1) = Color.Aqua
-                .Alpha = 0
+                .FillColors(0) = Color.Aqua
+                .FillColors(1) = Color.Aqua
+                .ShadowWidth = 0
                 .Height = 1
-                .Alpha = 0
+                .ShadowWidth = 0
             End With
-            Dim gTask3 As GanttProperties.OperationType = .CreateOperationType()
+            Dim gTask3 As GanttProperties.OperationType = .CreateType()
             With gTask3
-                .BrushColors(0) = Color.DarkSeaGreen
-                .BrushColors(1) = Color.DarkSeaGreen
-                .Alpha = 0
+                .FillColors(0) = Color.DarkSeaGreen
+                .FillColors(1) = Color.DarkSeaGreen
+                .ShadowWidth = 0
                 .Height = 1
-                .Alpha = 0
+                .ShadowWidth = 0
             End With
             ' Only activities with start < finish get a bar, so zero-length or reversed activities
             ' leave their row empty. Resource types other than 1, 2 or 3 also get no bar.

@@ -108,7 +108,7 @@ Namespace PMT
                 ' 1600 = 500.
                 startX = leftMargin + _startTimes(idx) / makespan * chartWidth
                 endX = leftMargin + _finishTimes(idx) / makespan * chartWidth
-                If Global.Geometry.UiDefaults.HighlightCurrentStep Then
+                If Global.Geometry.UiDefaults.UseLevelLabels Then
                     If _precedenceMatrix(idx, _currentStep) > 0 Then
                         label = CStr(Global.Helpers.FlexGridHelpers.Labels(_currentStep))
                     Else

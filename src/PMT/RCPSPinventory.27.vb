@@ -2,7 +2,6 @@ Namespace PMT
     Partial Public Class RCPSPinventory
         Inherits Form
 
-        Private _isDirty As Boolean
 
         ''' <summary>
         ''' Datei must be an absolute path or URI, because New Uri throws UriFormatException on a

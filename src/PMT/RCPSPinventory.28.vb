@@ -7,10 +7,6 @@ Partial Public Class RCPSPinventory
 
 #Disable Warning IDE1006 ' Benennungsstile
     Private _savedStartTimes As Single()
-    Private _elapsedSeconds As Double
-    Private _isExporting As Boolean
-    Private _highlightColor As Color
-    Private _currentOperation As Operation
 #Enable Warning IDE1006 ' Benennungsstile
 
     Private Sub ComputeSchedule(op As Operation)
@@ -37,7 +33,7 @@ Partial Public Class RCPSPinventory
             ' start is raised to the latest predecessor finish plus its Slots lag: a finish of 5
             ' with a lag of 2 gives a start of at least 7.
             For index = 1 To predCount
-                pred = Geometry.UiDefaults.linkTable(ResultCount, index)
+                pred = Geometry.UiDefaults.PredecessorTable(ResultCount, index)
                 If _finishTimes(pred) + Geometry.UiDefaults.Slots(pred, ResultCount) > GetOperationStartDate(op) Then
                     SetOperationStartDate(op, _finishTimes(pred) + Geometry.UiDefaults.Slots(pred, ResultCount))
                 End If
@@ -58,7 +54,7 @@ Partial Public Class RCPSPinventory
                 End If
                 succCount = Geometry.UiDefaults.Durations(ResultCount)
                 For index = 1 To succCount
-                    pred = Geometry.UiDefaults.linkTable(ResultCount, index)
+                    pred = Geometry.UiDefaults.PredecessorTable(ResultCount, index)
                     If _finishTimes(pred) + Geometry.UiDefaults.Slots(pred, ResultCount) > _startTimes(ResultCount) Then
                         _startTimes(ResultCount) = _finishTimes(pred) + Geometry.UiDefaults.Slots(pred, ResultCount)
                     End If

@@ -3,11 +3,7 @@ Partial Public Class RCPSPinventory
     Inherits System.Windows.Forms.Form
 
 #Disable Warning IDE1006 ' Naming Styles
-    Private _currentMode As Integer		'Project duration given by input [periods]
 
-    Private _backupFinishTimes() As Single 'Backward calculation arrays
-    Private _floats() As Single 'SEZ array
-    Private _maxIterations As Integer
 #Enable Warning IDE1006 ' Naming Styles
 
     'Calculates the earliest start and finish times and the latest finish times (SEZ) of all activities
@@ -39,7 +35,7 @@ Partial Public Class RCPSPinventory
             End If
             'Check all predecessor activities
             For ZaehlerNV = 1 To Geometry.UiDefaults.Durations(aktIndex)
-                VerknIndex = Geometry.UiDefaults.linkTable(aktIndex, ZaehlerNV)
+                VerknIndex = Geometry.UiDefaults.PredecessorTable(aktIndex, ZaehlerNV)
                 ' Earliest start is the largest predecessor finish plus Slots(pred, act). For
                 ' example, a predecessor finishing at 5 with Slots 2 gives a start of at least 7.
                 If _finishTimes(VerknIndex) + Geometry.UiDefaults.Slots(VerknIndex, aktIndex) > _startTimes(aktIndex) Then

@@ -114,7 +114,7 @@ Namespace PMT
                     ' row i. With zero, no line is written for that activity at all.
                     If Geometry.UiDefaults.Durations(i) > 0 Then
                         For j = 1 To Geometry.UiDefaults.Durations(i)
-                            Nachfolger = CInt(Geometry.UiDefaults.linkTable(i, j))
+                            Nachfolger = CInt(Geometry.UiDefaults.PredecessorTable(i, j))
                             Feld = Spalte(Nachfolger)
                             ' RSet right-aligns in 6 characters and keeps only the leftmost 6 of a
                             ' longer label, so "12" becomes "    12".

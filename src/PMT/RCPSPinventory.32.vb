@@ -6,15 +6,10 @@ Partial Public Class RCPSPinventory
 
     Private _isCalculated As Boolean
 
-    Private _resourceUsage(,) As Single
 
-    Private _timestamps() As Long
 
-    Private _activityColors() As System.Drawing.Color
 
-    Private _bitMasks() As Long
 
-    Private _resourceCapacities() As Single
 
     Private Sub RefreshActivityCount(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
@@ -144,7 +139,7 @@ Partial Public Class RCPSPinventory
             SetToolStripItemText(helpItem, GetResourceByIndex(2650))
             ' The help item keeps the menu font's name, style and unit, and its size is 2 larger
             ' in that unit.
-            SetToolStripItemFont(helpItem, New Drawing.Font(CStr(GetFontName(GetToolStripItemFont(helpItem))), GetFontSize(GetToolStripItemFont(helpItem)) + 2.0F, GetFontStyle(GetToolStripItemFont(helpItem)), GetFontUnit(GetToolStripItemFont(helpItem))))
+            SetToolStripItemFont(helpItem, New System.Drawing.Font(CStr(GetFontName(GetToolStripItemFont(helpItem))), GetFontSize(GetToolStripItemFont(helpItem)) + 2.0F, GetFontStyle(GetToolStripItemFont(helpItem)), GetFontUnit(GetToolStripItemFont(helpItem))))
             AddToolStripItemClickHandler(helpItem, New EventHandler(AddressOf ShowHelp))
             itemCount = GetArrangedElementCount(GetToolStripItems(GetMenuStrip1(Me)))
             ' Inserting at count minus one places the help item before the last menu item. For
@@ -211,7 +206,7 @@ Partial Public Class RCPSPinventory
 
         ' ApplyBestValue runs last, after every control has been created and labelled.
         _bestValue = 1
-        ApplyBestValue(_bestValue)
+        RankActivities(_bestValue)
     End Sub
 
     Private Sub ReloadActivities(ByVal sender As System.Object, ByVal e As System.EventArgs)

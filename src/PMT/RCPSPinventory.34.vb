@@ -307,7 +307,7 @@ Partial Public Class RCPSPinventory
     End Function
 
     Friend Shared Function PutMetafileOnClipboard(hWnd As IntPtr, metafile As Object) As Boolean
-        Return ClipboardMetafileHelper.PutEnhMetafileOnClipboard(hWnd, DirectCast(metafile, Metafile))
+        Return Helpers.FlexGridHelpers.PutMetafileOnClipboard(hWnd, metafile)
     End Function
 
     Friend Shared Function GetBmpImageFormat() As Object

@@ -96,16 +96,16 @@ Partial Public Class RCPSPinventory
         ' linkTable(i, k) is the k-th entry before activity i. It mirrors Ranks below:
         ' Ranks(2,1)=4 and Ranks(3,1)=4 appear here as linkTable(4,1)=2 and linkTable(4,2)=3.
         ' Changing one table without the other breaks the match.
-        Geometry.UiDefaults.linkTable(2, 1) = 1
-        Geometry.UiDefaults.linkTable(3, 1) = 1
-        Geometry.UiDefaults.linkTable(4, 1) = 2
-        Geometry.UiDefaults.linkTable(4, 2) = 3
-        Geometry.UiDefaults.linkTable(5, 1) = 1
-        Geometry.UiDefaults.linkTable(6, 1) = 1
-        Geometry.UiDefaults.linkTable(7, 1) = 5
-        Geometry.UiDefaults.linkTable(7, 2) = 6
-        Geometry.UiDefaults.linkTable(8, 1) = 4
-        Geometry.UiDefaults.linkTable(8, 2) = 7
+        Geometry.UiDefaults.PredecessorTable(2, 1) = 1
+        Geometry.UiDefaults.PredecessorTable(3, 1) = 1
+        Geometry.UiDefaults.PredecessorTable(4, 1) = 2
+        Geometry.UiDefaults.PredecessorTable(4, 2) = 3
+        Geometry.UiDefaults.PredecessorTable(5, 1) = 1
+        Geometry.UiDefaults.PredecessorTable(6, 1) = 1
+        Geometry.UiDefaults.PredecessorTable(7, 1) = 5
+        Geometry.UiDefaults.PredecessorTable(7, 2) = 6
+        Geometry.UiDefaults.PredecessorTable(8, 1) = 4
+        Geometry.UiDefaults.PredecessorTable(8, 2) = 7
 
         ' ChildCounts(i) must equal the number of Ranks(i, k) entries set below. For example,
         ' activity 1 has four (2, 3, 5, 6) and activity 8 has none.
@@ -338,39 +338,39 @@ Partial Public Class RCPSPinventory
         menu = CType(GetMenuStrip1(Me), MenuStrip)
         ' Family, style and unit are kept and only the size changes. The Font constructor rejects
         ' a size that is zero, negative or not finite, so FontSize must be positive.
-        SetToolStripFont(menu, New Font(CStr(GetFontName(GetToolStripFont(menu))), CSng(Geometry.UiDefaults.FontSize), GetFontStyle(GetToolStripFont(menu)), GetFontUnit(GetToolStripFont(menu))))
+        SetToolStripFont(menu, New Font(CStr(GetFontName(GetToolStripFont(menu))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetToolStripFont(menu)), GetFontUnit(GetToolStripFont(menu))))
         SetMenuStripAutoSize(menu, True)
         SetC1SizerSplitterWidth(GetC1Sizer1(Me), 8)
         menu = CType(GetMenuStrip1(Me), MenuStrip)
-        SetToolStripFont(menu, New Font(CStr(GetFontName(GetToolStripFont(menu))), CSng(Geometry.UiDefaults.FontSize), GetFontStyle(GetToolStripFont(menu)), GetFontUnit(GetToolStripFont(menu))))
+        SetToolStripFont(menu, New Font(CStr(GetFontName(GetToolStripFont(menu))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetToolStripFont(menu)), GetFontUnit(GetToolStripFont(menu))))
         SetMenuStripAutoSize(menu, True)
         tabs = CType(GetTabControl1(Me), TabControl)
-        SetControlFont(tabs, New Font(CStr(GetFontName(GetControlFont(tabs))), CSng(Geometry.UiDefaults.FontSize), GetFontStyle(GetControlFont(tabs)), GetFontUnit(GetControlFont(tabs))))
+        SetControlFont(tabs, New Font(CStr(GetFontName(GetControlFont(tabs))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetControlFont(tabs)), GetFontUnit(GetControlFont(tabs))))
 
         ' Only labels and text boxes in this panel's control collection change size. Other control
         ' types in it keep their font.
         For Each ctl As Control In GetTablePanelControls(GetTableLayoutPanel1(Me))
             If TypeOf ctl Is Label Then
-                SetControlFont(ctl, New Font(CStr(GetFontName(GetControlFont(ctl))), CSng(Geometry.UiDefaults.FontSize), GetFontStyle(GetControlFont(ctl)), GetFontUnit(GetControlFont(ctl))))
+                SetControlFont(ctl, New Font(CStr(GetFontName(GetControlFont(ctl))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetControlFont(ctl)), GetFontUnit(GetControlFont(ctl))))
             End If
             If TypeOf ctl Is TextBox Then
-                SetControlFont(ctl, New Font(CStr(GetFontName(GetControlFont(ctl))), CSng(Geometry.UiDefaults.FontSize), GetFontStyle(GetControlFont(ctl)), GetFontUnit(GetControlFont(ctl))))
+                SetControlFont(ctl, New Font(CStr(GetFontName(GetControlFont(ctl))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetControlFont(ctl)), GetFontUnit(GetControlFont(ctl))))
             End If
         Next
 
         grid = CType(GetSystemGrid(Me), C1.Win.C1FlexGrid.C1FlexGrid)
-        SetGridFont(grid, New Font(CStr(GetFontName(GetGridFont(grid))), CSng(Geometry.UiDefaults.FontSize), GetFontStyle(GetGridFont(grid)), GetFontUnit(GetGridFont(grid))))
+        SetGridFont(grid, New Font(CStr(GetFontName(GetGridFont(grid))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetGridFont(grid)), GetFontUnit(GetGridFont(grid))))
         grid = CType(GetResultGrid(Me), C1.Win.C1FlexGrid.C1FlexGrid)
-        SetGridFont(grid, New Font(CStr(GetFontName(GetGridFont(grid))), CSng(Geometry.UiDefaults.FontSize), GetFontStyle(GetGridFont(grid)), GetFontUnit(GetGridFont(grid))))
+        SetGridFont(grid, New Font(CStr(GetFontName(GetGridFont(grid))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetGridFont(grid)), GetFontUnit(GetGridFont(grid))))
         grid = CType(GetList2Grid(Me), C1.Win.C1FlexGrid.C1FlexGrid)
-        SetGridFont(grid, New Font(CStr(GetFontName(GetGridFont(grid))), CSng(Geometry.UiDefaults.FontSize), GetFontStyle(GetGridFont(grid)), GetFontUnit(GetGridFont(grid))))
+        SetGridFont(grid, New Font(CStr(GetFontName(GetGridFont(grid))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetGridFont(grid)), GetFontUnit(GetGridFont(grid))))
 
         btn = CType(GetFirstButton(Me), Button)
-        SetControlFont(btn, New Font(CStr(GetFontName(GetControlFont(btn))), CSng(Geometry.UiDefaults.FontSize), GetFontStyle(GetControlFont(btn)), GetFontUnit(GetControlFont(btn))))
+        SetControlFont(btn, New Font(CStr(GetFontName(GetControlFont(btn))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetControlFont(btn)), GetFontUnit(GetControlFont(btn))))
         ' With AutoSize, the button grows to fit its text at the new font size.
         SetButtonAutoSize(btn, True)
         btn = CType(GetNextButton(Me), Button)
-        SetControlFont(btn, New Font(CStr(GetFontName(GetControlFont(btn))), CSng(Geometry.UiDefaults.FontSize), GetFontStyle(GetControlFont(btn)), GetFontUnit(GetControlFont(btn))))
+        SetControlFont(btn, New Font(CStr(GetFontName(GetControlFont(btn))), CSng(Geometry.UiDefaults.Scale10), GetFontStyle(GetControlFont(btn)), GetFontUnit(GetControlFont(btn))))
         SetButtonAutoSize(btn, True)
 
         AddKeyPressEditHandler(GetSystemGrid(Me), New KeyPressEditEventHandler(AddressOf NumeinFG))

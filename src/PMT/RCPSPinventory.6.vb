@@ -93,7 +93,7 @@ Namespace PMT
 
             ' Without stretch-to-fit, an axis is drawn unscaled when the control is larger than
             ' the largest raw coordinate on that axis.
-            If Not Geometry.UiDefaults.StretchToFit Then
+            If Not Geometry.UiDefaults.FitToView Then
                 If GetControlWidth(GetAddFlowControl(Me)) > maxxx Then
                     ZoomU = 1
                 End If

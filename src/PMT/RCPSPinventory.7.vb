@@ -4,10 +4,7 @@ Namespace PMT
     Partial Public Class RCPSPinventory
         Inherits System.Windows.Forms.Form
 
-        Private _hasData As Boolean
         Private ActivityDemands As Integer()
-        Private ScheduleHorizon As Integer
-        Private ActivityStarts As Integer()
 
         Private Sub ApplyGridLayout(sender As Object, e As EventArgs)
             ' Forcing four columns makes sure indices 0 to 3 exist for the widths set below.

@@ -4,8 +4,6 @@ Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits System.Windows.Forms.Form
 
-    Private ColorIndexes() As Integer
-    Private SecondaryLabels() As Integer
 
     ''' <summary>
     ''' Refills both grids from the activity and resource arrays. Row 0 holds headers, and data rows

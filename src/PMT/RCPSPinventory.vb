@@ -5,15 +5,11 @@ Partial Public Class RCPSPinventory
     '''<summary>
     '''Required designer variable.
     '''</summary>
-    Private _components As System.ComponentModel.IContainer
 
     Friend WithEvents OeffnenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents OptionenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PrioritaetsregelnToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents KuerzesteOperationszeitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LaengsteOperationszeitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents AnzahlDirekterNachfolgerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents GesamtanzahlAllerNachfolgerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     ''' <summary>
     ''' Hidden at start, as are all its entries except
     ''' GesamtanzahlAllerNachfolgerToolStripMenuItem1. That entry still cannot be reached until this
@@ -32,29 +28,18 @@ Partial Public Class RCPSPinventory
     ''' <summary>
     ''' Hidden at start, so no divider appears between the rule list and the items that follow.
     ''' </summary>
-    Friend WithEvents MIPToolStripSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents OnlineOptimierenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents OPLDateiErzeugenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents GAMSDateiErzeugenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GAMSResultEinlesenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PythonToolStripSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents PythonModellToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     ''' <summary>
     ''' Same location and size as PictureBox1 and hidden at start, so either picture can be shown in
     ''' the same spot without changing the layout.
     ''' </summary>
-    Friend WithEvents SvgImage As System.Windows.Forms.PictureBox
     Friend WithEvents List2Grid As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents ResultGrid As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents SystemGrid As C1.Win.C1FlexGrid.C1FlexGrid
-    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
     Friend WithEvents OperationGrid As C1.Win.C1FlexGrid.C1FlexGrid
     Friend WithEvents AddFlowContextMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents AfSvgToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AddflowSpeichernImWMFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
-    Friend WithEvents PomGantt2 As POMGantt
     Friend WithEvents TeXFormatToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExcelSpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents GanttSpeichernSvgToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
