@@ -271,7 +271,18 @@ Partial Module SharedState
     Public StepForward As String = "[StepForward]"
     Public StepGantt As String = "[StepGantt]"
     Public StepPrompt As String = "[StepPrompt]"
-    Public StepStart As String = "[StepStart]"
+    ''' <summary>
+    ''' The caption RCPSPinventory's button gets at load is StartCaption, and its click tests it
+    ''' against StepStart: the same start caption under another name.
+    ''' </summary>
+    Public Property StepStart As String
+        Get
+            Return StartCaption
+        End Get
+        Set(value As String)
+            StartCaption = value
+        End Set
+    End Property
     Public StepwiseText As String = "[StepwiseText]"
     Public TabPage4Text As String = "[TabPage4Text]"
     Public TabPage5Text As String = "[TabPage5Text]"

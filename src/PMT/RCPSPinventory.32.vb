@@ -130,6 +130,7 @@ Partial Public Class RCPSPinventory
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+        WireEvents()
 
         ' The control accessors below read controls created by InitializeComponent, so they must
         ' run after it.

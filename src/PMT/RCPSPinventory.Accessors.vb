@@ -21,6 +21,64 @@ Partial Public Class RCPSPinventory
     Private Dump_ProjectName As String = ""
 #End Region
 
+#Region "Event wiring"
+    ''' <summary>Joins the form's handlers to its controls, as the designer's Handles clauses did.</summary>
+    Private Sub WireEvents()
+        ' Other pieces name two of the designer's controls differently: they are the same controls.
+        List2 = List2Grid
+        GAMSResultEinlesenToolStripMenuItem2 = GAMSResultEinlesenToolStripMenuItem
+        AddHandler Me.Load, AddressOf ApplyGridLayout2
+        AddHandler Me.Shown, AddressOf ReloadActivities
+        AddHandler Me.FormClosed, AddressOf HandleFormClosed
+        AddHandler Me.KeyPress, AddressOf HandleKeyPress
+        AddHandler Button1.Click, AddressOf RunSchedule
+        AddHandler cmdWeiter.Click, AddressOf OnInteractiveRequested
+        AddHandler NetzplanToolStripMenuItem.Click, AddressOf OnFormLoad3
+        AddHandler EndeToolStripMenuItem.Click, AddressOf OnFormLoad
+        AddHandler OeffnenToolStripMenuItem.Click, AddressOf OpenInventoryFile
+        AddHandler SpeichernToolStripMenuItem.Click, AddressOf SaveInventoryData
+        AddHandler VollstToolStripMenuItem.Click, AddressOf VollstToolStripMenuItem_Click
+        AddHandler SchrittweiseToolStripMenuItem.Click, AddressOf RefreshInventoryView
+        AddHandler KuerzesteOperationszeitToolStripMenuItem.Click, AddressOf UpdateToolbarStates
+        AddHandler LaengsteOperationszeitToolStripMenuItem.Click, AddressOf LaengsteOperationszeitToolStripMenuItem_Click
+        AddHandler AnzahlDirekterNachfolgerToolStripMenuItem.Click, AddressOf UpdateGridStates
+        AddHandler GesamtPufferzeitToolStripMenuItem.Click, AddressOf UpdateStatusStates
+        AddHandler KapazitaetsbedarfToolStripMenuItem.Click, AddressOf UpdateSaveStates
+        AddHandler PositionswertToolStripMenuItem.Click, AddressOf UpdateExportStates
+        AddHandler GesamtanzahlAllerNachfolgerToolStripMenuItem.Click, AddressOf UpdateEditStates
+        AddHandler NRBox.TextChanged, AddressOf RefreshActivityCount
+        AddHandler NRBox.Validated, AddressOf ReloadAndSaveActivities
+        ' Model files for the solvers.
+        AddHandler OPLDateiErzeugenToolStripMenuItem.Click, AddressOf SaveOplFiles
+        AddHandler GAMSDateiErzeugenToolStripMenuItem.Click, AddressOf ExportGamsModel
+        AddHandler GAMSResultEinlesenToolStripMenuItem.Click, AddressOf ImportGamsResults
+        AddHandler AMPLDateilokalErzeugenToolStripMenuItem.Click, AddressOf HandleWriteDataFileClick
+        AddHandler AMPLDateiNeosErzeugenToolStripMenuItem.Click, AddressOf HandleWriteSecondFileClick
+        AddHandler OnlineOptimierenToolStripMenuItem.Click, AddressOf HandleExecuteClick
+        AddHandler SystemGrid.ValidateEdit, AddressOf OnValidateEdit
+        AddHandler C1Sizer1.SplitterMoved, AddressOf OnSizerGridChanged
+        ' Grid context menu: copy, copy as TeX, save as Excel, print.
+        AddHandler KopierenToolStripMenuItem.Click, AddressOf H0ToolStripMenuItem_Click
+        AddHandler TeXFormatToolStripMenuItem.Click, AddressOf OnFormLoad2
+        AddHandler ExcelSpeichernToolStripMenuItem.Click, AddressOf N7ToolStripMenuItem_Click
+        AddHandler DruckenToolStripMenuItem.Click, AddressOf PairToolStripMenuItem_Click
+        ' Network diagram context menu.
+        AddHandler AfSvgToolStripMenuItem.Click, AddressOf OnExportChartClick
+        AddHandler AddflowSpeichernImWMFToolStripMenuItem.Click, AddressOf OnSaveChartClick
+        AddHandler AddflowKopierenToolStripMenuItem.Click, AddressOf ChartClipboardClick
+        AddHandler AddflowDruckenToolStripMenuItem.Click, AddressOf ChartPrintClick
+        AddHandler AddFlow1.KeyDown, AddressOf HandleShortcutKeys
+        ' Gantt context menu.
+        AddHandler GanttSpeichernSvgToolStripMenuItem.Click, AddressOf OnExportImageClick
+        AddHandler GanttSpeichernToolStripMenuItem.Click, AddressOf OnSaveGanttClick
+        AddHandler GanttKopierenToolStripMenuItem.Click, AddressOf OnCopyGanttClick
+        AddHandler GanttDruckenToolStripMenuItem.Click, AddressOf OnFormLoad4
+        AddHandler ZeichenVergroessernToolStripMenuItem.Click, AddressOf OnIncreaseFontClick
+        AddHandler ZeichenVerkleinernToolStripMenuItem.Click, AddressOf OnDecreaseFontClick
+        AddHandler PomGantt1.Resize, AddressOf UpdateTimeScale
+    End Sub
+#End Region
+
 #Region "Controls"
     Friend Shared Function GetList2Grid(form As RCPSPinventory) As Object
         Return form.List2Grid
@@ -501,6 +559,10 @@ Partial Public Class RCPSPinventory
 #End Region
 
 #Region "Grids, menus, dialogs"
+    ''' <summary>The grids' fixed columns, set on their column collections.</summary>
+    Friend Shared Sub SetFixedColumns(cols As Object, value As Integer)
+        DirectCast(cols, RowColCollection).Fixed = value
+    End Sub
     Friend Shared Function GetCellRangeAt(grid As Object, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer) As CellRange
         Return DirectCast(grid, C1FlexGridBase).GetCellRange(row1, col1, row2, col2)
     End Function
