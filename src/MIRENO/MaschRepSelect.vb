@@ -7,12 +7,12 @@ Partial Public Class MaschRep
         Dim rng As C1.Win.C1FlexGrid.CellRange
 
         Geometry.UiDefaults.ActiveFormKey = "MaschRep"
-        InvokeHelperOnControl(Me)
+        ConfigureFormControls(Me)
         If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         End If
         Me.KeyPreview = True
-        ReleaseControlHelper(Me.FlexChart1)
+        FlexchartStil(Me.FlexChart1)
 
         ' "0.00" gives "0.40" and "1.00" for the decimal fields, using the current culture's
         ' separator; "0" gives "2" and "5" for the whole-number fields.

@@ -15,14 +15,14 @@ Namespace PMT
             Dim headerRange As CellRange
             Dim sampleSizeLabel As Label
 
-            ForwardToHelperPrimary(Me)
+            ConfigureFormControls(Me)
             Geometry.UiDefaults.StartupText = GetResourceObject(2314)
             If Geometry.UiDefaults.StartMaximized Then
                 Me.WindowState = FormWindowState.Maximized
             End If
             ' Lets the form see key presses before the focused control does.
             Me.KeyPreview = True
-            ForwardToHelperSecondary(FlexChart1)
+            FlexchartStil(FlexChart1)
             FlexChart1.Legend.Position = CType(3, C1.Chart.Position)
             SetToolStripItemFlag(ResiduenToolStripMenuItem, True)
 
@@ -211,7 +211,7 @@ Namespace PMT
                 .Font = New Font(.Font.Name, CSng(Geometry.UiDefaults.Scale10), .Font.Style, .Font.Unit)
                 .AutoSize = True
             End With
-            With CountLabel
+            With LblAnzahlBeobachtungen
                 .Anchor = AnchorStyles.Left
                 .AutoSize = True
                 .Text = Localization.SharedState.CountLabelText
