@@ -24,7 +24,7 @@ Partial Friend Class CipherUtilities
                         c = c >> 1
                     End If
                 Next
-                table(n) = CInt(c And &H7FFFFFFFUI) Or If((c And &H80000000UI) <> 0UI, Integer.MinValue, 0)
+                table(n) = BitConverter.ToInt32(BitConverter.GetBytes(c), 0)
             Next
             Crc32Table = table
         End If

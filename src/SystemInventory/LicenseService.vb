@@ -36,7 +36,7 @@ Partial Friend NotInheritable Class PayloadBuilder
                 ' The buffer is sized from the stream length, so a file over Integer.MaxValue
                 ' bytes overflows here and falls into the Catch.
                 data = New Byte(CInt(GetStreamLength(readStream)) - 1) {}
-                ReadStream(readStream, data, 0, data.Length)
+                PayloadBuilder.ReadStream(readStream, data, 0, data.Length)
             Finally
                 ' Runs before the Catch, so the file handle is released even when allocation or
                 ' reading fails.
