@@ -8,6 +8,7 @@ Partial Friend Class MessageBoxForm
 
     Public Sub New()
         InitializeComponent()
+        AddHandler button1.Click, AddressOf button1_Click
     End Sub
 
     Public Property MessageBoxCaption() As String
