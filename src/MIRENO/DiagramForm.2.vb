@@ -170,36 +170,36 @@ Partial Class DiagramForm
 #End Region
 
 #Region "Menüauswahl"
-    Private Sub SaveMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
 
         FlexchartSpeichern()
     End Sub
 
-    Private Sub ClipboardMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ClipboardMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
 
         FlexchartClipboard()
     End Sub
 
-    Private Sub PrintMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PrintMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
 
         FlexchartDrucken()
     End Sub
 
-    Private Sub GridLayoutClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GridLayoutClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
 
         ' SourceControl is the control that opened ContextMenuStrip1. The cast throws if that
         ' control is not a C1FlexGrid.
         AssignLateBoundValue(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub GridResetClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GridResetClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
         InvokeLateBoundAction(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceObject(2540))
     End Sub
 #End Region
 
 #Region "Tabellengröße"
-    Private Sub RefreshGridCells(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshGridCells(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
 

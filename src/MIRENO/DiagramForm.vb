@@ -144,35 +144,35 @@ Partial Public Class DiagramForm
         EndGridUpdate(GetList21(Me))
     End Sub
 
-    Private Sub RunExampleOne(sender As Object, e As EventArgs)
+    Private Sub RunExampleOne(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
 
         Beispiel(1)
 
     End Sub
 
 
-    Private Sub RunExampleTwo(sender As Object, e As EventArgs)
+    Private Sub RunExampleTwo(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
 
         Beispiel(2)
 
     End Sub
 
 
-    Private Sub RunExampleThree(sender As Object, e As EventArgs)
+    Private Sub RunExampleThree(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
 
         Beispiel(3)
 
     End Sub
 
 
-    Private Sub RunExampleFour(sender As Object, e As EventArgs)
+    Private Sub RunExampleFour(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
 
         Beispiel(4)
 
     End Sub
 
 
-    Private Sub PopulateChartLabels(sender As Object, e As EventArgs)
+    Private Sub PopulateChartLabels(sender As Object, e As EventArgs) Handles PerBox.Validated
 
         ' The allowed range is 2 to 24. A value outside it is reset to the nearest bound, and the
         ' method returns without rebuilding, so the grids and chart keep their current content.
@@ -210,7 +210,7 @@ Partial Public Class DiagramForm
     End Sub
 
 
-    Private Sub ConfigureChartScale(sender As Object, e As EventArgs)
+    Private Sub ConfigureChartScale(sender As Object, e As EventArgs) Handles ProdBox.Validated
 
         ' The allowed range is 1 to 3. A value outside it is handled and the method returns
         ' without rebuilding.

@@ -8,7 +8,7 @@ Partial Public Class DiagramForm
     ''' Only plus, hash, minus and apostrophe change anything. Each grid is scaled from its own
     ''' current size, so grids that start at different sizes keep their ratio.
     ''' </summary>
-    Private Sub Zoom_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub Zoom_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim fontSize As Single
         ' Escape returns before the option check and is never marked handled, so the focused
         ' control still receives it.

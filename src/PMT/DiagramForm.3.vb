@@ -14,7 +14,7 @@ Partial Public Class DiagramForm
     ''' adds the six edit handlers at the end again, so running it twice makes NumeinFG fire twice
     ''' per key.
     ''' </summary>
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim col, i, j, k As Integer
 
         UiDefaults.CurrentFormName = ""

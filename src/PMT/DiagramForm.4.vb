@@ -18,7 +18,7 @@ Partial Public Class DiagramForm
     End Sub
 #End Region
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 End Class

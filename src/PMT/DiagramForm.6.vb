@@ -108,7 +108,7 @@ Partial Public Class DiagramForm
 
     End Sub
 
-    Private Sub OnBuildTableauRequested(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnBuildTableauRequested(ByVal sender As Object, ByVal e As EventArgs) Handles OptimierenToolStripMenuItem.Click
         TableauAufbau()
     End Sub
 

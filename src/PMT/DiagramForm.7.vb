@@ -179,7 +179,7 @@ Partial Public Class DiagramForm
 
     End Sub
 
-    Private Sub OnDiagramMouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub OnDiagramMouseDown(sender As Object, e As MouseEventArgs) Handles AddFlow1.MouseDown
 
         Dim Pic As Caption
 
@@ -237,11 +237,11 @@ Partial Public Class DiagramForm
 
     End Sub
 
-    Private Sub OnLayoutChanged(sender As Object, e As EventArgs)
+    Private Sub OnLayoutChanged(sender As Object, e As EventArgs) Handles TabControl3.SelectedIndexChanged
         InitializeGridLayouts(Nothing, Nothing)
     End Sub
 
-    Private Sub OnSizeChanged(sender As Object, e As EventArgs)
+    Private Sub OnSizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged
         InitializeGridLayouts(Nothing, Nothing)
     End Sub
 
@@ -249,7 +249,7 @@ Partial Public Class DiagramForm
         InitializeGridLayouts(Nothing, Nothing)
     End Sub
 
-    Private Sub OnExampleSelected(sender As Object, e As EventArgs)
+    Private Sub OnExampleSelected(sender As Object, e As EventArgs) Handles Beispiel5ToolStripMenuItem.Click
         Beispiel(5)
     End Sub
 
@@ -279,7 +279,7 @@ Partial Public Class DiagramForm
 
     End Sub
 
-    Private Sub OnSaveAsClick(sender As Object, e As System.EventArgs)
+    Private Sub OnSaveAsClick(sender As Object, e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
 
         Dim sfd As SaveFileDialog
         sfd = CType(SaveFileDialog1, SaveFileDialog)

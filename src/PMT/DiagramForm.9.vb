@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class DiagramForm
         Inherits System.Windows.Forms.Form
 
-        Private Sub ApplyGridSettings(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ApplyGridSettings(ByVal sender As Object, ByVal e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
             Dim zeilen As Integer
             Dim spalten As Integer
 

@@ -113,6 +113,7 @@ Module Module1
     Public c1tbWidth, c1tbHeight, c1tbLeft, c1tbTop As Integer
     Public c1rbNone, c1rbFit, c1rbMax, c1rbWidth, c1rbHeight, afSkalierung As Boolean
     Public Trennzeichen As Object
+    Public Leerzeichen As Object = " "
     Public Kopiert As Boolean  'True, wenn Kostenkoeffizienten der Synthese in die Optimierung übernommen wurden
     Public GanttFarbe As Boolean  '# Wenn ein neuer Optimierungslauf oder eine neue Simulation erfolgt, werden die Farben in den Gantt-Charts neu zugeordnet
     Public SizerRahmen As Color
