@@ -412,21 +412,21 @@ Partial Public Class DiagramForm
 		End With
 
 		item = 0
-		line = Format(item, "") & ""
-		If LayerCount > 1 Then line = line & ""
-		If LayerCount > 2 Then line = line & ""
-		line = line & "" & baseWeights(part, 1, 0)
-		If LayerCount > 1 Then line = line & "" & baseWeights(part, 2, 0)
-		If LayerCount > 2 Then line = line & "" & baseWeights(part, 3, 0)
+		line = Format(item, "") & vbTab
+		If LayerCount > 1 Then line = line & vbTab
+		If LayerCount > 2 Then line = line & vbTab
+		line = line & vbTab & baseWeights(part, 1, 0)
+		If LayerCount > 1 Then line = line & vbTab & baseWeights(part, 2, 0)
+		If LayerCount > 2 Then line = line & vbTab & baseWeights(part, 3, 0)
 		List20.AddItem(line)
 
 		For item = 1 To ItemLimit
-			line = Format(item, "") & "" & _cubeWeights(part, 1, item)
-			If LayerCount > 1 Then line = line & "" & _cubeWeights(part, 2, item)
-			If LayerCount > 2 Then line = line & "" & _cubeWeights(part, 3, item)
-			line = line & "" & baseWeights(part, 1, item)
-			If LayerCount > 1 Then line = line & "" & baseWeights(part, 2, item)
-			If LayerCount > 2 Then line = line & "" & baseWeights(part, 3, item)
+			line = Format(item, "") & vbTab & _cubeWeights(part, 1, item)
+			If LayerCount > 1 Then line = line & vbTab & _cubeWeights(part, 2, item)
+			If LayerCount > 2 Then line = line & vbTab & _cubeWeights(part, 3, item)
+			line = line & vbTab & baseWeights(part, 1, item)
+			If LayerCount > 1 Then line = line & vbTab & baseWeights(part, 2, item)
+			If LayerCount > 2 Then line = line & vbTab & baseWeights(part, 3, item)
 			List20.AddItem(line)
 		Next item
 
@@ -442,9 +442,9 @@ Partial Public Class DiagramForm
 		End With
 
 		For item = 1 To ItemLimit
-			line = Format(item, "") & "" & gainSums(part, item)
-			line = line & "" & coefficientSums(part, item)
-			line = line & "" & offsets(part, item)
+			line = Format(item, "") & vbTab & gainSums(part, item)
+			line = line & vbTab & coefficientSums(part, item)
+			line = line & vbTab & offsets(part, item)
 			List20.AddItem(line)
 			' A value equal to its limit is also marked red. Columns 1, 2 and 3 hold the gain sum,
 			' the coefficient sum and the offset, and each is checked against Gains, BandValues
@@ -479,26 +479,26 @@ Partial Public Class DiagramForm
 				_selection.StyleNew.ForeColor = Color.Blue
 			End With
 			For item = 1 To ItemLimit
-				line = Format(item, "") & "" & rangeWeights(part, 1, item)
-				If LayerCount > 1 Then line = line & "" & rangeWeights(part, 2, item)
-				If LayerCount > 2 Then line = line & "" & rangeWeights(part, 3, item)
+				line = Format(item, "") & vbTab & rangeWeights(part, 1, item)
+				If LayerCount > 1 Then line = line & vbTab & rangeWeights(part, 2, item)
+				If LayerCount > 2 Then line = line & vbTab & rangeWeights(part, 3, item)
 				List20.AddItem(line)
 			Next item
 		End If
 
 		If HasOverride Then
 			line = "" & Format(1, "")
-			If LayerCount > 1 Then line = line & "" & Format(2, "")
-			If LayerCount > 2 Then line = line & "" & Format(3, "")
+			If LayerCount > 1 Then line = line & vbTab & Format(2, "")
+			If LayerCount > 2 Then line = line & vbTab & Format(3, "")
 			List20.AddItem(line)
 			With List20
 				_selection = .GetCellRange(.Rows.Count - 1, 0, .Rows.Count - 1, .Cols.Count - 1)
 				_selection.StyleNew.ForeColor = Color.Blue
 			End With
 			For item = 1 To ItemLimit
-				line = Format(item, "") & "" & overrideWeights(part, 1, item)
-				If LayerCount > 1 Then line = line & "" & overrideWeights(part, 2, item)
-				If LayerCount > 2 Then line = line & "" & overrideWeights(part, 3, item)
+				line = Format(item, "") & vbTab & overrideWeights(part, 1, item)
+				If LayerCount > 1 Then line = line & vbTab & overrideWeights(part, 2, item)
+				If LayerCount > 2 Then line = line & vbTab & overrideWeights(part, 3, item)
 				List20.AddItem(line)
 			Next item
 		End If
@@ -520,21 +520,21 @@ Partial Public Class DiagramForm
 			End With
 
 			item = 0
-			line = Format(item, "") & ""
-			If LayerCount > 1 Then line = line & ""
-			If LayerCount > 2 Then line = line & ""
-			line = line & "" & baseWeights(part, 1, 0)
-			If LayerCount > 1 Then line = line & "" & baseWeights(part, 2, 0)
-			If LayerCount > 2 Then line = line & "" & baseWeights(part, 3, 0)
+			line = Format(item, "") & vbTab
+			If LayerCount > 1 Then line = line & vbTab
+			If LayerCount > 2 Then line = line & vbTab
+			line = line & vbTab & baseWeights(part, 1, 0)
+			If LayerCount > 1 Then line = line & vbTab & baseWeights(part, 2, 0)
+			If LayerCount > 2 Then line = line & vbTab & baseWeights(part, 3, 0)
 			List21.AddItem(line)
 
 			For item = 1 To ItemLimit
-				line = Format(item, "") & "" & _cubeWeights(part, 1, item)
-				If LayerCount > 1 Then line = line & "" & _cubeWeights(part, 2, item)
-				If LayerCount > 2 Then line = line & "" & _cubeWeights(part, 3, item)
-				line = line & "" & baseWeights(part, 1, item)
-				If LayerCount > 1 Then line = line & "" & baseWeights(part, 2, item)
-				If LayerCount > 2 Then line = line & "" & baseWeights(part, 3, item)
+				line = Format(item, "") & vbTab & _cubeWeights(part, 1, item)
+				If LayerCount > 1 Then line = line & vbTab & _cubeWeights(part, 2, item)
+				If LayerCount > 2 Then line = line & vbTab & _cubeWeights(part, 3, item)
+				line = line & vbTab & baseWeights(part, 1, item)
+				If LayerCount > 1 Then line = line & vbTab & baseWeights(part, 2, item)
+				If LayerCount > 2 Then line = line & vbTab & baseWeights(part, 3, item)
 				List21.AddItem(line)
 			Next item
 
@@ -549,9 +549,9 @@ Partial Public Class DiagramForm
 			End If
 
 			For item = 1 To ItemLimit
-				line = Format(item, "") & "" & gainSums(part, item)
-				line = line & "" & coefficientSums(part, item)
-				line = line & "" & offsets(part, item)
+				line = Format(item, "") & vbTab & gainSums(part, item)
+				line = line & vbTab & coefficientSums(part, item)
+				line = line & vbTab & offsets(part, item)
 				List21.AddItem(line)
 				If gainSums(part, item) >= Gains(part, item) Then
 					With List21
@@ -583,9 +583,9 @@ Partial Public Class DiagramForm
 					_selection.StyleNew.ForeColor = Color.Blue
 				End With
 				For item = 1 To ItemLimit
-					line = Format(item, "") & "" & rangeWeights(part, 1, item)
-					If LayerCount > 1 Then line = line & "" & rangeWeights(part, 2, item)
-					If LayerCount > 2 Then line = line & "" & rangeWeights(part, 3, item)
+					line = Format(item, "") & vbTab & rangeWeights(part, 1, item)
+					If LayerCount > 1 Then line = line & vbTab & rangeWeights(part, 2, item)
+					If LayerCount > 2 Then line = line & vbTab & rangeWeights(part, 3, item)
 					List21.AddItem(line)
 					With List21
 						_selection = .GetCellRange(.Rows.Count - 1, 0, .Rows.Count - 1, .Cols.Count - 1)
@@ -596,17 +596,17 @@ Partial Public Class DiagramForm
 
 			If HasOverride Then
 				line = "" & Format(1, "")
-				If LayerCount > 1 Then line = line & "" & Format(2, "")
-				If LayerCount > 2 Then line = line & "" & Format(3, "")
+				If LayerCount > 1 Then line = line & vbTab & Format(2, "")
+				If LayerCount > 2 Then line = line & vbTab & Format(3, "")
 				List21.AddItem(line)
 				With List21
 					_selection = .GetCellRange(.Rows.Count - 1, 0, .Rows.Count - 1, .Cols.Count - 1)
 					_selection.StyleNew.ForeColor = Color.Blue
 				End With
 				For item = 1 To ItemLimit
-					line = Format(item, "") & "" & overrideWeights(part, 1, item)
-					If LayerCount > 1 Then line = line & "" & overrideWeights(part, 2, item)
-					If LayerCount > 2 Then line = line & "" & overrideWeights(part, 3, item)
+					line = Format(item, "") & vbTab & overrideWeights(part, 1, item)
+					If LayerCount > 1 Then line = line & vbTab & overrideWeights(part, 2, item)
+					If LayerCount > 2 Then line = line & vbTab & overrideWeights(part, 3, item)
 					List21.AddItem(line)
 				Next item
 			End If

@@ -196,7 +196,7 @@ Partial Public Class DiagramForm
             .AllowSorting = AllowSortingEnum.None
             .HighLight = HighLightEnum.Never
             .ContextMenuStrip = ContextMenuStrip1
-            .Styles("").WordWrap = True
+            .Styles.Normal.WordWrap = True
         End With
 
         With List21
@@ -216,7 +216,7 @@ Partial Public Class DiagramForm
             .AllowSorting = AllowSortingEnum.None
             .HighLight = HighLightEnum.Never
             .ContextMenuStrip = ContextMenuStrip1
-            .Styles("").WordWrap = True
+            .Styles.Normal.WordWrap = True
         End With
 
         ' Only indices from 1 are filled, so Deviations must reach at least (3, 24). Index 0 is

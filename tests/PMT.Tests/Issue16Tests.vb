@@ -420,4 +420,82 @@ Public Class Issue16Tests
             f.Close()
         End Try
     End Sub
+    ''' <summary>
+    ''' Opens the one-stage planning form (its load shows example 1: one plant, two products, four
+    ''' periods) and types a small plan into its tables: capacity 30 a period (1 unit a product,
+    ''' overtime up to 10 at 5 a unit), the other capacity 1000, demands 10, 10, 30, 10 of product 1
+    ''' and 10 of product 2 each period, holding costs 1 and 2, no initial stock.
+    ''' </summary>
+    Private Shared Function OpenSnp(holdingCost1 As String, holdingCost2 As String) As PMT.DiagramForm
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.DiagramForm = DirectCast(Helpers.FlexGridHelpers.GetFrmSnp(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.DiagramForm)
+        f.Show()
+        Application.DoEvents()
+        Dim demand1 = {10, 10, 30, 10}
+        For t = 1 To 4
+            f.Daten0(t, 1) = "1000" : f.Daten0(t, 2) = "30" : f.Daten0(t, 3) = "10"
+            f.Daten0(t, 4) = CStr(demand1(t - 1)) : f.Daten0(t, 5) = "10"
+        Next
+        ' Per product: holding cost, backlog cost, use of the overtime capacity, use of the other
+        ' capacity, initial stock, safety stock; then storage room and overtime cost.
+        Dim consts = {holdingCost1, "0", "1", "1", "0", "0", "", holdingCost2, "0", "1", "1", "0", "0", "", "99999", "5"}
+        For r = 1 To consts.Length
+            If consts(r - 1) <> "" Then f.Konstanten0(r, 3) = consts(r - 1)
+        Next
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub OneStagePlanBuildsAheadInTheCheapestWay()
+        Dim f = OpenSnp("1", "2")
+        Try
+            f.OptimierenToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            ' Period 3 needs 40 units on a capacity of 30: 10 units of product 1 are made in period
+            ' 2 (spare room 10) and held one period at 1 a unit; overtime would cost 5, holding
+            ' product 2 costs 2. Cost 10.
+            Assert.Equal("10.00", CStr(f.List1(0, 0)))
+            ' Rows: header, period 0, periods 1..4; columns: period, production 1 and 2, stock 1 and 2.
+            Assert.Equal({"10", "20", "20", "10"}, Enumerable.Range(2, 4).Select(Function(r) CStr(f.List20(r, 1))).ToArray())
+            Assert.Equal({"0", "10", "0", "0"}, Enumerable.Range(2, 4).Select(Function(r) CStr(f.List20(r, 3))).ToArray())
+            Assert.Equal("10", CStr(f.List20(4, 2)))
+            ' Capacity rows after the next header: used capacity of period 2 is the full 30.
+            Assert.Equal("30", CStr(f.List20(8, 2)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OneStagePlanUsesOvertimeWhenHoldingCostsMore()
+        ' Holding either product now costs 6 a period, more than overtime at 5: period 3 works 10
+        ' units of overtime, cost 50, and nothing is held.
+        Dim f = OpenSnp("6", "6")
+        Try
+            f.OptimierenToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("50.00", CStr(f.List1(0, 0)))
+            Assert.Equal("30", CStr(f.List20(4, 1)))
+            Assert.Equal("10", CStr(f.List20(9, 3)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OneStagePlanReportsNoFeasiblePlan()
+        ' Overtime is capped at 0 and product 2 needs 20 a period: period 3 needs 50 units on a
+        ' capacity of 30, and the periods before it have only 10 spare between them.
+        Dim f = OpenSnp("1", "2")
+        Try
+            For t = 1 To 4
+                f.Daten0(t, 3) = "0" : f.Daten0(t, 5) = "20"
+            Next
+            f.OptimierenToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("-1", CStr(f.List1(0, 0)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
