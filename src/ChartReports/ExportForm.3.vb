@@ -8,7 +8,7 @@ Namespace PMT
         ''' Runs once the form opens. Column widths are worked out from each grid's ClientSize
         ''' before any font changes, and AutoSizeColumns runs only after the fonts are final.
         ''' </summary>
-        Private Sub SetupGrids(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub SetupGrids(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
             Dim col As Integer
             Dim row As Integer, slot As Integer, series As Integer

@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class ExportForm
     Inherits Form
 
-    Private Sub RefreshGrid(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RefreshGrid(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -42,7 +42,7 @@ Partial Public Class ExportForm
         End Try
     End Sub
 
-    Private Sub UpdateGridValues(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateGridValues(ByVal sender As Object, ByVal e As EventArgs) Handles ProdBox.Validated
         ' Val returns 0 for empty or non-numeric text, so such input takes the "too small" branch.
         If Val(ProdBox.Text) < 1 Then
             SetHelperIndexed(ProdBox, 1, "Wert zu klein")
@@ -58,7 +58,7 @@ Partial Public Class ExportForm
         End If
     End Sub
 
-    Private Sub RecalculateGrid(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RecalculateGrid(ByVal sender As Object, ByVal e As EventArgs) Handles ProdBox2.Validated
         If Val(ProdBox2.Text) < 1 Then
             SetHelperIndexed(ProdBox2, 1, "Wert zu klein")
             ProdBox2.Text = CStr(2)
@@ -72,7 +72,7 @@ Partial Public Class ExportForm
         End If
     End Sub
 
-    Private Sub ApplyMarginSettings(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyMarginSettings(ByVal sender As Object, ByVal e As EventArgs) Handles PerBox.Validated
         If Val(PerBox.Text) < 2 Then
             SetHelperIndexed(PerBox, 2, "Wert außerhalb des zulässigen Bereichs")
             PerBox.Text = CStr(2)
@@ -146,7 +146,7 @@ Partial Public Class ExportForm
         Next
     End Sub
 
-    Private Sub ValidateCellEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+    Private Sub ValidateCellEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles Konstanten2.ValidateEdit
         Dim FE As Single
 
         ' Grid row 2 maps to bottom node _bounds(1) + 1, and column c maps to top node c.
@@ -167,7 +167,7 @@ Partial Public Class ExportForm
     ''' <summary>
     ''' The node size comes from the diagram's size, so the diagram is redrawn on every resize.
     ''' </summary>
-    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer3.SplitterMoved
         GozintoInit()
     End Sub
 

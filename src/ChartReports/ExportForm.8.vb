@@ -91,15 +91,15 @@ Partial Public Class ExportForm
         End Select
     End Function
 
-    Private Sub HandleChartSaveClick(sender As Object, e As EventArgs)
+    Private Sub HandleChartSaveClick(sender As Object, e As EventArgs) Handles AddflowSpeichernImWMFFormatToolStripMenuItem.Click
         afChartSpeichern()
     End Sub
 
-    Private Sub HandleChartClipboardClick(sender As Object, e As EventArgs)
+    Private Sub HandleChartClipboardClick(sender As Object, e As EventArgs) Handles AddflowKopierenToolStripMenuItem.Click
         afChartClipboard()
     End Sub
 
-    Private Sub HandleChartPrintClick(sender As Object, e As EventArgs)
+    Private Sub HandleChartPrintClick(sender As Object, e As EventArgs) Handles AddflowDruckenToolStripMenuItem.Click
         afChartDrucken()
     End Sub
 

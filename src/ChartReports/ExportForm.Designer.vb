@@ -17,7 +17,7 @@ Partial Class ExportForm
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.DateiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.OeffnenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ÖffnenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.BeispieleToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Beispiel1ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -47,9 +47,9 @@ Partial Class ExportForm
         Me.Konstanten2 = New C1.Win.C1FlexGrid.C1FlexGrid()
         Me.AddFlow2 = New Lassalle.Flow.AddFlow()
         Me.ContextMenuStrip3 = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.SaveFormatMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.CopyFlowMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PrintFlowMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddflowSpeichernImWMFFormatToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddflowKopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AddflowDruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
         Me.Daten0 = New C1.Win.C1FlexGrid.C1FlexGrid()
@@ -67,10 +67,10 @@ Partial Class ExportForm
         Me.ProdBox2 = New System.Windows.Forms.TextBox()
         Me.AddFlow1 = New Lassalle.Flow.AddFlow()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.CopyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.TeXFormatClipboardMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ExcelSaveMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PrintToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.KopierenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TeXFormatInsClipboardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExcelDateiSpeichernToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DruckenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ContextMenuStrip2.SuspendLayout()
         Me.MenuStrip1.SuspendLayout()
@@ -152,16 +152,16 @@ Partial Class ExportForm
         '
         'DateiToolStripMenuItem
         '
-        Me.DateiToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OeffnenToolStripMenuItem, Me.SpeichernToolStripMenuItem})
+        Me.DateiToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ÖffnenToolStripMenuItem, Me.SpeichernToolStripMenuItem})
         Me.DateiToolStripMenuItem.Name = GetLocalizedString(82)
         Me.DateiToolStripMenuItem.Size = New System.Drawing.Size(46, 20)
         Me.DateiToolStripMenuItem.Text = GetLocalizedString(130)
         '
-        'OeffnenToolStripMenuItem
+        'ÖffnenToolStripMenuItem
         '
-        Me.OeffnenToolStripMenuItem.Name = GetLocalizedString(146)
-        Me.OeffnenToolStripMenuItem.Size = New System.Drawing.Size(126, 22)
-        Me.OeffnenToolStripMenuItem.Text = GetLocalizedString(2662)
+        Me.ÖffnenToolStripMenuItem.Name = GetLocalizedString(146)
+        Me.ÖffnenToolStripMenuItem.Size = New System.Drawing.Size(126, 22)
+        Me.ÖffnenToolStripMenuItem.Text = GetLocalizedString(2662)
         '
         'SpeichernToolStripMenuItem
         '
@@ -490,27 +490,27 @@ Partial Class ExportForm
         '
         'ContextMenuStrip3
         '
-        Me.ContextMenuStrip3.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SaveFormatMenuItem, Me.CopyFlowMenuItem, Me.PrintFlowMenuItem})
+        Me.ContextMenuStrip3.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AddflowSpeichernImWMFFormatToolStripMenuItem, Me.AddflowKopierenToolStripMenuItem, Me.AddflowDruckenToolStripMenuItem})
         Me.ContextMenuStrip3.Name = GetLocalizedString(1414)
         Me.ContextMenuStrip3.Size = New System.Drawing.Size(149, 70)
         '
-        'SaveFormatMenuItem
+        'AddflowSpeichernImWMFFormatToolStripMenuItem
         '
-        Me.SaveFormatMenuItem.Name = GetLocalizedString(43746)
-        Me.SaveFormatMenuItem.Size = New System.Drawing.Size(148, 22)
-        Me.SaveFormatMenuItem.Text = GetLocalizedString(1516)
+        Me.AddflowSpeichernImWMFFormatToolStripMenuItem.Name = GetLocalizedString(43746)
+        Me.AddflowSpeichernImWMFFormatToolStripMenuItem.Size = New System.Drawing.Size(148, 22)
+        Me.AddflowSpeichernImWMFFormatToolStripMenuItem.Text = GetLocalizedString(1516)
         '
-        'CopyFlowMenuItem
+        'AddflowKopierenToolStripMenuItem
         '
-        Me.CopyFlowMenuItem.Name = GetLocalizedString(43838)
-        Me.CopyFlowMenuItem.Size = New System.Drawing.Size(148, 22)
-        Me.CopyFlowMenuItem.Text = GetLocalizedString(1610)
+        Me.AddflowKopierenToolStripMenuItem.Name = GetLocalizedString(43838)
+        Me.AddflowKopierenToolStripMenuItem.Size = New System.Drawing.Size(148, 22)
+        Me.AddflowKopierenToolStripMenuItem.Text = GetLocalizedString(1610)
         '
-        'PrintFlowMenuItem
+        'AddflowDruckenToolStripMenuItem
         '
-        Me.PrintFlowMenuItem.Name = GetLocalizedString(43906)
-        Me.PrintFlowMenuItem.Size = New System.Drawing.Size(148, 22)
-        Me.PrintFlowMenuItem.Text = GetLocalizedString(1700)
+        Me.AddflowDruckenToolStripMenuItem.Name = GetLocalizedString(43906)
+        Me.AddflowDruckenToolStripMenuItem.Size = New System.Drawing.Size(148, 22)
+        Me.AddflowDruckenToolStripMenuItem.Text = GetLocalizedString(1700)
         '
         'TabControl1
         '
@@ -686,34 +686,34 @@ Partial Class ExportForm
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyToolStripMenuItem, Me.TeXFormatClipboardMenuItem, Me.ExcelSaveMenuItem, Me.PrintToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.KopierenToolStripMenuItem, Me.TeXFormatInsClipboardToolStripMenuItem, Me.ExcelDateiSpeichernToolStripMenuItem, Me.DruckenToolStripMenuItem})
         Me.ContextMenuStrip1.Name = GetLocalizedString(1728)
         Me.ContextMenuStrip1.ShowImageMargin = False
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(169, 92)
         '
-        'CopyToolStripMenuItem
+        'KopierenToolStripMenuItem
         '
-        Me.CopyToolStripMenuItem.Name = GetLocalizedString(1766)
-        Me.CopyToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.CopyToolStripMenuItem.Text = GetLocalizedString(1820)
+        Me.KopierenToolStripMenuItem.Name = GetLocalizedString(1766)
+        Me.KopierenToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.KopierenToolStripMenuItem.Text = GetLocalizedString(1820)
         '
-        'TeXFormatClipboardMenuItem
+        'TeXFormatInsClipboardToolStripMenuItem
         '
-        Me.TeXFormatClipboardMenuItem.Name = GetLocalizedString(1840)
-        Me.TeXFormatClipboardMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.TeXFormatClipboardMenuItem.Text = GetLocalizedString(1920)
+        Me.TeXFormatInsClipboardToolStripMenuItem.Name = GetLocalizedString(1840)
+        Me.TeXFormatInsClipboardToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.TeXFormatInsClipboardToolStripMenuItem.Text = GetLocalizedString(1920)
         '
-        'ExcelSaveMenuItem
+        'ExcelDateiSpeichernToolStripMenuItem
         '
-        Me.ExcelSaveMenuItem.Name = GetLocalizedString(1966)
-        Me.ExcelSaveMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.ExcelSaveMenuItem.Text = GetLocalizedString(2042)
+        Me.ExcelDateiSpeichernToolStripMenuItem.Name = GetLocalizedString(1966)
+        Me.ExcelDateiSpeichernToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.ExcelDateiSpeichernToolStripMenuItem.Text = GetLocalizedString(2042)
         '
-        'PrintToolStripMenuItem
+        'DruckenToolStripMenuItem
         '
-        Me.PrintToolStripMenuItem.Name = GetLocalizedString(2088)
-        Me.PrintToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
-        Me.PrintToolStripMenuItem.Text = GetLocalizedString(2140)
+        Me.DruckenToolStripMenuItem.Name = GetLocalizedString(2088)
+        Me.DruckenToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
+        Me.DruckenToolStripMenuItem.Text = GetLocalizedString(2140)
         '
         'ExportForm
         '

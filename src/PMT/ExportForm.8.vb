@@ -153,7 +153,7 @@ Partial Public Class ExportForm
         AddFlowLink(GetAddFlow1(Me), LK)
     End Sub
 
-    Private Sub HandleDiagramMouseDown(ByVal a As Object, ByVal b As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleDiagramMouseDown(ByVal a As Object, ByVal b As System.Windows.Forms.MouseEventArgs) Handles AddFlow1.MouseDown
         Dim cp As Lassalle.Flow.Caption
         Dim ecf As Integer
         Dim knopf As MouseButtons

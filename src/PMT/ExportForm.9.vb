@@ -13,6 +13,7 @@ Namespace PMT
         Public Sub bild3d()
             Dim i As Integer
             Dim j As Integer
+            Dim values(6, 24) As Double
             ' VB bounds are inclusive and every loop starts at 1, so row 0 and column 0 stay
             ' unused. Rows run 1.._columnSum and columns 1.._lastHeight.
             ' Rows 1 to _bounds(1) come from the first slice of _cubeValues4.
@@ -130,29 +131,29 @@ Namespace PMT
         Public Sub FlexchartDrucken()
         End Sub
 
-        Private Sub HandleSaveClick(sender As Object, e As EventArgs)
+        Private Sub HandleSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
             FlexchartSpeichern()
         End Sub
 
-        Private Sub HandleClipboardClick(sender As Object, e As EventArgs)
+        Private Sub HandleClipboardClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
             FlexchartClipboard()
         End Sub
 
-        Private Sub HandlePrintClick(sender As Object, e As EventArgs)
+        Private Sub HandlePrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
             FlexchartDrucken()
         End Sub
 
-        Private Sub HandleFlexGridAction(sender As Object, e As EventArgs)
+        Private Sub HandleFlexGridAction(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
             ' SourceControl is the control ContextMenuStrip1 was opened on, and this cast requires
             ' it to be a C1FlexGrid.
             SetHelperValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLocalizedString(2540))
         End Sub
 
-        Private Sub HandleFlexGridReset(sender As Object, e As EventArgs)
+        Private Sub HandleFlexGridReset(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
             AttachHelperValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLocalizedString(2540))
         End Sub
 
-        Private Sub RefreshGridLayout(sender As Object, e As EventArgs)
+        Private Sub RefreshGridLayout(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
             Dim rowCount As Integer
             Dim colCount As Integer
             ' Grids are identified by comparing their control name with localized strings. If no

@@ -19,7 +19,7 @@ Partial Public Class ExportForm
     End Sub
 
 
-    Private Sub HandleHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub HandleHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
 
         Dim hilfeString As String
 
@@ -41,7 +41,7 @@ Partial Public Class ExportForm
 
     End Sub
 
-    Private Sub HandleKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleKeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         Dim fontSize As Single
         Dim grid As C1FlexGrid
