@@ -226,9 +226,8 @@ Namespace PMT
                 .AllowSorting = AllowSortingEnum.None
                 .HighLight = HighLightEnum.Never
                 .ContextMenuStrip = Me.ContextMenuStrip1
-                ' The style is picked by the name returned for this key, so that name decides
-                ' which cells wrap.
-                .Styles(GetLocalizedString(111572)).WordWrap = True
+                ' The list's cells draw with its normal style, so they all wrap.
+                .Styles.Normal.WordWrap = True
             End With
 
             With Me.List21
@@ -250,7 +249,7 @@ Namespace PMT
                 .AllowSorting = AllowSortingEnum.None
                 .HighLight = HighLightEnum.Never
                 .ContextMenuStrip = Me.ContextMenuStrip1
-                .Styles(GetLocalizedString(111572)).WordWrap = True
+                .Styles.Normal.WordWrap = True
             End With
 
             ' Rows 1 to 6 and slots 1 to 24 get 999. Index 0 in either dimension is not written
