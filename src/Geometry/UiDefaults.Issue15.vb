@@ -36,9 +36,6 @@ Partial Module UiDefaults
             RatioTable = value
         End Set
     End Property
-    ''' <summary>Size of a saved Gantt picture (GanttForm).</summary>
-    Public ImageWidth As Integer
-    Public ImageHeight As Integer
     ''' <summary>Whether the HTML Gantt labels its bars with the level names.</summary>
     Public UseLevelLabels As Boolean
 End Module

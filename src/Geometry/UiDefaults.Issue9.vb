@@ -28,9 +28,6 @@ Partial Module UiDefaults
     Public HeaderText As String = ""
     ''' <summary>The PLSP Gantt chart draws its periods in alternating colours.</summary>
     Public UseAlternateColors As Boolean = True
-    ''' <summary>Width and height of an exported Gantt picture.</summary>
-    Public ExportWidth As Integer
-    Public ExportHeight As Integer
     Public ContextText As String = ""
 End Module
 End Namespace

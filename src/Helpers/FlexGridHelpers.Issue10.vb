@@ -269,26 +269,6 @@ Partial Module FlexGridHelpers
         Clipboard.SetImage(DirectCast(picture, Image))
     End Sub
 
-    Friend Sub SetFileDialogCheckPathExists(ByVal dialog As Object, ByVal value As Boolean)
-        DirectCast(dialog, FileDialog).CheckPathExists = value
-    End Sub
-
-    Friend Sub SetFileDialogRestoreDirectory(ByVal dialog As Object, ByVal value As Boolean)
-        ' Without this, browsing to another folder can change the process's current directory,
-        ' and with it every relative path resolved later.
-        DirectCast(dialog, FileDialog).RestoreDirectory = value
-    End Sub
-
-    Friend Sub SetFileDialogValidateNames(ByVal dialog As Object, ByVal value As Boolean)
-        DirectCast(dialog, FileDialog).ValidateNames = value
-    End Sub
-
-    Friend Sub SetSaveDialogOverwritePrompt(ByVal dialog As Object, ByVal value As Boolean)
-        ' This asks before replacing an existing file, which OpenSaveFileStream would
-        ' otherwise truncate without warning.
-        DirectCast(dialog, SaveFileDialog).OverwritePrompt = value
-    End Sub
-
     Friend Function SplitString(ByVal text As Object, ByVal separators As Object) As Object
         ' Empty fields are kept, so "a,,b" split on a comma yields three items. An empty or
         ' Nothing separator array splits on white space.
@@ -297,10 +277,6 @@ Partial Module FlexGridHelpers
 
     Friend Function GetSizerColumns(ByVal grid As Object) As Object
         Return DirectCast(grid, C1.Win.C1Sizer.Grid).Columns
-    End Function
-
-    Friend Function GetSizerRowAt(ByVal rows As Object, ByVal index As Integer) As Object
-        Return DirectCast(rows, C1.Win.C1Sizer.RowCollection)(index)
     End Function
 
     Friend Function GetSizerColumnAt(ByVal columns As Object, ByVal index As Integer) As Object
@@ -368,10 +344,6 @@ Partial Module FlexGridHelpers
         DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowCount = value
     End Sub
 
-    Friend Sub SuspendPanelLayout(target As Object)
-        DirectCast(target, Control).SuspendLayout()
-    End Sub
-
     Friend Function ToDouble(value As Object) As Double
         Return CDbl(value)
     End Function
@@ -386,10 +358,6 @@ Partial Module FlexGridHelpers
 
     Friend Function ToInteger(ByVal value As Object) As Integer
         Return CInt(value)
-    End Function
-
-    Friend Function ObjectToString(ByVal value As Object) As String
-        Return CStr(value)
     End Function
 
     Friend Sub BeginInitializing(ByVal target As Object)

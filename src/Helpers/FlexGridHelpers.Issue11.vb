@@ -224,10 +224,6 @@ Partial Module FlexGridHelpers
         AddHandler DirectCast(item, ToolStripItem).Click, handler
     End Sub
 
-    Friend Function GetTabPageAt(pages As Object, index As Integer) As Object
-        Return DirectCast(pages, TabControl.TabPageCollection)(index)
-    End Function
-
     ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
     Friend Sub RegisterControlPair(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
@@ -250,10 +246,6 @@ Partial Module FlexGridHelpers
     Friend Function GetKeyModifiers(e As Object) As Keys
         Return DirectCast(e, KeyEventArgs).Modifiers
     End Function
-
-    Friend Sub SetKeyHandled(e As Object, value As Boolean)
-        DirectCast(e, KeyEventArgs).Handled = value
-    End Sub
 
     Friend Function GetClipboardText() As Object
         Return Clipboard.GetText()
@@ -294,10 +286,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetTabPageTitle(page As Object, value As Object)
         DirectCast(page, TabPage).Text = CStr(value)
-    End Sub
-
-    Friend Sub SetTabPageVisualStyle(page As Object, value As Boolean)
-        DirectCast(page, TabPage).UseVisualStyleBackColor = value
     End Sub
 
     Friend Sub SetToolStripHostSize(item As Object, value As Size)
@@ -428,9 +416,6 @@ Partial Module FlexGridHelpers
         DirectCast(timer, Timer).Stop()
     End Sub
 
-    Friend Sub SetTimerEnabled(timer As Object, value As Boolean)
-        DirectCast(timer, Timer).Enabled = value
-    End Sub
 #End Region
 
 #Region "Files"
@@ -457,10 +442,6 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function ParseStringValue(value As Object) As Double
-        Return CDbl(value)
-    End Function
-
-    Friend Function ParseValue(value As Object) As Double
         Return CDbl(value)
     End Function
 

@@ -213,9 +213,6 @@ Partial Module FlexGridHelpers
     Friend Function GetGridColumn(ByVal grid As Object) As Integer
         Return DirectCast(grid, C1FlexGridBase).Col
     End Function
-    Friend Function GetGridRow(ByVal grid As Object) As Integer
-        Return DirectCast(grid, C1FlexGridBase).Row
-    End Function
     Friend Function GetHelperDouble(ByVal text As Object) As Double
         Return CDbl(text)
     End Function
@@ -422,9 +419,6 @@ Partial Module FlexGridHelpers
     Friend Sub InvokeWindowHelper(ByVal target As Object)
         PMT.pomall.Zentrier(target)
     End Sub
-    Friend Function GetKeyChar(ByVal e As Object) As Char
-        Return DirectCast(e, KeyPressEventArgs).KeyChar
-    End Function
     Friend Sub SetKeyPressHandled2(ByVal e As Object, ByVal value As Boolean)
         DirectCast(e, KeyPressEventArgs).Handled = value
     End Sub
@@ -462,9 +456,6 @@ Partial Module FlexGridHelpers
     Friend Sub SetSeriesDataLabel(instance As Object, value As Object)
         DirectCast(instance, C1.Win.Chart.Series).DataLabel = DirectCast(value, C1.Win.Chart.DataLabel)
     End Sub
-    Friend Sub SetToolStripImageScalingSize(target As Object, value As System.Drawing.Size)
-        DirectCast(target, System.Windows.Forms.ToolStrip).ImageScalingSize = value
-    End Sub
     Friend Function CreateFromIndex(ByVal index As Integer) As String
         Return StringResources.IndexLookup.GetString(index)
     End Function
@@ -491,9 +482,6 @@ Partial Module FlexGridHelpers
     End Function
     Friend Sub SetChartToolTipContent(ByVal tooltip As Object, ByVal value As Object)
         DirectCast(tooltip, C1.Win.Chart.ChartTooltip).Content = CStr(value)
-    End Sub
-    Friend Sub SetClientSize(ByVal form As Object, ByVal value As Size)
-        DirectCast(form, Form).ClientSize = value
     End Sub
     Friend Sub SetSizerPadding(ByVal target As Object, ByVal value As Padding)
         DirectCast(target, Control).Padding = value

@@ -9,18 +9,11 @@ Namespace Helpers
 Partial Module FlexGridHelpers
 
 #Region "String pool"
-    Friend Function GetResource(index As Integer) As Object
-        Return StringResources.IndexLookup.GetString(index)
-    End Function
 #End Region
 
 #Region "Values"
     Friend Function ToDecimalValue(value As Object) As Decimal
         Return CDec(value)
-    End Function
-
-    Friend Function ToBooleanValue(value As Object) As Boolean
-        Return CBool(value)
     End Function
 
     Friend Function CompareDecimals(a As Decimal, b As Decimal) As Integer

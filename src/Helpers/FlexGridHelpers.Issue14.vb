@@ -277,20 +277,11 @@ Namespace Helpers
         Friend Sub CopyChartToClipboard(gantt As Object)
             DirectCast(gantt, PMT.POMGantt).CopyToClipboard()
         End Sub
-        Friend Function CreateGanttResource(a As Object, b As Object, c As Object) As Object
-            Return DirectCast(a, PMT.POMGantt).CreateResource(DirectCast(b, String), DirectCast(c, String))
-        End Function
         Friend Function GetChartProperties(target As PMT.GanttProperties) As PMT.GanttProperties.ChartProperties
             Return target.ChartStore
         End Function
         Friend Function GetGanttChart(properties As Object) As Object
             Return DirectCast(properties, PMT.GanttProperties).Chart
-        End Function
-        Friend Function GetOperationStyle(target As Object) As Object
-            Return DirectCast(target, PMT.Operation).Style
-        End Function
-        Friend Function GetRedPen() As Object
-            Return Pens.Red
         End Function
         Friend Function GetResourceProperties(a As Object) As Object
             Return DirectCast(a, PMT.GanttProperties).Resource
@@ -300,58 +291,14 @@ Namespace Helpers
             ' read-only stock pens.
             Return DirectCast(a, PMT.GanttProperties.TickStep).GridPen
         End Function
-        Friend Function GetWhiteBrush() As Object
-            ' Brushes.White and the pens below are shared system objects. They must not be disposed or
-            ' changed, and their properties cannot be set.
-            Return Brushes.White
-        End Function
-        Friend Function GetYellowGreenPen() As Object
-            Return Pens.YellowGreen
-        End Function
-        Friend Sub RefreshGantt(gantt As Object)
-            DirectCast(gantt, PMT.POMGantt).Refresh()
-        End Sub
-        Friend Sub ResetGantt(gantt As Object)
-            DirectCast(gantt, PMT.POMGantt).Reset()
-        End Sub
-        Friend Sub SetChartAreaBrush(target As Object, value As Object)
-            DirectCast(target, PMT.GanttProperties.ChartProperties).ChartAreaBrush = DirectCast(value, Brush)
-        End Sub
         Friend Sub SetChartArrowWidth(chart As Object, value As Single)
             DirectCast(chart, PMT.GanttProperties.ChartProperties).ArrowWidth = value
-        End Sub
-        Friend Sub SetChartCaptionX(chart As Object, value As Object)
-            DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionX = DirectCast(value, String)
-        End Sub
-        Friend Sub SetChartCaptionY(chart As Object, value As Object)
-            DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionY = DirectCast(value, String)
-        End Sub
-        Friend Sub SetChartTickLabelSpacing(chart As Object, value As Single)
-            DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLabelSpacing = value
-        End Sub
-        Friend Sub SetChartTickLengthX(chart As Object, value As Single)
-            DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLengthX = value
         End Sub
         Friend Sub SetEvenPeriodBrush(target As Object, value As Object)
             DirectCast(target, PMT.GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(value, SolidBrush)
         End Sub
         Friend Sub SetOddPeriodBrush(target As Object, value As Object)
             DirectCast(target, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
-        End Sub
-        Friend Sub SetOperationAllowDragging(operation As Object, value As PMT.POMGantt.DragTypes)
-            DirectCast(operation, PMT.GanttProperties.OperationProperties).AllowDragging = value
-        End Sub
-        Friend Sub SetOperationShadowWidth(operation As Object, value As Single)
-            DirectCast(operation, PMT.GanttProperties.OperationProperties).ShadowWidth = value
-        End Sub
-        Friend Sub SetOperationStyle(target As Object, value As Object)
-            DirectCast(target, PMT.Operation).Style = DirectCast(value, PMT.GanttProperties.OperationProperties)
-        End Sub
-        Friend Sub SetResourceCapacityPen(resource As Object, value As Object)
-            DirectCast(resource, PMT.GanttProperties.ResourceProperties).CapacityPen = DirectCast(value, Pen)
-        End Sub
-        Friend Sub SetResourceLoadPen(resource As Object, value As Object)
-            DirectCast(resource, PMT.GanttProperties.ResourceProperties).LoadPen = DirectCast(value, Pen)
         End Sub
         Friend Sub SetTickDateFormat(tickStep As Object, value As Object)
             DirectCast(tickStep, PMT.GanttProperties.TickStep).DateFormat = DirectCast(value, String)
@@ -381,9 +328,6 @@ Namespace Helpers
         End Sub
         Friend Function AquamarineColor() As Color
             Return Color.Aquamarine
-        End Function
-        Friend Function BlueColor() As Color
-            Return Color.Blue
         End Function
         Friend Function LimeColor() As Color
             Return Color.Lime
@@ -436,9 +380,6 @@ Namespace Helpers
         Friend Sub SetDefaultRowColSize(rowCols As Object, value As Integer)
             DirectCast(rowCols, C1.Win.C1FlexGrid.RowCollection).DefaultSize = value
         End Sub
-        Friend Sub SetTextAlign(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
-            DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlign = value
-        End Sub
         Friend Sub SetFixedTextAlign(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
             DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
         End Sub
@@ -466,9 +407,6 @@ Namespace Helpers
         Friend Sub SetTimeSpan(gantt As Object, value As Double)
             DirectCast(gantt, PMT.POMGantt).TimeSpan = value
         End Sub
-        Friend Sub CopyGanttToClipboard(a As Object)
-            DirectCast(a, PMT.POMGantt).CopyToClipboard()
-        End Sub
         Friend Sub CopyGanttToClipboard(a As Object, imageWidth As Integer, imageHeight As Integer)
             DirectCast(a, PMT.POMGantt).CopyToClipboard(imageWidth, imageHeight)
         End Sub
@@ -481,29 +419,14 @@ Namespace Helpers
         Friend Function GetGridPen(target As Object) As Object
             Return DirectCast(target, PMT.GanttProperties.TickStep).GridPen
         End Function
-        Friend Function GetOperationCaptionFont(a As Object) As Object
-            Return DirectCast(a, PMT.GanttProperties.OperationProperties).CaptionFont
-        End Function
-        Friend Function GetResourceLabelFont(a As Object) As Object
-            Return DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont
-        End Function
-        Friend Function GetResourceLoadLabelFont(target As Object) As Object
-            Return DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont
-        End Function
         Friend Sub PerformChildLayout(control As Object)
             DirectCast(control, Control).PerformLayout()
         End Sub
         Friend Sub ResumeChildLayout(control As Object, performLayout As Boolean)
             DirectCast(control, Control).ResumeLayout(performLayout)
         End Sub
-        Friend Sub SaveGanttImage(a As Object, b As Object, imageWidth As Integer, imageHeight As Integer, c As Object)
-            DirectCast(a, PMT.POMGantt).SaveImage(DirectCast(b, String), imageWidth, imageHeight, DirectCast(c, System.Drawing.Imaging.ImageFormat))
-        End Sub
         Friend Sub SetAllowDragging(target As Object, value As PMT.POMGantt.DragTypes)
             DirectCast(target, PMT.GanttProperties.OperationProperties).AllowDragging = value
-        End Sub
-        Friend Sub SetArrowWidth(target As Object, value As Single)
-            DirectCast(target, PMT.GanttProperties.ChartProperties).ArrowWidth = value
         End Sub
         Friend Sub SetCapacityPen(target As Object, value As Object)
             DirectCast(target, PMT.GanttProperties.ResourceProperties).CapacityPen = DirectCast(value, Pen)
@@ -516,9 +439,6 @@ Namespace Helpers
         End Sub
         Friend Sub SetCaptionY(target As Object, value As Object)
             DirectCast(target, PMT.GanttProperties.ChartProperties).CaptionY = DirectCast(value, String)
-        End Sub
-        Friend Sub SetChartUnits(chart As Object, value As PMT.GanttProperties.DateUnits)
-            DirectCast(chart, PMT.GanttProperties.ChartProperties).Units = value
         End Sub
         Friend Sub SetContainerAutoScaleDimensions(ByVal target As Object, ByVal value As System.Drawing.SizeF)
             DirectCast(target, System.Windows.Forms.ContainerControl).AutoScaleDimensions = value
@@ -543,12 +463,6 @@ Namespace Helpers
         End Sub
         Friend Sub SetLoadPen(target As Object, value As Object)
             DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadPen = DirectCast(value, Pen)
-        End Sub
-        Friend Sub SetResourceLabelFont(a As Object, b As Object)
-            DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont = DirectCast(b, System.Drawing.Font)
-        End Sub
-        Friend Sub SetResourceLoadLabelFont(target As Object, value As Object)
-            DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont = DirectCast(value, Font)
         End Sub
         Friend Sub SetTickLengthX(target As Object, value As Single)
             DirectCast(target, PMT.GanttProperties.ChartProperties).TickLengthX = value
@@ -651,9 +565,6 @@ Namespace Helpers
         Friend Sub SetKeyPressEditHandled(e As Object, value As Boolean)
             DirectCast(e, C1.Win.C1FlexGrid.KeyPressEditEventArgs).Handled = value
         End Sub
-        Friend Function IndexOfText(text As Object, value As Object) As Integer
-            Return CStr(text).IndexOf(CStr(value))
-        End Function
         Friend Function MaxFloat(a As Single, b As Single) As Single
             Return Math.Max(a, b)
         End Function
@@ -672,17 +583,11 @@ Namespace Helpers
         Friend Sub SetGridCellValue(box As Object, limit As Integer, name As Object)
             PMT.pomall.MinMeld(box, limit, name)
         End Sub
-        Friend Sub SetFileDialogTitle(dialog As Object, value As Object)
-            DirectCast(dialog, FileDialog).Title = CStr(value)
-        End Sub
         Friend Sub SetFormControlName(control As Object, value As Object)
             DirectCast(control, Control).Name = CStr(value)
         End Sub
         Friend Sub SetMenuItemCheckOnClick(item As Object, value As Boolean)
             DirectCast(item, ToolStripMenuItem).CheckOnClick = value
-        End Sub
-        Friend Sub SetTextAlignFixed(rowCol As Object, value As C1.Win.C1FlexGrid.TextAlignEnum)
-            DirectCast(rowCol, C1.Win.C1FlexGrid.RowCol).TextAlignFixed = value
         End Sub
         ' XML
         Friend Sub LoadXmlDocument(document As Object, path As Object)
@@ -769,9 +674,6 @@ Namespace Helpers
         Friend Function IsEqualObject(a As Object, b As Object, textCompare As Boolean) As Boolean
             Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
         End Function
-        Friend Function GetLimeColor() As Color
-            Return Color.Lime
-        End Function
         Friend Function GetCheckBoxChecked(box As Object) As Boolean
             Return DirectCast(box, CheckBox).Checked
         End Function
@@ -805,20 +707,8 @@ Namespace Helpers
         Friend Sub SetChartSpacing(chart As Object, value As Single)
             DirectCast(chart, PMT.GanttProperties.ChartProperties).Spacing = value
         End Sub
-        Friend Sub SetChartOddPeriodBrush(chart As Object, value As Object)
-            DirectCast(chart, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
-        End Sub
-        Friend Sub SetChartEvenPeriodBrush(chart As Object, value As Object)
-            DirectCast(chart, PMT.GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(value, SolidBrush)
-        End Sub
         Friend Sub SetHorizontalScrollBarMode(chart As Object, value As PMT.GanttProperties.ScrollBarMode)
             DirectCast(chart, PMT.GanttProperties.ChartProperties).HScrollBarMode = value
-        End Sub
-        Friend Sub SetTickStepTime(tickStep As Object, value As Single)
-            DirectCast(tickStep, PMT.GanttProperties.TickStep).Time = value
-        End Sub
-        Friend Sub SetTickStepDateFormat(tickStep As Object, value As Object)
-            DirectCast(tickStep, PMT.GanttProperties.TickStep).DateFormat = CStr(value)
         End Sub
         Friend Sub SetTickStepLabelShift(tickStep As Object, value As Single)
             DirectCast(tickStep, PMT.GanttProperties.TickStep).LabelShift = value

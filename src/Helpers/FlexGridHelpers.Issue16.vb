@@ -217,32 +217,12 @@ Partial Module FlexGridHelpers
     Friend Sub RunHelperInit(form As Object)
         PMT.pomall.Zentrier(form)
     End Sub
-    Friend Function ConvertToText(ByVal value As Object) As Object
-        Return CStr(value)
-    End Function
-
-    Friend Function GetRedColor() As System.Drawing.Color
-        Return System.Drawing.Color.Red
-    End Function
-
-    Friend Sub RefreshControl(ByVal control As Object)
-        DirectCast(control, Control).Refresh()
-    End Sub
-
-    Friend Function CompareTexts(first As Object, second As Object, ignoreCase As Boolean) As Integer
-        Return String.Compare(CStr(first), CStr(second), ignoreCase)
-    End Function
-
     Friend Function GetCellRangeAt(grid As Object, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer) As CellRange
         Return DirectCast(grid, C1FlexGridBase).GetCellRange(row1, col1, row2, col2)
     End Function
 
     Friend Function GetGridCellRange(grid As Object, row As Integer, col As Integer) As CellRange
         Return DirectCast(grid, C1FlexGridBase).GetCellRange(row, col)
-    End Function
-
-    Friend Function GetFlowExtent(flow As Object) As SizeF
-        Return DirectCast(flow, Lassalle.Flow.AddFlow).Extent
     End Function
 
     Friend Sub ZoomToRectangle(flow As Object, rect As RectangleF)
@@ -289,9 +269,6 @@ Partial Module FlexGridHelpers
         Return CInt(value)
     End Function
 
-    Friend Function ResolveHelperValue(value As Object) As Object
-        Return value
-    End Function
 
     Friend Function ShowInputBoxPrompt(prompt As Object, title As Object, defaultResponse As Object, xPos As Integer, yPos As Integer) As Object
         Return InputBox(CStr(prompt), CStr(title), CStr(defaultResponse), xPos, yPos)
@@ -362,10 +339,6 @@ Partial Module FlexGridHelpers
     Friend Sub AssignHelperValue(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
-    Friend Function ExportFlowMetafile(ByVal target As Object, ByVal first As Boolean, ByVal second As Boolean, ByVal third As Boolean) As Object
-        Return DirectCast(target, Lassalle.Flow.AddFlow).ExportMetafile(first, second, third)
-    End Function
-
     Friend Function GetTransparentColor() As Color
         Return Color.Transparent
     End Function
@@ -393,10 +366,6 @@ Partial Module FlexGridHelpers
     End Function
 
     ' A diagram item's user property by name (Properties(name)).
-    Friend Function GetPropertyBagValue(properties As Object, name As Object) As Object
-        Return DirectCast(properties, Lassalle.Flow.PropertyCollection)(CStr(name))
-    End Function
-
     Friend Function GetIntCell(table As Object, row As Integer, col As Integer) As Integer
         Return CInt(table(row, col))
     End Function
@@ -431,10 +400,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetScrollbarsDisplayMode(flow As Object, value As Lassalle.Flow.ScrollbarsDisplayMode)
         DirectCast(flow, Lassalle.Flow.AddFlow).ScrollbarsDisplayMode = value
-    End Sub
-
-    Friend Sub SetPrintFitToPage(printer As Object, value As Boolean)
-        DirectCast(printer, Lassalle.PrnFlow.PrnFlow).FitToPage = value
     End Sub
 
     Friend Sub PrintFlowDiagram(printer As Object, flow As Object)
@@ -490,17 +455,6 @@ Partial Module FlexGridHelpers
         Return FreeFile()
     End Function
 
-    Friend Function MakeSpaces(count As Integer) As String
-        Return Space(count)
-    End Function
-
-    Friend Sub CopyMetafileToClipboard(hWnd As IntPtr, metafile As Object)
-        PutMetafileOnClipboard(hWnd, metafile)
-    End Sub
-
-    Friend Function ConvertSizeToSizeF(size As Size) As SizeF
-        Return New SizeF(size.Width, size.Height)
-    End Function
 
     Friend Sub BeginFlowUpdate(flow As Object)
         DirectCast(flow, Control).SuspendLayout()
@@ -556,10 +510,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetName(target As Object, value As Object)
         DirectCast(target, Control).Name = DirectCast(value, String)
-    End Sub
-
-    Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
-        DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
     End Sub
 
     Friend Sub SetSize(target As Object, value As Size)
@@ -631,14 +581,6 @@ Partial Module FlexGridHelpers
         Return CStr(text).PadLeft(width)
     End Function
 
-    Friend Function PadTextLeft(text As Object, width As Integer) As String
-        Return CStr(text).PadLeft(width)
-    End Function
-
-    Friend Function RightAlignText(text As Object, width As Integer) As String
-        Return CStr(text).PadLeft(width)
-    End Function
-
     Friend Function RightPadText(text As Object, width As Integer) As String
         Return CStr(text).PadRight(width)
     End Function
@@ -683,27 +625,11 @@ Partial Module FlexGridHelpers
         Return Len(CStr(text))
     End Function
 
-    Friend Function GetSelectionStyle(chart As Object) As Object
-        Return DirectCast(chart, C1.Win.Chart.FlexChart).SelectionStyle
-    End Function
-
     Friend Function GetToolTip(chart As Object) As Object
         Return DirectCast(chart, C1.Win.Chart.FlexChart).ToolTip
     End Function
 
-    Friend Sub SetSelectedSeries(chart As Object, series As Object)
-        DirectCast(chart, C1.Win.Chart.FlexChart).SelectedSeries = DirectCast(series, C1.Win.Chart.Series)
-    End Sub
-
-    Friend Sub SetPlotMargin(chart As Object, value As Padding)
-        DirectCast(chart, C1.Win.Chart.FlexChart).PlotMargin = value
-    End Sub
-
     ' Too small / too large a count (MainForm3, DiagramForm): pomall's messages.
-    Friend Sub SetIndexedItem(box As Object, minimum As Integer, caption As Object)
-        PMT.pomall.MinMeld(box, minimum, caption)
-    End Sub
-
     Friend Sub InvokeIndexedItem(box As Object, maximum As Integer, caption As Object)
         PMT.pomall.MaxMeld(box, maximum, caption)
     End Sub
@@ -765,20 +691,12 @@ Partial Module FlexGridHelpers
         DirectCast(tabs, TabControl).SelectedIndex = value
     End Sub
 
-    Friend Sub SetTabPageIndex(page As Object, value As Integer)
-        DirectCast(page, Control).TabIndex = value
-    End Sub
-
     Friend Sub SetCheckFileExists(dialog As Object, value As Boolean)
         DirectCast(dialog, FileDialog).CheckFileExists = value
     End Sub
 
     Friend Sub SetDialogDefaultExtension(dialog As Object, value As Object)
         DirectCast(dialog, FileDialog).DefaultExt = CStr(value)
-    End Sub
-
-    Friend Sub ShowMessage(text As Object, style As MsgBoxStyle, title As Object)
-        MsgBox(text, style, title)
     End Sub
 
     Friend Function ResolveLocalizedText(key As Integer) As String
@@ -817,10 +735,6 @@ Partial Module FlexGridHelpers
     End Sub
 
     Friend Function GetRankValue(table As Object, row As Integer, col As Integer) As Integer
-        Return CInt(table(row, col))
-    End Function
-
-    Friend Function GetLinkIndex(table As Object, row As Integer, col As Integer) As Integer
         Return CInt(table(row, col))
     End Function
 
@@ -866,16 +780,13 @@ Partial Module FlexGridHelpers
     End Sub
 
     Friend Function ShowDialogOwned(dialog As Object, owner As Object) As DialogResult
-        Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
+        ' A file dialog or a form, shown with its owner.
+        Return dialog.ShowDialog(DirectCast(owner, IWin32Window))
     End Function
 
     Friend Sub SetToolStripImageScale(strip As Object, value As Size)
         DirectCast(strip, ToolStrip).ImageScalingSize = value
     End Sub
-
-    Friend Function GetGridColumnCount(cols As Object) As Integer
-        Return DirectCast(cols, ColumnCollection).Count
-    End Function
 
     Friend Function GetGridCell(grid As Object, row As Integer, col As Integer) As Object
         Return DirectCast(grid, C1FlexGridBase)(row, col)
@@ -991,10 +902,6 @@ Partial Module FlexGridHelpers
 
     Friend Sub CloseWindow(form As Object)
         DirectCast(form, Form).Close()
-    End Sub
-
-    Friend Sub CloseFileHandles(numbers As Integer())
-        FileClose(numbers)
     End Sub
 
     Friend Sub ApplyFlowDefaults(chart As Object)
@@ -1146,16 +1053,8 @@ Partial Module FlexGridHelpers
         Help.ShowHelp(DirectCast(parent, Control), CStr(url), navigator, parameter)
     End Sub
 
-    Friend Sub SetRowSize(row As Object, value As Integer)
-        row.Size = value
-    End Sub
-
     Friend Sub SetColumnSize(column As Object, value As Integer)
         column.Size = value
-    End Sub
-
-    Friend Sub SetGridText(grid As Object, value As Object)
-        DirectCast(grid, Control).Text = CStr(value)
     End Sub
 
     Friend Sub SetFormIdentifier(form As Object, value As Object)
@@ -1190,10 +1089,6 @@ Partial Module FlexGridHelpers
         Return System.IO.Path.GetDirectoryName(CStr(path))
     End Function
 
-    Friend Function GetFileNameWithoutExtension(path As Object) As String
-        Return System.IO.Path.GetFileNameWithoutExtension(CStr(path))
-    End Function
-
     ' Too many / too few places (MainForm4): pomall's messages.
     Friend Sub ForwardCellUpdate(box As Object, maximum As Integer, caption As Object)
         PMT.pomall.MaxMeld(box, maximum, caption)
@@ -1224,8 +1119,5 @@ Partial Module FlexGridHelpers
         PMT.pomall.fgDrucken(grid, title)
     End Sub
 
-    Friend Function GetItemFont(item As Object) As Font
-        Return DirectCast(item, Lassalle.Flow.Item).Font
-    End Function
 End Module
 End Namespace

@@ -850,9 +850,6 @@ Partial Module FlexGridHelpers
         Return forms.diaMessage
     End Function
 
-    Friend Sub ShowDialogOwned(ByVal form As Object, ByVal owner As Object)
-        DirectCast(form, Form).ShowDialog(DirectCast(owner, IWin32Window))
-    End Sub
 
     Friend Sub ShowModalDialog(ByVal form As Object)
         DirectCast(form, Form).ShowDialog()
@@ -887,9 +884,6 @@ Partial Module FlexGridHelpers
         Return CStr(value)
     End Function
 
-    Friend Function GetTabPages(ByVal tabs As Object) As Object
-        Return DirectCast(tabs, TabControl).TabPages
-    End Function
 
     Friend Function GetTabPageAt(ByVal pages As Object, ByVal index As Integer) As Object
         Return DirectCast(pages, TabControl.TabPageCollection)(index)
@@ -1041,9 +1035,6 @@ Partial Module FlexGridHelpers
         DirectCast(printer, Lassalle.PrnFlow.PrnFlow).FitToPage = value
     End Sub
 
-    Friend Function GetCellStyleByName(ByVal styles As Object, ByVal name As Object) As Object
-        Return DirectCast(styles, CellStyleCollection)(CStr(name))
-    End Function
 
     Friend Function GetGridCol(ByVal grid As Object) As Integer
         Return DirectCast(grid, C1FlexGrid).Col
@@ -1619,17 +1610,8 @@ Partial Module FlexGridHelpers
         Return Color.Lime
     End Function
 
-    Friend Function GetChartLabelFontY(ByVal chart As Object) As Object
-        Return chart.LabelFontY
-    End Function
 
-    Friend Function GetChartCaptionFontY(ByVal chart As Object) As Object
-        Return chart.CaptionFontY
-    End Function
 
-    Friend Function GetChartCaptionFontX(ByVal chart As Object) As Object
-        Return chart.CaptionFontX
-    End Function
 
     ''' <summary>Puts a count box back to its upper limit and says why.</summary>
     Friend Sub ForwardIndexedValueToHelperB(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
@@ -1662,9 +1644,6 @@ Partial Module FlexGridHelpers
         Return CInt(value)
     End Function
 
-    Friend Function GetRowHeightDisplay(ByVal row As Object) As Object
-        Return row.HeightDisplay
-    End Function
 
     Friend Function GetRandomValue() As Single
         Return Rnd()

@@ -410,11 +410,6 @@ Partial Public Class POMGantt
         Return CreateOperation(operationKey, resourceKey, jobKey, operationName, operationStartDate, operationEndDate, typeId)
     End Function
 
-    ''' <summary>An operation by its position in the control's collection (MainForm6, rcpsp: GetOperation).</summary>
-    Public Function GetOperation(ByVal index As Integer) As Operation
-        Return Operations(index)
-    End Function
-
 #End Region
 
 End Class
