@@ -13,17 +13,17 @@ Partial Public Class DiagramForm
     ''' and shows the result. Variables, per plant p (ColumnCount), product k (LayerCount) and period
     ''' t (ItemLimit), numbered in the ranges ErgebnisAusgabe reads back:
     '''   production x(p,k,t) 1.._stepCount; initial stock I(p,k,0) _sampleStart.._sampleCount;
-    '''   stock I(p,k,t) _dataOffset.._levelCount; backlog B(p,k,t) _groupCount.._rowOffset (only
+    '''   stock I(p,k,t) _dataOffset.._levelCount; shortage B(p,k,t) _groupCount.._rowOffset (only
     '''   HasOverride); overtime O(p,t) _columnOffset.._maxValue; transport from p to the other plant
     '''   Tr(p,k,t) _rangeStart.._rangeEnd (only two plants).
-    ''' Cost (minimised): MarginValues per unit in stock and period, PhaseValues per unit backlogged
-    ''' and period, Thresholds per unit of overtime, Volumes(k,2,1) per unit transported.
+    ''' Cost (minimised): MarginValues per unit in stock and period, PhaseValues per unit of demand
+    ''' left unmet (a shortage is lost, not delivered later), Thresholds per unit of overtime, Volumes(k,2,1) per unit transported.
     ''' Rows, in the order the simplex wants them (m1 "less", m2 "greater", m3 "equal"):
     '''   less: sum_k GainValues*x ≤ Gains(p,t); sum_k Coefficients*x - O ≤ BandValues(p,t);
     '''         O ≤ ChannelValues(p,t); sum_k I(p,k,t) ≤ EdgeValues(p,t); I(p,k,0) ≤ TiltValues(p,k);
     '''         B ≤ Deviations(k,t) (HasOverride)
     '''   greater: I(p,k,t) ≥ CellSamples(p,k,t) (safety stock, only when one is positive: _isDirty)
-    '''   equal: I(t-1) + x(t) - I(t) + B(t) - B(t-1) - Tr(p,t) + Tr(other,t) = BlockValues(p,k,t)
+    '''   equal: I(t-1) + x(t) - I(t) + B(t) - Tr(p,t) + Tr(other,t) = BlockValues(p,k,t)
     ''' Tableau: row 1 the objective (maximise minus the cost), row i+1 constraint i with its
     ''' right-hand side in column 1 and minus its coefficients in columns j+1.
     ''' </summary>
@@ -65,7 +65,7 @@ Partial Public Class DiagramForm
             For k = 1 To LayerCount
                 For t = 1 To ItemLimit
                     _sampleValues(1, StockVar(p, k, t) + 1) = -MarginValues(p, k)
-                    If HasOverride Then _sampleValues(1, BacklogVar(p, k, t) + 1) = -PhaseValues(p, k)
+                    If HasOverride Then _sampleValues(1, ShortageVar(p, k, t) + 1) = -PhaseValues(p, k)
                     If ColumnCount > 1 Then _sampleValues(1, TransportVar(p, k, t) + 1) = -Volumes(k, 2, 1)
                 Next
             Next
@@ -108,7 +108,7 @@ Partial Public Class DiagramForm
                     For t = 1 To ItemLimit
                         row = row + 1
                         _sampleValues(row + 1, 1) = Deviations(k, t)
-                        _sampleValues(row + 1, BacklogVar(p, k, t) + 1) = -1
+                        _sampleValues(row + 1, ShortageVar(p, k, t) + 1) = -1
                     Next
                 Next
             End If
@@ -139,8 +139,7 @@ Partial Public Class DiagramForm
                     _sampleValues(row + 1, StockVar(p, k, t - 1) + 1) = -1
                     _sampleValues(row + 1, StockVar(p, k, t) + 1) = 1
                     If HasOverride Then
-                        _sampleValues(row + 1, BacklogVar(p, k, t) + 1) = -1
-                        If t > 1 Then _sampleValues(row + 1, BacklogVar(p, k, t - 1) + 1) = 1
+                        _sampleValues(row + 1, ShortageVar(p, k, t) + 1) = -1
                     End If
                     If ColumnCount > 1 Then
                         _sampleValues(row + 1, TransportVar(p, k, t) + 1) = 1
@@ -177,7 +176,7 @@ Partial Public Class DiagramForm
         Return _sampleCount + (p - 1) * LayerCount * ItemLimit + (k - 1) * ItemLimit + t
     End Function
 
-    Private Function BacklogVar(p As Integer, k As Integer, t As Integer) As Integer
+    Private Function ShortageVar(p As Integer, k As Integer, t As Integer) As Integer
         Return _levelCount + (p - 1) * LayerCount * ItemLimit + (k - 1) * ItemLimit + t
     End Function
 

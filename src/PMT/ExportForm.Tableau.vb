@@ -7,26 +7,28 @@ Partial Public Class ExportForm
     ' Variable numbering of the two-stage tableau (set by TableauAufbau, read by ErgebnisAusgabe).
     Private _productCount As Integer
     Private _stockStart As Integer
-    Private _backlogStart As Integer
+    Private _shortageStart As Integer
     Private _overtimeStart As Integer
     Private _constraintCount As Integer
 
     ''' <summary>
     ''' Builds the two-stage planning LP as the tableau that SolveMatrix (the two-phase simplex)
     ''' reads, solves it and shows the result. Stage 1 makes products 1.._bounds(1), stage 2 (when
-    ''' _choiceIndex is 2) products _bounds(1)+1.._columnSum; a unit of stage-2 product i takes
-    ''' _floatTable11(i, j) units of stage-1 product j in the period it is made (gozinto).
+    ''' _choiceIndex is 2) their parts _bounds(1)+1.._columnSum: a unit of stage-1 product j takes
+    ''' _floatTable11(i, j) units of part i in the period it is made (the gozinto graph's arrow
+    ''' from part i to product j).
     ''' Per product j (stage s) and period t: production x(j,t), initial stock I(j,0), stock I(j,t),
-    ''' backlog B(j,t) (only _isDragging); per stage and period: overtime O(s,t).
+    ''' shortage B(j,t) (unmet demand, lost; only _isDragging); per stage and period: overtime O(s,t).
     ''' Cost (minimised): _floatTable5 per unit in stock and period, _floatTable6 per unit
-    ''' backlogged and period, _floatVector per unit of overtime.
+    ''' short, _floatVector per unit of overtime.
     ''' Rows, in the order the simplex wants them (less, greater, equal):
     '''   less: sum _floatTable10*x ≤ _floatTable3(s,t); sum _floatTable9*x - O ≤ _floatTable1(s,t);
     '''         O ≤ _floatTable2(s,t); sum I(j,t) ≤ _floatTable4(s,t); I(j,0) ≤ _floatTable8(s,j);
     '''         B ≤ _floatTable7(j,t) (_isDragging)
     '''   greater: I(j,t) ≥ _cubeValues2(s,j,t) (safety stock, only when one is positive: _isChanged)
-    '''   equal: I(t-1) + x(t) - I(t) + B(t) - B(t-1) - sum_i _floatTable11(i,j)*x(i,t)
-    '''          = _cubeValues1(s,j,t)
+    '''   equal: I(t-1) + x(t) - I(t) + B(t) = _cubeValues1(s,j,t) for a product of stage 1,
+    '''          I(t-1) + x(t) - I(t) + B(t) - sum_j _floatTable11(i,j)*x(j,t) = _cubeValues1(2,i,t)
+    '''          for a part i of stage 2
     ''' Tableau: row 1 the objective (maximise minus the cost), row r+1 constraint r with its
     ''' right-hand side in column 1 and minus its coefficients in columns v+1.
     ''' </summary>
@@ -42,11 +44,11 @@ Partial Public Class ExportForm
             _productCount = _bounds(1)
         End If
         _stockStart = _productCount * _lastHeight
-        _backlogStart = _stockStart + _productCount + _productCount * _lastHeight
+        _shortageStart = _stockStart + _productCount + _productCount * _lastHeight
         If _isDragging Then
-            _overtimeStart = _backlogStart + _productCount * _lastHeight
+            _overtimeStart = _shortageStart + _productCount * _lastHeight
         Else
-            _overtimeStart = _backlogStart
+            _overtimeStart = _shortageStart
         End If
         nVar = _overtimeStart + StageCount() * _lastHeight
 
@@ -60,7 +62,7 @@ Partial Public Class ExportForm
         For j = 1 To _productCount
             For t = 1 To _lastHeight
                 Matrix(1, StockVar(j, t) + 1) = -_floatTable5(StageOf(j), j)
-                If _isDragging Then Matrix(1, BacklogVar(j, t) + 1) = -_floatTable6(StageOf(j), j)
+                If _isDragging Then Matrix(1, ShortageVar(j, t) + 1) = -_floatTable6(StageOf(j), j)
             Next
         Next
         For s = 1 To StageCount()
@@ -104,7 +106,7 @@ Partial Public Class ExportForm
                 For t = 1 To _lastHeight
                     row = row + 1
                     Matrix(row + 1, 1) = _floatTable7(j, t)
-                    Matrix(row + 1, BacklogVar(j, t) + 1) = -1
+                    Matrix(row + 1, ShortageVar(j, t) + 1) = -1
                 Next
             Next
         End If
@@ -131,12 +133,11 @@ Partial Public Class ExportForm
                 Matrix(row + 1, StockVar(j, t - 1) + 1) = -1
                 Matrix(row + 1, StockVar(j, t) + 1) = 1
                 If _isDragging Then
-                    Matrix(row + 1, BacklogVar(j, t) + 1) = -1
-                    If t > 1 Then Matrix(row + 1, BacklogVar(j, t - 1) + 1) = 1
+                    Matrix(row + 1, ShortageVar(j, t) + 1) = -1
                 End If
-                If StageOf(j) = 1 Then
-                    For i = _bounds(1) + 1 To _productCount
-                        Matrix(row + 1, ProductionVar(i, t) + 1) = _floatTable11(i, j)
+                If StageOf(j) = 2 Then
+                    For i = 1 To _bounds(1)
+                        Matrix(row + 1, ProductionVar(i, t) + 1) = _floatTable11(j, i)
                     Next
                 End If
             Next
@@ -161,16 +162,16 @@ Partial Public Class ExportForm
 
     ''' <summary>
     ''' Reads the optimal basis (Values(r) is the variable of row r, its value Matrix(r + 1, 1)) into
-    ''' production (_cubeValues4, also charted by bild3d), stocks, backlogs and overtime, and lists
+    ''' production (_cubeValues4, also charted by bild3d), stocks, shortages and overtime, and lists
     ''' them: stage 1 in List20, stage 2 in List21. Per list: a row per period 0..T with the
     ''' production and then the stock of each product of the stage; then a row per period with the
     ''' two capacity uses (the second net of overtime) and the overtime, a value at or above its
-    ''' limit in red; then, with backlogs, a row per period with the backlog of each product.
+    ''' limit in red; then, with shortages, a row per period with the shortage of each product.
     ''' </summary>
     Sub ErgebnisAusgabe()
         Dim s, j, t, r, v, n As Integer
         Dim stock(6, 24) As Single
-        Dim backlog(6, 24) As Single
+        Dim shortage(6, 24) As Single
         Dim overtime(2, 24) As Single
         Dim use1, use2 As Single
         Dim line As String
@@ -192,14 +193,14 @@ Partial Public Class ExportForm
                 _cubeValues4(StageOf(j), j, t) = CSng(Matrix(r + 1, 1))
             ElseIf v <= _stockStart + _productCount Then
                 stock(v - _stockStart, 0) = CSng(Matrix(r + 1, 1))
-            ElseIf v <= _backlogStart Then
+            ElseIf v <= _shortageStart Then
                 n = v - _stockStart - _productCount
                 j = (n - 1) \ _lastHeight + 1
                 stock(j, n - (j - 1) * _lastHeight) = CSng(Matrix(r + 1, 1))
             ElseIf v <= _overtimeStart Then
-                n = v - _backlogStart
+                n = v - _shortageStart
                 j = (n - 1) \ _lastHeight + 1
-                backlog(j, n - (j - 1) * _lastHeight) = CSng(Matrix(r + 1, 1))
+                shortage(j, n - (j - 1) * _lastHeight) = CSng(Matrix(r + 1, 1))
             ElseIf v <= _overtimeStart + StageCount() * _lastHeight Then
                 n = v - _overtimeStart
                 s = (n - 1) \ _lastHeight + 1
@@ -258,7 +259,7 @@ Partial Public Class ExportForm
                 For t = 1 To _lastHeight
                     line = CStr(t)
                     For j = FirstProduct(s) To LastProduct(s)
-                        line = line & vbTab & backlog(j, t)
+                        line = line & vbTab & shortage(j, t)
                     Next
                     grid.AddItem(line)
                 Next
@@ -299,8 +300,8 @@ Partial Public Class ExportForm
         Return _stockStart + _productCount + (j - 1) * _lastHeight + t
     End Function
 
-    Private Function BacklogVar(j As Integer, t As Integer) As Integer
-        Return _backlogStart + (j - 1) * _lastHeight + t
+    Private Function ShortageVar(j As Integer, t As Integer) As Integer
+        Return _shortageStart + (j - 1) * _lastHeight + t
     End Function
 
     Private Function OvertimeVar(s As Integer, t As Integer) As Integer

@@ -501,23 +501,23 @@ Public Class Issue16Tests
 
     ''' <summary>
     ''' Opens the two-stage planning form (its load shows example 1: products 1 and 2 on stage 1,
-    ''' product 3 on stage 2 made of one unit each of products 1 and 2, four periods) and types a
-    ''' small plan into its tables. Stage 1: capacity 40, 40, 20, 40 (1 unit a product, no
-    ''' overtime), demands of 5 a period for products 1 and 2. Stage 2: capacity 100, demand 10 a
-    ''' period for product 3. Holding costs 1, 3 and the given one for product 3; no stocks at start.
+    ''' each made of one unit of part 3 from stage 2, four periods) and types a small plan into its
+    ''' tables. Stage 1: capacity 100 (1 unit a product, no overtime), demands of 10 a period for
+    ''' products 1 and 2. Stage 2: capacity 30, 30, 10, 30 for part 3, no demand of its own.
+    ''' Holding costs 1 and 3 for the products, the given one for the part; no stocks at start.
     ''' </summary>
     Private Shared Function OpenSnp2(holdingCost3 As String) As PMT.ExportForm
         TestApp.StartWithoutArguments()
         Dim f As PMT.ExportForm = DirectCast(Helpers.FlexGridHelpers.GetFrmSnp2(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.ExportForm)
         f.Show()
         Application.DoEvents()
-        Dim capacity1 = {40, 40, 20, 40}
+        Dim capacity2 = {30, 30, 10, 30}
         For t = 1 To 4
-            f.Daten0(t, 1) = "1000" : f.Daten0(t, 2) = CStr(capacity1(t - 1)) : f.Daten0(t, 3) = "0"
-            f.Daten0(t, 4) = "5" : f.Daten0(t, 5) = "5"
-            f.Daten1(t, 1) = "1000" : f.Daten1(t, 2) = "100" : f.Daten1(t, 3) = "0" : f.Daten1(t, 4) = "10"
+            f.Daten0(t, 1) = "1000" : f.Daten0(t, 2) = "100" : f.Daten0(t, 3) = "0"
+            f.Daten0(t, 4) = "10" : f.Daten0(t, 5) = "10"
+            f.Daten1(t, 1) = "1000" : f.Daten1(t, 2) = CStr(capacity2(t - 1)) : f.Daten1(t, 3) = "0" : f.Daten1(t, 4) = "0"
         Next
-        ' Per product: holding cost, backlog cost, use of the overtime capacity, use of the other
+        ' Per product: holding cost, shortage cost, use of the overtime capacity, use of the other
         ' capacity, initial stock, safety stock; then storage room and overtime cost.
         Dim consts1 = {"1", "0", "1", "1", "0", "0", "", "3", "0", "1", "1", "0", "0", "", "99999", "5"}
         For r = 1 To consts1.Length
@@ -527,44 +527,43 @@ Public Class Issue16Tests
         For r = 1 To consts2.Length
             If consts2(r - 1) <> "" Then f.Konstanten1(r, 3) = consts2(r - 1)
         Next
+        ' Gozinto: row 2 is part 3, columns 1 and 2 the products that take it.
         f.Konstanten2(2, 1) = "1" : f.Konstanten2(2, 2) = "1"
         Return f
     End Function
 
     <Fact>
-    Public Sub TwoStagePlanBuildsTheEndProductAhead()
-        Dim f = OpenSnp2("1")
+    Public Sub TwoStagePlanBuildsAProductAhead()
+        Dim f = OpenSnp2("2")
         Try
             f.OptimierenToolStripMenuItem.PerformClick()
             Application.DoEvents()
-            ' Period 3 needs 2 * (5 + 10) = 30 units of stage-1 capacity but has 20. Moving 10 units
-            ' of it to period 2 costs 1 each when product 1 is held, 3 for product 2, but only 0.5
-            ' when product 3 is made ahead (5 units, each needing 2 units of stage 1, held at 1).
-            ' Cost 5.
-            Assert.Equal("5.00", CStr(f.List1(0, 0)))
-            ' Stage 2 list: header, periods 0..4; columns: period, production, stock.
-            Assert.Equal({"10", "15", "5", "10"}, Enumerable.Range(2, 4).Select(Function(r) CStr(f.List21(r, 1))).ToArray())
-            Assert.Equal("5", CStr(f.List21(3, 2)))
-            ' Stage 1: both components follow product 3 plus their own demand of 5.
-            Assert.Equal({"15", "20", "10", "15"}, Enumerable.Range(2, 4).Select(Function(r) CStr(f.List20(r, 1))).ToArray())
-            Assert.Equal("20", CStr(f.List20(3, 2)))
-            Assert.Equal("0", CStr(f.List20(3, 3)))
+            ' Period 3 needs 20 parts but stage 2 makes only 10. Ten parts are made in period 2
+            ' instead: held as parts they cost 2 each, built into product 1 and held as that
+            ' product 1 each (product 2: 3). Cost 10.
+            Assert.Equal("10.00", CStr(f.List1(0, 0)))
+            ' Stage 1 list: header, periods 0..4; columns: period, production 1 and 2, stock 1 and 2.
+            Assert.Equal({"10", "20", "0", "10"}, Enumerable.Range(2, 4).Select(Function(r) CStr(f.List20(r, 1))).ToArray())
+            Assert.Equal("10", CStr(f.List20(3, 3)))
+            Assert.Equal("10", CStr(f.List20(4, 2)))
+            ' Stage 2 list: the part follows the products' production.
+            Assert.Equal({"20", "30", "10", "20"}, Enumerable.Range(2, 4).Select(Function(r) CStr(f.List21(r, 1))).ToArray())
+            Assert.Equal("0", CStr(f.List21(3, 2)))
         Finally
             f.Close()
         End Try
     End Sub
 
     <Fact>
-    Public Sub TwoStagePlanHoldsAComponentWhenTheEndProductCostsMore()
-        ' Holding product 3 now costs 3 a unit, 1.5 per unit of stage-1 capacity: holding 10 units
-        ' of product 1 (1 each) is cheaper. Cost 10.
-        Dim f = OpenSnp2("3")
+    Public Sub TwoStagePlanHoldsThePartWhenThatIsCheaper()
+        ' Holding the part now costs 0.5, less than product 1's 1: the ten parts wait in stock.
+        Dim f = OpenSnp2("0.5")
         Try
             f.OptimierenToolStripMenuItem.PerformClick()
             Application.DoEvents()
-            Assert.Equal("10.00", CStr(f.List1(0, 0)))
-            Assert.Equal("10", CStr(f.List20(3, 3)))
-            Assert.Equal({"15", "25", "5", "15"}, Enumerable.Range(2, 4).Select(Function(r) CStr(f.List20(r, 1))).ToArray())
+            Assert.Equal("5.00", CStr(f.List1(0, 0)))
+            Assert.Equal("10", CStr(f.List21(3, 2)))
+            Assert.Equal({"10", "10", "10", "10"}, Enumerable.Range(2, 4).Select(Function(r) CStr(f.List20(r, 1))).ToArray())
         Finally
             f.Close()
         End Try
