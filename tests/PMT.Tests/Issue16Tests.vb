@@ -436,7 +436,7 @@ Public Class Issue16Tests
             f.Daten0(t, 1) = "1000" : f.Daten0(t, 2) = "30" : f.Daten0(t, 3) = "10"
             f.Daten0(t, 4) = CStr(demand1(t - 1)) : f.Daten0(t, 5) = "10"
         Next
-        ' Per product: holding cost, backlog cost, use of the overtime capacity, use of the other
+        ' Per product: holding cost, shortage cost, use of the overtime capacity, use of the other
         ' capacity, initial stock, safety stock; then storage room and overtime cost.
         Dim consts = {holdingCost1, "0", "1", "1", "0", "0", "", holdingCost2, "0", "1", "1", "0", "0", "", "99999", "5"}
         For r = 1 To consts.Length
