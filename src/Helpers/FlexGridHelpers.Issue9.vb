@@ -834,5 +834,869 @@ Partial Module FlexGridHelpers
         DirectCast(grid, C1FlexGrid).Select(row, col)
     End Sub
 #End Region
+#Region "Written again from other classes' helper pieces"
+#End Region
+
+#Region "MRP screen (DISPOSTF)"
+    Friend Function GetSharedValue() As Object
+        Return GetDefaultScreen()
+    End Function
+
+    Friend Function GetDialogEditor(ByVal forms As Object) As Object
+        Return forms.Editor
+    End Function
+
+    Friend Function GetDiaMessage(ByVal forms As Object) As Object
+        Return forms.diaMessage
+    End Function
+
+
+    Friend Sub ShowModalDialog(ByVal form As Object)
+        DirectCast(form, Form).ShowDialog()
+    End Sub
+
+    Friend Function GetNumericValue(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function IntegerToString(ByVal value As Integer) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function IndexOfText(ByVal text As Object, ByVal value As Object) As Integer
+        Return CStr(text).IndexOf(CStr(value))
+    End Function
+
+    Friend Function TrimLeadingText(ByVal value As Object) As Object
+        Return LTrim(CStr(value))
+    End Function
+
+    Friend Function ParseLong2(ByVal value As Object) As Long
+        Return CLng(value)
+    End Function
+
+    ''' <summary>A number read back from a data file, handed on as text.</summary>
+    Friend Function ResolveHelperValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ResolveDisplayValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+
+    Friend Function GetTabPageAt(ByVal pages As Object, ByVal index As Integer) As Object
+        Return DirectCast(pages, TabControl.TabPageCollection)(index)
+    End Function
+
+    Friend Function MeasureTextSize(ByVal text As Object, ByVal font As Font) As Size
+        Return TextRenderer.MeasureText(CStr(text), font)
+    End Function
+
+    Friend Function GetFlowExtent(ByVal flow As Object) As SizeF
+        Return DirectCast(flow, AddFlow).Extent
+    End Function
+
+    Friend Function GetKeyPressColumn(ByVal e As KeyPressEditEventArgs) As Integer
+        Return e.Col
+    End Function
+
+    ''' <summary>Selects a cell of the grid.</summary>
+    Friend Sub ApplyGridAction(ByVal grid As Object, ByVal row As Integer, ByVal col As Integer)
+        DirectCast(grid, C1FlexGrid).Select(row, col)
+    End Sub
+
+    ''' <summary>Puts a count box back to its upper limit and says why.</summary>
+    Friend Sub ApplyIndexedItem(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetUpperLimit(box, limit, message)
+    End Sub
+
+    ''' <summary>Puts a count box back to its lower limit and says why.</summary>
+    Friend Sub ApplyIndexedValue(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetLowerLimit(box, limit, message)
+    End Sub
+
+    Friend Function GetElement2D(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Object
+        Return table(row, col)
+    End Function
+
+    Friend Function GetValue2D(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Object
+        Return table(row, col)
+    End Function
+
+    Friend Function GetLongElement(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Long
+        Return CLng(table(row, col))
+    End Function
+
+    Friend Function GetLinkIndex(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Integer
+        Return CInt(table(row, col))
+    End Function
+
+    Friend Sub InvokeSupportAction(ByVal chart As Object)
+        'PENDING-POMALL PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Sub InvokeSupportHelper(ByVal form As Object)
+        'PENDING-POMALL PMT.pomall.Zentrier(form)
+    End Sub
+#End Region
+
+#Region "Files"
+    Friend Sub CloseFileHandles(ByVal fileNumbers As Integer())
+        FileClose(fileNumbers)
+    End Sub
+#End Region
+
+#Region "Grid jobs of the context menus (MRP names)"
+    Friend Sub ApplyPairValue(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+    End Sub
+
+    Friend Sub BindPairValue(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub ApplyRangeFlag(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ApplyRangeValue(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+#End Region
+#Region "Grid cells"
+#End Region
+#Region "Written again from other classes' helper pieces"
+    ' As PMT/Uniloc.8.vb
+    Friend Function AndObjects(ByVal left As Object, ByVal right As Object) As Object
+    	' Both operands are evaluated before the call, so nothing short-circuits. Booleans give a
+    	' logical result and integers a bitwise one, so AndObjects(6, 3) returns 2.
+    	Return left And right
+    End Function
+
+    ' As PMT/Uniloc.8.vb
+    Friend Function ExportFlowMetafile(ByVal target As Object, ByVal first As Boolean, ByVal second As Boolean, ByVal third As Boolean) As Object
+    	Return DirectCast(target, AddFlow).ExportMetafile(first, second, third)
+    End Function
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub RefreshControl(ByVal control As Object)
+        DirectCast(control, Control).Refresh()
+    End Sub
+
+    ' As PMT/Uniloc.8.vb
+    Friend Function ToBooleanValue(ByVal value As Object) As Boolean
+    	' Numbers convert as nonzero to True and zero to False. Strings must read as a Boolean or
+    	' a number, or the conversion throws.
+    	Return CBool(value)
+    End Function
+
+#End Region
+
+#Region "Multi-level lot sizing (NIPPA)"
+    Friend Function GetDefaultSource() As Object
+        Return GetDefaultScreen()
+    End Function
+
+    Friend Function GetExternalEditor(ByVal forms As Object) As Object
+        Return forms.Editor
+    End Function
+
+    Friend Function BlueColor() As Color
+        Return Color.Blue
+    End Function
+
+    Friend Function YellowColor() As Color
+        Return Color.Yellow
+    End Function
+
+    Friend Function GetRowHighlightColor() As Color
+        Return Color.LightYellow
+    End Function
+
+    Friend Function CompareObjectEquality(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareObjectEqual(left, right, textCompare)
+    End Function
+
+    Friend Function ConvertSizeToSizeF(ByVal value As Size) As SizeF
+        Return value
+    End Function
+
+    Friend Function CopyMetafileToClipboard(ByVal hWnd As IntPtr, ByVal metafile As Object) As Boolean
+        Clipboard.SetImage(DirectCast(metafile, System.Drawing.Imaging.Metafile))
+        Return True
+    End Function
+
+    Friend Sub SaveImageToFile(ByVal image As Object, ByVal fileName As String, ByVal format As System.Drawing.Imaging.ImageFormat)
+        DirectCast(image, Image).Save(fileName, format)
+    End Sub
+
+    Friend Sub SetPrintFitToPage(ByVal printer As Object, ByVal value As Boolean)
+        DirectCast(printer, Lassalle.PrnFlow.PrnFlow).FitToPage = value
+    End Sub
+
+
+    Friend Function GetGridCol(ByVal grid As Object) As Integer
+        Return DirectCast(grid, C1FlexGrid).Col
+    End Function
+
+    Friend Function GetGridRow(ByVal grid As Object) As Integer
+        Return DirectCast(grid, C1FlexGrid).Row
+    End Function
+
+    Friend Sub SetGridColumn(ByVal grid As Object, ByVal value As Integer)
+        DirectCast(grid, C1FlexGrid).Col = value
+    End Sub
+
+    Friend Sub SetTextAlign(ByVal rowCol As Object, ByVal value As TextAlignEnum)
+        rowCol.TextAlign = value
+    End Sub
+
+    Friend Sub SetTextAlignFixed(ByVal rowCol As Object, ByVal value As TextAlignEnum)
+        rowCol.TextAlignFixed = value
+    End Sub
+
+    Friend Function GetValidateEditCol(ByVal e As ValidateEditEventArgs) As Integer
+        Return e.Col
+    End Function
+
+    Friend Function GetValidateEditRow(ByVal e As ValidateEditEventArgs) As Integer
+        Return e.Row
+    End Function
+
+    Friend Sub SetValidateEditCancel(ByVal e As ValidateEditEventArgs, ByVal value As Boolean)
+        e.Cancel = value
+    End Sub
+
+    Friend Sub SetFileDialogTitle(ByVal dialog As Object, ByVal value As Object)
+        DirectCast(dialog, FileDialog).Title = CStr(value)
+    End Sub
+
+    Friend Function GetItemFont(ByVal item As Object) As Font
+        Return DirectCast(item, Item).Font
+    End Function
+
+    Friend Function GetPropertyBagValue(ByVal properties As Object, ByVal name As Object) As Object
+        Return DirectCast(properties, PropertyCollection)(CStr(name))
+    End Function
+
+    Friend Sub SetMatrixValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Single)
+        table(row, col) = value
+    End Sub
+
+    Friend Function GetIntMatrixValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Integer
+        Return CInt(table(row, col))
+    End Function
+
+    Friend Sub SetIntMatrixValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Integer)
+        table(row, col) = value
+    End Sub
+
+    Friend Function MinimumValue(ByVal first As Integer, ByVal second As Integer) As Integer
+        Return Math.Min(first, second)
+    End Function
+
+    Friend Function ParseStringToDouble(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    ''' <summary>A number read back from a data file, handed on as text.</summary>
+    Friend Function ResolveLookupValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ResolveSingleValue(ByVal value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function RoundValueToDigits(ByVal value As Double, ByVal digits As Integer) As Double
+        Return Math.Round(value, digits)
+    End Function
+
+    Friend Sub ForwardPairOperation(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+    End Sub
+
+    Friend Sub ForwardPairUpdate(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub ForwardRangeChange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ForwardRangeUpdate(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+#End Region
+#Region "Written again from other classes' helper pieces"
+    ' As ChartReports/shortrt.4.vb
+    Friend Function GetControlChildren(target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.Control).Controls
+    End Function
+
+    ' As PMT/PMT.POMGantt.Accessors.vb
+    Friend Function GetRedColor() As Color
+        Return Color.Red
+    End Function
+
+    ' As PMT/FlowGG1BL.4.vb
+    Friend Function ParseValue(ByVal text As Object) As Double
+        Return Val(DirectCast(text, String))
+    End Function
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetCellFixedTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
+        DirectCast(target, RowCol).TextAlignFixed = value
+    End Sub
+
+    Friend Sub SetMainMenuStrip(form As Object, value As System.Windows.Forms.MenuStrip)
+        DirectCast(form, Form).MainMenuStrip = value
+    End Sub
+
+    ' As PMT/DISPOSTF.19.vb
+    Friend Sub SetToolStripImageScalingSize(target As Object, value As System.Drawing.Size)
+        DirectCast(target, System.Windows.Forms.ToolStrip).ImageScalingSize = value
+    End Sub
+#End Region
+
+#Region "Capacitated lot sizing (ABCLOT)"
+    Friend Function MakeSpaces(ByVal count As Integer) As String
+        Return Space(count)
+    End Function
+
+    Friend Function RightAlignText(ByVal text As Object, ByVal width As Integer) As String
+        Return RSet(CStr(text), width)
+    End Function
+
+    Friend Function PadRightText(ByVal text As Object, ByVal width As Integer) As String
+        Return LSet(CStr(text), width)
+    End Function
+
+    Friend Function RegexReplace(ByVal text As Object, ByVal pattern As Object, ByVal replacement As Object) As String
+        Return System.Text.RegularExpressions.Regex.Replace(CStr(text), CStr(pattern), CStr(replacement))
+    End Function
+
+    Friend Function ReplaceTextRange(ByVal text As Object, ByVal find As Object, ByVal replacement As Object, ByVal start As Integer, ByVal count As Integer, ByVal compare As CompareMethod) As String
+        Return Replace(CStr(text), CStr(find), CStr(replacement), start, count, compare)
+    End Function
+
+    Friend Function ObjectToString(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function GetBridgeFloat(ByVal value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    ''' <summary>A number read from a solver's result, handed on as text.</summary>
+    Friend Function GetBridgeValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function SubstringFrom(ByVal text As Object, ByVal start As Integer) As String
+        Return CStr(text).Substring(start)
+    End Function
+
+    Friend Function CompareTexts(ByVal left As Object, ByVal right As Object, ByVal textCompare As Boolean) As Integer
+        Return Microsoft.VisualBasic.CompilerServices.Operators.CompareString(CStr(left), CStr(right), textCompare)
+    End Function
+
+    Friend Sub AddPanelControl(ByVal controls As Object, ByVal control As Object, ByVal column As Integer, ByVal row As Integer)
+        DirectCast(controls, TableLayoutControlCollection).Add(DirectCast(control, Control), column, row)
+    End Sub
+
+    Friend Function GetKeyChar(ByVal e As Object) As Char
+        Return e.KeyChar
+    End Function
+
+    Friend Sub SetKeyHandled(ByVal e As Object, ByVal value As Boolean)
+        e.Handled = value
+    End Sub
+
+    ''' <summary>Puts a count box back to its upper limit and says why.</summary>
+    Friend Sub SetIndexedField(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetUpperLimit(box, limit, message)
+    End Sub
+
+    ''' <summary>Puts a count box back to its lower limit and says why.</summary>
+    Friend Sub SetIndexedItem(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetLowerLimit(box, limit, message)
+    End Sub
+
+    Friend Sub SetAxisLabelAngle(ByVal axis As Object, ByVal value As Double)
+        axis.LabelAngle = value
+    End Sub
+
+    Friend Function MaxOf(ByVal first As Single, ByVal second As Single) As Single
+        Return Math.Max(first, second)
+    End Function
+
+    Friend Function GetLightSeaGreenColor() As Color
+        Return Color.LightSeaGreen
+    End Function
+
+    Friend Function GetDeepSkyBlueColor() As Color
+        Return Color.DeepSkyBlue
+    End Function
+
+    Friend Function GetChartreuseColor() As Color
+        Return Color.Chartreuse
+    End Function
+
+    Friend Sub ShowMessage(ByVal text As Object, ByVal style As MsgBoxStyle, ByVal title As Object)
+        MsgBox(text, style, title)
+    End Sub
+
+    Friend Sub LateSetMember(ByVal instance As Object, ByVal type As Type, ByVal memberName As Object, ByVal arguments As Object(), ByVal argumentNames As String(), ByVal typeArguments As Type(), ByVal optimisticSet As Boolean, ByVal rValueBase As Boolean)
+        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, CStr(memberName), arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
+    End Sub
+
+    Friend Sub SetStarWidth(ByVal col As Object, ByVal value As Object)
+        col.StarWidth = value
+    End Sub
+
+    Friend Sub SetSelectedSeries(ByVal chart As Object, ByVal value As Object)
+        chart.SelectedSeries = value
+    End Sub
+
+    Friend Sub SetPlotMargin(ByVal chart As Object, ByVal value As Padding)
+        chart.PlotMargin = value
+    End Sub
+
+    Friend Function GetSelectionStyle(ByVal chart As Object) As Object
+        Return chart.SelectionStyle
+    End Function
+
+    ''' <summary>Writes the report's heading into the grid's first cell.</summary>
+    Friend Sub SetGridText(ByVal grid As Object, ByVal text As Object)
+        DirectCast(grid, C1FlexGrid)(0, 0) = text
+    End Sub
+
+    Friend Sub SetClientSize(ByVal form As Object, ByVal value As Size)
+        DirectCast(form, Form).ClientSize = value
+    End Sub
+
+    Friend Sub ResumeControlLayoutWithFlag(ByVal target As Object, ByVal performLayout As Boolean)
+        DirectCast(target, Control).ResumeLayout(performLayout)
+    End Sub
+
+    Friend Sub PerformControlLayoutNow(ByVal target As Object)
+        DirectCast(target, Control).PerformLayout()
+    End Sub
+
+    Friend Sub InvokeSetup(ByVal form As Object)
+        'PENDING-POMALL PMT.pomall.Zentrier(form)
+    End Sub
+
+    Friend Sub InvokeTeardown(ByVal chart As Object)
+        'PENDING-POMALL PMT.pomall.FlexchartStil(chart)
+    End Sub
+
+    Friend Function GetFileNameWithoutExtension(ByVal path As Object) As String
+        Return IO.Path.GetFileNameWithoutExtension(CStr(path))
+    End Function
+
+    Friend Sub AssignBridgeValue(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+    End Sub
+
+    Friend Sub SetBridgeTarget(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub SetBridgeCell(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ResetBridgeCell(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+#End Region
+#Region "Written again from other classes' helper pieces"
+    ' As PMT/Mehrlos.Accessors.vb
+    Friend Sub CopyGanttToClipboard(gantt As Object)
+        DirectCast(gantt, PMT.POMGantt).CopyToClipboard()
+    End Sub
+
+    ' As PMT/rcpsp.30.vb
+    Friend Function CreateGanttResource(a As Object, b As Object, c As Object) As Object
+        Return DirectCast(a, PMT.POMGantt).CreateResource(DirectCast(b, String), DirectCast(c, String))
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Function GetGanttOperation(properties As Object) As Object
+        Return DirectCast(properties, PMT.GanttProperties).Operation
+    End Function
+
+    ' As PMT/rcpsp.30.vb
+    Friend Function GetOperationCaptionFont(a As Object) As Object
+        Return DirectCast(a, PMT.GanttProperties.OperationProperties).CaptionFont
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub RefreshGantt(gantt As Object)
+        DirectCast(gantt, PMT.POMGantt).Refresh()
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub ResetGantt(gantt As Object)
+        DirectCast(gantt, PMT.POMGantt).Reset()
+    End Sub
+
+    ' As PMT/rcpsp.30.vb
+    Friend Sub SaveGanttImage(a As Object, b As Object, imageWidth As Integer, imageHeight As Integer, c As Object)
+        DirectCast(a, PMT.POMGantt).SaveImage(DirectCast(b, String), imageWidth, imageHeight, DirectCast(c, System.Drawing.Imaging.ImageFormat))
+    End Sub
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Sub SetArrowWidth(target As Object, value As Single)
+        DirectCast(target, PMT.GanttProperties.ChartProperties).ArrowWidth = value
+    End Sub
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Sub SetChartAreaBrush(target As Object, value As Object)
+        DirectCast(target, PMT.GanttProperties.ChartProperties).ChartAreaBrush = DirectCast(value, Brush)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartCaptionX(chart As Object, value As Object)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionX = DirectCast(value, String)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartCaptionY(chart As Object, value As Object)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionY = DirectCast(value, String)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartEvenPeriodBrush(chart As Object, value As Object)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(value, SolidBrush)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartOddPeriodBrush(chart As Object, value As Object)
+        ' Only a SolidBrush is accepted here, while SetChartAreaBrush takes any Brush. A hatch or
+        ' gradient brush throws InvalidCastException.
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartTickLabelSpacing(chart As Object, value As Single)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLabelSpacing = value
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartTickLengthX(chart As Object, value As Single)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLengthX = value
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetChartUnits(chart As Object, value As PMT.GanttProperties.DateUnits)
+        DirectCast(chart, PMT.GanttProperties.ChartProperties).Units = value
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetOperationAllowDragging(operation As Object, value As PMT.POMGantt.DragTypes)
+        DirectCast(operation, PMT.GanttProperties.OperationProperties).AllowDragging = value
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetOperationShadowWidth(operation As Object, value As Single)
+        DirectCast(operation, PMT.GanttProperties.OperationProperties).ShadowWidth = value
+    End Sub
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Sub SetOperationStyle(target As Object, value As Object)
+        DirectCast(target, PMT.Operation).Style = DirectCast(value, PMT.GanttProperties.OperationProperties)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetResourceCapacityPen(resource As Object, value As Object)
+        DirectCast(resource, PMT.GanttProperties.ResourceProperties).CapacityPen = DirectCast(value, Pen)
+    End Sub
+
+    ' As PMT/rcpsp.30.vb
+    Friend Sub SetResourceLabelFont(a As Object, b As Object)
+        DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont = DirectCast(b, System.Drawing.Font)
+    End Sub
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Sub SetResourceLoadLabelFont(target As Object, value As Object)
+        DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont = DirectCast(value, Font)
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetResourceLoadPen(resource As Object, value As Object)
+        DirectCast(resource, PMT.GanttProperties.ResourceProperties).LoadPen = DirectCast(value, Pen)
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetSaveDialogOverwritePrompt(ByVal dialog As Object, ByVal value As Boolean)
+        ' This asks before replacing an existing file, which OpenSaveFileStream would
+        ' otherwise truncate without warning.
+        DirectCast(dialog, SaveFileDialog).OverwritePrompt = value
+    End Sub
+
+    ' As PMT/Mehrlos.Accessors.vb
+    Friend Sub SetTickStepTime(tickStep As Object, value As Single)
+        DirectCast(tickStep, PMT.GanttProperties.TickStep).Time = value
+    End Sub
+
+    ' As ChartReports/FlowMMC.vb
+    Friend Function ConvertToText(ByVal value As Object) As Object
+        Return CStr(value)
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Function GetChartMajorTickStep(chart As Object) As Object
+        Return DirectCast(chart, PMT.GanttProperties.ChartProperties).MajorTickStep
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Function GetChartMinorTickStep(chart As Object) As Object
+        Return DirectCast(chart, PMT.GanttProperties.ChartProperties).MinorTickStep
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetFileDialogFilterIndex(target As Object) As Integer
+        Return DirectCast(target, FileDialog).FilterIndex
+    End Function
+
+    ' As PMT/rcpsp.30.vb
+    Friend Function GetFontSizeInPoints(a As Object) As Single
+        ' SizeInPoints converts from the font's own unit. For example, a 16-pixel font on a 96 dpi
+        ' display reports 12 points.
+        Return DirectCast(a, System.Drawing.Font).SizeInPoints
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetOperationStyle(target As Object) As Object
+        Return DirectCast(target, PMT.Operation).Style
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetRedPen() As Object
+        Return Pens.Red
+    End Function
+
+    ' As PMT/rcpsp.30.vb
+    Friend Function GetResourceLabelFont(a As Object) As Object
+        Return DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetResourceLoadLabelFont(target As Object) As Object
+        Return DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont
+    End Function
+
+    ' As PMT/PMT.POMGantt.Accessors.vb
+    Friend Function GetTickStepLabelFont(target As PMT.GanttProperties.TickStep) As Font
+        Return target.LabelFont
+    End Function
+
+    ' As PMT/Ablauf.9.vb
+    Friend Function GetWhiteBrush() As Object
+        ' Brushes.White and the pens below are shared system objects. They must not be disposed or
+        ' changed, and their properties cannot be set.
+        Return Brushes.White
+    End Function
+
+    ' As PMT/RCPSPinventory.34.vb
+    Friend Function GetYellowGreenPen() As Object
+        Return Pens.YellowGreen
+    End Function
+
+    ' As PMT/Uniloc.8.vb
+    Friend Sub RunStartupTask()
+    	Global.Bootstrap.Bootstrapper.WarmUp()
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetFileDialogCheckPathExists(ByVal dialog As Object, ByVal value As Boolean)
+        DirectCast(dialog, FileDialog).CheckPathExists = value
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetFileDialogRestoreDirectory(ByVal dialog As Object, ByVal value As Boolean)
+        ' Without this, browsing to another folder can change the process's current directory,
+        ' and with it every relative path resolved later.
+        DirectCast(dialog, FileDialog).RestoreDirectory = value
+    End Sub
+
+    ' As PMT/QualKon.3.vb
+    Friend Sub SetFileDialogValidateNames(ByVal dialog As Object, ByVal value As Boolean)
+        DirectCast(dialog, FileDialog).ValidateNames = value
+    End Sub
+
+    ' As PMT/Ablauf.9.vb
+    Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
+        DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
+    End Sub
+
+    ' As PMT/ABCLOT.16.vb
+    Friend Sub SuspendPanelLayout(target As Object)
+        DirectCast(target, Control).SuspendLayout()
+    End Sub
+#End Region
+
+#Region "PLSP screen (GanttChartForm2)"
+    Friend Function GetSettingsResource(ByVal defaults As Object) As Object
+        Return DirectCast(defaults, PMT.GanttProperties).Resource
+    End Function
+
+    Friend Function GetGridColumnCount(ByVal cols As Object) As Integer
+        Return cols.Count
+    End Function
+
+    Friend Sub SetTabPageVisualStyle(ByVal page As Object, ByVal value As Boolean)
+        DirectCast(page, TabPage).UseVisualStyleBackColor = value
+    End Sub
+
+    Friend Sub SetTabPageIndex(ByVal page As Object, ByVal value As Integer)
+        DirectCast(page, TabPage).TabIndex = value
+    End Sub
+
+    ''' <summary>A number read from a result file, handed on as text.</summary>
+    Friend Function ResolveValue(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function ParseVbNumber(ByVal value As Object) As Double
+        Return Val(value)
+    End Function
+
+    Friend Function BoxSingle(ByVal value As Object) As Object
+        Return CSng(value)
+    End Function
+
+    Friend Sub RefreshGrid(ByVal grid As Object)
+        DirectCast(grid, Control).Refresh()
+    End Sub
+
+    Friend Function ParseStringToSingle(ByVal value As Object) As Single
+        Return CSng(value)
+    End Function
+
+    Friend Function PadTextLeft(ByVal text As Object, ByVal width As Integer) As String
+        Return RSet(CStr(text), width)
+    End Function
+
+    Friend Function MaxSingle(ByVal first As Single, ByVal second As Single) As Single
+        Return Math.Max(first, second)
+    End Function
+
+    Friend Function ConvertTextToDouble(ByVal value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Sub SetTickStepLabelShift(ByVal tickStep As Object, ByVal value As Integer)
+        tickStep.LabelShift = value
+    End Sub
+
+    Friend Sub SetTickStepDateFormat(ByVal tickStep As Object, ByVal value As Object)
+        tickStep.DateFormat = value
+    End Sub
+
+    Friend Sub SetRowSize(ByVal band As Object, ByVal value As Integer)
+        band.Size = value
+    End Sub
+
+    Friend Function GetSizerRowAt(ByVal rows As Object, ByVal index As Integer) As Object
+        Return rows(index)
+    End Function
+
+    Friend Function GetLimeColor() As Color
+        Return Color.Lime
+    End Function
+
+
+
+
+    ''' <summary>Puts a count box back to its upper limit and says why.</summary>
+    Friend Sub ForwardIndexedValueToHelperB(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetUpperLimit(box, limit, message)
+    End Sub
+
+    ''' <summary>Puts a count box back to its lower limit and says why.</summary>
+    Friend Sub ForwardIndexedValueToHelperA(ByVal box As Object, ByVal limit As Integer, ByVal message As Object)
+        SetLowerLimit(box, limit, message)
+    End Sub
+
+    Friend Sub AddGridKeyPressEdit(ByVal grid As Object, ByVal handler As KeyPressEditEventHandler)
+        AddHandler DirectCast(grid, C1FlexGrid).KeyPressEdit, handler
+    End Sub
+
+    Friend Sub ResumeFormLayout(ByVal target As Object, ByVal performLayout As Boolean)
+        DirectCast(target, Control).ResumeLayout(performLayout)
+    End Sub
+
+    Friend Sub PerformControlRelayout(ByVal target As Object)
+        DirectCast(target, Control).PerformLayout()
+    End Sub
+
+    ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
+    Friend Sub ReleaseObject(ByVal form As Object)
+        'PENDING-POMALL PMT.pomall.Zentrier(form)
+    End Sub
+
+    Friend Function ParseIntegerString(ByVal value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+
+    Friend Function GetRandomValue() As Single
+        Return Rnd()
+    End Function
+
+    Friend Function GetHorizontalScrollBarHeight() As Double
+        Return SystemInformation.HorizontalScrollBarHeight
+    End Function
+
+    Friend Function GetFileNameStem(ByVal path As Object) As String
+        Return IO.Path.GetFileNameWithoutExtension(CStr(path))
+    End Function
+
+    Friend Function GetFileDirectory(ByVal path As Object) As String
+        Return IO.Path.GetDirectoryName(CStr(path))
+    End Function
+
+    Friend Sub ForwardValueToHelper(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+    End Sub
+
+    Friend Sub ForwardSecondaryToHelper(ByVal grid As Object, ByVal title As Object)
+        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+    End Sub
+
+    Friend Sub ForwardRangeToHelperA(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+    End Sub
+
+    Friend Sub ForwardRangeToHelperB(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+    End Sub
+#End Region
+#Region "PLSP screen (more)"
+    Friend Function ShowInputBox(ByVal prompt As Object, ByVal title As Object, ByVal defaultResponse As Object, ByVal xPos As Integer, ByVal yPos As Integer) As String
+        Return InputBox(CStr(prompt), CStr(title), CStr(defaultResponse), xPos, yPos)
+    End Function
+
+    Friend Sub FinishGridSetup(ByVal grid As Object)
+        DirectCast(grid, C1FlexGrid).EndUpdate()
+    End Sub
+
+    Friend Function ConvertObjectToText(ByVal value As Object) As String
+        Return CStr(value)
+    End Function
+
+    Friend Function BoxFloat(ByVal value As Object) As Object
+        Return CSng(value)
+    End Function
+
+    Friend Sub AddControlKeyPress(ByVal target As Object, ByVal handler As KeyPressEventHandler)
+        AddHandler DirectCast(target, Control).KeyPress, handler
+    End Sub
+#End Region
 End Module
 End Namespace

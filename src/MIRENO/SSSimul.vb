@@ -70,7 +70,7 @@ Partial Public Class SSSimul
         ExternalFileMenuItem.Text = Localization.SharedState.ExternalFileText
         GraphMenuItem.Text = Localization.SharedState.GraphMenuText
 
-        FirstButton.Text = GetLocalizedResource(5418) & Localization.SharedState.FirstButtonText
+        FirstButton.Text = GetLocalizedResource(5418) & ResourceKeys.CellText.StartText
 
         EvonDLabel.Text = Localization.SharedState.DemandText & GetLocalizedResource(2656)
         SigmaDLabel.Text = Localization.SharedState.SigmaDText & GetLocalizedResource(2656)
@@ -119,7 +119,7 @@ Partial Public Class SSSimul
     ''' <summary>
     ''' A failed refresh is ignored.
     ''' </summary>
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles MyBase.Shown
 
         Try
 
@@ -207,19 +207,19 @@ Partial Public Class SSSimul
 
     End Sub
 
-    Private Sub OnFlexchartSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnFlexchartSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
 
         FlexchartSpeichern()
 
     End Sub
 
-    Private Sub OnFlexchartClipboardClick(sender As Object, e As EventArgs)
+    Private Sub OnFlexchartClipboardClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
 
         FlexchartClipboard()
 
     End Sub
 
-    Private Sub OnFlexchartPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnFlexchartPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
 
         FlexchartDrucken()
 

@@ -5,14 +5,14 @@ Namespace PMT
 Partial Public Class DISPOSTF
     Inherits Form
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         Dim idx As Integer
         Dim rng As CellRange
 
         Geometry.UiDefaults.CurrentFormName = GetResourceByIndex(44590)
         InvokeSupportHelper(Me)
 
-        If Geometry.UiDefaults.MaximizeOnLoad Then
+        If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
 

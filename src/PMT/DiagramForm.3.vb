@@ -14,7 +14,7 @@ Partial Public Class DiagramForm
     ''' adds the six edit handlers at the end again, so running it twice makes NumeinFG fire twice
     ''' per key.
     ''' </summary>
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim col, i, j, k As Integer
 
         UiDefaults.CurrentFormName = ""
@@ -196,7 +196,7 @@ Partial Public Class DiagramForm
             .AllowSorting = AllowSortingEnum.None
             .HighLight = HighLightEnum.Never
             .ContextMenuStrip = ContextMenuStrip1
-            .Styles("").WordWrap = True
+            .Styles.Normal.WordWrap = True
         End With
 
         With List21
@@ -216,7 +216,7 @@ Partial Public Class DiagramForm
             .AllowSorting = AllowSortingEnum.None
             .HighLight = HighLightEnum.Never
             .ContextMenuStrip = ContextMenuStrip1
-            .Styles("").WordWrap = True
+            .Styles.Normal.WordWrap = True
         End With
 
         ' Only indices from 1 are filled, so Deviations must reach at least (3, 24). Index 0 is
