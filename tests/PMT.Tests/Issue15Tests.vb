@@ -25,6 +25,34 @@ Public Class Issue15Tests
         Return t
     End Function
 
+    ''' <summary>Answers every input box with the given text and OK.</summary>
+    Private Shared Function AnswerDialogs(owner As Form, answer As String) As Timer
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If d Is owner OrElse Not d.Modal Then Continue For
+                                   Dim box = FindTextBox(d)
+                                   If box IsNot Nothing Then box.Text = answer
+                                   If d.AcceptButton IsNot Nothing Then
+                                       d.AcceptButton.PerformClick()
+                                   Else
+                                       d.DialogResult = DialogResult.OK
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    Private Shared Function FindTextBox(c As Control) As TextBox
+        For Each child As Control In c.Controls
+            If TypeOf child Is TextBox Then Return DirectCast(child, TextBox)
+            Dim inner = FindTextBox(child)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
 #Region "MainForm6 (CPM/MPM)"
     <Fact>
     Public Sub MainForm6GivesEarliestLatestTimesAndFloatsOfTheExampleNetwork()
@@ -201,6 +229,70 @@ Public Class Issue15Tests
         Finally
             f.Close()
             IO.File.Delete(path)
+        End Try
+    End Sub
+#End Region
+
+#Region "RCPSPinventory (RCPSP with inventory)"
+    ' Its load draws the network through node numbers formatted with a hidden pool string and
+    ' throws there; the program's thread-exception handler lets the form go on, as here.
+    Private Shared Function OpenInventory() As PMT.RCPSPinventory
+        AddHandler Application.ThreadException, AddressOf IgnoreThreadException
+        Try
+            Return DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetRcpspInventory), PMT.RCPSPinventory)
+        Finally
+            RemoveHandler Application.ThreadException, AddressOf IgnoreThreadException
+        End Try
+    End Function
+
+    Private Shared Sub IgnoreThreadException(sender As Object, e As Threading.ThreadExceptionEventArgs)
+    End Sub
+
+    <Fact>
+    Public Sub RcpspInventoryFirstStepGivesTheTimesAndFloatsOfItsExample()
+        Dim f = OpenInventory()
+        ' Two resources: the start asks which one to show step by step; 1 is typed.
+        Dim t = AnswerDialogs(f, "1")
+        Try
+            f.Button1.PerformClick()
+            Application.DoEvents()
+            ' The example network is MainForm6's: ES, EF, LS, LF and float worked out by hand.
+            Dim expected = {
+                {-1, 0, 0, 0, 0}, {0, 3, 6, 9, 6}, {0, 9, 0, 9, 0}, {9, 13, 9, 13, 0},
+                {0, 7, 1, 8, 1}, {0, 6, 2, 8, 2}, {7, 12, 8, 13, 1}, {13, 13, 13, 13, 0}}
+            For r = 1 To 8
+                For c = 1 To 5
+                    Dim want = If(expected(r - 1, c - 1) < 0, "", CStr(expected(r - 1, c - 1)))
+                    Assert.Equal(want, "" & CStr(f.ResultGrid(r, c)))
+                Next
+            Next
+            ' The next step is the resource-constrained schedule with its Gantt chart.
+            Assert.Equal(CStr(Helpers.FlexGridHelpers.GetResourceByIndex(5418)) & Localization.SharedState.StepGantt, f.Button1.Text)
+            ' The earliest-start bars: activity 4 lasts 4 of the project's 13 periods.
+            Dim op4 = f.PomGantt1.GetOperation(4)
+            Assert.Equal(4.0, op4.EndDate - op4.StartDate, 3)
+        Finally
+            t.Stop()
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RcpspInventoryRuleAndModeMenusCheckTheirItem()
+        Dim f = OpenInventory()
+        Try
+            f.LaengsteOperationszeitToolStripMenuItem.PerformClick()
+            Assert.True(f.LaengsteOperationszeitToolStripMenuItem.Checked)
+            Assert.False(f.KuerzesteOperationszeitToolStripMenuItem.Checked)
+            f.GesamtPufferzeitToolStripMenuItem.PerformClick()
+            Assert.True(f.GesamtPufferzeitToolStripMenuItem.Checked)
+            Assert.False(f.LaengsteOperationszeitToolStripMenuItem.Checked)
+            f.SchrittweiseToolStripMenuItem.PerformClick()
+            Assert.True(f.SchrittweiseToolStripMenuItem.Checked)
+            Assert.True(f.cmdWeiter.Visible)
+            Assert.False(f.cmdWeiter.Enabled)
+        Finally
+            f.Close()
         End Try
     End Sub
 #End Region
