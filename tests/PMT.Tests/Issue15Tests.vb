@@ -53,6 +53,24 @@ Public Class Issue15Tests
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' Opens a form whose load stops at a hidden pool string (the diagram's node numbers): the
+    ''' program's thread-exception handler lets the form go on, as this one does.
+    ''' </summary>
+    Private Shared Function OpenPastLoadError(getter As Func(Of Object, Object)) As Form
+        AddHandler Application.ThreadException, AddressOf IgnoreThreadException
+        Try
+            Dim f = Open(getter)
+            Assert.False(f.IsDisposed)
+            Return f
+        Finally
+            RemoveHandler Application.ThreadException, AddressOf IgnoreThreadException
+        End Try
+    End Function
+
+    Private Shared Sub IgnoreThreadException(sender As Object, e As Threading.ThreadExceptionEventArgs)
+    End Sub
+
 #Region "MainForm6 (CPM/MPM)"
     <Fact>
     Public Sub MainForm6GivesEarliestLatestTimesAndFloatsOfTheExampleNetwork()
@@ -168,7 +186,7 @@ Public Class Issue15Tests
     ' pool strings, so they stop there; what is tested is what reaches no hidden name.
     <Fact>
     Public Sub GanttFormLoadsTheExampleProjectWithShortestProcessingTimeChosen()
-        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm1), PMT.GanttForm)
+        Dim f = DirectCast(OpenPastLoadError(AddressOf Helpers.FlexGridHelpers.GetMpm1), PMT.GanttForm)
         Try
             ' The example: the same 8 activities as MainForm6, durations 0,3,9,4,7,6,5,0;
             ' resource 1 has capacity 3, resource 2 capacity 1 (activities 3 and 6 use it).
@@ -192,7 +210,7 @@ Public Class Issue15Tests
 
     <Fact>
     Public Sub GanttFormRuleMenusCheckOneRuleAndStepModeShowsTheNextButton()
-        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm1), PMT.GanttForm)
+        Dim f = DirectCast(OpenPastLoadError(AddressOf Helpers.FlexGridHelpers.GetMpm1), PMT.GanttForm)
         Try
             f.LängsteOperationszeitToolStripMenuItem.PerformClick()
             Assert.True(f.LängsteOperationszeitToolStripMenuItem.Checked)
@@ -215,7 +233,7 @@ Public Class Issue15Tests
 
     <Fact>
     Public Sub GanttFormWritesThePythonModelOfTheProject()
-        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm1), PMT.GanttForm)
+        Dim f = DirectCast(OpenPastLoadError(AddressOf Helpers.FlexGridHelpers.GetMpm1), PMT.GanttForm)
         Dim path = Environment.GetFolderPath(Environment.SpecialFolder.InternetCache) & "_186376"
         Try
             f.PythonModellerzeugen()
@@ -237,16 +255,8 @@ Public Class Issue15Tests
     ' Its load draws the network through node numbers formatted with a hidden pool string and
     ' throws there; the program's thread-exception handler lets the form go on, as here.
     Private Shared Function OpenInventory() As PMT.RCPSPinventory
-        AddHandler Application.ThreadException, AddressOf IgnoreThreadException
-        Try
-            Return DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetRcpspInventory), PMT.RCPSPinventory)
-        Finally
-            RemoveHandler Application.ThreadException, AddressOf IgnoreThreadException
-        End Try
+        Return DirectCast(OpenPastLoadError(AddressOf Helpers.FlexGridHelpers.GetRcpspInventory), PMT.RCPSPinventory)
     End Function
-
-    Private Shared Sub IgnoreThreadException(sender As Object, e As Threading.ThreadExceptionEventArgs)
-    End Sub
 
     <Fact>
     Public Sub RcpspInventoryFirstStepGivesTheTimesAndFloatsOfItsExample()
