@@ -4,7 +4,6 @@ Namespace PMT
 Partial Public Class NIPPA
     Inherits System.Windows.Forms.Form
 
-    Dim _currentFilePath As String
 
     ''' <summary>
     ''' Mode 0 rebuilds both grids from the stored arrays. Any other mode relays the result grid as
@@ -155,7 +154,7 @@ Partial Public Class NIPPA
 
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
 
         Dim saveFileDialog1 As SaveFileDialog
         Dim Rt As String

@@ -26,5 +26,24 @@ Partial Module UiDefaults
     Public EvaluationLeftDefault As Single
     Public ServiceRightDefault As Single
     Public OrderQuantityDefault As Single
+    ''' <summary>
+    ''' The last (t,S) policy worked out (tspol); the form starts with them when they are above
+    ''' zero.
+    ''' </summary>
+    Public EvRValue As Single
+    Public SvRValue As Single
+    Public LeadtimeEvValue As Single
+    Public LevelValue As Single
+    Public SavedCycle As Integer
+    Public OrderUpToLevel As Single
+    Public CurrentFormCode As String = ""
+    Public ime_tabl As String = ""
+    Public ActiveFormKey As String = ""
+    Public ReportCaption As String = ""
+    ''' <summary>
+    ''' Separators of a report line that a grid's AddItem splits into cells (sspol).
+    ''' </summary>
+    Public ColumnSeparator As String = vbTab
+    Public ValueSeparator As String = vbTab
 End Module
 End Namespace

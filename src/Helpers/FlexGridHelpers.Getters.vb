@@ -67,11 +67,11 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetMmsView(ByVal forms As Object) As Object
-        Return forms.MainForm3
+        Return DirectCast(forms, My.MyProject.MyForms).MainForm3
     End Function
 
     Friend Function GetCwvrp(ByVal forms As Object) As Object
-        Return forms.MainForm5
+        Return DirectCast(forms, My.MyProject.MyForms).MainForm5
     End Function
 
     Friend Function GetMpm0(ByVal forms As Object) As Object
@@ -79,7 +79,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetDdlt(ByVal forms As Object) As Object
-        Return forms.SampleSizeForm
+        Return DirectCast(forms, My.MyProject.MyForms).SampleSizeForm
     End Function
 
     Friend Function GetMpm1(ByVal forms As Object) As Object
@@ -155,11 +155,11 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetFavoriteForm4(ByVal forms As Object) As Object
-        Return forms.StaticUncertainty
+        Return DirectCast(forms, My.MyProject.MyForms).StaticUncertainty
     End Function
 
     Friend Function GetReportFifteenForm(ByVal forms As Object) As Object
-        Return forms.StaticUncertainty
+        Return DirectCast(forms, My.MyProject.MyForms).StaticUncertainty
     End Function
 
     Friend Function GetSchedule(ByVal forms As Object) As Object
@@ -167,7 +167,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetFlabgl(ByVal forms As Object) As Object
-        Return forms.flabgl
+        Return DirectCast(forms, My.MyProject.MyForms).flabgl
     End Function
 
     Friend Function GetService(ByVal forms As Object) As Object
@@ -179,7 +179,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetShortRt(ByVal forms As Object) As Object
-        Return forms.shortrt
+        Return DirectCast(forms, My.MyProject.MyForms).shortrt
     End Function
 
     Friend Function GetFlmm1Bl(ByVal forms As Object) As Object
@@ -215,15 +215,15 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetSqSimul(ByVal forms As Object) As Object
-        Return forms.sqsimul
+        Return DirectCast(forms, My.MyProject.MyForms).sqsimul
     End Function
 
     Friend Function GetSsSimul(ByVal forms As Object) As Object
-        Return forms.SSSimul
+        Return DirectCast(forms, My.MyProject.MyForms).SSSimul
     End Function
 
     Friend Function GetTsSimul(ByVal forms As Object) As Object
-        Return forms.tssimul
+        Return DirectCast(forms, My.MyProject.MyForms).tssimul
     End Function
 
     Friend Function GetFrmSnp(ByVal forms As Object) As Object
@@ -243,19 +243,19 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetStaticDynamic(ByVal forms As Object) As Object
-        Return forms.StaticDynamic
+        Return DirectCast(forms, My.MyProject.MyForms).StaticDynamic
     End Function
 
     Friend Function GetStaticUncertaintyRollend(ByVal forms As Object) As Object
-        Return forms.StaticUncertaintyRollend
+        Return DirectCast(forms, My.MyProject.MyForms).StaticUncertaintyRollend
     End Function
 
     Friend Function GetStaticWarte(ByVal forms As Object) As Object
-        Return forms.StaticWarte
+        Return DirectCast(forms, My.MyProject.MyForms).StaticWarte
     End Function
 
     Friend Function GetStochLosHeuristiken(ByVal forms As Object) As Object
-        Return forms.StochLosHeuristiken
+        Return DirectCast(forms, My.MyProject.MyForms).StochLosHeuristiken
     End Function
 
     Friend Function GetHelpTile(ByVal forms As Object) As Object
@@ -299,7 +299,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetUnitLocation(ByVal forms As Object) As Object
-        Return forms.Uniloc
+        Return DirectCast(forms, My.MyProject.MyForms).Uniloc
     End Function
 
     Friend Function GetKanban(ByVal forms As Object) As Object
@@ -323,7 +323,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetSfLp1(ByVal forms As Object) As Object
-        Return forms.MainForm4
+        Return DirectCast(forms, My.MyProject.MyForms).MainForm4
     End Function
 
     Friend Function GetDetailForm(ByVal forms As Object) As Object
@@ -335,7 +335,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function GetFlowView(ByVal forms As Object) As Object
-        Return forms.frmMain
+        Return DirectCast(forms, My.MyProject.MyForms).frmMain
     End Function
 
     Friend Function GetTransferReportForm(ByVal forms As Object) As Object

@@ -181,7 +181,7 @@ Partial Module FlexGridHelpers
     End Sub
 
     Friend Sub PrintToFile(ByVal fileNumber As Integer, ByVal output As Object())
-        Print(fileNumber, output)
+        FileSystem.Print(fileNumber, output)
     End Sub
 
     Friend Sub CloseFiles(ByVal fileNumbers As Integer())
@@ -240,6 +240,209 @@ Partial Module FlexGridHelpers
             result *= i
         Next
         Return result
+    End Function
+
+    Friend Function GetDefaultStrokeColor() As Color
+        ' This ignores any instance and returns Color.Red on every call.
+        Return Color.Red
+    End Function
+
+    Friend Function GetLocalizedObject(index As Integer) As Object
+        ' The result is untyped. The name and text setters cast it to String, so the entry at this
+        ' index must be a String or Nothing.
+        Return StringResources.IndexLookup.GetValue(index)
+    End Function
+
+    Friend Function IsControlVisible(a As Object) As Boolean
+        Return DirectCast(a, System.Windows.Forms.Control).Visible
+    End Function
+
+    Friend Function ParseEnumValue(ByVal enumType As Type, ByVal value As Object, ByVal ignoreCase As Boolean) As Object
+        ' A name that is not in the enum throws ArgumentException, and Nothing throws
+        ' ArgumentNullException. A numeric string is accepted even when no member has that
+        ' value.
+        Return [Enum].Parse(enumType, DirectCast(value, String), ignoreCase)
+    End Function
+
+    Friend Sub SetClipboardImage(ByVal picture As Object)
+        ' This must run on an STA thread, otherwise ThreadStateException is thrown.
+        Clipboard.SetImage(DirectCast(picture, Image))
+    End Sub
+
+    Friend Function SplitString(ByVal text As Object, ByVal separators As Object) As Object
+        ' Empty fields are kept, so "a,,b" split on a comma yields three items. An empty or
+        ' Nothing separator array splits on white space.
+        Return DirectCast(text, String).Split(DirectCast(separators, Char()))
+    End Function
+
+    Friend Function GetSizerColumns(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1.Win.C1Sizer.Grid).Columns
+    End Function
+
+    Friend Function GetSizerColumnAt(ByVal columns As Object, ByVal index As Integer) As Object
+        Return DirectCast(columns, C1.Win.C1Sizer.ColumnCollection)(index)
+    End Function
+
+    Friend Sub SetBandIsSplitter(ByVal band As Object, ByVal value As Boolean)
+        DirectCast(band, C1.Win.C1Sizer.Band).IsSplitter = value
+    End Sub
+
+    Friend Function RoundNumber(ByVal value As Double, ByVal digits As Integer) As Double
+        Return Math.Round(value, digits)
+    End Function
+
+    Friend Sub DisposeIfDisposable(ByVal target As Object)
+        If TypeOf target Is IDisposable Then DirectCast(target, IDisposable).Dispose()
+    End Sub
+
+    Friend Sub SubscribeToolStripClick(ByVal item As Object, ByVal handler As Object)
+        AddHandler DirectCast(item, System.Windows.Forms.ToolStripItem).Click, DirectCast(handler, EventHandler)
+    End Sub
+
+    ''' <summary>
+    ''' A string-pool lookup under another name: the placeholder made from the key.
+    ''' </summary>
+    Friend Function ResolveObjectByIndex(ByVal key As Integer) As Object
+        Return StringResources.IndexLookup.GetString(key)
+    End Function
+
+    Friend Sub ShowHelpNavigate(ByVal parent As Object, ByVal url As Object, ByVal navigator As HelpNavigator, ByVal parameter As Object)
+        Help.ShowHelp(DirectCast(parent, System.Windows.Forms.Control), CStr(url), navigator, parameter)
+    End Sub
+
+    Friend Function GetNumericText(ByVal control As Object) As Object
+        Return DirectCast(control, System.Windows.Forms.Control).Text
+    End Function
+
+    Friend Function GetLightSalmonColor() As Color
+        Return Color.LightSalmon
+    End Function
+
+    Friend Function GetTableLayoutColumnStyles(target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).ColumnStyles
+    End Function
+
+    Friend Function GetTableLayoutRowStyles(target As Object) As Object
+        Return DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowStyles
+    End Function
+
+    Friend Sub SetDropDownMenuShowImageMargin(target As Object, value As Boolean)
+        ' Only a ToolStripDropDownMenu has this property; a plain ToolStripDropDown fails the
+        ' cast.
+        DirectCast(target, System.Windows.Forms.ToolStripDropDownMenu).ShowImageMargin = value
+    End Sub
+
+    Friend Sub SetSeriesBaseStackingGroup(ByVal target As Object, ByVal value As Integer)
+        DirectCast(target, C1.Chart.SeriesBase).StackingGroup = value
+    End Sub
+
+    Friend Sub SetTableLayoutColumnCount(target As Object, value As Integer)
+        DirectCast(target, System.Windows.Forms.TableLayoutPanel).ColumnCount = value
+    End Sub
+
+    Friend Sub SetTableLayoutRowCount(target As Object, value As Integer)
+        DirectCast(target, System.Windows.Forms.TableLayoutPanel).RowCount = value
+    End Sub
+
+    Friend Function ToDouble(value As Object) As Double
+        Return CDbl(value)
+    End Function
+
+    Friend Function GetArrayLength(ByVal values As Object) As Integer
+        Return DirectCast(values, Array).Length
+    End Function
+
+    Friend Function CopyArrayValues(ByVal source As Object, ByVal target As Object) As Object
+        Return Microsoft.VisualBasic.CompilerServices.Utils.CopyArray(DirectCast(source, Array), DirectCast(target, Array))
+    End Function
+
+    Friend Function ToInteger(ByVal value As Object) As Integer
+        Return CInt(value)
+    End Function
+
+    Friend Sub BeginInitializing(ByVal target As Object)
+        DirectCast(target, System.ComponentModel.ISupportInitialize).BeginInit()
+    End Sub
+
+    Friend Sub PerformPageLayout(ByVal target As Object)
+        DirectCast(target, System.Windows.Forms.Control).PerformLayout()
+    End Sub
+
+    Friend Sub ResumePageLayout(ByVal target As Object, ByVal performLayout As Boolean)
+        DirectCast(target, System.Windows.Forms.Control).ResumeLayout(performLayout)
+    End Sub
+
+    Friend Function GetTableLayoutPanelControls(ByVal panel As Object) As Object
+        Return DirectCast(panel, System.Windows.Forms.TableLayoutPanel).Controls
+    End Function
+
+    Friend Sub AddControlToLayout(ByVal controls As Object, ByVal control As Object, ByVal column As Integer, ByVal row As Integer)
+        DirectCast(controls, System.Windows.Forms.TableLayoutControlCollection).Add(DirectCast(control, System.Windows.Forms.Control), column, row)
+    End Sub
+
+    Friend Sub SetToolStripMenuItemCheckOnClick(ByVal item As Object, ByVal value As Boolean)
+        DirectCast(item, System.Windows.Forms.ToolStripMenuItem).CheckOnClick = value
+    End Sub
+
+    Friend Function GetFlexChartBaseSelectionStyle(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).SelectionStyle
+    End Function
+
+    Friend Function GetFlexChartBaseToolTip(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChartBase).ToolTip
+    End Function
+
+    Friend Function GetFlexChartDataLabel(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).DataLabel
+    End Function
+
+    Friend Function GetFlexChartOptions(ByVal chart As Object) As Object
+        Return DirectCast(chart, C1.Win.Chart.FlexChart).Options
+    End Function
+
+    Friend Sub SetFlexChartPlotMargin(ByVal chart As Object, ByVal value As System.Windows.Forms.Padding)
+        DirectCast(chart, C1.Win.Chart.FlexChart).PlotMargin = value
+    End Sub
+
+    Friend Sub SetFlexChartSelectedSeries(ByVal chart As Object, ByVal value As Object)
+        DirectCast(chart, C1.Win.Chart.FlexChart).SelectedSeries = DirectCast(value, C1.Win.Chart.Series)
+    End Sub
+
+    ''' <summary>
+    ''' Sorts keys(1..count) ascending in place, stable, and moves order along with it (the
+    ''' Integer form of pomall.piksortup). Index 0 is not read.
+    ''' </summary>
+    Friend Sub ForwardThreeArgsToHelper(ByVal count As Integer, ByVal keys As Object, ByVal order As Object)
+        Dim k As Integer() = DirectCast(keys, Integer())
+        Dim o As Integer() = DirectCast(order, Integer())
+        For j As Integer = 2 To count
+            Dim key As Integer = k(j)
+            Dim index As Integer = o(j)
+            Dim i As Integer = j - 1
+            Do While i >= 1 AndAlso k(i) > key
+                k(i + 1) = k(i)
+                o(i + 1) = o(i)
+                i -= 1
+            Loop
+            k(i + 1) = key
+            o(i + 1) = index
+        Next
+    End Sub
+
+    Friend Sub SetButtonFlag(ByVal button As Object, ByVal value As Boolean)
+        DirectCast(button, System.Windows.Forms.Control).AutoSize = value
+    End Sub
+
+    Friend Sub SetMenuStripFlag(ByVal menu As Object, ByVal value As Boolean)
+        DirectCast(menu, System.Windows.Forms.Control).AutoSize = value
+    End Sub
+
+    Friend Sub SetPanelFlag(ByVal panel As Object, ByVal value As Boolean)
+        DirectCast(panel, System.Windows.Forms.Control).Visible = value
+    End Sub
+
+    Friend Function GetSizerRows(ByVal grid As Object) As Object
+        Return DirectCast(grid, C1.Win.C1Sizer.Grid).Rows
     End Function
 
 End Module

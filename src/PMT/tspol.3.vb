@@ -7,35 +7,37 @@ Partial Public Class tspol
 
     Function NormalCdf(ByVal XK As Double) As Double
         Dim xphi As Double
-        xphi = 1 - 0.5 * (1 + 0.049867347 * XK + 0.0211410061 * (XK ^ 2) + 0.0032776263 * (XK ^ 3) + 0.0000380036 * (XK ^ 4) + 0.0000488906 * (XK ^ 5) + 0.000005383 * (XK ^ 6)) ^ -16
-        If XK > 0 Then
+        ' The series holds for |XK| and gives P(Z <= |XK|); a negative XK takes the complement.
+        xphi = 1 - 0.5 * (1 + 0.049867347 * Math.Abs(XK) + 0.0211410061 * (Math.Abs(XK) ^ 2) + 0.0032776263 * (Math.Abs(XK) ^ 3) + 0.0000380036 * (Math.Abs(XK) ^ 4) + 0.0000488906 * (Math.Abs(XK) ^ 5) + 0.000005383 * (Math.Abs(XK) ^ 6)) ^ -16
+        If XK < 0 Then
             xphi = 1 - xphi
         End If
+        NormalCdf = xphi
     End Function
 
     Private Sub BuildDistributionChart()
         Try
             Dim cha As C1.Win.Chart.FlexChart
-            cha = Chart
+            cha = FlexChart1
             Dim SerieBlaVas, SerieBlaNor, SerieOrgVas, SerieOrg, SerieMittel As C1.Win.Chart.Series
             Dim Blalst, SBlawer As Single
             Dim t, Anz, AnzB As Integer
             Dim Blast(), Blano(), Orgst(), Orgno() As Double
             Dim Gstk(), Gstkx() As Double
             AnzB = 40
-            Chart.Series.Clear()
+            FlexChart1.Series.Clear()
             SerieBlaNor = New C1.Win.Chart.Series
             ReDim Blast(AnzB) : ReDim Blano(AnzB)
             ReDim Orgst(AnzB) : ReDim Orgno(AnzB)
             ' CSng throws on text that is not a number. The Catch then ends the drawing after the
             ' series were already cleared.
-            LastValue = CSng(EvR.Text)
-            PendingDelta = CSng(SvR.Text)
+            LastValue = CSng(EvRTextBox.Text)
+            PendingDelta = CSng(SvRTextBox.Text)
             For t = 0 To AnzB
                 ' t runs 0..40, so SBlawer = -3 + 0.15·t in spreads: t=0 gives -3, t=20 gives 0,
                 ' t=40 gives +3, which is 41 evenly spaced points.
                 SBlawer = (-3 * PendingDelta + CSng(CStr(t)) * 0.5 * 6 * PendingDelta / (AnzB / 2)) / PendingDelta
-                Blalst = BaR1(CDbl(CStr(SBlawer)))
+                Blalst = N01Dichte(CDbl(CStr(SBlawer)))
                 Blast(t) = LastValue + SBlawer * PendingDelta
                 Blano(t) = Blalst
                 ' Points at or left of zero are copied into the shaded series, and Anz keeps the
@@ -51,7 +53,7 @@ Partial Public Class tspol
             ' between two samples.
             Anz += 1
             SBlawer = LastValue / PendingDelta
-            Blalst = BaR1(CDbl(CStr(SBlawer)))
+            Blalst = N01Dichte(CDbl(CStr(SBlawer)))
             Orgst(Anz) = 0
             Orgno(Anz) = Blalst
 
@@ -74,7 +76,7 @@ Partial Public Class tspol
             cha.Series.Add(SerieOrg)
 
             cha.Header.Content = Localization.SharedState.ChartTitle
-            cha.ContextMenuStrip = ContextMenuStrip2
+            cha.ContextMenuStrip = ChartContextMenu
             cha.Padding = New Padding(50)
             With cha.AxisX
                 .Title = ""
@@ -101,9 +103,9 @@ Partial Public Class tspol
             ReDim Gstk(2)
             ReDim Gstkx(2)
             ' The first two points share the mean as x, so they draw a vertical marker from
-            ' BaR1(0) down to 0.
+            ' N01Dichte(0) down to 0.
             Gstk(0) = LastValue
-            Gstkx(0) = BaR1(CDbl(CStr(0)))
+            Gstkx(0) = N01Dichte(CDbl(CStr(0)))
             Gstk(1) = LastValue
             Gstkx(1) = 0
             SerieMittel.BindingX = ""
@@ -120,8 +122,8 @@ Partial Public Class tspol
         Dim ErG As Double
         Dim F1 As Double
         F1 = 1 - NormalCdf(Z)
-        ' Takes BaR1(Z) minus Z times the upper-tail share 1 - NormalCdf(Z).
-        ErG = BaR1(Z) - Z * F1
+        ' Takes N01Dichte(Z) minus Z times the upper-tail share 1 - NormalCdf(Z).
+        ErG = N01Dichte(Z) - Z * F1
         NormalLossFunction = ErG
     End Function
 
@@ -131,7 +133,7 @@ Partial Public Class tspol
         Help.ShowHelp(Me, a)
     End Sub
 
-    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs)
+    Private Sub OnHelpRequested(sender As Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim a As String
         If Not Helpers.FlexGridHelpers.IsReady Then
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, CStr(1))
@@ -141,7 +143,7 @@ Partial Public Class tspol
         End If
     End Sub
 
-    Private Sub AdjustGridFontOnKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub AdjustGridFontOnKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Dim FGr, FGr2, FGr3, FGr4 As C1.Win.C1FlexGrid.C1FlexGrid
         Dim SchF As Single
         Dim taste As Char
@@ -150,7 +152,7 @@ Partial Public Class tspol
         taste = e.KeyChar
         Select Case taste
             Case "#"c, "+"c
-                FGr = C1FG  ' Object ermitteln.
+                FGr = C1FlexGrid1  ' Object ermitteln.
                 SchF = FGr.Font.Size
                 ' Each key press scales by 10%, e.g. 10 pt becomes 11 pt, and "-" turns 11 pt back
                 ' into 10 pt.
@@ -159,7 +161,7 @@ Partial Public Class tspol
                                     FGr.Font.Unit)
                 e.Handled = True
                 FGr = Nothing
-                FGr2 = C1FG2  ' Object ermitteln.
+                FGr2 = C1FlexGrid2  ' Object ermitteln.
                 SchF = FGr2.Font.Size
                 SchF *= 1.1
                 FGr2.Font = New Font(FGr2.Font.Name, SchF, FGr2.Font.Style,
@@ -167,14 +169,14 @@ Partial Public Class tspol
                 e.Handled = True
                 FGr2 = Nothing
             Case "-"c, "'"c
-                FGr3 = C1FG  ' Object ermitteln.
+                FGr3 = C1FlexGrid1  ' Object ermitteln.
                 SchF = FGr3.Font.Size
                 SchF /= 1.1
                 FGr3.Font = New Font(FGr3.Font.Name, SchF, FGr3.Font.Style,
                                      FGr3.Font.Unit)
                 e.Handled = True
                 FGr3 = Nothing
-                FGr4 = C1FG2  ' Object ermitteln.
+                FGr4 = C1FlexGrid2  ' Object ermitteln.
                 SchF = FGr4.Font.Size
                 SchF /= 1.1
                 FGr4.Font = New Font(FGr4.Font.Name, SchF, FGr4.Font.Style,
@@ -183,8 +185,8 @@ Partial Public Class tspol
                 FGr4 = Nothing
         End Select
         ' This runs after every key that gets past the checks above. It fits the sizer row to all
-        ' rows of C1FG2 plus 3 pixels.
-        C1Sizer1.Grid.Rows(1).Size = C1FG2.Rows(0).HeightDisplay * C1FG2.Rows.Count + 3
+        ' rows of C1FlexGrid2 plus 3 pixels.
+        C1Sizer1.Grid.Rows(1).Size = C1FlexGrid2.Rows(0).HeightDisplay * C1FlexGrid2.Rows.Count + 3
     End Sub
 
     Public Sub Numein(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
