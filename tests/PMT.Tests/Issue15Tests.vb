@@ -234,7 +234,7 @@ Public Class Issue15Tests
     <Fact>
     Public Sub GanttFormWritesThePythonModelOfTheProject()
         Dim f = DirectCast(OpenPastLoadError(AddressOf Helpers.FlexGridHelpers.GetMpm1), PMT.GanttForm)
-        Dim path = Environment.GetFolderPath(Environment.SpecialFolder.InternetCache) & "_186376"
+        Dim path = Environment.GetFolderPath(Environment.SpecialFolder.InternetCache) & Helpers.FlexGridHelpers.GetResourceObject(186376)
         Try
             f.PythonModellerzeugen()
             Dim lines = IO.File.ReadAllLines(path)
