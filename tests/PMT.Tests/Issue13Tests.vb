@@ -355,6 +355,38 @@ Public Class Issue13Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CopiesAndPastesStationsWithTheirBuffers()
+        Dim f = FastLine()
+        Try
+            ' Copy puts the selected stations and the buffers between them on the clipboard, under
+            ' a format named by a hidden string (its placeholder here, the key).
+            f.mnuSelectAllStations.PerformClick()
+            LeavePanelsUntouched(f)
+            f.mnuCopy.PerformClick()
+            Dim copied = CStr(Clipboard.GetData("94452"))
+            Assert.StartsWith("<Item><ID>1</ID><Name>A</Name>", copied)
+            Assert.EndsWith("<BufferSpaces>50</BufferSpaces><VerticalOffsetPosition>16</VerticalOffsetPosition></Buffer>", copied)
+            ' Paste reads the clipboard's text: copies 16 to the right and down, new IDs after the
+            ' highest (3), the buffer relinked between the copies.
+            Clipboard.SetText(copied)
+            f.mnuPaste.PerformClick()
+            Assert.Equal(4, f.Stations.Count)
+            Assert.Equal(New Point(224, 112), f.Stations(2).Position)
+            Assert.Equal(New Integer() {4, 5}, {f.Stations(2).ID, f.Stations(3).ID})
+            Assert.Equal(2, f.Buffers.Count)
+            Assert.Same(f.Stations(2), f.Buffers(1).PredecessorStation)
+            Assert.Same(f.Stations(3), f.Buffers(1).SuccessorStation)
+            Assert.Equal(50, f.Buffers(1).BufferSpaces)
+            ' One undo takes the whole paste back.
+            f.mnuUndo.PerformClick()
+            Assert.Equal(2, f.Stations.Count)
+            Assert.Equal(1, f.Buffers.Count)
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
 #Region "Rules"
     ' The message boxes' captions are hidden strings: their placeholders are the keys.
     Private Shared Function Captions() As String()
