@@ -387,6 +387,57 @@ Public Class Issue13Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CalculationStepsByHand()
+        Dim f = FastLine()
+        Try
+            Dim calc As PMT.Calculation = Nothing
+            Dim states As New List(Of String)
+            LeavePanelsUntouched(f)
+            WithDialog(Of PMT.frmCalculation)(Sub() f.mnuCalculation.PerformClick(),
+                Sub(c)
+                    ' The manual page: only Initialize is enabled at first; it sets up the forward pass.
+                    c.TabControl1.SelectedTab = c.tabCalculationManual
+                    Application.DoEvents()
+                    states.Add(c.btnManualCalculationInitialize.Enabled & " " & c.btnManualCalculationForward.Enabled)
+                    c.btnManualCalculationInitialize.PerformClick()
+                    states.Add(c.btnManualCalculationInitialize.Enabled & " " & c.btnManualCalculationForward.Enabled & " " & c.btnManualCalculationBackward.Enabled)
+                    ' One subsystem: one forward step ends the forward pass, one backward step the
+                    ' iteration; two iterations reach the exactness.
+                    For i = 1 To 2
+                        c.btnManualCalculationGoToEnd.PerformClick()
+                        states.Add(c.btnManualCalculationForward.Enabled & " " & c.btnManualCalculationBackward.Enabled)
+                        c.btnManualCalculationGoToBeginning.PerformClick()
+                    Next
+                    calc = Field(Of PMT.Calculation)(c, "Calculation")
+                End Sub)
+            Assert.Equal(New String() {"True False", "False True False", "False True", "False True"}, states.ToArray())
+            Assert.True(calc.Finished)
+            Assert.Equal(1D, calc.ServiceRates(f.Stations(1)))
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PrintPreviewShowsTheLine()
+        Dim f = FastLine()
+        Try
+            ' The preview prints on pages as wide as the page's printable width less its margins;
+            ' the line (x from 188 to 420) fits on one page.
+            LeavePanelsUntouched(f)
+            f.mnuPrintPreview.PerformClick()
+            Application.DoEvents()
+            Dim preview = Application.OpenForms.OfType(Of PrintPreviewDialog)().Single()
+            Assert.Same(f.prntDocument, preview.Document)
+            Assert.Equal(1, Field(Of Integer)(f, "_needsRefresh"))
+            Assert.Equal(1, Field(Of Integer)(f, "_clickCount"))
+            preview.Close()
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
 #Region "Rules"
     ' The message boxes' captions are hidden strings: their placeholders are the keys.
     Private Shared Function Captions() As String()
