@@ -438,6 +438,27 @@ Public Class Issue13Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub DragsAStationAndUndoesTheMove()
+        Dim f = TwoStationLine()
+        Try
+            ' Select A, then drag it by (32, 32): it lands on the grid at (240, 128), its buffer
+            ' still in front of B.
+            Click(f, 228, 116)
+            Mouse(f, "Down", 228, 116)
+            Mouse(f, "Move", 260, 148)
+            Mouse(f, "Up", 260, 148)
+            Assert.Equal(New Point(240, 128), f.Stations(0).Position)
+            Assert.Same(f.Stations(0), f.Buffers(0).PredecessorStation)
+            f.mnuUndo.PerformClick()
+            Assert.Equal(New Point(208, 96), f.Stations(0).Position)
+            f.mnuRedo.PerformClick()
+            Assert.Equal(New Point(240, 128), f.Stations(0).Position)
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
 #Region "Rules"
     ' The message boxes' captions are hidden strings: their placeholders are the keys.
     Private Shared Function Captions() As String()
