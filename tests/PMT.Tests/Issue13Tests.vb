@@ -261,6 +261,8 @@ Public Class Issue13Tests
             LeavePanelsUntouched(f)
             WithDialog(Of PMT.frmCalculation)(Sub() f.btnCalculation.PerformClick(),
                 Sub(c)
+                    c.TabControl1.SelectedTab = c.tabCalculationAuto
+                    Application.DoEvents()
                     c.btnStartAutomaticCalculation.PerformClick()
                     calc = Field(Of PMT.Calculation)(c, "Calculation")
                 End Sub)
