@@ -6,7 +6,6 @@ Namespace PMT
 Partial Public Class Talteno
     Inherits System.Windows.Forms.Form
 
-    Private iFlx As Integer
 
     'für Grid1 Parameterdefinition
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
@@ -133,7 +132,7 @@ Partial Public Class Talteno
             End With
             F1Parameter.EndUpdate()
 
-            Button1.Text = CreateItemByIndex(5418) & SharedState.CaptionSuffix
+            Button1.Text = CreateItemByIndex(5418) & SharedState.ButtonSuffix
         End If
 
     End Sub

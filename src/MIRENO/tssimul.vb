@@ -3,16 +3,6 @@ Namespace PMT
 Partial Public Class tssimul
     Inherits System.Windows.Forms.Form
 
-    Private _demandSpreadA, _demandSpreadB As Single
-    Private _cellIndexBuffer, _rowIndexBuffer As Integer()
-    Private _peakValue, _baseOffset, _gainFactor As Single
-    Private _currentStage, _activeRow As Integer
-    Private _evMean, _startDelay, _endDelay As Single
-    Private _evSeries() As Single
-    Private _outputBuffer() As Single
-    Private _massSamples() As Single
-    Private _demandRecords As List(Of Geometry.UiDefaults.ArrivalTimes)
-    Private _gridColumns As List(Of Geometry.UiDefaults.Point3)
 
     Public Sub NumeinFG(sender As Object, e As KeyPressEditEventArgs)
         ' Clear any earlier hint on every key press, so a message stays only while the rejected
@@ -123,7 +113,7 @@ Partial Public Class tssimul
         Loop
     End Sub
 
-    Private Sub HandleModeChange(sender As Object, e As EventArgs)
+    Private Sub HandleModeChange(sender As Object, e As EventArgs) Handles NormalverteilungToolStripMenuItem.Click
         SetMenuItemChecked(GetNormalverteilungMenuItem(Me), True)
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), False)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), False)
@@ -138,7 +128,7 @@ Partial Public Class tssimul
         SetButtonText(GetFirstButton(Me), GetResourceByIndex(5418) & Localization.SharedState.StartCaptionSuffix)
     End Sub
 
-    Private Sub HandleStartClick(sender As Object, e As EventArgs)
+    Private Sub HandleStartClick(sender As Object, e As EventArgs) Handles DiskreteVerteilungToolStripMenuItem.Click
         SetMenuItemChecked(GetNormalverteilungMenuItem(Me), False)
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), True)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), False)
@@ -161,7 +151,7 @@ Partial Public Class tssimul
         SetButtonText(GetFirstButton(Me), GetResourceByIndex(5418) & Localization.SharedState.StartCaptionSuffix)
     End Sub
 
-    Private Sub HandleStopClick(sender As Object, e As EventArgs)
+    Private Sub HandleStopClick(sender As Object, e As EventArgs) Handles GammaverteilungToolStripMenuItem.Click
         SetMenuItemChecked(GetNormalverteilungMenuItem(Me), False)
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), False)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), True)
