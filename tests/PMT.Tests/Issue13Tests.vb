@@ -261,6 +261,8 @@ Public Class Issue13Tests
             LeavePanelsUntouched(f)
             WithDialog(Of PMT.frmCalculation)(Sub() f.btnCalculation.PerformClick(),
                 Sub(c)
+                    c.TabControl1.SelectedTab = c.tabCalculationAuto
+                    Application.DoEvents()
                     c.btnStartAutomaticCalculation.PerformClick()
                     calc = Field(Of PMT.Calculation)(c, "Calculation")
                 End Sub)
@@ -350,6 +352,110 @@ Public Class Issue13Tests
             Assert.Equal(3, f.Buffers(0).ID)
             ' Later saves go to the file just opened.
             Assert.Equal(path, f.dlgSaveAs.FileName)
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CopiesAndPastesStationsWithTheirBuffers()
+        Dim f = FastLine()
+        Try
+            ' Copy puts the selected stations and the buffers between them on the clipboard, under
+            ' a format named by a hidden string (its placeholder here, the key).
+            f.mnuSelectAllStations.PerformClick()
+            LeavePanelsUntouched(f)
+            f.mnuCopy.PerformClick()
+            Dim copied = CStr(Clipboard.GetData("94452"))
+            Assert.StartsWith("<Item><ID>1</ID><Name>A</Name>", copied)
+            Assert.EndsWith("<BufferSpaces>50</BufferSpaces><VerticalOffsetPosition>16</VerticalOffsetPosition></Buffer>", copied)
+            ' Paste reads the clipboard's text: copies 16 to the right and down, new IDs after the
+            ' highest (3), the buffer relinked between the copies.
+            Clipboard.SetText(copied)
+            f.mnuPaste.PerformClick()
+            Assert.Equal(4, f.Stations.Count)
+            Assert.Equal(New Point(224, 112), f.Stations(2).Position)
+            Assert.Equal(New Integer() {4, 5}, {f.Stations(2).ID, f.Stations(3).ID})
+            Assert.Equal(2, f.Buffers.Count)
+            Assert.Same(f.Stations(2), f.Buffers(1).PredecessorStation)
+            Assert.Same(f.Stations(3), f.Buffers(1).SuccessorStation)
+            Assert.Equal(50, f.Buffers(1).BufferSpaces)
+            ' One undo takes the whole paste back.
+            f.mnuUndo.PerformClick()
+            Assert.Equal(2, f.Stations.Count)
+            Assert.Equal(1, f.Buffers.Count)
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CalculationStepsByHand()
+        Dim f = FastLine()
+        Try
+            Dim calc As PMT.Calculation = Nothing
+            Dim states As New List(Of String)
+            LeavePanelsUntouched(f)
+            WithDialog(Of PMT.frmCalculation)(Sub() f.mnuCalculation.PerformClick(),
+                Sub(c)
+                    ' The manual page: only Initialize is enabled at first; it sets up the forward pass.
+                    c.TabControl1.SelectedTab = c.tabCalculationManual
+                    Application.DoEvents()
+                    states.Add(c.btnManualCalculationInitialize.Enabled & " " & c.btnManualCalculationForward.Enabled)
+                    c.btnManualCalculationInitialize.PerformClick()
+                    states.Add(c.btnManualCalculationInitialize.Enabled & " " & c.btnManualCalculationForward.Enabled & " " & c.btnManualCalculationBackward.Enabled)
+                    ' One subsystem: one forward step ends the forward pass, one backward step the
+                    ' iteration; two iterations reach the exactness.
+                    For i = 1 To 2
+                        c.btnManualCalculationGoToEnd.PerformClick()
+                        states.Add(c.btnManualCalculationForward.Enabled & " " & c.btnManualCalculationBackward.Enabled)
+                        c.btnManualCalculationGoToBeginning.PerformClick()
+                    Next
+                    calc = Field(Of PMT.Calculation)(c, "Calculation")
+                End Sub)
+            Assert.Equal(New String() {"True False", "False True False", "False True", "False True"}, states.ToArray())
+            Assert.True(calc.Finished)
+            Assert.Equal(1D, calc.ServiceRates(f.Stations(1)))
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PrintPreviewShowsTheLine()
+        Dim f = FastLine()
+        Try
+            ' The preview prints on pages as wide as the page's printable width less its margins;
+            ' the line (x from 188 to 420) fits on one page.
+            LeavePanelsUntouched(f)
+            f.mnuPrintPreview.PerformClick()
+            Application.DoEvents()
+            Dim preview = Application.OpenForms.OfType(Of PrintPreviewDialog)().Single()
+            Assert.Same(f.prntDocument, preview.Document)
+            Assert.Equal(1, Field(Of Integer)(f, "_needsRefresh"))
+            Assert.Equal(1, Field(Of Integer)(f, "_clickCount"))
+            preview.Close()
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DragsAStationAndUndoesTheMove()
+        Dim f = TwoStationLine()
+        Try
+            ' Select A, then drag it by (32, 32): it lands on the grid at (240, 128), its buffer
+            ' still in front of B.
+            Click(f, 228, 116)
+            Mouse(f, "Down", 228, 116)
+            Mouse(f, "Move", 260, 148)
+            Mouse(f, "Up", 260, 148)
+            Assert.Equal(New Point(240, 128), f.Stations(0).Position)
+            Assert.Same(f.Stations(0), f.Buffers(0).PredecessorStation)
+            f.mnuUndo.PerformClick()
+            Assert.Equal(New Point(208, 96), f.Stations(0).Position)
+            f.mnuRedo.PerformClick()
+            Assert.Equal(New Point(240, 128), f.Stations(0).Position)
         Finally
             Finish(f)
         End Try
