@@ -111,12 +111,7 @@ Namespace Helpers
             DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).AllowDragging = value
         End Sub
         Friend Sub SetGridEditOptions(grid As Object, value As C1.Win.C1FlexGrid.EditFlags)
-            ' The grid stand-in has no EditOptions yet; then the grid keeps its default options.
-            Try
-                Dim target As Object = grid
-                target.EditOptions = value
-            Catch ex As MissingMemberException
-            End Try
+            DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).EditOptions = value
         End Sub
         Friend Function GetGanttValue(text As Object) As String
             Return CStr(text)

@@ -12,6 +12,8 @@ Namespace Global.Lassalle.Flow
             Try
                 g.SmoothingMode = SmoothingMode.AntiAlias
                 g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+                g.PageUnit = PageUnit
+                g.PageScale = PageScale
                 g.TranslateTransform(AutoScrollPosition.X, AutoScrollPosition.Y)
                 g.ScaleTransform(ZoomX, ZoomY)
                 Dim visible As RectangleF = ScreenToDiagramRect(e.ClipRectangle)

@@ -376,6 +376,10 @@ Namespace Global.Lassalle.Flow
 
 #Region "Zoom and grid"
 
+        ''' <summary>The unit and scale the diagram is drawn in (Pixel and 1 draw it as it is).</summary>
+        Public Property PageUnit As GraphicsUnit = GraphicsUnit.Pixel
+        Public Property PageScale As Single = 1.0F
+
         ''' <summary>Zoom factors; assign a number (Zoom = 1.5F) or change X and Y.</summary>
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
         Public Property Zoom As Global.Lassalle.Flow.Zoom

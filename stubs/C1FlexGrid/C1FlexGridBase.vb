@@ -167,6 +167,9 @@ Namespace Global.C1.Win.C1FlexGrid
             End Get
         End Property
 
+        ''' <summary>The editor's options (kept).</summary>
+        Public Property EditOptions As EditFlags = EditFlags.All
+
         ''' <summary>The outline tree's settings.</summary>
         Public ReadOnly Property Tree As New GridTree
 
