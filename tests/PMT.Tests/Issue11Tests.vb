@@ -22,6 +22,11 @@ Public Class Issue11Tests
         Return CType(target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), T)
     End Function
 
+    ''' <summary>A string-pool entry as the program reads it (the stand-in answers with a placeholder).</summary>
+    Private Shared Function Pool(key As Integer) As String
+        Return Helpers.FlexGridHelpers.GetResource(key)
+    End Function
+
     Private Shared Sub SetField(target As Object, name As String, value As Object)
         target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(target, value)
     End Sub
@@ -48,7 +53,7 @@ Public Class Issue11Tests
         SetField(f, "_startTicks", 1L)
         SetField(f, "_gammaShape", 0.000001F)
         SetField(f, "_serviceLevel", CSng(Val(q) + Val(s)))
-        f.Button1.Text = "_5418" & Localization.SharedState.ContinueCaption
+        f.Button1.Text = Pool(5418) & Localization.SharedState.ContinueCaption
     End Sub
 
     <Fact>
@@ -125,7 +130,7 @@ Public Class Issue11Tests
         SetField(f, "_floatValue10", 999999.0F)
         SetField(f, "_floatValue5", CSng((Val(bigS) + Val(smallS)) / 2))
         SetField(f, "_floatValue6", CSng((Val(bigS) + Val(smallS)) / 2))
-        f.Button1.Text = "_5418" & ResourceKeys.CellText.NextText
+        f.Button1.Text = Pool(5418) & ResourceKeys.CellText.NextText
     End Sub
 
     <Fact>
@@ -226,7 +231,7 @@ Public Class Issue11Tests
         f.fg3.Rows.Count = Math.Max(f.fg3.Rows.Count, periods + 3)
         f.fg3.Cols.Count = Math.Max(f.fg3.Cols.Count, 12)
         f.fg3(1, 7) = "0"
-        f.Button1.Text = "_5418" & Localization.SharedState.FirstTabSuffix
+        f.Button1.Text = Pool(5418) & Localization.SharedState.FirstTabSuffix
         Return f
     End Function
 
@@ -287,7 +292,7 @@ Public Class Issue11Tests
             f.betaziel.Text = "0.95"
             f.GridThree.Rows.Count = 2
             f.GridThree(1, 1) = "100"
-            f.Button1.Text = "_5418" & Localization.SharedState.StartCaption
+            f.Button1.Text = Pool(5418) & Localization.SharedState.StartCaption
             f.Button1.PerformClick()
             Dim levels = Field(Of Single())(f, "_buffer")
             Assert.InRange(levels(1), 106.5!, 107.3!)
@@ -423,7 +428,7 @@ Public Class Issue11Tests
             f.fg3.Rows.Count = Math.Max(f.fg3.Rows.Count, 3)
             f.fg3.Cols.Count = Math.Max(f.fg3.Cols.Count, 12)
             f.fg3(1, 1) = "100"
-            f.Button1.Text = "_5418" & Localization.SharedState.ButtonCaption
+            f.Button1.Text = Pool(5418) & Localization.SharedState.ButtonCaption
             f.Button1.PerformClick()
             Dim lots = Field(Of Single())(f, "Buffer")
             Assert.InRange(lots(1), 106.5!, 107.3!)
