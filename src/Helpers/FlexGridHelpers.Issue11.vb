@@ -16,7 +16,7 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
-    Friend Function GetResource(key As Integer) As String
+    Friend Function GetResource(key As Integer) As Object
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
@@ -56,7 +56,7 @@ Partial Module FlexGridHelpers
         Return DirectCast(tabs, TabControl).SelectedIndex
     End Function
 
-    Friend Function GetTabPages(tabs As Object) As TabControl.TabPageCollection
+    Friend Function GetTabPages(tabs As Object) As Object
         Return DirectCast(tabs, TabControl).TabPages
     End Function
 
@@ -457,10 +457,6 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function ParseStringValue(value As Object) As Double
-        Return CDbl(value)
-    End Function
-
-    Friend Function ParseValue(value As Object) As Double
         Return CDbl(value)
     End Function
 

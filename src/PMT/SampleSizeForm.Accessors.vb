@@ -98,5 +98,10 @@ Partial Public Class SampleSizeForm
         PMT.pomall.fgDrucken(grid, title)
     End Sub
 
+    ''' <summary>A probability-table cell as a number (CDbl, so a cell holding a number reads too).</summary>
+    Friend Shared Function ParseValue(value As Object) As Double
+        Return CDbl(value)
+    End Function
+
 End Class
 End Namespace
