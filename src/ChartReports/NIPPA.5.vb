@@ -6,8 +6,6 @@ Namespace PMT
 Partial Public Class NIPPA
     Inherits System.Windows.Forms.Form
 
-    Dim _nodeSize As Single
-    Dim _columnOrder() As Integer
 
     Public Sub bild2()
 
@@ -59,7 +57,7 @@ Partial Public Class NIPPA
 
         ' Unless AlwaysScale is set, raw coordinates are used when the largest value already lies
         ' inside the control. The x and y axes are tested separately.
-        If Not UiDefaults.AlwaysScale Then
+        If Not UiDefaults.FitToView Then
             If AddFlow1.Width > maxx Then xch = 1
             If AddFlow1.Height > ymax Then ych = 1
         End If
@@ -184,18 +182,18 @@ Partial Public Class NIPPA
 
     End Sub
 
-    Private Sub OnGridRefreshRequested(sender As System.Object, e As System.EventArgs)
+    Private Sub OnGridRefreshRequested(sender As System.Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ForwardPairOperation(ContextMenuStrip1.SourceControl, "A4:I125")
 
     End Sub
 
-    Private Sub OnGridUpdateRequested(sender As System.Object, e As System.EventArgs)
+    Private Sub OnGridUpdateRequested(sender As System.Object, e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
 
         ForwardPairUpdate(ContextMenuStrip1.SourceControl, "A4:I125")
 
     End Sub
 
-    Private Sub FillGridCells(sender As System.Object, e As System.EventArgs)
+    Private Sub FillGridCells(sender As System.Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim zeilind As Integer
         Dim colind As Integer
 
@@ -218,7 +216,7 @@ Partial Public Class NIPPA
 
     End Sub
 
-    Private Sub FillGridRowValues(sender As System.Object, e As System.EventArgs)
+    Private Sub FillGridRowValues(sender As System.Object, e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim zeilind As Integer
         Dim colind As Integer
