@@ -649,6 +649,10 @@ Partial Module FlexGridHelpers
         DirectCast(grid, C1FlexGridBase).AutoClipboard = value
     End Sub
 
+    Friend Sub SetGridClipboardCopyMode(grid As Object, value As ClipboardCopyModeEnum)
+        DirectCast(grid, C1FlexGridBase).ClipboardCopyMode = value
+    End Sub
+
     ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
     Friend Sub ApplyHelperSetting(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)

@@ -79,7 +79,7 @@ Partial Public Class StaticUncertainty
         SetColumnFixed(GetGridCols(n), 0)
         SetRowFixed(GetGridRows(n), 0)
         SetGridAutoClipboard(n, True)
-        'PENDING-STUB (the C1FlexGrid stand-in has no ClipboardCopyMode): SetGridClipboardCopyMode(n, ClipboardCopyModeEnum.[Default])
+        SetGridClipboardCopyMode(n, ClipboardCopyModeEnum.[Default])
         SetScrollableBorderStyle(n, Geometry.UiDefaults.DefaultBorderStyle)
         styles = GetGridStyles(n)
         SetCellBorderStyle(GetCellStyleBorder(GetCellStyleEmptyArea(styles)), BorderStyleEnum.None)

@@ -192,7 +192,7 @@ Partial Module pomall
         ' approximation of E(fehl)
 
         Dim vshd As Double
-        vshd = 1 - N01FehlProb(Z)
+        vshd = N01FehlProb(Z)
         N01ErwFehl = N01Dichte(Z) - Z * vshd
 
     End Function

@@ -167,6 +167,9 @@ Namespace Global.C1.Win.C1FlexGrid
             End Get
         End Property
 
+        ''' <summary>What Ctrl+C copies: the cells' text (the only mode here).</summary>
+        Public Property ClipboardCopyMode As ClipboardCopyModeEnum
+
         ''' <summary>The editor's options (kept).</summary>
         Public Property EditOptions As EditFlags = EditFlags.All
 

@@ -4,6 +4,11 @@
 Namespace Global.C1.Win.C1FlexGrid
 
     ''' <summary>Text alignment of a cell. "General" aligns numbers right and text left.</summary>
+    ''' <summary>What Ctrl+C copies besides the cells' text.</summary>
+    Public Enum ClipboardCopyModeEnum
+        [Default] = 0
+    End Enum
+
     ''' <summary>How the outline tree is drawn.</summary>
     Public Enum TreeStyleFlags
         None = 0

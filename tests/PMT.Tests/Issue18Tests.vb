@@ -172,4 +172,11 @@ Public Class Issue18Tests
     End Function
 #End Region
 
+    <Fact>
+    Public Sub PomallExpectedShortageIsTheStandardNormalLossFunction()
+        ' L(z) = phi(z) - z * P(Z > z): L(0) = 0.3989, L(1) = 0.2420 - 0.1587 = 0.0833.
+        Assert.Equal(0.3989, PMT.pomall.N01ErwFehl(0), 3)
+        Assert.Equal(0.0833, PMT.pomall.N01ErwFehl(1), 3)
+    End Sub
+
 End Class
