@@ -460,8 +460,9 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2)._ganttChart = DirectCast(value, POMGantt)
     End Sub
 
-    Friend Shared Function GetGanttChart(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._ganttChart
+    ' GetGanttChart reads a Gantt settings object's chart part (the form's chart is GetGanttControl).
+    Friend Shared Function GetGanttChart(ByVal properties As Object) As Object
+        Return DirectCast(properties, GanttProperties).Chart
     End Function
 
     Friend Shared Sub SetGanttControl(ByVal target As Object, ByVal value As Object)
@@ -861,5 +862,20 @@ Partial Public Class GanttChartForm2
         End Function
     End Class
 #End Region
+
+    ' In this screen the pieces pass their tables, not grids.
+    Friend Shared Sub SetCellValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
+        table(row, col) = value
+    End Sub
+
+    ' Here the rows asked for are the sizer grid's bands.
+    Friend Shared Function GetGridRows2(ByVal sizerGrid As Object) As Object
+        Return sizerGrid.Rows
+    End Function
+
+    ' Here the pieces join numbers to texts too: each part is read as text.
+    Friend Shared Function ConcatThreeStrings(ByVal first As Object, ByVal second As Object, ByVal third As Object) As Object
+        Return CStr(first) & CStr(second) & CStr(third)
+    End Function
 End Class
 End Namespace

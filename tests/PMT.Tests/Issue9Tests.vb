@@ -95,6 +95,26 @@ Public Class Issue9Tests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub PlspOpensWithItsSampleCosts()
+        Dim f As PMT.GanttChartForm2 = Helpers.FlexGridHelpers.GetPlsp(Forms())
+        ' The count boxes show the hidden number format, so leaving them warns; the box is closed.
+        Dim shown As New List(Of String)
+        Dim closer = CloseMessageBoxes(shown)
+        ' The sizers' layouts are hidden pool strings; the test gives each one of three rows.
+        f.C1Sizer1.GridDefinition = "10:False:False;45:False:False;45:False:False" & vbTab & "100:False:False"
+        f.C1Sizer2.GridDefinition = "10:False:False;45:False:False;45:False:False" & vbTab & "100:False:False"
+        f.Show()
+        Application.DoEvents()
+        ' Sample 1: three products with setup costs 400, 150, 100 and holding costs 2, 1.5, 1.
+        Dim c = f.fgKosten
+        Assert.Equal({"400", "150", "100"}, {CStr(c(1, 1)), CStr(c(2, 1)), CStr(c(3, 1))})
+        Assert.Equal({"2", "1.5", "1"}, {CStr(c(1, 2)), CStr(c(2, 2)), CStr(c(3, 2))})
+        f.Close()
+        Application.DoEvents()
+        closer.Stop()
+    End Sub
+
     ' Closes the message boxes a calculation shows at its end (a modal box would block the test).
     Private Shared Function CloseMessageBoxes(texts As List(Of String)) As Timer
         Dim closer As New Timer With {.Interval = 100}
