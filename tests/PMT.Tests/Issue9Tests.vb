@@ -216,4 +216,67 @@ Public Class Issue9Tests
         Assert.Equal({48.0F, 100, 0, 0, 30, 55}, {lots(2, 1), lots(2, 2), lots(2, 3), lots(2, 4), lots(2, 5), lots(2, 6)})
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub MrpInteractiveModeShowsEachLevelInItsMessageBox()
+        Forms()
+        FreshStructure()
+        Dim f As PMT.DISPOSTF = Helpers.FlexGridHelpers.GetDisposTf(Forms())
+        f.Show()
+        Application.DoEvents()
+        f.Beispiel1MenuItem.PerformClick()
+        f.NpBox.Text = "8"
+        f.InteraktivCheckBox.Checked = True
+        ' The low-level code step shows diaMessage for each link it walks; close each one.
+        Dim shown As New List(Of String)
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each o As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If TypeOf o Is PMT.diaMessage Then shown.Add(CType(o, PMT.diaMessage).Label1.Text) : o.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        f.Button1.PerformClick()
+        closer.Stop()
+        ' A message for each link walked, at least one per link of the graph.
+        Assert.True(shown.Count >= 7)
+        Assert.All(shown, Sub(t) Assert.Contains(Localization.SharedState.LevelLabel, t))
+        ' Low-level codes (longest path from the end product): 1 at 0; 2 and 3 at 1; 5 and 6
+        ' at 2 (5 goes into 3 and into 2); 4 at 3 (4 goes into 6); 7 at 3 (7 goes into 6).
+        Dim codes = Field(Of Integer())(f, "_demandQuantities")
+        Assert.Equal({0, 1, 1, 3, 2, 2, 3}, {codes(1), codes(2), codes(3), codes(4), codes(5), codes(6), codes(7)})
+        f.InteraktivCheckBox.Checked = False
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AbcAnalysisOfZeroValuesKeepsSharesAtZero()
+        Dim f As PMT.ChartReportForm = Helpers.FlexGridHelpers.GetAbc(Forms())
+        ShowForm(f)
+        Dim file As String = Path.GetTempFileName()
+        IO.File.WriteAllText(file, "0" & vbCrLf & "0" & vbCrLf)
+        f.DatenLesen(file)
+        ' A zero total gives each item a value share of 0 (no division by zero); the item share
+        ' still grows by a half per item.
+        Assert.Equal({0.0, 0.0}, {CDbl(f.glsys(1, 6)), CDbl(f.glsys(2, 6))})
+        Assert.Equal(0.5, CDbl(f.glsys(1, 4)), 5)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub GozintoEquationsAlternateBetweenSetupAndSolve()
+        Forms()
+        FreshStructure()
+        Dim f As PMT.Talteno = Helpers.FlexGridHelpers.GetTalteno(Forms())
+        f.Show()
+        Application.DoEvents()
+        Assert.Equal(Localization.SharedState.SetupText, f.Button1.Text)
+        ' Setup: the result grid shows I - A (diagonal 1, the quantities negated).
+        f.Button1.PerformClick()
+        Assert.Equal(Localization.SharedState.SolveText, f.Button1.Text)
+        Assert.Equal({1.0, -3.0, -2.0}, {CDbl(f.ergeb(1, 1)), CDbl(f.ergeb(2, 1)), CDbl(f.ergeb(3, 1))})
+        f.Button1.PerformClick()
+        Assert.Equal(Localization.SharedState.SetupText, f.Button1.Text)
+        f.Close()
+    End Sub
 End Class
