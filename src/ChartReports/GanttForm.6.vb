@@ -90,6 +90,7 @@ Partial Public Class GanttForm
 
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
+        WireEvents()
 
         Dim i As Integer
         Try
@@ -163,7 +164,7 @@ Partial Public Class GanttForm
 
         ' Scheme 1 is applied at construction, before the form is shown.
         _colorIndex = 1
-        ApplyColorScheme(_colorIndex)
+        RankActivities(_colorIndex)
 
     End Sub
 

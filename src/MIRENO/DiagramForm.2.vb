@@ -170,36 +170,36 @@ Partial Class DiagramForm
 #End Region
 
 #Region "Menüauswahl"
-    Private Sub SaveMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SaveMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
 
         FlexchartSpeichern()
     End Sub
 
-    Private Sub ClipboardMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ClipboardMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
 
         FlexchartClipboard()
     End Sub
 
-    Private Sub PrintMenuClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PrintMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
 
         FlexchartDrucken()
     End Sub
 
-    Private Sub GridLayoutClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GridLayoutClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
 
         ' SourceControl is the control that opened ContextMenuStrip1. The cast throws if that
         ' control is not a C1FlexGrid.
         AssignLateBoundValue(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub GridResetClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub GridResetClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
         InvokeLateBoundAction(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceObject(2540))
     End Sub
 #End Region
 
 #Region "Tabellengröße"
-    Private Sub RefreshGridCells(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RefreshGridCells(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
 
@@ -214,23 +214,23 @@ Partial Class DiagramForm
             Zeilen = List21.Rows.Count
             Spalten = List21.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(111060)) Then
-            Zeilen = DataGroup0.Rows.Count
-            Spalten = DataGroup0.Cols.Count
+            Zeilen = Daten0.Rows.Count
+            Spalten = Daten0.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(111076)) Then
-            Zeilen = DataGroup1.Rows.Count
-            Spalten = DataGroup1.Cols.Count
+            Zeilen = Daten1.Rows.Count
+            Spalten = Daten1.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(111136)) Then
-            Zeilen = DataGroup2.Rows.Count
-            Spalten = DataGroup2.Cols.Count
+            Zeilen = Daten2.Rows.Count
+            Spalten = Daten2.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(110958)) Then
-            Zeilen = ConstantsGroup0.Rows.Count
-            Spalten = ConstantsGroup0.Cols.Count
+            Zeilen = Konstanten0.Rows.Count
+            Spalten = Konstanten0.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(110984)) Then
-            Zeilen = ConstantsGroup1.Rows.Count
-            Spalten = ConstantsGroup1.Cols.Count
+            Zeilen = Konstanten1.Rows.Count
+            Spalten = Konstanten1.Cols.Count
         ElseIf ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(111034)) Then
-            Zeilen = ConstantsGroup2.Rows.Count
-            Spalten = ConstantsGroup2.Cols.Count
+            Zeilen = Konstanten2.Rows.Count
+            Spalten = Konstanten2.Cols.Count
         End If
 
         Try

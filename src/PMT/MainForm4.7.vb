@@ -72,7 +72,7 @@ Namespace PMT
             ' An exception while drawing is discarded, so the diagram below is still sized to the
             ' demand list and supply grid.
             Try
-                If Global.Helpers.FlexGridHelpers.UseNetworkView Then
+                If Global.Helpers.FlexGridHelpers.ShowNetwork Then
                     NetzBild()
                 Else
                     ComputeLayout()
@@ -91,14 +91,14 @@ Namespace PMT
             SetColumnWidth(GetColumnAt2(GetGridColumns(demandGrid), 0), GetClientSize(demandGrid).Width)
             demandGrid = Nothing
 
-            If Global.Helpers.FlexGridHelpers.UseNetworkView Then
+            If Global.Helpers.FlexGridHelpers.ShowNetwork Then
                 NetzBild()
             Else
                 Bild()
             End If
         End Sub
 
-        Private Sub InitializeSeries(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub InitializeSeries(ByVal sender As Object, ByVal e As EventArgs) Handles NABox.Leave
             Dim i As Integer
 
             SetControlEnabled(GetActionButton(Me), True)
@@ -157,7 +157,7 @@ Namespace PMT
             _auxCounter = 0
             NamenAktualisieren()
 
-            If Global.Helpers.FlexGridHelpers.UseNetworkView Then
+            If Global.Helpers.FlexGridHelpers.ShowNetwork Then
                 GraphDatenErzeugen()
                 NetzBild()
             Else
@@ -170,7 +170,7 @@ Namespace PMT
             PopulateGrid()
         End Sub
 
-        Private Sub RefreshChart(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RefreshChart(ByVal sender As Object, ByVal e As EventArgs) Handles NBBox.Leave
             Dim i As Integer
 
             SetControlEnabled(GetActionButton(Me), True)
@@ -224,7 +224,7 @@ Namespace PMT
             _maxColumn = _columnCount
             HasErrors = False
 
-            If Global.Helpers.FlexGridHelpers.UseNetworkView Then
+            If Global.Helpers.FlexGridHelpers.ShowNetwork Then
                 GraphDatenErzeugen()
                 NetzBild()
             Else
