@@ -17,7 +17,7 @@ Partial Module FlexGridHelpers
 #Region "Controls"
     ''' <summary>Gives a FlexChart the program's look (pomall.FlexchartStil).</summary>
     Friend Sub ResetControl(ByVal chart As Object)
-        'PENDING-POMALL PMT.pomall.FlexchartStil(chart)
+        PMT.pomall.FlexchartStil(chart)
     End Sub
 
     Friend Function GetDefaultWindowColor() As Color
@@ -52,43 +52,43 @@ Partial Module FlexGridHelpers
 #Region "Grid jobs of the context menus (pomall)"
     ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
     Friend Sub BindHandler(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        PMT.pomall.fgAlsExcelSpeichern(grid, title)
     End Sub
 
     ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
     Friend Sub UnbindHandler(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+        PMT.pomall.fgDrucken(grid, title)
     End Sub
 
     ''' <summary>Copies rows x columns of the grid to the clipboard (pomall.fgKopieren).</summary>
     Friend Sub SetGridCell(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+        PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
     ''' <summary>Copies rows x columns of the grid to the clipboard as a TeX table (pomall.fgKopierenTex).</summary>
     Friend Sub SetGridRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 
     Friend Sub FillFlexGrid(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+        PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
     Friend Sub RefreshFlexGrid(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 
     Friend Sub ClearFlexGridFormat(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        PMT.pomall.fgAlsExcelSpeichern(grid, title)
     End Sub
 
     Friend Sub SetFlexGridFormat(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+        PMT.pomall.fgDrucken(grid, title)
     End Sub
 
     ''' <summary>Saves a control's grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
     Friend Sub ExportToExcel(ByVal target As Object)
-        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(target, "")
+        PMT.pomall.fgAlsExcelSpeichern(target, "")
     End Sub
 #End Region
 
@@ -228,7 +228,7 @@ Partial Module FlexGridHelpers
 #Region "Forms, dialogs and diagrams"
     ''' <summary>Places and sizes a module form as the program does (pomall.Zentrier).</summary>
     Friend Sub PrepareForm(ByVal form As Object)
-        'PENDING-POMALL PMT.pomall.Zentrier(form)
+        PMT.pomall.Zentrier(form)
     End Sub
 
     Friend Function GetDialogFileName(ByVal dialog As Object) As Object
@@ -259,15 +259,15 @@ Partial Module FlexGridHelpers
 
 #Region "Grid jobs of the context menus (more names)"
     Friend Sub ApplyGridOption(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        PMT.pomall.fgAlsExcelSpeichern(grid, title)
     End Sub
 
     Friend Sub ApplyGridFormat(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+        PMT.pomall.fgDrucken(grid, title)
     End Sub
 
     Friend Sub MergeGridCells(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+        PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 #End Region
 #Region "Buttons"
@@ -933,11 +933,11 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Sub InvokeSupportAction(ByVal chart As Object)
-        'PENDING-POMALL PMT.pomall.FlexchartStil(chart)
+        PMT.pomall.FlexchartStil(chart)
     End Sub
 
     Friend Sub InvokeSupportHelper(ByVal form As Object)
-        'PENDING-POMALL PMT.pomall.Zentrier(form)
+        PMT.pomall.Zentrier(form)
     End Sub
 #End Region
 
@@ -949,19 +949,19 @@ Partial Module FlexGridHelpers
 
 #Region "Grid jobs of the context menus (MRP names)"
     Friend Sub ApplyPairValue(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        PMT.pomall.fgAlsExcelSpeichern(grid, title)
     End Sub
 
     Friend Sub BindPairValue(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+        PMT.pomall.fgDrucken(grid, title)
     End Sub
 
     Friend Sub ApplyRangeFlag(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+        PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
     Friend Sub ApplyRangeValue(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 #End Region
 #Region "Grid cells"
@@ -1114,19 +1114,19 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Sub ForwardPairOperation(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        PMT.pomall.fgAlsExcelSpeichern(grid, title)
     End Sub
 
     Friend Sub ForwardPairUpdate(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+        PMT.pomall.fgDrucken(grid, title)
     End Sub
 
     Friend Sub ForwardRangeChange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+        PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
     Friend Sub ForwardRangeUpdate(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 #End Region
 #Region "Written again from other classes' helper pieces"
@@ -1286,11 +1286,11 @@ Partial Module FlexGridHelpers
     End Sub
 
     Friend Sub InvokeSetup(ByVal form As Object)
-        'PENDING-POMALL PMT.pomall.Zentrier(form)
+        PMT.pomall.Zentrier(form)
     End Sub
 
     Friend Sub InvokeTeardown(ByVal chart As Object)
-        'PENDING-POMALL PMT.pomall.FlexchartStil(chart)
+        PMT.pomall.FlexchartStil(chart)
     End Sub
 
     Friend Function GetFileNameWithoutExtension(ByVal path As Object) As String
@@ -1298,19 +1298,19 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Sub AssignBridgeValue(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        PMT.pomall.fgAlsExcelSpeichern(grid, title)
     End Sub
 
     Friend Sub SetBridgeTarget(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+        PMT.pomall.fgDrucken(grid, title)
     End Sub
 
     Friend Sub SetBridgeCell(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+        PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
     Friend Sub ResetBridgeCell(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 #End Region
 #Region "Written again from other classes' helper pieces"
@@ -1637,7 +1637,7 @@ Partial Module FlexGridHelpers
 
     ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
     Friend Sub ReleaseObject(ByVal form As Object)
-        'PENDING-POMALL PMT.pomall.Zentrier(form)
+        PMT.pomall.Zentrier(form)
     End Sub
 
     Friend Function ParseIntegerString(ByVal value As Object) As Integer
@@ -1662,19 +1662,19 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Sub ForwardValueToHelper(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgAlsExcelSpeichern(grid, title)
+        PMT.pomall.fgAlsExcelSpeichern(grid, title)
     End Sub
 
     Friend Sub ForwardSecondaryToHelper(ByVal grid As Object, ByVal title As Object)
-        'PENDING-POMALL PMT.pomall.fgDrucken(grid, title)
+        PMT.pomall.fgDrucken(grid, title)
     End Sub
 
     Friend Sub ForwardRangeToHelperA(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopieren(grid, rows, cols)
+        PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
     Friend Sub ForwardRangeToHelperB(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
-        'PENDING-POMALL PMT.pomall.fgKopierenTex(grid, rows, cols)
+        PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 #End Region
 #Region "PLSP screen (more)"

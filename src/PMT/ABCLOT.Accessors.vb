@@ -476,7 +476,7 @@ Partial Public Class ABCLOT
 
     ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
     Private Sub InitializeView()
-        'PENDING-POMALL PMT.pomall.Zentrier(Me)
+        PMT.pomall.Zentrier(Me)
     End Sub
 
     ''' <summary>

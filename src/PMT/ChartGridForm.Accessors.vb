@@ -47,7 +47,7 @@ Partial Public Class ChartGridForm
 
     ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
     Private Sub ApplyGridSetup()
-        'PENDING-POMALL PMT.pomall.Zentrier(Me)
+        PMT.pomall.Zentrier(Me)
     End Sub
 
     Private Sub OnHelpClick(sender As Object, e As EventArgs)

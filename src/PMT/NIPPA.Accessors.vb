@@ -275,7 +275,7 @@ Partial Public Class NIPPA
 
     ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
     Friend Shared Sub HandleFormEvent(ByVal form As Object)
-        'PENDING-POMALL PMT.pomall.Zentrier(form)
+        PMT.pomall.Zentrier(form)
     End Sub
 
     Friend Shared Function GetFirstButton(ByVal form As Object) As Object
