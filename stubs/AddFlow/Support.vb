@@ -61,6 +61,14 @@ Namespace Global.Lassalle.Flow
             Return CDbl(CSng(z)) / divisor
         End Operator
 
+        Public Shared Operator =(z As Zoom, value As Double) As Boolean
+            Return CDbl(CSng(z)) = value
+        End Operator
+
+        Public Shared Operator <>(z As Zoom, value As Double) As Boolean
+            Return CDbl(CSng(z)) <> value
+        End Operator
+
         Public Overrides Function ToString() As String
             Return _x.ToString(Globalization.CultureInfo.InvariantCulture) & ";" & _y.ToString(Globalization.CultureInfo.InvariantCulture)
         End Function

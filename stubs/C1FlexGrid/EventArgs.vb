@@ -78,13 +78,13 @@ Namespace Global.C1.Win.C1FlexGrid
 
     ''' <summary>A key typed into the cell editor; Handled drops the key.</summary>
     Public Class KeyPressEditEventArgs
-        Inherits EventArgs
+        Inherits KeyPressEventArgs
         Private ReadOnly _row, _col As Integer
 
         Public Sub New(row As Integer, col As Integer, keyChar As Char)
+            MyBase.New(keyChar)
             _row = row
             _col = col
-            Me.KeyChar = keyChar
         End Sub
 
         Public ReadOnly Property Row As Integer
@@ -99,8 +99,6 @@ Namespace Global.C1.Win.C1FlexGrid
             End Get
         End Property
 
-        Public Property KeyChar As Char
-        Public Property Handled As Boolean
     End Class
 
     ''' <summary>Sorting by a column (BeforeSort/AfterSort).</summary>
