@@ -65,5 +65,7 @@ Public Class LauncherTests
         Assert.False(Licensing2.LicenseManager.IsValidKey(Licensing2.LicenseManager.GetLicenseKey()))
         Assert.False(Licensing2.LicenseManager.GetLicensed())
         Assert.False(Cryptography2.KeyCipher.IsValid("not a signed key"))
+        ' The dongle check finds no dongle.
+        Assert.False(CBool(PMT.pomall.checkbox()))
     End Sub
 End Class
