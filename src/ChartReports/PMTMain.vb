@@ -120,7 +120,7 @@ Namespace PMT
         End Sub
 
         Private Sub HandleCommand25Click(sender As Object, e As EventArgs)
-            ShowFormDialog(GetService(GetDefaultScreen()), Me)
+            ShowFormDialog(Helpers.FlexGridHelpers.GetService(GetDefaultScreen()), Me)
         End Sub
 
         Private Sub HandleCommand26Click(sender As Object, e As EventArgs)

@@ -123,7 +123,8 @@ Namespace PMT
                     ShowDialogForm(GetEfDiskr(GetDefaultScreen()))
 
                 Case GetItemByIndex(238868)
-                    ShowDialogForm(GetService(GetDefaultScreen()))
+                    ' Named in full: inside a form, GetService alone is Component.GetService(Type).
+                    ShowDialogForm(Helpers.FlexGridHelpers.GetService(GetDefaultScreen()))
 
                 Case GetItemByIndex(238886)
                     ShowDialogForm(GetTsPol(GetDefaultScreen()))

@@ -295,7 +295,7 @@ Partial Public Class PMTMain
     End Sub
 
     Private Sub mnuService_Click(a As Object, b As EventArgs)
-        ShowFormDialog(GetService(GetDefaultScreen()), Me)
+        ShowFormDialog(Helpers.FlexGridHelpers.GetService(GetDefaultScreen()), Me)
     End Sub
 
     Private Sub mnuEfDiskr_Click(a As Object, b As EventArgs)

@@ -42,6 +42,118 @@ Public Class LauncherTests
         End Using
     End Sub
 
+    ' Every module tile opens its module's form (the dispatcher key, its tile's text, and the class
+    ' its getter reads from My.Forms). The keys 239616 and 239646 have empty cases and open nothing.
+    ' Each form is closed as soon as it shows; a failure inside a module's own Load (a hidden
+    ' default read as its key) is the module's and is not asserted here.
+    <Fact>
+    Public Sub EveryModuleTileOpensItsForm()
+        TestApp.StartWithoutArguments()
+        Dim expected As New Dictionary(Of Integer, Type) From {
+            {2158, GetType(PMT.ChartReportForm)},
+            {5148, GetType(PMT.ABCLOT)},
+            {30638, GetType(PMT.COLMINPR)},
+            {40882, GetType(PMT.SampleSizeForm)},
+            {42076, GetType(PMT.DDLTFALT)},
+            {44306, GetType(PMT.DISPOSTF)},
+            {53980, GetType(PMT.MainForm6)},
+            {53992, GetType(PMT.GanttForm)},
+            {70172, GetType(PMT.GridEditorForm)},
+            {74876, GetType(PMT.MainForm)},
+            {98336, GetType(PMT.MainForm3)},
+            {117948, GetType(PMT.ChartGridForm)},
+            {202834, GetType(PMT.GanttChartForm)},
+            {206488, GetType(PMT.NIPPA)},
+            {211044, GetType(PMT.GanttChartForm2)},
+            {238752, GetType(PMT.Warte)},
+            {238766, GetType(PMT.shortrt)},
+            {238784, GetType(PMT.Inst1)},
+            {238798, GetType(PMT.prozkon)},
+            {238816, GetType(PMT.QualKon)},
+            {238834, GetType(PMT.TRPROB)},
+            {238850, GetType(PMT.EFDiskr)},
+            {238868, GetType(PMT.Service)},
+            {238886, GetType(PMT.tspol)},
+            {238900, GetType(PMT.tssimul)},
+            {238918, GetType(PMT.SSSimul)},
+            {238936, GetType(PMT.sspol)},
+            {238950, GetType(PMT.sqsimul)},
+            {238968, GetType(PMT.StockPolicyForm)},
+            {238982, GetType(PMT.sqPoisson)},
+            {239004, GetType(PMT.GanttChartForm3)},
+            {239018, GetType(PMT.Ablauf)},
+            {239034, GetType(PMT.GanttForm)},
+            {239046, GetType(PMT.Mehrlos)},
+            {239064, GetType(PMT.ChartGridForm2)},
+            {239080, GetType(PMT.MainForm2)},
+            {239096, GetType(PMT.SilvMeal)},
+            {239116, GetType(PMT.ChartForm)},
+            {239132, GetType(PMT.ChartReportForm2)},
+            {239148, GetType(PMT.BstMeng)},
+            {239166, GetType(PMT.Winters)},
+            {239184, GetType(PMT.Holt)},
+            {239196, GetType(PMT.ExpoGl2)},
+            {239214, GetType(PMT.ExpoGl1)},
+            {239232, GetType(PMT.ZeitReih)},
+            {239252, GetType(PMT.MainForm3)},
+            {239292, GetType(PMT.Talteno)},
+            {239306, GetType(PMT.ExportForm)},
+            {239324, GetType(PMT.DiagramForm)},
+            {239340, GetType(PMT.flabgl)},
+            {239356, GetType(PMT.MainForm)},
+            {239376, GetType(PMT.FLBlumen)},
+            {239396, GetType(PMT.FlowGG1)},
+            {239414, GetType(PMT.FlowMMC)},
+            {239432, GetType(PMT.Markov3)},
+            {239450, GetType(PMT.markov)},
+            {239466, GetType(PMT.Trasub1)},
+            {239484, GetType(PMT.MaschRep)},
+            {239504, GetType(PMT.Uniloc)},
+            {239520, GetType(PMT.FMSStat)},
+            {239538, GetType(PMT.MainForm4)},
+            {239552, GetType(PMT.frmCompPoisson)},
+            {239584, GetType(PMT.MultRegression)},
+            {239680, GetType(PMT.RCPSPinventory)},
+            {239712, GetType(PMT.StaticDynamic)},
+            {239742, GetType(PMT.StaticUncertainty)},
+            {239780, GetType(PMT.StochLosHeuristiken)},
+            {239822, GetType(PMT.NewsVenderVertragRuecknahme)},
+            {239880, GetType(PMT.MainForm5)}
+        }
+        Using main As New PMT.PMTMain()
+            main.Show()
+            Application.DoEvents()
+            Dim tiles = ModuleTiles(main)
+            Dim opened As Type = Nothing
+            Dim others = Function() Application.OpenForms.Cast(Of Form)().Where(Function(f) Not TypeOf f Is PMT.PMTMain).ToList()
+            Dim closer As New Timer With {.Interval = 50}
+            AddHandler closer.Tick, Sub()
+                                        For Each f In others()
+                                            If opened Is Nothing AndAlso f.GetType().Namespace = "PMT" Then opened = f.GetType()
+                                            f.Close()
+                                        Next
+                                    End Sub
+            Dim loadFailure As Threading.ThreadExceptionEventHandler = Sub(s, e)
+                                                                       End Sub
+            AddHandler Application.ThreadException, loadFailure
+            closer.Start()
+            Try
+                For Each entry In expected
+                    opened = Nothing
+                    tiles.First(Function(t) t.Text = Helpers.FlexGridHelpers.GetItemByIndex(entry.Key)).PerformClick()
+                    For Each f In others()
+                        If opened Is Nothing AndAlso f.GetType().Namespace = "PMT" Then opened = f.GetType()
+                        f.Close()
+                    Next
+                    Assert.True(entry.Value Is opened, entry.Key & ": " & entry.Value.Name & " expected, " & If(opened Is Nothing, "nothing", opened.Name) & " opened")
+                Next
+            Finally
+                closer.Stop()
+                RemoveHandler Application.ThreadException, loadFailure
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub FavouritesShowAsTilesInTheFirstGroup()
         TestApp.StartWithoutArguments()
