@@ -120,32 +120,39 @@ Public Class LauncherTests
             {239822, GetType(PMT.NewsVenderVertragRuecknahme)},
             {239880, GetType(PMT.MainForm5)}
         }
+        ' Forms other tests left open are closed first: a form shown modeless cannot be shown modal.
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Close()
+            f.Dispose()
+        Next
         Using main As New PMT.PMTMain()
             main.Show()
             Application.DoEvents()
             Dim tiles = ModuleTiles(main)
-            Dim opened As Type = Nothing
-            Dim others = Function() Application.OpenForms.Cast(Of Form)().Where(Function(f) Not TypeOf f Is PMT.PMTMain).ToList()
+            Dim shown As New List(Of Form)
+            Dim closeOthers = Sub()
+                                  For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not TypeOf x Is PMT.PMTMain).ToList()
+                                      If Not shown.Contains(f) Then shown.Add(f)
+                                      f.Close()
+                                  Next
+                              End Sub
             Dim closer As New Timer With {.Interval = 50}
-            AddHandler closer.Tick, Sub()
-                                        For Each f In others()
-                                            If opened Is Nothing AndAlso f.GetType().Namespace = "PMT" Then opened = f.GetType()
-                                            f.Close()
-                                        Next
-                                    End Sub
+            AddHandler closer.Tick, Sub() closeOthers()
             Dim loadFailure As Threading.ThreadExceptionEventHandler = Sub(s, e)
                                                                        End Sub
             AddHandler Application.ThreadException, loadFailure
             closer.Start()
             Try
                 For Each entry In expected
-                    opened = Nothing
+                    shown.Clear()
                     tiles.First(Function(t) t.Text = Helpers.FlexGridHelpers.GetItemByIndex(entry.Key)).PerformClick()
-                    For Each f In others()
-                        If opened Is Nothing AndAlso f.GetType().Namespace = "PMT" Then opened = f.GetType()
-                        f.Close()
+                    closeOthers()
+                    Dim opened As Form = shown.FirstOrDefault(Function(f) f.GetType().Namespace = "PMT")
+                    ' Disposed, so that My.Forms gives the next user of the module a new form.
+                    For Each f In shown
+                        f.Dispose()
                     Next
-                    Assert.True(entry.Value Is opened, entry.Key & ": " & entry.Value.Name & " expected, " & If(opened Is Nothing, "nothing", opened.Name) & " opened")
+                    Assert.True(opened IsNot Nothing AndAlso entry.Value Is opened.GetType(), entry.Key & ": " & entry.Value.Name & " expected, " & If(opened Is Nothing, "nothing", opened.GetType().Name) & " opened")
                 Next
             Finally
                 closer.Stop()
