@@ -16,7 +16,7 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
-    Friend Function GetResource(key As Integer) As String
+    Friend Function GetResource(key As Integer) As Object
         Return StringResources.IndexLookup.GetString(key)
     End Function
 
@@ -56,7 +56,7 @@ Partial Module FlexGridHelpers
         Return DirectCast(tabs, TabControl).SelectedIndex
     End Function
 
-    Friend Function GetTabPages(tabs As Object) As TabControl.TabPageCollection
+    Friend Function GetTabPages(tabs As Object) As Object
         Return DirectCast(tabs, TabControl).TabPages
     End Function
 
@@ -647,6 +647,10 @@ Partial Module FlexGridHelpers
 
     Friend Sub SetGridAutoClipboard(grid As Object, value As Boolean)
         DirectCast(grid, C1FlexGridBase).AutoClipboard = value
+    End Sub
+
+    Friend Sub SetGridClipboardCopyMode(grid As Object, value As ClipboardCopyModeEnum)
+        DirectCast(grid, C1FlexGridBase).ClipboardCopyMode = value
     End Sub
 
     ''' <summary>Saves the grid as an Excel file (pomall.fgAlsExcelSpeichern).</summary>
