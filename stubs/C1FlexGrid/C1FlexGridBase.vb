@@ -178,6 +178,8 @@ Namespace Global.C1.Win.C1FlexGrid
 
         Public Class GridTree
             Public Property Style As TreeStyleFlags
+            ''' <summary>The column that shows the outline (kept).</summary>
+            Public Property Column As Integer = -1
         End Class
 
         Public ReadOnly Property Styles As CellStyleCollection
