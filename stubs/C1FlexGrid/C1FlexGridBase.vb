@@ -180,6 +180,9 @@ Namespace Global.C1.Win.C1FlexGrid
             Public Property Style As TreeStyleFlags
             ''' <summary>The column that shows the outline (kept).</summary>
             Public Property Column As Integer = -1
+            ''' <summary>The outline's lines (kept).</summary>
+            Public Property LineColor As Color = Color.DarkGray
+            Public Property LineStyle As Drawing2D.DashStyle = Drawing2D.DashStyle.Solid
         End Class
 
         Public ReadOnly Property Styles As CellStyleCollection
