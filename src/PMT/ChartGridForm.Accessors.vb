@@ -54,9 +54,6 @@ Partial Public Class ChartGridForm
         HilfeAufrufen()
     End Sub
 
-    Friend Shared Function GetResourceObject(ByVal index As Integer) As String
-        Return StringResources.IndexLookup.GetString(index)
-    End Function
 
 End Class
 End Namespace

@@ -388,10 +388,6 @@ Partial Public Class GanttForm
     Friend Shared Function GetGridPen(target As Object) As Object
         Return DirectCast(target, GanttProperties.TickStep).GridPen
     End Function
-    ' from PMT/MainForm6.Accessors.vb
-    Friend Shared Function GetLinkIndex(values As Object, row As Integer, col As Integer) As Integer
-        Return CInt(values(row, col))
-    End Function
     ' from PMT/Mehrlos.Accessors.vb
     Friend Shared Function GetMajorTickStep(chart As Object) As GanttProperties.TickStep
         Return DirectCast(chart, GanttProperties.ChartProperties).MajorTickStep
@@ -416,22 +412,10 @@ Partial Public Class GanttForm
     Friend Shared Function GetOperationStyle(a As Object) As Object
         Return DirectCast(a, Operation).Style
     End Function
-    ' from PMT/POMGantt.Accessors.vb
-    Friend Shared Function GetRedColor() As Color
-        Return Color.Red
-    End Function
     ' from PMT/rcpsp.30.vb
     Friend Shared Function GetResourceStyle(a As Object) As Object
         Return DirectCast(a, Resource).Style
     End Function
-    ' from PMT/POMGantt.Accessors.vb
-    Friend Shared Function GetTransparentColor() As Color
-        Return Color.Transparent
-    End Function
-    ' from PMT/Mehrlos.Accessors.vb
-    Friend Shared Sub RefreshControl(ByVal control As Object)
-        DirectCast(control, Control).Refresh()
-    End Sub
     ' from PMT/Mehrlos.Accessors.vb
     Friend Shared Sub RefreshGantt(gantt As Object)
         DirectCast(gantt, POMGantt).Refresh()
@@ -576,14 +560,6 @@ Partial Public Class GanttForm
     Friend Shared Sub SetTickTime(a As Object, value As Single)
         DirectCast(a, GanttProperties.TickStep).Time = value
     End Sub
-    ' from PMT/MainForm6.Accessors.vb
-    Friend Shared Function StringToText(value As Object) As String
-        Return CStr(value)
-    End Function
-    ' from PMT/POMGantt.Accessors.vb
-    Friend Shared Function SubtractValues(a As Object, b As Object) As Object
-        Return a - b
-    End Function
     ' from PMT/Ablauf.9.vb
     Friend Shared Function ToInt(value As Object) As Integer
         ' CInt parses with the current culture and rounds fractions to even, so "2.5" gives 2.
@@ -680,9 +656,6 @@ Partial Public Class GanttForm
     Friend Shared Sub AddCaption2(flow As Object, caption As Object)
         DirectCast(flow, AddFlow).AddCaption(DirectCast(caption, Caption))
     End Sub
-    Friend Shared Sub ClearItems(items As Object)
-        items.Clear()
-    End Sub
     Friend Shared Function GetBagItem(properties As Object, key As Object) As Object
         Return properties(key)
     End Function
@@ -722,9 +695,6 @@ Partial Public Class GanttForm
     Friend Shared Function AddStyle(styles As Object, name As Object) As CellStyle
         Return DirectCast(styles, CellStyleCollection).Add(CStr(name))
     End Function
-    Friend Shared Function GetValidateEditCol(e As Object) As Integer
-        Return DirectCast(e, ValidateEditEventArgs).Col
-    End Function
     Friend Shared Sub ClearGrid(ByVal target As Object)
         DirectCast(target, C1FlexGridBase).Clear()
     End Sub
@@ -737,9 +707,6 @@ Partial Public Class GanttForm
     Friend Shared Function ShowDialog4(dialog As Object, owner As Object) As DialogResult
         Return DirectCast(dialog, CommonDialog).ShowDialog(DirectCast(owner, IWin32Window))
     End Function
-    Friend Shared Sub SetDialogDefaultExt(dialog As Object, value As Object)
-        DirectCast(dialog, FileDialog).DefaultExt = CStr(value)
-    End Sub
     Friend Shared Sub SetInitialDirectory(dialog As Object, value As Object)
         DirectCast(dialog, FileDialog).InitialDirectory = CStr(value)
     End Sub
@@ -809,9 +776,6 @@ Partial Public Class GanttForm
     Friend Shared Function GetLinkValue(values As Object, row As Integer, col As Integer) As Integer
         Return CInt(values(row, col))
     End Function
-    Friend Shared Sub CopyArray(source As Array, target As Array, length As Integer)
-        Array.Copy(source, target, length)
-    End Sub
     Friend Shared Function ObjectsEqual(a As Object, b As Object, textCompare As Boolean) As Boolean
         Return Microsoft.VisualBasic.CompilerServices.Operators.ConditionalCompareObjectEqual(a, b, textCompare)
     End Function
@@ -826,12 +790,6 @@ Partial Public Class GanttForm
     End Function
     Friend Shared Function AddValues(a As Object, b As Object) As Object
         Return a + b
-    End Function
-    Friend Shared Function MakeSpaces(count As Integer) As String
-        Return Space(count)
-    End Function
-    Friend Shared Function PadLeftText(text As Object, width As Integer) As String
-        Return CStr(text).PadLeft(width)
     End Function
     Friend Shared Function PadStringLeft(text As Object, width As Integer) As String
         Return CStr(text).PadLeft(width)
@@ -857,23 +815,11 @@ Partial Public Class GanttForm
     Friend Shared Function JoinStrings(a As Object, b As Object) As String
         Return CStr(a) & CStr(b)
     End Function
-    Friend Shared Sub ShowMessage(text As Object, style As MsgBoxStyle, title As Object)
-        MsgBox(text, style, title)
-    End Sub
     Friend Shared Sub ShowHelpTopic(form As Object, url As Object)
         Help.ShowHelp(DirectCast(form, Control), CStr(url))
     End Sub
-    Friend Shared Sub LateSetMember(instance As Object, type As Type, memberName As Object, arguments As Object(), argumentNames As String(), typeArguments As Type(), optimisticSet As Boolean, rValueBase As Boolean)
-        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, CStr(memberName), arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
-    End Sub
     Friend Shared Function ToDisplayString(value As Object) As String
         Return CStr(value)
-    End Function
-    Friend Shared Function GetTextLength(text As Object) As Integer
-        Return Len(CStr(text))
-    End Function
-    Friend Shared Function GetParentDirectory(path As Object) As String
-        Return System.IO.Path.GetDirectoryName(CStr(path))
     End Function
     Friend Shared Function GetFileNameWithoutExtension(path As Object) As String
         Return System.IO.Path.GetFileNameWithoutExtension(CStr(path))
@@ -886,12 +832,6 @@ Partial Public Class GanttForm
     End Function
     Friend Shared Function GetMediumSpringGreenColor() As Color
         Return Color.MediumSpringGreen
-    End Function
-    Friend Shared Function GetLightSkyBlueColor() As Color
-        Return Color.LightSkyBlue
-    End Function
-    Friend Shared Function GetGreenColor() As Color
-        Return Color.Green
     End Function
     Friend Shared Function GetWindowSystemColor() As Color
         Return SystemColors.Window

@@ -183,9 +183,6 @@ Partial Public Class MainForm6
     Friend Shared Function ToStringValue(value As Object) As String
         Return CStr(value)
     End Function
-    Friend Shared Function StringToText(value As Object) As String
-        Return CStr(value)
-    End Function
     ''' <summary>The number as typed or read from a file.</summary>
     Friend Shared Function DispatchSupportQuery(text As Object) As Object
         Return CStr(text)
@@ -194,17 +191,11 @@ Partial Public Class MainForm6
     Friend Shared Function InvokeSupportLookup(text As Object) As Object
         Return CStr(text)
     End Function
-    Friend Shared Function ConvertToText(ByVal value As Object) As Object
-        Return CStr(value)
-    End Function
     Friend Shared Function GetPreambleValue(value As Double) As String
         Return value.ToString("")
     End Function
     Friend Shared Function ParseIntegerText(ByVal text As Object) As Integer
         Return CInt(DirectCast(text, String))
-    End Function
-    Friend Shared Function IsNumericValue(value As Object) As Boolean
-        Return IsNumeric(value)
     End Function
     Friend Shared Function ShowInputBox(prompt As String, title As String, defaultResponse As String, x As Integer, y As Integer) As Object
         Return InputBox(prompt, title, defaultResponse, x, y)
@@ -218,12 +209,6 @@ Partial Public Class MainForm6
     Friend Shared Sub SetSingleArrayItem(values As Object, row As Integer, col As Integer, value As Single)
         values(row, col) = value
     End Sub
-    Friend Shared Function GetLinkIndex(values As Object, row As Integer, col As Integer) As Integer
-        Return CInt(values(row, col))
-    End Function
-    Friend Shared Function GetArrayLength(values As Array) As Integer
-        Return values.Length
-    End Function
     Friend Shared Function GetEnumeratorCurrent(ByVal enumerator As Object) As Object
         Return DirectCast(enumerator, IEnumerator).Current
     End Function
@@ -257,12 +242,6 @@ Partial Public Class MainForm6
 #End Region
 
 #Region "Grids, menus and controls"
-    Friend Shared Function GetGridColumn(grid As Object) As Integer
-        Return DirectCast(grid, C1FlexGridBase).Col
-    End Function
-    Friend Shared Function GetGridCellRange(grid As Object, row As Integer, col As Integer) As CellRange
-        Return DirectCast(grid, C1FlexGridBase).GetCellRange(row, col)
-    End Function
     Friend Shared Sub ClearGrid(ByVal target As Object)
         DirectCast(target, C1FlexGridBase).Clear()
     End Sub
@@ -281,9 +260,6 @@ Partial Public Class MainForm6
     Friend Shared Function GetGridRow(grid As Object) As Integer
         Return DirectCast(grid, C1FlexGridBase).Row
     End Function
-    Friend Shared Function GetCellStyleByName(styles As Object, name As Object) As CellStyle
-        Return DirectCast(styles, CellStyleCollection)(CStr(name))
-    End Function
     ''' <summary>The node-size box is a ToolStripComboBox.</summary>
     Friend Shared Sub SetComboSelectedIndex(combo As Object, index As Integer)
         combo.SelectedIndex = index
@@ -293,12 +269,6 @@ Partial Public Class MainForm6
     End Sub
     Friend Shared Sub SelectTabPage(tabs As Object, index As Integer)
         DirectCast(tabs, TabControl).SelectedIndex = index
-    End Sub
-    Friend Shared Sub RefreshControl(ByVal control As Object)
-        DirectCast(control, Control).Refresh()
-    End Sub
-    Friend Shared Sub DisposeComponent(target As Object)
-        DirectCast(target, IDisposable).Dispose()
     End Sub
     Friend Shared Function GetKeyPressChar2(e As Object) As Char
         Return DirectCast(e, KeyPressEventArgs).KeyChar
@@ -312,9 +282,6 @@ Partial Public Class MainForm6
     Friend Shared Function GetItemDrawColor(target As Object) As Color
         Return DirectCast(target, Lassalle.Flow.Item).DrawColor
     End Function
-    Friend Shared Sub ShowHelp(form As Object, path As Object)
-        Help.ShowHelp(DirectCast(form, Control), CStr(path))
-    End Sub
     ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
     Friend Shared Sub RunSupportRoutine(form As Object)
         PMT.pomall.Zentrier(form)
@@ -482,9 +449,6 @@ Partial Public Class MainForm6
     Friend Shared Sub SetResourceLoadLabelFont(target As Object, value As Object)
         DirectCast(target, GanttProperties.ResourceProperties).LoadLabelFont = DirectCast(value, Font)
     End Sub
-    Friend Shared Function GetFontSizeInPoints(a As Object) As Single
-        Return DirectCast(a, System.Drawing.Font).SizeInPoints
-    End Function
     Friend Shared Function GetOperationKey(a As Object) As Object
         Return DirectCast(a, Operation).Key
     End Function

@@ -281,9 +281,6 @@ Partial Public Class Mehrlos
         DirectCast(target, Resource).ViewType = value
     End Sub
 
-    Friend Shared Function GetWhiteBrush() As Object
-        Return Brushes.White
-    End Function
 
     Friend Shared Function GetGrayBrush() As Object
         Return Brushes.Gray
@@ -297,13 +294,7 @@ Partial Public Class Mehrlos
         Return Pens.Gray
     End Function
 
-    Friend Shared Function GetRedPen() As Object
-        Return Pens.Red
-    End Function
 
-    Friend Shared Function GetYellowGreenPen() As Object
-        Return Pens.YellowGreen
-    End Function
 
     ''' <summary>Saves the Gantt chart as a picture (POMGantt.SaveImage).</summary>
     Friend Class Ganttdiagrammtechnik
@@ -332,33 +323,18 @@ Partial Public Class Mehrlos
         Return values(row, col)
     End Function
 
-    Friend Shared Function GetArrayLength(values As Array) As Integer
-        Return values.Length
-    End Function
 
     Friend Shared Function GetFlexGridCols(target As Object) As Object
         Return DirectCast(target, C1.Win.C1FlexGrid.C1FlexGridBase).Cols
     End Function
 
-    Friend Shared Function ConvertToStringValue(value As Object) As String
-        Return CStr(value)
-    End Function
 
-    Friend Shared Function GetDefaultStrokeColor() As Color
-        Return Color.Red
-    End Function
 
     Friend Shared Function GetDefaultBackColor() As Color
         Return SystemColors.Window
     End Function
 
-    Friend Shared Sub RefreshControl(ByVal control As Object)
-        DirectCast(control, Control).Refresh()
-    End Sub
 
-    Friend Shared Sub SelectTabIndex(tabs As Object, index As Integer)
-        DirectCast(tabs, TabControl).SelectedIndex = index
-    End Sub
 
     Friend Shared Sub ShowChartPrinterPageSetup(ByVal printer As Object)
         DirectCast(printer, C1.Chart.Printing.ChartPrinter).PageSetup()
@@ -380,9 +356,6 @@ Partial Public Class Mehrlos
         PMT.pomall.UpdateClsMenuRendererColors()
     End Sub
 
-    Friend Shared Sub DisposeComponent(target As Object)
-        DirectCast(target, IDisposable).Dispose()
-    End Sub
 
     ''' <summary>Raises the product count to its minimum, with the program's message (pomall.MinMeld).</summary>
     Friend Shared Sub SetItemValue(box As Object, minimum As Integer, name As Object)

@@ -309,9 +309,6 @@ Partial Public Class POMGantt
     Friend Shared Function GetArrayUpperBound(target As Array, dimension As Integer) As Integer
         Return target.GetUpperBound(dimension)
     End Function
-    Friend Shared Function GetListCount(target As System.Collections.ICollection) As Integer
-        Return target.Count
-    End Function
     Friend Shared Sub RemoveListItemAt(target As System.Collections.IList, index As Integer)
         target.RemoveAt(index)
     End Sub
@@ -333,9 +330,6 @@ Partial Public Class POMGantt
     Friend Shared Function MultiplyValues(a As Object, b As Object) As Object
         Return a * b
     End Function
-    Friend Shared Function SubtractValues(a As Object, b As Object) As Object
-        Return a - b
-    End Function
     Friend Shared Function SelectByCondition(condition As Boolean, whenTrue As Object, whenFalse As Object) As Object
         Return If(condition, whenTrue, whenFalse)
     End Function
@@ -350,12 +344,6 @@ Partial Public Class POMGantt
     End Sub
     Friend Shared Function GetPenWidth(target As Pen) As Single
         Return target.Width
-    End Function
-    Friend Shared Function GetTransparentColor() As Color
-        Return Color.Transparent
-    End Function
-    Friend Shared Function GetRedColor() As Color
-        Return Color.Red
     End Function
     Friend Shared Function GetGrayPen() As Pen
         Return Pens.Gray

@@ -372,14 +372,6 @@ Partial Public Class RCPSPinventory
     Friend Shared Sub AddToolStripItemClickHandler(ByVal target As Object, ByVal handler As Object)
         AddHandler DirectCast(target, System.Windows.Forms.ToolStripItem).Click, DirectCast(handler, System.EventHandler)
     End Sub
-    ' from PMT/GanttForm.Accessors.vb
-    Friend Shared Sub ClearItems(items As Object)
-        items.Clear()
-    End Sub
-    ' from PMT/GanttForm.Accessors.vb
-    Friend Shared Sub CopyArray(source As Array, target As Array, length As Integer)
-        Array.Copy(source, target, length)
-    End Sub
     ' from PMT/MainForm6.Accessors.vb
     Friend Shared Function GetFlowExtent(flow As Object) As SizeF
         Return DirectCast(flow, Lassalle.Flow.AddFlow).Extent
@@ -395,10 +387,6 @@ Partial Public Class RCPSPinventory
     Friend Shared Function GetGanttOperation(gantt As Object, index As Integer) As Operation
         Return DirectCast(gantt, POMGantt).GetOperation(index)
     End Function
-    ' from PMT/GanttForm.Accessors.vb
-    Friend Shared Function GetGreenColor() As Color
-        Return Color.Green
-    End Function
     ' from PMT/FlowGG1BL.4.vb
     Friend Shared Function GetGridCell(ByVal target As Object, ByVal row As Integer, ByVal col As Integer) As Object
         Return DirectCast(target, C1FlexGridBase).Item(row, col)
@@ -406,10 +394,6 @@ Partial Public Class RCPSPinventory
     ' from PMT/GanttForm.Accessors.vb
     Friend Shared Function GetHorizontalScrollBarHeight() As Integer
         Return SystemInformation.HorizontalScrollBarHeight
-    End Function
-    ' from PMT/GanttForm.Accessors.vb
-    Friend Shared Function GetLightSkyBlueColor() As Color
-        Return Color.LightSkyBlue
     End Function
     ' from PMT/GanttForm.Accessors.vb
     Friend Shared Function GetLinkValue(values As Object, row As Integer, col As Integer) As Integer
@@ -444,14 +428,6 @@ Partial Public Class RCPSPinventory
         Return DirectCast(form, Ablauf).DruckenToolStripMenuItem
     End Function
     ' from PMT/GanttForm.Accessors.vb
-    Friend Shared Function GetRedColor() As Color
-        Return Color.Red
-    End Function
-    ' from PMT/GanttForm.Accessors.vb
-    Friend Shared Function GetTransparentColor() As Color
-        Return Color.Transparent
-    End Function
-    ' from PMT/GanttForm.Accessors.vb
     Friend Shared Function GetVerticalScrollBarWidth() As Integer
         Return SystemInformation.VerticalScrollBarWidth
     End Function
@@ -461,10 +437,6 @@ Partial Public Class RCPSPinventory
         ' ArgumentException, so whatever receives this must never dispose it.
         Return System.Drawing.Brushes.White
     End Function
-    ' from PMT/GanttForm.Accessors.vb
-    Friend Shared Sub RefreshControl(ByVal control As Object)
-        DirectCast(control, Control).Refresh()
-    End Sub
     ' from PMT/GanttForm.Accessors.vb
     Friend Shared Sub RefreshGantt(gantt As Object)
         DirectCast(gantt, POMGantt).Refresh()
@@ -529,9 +501,6 @@ Partial Public Class RCPSPinventory
     Friend Shared Sub SetCaptionLocation(item As Object, value As PointF)
         item.Location = value
     End Sub
-    Friend Shared Function GetItemFont(item As Object) As Font
-        Return DirectCast(item, Item).Font
-    End Function
     Friend Shared Sub SetItemFont(item As Object, value As Font)
         DirectCast(item, Item).Font = value
     End Sub
@@ -550,9 +519,6 @@ Partial Public Class RCPSPinventory
     Friend Shared Sub SetContentYSizeable(item As Object, value As Boolean)
         item.YSizeable = value
     End Sub
-    Friend Shared Sub SetAutoScroll(flow As Object, value As Boolean)
-        DirectCast(flow, ScrollableControl).AutoScroll = value
-    End Sub
     Friend Shared Sub ZoomFlowRectangle(flow As Object, area As RectangleF)
         DirectCast(flow, AddFlow).ZoomRectangle(area)
     End Sub
@@ -563,9 +529,6 @@ Partial Public Class RCPSPinventory
     Friend Shared Sub SetFixedColumns(cols As Object, value As Integer)
         DirectCast(cols, RowColCollection).Fixed = value
     End Sub
-    Friend Shared Function GetCellRangeAt(grid As Object, row1 As Integer, col1 As Integer, row2 As Integer, col2 As Integer) As CellRange
-        Return DirectCast(grid, C1FlexGridBase).GetCellRange(row1, col1, row2, col2)
-    End Function
     Friend Shared Function GetGridCellRange(grid As Object, row As Integer, col As Integer) As CellRange
         Return DirectCast(grid, C1FlexGridBase).GetCellRange(row, col)
     End Function
@@ -593,9 +556,6 @@ Partial Public Class RCPSPinventory
     Friend Shared Function GetKeyEventKeyData(e As Object) As Keys
         Return DirectCast(e, KeyEventArgs).KeyData
     End Function
-    Friend Shared Sub SetKeyHandled(e As Object, value As Boolean)
-        e.Handled = value
-    End Sub
     Friend Shared Function GetLabelText(label As Object) As String
         Return DirectCast(label, Control).Text
     End Function
@@ -639,12 +599,6 @@ Partial Public Class RCPSPinventory
     Friend Shared Sub ShowHelpTopic(form As Object, url As Object)
         Help.ShowHelp(DirectCast(form, Control), CStr(url))
     End Sub
-    Friend Shared Sub LateSetMember(instance As Object, type As Type, memberName As Object, arguments As Object(), argumentNames As String(), typeArguments As Type(), optimisticSet As Boolean, rValueBase As Boolean)
-        Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateSetComplex(instance, type, CStr(memberName), arguments, argumentNames, typeArguments, optimisticSet, rValueBase)
-    End Sub
-    Friend Shared Function FindTextIndex(text As Object, value As Object) As Integer
-        Return CStr(text).IndexOf(CStr(value))
-    End Function
     ''' <summary>Finds the lines of the solver's output that the result reader takes.</summary>
     Private Class PredicateCache
         Friend Shared ReadOnly Instance As New PredicateCache
@@ -664,9 +618,6 @@ Partial Public Class RCPSPinventory
     Friend Shared Sub SetFloatCell(values As Object, row As Integer, col As Integer, value As Object)
         values(row, col) = value
     End Sub
-    Friend Shared Function GetIntCell(values As Object, row As Integer, col As Integer) As Integer
-        Return CInt(values(row, col))
-    End Function
     Friend Shared Function GetObjectCell(values As Object, row As Integer, col As Integer) As Object
         Return values(row, col)
     End Function
@@ -676,12 +627,6 @@ Partial Public Class RCPSPinventory
     Friend Shared Function GetFloatMatrixValue(values As Object, row As Integer, col As Integer) As Single
         Return CSng(values(row, col))
     End Function
-    Friend Shared Function GetIntMatrixValue(values As Object, row As Integer, col As Integer) As Integer
-        Return CInt(values(row, col))
-    End Function
-    Friend Shared Sub SetIntMatrixValue(values As Object, row As Integer, col As Integer, value As Integer)
-        values(row, col) = value
-    End Sub
     Friend Shared Function GetLinkEntry(values As Object, row As Integer, col As Integer) As Integer
         Return CInt(values(row, col))
     End Function
@@ -733,9 +678,6 @@ Partial Public Class RCPSPinventory
     Friend Shared Function LeftTrimString(text As Object) As String
         Return LTrim(CStr(text))
     End Function
-    Friend Shared Function SpaceString(count As Integer) As String
-        Return Space(count)
-    End Function
     Friend Shared Sub OpenFile(fileNumber As Integer, path As String, mode As OpenMode, access As OpenAccess, share As OpenShare, recordLength As Integer)
         FileOpen(fileNumber, path, mode, access, share, recordLength)
     End Sub
@@ -757,9 +699,6 @@ Partial Public Class RCPSPinventory
 #Region "Colours"
     Friend Shared Function GetAliceBlue() As Color
         Return Color.AliceBlue
-    End Function
-    Friend Shared Function GetOrangeRed() As Color
-        Return Color.OrangeRed
     End Function
     Friend Shared Function GetSpringGreen() As Color
         Return Color.SpringGreen

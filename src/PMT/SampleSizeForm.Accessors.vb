@@ -79,10 +79,6 @@ Partial Public Class SampleSizeForm
 #End Region
 
 #Region "Random draws (the same as sqsimul's)"
-    ''' <summary>A uniform number in [0, 1).</summary>
-    Friend Shared Function GetRandomValue() As Single
-        Return Rnd()
-    End Function
     ''' <summary>A standard normal draw.</summary>
     Friend Shared Function GetHelperRandom() As Single
         Return sqsimul.ReadTimeStep()

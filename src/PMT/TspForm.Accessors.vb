@@ -206,10 +206,6 @@ Partial Public Class TspForm
         Return f.OrderCountLabel
     End Function
 
-    ' Grid jobs of the context menu on the grid it was opened on (pomall): copy, TeX copy, Excel, print.
-    Friend Shared Sub ApplyGridRange(grid As Object, rows As Integer, cols As Integer)
-        PMT.pomall.fgKopieren(grid, rows, cols)
-    End Sub
     Friend Shared Sub ApplyGridSpan(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
