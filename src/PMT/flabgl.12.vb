@@ -33,7 +33,7 @@ Namespace PMT
             Next
         End Sub
 
-        Private Sub OnGridValidateEdit(ByVal a As System.Object, ByVal b As C1.Win.C1FlexGrid.ValidateEditEventArgs)
+        Private Sub OnGridValidateEdit(ByVal a As System.Object, ByVal b As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles glsys.ValidateEdit
             Dim Grd As C1FlexGrid
             Dim Z As Integer
             Dim S As Integer

@@ -1,0 +1,31 @@
+' Issue 21: typed edits of the line balancing and discrete location grids, and the Gozinto menus.
+Public Class Issue21GraphTests
+
+    <Fact>
+    Public Sub LineBalancingTakesTypedTimesAndRefusesANegativeOne()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.flabgl = DirectCast(Helpers.FlexGridHelpers.GetFlabgl(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.flabgl)
+        f.Show()
+        Application.DoEvents()
+        Try
+            Dim times = {"4", "6", "2", "5", "3", "7", "4", "-1"}
+            For r = 1 To 8
+                f.glsys.StartEditing(r, 1)
+                f.glsys.Editor.Text = times(r - 1)
+                f.glsys.FinishEditing()
+            Next
+            ' The negative time is refused (its message box is answered) and the editor stays open.
+            Assert.NotNull(f.glsys.Editor)
+            f.glsys.Editor.Text = "5"
+            f.glsys.FinishEditing()
+            f.Button1.PerformClick()
+            ' Rank weight: the element's time plus its direct followers' (the example's graph:
+            ' 2, 3, 4 follow 1; 5, 6 follow 2; 6 follows 3; 7 follows 4; 8 follows 5, 6, 7),
+            ' e.g. 4 + 6 + 2 + 5 = 17 for element 1 and 6 + 3 + 7 = 16 for element 2.
+            Dim weights = DirectCast(f.GetType().GetField("LabelValues", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Single())
+            Assert.Equal(New Single() {17, 16, 9, 9, 8, 12, 9, 5}, weights.Skip(1).Take(8).ToArray())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+End Class
