@@ -76,7 +76,7 @@ Partial Public Class MainForm4
             ' result is then rounded to an Integer.
             _cellValues(e.Row, e.Col) = CInt(CDbl(Flex.Editor.Text))
         Else
-            For i = 1 To TotalColumnCount
+            For i = 1 To _maxColumn + 3
                 ergeb.SetData(0, 0, ResolveLocalizedText(268462))
                 If i <= _maxColumn Then
                     ergeb.SetData(0, i, Geometry.UiDefaults.LabelTexts(_rowCount + i))

@@ -127,7 +127,7 @@ Namespace PMT
                     If UiDefaults.LinkTable(other, 2) = index Then
                         UiDefaults.Durations(index) += 1
                         count += 1
-                        UiDefaults.linkTable(index, count) = UiDefaults.LinkTable(other, 1)
+                        UiDefaults.PredecessorTable(index, count) = UiDefaults.LinkTable(other, 1)
                     End If
                 Next other
             Next index

@@ -28,4 +28,29 @@ Public Class Issue21GraphTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DiscreteLocationTakesATypedCapacity()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MainForm4 = DirectCast(Helpers.FlexGridHelpers.GetSfLp1(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm4)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' Costs 4, 6 / 5, 3, capacities 10 and 10, fixed costs 100 and 50, demands 6 and 7.
+            f.glsys(1, 1) = "4" : f.glsys(1, 2) = "6" : f.glsys(1, 3) = "10" : f.glsys(1, 4) = "100"
+            f.glsys(2, 1) = "5" : f.glsys(2, 2) = "3" : f.glsys(2, 3) = "10" : f.glsys(2, 4) = "50"
+            f.glsys(3, 1) = "6" : f.glsys(3, 2) = "7"
+            ' Location 1's capacity is typed down to 5.
+            f.glsys.StartEditing(1, 3)
+            f.glsys.Editor.Text = "5"
+            Assert.True(f.glsys.FinishEditing())
+            f.Button1.PerformClick()
+            ' Customer 1 takes 5 from location 1 and 1 from location 2, customer 2 takes 7 from
+            ' location 2: 5 * 4 + 1 * 5 + 7 * 3 = 46.
+            Dim flows = DirectCast(f.GetType().GetField("_cellValues2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Integer(,))
+            Assert.Equal({5, 0, 1, 7}, {flows(1, 1), flows(1, 2), flows(2, 1), flows(2, 2)})
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
