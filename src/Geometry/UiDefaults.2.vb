@@ -122,7 +122,7 @@ Partial Module UiDefaults
     ''' 901 rows of three columns: indices 0 to 900 and 0 to 2.
     ''' </summary>
     Public LinkTable As Object = New Integer(900, 2) {}
-    Public LinkValues As Object = New Single(900) {}
+    Public LinkValues As Object = New Single(900, 6) {}
 
     Public LinkDetails As Object = New Single(900, 6) {}
     Public CellObjects As Object = New Object(30, 6) {}

@@ -53,4 +53,21 @@ Public Class Issue21GraphTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub TaltenoGozintoMenuHandsTheQuantitiesToTheEditor()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.Talteno = Helpers.FlexGridHelpers.GetTalteno(Helpers.FlexGridHelpers.GetDefaultScreen())
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' The editor itself stops at a hidden member name (README), after the hand-over.
+            Assert.Throws(Of InvalidOperationException)(Sub() f.GozintographToolStripMenuItem.PerformClick())
+            ' The sample's links 2 -> 1, 3 -> 1, 3 -> 2 carry the quantities 3, 2 and 1.
+            Dim v = Geometry.UiDefaults.LinkValues
+            Assert.Equal(New Single() {3, 2, 1}, New Single() {v(1, 1), v(2, 1), v(3, 1)})
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
