@@ -98,7 +98,12 @@ Partial Module SharedState
     Public HeaderPrefix4 As String = ""
     Public HeaderPrefix5 As String = ""
     Public IdleTimeLabel As String = ""
-    Public IndividualLotsCaption As String = "[IndividualLotsCaption]"
+    ''' <summary>Mehrlos's button gets ButtonCaption and its click tests IndividualLotsCaption: one caption.</summary>
+    Public ReadOnly Property IndividualLotsCaption As String
+        Get
+            Return ButtonCaption
+        End Get
+    End Property
     Public IndividualTableHeader As String = ""
     Public InvalidValueMessage As String = ""
     Public InvalidValuesMessage As String = ""
