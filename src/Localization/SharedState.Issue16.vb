@@ -26,7 +26,15 @@ Partial Module SharedState
     Public ResetCaption As String = "[ResetCaption]"
     Public ResultCaption As String = "[ResultCaption]"
     Public RowCountCaption As String = "[RowCountCaption]"
-    Public StartCaption As String = "[StartCaption]"
+    ''' <summary>Inst1's button gets CalculateCaption and its click tests StartCaption: one caption.</summary>
+    Public Property StartCaption As String
+        Get
+            Return CalculateCaption
+        End Get
+        Set(value As String)
+            CalculateCaption = value
+        End Set
+    End Property
     Public StepText As String = "[StepText]"
     Public TrprobTitle As String = "[TrprobTitle]"
     Public DistanceLabelText As String = "[DistanceLabelText]"
