@@ -442,7 +442,7 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function ParseStringValue(value As Object) As Double
-        Return CDbl(value)
+        Return Val(value)
     End Function
 
     Friend Function TruncateSingle(value As Object) As Single

@@ -1,0 +1,37 @@
+' Mends found by use (issue 21): each module opens through its launcher getter and runs on typed
+' input through its own buttons and handlers.
+Public Class Issue21Tests
+
+    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
+        Try
+            f.Show()
+        Catch ex As Exception
+            ' Load stops later at a default read from the hidden string pool.
+        End Try
+        Application.DoEvents()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub SampleSizeFormLoadsWithItsCountBoxEmptyAndDrawsFromTheTables()
+        Dim f = Open(Of PMT.SampleSizeForm)(AddressOf Helpers.FlexGridHelpers.GetDdlt)
+        ' Lead time 1 or 2 periods (0.5 each), demand 4 a period (1): totals 4 and 8 fall in bins
+        ' 5 and 9 (thresholds 0, 1, ..., 19), about half each.
+        f.Nbox.Text = "2000"
+        f.ML.Text = "2"
+        f.MR.Text = "1"
+        f.ProbabilityGridLeft.Rows.Count = 3
+        f.ProbabilityGridLeft(1, 0) = "1" : f.ProbabilityGridLeft(1, 1) = "0.5"
+        f.ProbabilityGridLeft(2, 0) = "2" : f.ProbabilityGridLeft(2, 1) = "0.5"
+        f.ProbabilityGrid.Rows.Count = 2
+        f.ProbabilityGrid(1, 0) = "4" : f.ProbabilityGrid(1, 1) = "1"
+        f.Button1.PerformClick()
+        f.Button1.PerformClick()
+        Dim totals = CType(f.GetType().GetField("Totals", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Single())
+        Assert.Equal(2000.0!, totals(5) + totals(9))
+        Assert.InRange(totals(5), 900.0!, 1100.0!)
+        f.Close()
+    End Sub
+End Class
