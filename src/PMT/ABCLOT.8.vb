@@ -181,13 +181,13 @@ Partial Public Class ABCLOT
         ' limit back and skips PopulateGrid.
         If _columnCount < 2 Then
             _columnCount = 2
-            SetIndexedItem(GetNpBox(Me), 2, LoadResourceString(6828))
+            SetIndexedItem(GetNtBox(Me), 2, LoadResourceString(6828))
             Exit Sub
         End If
 
         If _columnCount > 50 Then
             _columnCount = 50
-            SetIndexedField(GetNpBox(Me), 50, LoadResourceString(6828))
+            SetIndexedField(GetNtBox(Me), 50, LoadResourceString(6828))
             Exit Sub
         End If
 

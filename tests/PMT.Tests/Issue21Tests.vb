@@ -34,4 +34,13 @@ Public Class Issue21Tests
         Assert.InRange(totals(5), 900.0!, 1100.0!)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub AbcLotPutsTooFewPeriodsBackInThePeriodsBox()
+        Dim f = Open(Of PMT.ABCLOT)(AddressOf Helpers.FlexGridHelpers.GetAbcLot)
+        f.NTBox.Text = "1"
+        GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.NTBox, New Object() {EventArgs.Empty})
+        Assert.Equal("2", f.NTBox.Text)
+        f.Close()
+    End Sub
 End Class
