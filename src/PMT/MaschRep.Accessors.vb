@@ -166,10 +166,10 @@ Partial Public Class MaschRep
         Dim n, N_, c As Integer
         Dim p() As Double
 
-        repairTime = CDbl(Ein1.Text)
-        runTime = CDbl(Ein2.Text)
-        N_ = CInt(Ein3.Text)
-        c = CInt(Ein4.Text)
+        repairTime = Val(Ein1.Text)
+        runTime = Val(Ein2.Text)
+        N_ = CInt(Val(Ein3.Text))
+        c = CInt(Val(Ein4.Text))
         ' SampleValues holds 101 states, so at most 100 machines.
         If N_ < 1 Or N_ > 100 Or c < 1 Or repairTime <= 0 Or runTime <= 0 Then
             MsgBox("Ungültige Eingabe", MsgBoxStyle.Critical, Me.Text)

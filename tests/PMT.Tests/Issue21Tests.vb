@@ -43,4 +43,14 @@ Public Class Issue21Tests
         Assert.Equal("2", f.NTBox.Text)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub MaschRepMeetsAnEmptyBoxWithItsInvalidInputMessage()
+        Dim f = Open(Of PMT.MaschRep)(AddressOf Helpers.FlexGridHelpers.GetMachineReport)
+        f.Ein3.Text = ""
+        f.Button1.PerformClick()
+        ' The message answers (no machines); no result is listed below the header row.
+        Assert.Equal(1, f.list2.Rows.Count)
+        f.Close()
+    End Sub
 End Class
