@@ -312,18 +312,18 @@ Partial Public Class FlowGG1
             .Series.Clear()
             .ChartType = C1.Chart.ChartType.Column
             Dim wipSeries As New C1.Win.Chart.Series
-            wipSeries.Name = "WIP (L)"
+            wipSeries.Name = GetResourceObject(71828)
             wipSeries.SetData(x, New Double()() {wip})
             wipSeries.Style.FillColor = Color.LightBlue
             wipSeries.Style.StrokeColor = Color.LightBlue
             .Series.Add(wipSeries)
             Dim timeSeries As New C1.Win.Chart.Series
-            timeSeries.Name = "Durchlaufzeit (W)"
+            timeSeries.Name = GetResourceObject(71846)
             timeSeries.SetData(x, New Double()() {leadTime})
             timeSeries.Style.FillColor = Color.OrangeRed
             timeSeries.Style.StrokeColor = Color.OrangeRed
             .Series.Add(timeSeries)
-            .AxisX.Title = "Station"
+            .AxisX.Title = GetResourceObject(71742)
             .AxisX.MajorUnit = 1
             .EndUpdate()
         End With

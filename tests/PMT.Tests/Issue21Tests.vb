@@ -53,4 +53,16 @@ Public Class Issue21Tests
         Assert.Equal(1, f.list2.Rows.Count)
         f.Close()
     End Sub
+
+    <Fact>
+    Public Sub FlowGG1ChartsUnderTheCaptionsOfItsResultColumns()
+        Dim f = Open(Of PMT.FlowGG1)(AddressOf Helpers.FlexGridHelpers.GetFlowGg1)
+        f.LAMBDA.Text = "0.08" : f.CVa1.Text = "1" : f.BM.Text = "10" : f.CVM.Text = "0.1"
+        f.Button1.PerformClick()
+        ' L and W are the result grid's columns 5 and 6, the station its column 0.
+        Assert.Equal(Helpers.FlexGridHelpers.GetResourceObject(71828), f.FlexChart1.Series(0).Name)
+        Assert.Equal(Helpers.FlexGridHelpers.GetResourceObject(71846), f.FlexChart1.Series(1).Name)
+        Assert.Equal(Helpers.FlexGridHelpers.GetResourceObject(71742), f.FlexChart1.AxisX.Title)
+        f.Close()
+    End Sub
 End Class
