@@ -74,7 +74,12 @@ Partial Module SharedState
     Public ButtonSuffix As String = "[ButtonSuffix]"
     Public CaptionSuffix As String = "[CaptionSuffix]"
     Public CoefficientAxisTitle As String = "[CoefficientAxisTitle]"
-    Public DetailTitle As String = "[DetailTitle]"
+    ''' <summary>ZeitReih's Open gives its button ButtonSuffix and its click tests DetailTitle: one caption.</summary>
+    Public ReadOnly Property DetailTitle As String
+        Get
+            Return ButtonSuffix
+        End Get
+    End Property
     Public ExamplesMenuText As String = "[ExamplesMenuText]"
     Public GroupTitlePart1 As String = "[GroupTitlePart1]"
     Public GroupTitlePart2 As String = "[GroupTitlePart2]"
