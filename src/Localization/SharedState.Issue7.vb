@@ -102,7 +102,15 @@ Partial Module SharedState
     Public AnovaHeader As String = "[AnovaHeader]"
     Public AnovaSourceText As String = "[AnovaSourceText]"
     Public CalculateButtonText As String = "[CalculateButtonText]"
-    Public CalculateCaption As String = "[CalculateCaption]"
+    ''' <summary>MainForm6's button gets ButtonCaption and its click tests StartCaption (CalculateCaption): one caption.</summary>
+    Public Property CalculateCaption As String
+        Get
+            Return ButtonCaption
+        End Get
+        Set(value As String)
+            ButtonCaption = value
+        End Set
+    End Property
     Public CoefficientText As String = "[CoefficientText]"
     Public CorrelationHeader As String = "[CorrelationHeader]"
     Public CovarianceHeader As String = "[CovarianceHeader]"
