@@ -85,4 +85,46 @@ Public Class Issue22Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ZeitReihComputesFromTheCaptionItsOpenSets()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetTimeRange), PMT.ZeitReih)
+        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
+        Try
+            ' Open stops at its filter (a hidden pool string): the series and caption it would set.
+            For i = 1 To 28
+                f.Ergeb(i, 1) = CStr(2 * ((i - 1) Mod 4 + 1))
+            Next
+            f.Button1.Text = Helpers.FlexGridHelpers.BoxInt(5418) & Localization.SharedState.ButtonSuffix
+            f.Button1.PerformClick()
+            ' Seven seasons of 2, 4, 6, 8: mean 5, variance 30 - 25 = 5.
+            Assert.Equal(5.0, Geometry.UiDefaults.SeriesMean, 4)
+            Assert.Equal(Math.Sqrt(5), Geometry.UiDefaults.SeriesStandardDeviation, 3)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MainForm6ComputesFromTheCaptionItsTakeoverSets()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm0), PMT.MainForm6)
+        ' Closes the backward pass's input box for an end activity.
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(d) d.Modal AndAlso d IsNot f).ToList().ForEach(Sub(d) d.Close())
+        t.Start()
+        Try
+            ' The Netzplan menu stops at the editor (a hidden pool name): the caption its takeover sets.
+            f.Button1.Text = PMT.MainForm6.ResolveExternalObject(5418) & Localization.SharedState.ButtonCaption
+            For i = 1 To 19
+                f.Button1.PerformClick()
+                Application.DoEvents()
+            Next
+            ' Durations 0,3,9,4,7,6,5,0; 2,3,5,6 follow 1; 4 follows 2, 3; 7 follows 5, 6; 8 follows
+            ' 4, 7. Floats LS - ES: 0, 6-0, 0, 9-9, 1-0, 2-0, 8-7, 13-13.
+            Assert.Equal({"0", "6", "0", "0", "1", "2", "1", "0"}, Enumerable.Range(1, 8).Select(Function(r) CStr(f.ergeb(r, 5))))
+        Finally
+            t.Stop()
+            f.Close()
+        End Try
+    End Sub
+
 End Class
