@@ -74,7 +74,12 @@ Partial Module SharedState
     Public ButtonSuffix As String = "[ButtonSuffix]"
     Public CaptionSuffix As String = "[CaptionSuffix]"
     Public CoefficientAxisTitle As String = "[CoefficientAxisTitle]"
-    Public DetailTitle As String = "[DetailTitle]"
+    ''' <summary>ZeitReih's Open gives its button ButtonSuffix and its click tests DetailTitle: one caption.</summary>
+    Public ReadOnly Property DetailTitle As String
+        Get
+            Return ButtonSuffix
+        End Get
+    End Property
     Public ExamplesMenuText As String = "[ExamplesMenuText]"
     Public GroupTitlePart1 As String = "[GroupTitlePart1]"
     Public GroupTitlePart2 As String = "[GroupTitlePart2]"
@@ -97,7 +102,15 @@ Partial Module SharedState
     Public AnovaHeader As String = "[AnovaHeader]"
     Public AnovaSourceText As String = "[AnovaSourceText]"
     Public CalculateButtonText As String = "[CalculateButtonText]"
-    Public CalculateCaption As String = "[CalculateCaption]"
+    ''' <summary>MainForm6's button gets ButtonCaption and its click tests StartCaption (CalculateCaption): one caption.</summary>
+    Public Property CalculateCaption As String
+        Get
+            Return ButtonCaption
+        End Get
+        Set(value As String)
+            ButtonCaption = value
+        End Set
+    End Property
     Public CoefficientText As String = "[CoefficientText]"
     Public CorrelationHeader As String = "[CorrelationHeader]"
     Public CovarianceHeader As String = "[CovarianceHeader]"
