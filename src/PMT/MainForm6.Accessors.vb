@@ -209,6 +209,13 @@ Partial Public Class MainForm6
     Friend Shared Sub SetSingleArrayItem(values As Object, row As Integer, col As Integer, value As Single)
         values(row, col) = value
     End Sub
+    ''' <summary>In this screen the pieces pass their tables, not grids.</summary>
+    Friend Shared Sub SetCellValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
+        table(row, col) = value
+    End Sub
+    Friend Shared Function GetCellValue(ByVal table As Object, ByVal row As Integer, ByVal col As Integer) As Object
+        Return table(row, col)
+    End Function
     Friend Shared Function GetEnumeratorCurrent(ByVal enumerator As Object) As Object
         Return DirectCast(enumerator, IEnumerator).Current
     End Function

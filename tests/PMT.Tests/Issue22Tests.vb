@@ -127,4 +127,19 @@ Public Class Issue22Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub MainForm6NetzplanMenuHandsTheNetworkToTheEditor()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetMpm0), PMT.MainForm6)
+        Try
+            ' The column spans go to Offsets(p, 2), the durations to Offsets(p, 1); the editor
+            ' itself then stops at a hidden member name (README).
+            Dim ex = Record.Exception(Sub() f.NetzplanToolStripMenuItem.PerformClick())
+            Assert.IsNotType(Of InvalidCastException)(ex)
+            Dim o = Geometry.UiDefaults.Offsets
+            Assert.Equal(New Single() {0, 3, 9, 4, 7, 6, 5, 0}, Enumerable.Range(1, 8).Select(Function(p) CSng(o(p, 1))).ToArray())
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
