@@ -98,7 +98,12 @@ Partial Module SharedState
     Public ZeroRateError As String
 
     Public ColumnRangeMessage As String
-    Public DigitsOnly As String
+    ''' <summary>MaschRep, KANBAN and SSSimul set DigitsOnly where the other screens set DigitsOnlyMessage: one message.</summary>
+    Public ReadOnly Property DigitsOnly As String
+        Get
+            Return DigitsOnlyMessage
+        End Get
+    End Property
     Public StationCountText As String
     Public StationHeader As String
     Public TabPage1Line1 As String

@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class MaschRep
     Inherits System.Windows.Forms.Form
 
-    Private Sub ApplyControlLayout(sender As Object, e As EventArgs)
+    Private Sub ApplyControlLayout(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim cll As Control
         Dim rng As C1.Win.C1FlexGrid.CellRange
 

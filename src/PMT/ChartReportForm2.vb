@@ -3,7 +3,7 @@ Partial Class ChartReportForm2
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Without a Handles clause, this runs only when attached through AddHandler.
+    ''' Runs when the Ende menu item is clicked, and closes the form.
     ''' </summary>
     Private Sub HandleFormLoad(sender As Object, e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         CloseForm(Me)

@@ -3,7 +3,7 @@ Partial Public Class DDLTFALT
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' This sub has no Handles clause, so it runs only when it is attached to an event at run time.
+    ''' Runs when the Ende menu item is clicked, and closes the form.
     ''' </summary>
     Private Sub HandleClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         CloseForm(Me)

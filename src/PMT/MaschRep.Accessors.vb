@@ -74,10 +74,10 @@ Partial Public Class MaschRep
         Me.GroupBox1.Dock = DockStyle.Fill
         Me.GroupBox1.Text = "Bedienung"
 
-        ' System: number of machines and number of repairmen.
-        Me.Label3.Text = "Anzahl Maschinen"
+        ' System: number of repairmen and number of machines.
+        Me.Label3.Text = "Anzahl Reparateure"
         Me.Label3.AutoSize = True
-        Me.Label4.Text = "Anzahl Reparateure"
+        Me.Label4.Text = "Anzahl Maschinen"
         Me.Label4.AutoSize = True
         Me.Ein3.Name = "Ein3"
         Me.Ein4.Name = "Ein4"
@@ -135,28 +135,8 @@ Partial Public Class MaschRep
     End Sub
 
     ''' <summary>
-    ''' Default data and the result grid's two columns (measure, value).
-    ''' </summary>
-    Private Sub MaschRep_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Ein1.Text = CStr(2)
-        Ein2.Text = CStr(10)
-        Ein3.Text = CStr(5)
-        Ein4.Text = CStr(1)
-        With list2
-            .Cols.Count = 2
-            .Cols.Fixed = 0
-            .Rows.Count = 1
-            .Rows.Fixed = 1
-            .AllowEditing = False
-            list2(0, 0) = "Kennzahl"
-            list2(0, 1) = "Wert"
-        End With
-        ResizeGridColumns(Nothing, Nothing)
-    End Sub
-
-    ''' <summary>
-    ''' Machine-repair (interference) model: N machines, each running an exponential time with
-    ''' mean Ein2 before it fails, c repairmen with exponential repair time of mean Ein1
+    ''' Machine-repair (interference) model: N (Ein4) machines, each running an exponential time with
+    ''' mean Ein2 before it fails, c (Ein3) repairmen with exponential repair time of mean Ein1
     ''' (finite-source queue M/M/c/N/N). The state n is the number of failed machines.
     ''' P(n) = C(N,n) r^n P(0) for n &lt;= c, and N!/((N-n)! c! c^(n-c)) r^n P(0) for n &gt; c,
     ''' with r = repair time / running time.
@@ -168,8 +148,8 @@ Partial Public Class MaschRep
 
         repairTime = Val(Ein1.Text)
         runTime = Val(Ein2.Text)
-        N_ = CInt(Val(Ein3.Text))
-        c = CInt(Val(Ein4.Text))
+        c = CInt(Val(Ein3.Text))
+        N_ = CInt(Val(Ein4.Text))
         ' SampleValues holds 101 states, so at most 100 machines.
         If N_ < 1 Or N_ > 100 Or c < 1 Or repairTime <= 0 Or runTime <= 0 Then
             MsgBox("Ungültige Eingabe", MsgBoxStyle.Critical, Me.Text)

@@ -3,7 +3,7 @@ Partial Public Class flabgl
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' This sub has no Handles clause, so it runs only once AddHandler attaches it to an event. It
+    ''' Runs when the Ende menu item is clicked, and closes the window. It
     ''' ignores sender and e.
     ''' </summary>
     Private Sub HandleFormAction(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click

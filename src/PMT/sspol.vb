@@ -4,7 +4,7 @@ Partial Class sspol
 
 
     ''' <summary>
-    ''' Has no Handles clause, so it runs only where attached with AddHandler.
+    ''' Runs when the Ende menu item is clicked, and closes the form.
     ''' </summary>
     Private Sub OnFormEvent(sender As Object, e As EventArgs) Handles EndeMenuItem.Click
         CloseForm(Me)

@@ -102,8 +102,8 @@ Public Class Issue12Tests
             ' P(n) = 1, 1, 0.8, 0.48, 0.192, 0.0384 (sum 3.5104), so P0 = 0.28487, L = 5/3.5104.
             f.Ein1.Text = "2"
             f.Ein2.Text = "10"
-            f.Ein3.Text = "5"
-            f.Ein4.Text = "1"
+            f.Ein3.Text = "1"
+            f.Ein4.Text = "5"
             f.Button1.PerformClick()
             Assert.Equal(10, f.list2.Rows.Count)
             Assert.Equal(Format(1 / 3.5104, "0.0000"), CStr(f.list2(1, 1)))
@@ -127,8 +127,8 @@ Public Class Issue12Tests
             ' 3 machines, 2 repairmen, r = 1: unnormalised P = 1, 3, 3, 1.5 (state 3 waits: 3*1/2).
             f.Ein1.Text = "1"
             f.Ein2.Text = "1"
-            f.Ein3.Text = "3"
-            f.Ein4.Text = "2"
+            f.Ein3.Text = "2"
+            f.Ein4.Text = "3"
             f.Button1.PerformClick()
             Assert.Equal(Format(1 / 8.5, "0.0000"), CStr(f.list2(1, 1)))
             Assert.Equal(Format((3 + 6 + 4.5) / 8.5, "0.0000"), CStr(f.list2(2, 1)))

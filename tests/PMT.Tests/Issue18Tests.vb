@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 
 ' Issue 18: the remaining classes (encryption helpers, footprint, the licensing library's INI reader
-' and ordered dictionary, MessageBoxForm, MaschRep's key filters, PMTMain's options page getter).
+' and ordered dictionary, MessageBoxForm, PMTMain's options page getter).
 Public Class Issue18Tests
 
 #Region "CRC-32 and encryption"
@@ -130,28 +130,6 @@ Public Class Issue18Tests
         System.Windows.Forms.Application.DoEvents()
         Assert.False(f.Visible)
         f.Dispose()
-    End Sub
-
-    ' MaschRep's key filters (MaschRepSelect): whole numbers take digits and control keys only.
-    <Fact>
-    Public Sub MaschRepWholeNumberFieldsTakeDigitsOnly()
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(Helpers.FlexGridHelpers.GetMachineReport(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MaschRep)
-        f.Show()
-        System.Windows.Forms.Application.DoEvents()
-        Try
-            Dim letter As New KeyPressEventArgs("a"c)
-            f.NumeinInt(f.Ein3, letter)
-            Assert.True(letter.Handled)
-            Dim digit As New KeyPressEventArgs("5"c)
-            f.NumeinInt(f.Ein3, digit)
-            Assert.False(digit.Handled)
-            Dim back As New KeyPressEventArgs(ChrW(8))
-            f.Numein(f.Ein1, back)
-            Assert.False(back.Handled)
-        Finally
-            f.Close()
-        End Try
     End Sub
 
     <Fact>

@@ -49,7 +49,7 @@ Public Class Issue21Tests
         Dim f = Open(Of PMT.MaschRep)(AddressOf Helpers.FlexGridHelpers.GetMachineReport)
         f.Ein3.Text = ""
         f.Button1.PerformClick()
-        ' The message answers (no machines); no result is listed below the header row.
+        ' The message answers (no repairmen); no result is listed below the header row.
         Assert.Equal(1, f.list2.Rows.Count)
         f.Close()
     End Sub
