@@ -108,14 +108,6 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2)._openWithSolutionMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
-    Friend Shared Function GetOpenSolutionMenuItem(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._openWithSolutionMenuItem
-    End Function
-
-    Friend Shared Sub SetOpenWithSolutionMenuItem(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._openWithSolutionMenuItem = DirectCast(value, ToolStripMenuItem)
-    End Sub
-
     Friend Shared Function GetOpenWithSolutionMenuItem(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._openWithSolutionMenuItem
     End Function
@@ -204,10 +196,6 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2)._amplLocalMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
-    Friend Shared Function GetCreateLocalAmplFileMenuItem(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._amplLocalMenuItem
-    End Function
-
     Friend Shared Sub SetAmplLocalFileMenuItem(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2)._amplLocalMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
@@ -219,10 +207,6 @@ Partial Public Class GanttChartForm2
     Friend Shared Sub SetCreateNeosAmplFileMenuItem(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2)._amplNeosMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
-
-    Friend Shared Function GetCreateNeosAmplFileMenuItem(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._amplNeosMenuItem
-    End Function
 
     Friend Shared Sub SetAmplNeosFileMenuItem(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2)._amplNeosMenuItem = DirectCast(value, ToolStripMenuItem)
@@ -236,10 +220,6 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2)._onlineOptimizeMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
-    Friend Shared Function GetOptimizeOnlineMenuItem(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._onlineOptimizeMenuItem
-    End Function
-
     Friend Shared Sub SetOnlineOptimizeMenuItem(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2)._onlineOptimizeMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
@@ -252,10 +232,6 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2)._createGamsFileMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
-    Friend Shared Function GetCreateGamsFileMenuItem(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._createGamsFileMenuItem
-    End Function
-
     Friend Shared Sub SetGamsFileMenuItem(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2)._createGamsFileMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
@@ -267,10 +243,6 @@ Partial Public Class GanttChartForm2
     Friend Shared Sub SetReadGamsResultMenuItem(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2)._gamsResultMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
-
-    Friend Shared Function GetReadGamsResultMenuItem(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._gamsResultMenuItem
-    End Function
 
     Friend Shared Sub SetGamsResultImportMenuItem(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2)._gamsResultMenuItem = DirectCast(value, ToolStripMenuItem)
@@ -327,10 +299,6 @@ Partial Public Class GanttChartForm2
     Friend Shared Function GetContextMenuStrip(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._contextMenuStrip
     End Function
-
-    Friend Shared Sub SetContextMenuStripOne(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._contextMenuStrip = DirectCast(value, ContextMenuStrip)
-    End Sub
 
     Friend Shared Function GetContextMenuStripOne(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._contextMenuStrip
@@ -465,10 +433,6 @@ Partial Public Class GanttChartForm2
         Return DirectCast(properties, GanttProperties).Chart
     End Function
 
-    Friend Shared Sub SetGanttControl(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._ganttChart = DirectCast(value, POMGantt)
-    End Sub
-
     Friend Shared Function GetGanttControl(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._ganttChart
     End Function
@@ -493,10 +457,6 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2).NTBox = DirectCast(value, TextBox)
     End Sub
 
-    Friend Shared Function GetNtTextBox(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2).NTBox
-    End Function
-
     Friend Shared Sub SetNtBox(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2).NTBox = DirectCast(value, TextBox)
     End Sub
@@ -509,14 +469,6 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2)._firstLabel = DirectCast(value, Label)
     End Sub
 
-    Friend Shared Function GetLabelOne(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._firstLabel
-    End Function
-
-    Friend Shared Sub SetFirstLabel(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._firstLabel = DirectCast(value, Label)
-    End Sub
-
     Friend Shared Function GetFirstLabel(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._firstLabel
     End Function
@@ -524,10 +476,6 @@ Partial Public Class GanttChartForm2
     Friend Shared Sub SetLabelTwo(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2).Label2 = DirectCast(value, Label)
     End Sub
-
-    Friend Shared Function GetLabelTwo(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2).Label2
-    End Function
 
     Friend Shared Sub SetSecondLabel(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2).Label2 = DirectCast(value, Label)
@@ -541,27 +489,11 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2)._gammaTextBox = DirectCast(value, TextBox)
     End Sub
 
-    Friend Shared Function GetGammaTextBox(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._gammaTextBox
-    End Function
-
-    Friend Shared Sub SetGammaBox(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._gammaTextBox = DirectCast(value, TextBox)
-    End Sub
-
     Friend Shared Function GetGammaBox(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._gammaTextBox
     End Function
 
     Friend Shared Sub SetEpsilonTextBox(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._epsilonTextBox = DirectCast(value, TextBox)
-    End Sub
-
-    Friend Shared Function GetEpsilonTextBox(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._epsilonTextBox
-    End Function
-
-    Friend Shared Sub SetEpsilonBox(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2)._epsilonTextBox = DirectCast(value, TextBox)
     End Sub
 
@@ -573,14 +505,6 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2).deltabox = DirectCast(value, TextBox)
     End Sub
 
-    Friend Shared Function GetDeltaTextBox(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2).deltabox
-    End Function
-
-    Friend Shared Sub SetDeltaBox(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2).deltabox = DirectCast(value, TextBox)
-    End Sub
-
     Friend Shared Function GetDeltaBox(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2).deltabox
     End Function
@@ -589,27 +513,11 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2)._fourthLabel = DirectCast(value, Label)
     End Sub
 
-    Friend Shared Function GetLabelFour(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._fourthLabel
-    End Function
-
-    Friend Shared Sub SetFourthLabel(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._fourthLabel = DirectCast(value, Label)
-    End Sub
-
     Friend Shared Function GetFourthLabel(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._fourthLabel
     End Function
 
     Friend Shared Sub SetLabelFive(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2).Label5 = DirectCast(value, Label)
-    End Sub
-
-    Friend Shared Function GetLabelFive(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2).Label5
-    End Function
-
-    Friend Shared Sub SetFifthLabel(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2).Label5 = DirectCast(value, Label)
     End Sub
 
@@ -649,10 +557,6 @@ Partial Public Class GanttChartForm2
         Return DirectCast(target, GanttChartForm2)._ganttSaveSvgMenuItem
     End Function
 
-    Friend Shared Sub SetSaveGanttSvgMenuItem(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._ganttSaveSvgMenuItem = DirectCast(value, ToolStripMenuItem)
-    End Sub
-
     Friend Shared Function GetSaveGanttSvgMenuItem(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._ganttSaveSvgMenuItem
     End Function
@@ -664,10 +568,6 @@ Partial Public Class GanttChartForm2
     Friend Shared Function GetGanttSaveMenuItem(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._ganttSaveMenuItem
     End Function
-
-    Friend Shared Sub SetSaveGanttMenuItem(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._ganttSaveMenuItem = DirectCast(value, ToolStripMenuItem)
-    End Sub
 
     Friend Shared Function GetSaveGanttMenuItem(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._ganttSaveMenuItem
@@ -681,10 +581,6 @@ Partial Public Class GanttChartForm2
         Return DirectCast(target, GanttChartForm2)._ganttCopyMenuItem
     End Function
 
-    Friend Shared Sub SetCopyGanttMenuItem(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._ganttCopyMenuItem = DirectCast(value, ToolStripMenuItem)
-    End Sub
-
     Friend Shared Function GetCopyGanttMenuItem(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._ganttCopyMenuItem
     End Function
@@ -697,23 +593,11 @@ Partial Public Class GanttChartForm2
         Return DirectCast(target, GanttChartForm2)._ganttPrintMenuItem
     End Function
 
-    Friend Shared Sub SetPrintGanttMenuItem(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._ganttPrintMenuItem = DirectCast(value, ToolStripMenuItem)
-    End Sub
-
     Friend Shared Function GetPrintGanttMenuItem(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._ganttPrintMenuItem
     End Function
 
     Friend Shared Sub SetToolStripSeparatorOne(ByVal target As Object, ByVal value As Object)
-        DirectCast(target, GanttChartForm2)._menuSeparator = DirectCast(value, ToolStripSeparator)
-    End Sub
-
-    Friend Shared Function GetToolStripSeparatorOne(ByVal target As Object) As Object
-        Return DirectCast(target, GanttChartForm2)._menuSeparator
-    End Function
-
-    Friend Shared Sub SetMenuItemOne(ByVal target As Object, ByVal value As Object)
         DirectCast(target, GanttChartForm2)._menuSeparator = DirectCast(value, ToolStripSeparator)
     End Sub
 
