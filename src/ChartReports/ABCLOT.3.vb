@@ -39,7 +39,7 @@ Partial Class ABCLOT
                 End Using
                 k = Split(j, Chr(10))
 
-                Do Until k(a).Contains("ScreenEval")
+                Do Until a >= k.Length - 1 OrElse k(a).Contains("ScreenEval")
                     a = a + 1
                     ReDim u(10)
                     u = Split(k(a), " ")
@@ -51,6 +51,10 @@ Partial Class ABCLOT
                         _costMatrix(n, o) = p
                     End If
                 Loop
+
+                If a + 1 >= k.Length OrElse Not k(a).Contains("ScreenEval") Then
+                    Exit Sub
+                End If
 
                 ' The total cost is the second space-separated field of the line right after the
                 ' "ScreenEval" line.
