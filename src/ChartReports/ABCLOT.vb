@@ -74,6 +74,7 @@ Partial Public Class ABCLOT
             ' Done flags start fresh for each target column and are indexed by product number, not
             ' by visiting position.
             ReDim done(50)
+            doneCount = 0
             For ig = 1 To _productCount
                 done(ig) = 0
                 ' A product with no quantity in column j is never a candidate for this column.
@@ -90,7 +91,7 @@ Partial Public Class ABCLOT
                     ReportText = LoadResourceString(5646)
                     ReportText = ReportText & Format(ig)
                     ResultsGrid.AddItem(ReportText)
-                    _costRange = ResultsGrid.GetCellRange(0, 0, 0, 0)
+                    _costRange = ResultsGrid.GetCellRange(ResultsGrid.Rows.Count - 1, 0, ResultsGrid.Rows.Count - 1, ResultsGrid.Cols.Count - 1)
                     _costRange.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
                     If WeightsK(ia - 1) < minWeight Then
                         minWeight = WeightsK(ia - 1)
