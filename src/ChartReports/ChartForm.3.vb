@@ -25,9 +25,9 @@ Namespace PMT
             Dim copyBack() As Boolean
             Dim axis As Object
 
-            ' Only counts above 50 stop here. Step 50 itself is still recorded, and the check near
-            ' the end keeps the counter from moving past 50.
-            If _entryCount > 50 Then
+            ' Step 50 is the last one: once it is recorded (_rowCount 50), later clicks stop here.
+            ' The counter itself stays at 50, the last index of the input arrays.
+            If _rowCount >= 50 Then
                 Exit Sub
             End If
 
@@ -52,12 +52,16 @@ Namespace PMT
 
             _rowCount = _entryCount
             ' Collapses the previous step's node so that only the newest step stays expanded. With
-            ' a single step there is nothing to collapse.
+            ' a single step there is nothing to collapse. The totals list follows that node, so it
+            ' is the last node row, searched from the bottom.
             If _rowCount > 1 Then
-                lastRow = CType(GetRowAt(GetGridRows(GetSecondaryGrid(Me)), GetGridRowCount(GetGridRows(GetSecondaryGrid(Me))) - 1), Row)
-                If GetRowIsNode(lastRow) Then
-                    SetNodeCollapsed(GetRowNode(lastRow), True)
-                End If
+                For rowIndex = GetGridRowCount(GetGridRows(GetSecondaryGrid(Me))) - 1 To 0 Step -1
+                    lastRow = CType(GetRowAt(GetGridRows(GetSecondaryGrid(Me)), CInt(rowIndex)), Row)
+                    If GetRowIsNode(lastRow) Then
+                        SetNodeCollapsed(GetRowNode(lastRow), True)
+                        Exit For
+                    End If
+                Next
             End If
 
             AddGridItem(GetSecondaryGrid(Me), ConcatThreeStrings(ResourceKeys.CellText.StepPrefix, GetResourceObject(50772), ConvertToString2(_rowCount)))
@@ -124,6 +128,7 @@ Namespace PMT
             ' this step.
             If _entryCount >= 50 Then
                 _columnCount = CInt(ShowMessageBox(GetResourceObject(50870), MsgBoxStyle.Critical, GetFormText(Me)))
+                EndGridUpdate(GetSecondaryGrid(Me))
                 Exit Sub
             End If
             _entryCount = _entryCount + 1
