@@ -126,22 +126,22 @@ Partial Public Class ChartForm
         file1.ValidateNames = True
 
         Try
-            ' Cancelling does nothing, and any failure during the save ends it with no message to
+            ' Cancelling does nothing, and any failure during the save ends it with a message to
             ' the user.
             If ShowCommonDialog(file1, Me) = System.Windows.Forms.DialogResult.OK Then
 
                 ' When the chart is hidden, the dialog still appears but no image is written.
                 If GetControlVisible(GetChartView(Me)) Then
 
+                    Dim xlXTyp As C1.Win.Chart.ImageFormat
+
+                    ' The image format comes from the typed file extension, without its dot.
+                    ' Every extension offered by the filter must therefore name an ImageFormat
+                    ' member.
+                    Dim xlExt As Object = Path.GetExtension(CStr(GetFileDialogFileName(file1))).TrimStart("."c)
+                    xlXTyp = DirectCast(ParseEnumValue(GetType(C1.Win.Chart.ImageFormat), CStr(xlExt), True), C1.Win.Chart.ImageFormat)
+
                     Using xlStream As Stream = OpenSaveFile(file1)
-
-                        Dim xlXTyp As C1.Win.Chart.ImageFormat
-
-                        ' The image format comes from the typed file extension, without its dot.
-                        ' Every extension offered by the filter must therefore name an ImageFormat
-                        ' member.
-                        Dim xlExt As Object = Path.GetExtension(CStr(GetFileDialogFileName(file1))).TrimStart("."c)
-                        xlXTyp = DirectCast(ParseEnumValue(GetType(C1.Win.Chart.ImageFormat), CStr(xlExt), True), C1.Win.Chart.ImageFormat)
 
                         '*  Save the image file
                         SaveChartImage(GetChartView(Me), xlStream, xlXTyp, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
@@ -152,6 +152,7 @@ Partial Public Class ChartForm
             End If
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
@@ -160,8 +161,10 @@ Partial Public Class ChartForm
             '*  Use a MemoryStream for the image
             Dim ms As New System.IO.MemoryStream()
             SaveChartImage(GetChartView(Me), ms, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            ms.Position = 0
             CopyImageToClipboard(LoadImageFromStream(ms))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
     Public Sub FlexchartDrucken()
