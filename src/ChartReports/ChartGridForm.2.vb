@@ -131,6 +131,8 @@ Namespace PMT
             If Z >= 0 Then
                 LeftMatrix(e.Row, e.Col) = Z
                 BuildChart(Nothing, Nothing)
+            Else
+                e.Cancel = True
             End If
         Catch
             ToolTip1.SetToolTip(FormatGrid2, Localization.SharedState.OkOnly2)
@@ -157,6 +159,8 @@ Namespace PMT
             If Z >= 0 Then
                 _matrixValues(e.Row, e.Col) = Z
                 BuildChart(Nothing, Nothing)
+            Else
+                e.Cancel = True
             End If
         Catch
             ToolTip1.SetToolTip(PreviewGrid, Localization.SharedState.OkOnly2)
