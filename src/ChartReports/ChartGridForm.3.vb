@@ -21,20 +21,22 @@ Partial Public Class ChartGridForm
         dlg.CheckFileExists = False
         dlg.OverwritePrompt = True
 
-        ' Any exception ends the save without a message to the user.
+        ' Any exception ends the save with its message to the user.
         Try
             ' The dialog always opens first; the file is written only if the user confirms and the
             ' chart has something visible.
             If dlg.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.HasAnyVisibleChart Then
+                Dim ext = Path.GetExtension(dlg.FileName).TrimStart("."c)
+                ' The extension, without its dot, is parsed by name and ignoring case, so it
+                ' must match an ImageFormat member name or Enum.Parse throws before the file is
+                ' opened.
+                Dim fmt As ImageFormat = DirectCast([Enum].Parse(GetType(ImageFormat), ext, True), ImageFormat)
                 Using fs As Stream = dlg.OpenFile
-                    Dim ext = Path.GetExtension(dlg.FileName).TrimStart("."c)
-                    ' The extension, without its dot, is parsed by name and ignoring case, so it
-                    ' must match an ImageFormat member name or Enum.Parse throws.
-                    Dim fmt As ImageFormat = DirectCast([Enum].Parse(GetType(ImageFormat), ext, True), ImageFormat)
                     FlexChart1.SaveImage(fs, fmt, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
@@ -44,6 +46,7 @@ Partial Public Class ChartGridForm
             Dim ms As New MemoryStream
             ' The image goes through an in-memory PNG, so no temporary file is created.
             FlexChart1.SaveImage(ms, ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            ms.Position = 0
             Clipboard.SetImage(Image.FromStream(ms))
         Catch ex As Exception
         End Try
