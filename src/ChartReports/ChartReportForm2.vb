@@ -36,19 +36,19 @@ Partial Public Class ChartReportForm2
             ' The file is only written when the user confirms and the chart is visible. A hidden
             ' chart leaves nothing saved.
             If sv.ShowDialog(Me) = DialogResult.OK AndAlso Me.FlexChart1.Visible Then
-                ' Using closes the stream even if parsing or saving throws.
+                ' Takes the text after the last dot, so "report.v2.JPG" gives "JPG". The parse
+                ' below ignores case when matching it to an ImageFormat name.
+                Dim Endung As Object = sv.FileName.Split(New Char() {"."c}).Last
+                'Selects ImageFormat according to file extension
+                iff = DirectCast([Enum].Parse(GetType(ImageFormat), CStr(Endung), True), ImageFormat)
+                ' The file is opened only once the format is known; Using closes it even if saving throws.
                 Using sw As Stream = sv.OpenFile()
-                    ' Takes the text after the last dot, so "report.v2.JPG" gives "JPG". The parse
-                    ' below ignores case when matching it to an ImageFormat name.
-                    Dim Endung As Object = sv.FileName.Split(New Char() {"."c}).Last
-                    'Selects ImageFormat according to file extension
-                    iff = DirectCast([Enum].Parse(GetType(ImageFormat), CStr(Endung), True), ImageFormat)
-
                     'Saves chart to stream
                     Me.FlexChart1.SaveImage(sw, iff, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                 End Using
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
 
@@ -57,6 +57,7 @@ Partial Public Class ChartReportForm2
         Try
             Dim MS As Object = New MemoryStream()
             Me.FlexChart1.SaveImage(MS, ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            DirectCast(MS, MemoryStream).Position = 0
             Clipboard.SetImage(Image.FromStream(MS))
         Catch ex As Exception
         End Try
