@@ -31,9 +31,15 @@ Partial Public Class DiagramForm
 
     Public Sub Lesen(ByVal Datei As Object)
         Dim DateiNr As Integer, i1 As Integer, k1 As Integer, j1 As Integer, Koordinaten(10) As String
-        ' The reader is opened before the Try, so a missing or unreadable file raises out of this
-        ' method instead of reaching the message box below.
-        Dim MyReader As New StreamReader(Datei.ToString)
+        ' The reader is opened before the main Try, so a missing or unreadable file shows the
+        ' error message and leaves the method before AllesInit runs.
+        Dim MyReader As StreamReader
+        Try
+            MyReader = New StreamReader(Datei.ToString)
+        Catch ex As Exception
+            MsgBox(My.Resources.Err5, MsgBoxStyle.Critical, Me.Text)
+            Exit Sub
+        End Try
 
         AllesInit()
 
