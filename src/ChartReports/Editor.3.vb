@@ -66,6 +66,7 @@ Partial Public Class Editor
                         Case GetResourceByIndex(54004)
                             bname = GetResourceByIndex(54096) & Format(CellSizes(i, 1), GetResourceByIndex(2254)) & GetResourceByIndex(54104)
                             l.Text = bname
+                            l.Tag = Nothing
                     End Select
                 End If
             Next
