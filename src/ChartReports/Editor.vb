@@ -127,13 +127,13 @@ Namespace PMT
                                     SetControlText(GetAddFlow1(Me), ConcatThreeStrings(Labels(UiDefaults.MaxIndex), GetResourceByIndex(2424), FormatValue(GetTableValue(ScoreTable, UiDefaults.MaxIndex, 1), GetResourceByIndex(2254))))
                                 Case Else
                                     Labels(UiDefaults.MaxIndex) = CStr(ConcatStrings(GetResourceByIndex(32988), FormatValue(UiDefaults.MaxIndex, GetResourceByIndex(2254))))
+                                    SetControlText(GetAddFlow1(Me), Labels(UiDefaults.MaxIndex))
                             End Select
 
                             Dim nodeLabel As String = Labels(UiDefaults.MaxIndex)
                             ' The step text is copied from the flow control's text, which the
                             ' Select above has just set, so this line must stay after that block.
-                            ' The Case Else branch leaves the control text untouched, so the step
-                            ' takes whatever text the control held before.
+                            ' The Case Else branch sets the control text to the step's label.
                             SetItemText(_currentNode, GetUserControlText(GetAddFlow1(Me)))
                             ' Steps keep their fixed size and cannot be resized by the user.
                             SetContentItemXSizeable(_currentNode, False)
@@ -211,7 +211,7 @@ Namespace PMT
                                         ' In these modes opposite links between two steps are
                                         ' allowed, so the reverse link is only bent, not refused.
                                         Case GetResourceByIndex(53942), GetResourceByIndex(53954), GetResourceByIndex(33028)
-                                            outLinks = outlinks(targetNode, CType(GetAddFlow1(Me), AddFlow))
+                                            outLinks = CollectOutgoingLinks(targetNode)
                                             If outLinks IsNot Nothing Then
                                                 For Each currentLink In outLinks
                                                     If ToIntegerValue(GetPropertyValue(GetBagPropertyByName(GetItemProperties(GetLinkDestination(currentLink)), GetResourceByIndex(33074)))) = _currentRow Then
@@ -236,7 +236,7 @@ Namespace PMT
                                             End If
 
                                         Case GetResourceByIndex(54004)
-                                            outLinks = outlinks(targetNode, CType(GetAddFlow1(Me), AddFlow))
+                                            outLinks = CollectOutgoingLinks(targetNode)
                                             ' In this mode a destination step that already has
                                             ' outgoing links is refused. The count is read through
                                             ' a late-bound member of outLinks, and both steps are
@@ -251,7 +251,7 @@ Namespace PMT
                                             End If
 
                                         Case Else
-                                            outLinks = outlinks(targetNode, CType(GetAddFlow1(Me), AddFlow))
+                                            outLinks = CollectOutgoingLinks(targetNode)
                                             If outLinks IsNot Nothing Then
                                                 ' In these modes a link that already runs from the
                                                 ' destination back to the origin blocks the new one,
@@ -268,7 +268,7 @@ Namespace PMT
                                             End If
                                     End Select
 
-                                    outLinks = outlinks(targetNode, CType(GetAddFlow1(Me), AddFlow))
+                                    outLinks = CollectOutgoingLinks(_currentNode)
                                     If outLinks IsNot Nothing Then
                                         For Each currentLink In outLinks
                                             If ToIntegerValue(GetPropertyValue(GetBagPropertyByName(GetItemProperties(GetLinkDestination(currentLink)), GetResourceByIndex(33074)))) = _currentColumn Then
@@ -525,6 +525,10 @@ Namespace PMT
                 GetExceptionMessage(ex)
             End Try
         End Sub
+
+        Private Function CollectOutgoingLinks(ByVal source As Node) As List(Of Link)
+            Return source.Links.OfType(Of Link)().Where(Function(l) GetLinkOrigin(l) Is source).ToList()
+        End Function
 
     End Class
 
