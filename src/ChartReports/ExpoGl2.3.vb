@@ -138,16 +138,17 @@ Partial Public Class ExpoGl2
         Try
             ' Nothing is written while the chart is hidden.
             If sfd.ShowDialog(Me) = DialogResult.OK AndAlso flexchart.Visible Then
+                ' get image format from file extension, before the file is opened
+                Dim img As ImageFormat =
+                        CType([Enum].Parse(GetType(ImageFormat),
+                        Path.GetExtension(sfd.FileName).TrimStart("."c), True), ImageFormat)
                 Using stream As Stream = sfd.OpenFile()
-                    ' get image format from file extension
-                    Dim img As ImageFormat =
-                            CType([Enum].Parse(GetType(ImageFormat),
-                            Path.GetExtension(sfd.FileName).TrimStart("."c), True), ImageFormat)
                     ' export image
                     flexchart.SaveImage(stream, img, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
@@ -157,12 +158,19 @@ Partial Public Class ExpoGl2
 
             Dim memStream As Object
             memStream = New MemoryStream()
-            flexchart.SaveImage(memStream, ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
-            ' The stream must be rewound, or Image.FromStream starts reading at its end.
-            CType(memStream, Stream).Position = 0
+            Using CType(memStream, IDisposable)
+                flexchart.SaveImage(memStream, ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+                ' The stream must be rewound, or Image.FromStream starts reading at its end.
+                CType(memStream, Stream).Position = 0
 
-            Clipboard.SetImage(Image.FromStream(memStream))
+                ' The clipboard gets its own copy, which it keeps after the stream and the
+                ' decoded image are disposed.
+                Using img As Image = Image.FromStream(memStream)
+                    Clipboard.SetImage(New Bitmap(img))
+                End Using
+            End Using
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
