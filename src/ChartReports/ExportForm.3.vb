@@ -163,9 +163,9 @@ Namespace PMT
                 .Cols.Fixed = 0
                 .Rows.Fixed = 0
                 .Cols(3).TextAlign = TextAlignEnum.LeftCenter
-                ' Here column 0 is visible, and the shares add up to 1.05. For example, 400 gives
-                ' 160, 80, 80 and 100, which totals 420.
-                .Cols(0).Width = CInt(.ClientSize.Width * 0.4)
+                ' Here column 0 is visible, and the shares add up to 1.0. For example, 400 gives
+                ' 140, 80, 80 and 100, which totals 400.
+                .Cols(0).Width = CInt(.ClientSize.Width * 0.35)
                 .Cols(1).Width = CInt(.ClientSize.Width * 0.2)
                 .Cols(2).Width = CInt(.ClientSize.Width * 0.2)
                 .Cols(3).Width = CInt(.ClientSize.Width * 0.25)
