@@ -6,7 +6,7 @@ Namespace PMT
 
         Public Sub NumeinFG(sender As Object, e As KeyPressEditEventArgs)
             ' The marker is cleared before checking, so an accepted key leaves no error shown.
-            SetErrorProviderError(GetDesignerHost(Me), CType(sender, Control), "")
+            SetErrorProviderError(GetDesignerHost(Me), CType(CallByName(sender, GetLocalizedString(111588), CallType.Get), Control), "")
             ' A separator key passes only while the lookup returns -1, refusing a second
             ' separator.
             If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or _
