@@ -151,7 +151,7 @@ Partial Public Class ExportForm
 
         ' Grid row 2 maps to bottom node _bounds(1) + 1, and column c maps to top node c.
         If e.Col > 0 And e.Col <= _bounds(1) And e.Row > 1 And e.Row <= _bounds(2) + 1 Then
-            FE = CSng(Konstanten2.Editor.Text)
+            If Not Single.TryParse(Konstanten2.Editor.Text, FE) Then FE = Single.NaN
             ' This negated test also rejects NaN, which a plain FE < 0 check would let through.
             If Not FE >= 0 Then
                 MsgBox("Ungültiger Wert", MsgBoxStyle.Critical, Me.Text)
