@@ -51,6 +51,7 @@ Partial Public Class ExportForm
                     ' order they are listed.
                     imgFormat = GetImageFormat(.FilterIndex)
                     myImage.Save(.FileName, imgFormat)
+                    myImage.Dispose()
                 End If
             End If
 
@@ -76,15 +77,15 @@ Partial Public Class ExportForm
     Private Function GetImageFormat(filterIndex As Integer) As System.Drawing.Imaging.ImageFormat
         Select Case filterIndex
             Case 1
-                GetImageFormat = ImageFormat.Wmf
+                GetImageFormat = ImageFormat.Bmp
             Case 2
                 GetImageFormat = ImageFormat.Gif
             Case 3
-                GetImageFormat = ImageFormat.Jpeg
-            Case 4
                 GetImageFormat = ImageFormat.Png
+            Case 4
+                GetImageFormat = ImageFormat.Tiff
             Case 5
-                GetImageFormat = ImageFormat.Bmp
+                GetImageFormat = ImageFormat.Jpeg
             ' Any index outside 1 to 5 falls back to PNG.
             Case Else
                 GetImageFormat = ImageFormat.Png
