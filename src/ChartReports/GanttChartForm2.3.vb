@@ -47,22 +47,22 @@ Partial Public Class GanttChartForm2
         ' Growing adds 2 in the font's own unit, but shrinking subtracts 1 in points. So one grow
         ' followed by one shrink does not return to the starting size.
         size += 2
-        ' No unit is passed here, so the new font is built in points. A source font in another
-        ' unit changes size more than 2 points.
-        SetResourceLoadLabelFont(GetSettingsResource(DirectCast(GetGanttControl(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(resourceLoadFont)), size, GetFontStyle(resourceLoadFont)))
+        ' The source font's unit is passed here, so the new font keeps that unit and grows by 2
+        ' in it.
+        SetResourceLoadLabelFont(GetSettingsResource(DirectCast(GetGanttControl(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(resourceLoadFont)), size, GetFontStyle(resourceLoadFont), GetFontUnit(resourceLoadFont)))
         resourceLoadFont = Nothing
 
         resourceFont = CType(GetResourceLabelFont(GetSettingsResource(DirectCast(GetGanttControl(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSize(resourceFont)
         size += 2
-        SetResourceLabelFont(GetSettingsResource(DirectCast(GetGanttControl(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(resourceFont)), size, GetFontStyle(resourceFont)))
+        SetResourceLabelFont(GetSettingsResource(DirectCast(GetGanttControl(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(resourceFont)), size, GetFontStyle(resourceFont), GetFontUnit(resourceFont)))
         resourceFont = Nothing
 
         tickFont = CType(GetTickStepLabelFont(GetChartMajorTickStep(GetGanttChart(DirectCast(GetGanttControl(Me), POMGantt).Defaults))), System.Drawing.Font)
         size = GetFontSize(tickFont)
         size += 2
-        ' The chart fonts keep their original unit when enlarged. Only the two resource fonts
-        ' above drop it.
+        ' The chart fonts keep their original unit when enlarged, like the two resource fonts
+        ' above.
         SetTickStepLabelFont(GetChartMajorTickStep(GetGanttChart(DirectCast(GetGanttControl(Me), POMGantt).Defaults)), New System.Drawing.Font(CStr(GetFontName(tickFont)), size, GetFontStyle(tickFont), GetFontUnit(tickFont)))
         tickFont = Nothing
 
@@ -107,45 +107,45 @@ Partial Public Class GanttChartForm2
         ' The size is read in points because the rebuilt font gets no unit argument and is
         ' therefore created in points.
         size = GetFontSizeInPoints(resourceLoadFont)
-        ' A font already at 1 point goes to 0. The Font constructor rejects that with an
-        ' ArgumentException, so repeated shrinking ends in an exception.
-        size -= 1
+        ' A font at 1 point or less is left at its size, since the Font constructor rejects a
+        ' size of 0 or less.
+        If size > 1 Then size -= 1
         SetResourceLoadLabelFont(GetSettingsResource(DirectCast(GetGanttControl(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(resourceLoadFont)), size, GetFontStyle(resourceLoadFont)))
         resourceLoadFont = Nothing
 
         resourceFont = CType(GetResourceLabelFont(GetSettingsResource(DirectCast(GetGanttControl(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(resourceFont)
-        size -= 1
+        If size > 1 Then size -= 1
         SetResourceLabelFont(GetSettingsResource(DirectCast(GetGanttControl(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(resourceFont)), size, GetFontStyle(resourceFont)))
         resourceFont = Nothing
 
         tickFont = CType(GetTickStepLabelFont(GetChartMajorTickStep(GetGanttChart(DirectCast(GetGanttControl(Me), POMGantt).Defaults))), System.Drawing.Font)
         size = GetFontSizeInPoints(tickFont)
-        size -= 1
+        If size > 1 Then size -= 1
         SetTickStepLabelFont(GetChartMajorTickStep(GetGanttChart(DirectCast(GetGanttControl(Me), POMGantt).Defaults)), New System.Drawing.Font(CStr(GetFontName(tickFont)), size, GetFontStyle(tickFont)))
         tickFont = Nothing
 
         labelFontY = CType(GetChartLabelFontY(GetGanttChart(DirectCast(GetGanttControl(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(labelFontY)
-        size -= 1
+        If size > 1 Then size -= 1
         SetChartLabelFontY(GetGanttChart(DirectCast(GetGanttControl(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(labelFontY)), size, GetFontStyle(labelFontY)))
         labelFontY = Nothing
 
         captionFontX = CType(GetChartCaptionFontX(GetGanttChart(DirectCast(GetGanttControl(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(captionFontX)
-        size -= 1
+        If size > 1 Then size -= 1
         SetChartCaptionFontX(GetGanttChart(DirectCast(GetGanttControl(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(captionFontX)), size, GetFontStyle(captionFontX)))
         captionFontX = Nothing
 
         captionFontY = CType(GetChartCaptionFontY(GetGanttChart(DirectCast(GetGanttControl(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(captionFontY)
-        size -= 1
+        If size > 1 Then size -= 1
         SetChartCaptionFontY(GetGanttChart(DirectCast(GetGanttControl(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(captionFontY)), size, GetFontStyle(captionFontY)))
         captionFontY = Nothing
 
         operationFont = CType(GetOperationCaptionFont(GetGanttOperation(DirectCast(GetGanttControl(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(operationFont)
-        size -= 1
+        If size > 1 Then size -= 1
         SetOperationCaptionFont(GetGanttOperation(DirectCast(GetGanttControl(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(operationFont)), size, GetFontStyle(operationFont)))
         operationFont = Nothing
 
