@@ -263,9 +263,9 @@ AskInput:
                     End Try
                 End If
 
-                ' A row number above _rowCount or equal to 0 is rejected and the planner is asked
+                ' A row number above _rowCount or at or below 0 is rejected and the planner is asked
                 ' again.
-                If _elapsedTicks > _rowCount Or _elapsedTicks = 0 Then
+                If _elapsedTicks > _rowCount Or _elapsedTicks <= 0 Then
                     ShowMessageBox(ResolveLookupValue(211566), MsgBoxStyle.Exclamation, Nothing)
                     GoTo AskInput
                 End If
