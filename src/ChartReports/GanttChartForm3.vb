@@ -30,13 +30,15 @@ Partial Public Class GanttChartForm3
                 zflexgrid.Font = New Font(zflexgrid.Font.Name, zoomfont, zflexgrid.Font.Style, zflexgrid.Font.Unit)
                 e.Handled = True
                 zflexgrid = Nothing
-                ' ListGrid is scaled too, so both grids change together.
-                zflexgrid1 = Me.ListGrid
-                zoomfont = zflexgrid1.Font.SizeInPoints
-                zoomfont = zoomfont * 1.1
-                zflexgrid1.Font = New Font(zflexgrid1.Font.Name, zoomfont, zflexgrid1.Font.Style, zflexgrid1.Font.Unit)
-                e.Handled = True
-                zflexgrid1 = Nothing
+                ' ListGrid is scaled too, unless it is the active grid already scaled above.
+                If Me.ActiveControl IsNot Me.ListGrid Then
+                    zflexgrid1 = Me.ListGrid
+                    zoomfont = zflexgrid1.Font.SizeInPoints
+                    zoomfont = zoomfont * 1.1
+                    zflexgrid1.Font = New Font(zflexgrid1.Font.Name, zoomfont, zflexgrid1.Font.Style, zflexgrid1.Font.Unit)
+                    e.Handled = True
+                    zflexgrid1 = Nothing
+                End If
             Case "-"c, "'"c                                                                         'Minus  : Font Zoom Out
                 zflexgrid2 = CType(Me.ActiveControl, C1.Win.C1FlexGrid.C1FlexGrid)
                 zoomfont = zflexgrid2.Font.SizeInPoints
@@ -44,12 +46,15 @@ Partial Public Class GanttChartForm3
                 zflexgrid2.Font = New Font(zflexgrid2.Font.Name, zoomfont, zflexgrid2.Font.Style, zflexgrid2.Font.Unit)
                 e.Handled = True
                 zflexgrid2 = Nothing
-                zflexgrid3 = Me.ListGrid
-                zoomfont = zflexgrid3.Font.SizeInPoints
-                zoomfont = zoomfont / 1.1
-                zflexgrid3.Font = New Font(zflexgrid3.Font.Name, zoomfont, zflexgrid3.Font.Style, zflexgrid3.Font.Unit)
-                e.Handled = True
-                zflexgrid3 = Nothing
+                ' ListGrid is scaled too, unless it is the active grid already scaled above.
+                If Me.ActiveControl IsNot Me.ListGrid Then
+                    zflexgrid3 = Me.ListGrid
+                    zoomfont = zflexgrid3.Font.SizeInPoints
+                    zoomfont = zoomfont / 1.1
+                    zflexgrid3.Font = New Font(zflexgrid3.Font.Name, zoomfont, zflexgrid3.Font.Style, zflexgrid3.Font.Unit)
+                    e.Handled = True
+                    zflexgrid3 = Nothing
+                End If
         End Select
 
         ' Runs for any key that passes the checks above, not only the zoom keys; a 20-pixel header
