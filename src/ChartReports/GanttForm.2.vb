@@ -86,7 +86,7 @@ Partial Public Class GanttForm
         Dim x As Integer
 
         ' Hands the current row count to the shared state before the transfer. It is read back
-        ' into RowCount after the labels are written.
+        ' into RowCount before the labels are written.
         UiDefaults.MaxIndex = RowCount
         ClearFlow(GetAddFlowControl(Me))
         ResetResultValues()
@@ -107,11 +107,12 @@ Partial Public Class GanttForm
         SetCellValue(GetErgeb(Me), 0, 4, ConcatStrings(SharedState.Column4Prefix, GetResourceObject(175842)))
         SetCellValue(GetErgeb(Me), 0, 5, ConcatStrings(SharedState.Column5Prefix, GetResourceObject(175842)))
 
+        RowCount = UiDefaults.MaxIndex
+        SetRowCount(GetRows(GetErgeb(Me)), RowCount + 1)
         For x = 1 To RowCount
             SetCellValue(GetErgeb(Me), x, 0, UiDefaults.LabelTexts(x))
         Next
 
-        RowCount = UiDefaults.MaxIndex
         SetTextBoxText(GetNpBox(Me), FormatValue(RowCount, ""))
 
         DatenUebernahme()
