@@ -83,7 +83,7 @@ Partial Class GanttForm
         ' The header row and column are skipped.
         If Not (e.Col > 0 And e.Row > 0) Then Exit Sub
         If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Then Exit Sub
-        ErrorProvider1.SetError(Glsys.Editor, "")
+        ErrorProvider1.SetError(Glsys.Editor, Localization.SharedState.OkOnly2)
         e.Handled = True
     End Sub
 
