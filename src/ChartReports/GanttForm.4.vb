@@ -120,13 +120,17 @@ Partial Public Class GanttForm
         If (sfd.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
             ' When the diagram is hidden, nothing is saved and the user gets no message.
             If afChart.Visible Then
-                ' FilterIndex is passed unchanged; ChooseImageFormat maps 0 to 3 to Jpeg, Gif, Bmp
+                ' FilterIndex is one-based and is shifted to zero-based; ChooseImageFormat maps 0 to 3 to Jpeg, Gif, Bmp
                 ' and Png, and any other value to Emf.
-                Dim fm As Imaging.ImageFormat = ChooseImageFormat(sfd.FilterIndex)
+                Dim fm As Imaging.ImageFormat = ChooseImageFormat(sfd.FilterIndex - 1)
                 ' meta is typed Object, so Save below is bound at run time and needs Option Strict
                 ' Off.
                 Dim meta As Object = Me.afChart.ExportMetafile(False, True, True)
-                meta.Save(sfd.FileName, fm)
+                Try
+                    meta.Save(sfd.FileName, fm)
+                Finally
+                    meta.Dispose()
+                End Try
             End If
         End If
 
@@ -145,6 +149,7 @@ Partial Public Class GanttForm
         If (sfd.ShowDialog(Me) = Windows.Forms.DialogResult.OK) Then
             If afChart.Visible Then
                 Dim meta As Object = Me.afChart.ExportMetafile(False, True, True)
+                meta.Dispose()
                 Dim fm As Imaging.ImageFormat = ChooseImageFormat(sfd.FilterIndex)
                 ExportDiagram(sfd.FileName)
                 ' Opens the exported file with the program associated with its extension.
