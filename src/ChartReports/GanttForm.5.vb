@@ -10,7 +10,7 @@ Namespace PMT
 
         ''' <summary>
         ''' Runs the solver hidden, lists its status lines in List2, loads rows into Ergeb and draws
-        ''' the chart. Any exception ends the method with no message.
+        ''' the chart. Any exception ends the method and shows its message.
         ''' </summary>
         Private Sub RunModelAndLoadResults()
             Dim startInfo As ProcessStartInfo
@@ -153,6 +153,7 @@ Namespace PMT
                     gantt()
                 End Using
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly)
             End Try
         End Sub
 
