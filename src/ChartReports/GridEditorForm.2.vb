@@ -22,7 +22,7 @@ Partial Public Class GridEditorForm
         For n = SeriesCount To 2 Step -1
             ' The first stage whose margin is below the target stops the walk; _lastRowIndex = 0
             ' then makes ProcessChartUpdate skip the grid and chart updates.
-            If Format(_marginsTop(n), "") < Format(target, "") Then
+            If _marginsTop(n) < target Then
                 MsgBox("" & Format(n, ""), MsgBoxStyle.OkOnly)
                 _lastRowIndex = 0
                 Exit Sub
