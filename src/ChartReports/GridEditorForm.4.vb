@@ -38,8 +38,8 @@ Namespace PMT
                 _marginsTop(idx) = SeriesWeights(idx)
             Next
             iteration = 0
-            ' Only the convergence test at the bottom ends this loop. No iteration count is
-            ' checked.
+            ' Only the convergence test at the bottom ends this loop, or a single pass when there
+            ' are only two stages (no estimate is formed then). No iteration count is checked.
             Do
                 iteration = iteration + 1
                 ' The header row of each pass shows the pass number and is drawn white on black.
@@ -195,11 +195,11 @@ Namespace PMT
                 AddGridItem(GetList1(Me), line)
                 line = CStr(ConcatThreeStrings(ResourceKeys.CellText.Indent, GetResourceObject(70816), FormatValue(estimate, GetResourceObject(42464))))
                 AddGridItem(GetList1(Me), line)
-            Loop While AbsoluteValue(limitValue - estimate) >= tolerance
+            Loop While SeriesCount > 2 AndAlso AbsoluteValue(limitValue - estimate) >= tolerance
 
             ' The result is clamped so it never exceeds the final backward estimate; the smaller
-            ' of the two is kept.
-            If limitValue > estimate Then
+            ' of the two is kept. With two stages there is no estimate, so nothing is clamped.
+            If SeriesCount > 2 AndAlso limitValue > estimate Then
                 limitValue = estimate
             End If
             ' _currentValue is assigned only once, after convergence and the clamp. The ByRef
