@@ -146,8 +146,15 @@ Partial Public Class GridEditorForm
                 End If
             ElseIf col = 2 Then
                 If row <= SeriesCount Then
-                    ' The weight is stored as entered. InverseWeights is not updated here.
-                    SeriesWeights(row) = ReadWrappedSingle(ObjectToText(LateGetMember(LateGetMember(sender, Nothing, GetResourceObject(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceObject(2510), New Object() {}, Nothing, Nothing, Nothing)))
+                    ' When SelectedIndex is set, the entry is the inverse weight and the weight is
+                    ' derived. Otherwise the reverse.
+                    If SelectedIndex <> -1 Then
+                        InverseWeights(row) = ReadWrappedSingle(ObjectToText(LateGetMember(LateGetMember(sender, Nothing, GetResourceObject(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceObject(2510), New Object() {}, Nothing, Nothing, Nothing)))
+                        SeriesWeights(row) = CSng(1.0 / InverseWeights(row))
+                    Else
+                        SeriesWeights(row) = ReadWrappedSingle(ObjectToText(LateGetMember(LateGetMember(sender, Nothing, GetResourceObject(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceObject(2510), New Object() {}, Nothing, Nothing, Nothing)))
+                        InverseWeights(row) = CSng(1.0 / SeriesWeights(row))
+                    End If
                 End If
             End If
         Catch ex As Exception
@@ -168,19 +175,20 @@ Partial Public Class GridEditorForm
         Dim firstValue As String, secondValue As String
         Dim range As CellRange
 
-        SeriesCount = ParseInteger(GetTextBoxText(GetNPbox(Me)))
-        ' This is assigned before the range check, so it changes even when the count is rejected.
-        ColumnCount = SeriesCount
+        n = ParseInteger(GetTextBoxText(GetNPbox(Me)))
         ' Only 2 to 20 series are accepted. Out-of-range input stores the nearest limit with a
         ' hint and leaves the grid and chart as they were.
-        If SeriesCount < 2 Then
+        If n < 2 Then
             StoreCellValue(GetNPbox(Me), 2, Localization.SharedState.SeriesCountHint)
             Exit Sub
         End If
-        If SeriesCount > 20 Then
+        If n > 20 Then
             StoreRowData(GetNPbox(Me), 20, Localization.SharedState.SeriesCountHint)
             Exit Sub
         End If
+        SeriesCount = n
+        ' This is assigned after the range check, so it changes only when the count is accepted.
+        ColumnCount = SeriesCount
         AddSeries()
         SetRowCount(GetRows(GetList1(Me)), 1)
         ClearSeries(CType(GetFlexChart1(Me), C1.Win.Chart.FlexChart).Series)
