@@ -33,6 +33,7 @@ Partial Class Holt
             _fileReader = New System.IO.StreamReader(_filePath)
             _isBusy = False
             _fileText = _fileReader.ReadLine()
+            _fileReader.Close()
             ' Only the first line is read here. A numeric first line unlocks the parameter fields,
             ' and anything else only shows the notice.
             If IsNumeric(_fileText) Then
