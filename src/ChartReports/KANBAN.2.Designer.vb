@@ -102,6 +102,7 @@ Partial Class KANBAN
                 FlexchartSpeichern(FlexChart2)
             End If
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -113,6 +114,7 @@ Partial Class KANBAN
                 FlexchartClipboard(FlexChart2)
             End If
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
