@@ -15,20 +15,20 @@ Partial Public Class MainForm
                 .Visible = True
                 .Text = Format(BaseWeights(10), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox20
                 .Visible = True
                 .Enabled = True
                 .Text = Format(Rates(10), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox30
                 .Visible = True
                 .Text = Format(_gridPositions(10), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
                 .Enabled = False
             End With
         Else
@@ -42,20 +42,20 @@ Partial Public Class MainForm
                 .Visible = True
                 .Text = Format(BaseWeights(9), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox19
                 .Visible = True
                 .Enabled = True
                 .Text = Format(Rates(9), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox29
                 .Visible = True
                 .Text = Format(_gridPositions(9), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
                 .Enabled = False
             End With
         Else
@@ -69,20 +69,20 @@ Partial Public Class MainForm
                 .Visible = True
                 .Text = Format(BaseWeights(8), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox18
                 .Visible = True
                 .Enabled = True
                 .Text = Format(Rates(8), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox28
                 .Visible = True
                 .Text = Format(_gridPositions(8), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
                 .Enabled = False
             End With
         Else
@@ -96,20 +96,20 @@ Partial Public Class MainForm
                 .Visible = True
                 .Text = Format(BaseWeights(7), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox17
                 .Visible = True
                 .Enabled = True
                 .Text = Format(Rates(7), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox27
                 .Visible = True
                 .Text = Format(_gridPositions(7), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
                 .Enabled = False
             End With
         Else
@@ -123,20 +123,20 @@ Partial Public Class MainForm
                 .Visible = True
                 .Text = Format(BaseWeights(6), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox16
                 .Visible = True
                 .Enabled = True
                 .Text = Format(Rates(6), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox26
                 .Visible = True
                 .Text = Format(_gridPositions(6), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
                 .Enabled = False
             End With
         Else
@@ -150,20 +150,20 @@ Partial Public Class MainForm
                 .Visible = True
                 .Text = Format(BaseWeights(5), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox15
                 .Visible = True
                 .Enabled = True
                 .Text = Format(Rates(5), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox25
                 .Visible = True
                 .Text = Format(_gridPositions(5), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
                 .Enabled = False
             End With
         Else
@@ -177,20 +177,20 @@ Partial Public Class MainForm
                 .Visible = True
                 .Text = Format(BaseWeights(4), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox14
                 .Visible = True
                 .Enabled = True
                 .Text = Format(Rates(4), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox24
                 .Visible = True
                 .Text = Format(_gridPositions(4), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
                 .Enabled = False
             End With
         Else
@@ -204,20 +204,20 @@ Partial Public Class MainForm
                 .Visible = True
                 .Text = Format(BaseWeights(3), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox13
                 .Visible = True
                 .Enabled = True
                 .Text = Format(Rates(3), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox23
                 .Visible = True
                 .Text = Format(_gridPositions(3), "")
                 .Width = boxWidth
-                .Anchor = Left
+                .Anchor = AnchorStyles.Left
                 .Enabled = False
             End With
         Else
@@ -230,20 +230,20 @@ Partial Public Class MainForm
             .Visible = True
             .Text = Format(BaseWeights(2), "")
             .Width = boxWidth
-            .Anchor = Left
+            .Anchor = AnchorStyles.Left
         End With
         With TextBox12
             .Visible = True
             .Enabled = True
             .Text = Format(Rates(2), "")
             .Width = boxWidth
-            .Anchor = Left
+            .Anchor = AnchorStyles.Left
         End With
         With TextBox22
             .Visible = True
             .Text = Format(_gridPositions(2), "")
-            .Width = 40
-            .Anchor = Left
+            .Width = boxWidth
+            .Anchor = AnchorStyles.Left
             .Enabled = False
         End With
 
@@ -251,20 +251,20 @@ Partial Public Class MainForm
             .Visible = True
             .Text = Format(BaseWeights(1), "")
             .Width = boxWidth
-            .Anchor = Left
+            .Anchor = AnchorStyles.Left
         End With
         With TextBox11
             .Visible = True
             .Enabled = True
             .Text = Format(Rates(1), "")
             .Width = boxWidth
-            .Anchor = Left
+            .Anchor = AnchorStyles.Left
         End With
         With TextBox21
             .Visible = True
             .Text = Format(_gridPositions(1), "")
             .Width = boxWidth
-            .Anchor = Left
+            .Anchor = AnchorStyles.Left
             .Enabled = False
         End With
 
