@@ -311,14 +311,14 @@ Namespace PMT
                 For clusterA = 1 To clusterCount
                     If colGap(clusterA) = maxGap Then
                         clusterB += 1
-                        pairScores(clusterB) = _bestMatrix(rowNearest(clusterA), clusterA)
-                        pairLabels(clusterB) = CStr(ConcatThreeTexts(IntToText(rowNearest(clusterA)), GetResourceText(33012), clusterA.ToString()))
-                        pairs(clusterB, 1) = rowNearest(clusterA)
+                        pairScores(clusterB) = _bestMatrix(colNearest(clusterA), clusterA)
+                        pairLabels(clusterB) = CStr(ConcatThreeTexts(IntToText(colNearest(clusterA)), GetResourceText(33012), clusterA.ToString()))
+                        pairs(clusterB, 1) = colNearest(clusterA)
                         pairs(clusterB, 2) = clusterA
-                        line = CStr(ConcatThreeTexts(pairLabels(clusterB), GetResourceText(5522), _bestMatrix(rowNearest(clusterA), clusterA).ToString(CStr(GetResourceText(99416)))))
+                        line = CStr(ConcatThreeTexts(pairLabels(clusterB), GetResourceText(5522), _bestMatrix(colNearest(clusterA), clusterA).ToString(CStr(GetResourceText(99416)))))
                         AddGridItem(GetList1(Me), line)
-                        If _bestMatrix(rowNearest(clusterA), clusterA) < minScore Then
-                            minScore = _bestMatrix(rowNearest(clusterA), clusterA)
+                        If _bestMatrix(colNearest(clusterA), clusterA) < minScore Then
+                            minScore = _bestMatrix(colNearest(clusterA), clusterA)
                         End If
                     End If
                 Next
@@ -355,9 +355,10 @@ Namespace PMT
                         Next
                         line = CStr(ConcatThreeTexts(pairLabels(idx), GetResourceText(100022), sum.ToString()))
                         AddGridItem(GetList1(Me), line)
-                        ' The comparison is strict, so a candidate is taken only when its sum
-                        ' beats 0 and every earlier sum. On equal sums the first listed wins.
-                        If sum > bestSum Then
+                        ' The first tied candidate is always taken; after that the comparison is
+                        ' strict, so a later candidate wins only when its sum beats every earlier
+                        ' sum. On equal sums the first listed wins.
+                        If bestPair = 0 OrElse sum > bestSum Then
                             bestSum = sum
                             bestPair = idx
                         End If
