@@ -117,7 +117,7 @@ Partial Public Class MainForm4
             For j = 1 To ItemCount
                 z = z + 1
                 SetArrayItem(UiDefaults.LinkTable, z, 1, i)
-                SetArrayItem(UiDefaults.LinkTable, z, 2, _rowCount + j)
+                SetArrayItem(UiDefaults.LinkTable, z, 2, BaseOffset + j)
             Next j
         Next i
         UiDefaults.LinkCount = z
