@@ -15,12 +15,13 @@ Partial Public Class MainForm4
         If saveDialog.ShowDialog(Me) = DialogResult.OK Then
             ' When the diagram is hidden, a confirmed dialog writes no file.
             If AddFlow1.Visible Then
-                Dim flowImage = AddFlow1.ExportMetafile(False, True, True)
+                Using flowImage = AddFlow1.ExportMetafile(False, True, True)
                 ' FilterIndex is 1-based in filter order, so 1 is BMP, 2 GIF, 3 JPEG and 4 All
                 ' Files. GetImageFormat must keep to this order.
                 Dim selectedImageFormat As Imaging.ImageFormat = GetImageFormat(saveDialog.FilterIndex)
                 ' The image is saved in the selected format
                 flowImage.Save(saveDialog.FileName, selectedImageFormat)
+                End Using
             End If
         End If
     End Sub
@@ -41,7 +42,7 @@ Partial Public Class MainForm4
         saveChartDialog.ValidateNames = True
         If saveChartDialog.ShowDialog(Me) = DialogResult.OK Then
             If AddFlow1.Visible Then
-                AddFlow1.ExportMetafile(False, True, True)
+                AddFlow1.ExportMetafile(False, True, True).Dispose()
                 GetImageFormat(saveChartDialog.FilterIndex)
                 ExportFlowReport(saveChartDialog.FileName)
                 ' Runs only after ExportFlowReport returns, and opens the file with the program
