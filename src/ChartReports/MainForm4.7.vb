@@ -122,12 +122,12 @@ Partial Public Class MainForm4
             lStrLine = ResolveLocalizedText(36702)
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
 
-            lStrLine = ResolveLocalizedText(36748) + node.Bounds.X.ToString + ResolveLocalizedText(23200) + node.Bounds.Y.ToString + ResolveLocalizedText(23214) + node.Bounds.Width.ToString + ResolveLocalizedText(22480) + node.Bounds.Height.ToString + ResolveLocalizedText(23236)
+            lStrLine = ResolveLocalizedText(36748) + node.Bounds.X.ToString(cultureInfo) + ResolveLocalizedText(23200) + node.Bounds.Y.ToString(cultureInfo) + ResolveLocalizedText(23214) + node.Bounds.Width.ToString(cultureInfo) + ResolveLocalizedText(22480) + node.Bounds.Height.ToString(cultureInfo) + ResolveLocalizedText(23236)
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
             lStrLine = ResolveLocalizedText(36772)
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
 
-            lStrLine = ResolveLocalizedText(36748) + node.Bounds.X.ToString + ResolveLocalizedText(23200) + node.Bounds.Y.ToString + ResolveLocalizedText(23214) + node.Bounds.Width.ToString + ResolveLocalizedText(22480) + node.Bounds.Height.ToString + ResolveLocalizedText(36798)
+            lStrLine = ResolveLocalizedText(36748) + node.Bounds.X.ToString(cultureInfo) + ResolveLocalizedText(23200) + node.Bounds.Y.ToString(cultureInfo) + ResolveLocalizedText(23214) + node.Bounds.Width.ToString(cultureInfo) + ResolveLocalizedText(22480) + node.Bounds.Height.ToString(cultureInfo) + ResolveLocalizedText(36798)
             lColor_str = ResolveLocalizedText(36806) + CStr(node.FillColor.R) + ResolveLocalizedText(7648) + CStr(node.FillColor.G) + ResolveLocalizedText(7648) + CStr(node.FillColor.B) + ResolveLocalizedText(36828)
             lStrLine = lStrLine + ResolveLocalizedText(36836) + lColor_str + ResolveLocalizedText(36926)
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
@@ -139,7 +139,7 @@ Partial Public Class MainForm4
             ' 37.
             lnode_y = ((2 * node.Bounds.Y) + node.Bounds.Height) / 2 + 2
 
-            lStrLine = ResolveLocalizedText(36942) + lnode_x.ToString + ResolveLocalizedText(23200) + lnode_y.ToString + ResolveLocalizedText(36966) + node.Text + ResolveLocalizedText(37174)
+            lStrLine = ResolveLocalizedText(36942) + lnode_x.ToString(cultureInfo) + ResolveLocalizedText(23200) + lnode_y.ToString(cultureInfo) + ResolveLocalizedText(36966) + System.Security.SecurityElement.Escape(node.Text) + ResolveLocalizedText(37174)
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
             lStrLine = ResolveLocalizedText(37192)
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
@@ -156,7 +156,7 @@ Partial Public Class MainForm4
             ' give 39.
             ltext_y = ((2 * caption.Bounds.Y) + caption.Bounds.Height) / 2 + 4
 
-            lStrLine = ResolveLocalizedText(36942) + ltext_x.ToString + ResolveLocalizedText(23200) + ltext_y.ToString + ResolveLocalizedText(36966) + caption.Text + ResolveLocalizedText(37174)
+            lStrLine = ResolveLocalizedText(36942) + ltext_x.ToString(cultureInfo) + ResolveLocalizedText(23200) + ltext_y.ToString(cultureInfo) + ResolveLocalizedText(36966) + System.Security.SecurityElement.Escape(caption.Text) + ResolveLocalizedText(37174)
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
             lStrLine = ResolveLocalizedText(37192)
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
@@ -183,9 +183,9 @@ Partial Public Class MainForm4
             ' Only links whose red channel is exactly 211 get the second closing fragment. Every
             ' other colour uses the first.
             If lcolor.R <> 211 Then
-                lStrLine = ResolveLocalizedText(38888) + lLinkColor_str + ResolveLocalizedText(49124) + lx_start.ToString + ResolveLocalizedText(23950) + ly_start.ToString + ResolveLocalizedText(24320) + lx_stopp.ToString + ResolveLocalizedText(24336) + ly_stopp.ToString + ResolveLocalizedText(49178)
+                lStrLine = ResolveLocalizedText(38888) + lLinkColor_str + ResolveLocalizedText(49124) + Convert.ToString(lx_start, cultureInfo) + ResolveLocalizedText(23950) + Convert.ToString(ly_start, cultureInfo) + ResolveLocalizedText(24320) + Convert.ToString(lx_stopp, cultureInfo) + ResolveLocalizedText(24336) + Convert.ToString(ly_stopp, cultureInfo) + ResolveLocalizedText(49178)
             Else
-                lStrLine = ResolveLocalizedText(38888) + lLinkColor_str + ResolveLocalizedText(49124) + lx_start.ToString + ResolveLocalizedText(23950) + ly_start.ToString + ResolveLocalizedText(24320) + lx_stopp.ToString + ResolveLocalizedText(24336) + ly_stopp.ToString + ResolveLocalizedText(49390)
+                lStrLine = ResolveLocalizedText(38888) + lLinkColor_str + ResolveLocalizedText(49124) + Convert.ToString(lx_start, cultureInfo) + ResolveLocalizedText(23950) + Convert.ToString(ly_start, cultureInfo) + ResolveLocalizedText(24320) + Convert.ToString(lx_stopp, cultureInfo) + ResolveLocalizedText(24336) + Convert.ToString(ly_stopp, cultureInfo) + ResolveLocalizedText(49390)
             End If
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
 
@@ -194,7 +194,7 @@ Partial Public Class MainForm4
             lmid_x = CDbl((lx_start + lx_stopp) / 2)
             lmid_y = CDbl((ly_start + ly_stopp) / 2)
 
-            lStrLine = ResolveLocalizedText(36942) + lmid_x.ToString + ResolveLocalizedText(23200) + lmid_y.ToString + ResolveLocalizedText(36966) + link1.Text + ResolveLocalizedText(37174)
+            lStrLine = ResolveLocalizedText(36942) + lmid_x.ToString(cultureInfo) + ResolveLocalizedText(23200) + lmid_y.ToString(cultureInfo) + ResolveLocalizedText(36966) + System.Security.SecurityElement.Escape(link1.Text) + ResolveLocalizedText(37174)
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
             lStrLine = ResolveLocalizedText(37192)
             lStrCode = lStrCode + ResolveLocalizedText(2424) + lStrLine
