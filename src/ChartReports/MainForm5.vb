@@ -84,6 +84,7 @@ Partial Public Class MainForm5
                 rangesum.StyleNew.ForeColor = Color.Blue
             End With
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         bild3()
