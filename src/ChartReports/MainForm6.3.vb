@@ -186,8 +186,28 @@ Partial Public Class MainForm6
         Dim MetafileFilenam As String = ChartSave.FileName
 
         ' The metafile is written in the format the user chose, so vector output becomes raster
-        ' except for EMF.
-        Call MetafileImg.Save(MetafileFilenam, ImageFormate)
+        ' except for EMF. GDI+ has no EMF encoder, so for EMF the diagram is drawn into a new
+        ' metafile recorded to the file.
+        Try
+            If ImageFormate.Equals(System.Drawing.Imaging.ImageFormat.Emf) Then
+                Using refGraphics As Graphics = Me.CreateGraphics()
+                    Dim hdc As IntPtr = refGraphics.GetHdc()
+                    Try
+                        Using fileMetafile As New System.Drawing.Imaging.Metafile(MetafileFilenam, hdc, New Rectangle(0, 0, MetafileImg.Width, MetafileImg.Height), System.Drawing.Imaging.MetafileFrameUnit.Pixel)
+                            Using g As Graphics = Graphics.FromImage(fileMetafile)
+                                g.DrawImage(MetafileImg, 0, 0, MetafileImg.Width, MetafileImg.Height)
+                            End Using
+                        End Using
+                    Finally
+                        refGraphics.ReleaseHdc(hdc)
+                    End Try
+                End Using
+            Else
+                Call MetafileImg.Save(MetafileFilenam, ImageFormate)
+            End If
+        Finally
+            MetafileImg.Dispose()
+        End Try
 
     End Sub
 
