@@ -67,18 +67,19 @@ Partial Public Class Markov3
             If D.ShowDialog(Me) = DialogResult.OK Then
                 ' With the chart hidden, the dialog still appears but nothing is written.
                 If FlexChart1.Visible Then
+                    Dim PixelForm As C1.Win.Chart.ImageFormat = Nothing
+                    ' The extension is matched case-insensitively against the ImageFormat
+                    ' member names, so "chart.PNG" gives "PNG" and then ImageFormat.Png. An
+                    ' extension that names no member makes Enum.Parse throw before the file
+                    ' is opened, and the Catch below shows its message.
+                    PixelForm = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), IO.Path.GetExtension(D.FileName).TrimStart("."c), True), C1.Win.Chart.ImageFormat)
                     Using S As IO.Stream = D.OpenFile
-                        Dim PixelForm As C1.Win.Chart.ImageFormat = Nothing
-                        ' The extension is matched case-insensitively against the ImageFormat
-                        ' member names, so "chart.PNG" gives "PNG" and then ImageFormat.Png. An
-                        ' extension that names no member makes Enum.Parse throw, and the empty
-                        ' Catch below swallows it without a message.
-                        PixelForm = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), IO.Path.GetExtension(D.FileName).TrimStart("."c), True), C1.Win.Chart.ImageFormat)
                         Me.FlexChart1.SaveImage(S, PixelForm, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                     End Using
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -91,6 +92,7 @@ Partial Public Class Markov3
             ' while the image is in use.
             Dim S As New IO.MemoryStream
             FlexChart1.SaveImage(S, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            S.Position = 0
             Clipboard.SetImage(Image.FromStream(S))
         Catch ex As Exception
         End Try
