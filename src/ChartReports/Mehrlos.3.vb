@@ -125,8 +125,8 @@ Partial Public Class Mehrlos
             SetOperationShadowWidth(GetOperationStyle(P), 0)
         Next
 
-        ' If anything in this block throws, the later time-span reset, refresh and visibility
-        ' change are skipped.
+        ' If anything in this block throws, the closing bar is left out, but the time-span reset,
+        ' refresh and visibility change below still run.
         Try
             Dim gantt As POMGantt = GetGanttChart(Me)
             ' The closing bar sits on the last item's row and runs from that item's end to
@@ -136,12 +136,12 @@ Partial Public Class Mehrlos
             CType(GetOperationFillColors(GetOperationStyle(P)), Color())(0) = GetYellowColor()
             CType(GetOperationFillColors(GetOperationStyle(P)), Color())(1) = GetYellowColor()
             SetOperationShadowWidth(GetOperationStyle(P), 0)
-
-            SetTimeSpan(gantt, _fillLevel)
-            RefreshGantt(gantt)
-            SetControlVisible(gantt, True)
         Catch ex As Exception
         End Try
+
+        SetTimeSpan(GetGanttChart(Me), _fillLevel)
+        RefreshGantt(GetGanttChart(Me))
+        SetControlVisible(GetGanttChart(Me), True)
 
     End Sub
 
