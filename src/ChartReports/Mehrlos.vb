@@ -107,7 +107,7 @@ Partial Public Class Mehrlos
         TabControl1.TabPages(0).BackColor = SystemColors.Info
         TabControl1.TabPages(0).ForeColor = Color.Blue
         TabControl1.TabPages(1).BackColor = SystemColors.Info
-        TabControl1.TabPages(2).ForeColor = Color.Blue
+        TabControl1.TabPages(1).ForeColor = Color.Blue
         FlexChart1.Series.Clear()
         ' The start value and the first view both use 1.
         Ein.Text = CStr(1)
