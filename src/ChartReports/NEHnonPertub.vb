@@ -6,6 +6,9 @@ Partial Public Class NEHnonPertub
 #Region "gantta nga pertubation"
     Dim ColumnCount As Integer
     Dim _currentIndex As Integer
+    Dim _captionFont As System.Drawing.Font
+    Dim _axisCaptionFont As System.Drawing.Font
+    Dim _tickLabelFont As System.Drawing.Font
 
 #Region "gant"
 
@@ -46,16 +49,21 @@ Partial Public Class NEHnonPertub
         toolbox.Defaults.Resource.CapacityPen = Pens.YellowGreen
         toolbox.Defaults.Resource.LoadPen = Pens.Red
         toolbox.Defaults.Resource.LoadFormat = ""
-        toolbox.Defaults.Operation.CaptionFont = New System.Drawing.Font(toolbox.Font.Name, 12, toolbox.Font.Style, toolbox.Font.Unit)
+        If _captionFont Is Nothing Then
+            _captionFont = New System.Drawing.Font(toolbox.Font.Name, 12, toolbox.Font.Style, toolbox.Font.Unit)
+            _axisCaptionFont = New System.Drawing.Font(toolbox.Font.Name, 10, toolbox.Font.Style, toolbox.Font.Unit)
+            _tickLabelFont = New System.Drawing.Font(toolbox.Font.Name, 9, toolbox.Font.Style, toolbox.Font.Unit)
+        End If
+        toolbox.Defaults.Operation.CaptionFont = _captionFont
         toolbox.Defaults.Resource.LoadBrush = Brushes.Red
         toolbox.Defaults.Resource.InvalidLoadPen = Pens.Red
         toolbox.Defaults.Resource.InvalidLoadBrush = Brushes.Red
         toolbox.Defaults.Operation.AllowDragging = POMGantt.DragTypes.NotAllowed
-        toolbox.Defaults.Chart.CaptionFontX = New System.Drawing.Font(toolbox.Font.Name, 10, toolbox.Font.Style, toolbox.Font.Unit)
-        toolbox.Defaults.Chart.CaptionFontY = New System.Drawing.Font(toolbox.Font.Name, 10, toolbox.Font.Style, toolbox.Font.Unit)
-        toolbox.Defaults.Chart.MajorTickStep.LabelFont = New System.Drawing.Font(toolbox.Font.Name, 9, toolbox.Font.Style, toolbox.Font.Unit)
-        toolbox.Defaults.Chart.MinorTickStep.LabelFont = New System.Drawing.Font(toolbox.Font.Name, 9, toolbox.Font.Style, toolbox.Font.Unit)
-        toolbox.Defaults.Chart.LabelFontY = New System.Drawing.Font(toolbox.Font.Name, 9, toolbox.Font.Style, toolbox.Font.Unit)
+        toolbox.Defaults.Chart.CaptionFontX = _axisCaptionFont
+        toolbox.Defaults.Chart.CaptionFontY = _axisCaptionFont
+        toolbox.Defaults.Chart.MajorTickStep.LabelFont = _tickLabelFont
+        toolbox.Defaults.Chart.MinorTickStep.LabelFont = _tickLabelFont
+        toolbox.Defaults.Chart.LabelFontY = _tickLabelFont
 
         If Geometry.UiDefaults.UseColors Then
             toolbox.Defaults.Operation.FillColors(0) = Color.Blue
