@@ -22,7 +22,7 @@ Partial Public Class NIPPA
 
             _columnLimit = CInt(RoundValue(ParseNumber(GetTextBoxText(GetPictureBox(Me)))))
 
-            ClearGrid(GetSystemGrid(Me), ClearFlags.Content)
+            ClearGrid(GetSystemGrid(Me), ClearFlags.Content Or ClearFlags.Style)
             ClearGrid(GetResultGrid(Me), ClearFlags.Content)
 
             ' Row 0 and column 0 hold headers, so data occupies indexes 1 to _columnLimit and 1 to
