@@ -58,16 +58,17 @@ Partial Public Class NIPPA
             Next
         Next
 
+        Try
         xDok.Load(Pfaddateiname)
 
         ' The root element must be the node at index 1 of the document, so one node has to come
         ' before it. The next check expects the second child of that root to have the expected
         ' name.
-        If xDok.ChildNodes(1).Name <> GetResourceByIndex(26306) Then
+        If xDok.ChildNodes.Count <= 1 OrElse xDok.ChildNodes(1).Name <> GetResourceByIndex(26306) Then
             MsgBox(GetResourceByIndex(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
-        If xDok.ChildNodes(1).ChildNodes(1).Name <> GetResourceByIndex(44668) Then
+        If xDok.ChildNodes(1).ChildNodes.Count <= 1 OrElse xDok.ChildNodes(1).ChildNodes(1).Name <> GetResourceByIndex(44668) Then
             MsgBox(GetResourceByIndex(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
@@ -79,6 +80,10 @@ Partial Public Class NIPPA
         xnInhalt = xDok.DocumentElement.SelectSingleNode(GetResourceByIndex(206852))
         _columnLimit = CInt(xnInhalt.InnerText)
         Geometry.UiDefaults.ColumnLimit = _columnLimit
+        Catch ex As Exception When TypeOf ex Is XmlException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+            MsgBox(GetResourceByIndex(26370), MsgBoxStyle.Critical, Me.Text)
+            Exit Sub
+        End Try
 
         For Each xnInhalt In xDok.DocumentElement.SelectSingleNode(GetResourceByIndex(206962)).ChildNodes
             ' Each label entry is read by child position: 0 is the row, 1 the text, 2 and 3 the
