@@ -68,7 +68,7 @@ Partial Public Class NIPPA
         ' The chart is cleared first so repeated calls do not stack nodes.
         AddFlow1.Items.Clear()
 
-        ' Any exception ends drawing without a message, and the items added so far stay on the
+        ' Any exception ends drawing with a message, and the items added so far stay on the
         ' chart.
         Try
             AddFlow1.Grid.Style = GridStyle.Lines
@@ -174,6 +174,7 @@ Partial Public Class NIPPA
 
             Next node
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
