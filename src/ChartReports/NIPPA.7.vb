@@ -14,8 +14,9 @@ Partial Public Class NIPPA
         Dim tnth_size As String
         Dim yeb As String
         Dim fill_string As String
+        Dim inv As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
         tnth_head = CStr(GetResourceByIndex(35810))
-        tnth_size = CStr(GetResourceByIndex(35856)) & _Flow.Bounds.Width.ToString & CStr(GetResourceByIndex(22480)) & _Flow.Bounds.Height.ToString & CStr(GetResourceByIndex(35954))
+        tnth_size = CStr(GetResourceByIndex(35856)) & _Flow.Bounds.Width.ToString(inv) & CStr(GetResourceByIndex(22480)) & _Flow.Bounds.Height.ToString(inv) & CStr(GetResourceByIndex(35954))
         tnth = tnth_head
         tnth = tnth & CStr(GetResourceByIndex(2424)) & tnth_size
         yeb = CStr(GetResourceByIndex(22570))
@@ -84,15 +85,15 @@ Partial Public Class NIPPA
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
             yeb = CStr(GetResourceByIndex(36702))
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
-            ' ToString uses the current culture, so a fractional bound may be written with a comma
-            ' as the decimal mark on some systems.
-            yeb = CStr(GetResourceByIndex(36748)) & nod.Bounds.X.ToString & CStr(GetResourceByIndex(23200)) & nod.Bounds.Y.ToString & CStr(GetResourceByIndex(23214)) & nod.Bounds.Width.ToString & CStr(GetResourceByIndex(22480)) & nod.Bounds.Height.ToString & CStr(GetResourceByIndex(23236))
+            ' Numbers are written with the invariant culture, so a fractional bound keeps a point
+            ' as the decimal mark on every system.
+            yeb = CStr(GetResourceByIndex(36748)) & nod.Bounds.X.ToString(inv) & CStr(GetResourceByIndex(23200)) & nod.Bounds.Y.ToString(inv) & CStr(GetResourceByIndex(23214)) & nod.Bounds.Width.ToString(inv) & CStr(GetResourceByIndex(22480)) & nod.Bounds.Height.ToString(inv) & CStr(GetResourceByIndex(23236))
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
             yeb = CStr(GetResourceByIndex(36772))
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
             ' This shape is sized from _nodeSize, not from the node's bounds. For example, with X
             ' = 100 and _nodeSize = 20 it gets 110 and 10.
-            yeb = CStr(GetResourceByIndex(48812)) & (nod.Bounds.X + _nodeSize / 2).ToString & CStr(GetResourceByIndex(48842)) & (nod.Bounds.Y + _nodeSize / 2).ToString & CStr(GetResourceByIndex(48858)) & (_nodeSize / 2).ToString & CStr(GetResourceByIndex(36798))
+            yeb = CStr(GetResourceByIndex(48812)) & (nod.Bounds.X + _nodeSize / 2).ToString(inv) & CStr(GetResourceByIndex(48842)) & (nod.Bounds.Y + _nodeSize / 2).ToString(inv) & CStr(GetResourceByIndex(48858)) & (_nodeSize / 2).ToString(inv) & CStr(GetResourceByIndex(36798))
             fill_string = CStr(GetResourceByIndex(36806)) & nod.FillColor.R.ToString & CStr(GetResourceByIndex(7648)) & nod.FillColor.G.ToString & CStr(GetResourceByIndex(7648)) & nod.FillColor.B.ToString & CStr(GetResourceByIndex(36828))
             yeb = yeb & CStr(GetResourceByIndex(36836)) & fill_string & CStr(GetResourceByIndex(36926))
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
@@ -100,7 +101,7 @@ Partial Public Class NIPPA
             ' 2 units below the true centre.
             Dim cen_x As Double = (2 * nod.Bounds.X + nod.Bounds.Width) / 2
             Dim cen_y As Double = (2 * nod.Bounds.Y + nod.Bounds.Height) / 2 + 2
-            yeb = CStr(GetResourceByIndex(36942)) & cen_x.ToString & CStr(GetResourceByIndex(23200)) & cen_y.ToString & CStr(GetResourceByIndex(36966)) & nod.Text & CStr(GetResourceByIndex(37174))
+            yeb = CStr(GetResourceByIndex(36942)) & cen_x.ToString(inv) & CStr(GetResourceByIndex(23200)) & cen_y.ToString(inv) & CStr(GetResourceByIndex(36966)) & nod.Text & CStr(GetResourceByIndex(37174))
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
             yeb = CStr(GetResourceByIndex(37192))
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
@@ -115,7 +116,7 @@ Partial Public Class NIPPA
             cap_x = (2 * cap.Bounds.X + cap.Bounds.Width) / 2
             ' Captions are shifted 4 units down, twice the offset used for node labels.
             cap_y = (2 * cap.Bounds.Y + cap.Bounds.Height) / 2 + 4
-            yeb = CStr(GetResourceByIndex(36942)) & cap_x.ToString & CStr(GetResourceByIndex(23200)) & cap_y.ToString & CStr(GetResourceByIndex(36966)) & cap.Text & CStr(GetResourceByIndex(37174))
+            yeb = CStr(GetResourceByIndex(36942)) & cap_x.ToString(inv) & CStr(GetResourceByIndex(23200)) & cap_y.ToString(inv) & CStr(GetResourceByIndex(36966)) & cap.Text & CStr(GetResourceByIndex(37174))
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
             yeb = CStr(GetResourceByIndex(37192))
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
@@ -142,18 +143,18 @@ Partial Public Class NIPPA
             ' Color equality also compares how the colour was made, so a colour built with
             ' Color.FromArgb(255, 0, 0) does not match Color.Red and takes the Else branch.
             If lin.DrawColor = Color.Red Then
-                yeb = CStr(GetResourceByIndex(38888)) & color_string & CStr(GetResourceByIndex(49124)) & x1.ToString & CStr(GetResourceByIndex(23950)) & y1.ToString & CStr(GetResourceByIndex(24320)) & x2.ToString & CStr(GetResourceByIndex(24336)) & y2.ToString & CStr(GetResourceByIndex(49178))
+                yeb = CStr(GetResourceByIndex(38888)) & color_string & CStr(GetResourceByIndex(49124)) & CSng(x1).ToString(inv) & CStr(GetResourceByIndex(23950)) & CSng(y1).ToString(inv) & CStr(GetResourceByIndex(24320)) & CSng(x2).ToString(inv) & CStr(GetResourceByIndex(24336)) & CSng(y2).ToString(inv) & CStr(GetResourceByIndex(49178))
             ElseIf lin.DrawColor = Color.Blue Then
-                yeb = CStr(GetResourceByIndex(38888)) & color_string & CStr(GetResourceByIndex(49256)) & x1.ToString & CStr(GetResourceByIndex(23950)) & y1.ToString & CStr(GetResourceByIndex(24320)) & x2.ToString & CStr(GetResourceByIndex(24336)) & y2.ToString & CStr(GetResourceByIndex(49310))
+                yeb = CStr(GetResourceByIndex(38888)) & color_string & CStr(GetResourceByIndex(49256)) & CSng(x1).ToString(inv) & CStr(GetResourceByIndex(23950)) & CSng(y1).ToString(inv) & CStr(GetResourceByIndex(24320)) & CSng(x2).ToString(inv) & CStr(GetResourceByIndex(24336)) & CSng(y2).ToString(inv) & CStr(GetResourceByIndex(49310))
             Else
-                yeb = CStr(GetResourceByIndex(38888)) & color_string & CStr(GetResourceByIndex(49124)) & x1.ToString & CStr(GetResourceByIndex(23950)) & y1.ToString & CStr(GetResourceByIndex(24320)) & x2.ToString & CStr(GetResourceByIndex(24336)) & y2.ToString & CStr(GetResourceByIndex(49390))
+                yeb = CStr(GetResourceByIndex(38888)) & color_string & CStr(GetResourceByIndex(49124)) & CSng(x1).ToString(inv) & CStr(GetResourceByIndex(23950)) & CSng(y1).ToString(inv) & CStr(GetResourceByIndex(24320)) & CSng(x2).ToString(inv) & CStr(GetResourceByIndex(24336)) & CSng(y2).ToString(inv) & CStr(GetResourceByIndex(49390))
             End If
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
             ' Midpoint of the first segment, used to place the link's text: x1 = 10 and x2 = 30
             ' give 20.
             Dim mid_x As Double = CDbl((x1 + x2) / 2)
             Dim mid_y As Double = CDbl((y1 + y2) / 2)
-            yeb = CStr(GetResourceByIndex(36942)) & mid_x.ToString & CStr(GetResourceByIndex(23200)) & mid_y.ToString & CStr(GetResourceByIndex(49470)) & color_string & CStr(GetResourceByIndex(49542)) & lin.Text & CStr(GetResourceByIndex(37174))
+            yeb = CStr(GetResourceByIndex(36942)) & mid_x.ToString(inv) & CStr(GetResourceByIndex(23200)) & mid_y.ToString(inv) & CStr(GetResourceByIndex(49470)) & color_string & CStr(GetResourceByIndex(49542)) & lin.Text & CStr(GetResourceByIndex(37174))
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
             yeb = CStr(GetResourceByIndex(37192))
             tnth = tnth & CStr(GetResourceByIndex(2424)) & yeb
