@@ -193,9 +193,9 @@ Namespace PMT
                 .Cols.Fixed = 0
                 .Cols.Item(0).TextAlign = TextAlignEnum.LeftCenter
 
-                ListGrid(0, 0) = Localization.SharedState.HeaderText
+                SecondGrid(0, 0) = Localization.SharedState.HeaderText
 
-                range = ListGrid.GetCellRange(0, 0, 0, 0)
+                range = SecondGrid.GetCellRange(0, 0, 0, 0)
                 range.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
                 range.StyleNew.ForeColor = Color.Blue
 
