@@ -181,10 +181,10 @@ Partial Public Class POMGantt
                         If HoveredResource IsNot Nothing Then
                             ' Only the 10 pixels at either edge of a caption row start a resize.
                             If e.Y - HoveredResource.Rectangle.Top <= 10 Or HoveredResource.Rectangle.Bottom - e.Y <= 10 Then
-                                ' On rows shorter than 30 pixels the two tests overlap. On a
-                                ' 25-pixel row, a point 15 pixels below the top is also 10 above
+                                ' On rows of 20 pixels or less the two tests overlap. On a
+                                ' 15-pixel row, a point 5 pixels below the top is also 10 above
                                 ' the bottom, and it counts as the top edge.
-                                _isScrolling = (e.Y - HoveredResource.Rectangle.Top <= 20)
+                                _isScrolling = (e.Y - HoveredResource.Rectangle.Top <= 10)
                                 If _isScrolling Then
                                     ' The resize affects the neighbouring row above or below. The
                                     ' first row's top edge and the last row's bottom edge have no
