@@ -180,6 +180,7 @@ Partial Public Class POMGantt
                 ' bottom, so the start color sits next to the fixed area.
                 ShadowBrush = New System.Drawing.Drawing2D.LinearGradientBrush(ShadowRect, GetFixedAreaShadowEndColor(GetChartFixedArea(GetChartProperties(Defaults))), GetFixedAreaShadowStartColor(GetChartFixedArea(GetChartProperties(Defaults))), System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                 Info.Canvas.FillRectangle(ShadowBrush, ShadowRect)
+                ShadowBrush.Dispose()
             End If
             If GetFixedAreaBackgroundBrush(GetChartFixedArea(GetChartProperties(Defaults))) IsNot Nothing Then
                 LastResource = CType(_resources(_resources.Count), Resource)
