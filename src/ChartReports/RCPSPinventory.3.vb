@@ -12,8 +12,8 @@ Partial Public Class RCPSPinventory
         Dim Nachbar As Integer
         Dim i As Integer
         Dim Fehlt As Integer
-        ' Indexed 1 to _activityCount, so more than 20 activities do not fit.
-        Dim Verbunden(20) As Integer
+        ' Indexed 1 to _activityCount.
+        Dim Verbunden(_activityCount) As Integer
         Dim Meldung As String
 
         For Aktivitaet = 1 To _activityCount
@@ -59,7 +59,9 @@ Schrittabfrage:
         ElseIf _ganttEnabled Then
             Try
                 ' Val gives 0 for non-numeric input, so both 0 and a failed conversion ask again.
-                _currentStep = CInt(Val(InputBox(SharedState.PromptStep & GetResourceByIndex(2432), GetFormTitle(Me), GetResourceByIndex(28086))))
+                Dim Eingabe As String = InputBox(SharedState.PromptStep & GetResourceByIndex(2432), GetFormTitle(Me), GetResourceByIndex(28086))
+                If Eingabe = "" Then Exit Sub
+                _currentStep = CInt(Val(Eingabe))
                 If _currentStep = 0 Then GoTo Schrittabfrage
             Catch ex As Exception
                 GoTo Schrittabfrage
@@ -135,6 +137,9 @@ Vorwaerts:
         ' One past the last activity, because the backward pass decrements before it processes an
         ' activity.
         ResultCount = _activityCount + 1
+        ' A value of -1 lets the Gantt step be offered. A negative latest start sets 0 further
+        ' down, and that ends at the check after the float pass.
+        _maxIterations = -1
 
 Rueckwaerts:
         SetGridRowCount(GetGridRows(GetList2Grid(Me)), 1)
@@ -142,9 +147,6 @@ Rueckwaerts:
         ResultCount = ResultCount - 1
 
         If UiDefaults.ChildCounts(ResultCount) = 0 Then
-            ' A value of -1 lets the Gantt step be offered. A negative latest start sets 0 further
-            ' down, and that ends at the check after the float pass.
-            _maxIterations = -1
             ' An activity with no children has its latest finish set equal to its earliest finish.
             Variances(ResultCount) = _finishTimes(ResultCount)
             SetGridCell(GetResultGrid(Me), ResultCount, 4, Format(Variances(ResultCount), ""))
