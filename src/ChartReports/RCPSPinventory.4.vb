@@ -12,6 +12,7 @@ Namespace PMT
             Dim stop_time As Integer
             Dim fehler As String
             Dim ok As Boolean
+            Dim resOk As Boolean
             Dim j As Integer
             Dim test As Object
 
@@ -22,6 +23,7 @@ Namespace PMT
             fehler = ""
             stop_time = _resourceCount
             For zeit = 1 To stop_time
+                resOk = True
 
                 ' Checks periods tmin+1 to tmax (tmin 3, tmax 6 gives 4, 5, 6); tmax <= tmin
                 ' checks nothing and returns True.
@@ -37,15 +39,16 @@ Namespace PMT
                     test = Usage(zeit, j) + _precedenceMatrix(vorgang, zeit)
                     fehler = fehler & CStr(GetResourceByIndex(2248)) & test.ToString
 
-                    ' Exit For leaves only the period loop, and ok is never reset, so every later
-                    ' resource is logged with the failure text.
+                    ' Exit For leaves only the period loop; ok keeps the overall result, while
+                    ' resOk is set again for each resource.
                     If Usage(zeit, j) + _precedenceMatrix(vorgang, zeit) > ActivityStarts(zeit) Then
                         ok = False
+                        resOk = False
                         Exit For
                     End If
                 Next
 
-                If Not ok Then
+                If Not resOk Then
                     fehler = fehler & CStr(GetResourceByIndex(262790))
                 Else
                     fehler = fehler & CStr(GetResourceByIndex(262768))
