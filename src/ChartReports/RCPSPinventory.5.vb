@@ -113,7 +113,7 @@ Partial Public Class RCPSPinventory
                 Next
                 str = str & GetResourceByIndex(16906)
                 str = Replace(str, GetResourceByIndex(16768), GetResourceByIndex(14346))
-                If activity = _activityCount - 1 AndAlso position = Geometry.UiDefaults.Durations(activity) Then
+                If activity = _activityCount AndAlso position > Geometry.UiDefaults.Durations(activity) Then
                     str = Replace(str, GetResourceByIndex(16906), GetResourceByIndex(14346))
                 End If
                 sw.WriteLine(str)
