@@ -3,7 +3,7 @@ Namespace PMT
         Inherits System.Windows.Forms.Form
 
         ''' <summary>
-        ''' Sets result to 0 when the grid is valid, -1 when ML is not numeric, and 1 after showing
+        ''' Sets result to 0 when the grid is valid, -1 when ML or Mr is not numeric, and 1 after showing
         ''' a sum or order error. The cumulative table is built only when result is 0.
         ''' </summary>
         Private Sub ComputeResult(ByRef result As Integer)
@@ -13,7 +13,7 @@ Namespace PMT
             Dim unordered As Object
 
             result = 0
-            If Not IsNumeric(ML.Text) Then
+            If Not IsNumeric(ML.Text) OrElse Not IsNumeric(Mr.Text) Then
                 result = -1
                 Exit Sub
             End If
@@ -40,8 +40,8 @@ Namespace PMT
                 End If
             Next
 
-            ' The sum is cut to its first five characters of text before it is compared with 1.
-            total = CSng(Strings.Left(Format(total, ""), 5))
+            ' The sum is rounded to three decimal places before it is compared with 1.
+            total = CSng(Math.Round(total, 3))
 
             If total <> 1 Then
                 MsgBox(Localization.SharedState.ProbabilitySumMessage & "" & Format(total, ""), MsgBoxStyle.Critical, Me.Text)
@@ -140,6 +140,8 @@ Namespace PMT
             mnuGammaDistribution.Checked = False
             mnuExternalFile.Checked = False
 
+            ResetState()
+
             ' Mode codes are 1 for normal, 2 for discrete, 0 for gamma and 3 for external file.
             _intValue1 = 1
 
@@ -147,7 +149,6 @@ Namespace PMT
             Svr.Enabled = True
             Mr.Enabled = False
 
-            ResetState()
             ChartReset()
 
             Button1.Text = GetLocalizedResource(5418) & ResourceKeys.CellText.StartText
@@ -160,6 +161,8 @@ Namespace PMT
             mnuDiscreteDistribution.Checked = True
             mnuGammaDistribution.Checked = False
             mnuExternalFile.Checked = False
+
+            ResetState()
 
             _intValue1 = 2
 
@@ -177,7 +180,6 @@ Namespace PMT
             gridProbability(2, 1) = 0.4
             gridProbability(3, 1) = 0.3
 
-            ResetState()
             ChartReset()
 
             Button1.Text = GetLocalizedResource(5418) & ResourceKeys.CellText.StartText
@@ -191,13 +193,14 @@ Namespace PMT
             mnuGammaDistribution.Checked = True
             mnuExternalFile.Checked = False
 
+            ResetState()
+
             _intValue1 = 0
 
             Evr.Enabled = True
             Svr.Enabled = True
             Mr.Enabled = False
 
-            ResetState()
             ChartReset()
 
             Button1.Text = GetLocalizedResource(5418) & ResourceKeys.CellText.StartText
