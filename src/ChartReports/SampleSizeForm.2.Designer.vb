@@ -124,17 +124,20 @@ Partial Class SampleSizeForm
         Try
             If fd.ShowDialog(Me) = Windows.Forms.DialogResult.OK AndAlso
                 Me.ResultChart.Visible Then
+                Dim ext As String = Path.GetExtension(fd.FileName).TrimStart("."c)
+                fmt = CType([Enum].Parse(GetType(ImageFormat), ext,
+                    True), ImageFormat)
                 Dim s As Stream = fd.OpenFile
                 Try
-                    Dim ext As String = Path.GetExtension(fd.FileName).TrimStart("."c)
-                    fmt = CType([Enum].Parse(GetType(ImageFormat), ext,
-                        True), ImageFormat)
                     Me.ResultChart.SaveImage(s, fmt, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 Finally
                     If s IsNot Nothing Then s.Dispose()
                 End Try
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
+        Finally
+            fd.Dispose()
         End Try
     End Sub
 
@@ -144,6 +147,7 @@ Partial Class SampleSizeForm
             Dim s As New System.IO.MemoryStream
 
             Me.ResultChart.SaveImage(s, ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            s.Position = 0
 
             ' place image from memory stream on the clipboard
             Clipboard.SetImage(Image.FromStream(s))
