@@ -156,7 +156,7 @@ Partial Public Class Service
             ' Each step scales by 1.1, so one "+" then one "-" gives about the original size, for
             ' example 10 pt to 11 pt and back to 10 pt.
             fontsize = fontsize * 1.1
-            Titel.Font = New Font(Titel.Font.Name, fontsize, Titel.Font.Style, Titel.Font.Unit)
+            ReplaceGridFont(Titel, fontsize)
             ' Marking the key as handled stops the grid from also processing the character.
             e.Handled = True
             Titel = Nothing
@@ -169,7 +169,7 @@ Partial Public Class Service
             Titel = CType(ItemList, C1FlexGrid)
             fontsize = Titel.Font.Size
             fontsize = fontsize / 1.1
-            Titel.Font = New Font(Titel.Font.Name, fontsize, Titel.Font.Style, Titel.Font.Unit)
+            ReplaceGridFont(Titel, fontsize)
             e.Handled = True
             Titel = Nothing
             Exit Sub
@@ -178,7 +178,7 @@ Partial Public Class Service
             Gross = CType(ItemList, C1FlexGrid)
             fontsize = Gross.Font.Size
             fontsize = fontsize * 1.1
-            Gross.Font = New Font(Gross.Font.Name, fontsize, Gross.Font.Style, Gross.Font.Unit)
+            ReplaceGridFont(Gross, fontsize)
             e.Handled = True
             Gross = Nothing
             Exit Sub
@@ -187,11 +187,18 @@ Partial Public Class Service
             Kleiner = CType(ItemList, C1FlexGrid)
             fontsize = Kleiner.Font.Size
             fontsize = fontsize / 1.1
-            Kleiner.Font = New Font(Kleiner.Font.Name, fontsize, Kleiner.Font.Style, Kleiner.Font.Unit)
+            ReplaceGridFont(Kleiner, fontsize)
             e.Handled = True
             Kleiner = Nothing
             Exit Sub
         End If
+    End Sub
+
+    Private Sub ReplaceGridFont(grid As C1FlexGrid, fontsize As Single)
+        Dim oldFont As Font = grid.Font
+        grid.Font = New Font(oldFont.Name, fontsize, oldFont.Style, oldFont.Unit)
+        ' The inherited parent font is shared and must stay alive.
+        If grid.Parent IsNot Nothing AndAlso oldFont IsNot grid.Parent.Font Then oldFont.Dispose()
     End Sub
 
 
