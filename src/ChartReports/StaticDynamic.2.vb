@@ -748,7 +748,7 @@ Namespace PMT
                 ' _averageValue 2 and _highValues 10, 5, 8 give 130 on row 2 and 116 on row 3.
                 For i = 1 To _periodCount
                     If _buffer(i) > 0 Then
-                        totalCost += _maximumStock
+                        totalCost += _maximumStock + _averageValue * _highValues(i)
                         If i > 1 Then
                             Grid3(i - 1, 10) = Format(runningCost, LookupResource(5492))
                         End If
