@@ -56,12 +56,11 @@ Partial Public Class StaticDynamic
 		Dim copyFlag As Boolean, pasteFlag As Boolean
 		Dim clipText As String = String.Empty
 		Dim row As Integer, col As Integer
-		' The target cell is the one under the mouse pointer, not the selected cell, so a keyboard
-		' paste lands wherever the mouse rests.
-		row = Grid3.MouseRow : col = Grid3.MouseCol
+		' The target cell is the selected cell, wherever the mouse rests.
+		row = Grid3.Row : col = Grid3.Col
 
-		' Every exception is swallowed, including clipboard access errors and CSng overflow, so a
-		' failed copy or paste is silent.
+		' Any exception, including clipboard access errors and CSng overflow, is reported to the
+		' user.
 		Try
 			If e.KeyCode = Keys.C And e.Modifiers = Keys.Control Then
 				copyFlag = True
@@ -93,9 +92,8 @@ Partial Public Class StaticDynamic
 				' Non-numeric clipboard text marks the key as handled, which stops the grid
 				' processing it. A numeric paste leaves the key unhandled.
 				If IsNumeric(clipText) Then
-					Grid3.Item(row, col) = clipText
 					' Row indexes the 21-element arrays directly, so only rows 0 to 20 are stored.
-					' The grid cell is written first either way.
+					' The grid cell is written only after the array is stored.
 					If col = 1 Then
 						_baseValues(row) = CSng(clipText)
 
@@ -105,11 +103,13 @@ Partial Public Class StaticDynamic
 						CvBox.Text = ""
 
 					End If
+					Grid3.Item(row, col) = clipText
 				Else
 					e.Handled = True
 				End If
 			End If
 		Catch ex As Exception
+			MessageBox.Show(ex.Message)
 		End Try
 	End Sub
 
