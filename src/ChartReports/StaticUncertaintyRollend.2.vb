@@ -58,6 +58,8 @@ Partial Public Class StaticUncertaintyRollend
                 range = PeriodGrid.GetCellRange(1, 4, PeriodGrid.Rows.Count - 1, PeriodGrid.Cols.Count - 1)
                 range.Clear(ClearFlags.All)
             Catch ex As Exception
+                StatusLabel.Text = ex.Message
+                Exit Sub
             End Try
 
             ' The running sums must start at zero. _startIndex must be at least 1, because period
