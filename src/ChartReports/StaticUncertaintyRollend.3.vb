@@ -40,10 +40,10 @@ Partial Public Class StaticUncertaintyRollend
     Private Sub RestoreColumnWidths(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim gr, nr As Integer
 
-        ' The row count comes from the entered count, rounded and plus one. An entry of 12 gives
-        ' 13, which matches the data grid built by Reset.
+        ' The row count comes from the entered count, rounded and plus eleven. An entry of 12 gives
+        ' 23, which matches the result grid built by Reset.
         If CompareStrings(GetControlName(GetSourceControl(GetGridHost(Me))), GetString(288680), False) <> 0 Then
-            nr = CInt(RoundValue(ValFromString(GetTextBoxText(GetNpBox(Me))) + 1))
+            nr = CInt(RoundValue(ValFromString(GetTextBoxText(GetNpBox(Me))) + 11))
             gr = GetColumnCount(GetGridColumns(GetResultGrid(Me)))
         Else
             nr = GetRowCount(GetGridRows(GetDataGrid(Me)))
