@@ -45,6 +45,7 @@ Namespace PMT
                 ' FirstColumnValues to the previous _history entry.
                 _replicationCount = 0
                 For e = 1 To _periodCount
+                    FirstColumnValues(e) = CSng(Grid3(e, 1).ToString())
                     If LastColumnValues(e) > 0 Then
                         ThirdColumnCodes(e) = 1
                         _replicationCount = _replicationCount + 1
