@@ -21,13 +21,13 @@ Partial Public Class StochLosHeuristiken
         loXml.Load(Pfaddateiname)
 
         '*** Aufbau der Datei pruefen
-        If loXml.ChildNodes(1).Name <> "stochlosheuristik" Then
+        If loXml.ChildNodes.Count <= 1 OrElse loXml.ChildNodes(1).Name <> "stochlosheuristik" Then
             MsgBox("Die ausgewählte Datei ist keine gültige Parameterdatei.", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
         ' Index 1 skips the first child at each level, so the root is expected after a leading
         ' node such as the XML declaration.
-        If loXml.ChildNodes(1).ChildNodes(1).Name <> "parameter" Then
+        If loXml.ChildNodes(1).ChildNodes.Count <= 1 OrElse loXml.ChildNodes(1).ChildNodes(1).Name <> "parameter" Then
             MsgBox("Die ausgewählte Datei ist keine gültige Parameterdatei.", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
@@ -63,7 +63,7 @@ Partial Public Class StochLosHeuristiken
 
         Try
             '*** Iteration über die einzelnen XMLNodes
-            For Each loXmlInput In loXml.DocumentElement.SelectSingleNode("ParameterLosItemID")
+            For Each loXmlInput In loXml.DocumentElement.SelectNodes("ParameterLosItemID")
 
                 ' The index is found first so value children may come in any order. An item
                 ' without one reuses the previous row.
