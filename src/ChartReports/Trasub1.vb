@@ -45,7 +45,6 @@ Namespace PMT
                     SetRowColTextAlign(GetColumnByIndex(GetGridCols(valueGrid), a), TextAlignEnum.CenterCenter)
                     SetRowColTextAlignFixed(GetColumnByIndex(GetGridCols(valueGrid), a), TextAlignEnum.CenterCenter)
                 Next
-                BeginGridUpdate(valueGrid)
             Else
                 For a = 1 To GetColumnCount(GetGridCols(valueGrid)) - 1
                     SetColumnWidth(GetColumnByIndex(GetGridCols(valueGrid), a), CInt((GetClientSize(valueGrid).Width - GetColumnWidth(GetColumnByIndex(GetGridCols(valueGrid), 0))) / 10))
@@ -53,6 +52,7 @@ Namespace PMT
                     SetRowColTextAlignFixed(GetColumnByIndex(GetGridCols(valueGrid), a), TextAlignEnum.CenterCenter)
                 Next
             End If
+            BeginGridUpdate(valueGrid)
 
             valueGrid = Nothing
 
