@@ -70,8 +70,8 @@ Namespace PMT
         Public Sub afsaveImageAs()
             Dim dialog As SaveFileDialog
             dialog = New SaveFileDialog()
-            dialog.Filter = "PNG-Dateien (*.png)"
-            dialog.DefaultExt = "Grafiken"
+            dialog.Filter = "PNG-Dateien (*.png)|*.png"
+            dialog.DefaultExt = "png"
             dialog.FileName = ""
             dialog.OverwritePrompt = True
             dialog.CheckPathExists = True
@@ -80,18 +80,19 @@ Namespace PMT
             If dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             ' The dialog is shown first, so a hidden chart silently writes nothing even after OK.
             If Not ChartSumme.Visible Then Exit Sub
-            Dim x As Metafile = ChartSumme.ExportMetafile(False, True, True)
-            Dim y As ImageFormat = ImageFormatFromFilterIndex(dialog.FilterIndex)
-            ' The format follows the chosen filter index, not the extension typed in the file
-            ' name.
-            x.Save(dialog.FileName, y)
+            Using x As Metafile = ChartSumme.ExportMetafile(False, True, True)
+                Dim y As ImageFormat = ImageFormatFromFilterIndex(dialog.FilterIndex)
+                ' The format follows the chosen filter index, not the extension typed in the file
+                ' name.
+                x.Save(dialog.FileName, y)
+            End Using
         End Sub
 
         Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles AddFlowSvgMenuItem.Click
             Dim dialog As SaveFileDialog
             dialog = New SaveFileDialog()
-            dialog.Filter = "JPEG-Dateien (*.jpg)"
-            dialog.DefaultExt = "Grafiken"
+            dialog.Filter = "JPEG-Dateien (*.jpg)|*.jpg"
+            dialog.DefaultExt = "jpg"
             dialog.FileName = ""
             dialog.OverwritePrompt = True
             dialog.CheckPathExists = True
@@ -99,7 +100,7 @@ Namespace PMT
             dialog.ValidateNames = True
             If dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             If ChartSumme.Visible Then
-                ChartSumme.ExportMetafile(False, True, True)
+                ChartSumme.ExportMetafile(False, True, True).Dispose()
                 SaveReportToFile(dialog.FileName)
                 ' This opens the written file with its associated program, only after the save has
                 ' returned.
