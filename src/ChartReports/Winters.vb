@@ -92,6 +92,7 @@ Partial Public Class Winters
                 FlexChart1.Series.Clear()
                 exLesen.Close()
             Else
+                exLesen.Close()
                 MsgBox(SharedState.NotNumericText & "" & SharedState.LineLabelText & "" & Str(0) & "" & SharedState.ValueLabelText & "" & _fileContents & "" & SharedState.CheckFileText, MsgBoxStyle.Information, Me.Text)
             End If
 
@@ -151,11 +152,11 @@ Partial Public Class Winters
                 If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     ' For a hidden chart no image is written.
                     If Flexchart.Visible Then
+                        Dim Suffix = Path.GetExtension(speicher.FileName).TrimStart("."c)
+                        ' The file extension names the ImageFormat, ignoring case, e.g.
+                        ' "chart.PNG" gives ImageFormat.Png.
+                        Dim format As ImageFormat = CType([Enum].Parse(GetType(ImageFormat), Suffix, True), ImageFormat)
                         Using s As Stream = .OpenFile()
-                            Dim Suffix = Path.GetExtension(speicher.FileName).TrimStart("."c)
-                            ' The file extension names the ImageFormat, ignoring case, e.g.
-                            ' "chart.PNG" gives ImageFormat.Png.
-                            Dim format As ImageFormat = CType([Enum].Parse(GetType(ImageFormat), Suffix, True), ImageFormat)
                             Flexchart.SaveImage(s, format, UiDefaults.LevelCount, UiDefaults.SlotCount)
                         End Using
                     End If
@@ -163,6 +164,7 @@ Partial Public Class Winters
                 End If
             End With
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information, Me.Text)
         End Try
     End Sub
     Public Sub FlexchartClipboard(Flexchart As FlexChart)
@@ -171,6 +173,7 @@ Partial Public Class Winters
             Dim stream = New MemoryStream()
             ' The clipboard copy is always PNG.
             Flexchart.SaveImage(stream, ImageFormat.Png, UiDefaults.LevelCount, UiDefaults.SlotCount)
+            stream.Position = 0
             Clipboard.SetImage(Image.FromStream(stream))
         Catch ex As Exception
         End Try
