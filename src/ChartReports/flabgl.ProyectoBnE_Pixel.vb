@@ -107,7 +107,7 @@ Namespace PMT
                 StrImagen = StrImagen & vbCrLf & strLinea
                 ' The circle's size comes from NodeSize, not from Bounds. For example, Bounds.X=40
                 ' and NodeSize=30 give cx=55 and r=15.
-                strLinea = "<circle cx=""" & (item.Bounds.X + NodeSize / 2).ToString & """ cy=""" & (item.Bounds.Y + NodeSize / 2).ToString & """ r=""" & (NodeSize / 2).ToString & """"
+                strLinea = "<circle cx=""" & (item.Bounds.X + NodeSize / 2).ToString(cultInfo) & """ cy=""" & (item.Bounds.Y + NodeSize / 2).ToString(cultInfo) & """ r=""" & (NodeSize / 2).ToString(cultInfo) & """"
                 strColor = "rgb(" & item.FillColor.R.ToString & "," & item.FillColor.G.ToString & "," & item.FillColor.B.ToString & ")"
                 strLinea = strLinea & " fill=""" & strColor & """ />"
                 StrImagen = StrImagen & vbCrLf & strLinea
@@ -115,7 +115,7 @@ Namespace PMT
                 ' SVG text y is the baseline. The extra 4 moves the label down so it sits roughly
                 ' centred on the node's vertical middle.
                 dblCentroY = (2 * item.Bounds.Y + item.Bounds.Height) / 2 + 4
-                strLinea = "<text x=""" & dblCentroX.ToString & """ y=""" & dblCentroY.ToString & """ text-anchor=""middle"">" & item.Text & "</text>"
+                strLinea = "<text x=""" & dblCentroX.ToString(cultInfo) & """ y=""" & dblCentroY.ToString(cultInfo) & """ text-anchor=""middle"">" & System.Security.SecurityElement.Escape(item.Text) & "</text>"
                 StrImagen = StrImagen & vbCrLf & strLinea
                 strLinea = "</g>"
                 StrImagen = StrImagen & vbCrLf & strLinea
@@ -131,7 +131,7 @@ Namespace PMT
                 StrImagen = StrImagen & vbCrLf & strLinea
                 dblCaptionX = (2 * itemCaption.Bounds.X + itemCaption.Bounds.Width) / 2
                 dblCaptionY = (2 * itemCaption.Bounds.Y + itemCaption.Bounds.Height) / 2 + 4
-                strLinea = "<text x=""" & dblCaptionX.ToString & """ y=""" & dblCaptionY.ToString & """ text-anchor=""middle"">" & itemCaption.Text & "</text>"
+                strLinea = "<text x=""" & dblCaptionX.ToString(cultInfo) & """ y=""" & dblCaptionY.ToString(cultInfo) & """ text-anchor=""middle"">" & System.Security.SecurityElement.Escape(itemCaption.Text) & "</text>"
                 StrImagen = StrImagen & vbCrLf & strLinea
                 strLinea = "</g>"
                 StrImagen = StrImagen & vbCrLf & strLinea
@@ -171,13 +171,13 @@ Namespace PMT
                 penColor = " stroke=""rgb(" & itemLink.DrawColor.R.ToString & "," & itemLink.DrawColor.G.ToString & "," & itemLink.DrawColor.B.ToString & ")"""
 
                 If itemLink.DrawColor = Color.Red Then
-                    strLinea = "<line" & penColor & " x1=""" & strX1.ToString & """ y1=""" & strY1.ToString & """ x2=""" & strX2.ToString & """ y2=""" & strY2.ToString & """ stroke-width=""2"" marker-end=""url(#ArrowRed)"" />"
+                    strLinea = "<line" & penColor & " x1=""" & CSng(strX1).ToString(cultInfo) & """ y1=""" & CSng(strY1).ToString(cultInfo) & """ x2=""" & CSng(strX2).ToString(cultInfo) & """ y2=""" & CSng(strY2).ToString(cultInfo) & """ stroke-width=""2"" marker-end=""url(#ArrowRed)"" />"
                 ElseIf itemLink.DrawColor = Color.Blue Then
                     ' Blue links are dashed, 6 units drawn and 3 left blank. Any colour other than
                     ' red or blue gets the black arrowhead.
-                    strLinea = "<line" & penColor & " stroke-dasharray=""6,3"" x1=""" & strX1.ToString & """ y1=""" & strY1.ToString & """ x2=""" & strX2.ToString & """ y2=""" & strY2.ToString & """ stroke-width=""2"" marker-end=""url(#ArrowBlue)"" />"
+                    strLinea = "<line" & penColor & " stroke-dasharray=""6,3"" x1=""" & CSng(strX1).ToString(cultInfo) & """ y1=""" & CSng(strY1).ToString(cultInfo) & """ x2=""" & CSng(strX2).ToString(cultInfo) & """ y2=""" & CSng(strY2).ToString(cultInfo) & """ stroke-width=""2"" marker-end=""url(#ArrowBlue)"" />"
                 Else
-                    strLinea = "<line" & penColor & " x1=""" & strX1.ToString & """ y1=""" & strY1.ToString & """ x2=""" & strX2.ToString & """ y2=""" & strY2.ToString & """ stroke-width=""2"" marker-end=""url(#ArrowBlack)"" />"
+                    strLinea = "<line" & penColor & " x1=""" & CSng(strX1).ToString(cultInfo) & """ y1=""" & CSng(strY1).ToString(cultInfo) & """ x2=""" & CSng(strX2).ToString(cultInfo) & """ y2=""" & CSng(strY2).ToString(cultInfo) & """ stroke-width=""2"" marker-end=""url(#ArrowBlack)"" />"
                 End If
                 StrImagen = StrImagen & vbCrLf & strLinea
 
@@ -185,7 +185,7 @@ Namespace PMT
                 ' (50,60) gives (30,40).
                 dblMedioX = CDbl((strX1 + strX2) / 2)
                 dblMedioY = CDbl((strY1 + strY2) / 2)
-                strLinea = "<text x=""" & dblMedioX.ToString & """ y=""" & dblMedioY.ToString & """ text-anchor=""middle"">" & itemLink.Text & "</text>"
+                strLinea = "<text x=""" & dblMedioX.ToString(cultInfo) & """ y=""" & dblMedioY.ToString(cultInfo) & """ text-anchor=""middle"">" & System.Security.SecurityElement.Escape(itemLink.Text) & "</text>"
                 StrImagen = StrImagen & vbCrLf & strLinea
                 strLinea = "</g>"
                 StrImagen = StrImagen & vbCrLf & strLinea
