@@ -21,10 +21,11 @@ Partial Public Class flabgl
         If sfd.ShowDialog(Me) = DialogResult.OK Then
             ' When the diagram is hidden, the chosen file name is dropped and nothing is written.
             If AddFlow1.Visible Then
-                Dim bitmap As Image = AddFlow1.ExportMetafile(False, True, True)
+                Using bitmap As Image = AddFlow1.ExportMetafile(False, True, True)
                 ' FilterIndex is one-based and follows the filter order, so 1 is PNG and 4 is GIF.
                 Dim k As ImageFormat = SelectImageFormat(sfd.FilterIndex)
                 bitmap.Save(sfd.FileName, k)
+                End Using
             End If
         End If
     End Sub
@@ -39,7 +40,7 @@ Partial Public Class flabgl
         sfd.ValidateNames = True
         If sfd.ShowDialog(Me) = DialogResult.OK Then
             If AddFlow1.Visible Then
-                AddFlow1.ExportMetafile(False, True, True)
+                AddFlow1.ExportMetafile(False, True, True).Dispose()
             End If
             SelectImageFormat(sfd.FilterIndex)
             ExportToFile(CStr(sfd.FileName))
