@@ -121,6 +121,8 @@ Partial Public Class frmMain
     End If
 
     ' The brush alpha is fixed when the brush is created, so both brushes are rebuilt.
+    If DarkBrush IsNot Nothing Then DarkBrush.Dispose()
+    If LightBrush IsNot Nothing Then LightBrush.Dispose()
     DarkBrush = New SolidBrush(Color.FromArgb(BrushLevel, BrushColor))
     LightBrush = New SolidBrush(Color.FromArgb(BrushLevel, BrushColor))
     SystemPictureBox.Refresh()
@@ -157,10 +159,10 @@ Partial Public Class frmMain
       ' The scroll bars move only when the corner lies strictly inside their range. A 16-unit
       ' margin is left, so a station at X=500 scrolls to 484.
       If p.X > HorizontalScrollBar.Minimum And p.X < HorizontalScrollBar.Maximum Then
-        HorizontalScrollBar.Value = p.X - 16
+        HorizontalScrollBar.Value = Math.Max(HorizontalScrollBar.Minimum, p.X - 16)
       End If
       If p.Y > VerticalScrollBar.Minimum And p.Y < VerticalScrollBar.Maximum Then
-        VerticalScrollBar.Value = p.Y - 16
+        VerticalScrollBar.Value = Math.Max(VerticalScrollBar.Minimum, p.Y - 16)
       End If
     End If
   End Sub
