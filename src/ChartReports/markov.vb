@@ -113,8 +113,8 @@ Partial Public Class markov
                 _stateLabels(6) = LookupItem(170210)
                 _stateLabels(7) = LookupItem(170224)
 
-                ' As in the capacity 0 case, every column except the last sums to 1. The last
-                ' column gets T from rows 3 and 6 as well as 1 - T on its diagonal.
+                ' As in the capacity 0 case, every column sums to 1. The last
+                ' column gets T from row 3 as well as 1 - T on its diagonal.
                 SetMatrixValue(_transitionMatrix, 1, 1, 1 - PrimaryRatio)
                 SetMatrixValue(_transitionMatrix, 1, 2, TertiaryRatio)
                 SetMatrixValue(_transitionMatrix, 1, 3, 0)
@@ -163,7 +163,7 @@ Partial Public Class markov
                 SetMatrixValue(_transitionMatrix, 6, 4, 0)
                 SetMatrixValue(_transitionMatrix, 6, 5, 0)
                 SetMatrixValue(_transitionMatrix, 6, 6, 1 - SecondaryRatio - TertiaryRatio)
-                SetMatrixValue(_transitionMatrix, 6, 7, TertiaryRatio)
+                SetMatrixValue(_transitionMatrix, 6, 7, 0)
 
                 SetMatrixValue(_transitionMatrix, 7, 1, 0)
                 SetMatrixValue(_transitionMatrix, 7, 2, 0)
@@ -194,7 +194,7 @@ Partial Public Class markov
                 _stateLabels(8) = LookupItem(170238)
                 _stateLabels(9) = LookupItem(170252)
 
-                ' Same column rule as above. Column 9 gets T from rows 4 and 8 plus 1 - T on its
+                ' Same column rule as above. Column 9 gets T from row 4 plus 1 - T on its
                 ' diagonal.
                 SetMatrixValue(_transitionMatrix, 1, 1, 1 - PrimaryRatio)
                 SetMatrixValue(_transitionMatrix, 1, 2, TertiaryRatio)
@@ -276,7 +276,7 @@ Partial Public Class markov
                 SetMatrixValue(_transitionMatrix, 8, 6, 0)
                 SetMatrixValue(_transitionMatrix, 8, 7, 0)
                 SetMatrixValue(_transitionMatrix, 8, 8, 1 - SecondaryRatio - TertiaryRatio)
-                SetMatrixValue(_transitionMatrix, 8, 9, TertiaryRatio)
+                SetMatrixValue(_transitionMatrix, 8, 9, 0)
 
                 SetMatrixValue(_transitionMatrix, 9, 1, 0)
                 SetMatrixValue(_transitionMatrix, 9, 2, 0)
