@@ -133,16 +133,16 @@ Partial Public Class tspol
         Try
             ' Nothing is written unless the chart is visible, even after the dialog returns OK.
             If (ShowDialogWithOwner(dlg, Me) = DialogResult.OK) AndAlso IsControlVisible(GetFlexChartControl(Me)) Then
+                ' The image format is the text after the last dot in the file name. For
+                ' example, "report.v2.png" gives "png". A name without a dot is parsed whole.
+                Dim parts As Object() = DirectCast(SplitString(GetFileDialogFileName(dlg), New Char() {"."c}), Object())
+                Dim extension As Object = parts(parts.Length - 1)
+                ' If the extension is not an ImageFormat name, the exception goes to the outer
+                ' Catch and no image is saved.
+                format = DirectCast(ParseEnumValue(GetType(C1.Win.Chart.ImageFormat), ConvertToText(extension), True), C1.Win.Chart.ImageFormat)
+
                 Dim stream As System.IO.Stream = DirectCast(OpenSaveFile(dlg), System.IO.Stream)
                 Try
-                    ' The image format is the text after the last dot in the file name. For
-                    ' example, "report.v2.png" gives "png". A name without a dot is parsed whole.
-                    Dim parts As Object() = DirectCast(SplitString(GetFileDialogFileName(dlg), New Char() {"."c}), Object())
-                    Dim extension As Object = parts(parts.Length - 1)
-                    ' If the extension is not an ImageFormat name, the exception goes to the outer
-                    ' Catch and no image is saved.
-                    format = DirectCast(ParseEnumValue(GetType(C1.Win.Chart.ImageFormat), ConvertToText(extension), True), C1.Win.Chart.ImageFormat)
-
                     SaveChartImage(GetFlexChartControl(Me), stream, format, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
                 Finally
@@ -152,6 +152,7 @@ Partial Public Class tspol
                 End Try
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -163,6 +164,7 @@ Partial Public Class tspol
             Dim stream As New System.IO.MemoryStream()
             SaveChartImage(GetFlexChartControl(Me), stream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
+            stream.Position = 0
             SetClipboardImage(LoadImageFromStream(stream))
         Catch ex As Exception
         End Try
