@@ -57,6 +57,7 @@ Module BorderRenderer
         rectangleCorner.X = rectangle.Left
         CType(pe, Graphics).DrawArc(drawpen, rectangleCorner, 90, 90)
         CType(pe, Graphics).DrawLine(drawpen, p, y + CInt(cornerdiameter / 2), p, (y + height) - CInt(cornerdiameter / 2))
+        drawpen.Dispose()
     End Sub
 End Module
 End Namespace
