@@ -325,6 +325,7 @@ Partial Module UiDefaults
             ' height.
             Dim linearBrush As New System.Drawing.Drawing2D.LinearGradientBrush(e.AffectedBounds, BorderRenderer.PaletteColor01, BorderRenderer.PaletteColor02, System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
             e.Graphics.FillRectangle(linearBrush, e.AffectedBounds)
+            linearBrush.Dispose()
         End Sub
 
 
@@ -352,6 +353,11 @@ Partial Module UiDefaults
             e.Graphics.FillRectangle(barBrush, barRect)
             e.Graphics.FillRectangle(secondBarBrush, secondBarRect)
             e.Graphics.DrawRectangle(borderPen, borderRect)
+            linearBrush.Dispose()
+            barBrush.Dispose()
+            secondBarBrush.Dispose()
+            fillBrush.Dispose()
+            borderPen.Dispose()
         End Sub
 
 
@@ -367,6 +373,8 @@ Partial Module UiDefaults
                 Dim checkBrush As New SolidBrush(BorderRenderer.PaletteColor14)
                 e.Graphics.FillRectangle(backBrush, rc)
                 e.Graphics.FillRectangle(checkBrush, innerRc)
+                backBrush.Dispose()
+                checkBrush.Dispose()
             Else
                 Dim rc As Rectangle = New Rectangle(3, 1, 20, 20)
                 Dim innerRc As Rectangle = New Rectangle(4, 2, 18, 18)
@@ -374,6 +382,8 @@ Partial Module UiDefaults
                 Dim checkBrush As New SolidBrush(BorderRenderer.PaletteColor14)
                 e.Graphics.FillRectangle(backBrush, rc)
                 e.Graphics.FillRectangle(checkBrush, innerRc)
+                backBrush.Dispose()
+                checkBrush.Dispose()
             End If
 
             ' The image is drawn last so it sits on top of the box. e.Image must not be Nothing,
@@ -392,6 +402,8 @@ Partial Module UiDefaults
             Dim rc2 As Rectangle = New Rectangle(32, 4, e.Item.Width - 32, 1)
             e.Graphics.FillRectangle(darkBrush, rc)
             e.Graphics.FillRectangle(lightBrush, rc2)
+            darkBrush.Dispose()
+            lightBrush.Dispose()
         End Sub
 
         Protected Overrides Sub OnRenderArrow(e As System.Windows.Forms.ToolStripArrowRenderEventArgs)
@@ -419,6 +431,8 @@ Partial Module UiDefaults
                     Dim gradientBrush As New System.Drawing.Drawing2D.LinearGradientBrush(rect, BorderRenderer.PaletteColor09, BorderRenderer.PaletteColor09, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                     Dim solidBrush As New SolidBrush(BorderRenderer.PaletteColor09)
                     e.Graphics.FillRectangle(gradientBrush, rect)
+                    gradientBrush.Dispose()
+                    solidBrush.Dispose()
                     BorderRenderer.DrawRoundedBorder(e.Graphics, rect.Left - 1, rect.Top - 1, rect.Width, rect.Height + 1, 4, Color.White)
                     BorderRenderer.DrawRoundedBorder(e.Graphics, rect.Left - 2, rect.Top - 2, rect.Width + 2, rect.Height + 3, 4, Color.White)
                     e.Item.ForeColor = Color.Black
@@ -430,6 +444,8 @@ Partial Module UiDefaults
                     Dim gradientBrush As New System.Drawing.Drawing2D.LinearGradientBrush(rect, BorderRenderer.PaletteColor09, BorderRenderer.PaletteColor09, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                     Dim solidBrush As New SolidBrush(BorderRenderer.PaletteColor10)
                     e.Graphics.FillRectangle(gradientBrush, rect)
+                    gradientBrush.Dispose()
+                    solidBrush.Dispose()
                     BorderRenderer.DrawRoundedBorder(e.Graphics, rect.Left - 1, rect.Top - 1, rect.Width, rect.Height + 1, 6, BorderRenderer.PaletteColor10)
                     e.Item.ForeColor = Color.Black
                 End If
@@ -444,6 +460,8 @@ Partial Module UiDefaults
                     Dim gradientBrush As New System.Drawing.Drawing2D.LinearGradientBrush(rect, Color.DarkBlue, Color.DarkBlue, System.Drawing.Drawing2D.LinearGradientMode.Vertical)
                     Dim solidBrush As New SolidBrush(BorderRenderer.PaletteColor12)
                     e.Graphics.FillRectangle(gradientBrush, rect)
+                    gradientBrush.Dispose()
+                    solidBrush.Dispose()
                     BorderRenderer.DrawRoundedBorder(e.Graphics, rect.Left - 1, rect.Top - 1, rect.Width, rect.Height + 1, 4, BorderRenderer.PaletteColor12)
                     BorderRenderer.DrawRoundedBorder(e.Graphics, rect.Left - 2, rect.Top - 2, rect.Width + 2, rect.Height + 3, 4, BorderRenderer.PaletteColor12)
                     e.Item.ForeColor = Color.White
@@ -477,6 +495,8 @@ Partial Module UiDefaults
             ' Background, then the line along the bottom edge
             e.Graphics.FillRectangle(linearBrush, e.AffectedBounds)
             e.Graphics.FillRectangle(barBrush, barRectangle)
+            linearBrush.Dispose()
+            barBrush.Dispose()
         End Sub
 
 
@@ -500,6 +520,8 @@ Partial Module UiDefaults
                 Dim borderBrush As New SolidBrush(BorderRenderer.PaletteHighlightColor)
                 e.Graphics.FillRectangle(borderBrush, rc)
                 e.Graphics.FillRectangle(gradientBrush, rect)
+                gradientBrush.Dispose()
+                borderBrush.Dispose()
                 Return
             End If
 
@@ -514,6 +536,8 @@ Partial Module UiDefaults
                 Dim borderBrush As New SolidBrush(BorderRenderer.PaletteHighlightColor)
                 e.Graphics.FillRectangle(borderBrush, rc)
                 e.Graphics.FillRectangle(gradientBrush, rect)
+                gradientBrush.Dispose()
+                borderBrush.Dispose()
             End If
 
             ' Pressed button
@@ -527,6 +551,8 @@ Partial Module UiDefaults
                 Dim borderBrush As New SolidBrush(BorderRenderer.PaletteHighlightColor)
                 e.Graphics.FillRectangle(borderBrush, rc)
                 e.Graphics.FillRectangle(gradientBrush, rect)
+                gradientBrush.Dispose()
+                borderBrush.Dispose()
             End If
         End Sub
 
