@@ -181,9 +181,9 @@ Partial Module FlexGridHelpers
 
     Public Function MinOf(a As Long, b As Long) As Long
         If a < b Then
-            Return b
-        Else
             Return a
+        Else
+            Return b
         End If
     End Function
 
