@@ -188,7 +188,7 @@ Partial Module FlexGridHelpers
 		Else
 			Try
 				' The entry may not be present, so a failed removal is ignored.
-				UiDefaults.RecentItems.Remove(UCase(item))
+				UiDefaults.RecentItems.Remove(UCase(Trim(item)))
 			Catch ex As Exception
 			End Try
 			If UiDefaults.RecentItems.Count <> 0 Then
