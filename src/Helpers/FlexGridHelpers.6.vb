@@ -26,7 +26,7 @@ Partial Friend Module FlexGridHelpers
         Else
             Do
                 x = Rnd() * 0.28973
-            Loop While 0.398942 * Math.Exp(x * x / 2) - 0.382545 < Rnd() * 0.0163977
+            Loop While 0.398942 * Math.Exp(-x * x / 2) - 0.382545 < Rnd() * 0.0163977
         End If
         ' u2 picks the sign, so the slice branches yield both tails.
         If u2 <= 0.5 Then x = -x
