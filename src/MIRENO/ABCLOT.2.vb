@@ -30,7 +30,7 @@ Namespace PMT
                     Me.Costs.Clear()
 
                     Dim rowHeight As Object
-                    rowHeight = Me.Glsys.Rows(0).Height
+                    rowHeight = Me.Glsys.Rows(0).HeightDisplay
                     ' Sizer row 1 is made tall enough for every Glsys row (header, products and
                     ' the bottom row) plus 3 pixels. For example, 20-pixel rows and 5 products
                     ' give 20 * 7 + 3 = 143.
