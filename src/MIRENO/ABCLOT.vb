@@ -60,9 +60,9 @@ Partial Public Class ABCLOT
                 .Cols(index).TextAlign = TextAlignEnum.CenterCenter
                 .Cols(index).TextAlignFixed = TextAlignEnum.CenterCenter
                 ' Each column gets an equal share of the width left after column 0, but never less
-                ' than 50. For example, a client width of 600 gives (600 - 200) / 4 = 100, and a
-                ' width of 300 gives 25, which is raised to 50.
-                .Cols(index).Width = CInt(Math.Max(_defaultColumnWidth, CSng((.ClientSize.Width - .Cols(0).Width) / _columnCount)))
+                ' than 50. For example, with 5 data columns a client width of 600 gives (600 - 200) / 5 = 80,
+                ' and a width of 300 gives 20, which is raised to 50.
+                .Cols(index).Width = CInt(Math.Max(_defaultColumnWidth, CSng((.ClientSize.Width - .Cols(0).Width) / (.Cols.Count - 1))))
             Next
             .Styles.EmptyArea.Border.Style = BorderStyleEnum.None
             .Styles.Fixed.Border.Style = BorderStyleEnum.Flat
@@ -85,7 +85,7 @@ Partial Public Class ABCLOT
             For index = 1 To .Cols.Count - 1
                 .Cols(index).TextAlign = TextAlignEnum.CenterCenter
                 .Cols(index).TextAlignFixed = TextAlignEnum.CenterCenter
-                .Cols(index).Width = CInt(Math.Max(_defaultColumnWidth, CSng((.ClientSize.Width - .Cols(0).Width) / _columnCount)))
+                .Cols(index).Width = CInt(Math.Max(_defaultColumnWidth, CSng((.ClientSize.Width - .Cols(0).Width) / (.Cols.Count - 1))))
             Next
             .Styles.EmptyArea.Border.Style = BorderStyleEnum.None
             .Styles.Fixed.Border.Style = BorderStyleEnum.Flat
