@@ -166,14 +166,14 @@ Partial Public Class Ablauf
         ' titel_y is the vertical centre of the frame.
         titel_y = CSng((höhe + 200) / 2)
 
-        ' Positions here come from the value spalte, not from zähler. Spalte 3 puts its label at y
-        ' 350 and its tick at y 300.
+        ' Positions here come from zähler, like the bars, while the label text shows spalte. Entry
+        ' 3 puts its label at y 350 and its tick at y 300.
         For zähler = 1 To _columnCount
             spalte = _indexBuffer(zähler)
-            zeile_y = CSng((spalte + 0.5) / _columnCount * höhe)
+            zeile_y = CSng((zähler + 0.5) / _columnCount * höhe)
             zeile = CStr(GetResourceObject(23254)) & CStr(ReadDataValue(beschriftung_x.ToString())) & CStr(GetResourceObject(23200)) & CStr(ReadDataValue(zeile_y.ToString())) & CStr(GetResourceObject(23754)) & spalte.ToString() & CStr(GetResourceObject(23496))
             svg = svg & CStr(GetResourceObject(2424)) & zeile
-            zeile_y = CSng(spalte / _columnCount * höhe)
+            zeile_y = CSng(zähler / _columnCount * höhe)
             zeile = CStr(GetResourceObject(23864)) & strich_x.ToString(CStr(GetResourceObject(2254))) & CStr(GetResourceObject(23950)) & CStr(ReadDataValue(zeile_y.ToString())) & CStr(GetResourceObject(23966)) & CStr(ReadDataValue(zeile_y.ToString())) & CStr(GetResourceObject(24000))
             svg = svg & CStr(GetResourceObject(2424)) & zeile
         Next
