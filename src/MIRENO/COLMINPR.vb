@@ -136,7 +136,7 @@ Partial Public Class COLMINPR
         If Char.IsNumber(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
             Exit Sub
         Else
-            Me.ErrorProvider1.SetError(DirectCast(sender, Control), "")
+            Me.ErrorProvider1.SetError(DirectCast(sender, Control), Localization.SharedState.OkOnly2)
             e.Handled = True
         End If
     End Sub
