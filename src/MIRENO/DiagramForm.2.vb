@@ -129,18 +129,24 @@ Partial Class DiagramForm
             Try
                 ' Nothing is written when the dialog is cancelled or the chart is hidden.
                 If .ShowDialog(Me) = Windows.Forms.DialogResult.OK AndAlso FlexChart1.Visible Then
-                    Using strm As IO.Stream = .OpenFile()
-                        ' The text after the last dot selects the format, with case ignored. For
-                        ' example, "chart.png" gives ImageFormat.Png. An extension that is not an
-                        ' ImageFormat member makes Enum.Parse throw, and the empty Catch drops it.
-                        Dim Endung As String = .FileName.Split(CChar(".")).Last
-                        ImageFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), Endung, True), C1.Win.Chart.ImageFormat)
+                    ' The text after the last dot selects the format, with case ignored. For
+                    ' example, "chart.png" gives ImageFormat.Png. An extension that is not an
+                    ' ImageFormat member makes Enum.Parse throw before the file is opened.
+                    Dim Endung As String = .FileName.Split(CChar(".")).Last
+                    ImageFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), Endung, True), C1.Win.Chart.ImageFormat)
 
-                        FlexChart1.SaveImage(strm, ImageFormat, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
-                    End Using
+                    Try
+                        Using strm As IO.Stream = .OpenFile()
+                            FlexChart1.SaveImage(strm, ImageFormat, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+                        End Using
+                    Catch
+                        IO.File.Delete(.FileName)
+                        Throw
+                    End Try
                 End If
 
             Catch ex As Exception
+                MessageBox.Show(Me, ex.Message)
             End Try
         End With
 
@@ -154,6 +160,7 @@ Partial Class DiagramForm
 
             Dim memStrm As New IO.MemoryStream()
             FlexChart1.SaveImage(memStrm, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            memStrm.Position = 0
             Clipboard.SetImage(Image.FromStream(memStrm))
 
         Catch ex As Exception
