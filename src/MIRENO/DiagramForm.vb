@@ -216,7 +216,7 @@ Partial Public Class DiagramForm
         ' without rebuilding.
         If ParseStringValue(GetTextBoxText(GetProdBox(Me))) < 1 Then
             AssignIndexedValue(GetProdBox(Me), 1, GetResourceObject(101486))
-            SetTextBoxText(GetProdBox(Me), IntegerToText(2))
+            SetTextBoxText(GetProdBox(Me), IntegerToText(1))
             Exit Sub
         End If
 
