@@ -112,9 +112,10 @@ Partial Public Class Editor
             ' Leave without exporting when no file name was given.
             If dialog.FileName.Length = 0 Then Exit Sub
             ' Whatever extension is chosen, the diagram is always written as PNG.
-            Dim img As Image = AddFlow1.ExportMetafile(False, True, True)
-            Dim format As ImageFormat = ImageFormat.Png
-            img.Save(dialog.FileName, format)
+            Using img As Image = AddFlow1.ExportMetafile(False, True, True)
+                Dim format As ImageFormat = ImageFormat.Png
+                img.Save(dialog.FileName, format)
+            End Using
         End If
     End Sub
 
@@ -126,9 +127,9 @@ Partial Public Class Editor
         Dim xMax As Single
         Dim yMin As Single
         Dim xMin As Single
-        ' The minimums start at the control size, so an empty diagram leaves every node untouched.
-        yMin = AddFlow1.Height
-        xMin = AddFlow1.Width
+        ' The minimums start at the largest value, so the first node always sets them.
+        yMin = Single.MaxValue
+        xMin = Single.MaxValue
         For Each nd As Lassalle.Flow.Node In li
             If nd.Location.X < xMin Then
                 xMin = nd.Location.X
