@@ -40,9 +40,9 @@ Partial Public Class FLBlumen
 
     Private Sub CheckMstatRange(ByVal sender As Object, ByVal e As EventArgs) Handles Mstat.LostFocus
 
-        ' Mstat must convert with CInt. Below 2 it goes to SetHelperValue with 2, above 50 to
-        ' SetHelperItem with 50, and 2 through 50 stay as typed.
-        If CInt(Mstat.Text) < 2 Then
+        ' Mstat must convert with CInt; an empty box counts as below 2. Below 2 it goes to
+        ' SetHelperValue with 2, above 50 to SetHelperItem with 50, and 2 through 50 stay as typed.
+        If Mstat.Text = "" OrElse CInt(Mstat.Text) < 2 Then
             SetHelperValue(Mstat, 2, SharedState.MstatRangeMessage)
         ElseIf CInt(Mstat.Text) > 50 Then
             SetHelperItem(Mstat, 50, SharedState.MstatRangeMessage)
@@ -53,7 +53,7 @@ Partial Public Class FLBlumen
     Private Sub ClampGridScroll(ByVal sender As Object, ByVal e As EventArgs) Handles Nmax.LostFocus
 
         ' Same 2 to 50 rule as Mstat, here for Nmax.
-        If CInt(Nmax.Text) < 2 Then
+        If Nmax.Text = "" OrElse CInt(Nmax.Text) < 2 Then
             SetHelperValue(Nmax, 2, SharedState.NmaxRangeMessage)
         ElseIf CInt(Nmax.Text) > 50 Then
             SetHelperItem(Nmax, 50, SharedState.NmaxRangeMessage)
@@ -64,7 +64,7 @@ Partial Public Class FLBlumen
     Private Sub CheckVkZero(ByVal sender As Object, ByVal e As EventArgs) Handles VK.LostFocus
 
         ' CSng makes "0" and "0.0" both count as zero.
-        If CSng(Vk.Text) = 0 Then
+        If Vk.Text = "" OrElse CSng(Vk.Text) = 0 Then
             ClearHelperState(Vk)
         End If
 
@@ -83,16 +83,17 @@ Partial Public Class FLBlumen
         Try
             ' The file stream opens only after OK and only for a visible chart.
             If saveDialog.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
+                Dim extension As Object = Path.GetExtension(saveDialog.FileName).TrimStart("."c)
+                ' The format comes from the file extension, ignoring case, so "chart.PNG"
+                ' gives "PNG" and then ImageFormat.Png. An extension that is no ImageFormat
+                ' name makes Parse throw, and the Catch below takes it.
+                Dim format As ImageFormat = CType([Enum].Parse(GetType(ImageFormat), CStr(extension), True), ImageFormat)
                 Using imageStream As Stream = saveDialog.OpenFile()
-                    Dim extension As Object = Path.GetExtension(saveDialog.FileName).TrimStart("."c)
-                    ' The format comes from the file extension, ignoring case, so "chart.PNG"
-                    ' gives "PNG" and then ImageFormat.Png. An extension that is no ImageFormat
-                    ' name makes Parse throw, and the Catch below takes it.
-                    Dim format As ImageFormat = CType([Enum].Parse(GetType(ImageFormat), CStr(extension), True), ImageFormat)
                     FlexChart1.SaveImage(imageStream, format, UiDefaults.LevelCount, UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
@@ -102,8 +103,10 @@ Partial Public Class FLBlumen
         Try
             Dim imageStream As Object = New MemoryStream()
             FlexChart1.SaveImage(CType(imageStream, Stream), ImageFormat.Png, UiDefaults.LevelCount, UiDefaults.SlotCount)
+            CType(imageStream, Stream).Position = 0
             Clipboard.SetImage(Image.FromStream(CType(imageStream, Stream)))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
