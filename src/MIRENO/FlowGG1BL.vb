@@ -107,8 +107,6 @@ Partial Public Class FlowGG1BL
 
         sep = ";"
 
-        Zeile = New StreamReader(Datei)
-
         ' Means is cleared before reading, so after a failed read only the stations parsed so far
         ' have values.
         Array.Clear(Means, 0, Means.Length)
@@ -116,6 +114,8 @@ Partial Public Class FlowGG1BL
         Try
 
             Dateinummer = FreeFile()
+
+            Zeile = New StreamReader(Datei)
 
             ' The first line is discarded; the second gives the station count.
             Text = Zeile.ReadLine
@@ -154,7 +154,7 @@ Partial Public Class FlowGG1BL
         End Try
 
         FileClose(Dateinummer)
-        Zeile.Close()
+        If Zeile IsNot Nothing Then Zeile.Close()
 
         FillGrid()
 
