@@ -23,9 +23,9 @@ Partial Public Class GanttChartForm3
     Private Sub OnWebBrowserDocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
         Try
             Dim ser = DirectCast(sender, WebBrowser)
-            ser.ShowPageSetupDialog()
             Dim state As System.Windows.Forms.WebBrowserReadyState = ser.ReadyState
             If state.Equals(System.Windows.Forms.WebBrowserReadyState.Complete) Then
+                ser.ShowPageSetupDialog()
                 ser.ShowPrintDialog()
                 ser.Dispose()
             End If
@@ -73,12 +73,12 @@ Partial Public Class GanttChartForm3
         Dim loadLabelFont As Font = CType(GanttX, POMGantt).Defaults.Resource.LoadLabelFont
         fontSize = loadLabelFont.Size
         fontSize += 2.0F
-        CType(GanttX, POMGantt).Defaults.Resource.LoadLabelFont = New System.Drawing.Font(loadLabelFont.Name, fontSize, loadLabelFont.Style)
+        CType(GanttX, POMGantt).Defaults.Resource.LoadLabelFont = New System.Drawing.Font(loadLabelFont.Name, fontSize, loadLabelFont.Style, loadLabelFont.Unit)
         loadLabelFont = Nothing
         Dim labelFont As Font = CType(GanttX, POMGantt).Defaults.Resource.LabelFont
         fontSize = labelFont.Size
         fontSize += 2.0F
-        CType(GanttX, POMGantt).Defaults.Resource.LabelFont = New System.Drawing.Font(labelFont.Name, fontSize, labelFont.Style)
+        CType(GanttX, POMGantt).Defaults.Resource.LabelFont = New System.Drawing.Font(labelFont.Name, fontSize, labelFont.Style, labelFont.Unit)
         labelFont = Nothing
         Dim tickFont As Font = CType(GanttX, POMGantt).Defaults.Chart.MajorTickStep.LabelFont
         fontSize = tickFont.Size
@@ -120,39 +120,39 @@ Partial Public Class GanttChartForm3
         ' points. The step is therefore exactly one point whatever unit the old font had. For
         ' example, 12 pt becomes 11 pt.
         fontSize = loadLabelFont.SizeInPoints
-        ' A font at 1 point or less gives zero or a negative size here, and the Font constructor
-        ' then throws.
-        fontSize -= 1
+        ' A font at 1 point or less is left at its size, since the Font constructor rejects a
+        ' size of 0 or less.
+        If fontSize > 1 Then fontSize -= 1
         CType(GanttX, POMGantt).Defaults.Resource.LoadLabelFont = New System.Drawing.Font(loadLabelFont.Name, fontSize, loadLabelFont.Style)
         loadLabelFont = Nothing
         Dim labelFont As Font = CType(GanttX, POMGantt).Defaults.Resource.LabelFont
         fontSize = labelFont.SizeInPoints
-        fontSize -= 1
+        If fontSize > 1 Then fontSize -= 1
         CType(GanttX, POMGantt).Defaults.Resource.LabelFont = New System.Drawing.Font(labelFont.Name, fontSize, labelFont.Style)
         labelFont = Nothing
         Dim tickFont As Font = CType(GanttX, POMGantt).Defaults.Chart.MajorTickStep.LabelFont
         fontSize = tickFont.SizeInPoints
-        fontSize -= 1
+        If fontSize > 1 Then fontSize -= 1
         CType(GanttX, POMGantt).Defaults.Chart.MajorTickStep.LabelFont = New System.Drawing.Font(tickFont.Name, fontSize, tickFont.Style)
         tickFont = Nothing
         Dim axisLabelFont As Font = CType(GanttX, POMGantt).Defaults.Chart.LabelFontY
         fontSize = axisLabelFont.SizeInPoints
-        fontSize -= 1
+        If fontSize > 1 Then fontSize -= 1
         CType(GanttX, POMGantt).Defaults.Chart.LabelFontY = New System.Drawing.Font(axisLabelFont.Name, fontSize, axisLabelFont.Style)
         axisLabelFont = Nothing
         Dim captionFontX As Font = CType(GanttX, POMGantt).Defaults.Chart.CaptionFontX
         fontSize = captionFontX.SizeInPoints
-        fontSize -= 1
+        If fontSize > 1 Then fontSize -= 1
         CType(GanttX, POMGantt).Defaults.Chart.CaptionFontX = New System.Drawing.Font(captionFontX.Name, fontSize, captionFontX.Style)
         captionFontX = Nothing
         Dim captionFontY As Font = CType(GanttX, POMGantt).Defaults.Chart.CaptionFontY
         fontSize = captionFontY.SizeInPoints
-        fontSize -= 1
+        If fontSize > 1 Then fontSize -= 1
         CType(GanttX, POMGantt).Defaults.Chart.CaptionFontY = New System.Drawing.Font(captionFontY.Name, fontSize, captionFontY.Style)
         captionFontY = Nothing
         Dim operationFont As Font = CType(GanttX, POMGantt).Defaults.Operation.CaptionFont
         fontSize = operationFont.SizeInPoints
-        fontSize -= 1
+        If fontSize > 1 Then fontSize -= 1
         CType(GanttX, POMGantt).Defaults.Operation.CaptionFont = New System.Drawing.Font(operationFont.Name, fontSize, operationFont.Style)
         operationFont = Nothing
         NeuzeichnenGantt(GanttX)
