@@ -146,12 +146,12 @@ Namespace PMT
                     If Me.DateFormatText = "" Then
                         Return ""
                     Else
-                        ' Returns the slice that starts at index 3 and is Length - 4 long, with
+                        ' Returns the slice that starts at index 2 and is Length - 4 long, with
                         ' line breaks shown as spaces. A non-empty DateFormatText shorter than 4
                         ' characters makes Substring throw. The setter always adds four wrapping
                         ' characters, so only a direct write to the Friend field can produce such
                         ' a value.
-                        Return Me.DateFormatText.Substring(3, Me.DateFormatText.Length - 4).Replace(System.Environment.NewLine, " ")
+                        Return Me.DateFormatText.Substring(2, Me.DateFormatText.Length - 4).Replace(System.Environment.NewLine, " ")
                     End If
 
                 End Get
@@ -261,7 +261,7 @@ Namespace PMT
             End Property
             Public Sub Reset()
                 FillBlend = New Drawing2D.ColorBlend
-                Me.FillBlend.Colors = New Color() {Color.Transparent, Color.Red}
+                Me.FillBlend.Colors = New Color() {Color.Transparent, Color.Red, Color.Red}
                 Me.FillBlend.Positions = New Single() {0, 0.1, 1}
             End Sub
         End Class
@@ -465,7 +465,7 @@ Namespace PMT
                     If Me.LoadFormatText.Length - 4 <= 0 Then
                         Return ""
                     Else
-                        Return Me.LoadFormatText.Substring(3, Me.LoadFormatText.Length - 4).Replace(System.Environment.NewLine, " ")
+                        Return Me.LoadFormatText.Substring(2, Me.LoadFormatText.Length - 4).Replace(System.Environment.NewLine, " ")
                     End If
 
                 End Get
@@ -1160,9 +1160,9 @@ Namespace PMT
                 Me.CaptionFontStore = CType(copyFrom.CaptionFont.Clone(), Font)
                 Me.CaptionColorStore = CType(copyFrom.CaptionColor.Clone, Brush)
                 Me.CaptionFormatStore = CType(copyFrom.CaptionFormat.Clone(), StringFormat)
-                ' TimeSpanFill gets four-entry arrays, so a source with up to four entries fits.
-                ' Any slot the source does not fill keeps Color.Empty and position 0.
-                Me.m_TimeSpanFill = New Drawing2D.ColorBlend(4)
+                ' TimeSpanFill gets arrays sized to the source's colors, so every slot is filled
+                ' from the source.
+                Me.m_TimeSpanFill = New Drawing2D.ColorBlend(copyFrom.TimeSpanFill.Colors.Length)
                 copyFrom.TimeSpanFill.Colors.CopyTo(Me.m_TimeSpanFill.Colors, 0)
                 copyFrom.TimeSpanFill.Positions.CopyTo(Me.m_TimeSpanFill.Positions, 0)
                 Me.HeightStore = copyFrom.Height
