@@ -75,6 +75,9 @@ Partial Public Class MainForm
 
         ' Only counts from 3 to 10 rebuild the layout. Outside that range, the box is passed the
         ' nearest bound with the range hint, and nothing else changes.
+        If Not IsNumeric(Me.NpBox.Text) Then
+            Exit Sub
+        End If
         SampleCount = CInt(Me.NpBox.Text)
 
         If SampleCount < 3 Then
@@ -159,22 +162,23 @@ Partial Public Class MainForm
         Try
             If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK AndAlso Me.C1FlexChart1.Visible Then
 
+                ' output image
+                Dim imf As ImageFormat
+                Dim xfer() As String
+
+                xfer = Path.GetFileName(dlg.FileName).Split(CType(".", Char))
+                ' The format comes from the text after the last dot of the file name, matched
+                ' case-insensitively, so "chart.png" gives Png.
+                imf = CType([Enum].Parse(GetType(ImageFormat), xfer(xfer.Length - 1), True), ImageFormat)
+
                 Using sOut As Stream = dlg.OpenFile()
-                    ' output image
-                    Dim imf As ImageFormat
-                    Dim xfer() As String
-
-                    xfer = dlg.FileName.Split(CType(".", Char))
-                    ' The format comes from the text after the first dot, matched
-                    ' case-insensitively, so "chart.png" gives Png.
-                    imf = CType([Enum].Parse(GetType(ImageFormat), xfer(1), True), ImageFormat)
-
                     Me.C1FlexChart1.SaveImage(sOut, imf, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
                 End Using
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -185,9 +189,11 @@ Partial Public Class MainForm
             oStream = New MemoryStream()
 
             Me.C1FlexChart1.SaveImage(CType(oStream, Stream), ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            CType(oStream, Stream).Position = 0
             Clipboard.SetImage(Image.FromStream(CType(oStream, Stream)))
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
