@@ -31,12 +31,12 @@ Partial Public Class MainForm4
             labeledRows(col) = 0
             rowZeroEnd(col) = 0
         Next col
-        For row = 1 To _rowCount
-            columnLabel(row) = 0
-            columnList(row) = 0
-            columnStart(row) = 0
-        Next row
-        columnStart(_rowCount + 1) = 0
+        For col = 1 To _columnCount
+            columnLabel(col) = 0
+            columnList(col) = 0
+            columnStart(col) = 0
+        Next col
+        columnStart(_columnCount + 1) = 0
         For row = 1 To _columnCount * _rowCount
             allocatedRows(row) = 0
             zeroColumns(row) = 0
