@@ -148,6 +148,7 @@ Partial Public Class MainForm4
                 Case Keys.L
                     With AddFlow1
                         .Zoom = 1
+                        _captionFontSize = 10.0!
                         .Refresh()
                     End With
                     Exit Sub
