@@ -114,10 +114,12 @@ Partial Public Class MainForm5
     ''' </summary>
     Sub Dijkstra(ByVal Start As Integer, ByVal Ziel As Integer)
         Dim minDistance As Double
+        Dim exactDistances(Me._rowCount) As Double
         For i As Integer = 1 To Me._rowCount
             Me._bufferPrimary(i) = 0
             ' 99999999 means unreached, and unreachable nodes keep this value after the loop.
             Me._distances(i) = 99999999
+            exactDistances(i) = 99999999
             Me._currentRoute(i) = 0
             Me._visited(i) = 0
         Next
@@ -125,6 +127,7 @@ Partial Public Class MainForm5
         ' keeps it above 0.
         Me._bufferPrimary(Start) = Start
         Me._distances(Start) = 0
+        exactDistances(Start) = 0
         Do
             ' _improvementCount becomes 1 at the first open node; 0 means the open set is empty
             ' and the search ends.
@@ -143,8 +146,8 @@ Partial Public Class MainForm5
             ' Strict < makes ties go to the lowest node number.
             For t As Integer = 1 To Me._rowCount
                 If Me._bufferPrimary(t) > 0 Then
-                    If Me._distances(t) < minDistance Then
-                        minDistance = Me._distances(t)
+                    If exactDistances(t) < minDistance Then
+                        minDistance = exactDistances(t)
                         Me._currentNode = t
                     End If
                 End If
@@ -155,10 +158,11 @@ Partial Public Class MainForm5
                 If Geometry.UiDefaults.Slots(Me._currentNode, t) > 0.0! Then
                     ' Adds one grid row per edge examined, so a node can be listed several times.
                     Me.list1.AddItem(ConvertIndexToValue(39368) & Format(t, ConvertIndexToValue(2254)) & ConvertIndexToValue(2656))
-                    If Me._distances(t) > Me._distances(Me._currentNode) + Geometry.UiDefaults.Slots(Me._currentNode, t) Then
-                        ' CInt rounds the summed Double cost, so distances stay whole numbers,
-                        ' e.g. 2 + 1.6 gives 4.
-                        Me._distances(t) = CInt(Me._distances(Me._currentNode) + Geometry.UiDefaults.Slots(Me._currentNode, t))
+                    If exactDistances(t) > exactDistances(Me._currentNode) + Geometry.UiDefaults.Slots(Me._currentNode, t) Then
+                        ' The search uses the exact Double cost; CInt rounds it only for the
+                        ' stored whole-number distance, e.g. 3.6 gives 4.
+                        exactDistances(t) = exactDistances(Me._currentNode) + Geometry.UiDefaults.Slots(Me._currentNode, t)
+                        Me._distances(t) = CInt(exactDistances(t))
                         Me._currentRoute(t) = Me._currentNode
                         Me._bufferPrimary(t) = t
                     End If
