@@ -15,7 +15,7 @@ Partial Public Class Mehrlos
         ' Row 0 and column 0 are never written, so clearing leaves them at zero.
         Array.Clear(_grid, 0, _grid.Length)
         ' Starting from 0 means negative column-4 values never raise _lineWidth. If n < 2, the
-        ' loop below does not run and _lineWidth stays 0.
+        ' loop below does not run and only row 1 is compared.
         _lineWidth = 0
 
         '1. Zeile 1. Spalte
@@ -29,6 +29,9 @@ Partial Public Class Mehrlos
 
         '1. Zeile 4. Spalte
         _grid(1, 4) = 0.0 + _gains(1) / _columnWidths(1)
+        If _grid(1, 4) > _lineWidth Then
+            _lineWidth = _grid(1, 4)
+        End If
 
         ' Block 0 chains the segments: each row starts at the previous row's column 3. With mean
         ' 1, gain 6 and base 3, the rows run 0→1→3, then 3→4→6.
