@@ -170,6 +170,7 @@ Namespace PMT
                     TbUnabVariablen.Text = Format(PredictorCount, CStr(GetResourceObject(2254)))
                 Catch ex As Exception
                     MsgBox(CStr(GetResourceObject(200912)), MsgBoxStyle.Critical, Me.Text)
+                    Geometry.UiDefaults.delimiter = oldDelimiter
                     GoTo FormatResult
                 End Try
                 ComboBox1.Visible = False
@@ -177,10 +178,14 @@ Namespace PMT
                 ' the end of this branch.
                 If _rowCount > 2000 Then
                     MsgBox(CStr(GetResourceObject(200658)) & Format(2000, CStr(GetResourceObject(2254))), MsgBoxStyle.Critical, Me.Text)
+                    Geometry.UiDefaults.delimiter = oldDelimiter
+                    Ergeb.EndUpdate()
                     GoTo CloseFile
                 End If
                 If PredictorCount > 50 Then
                     MsgBox(CStr(GetResourceObject(200970)) & Format(50, CStr(GetResourceObject(2254))), MsgBoxStyle.Critical, Me.Text)
+                    Geometry.UiDefaults.delimiter = oldDelimiter
+                    Ergeb.EndUpdate()
                     GoTo CloseFile
                 End If
                 Array.Clear(_columnIndexes, 0, _columnIndexes.Length)
@@ -216,6 +221,7 @@ Namespace PMT
                             Else
                                 MsgBox(CStr(GetResourceObject(201032)) & Str(ProzessNow) & CStr(GetResourceObject(201112)) & tmpstring & CStr(GetResourceObject(201162)), MsgBoxStyle.Information, Me.Text)
                                 ProzessNow -= 1
+                                Geometry.UiDefaults.delimiter = oldDelimiter
                                 GoTo FormatResult
                             End If
                             Try
@@ -223,8 +229,8 @@ Namespace PMT
                                 ' and no intercept column is written.
                                 For ProzessLast = 1 To PredictorCount
                                     ' If a row has fewer than PredictorCount+1 fields, indexing
-                                    ' throws. The inner Catch then shows a message and leaves the
-                                    ' Sub.
+                                    ' throws. The inner Catch then shows a message and goes to
+                                    ' FormatResult.
                                     If IsNumeric(temp(ProzessLast)) Then
                                         If Geometry.UiDefaults.DefaultValue = CStr(GetResourceObject(7844)) Then
                                             temp(ProzessLast) = Replace(temp(ProzessLast), CStr(GetResourceObject(5734)), CStr(GetResourceObject(7844)))
@@ -238,16 +244,21 @@ Namespace PMT
                                     Else
                                         MsgBox(CStr(GetResourceObject(201032)) & Str(ProzessNow) & CStr(GetResourceObject(201112)) & tmpstring & CStr(GetResourceObject(201162)), MsgBoxStyle.Information, Me.Text)
                                         ProzessNow -= 1
+                                        Geometry.UiDefaults.delimiter = oldDelimiter
                                         GoTo FormatResult
                                     End If
                                 Next
                             Catch ex As Exception
                                 MsgBox(CStr(GetResourceObject(200912)), MsgBoxStyle.Information, Me.Text)
-                                Exit Sub
+                                Geometry.UiDefaults.delimiter = oldDelimiter
+                                GoTo FormatResult
                             End Try
                         Else
                             ProzessNow -= 1
-                            GoTo FormatResult
+                            _rowCount = CInt(ProzessNow)
+                            ' FormatGridColumns reads the row count back from this box.
+                            TbBeobachtungen.Text = CStr(_rowCount)
+                            Exit For
                         End If
                     Next
                 Catch ex As Exception
