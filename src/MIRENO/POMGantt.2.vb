@@ -45,8 +45,7 @@ Partial Public Class POMGantt
             step_ = CType(GetChartMajorTickStep(GetChartProperties(Defaults)), GanttProperties.TickStep).DateFormatText
         End If
 
-        ' An empty tick format returns "" without raising FormatLabel.
-        If Len(step_) = 0 Then Return ""
+        ' An empty tick format falls back to the numeric value and still raises FormatLabel.
         If step_ <> "" Then
             ' The tick format receives the date as its {0} argument.
             label = String.Format(step_, GetDateFromPeriod(curDate))
@@ -163,9 +162,11 @@ Partial Public Class POMGantt
                     ' it.
                     g.TranslateTransform(pp.ShadowWidthStore, pp.ShadowWidthStore)
                     shadow = New Drawing2D.PathGradientBrush(rndRect)
-                    shadow.WrapMode = Drawing2D.WrapMode.Clamp
-                    shadow.InterpolationColors = CType(GetOperationShadowFill(pp), Drawing2D.ColorBlend)
-                    g.FillPath(shadow, rndRect)
+                    Using shadow
+                        shadow.WrapMode = Drawing2D.WrapMode.Clamp
+                        shadow.InterpolationColors = CType(GetOperationShadowFill(pp), Drawing2D.ColorBlend)
+                        g.FillPath(shadow, rndRect)
+                    End Using
                     g.ResetTransform()
                 End If
 
