@@ -96,9 +96,9 @@ Public Class ResourceLineData
         For iLinePointIndex = 0 To arrayIndex
             If vData(0, iLinePointIndex) >= startingValue And vData(0, iLinePointIndex) <= endingValue Then
 
-                ' A sample exactly at the right edge is not drawn at its own level. The line is
-                ' closed with the previous sample's level and the loop stops there.
-                If vData(0, iLinePointIndex) = endingValue Then
+                ' A sample exactly at the right edge, other than the first, is not drawn at its own
+                ' level. The line is closed with the previous sample's level and the loop stops there.
+                If vData(0, iLinePointIndex) = endingValue AndAlso iLinePointIndex > 0 Then
 
                     If vLinePoints.Count = 0 Then
                         ' connect the previous value and the first visible value 
