@@ -33,12 +33,14 @@ Namespace PMT
             p1a = chart.DataToPoint(New PointF(x1, y1))
             p1b = chart.DataToPoint(New PointF(x2, y2))
 
-            engine.SetFill(New SolidBrush(fillColor))
-            engine.SetStroke(New SolidBrush(Color.Transparent))
+            Using fillBrush As New SolidBrush(fillColor), strokeBrush As New SolidBrush(Color.Transparent)
+                engine.SetFill(fillBrush)
+                engine.SetStroke(strokeBrush)
 
-            ' Screen y grows downward, so the zero line maps above the axis minimum. Min and Abs
-            ' keep the width and height positive whatever the corner order.
-            engine.DrawRectangle(Math.Min(p1a.X, p1b.X), Math.Min(p1a.Y, p1b.Y), Math.Abs(p1b.X - p1a.X), Math.Abs(p1b.Y - p1a.Y))
+                ' Screen y grows downward, so the zero line maps above the axis minimum. Min and Abs
+                ' keep the width and height positive whatever the corner order.
+                engine.DrawRectangle(Math.Min(p1a.X, p1b.X), Math.Min(p1a.Y, p1b.Y), Math.Abs(p1b.X - p1a.X), Math.Abs(p1b.Y - p1a.Y))
+            End Using
 
         End Sub
 
