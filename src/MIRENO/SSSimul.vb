@@ -148,18 +148,19 @@ Partial Public Class SSSimul
             ' Writes only if the dialog was confirmed and the chart is visible.
             If SD_Speichern.ShowDialog(Me) = DialogResult.OK AndAlso Me.SSMessungDruck_Flexchart.Visible Then
 
+                ' Drops the leading dot, so ".png" becomes "png".
+                Dim extension As String = System.IO.Path.GetExtension(SD_Speichern.FileName).TrimStart("."c)
+                ' Parses the extension case-insensitively as an ImageFormat member, so
+                ' "chart.png" gives "png" and then ImageFormat.Png. An extension that names no
+                ' member throws before the file is opened, and the Catch shows the message.
+                imgfmt = CType([Enum].Parse(GetType(ImageFormat), extension, True), ImageFormat)
                 Using Stream As System.IO.Stream = SD_Speichern.OpenFile()
-                    ' Drops the leading dot, so ".png" becomes "png".
-                    Dim extension As String = System.IO.Path.GetExtension(SD_Speichern.FileName).TrimStart("."c)
-                    ' Parses the extension case-insensitively as an ImageFormat member, so
-                    ' "chart.png" gives "png" and then ImageFormat.Png. An extension that names no
-                    ' member throws, and the Catch ends the save without a message.
-                    imgfmt = CType([Enum].Parse(GetType(ImageFormat), extension, True), ImageFormat)
                     Me.SSMessungDruck_Flexchart.SaveImage(Stream, imgfmt, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
 
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
@@ -169,6 +170,7 @@ Partial Public Class SSSimul
         Try
             Dim ms As New System.IO.MemoryStream()
             Me.SSMessungDruck_Flexchart.SaveImage(ms, ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            ms.Position = 0
             ' The stream stays open because Image.FromStream needs its stream for as long as the
             ' image exists. Any failure is swallowed and the clipboard is left unchanged.
             System.Windows.Forms.Clipboard.SetImage(System.Drawing.Image.FromStream(ms))
