@@ -46,6 +46,12 @@ Public Sub Recalculate()
         Exit Sub
     End If
     SetButtonText(GetButton1(Me), ConcatTwoStrings(BoxInteger(5418), ResourceKeys.CellText.ValidSuffix))
+    leftUnordered = 0
+    For index = 2 To SampleCount
+        If RawValues(index) < RawValues(index - 1) Then
+            leftUnordered = 1
+        End If
+    Next index
     If leftUnordered = 1 Then
         ShowMessageBox(ResourceKeys.CellText.LeftOrderMessage, MsgBoxStyle.Critical, GetFormText(Me))
         SetButtonText(GetButton1(Me), ConcatTwoStrings(BoxInteger(5418), ResourceKeys.CellText.InvalidSuffix))
