@@ -89,7 +89,7 @@ Partial Public Class StaticUncertainty
         vg.Cols(0).Width = 150
         For i = 0 To vg.Cols.Count - 1
             ' Example: client width 750 with 5 columns gives (750 - 150) / 4 = 150 per column.
-            vg.Cols(i).Width = CInt((vg.ClientSize.Width - vg.Cols(0).Width) / (vg.Cols.Count - 1))
+            If i > 0 Then vg.Cols(i).Width = CInt((vg.ClientSize.Width - vg.Cols(0).Width) / (vg.Cols.Count - 1))
             vg.Cols(i).TextAlign = TextAlignEnum.CenterCenter
             vg.Cols(i).TextAlignFixed = TextAlignEnum.CenterCenter
         Next
