@@ -120,7 +120,7 @@ Partial Public Class StaticWarte
 
         ' A move that would leave the selected period negative is refused. EndUpdate still runs so
         ' it balances BeginUpdate.
-        If LastColumnValues(iZ) - Val(TxtIncrement.Text) < 0 Then
+        If iR > _periodCount OrElse LastColumnValues(iZ) - Val(TxtIncrement.Text) < 0 Then
             Grid3.EndUpdate()
             Exit Sub
         End If
@@ -204,6 +204,10 @@ Partial Public Class StaticWarte
         SelectedIndex = iR
 
         ' One unit moves from iR to iZ, so the total planned quantity stays the same.
+        If iR > _periodCount Then
+            Grid3.EndUpdate()
+            Exit Sub
+        End If
         LastColumnValues(iZ) += 1
         LastColumnValues(iR) -= 1
         CalculateResultGrid(Nothing, Nothing)
@@ -222,6 +226,10 @@ Partial Public Class StaticWarte
         Next
         SelectedIndex = iR
 
+        If iR > _periodCount Then
+            Grid3.EndUpdate()
+            Exit Sub
+        End If
         LastColumnValues(iZ) -= 1
         LastColumnValues(iR) += 1
         CalculateResultGrid(Nothing, Nothing)
