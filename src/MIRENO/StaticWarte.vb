@@ -30,12 +30,12 @@ Partial Public Class StaticWarte
 
         ' Both format checks run before any field is cleared, so a rejected file leaves the
         ' previously loaded values untouched.
-        If xmlDoc.ChildNodes(1).Name <> "Streckendaten" Then
+        If xmlDoc.ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).Name <> "document" Then
             MsgBox("Fehlerhaftes XML-Format", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
 
-        If xmlDoc.ChildNodes(1).ChildNodes(1).Name <> "Rauheitsgefaelle" Then
+        If xmlDoc.ChildNodes(1).ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).ChildNodes(1).Name <> "Rauheitsgefaelle" Then
             MsgBox("Fehlerhaftes XML-Format", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
