@@ -170,7 +170,6 @@ Namespace PMT
                     ' Non-numeric text is refused by marking the key handled, which blocks the
                     ' grid's own paste.
                     If IsNumericValue(gewählterInhalt) Then
-                        SetGridCell(GetFg3(Me), Pos_Zeile, Pos_Spalte, gewählterInhalt)
                         ' Pasting into column 1 changes a base value; column 2 sets a buffer stock
                         ' directly.
                         If Pos_Spalte = 1 Then
@@ -181,11 +180,14 @@ Namespace PMT
                             ' longer follows from the factor.
                             SetTextBoxText(GetCVBox(Me), "")
                         End If
+                        SetGridCell(GetFg3(Me), Pos_Zeile, Pos_Spalte, gewählterInhalt)
                     Else
                         SetKeyHandled(e, True)
                     End If
                 End If
             Catch ex As Exception
+                SetKeyHandled(e, True)
+                MessageBox.Show(ex.Message)
             End Try
         End Sub
 
