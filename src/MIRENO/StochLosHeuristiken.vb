@@ -97,6 +97,8 @@ Namespace PMT
                 stock(_periodIndex - 1) = 0
                 carryOver(_periodIndex - 1) = 0
                 reserve(_periodIndex - 1) = 0
+                shortfallAcc = 0
+                lossAcc = 0
 
                 If ShowDetails Then
                     ' Clears the detail columns 2 to 6 before each run, so values from the
@@ -138,6 +140,8 @@ Namespace PMT
                         shortfalls(period) = shortfall
                         sumShortfalls(period) = sumShortfalls(period) + shortfall
                         totalShortfall += shortfall
+                    Else
+                        shortfalls(period) = 0
                     End If
 
                     ' Must follow the shortfall check, which needs the stock before the loss.
@@ -166,7 +170,7 @@ Namespace PMT
                         SetGridCell(GetFg1(Me), period, 2, FormatValue(Buffer(period), ResolveIndexedValue(5492)))
                         SetGridCell(GetFg1(Me), period, 3, FormatValue(losses(period), ResolveIndexedValue(5492)))
                         SetGridCell(GetFg1(Me), period, 4, FormatValue(shortfalls(period), ResolveIndexedValue(5492)))
-                        SetGridCell(GetFg3(Me), period, 5, FormatValue(stock(period), ResolveIndexedValue(5492)))
+                        SetGridCell(GetFg1(Me), period, 5, FormatValue(stock(period), ResolveIndexedValue(5492)))
                         ' The fill rate restarts at each replenishment period and accumulates
                         ' through the periods without one. Shortfall 3 against loss 12 shows 0.75.
                         If Buffer(period) > 0 Then
@@ -217,6 +221,8 @@ Namespace PMT
             SetGridCell(GetFg1(Me), IterationCount + 6, 2, FormatValue(stockedCount / replenishCount, ResolveIndexedValue(2452)))
 
             expectedValue = 0
+            shortfallAcc = 0
+            lossAcc = 0
             For period = _periodIndex To _currentPeriod
                 totalStock += sumStock(period)
                 GetFg1(Me)
