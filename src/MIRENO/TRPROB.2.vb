@@ -152,7 +152,8 @@ Namespace PMT
             Try
                 ds = FreeFile()
                 SR.ReadLine()
-                ' The second line holds the row and column counts. The first line is skipped.
+                ' The second line holds the row count, and the column count follows on the same
+                ' line or on the next one. The first line is skipped.
                 temptitle = SR.ReadLine()
                 If InStr(temptitle, GetResourceString(6976)) > 0 Then
                     trennzeichen = GetResourceString(6976)
@@ -161,7 +162,12 @@ Namespace PMT
                 End If
                 temptrenn = Split(temptitle, trennzeichen)
                 _rowCount = CInt(temptrenn(0))
-                _columnCount = CInt(temptrenn(1))
+                If temptrenn.Length < 2 OrElse Trim(temptrenn(1)) = "" Then
+                    temptrenn = Split(SR.ReadLine(), trennzeichen)
+                    _columnCount = CInt(temptrenn(0))
+                Else
+                    _columnCount = CInt(temptrenn(1))
+                End If
 
                 For _rowIndex = 1 To _rowCount
                     For _columnIndex = 1 To _columnCount
