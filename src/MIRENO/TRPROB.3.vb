@@ -67,10 +67,10 @@ Partial Public Class TRPROB
         If ContextMenuStrip1.SourceControl.Name = "" Then
             zel = list2.Rows.Count
             spa = list2.Cols.Count
-        ElseIf ContextMenuStrip1.SourceControl.Name = "Bildschirmausdruck1ToolStripMenuItem2" Then
+        ElseIf ContextMenuStrip1.SourceControl Is glsys Then
             zel = glsys.Rows.Count
             spa = glsys.Cols.Count
-        ElseIf ContextMenuStrip1.SourceControl.Name = "Bildschirmausdruck1ToolStripMenuItem1" Then
+        ElseIf ContextMenuStrip1.SourceControl Is ergeb Then
             zel = ergeb.Rows.Count
             spa = ergeb.Cols.Count
         End If
@@ -87,10 +87,10 @@ Partial Public Class TRPROB
         If ContextMenuStrip1.SourceControl.Name = "" Then
             zel = list2.Rows.Count
             spa = list2.Cols.Count
-        ElseIf ContextMenuStrip1.SourceControl.Name = "Markierung2ToolStripMenuItem2" Then
+        ElseIf ContextMenuStrip1.SourceControl Is glsys Then
             zel = glsys.Rows.Count
             spa = glsys.Cols.Count
-        ElseIf ContextMenuStrip1.SourceControl.Name = "Markierung2ToolStripMenuItem1" Then
+        ElseIf ContextMenuStrip1.SourceControl Is ergeb Then
             zel = ergeb.Rows.Count
             spa = ergeb.Cols.Count
         End If
