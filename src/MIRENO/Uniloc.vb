@@ -43,7 +43,7 @@ Partial Public Class Uniloc
     End Function
     Public Sub afsaveImageAs()
 
-        Dim SaveFileDialog1 As New SaveFileDialog
+        Using SaveFileDialog1 As New SaveFileDialog
 
         SaveFileDialog1.Filter = GetResourceObject(35416)
         SaveFileDialog1.DefaultExt = GetResourceObject(2622)
@@ -57,13 +57,15 @@ Partial Public Class Uniloc
             ' If the flow diagram is hidden, a confirmed dialog writes no file and shows no
             ' message.
             If AddFlow1.Visible Then
-                Dim img As Image = ExportFlowMetafile(AddFlow1, False, True, True)
+                Using img As Image = ExportFlowMetafile(AddFlow1, False, True, True)
                 ' The encoding comes from the chosen filter, not from the typed extension, so
                 ' "plan.jpg" saved with filter 1 still holds PNG data.
                 Dim format As Imaging.ImageFormat = ResolveImageFormat(SaveFileDialog1.FilterIndex)
                 img.Save(SaveFileDialog1.FileName, format)
+                End Using
             End If
         End If
+        End Using
 
     End Sub
 
