@@ -26,10 +26,17 @@ Partial Public Class FlowGG1
             UpdateChart()
             Exit Sub
         End If
-        bmValue = CSng(Bm.Text)
+        Dim bmCheck As Single
+        Dim lambdaCheck As Single
+        If Not Single.TryParse(Bm.Text, bmCheck) OrElse Not Single.TryParse(Lambda.Text, lambdaCheck) Then
+            MsgBox("", MsgBoxStyle.Critical, Me.Text)
+            ProcessHelperItem(Bm)
+            Exit Sub
+        End If
+        bmValue = bmCheck
         ' A step is accepted only while Bm times Lambda stays below 1. A rejected step changes no
         ' state, so CurrentIndex and the arrays stay as they were.
-        If bmValue * CSng(Lambda.Text) >= 1 Then
+        If bmValue * lambdaCheck >= 1 Then
             MsgBox("", MsgBoxStyle.Critical, Me.Text)
             ProcessHelperItem(Bm)
             Exit Sub
@@ -186,17 +193,26 @@ Partial Public Class FlowGG1
         saveDialog.CheckPathExists = True
         saveDialog.RestoreDirectory = False
         saveDialog.ValidateNames = True
+        Dim fileOpened As Boolean = False
         Try
             If saveDialog.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
+                Dim ext As Object = Path.GetExtension(saveDialog.FileName).TrimStart("."c)
+                ' The image format comes from the file extension, matched without regard to
+                ' case. For example, ".PNG" becomes "PNG".
+                chartFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), ext.ToString(), True), C1.Win.Chart.ImageFormat)
                 Using imageStream As Stream = saveDialog.OpenFile()
-                    Dim ext As Object = Path.GetExtension(saveDialog.FileName).TrimStart("."c)
-                    ' The image format comes from the file extension, matched without regard to
-                    ' case. For example, ".PNG" becomes "PNG".
-                    chartFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), ext.ToString(), True), C1.Win.Chart.ImageFormat)
+                    fileOpened = True
                     FlexChart1.SaveImage(imageStream, chartFormat, Global.Geometry.UiDefaults.LevelCount, Global.Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            If fileOpened AndAlso File.Exists(saveDialog.FileName) Then
+                Try
+                    File.Delete(saveDialog.FileName)
+                Catch
+                End Try
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
 
