@@ -38,11 +38,15 @@ Partial Public Class frmMain
     End If
     ' Each bar is 36 units wide at fraction 1, so fillA = 0.5 fills 18.
     If fillA < 1 Then
-      gr.DrawRectangle(New Pen(_dotBrush.Color), location.X + 0, location.Y + 50, 40, 8)
+      Using framePen As New Pen(_dotBrush.Color)
+        gr.DrawRectangle(framePen, location.X + 0, location.Y + 50, 40, 8)
+      End Using
       gr.FillRectangle(_dotBrush, location.X + 0 + 2, location.Y + 50 + 2, CSng(36 * fillA), 4)
     End If
     If fillB > 0 Then
-      gr.DrawRectangle(New Pen(_highlightBrush.Color), location.X + 40, location.Y + 50, 40, 8)
+      Using framePen As New Pen(_highlightBrush.Color)
+        gr.DrawRectangle(framePen, location.X + 40, location.Y + 50, 40, 8)
+      End Using
       gr.FillRectangle(_highlightBrush, location.X + 40 + 2, location.Y + 50 + 2, CSng(36 * fillB), 4)
     End If
     gr.FillPie(_baseBrush, CSng(location.X + 80 - 8.0), location.Y + 16, 16, 16, 270, 180)
@@ -111,6 +115,12 @@ Partial Public Class frmMain
 
   Private Function GetBounds(ByRef points As List(Of Point)) As Rectangle
     Dim minX, maxX, minY, maxY As Integer
+    If points.Count > 0 Then
+      minX = points(0).X
+      maxX = points(0).X
+      minY = points(0).Y
+      maxY = points(0).Y
+    End If
     For Each pt As Point In points
       If pt.X < minX Then
         minX = pt.X
