@@ -57,10 +57,10 @@ Partial Public Class prozkon
         For c = 1 To ColumnCount
             ColumnTotals(c) = 0.0
             _resultValues(c) = 0.0
-            ' These start values only work while every value lies strictly between -99999 and
-            ' 99999, so the first comparison replaces them.
-            min = 99999.0
-            max = -99999.0
+            ' These start values lie at the ends of the Double range, so the first comparison
+            ' replaces them.
+            min = Double.MaxValue
+            max = Double.MinValue
             For l = 1 To CurrentIndex
                 If _valueMatrix(l, c) < min Then
                     min = _valueMatrix(l, c)
