@@ -108,6 +108,7 @@ Partial Public Class rSpolnorm
             ' entries, since j runs 0 to 100.
             If SumProbW > 0.9999999 Then
                 CDSZeit.X(j) = ZeitW(j)
+                CDSZeit.Y(j) = ProbW(j)
                 ' This aims for about 15 axis labels. With j = 45 the step is CInt(3) = 3, and
                 ' with j = 23 it is CInt(1.53) = 2. CInt rounds half to even.
                 Chart1.ChartArea.AxisX.UnitMajor = Math.Max(1, CInt(j / maxz))
