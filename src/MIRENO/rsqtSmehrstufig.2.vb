@@ -90,9 +90,9 @@ Partial Public Class rsqtSmehrstufig
             Case 1
                 Return Imaging.ImageFormat.Png
             Case 2
-                Return Imaging.ImageFormat.Gif
+                Return Imaging.ImageFormat.Jpeg
             Case 3
-                Return Imaging.ImageFormat.Wmf
+                Return Imaging.ImageFormat.Gif
             Case 4
                 Return Imaging.ImageFormat.Bmp
             Case 5
