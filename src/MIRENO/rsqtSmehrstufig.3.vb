@@ -176,7 +176,7 @@ Partial Public Class rsqtSmehrstufig
         txtProbenAusgabeL.Text = Format(anzl, "0.00")
     End Sub
 
-    Private Sub pruefdaten(ByVal Fehler As Integer)
+    Private Sub pruefdaten(ByRef Fehler As Integer)
         Dim I As Integer
         Dim summe As Single
         Dim maxt As Integer
