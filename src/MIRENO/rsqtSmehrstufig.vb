@@ -42,10 +42,10 @@ Partial Public Class rsqtSmehrstufig
 
         Zeit = PanZone.AddNewSeries()
         With Zeit
-            .PointData.Length = j + 1
+            .PointData.Length = j
             For i = 1 To j
-                .X(i) = i
-                .Y(i) = yy1(i)
+                .X(i - 1) = i
+                .Y(i - 1) = yy1(i)
             Next i
             .SymbolStyle.Shape = SymbolShapeEnum.None
             .Label = ""
@@ -55,10 +55,10 @@ Partial Public Class rsqtSmehrstufig
 
         Zeit = PanZone.AddNewSeries()
         With Zeit
-            .PointData.Length = j + 1
+            .PointData.Length = j
             For i = 1 To j
-                .X(i) = i
-                .Y(i) = yy2(i)
+                .X(i - 1) = i
+                .Y(i - 1) = yy2(i)
             Next i
             .SymbolStyle.Shape = SymbolShapeEnum.None
             .Label = ""
@@ -68,10 +68,10 @@ Partial Public Class rsqtSmehrstufig
 
         Zeit = PanZone.AddNewSeries()
         With Zeit
-            .PointData.Length = j + 1
+            .PointData.Length = j
             For i = 1 To j
-                .X(i) = i
-                .Y(i) = YS(i)
+                .X(i - 1) = i
+                .Y(i - 1) = YS(i)
             Next i
             .SymbolStyle.Shape = SymbolShapeEnum.None
             .Label = ""
@@ -121,6 +121,8 @@ Partial Public Class rsqtSmehrstufig
                 ier = 1
                 Exit Function
             End If
+            Call funcd2(x1, fl, df)
+            Call funcd2(x2, fh, df)
         End If
         If (fl = 0.0) Then
             rtsafe = x1
@@ -236,7 +238,7 @@ Partial Public Class rsqtSmehrstufig
 
         ' The slope is a difference over a step of 0.001, so each call costs four Efehl
         ' evaluations.
-        df = (fn - (fillfueps - fillfudeps - Efit)) / 0.001
+        df = ((fillfueps - fillfudeps - Efit) - fn) / 0.001
 
     End Sub
 
