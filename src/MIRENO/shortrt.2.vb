@@ -68,10 +68,14 @@ Partial Public Class shortrt
         Try
             Dim val As Single = ParseStringAsFloat(GetControlText(GetGridEditor(GetGridSys(Me))))
             If val >= 0 Then
-                ' A zero slot means the pair has no link yet. The first nonnegative entry appends
+                ' The pair has no link until col is in row's child list. The first nonnegative entry appends
                 ' col to row's child list and adds a new LinkTable entry; later edits only
                 ' overwrite the distance. Negative values are dropped without an error.
-                If UiDefaults.Slots(row, col) = 0 Then
+                Dim linked As Boolean = False
+                For k As Integer = 1 To UiDefaults.ChildCounts(row)
+                    If UiDefaults.Ranks(row, k) = col Then linked = True
+                Next
+                If Not linked Then
                     UiDefaults.ChildCounts(row) += 1
                     UiDefaults.Ranks(row, UiDefaults.ChildCounts(row)) = col
                     UiDefaults.LinkCount += 1
