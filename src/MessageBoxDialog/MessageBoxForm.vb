@@ -250,8 +250,10 @@ Partial Friend Class MessageBoxForm
                 b2.SetSigmaBellShape(0.7F)
             End If
             e.Graphics.FillRectangle(b2, rectg)
+            b2.Dispose()
 
             Dim brush As New System.Drawing.SolidBrush(Me.ForeColor)
+            brush.Dispose()
 
         End Sub
     End Class
