@@ -26,8 +26,8 @@ Namespace PMT
 
             If ShowCommonDialog(myDialog, Me) = DialogResult.OK Then
                 If GetStringLength(GetFileDialogFileName(myDialog)) <> 0 Then
-                    Call GetFileNameWithoutExtension(GetFileDialogFileName(myDialog))
                     myBasisName = GetFileDialogFileName(myDialog)
+                    myBasisName = Path.ChangeExtension(myBasisName, Nothing)
 
                     ' The check is made against the upper-cased name. If the text from resource
                     ' 10600 already appears anywhere in it, the name is used as-is; otherwise that
