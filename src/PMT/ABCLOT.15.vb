@@ -62,6 +62,8 @@ Partial Public Class ABCLOT
                                 message = message & foundLine & LoadResourceString(5740)
                                 ToolStripStatusLabel1.Text = message
                             Catch ex As Exception
+                                ToolStripStatusLabel1.Text = CStr(GetExceptionMessage(ex))
+                                Return
                             End Try
                         ElseIf output.Contains(LoadResourceString(19314)) Then
                             message = Localization.SharedState.Caption3
@@ -71,11 +73,12 @@ Partial Public Class ABCLOT
                                     ToolStripStatusLabel1.Text = message
                                 End If
                             Next
+                            lineIndex = 0
                         ElseIf output.Contains(LoadResourceString(19344)) Then
                             message = Localization.SharedState.Caption4
                             ToolStripStatusLabel1.Text = message
-                            ' Only this status returns before the cost matrix is read. After the
-                            ' other two statuses, or after a status parsing error, the matrix is
+                            ' This status, and a parsing error in the first status, return before
+                            ' the cost matrix is read. After the other two statuses the matrix is
                             ' still read.
                             Return
                         End If
