@@ -84,7 +84,7 @@ Partial Public Class ABCLOT
                 ReportText = LoadResourceString(5646)
                 ReportText = ConcatStrings(ReportText, FormatValue(listPos, ""))
                 AddGridItem(GetResultsField(Me), ReportText)
-                gridRange = GetGridCellRange(GetResultsField(Me), 0, 0, 0, 0)
+                gridRange = GetGridCellRange(GetResultsField(Me), GetRowCount(GetGridRows(GetResultsField(Me))) - 1, 0, GetRowCount(GetGridRows(GetResultsField(Me))) - 1, 0)
                 SetCellBackColor(gridRange.StyleNew, Helpers.FlexGridHelpers.AccentColor)
                 current = GetMatrixValue(_costMatrix, item, currentCol)
                 ' The header row has already been written when a product with nothing in this
