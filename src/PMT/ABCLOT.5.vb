@@ -74,7 +74,7 @@ Namespace PMT
                                     Else
                                         _costMatrix(MatNr, t) = _costMatrix(MatNr, t) - Inventory(t2)
                                         _costMatrix(MatNr, t2) = _costMatrix(MatNr, t2) + Inventory(t2)
-                                        Inventory(t) = Inventory(t) - Inventory(t2)
+                                        Inventory(t) = Inventory(t) + Inventory(t2)
                                         Menge = Menge - Inventory(t2)
                                         ' This must stay after the lines above, which still read
                                         ' the stock of t2 before it is zeroed.
@@ -156,7 +156,7 @@ Namespace PMT
                     ' Quantities grows whether or not the period is accepted.
                     Quantities(Produkt) = Quantities(Produkt) + PeriodenBedarf
                     If K1 <= UnitCosts(Produkt) Then
-                        UnitCosts(Produkt) = (Kos + PeriodenBedarf * Lagerkostensatz * Lagerdauer + PeriodenBedarf * CostMatrix(Produkt, Curper)) / (Quantities(Produkt) + PeriodenBedarf)
+                        UnitCosts(Produkt) = (Kos + PeriodenBedarf * Lagerkostensatz * Lagerdauer + PeriodenBedarf * CostMatrix(Produkt, Curper)) / Quantities(Produkt)
                         BerechneKrit = True
                     Else
                         BerechneKrit = False
