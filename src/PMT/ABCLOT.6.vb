@@ -19,7 +19,7 @@ Partial Public Class ABCLOT
             Thresholds(2) = 50
             Values(1) = 4
             Values(2) = 1
-            ' Presets never clear _cellValues first. Any cell not assigned here keeps its value
+            ' Only preset 8 clears _cellValues first. Here any cell not assigned keeps its value
             ' from an earlier preset or edit.
             _cellValues(1, 1) = 110
             _cellValues(1, 2) = 49
@@ -73,12 +73,16 @@ Partial Public Class ABCLOT
             VectorB(2) = 1
             WeightsC(1) = 0
             WeightsC(2) = 0
-            ' This preset does not reset CostMatrix, so it keeps whatever the previous preset or
-            ' edit left there.
+            ' This preset zeroes the active range of CostMatrix after setting VectorC.
             VectorC(1) = 160
             VectorC(2) = 160
             VectorC(3) = 160
             VectorC(4) = 160
+            For a = 1 To _productCount
+                For b = 1 To _columnCount
+                    CostMatrix(a, b) = 0
+                Next
+            Next
         End If
 
         If j = 2 Then
@@ -138,8 +142,12 @@ Partial Public Class ABCLOT
                 Values(a) = Rnd() * 2
                 VectorB(a) = 1
             Next
-            ' Only a few cells of the 30 x 50 table are set. All others keep their previous
-            ' contents, so earlier values can show through.
+            ' The 30 x 50 table is zeroed first, then only a few cells are set.
+            For a = 1 To _productCount
+                For b = 1 To _columnCount
+                    _cellValues(a, b) = 0
+                Next
+            Next
             _cellValues(1, 1) = 1
             _cellValues(1, 2) = 7
             _cellValues(1, 3) = 5
