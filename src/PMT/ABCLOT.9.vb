@@ -20,21 +20,23 @@ Partial Public Class ABCLOT
         Try
             ' Nothing is exported while the chart is hidden, though the dialog is still shown.
             If Dialog.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
+                ' Export Chart to selected Formate
+                ImageFormat = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), System.IO.Path.GetExtension(Dialog.FileName).TrimStart("."c), True)
                 Using myStream As System.IO.Stream = Dialog.OpenFile()
-                    ' Export Chart to selected Formate
-                    ImageFormat = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), System.IO.Path.GetExtension(Dialog.FileName).TrimStart("."c), True)
 
                     ' The last two arguments are the image width and height.
                     Call FlexChart1.SaveImage(myStream, ImageFormat, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
     Sub FlexchartClipboard()
         Try
             Dim MyImageStream As New System.IO.MemoryStream()
             Call FlexChart1.SaveImage(MyImageStream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            MyImageStream.Position = 0
             Clipboard.SetImage(Image.FromStream(MyImageStream))
         Catch ex As Exception
         End Try
