@@ -121,9 +121,9 @@ Namespace PMT
                             AddGridItem(GetList2(Me), ConcatStringArray(New String() {row.ToString(), CStr(GetResourceObject(21750)), CStr(Localization.SharedState.JobLabel), CStr(GetResourceObject(2248)), key.ToString(), CStr(GetResourceObject(19306)), CStr(Localization.SharedState.DueDateLabel), CStr(GetResourceObject(2432)), CStr(GetNameValueAt(pending, row)), CStr(GetResourceObject(7648)), CStr(Localization.SharedState.CompletionLabel), CStr(GetResourceObject(2432)), _minWidths(key).ToString(), CStr(GetResourceObject(2248)), CStr(Localization.SharedState.LatenessLabel), CStr(GetResourceObject(2432)), _sizeBuffer6(key).ToString()}))
                         Next
 
-                        ' Ends when no job is late (-1). It also ends when the first late job is
-                        ' at position 0.
-                        If firstLate <= 0 Then
+                        ' Ends when no job is late (-1). A first late job at position 0 is
+                        ' handled like any other.
+                        If firstLate < 0 Then
                             Exit Do
                         End If
 
