@@ -27,8 +27,9 @@ Partial Public Class Ablauf
         ' print job.
         CType(sender, WebBrowser).ShowPageSetupDialog()
         CType(sender, WebBrowser).ShowPrintDialog()
-        ' Nothing else holds this browser, so it is released here once both dialogs have returned.
-        CType(sender, WebBrowser).Dispose()
+        ' Printing goes on after the dialog returns, so this browser is released when the form closes.
+        Dim browser As WebBrowser = CType(sender, WebBrowser)
+        AddHandler Me.FormClosed, Sub(s As Object, a As FormClosedEventArgs) browser.Dispose()
 
     End Sub
 
@@ -94,15 +95,15 @@ Partial Public Class Ablauf
         loadLabelFont = PomGantt1.Defaults.Resource.LoadLabelFont
         size = loadLabelFont.Size
         size += 2.0F
-        ' This constructor has no unit argument, so the new font is in points. For example, a
-        ' 10-pixel font becomes a 12-point font.
-        PomGantt1.Defaults.Resource.LoadLabelFont = New Font(loadLabelFont.Name, size, loadLabelFont.Style)
+        ' The unit is passed, so the new font keeps it. For example, a 10-pixel font becomes a
+        ' 12-pixel font.
+        PomGantt1.Defaults.Resource.LoadLabelFont = New Font(loadLabelFont.Name, size, loadLabelFont.Style, loadLabelFont.Unit)
         loadLabelFont = Nothing
 
         labelFont = PomGantt1.Defaults.Resource.LabelFont
         size = labelFont.Size
         size += 2.0F
-        PomGantt1.Defaults.Resource.LabelFont = New Font(labelFont.Name, size, labelFont.Style)
+        PomGantt1.Defaults.Resource.LabelFont = New Font(labelFont.Name, size, labelFont.Style, labelFont.Unit)
         labelFont = Nothing
 
         tickFont = PomGantt1.Defaults.Chart.MajorTickStep.LabelFont
@@ -145,46 +146,46 @@ Partial Public Class Ablauf
 
         loadLabelFont = PomGantt1.Defaults.Resource.LoadLabelFont
         ' SizeInPoints is used and no unit is passed, so each font becomes point-based and drops
-        ' by exactly 1 point. At 1 point the new size is 0, which the Font constructor rejects
-        ' with ArgumentException.
+        ' by exactly 1 point. A font at 1 point or less keeps its size, since the Font constructor
+        ' rejects a size of 0 with ArgumentException.
         size = loadLabelFont.SizeInPoints
-        size -= 1
+        If size > 1 Then size -= 1
         PomGantt1.Defaults.Resource.LoadLabelFont = New Font(loadLabelFont.Name, size, loadLabelFont.Style)
         loadLabelFont = Nothing
 
         labelFont = PomGantt1.Defaults.Resource.LabelFont
         size = labelFont.SizeInPoints
-        size -= 1
+        If size > 1 Then size -= 1
         PomGantt1.Defaults.Resource.LabelFont = New Font(labelFont.Name, size, labelFont.Style)
         labelFont = Nothing
 
         tickFont = PomGantt1.Defaults.Chart.MajorTickStep.LabelFont
         size = tickFont.SizeInPoints
-        size -= 1
+        If size > 1 Then size -= 1
         PomGantt1.Defaults.Chart.MajorTickStep.LabelFont = New Font(tickFont.Name, size, tickFont.Style)
         tickFont = Nothing
 
         labelFontY = PomGantt1.Defaults.Chart.LabelFontY
         size = labelFontY.SizeInPoints
-        size -= 1
+        If size > 1 Then size -= 1
         PomGantt1.Defaults.Chart.LabelFontY = New Font(labelFontY.Name, size, labelFontY.Style)
         labelFontY = Nothing
 
         captionFontX = PomGantt1.Defaults.Chart.CaptionFontX
         size = captionFontX.SizeInPoints
-        size -= 1
+        If size > 1 Then size -= 1
         PomGantt1.Defaults.Chart.CaptionFontX = New Font(captionFontX.Name, size, captionFontX.Style)
         captionFontX = Nothing
 
         captionFontY = PomGantt1.Defaults.Chart.CaptionFontY
         size = captionFontY.SizeInPoints
-        size -= 1
+        If size > 1 Then size -= 1
         PomGantt1.Defaults.Chart.CaptionFontY = New Font(captionFontY.Name, size, captionFontY.Style)
         captionFontY = Nothing
 
         operationFont = PomGantt1.Defaults.Operation.CaptionFont
         size = operationFont.SizeInPoints
-        size -= 1
+        If size > 1 Then size -= 1
         PomGantt1.Defaults.Operation.CaptionFont = New Font(operationFont.Name, size, operationFont.Style)
         operationFont = Nothing
 
