@@ -57,6 +57,7 @@ Partial Public Class Ablauf
         Try
             Ganttchart()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Sub
 
