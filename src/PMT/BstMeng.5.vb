@@ -31,16 +31,17 @@ Partial Public Class BstMeng
             ' Nothing is written while the chart is hidden, even when the user confirmed the
             ' dialog.
             If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK AndAlso FlexChart1.Visible Then
+                ' The extension without its dot, ignoring case, picks the image format, so
+                ' "chart.PNG" parses as Png. An extension with no matching format member
+                ' throws before the file is opened, and the catch below reports it.
+                imgFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), Path.GetExtension(dlg.FileName).TrimStart("."c), True), C1.Win.Chart.ImageFormat)
                 Using stream As Stream = dlg.OpenFile()
-                    ' The extension without its dot, ignoring case, picks the image format, so
-                    ' "chart.PNG" parses as Png. An extension with no matching format member
-                    ' throws, and the catch below ends the save silently.
-                    imgFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), Path.GetExtension(dlg.FileName).TrimStart("."c), True), C1.Win.Chart.ImageFormat)
                     FlexChart1.SaveImage(stream, imgFormat, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                 End Using
             End If
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
 
@@ -54,6 +55,7 @@ Partial Public Class BstMeng
             Dim ms = New MemoryStream()
             ' The chart is rendered as PNG at the default DPI before it goes to the clipboard.
             FlexChart1.SaveImage(ms, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            ms.Position = 0
             Clipboard.SetImage(Image.FromStream(ms))
 
         Catch ex As Exception
