@@ -178,11 +178,11 @@ Partial Public Class CONWIP
         With glsys
             .Refresh()
             .Cols(0).Width = 150
+            Dim colShare As Integer = CInt((.ClientSize.Width - .Cols(0).Width) / (.Cols.Count - 1))
             For Pcol = 0 To .Cols.Count - 1
-                ' Column 0 is included in this loop, so its width of 150 is used only to work out
-                ' the share. For example, a 750 client width with 5 columns gives (750-150)/4 =
-                ' 150 each.
-                .Cols(Pcol).Width = CInt((.ClientSize.Width - .Cols(0).Width) / (.Cols.Count - 1))
+                ' Column 0 keeps its width of 150 and the other columns share the rest. For
+                ' example, a 750 client width with 5 columns gives (750-150)/4 = 150 each.
+                If Pcol > 0 Then .Cols(Pcol).Width = colShare
                 .Cols(Pcol).TextAlign = TextAlignEnum.CenterCenter
                 .Cols(Pcol).TextAlignFixed = TextAlignEnum.CenterCenter
             Next Pcol
