@@ -120,7 +120,11 @@ Partial Public Class CONWIP
     Private Sub HandleTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KartenTextbox.LostFocus
         Dim Bereich As CellRange
 
-        _rowCount = CInt(CardTextBox.Text)
+        Try
+            _rowCount = CInt(CardTextBox.Text)
+        Catch oErr As Exception
+            Exit Sub
+        End Try
         ' Above 50 the count is clamped and the routine returns before the grid is cleared.
         If _rowCount > 50 Then
             SetGridColumnValue(CardTextBox, 50, Localization.SharedState.CardCountMessage)
@@ -141,14 +145,20 @@ Partial Public Class CONWIP
         Dim s As String
         Dim Bereich As CellRange
         y = _columnCount
-        _columnCount = CInt(NpBox.Text)
+        Try
+            _columnCount = CInt(NpBox.Text)
+        Catch oErr As Exception
+            Exit Sub
+        End Try
         ' Counts outside 2..20 exit before any grid or array is changed.
         If _columnCount < 2 Then
             SetGridRowValue(NpBox, 2, Localization.SharedState.StationCountMessage)
+            _columnCount = y
             Exit Sub
         End If
         If _columnCount > 20 Then
             SetGridColumnValue(NpBox, 20, Localization.SharedState.StationCountMessage)
+            _columnCount = y
             Exit Sub
         End If
         UpdateRowCount()
@@ -166,7 +176,7 @@ Partial Public Class CONWIP
                 _baseWeights(x) = 1.0 / _columnRatios(x)
             Else
                 _baseWeights(x) = CDbl(s)
-                _columnRatios(x) = 1.0 / _baseValues(x)
+                _columnRatios(x) = 1.0 / _baseWeights(x)
             End If
         Next x
         Try
@@ -197,13 +207,14 @@ Partial Public Class CONWIP
                 ' The file is only opened after both checks pass, so a hidden chart leaves no
                 ' empty file behind. The image format follows the extension, matched
                 ' case-insensitively.
+                Dim endung As Object = Path.GetExtension(dlg.FileName).TrimStart("."c)
+                bildformat = CType([Enum].Parse(GetType(ImageFormat), CStr(endung), True), ImageFormat)
                 Using stream As Stream = dlg.OpenFile()
-                    Dim endung As Object = Path.GetExtension(dlg.FileName).TrimStart("."c)
-                    bildformat = CType([Enum].Parse(GetType(ImageFormat), CStr(endung), True), ImageFormat)
                     FlexChart1.SaveImage(stream, bildformat, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -214,6 +225,7 @@ Partial Public Class CONWIP
         Try
             Dim ms As Object = New MemoryStream()
             FlexChart1.SaveImage(ms, ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            ms.Position = 0
             Clipboard.SetImage(Image.FromStream(ms))
         Catch ex As Exception
         End Try
