@@ -741,8 +741,9 @@ Public Class Calculation
         Dim begin As Date
         Dim dauer As System.TimeSpan
         begin = Date.Now
+        CancelRequested = False
         ' Finished and cancellation are checked only between whole iterations.
-        While Not Finished And Not CancelRequested
+        While Not Finished And Not CancelRequested And (Direction = Directions.Forward Or Direction = Directions.Backward)
             ' Each inner loop runs one complete pass.
             While Direction = Directions.Forward
                 Forward()
