@@ -88,17 +88,18 @@ Partial Class ChartGridForm2
         Try
             ' Nothing is written unless the dialog was confirmed and the chart is visible.
             If dlg.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
+                Dim ext As Object = IO.Path.GetExtension(dlg.FileName).TrimStart("."c)
+                Dim format As C1.Win.Chart.ImageFormat
+                ' The extension is parsed case-insensitively, so "plan.PNG" gives "PNG", which
+                ' maps to ImageFormat.Png. An extension that names no enum member throws before
+                ' the file is opened, and the Catch shows the message.
+                format = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), CStr(ext), True), C1.Win.Chart.ImageFormat)
                 Using stream As IO.Stream = dlg.OpenFile()
-                    Dim ext As Object = IO.Path.GetExtension(dlg.FileName).TrimStart("."c)
-                    Dim format As C1.Win.Chart.ImageFormat
-                    ' The extension is parsed case-insensitively, so "plan.PNG" gives "PNG", which
-                    ' maps to ImageFormat.Png. An extension that names no enum member throws, and
-                    ' the Try absorbs it.
-                    format = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), CStr(ext), True), C1.Win.Chart.ImageFormat)
                     FlexChart1.SaveImage(stream, format, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -108,6 +109,7 @@ Partial Class ChartGridForm2
             ' The chart is rendered as PNG into memory first, and the clipboard image is built
             ' from that stream.
             FlexChart1.SaveImage(ms, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            ms.Position = 0
             Clipboard.SetImage(Image.FromStream(ms))
         Catch ex As Exception
         End Try
