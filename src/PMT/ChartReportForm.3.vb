@@ -43,6 +43,8 @@ Partial Public Class ChartReportForm
     Private Sub ValidateSampleCount(ByVal sender As Object, ByVal e As EventArgs) Handles NPbox.Validated
 
         ' Counts above 100 are capped to match the 100-value read limit.
+        If Not IsNumeric(TextBox_Waehrungsbereich.Text) Then Exit Sub
+
         If CInt(TextBox_Waehrungsbereich.Text) > 100 Then
             SetHelperValue(TextBox_Waehrungsbereich, 100, "")
         End If
@@ -134,6 +136,9 @@ Partial Public Class ChartReportForm
                 Loop
 
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
+                FileClose(Datnr)
+                Exit Sub
             End Try
 
             ' z always stands one past the last stored value, whether the loop ended on EOF, a bad
