@@ -76,11 +76,14 @@ Partial Public Class ChartReportForm
                 ' goes to the Catch below.
                 Dim nZ As Single = CSng(C1FlexGrid1.Editor.Text)
 
-                ' A negative value is neither stored nor re-evaluated, and the edit is not
+                ' A negative value is neither stored nor re-evaluated, and the edit is
                 ' cancelled.
                 If nZ >= 0 Then
                     _gridValues(e.Row) = nZ
                     Auswerten()
+                Else
+                    ErrorProvider1.SetError(C1FlexGrid1, Localization.SharedState.OkOnly2)
+                    e.Cancel = True
                 End If
 
             Catch Exc As Exception
@@ -155,15 +158,15 @@ Partial Public Class ChartReportForm
         Try
 
             If dialog.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
-                ' OpenFile creates or truncates the file before the format is known.
+                Dim ext As Object
+                ext = IO.Path.GetExtension(dialog.FileName).TrimStart(CChar("."))
+                ' The extension, without its dot and ignoring case, must match an ImageFormat
+                ' member name. Otherwise Parse throws, and the outer Catch ends the save
+                ' with a message.
+                Format = CType([Enum].Parse(GetType(ImageFormat), CStr(ext), True), ImageFormat)
+                ' OpenFile creates or truncates the file only once the format is known.
                 Dim stream As IO.Stream = dialog.OpenFile()
                 Try
-                    Dim ext As Object
-                    ext = IO.Path.GetExtension(dialog.FileName).TrimStart(CChar("."))
-                    ' The extension, without its dot and ignoring case, must match an ImageFormat
-                    ' member name. Otherwise Parse throws, and the outer Catch ends the save
-                    ' without a message.
-                    Format = CType([Enum].Parse(GetType(ImageFormat), CStr(ext), True), ImageFormat)
                     FlexChart1.SaveImage(stream, Format, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                 Finally
                     If stream IsNot Nothing Then
@@ -173,6 +176,8 @@ Partial Public Class ChartReportForm
             End If
 
         Catch Exc As Exception
+
+            MessageBox.Show(Me, Exc.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
