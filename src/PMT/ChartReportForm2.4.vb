@@ -96,25 +96,25 @@ Partial Public Class ChartReportForm2
     Private Sub ValidateSelectionOnLoad(sender As Object, e As System.EventArgs) Handles Bedarf.LostFocus
         ' Zero is rejected along with negatives. CSng parses with the current culture and throws
         ' on text it cannot convert.
-        If CSng(Bedarf.Text) <= 0 Then
+        If Bedarf.Text = "" OrElse CSng(Bedarf.Text) <= 0 Then
             MsgBox(GetResourceObject(61222), MsgBoxStyle.Critical, Me.Text)
             Bedarf.Text = GetResourceObject(28086)
         End If
     End Sub
     Private Sub WarnIfSelectionEmpty(sender As Object, e As System.EventArgs) Handles PrimaryTextBox.LostFocus
-        If CSng(PValue.Text) <= 0 Then
+        If PValue.Text = "" OrElse CSng(PValue.Text) <= 0 Then
             MsgBox(GetResourceObject(61222), MsgBoxStyle.Critical, Me.Text)
             PValue.Text = GetResourceObject(28086)
         End If
     End Sub
     Private Sub WarnIfSecondSelectionEmpty(sender As Object, e As System.EventArgs) Handles txtC1.LostFocus
-        If CSng(TxtC1.Text) <= 0 Then
+        If TxtC1.Text = "" OrElse CSng(TxtC1.Text) <= 0 Then
             MsgBox(GetResourceObject(61222), MsgBoxStyle.Critical, Me.Text)
             TxtC1.Text = GetResourceObject(28086)
         End If
     End Sub
     Private Sub WarnIfRowSelectionEmpty(sender As Object, e As System.EventArgs) Handles txtC3.LostFocus
-        If CSng(TxtC3.Text) <= 0 Then
+        If TxtC3.Text = "" OrElse CSng(TxtC3.Text) <= 0 Then
             MsgBox(GetResourceObject(61222), MsgBoxStyle.Critical, Me.Text)
             TxtC3.Text = GetResourceObject(28086)
         End If
