@@ -12,6 +12,7 @@ Namespace PMT
         Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim rowText As String
             Dim demand As Integer
+            Dim maxRows As Integer
             Dim i As Integer
             Dim j As Integer
             Dim k As Integer
@@ -76,6 +77,7 @@ Namespace PMT
                             _valueMatrix(j, i) = _nodeValues(j)
                         Next
                     End If
+                    maxRows = Math.Max(maxRows, MaxIndex)
                 Next
 
                 ' Group 1 starts as quantity 0 with value 0. Counts of 0 or less fold into it, and
@@ -86,7 +88,7 @@ Namespace PMT
                 ReDim Preserve _nodeValues(1)
                 j = 0
                 For i = 1 To _inputCount
-                    For k = 1 To MaxIndex
+                    For k = 1 To maxRows
                         ' Values of 0.00001 or less are dropped, so empty cells never form a
                         ' bucket.
                         If _valueMatrix(k, i) > 0.00001 Then
