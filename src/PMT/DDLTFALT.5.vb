@@ -101,7 +101,7 @@ Namespace PMT
 
             If rightDescending = 1 Then
                 ShowMessageBox(ResourceKeys.CellText.KOIBIQi7MBc, MsgBoxStyle.Critical, GetFormText(Me))
-                SetControlEnabled(GetMLControl(Me), False)
+                SetControlEnabled(GetMRControl(Me), False)
                 SetButtonText(GetButton1(Me), ConcatStrings(LookupResource(5418), ResourceKeys.CellText.Od4BIn2wbrL))
                 Exit Sub
             End If
@@ -145,18 +145,21 @@ Namespace PMT
             Else
                 cumulative(0) = Weights(1)
                 factorIndex = 1
+                Do While factorIndex < CurrentStep AndAlso Connectivity(factorIndex + 1) = 0
+                    factorIndex = factorIndex + 1
+                    cumulative(0) = cumulative(0) + Weights(factorIndex)
+                Loop
             End If
 
-            ' This builds a step function. At each index equal to the next listed value, that
-            ' value's weight is added. For 0 and 2 with weights 0.4 and 0.6 the result is 0.4,
-            ' 0.4, 1.0.
+            ' This builds a step function. At each index equal to the next listed value, the
+            ' weights of all entries with that value are added. For 0 and 2 with weights 0.4 and
+            ' 0.6 the result is 0.4, 0.4, 1.0.
             For stepIndex = 1 To LimitIndex
-                If stepIndex < Connectivity(factorIndex + 1) Then
-                    cumulative(stepIndex) = cumulative(stepIndex - 1)
-                Else
+                cumulative(stepIndex) = cumulative(stepIndex - 1)
+                Do While factorIndex < CurrentStep AndAlso Connectivity(factorIndex + 1) <= stepIndex
                     factorIndex = factorIndex + 1
-                    cumulative(stepIndex) = cumulative(stepIndex - 1) + Weights(factorIndex)
-                End If
+                    cumulative(stepIndex) = cumulative(stepIndex) + Weights(factorIndex)
+                Loop
             Next
 
             ' results
