@@ -57,7 +57,7 @@ Partial Public Class DISPOSTF
             .DefaultExt = ""
             .Filter = "xml |*.xml"
             .Title = Localization.SharedState.FileFilter
-            If _filePath <> "" Then
+            If _filePath = "" Then
                 .FileName = ""
             Else
                 .FileName = _filePath
