@@ -30,7 +30,7 @@ Partial Public Class DISPOSTF
 
         ' Index 1 assumes the XML declaration sits at index 0. Without a declaration the root
         ' element is at index 0, and the file is rejected.
-        If xmlcardlayout.ChildNodes(1).Name <> GetResourceByIndex(26306) Then
+        If xmlcardlayout.ChildNodes.Count <= 1 OrElse xmlcardlayout.ChildNodes(1).Name <> GetResourceByIndex(26306) Then
             MsgBox(GetResourceByIndex(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
@@ -104,7 +104,7 @@ Partial Public Class DISPOSTF
                     UiDefaults.Factors(row) = CSng(wert)
                     UiDefaults.Sizes(row, 1) = CInt(xmlrecord.ChildNodes(12).InnerText)
                     UiDefaults.Sizes(row, 2) = CInt(xmlrecord.ChildNodes(13).InnerText)
-                    wert = xmlrecord.ChildNodes(13).InnerText
+                    wert = xmlrecord.ChildNodes(14).InnerText
                     wert = ResolveHelperValue(wert)
                     _bonuses(row) = CSng(wert)
                 Catch ex As Exception
@@ -115,19 +115,20 @@ Partial Public Class DISPOSTF
                 Try
                     row = CInt(xmlrecord.ChildNodes(0).InnerText)
                     UiDefaults.LabelTexts(row) = Trim(xmlrecord.ChildNodes(1).InnerText)
+                    UiDefaults.Sizes(row, 1) = CInt(xmlrecord.ChildNodes(3).InnerText)
+                    UiDefaults.Sizes(row, 2) = CInt(xmlrecord.ChildNodes(4).InnerText)
                 Catch ex As Exception
                 End Try
-                UiDefaults.Sizes(row, 1) = CInt(xmlrecord.ChildNodes(3).InnerText)
-                UiDefaults.Sizes(row, 2) = CInt(xmlrecord.ChildNodes(4).InnerText)
             Next
         End If
 
+        Array.Clear(UiDefaults.LinkTable, 0, UiDefaults.LinkTable.Length)
         UiDefaults.LinkCount = 0
         If key = GetResourceByIndex(45076) Then
             For Each xmlrecord In xmlcardlayout.DocumentElement.SelectSingleNode(GetResourceByIndex(45608))
                 Try
                     ' The count goes up before the fields are parsed. A record that fails still
-                    ' takes a LinkTable row, and that row keeps whatever it held before.
+                    ' takes a LinkTable row, and that row keeps the zero it was cleared to.
                     UiDefaults.LinkCount = UiDefaults.LinkCount + 1
                     UiDefaults.LinkTable(UiDefaults.LinkCount, 1) = CInt(xmlrecord.ChildNodes(1).InnerText)
                     UiDefaults.LinkTable(UiDefaults.LinkCount, 2) = CInt(xmlrecord.ChildNodes(2).InnerText)
