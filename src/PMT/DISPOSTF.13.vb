@@ -178,6 +178,7 @@ Partial Public Class DISPOSTF
             End If
 
         Catch e As Exception
+            MessageBox.Show(e.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
