@@ -23,7 +23,7 @@ Namespace PMT
                 col = e.Col
                 If e.Row > 0 And e.Row <= SeriesCount And e.Col > 0 And e.Col <= RowCount Then
                     ' Clears an earlier flag before parsing, so a corrected entry removes it.
-                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me), "")
+                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, "")
                     Try
                         ' CLng rounds a fraction rather than throwing, so "12.6" is stored as 13
                         ' and "2.5" as 2. Only text that cannot be read as a number reaches the
@@ -54,7 +54,7 @@ Namespace PMT
                 col = e.Col
                 ' Totals sit only in grid row 1. The column, up to SeriesCount, picks the entry.
                 If e.Row = 1 And e.Col > 0 And e.Col <= SeriesCount Then
-                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me), "")
+                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, "")
                     Try
                         rowTotal = CLng(GetErgebGrid(Me).Editor.Text)
                         If Not rowTotal < 0 Then
@@ -73,7 +73,7 @@ Namespace PMT
                 row = e.Row
                 col = e.Col
                 If e.Row = 1 And e.Col > 0 And e.Col <= SeriesCount Then
-                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me), "")
+                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, "")
                     Try
                         columnTotal = CLng(GetErgebGrid(Me).Editor.Text)
                         If Not columnTotal < 0 Then
@@ -92,7 +92,7 @@ Namespace PMT
                 row = e.Row
                 col = e.Col
                 If e.Row > 0 And e.Row <= SeriesCount And e.Col > 0 And e.Col <= RowCount Then
-                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me), "")
+                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, "")
                     Try
                         amount = CLng(GetErgebGrid(Me).Editor.Text)
                         If Not amount < 0 Then
@@ -111,7 +111,7 @@ Namespace PMT
                 row = e.Row
                 col = e.Col
                 If e.Row > 0 And e.Row <= SeriesCount And e.Col > 0 And e.Col <= 8 Then
-                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me), "")
+                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, "")
                     Try
                         value = CSng(GetErgebGrid(Me).Editor.Text)
                         If value >= 0 Then
@@ -138,9 +138,9 @@ Namespace PMT
                                     DirectCast(Geometry.UiDefaults.Factors, Single())(row) = CInt(value)
                                 Case 7
                                     _balanceValues(row) = value
-                                    ' Rewrites the cell with the resource format, so the shown
+                                    ' Rewrites the editor text with the resource format, so the shown
                                     ' text matches the stored balance.
-                                    GetErgebGrid(Me)(row, col) = Format(value, GetResourceByIndex(44656))
+                                    GetErgebGrid(Me).Editor.Text = Format(value, GetResourceByIndex(44656))
                                 Case 8
                                     ' Column 8 holds account ids in period 2 and bonuses in period
                                     ' 4, both rounded to whole numbers. In any other period the
