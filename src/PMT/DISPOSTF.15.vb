@@ -25,6 +25,9 @@ Namespace PMT
                 ' Marks value in the order it is first seen.
                 ReDim Preserve MatchIndex(ColumnIndex)
                 For idx = 1 To SeriesCount
+                    If Marks(idx) = 0 Then
+                        Marks(idx) = 1
+                    End If
                     ' On the first pass ColumnIndex is 0, so this loop does not run and found
                     ' keeps its default False. The first mark therefore always opens a column.
                     For prg = 1 To ColumnIndex
