@@ -67,15 +67,15 @@ Partial Public Class DISPOSTF
             If (FileDlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK) AndAlso
                  Flexchart1.Visible Then
 
+                ' The extension without its dot is parsed case-insensitively as an ImageFormat
+                ' name, so "chart.PNG" gives ImageFormat.Png. An unknown extension throws, the
+                ' catch below takes it, and no image is written.
+                Dim dE As Object = Path.GetExtension(FileDlg.FileName).TrimStart(New Char() {"."c})
+
+                Dim Dateityp As ImageFormat
+                Dateityp = [Enum].Parse(GetType(ImageFormat), CStr(dE), True)
+
                 Using Stream As Stream = FileDlg.OpenFile()
-                    ' The extension without its dot is parsed case-insensitively as an ImageFormat
-                    ' name, so "chart.PNG" gives ImageFormat.Png. An unknown extension throws, the
-                    ' catch below takes it, and no image is written.
-                    Dim dE As Object = Path.GetExtension(FileDlg.FileName).TrimStart(New Char() {"."c})
-
-                    Dim Dateityp As ImageFormat
-                    Dateityp = [Enum].Parse(GetType(ImageFormat), CStr(dE), True)
-
                     Flexchart1.SaveImage(Stream, Dateityp, UiDefaults.LevelCount, UiDefaults.SlotCount)
 
                 End Using
@@ -83,6 +83,7 @@ Partial Public Class DISPOSTF
 
         Catch Ex As Exception
 
+            MessageBox.Show(Me, Ex.Message)
 
         End Try
 
@@ -93,6 +94,7 @@ Partial Public Class DISPOSTF
             Dim adioStream As Object = New MemoryStream()
             ' The clipboard image uses the same width and height that getSize returns.
             Flexchart1.SaveImage(adioStream, ImageFormat.Png, UiDefaults.LevelCount, UiDefaults.SlotCount)
+            CType(adioStream, MemoryStream).Position = 0
             Clipboard.SetImage(Image.FromStream(adioStream))
 
         Catch Ex As Exception
@@ -189,7 +191,7 @@ Partial Public Class DISPOSTF
         If (SaveFileDlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK) AndAlso
                         AddFlow1.Visible Then
 
-            AddFlow1.ExportMetafile(False, True, True)
+            AddFlow1.ExportMetafile(False, True, True).Dispose()
 
             GetImageFormat(SaveFileDlg.FilterIndex)
 
