@@ -39,6 +39,7 @@ Namespace PMT
                 ' _counts and _history restarts from that period's demand. Other periods add to
                 ' the previous _history value.
                 For e = 1 To _periodCount
+                    FirstColumnValues(e) = CSng(CStr(Grid3(e, 1)))
                     If Grid3(e, 3) > 0 Then
                         ThirdColumnCodes(e) = 1
                         _replicationCount += 1
