@@ -49,12 +49,12 @@ Partial Public Class RCPSPinventory
 
         'Backward calculation
         aktIndex = _activityCount + 1
+        _maxIterations = -1
         Do Until aktIndex = 1
             aktIndex = aktIndex - 1
             ' No successors marks an end activity, and the user is prompted once for each one.
             If Geometry.UiDefaults.ChildCounts(aktIndex) = 0 Then
                 'End activity: the latest finish time is given by input
-                _maxIterations = -1
                 Prompttext = Localization.SharedState.DurationPrompt
                 Titel = Me.Text
                 _currentMode = 0
