@@ -42,16 +42,21 @@ Partial Public Class NEHnonPertub
         gantt.Defaults.Resource.CapacityPen = Pens.YellowGreen
         gantt.Defaults.Resource.LoadPen = Pens.Red
         gantt.Defaults.Resource.LoadFormat = LookupByIndex(2254)
-        gantt.Defaults.Operation.CaptionFont = New Font(gantt.Font.Name, 12, gantt.Font.Style, gantt.Font.Unit)
+        If _captionFont Is Nothing Then
+            _captionFont = New Font(gantt.Font.Name, 12, gantt.Font.Style, gantt.Font.Unit)
+            _axisCaptionFont = New Font(gantt.Font.Name, 10, gantt.Font.Style, gantt.Font.Unit)
+            _tickLabelFont = New Font(gantt.Font.Name, 9, gantt.Font.Style, gantt.Font.Unit)
+        End If
+        gantt.Defaults.Operation.CaptionFont = _captionFont
         gantt.Defaults.Resource.LoadBrush = Brushes.Red
         gantt.Defaults.Resource.InvalidLoadPen = Pens.Red
         gantt.Defaults.Resource.InvalidLoadBrush = Brushes.Red
         gantt.Defaults.Operation.AllowDragging = POMGantt.DragTypes.NotAllowed
-        gantt.Defaults.Chart.CaptionFontX = New Font(gantt.Font.Name, 10, gantt.Font.Style, gantt.Font.Unit)
-        gantt.Defaults.Chart.CaptionFontY = New Font(gantt.Font.Name, 10, gantt.Font.Style, gantt.Font.Unit)
-        gantt.Defaults.Chart.MajorTickStep.LabelFont = New Font(gantt.Font.Name, 9, gantt.Font.Style, gantt.Font.Unit)
-        gantt.Defaults.Chart.MinorTickStep.LabelFont = New Font(gantt.Font.Name, 9, gantt.Font.Style, gantt.Font.Unit)
-        gantt.Defaults.Chart.LabelFontY = New Font(gantt.Font.Name, 9, gantt.Font.Style, gantt.Font.Unit)
+        gantt.Defaults.Chart.CaptionFontX = _axisCaptionFont
+        gantt.Defaults.Chart.CaptionFontY = _axisCaptionFont
+        gantt.Defaults.Chart.MajorTickStep.LabelFont = _tickLabelFont
+        gantt.Defaults.Chart.MinorTickStep.LabelFont = _tickLabelFont
+        gantt.Defaults.Chart.LabelFontY = _tickLabelFont
         If Geometry.UiDefaults.UseColors Then
             gantt.Defaults.Operation.FillColors(0) = Color.Blue
             gantt.Defaults.Operation.FillColors(1) = Color.Blue
