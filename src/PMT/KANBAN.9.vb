@@ -232,15 +232,16 @@ Partial Public Class KANBAN
         Try
             ' No file is opened when the chart is hidden.
             If dlg.ShowDialog(Me) = DialogResult.OK AndAlso chart.Visible Then
+                Dim ext = Path.GetExtension(dlg.FileName).TrimStart("."c)
+                ' The format comes from the extension, ignoring case, so "chart.PNG" gives
+                ' Png. An unknown extension throws before the file is opened.
+                fileFormat = CType([Enum].Parse(GetType(ImageFormat), ext, True), ImageFormat)
                 Using fs As IO.Stream = dlg.OpenFile()
-                    Dim ext = Path.GetExtension(dlg.FileName).TrimStart("."c)
-                    ' The format comes from the extension, ignoring case, so "chart.PNG" gives
-                    ' Png. An unknown extension throws and is swallowed.
-                    fileFormat = CType([Enum].Parse(GetType(ImageFormat), ext, True), ImageFormat)
                     chart.SaveImage(fs, fileFormat, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
@@ -256,6 +257,7 @@ Partial Public Class KANBAN
             Clipboard.SetImage(System.Drawing.Image.FromStream(fs))
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
