@@ -39,8 +39,8 @@ Partial Public Class prozkon
         Try
             ColumnTotals(ColumnCount) = 0
             _resultValues(ColumnCount) = 0
-            dValMin = 99999
-            dValMax = -99999
+            dValMin = Double.MaxValue
+            dValMax = Double.MinValue
             For ia = 1 To CurrentIndex
                 If _valueMatrix(ia, ColumnCount) < dValMin Then
                     dValMin = _valueMatrix(ia, ColumnCount)
