@@ -67,10 +67,10 @@ Partial Public Class prozkon
                 If filled <> 0 Then
                     ColumnTotals(ColumnCount) = 0
                     _resultValues(ColumnCount) = 0
-                    ' These are seeds for the running min and max. Any entry between -99999 and
-                    ' 99999 replaces both on the first row.
-                    minValue = 99999
-                    maxValue = -99999
+                    ' These are seeds for the running min and max at the ends of the Single
+                    ' range, so the first row replaces both.
+                    minValue = Single.MaxValue
+                    maxValue = Single.MinValue
                     For row = 1 To CurrentIndex
                         If _valueMatrix(row, ColumnCount) < minValue Then
                             minValue = _valueMatrix(row, ColumnCount)
