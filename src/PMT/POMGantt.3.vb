@@ -92,6 +92,7 @@ Partial Public Class POMGantt
                                     SetLinearGradientInterpolation(lg, GetTimeSpanFillBlend(GetGanttTimeSpanProperties(Defaults)))
                                 End If
                                 FillRectangleFWithBrush(areainfo.Canvas, lg, rect1)
+                                lg.Dispose()
                             End If
                         Next
                     End With
