@@ -232,6 +232,7 @@ Partial Public Class POMGantt
                                         gradientbrush = New LinearGradientBrush(rect, GetTransparentColor(), GetRedColor(), LinearGradientMode.ForwardDiagonal)
                                         SetLinearGradientInterpolation(gradientbrush, GetOperationTimeSpanFill(Defaults.OperationStore))
                                         FillRectangleFWithBrush(canvas.Canvas, gradientbrush, rect)
+                                        gradientbrush.Dispose()
 
                                     End If
 
