@@ -525,6 +525,7 @@ Module Module1
                                         BorderRenderer.PaletteColor01,
                                         BorderRenderer.PaletteColor02, Drawing2D.LinearGradientMode.Horizontal)
             e.Graphics.FillRectangle(gr, e.AffectedBounds)
+            gr.Dispose()
 
         End Sub
 
@@ -560,6 +561,11 @@ Module Module1
             ' beyond its width and height, hence the -1 and -2: on a 200 by 100 strip the frame
             ' spans x 0 to 199 and y 1 to 99.
             e.Graphics.DrawRectangle(c, rgRahmen)
+            k.Dispose()
+            b.Dispose()
+            b2.Dispose()
+            bsSubmenu.Dispose()
+            c.Dispose()
         End Sub
         Protected Overrides Sub OnRenderItemCheck(ByVal e As _
                  ToolStripItemImageRenderEventArgs)
@@ -579,6 +585,8 @@ Module Module1
                               System.Drawing.SolidBrush(BorderRenderer.PaletteColor14)
                 e.Graphics.FillRectangle(BorderPen, rgAussen)
                 e.Graphics.FillRectangle(CheckBackground, rgInnen)
+                BorderPen.Dispose()
+                CheckBackground.Dispose()
                 e.Graphics.DrawImage(e.Image, New System.Drawing.Point(5, 3))
             Else
                 Dim rgAussen As New System.Drawing.Rectangle(3, 1, 20, 20)
@@ -589,6 +597,8 @@ Module Module1
                               System.Drawing.SolidBrush(BorderRenderer.PaletteColor14)
                 e.Graphics.FillRectangle(SelectedBrush, rgAussen)
                 e.Graphics.FillRectangle(CheckBackground, rgInnen)
+                SelectedBrush.Dispose()
+                CheckBackground.Dispose()
                 e.Graphics.DrawImage(e.Image, New System.Drawing.Point(5, 3))
             End If
 
@@ -611,6 +621,8 @@ Module Module1
 
             e.Graphics.FillRectangle(DarkBrush, rgDunkel)
             e.Graphics.FillRectangle(SeparatorBrush, rgHell)
+            DarkBrush.Dispose()
+            SeparatorBrush.Dispose()
 
         End Sub
 
@@ -643,6 +655,8 @@ Module Module1
                     Dim gr As New Drawing2D.LinearGradientBrush(rg, BorderRenderer.PaletteColor09, BorderRenderer.PaletteColor09, Drawing2D.LinearGradientMode.Vertical)
                     Dim bs As New SolidBrush(BorderRenderer.PaletteColor09)
                     e.Graphics.FillRectangle(gr, rg)
+                    gr.Dispose()
+                    bs.Dispose()
 
                     'Rahmen
                     BorderRenderer.DrawRoundedBorder(e.Graphics,
@@ -668,6 +682,8 @@ Module Module1
                     Dim gr As New Drawing2D.LinearGradientBrush(rgRahmen, BorderRenderer.PaletteColor09, BorderRenderer.PaletteColor09, Drawing2D.LinearGradientMode.Vertical)
                     Dim bsPen As New SolidBrush(BorderRenderer.PaletteColor10)
                     e.Graphics.FillRectangle(gr, rgRahmen)
+                    gr.Dispose()
+                    bsPen.Dispose()
 
                     'Rahmen
                     BorderRenderer.DrawRoundedBorder(e.Graphics,
@@ -690,6 +706,8 @@ Module Module1
                     Dim gr2 As New Drawing2D.LinearGradientBrush(rg2, Color.DarkBlue, Color.DarkBlue, Drawing2D.LinearGradientMode.Vertical)
                     Dim bs2 As New SolidBrush(BorderRenderer.PaletteColor12)
                     e.Graphics.FillRectangle(gr2, rg2)
+                    gr2.Dispose()
+                    bs2.Dispose()
 
                     'Rand
                     BorderRenderer.DrawRoundedBorder(e.Graphics,
@@ -736,6 +754,8 @@ Module Module1
             Dim rgSchatten As New Rectangle(0, e.ToolStrip.Height - 2, e.ToolStrip.Width, 1)
             e.Graphics.FillRectangle(gr, e.AffectedBounds)
             e.Graphics.FillRectangle(b, rgSchatten)
+            gr.Dispose()
+            b.Dispose()
 
         End Sub
         Protected Overrides Sub OnRenderButtonBackground(ByVal e As ToolStripItemRenderEventArgs)
@@ -760,6 +780,8 @@ Module Module1
                 Dim bsx As New SolidBrush(BorderRenderer.PaletteHighlightColor)
                 e.Graphics.FillRectangle(bsx, rgx)
                 e.Graphics.FillRectangle(glassGrad, r)
+                glassGrad.Dispose()
+                bsx.Dispose()
 
             Else
 
@@ -776,6 +798,8 @@ Module Module1
                     Dim bs As New SolidBrush(BorderRenderer.PaletteHighlightColor)
                     e.Graphics.FillRectangle(bs, rg)
                     e.Graphics.FillRectangle(glassGrad, r2)
+                    glassGrad.Dispose()
+                    bs.Dispose()
                 End If
 
                 ' Tested after Checked, so a button that is both checked and pressed ends up with
@@ -790,6 +814,8 @@ Module Module1
                     Dim bs As New SolidBrush(BorderRenderer.PaletteHighlightColor)
                     e.Graphics.FillRectangle(bs, rg)
                     e.Graphics.FillRectangle(glassGrad, r2)
+                    glassGrad.Dispose()
+                    bs.Dispose()
                 End If
             End If
 
