@@ -27,15 +27,15 @@ Partial Public Class tssimul
 
             ' Nothing is written unless the dialog returns OK and the chart is visible.
             If fd.ShowDialog(Me) = Windows.Forms.DialogResult.OK AndAlso FlexChart1.Visible Then
+                Dim extension As String = Path.GetExtension(fd.FileName).TrimStart("."c)
+                ' The file extension must match an ImageFormat name, ignoring case, for
+                ' example "png" gives Png. Any other extension makes Parse throw before the
+                ' file is opened, and the outer Catch shows the message.
+                Dim format As ImageFormat = CType([Enum].Parse(GetType(ImageFormat), extension, True), ImageFormat)
+
                 Dim s As Stream = fd.OpenFile()
 
                 Try
-                    Dim extension As String = Path.GetExtension(fd.FileName).TrimStart("."c)
-                    ' The file extension must match an ImageFormat name, ignoring case, for
-                    ' example "png" gives Png. Any other extension makes Parse throw, and the
-                    ' outer Catch ends the save silently.
-                    Dim format As ImageFormat = CType([Enum].Parse(GetType(ImageFormat), extension, True), ImageFormat)
-
                     FlexChart1.SaveImage(s, format, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                 Finally
                     If s IsNot Nothing Then
@@ -44,6 +44,7 @@ Partial Public Class tssimul
                 End Try
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -113,12 +114,14 @@ Partial Public Class tssimul
 
         pt = fx.DataToPoint(New PointF(tx, ty))
 
-        er.SetFill(New SolidBrush(colorText))
-        er.SetStroke(New SolidBrush(Color.Transparent))
+        Using fillBrush As New SolidBrush(colorText), strokeBrush As New SolidBrush(Color.Transparent)
+            er.SetFill(fillBrush)
+            er.SetStroke(strokeBrush)
 
-        ' Min and Abs normalise the corners, because screen Y grows downward and the two points
-        ' come back in reversed order.
-        er.DrawRect(Min(pt0.X, pt.X), Min(pt0.Y, pt.Y), Abs(pt.X - pt0.X), Abs(pt.Y - pt0.Y))
+            ' Min and Abs normalise the corners, because screen Y grows downward and the two points
+            ' come back in reversed order.
+            er.DrawRect(Min(pt0.X, pt.X), Min(pt0.Y, pt.Y), Abs(pt.X - pt0.X), Abs(pt.Y - pt0.Y))
+        End Using
     End Sub
 
     Private Sub OnChartRender(sender As Object, e As RenderEventArgs) Handles FlexChart1.Rendering
