@@ -15,7 +15,7 @@ Partial Public Class GridEditorForm
         ' Runs from the last series down to 2, because each pass sets _marginsTop(i - 1) from
         ' _marginsTop(i).
         For i = SeriesCount To 2 Step -1
-            If Format(_marginsTop(i), "") >= Format(PN1, "") Then
+            If _marginsTop(i) >= PN1 Then
                 _lastRowIndex = -1
                 SolveSegment(PN1, PA, i, CellValues(i) + 1)
                 _averageValues2(i) = PA
