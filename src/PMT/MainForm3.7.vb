@@ -186,16 +186,17 @@ Partial Public Class MainForm3
             ' A hidden chart writes nothing even after the user confirms the dialog.
             If dia.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK AndAlso FlexChart1.Visible Then
 
-                Using outPutStream As Stream = dia.OpenFile()
-                    ' The image format comes from the file extension, matched case-insensitively
-                    ' after the dot is removed.
-                    imageFormatId = CType([Enum].Parse(GetType(ImageFormat), Path.GetExtension(dia.FileName).TrimStart("."c), True), ImageFormat)
+                ' The image format comes from the file extension, matched case-insensitively
+                ' after the dot is removed, before the file is opened.
+                imageFormatId = CType([Enum].Parse(GetType(ImageFormat), Path.GetExtension(dia.FileName).TrimStart("."c), True), ImageFormat)
 
+                Using outPutStream As Stream = dia.OpenFile()
                     FlexChart1.SaveImage(outPutStream, imageFormatId, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
@@ -204,8 +205,10 @@ Partial Public Class MainForm3
         Try
             Dim ms As Object = New MemoryStream()
             FlexChart1.SaveImage(CType(ms, Stream), ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            CType(ms, Stream).Position = 0
             Clipboard.SetImage(Image.FromStream(CType(ms, Stream)))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 End Class
