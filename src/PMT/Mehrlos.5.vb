@@ -106,16 +106,17 @@ Partial Public Class Mehrlos
         Try
             ' Nothing is written unless the data chart is visible.
             If SaveFileDialog1.ShowDialog(Me) = DialogResult.OK AndAlso DataFlexChart.Visible Then
+                Dim extension As Object = IO.Path.GetExtension(SaveFileDialog1.FileName).TrimStart("."c)
+                ' The format comes from the file extension and is matched case-insensitively,
+                ' for example "chart.png" gives "png" and then ImageFormat.Png. An unknown
+                ' extension throws before the file is opened, and the Catch below shows the error.
+                imageFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), CStr(extension), True), C1.Win.Chart.ImageFormat)
                 Using fileStream As IO.Stream = SaveFileDialog1.OpenFile()
-                    Dim extension As Object = IO.Path.GetExtension(SaveFileDialog1.FileName).TrimStart("."c)
-                    ' The format comes from the file extension and is matched case-insensitively,
-                    ' for example "chart.png" gives "png" and then ImageFormat.Png. An unknown
-                    ' extension throws, and the Catch below drops the error silently.
-                    imageFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), CStr(extension), True), C1.Win.Chart.ImageFormat)
                     DataFlexChart.SaveImage(fileStream, imageFormat, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -123,8 +124,10 @@ Partial Public Class Mehrlos
         Try
             Dim s As Object = New IO.MemoryStream()
             DataFlexChart.SaveImage(CType(s, IO.Stream), C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            CType(s, IO.Stream).Position = 0
             Clipboard.SetImage(Image.FromStream(CType(s, IO.Stream)))
         Catch e As Exception
+            MessageBox.Show(Me, e.Message)
         End Try
     End Sub
 
