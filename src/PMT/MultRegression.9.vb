@@ -21,16 +21,18 @@ Partial Public Class MultRegression
         Try
             ' The file is written only when the dialog returns OK and the chart is visible.
             If dialog.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
+                Dim extension As Object = Path.GetExtension(dialog.FileName).TrimStart("."c)
+                Dim bildFormat As C1.Win.Chart.ImageFormat
+                ' The extension is matched to an ImageFormat member name, ignoring case; an
+                ' extension with no matching member throws before the file is opened, and the
+                ' Catch shows the message.
+                bildFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), extension, True), C1.Win.Chart.ImageFormat)
                 Using bildStream = CType(dialog.OpenFile(), Stream)
-                    Dim extension As Object = Path.GetExtension(dialog.FileName).TrimStart("."c)
-                    Dim bildFormat As C1.Win.Chart.ImageFormat
-                    ' The extension is matched to an ImageFormat member name, ignoring case; an
-                    ' extension with no matching member throws and the Catch absorbs it.
-                    bildFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), extension, True), C1.Win.Chart.ImageFormat)
                     FlexChart1.SaveImage(bildStream, bildFormat, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
     Sub FlexchartClipboard()
