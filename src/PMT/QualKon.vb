@@ -114,18 +114,17 @@ Namespace PMT
                 ' The dialog is shown even when the chart is hidden, but nothing is written unless
                 ' FlexChart1 is visible.
                 If saveFileDialog1.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
-                    ' OpenFile runs before the extension is parsed, so the file already exists if
-                    ' parsing or saving throws.
+                    Dim extension As Object = Path.GetExtension(saveFileDialog1.FileName).TrimStart("."c)
+                    ' The extension must match an ImageFormat name, ignoring case. Any other
+                    ' extension makes Enum.Parse throw before the file is opened, and the
+                    ' exception ends the save with its message.
+                    format = CType([Enum].Parse(GetType(ImageFormat), CStr(extension), True), ImageFormat)
                     Using stream As Stream = saveFileDialog1.OpenFile()
-                        Dim extension As Object = Path.GetExtension(saveFileDialog1.FileName).TrimStart("."c)
-                        ' The extension must match an ImageFormat name, ignoring case. Any other
-                        ' extension makes Enum.Parse throw, and the exception ends the save with
-                        ' no message.
-                        format = CType([Enum].Parse(GetType(ImageFormat), CStr(extension), True), ImageFormat)
                         FlexChart1.SaveImage(stream, format, Global.Geometry.UiDefaults.LevelCount, Global.Geometry.UiDefaults.SlotCount)
                     End Using
                 End If
             Catch ex As Exception
+                MessageBox.Show(Me, ex.Message)
             End Try
         End Sub
 
@@ -133,10 +132,12 @@ Namespace PMT
             Try
                 Dim ms As Object = New MemoryStream()
                 FlexChart1.SaveImage(CType(ms, Stream), ImageFormat.Png, Global.Geometry.UiDefaults.LevelCount, Global.Geometry.UiDefaults.SlotCount)
-                ' Clipboard.SetImage needs an STA thread. Any failure is caught, and nothing is
-                ' copied.
+                CType(ms, Stream).Position = 0
+                ' Clipboard.SetImage needs an STA thread. Any failure is caught, nothing is
+                ' copied, and its message is shown.
                 Clipboard.SetImage(Image.FromStream(CType(ms, Stream)))
             Catch ex As Exception
+                MessageBox.Show(Me, ex.Message)
             End Try
         End Sub
 
