@@ -144,14 +144,15 @@ Partial Class Service
         Try
             ' When the chart is hidden, the dialog still appears but nothing is written.
             If saveFile.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
+                Dim objImgFormat As Object = System.IO.Path.GetExtension(saveFile.FileName).TrimStart("."c)
+                ' The image format is taken from the file extension, ignoring case, before the file is opened.
+                imageFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), CStr(objImgFormat), True), C1.Win.Chart.ImageFormat)
                 Using objStream As System.IO.Stream = saveFile.OpenFile
-                    Dim objImgFormat As Object = System.IO.Path.GetExtension(saveFile.FileName).TrimStart("."c)
-                    ' The image format is taken from the file extension, ignoring case.
-                    imageFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), CStr(objImgFormat), True), C1.Win.Chart.ImageFormat)
                     FlexChart1.SaveImage(objStream, imageFormat, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                 End Using
             End If
         Catch exc As Exception
+            MessageBox.Show(Me, exc.Message)
         End Try
     End Sub
 
@@ -161,8 +162,10 @@ Partial Class Service
             ' for the image's whole lifetime.
             Dim objStream As New System.IO.MemoryStream
             FlexChart1.SaveImage(objStream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            objStream.Position = 0
             Clipboard.SetImage(System.Drawing.Image.FromStream(objStream))
         Catch exc As Exception
+            MessageBox.Show(Me, exc.Message)
         End Try
     End Sub
 
