@@ -30,19 +30,20 @@ Namespace PMT
                 Try
                     ' A confirmed dialog writes nothing while the chart is hidden.
                     If .ShowDialog(Me) = System.Windows.Forms.DialogResult.OK AndAlso FlexChart1.Visible Then
-                        Using fs As Stream = .OpenFile()
+                        ' Check image format based on file extension
+                        Dim format As ImageFormat = CType([Enum].Parse(GetType(ImageFormat), Path.GetExtension(.FileName).TrimStart("."c), ignoreCase:=True), ImageFormat)
 
-                            ' Check image format based on file extension
-                            Dim format As ImageFormat = CType([Enum].Parse(GetType(ImageFormat), Path.GetExtension(.FileName).TrimStart("."c), ignoreCase:=True), ImageFormat)
+                        Using fs As Stream = .OpenFile()
 
                             ' The format comes from the file extension matched case-insensitively
                             ' against ImageFormat names, so "chart.PNG" gives Png. An extension
-                            ' with no matching name throws, and the image is not written.
+                            ' with no matching name throws before the file is opened.
                             FlexChart1.SaveImage(fs, format, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
                         End Using
                     End If
                 Catch ex As Exception
+                    MessageBox.Show(Me, ex.Message)
                 End Try
             End With
         End Sub
@@ -53,8 +54,10 @@ Namespace PMT
                 ' The PNG goes to a memory stream, so the clipboard gets a bitmap without any file
                 ' on disk.
                 FlexChart1.SaveImage(ms, ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+                ms.Position = 0
                 Clipboard.SetImage(Image.FromStream(ms))
             Catch ex As Exception
+                MessageBox.Show(Me, ex.Message)
             End Try
         End Sub
 
