@@ -60,21 +60,22 @@ Partial Public Class StaticDynamic
         Try
             ' Nothing is written unless the chart is visible, even after the dialog returns OK.
             If sfd.ShowDialog(Me) = DialogResult.OK AndAlso Me.FlexChart1.Visible Then
+                Dim format = ImageFormat.Png
+                ' get explicit output format from file extension
+                Dim ext = Path.GetExtension(sfd.FileName).TrimStart("."c)
+                If Not String.IsNullOrEmpty(ext) Then
+                    ' The extension is matched case-insensitively against ImageFormat names,
+                    ' so "chart.svg" parses "svg". An unmatched extension throws before the file
+                    ' is opened, and the Catch below shows the message.
+                    format = DirectCast([Enum].Parse(GetType(ImageFormat), ext, True), ImageFormat)
+                End If
                 Using stream As Stream = sfd.OpenFile()
-                    Dim format = ImageFormat.Png
-                    ' get explicit output format from file extension
-                    Dim ext = Path.GetExtension(sfd.FileName).TrimStart("."c)
-                    If Not String.IsNullOrEmpty(ext) Then
-                        ' The extension is matched case-insensitively against ImageFormat names,
-                        ' so "chart.svg" parses "svg". An unmatched extension throws and the Catch
-                        ' below ends the save silently.
-                        format = DirectCast([Enum].Parse(GetType(ImageFormat), ext, True), ImageFormat)
-                    End If
                     Me.FlexChart1.SaveImage(stream, format, UiDefaults.LevelCount, UiDefaults.SlotCount)
                 End Using
             End If
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -82,8 +83,10 @@ Partial Public Class StaticDynamic
         Try
             Dim stream As New MemoryStream()
             Me.FlexChart1.SaveImage(stream, ImageFormat.Png, UiDefaults.LevelCount, UiDefaults.SlotCount)
+            stream.Position = 0
             Clipboard.SetImage(Image.FromStream(stream))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
