@@ -123,16 +123,17 @@ Partial Class StaticUncertainty
         Try
             ' The dialog is always shown, but nothing is written while the chart is hidden.
             If Titeldialog.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK AndAlso Me.ChartView.Visible Then
+                Dim endung = System.IO.Path.GetExtension(Titeldialog.FileName).TrimStart(New Char() {"."c})
+                Dim imgform As C1.Win.Chart.ImageFormat
+                ' The extension, without its dot, is matched to the image format name ignoring
+                ' case, e.g. "chart.PNG" gives Png, before the file is opened.
+                imgform = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), CStr(endung), True), C1.Win.Chart.ImageFormat)
                 Using stream As System.IO.Stream = Titeldialog.OpenFile()
-                    Dim endung = System.IO.Path.GetExtension(Titeldialog.FileName).TrimStart(New Char() {"."c})
-                    Dim imgform As C1.Win.Chart.ImageFormat
-                    ' The extension, without its dot, is matched to the image format name ignoring
-                    ' case, e.g. "chart.PNG" gives Png.
-                    imgform = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), CStr(endung), True), C1.Win.Chart.ImageFormat)
                     Me.ChartView.SaveImage(stream, imgform, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -141,10 +142,12 @@ Partial Class StaticUncertainty
             With Me.ChartView
                 Dim stream = New System.IO.MemoryStream()
                 .SaveImage(stream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+                stream.Position = 0
 
                 Clipboard.SetImage(System.Drawing.Bitmap.FromStream(stream))
             End With
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
