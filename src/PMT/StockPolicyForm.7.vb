@@ -81,17 +81,18 @@ Partial Public Class StockPolicyForm
                 ' The dialog still shows when the chart is hidden, but then OpenFile is never
                 ' called, so no file is written.
                 If GetControlVisible(GetFlexChart1(Me)) Then
+                    Dim sExt As String = System.IO.Path.GetExtension(Speichern.FileName).TrimStart(CChar("."))
+                    ' The extension is parsed case-insensitively as an ImageFormat member
+                    ' name, before the file is opened, so every filter extension must match a
+                    ' member name. For example, "PNG" parses to Png.
+                    nFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), sExt, True), C1.Win.Chart.ImageFormat)
                     Using oImageStream As System.IO.Stream = Speichern.OpenFile
-                        Dim sExt As String = System.IO.Path.GetExtension(Speichern.FileName).TrimStart(CChar("."))
-                        ' The extension is parsed case-insensitively as an ImageFormat member
-                        ' name, so every filter extension must match a member name. For example,
-                        ' "PNG" parses to Png.
-                        nFormat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), sExt, True), C1.Win.Chart.ImageFormat)
                         SaveChartImage(GetFlexChart1(Me), oImageStream, nFormat, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                     End Using
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
