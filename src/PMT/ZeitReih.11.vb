@@ -96,17 +96,18 @@ Partial Public Class ZeitReih
 
 		Try
 			If SDGrafik.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK AndAlso FlexChart1.Visible Then
+				Dim sExt = Path.GetExtension(SDGrafik.FileName).TrimStart(CChar("."))
+				Dim eBildFormat As ImageFormat
+				' The enum is parsed from the file extension, ignoring case, so the extension
+				' must match an ImageFormat name; a failed parse throws before the file is
+				' opened, the Catch shows the message and nothing is saved.
+				eBildFormat = CType(ImageFormat.Parse(GetType(ImageFormat), sExt, True), ImageFormat)
 				Using FS As Stream = SDGrafik.OpenFile()
-					Dim sExt = Path.GetExtension(SDGrafik.FileName).TrimStart(CChar("."))
-					Dim eBildFormat As ImageFormat
-					' The enum is parsed from the file extension, ignoring case, so the extension
-					' must match an ImageFormat name; a failed parse ends in the empty Catch and
-					' nothing is saved.
-					eBildFormat = CType(ImageFormat.Parse(GetType(ImageFormat), sExt, True), ImageFormat)
 					FlexChart1.SaveImage(FS, eBildFormat, UiDefaults.LevelCount, UiDefaults.SlotCount)
 				End Using
 			End If
 		Catch ex As Exception
+			MessageBox.Show(Me, ex.Message)
 		End Try
 	End Sub
 
