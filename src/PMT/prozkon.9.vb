@@ -22,16 +22,17 @@ Partial Public Class prozkon
             ' Nothing is written unless the chart is visible, even after the user confirms the
             ' dialog.
             If dlg.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
-                Using stream = dlg.OpenFile()
-                    ' The image format is the file name's text after the first dot, matched
-                    ' case-insensitively against the ImageFormat member names; any parse or save
-                    ' error is swallowed by the empty Catch.
-                    Dim [type] = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), dlg.FileName.Split("."c)(1), True), C1.Win.Chart.ImageFormat)
+                ' The image format is the file name's text after the first dot, matched
+                ' case-insensitively against the ImageFormat member names, before the file is
+                ' opened; any parse or save error is shown by the Catch.
+                Dim [type] = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), dlg.FileName.Split("."c)(1), True), C1.Win.Chart.ImageFormat)
 
+                Using stream = dlg.OpenFile()
                     FlexChart1.SaveImage(stream, [type], Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
     Sub FlexchartClipboard()
@@ -41,9 +42,11 @@ Partial Public Class prozkon
             ' The chart is rendered to PNG in memory and decoded back into a Bitmap, because the
             ' clipboard takes an image rather than a stream.
             FlexChart1.SaveImage(_stream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            _stream.Position = 0
             System.Windows.Forms.Clipboard.SetImage(System.Drawing.Bitmap.FromStream(_stream))
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
 
     End Sub
