@@ -50,17 +50,18 @@ Namespace PMT
             Try
                 If saveDlg.ShowDialog(Me) = DialogResult.OK Then    'Unter welchem Namen wird das Bild gespeichert?
                     If FlexChart1.Visible Then
+                        Dim endung As Object = System.IO.Path.GetExtension(saveDlg.FileName).TrimStart("."c) 'als welcher Typ wird das Bild gespeichert?
+                        ' Parsing ignores case; an extension with no matching ImageFormat
+                        ' member throws before the file is opened, and the Catch below shows it.
+                        format = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), CStr(endung), True), C1.Win.Chart.ImageFormat)
                         Using io As System.IO.Stream = saveDlg.OpenFile()
-                            Dim endung As Object = System.IO.Path.GetExtension(saveDlg.FileName).TrimStart("."c) 'als welcher Typ wird das Bild gespeichert?
-                            ' Parsing ignores case; an extension with no matching ImageFormat
-                            ' member throws and is swallowed by the Catch below.
-                            format = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), CStr(endung), True), C1.Win.Chart.ImageFormat)
                             FlexChart1.SaveImage(io, format, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                         End Using
                     End If
                 End If
 
             Catch ex As Exception
+                MessageBox.Show(Me, ex.Message)
             End Try
 
         End Sub
@@ -73,8 +74,10 @@ Namespace PMT
                 Dim io As New System.IO.MemoryStream
 
                 FlexChart1.SaveImage(io, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+                io.Position = 0
                 Clipboard.SetImage(Image.FromStream(io))
             Catch ex As Exception
+                MessageBox.Show(Me, ex.Message)
             End Try
         End Sub
         ''' <summary>
