@@ -64,20 +64,19 @@ Partial Public Class DDLTFALT
         Try
             ' A hidden chart writes nothing, even after the user confirms the dialog.
             If myDialog.ShowDialog(Me) = DialogResult.OK AndAlso Me.FlexChart1.Visible Then
-                Using outputStream As System.IO.Stream = myDialog.OpenFile()
-                    Dim extension As String = System.IO.Path.GetExtension(myDialog.FileName).TrimStart("."c)
-                    ' The format comes from the extension, case-insensitively: "chart.PNG" gives
-                    ' "PNG", which parses to ImageFormat.Png. An extension with no matching member
-                    ' throws, and the empty Catch swallows it after OpenFile has already created
-                    ' the file.
-                    format = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), extension, True)
+                Dim extension As String = System.IO.Path.GetExtension(myDialog.FileName).TrimStart("."c)
+                ' The format comes from the extension, case-insensitively: "chart.PNG" gives
+                ' "PNG", which parses to ImageFormat.Png. An extension with no matching member
+                ' throws before the file is opened, and the Catch shows the message.
+                format = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), extension, True)
 
+                Using outputStream As System.IO.Stream = myDialog.OpenFile()
                     Me.FlexChart1.SaveImage(outputStream, format, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -86,11 +85,12 @@ Partial Public Class DDLTFALT
             Dim outputStream As Object
             outputStream = New System.IO.MemoryStream()
             Me.FlexChart1.SaveImage(outputStream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            CType(outputStream, System.IO.Stream).Position = 0
             ' Bitmap.FromStream needs the stream to stay open while the bitmap is used, so the
             ' stream is not disposed here.
             Clipboard.SetImage(Bitmap.FromStream(outputStream))
         Catch ex As Exception
-
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
