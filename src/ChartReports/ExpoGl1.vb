@@ -41,19 +41,18 @@ Partial Public Class ExpoGl1
             ' dialog.
             If sfd.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK _
               AndAlso Flexchart.Visible Then
-                ' The file is opened before the format is parsed, so it already exists when the
-                ' parse fails.
+                ' GetExtension returns ".png" with its dot, which Enum.Parse would not accept.
+                Dim extension As String = System.IO.Path.GetExtension(sfd.FileName).TrimStart("."c)
+                ' The extension must match an ImageFormat member name, ignoring case;
+                ' "chart.PNG" gives "PNG", which parses to Png. If no member matches,
+                ' Enum.Parse throws before the file is opened and the Catch below shows the message.
+                imgformat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), extension, True), C1.Win.Chart.ImageFormat)
                 Using stream As System.IO.Stream = sfd.OpenFile
-                    ' GetExtension returns ".png" with its dot, which Enum.Parse would not accept.
-                    Dim extension As String = System.IO.Path.GetExtension(sfd.FileName).TrimStart("."c)
-                    ' The extension must match an ImageFormat member name, ignoring case;
-                    ' "chart.PNG" gives "PNG", which parses to Png. If no member matches,
-                    ' Enum.Parse throws and the Catch below ends the save silently.
-                    imgformat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), extension, True), C1.Win.Chart.ImageFormat)
                     Flexchart.SaveImage(stream, imgformat, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
@@ -62,11 +61,13 @@ Partial Public Class ExpoGl1
         Try
             Dim stream = New System.IO.MemoryStream()
             flexchart.SaveImage(stream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            stream.Position = 0
             ' The stream is not disposed here; GDI+ needs it open for as long as the image is in
             ' use.
             Dim image As Image = Image.FromStream(stream)
             System.Windows.Forms.Clipboard.SetImage(image)
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
