@@ -46,17 +46,17 @@ Partial Public Class sqPoisson
             ' Nothing is written unless the chart is visible, even after the user confirms a file
             ' name.
             If Speicherdialog.ShowDialog(Me) = DialogResult.OK AndAlso Me.FlexChart1.Visible Then
+                Dim Endung As String = IO.Path.GetExtension(Speicherdialog.FileName).TrimStart("."c)
+                ' The extension without its dot is matched case-insensitively against the
+                ' ImageFormat names. An unknown extension throws before the file is opened,
+                ' and the Catch shows the message.
+                Bildformat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), Endung, True), C1.Win.Chart.ImageFormat)
                 Using Datenstrom As IO.Stream = Speicherdialog.OpenFile()
-                    Dim Endung As String = IO.Path.GetExtension(Speicherdialog.FileName).TrimStart("."c)
-                    ' The extension without its dot is matched case-insensitively against the
-                    ' ImageFormat names. The file is already open at this point, and an unknown
-                    ' extension throws into the empty Catch.
-                    Bildformat = CType([Enum].Parse(GetType(C1.Win.Chart.ImageFormat), Endung, True), C1.Win.Chart.ImageFormat)
                     Me.FlexChart1.SaveImage(Datenstrom, Bildformat, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                 End Using
             End If
         Catch ex As Exception
-
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -64,9 +64,10 @@ Partial Public Class sqPoisson
         Try
             Dim Bildstrom As Object = New IO.MemoryStream()
             Me.FlexChart1.SaveImage(CType(Bildstrom, IO.Stream), C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            CType(Bildstrom, IO.Stream).Position = 0
             Clipboard.SetImage(Image.FromStream(CType(Bildstrom, IO.Stream)))
         Catch ex As Exception
-
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
