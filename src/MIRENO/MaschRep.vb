@@ -114,20 +114,21 @@ Partial Public Class MaschRep
             If sf.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
                 If FlexChart1.Visible Then
+                    Dim format As C1.Win.Chart.ImageFormat
+                    Dim ext = Path.GetExtension(sf.FileName).TrimStart("."c)
+                    ' The format comes from the extension, ignoring case. For example,
+                    ' "chart.PNG" gives "PNG", which parses to Png. An unknown extension
+                    ' throws before the file is opened and ends up in the Catch.
+                    format = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), ext, True)
                     Using stream As Stream = sf.OpenFile()
 
-                        Dim format As C1.Win.Chart.ImageFormat
-                        Dim ext = Path.GetExtension(sf.FileName).TrimStart("."c)
-                        ' The format comes from the extension, ignoring case. For example,
-                        ' "chart.PNG" gives "PNG", which parses to Png. An unknown extension
-                        ' throws and ends up in the Catch.
-                        format = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), ext, True)
                         FlexChart1.SaveImage(stream, format, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
                     End Using
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -136,8 +137,10 @@ Partial Public Class MaschRep
         Try
             Dim stream As New MemoryStream
             FlexChart1.SaveImage(stream, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            stream.Position = 0
             Clipboard.SetImage(Image.FromStream(stream))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
