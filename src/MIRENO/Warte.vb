@@ -120,15 +120,16 @@ Partial Public Class Warte
 
         Try
             If sfd.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
+                Dim ext = Path.GetExtension(sfd.FileName).TrimStart("."c)
+                ' The file extension must match an ImageFormat member name, ignoring case. Any
+                ' other extension throws before the file is opened, and the Catch below shows it.
+                fmt = CType([Enum].Parse(GetType(ImageFormat), CStr(ext), True), ImageFormat)
                 Using st As Stream = sfd.OpenFile()
-                    Dim ext = Path.GetExtension(sfd.FileName).TrimStart("."c)
-                    ' The file extension must match an ImageFormat member name, ignoring case. Any
-                    ' other extension throws, and the Catch below swallows it.
-                    fmt = CType([Enum].Parse(GetType(ImageFormat), CStr(ext), True), ImageFormat)
                     FlexChart1.SaveImage(st, fmt, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -137,9 +138,10 @@ Partial Public Class Warte
             Dim st = New MemoryStream()
 
             FlexChart1.SaveImage(st, CType(0, ImageFormat), Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
-
+            st.Position = 0
             Clipboard.SetImage(System.Drawing.Image.FromStream(st))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
