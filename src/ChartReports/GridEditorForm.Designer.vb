@@ -72,19 +72,20 @@ Partial Class GridEditorForm
         Try
             If sd.ShowDialog(Me) = DialogResult.OK AndAlso
                chart.Visible Then
+                Dim extension As Object
+                extension = IO.Path.GetExtension(sd.FileName).TrimStart("."c)
+
+                Dim format As C1.Win.Chart.ImageFormat
+                format = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), extension, True)
+
                 Using stream = sd.OpenFile()
-
-                    Dim extension As Object
-                    extension = IO.Path.GetExtension(sd.FileName).TrimStart("."c)
-
-                    Dim format As C1.Win.Chart.ImageFormat
-                    format = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), extension, True)
 
                     chart.SaveImage(stream, format, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
