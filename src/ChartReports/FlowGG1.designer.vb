@@ -123,7 +123,7 @@ Partial Class FlowGG1
         Me.flexChart1.AxisX.LabelMax = False
         Me.flexChart1.AxisX.LabelMin = False
         Me.flexChart1.AxisX.PlotAreaName = Nothing
-        Me.flexChart1.AxisX.Position = C1.Chart.Position.Right
+        Me.flexChart1.AxisX.Position = C1.Chart.Position.Bottom
         Me.flexChart1.AxisX.TimeUnit = C1.Chart.TimeUnits.Day
         Me.flexChart1.AxisY.AxisLine = False
         Me.flexChart1.AxisY.Chart = Me.flexChart1
