@@ -322,7 +322,7 @@ Namespace PMT
             Me.FlexChart1.AxisX.LabelMax = False
             Me.FlexChart1.AxisX.LabelMin = False
             Me.FlexChart1.AxisX.PlotAreaName = Nothing
-            Me.FlexChart1.AxisX.Position = C1.Chart.Position.Right
+            Me.FlexChart1.AxisX.Position = C1.Chart.Position.Bottom
             Me.FlexChart1.AxisX.TimeUnit = C1.Chart.TimeUnits.Day
             Me.FlexChart1.AxisY.AxisLine = False
             Me.FlexChart1.AxisY.Chart = Me.FlexChart1
@@ -375,7 +375,7 @@ Namespace PMT
             Me.FlexChart2.AxisX.LabelMax = False
             Me.FlexChart2.AxisX.LabelMin = False
             Me.FlexChart2.AxisX.PlotAreaName = Nothing
-            Me.FlexChart2.AxisX.Position = C1.Chart.Position.Right
+            Me.FlexChart2.AxisX.Position = C1.Chart.Position.Bottom
             Me.FlexChart2.AxisX.TimeUnit = C1.Chart.TimeUnits.Day
             Me.FlexChart2.AxisY.AxisLine = False
             Me.FlexChart2.AxisY.Chart = Me.FlexChart2
