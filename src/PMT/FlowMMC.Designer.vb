@@ -96,7 +96,7 @@ Partial Class FlowMMC
         Me.FlexChart.AxisX.LabelMax = False
         Me.FlexChart.AxisX.LabelMin = False
         Me.FlexChart.AxisX.PlotAreaName = Nothing
-        Me.FlexChart.AxisX.Position = C1.Chart.Position.Right
+        Me.FlexChart.AxisX.Position = C1.Chart.Position.Bottom
         Me.FlexChart.AxisX.TimeUnit = C1.Chart.TimeUnits.Day
         Me.FlexChart.AxisY.AxisLine = False
         Me.FlexChart.AxisY.Chart = Me.FlexChart
