@@ -234,7 +234,7 @@ Namespace PMT
             Me.FlexChart1.AxisX.LabelMax = False
             Me.FlexChart1.AxisX.LabelMin = False
             Me.FlexChart1.AxisX.PlotAreaName = Nothing
-            Me.FlexChart1.AxisX.Position = C1.Chart.Position.Right
+            Me.FlexChart1.AxisX.Position = C1.Chart.Position.Bottom
             Me.FlexChart1.AxisX.TimeUnit = C1.Chart.TimeUnits.Day
             Me.FlexChart1.AxisY.AxisLine = False
             Me.FlexChart1.AxisY.Chart = Me.FlexChart1
