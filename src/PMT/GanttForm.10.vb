@@ -34,7 +34,7 @@ Partial Public Class GanttForm
 
         ' Item(1) is the root element only when exactly one node, normally the XML declaration,
         ' comes before it.
-        If doc.ChildNodes.Item(1).Name <> CStr(GetResourceObject(26306)) Then
+        If doc.ChildNodes.Count <= 1 OrElse doc.ChildNodes.Item(1).Name <> CStr(GetResourceObject(26306)) Then
             MsgBox(GetResourceObject(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
@@ -45,7 +45,7 @@ Partial Public Class GanttForm
         planTyp4 = CStr(GetResourceObject(175918))
 
         ' The root's second child names the plan type, and only these four types are accepted.
-        If Not ((doc.ChildNodes.Item(1).ChildNodes.Item(1).Name = planTyp2) Or (doc.ChildNodes.Item(1).ChildNodes.Item(1).Name = planTyp1) Or (doc.ChildNodes.Item(1).ChildNodes.Item(1).Name = planTyp3) Or (doc.ChildNodes.Item(1).ChildNodes.Item(1).Name = planTyp4)) Then
+        If doc.ChildNodes.Item(1).ChildNodes.Count <= 1 OrElse Not ((doc.ChildNodes.Item(1).ChildNodes.Item(1).Name = planTyp2) Or (doc.ChildNodes.Item(1).ChildNodes.Item(1).Name = planTyp1) Or (doc.ChildNodes.Item(1).ChildNodes.Item(1).Name = planTyp3) Or (doc.ChildNodes.Item(1).ChildNodes.Item(1).Name = planTyp4)) Then
             MsgBox(GetResourceObject(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
