@@ -40,11 +40,11 @@ Namespace PMT
 
             ' Index 1 skips the first document child, usually the XML declaration, so the root
             ' must be the second node and its expected tag the root's second child.
-            If doc.ChildNodes(1).Name <> ResolveLocalizedText(26306) Then
+            If doc.ChildNodes.Count <= 1 OrElse doc.ChildNodes(1).Name <> ResolveLocalizedText(26306) Then
                 MsgBox(ResolveLocalizedText(26370), MsgBoxStyle.Critical, Text)
                 Exit Sub
             End If
-            If doc.ChildNodes(1).ChildNodes(1).Name <> ResolveLocalizedText(54004) Then
+            If doc.ChildNodes(1).ChildNodes.Count <= 1 OrElse doc.ChildNodes(1).ChildNodes(1).Name <> ResolveLocalizedText(54004) Then
                 MsgBox(ResolveLocalizedText(26370), MsgBoxStyle.Critical, Text)
                 Exit Sub
             End If
