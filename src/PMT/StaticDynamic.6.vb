@@ -95,12 +95,12 @@ Partial Public Class StaticDynamic
 
         ' Index 1 is the second top-level node, which is the root only when one node, such as an
         ' XML declaration, comes before it.
-        If Not doc.ChildNodes(1).Name = LookupResource(26306) Then
+        If doc.ChildNodes.Count <= 1 OrElse Not doc.ChildNodes(1).Name = LookupResource(26306) Then
             MsgBox("Fehler beim Durchsuchen der XML-Datei.", MsgBoxStyle.Critical, Me.Text)
             Return
         End If
 
-        If Not doc.ChildNodes(1).ChildNodes(1).Name = LookupResource(289928) Then
+        If doc.ChildNodes(1).ChildNodes.Count <= 1 OrElse Not doc.ChildNodes(1).ChildNodes(1).Name = LookupResource(289928) Then
             MsgBox("Fehler beim Durchsuchen der XML-Datei.", MsgBoxStyle.Critical, Me.Text)
             Return
         End If
