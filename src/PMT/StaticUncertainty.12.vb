@@ -31,12 +31,12 @@ Partial Public Class StaticUncertainty
 
         ' Expects the root element as the second top-level node, after the XML declaration. On a
         ' mismatch, nothing beyond the cleared arrays is changed.
-        If xmlDoc.ChildNodes(1).Name <> GetResource(26306) Then
+        If xmlDoc.ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).Name <> GetResource(26306) Then
             MsgBox(GetResource(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
 
-        If xmlDoc.ChildNodes(1).ChildNodes(1).Name <> GetResource(289928) Then
+        If xmlDoc.ChildNodes(1).ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).ChildNodes(1).Name <> GetResource(289928) Then
             MsgBox(GetResource(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
