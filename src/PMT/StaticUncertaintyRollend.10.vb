@@ -18,11 +18,11 @@ Partial Public Class StaticUncertaintyRollend
         xmlDoc.Load(Pfaddateiname)
         ' On a mismatch the method returns before Reset, so the dialog's current inputs stay
         ' unchanged.
-        If xmlDoc.ChildNodes(1).Name <> "" Then
+        If xmlDoc.ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).Name <> "" Then
             MsgBox("", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
-        If xmlDoc.ChildNodes(1).ChildNodes(1).Name <> "" Then
+        If xmlDoc.ChildNodes(1).ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).ChildNodes(1).Name <> "" Then
             MsgBox("", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
