@@ -26,14 +26,14 @@ Partial Public Class rcpsp
         doc.Load(Pfaddateiname)
         ' Index 1 skips the first child node, normally the XML declaration, so the root element is
         ' expected in second place.
-        If doc.ChildNodes(1).Name <> Local.strVorgGraph Then
+        If doc.ChildNodes.Count <= 1 OrElse doc.ChildNodes(1).Name <> Local.strVorgGraph Then
             MsgBox("Kein gültiges Format bei RCPSP-Modell gefunden.", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
 
         ' The root's second child names the creator format; only these four element names are
         ' accepted, and that name selects every later path.
-        If Not (doc.ChildNodes(1).ChildNodes(1).Name = StdName Or doc.ChildNodes(1).ChildNodes(1).Name = ZName Or doc.ChildNodes(1).ChildNodes(1).Name = LinkName Or doc.ChildNodes(1).ChildNodes(1).Name = GridName) Then
+        If doc.ChildNodes(1).ChildNodes.Count <= 1 OrElse Not (doc.ChildNodes(1).ChildNodes(1).Name = StdName Or doc.ChildNodes(1).ChildNodes(1).Name = ZName Or doc.ChildNodes(1).ChildNodes(1).Name = LinkName Or doc.ChildNodes(1).ChildNodes(1).Name = GridName) Then
             MsgBox("Kein gültiges Format bei RCPSP-Modell gefunden.", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
