@@ -87,12 +87,12 @@ Partial Public Class shortrt
         End Try
 
         ' The root element must be the second top-level node, after the XML declaration.
-        If xmldokument.ChildNodes(1).Name <> "Wurzelknoten" Then
+        If xmldokument.ChildNodes.Count <= 1 OrElse xmldokument.ChildNodes(1).Name <> "Wurzelknoten" Then
             MsgBox("Fehler beim Einlesen der XML-Datei", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
 
-        If xmldokument.ChildNodes(1).ChildNodes(1).Name <> "" Then
+        If xmldokument.ChildNodes(1).ChildNodes.Count <= 1 OrElse xmldokument.ChildNodes(1).ChildNodes(1).Name <> "" Then
             MsgBox("Fehler beim Einlesen der XML-Datei", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
