@@ -121,10 +121,10 @@ Namespace PMT
                 nd = nodes(index)
                 buf = ResolveExternalObject(36670) & index.ToString() & ResolveExternalObject(22538)
                 ftxt = ftxt & ResolveExternalObject(2424) & buf
-                ' Calls to ToString with no culture use the current thread culture. The decimal
-                ' separator in these numbers therefore depends on the machine's settings.
-                buf = ResolveExternalObject(36748) & GetItemBounds(nd).X.ToString() & ResolveExternalObject(23200) & GetItemBounds(nd).Y.ToString() _
-                    & ResolveExternalObject(23214) & GetItemBounds(nd).Width.ToString() & ResolveExternalObject(22480) & GetItemBounds(nd).Height.ToString() _
+                ' Numbers are written with the culture created above, so the decimal separator
+                ' does not depend on the machine's settings.
+                buf = ResolveExternalObject(36748) & GetItemBounds(nd).X.ToString(culture) & ResolveExternalObject(23200) & GetItemBounds(nd).Y.ToString(culture) _
+                    & ResolveExternalObject(23214) & GetItemBounds(nd).Width.ToString(culture) & ResolveExternalObject(22480) & GetItemBounds(nd).Height.ToString(culture) _
                     & ResolveExternalObject(36798)
                 fillCol = ResolveExternalObject(36806) & CStr(GetItemFillColor(nd).R) & ResolveExternalObject(7648) & CStr(GetItemFillColor(nd).G) _
                     & ResolveExternalObject(7648) & CStr(GetItemFillColor(nd).B) & ResolveExternalObject(36828)
@@ -134,8 +134,8 @@ Namespace PMT
                 ' centre is pushed down by 2, so Y = 50 and Height = 30 give 67.
                 xcenter = (2 * GetItemBounds(nd).X + GetItemBounds(nd).Width) / 2
                 ycenter = (2 * GetItemBounds(nd).Y + GetItemBounds(nd).Height) / 2 + 2
-                buf = ResolveExternalObject(36942) & xcenter.ToString() & ResolveExternalObject(23200) & ycenter.ToString() _
-                    & ResolveExternalObject(36966) & GetItemText(nd) & ResolveExternalObject(37174)
+                buf = ResolveExternalObject(36942) & xcenter.ToString(culture) & ResolveExternalObject(23200) & ycenter.ToString(culture) _
+                    & ResolveExternalObject(36966) & System.Security.SecurityElement.Escape(GetItemText(nd)) & ResolveExternalObject(37174)
                 ftxt = ftxt & ResolveExternalObject(2424) & buf
                 buf = CStr(ResolveExternalObject(37192))
                 ftxt = ftxt & ResolveExternalObject(2424) & buf
@@ -145,8 +145,8 @@ Namespace PMT
                 comp = captions(index)
                 buf = ResolveExternalObject(48872) & index.ToString() & ResolveExternalObject(22538)
                 ftxt = ftxt & ResolveExternalObject(2424) & buf
-                buf = ResolveExternalObject(36748) & GetItemBounds(comp).X.ToString() & ResolveExternalObject(23200) & GetItemBounds(comp).Y.ToString() _
-                    & ResolveExternalObject(23214) & GetItemBounds(comp).Width.ToString() & ResolveExternalObject(22480) & GetItemBounds(comp).Height.ToString() _
+                buf = ResolveExternalObject(36748) & GetItemBounds(comp).X.ToString(culture) & ResolveExternalObject(23200) & GetItemBounds(comp).Y.ToString(culture) _
+                    & ResolveExternalObject(23214) & GetItemBounds(comp).Width.ToString(culture) & ResolveExternalObject(22480) & GetItemBounds(comp).Height.ToString(culture) _
                     & ResolveExternalObject(36798)
                 captionFill = ResolveExternalObject(36806) & CStr(GetItemFillColor(comp).R) & ResolveExternalObject(7648) & CStr(GetItemFillColor(comp).G) _
                     & ResolveExternalObject(7648) & CStr(GetItemFillColor(comp).B) & ResolveExternalObject(36828)
@@ -156,8 +156,8 @@ Namespace PMT
                 ' Height = 30 give 69.
                 xcenter1 = (2 * GetItemBounds(comp).X + GetItemBounds(comp).Width) / 2
                 height1 = (2 * GetItemBounds(comp).Y + GetItemBounds(comp).Height) / 2 + 4
-                buf = ResolveExternalObject(36942) & xcenter1.ToString() & ResolveExternalObject(23200) & height1.ToString() _
-                    & ResolveExternalObject(36966) & GetItemText(comp) & ResolveExternalObject(37174)
+                buf = ResolveExternalObject(36942) & xcenter1.ToString(culture) & ResolveExternalObject(23200) & height1.ToString(culture) _
+                    & ResolveExternalObject(36966) & System.Security.SecurityElement.Escape(GetItemText(comp)) & ResolveExternalObject(37174)
                 ftxt = ftxt & ResolveExternalObject(2424) & buf
                 buf = CStr(ResolveExternalObject(37192))
                 ftxt = ftxt & ResolveExternalObject(2424) & buf
@@ -189,22 +189,22 @@ Namespace PMT
                 ' to the Else branch. The red and the other branches differ only in their closing
                 ' text.
                 If GetItemDrawColor(lk) = Color.Red Then
-                    buf = ResolveExternalObject(38888) & linkCol & ResolveExternalObject(49124) & p0x.ToString() & ResolveExternalObject(23950) & p0y.ToString() _
-                        & ResolveExternalObject(24320) & p1x.ToString() & ResolveExternalObject(24336) & p1y.ToString() & ResolveExternalObject(49178)
+                    buf = ResolveExternalObject(38888) & linkCol & ResolveExternalObject(49124) & Convert.ToString(p0x, culture) & ResolveExternalObject(23950) & Convert.ToString(p0y, culture) _
+                        & ResolveExternalObject(24320) & Convert.ToString(p1x, culture) & ResolveExternalObject(24336) & Convert.ToString(p1y, culture) & ResolveExternalObject(49178)
                 ElseIf GetItemDrawColor(lk) = Color.Blue Then
-                    buf = ResolveExternalObject(38888) & linkCol & ResolveExternalObject(61568) & p0x.ToString() & ResolveExternalObject(23950) & p0y.ToString() _
-                        & ResolveExternalObject(24320) & p1x.ToString() & ResolveExternalObject(24336) & p1y.ToString() & ResolveExternalObject(49310)
+                    buf = ResolveExternalObject(38888) & linkCol & ResolveExternalObject(61568) & Convert.ToString(p0x, culture) & ResolveExternalObject(23950) & Convert.ToString(p0y, culture) _
+                        & ResolveExternalObject(24320) & Convert.ToString(p1x, culture) & ResolveExternalObject(24336) & Convert.ToString(p1y, culture) & ResolveExternalObject(49310)
                 Else
-                    buf = ResolveExternalObject(38888) & linkCol & ResolveExternalObject(49124) & p0x.ToString() & ResolveExternalObject(23950) & p0y.ToString() _
-                        & ResolveExternalObject(24320) & p1x.ToString() & ResolveExternalObject(24336) & p1y.ToString() & ResolveExternalObject(61674)
+                    buf = ResolveExternalObject(38888) & linkCol & ResolveExternalObject(49124) & Convert.ToString(p0x, culture) & ResolveExternalObject(23950) & Convert.ToString(p0y, culture) _
+                        & ResolveExternalObject(24320) & Convert.ToString(p1x, culture) & ResolveExternalObject(24336) & Convert.ToString(p1y, culture) & ResolveExternalObject(61674)
                 End If
                 ftxt = ftxt & ResolveExternalObject(2424) & buf
                 ' The points are held as Object, so this addition is resolved at run time. With
                 ' p0x = 10 and p1x = 30, xc is 20.
                 xc = CDbl((p0x + p1x) / 2)
                 yc = CDbl((p0y + p1y) / 2)
-                buf = ResolveExternalObject(36942) & xc.ToString() & ResolveExternalObject(23200) & yc.ToString() _
-                    & ResolveExternalObject(36966) & GetItemText(lk) & ResolveExternalObject(37174)
+                buf = ResolveExternalObject(36942) & xc.ToString(culture) & ResolveExternalObject(23200) & yc.ToString(culture) _
+                    & ResolveExternalObject(36966) & System.Security.SecurityElement.Escape(GetItemText(lk)) & ResolveExternalObject(37174)
                 ftxt = ftxt & ResolveExternalObject(2424) & buf
                 buf = CStr(ResolveExternalObject(37192))
                 ftxt = ftxt & ResolveExternalObject(2424) & buf
