@@ -111,14 +111,14 @@ Partial Public Class Talteno
             sink = sink & CreateItemByIndex(2424) & Zeile
             Zeile = CreateItemByIndex(36702)
             sink = sink & CreateItemByIndex(2424) & Zeile
-            Zeile = CreateItemByIndex(36748) & v.Bounds.X.ToString & CreateItemByIndex(23200) & v.Bounds.Y.ToString & CreateItemByIndex(23214) & v.Bounds.Width.ToString & CreateItemByIndex(22480) & v.Bounds.Height.ToString & CreateItemByIndex(23236)
+            Zeile = CreateItemByIndex(36748) & v.Bounds.X.ToString(ci) & CreateItemByIndex(23200) & v.Bounds.Y.ToString(ci) & CreateItemByIndex(23214) & v.Bounds.Width.ToString(ci) & CreateItemByIndex(22480) & v.Bounds.Height.ToString(ci) & CreateItemByIndex(23236)
             sink = sink & CreateItemByIndex(2424) & Zeile
             Zeile = CreateItemByIndex(36772)
             sink = sink & CreateItemByIndex(2424) & Zeile
             ' The position is shifted by half of _captionSpacing from the node's top-left corner,
             ' and that half is written as a third value too. With _captionSpacing = 0 all three
             ' terms reduce to the bounds.
-            Zeile = CreateItemByIndex(48812) & (v.Bounds.X + _captionSpacing / 2).ToString & CreateItemByIndex(48842) & (v.Bounds.Y + _captionSpacing / 2).ToString & CreateItemByIndex(48858) & (_captionSpacing / 2).ToString & CreateItemByIndex(36798)
+            Zeile = CreateItemByIndex(48812) & (v.Bounds.X + _captionSpacing / 2).ToString(ci) & CreateItemByIndex(48842) & (v.Bounds.Y + _captionSpacing / 2).ToString(ci) & CreateItemByIndex(48858) & (_captionSpacing / 2).ToString(ci) & CreateItemByIndex(36798)
             FarbeStr = CreateItemByIndex(36806) & v.FillColor.R & CreateItemByIndex(7648) & v.FillColor.G & CreateItemByIndex(7648) & v.FillColor.B & CreateItemByIndex(36828)
             Zeile = Zeile & CreateItemByIndex(36836) & FarbeStr & CreateItemByIndex(36926)
             sink = sink & CreateItemByIndex(2424) & Zeile
@@ -127,7 +127,7 @@ Partial Public Class Talteno
             ' gives x = 30.
             x = (2 * v.Bounds.X + v.Bounds.Width) / 2
             y = (2 * v.Bounds.Y + v.Bounds.Height) / 2 + 2
-            Zeile = CreateItemByIndex(36942) & x.ToString & CreateItemByIndex(23200) & y.ToString & CreateItemByIndex(36966) & v.Text & CreateItemByIndex(37174)
+            Zeile = CreateItemByIndex(36942) & x.ToString(ci) & CreateItemByIndex(23200) & y.ToString(ci) & CreateItemByIndex(36966) & System.Security.SecurityElement.Escape(v.Text) & CreateItemByIndex(37174)
             sink = sink & CreateItemByIndex(2424) & Zeile
             Zeile = CreateItemByIndex(37192)
             sink = sink & CreateItemByIndex(2424) & Zeile
@@ -143,7 +143,7 @@ Partial Public Class Talteno
             ' Caption centre with a downward offset of 6, larger than the 2 used for node labels.
             TextX = (2 * DS.Bounds.X + DS.Bounds.Width) / 2
             TextY = (2 * DS.Bounds.Y + DS.Bounds.Height) / 2 + 6
-            Zeile = CreateItemByIndex(36942) & TextX.ToString & CreateItemByIndex(23200) & TextY.ToString & CreateItemByIndex(48910) & DS.Text & CreateItemByIndex(37174)
+            Zeile = CreateItemByIndex(36942) & TextX.ToString(ci) & CreateItemByIndex(23200) & TextY.ToString(ci) & CreateItemByIndex(48910) & System.Security.SecurityElement.Escape(DS.Text) & CreateItemByIndex(37174)
             sink = sink & CreateItemByIndex(2424) & Zeile
             Zeile = CreateItemByIndex(37192)
             sink = sink & CreateItemByIndex(2424) & Zeile
@@ -173,11 +173,11 @@ Partial Public Class Talteno
             ' colour built from the same ARGB values as red or blue falls through to the Else
             ' branch.
             If L.DrawColor = Color.Red Then
-                Zeile = CreateItemByIndex(38888) & LinkStr & CreateItemByIndex(49124) & xa.ToString & CreateItemByIndex(23950) & ya.ToString & CreateItemByIndex(24320) & xb.ToString & CreateItemByIndex(24336) & yb.ToString & CreateItemByIndex(49178)
+                Zeile = CreateItemByIndex(38888) & LinkStr & CreateItemByIndex(49124) & Convert.ToString(xa, ci) & CreateItemByIndex(23950) & Convert.ToString(ya, ci) & CreateItemByIndex(24320) & Convert.ToString(xb, ci) & CreateItemByIndex(24336) & Convert.ToString(yb, ci) & CreateItemByIndex(49178)
             ElseIf L.DrawColor = Color.Blue Then
-                Zeile = CreateItemByIndex(38888) & LinkStr & CreateItemByIndex(49256) & xa.ToString & CreateItemByIndex(23950) & ya.ToString & CreateItemByIndex(24320) & xb.ToString & CreateItemByIndex(24336) & yb.ToString & CreateItemByIndex(49310)
+                Zeile = CreateItemByIndex(38888) & LinkStr & CreateItemByIndex(49256) & Convert.ToString(xa, ci) & CreateItemByIndex(23950) & Convert.ToString(ya, ci) & CreateItemByIndex(24320) & Convert.ToString(xb, ci) & CreateItemByIndex(24336) & Convert.ToString(yb, ci) & CreateItemByIndex(49310)
             Else
-                Zeile = CreateItemByIndex(38888) & LinkStr & CreateItemByIndex(49124) & xa.ToString & CreateItemByIndex(23950) & ya.ToString & CreateItemByIndex(24320) & xb.ToString & CreateItemByIndex(24336) & yb.ToString & CreateItemByIndex(49390)
+                Zeile = CreateItemByIndex(38888) & LinkStr & CreateItemByIndex(49124) & Convert.ToString(xa, ci) & CreateItemByIndex(23950) & Convert.ToString(ya, ci) & CreateItemByIndex(24320) & Convert.ToString(xb, ci) & CreateItemByIndex(24336) & Convert.ToString(yb, ci) & CreateItemByIndex(49390)
             End If
             sink = sink & CreateItemByIndex(2424) & Zeile
 
@@ -185,7 +185,7 @@ Partial Public Class Talteno
             ' 30.
             c = (xa + xb) / 2
             d = (ya + yb) / 2
-            Zeile = CreateItemByIndex(36942) & c.ToString & CreateItemByIndex(23200) & d.ToString & CreateItemByIndex(49470) & LinkStr & CreateItemByIndex(49542) & L.Text & CreateItemByIndex(37174)
+            Zeile = CreateItemByIndex(36942) & c.ToString(ci) & CreateItemByIndex(23200) & d.ToString(ci) & CreateItemByIndex(49470) & LinkStr & CreateItemByIndex(49542) & System.Security.SecurityElement.Escape(L.Text) & CreateItemByIndex(37174)
             sink = sink & CreateItemByIndex(2424) & Zeile
             Zeile = CreateItemByIndex(37192)
             sink = sink & CreateItemByIndex(2424) & Zeile
