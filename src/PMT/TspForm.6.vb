@@ -124,7 +124,7 @@ Partial Public Class TspForm
             Text_Zeile = CStr(GetImageByIndex(36702))
             str1 = str1 & CStr(GetImageByIndex(2424)) & Text_Zeile
 
-            Text_Zeile = CStr(GetImageByIndex(36748)) & GetItemBounds(aktNode).X.ToString & CStr(GetImageByIndex(23200)) & GetItemBounds(aktNode).Y.ToString & CStr(GetImageByIndex(23214)) & GetItemBounds(aktNode).Width.ToString & CStr(GetImageByIndex(22480)) & GetItemBounds(aktNode).Height.ToString & CStr(GetImageByIndex(23236))
+            Text_Zeile = CStr(GetImageByIndex(36748)) & GetItemBounds(aktNode).X.ToString(ci) & CStr(GetImageByIndex(23200)) & GetItemBounds(aktNode).Y.ToString(ci) & CStr(GetImageByIndex(23214)) & GetItemBounds(aktNode).Width.ToString(ci) & CStr(GetImageByIndex(22480)) & GetItemBounds(aktNode).Height.ToString(ci) & CStr(GetImageByIndex(23236))
             str1 = str1 & CStr(GetImageByIndex(2424)) & Text_Zeile
 
             Text_Zeile = CStr(GetImageByIndex(36772))
@@ -132,7 +132,7 @@ Partial Public Class TspForm
 
             ' This repeats the bounds of the line above but ends with a different piece. The fill
             ' colour is then added to it.
-            Text_Zeile = CStr(GetImageByIndex(36748)) & GetItemBounds(aktNode).X.ToString & CStr(GetImageByIndex(23200)) & GetItemBounds(aktNode).Y.ToString & CStr(GetImageByIndex(23214)) & GetItemBounds(aktNode).Width.ToString & CStr(GetImageByIndex(22480)) & GetItemBounds(aktNode).Height.ToString & CStr(GetImageByIndex(36798))
+            Text_Zeile = CStr(GetImageByIndex(36748)) & GetItemBounds(aktNode).X.ToString(ci) & CStr(GetImageByIndex(23200)) & GetItemBounds(aktNode).Y.ToString(ci) & CStr(GetImageByIndex(23214)) & GetItemBounds(aktNode).Width.ToString(ci) & CStr(GetImageByIndex(22480)) & GetItemBounds(aktNode).Height.ToString(ci) & CStr(GetImageByIndex(36798))
 
             ' Only R, G and B are written; the alpha value is dropped.
             Farbe = CStr(GetImageByIndex(36806)) & GetItemFillColor(aktNode).R & CStr(GetImageByIndex(7648)) & GetItemFillColor(aktNode).G & CStr(GetImageByIndex(7648)) & GetItemFillColor(aktNode).B & CStr(GetImageByIndex(36828))
@@ -145,9 +145,9 @@ Partial Public Class TspForm
             x1 = (2 * GetItemBounds(aktNode).X + GetItemBounds(aktNode).Width) / 2
             y1 = (2 * GetItemBounds(aktNode).Y + GetItemBounds(aktNode).Height) / 2 + 2
 
-            ' ToString without a culture uses the thread's current culture. The decimal separator
-            ' in values such as 50.5 therefore follows that setting.
-            Text_Zeile = CStr(GetImageByIndex(36942)) & x1.ToString & CStr(GetImageByIndex(23200)) & y1.ToString & CStr(GetImageByIndex(36966)) & CStr(GetItemText(aktNode)) & CStr(GetImageByIndex(37174))
+            ' Numbers are written with the culture ci, so the decimal separator in values such as
+            ' 50.5 does not follow the machine's setting.
+            Text_Zeile = CStr(GetImageByIndex(36942)) & x1.ToString(ci) & CStr(GetImageByIndex(23200)) & y1.ToString(ci) & CStr(GetImageByIndex(36966)) & System.Security.SecurityElement.Escape(CStr(GetItemText(aktNode))) & CStr(GetImageByIndex(37174))
             str1 = str1 & CStr(GetImageByIndex(2424)) & Text_Zeile
 
             Text_Zeile = CStr(GetImageByIndex(37192))
@@ -178,12 +178,12 @@ Partial Public Class TspForm
             ' Color equality also compares the known-colour name. A red built from ARGB values is
             ' not equal to Color.Red and goes to the Else branch.
             If GetItemDrawColor(aktLink) = Color.Red Then
-                Text_Zeile = CStr(GetImageByIndex(38888)) & link2 & CStr(GetImageByIndex(49124)) & ID_x.ToString & CStr(GetImageByIndex(23950)) & ID_y.ToString & CStr(GetImageByIndex(24320)) & ID_Breite.ToString & CStr(GetImageByIndex(24336)) & ID_Hoehe.ToString & CStr(GetImageByIndex(49178))
+                Text_Zeile = CStr(GetImageByIndex(38888)) & link2 & CStr(GetImageByIndex(49124)) & Convert.ToString(ID_x, ci) & CStr(GetImageByIndex(23950)) & Convert.ToString(ID_y, ci) & CStr(GetImageByIndex(24320)) & Convert.ToString(ID_Breite, ci) & CStr(GetImageByIndex(24336)) & Convert.ToString(ID_Hoehe, ci) & CStr(GetImageByIndex(49178))
             ElseIf GetItemDrawColor(aktLink) = Color.Blue Then
-                Text_Zeile = CStr(GetImageByIndex(38888)) & link2 & CStr(GetImageByIndex(49256)) & ID_x.ToString & CStr(GetImageByIndex(23950)) & ID_y.ToString & CStr(GetImageByIndex(24320)) & ID_Breite.ToString & CStr(GetImageByIndex(24336)) & ID_Hoehe.ToString & CStr(GetImageByIndex(49310))
+                Text_Zeile = CStr(GetImageByIndex(38888)) & link2 & CStr(GetImageByIndex(49256)) & Convert.ToString(ID_x, ci) & CStr(GetImageByIndex(23950)) & Convert.ToString(ID_y, ci) & CStr(GetImageByIndex(24320)) & Convert.ToString(ID_Breite, ci) & CStr(GetImageByIndex(24336)) & Convert.ToString(ID_Hoehe, ci) & CStr(GetImageByIndex(49310))
             Else
                 ' This matches the red branch except for the closing piece.
-                Text_Zeile = CStr(GetImageByIndex(38888)) & link2 & CStr(GetImageByIndex(49124)) & ID_x.ToString & CStr(GetImageByIndex(23950)) & ID_y.ToString & CStr(GetImageByIndex(24320)) & ID_Breite.ToString & CStr(GetImageByIndex(24336)) & ID_Hoehe.ToString & CStr(GetImageByIndex(49390))
+                Text_Zeile = CStr(GetImageByIndex(38888)) & link2 & CStr(GetImageByIndex(49124)) & Convert.ToString(ID_x, ci) & CStr(GetImageByIndex(23950)) & Convert.ToString(ID_y, ci) & CStr(GetImageByIndex(24320)) & Convert.ToString(ID_Breite, ci) & CStr(GetImageByIndex(24336)) & Convert.ToString(ID_Hoehe, ci) & CStr(GetImageByIndex(49390))
             End If
 
             str1 = str1 & CStr(GetImageByIndex(2424)) & Text_Zeile
@@ -193,7 +193,7 @@ Partial Public Class TspForm
             x2 = CDbl((ID_x + ID_Breite) / 2)
             y2 = CDbl((ID_y + ID_Hoehe) / 2)
 
-            Text_Zeile = CStr(GetImageByIndex(36942)) & x2.ToString & CStr(GetImageByIndex(23200)) & y2.ToString & CStr(GetImageByIndex(49470)) & link2 & CStr(GetImageByIndex(49542)) & CStr(GetItemText(aktLink)) & CStr(GetImageByIndex(37174))
+            Text_Zeile = CStr(GetImageByIndex(36942)) & x2.ToString(ci) & CStr(GetImageByIndex(23200)) & y2.ToString(ci) & CStr(GetImageByIndex(49470)) & link2 & CStr(GetImageByIndex(49542)) & System.Security.SecurityElement.Escape(CStr(GetItemText(aktLink))) & CStr(GetImageByIndex(37174))
             str1 = str1 & CStr(GetImageByIndex(2424)) & Text_Zeile
 
             Text_Zeile = CStr(GetImageByIndex(37192))
