@@ -95,16 +95,16 @@ Partial Public Class DISPOSTF
             Texto = CStr(GetResourceByIndex(36702))
             xml = xml & CStr(GetResourceByIndex(2424)) & Texto
 
-            ' Numeric ToString uses the current thread culture, so fractional values take that
-            ' culture's decimal separator.
-            Texto = CStr(GetResourceByIndex(36748)) & Onode.Bounds.X.ToString & CStr(GetResourceByIndex(23200)) & Onode.Bounds.Y.ToString & CStr(GetResourceByIndex(23214)) & Onode.Bounds.Width.ToString & CStr(GetResourceByIndex(22480)) & Onode.Bounds.Height.ToString & CStr(GetResourceByIndex(23236))
+            ' Numbers are written with objCultureInfo, so fractional values do not take the
+            ' current thread culture's decimal separator.
+            Texto = CStr(GetResourceByIndex(36748)) & Onode.Bounds.X.ToString(objCultureInfo) & CStr(GetResourceByIndex(23200)) & Onode.Bounds.Y.ToString(objCultureInfo) & CStr(GetResourceByIndex(23214)) & Onode.Bounds.Width.ToString(objCultureInfo) & CStr(GetResourceByIndex(22480)) & Onode.Bounds.Height.ToString(objCultureInfo) & CStr(GetResourceByIndex(23236))
             xml = xml & CStr(GetResourceByIndex(2424)) & Texto
             Texto = CStr(GetResourceByIndex(36772))
             xml = xml & CStr(GetResourceByIndex(2424)) & Texto
 
             ' Both X and Y are offset by half of _nodeMargin, and the same half is written as the
             ' size, e.g. a margin of 10 gives an offset of 5 and a size of 5.
-            Texto = CStr(GetResourceByIndex(48812)) & (Onode.Bounds.X + _nodeMargin / 2).ToString & CStr(GetResourceByIndex(48842)) & (Onode.Bounds.Y + _nodeMargin / 2).ToString & CStr(GetResourceByIndex(48858)) & (_nodeMargin / 2).ToString & CStr(GetResourceByIndex(36798))
+            Texto = CStr(GetResourceByIndex(48812)) & (Onode.Bounds.X + _nodeMargin / 2).ToString(objCultureInfo) & CStr(GetResourceByIndex(48842)) & (Onode.Bounds.Y + _nodeMargin / 2).ToString(objCultureInfo) & CStr(GetResourceByIndex(48858)) & (_nodeMargin / 2).ToString(objCultureInfo) & CStr(GetResourceByIndex(36798))
             ' Only R, G and B are written, so the alpha channel is dropped.
             CorPreenchimento = CStr(GetResourceByIndex(36806)) & CStr(Onode.FillColor.R) & CStr(GetResourceByIndex(7648)) & CStr(Onode.FillColor.G) & CStr(GetResourceByIndex(7648)) & CStr(Onode.FillColor.B) & CStr(GetResourceByIndex(36828))
             Texto = Texto & CStr(GetResourceByIndex(36836)) & CorPreenchimento & CStr(GetResourceByIndex(36926))
@@ -115,7 +115,7 @@ Partial Public Class DISPOSTF
             ' This is the vertical centre plus 2. For example, Y = 20 and Height = 40 give 42.
             Ocy = (2 * Onode.Bounds.Y + Onode.Bounds.Height) / 2 + 2
 
-            Texto = CStr(GetResourceByIndex(36942)) & Ocx.ToString & CStr(GetResourceByIndex(23200)) & Ocy.ToString & CStr(GetResourceByIndex(36966)) & Onode.Text & CStr(GetResourceByIndex(37174))
+            Texto = CStr(GetResourceByIndex(36942)) & Ocx.ToString(objCultureInfo) & CStr(GetResourceByIndex(23200)) & Ocy.ToString(objCultureInfo) & CStr(GetResourceByIndex(36966)) & System.Security.SecurityElement.Escape(Onode.Text) & CStr(GetResourceByIndex(37174))
             xml = xml & CStr(GetResourceByIndex(2424)) & Texto
             Texto = CStr(GetResourceByIndex(37192))
             xml = xml & CStr(GetResourceByIndex(2424)) & Texto
@@ -135,7 +135,7 @@ Partial Public Class DISPOSTF
             tmpOCX = (2 * OCaption.Bounds.X + OCaption.Bounds.Width) / 2 - 4
             tmpOCY = (2 * OCaption.Bounds.Y + OCaption.Bounds.Height) / 2 + 4
 
-            Texto = CStr(GetResourceByIndex(36942)) & tmpOCX.ToString & CStr(GetResourceByIndex(23200)) & tmpOCY.ToString & CStr(GetResourceByIndex(48910)) & OCaption.Text & CStr(GetResourceByIndex(37174))
+            Texto = CStr(GetResourceByIndex(36942)) & tmpOCX.ToString(objCultureInfo) & CStr(GetResourceByIndex(23200)) & tmpOCY.ToString(objCultureInfo) & CStr(GetResourceByIndex(48910)) & System.Security.SecurityElement.Escape(OCaption.Text) & CStr(GetResourceByIndex(37174))
             xml = xml & CStr(GetResourceByIndex(2424)) & Texto
             Texto = CStr(GetResourceByIndex(37192))
             xml = xml & CStr(GetResourceByIndex(2424)) & Texto
@@ -169,11 +169,11 @@ Partial Public Class DISPOSTF
             ' Color equality in System.Drawing also compares the name and kind, so a colour built
             ' with FromArgb(255, 0, 0) is not equal to Color.Red and takes the Else branch.
             If Olink.DrawColor = Color.Red Then
-                Texto = CStr(GetResourceByIndex(38888)) & CorLinha & CStr(GetResourceByIndex(49124)) & X1.ToString & CStr(GetResourceByIndex(23950)) & Y1.ToString & CStr(GetResourceByIndex(24320)) & X2.ToString & CStr(GetResourceByIndex(24336)) & Y2.ToString & CStr(GetResourceByIndex(49178))
+                Texto = CStr(GetResourceByIndex(38888)) & CorLinha & CStr(GetResourceByIndex(49124)) & Convert.ToString(X1, objCultureInfo) & CStr(GetResourceByIndex(23950)) & Convert.ToString(Y1, objCultureInfo) & CStr(GetResourceByIndex(24320)) & Convert.ToString(X2, objCultureInfo) & CStr(GetResourceByIndex(24336)) & Convert.ToString(Y2, objCultureInfo) & CStr(GetResourceByIndex(49178))
             ElseIf Olink.DrawColor = Color.Blue Then
-                Texto = CStr(GetResourceByIndex(38888)) & CorLinha & CStr(GetResourceByIndex(49256)) & X1.ToString & CStr(GetResourceByIndex(23950)) & Y1.ToString & CStr(GetResourceByIndex(24320)) & X2.ToString & CStr(GetResourceByIndex(24336)) & Y2.ToString & CStr(GetResourceByIndex(49310))
+                Texto = CStr(GetResourceByIndex(38888)) & CorLinha & CStr(GetResourceByIndex(49256)) & Convert.ToString(X1, objCultureInfo) & CStr(GetResourceByIndex(23950)) & Convert.ToString(Y1, objCultureInfo) & CStr(GetResourceByIndex(24320)) & Convert.ToString(X2, objCultureInfo) & CStr(GetResourceByIndex(24336)) & Convert.ToString(Y2, objCultureInfo) & CStr(GetResourceByIndex(49310))
             Else
-                Texto = CStr(GetResourceByIndex(38888)) & CorLinha & CStr(GetResourceByIndex(49124)) & X1.ToString & CStr(GetResourceByIndex(23950)) & Y1.ToString & CStr(GetResourceByIndex(24320)) & X2.ToString & CStr(GetResourceByIndex(24336)) & Y2.ToString & CStr(GetResourceByIndex(49390))
+                Texto = CStr(GetResourceByIndex(38888)) & CorLinha & CStr(GetResourceByIndex(49124)) & Convert.ToString(X1, objCultureInfo) & CStr(GetResourceByIndex(23950)) & Convert.ToString(Y1, objCultureInfo) & CStr(GetResourceByIndex(24320)) & Convert.ToString(X2, objCultureInfo) & CStr(GetResourceByIndex(24336)) & Convert.ToString(Y2, objCultureInfo) & CStr(GetResourceByIndex(49390))
             End If
             xml = xml & CStr(GetResourceByIndex(2424)) & Texto
 
@@ -181,7 +181,7 @@ Partial Public Class DISPOSTF
             MeioX = CDbl((X1 + X2) / 2)
             MeioY = CDbl((Y1 + Y2) / 2)
 
-            Texto = CStr(GetResourceByIndex(36942)) & MeioX.ToString & CStr(GetResourceByIndex(23200)) & MeioY.ToString & CStr(GetResourceByIndex(49470)) & CorLinha & CStr(GetResourceByIndex(49542)) & Olink.Text & CStr(GetResourceByIndex(37174))
+            Texto = CStr(GetResourceByIndex(36942)) & MeioX.ToString(objCultureInfo) & CStr(GetResourceByIndex(23200)) & MeioY.ToString(objCultureInfo) & CStr(GetResourceByIndex(49470)) & CorLinha & CStr(GetResourceByIndex(49542)) & System.Security.SecurityElement.Escape(Olink.Text) & CStr(GetResourceByIndex(37174))
             xml = xml & CStr(GetResourceByIndex(2424)) & Texto
             Texto = CStr(GetResourceByIndex(37192))
             xml = xml & CStr(GetResourceByIndex(2424)) & Texto
