@@ -11,6 +11,7 @@ Partial Public Class RCPSPinventory
     ''' while formatting leaves no file.
     ''' </summary>
     Private Sub ExportFlowReport(ByVal path As String)
+        Dim inv As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
         Dim header As String = CStr(GetResourceByIndex(35810))
         Dim extent As SizeF = GetFlowExtent(GetAddFlowControl(Me))
         ' CInt rounds to the nearest integer, with halves going to the even number, so a width of
@@ -91,9 +92,9 @@ Partial Public Class RCPSPinventory
             Dim currentNode As Node = nodes(index)
             line = GetResourceByIndex(36670) & index.ToString() & GetResourceByIndex(22538)
             text = text & GetResourceByIndex(2424) & line
-            ' Single.ToString uses the current culture, so the decimal separator in the bounds
-            ' depends on the machine's locale.
-            line = GetResourceByIndex(36748) & GetItemBounds(currentNode).X.ToString() & GetResourceByIndex(23200) & GetItemBounds(currentNode).Y.ToString() & GetResourceByIndex(23214) & GetItemBounds(currentNode).Width.ToString() & GetResourceByIndex(22480) & GetItemBounds(currentNode).Height.ToString() & GetResourceByIndex(36798)
+            ' Numbers are written with the invariant culture, so a fractional bound keeps a point
+            ' as the decimal mark on every system.
+            line = GetResourceByIndex(36748) & GetItemBounds(currentNode).X.ToString(inv) & GetResourceByIndex(23200) & GetItemBounds(currentNode).Y.ToString(inv) & GetResourceByIndex(23214) & GetItemBounds(currentNode).Width.ToString(inv) & GetResourceByIndex(22480) & GetItemBounds(currentNode).Height.ToString(inv) & GetResourceByIndex(36798)
             Dim nodeColor As String = GetResourceByIndex(36806) & CStr(GetItemFillColor(currentNode).R) & GetResourceByIndex(7648) & CStr(GetItemFillColor(currentNode).G) & GetResourceByIndex(7648) & CStr(GetItemFillColor(currentNode).B) & GetResourceByIndex(36828)
             line = line & GetResourceByIndex(36836) & nodeColor & GetResourceByIndex(36926)
             text = text & GetResourceByIndex(2424) & line
@@ -101,7 +102,7 @@ Partial Public Class RCPSPinventory
             ' Height=30 the text is centred at (30, 37).
             Dim centerX As Double = (2 * GetItemBounds(currentNode).X + GetItemBounds(currentNode).Width) / 2
             Dim centerY As Double = (2 * GetItemBounds(currentNode).Y + GetItemBounds(currentNode).Height) / 2 + 2
-            line = GetResourceByIndex(36942) & centerX.ToString() & GetResourceByIndex(23200) & centerY.ToString() & GetResourceByIndex(36966) & CStr(GetItemText(currentNode)) & GetResourceByIndex(37174)
+            line = GetResourceByIndex(36942) & centerX.ToString(inv) & GetResourceByIndex(23200) & centerY.ToString(inv) & GetResourceByIndex(36966) & System.Security.SecurityElement.Escape(CStr(GetItemText(currentNode))) & GetResourceByIndex(37174)
             text = text & GetResourceByIndex(2424) & line
             line = CStr(GetResourceByIndex(37192))
             text = text & GetResourceByIndex(2424) & line
@@ -112,17 +113,17 @@ Partial Public Class RCPSPinventory
             Dim currentCaption As Caption = captions(index)
             line = GetResourceByIndex(48872) & index.ToString() & GetResourceByIndex(22538)
             text = text & GetResourceByIndex(2424) & line
-            line = GetResourceByIndex(36748) & GetItemBounds(currentCaption).X.ToString() & GetResourceByIndex(23200) & GetItemBounds(currentCaption).Y.ToString() & GetResourceByIndex(23214) & GetItemBounds(currentCaption).Width.ToString() & GetResourceByIndex(22480) & GetItemBounds(currentCaption).Height.ToString() & GetResourceByIndex(36798)
+            line = GetResourceByIndex(36748) & GetItemBounds(currentCaption).X.ToString(inv) & GetResourceByIndex(23200) & GetItemBounds(currentCaption).Y.ToString(inv) & GetResourceByIndex(23214) & GetItemBounds(currentCaption).Width.ToString(inv) & GetResourceByIndex(22480) & GetItemBounds(currentCaption).Height.ToString(inv) & GetResourceByIndex(36798)
             Dim captionColor As String = GetResourceByIndex(36806) & CStr(GetItemFillColor(currentCaption).R) & GetResourceByIndex(7648) & CStr(GetItemFillColor(currentCaption).G) & GetResourceByIndex(7648) & CStr(GetItemFillColor(currentCaption).B) & GetResourceByIndex(36828)
             ' Only captions write a thickness. Nodes and links have no such field.
             Dim thickness As Single = GetItemThickness(currentCaption)
-            Dim thicknessText As String = thickness.ToString()
+            Dim thicknessText As String = thickness.ToString(inv)
             line = line & GetResourceByIndex(264102) & thicknessText & GetResourceByIndex(264146) & captionColor & GetResourceByIndex(36926)
             text = text & GetResourceByIndex(2424) & line
             Dim captionX As Double = (2 * GetItemBounds(currentCaption).X + GetItemBounds(currentCaption).Width) / 2
             ' Captions are moved down 4 units rather than the 2 used for nodes.
             Dim captionY As Double = (2 * GetItemBounds(currentCaption).Y + GetItemBounds(currentCaption).Height) / 2 + 4
-            line = GetResourceByIndex(36942) & captionX.ToString() & GetResourceByIndex(23200) & captionY.ToString() & GetResourceByIndex(36966) & CStr(GetItemText(currentCaption)) & GetResourceByIndex(37174)
+            line = GetResourceByIndex(36942) & captionX.ToString(inv) & GetResourceByIndex(23200) & captionY.ToString(inv) & GetResourceByIndex(36966) & System.Security.SecurityElement.Escape(CStr(GetItemText(currentCaption))) & GetResourceByIndex(37174)
             text = text & GetResourceByIndex(2424) & line
             line = CStr(GetResourceByIndex(37192))
             text = text & GetResourceByIndex(2424) & line
@@ -146,19 +147,19 @@ Partial Public Class RCPSPinventory
             ' same RGB values, such as FromArgb(255, 0, 0), does not match Color.Red and takes the
             ' Else branch.
             If GetItemDrawColor(currentLink) = Color.Red Then
-                line = GetResourceByIndex(38888) & linkColor & GetResourceByIndex(49124) & startX.ToString() & GetResourceByIndex(23950) & startY.ToString() & GetResourceByIndex(24320) & endX.ToString() & GetResourceByIndex(24336) & endY.ToString() & GetResourceByIndex(49178)
+                line = GetResourceByIndex(38888) & linkColor & GetResourceByIndex(49124) & Convert.ToString(startX, inv) & GetResourceByIndex(23950) & Convert.ToString(startY, inv) & GetResourceByIndex(24320) & Convert.ToString(endX, inv) & GetResourceByIndex(24336) & Convert.ToString(endY, inv) & GetResourceByIndex(49178)
             ElseIf GetItemDrawColor(currentLink) = Color.Blue Then
-                line = GetResourceByIndex(38888) & linkColor & GetResourceByIndex(61568) & startX.ToString() & GetResourceByIndex(23950) & startY.ToString() & GetResourceByIndex(24320) & endX.ToString() & GetResourceByIndex(24336) & endY.ToString() & GetResourceByIndex(49310)
+                line = GetResourceByIndex(38888) & linkColor & GetResourceByIndex(61568) & Convert.ToString(startX, inv) & GetResourceByIndex(23950) & Convert.ToString(startY, inv) & GetResourceByIndex(24320) & Convert.ToString(endX, inv) & GetResourceByIndex(24336) & Convert.ToString(endY, inv) & GetResourceByIndex(49310)
             Else
                 ' This differs from the red branch only in its closing text.
-                line = GetResourceByIndex(38888) & linkColor & GetResourceByIndex(49124) & startX.ToString() & GetResourceByIndex(23950) & startY.ToString() & GetResourceByIndex(24320) & endX.ToString() & GetResourceByIndex(24336) & endY.ToString() & GetResourceByIndex(61674)
+                line = GetResourceByIndex(38888) & linkColor & GetResourceByIndex(49124) & Convert.ToString(startX, inv) & GetResourceByIndex(23950) & Convert.ToString(startY, inv) & GetResourceByIndex(24320) & Convert.ToString(endX, inv) & GetResourceByIndex(24336) & Convert.ToString(endY, inv) & GetResourceByIndex(61674)
             End If
             text = text & GetResourceByIndex(2424) & line
             ' The label sits at the midpoint. A start of (10, 20) and an end of (30, 60) give (20,
             ' 40).
             Dim middleX As Double = CDbl((startX + endX) / 2)
             Dim middleY As Double = CDbl((startY + endY) / 2)
-            line = GetResourceByIndex(36942) & middleX.ToString() & GetResourceByIndex(23200) & middleY.ToString() & GetResourceByIndex(36966) & CStr(GetItemText(currentLink)) & GetResourceByIndex(37174)
+            line = GetResourceByIndex(36942) & middleX.ToString(inv) & GetResourceByIndex(23200) & middleY.ToString(inv) & GetResourceByIndex(36966) & System.Security.SecurityElement.Escape(CStr(GetItemText(currentLink))) & GetResourceByIndex(37174)
             text = text & GetResourceByIndex(2424) & line
             line = CStr(GetResourceByIndex(37192))
             text = text & GetResourceByIndex(2424) & line
