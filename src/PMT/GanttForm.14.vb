@@ -22,6 +22,7 @@ Namespace PMT
             Dim z, zz, zs, zsz, zl, zlz As Double
             Dim x1, y1, x2, y2 As Object
             Dim pts As List(Of PointF)
+            Dim inv As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
 
             sHeader = CStr(GetResourceObject(35810))
 
@@ -106,9 +107,9 @@ Namespace PMT
                 s = CStr(GetResourceObject(36670)) & j.ToString & CStr(GetResourceObject(22538))
                 sXML = sXML & CStr(GetResourceObject(2424)) & s
 
-                ' Numbers are formatted with the current culture, so the decimal separator follows
-                ' the machine's regional settings.
-                s = CStr(GetResourceObject(36748)) & lNodes(j).Bounds.X.ToString & CStr(GetResourceObject(23200)) & lNodes(j).Bounds.Y.ToString & CStr(GetResourceObject(23214)) & lNodes(j).Bounds.Width.ToString & CStr(GetResourceObject(22480)) & lNodes(j).Bounds.Height.ToString & CStr(GetResourceObject(36798))
+                ' Numbers are formatted with the invariant culture, so the decimal separator is a
+                ' point whatever the machine's regional settings.
+                s = CStr(GetResourceObject(36748)) & lNodes(j).Bounds.X.ToString(inv) & CStr(GetResourceObject(23200)) & lNodes(j).Bounds.Y.ToString(inv) & CStr(GetResourceObject(23214)) & lNodes(j).Bounds.Width.ToString(inv) & CStr(GetResourceObject(22480)) & lNodes(j).Bounds.Height.ToString(inv) & CStr(GetResourceObject(36798))
 
                 ' Only R, G and B are written, so the alpha channel of the fill is dropped.
                 sType = CStr(GetResourceObject(36806)) & CStr(lNodes(j).FillColor.R) & CStr(GetResourceObject(7648)) & CStr(lNodes(j).FillColor.G) & CStr(GetResourceObject(7648)) & CStr(lNodes(j).FillColor.B) & CStr(GetResourceObject(36828))
@@ -121,7 +122,7 @@ Namespace PMT
                 z = (2 * lNodes(j).Bounds.X + lNodes(j).Bounds.Width) / 2
                 zz = (2 * lNodes(j).Bounds.Y + lNodes(j).Bounds.Height) / 2 + 2
 
-                s = CStr(GetResourceObject(36942)) & z.ToString & CStr(GetResourceObject(23200)) & zz.ToString & CStr(GetResourceObject(36966)) & lNodes(j).Text & CStr(GetResourceObject(37174))
+                s = CStr(GetResourceObject(36942)) & z.ToString(inv) & CStr(GetResourceObject(23200)) & zz.ToString(inv) & CStr(GetResourceObject(36966)) & System.Security.SecurityElement.Escape(lNodes(j).Text) & CStr(GetResourceObject(37174))
                 sXML = sXML & CStr(GetResourceObject(2424)) & s
 
                 s = CStr(GetResourceObject(37192))
@@ -133,7 +134,7 @@ Namespace PMT
                 s = CStr(GetResourceObject(48872)) & j.ToString & CStr(GetResourceObject(22538))
                 sXML = sXML & CStr(GetResourceObject(2424)) & s
 
-                s = CStr(GetResourceObject(36748)) & lCaptions(j).Bounds.X.ToString & CStr(GetResourceObject(23200)) & lCaptions(j).Bounds.Y.ToString & CStr(GetResourceObject(23214)) & lCaptions(j).Bounds.Width.ToString & CStr(GetResourceObject(22480)) & lCaptions(j).Bounds.Height.ToString & CStr(GetResourceObject(36798))
+                s = CStr(GetResourceObject(36748)) & lCaptions(j).Bounds.X.ToString(inv) & CStr(GetResourceObject(23200)) & lCaptions(j).Bounds.Y.ToString(inv) & CStr(GetResourceObject(23214)) & lCaptions(j).Bounds.Width.ToString(inv) & CStr(GetResourceObject(22480)) & lCaptions(j).Bounds.Height.ToString(inv) & CStr(GetResourceObject(36798))
 
                 ' Captions reuse the box fragments for the frame and fill. Only the name prefix
                 ' and the text offset differ.
@@ -147,7 +148,7 @@ Namespace PMT
                 ' Caption text is lowered by 4 instead of 2: for Y=0 and Height=30 this gives 19.
                 zsz = (2 * lCaptions(j).Bounds.Y + lCaptions(j).Bounds.Height) / 2 + 4
 
-                s = CStr(GetResourceObject(36942)) & zs.ToString & CStr(GetResourceObject(23200)) & zsz.ToString & CStr(GetResourceObject(36966)) & lCaptions(j).Text & CStr(GetResourceObject(37174))
+                s = CStr(GetResourceObject(36942)) & zs.ToString(inv) & CStr(GetResourceObject(23200)) & zsz.ToString(inv) & CStr(GetResourceObject(36966)) & System.Security.SecurityElement.Escape(lCaptions(j).Text) & CStr(GetResourceObject(37174))
                 sXML = sXML & CStr(GetResourceObject(2424)) & s
 
                 s = CStr(GetResourceObject(37192))
@@ -172,11 +173,11 @@ Namespace PMT
                 ' known Red or Blue matches. An equal FromArgb value goes to Else. Red and Else
                 ' share the middle fragment and differ only in the closing one.
                 If lLinks(j).DrawColor = Color.Red Then
-                    s = CStr(GetResourceObject(38888)) & sType & CStr(GetResourceObject(49124)) & x1.ToString() & CStr(GetResourceObject(23950)) & y1.ToString() & CStr(GetResourceObject(24320)) & x2.ToString() & CStr(GetResourceObject(24336)) & y2.ToString() & CStr(GetResourceObject(49178))
+                    s = CStr(GetResourceObject(38888)) & sType & CStr(GetResourceObject(49124)) & Convert.ToString(x1, inv) & CStr(GetResourceObject(23950)) & Convert.ToString(y1, inv) & CStr(GetResourceObject(24320)) & Convert.ToString(x2, inv) & CStr(GetResourceObject(24336)) & Convert.ToString(y2, inv) & CStr(GetResourceObject(49178))
                 ElseIf lLinks(j).DrawColor = Color.Blue Then
-                    s = CStr(GetResourceObject(38888)) & sType & CStr(GetResourceObject(61568)) & x1.ToString() & CStr(GetResourceObject(23950)) & y1.ToString() & CStr(GetResourceObject(24320)) & x2.ToString() & CStr(GetResourceObject(24336)) & y2.ToString() & CStr(GetResourceObject(49310))
+                    s = CStr(GetResourceObject(38888)) & sType & CStr(GetResourceObject(61568)) & Convert.ToString(x1, inv) & CStr(GetResourceObject(23950)) & Convert.ToString(y1, inv) & CStr(GetResourceObject(24320)) & Convert.ToString(x2, inv) & CStr(GetResourceObject(24336)) & Convert.ToString(y2, inv) & CStr(GetResourceObject(49310))
                 Else
-                    s = CStr(GetResourceObject(38888)) & sType & CStr(GetResourceObject(49124)) & x1.ToString() & CStr(GetResourceObject(23950)) & y1.ToString() & CStr(GetResourceObject(24320)) & x2.ToString() & CStr(GetResourceObject(24336)) & y2.ToString() & CStr(GetResourceObject(61674))
+                    s = CStr(GetResourceObject(38888)) & sType & CStr(GetResourceObject(49124)) & Convert.ToString(x1, inv) & CStr(GetResourceObject(23950)) & Convert.ToString(y1, inv) & CStr(GetResourceObject(24320)) & Convert.ToString(x2, inv) & CStr(GetResourceObject(24336)) & Convert.ToString(y2, inv) & CStr(GetResourceObject(61674))
                 End If
                 sXML = sXML & CStr(GetResourceObject(2424)) & s
 
@@ -185,7 +186,7 @@ Namespace PMT
                 zl = CDbl((x1 + x2) / 2)
                 zlz = CDbl((y1 + y2) / 2)
 
-                s = CStr(GetResourceObject(36942)) & zl.ToString & CStr(GetResourceObject(23200)) & zlz.ToString & CStr(GetResourceObject(36966)) & lLinks(j).Text & CStr(GetResourceObject(37174))
+                s = CStr(GetResourceObject(36942)) & zl.ToString(inv) & CStr(GetResourceObject(23200)) & zlz.ToString(inv) & CStr(GetResourceObject(36966)) & System.Security.SecurityElement.Escape(lLinks(j).Text) & CStr(GetResourceObject(37174))
                 sXML = sXML & CStr(GetResourceObject(2424)) & s
 
                 s = CStr(GetResourceObject(37192))
