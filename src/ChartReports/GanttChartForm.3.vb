@@ -111,8 +111,7 @@ Partial Public Class GanttChartForm
     End Sub
 
     ''' <summary>
-    ''' Enlarges all seven chart fonts by 2 in each font's Size. The two resource fonts are rebuilt
-    ''' without a unit argument, so they come back in points. The other five keep their own Unit.
+    ''' Enlarges all seven chart fonts by 2 in each font's Size. Each font keeps its own Unit.
     ''' </summary>
     Private Sub ApplyFontDefaults(ByVal sender As Object, ByVal e As System.EventArgs) Handles _zoomInMenuItem.Click
         Dim newfontsize As Single
@@ -127,13 +126,13 @@ Partial Public Class GanttChartForm
         fontResourceLoad = GetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontResourceLoad.Size
         newfontsize += 2
-        SetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontResourceLoad.Name, newfontsize, fontResourceLoad.Style))
+        SetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontResourceLoad.Name, newfontsize, fontResourceLoad.Style, fontResourceLoad.Unit))
         fontResourceLoad = Nothing
 
         fontResource = GetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontResource.Size
         newfontsize += 2
-        SetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontResource.Name, newfontsize, fontResource.Style))
+        SetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontResource.Name, newfontsize, fontResource.Style, fontResource.Unit))
         fontResource = Nothing
 
         fontTickStep = GetTickStepLabelFont(GetMajorTickStep(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults)))
@@ -172,8 +171,8 @@ Partial Public Class GanttChartForm
     ''' <summary>
     ''' Shrinks all seven fonts by 1 point. It reads SizeInPoints and rebuilds each font in points,
     ''' so one enlarge followed by one shrink does not restore the size: 8 pt becomes 10 pt, then 9
-    ''' pt. A font at 1 pt or less gives a size of zero or below, which the Font constructor rejects
-    ''' with an exception.
+    ''' pt. A font at 1 pt or less keeps its size, since the Font constructor rejects a size of zero
+    ''' or below.
     ''' </summary>
     Private Sub ResetFontDefaults(ByVal sender As Object, ByVal e As System.EventArgs) Handles _zoomOutMenuItem.Click
         Dim newfontsize As Single
@@ -187,43 +186,43 @@ Partial Public Class GanttChartForm
 
         fontResourceLoad = GetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontResourceLoad.SizeInPoints
-        newfontsize -= 1
+        If newfontsize > 1 Then newfontsize -= 1
         SetResourceLoadLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontResourceLoad.Name, newfontsize, fontResourceLoad.Style))
         fontResourceLoad = Nothing
 
         fontResource = GetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontResource.SizeInPoints
-        newfontsize -= 1
+        If newfontsize > 1 Then newfontsize -= 1
         SetResourceLabelFont(GetResource(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontResource.Name, newfontsize, fontResource.Style))
         fontResource = Nothing
 
         fontTickStep = GetTickStepLabelFont(GetMajorTickStep(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults)))
         newfontsize = fontTickStep.SizeInPoints
-        newfontsize -= 1
+        If newfontsize > 1 Then newfontsize -= 1
         SetTickLabelFont(GetMajorTickStep(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults)), New System.Drawing.Font(fontTickStep.Name, newfontsize, fontTickStep.Style))
         fontTickStep = Nothing
 
         fontLabelY = GetChartLabelFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontLabelY.SizeInPoints
-        newfontsize -= 1
+        If newfontsize > 1 Then newfontsize -= 1
         SetLabelFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontLabelY.Name, newfontsize, fontLabelY.Style))
         fontLabelY = Nothing
 
         fontCaptionX = GetChartCaptionFontX(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontCaptionX.SizeInPoints
-        newfontsize -= 1
+        If newfontsize > 1 Then newfontsize -= 1
         SetCaptionFontX(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontCaptionX.Name, newfontsize, fontCaptionX.Style))
         fontCaptionX = Nothing
 
         fontCaptionY = GetChartCaptionFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontCaptionY.SizeInPoints
-        newfontsize -= 1
+        If newfontsize > 1 Then newfontsize -= 1
         SetCaptionFontY(GetChartProperties(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontCaptionY.Name, newfontsize, fontCaptionY.Style))
         fontCaptionY = Nothing
 
         fontOperation = GetOperationCaptionFont(GetOperation(DirectCast(GetPomGantt(Me), POMGantt).Defaults))
         newfontsize = fontOperation.SizeInPoints
-        newfontsize -= 1
+        If newfontsize > 1 Then newfontsize -= 1
         SetOperationCaptionFont(GetOperation(DirectCast(GetPomGantt(Me), POMGantt).Defaults), New System.Drawing.Font(fontOperation.Name, newfontsize, fontOperation.Style))
         fontOperation = Nothing
 
