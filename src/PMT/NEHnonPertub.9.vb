@@ -106,20 +106,19 @@ Partial Public Class NEHnonPertub
         Dim unitlabelfont As Font
 
 
-        ' Each size grows by 2 in the font's own unit, for example 8 pt to 10 pt. The two resource
-        ' fonts pass no unit, so they are rebuilt in points.
+        ' Each size grows by 2 in the font's own unit, for example 8 pt to 10 pt.
         unitlabelfont = PomGantt1.Defaults.Resource.LoadLabelFont
         schriftgr = unitlabelfont.Size
         schriftgr = schriftgr + 2
         PomGantt1.Defaults.Resource.LoadLabelFont = New Font(unitlabelfont.Name, schriftgr,
-                                    unitlabelfont.Style)
+                                    unitlabelfont.Style, unitlabelfont.Unit)
         unitlabelfont = Nothing
 
         unitnamefont = PomGantt1.Defaults.Resource.LabelFont
         schriftgr = unitnamefont.Size
         schriftgr = schriftgr + 2
         PomGantt1.Defaults.Resource.LabelFont =
-            New Font(unitnamefont.Name, schriftgr, unitnamefont.Style)
+            New Font(unitnamefont.Name, schriftgr, unitnamefont.Style, unitnamefont.Unit)
         unitnamefont = Nothing
 
         xvalfont = PomGantt1.Defaults.Chart.MajorTickStep.LabelFont
@@ -174,17 +173,17 @@ Partial Public Class NEHnonPertub
 
         unitlabelfont = PomGantt1.Defaults.Resource.LoadLabelFont
         ' SizeInPoints is read and no unit is passed, so every font becomes a point font one point
-        ' smaller. The Font constructor rejects sizes of zero or less, so a font at 1 point cannot
-        ' be shrunk again.
+        ' smaller. The Font constructor rejects sizes of zero or less, so a font at 1 point or less
+        ' keeps its size.
         schriftgr = unitlabelfont.SizeInPoints
-        schriftgr = schriftgr - 1
+        If schriftgr > 1 Then schriftgr = schriftgr - 1
         PomGantt1.Defaults.Resource.LoadLabelFont = New Font(unitlabelfont.Name, schriftgr, _
                                     unitlabelfont.Style)
         unitlabelfont = Nothing
 
         unitnamefont = PomGantt1.Defaults.Resource.LabelFont
         schriftgr = unitnamefont.SizeInPoints
-        schriftgr = schriftgr - 1
+        If schriftgr > 1 Then schriftgr = schriftgr - 1
         PomGantt1.Defaults.Resource.LabelFont = _
             New Font(unitnamefont.Name, schriftgr, _
                         unitnamefont.Style)
@@ -192,7 +191,7 @@ Partial Public Class NEHnonPertub
 
         xvalfont = PomGantt1.Defaults.Chart.MajorTickStep.LabelFont
         schriftgr = xvalfont.SizeInPoints
-        schriftgr = schriftgr - 1
+        If schriftgr > 1 Then schriftgr = schriftgr - 1
         PomGantt1.Defaults.Chart.MajorTickStep.LabelFont = _
             New Font(xvalfont.Name, schriftgr, _
                         xvalfont.Style)
@@ -200,14 +199,14 @@ Partial Public Class NEHnonPertub
 
         yvalfont = PomGantt1.Defaults.Chart.LabelFontY
         schriftgr = yvalfont.SizeInPoints
-        schriftgr = schriftgr - 1
+        If schriftgr > 1 Then schriftgr = schriftgr - 1
         PomGantt1.Defaults.Chart.LabelFontY = New Font(yvalfont.Name, schriftgr, _
                                                        yvalfont.Style)
         yvalfont = Nothing
 
         labelfont = PomGantt1.Defaults.Chart.CaptionFontX
         schriftgr = labelfont.SizeInPoints
-        schriftgr = schriftgr - 1
+        If schriftgr > 1 Then schriftgr = schriftgr - 1
         PomGantt1.Defaults.Chart.CaptionFontX = _
             New Font(labelfont.Name, schriftgr, _
                             labelfont.Style)
@@ -215,7 +214,7 @@ Partial Public Class NEHnonPertub
 
         legendfont = PomGantt1.Defaults.Chart.CaptionFontY
         schriftgr = legendfont.SizeInPoints
-        schriftgr = schriftgr - 1
+        If schriftgr > 1 Then schriftgr = schriftgr - 1
         PomGantt1.Defaults.Chart.CaptionFontY = _
             New Font(legendfont.Name, schriftgr, _
                       legendfont.Style)
@@ -223,7 +222,7 @@ Partial Public Class NEHnonPertub
 
         defaultfont = PomGantt1.Defaults.Operation.CaptionFont
         schriftgr = defaultfont.SizeInPoints
-        schriftgr = schriftgr - 1
+        If schriftgr > 1 Then schriftgr = schriftgr - 1
         PomGantt1.Defaults.Operation.CaptionFont = _
             New Font(defaultfont.Name, schriftgr, _
                       defaultfont.Style)
