@@ -88,17 +88,16 @@ Partial Public Class Mehrlos
     End Sub
 
     Private Sub IncreaseDefaultFonts(sender As Object, e As EventArgs) Handles ZeichenVergrößernToolStripMenuItem.Click
-        ' Each size grows by 2 in the font's own unit, for example 10 pt to 12 pt. The two
-        ' resource fonts are rebuilt without a unit, so their new size is read as points.
+        ' Each size grows by 2 in the font's own unit, for example 10 pt to 12 pt.
         Dim a_besch = GanttObjekt.Defaults.Resource.LoadLabelFont
         Dim groesse = a_besch.Size
         groesse += 2
-        GanttObjekt.Defaults.Resource.LoadLabelFont = New Font(a_besch.Name, groesse, a_besch.Style)
+        GanttObjekt.Defaults.Resource.LoadLabelFont = New Font(a_besch.Name, groesse, a_besch.Style, a_besch.Unit)
 
         a_besch = GanttObjekt.Defaults.Resource.LabelFont
         groesse = a_besch.Size
         groesse += 2
-        GanttObjekt.Defaults.Resource.LabelFont = New Font(a_besch.Name, groesse, a_besch.Style)
+        GanttObjekt.Defaults.Resource.LabelFont = New Font(a_besch.Name, groesse, a_besch.Style, a_besch.Unit)
 
         a_besch = GanttObjekt.Defaults.Chart.MajorTickStep.LabelFont
         groesse = a_besch.Size
@@ -130,41 +129,41 @@ Partial Public Class Mehrlos
 
     Private Sub DecreaseDefaultFonts(sender As Object, e As EventArgs) Handles ZeichenVerkleinernToolStripMenuItem.Click
         ' Sizes are read in points and shrink by 1, so an increase followed by a decrease does not
-        ' restore them: 10 pt becomes 12 pt, then 11 pt. There is no lower limit, and the Font
-        ' constructor throws once a size reaches zero or less.
+        ' restore them: 10 pt becomes 12 pt, then 11 pt. A size at 1 pt or less is kept, since the
+        ' Font constructor throws for a size of zero or less.
         Dim a_besch = GanttObjekt.Defaults.Resource.LoadLabelFont
         Dim groesse = a_besch.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         GanttObjekt.Defaults.Resource.LoadLabelFont = New Font(a_besch.Name, groesse, a_besch.Style)
 
         a_besch = GanttObjekt.Defaults.Resource.LabelFont
         groesse = a_besch.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         GanttObjekt.Defaults.Resource.LabelFont = New Font(a_besch.Name, groesse, a_besch.Style)
 
         a_besch = GanttObjekt.Defaults.Chart.MajorTickStep.LabelFont
         groesse = a_besch.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         GanttObjekt.Defaults.Chart.MajorTickStep.LabelFont = New Font(a_besch.Name, groesse, a_besch.Style)
 
         a_besch = GanttObjekt.Defaults.Chart.LabelFontY
         groesse = a_besch.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         GanttObjekt.Defaults.Chart.LabelFontY = New Font(a_besch.Name, groesse, a_besch.Style)
 
         a_besch = GanttObjekt.Defaults.Chart.CaptionFontX
         groesse = a_besch.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         GanttObjekt.Defaults.Chart.CaptionFontX = New Font(a_besch.Name, groesse, a_besch.Style)
 
         a_besch = GanttObjekt.Defaults.Chart.CaptionFontY
         groesse = a_besch.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         GanttObjekt.Defaults.Chart.CaptionFontY = New Font(a_besch.Name, groesse, a_besch.Style)
 
         a_besch = GanttObjekt.Defaults.Operation.CaptionFont
         groesse = a_besch.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         GanttObjekt.Defaults.Operation.CaptionFont = New Font(a_besch.Name, groesse, a_besch.Style)
 
         GanttObjekt.Refresh()
