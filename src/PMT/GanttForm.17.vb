@@ -94,15 +94,15 @@ Partial Public Class GanttForm
         loadFont = MYgantt.Defaults.ResourceSettings.LoadLabelFont
         groesse = loadFont.Size
         ' Adds 2 in the font's own unit, for example 10 pt to 12 pt. These two fonts are rebuilt
-        ' without a unit, so the new size is read as points.
+        ' in that unit too.
         groesse += 2.0F
-        MYgantt.Defaults.ResourceSettings.LoadLabelFont = New Font(loadFont.Name, groesse, loadFont.Style)
+        MYgantt.Defaults.ResourceSettings.LoadLabelFont = New Font(loadFont.Name, groesse, loadFont.Style, loadFont.Unit)
         loadFont = Nothing
 
         resourceFont = MYgantt.Defaults.ResourceSettings.ResourceLabelFont
         groesse = resourceFont.Size
         groesse += 2.0F
-        MYgantt.Defaults.ResourceSettings.ResourceLabelFont = New Font(resourceFont.Name, groesse, resourceFont.Style)
+        MYgantt.Defaults.ResourceSettings.ResourceLabelFont = New Font(resourceFont.Name, groesse, resourceFont.Style, resourceFont.Unit)
         resourceFont = Nothing
 
         axisFont = MYgantt.Defaults.ChartSettings.MajorTickStep.LabelFont
@@ -155,45 +155,45 @@ Partial Public Class GanttForm
         ' 9 pt and becomes 8 pt. So one increase followed by one decrease does not restore the
         ' start size.
         groesse = loadFont.SizeInPoints
-        ' A result of 0 or less makes the Font constructor throw ArgumentException. Fonts replaced
-        ' before that stay changed, and Refresh is not reached.
-        groesse -= 1
+        ' A font at 1 point or less keeps its size, since the Font constructor throws
+        ' ArgumentException for a size of 0 or less.
+        If groesse > 1 Then groesse -= 1
         MYgantt.Defaults.ResourceSettings.LoadLabelFont = New Font(loadFont.Name, groesse, loadFont.Style)
         loadFont = Nothing
 
         resourceFont = MYgantt.Defaults.ResourceSettings.ResourceLabelFont
         groesse = resourceFont.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         MYgantt.Defaults.ResourceSettings.ResourceLabelFont = New Font(resourceFont.Name, groesse, resourceFont.Style)
         resourceFont = Nothing
 
         axisFont = MYgantt.Defaults.ChartSettings.MajorTickStep.LabelFont
         groesse = axisFont.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         MYgantt.Defaults.ChartSettings.MajorTickStep.LabelFont = New Font(axisFont.Name, groesse, axisFont.Style)
         axisFont = Nothing
 
         labelFontY = MYgantt.Defaults.ChartSettings.LabelFontY
         groesse = labelFontY.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         MYgantt.Defaults.ChartSettings.LabelFontY = New Font(labelFontY.Name, groesse, labelFontY.Style)
         labelFontY = Nothing
 
         captionFontX = MYgantt.Defaults.ChartSettings.CaptionFontX
         groesse = captionFontX.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         MYgantt.Defaults.ChartSettings.CaptionFontX = New Font(captionFontX.Name, groesse, captionFontX.Style)
         captionFontX = Nothing
 
         captionFontY = MYgantt.Defaults.ChartSettings.CaptionFontY
         groesse = captionFontY.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         MYgantt.Defaults.ChartSettings.CaptionFontY = New Font(captionFontY.Name, groesse, captionFontY.Style)
         captionFontY = Nothing
 
         operationFont = MYgantt.Defaults.OperationSettings.CaptionFont
         groesse = operationFont.SizeInPoints
-        groesse -= 1
+        If groesse > 1 Then groesse -= 1
         MYgantt.Defaults.OperationSettings.CaptionFont = New Font(operationFont.Name, groesse, operationFont.Style)
         operationFont = Nothing
 
