@@ -11,9 +11,9 @@ Partial Public Class GanttChartForm
                 ' The footer row of column factors exists only after a successful load, so the
                 ' sizer row spans header, data rows and footer. With 5 data rows of height 20 that
                 ' is 140 here and 120 below.
-                C1Sizer1.Grid.Rows(1).Size = Glsys.Rows(0).Height * (_rowCount + 2)
+                C1Sizer1.Grid.Rows(1).Size = Glsys.Rows(0).HeightDisplay * (_rowCount + 2)
             Else
-                C1Sizer1.Grid.Rows(1).Size = Glsys.Rows(0).Height * (_rowCount + 1)
+                C1Sizer1.Grid.Rows(1).Size = Glsys.Rows(0).HeightDisplay * (_rowCount + 1)
             End If
         Catch ex As Exception
         End Try
