@@ -42,9 +42,9 @@ Partial Public Class GanttChartForm
         If LoadSucceeded Then
             ' Scroll bars are off, so the sizer row must be tall enough for every grid row. With a
             ' row height of 20 and 5 machines, this is 140 after a successful load, otherwise 120.
-            C1Sizer1.Grid.Rows(1).Size = glsys.Rows(0).Height * (_rowCount + 2)
+            C1Sizer1.Grid.Rows(1).Size = glsys.Rows(0).HeightDisplay * (_rowCount + 2)
         Else
-            C1Sizer1.Grid.Rows(1).Size = glsys.Rows(0).Height * (_rowCount + 1)
+            C1Sizer1.Grid.Rows(1).Size = glsys.Rows(0).HeightDisplay * (_rowCount + 1)
         End If
 
         With glsys
