@@ -86,9 +86,9 @@ Partial Public Class GanttChartForm
         ' height is reserved: with a row height of 20 and _rowCount 5 that gives 140 instead of
         ' 120.
         If Me.LoadSucceeded Then
-            CType(GetC1Sizer(Me), C1Sizer).Grid.Rows(1).Size = CType(GetGlsys(Me), C1FlexGrid).Rows(0).Height * (_rowCount + 2)
+            CType(GetC1Sizer(Me), C1Sizer).Grid.Rows(1).Size = CType(GetGlsys(Me), C1FlexGrid).Rows(0).HeightDisplay * (_rowCount + 2)
         Else
-            CType(GetC1Sizer(Me), C1Sizer).Grid.Rows(1).Size = CType(GetGlsys(Me), C1FlexGrid).Rows(0).Height * (_rowCount + 1)
+            CType(GetC1Sizer(Me), C1Sizer).Grid.Rows(1).Size = CType(GetGlsys(Me), C1FlexGrid).Rows(0).HeightDisplay * (_rowCount + 1)
         End If
     End Sub
 
