@@ -27,12 +27,14 @@ Partial Public Class SilvMeal
     Private Sub DrawConfidenceBand(flexChart As C1.Win.Chart.FlexChart, re As C1.Chart.IRenderEngine, x As Double, y As Double, x2 As Double, y2 As Double, color As System.Drawing.Color)
         Dim p1 As Object = flexChart.DataToPoint(New System.Drawing.PointF(x, y))
         Dim p2 As Object = flexChart.DataToPoint(New System.Drawing.PointF(x2, y2))
-        re.SetFill(New System.Drawing.SolidBrush(color))
-        ' A transparent stroke leaves the band without an outline.
-        re.SetStroke(New System.Drawing.SolidBrush(System.Drawing.Color.Transparent))
-        ' DrawRect needs a top-left corner and a positive size. Screen Y grows downward, so the
-        ' data top maps to the smaller pixel Y. Min and Abs make the corner order irrelevant.
-        re.DrawRect(Math.Min(p1.X, p2.X), Math.Min(p1.Y, p2.Y), Math.Abs(p2.X - p1.X), Math.Abs(p2.Y - p1.Y))
+        Using fillBrush As New System.Drawing.SolidBrush(color), strokeBrush As New System.Drawing.SolidBrush(System.Drawing.Color.Transparent)
+            re.SetFill(fillBrush)
+            ' A transparent stroke leaves the band without an outline.
+            re.SetStroke(strokeBrush)
+            ' DrawRect needs a top-left corner and a positive size. Screen Y grows downward, so the
+            ' data top maps to the smaller pixel Y. Min and Abs make the corner order irrelevant.
+            re.DrawRect(Math.Min(p1.X, p2.X), Math.Min(p1.Y, p2.Y), Math.Abs(p2.X - p1.X), Math.Abs(p2.Y - p1.Y))
+        End Using
 
     End Sub
 
