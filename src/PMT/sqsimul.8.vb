@@ -132,12 +132,14 @@ Namespace PMT
             Dim p1 As Object = fc.DataToPoint(New PointF(CSng(xmin), CSng(ymin)))
             Dim p2 As Object = fc.DataToPoint(New PointF(CSng(xmax), CSng(ymax)))
 
-            engine.SetFill(New System.Drawing.SolidBrush(highlightColor))
-            engine.SetStroke(New System.Drawing.SolidBrush(Color.Transparent))
+            Using fillBrush As New System.Drawing.SolidBrush(highlightColor), strokeBrush As New System.Drawing.SolidBrush(Color.Transparent)
+                engine.SetFill(fillBrush)
+                engine.SetStroke(strokeBrush)
 
-            ' Screen Y grows downward, so p1 can lie below p2; Min and Abs keep the rectangle's
-            ' origin top-left and its size non-negative.
-            engine.DrawRect(Math.Min(p1.X, p2.X), Math.Min(p1.Y, p2.Y), Math.Abs(p2.X - p1.X), Math.Abs(p2.Y - p1.Y))
+                ' Screen Y grows downward, so p1 can lie below p2; Min and Abs keep the rectangle's
+                ' origin top-left and its size non-negative.
+                engine.DrawRect(Math.Min(p1.X, p2.X), Math.Min(p1.Y, p2.Y), Math.Abs(p2.X - p1.X), Math.Abs(p2.Y - p1.Y))
+            End Using
         End Sub
         Private Sub OnChartRender(sender As Object, e As RenderEventArgs) Handles FlexChart1.Rendering
             'Render Event von Flexchart überschreiben
