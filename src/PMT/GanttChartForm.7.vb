@@ -3,6 +3,9 @@ Imports C1.Win.C1FlexGrid
 Namespace PMT
     Partial Public Class GanttChartForm
         Inherits Form
+        Dim _captionFont As System.Drawing.Font
+        Dim _axisCaptionFont As System.Drawing.Font
+        Dim _tickLabelFont As System.Drawing.Font
 
         ''' <summary>
         ''' Builds the chart from the current matrices: axis style and ticks, one resource row per
@@ -40,16 +43,21 @@ Namespace PMT
             SetCapacityPen(GetResource(chart.Defaults), YellowGreenPen())
             SetLoadPen(GetResource(chart.Defaults), RedPen())
             SetLoadFormat(GetResource(chart.Defaults), GetLookupItem(2254))
-            SetOperationCaptionFont(GetOperation(chart.Defaults), New Font(CStr(GetFontName(GetControlFont(chart))), 12.0!, GetFontStyle(GetControlFont(chart)), GetFontUnit(GetControlFont(chart))))
+            If _captionFont Is Nothing Then
+                _captionFont = New Font(CStr(GetFontName(GetControlFont(chart))), 12.0!, GetFontStyle(GetControlFont(chart)), GetFontUnit(GetControlFont(chart)))
+                _axisCaptionFont = New Font(CStr(GetFontName(GetControlFont(chart))), 10.0!, GetFontStyle(GetControlFont(chart)), GetFontUnit(GetControlFont(chart)))
+                _tickLabelFont = New Font(CStr(GetFontName(GetControlFont(chart))), 9.0!, GetFontStyle(GetControlFont(chart)), GetFontUnit(GetControlFont(chart)))
+            End If
+            SetOperationCaptionFont(GetOperation(chart.Defaults), _captionFont)
             SetLoadBrush(GetResource(chart.Defaults), RedBrush())
             SetInvalidLoadPen(GetResource(chart.Defaults), RedPen())
             SetInvalidLoadBrush(GetResource(chart.Defaults), RedBrush())
             SetAllowDragging(GetOperation(chart.Defaults), POMGantt.DragTypes.NotAllowed)
-            SetCaptionFontX(GetChartProperties(chart.Defaults), New Font(CStr(GetFontName(GetControlFont(chart))), 10.0!, GetFontStyle(GetControlFont(chart)), GetFontUnit(GetControlFont(chart))))
-            SetCaptionFontY(GetChartProperties(chart.Defaults), New Font(CStr(GetFontName(GetControlFont(chart))), 10.0!, GetFontStyle(GetControlFont(chart)), GetFontUnit(GetControlFont(chart))))
-            SetTickLabelFont(GetMajorTickStep(GetChartProperties(chart.Defaults)), New Font(CStr(GetFontName(GetControlFont(chart))), 9.0!, GetFontStyle(GetControlFont(chart)), GetFontUnit(GetControlFont(chart))))
-            SetTickLabelFont(GetMinorTickStep(GetChartProperties(chart.Defaults)), New Font(CStr(GetFontName(GetControlFont(chart))), 9.0!, GetFontStyle(GetControlFont(chart)), GetFontUnit(GetControlFont(chart))))
-            SetLabelFontY(GetChartProperties(chart.Defaults), New Font(CStr(GetFontName(GetControlFont(chart))), 9.0!, GetFontStyle(GetControlFont(chart)), GetFontUnit(GetControlFont(chart))))
+            SetCaptionFontX(GetChartProperties(chart.Defaults), _axisCaptionFont)
+            SetCaptionFontY(GetChartProperties(chart.Defaults), _axisCaptionFont)
+            SetTickLabelFont(GetMajorTickStep(GetChartProperties(chart.Defaults)), _tickLabelFont)
+            SetTickLabelFont(GetMinorTickStep(GetChartProperties(chart.Defaults)), _tickLabelFont)
+            SetLabelFontY(GetChartProperties(chart.Defaults), _tickLabelFont)
 
             ' Without colours, bars, period bands and the chart area are all white, so only
             ' outlines and grid lines separate them.
