@@ -115,23 +115,22 @@ Namespace PMT
             Dim loadLabelFont, resourceLabelFont, tickLabelFont, labelFontY, captionFontX, captionFontY, operationCaptionFont As Font
 
             loadLabelFont = ScheduleChart.Defaults.Resource.LoadLabelFont
-            ' Size is in the font's own unit. This font and the next are rebuilt without a unit,
-            ' so that number is taken as points.
+            ' Size is in the font's own unit, and every font is rebuilt in that unit.
             BeschriftungGroeße = loadLabelFont.Size
             BeschriftungGroeße += 2
-            ScheduleChart.Defaults.Resource.LoadLabelFont = New Font(loadLabelFont.Name, BeschriftungGroeße, loadLabelFont.Style)
+            ScheduleChart.Defaults.Resource.LoadLabelFont = New Font(loadLabelFont.Name, BeschriftungGroeße, loadLabelFont.Style, loadLabelFont.Unit)
             loadLabelFont = Nothing
 
             resourceLabelFont = ScheduleChart.Defaults.Resource.LabelFont
             BeschriftungGroeße = resourceLabelFont.Size
             BeschriftungGroeße += 2
-            ScheduleChart.Defaults.Resource.LabelFont = New Font(resourceLabelFont.Name, BeschriftungGroeße, resourceLabelFont.Style)
+            ScheduleChart.Defaults.Resource.LabelFont = New Font(resourceLabelFont.Name, BeschriftungGroeße, resourceLabelFont.Style, resourceLabelFont.Unit)
             resourceLabelFont = Nothing
 
             tickLabelFont = ScheduleChart.Defaults.Chart.MajorTickStep.LabelFont
             BeschriftungGroeße = tickLabelFont.Size
             BeschriftungGroeße += 2
-            ' From here on the original unit is kept, so the +2 is in that unit.
+            ' The original unit is kept, so the +2 is in that unit.
             ScheduleChart.Defaults.Chart.MajorTickStep.LabelFont = New Font(tickLabelFont.Name, BeschriftungGroeße, tickLabelFont.Style, tickLabelFont.Unit)
             tickLabelFont = Nothing
 
@@ -172,45 +171,45 @@ Namespace PMT
 
             loadLabelFont = ScheduleChart.Defaults.Resource.LoadLabelFont
             BeschriftungGroeße = loadLabelFont.SizeInPoints
-            BeschriftungGroeße -= 1
+            If BeschriftungGroeße > 1 Then BeschriftungGroeße -= 1
             ScheduleChart.Defaults.Resource.LoadLabelFont = New Font(loadLabelFont.Name, BeschriftungGroeße, loadLabelFont.Style)
             loadLabelFont = Nothing
 
             resourceLabelFont = ScheduleChart.Defaults.Resource.LabelFont
             BeschriftungGroeße = resourceLabelFont.SizeInPoints
-            BeschriftungGroeße -= 1
+            If BeschriftungGroeße > 1 Then BeschriftungGroeße -= 1
             ScheduleChart.Defaults.Resource.LabelFont = New Font(resourceLabelFont.Name, BeschriftungGroeße, resourceLabelFont.Style)
             resourceLabelFont = Nothing
 
             tickLabelFont = ScheduleChart.Defaults.Chart.MajorTickStep.LabelFont
             BeschriftungGroeße = tickLabelFont.SizeInPoints
-            BeschriftungGroeße -= 1
+            If BeschriftungGroeße > 1 Then BeschriftungGroeße -= 1
             ScheduleChart.Defaults.Chart.MajorTickStep.LabelFont = New Font(tickLabelFont.Name, BeschriftungGroeße, tickLabelFont.Style)
             tickLabelFont = Nothing
 
             labelFontY = ScheduleChart.Defaults.Chart.LabelFontY
             BeschriftungGroeße = labelFontY.SizeInPoints
-            BeschriftungGroeße -= 1
+            If BeschriftungGroeße > 1 Then BeschriftungGroeße -= 1
             ScheduleChart.Defaults.Chart.LabelFontY = New Font(labelFontY.Name, BeschriftungGroeße, labelFontY.Style)
             labelFontY = Nothing
 
             captionFontX = ScheduleChart.Defaults.Chart.CaptionFontX
             BeschriftungGroeße = captionFontX.SizeInPoints
-            BeschriftungGroeße -= 1
+            If BeschriftungGroeße > 1 Then BeschriftungGroeße -= 1
             ScheduleChart.Defaults.Chart.CaptionFontX = New Font(captionFontX.Name, BeschriftungGroeße, captionFontX.Style)
             captionFontX = Nothing
 
             captionFontY = ScheduleChart.Defaults.Chart.CaptionFontY
             BeschriftungGroeße = captionFontY.SizeInPoints
-            BeschriftungGroeße -= 1
+            If BeschriftungGroeße > 1 Then BeschriftungGroeße -= 1
             ScheduleChart.Defaults.Chart.CaptionFontY = New Font(captionFontY.Name, BeschriftungGroeße, captionFontY.Style)
             captionFontY = Nothing
 
             operationCaptionFont = ScheduleChart.Defaults.Operation.CaptionFont
             BeschriftungGroeße = operationCaptionFont.SizeInPoints
-            ' Once a size is down to 1 point, another decrease gives 0 and the Font constructor
-            ' throws ArgumentException, so this font and the ones after it stay unchanged.
-            BeschriftungGroeße -= 1
+            ' A font at 1 point or less keeps its size, since the Font constructor throws
+            ' ArgumentException for a size of 0 or less.
+            If BeschriftungGroeße > 1 Then BeschriftungGroeße -= 1
             ScheduleChart.Defaults.Operation.CaptionFont = New Font(operationCaptionFont.Name, BeschriftungGroeße, operationCaptionFont.Style)
             operationCaptionFont = Nothing
 
