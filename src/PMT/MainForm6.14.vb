@@ -5,17 +5,16 @@ Partial Public Class MainForm6
     Private Sub GrowFontStyles(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim size As Single
         Dim loadFont, labelFont, tickFont, yLabelFont, xCaptionFont, yCaptionFont, opFont As System.Drawing.Font
-        ' Each font grows by 2 in its own unit. The first two are rebuilt without a unit, so the
-        ' constructor defaults them to points. The rest keep their unit.
+        ' Each font grows by 2 in its own unit, and every font keeps its unit.
         loadFont = CType(GetResourceLoadLabelFont(GetResourceProperties(CType(ReadGanttView(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSize(loadFont)
         size = size + 2
-        SetResourceLoadLabelFont(GetResourceProperties(CType(ReadGanttView(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(loadFont)), size, GetFontStyle(loadFont)))
+        SetResourceLoadLabelFont(GetResourceProperties(CType(ReadGanttView(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(loadFont)), size, GetFontStyle(loadFont), GetFontUnit(loadFont)))
         loadFont = Nothing
         labelFont = CType(GetResourceLabelFont(GetResourceProperties(CType(ReadGanttView(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSize(labelFont)
         size = size + 2
-        SetResourceLabelFont(GetResourceProperties(CType(ReadGanttView(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(labelFont)), size, GetFontStyle(labelFont)))
+        SetResourceLabelFont(GetResourceProperties(CType(ReadGanttView(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(labelFont)), size, GetFontStyle(labelFont), GetFontUnit(labelFont)))
         labelFont = Nothing
         tickFont = CType(GetTickStepLabelFont(GetMajorTickStep(GetChartProperties(CType(ReadGanttView(Me), POMGantt).Defaults))), System.Drawing.Font)
         size = GetFontSize(tickFont)
@@ -51,41 +50,40 @@ Partial Public Class MainForm6
         Dim loadFont, labelFont, tickFont, yLabelFont, xCaptionFont, yCaptionFont, opFont As System.Drawing.Font
         ' Each font shrinks by 1 point, and every rebuilt font is in points whatever its former
         ' unit. One grow followed by one shrink therefore does not return to the starting size. A
-        ' result of 0 or below makes the Font constructor throw, and the refresh below is then
-        ' skipped.
+        ' font at 1 point or less keeps its size, since the Font constructor throws for 0 or below.
         loadFont = CType(GetResourceLoadLabelFont(GetResourceProperties(CType(ReadGanttView(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(loadFont)
-        size = size - 1
+        If size > 1 Then size = size - 1
         SetResourceLoadLabelFont(GetResourceProperties(CType(ReadGanttView(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(loadFont)), size, GetFontStyle(loadFont)))
         loadFont = Nothing
         labelFont = CType(GetResourceLabelFont(GetResourceProperties(CType(ReadGanttView(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(labelFont)
-        size = size - 1
+        If size > 1 Then size = size - 1
         SetResourceLabelFont(GetResourceProperties(CType(ReadGanttView(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(labelFont)), size, GetFontStyle(labelFont)))
         labelFont = Nothing
         tickFont = CType(GetTickStepLabelFont(GetMajorTickStep(GetChartProperties(CType(ReadGanttView(Me), POMGantt).Defaults))), System.Drawing.Font)
         size = GetFontSizeInPoints(tickFont)
-        size = size - 1
+        If size > 1 Then size = size - 1
         SetTickLabelFont(GetMajorTickStep(GetChartProperties(CType(ReadGanttView(Me), POMGantt).Defaults)), New System.Drawing.Font(CStr(GetFontName(tickFont)), size, GetFontStyle(tickFont)))
         tickFont = Nothing
         yLabelFont = CType(GetChartLabelFontY(GetChartProperties(CType(ReadGanttView(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(yLabelFont)
-        size = size - 1
+        If size > 1 Then size = size - 1
         SetChartLabelFontY(GetChartProperties(CType(ReadGanttView(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(yLabelFont)), size, GetFontStyle(yLabelFont)))
         yLabelFont = Nothing
         xCaptionFont = CType(GetChartCaptionFontX(GetChartProperties(CType(ReadGanttView(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(xCaptionFont)
-        size = size - 1
+        If size > 1 Then size = size - 1
         SetChartCaptionFontX(GetChartProperties(CType(ReadGanttView(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(xCaptionFont)), size, GetFontStyle(xCaptionFont)))
         xCaptionFont = Nothing
         yCaptionFont = CType(GetChartCaptionFontY(GetChartProperties(CType(ReadGanttView(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(yCaptionFont)
-        size = size - 1
+        If size > 1 Then size = size - 1
         SetChartCaptionFontY(GetChartProperties(CType(ReadGanttView(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(yCaptionFont)), size, GetFontStyle(yCaptionFont)))
         yCaptionFont = Nothing
         opFont = CType(GetOperationCaptionFont(GetOperationProperties(CType(ReadGanttView(Me), POMGantt).Defaults)), System.Drawing.Font)
         size = GetFontSizeInPoints(opFont)
-        size = size - 1
+        If size > 1 Then size = size - 1
         SetOperationCaptionFont(GetOperationProperties(CType(ReadGanttView(Me), POMGantt).Defaults), New System.Drawing.Font(CStr(GetFontName(opFont)), size, GetFontStyle(opFont)))
         opFont = Nothing
         RefreshGantt(ReadGanttView(Me))
