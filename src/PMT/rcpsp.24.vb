@@ -18,15 +18,15 @@ Partial Public Class rcpsp
         fontB = Me.POMGantt1.Defaults.Bars.Font
         größe = fontB.Size
         größe += 2
-        ' The bar fonts are rebuilt without a unit, so their new size is read as points.
-        Me.POMGantt1.Defaults.Bars.Font = New Font(fontB.Name, größe, fontB.Style)
+        ' The bar fonts keep their unit, so the +2 is in that unit.
+        Me.POMGantt1.Defaults.Bars.Font = New Font(fontB.Name, größe, fontB.Style, fontB.Unit)
         fontB = Nothing
 
         'Die Balken beschriftung
         fontbB = Me.POMGantt1.Defaults.Bars.LabelFont
         größe = fontbB.Size
         größe += 2
-        Me.POMGantt1.Defaults.Bars.LabelFont = New Font(fontbB.Name, größe, fontbB.Style)
+        Me.POMGantt1.Defaults.Bars.LabelFont = New Font(fontbB.Name, größe, fontbB.Style, fontbB.Unit)
         fontbB = Nothing
 
         'Die Früh-Spätlage der Balken
@@ -82,51 +82,51 @@ Partial Public Class rcpsp
         'Die Balken
         fontB = Me.POMGantt1.Defaults.Bars.Font
         ' Shrinking works in points and steps by 1 while enlarging steps by 2, e.g. 10 becomes 12,
-        ' then 11; a size at or below 1 point makes the Font constructor throw.
+        ' then 11; a size at or below 1 point is kept, since the Font constructor throws for 0.
         größe = fontB.SizeInPoints
-        größe -= 1
+        If größe > 1 Then größe -= 1
         Me.POMGantt1.Defaults.Bars.Font = New Font(fontB.Name, größe, fontB.Style)
         fontB = Nothing
 
         'Die Balken beschriftung
         fontbB = Me.POMGantt1.Defaults.Bars.LabelFont
         größe = fontbB.SizeInPoints
-        größe -= 1
+        If größe > 1 Then größe -= 1
         Me.POMGantt1.Defaults.Bars.LabelFont = New Font(fontbB.Name, größe, fontbB.Style)
         fontbB = Nothing
 
         'Die Früh-Spätlage der Balken
         fontBersch = Me.POMGantt1.Defaults.Chart.Slack.Font
         größe = fontBersch.SizeInPoints
-        größe -= 1
+        If größe > 1 Then größe -= 1
         Me.POMGantt1.Defaults.Chart.Slack.Font = New Font(fontBersch.Name, größe, fontBersch.Style)
         fontBersch = Nothing
 
         'Der Gantt-Anzeigetext
         fontbez = Me.POMGantt1.Defaults.Chart.DescriptionFont
         größe = fontbez.SizeInPoints
-        größe -= 1
+        If größe > 1 Then größe -= 1
         Me.POMGantt1.Defaults.Chart.DescriptionFont = New Font(fontbez.Name, größe, fontbez.Style)
         fontbez = Nothing
 
         'Die Zeitachse
         fontzeit = Me.POMGantt1.Defaults.Chart.DatesFont
         größe = fontzeit.SizeInPoints
-        größe -= 1
+        If größe > 1 Then größe -= 1
         Me.POMGantt1.Defaults.Chart.DatesFont = New Font(fontzeit.Name, größe, fontzeit.Style)
         fontzeit = Nothing
 
         'Der Projekttitel
         fonttitel = Me.POMGantt1.Defaults.Chart.TitleFont
         größe = fonttitel.SizeInPoints
-        größe -= 1
+        If größe > 1 Then größe -= 1
         Me.POMGantt1.Defaults.Chart.TitleFont = New Font(fonttitel.Name, größe, fonttitel.Style)
         fonttitel = Nothing
 
         'Die Vorgänge
         fontdef = Me.POMGantt1.Defaults.Operation.Font
         größe = fontdef.SizeInPoints
-        größe -= 1
+        If größe > 1 Then größe -= 1
         Me.POMGantt1.Defaults.Operation.Font = New Font(fontdef.Name, größe, fontdef.Style)
         fontdef = Nothing
 
