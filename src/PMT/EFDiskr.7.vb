@@ -130,16 +130,17 @@ Partial Public Class EFDiskr
         Try
             ' The dialog is shown either way, but the chart is written only if it is visible.
             If SpeicherDialog.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
-                ' The file is created before the extension is parsed. An extension that names no
-                ' ImageFormat member therefore leaves an empty file behind.
+                ' The extension is parsed before the file is created. An extension that names no
+                ' ImageFormat member therefore throws before any file is opened.
+                Dim Endung As Object = Path.GetExtension(SpeicherDialog.FileName).TrimStart("."c)
+                ' The match is case-insensitive, so "chart.PNG" yields ImageFormat.Png.
+                BildFormat = CType([Enum].Parse(GetType(ImageFormat), CStr(Endung), True), ImageFormat)
                 Using Datei As Stream = SpeicherDialog.OpenFile()
-                    Dim Endung As Object = Path.GetExtension(SpeicherDialog.FileName).TrimStart("."c)
-                    ' The match is case-insensitive, so "chart.PNG" yields ImageFormat.Png.
-                    BildFormat = CType([Enum].Parse(GetType(ImageFormat), CStr(Endung), True), ImageFormat)
                     FlexChart1.SaveImage(Datei, BildFormat, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
@@ -150,8 +151,10 @@ Partial Public Class EFDiskr
             ' exists.
             Dim Speicher As New MemoryStream()
             FlexChart1.SaveImage(Speicher, ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+            Speicher.Position = 0
             Clipboard.SetImage(Image.FromStream(Speicher))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
