@@ -104,18 +104,19 @@ Namespace PMT
             Try
                 ' Nothing is written unless the dialog returns OK and the chart is visible.
                 If dialog.ShowDialog(Me) = DialogResult.OK AndAlso FlexChart1.Visible Then
+                    ' The text after the last dot is taken as the format name. For example,
+                    ' "chart.png" gives "png".
+                    Dim parts As String() = dialog.FileName.Split("."c)
+                    Dim extension As Object = parts(parts.Length - 1)
+                    ' The match against ImageFormat is case-insensitive. An extension with no
+                    ' matching member throws before the file is opened, and the Catch below shows it.
+                    saveFormat = CType([Enum].Parse(GetType(ImageFormat), CStr(extension), True), ImageFormat)
                     Using fileStream As Stream = dialog.OpenFile()
-                        ' The text after the last dot is taken as the format name. For example,
-                        ' "chart.png" gives "png".
-                        Dim parts As String() = dialog.FileName.Split("."c)
-                        Dim extension As Object = parts(parts.Length - 1)
-                        ' The match against ImageFormat is case-insensitive. An extension with no
-                        ' matching member throws, and the Catch below ends the save.
-                        saveFormat = CType([Enum].Parse(GetType(ImageFormat), CStr(extension), True), ImageFormat)
                         FlexChart1.SaveImage(fileStream, saveFormat, Global.Geometry.UiDefaults.LevelCount, Global.Geometry.UiDefaults.SlotCount)
                     End Using
                 End If
             Catch ex As Exception
+                MessageBox.Show(Me, ex.Message)
             End Try
         End Sub
 
@@ -123,8 +124,10 @@ Namespace PMT
             Try
                 Dim memory As Object = New MemoryStream()
                 FlexChart1.SaveImage(memory, ImageFormat.Png, Global.Geometry.UiDefaults.LevelCount, Global.Geometry.UiDefaults.SlotCount)
+                CType(memory, Stream).Position = 0
                 Clipboard.SetImage(Image.FromStream(memory))
             Catch ex As Exception
+                MessageBox.Show(Me, ex.Message)
             End Try
         End Sub
 
