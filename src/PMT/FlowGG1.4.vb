@@ -11,7 +11,7 @@ Partial Public Class FlowGG1
 
     Public Sub FlexchartClipboard()
         ' The chart goes through a memory stream as a PNG at the default DPI, and any exception
-        ' ends the copy without a message.
+        ' ends the copy with its message.
         Try
             'Open a stream for writing.
             Dim st As Stream = New MemoryStream()
@@ -20,8 +20,10 @@ Partial Public Class FlowGG1
             SaveChartImage(GetFlexChart(Me), st, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
             ' Load stream.
+            st.Position = 0
             CopyImageToClipboard(LoadImageFromStream(st))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
