@@ -29,19 +29,20 @@ Partial Public Class FlowMMC
         Try
             ' The dialog always opens, but the image is only saved when the chart is visible.
             If SaveFileDialog1.ShowDialog(Me) = DialogResult.OK AndAlso Me.FlexChart1.Visible Then
-                Using myStream As System.IO.Stream = SaveFileDialog1.OpenFile
-                    Dim pr() = CStr(SaveFileDialog1.FileName).Split(CChar("."))
-                    Dim ext As String = CStr(pr(pr.Length - 1))
+                Dim pr() = CStr(SaveFileDialog1.FileName).Split(CChar("."))
+                Dim ext As String = CStr(pr(pr.Length - 1))
 
-                    Dim f As ImageFormat
-                    ' The text after the last dot of the file name must match an ImageFormat name,
-                    ' ignoring case. Otherwise Parse throws, the catch ends the save quietly, and
-                    ' no image is written to the file that OpenFile has already opened.
-                    f = CType([Enum].Parse(GetType(ImageFormat), ext, True), ImageFormat)
+                Dim f As ImageFormat
+                ' The text after the last dot of the file name must match an ImageFormat name,
+                ' ignoring case. Otherwise Parse throws before OpenFile opens the file, and the
+                ' catch shows the message.
+                f = CType([Enum].Parse(GetType(ImageFormat), ext, True), ImageFormat)
+                Using myStream As System.IO.Stream = SaveFileDialog1.OpenFile
                     Me.FlexChart1.SaveImage(myStream, f, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
@@ -49,8 +50,10 @@ Partial Public Class FlowMMC
         Try
             Dim imageStream As Object = New MemoryStream()
             Me.FlexChart1.SaveImage(CType(imageStream, Stream), ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            CType(imageStream, Stream).Position = 0
             Clipboard.SetImage(System.Drawing.Image.FromStream(CType(imageStream, Stream)))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
     Public Sub FlexchartDrucken()
