@@ -67,16 +67,17 @@ Partial Public Class Holt
         Try
             ' The file is written only when the dialog returns OK and FlexChart1 is visible.
             If sfd.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK AndAlso Me.FlexChart1.Visible Then
+                Dim Endung As String = System.IO.Path.GetExtension(sfd.FileName).TrimStart("."c)
+                ' The format comes from the file extension, matched case-insensitively, so
+                ' "PNG" and "png" both work. An extension that is no ImageFormat name makes
+                ' Parse throw before the file is opened, and the Catch shows the message.
+                imageFormat = CType(System.Enum.Parse(GetType(C1.Win.Chart.ImageFormat), Endung, True), C1.Win.Chart.ImageFormat)
                 Using stream As System.IO.Stream = sfd.OpenFile
-                    Dim Endung As String = System.IO.Path.GetExtension(sfd.FileName).TrimStart("."c)
-                    ' The format comes from the file extension, matched case-insensitively, so
-                    ' "PNG" and "png" both work. An extension that is no ImageFormat name makes
-                    ' Parse throw, and the empty Catch drops it after the file has been opened.
-                    imageFormat = CType(System.Enum.Parse(GetType(C1.Win.Chart.ImageFormat), Endung, True), C1.Win.Chart.ImageFormat)
                     flexchart.SaveImage(stream, imageFormat, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
