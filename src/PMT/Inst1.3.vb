@@ -157,13 +157,13 @@ Partial Public Class Inst1
             ' If the chart is hidden, the dialog still appears but nothing is saved.
             If SDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK AndAlso Me.FlexChart1.Visible Then
 
-                Using s As IO.Stream = SDialog.OpenFile()
+                Dim ft As C1.Win.Chart.ImageFormat
+                Dim fie As String = IO.Path.GetExtension(SDialog.FileName).TrimStart("."c)
+                ' Enum.Parse ignores case but throws unless the extension names an ImageFormat
+                ' member, before the file is opened.
+                ft = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), fie, True)
 
-                    Dim ft As C1.Win.Chart.ImageFormat
-                    Dim fie As String = IO.Path.GetExtension(SDialog.FileName).TrimStart("."c)
-                    ' Enum.Parse ignores case but throws unless the extension names an ImageFormat
-                    ' member.
-                    ft = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), fie, True)
+                Using s As IO.Stream = SDialog.OpenFile()
 
                     Me.FlexChart1.SaveImage(s, ft, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
@@ -171,6 +171,7 @@ Partial Public Class Inst1
 
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
@@ -181,8 +182,10 @@ Partial Public Class Inst1
             ' image is in use.
             Dim ms As New System.IO.MemoryStream()
             Me.FlexChart1.SaveImage(ms, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
+            ms.Position = 0
             System.Windows.Forms.Clipboard.SetImage(Image.FromStream(ms))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
