@@ -152,24 +152,25 @@ Partial Public Class frmCompPoisson
             ' The dialog is shown even when the chart is hidden, but only a visible chart opens a
             ' file and writes to it.
             If get_save_dialog.ShowDialog(Me) = DialogResult.OK AndAlso Me.FlexChart1.Visible Then
-                Using stream As IO.Stream = get_save_dialog.OpenFile()
-                    Dim endung = IO.Path.GetExtension(get_save_dialog.FileName).TrimStart("."c)
+                Dim endung = IO.Path.GetExtension(get_save_dialog.FileName).TrimStart("."c)
 
-                    ' The image format comes from the file extension, ignoring case: "chart.PNG"
-                    ' gives "PNG", which parses to ImageFormat.Png; an extension with no enum
-                    ' member throws and is swallowed.
-                    formatt = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), endung, True)
+                ' The image format comes from the file extension, ignoring case: "chart.PNG"
+                ' gives "PNG", which parses to ImageFormat.Png; an extension with no enum
+                ' member throws before the file is opened, and the catch shows the message.
+                formatt = [Enum].Parse(GetType(C1.Win.Chart.ImageFormat), endung, True)
+                Using stream As IO.Stream = get_save_dialog.OpenFile()
                     Me.FlexChart1.SaveImage(stream, formatt, Geometry.UiDefaults.LevelCount, Geometry.UiDefaults.SlotCount)
 
                 End Using
             End If
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
 
     Public Sub FlexchartClipboard()
-        ' Any failure while rendering or copying is swallowed, leaving the clipboard unchanged.
+        ' Any failure while rendering or copying is shown, leaving the clipboard unchanged.
         Try
 
             ' Save to stream:
@@ -178,9 +179,11 @@ Partial Public Class frmCompPoisson
             ' Copy image to clipboard:
 
             'The image is guarantied to be saved in PNG format
+            stream.Position = 0
             Clipboard.SetImage(Image.FromStream(stream))
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
