@@ -105,14 +105,15 @@ Partial Public Class flabgl
                 ' Visibility is checked only after the dialog closes. A hidden chart saves nothing
                 ' even when OK is chosen.
                 If .ShowDialog(Me) = System.Windows.Forms.DialogResult.OK AndAlso FlexChart1.Visible Then
+                    Dim format2 As String = Path.GetExtension(sd.FileName).TrimStart("."c)
+                    Dim format As ImageFormat
+
+                    ' The parse ignores case, so "PNG" and "png" both match. An extension that
+                    ' is not an ImageFormat member throws before the file is opened, and the catch
+                    ' below shows it.
+                    format = CType([Enum].Parse(GetType(ImageFormat), format2, True), ImageFormat)
+
                     Using stream As Stream = sd.OpenFile()
-
-                        Dim format2 As String = Path.GetExtension(sd.FileName).TrimStart("."c)
-                        Dim format As ImageFormat
-
-                        ' The parse ignores case, so "PNG" and "png" both match. An extension that
-                        ' is not an ImageFormat member throws, and the catch below swallows it.
-                        format = CType([Enum].Parse(GetType(ImageFormat), format2, True), ImageFormat)
 
                         ' im stream wird die 'Datei' gespeichert
                         FlexChart1.SaveImage(stream, format, AppResources.FontDefaults.Width, AppResources.FontDefaults.Height)
@@ -120,6 +121,7 @@ Partial Public Class flabgl
                 End If
             Catch ex As Exception
                 Dim ffff As Exception = ex
+                MessageBox.Show(Me, ex.Message)
             End Try
         End With
 
@@ -131,10 +133,12 @@ Partial Public Class flabgl
             Dim stream As Object = New MemoryStream()
 
             FlexChart1.SaveImage(stream, ImageFormat.Png, AppResources.FontDefaults.Width, AppResources.FontDefaults.Height)
+            CType(stream, Stream).Position = 0
             Clipboard.SetImage(Image.FromStream(CType(stream, Stream)))
 
         Catch ex As Exception
             Dim ffff As Exception = ex
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
