@@ -61,6 +61,7 @@ Partial Public Class DISPOSTF
                 objMetaFile = AddFlow1.ExportMetafile(False, True, True)
                 objFormat = GetImageFormat(objSaveFileDialog.FilterIndex)
                 objMetaFile.Save(objSaveFileDialog.FileName, objFormat)
+                objMetaFile.Dispose()
             End If
         End If
     End Sub
