@@ -83,6 +83,7 @@ Partial Public Class Talteno
                 ' reordering them changes the chosen format.
                 Dim imgFormat = GetImageFormatByIndex(dialog.FilterIndex)
                 img.Save(dialog.FileName, imgFormat)
+                img.Dispose()
             End If
         End If
     End Sub
