@@ -66,7 +66,9 @@ Partial Class MainForm5
     ''' is not in the tree).
     ''' </summary>
     Private Sub ExportFlowToFile(fileName As String)
-        DirectCast(ExportFlowMetafile(AddFlow1, False, True, True), Image).Save(fileName)
+        Using img As Image = DirectCast(ExportFlowMetafile(AddFlow1, False, True, True), Image)
+            img.Save(fileName)
+        End Using
     End Sub
 
     ''' <summary>
