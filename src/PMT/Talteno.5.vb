@@ -177,7 +177,7 @@ Partial Public Class Talteno
         If ShowCommonDialog(saveChartAsDialog, Me) = Windows.Forms.DialogResult.OK Then
             ' Nothing is written or opened unless the chart is visible.
             If GetControlVisible(GetAddFlow(Me)) Then
-                ExportMetafile2(GetAddFlow(Me), False, True, True)
+                ExportMetafile2(GetAddFlow(Me), False, True, True).Dispose()
                 GetImageFormatByIndex(GetFilterIndex(saveChartAsDialog))
                 ' The report is written before it is opened, so the started process gets the
                 ' finished file.
