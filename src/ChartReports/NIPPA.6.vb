@@ -98,6 +98,7 @@ Partial Public Class NIPPA
                 ' including 0, 6 and 7.
                 Dim s = ResolveImageFormat(dlg.FilterIndex)
                 SaveImageToFile(bmps, dlg.FileName, s)
+                bmps.Dispose()
             End If
         End If
 
@@ -118,7 +119,7 @@ Partial Public Class NIPPA
         dlg.ValidateNames = True
         If dlg.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
             If GetAddFlowControl(Me).Visible Then
-                ExportFlowMetafile(GetAddFlowControl(Me), False, True, True)
+                ExportFlowMetafile(GetAddFlowControl(Me), False, True, True).Dispose()
                 ResolveImageFormat(dlg.FilterIndex)
                 SaveDiagram(dlg.FileName)
                 ' Opens the saved file with the program Windows associates with its extension;
