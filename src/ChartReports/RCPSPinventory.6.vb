@@ -142,6 +142,7 @@ Partial Public Class RCPSPinventory
                     Dim metrewid As Metafile = addFlow1.ExportMetafile(False, True, True)
                     Dim df As ImageFormat = GetImageFormat(.FilterIndex)
                     metrewid.Save(.FileName, df)
+                    metrewid.Dispose()
                 End If
             End If
         End With
@@ -164,6 +165,7 @@ Partial Public Class RCPSPinventory
             If .ShowDialog(Me) = DialogResult.OK Then
                 If addFlow1.Visible Then
                     Dim metrewid As Metafile = addFlow1.ExportMetafile(False, True, True)
+                    metrewid.Dispose()
                     Dim df As ImageFormat = GetImageFormat(.FilterIndex)
                     ExportFlowReport(CStr(.FileName))
                     ' Process.Start opens the written file with whatever program the shell
