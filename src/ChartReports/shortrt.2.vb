@@ -161,6 +161,7 @@ Partial Public Class shortrt
                 Dim img As System.Drawing.Image = AddFlow1.ExportMetafile(False, True, True)
                 Dim format As System.Drawing.Imaging.ImageFormat = ResolveImageFormat(sfd.FilterIndex)
                 img.Save(sfd.FileName, format)
+                img.Dispose()
             End If
         End If
     End Sub
@@ -177,6 +178,7 @@ Partial Public Class shortrt
         If sfd.ShowDialog(Me) = DialogResult.OK Then
             If AddFlow1.Visible Then
                 Dim img As System.Drawing.Image = AddFlow1.ExportMetafile(False, True, True)
+                img.Dispose()
                 Dim format As System.Drawing.Imaging.ImageFormat = ResolveImageFormat(sfd.FilterIndex)
                 ' The file must be fully written before it is opened.
                 ExportFlowData(sfd.FileName)
