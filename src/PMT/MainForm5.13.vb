@@ -217,6 +217,7 @@ Partial Public Class MainForm5
 
                 Dim ImgFormat = GetImageFormat(l_SaveFileDialog.FilterIndex)
                 metafile.Save(l_SaveFileDialog.FileName, ImgFormat)
+                metafile.Dispose()
 
             End If
         End If
@@ -242,6 +243,7 @@ Partial Public Class MainForm5
             If Me.AddFlow1.Visible Then
 
                 metafile = ExportFlowMetafile(Me.AddFlow1, False, True, True)
+                metafile.Dispose()
 
                 Dim ImgFormat = GetImageFormat(l_SaveFileDialog.FilterIndex)
                 ExportFlowToFile(l_SaveFileDialog.FileName)
