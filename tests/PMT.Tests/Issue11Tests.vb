@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Stochastic inventory simulation (issue 11). Each form is opened through the launcher's getter and
 ' run through its own buttons and menus. The program writes its numbers with format strings from
 ' the hidden string pool, which the stand-in answers with placeholders, so the tests read the

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports C1.Win.C1FlexGrid
 
 ' Queueing and flow-line modules (issue 12): each opens through its launcher getter and is run

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' The flow-line designer (issue 13): frmMain opened through the launcher's getter, a line drawn on
 ' its canvas with the mouse, values typed into its property panel, the decomposition calculation
 ' (frmCalculation) and the simulation (frmSimulation) run through their own buttons.

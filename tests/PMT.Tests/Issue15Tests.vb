@@ -1,5 +1,4 @@
 Imports C1.Win.C1FlexGrid
-Imports System.Reflection
 
 ' Project scheduling (issue 15): each module opened through its launcher getter, its own buttons
 ' pressed, the results read back from its grids and its Gantt chart.

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports C1.Win.C1FlexGrid
 
 ' Issue 16: networks, location, routing and transport. Each test opens its form through the

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Issue 17: acceptance sampling (QualKon, NCForm), process control (prozkon) and the support screens.
 Public Class Issue17Tests
 

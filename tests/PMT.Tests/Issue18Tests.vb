@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Reflection
-
 ' Issue 18: the remaining classes (encryption helpers, footprint, the licensing library's INI reader
 ' and ordered dictionary, MessageBoxForm, PMTMain's options page getter).
 Public Class Issue18Tests

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Issue 22: a button whose caption is set under one SharedState name and compared under another
 ' computes once the two names carry one value.
 Public Class Issue22Tests

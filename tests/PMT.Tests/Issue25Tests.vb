@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Issue 25: MaschRep opens through its own layout routine (MaschRepSelect), whose key filters the
 ' boxes then run on every key typed.
 Public Class Issue25Tests

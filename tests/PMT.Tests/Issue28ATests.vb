@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Issue 28, group A: mends of MainForm (FMS) and StaticDynamic, each shown through the module's
 ' own form as a person would use it.
 Public Class Issue28ATests

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Issue 28 (group B): the finite flow line of markov, the spin controls of StaticWarte and the steps of
 ' the dynamic lot-sizing form (ChartForm), each opened through its launcher getter and run through its
 ' own buttons and boxes.

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Issue 28 (group C): mends of FLBlumen, Mehrlos, prozkon and SampleSizeForm, each run through
 ' the module's own form as a person uses it.
 Public Class Issue28CTests

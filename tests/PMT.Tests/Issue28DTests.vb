@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Issue 28, group D: mends of the Gantt planning screens (GanttChartForm2, GanttChartForm3), NIPPA and the
 ' one-stage planning screen (DiagramForm), checked through each module's own form.
 Public Class Issue28DTests

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Issue 28, group E: mends of FlowGG1, SSSimul and ChartGridForm, each run through its form as the
 ' module's own tests open it.
 Public Class Issue28ETests

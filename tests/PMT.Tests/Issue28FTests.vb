@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' Issue 28, group F: mends of the single-machine schedule (Ablauf), the flow line with blocking
 ' (GridEditorForm) and the demand during a random lead time (DDLTFALT), each run through its own
 ' form as opened by the launcher's getter.

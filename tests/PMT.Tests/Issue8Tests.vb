@@ -1,5 +1,4 @@
 Imports C1.Win.C1FlexGrid
-Imports System.Reflection
 
 ' Single-level lot sizing (issue 8): each module opened through its launcher getter, its inputs
 ' typed into its own boxes and grids, its own buttons pressed, the results read back.

@@ -1,5 +1,3 @@
-Imports System.IO
-
 ' Issue 9: capacitated and multi-level lot sizing, MRP, the graph editor, load factors, ABC analysis.
 Public Class Issue9Tests
 

@@ -1,5 +1,4 @@
 Imports System.Collections.ObjectModel
-Imports System.Reflection
 
 ' The program as a test meets it: started without arguments (the test runner's own arguments are
 ' not the program's), and behind the licence gate, which only the program's start runs.
