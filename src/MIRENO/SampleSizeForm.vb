@@ -72,13 +72,6 @@ Public Sub Recalculate()
             End If
         Next index
 
-        leftUnordered = 0
-        For index = 2 To SampleCount
-            If RawValues(index) < RawValues(index - 1) Then
-                leftUnordered = 1
-            End If
-        Next index
-
         rightUnordered = 0
         ' The rising order must hold because phase 1 takes the first and last entries as the ends
         ' of the axis range.
