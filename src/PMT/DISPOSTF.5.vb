@@ -282,9 +282,9 @@ Namespace PMT
                         Else
                             Ergeb(e, 7) = Format(_balanceValues(e), GetResourceByIndex(44656))
                         End If
-                        ' When _dispatchState is 0, _columnIndex stays 7, so this value lands in
-                        ' the balance column.
-                        If _currentPeriod = 2 Then
+                        ' When _dispatchState is 0, _columnIndex stays 7, so no value is written
+                        ' here and the balance column is kept.
+                        If _currentPeriod = 2 AndAlso _columnIndex > 7 Then
                             If _accountIds(e) = 0 Then
                                 Ergeb(e, _columnIndex) = GetResourceByIndex(28086)
                             Else
@@ -297,7 +297,7 @@ Namespace PMT
                             If _bonuses(e) = 0 Then
                                 _bonuses(e) = 10
                             End If
-                            Ergeb(e, _columnIndex) = Format(_bonuses(e), GetResourceByIndex(2254))
+                            If _columnIndex > 7 Then Ergeb(e, _columnIndex) = Format(_bonuses(e), GetResourceByIndex(2254))
                         End If
                     Next e
                 End If
