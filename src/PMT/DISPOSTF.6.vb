@@ -63,6 +63,7 @@ Partial Public Class DISPOSTF
         ' measurement.
         MyFont = New Font(CStr(GetFontName(GetGridFont(GetErgebGrid(Me)))), GetFontSize(GetGridFont(GetErgebGrid(Me))))
         bsize = MeasureTextSize(text, MyFont)
+        MyFont.Dispose()
         Textbreite = bsize.Width
         MeasureTextWidth = Textbreite
     End Function
