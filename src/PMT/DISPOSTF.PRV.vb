@@ -84,6 +84,13 @@ Partial Public Class DISPOSTF
         TextBreiteLabel.Text = GetResourceByIndex(44798) & CStr(level) & GetResourceByIndex(44806) & DirectCast(CType(Geometry.UiDefaults.LabelTexts, Object())(SeriesCount), String) & GetResourceByIndex(44818) & CStr(1000) & GetResourceByIndex(44830) & CStr(100)
         ErgebGrid.Cols(0).Width = TextBreiteLabel.PreferredWidth
 
+        ' Column 0 holds captions, so 18 columns leave room for 17 periods.
+        If RowCount < 17 Then
+            ErgebGrid.Cols.Count = 18
+        Else
+            ErgebGrid.Cols.Count = 31
+        End If
+
         flex = ErgebGrid
         flex.Cols(0).TextAlign = TextAlignEnum.LeftCenter
         flex.Cols(0).TextAlignFixed = TextAlignEnum.LeftCenter
@@ -98,12 +105,6 @@ Partial Public Class DISPOSTF
         baseRow = 0 - rowsPerSeries + 1
 
         ErgebGrid(0, 0) = Localization.SharedState.HeaderCaption
-        ' Column 0 holds captions, so 18 columns leave room for 17 periods.
-        If RowCount < 17 Then
-            ErgebGrid.Cols.Count = 18
-        Else
-            ErgebGrid.Cols.Count = 31
-        End If
         If RowCount < 10 Then
             _selectedIndex = 10
         Else
@@ -203,9 +204,9 @@ Partial Public Class DISPOSTF
                         ErgebGrid(baseRow + 5 + extraRows, period) = BuildCaption(CInt(CostMatrix(index, period)))
                     Next
 
-                    ' For periods not past the factor, the cell gets whatever text CurrentCellText
-                    ' already held.
+                    ' For periods not past the factor, the cell is left empty.
                     For period = 1 To RowCount
+                        Localization.SharedState.CurrentCellText = String.Empty
                         Try
                             If period - CType(Geometry.UiDefaults.Factors, Single())(index) > 0 Then
                                 Localization.SharedState.CurrentCellText = BuildCaption(CInt(CostMatrix(index, period - CType(Geometry.UiDefaults.Factors, Single())(index))))
