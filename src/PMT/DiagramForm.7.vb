@@ -192,10 +192,10 @@ Partial Public Class DiagramForm
 
             If AddFlow1.PointedItem Is Nothing Then Exit Sub
 
-            Pic = CType(AddFlow1.PointedItem, Caption)
+            Pic = TryCast(AddFlow1.PointedItem, Caption)
 
-            ' Tag links a caption to its toggle; untagged captions give 0 and match no case.
-            aux = CInt(Pic.Tag)
+            ' Tag links a caption to its toggle; untagged captions and other items give 0 and match no case.
+            If Pic IsNot Nothing Then aux = CInt(Pic.Tag)
 
             Select Case aux
 
