@@ -204,9 +204,9 @@ Namespace PMT
                     UiDefaults.LabelTexts(index) = ""
                 Next
                 For Each flowNode As Node In nodesList
-                    index = CInt(flowNode.Properties(GetResourceByIndex(33074)).Value)
+                    index = Adresse(CInt(flowNode.Properties(GetResourceByIndex(33074)).Value))
                     ' Nodes without outgoing links get 1 and all others get 0. This is keyed by
-                    ' node number.
+                    ' row.
                     If CallByName(outlinks(flowNode, AddFlow1), GetResourceByIndex(33084), CallType.Get) > 0 Then
                         UiDefaults.Offsets(index, 2) = 0
                     Else
