@@ -51,6 +51,7 @@ Partial Public Class ExpoGl1
                 Me.FlexChart2.Series.Clear()
                 Me.FlexChart1.Series.Clear()
             Else
+                _dataReader.Close()
                 ' The line number in the message is always reported as 0.
                 MsgBox(Localization.SharedState.ReadErrorText & "" & Localization.SharedState.LineText & "" & CStr(0) & "" &
                        Localization.SharedState.ValueText & "" & _currentText & "" & Localization.SharedState.CheckFormatText,
