@@ -78,6 +78,8 @@ Partial Public Class ExpoGl2
                 ' Any failure inside this block, not only a bad number, shows the same format
                 ' message.
                 MsgBox(Localization.SharedState.MessageTitle & "" & Localization.SharedState.FormatErrorText & "" & CStr(0) & "" & Localization.SharedState.LineText & "" & _currentLine & "" & Localization.SharedState.ValueHintText, MsgBoxStyle.Information, Me.Text)
+            Finally
+                _dataReader.Close()
             End Try
 
             ' Both charts are cleared after every chosen file, whether its value was accepted or
