@@ -157,7 +157,9 @@ Partial Public Class ExportForm
                 _floatVector(2) = 5
                 _floatTable5(2, 3) = 1.5
                 _floatTable6(2, 3) = 0
-                _floatTable8(1, 3) = 0
+                _floatTable9(2, 3) = 1
+                _floatTable10(2, 3) = 1
+                _floatTable8(2, 3) = 0
                 _floatVector(2) = 5
 
                 For k = 1 To _lastHeight
