@@ -148,7 +148,7 @@ SecondPhase:
                 If mode = 0 Then
                     difference = Matrix(row + 1, Indices(index) + 1) - maxValue
                 Else
-                    difference = Matrix(row + 1, Indices(index) + 1) - _
+                    difference = NewLateBinding.LateGet(Nothing, GetType(Math), GetLocalizedString(113478), New Object() {Matrix(row + 1, Indices(index) + 1)}, Nothing, Nothing, Nothing) - _
                         NewLateBinding.LateGet(Nothing, GetType(Math), GetLocalizedString(113478), New Object() {maxValue}, Nothing, Nothing, Nothing)
                 End If
                 If difference > 0 Then
