@@ -164,7 +164,10 @@ Partial Public Class ExportForm
                 Exit Sub
             End If
 
-            cp = CType(GetHitItem(GetAddFlow1(Me)), Lassalle.Flow.Caption)
+            cp = TryCast(GetHitItem(GetAddFlow1(Me)), Lassalle.Flow.Caption)
+            If cp Is Nothing Then
+                Exit Sub
+            End If
             ecf = ToIntegerValue(GetItemTag(cp))
             ' Only the third box's lower caption has tag 2. Tags 0 and 1 leave without reloading
             ' data.
