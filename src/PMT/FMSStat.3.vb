@@ -116,12 +116,12 @@ Partial Public Class FMSStat
         If _currentIndex >= 8 Then
             _arrivalRates(8) = CSng(TextBox8.Text)
             _columnRatios(8) = CSng(TextBox18.Text)
-            _columnScores(8) = CSng(TextBox28.Text)
+            _bucketHits(8) = CInt(CSng(TextBox28.Text))
         End If
         If _currentIndex >= 9 Then
             _arrivalRates(9) = CSng(TextBox9.Text)
             _columnRatios(9) = CSng(TextBox19.Text)
-            _columnScores(9) = CSng(TextBox29.Text)
+            _bucketHits(9) = CInt(CSng(TextBox29.Text))
         End If
         If _currentIndex >= 10 Then
             _arrivalRates(10) = CSng(TextBox10.Text)
