@@ -224,26 +224,32 @@ Partial Public Class FMSStat
             SetControlVisible(GetTextBox23(Me), False)
         End If
 
-        ' Columns 2 and 1 have no threshold test and are shown for every count, including counts
-        ' below 2. Columns 3 to 10 are hidden when the count is 2 or lower.
-        textBox = GetTextBox2(Me)
-        SetControlVisible(textBox, True)
-        WriteTextBoxText(textBox, FormatValueText(_arrivalRates(2), GetLookupEntry(2440)))
-        SetControlWidth(textBox, columnWidth)
-        SetAnchor(textBox, CType(ReadControlLeft(Me), AnchorStyles))
+        ' Column 1 has no threshold test and is shown for every count. Columns 2 to 10 are hidden
+        ' when the count is below their column number.
+        If _currentIndex >= 2 Then
+            textBox = GetTextBox2(Me)
+            SetControlVisible(textBox, True)
+            WriteTextBoxText(textBox, FormatValueText(_arrivalRates(2), GetLookupEntry(2440)))
+            SetControlWidth(textBox, columnWidth)
+            SetAnchor(textBox, CType(ReadControlLeft(Me), AnchorStyles))
 
-        textBox = GetTextBox12(Me)
-        SetControlVisible(textBox, True)
-        SetControlEnabled(textBox, True)
-        WriteTextBoxText(textBox, FormatValueText(_columnRatios(2), GetLookupEntry(2440)))
-        SetControlWidth(textBox, columnWidth)
-        SetAnchor(textBox, CType(ReadControlLeft(Me), AnchorStyles))
+            textBox = GetTextBox12(Me)
+            SetControlVisible(textBox, True)
+            SetControlEnabled(textBox, True)
+            WriteTextBoxText(textBox, FormatValueText(_columnRatios(2), GetLookupEntry(2440)))
+            SetControlWidth(textBox, columnWidth)
+            SetAnchor(textBox, CType(ReadControlLeft(Me), AnchorStyles))
 
-        textBox = GetTextBox22(Me)
-        SetControlVisible(textBox, True)
-        WriteTextBoxText(textBox, FormatValueText(_bucketHits(2), GetLookupEntry(2440)))
-        SetControlWidth(textBox, columnWidth)
-        SetAnchor(textBox, CType(ReadControlLeft(Me), AnchorStyles))
+            textBox = GetTextBox22(Me)
+            SetControlVisible(textBox, True)
+            WriteTextBoxText(textBox, FormatValueText(_bucketHits(2), GetLookupEntry(2440)))
+            SetControlWidth(textBox, columnWidth)
+            SetAnchor(textBox, CType(ReadControlLeft(Me), AnchorStyles))
+        Else
+            SetControlVisible(GetTextBox2(Me), False)
+            SetControlVisible(GetTextBox12(Me), False)
+            SetControlVisible(GetTextBox22(Me), False)
+        End If
 
         ' Column 1 follows the same pattern as the other columns: rate, editable ratio, count.
         textBox = GetTextBox1(Me)
