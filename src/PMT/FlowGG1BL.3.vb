@@ -143,8 +143,8 @@ Partial Public Class FlowGG1BL
         ' The station count is capped at 20. CInt throws on non-numeric text.
         If AnzStat > 20 Then
             AnzStat = 20
-            FillGrid()
         End If
+        FillGrid()
 
     End Sub
 
