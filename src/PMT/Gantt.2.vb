@@ -252,7 +252,7 @@ Namespace PMT
                         ' the last period that cell is never filled. Orders that match are held
                         ' back, and their changeover and production bars are drawn after all other
                         ' orders on the machine. If several match, the last one wins.
-                        If CountItems(machineTasks) > 1 AndAlso IsEqualObject(table(machine, period), taskProduct, False) Then
+                        If ComputeJobTotal(task) <> 1 AndAlso CountItems(machineTasks) > 1 AndAlso IsEqualObject(table(machine, period), taskProduct, False) Then
                             summaryScore = GetItemScore(task)
                             summaryTime = GetJobProcessingTime(task)
                             summaryWeight = ComputeJobWeight(task)
@@ -374,6 +374,7 @@ Namespace PMT
 
             ' Places a bar of 0.001 hours, with id 9999 on row 1, one full period after the last
             ' period ends. For example, with 4 periods of 8 hours it sits at 40.
+            opIndex += 1
             _startTimes(opIndex) = (lastPeriod + 1) * _chartHeight
             _endTimes(opIndex) = _startTimes(opIndex) + 0.001
             op = CType(CreateOperation2(chart, ConvertIntToString(9999), ConvertIntToString(1), ConvertIntToString(9999), "", _startTimes(opIndex) * timeScale, _endTimes(opIndex) * timeScale, GetOperationTypeId(barType)), Operation)
