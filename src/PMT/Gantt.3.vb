@@ -85,8 +85,9 @@ Partial Public Class Gantt
         ' These are reset before reading, so a failed load shows 0 in tbTermin.
         _columnIndex = 0
         _maxFinish = 0
+        Dim ImportStream As System.IO.StreamReader = Nothing
         Try
-            Dim ImportStream As New System.IO.StreamReader(Datei)
+            ImportStream = New System.IO.StreamReader(Datei)
             ' The old list is cleared only after the file has opened, so a file that cannot be
             ' opened leaves the previous orders in place.
             _tasks.Clear()
@@ -162,6 +163,10 @@ Partial Public Class Gantt
             ' the terminating empty line.
             If WorkData.Length > 1 Then
                 MsgBox("Datenfehler")
+            End If
+        Finally
+            If ImportStream IsNot Nothing Then
+                ImportStream.Close()
             End If
         End Try
 
