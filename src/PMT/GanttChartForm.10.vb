@@ -15,9 +15,11 @@ Partial Public Class GanttChartForm
 
         ' A count above 10 is rejected and zero or below is reset to 2; either way the method
         ' returns before the grid is rebuilt.
+        Dim previousCount As Integer = _rowCount
         _rowCount = CInt(ParseNumber(GetTextBoxText(GetMachinesControl(Me))))
         If _rowCount > 0 Then
             If _rowCount > 10 Then
+                _rowCount = previousCount
                 J = 10
                 ResetGridCell(GetMachinesControl(Me), CInt(J.ToString()), GetLookupItem(100302))
                 Exit Sub
@@ -112,6 +114,7 @@ Partial Public Class GanttChartForm
         DateiNr = FreeFile()
         ' Output mode creates the file or overwrites an existing one.
         FileOpen(DateiNr, PfadDateiName, OpenMode.Output)
+        Try
         ' FillGrid runs before any element is written, ahead of the reads from Values.
         FillGrid()
 
@@ -154,7 +157,9 @@ Partial Public Class GanttChartForm
         Zeile = CStr(TrimLeadingSpaces(GetLookupItem(26210)))
         PrintLine(DateiNr, Zeile)
 
-        FileClose(DateiNr)
+        Finally
+            FileClose(DateiNr)
+        End Try
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 
