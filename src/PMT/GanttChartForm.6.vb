@@ -251,7 +251,7 @@ Partial Public Class GanttChartForm
                 ' row 4.
                 range = GetCellRangeBox(GetListControl(Me), _currentIndex2 + 1, 1, _currentIndex2 + 1, 2)
                 SetCellBackColor(range.StyleNew, DirectCast(FlexGridHelpers.Palette, Color())(_machineIds(_currentIndex2)))
-                AddGridItem(GetListControl(Me), ConcatStringArray(New String() {CStr(SharedState.JobLabel), CStr(GetLookupItem(2248)), _currentIndex2.ToString(), CStr(GetLookupItem(202982)), _durations(_machineIds(_currentIndex2)).ToString()}))
+                AddGridItem(GetListControl(Me), ConcatStringArray(New String() {CStr(SharedState.JobLabel), CStr(GetLookupItem(2248)), _machineIds(_currentIndex2).ToString(), CStr(GetLookupItem(202982)), _durations(_machineIds(_currentIndex2)).ToString()}))
                 range = GetCellRangeBox(GetListControl(Me), GetRowCount(GetGridRows(GetListControl(Me))) - 1, 0, GetRowCount(GetGridRows(GetListControl(Me))) - 1, GetColumnCount(GetGridColumns(GetListControl(Me))) - 1)
                 SetCellForeColor(range.StyleNew, BlueColor())
                 SetCellBackColor(range.StyleNew, AliceBlueColor())
