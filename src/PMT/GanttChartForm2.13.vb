@@ -23,6 +23,9 @@ Namespace PMT
             Dim columnX, barTop, barHeight, columnWidth As Single
             Dim parentColor As String
             Dim parentNumber As Integer
+            ' Coordinates are written with the invariant culture, so a decimal comma never meets the
+            ' comma that separates them.
+            Dim invariant As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
 
             ' This is the total chart width in drawing units; every x position is scaled into it.
             widthScale = 16
@@ -35,12 +38,12 @@ Namespace PMT
             header = header & ResolveLookupValue(183024)
             header = header & ResolveLookupValue(183064)
             header = header & ResolveLookupValue(213076)
-            header = header & ResolveLookupValue(177254) & (0.7764705882352941).ToString(CStr(ResolveLookupValue(5492))) & ResolveLookupValue(177318)
+            header = header & ResolveLookupValue(177254) & (0.7764705882352941).ToString(CStr(ResolveLookupValue(5492)), invariant) & ResolveLookupValue(177318)
             header = header & ResolveLookupValue(177332) & CStr(1) & ResolveLookupValue(177318)
             header = header & ResolveLookupValue(177400)
             header = header & ResolveLookupValue(177476)
             header = header & ResolveLookupValue(177558)
-            header = header & ResolveLookupValue(213156) & (0.8).ToString(CStr(ResolveLookupValue(5492))) & ResolveLookupValue(5734) & (0.4).ToString(CStr(ResolveLookupValue(5492))) & ResolveLookupValue(59340)
+            header = header & ResolveLookupValue(213156) & (0.8).ToString(CStr(ResolveLookupValue(5492)), invariant) & ResolveLookupValue(5734) & (0.4).ToString(CStr(ResolveLookupValue(5492)), invariant) & ResolveLookupValue(59340)
             header = header & ResolveLookupValue(177706)
             header = header & ResolveLookupValue(177778)
             header = header & ResolveLookupValue(177850)
@@ -58,7 +61,7 @@ Namespace PMT
             line = ResolveLookupValue(177978)
             output = output & ResolveLookupValue(2424) & line
 
-            line = ResolveLookupValue(178336) & xOffset.ToString(CStr(ResolveLookupValue(5492))) & ResolveLookupValue(5734) & (0.5).ToString() & ResolveLookupValue(213220)
+            line = ResolveLookupValue(178336) & xOffset.ToString(CStr(ResolveLookupValue(5492)), invariant) & ResolveLookupValue(5734) & (0.5).ToString(invariant) & ResolveLookupValue(213220)
             output = output & ResolveLookupValue(2424) & line
 
             ' Row labels and separators
@@ -67,7 +70,7 @@ Namespace PMT
                 ' Because positionScale equals Position, this is idx + 0.5. For example, row 2 is
                 ' labelled at y = 2.5.
                 rowY = CSng((idx + 0.5) / Position * positionScale)
-                line = ResolveLookupValue(178336) & xOffset.ToString(CStr(ResolveLookupValue(5492))) & ResolveLookupValue(5734) & rowY.ToString() & ResolveLookupValue(213284) & idx.ToString() & ResolveLookupValue(59340)
+                line = ResolveLookupValue(178336) & xOffset.ToString(CStr(ResolveLookupValue(5492)), invariant) & ResolveLookupValue(5734) & rowY.ToString(invariant) & ResolveLookupValue(213284) & idx.ToString() & ResolveLookupValue(59340)
                 output = output & ResolveLookupValue(2424) & line
 
                 line = ResolveLookupValue(213334) & (idx + 1).ToString() & ResolveLookupValue(213404) & (idx + 1).ToString() & ResolveLookupValue(5740)
@@ -112,10 +115,10 @@ Namespace PMT
                 End Select
 
                 If _fixedFlags(idx) = 0 Then
-                    line = ResolveLookupValue(213416) & itemColor & ResolveLookupValue(178320) & resultX.ToString() & ResolveLookupValue(5734) & (ItemIndices(idx) + 1 - 0.9).ToString() & ResolveLookupValue(178328) & subtotalX.ToString() & ResolveLookupValue(5734) & (ItemIndices(idx) + 1 - 0.1).ToString() & ResolveLookupValue(5740)
+                    line = ResolveLookupValue(213416) & itemColor & ResolveLookupValue(178320) & resultX.ToString(invariant) & ResolveLookupValue(5734) & (ItemIndices(idx) + 1 - 0.9).ToString(invariant) & ResolveLookupValue(178328) & subtotalX.ToString(invariant) & ResolveLookupValue(5734) & (ItemIndices(idx) + 1 - 0.1).ToString(invariant) & ResolveLookupValue(5740)
                     output = output & ResolveLookupValue(2424) & line
                 Else
-                    line = ResolveLookupValue(213526) & resultX.ToString() & ResolveLookupValue(5734) & (ItemIndices(idx) + 1 - 0.9).ToString() & ResolveLookupValue(178328) & subtotalX.ToString() & ResolveLookupValue(5734) & (ItemIndices(idx) + 1 - 0.1).ToString() & ResolveLookupValue(5740)
+                    line = ResolveLookupValue(213526) & resultX.ToString(invariant) & ResolveLookupValue(5734) & (ItemIndices(idx) + 1 - 0.9).ToString(invariant) & ResolveLookupValue(178328) & subtotalX.ToString(invariant) & ResolveLookupValue(5734) & (ItemIndices(idx) + 1 - 0.1).ToString(invariant) & ResolveLookupValue(5740)
                     output = output & ResolveLookupValue(2424) & line
                 End If
 
@@ -125,11 +128,11 @@ Namespace PMT
                 ' Flag 0 and any other flag value always get the labelValue label.
                 If _fixedFlags(idx) = 1 Then
                     If Column4Values(ItemIndices(idx)) > 0 Then
-                        line = ResolveLookupValue(178336) & midX.ToString() & ResolveLookupValue(5734) & (ItemIndices(idx) + 0.5).ToString() & ResolveLookupValue(213652)
+                        line = ResolveLookupValue(178336) & midX.ToString(invariant) & ResolveLookupValue(5734) & (ItemIndices(idx) + 0.5).ToString(invariant) & ResolveLookupValue(213652)
                         output = output & ResolveLookupValue(2424) & line
                     End If
                 Else
-                    line = ResolveLookupValue(178336) & midX.ToString() & ResolveLookupValue(5734) & (ItemIndices(idx) + 0.5).ToString() & ResolveLookupValue(213694) & labelValue.ToString() & ResolveLookupValue(59340)
+                    line = ResolveLookupValue(178336) & midX.ToString(invariant) & ResolveLookupValue(5734) & (ItemIndices(idx) + 0.5).ToString(invariant) & ResolveLookupValue(213694) & labelValue.ToString() & ResolveLookupValue(59340)
                     output = output & ResolveLookupValue(2424) & line
                 End If
             Next
@@ -141,12 +144,12 @@ Namespace PMT
                 ' This reduces to idx / _columnCount * widthScale, so markers split the width
                 ' evenly. With 4 columns, column 2 sits at 8.
                 columnX = idx * _objectiveValue / (_columnCount * _objectiveValue) * widthScale
-                line = ResolveLookupValue(213732) & columnX.ToString() & ResolveLookupValue(213792) & columnX.ToString() & ResolveLookupValue(5734) & (_rowCount + 1.5).ToString() & ResolveLookupValue(178456)
+                line = ResolveLookupValue(213732) & columnX.ToString(invariant) & ResolveLookupValue(213792) & columnX.ToString(invariant) & ResolveLookupValue(5734) & (_rowCount + 1.5).ToString(invariant) & ResolveLookupValue(178456)
                 output = output & ResolveLookupValue(2424) & line
 
                 ' The column number is centred between the previous and current markers. previousX
                 ' starts at 0, so with 4 columns the first label sits at x = 2.
-                line = ResolveLookupValue(178336) & ((previousX + columnX) / 2).ToString() & ResolveLookupValue(5734) & (-0.3).ToString() & ResolveLookupValue(213284) & idx.ToString() & ResolveLookupValue(178494)
+                line = ResolveLookupValue(178336) & ((previousX + columnX) / 2).ToString(invariant) & ResolveLookupValue(5734) & (-0.3).ToString(invariant) & ResolveLookupValue(213284) & idx.ToString() & ResolveLookupValue(178494)
                 output = output & ResolveLookupValue(2424) & line
 
                 previousX = columnX
@@ -184,33 +187,33 @@ Namespace PMT
                         parentColor = ResolveLookupValue(178082)
                 End Select
 
-                line = ResolveLookupValue(213416) & parentColor & ResolveLookupValue(178320) & columnX.ToString() & ResolveLookupValue(5734) & barTop.ToString() & ResolveLookupValue(178328) & (columnX - columnWidth).ToString() & ResolveLookupValue(5734) & barHeight.ToString() & ResolveLookupValue(213810)
+                line = ResolveLookupValue(213416) & parentColor & ResolveLookupValue(178320) & columnX.ToString(invariant) & ResolveLookupValue(5734) & barTop.ToString(invariant) & ResolveLookupValue(178328) & (columnX - columnWidth).ToString(invariant) & ResolveLookupValue(5734) & barHeight.ToString(invariant) & ResolveLookupValue(213810)
                 output = output & ResolveLookupValue(2424) & line
 
                 ' The label's vertical centre is (0.7 + 0.3) / 2 = 0.5, midway through the parent
                 ' bar.
-                line = ResolveLookupValue(178336) & (columnX - columnWidth / 2).ToString() & ResolveLookupValue(5734) & CStr((barHeight + barTop) / CDbl(2.ToString())) & ResolveLookupValue(213694) & ParentIndex(idx).ToString() & ResolveLookupValue(59340)
+                line = ResolveLookupValue(178336) & (columnX - columnWidth / 2).ToString(invariant) & ResolveLookupValue(5734) & ((barHeight + barTop) / CDbl(2.ToString())).ToString(invariant) & ResolveLookupValue(213694) & ParentIndex(idx).ToString() & ResolveLookupValue(59340)
                 output = output & ResolveLookupValue(2424) & line
             Next
 
             ' Axes and captions
-            line = ResolveLookupValue(178522) & (widthScale + 0.5).ToString() & ResolveLookupValue(171138)
+            line = ResolveLookupValue(178522) & (widthScale + 0.5).ToString(invariant) & ResolveLookupValue(171138)
             output = output & ResolveLookupValue(2424) & line
 
-            line = ResolveLookupValue(213876) & (widthScale + 0.5).ToString() & ResolveLookupValue(213956)
+            line = ResolveLookupValue(213876) & (widthScale + 0.5).ToString(invariant) & ResolveLookupValue(213956)
             output = output & ResolveLookupValue(2424) & line
 
-            line = ResolveLookupValue(178608) & (_rowCount + 1.5).ToString() & ResolveLookupValue(5740)
+            line = ResolveLookupValue(178608) & (_rowCount + 1.5).ToString(invariant) & ResolveLookupValue(5740)
             output = output & ResolveLookupValue(2424) & line
 
             ' The horizontal caption sits at mid-width (8) and at y = -0.75, below the column
             ' numbers at -0.3.
-            line = ResolveLookupValue(178336) & (widthScale / 2.0F).ToString() & ResolveLookupValue(5734) & (-0.75).ToString() & ResolveLookupValue(213970)
+            line = ResolveLookupValue(178336) & (widthScale / 2.0F).ToString(invariant) & ResolveLookupValue(5734) & (-0.75).ToString(invariant) & ResolveLookupValue(213970)
             output = output & ResolveLookupValue(2424) & line
 
             ' The vertical caption sits 0.5 left of the row labels, at x = -1.1, and halfway up
             ' the axis.
-            line = ResolveLookupValue(178676) & (xOffset - 0.5).ToString(CStr(ResolveLookupValue(5492))) & ResolveLookupValue(5734) & ((_rowCount + 1.5) / 2).ToString() & ResolveLookupValue(214036)
+            line = ResolveLookupValue(178676) & (xOffset - 0.5).ToString(CStr(ResolveLookupValue(5492)), invariant) & ResolveLookupValue(5734) & ((_rowCount + 1.5) / 2).ToString(invariant) & ResolveLookupValue(214036)
             output = output & ResolveLookupValue(2424) & line
 
             line = ResolveLookupValue(178724)
