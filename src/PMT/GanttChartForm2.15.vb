@@ -102,7 +102,7 @@ Partial Public Class GanttChartForm2
         End With
 
         For Zeile = 1 To _rowCount
-            fgErgebnis.Cols(Zeile).Width = CInt(fgErgebnis.ClientSize.Width / fgErgebnis.Cols.Count)
+            If Zeile < fgErgebnis.Cols.Count Then fgErgebnis.Cols(Zeile).Width = CInt(fgErgebnis.ClientSize.Width / fgErgebnis.Cols.Count)
             Ausgabe = Format(Zeile, "")
             For Spalte = 1 To _columnCount
                 Ausgabe = Ausgabe & vbTab & CostGrid(Zeile, Spalte)
