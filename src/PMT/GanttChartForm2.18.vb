@@ -46,7 +46,7 @@ Partial Public Class GanttChartForm2
             _epsilon = CSng(d)
 
             ' One line per column: _rowCount cell values, then that column's Column0 value, then
-            ' an optional parent index in field 4. With _rowCount = 3, fields 0 to 2 are cells,
+            ' an optional parent index in the field after it. With _rowCount = 3, fields 0 to 2 are cells,
             ' field 3 is Column0Values and field 4 is ParentIndex.
             For B1 = 1 To _columnCount
                 d = Reader.ReadLine
@@ -55,8 +55,8 @@ Partial Public Class GanttChartForm2
                     CellValues(B0, B1) = CSng(z(B0 - 1))
                 Next
                 Column0Values(B1) = CSng(z(_rowCount))
-                If z.Length > 4 Then
-                    ParentIndex(B1) = CInt(z(4))
+                If z.Length > _rowCount + 1 Then
+                    ParentIndex(B1) = CInt(z(_rowCount + 1))
                 End If
             Next
 
@@ -214,6 +214,7 @@ Partial Public Class GanttChartForm2
         Try
             PythonModellerzeugen()
         Catch err As Exception
+            MsgBox(err.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
 
     End Sub
