@@ -177,10 +177,10 @@ Namespace PMT
                 ' Upper limits
                 maxValue = 999.0F
                 If _promptForLimits Then
-                    ' CSng throws InvalidCastException when the entry is not numeric. This
-                    ' includes the empty string InputBox returns on Cancel. The exception leaves
-                    ' the method, and the Using block closes the partly written file.
-                    maxValue = CSng(InputBox(CStr(ResolveLookupValue(219754)), Me.Text, maxValue.ToString(), 0, 0))
+                    ' When the entry is not numeric, including the empty string InputBox returns
+                    ' on Cancel, the default limit is kept.
+                    Dim entry As String = InputBox(CStr(ResolveLookupValue(219754)), Me.Text, maxValue.ToString(), 0, 0)
+                    If Not Single.TryParse(entry, maxValue) Then maxValue = 999.0F
                 End If
                 writer.WriteLine(CStr(ResolveLookupValue(219792)))
                 cell = Space(12)
@@ -188,9 +188,9 @@ Namespace PMT
                 line = cell
                 For rowIndex = 1 To _rowCount
                     cell = Space(12)
-                    ' Width 6 also truncates: a limit whose formatted text is longer than 6
-                    ' characters is cut to its first 6 before the appended string.
-                    cell = RSet(Format(maxValue, CStr(ResolveLookupValue(2254))), 6) & CStr(ResolveLookupValue(5734))
+                    ' Width 6 is a minimum: a limit whose formatted text is longer than 6
+                    ' characters is kept whole before the appended string.
+                    cell = Format(maxValue, CStr(ResolveLookupValue(2254))).PadLeft(6) & CStr(ResolveLookupValue(5734))
                     line = line & cell
                 Next
                 line = line & CStr(ResolveLookupValue(14346))
@@ -201,9 +201,10 @@ Namespace PMT
                 ' Lower limits
                 minValue = 0.0F
                 If _promptForLimits Then
-                    ' Same rule as the upper limit: a non-numeric entry or Cancel makes CSng
-                    ' throw, and the file stays partly written.
-                    minValue = CSng(InputBox(CStr(ResolveLookupValue(219856)), Me.Text, minValue.ToString(), 0, 0))
+                    ' Same rule as the upper limit: a non-numeric entry or Cancel keeps the
+                    ' default limit.
+                    Dim entry As String = InputBox(CStr(ResolveLookupValue(219856)), Me.Text, minValue.ToString(), 0, 0)
+                    If Not Single.TryParse(entry, minValue) Then minValue = 0.0F
                 End If
                 writer.WriteLine(CStr(ResolveLookupValue(219894)))
                 cell = Space(12)
@@ -211,7 +212,7 @@ Namespace PMT
                 line = cell
                 For rowIndex = 1 To _rowCount
                     cell = Space(12)
-                    cell = RSet(Format(minValue, CStr(ResolveLookupValue(2254))), 6) & CStr(ResolveLookupValue(5734))
+                    cell = Format(minValue, CStr(ResolveLookupValue(2254))).PadLeft(6) & CStr(ResolveLookupValue(5734))
                     line = line & cell
                 Next
                 line = line & CStr(ResolveLookupValue(14346))
