@@ -62,8 +62,8 @@ Partial Public Class GanttChartForm2
                 Try
                     strFind = Array.Find(outputlines, Function(line) line.StartsWith("objective function value:"))
                     ' The dual-bound branch is checked first, so it wins when the report also
-                    ' contains an objective value. Any failure inside it is swallowed, and
-                    ' TotalCost keeps its old value.
+                    ' contains an objective value. Any failure inside it is shown in a message box,
+                    ' and TotalCost keeps its old value if it was not yet read.
                     If strResult.Contains("First LP dual bound:") Then
                         Try
                             strFind = Array.Find(outputlines, Function(line) line.StartsWith("First LP dual bound:"))
@@ -71,7 +71,7 @@ Partial Public Class GanttChartForm2
                             strReplace = ResolveLookupValue(212506)
                             completeoutput = strFind.Replace(CStr(ResolveLookupValue(19254)), strReplace)
                             ' Substring(3) drops the first three characters after the prefix. Text
-                            ' shorter than three characters throws into the empty handler.
+                            ' shorter than three characters throws into the handler below.
                             dteFind = CSng(ResolveValue(ConvertObjectToText(strFind.Substring(3))))
                             TotalCost = dteFind
                             completeoutput = Localization.SharedState.Caption1 & ResolveLookupValue(19264) & Localization.SharedState.Caption2 & ResolveLookupValue(19244) & Format(TotalCost, ResolveLookupValue(5492))
@@ -81,12 +81,13 @@ Partial Public Class GanttChartForm2
                             completeoutput = completeoutput & strFind & ResolveLookupValue(5740)
                             strOBJ = completeoutput
                         Catch ex As Exception
+                            MsgBox(ex.Message, MsgBoxStyle.OkOnly)
                         End Try
                     ElseIf strResult.Contains("objective function value:") = True Then
                         completeoutput = Localization.SharedState.Caption3
                         For i = 1 To outputlines.Length - 1
                             If outputlines(i).Contains(ResolveLookupValue(19336)) Then
-                                completeoutput = completeoutput & outputlines(i) & ResolveLookupValue(19306) & outputlines(i + 1)
+                                completeoutput = completeoutput & outputlines(i) & ResolveLookupValue(19306) & If(i + 1 < outputlines.Length, outputlines(i + 1), "")
                                 completeoutput = completeoutput.Replace("First LP dual bound:", "")
                                 fg = completeoutput.LastIndexOf(CStr(ResolveLookupValue(7844)))
                                 ' Keeps three characters past the last marker. If the marker is
@@ -180,9 +181,9 @@ Partial Public Class GanttChartForm2
 
                 ' alle Projektdaten übertragen
                 For m = 1 To _rowCount
-                    ' This sets the widths of columns 1 to _rowCount. Example: a width of 800 over
-                    ' 9 columns gives 89 each.
-                    Me.Grid.Cols(m).Width = CInt(Me.Grid.ClientSize.Width / Me.Grid.Cols.Count)
+                    ' This sets the widths of those columns 1 to _rowCount that exist in the grid.
+                    ' Example: a width of 800 over 9 columns gives 89 each.
+                    If m < Me.Grid.Cols.Count Then Me.Grid.Cols(m).Width = CInt(Me.Grid.ClientSize.Width / Me.Grid.Cols.Count)
 
                     completeoutput = Format(m, "")
                     For s = 1 To _columnCount
