@@ -136,7 +136,7 @@ Partial Public Class GanttChartForm2
 
             NP = 0
             For i = 1 To _rowCount
-                If CostGrid(i, j) > 0 And Not ParentIndex(j) = i Then
+                If CostGrid(i, j) > 0 And ParentIndex(j) = i Then
                     ' Position is 1-based and runs across all columns, so the segment arrays must
                     ' hold every segment.
                     Position = Position + 1
