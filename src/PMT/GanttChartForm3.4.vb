@@ -36,7 +36,7 @@ Namespace PMT
                 ResetGantt(GetGanttChart(Me))
                 RefreshGantt(GetGanttChart(Me))
                 SetControlEnabled(GetNAUF(Me), True)
-                ClearGridFlags(GetMainGrid(Me), C1.Win.C1FlexGrid.ClearFlags.Content)
+                ClearGridFlags(GetMainGrid(Me), C1.Win.C1FlexGrid.ClearFlags.Style)
                 ResizeColumnsToFit(Nothing, Nothing)
 
                 grid = CType(GetMainGrid(Me), C1.Win.C1FlexGrid.C1FlexGrid)
