@@ -176,10 +176,9 @@ Namespace PMT
             stepTotal = CInt(stepCount)
             For index = 1 To stepTotal
                 If index Mod stepSize = 0 Then
-                    ' This reduces to index / stepCount * chartWidth. For a total of 37.2,
-                    ' stepCount is 38 and stepSize is 5, so index 5 lands at 5 / 38 * 1600 ≈
-                    ' 210.5.
-                    gridX = index * stepSize / (stepCount * stepSize) * chartWidth
+                    ' Scaled against the same total as the bars. For a total of 37.2 and a
+                    ' stepSize of 5, index 5 lands at 5 / 37.2 * 1600 ≈ 215.1.
+                    gridX = index / approximation * chartWidth
                     line = GetResourceObject(23254) & formatValue(leftMargin + gridX) & GetResourceObject(23200) & formatValue((_selectedRow + 1) * unit + 36) & GetResourceObject(120858) & index.ToString() & GetResourceObject(23496)
                     svg = svg & GetResourceObject(2424) & line
                     line = GetResourceObject(24816) & formatValue(leftMargin + gridX) & GetResourceObject(121074) & formatValue(leftMargin + gridX) & GetResourceObject(24336) & formatValue((_selectedRow + 1) * unit + 10) & GetResourceObject(24934)
