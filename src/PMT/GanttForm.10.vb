@@ -158,9 +158,9 @@ Partial Public Class GanttForm
                 SetTextBoxText(GetNpBox(Me), Format(RowCount, CStr(GetResourceObject(2254))))
 
                 For Each knoten In doc.DocumentElement.SelectSingleNode(CStr(GetResourceObject(176046)) & netzTyp & CStr(GetResourceObject(176432)))
-                    ' Each activity gets a fresh 0..20 table. A successor index above 20 throws,
+                    ' Each activity gets a fresh 0..30 table. A successor index above 30 throws,
                     ' and the throw skips this activity's level, raw value and sizes.
-                    Dim tab(20, 20) As Integer
+                    Dim tab(30, 30) As Integer
                     Try
                         stet = CInt(knoten.ChildNodes.Item(0).InnerText)
                         UiDefaults.LabelTexts(stet) = Trim(knoten.ChildNodes.Item(1).InnerText)
