@@ -19,10 +19,7 @@ Namespace PMT
             PrintLine(fileNumber, "")
             PrintLine(fileNumber, vbLf + "<!-- List of Computers -->")
 
-            line = LTrim("<Computers Nb=" + Chr(34) & Format(Geometry.UiDefaults.MaxIndex, "") & Chr(34) + ">")
-            PrintLine(fileNumber, line)
-
-            line = LTrim("<Parameters Nb=" + Chr(34) & Format(_activityCount, "") & Chr(34) + ">")
+            line = LTrim("<Computers Nb=" + Chr(34) & Format(_activityCount, "") & Chr(34) + ">")
             PrintLine(fileNumber, line)
             PrintLine(fileNumber, "")
 
@@ -33,11 +30,14 @@ Namespace PMT
                 ' Format with an empty pattern follows the current culture, so decimals may use a
                 ' comma.
                 PrintLine(fileNumber, "    Text=" + Chr(34) & Format(FillRatios(i), "") & Chr(34))
-                PrintLine(fileNumber, "  >")
+                PrintLine(fileNumber, "  />")
             Next i
 
             PrintLine(fileNumber, "</Computers>" + vbLf)
             PrintLine(fileNumber, "<!-- Parameters -->")
+            line = LTrim("<Parameters Nb=" + Chr(34) & Format(Geometry.UiDefaults.MaxIndex, "") & Chr(34) + ">")
+            PrintLine(fileNumber, line)
+            PrintLine(fileNumber, "")
 
             ' LabelTexts, Factors, Levels, RawValues and Sizes are read from index 1 through
             ' MaxIndex; Sizes column 1 is written as Min and column 2 as Max.
@@ -50,6 +50,7 @@ Namespace PMT
                 PrintLine(fileNumber, "    Logging=" + Chr(34) & Format(RawValues(i), "") & Chr(34))
                 PrintLine(fileNumber, "    Min=" + Chr(34) & Format(Geometry.UiDefaults.Sizes(i, 1), "") & Chr(34))
                 PrintLine(fileNumber, "    Max=" + Chr(34) & Format(Geometry.UiDefaults.Sizes(i, 2), "") & Chr(34))
+                PrintLine(fileNumber, "  >")
                 PrintLine(fileNumber, "  </Parameter>" + vbLf)
             Next i
 
@@ -66,10 +67,10 @@ Namespace PMT
                 If Geometry.UiDefaults.ChildCounts(i) > 0 Then
                     For k = 1 To Geometry.UiDefaults.ChildCounts(i)
                         Geometry.UiDefaults.LinkCount = Geometry.UiDefaults.LinkCount + 1
-                        PrintLine(fileNumber, "    <Monitor>")
+                        PrintLine(fileNumber, "    <Monitor")
                         PrintLine(fileNumber, "    Nb=" + Chr(34) & Format(Geometry.UiDefaults.LinkCount, "") & Chr(34) + ">")
-                        PrintLine(fileNumber, "      <Var Name=" + Chr(34) & Format(i, "") & Chr(34))
-                        PrintLine(fileNumber, "      <MonitorDisplay Status=" + Chr(34) & Format(Geometry.UiDefaults.Ranks(i, k), "") & Chr(34))
+                        PrintLine(fileNumber, "      <Var Name=" + Chr(34) & Format(i, "") & Chr(34) + " />")
+                        PrintLine(fileNumber, "      <MonitorDisplay Status=" + Chr(34) & Format(Geometry.UiDefaults.Ranks(i, k), "") & Chr(34) + " />")
                         PrintLine(fileNumber, "    </Monitor>")
                     Next k
                 End If
