@@ -17,6 +17,7 @@ Namespace PMT
             RefreshGantt(GetPomGanttChart(Me))
 
             Dim mK As Single = 1
+            Dim spanEnd As Double = Double.MinValue
             Dim selectedOS As POMGantt
             selectedOS = CType(GetPomGanttChart(Me), POMGantt)
 
@@ -62,9 +63,13 @@ Namespace PMT
 
             SetPomGanttStartDate(selectedOS, 0)
 
-            ' Only the last row's end value picks the tick steps, not the largest. Values of 200
-            ' or more match no case, so the tick times stay as they were.
-            Select Case _values(RowCount)
+            ' The largest end value over all rows picks the tick steps. Values of 200 or more use
+            ' the widest steps.
+            Dim maxValue As Double = _values(RowCount)
+            For m = 1 To RowCount
+                If _values(m) > maxValue Then maxValue = _values(m)
+            Next m
+            Select Case maxValue
                 Case Is <= 5
                     SetTickTime(GetMajorTickStep(GetChartSettings(selectedOS.Defaults)), 1)
                     SetTickTime(GetMinorTickStep(GetChartSettings(selectedOS.Defaults)), 1)
@@ -80,7 +85,7 @@ Namespace PMT
                 Case Is < 100
                     SetTickTime(GetMajorTickStep(GetChartSettings(selectedOS.Defaults)), 10)
                     SetTickTime(GetMinorTickStep(GetChartSettings(selectedOS.Defaults)), 5)
-                Case Is < 200
+                Case Else
                     SetTickTime(GetMajorTickStep(GetChartSettings(selectedOS.Defaults)), 20)
                     SetTickTime(GetMinorTickStep(GetChartSettings(selectedOS.Defaults)), 5)
             End Select
@@ -126,17 +131,20 @@ Namespace PMT
                         ' Bar runs from _deviations(m) to _values(m) hours; mK is 1, so a start of
                         ' 2 and end of 7 draws from hour 2 to hour 7.
                         CreateOperation4(selectedOS, CStr(m), CStr(m), CStr(m), CStr(GetResourceObject(181990)) & CStr(Geometry.UiDefaults.LabelTexts(m)) & CStr(GetResourceObject(182004)) & _criticalPath(m).ToString() & CStr(GetResourceObject(5740)), _deviations(m) * mK, _values(m) * mK, GetOperationTypeId(planType))
-                        ' Every drawn row overwrites the time span, so the axis ends 0.3 after the
-                        ' last drawn row's end value, e.g. 12 gives 12.3.
-                        SetPomGanttTimeSpan(GetPomGanttChart(Me), _values(m) + 0.3)
+                        ' The axis ends 0.3 after the largest end value of the drawn rows so far,
+                        ' e.g. 12 gives 12.3.
+                        spanEnd = Math.Max(spanEnd, _values(m))
+                        SetPomGanttTimeSpan(GetPomGanttChart(Me), spanEnd + 0.3)
                     ElseIf _predecessorCounts(m) = 2 Then
                         CreateOperation4(selectedOS, CStr(m), CStr(m), CStr(m), GetResourceObject(182026) & Geometry.UiDefaults.LabelTexts(m), _deviations(m) * mK, _values(m) * mK, GetOperationTypeId(progressType))
-                        SetPomGanttTimeSpan(GetPomGanttChart(Me), _values(m) + 0.3)
+                        spanEnd = Math.Max(spanEnd, _values(m))
+                        SetPomGanttTimeSpan(GetPomGanttChart(Me), spanEnd + 0.3)
                     ElseIf _predecessorCounts(m) = 3 Then
                         ' This bar ends at start plus Factors(m), not at _values(m), while the
                         ' span below still uses _values(m).
                         CreateOperation4(selectedOS, CStr(m), CStr(m), CStr(m), CStr(GetResourceObject(182040)) & CStr(Geometry.UiDefaults.LabelTexts(m)) & CStr(GetResourceObject(182004)) & _criticalPath(m).ToString() & CStr(GetResourceObject(5740)), _deviations(m) * mK, (_deviations(m) + Geometry.UiDefaults.Factors(m)) * mK, GetOperationTypeId(criticalType))
-                        SetPomGanttTimeSpan(GetPomGanttChart(Me), _values(m) + 0.3)
+                        spanEnd = Math.Max(spanEnd, _values(m))
+                        SetPomGanttTimeSpan(GetPomGanttChart(Me), spanEnd + 0.3)
                     End If
                 End If
             Next m
