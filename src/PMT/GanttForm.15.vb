@@ -34,6 +34,7 @@ Partial Public Class GanttForm
         Dim pointX As Single
         Dim pointY As Single
         Dim currentY As Single
+        Dim inv As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
 
         ' Drawing units: one unit of height per row, so row i spans y = i-1 to i. The right-hand
         ' scale uses half the height; CInt rounds halves to even, so 5 rows give 2 and 7 rows give
@@ -48,8 +49,8 @@ Partial Public Class GanttForm
         header &= CStr(GetResourceObject(183024))
         header &= CStr(GetResourceObject(183064))
         ' Colour components are written as 0–1 fractions, e.g. 202/255 ≈ 0.792.
-        header = header & CStr(GetResourceObject(183106)) & (202 / 255).ToString(CStr(GetResourceObject(5492))) & CStr(GetResourceObject(5734)) & (225 / 255).ToString(CStr(GetResourceObject(5492))) & CStr(GetResourceObject(5734)) & (255 / 255).ToString(CStr(GetResourceObject(5492))) & CStr(GetResourceObject(59340))
-        header = header & CStr(GetResourceObject(177254)) & (198 / 255).ToString(CStr(GetResourceObject(5492))) & CStr(GetResourceObject(177318))
+        header = header & CStr(GetResourceObject(183106)) & (202 / 255).ToString(CStr(GetResourceObject(5492)), inv) & CStr(GetResourceObject(5734)) & (225 / 255).ToString(CStr(GetResourceObject(5492)), inv) & CStr(GetResourceObject(5734)) & (255 / 255).ToString(CStr(GetResourceObject(5492)), inv) & CStr(GetResourceObject(59340))
+        header = header & CStr(GetResourceObject(177254)) & (198 / 255).ToString(CStr(GetResourceObject(5492)), inv) & CStr(GetResourceObject(177318))
         header = header & CStr(GetResourceObject(177332)) & 1 & CStr(GetResourceObject(177318))
         header &= CStr(GetResourceObject(177400))
         header &= CStr(GetResourceObject(177476))
@@ -72,7 +73,7 @@ Partial Public Class GanttForm
         For index = 1 To RowCount
             ' Row centre: with 6 rows, row 2 is labelled at y = 1.5.
             labelY = (index - 1 + 0.5) / RowCount * plotHeight
-            line = CStr(GetResourceObject(178038)) & labelY.ToString() & CStr(GetResourceObject(183166)) & CStr(Geometry.UiDefaults.LabelTexts(index)) & CStr(GetResourceObject(59340))
+            line = CStr(GetResourceObject(178038)) & labelY.ToString(inv) & CStr(GetResourceObject(183166)) & CStr(Geometry.UiDefaults.LabelTexts(index)) & CStr(GetResourceObject(59340))
             latexCode = latexCode & CStr(GetResourceObject(2424)) & line
         Next
 
@@ -118,14 +119,14 @@ Partial Public Class GanttForm
                 y1 = (index - 0.9) / RowCount * plotHeight
                 y2 = index / RowCount * plotHeight
 
-                line = CStr(GetResourceObject(178244)) & style & CStr(GetResourceObject(178320)) & x1.ToString() & CStr(GetResourceObject(5734)) & y1.ToString() & CStr(GetResourceObject(178328)) & x2.ToString() & CStr(GetResourceObject(5734)) & y2.ToString() & CStr(GetResourceObject(5740))
+                line = CStr(GetResourceObject(178244)) & style & CStr(GetResourceObject(178320)) & x1.ToString(inv) & CStr(GetResourceObject(5734)) & Convert.ToString(y1, inv) & CStr(GetResourceObject(178328)) & x2.ToString(inv) & CStr(GetResourceObject(5734)) & Convert.ToString(y2, inv) & CStr(GetResourceObject(5740))
                 latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
                 xCenter = (x2 + x1) / 2
                 yCenter = (index - 1 + 0.5) / RowCount * plotHeight
 
                 ' The inner label sits at the bar's horizontal midpoint and the row centre.
-                line = CStr(GetResourceObject(178336)) & xCenter.ToString() & CStr(GetResourceObject(5734)) & yCenter.ToString() & CStr(GetResourceObject(183194)) & CStr(Geometry.UiDefaults.LabelTexts(index)) & CStr(GetResourceObject(2432)) & RawValues(index).ToString() & CStr(GetResourceObject(59340))
+                line = CStr(GetResourceObject(178336)) & xCenter.ToString(inv) & CStr(GetResourceObject(5734)) & yCenter.ToString(inv) & CStr(GetResourceObject(183194)) & CStr(Geometry.UiDefaults.LabelTexts(index)) & CStr(GetResourceObject(2432)) & RawValues(index).ToString() & CStr(GetResourceObject(59340))
                 latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
             End If
@@ -151,29 +152,29 @@ Partial Public Class GanttForm
                 ' tickFactor is 1, so it cancels out of this ratio.
                 tickX = index * tickFactor / (tickMax * tickFactor) * plotWidth
 
-                line = CStr(GetResourceObject(178384)) & tickX.ToString() & CStr(GetResourceObject(178444)) & tickX.ToString() & CStr(GetResourceObject(5734)) & (plotHeight + 0.5).ToString() & CStr(GetResourceObject(178456))
+                line = CStr(GetResourceObject(178384)) & tickX.ToString(inv) & CStr(GetResourceObject(178444)) & tickX.ToString(inv) & CStr(GetResourceObject(5734)) & (plotHeight + 0.5).ToString(inv) & CStr(GetResourceObject(178456))
                 latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
-                line = CStr(GetResourceObject(178336)) & tickX.ToString() & CStr(GetResourceObject(5734)) & (-0.3).ToString() & CStr(GetResourceObject(183166)) & index.ToString() & CStr(GetResourceObject(178494))
+                line = CStr(GetResourceObject(178336)) & tickX.ToString(inv) & CStr(GetResourceObject(5734)) & (-0.3).ToString(inv) & CStr(GetResourceObject(183166)) & index.ToString() & CStr(GetResourceObject(178494))
                 latexCode = latexCode & CStr(GetResourceObject(2424)) & line
             End If
         Next
 
-        line = CStr(GetResourceObject(178522)) & (plotWidth + 0.5).ToString() & CStr(GetResourceObject(178560))
+        line = CStr(GetResourceObject(178522)) & (plotWidth + 0.5).ToString(inv) & CStr(GetResourceObject(178560))
         latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
-        line = CStr(GetResourceObject(178336)) & (plotWidth / 2.0F).ToString() & CStr(GetResourceObject(5734)) & (-0.75).ToString() & CStr(GetResourceObject(183232))
+        line = CStr(GetResourceObject(178336)) & (plotWidth / 2.0F).ToString(inv) & CStr(GetResourceObject(5734)) & (-0.75).ToString(inv) & CStr(GetResourceObject(183232))
         latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
-        line = CStr(GetResourceObject(178608)) & (plotHeight + 0.5).ToString() & CStr(GetResourceObject(178650))
+        line = CStr(GetResourceObject(178608)) & (plotHeight + 0.5).ToString(inv) & CStr(GetResourceObject(178650))
         latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
-        line = CStr(GetResourceObject(178676)) & (-1.8).ToString() & CStr(GetResourceObject(5734)) & ((plotHeight + 0.5) / 2).ToString() & CStr(GetResourceObject(183258))
+        line = CStr(GetResourceObject(178676)) & (-1.8).ToString(inv) & CStr(GetResourceObject(5734)) & ((plotHeight + 0.5) / 2).ToString(inv) & CStr(GetResourceObject(183258))
         latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
         ' The right scale is drawn from the axis end at plotWidth + 0.5, with labels 0.5 further
         ' right.
-        line = CStr(GetResourceObject(183290)) & (plotWidth + 0.5).ToString() & CStr(GetResourceObject(178444)) & (plotWidth + 0.5).ToString() & CStr(GetResourceObject(5734)) & (scaleHeight + 0.5).ToString() & CStr(GetResourceObject(5740))
+        line = CStr(GetResourceObject(183290)) & (plotWidth + 0.5).ToString(inv) & CStr(GetResourceObject(178444)) & (plotWidth + 0.5).ToString(inv) & CStr(GetResourceObject(5734)) & (scaleHeight + 0.5).ToString(inv) & CStr(GetResourceObject(5740))
         latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
         ' The curve starts at the origin, and _points(0) is never read.
@@ -186,7 +187,7 @@ Partial Public Class GanttForm
             ' scaleHeight 5, a value of 2 lands at 2.5.
             pointY = _points(index).Item2 / _ganttScale * scaleHeight
 
-            line = CStr(GetResourceObject(183318)) & prevX.ToString() & CStr(GetResourceObject(5734)) & prevY.ToString() & CStr(GetResourceObject(178328)) & pointX.ToString() & CStr(GetResourceObject(5734)) & pointY.ToString() & CStr(GetResourceObject(5740))
+            line = CStr(GetResourceObject(183318)) & prevX.ToString(inv) & CStr(GetResourceObject(5734)) & prevY.ToString(inv) & CStr(GetResourceObject(178328)) & pointX.ToString(inv) & CStr(GetResourceObject(5734)) & pointY.ToString(inv) & CStr(GetResourceObject(5740))
             latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
             prevX = pointX
@@ -198,18 +199,18 @@ Partial Public Class GanttForm
         For index = 1 To CInt(_ganttScale)
             tickY = index / _ganttScale * scaleHeight
 
-            line = CStr(GetResourceObject(178336)) & (plotWidth + 1).ToString() & CStr(GetResourceObject(5734)) & tickY.ToString() & CStr(GetResourceObject(183404)) & index.ToString() & CStr(GetResourceObject(59340))
+            line = CStr(GetResourceObject(178336)) & (plotWidth + 1).ToString() & CStr(GetResourceObject(5734)) & tickY.ToString(inv) & CStr(GetResourceObject(183404)) & index.ToString() & CStr(GetResourceObject(59340))
             latexCode = latexCode & CStr(GetResourceObject(2424)) & line
         Next
 
-        line = CStr(GetResourceObject(178676)) & (plotWidth + 1.5).ToString() & CStr(GetResourceObject(5734)) & ((scaleHeight + 0.5) / 2).ToString() & CStr(GetResourceObject(183446))
+        line = CStr(GetResourceObject(178676)) & (plotWidth + 1.5).ToString(inv) & CStr(GetResourceObject(5734)) & ((scaleHeight + 0.5) / 2).ToString(inv) & CStr(GetResourceObject(183446))
         latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
         ' The marker for the current value uses the curve's vertical scale so that it lines up
         ' with the right-hand labels.
         currentY = FillRatios(_currentIndex) / _ganttScale * scaleHeight
 
-        line = CStr(GetResourceObject(183514)) & currentY.ToString() & CStr(GetResourceObject(178328)) & (plotWidth + 0.5).ToString() & CStr(GetResourceObject(5734)) & currentY.ToString() & CStr(GetResourceObject(44734))
+        line = CStr(GetResourceObject(183514)) & currentY.ToString(inv) & CStr(GetResourceObject(178328)) & (plotWidth + 0.5).ToString(inv) & CStr(GetResourceObject(5734)) & currentY.ToString(inv) & CStr(GetResourceObject(44734))
         latexCode = latexCode & CStr(GetResourceObject(2424)) & line
 
         line = CStr(GetResourceObject(178724))
