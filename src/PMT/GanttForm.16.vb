@@ -155,7 +155,7 @@ Partial Public Class GanttForm
             GetResourceObject(24336) & CallByName((RowCount + 1) * unit, CStr(GetResourceObject(25878)), CallType.Get, culture) &
             GetResourceObject(23684)
         svg = svg & GetResourceObject(2424) & line
-        line = GetResourceObject(23254) & CallByName((margin + plotWidth) / 2.0F, CStr(GetResourceObject(25878)), CallType.Get, culture) &
+        line = GetResourceObject(23254) & CallByName(margin + plotWidth / 2.0F, CStr(GetResourceObject(25878)), CallType.Get, culture) &
             GetResourceObject(23200) & CallByName((RowCount + 1) * unit + 70, CStr(GetResourceObject(25878)), CallType.Get, culture) &
             GetResourceObject(24352)
         svg = svg & GetResourceObject(2424) & line
@@ -246,7 +246,7 @@ Partial Public Class GanttForm
             GetResourceObject(184250) & GetResourceObject(4770) & GetResourceObject(23496)
         svg = svg & GetResourceObject(2424) & line
         line = GetResourceObject(173732) & CallByName(margin + plotWidth, CStr(GetResourceObject(25878)), CallType.Get, culture) &
-            GetResourceObject(24336) & CallByName(markerHeight, CStr(GetResourceObject(25878)), CallType.Get, culture) &
+            GetResourceObject(24336) & CallByName(baseY - markerHeight, CStr(GetResourceObject(25878)), CallType.Get, culture) &
             GetResourceObject(24320) & CallByName(margin + plotWidth, CStr(GetResourceObject(25878)), CallType.Get, culture) &
             GetResourceObject(23950) & CallByName((RowCount + 1) * unit, CStr(GetResourceObject(25878)), CallType.Get, culture) &
             GetResourceObject(23684)
