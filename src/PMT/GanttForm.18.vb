@@ -23,11 +23,9 @@ Partial Public Class GanttForm
 
             irx1 = mtx
 
-            ' A negative start is clamped to 0 and the method returns at once, so nothing is
-            ' recalculated and the result grid is not rewritten.
+            ' A negative start is clamped to 0 before the links below are applied.
             If GetOperationStartDate(N) < 0 Then
                 SetOperationStartDate(N, 0)
-                Exit Sub
             End If
 
             ' Durations holds how many links this operation has, and linkTable lists the linked
@@ -146,7 +144,7 @@ Partial Public Class GanttForm
             Call PythonModellerzeugen()
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
