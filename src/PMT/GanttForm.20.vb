@@ -62,7 +62,7 @@ Partial Public Class GanttForm
 
         ' Reading stops at the first line containing "verzugmax", so that line and everything
         ' after it are never split or listed.
-        Do While Not TStr(z).Contains("verzugmax")
+        Do While z <= UBound(TStr) AndAlso Not TStr(z).Contains("verzugmax")
             ReDim Teststring(10)
             Teststring = Split(TStr(z), "")
             z = z + 1
@@ -131,6 +131,7 @@ nochmal:
         Try
             Process.Start("SAPAnbindung")
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
