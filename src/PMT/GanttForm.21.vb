@@ -57,7 +57,7 @@ Partial Public Class GanttForm
                 ' The user is prompted once for each task without successors. The first default is
                 ' the sum of all Factors. Later prompts propose the last accepted value.
                 g = InputBox(SharedState.PromptText, Me.Text, _selectedIndex)
-                If g = "" Then
+                If g = "" OrElse Not IsNumeric(g) Then
                     Weights(CInt(i)) = _selectedIndex
                 ElseIf IsNumeric(g) Then
                     ' An end date before this task's earliest finish is replaced by the default.
