@@ -61,8 +61,9 @@ Namespace PMT
             ' Levels whose demand exceeds the capacity
             errText = ""
             For lvl = 1 To _activityCount
-                ' FillRatios still holds the values in place before this call here; the capacities
-                ' are read from column 5 only further below.
+                ' FillRatios is read from column 5 here, so the current capacities in the grid are
+                ' checked.
+                FillRatios(lvl) = ReadSingle(ToStringValue(GetCellValue(GetGlsys(Me), lvl, 5)))
                 If maxPerLevel(lvl) > FillRatios(lvl) Then
                     errText = CStr(ConcatThree(errText, GetResourceObject(2248), FormatValue(lvl, GetResourceObject(2254))))
                 End If
@@ -88,6 +89,7 @@ Namespace PMT
             Next
 
             Do While _colorIndex > 7
+                _colorIndex = _colorIndex - 7
             Loop
             RankActivities(_colorIndex)
             If Not UiDefaults.IsDebugMode Then
@@ -187,8 +189,8 @@ Namespace PMT
                                 candidates(other) = act
                                 If Not UiDefaults.IsDebugMode Then
                                     AddGridItem(GetList2(Me), JoinStrings(New String() {CStr(SharedState.ActivityLabel), CStr(GetResourceObject(2248)), CStr(UiDefaults.LabelTexts(act)), CStr(GetResourceObject(2248)), CStr(SharedState.CriticalPathLabel), CStr(GetResourceObject(180816)), _criticalPath(act).ToString(), CStr(GetResourceObject(5740))}))
-                                    Exit For
                                 End If
+                                Exit For
                             End If
                         Next
                     End If
@@ -325,6 +327,7 @@ Namespace PMT
                     ' ever start, so scheduling stops here.
                     If ObjectsEqual(runningCount, 0, False) Then
                         ShowMessage(ConcatStrings(SharedState.NoProgressText, GetResourceObject(180934)), MsgBoxStyle.OkOnly, Nothing)
+                        EndGridUpdate(GetList2(Me))
                         Exit Sub
                     End If
 
