@@ -98,6 +98,7 @@ Namespace PMT
                     levelCapacity(e) = FillRatios(e)
                 Next
                 Do While _colorIndex > 7
+                    _colorIndex = _colorIndex - 7
                 Loop
                 RankActivities(_colorIndex)
                 Select Case _colorIndex
