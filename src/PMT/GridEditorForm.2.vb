@@ -102,7 +102,7 @@ Partial Public Class GridEditorForm
                 invSum = 1.0 / SeriesWeights(I) + 1.0 / rate - 1.0! / _marginsTop(I)
                 itemText = GetResourceObject(70618) & Format(I, GetResourceObject(2254)) & GetResourceObject(5734) & Format(I + 1, GetResourceObject(2254)) & GetResourceObject(5690)
                 itemText = itemText & GetResourceObject(70632) & Format(SeriesWeights(I), GetResourceObject(6982)) & GetResourceObject(70640) & Format(rate, GetResourceObject(6982))
-                itemText = itemText & GetResourceObject(70652) & Format(_marginsTop(I), "") & GetResourceObject(5740)
+                itemText = itemText & GetResourceObject(70652) & Format(_marginsTop(I), GetResourceObject(6982)) & GetResourceObject(5740)
                 itemText = itemText & GetResourceObject(70528) & Format(invSum, GetResourceObject(6982))
                 N3ncolCad.AddItem(itemText)
 
