@@ -45,6 +45,7 @@ Partial Public Class GridEditorForm
             .Cols.Count = 2
             .Cols.Fixed = 0
             .Rows.Fixed = 0
+            .Clear()
             List1(0, 0) = Localization.SharedState.ListHeader
             headerRange = .GetCellRange(0, 0, 0, .Cols.Count - 1)
             headerRange.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
@@ -67,7 +68,6 @@ Partial Public Class GridEditorForm
             .AllowSorting = AllowSortingEnum.None
             .AllowEditing = False
             .ContextMenuStrip = ContextMenuStrip1
-            .Clear()
         End With
 
         With Glsys
