@@ -38,7 +38,7 @@ Partial Public Class KANBAN
         End If
 
         For i1 = _columnCount To 2 Step -1
-            If Format(ColumnValues(i1), LookupResourceByIndex(31814)) < Format(spv, LookupResourceByIndex(31814)) Then
+            If CDbl(Format(ColumnValues(i1), LookupResourceByIndex(31814))) < CDbl(Format(spv, LookupResourceByIndex(31814))) Then
                 Call MsgBox(LookupResourceByIndex(70296) & Format(i1, LookupResourceByIndex(2254)))
                 ' The first stage whose value falls below spv ends the run. Stages with lower
                 ' numbers keep their previous results.
