@@ -162,7 +162,7 @@ Namespace PMT
 
         ''' <summary>
         ''' Iterates until the first-station output x1 and the last-station limit agree within
-        ''' tolerance, then returns the smaller of the two. An Inputs(j) of zero gives an infinite
+        ''' tolerance or a pass limit is reached, then returns the smaller of the two. An Inputs(j) of zero gives an infinite
         ''' reciprocal rather than an exception, since the division is floating point.
         ''' </summary>
         Public Sub algo53op(ByRef x1 As Single)
@@ -206,12 +206,12 @@ Namespace PMT
                     limit = Factors(j + 1) * (1 - term)
                 Next
 
-                ' The loop ends once x1 and limit differ by less than 0.00001.
+                ' The loop ends once x1 and limit differ by less than 0.00001, or after 10000 passes.
                 x1 = Inputs(1) * (1 - CalculateSeriesTerm(Inputs(1), Factors(2), SegmentCounts(2) + 1))
                 limit = Inputs(_columnCount) * (1 - CalculateAlternateTerm(Curvature(_columnCount - 1), Factors(_columnCount), SegmentCounts(_columnCount) + 1))
-            Loop While AbsoluteValue(x1 - limit) >= tolerance
+            Loop While AbsoluteValue(x1 - limit) >= tolerance AndAlso iteration < 10000
 
-            ' The loop can stop with x1 up to the tolerance above limit, so the smaller value is
+            ' The loop can stop with x1 above limit, so the smaller value is
             ' kept.
             If x1 > limit Then
                 x1 = limit
