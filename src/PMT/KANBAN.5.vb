@@ -63,7 +63,7 @@ Partial Public Class KANBAN
         ' rate must be fixed first.
         For n = _columnCount To 2 Step -1
 
-            If Format(Rates(n), LookupResourceByIndex(31814)) >= Format(level, LookupResourceByIndex(31814)) Then
+            If CDbl(Format(Rates(n), LookupResourceByIndex(31814))) >= CDbl(Format(level, LookupResourceByIndex(31814))) Then
                 IterationStep = -1
                 Call IterateRoot(level, xT, n, SegmentCounts(n) + 1)
                 Deflections(n) = xT
