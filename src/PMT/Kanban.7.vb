@@ -227,7 +227,7 @@ Partial Public Class KANBAN
         systemGrid = CType(GetGlSystem(Me), C1FlexGrid)
         SetColumnWidth(GetColumnByIndex(GetColumns(systemGrid), 0), 150)
         For col = 0 To GetColumnCount(GetColumns(systemGrid)) - 1
-            SetColumnWidth(GetColumnByIndex(GetColumns(systemGrid), col), CInt(RoundValue((GetClientSize(systemGrid).Width - GetColumnWidth(GetColumnByIndex(GetColumns(systemGrid), 0))) / (GetColumnCount(GetColumns(systemGrid)) - 1))))
+            If col > 0 Then SetColumnWidth(GetColumnByIndex(GetColumns(systemGrid), col), CInt(RoundValue((GetClientSize(systemGrid).Width - GetColumnWidth(GetColumnByIndex(GetColumns(systemGrid), 0))) / (GetColumnCount(GetColumns(systemGrid)) - 1))))
             SetCellTextAlign(GetColumnByIndex(GetColumns(systemGrid), col), TextAlignEnum.CenterCenter)
             SetFixedTextAlign(GetColumnByIndex(GetColumns(systemGrid), col), TextAlignEnum.CenterCenter)
         Next
