@@ -5,6 +5,8 @@ Namespace PMT
     Partial Public Class KANBAN
         Inherits System.Windows.Forms.Form
 
+        Private _productionAnnotationLayer As C1.Win.Chart.Annotation.AnnotationLayer
+
         ''' <summary>
         ''' Draws average, target and diagonal as three stacked series over items 1 to nWerte.
         ''' Averages, Targets and MainDiagonal are read from index 1 up to nWerte, so each needs at
@@ -133,7 +135,10 @@ Namespace PMT
 
             With CType(GetFlexChart2(Me), C1.Win.Chart.FlexChart)
                 .Series.Clear()
-                DPChartLayer = New C1.Win.Chart.Annotation.AnnotationLayer(CType(GetFlexChart2(Me), C1.Win.Chart.FlexChart))
+                If _productionAnnotationLayer Is Nothing Then
+                    _productionAnnotationLayer = New C1.Win.Chart.Annotation.AnnotationLayer(CType(GetFlexChart2(Me), C1.Win.Chart.FlexChart))
+                End If
+                DPChartLayer = _productionAnnotationLayer
                 DPChartLayer.Annotations.Clear()
 
                 s1 = New C1.Win.Chart.Series()
