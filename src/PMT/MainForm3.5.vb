@@ -186,8 +186,8 @@ Namespace PMT
             xLinie(0) = 0
             yLinie(0) = ValueList(ActiveTabIndex)
             ' Both points share the target y, so this is a horizontal line. It spans from 0 to the
-            ' larger of the plotted width and _scaleFactor * _columnCount2.
-            xLinie(0) = Math.Max(maxX, _scaleFactor * _columnCount2)
+            ' larger of the plotted width and _scaleFactor * _rowCount.
+            xLinie(1) = Math.Max(maxX, _scaleFactor * _rowCount)
             yLinie(1) = ValueList(ActiveTabIndex)
             SetLateBound(linie, Nothing, GetResourceText(50940), New Object() {C1.Chart.ChartType.Scatter}, Nothing, Nothing)
             args = New Object() {xLinie, yLinie}
