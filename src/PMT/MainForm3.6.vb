@@ -134,7 +134,7 @@ Partial Public Class MainForm3
         Next
         For col = 1 To _columnCount2
             _efficiencyTable(period, col) = levels(period, col)
-            target = _columnIndices(period)
+            target = indices(period)
             value = levels(period, col) + _cellValues(col, target) - _matrixB(period, col)
             _costMatrix(period, col) = value
             report = report & GetResourceText(5522) & Math.Max(0.0F, _costMatrix(period, col) - _scaleFactor).ToString
