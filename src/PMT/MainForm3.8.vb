@@ -225,6 +225,7 @@ Namespace PMT
                 line = GetResourceText(104222)
                 WriteTextLine(writer, line)
                 line = GetResourceText(104292)
+                WriteTextLine(writer, line)
                 line = GetResourceText(104318)
                 WriteTextLine(writer, line)
                 line = GetResourceText(9942)
