@@ -170,11 +170,12 @@ Partial Public Class MainForm3
     Private Sub OnRunModelButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles PythonModellToolStripMenuItem.Click
 
         Try
-            ' An exception from either call ends the action with no message. If the chart refresh
-            ' throws, the script is not generated.
+            ' An exception from either call ends the action and its message is shown. If the chart
+            ' refresh throws, the script is not generated.
             RefreshChart(Nothing, Nothing)
             PythonModellerzeugen()
         Catch ex As Exception
+            ShowMessage(ex.Message, MsgBoxStyle.OkOnly, GetFormText(Me))
         End Try
 
     End Sub
