@@ -57,8 +57,9 @@ Namespace PMT
                 Geometry.UiDefaults.NullValue = FilePath
                 Me.Text = Geometry.UiDefaults.EmptyValue & ResolveLocalizedText(2414) & Geometry.UiDefaults.NullValue
 
+                Dim reader As StreamReader = Nothing
                 Try
-                    Dim reader As StreamReader = New StreamReader(FilePath)
+                    reader = New StreamReader(FilePath)
                     Dim firstLine As String = reader.ReadLine()
                     ' The first line decides the delimiter for the whole file.
                     If InStr(firstLine, ResolveLocalizedText(5734)) > 0 Then
@@ -123,6 +124,8 @@ Namespace PMT
                     reader.Close()
                 Catch ex As Exception
                     MsgBox(ResolveLocalizedText(268602), MsgBoxStyle.Information, Me.Text)
+                Finally
+                    If reader IsNot Nothing Then reader.Close()
                 End Try
 
                 _maxColumn = _columnCount
