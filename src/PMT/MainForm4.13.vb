@@ -57,7 +57,7 @@ Partial Public Class MainForm4
                 Zeile = VariablenIndex(Ergebnis)
                 Ergebnis = VariablenZeilen(2).Replace(CStr(ResolveLocalizedText(2248)), "")
                 Spalte = GleichungsIndex(Ergebnis)
-                _cellValues2(Zeile, Spalte) = CInt(Trim(VariablenZeilen(3)))
+                _cellValues2(Zeile, Spalte) = CInt(Double.Parse(Trim(VariablenZeilen(3)), System.Globalization.CultureInfo.InvariantCulture))
                 ' A row counts as in use once any of its values is positive. Nothing in this loop
                 ' resets the flag.
                 If _cellValues2(Zeile, Spalte) > 0 Then _flags(Zeile) = 1
@@ -66,7 +66,7 @@ Partial Public Class MainForm4
         ' The total sits in field 1 of the line that follows the marker.
         i += 1
         Ergebnis = Trim(Split(GAMSZeilen(i), CStr(ResolveLocalizedText(6976)))(1))
-        betrag = CSng(Ergebnis)
+        betrag = Single.Parse(Ergebnis, System.Globalization.CultureInfo.InvariantCulture)
 
         FormatGrid(CStr(Localization.SharedState.GridFormat))
         list2.AddItem(Localization.SharedState.ResultTitle & CStr(ResolveLocalizedText(64242)))
@@ -116,10 +116,11 @@ Partial Public Class MainForm4
     End Sub
 
     Private Sub HandleRunClick(ByVal sender As Object, ByVal e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
-        ' A failed start is ignored without a message.
+        ' A failed start is reported to the user.
         Try
             Process.Start(CStr(ResolveLocalizedText(7084)))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
