@@ -72,8 +72,8 @@ Partial Public Class MainForm4
 				Feld = Space(8)
 				Feld = Format(Me.ColumnValues(i), ResolveLocalizedText(2254))
 				' Each row entry takes 3 characters for the label and 4 for the value, 7 in all.
-				' Longer text is cut to fit.
-				Zeile = Zeile & RSet(Feld, 4)
+				' Longer text widens the field and keeps one leading space.
+				Zeile = Zeile & RSet(Feld, If(Len(Feld) < 4, 4, Len(Feld) + 1))
 			Next
 			Zeile = Zeile & ResolveLocalizedText(6976)
 			objWriter.WriteLine(Zeile)
@@ -88,7 +88,7 @@ Partial Public Class MainForm4
 				Zeile = Zeile & RSet(Feld, 3)
 				Feld = Space(8)
 				Feld = Format(Me.ColumnIndices(i), ResolveLocalizedText(2254))
-				Zeile = Zeile & RSet(Feld, 4)
+				Zeile = Zeile & RSet(Feld, If(Len(Feld) < 4, 4, Len(Feld) + 1))
 			Next
 			Zeile = Zeile & ResolveLocalizedText(6976)
 			objWriter.WriteLine(Zeile)
