@@ -160,7 +160,7 @@ Partial Public Class MainForm4
                     AddFlowLink(GetAddFlow(Me), Linkname)
 
                     SetItemDrawColor(Linkname, Color.Red)
-                    SetItemText(Linkname, _cellValues2(i, _columnIndex3).ToString("yy.MMM.dd HH:mm:ss"))
+                    SetItemText(Linkname, _cellValues2(i, _columnIndex3).ToString())
                     SetItemThickness(Linkname, 1.5F)
                     SetItemZOrder(Linkname, 0)
 
