@@ -34,9 +34,9 @@ Partial Public Class MainForm5
                     Dim value As Single = CSng(glsys.Editor.Text)
                     If e.Row <= _rowCount Then
                         If value >= 0 Then
-                            ' A link is recorded only while its slot is still zero, so later edits
-                            ' to an existing link add no duplicate entry.
-                            If Geometry.UiDefaults.Slots(iRow, iTarget) = 0 Then
+                            ' A link is recorded only while its slot is still zero and it is not yet
+                            ' listed among the row's children, so later edits add no duplicate entry.
+                            If Geometry.UiDefaults.Slots(iRow, iTarget) = 0 AndAlso Not HasLink(iRow, iTarget) Then
                                 Geometry.UiDefaults.ChildCounts(iRow) += 1
                                 ' ChildCounts is raised before use, so Ranks and LinkTable entries
                                 ' start at index 1.
@@ -63,6 +63,13 @@ Partial Public Class MainForm5
             End If
         End If
     End Sub
+
+    Private Function HasLink(iRow As Integer, iTarget As Integer) As Boolean
+        For k As Integer = 1 To Geometry.UiDefaults.ChildCounts(iRow)
+            If Geometry.UiDefaults.Ranks(iRow, k) = iTarget Then Return True
+        Next
+        Return False
+    End Function
 
     Private Sub HandleModeOneClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         Call beispiel(1)
