@@ -126,6 +126,7 @@ Namespace PMT
                     idx = CInt(GetPropertyValue(GetPropertyBagValue(GetItemProperties(srcNode), ConvertIndexToValue(33074))))
                     If Geometry.UiDefaults.ChildCounts(idx) > 0 Then
                         For child As Integer = 1 To Geometry.UiDefaults.ChildCounts(idx)
+                            found = -1
                             For Each dstNode In knoten
                                 ' This lookup depends on the node list being in creation order, so
                                 ' rank r sits at position r - 1.
@@ -134,6 +135,7 @@ Namespace PMT
                                     Exit For
                                 End If
                             Next
+                            If found < 0 Then Continue For
                             dstNode = knoten(found)
                             Dim neu As Boolean = True
                             Dim links As Object = outlinks(dstNode, CType(GetAddFlow(Me), Lassalle.Flow.AddFlow))
@@ -158,7 +160,7 @@ Namespace PMT
                             SetItemBackMode(lnk, BackMode.Opaque)
                             If Not neu Then
                                 SetLinkArrowOrg(lnk, False)
-                                SetLinkArrowOrg(lnk, False)
+                                SetLinkArrowDst(lnk, False)
                             End If
                             SetItemDrawColor(lnk, GetSilverColor())
                             SetItemTextColor(lnk, GetSilverColor())
