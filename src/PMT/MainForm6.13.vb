@@ -12,9 +12,9 @@ Partial Public Class MainForm6
         Dim mySFD As New SaveFileDialog
         SaveRequested = False
         With mySFD
-            .Filter = "TeX-Dateien (*.tex)|*.tex"
-            .DefaultExt = ".tex"
-            .FileName = "Gantt-pdf.tex"
+            .Filter = "SVG-Dateien (*.svg)|*.svg"
+            .DefaultExt = ".svg"
+            .FileName = "Gantt.svg"
             .OverwritePrompt = True
             .CheckPathExists = True
             .RestoreDirectory = False
