@@ -28,10 +28,6 @@ Partial Public Class MainForm6
         SetGridCell(ReadResultPanel(Me), 0, 4, ConcatStrings(Localization.SharedState.Column4Header, ResolveExternalObject(175842)))
         SetGridCell(ReadResultPanel(Me), 0, 5, ConcatStrings(Localization.SharedState.Column5Header, ResolveExternalObject(175842)))
 
-        'Zeilen beschriften
-        For index = 1 To ItemCount
-            SetGridCell(ReadResultPanel(Me), index, 0, Geometry.UiDefaults.LabelTexts(index))
-        Next
         ' Takes the count the dialog may have changed, before the grids are sized from it.
         ItemCount = Geometry.UiDefaults.MaxIndex
         SetTextBoxText(GetNpBox(Me), FormatValue(ItemCount, ""))
@@ -40,6 +36,11 @@ Partial Public Class MainForm6
         _columnCount = -1
         SetRowCollectionCount(GetGridRows(ReadSecondList(Me)), 1)
         SetRowCollectionCount(GetGridRows(ReadResultPanel(Me)), ItemCount + 1)
+
+        'Zeilen beschriften
+        For index = 1 To ItemCount
+            SetGridCell(ReadResultPanel(Me), index, 0, Geometry.UiDefaults.LabelTexts(index))
+        Next
         SetControlEnabled(GetNpBox(Me), True)
         SetButtonText(GetButton1(Me), ConcatStrings(ResolveExternalObject(5418), Localization.SharedState.ButtonCaption))
         FocusControl(GetButton1(Me))
