@@ -131,7 +131,7 @@ Partial Public Class MainForm6
 
             If (HoeM - HoeMin) > 0 Then
                 AddFlow1.Refresh()
-                faktL = ((AddFlow1.Height - (8 * margin) - KBzH) / (HoeM - HoeMin))
+                faktL = ((AddFlow1.Height - (8 * margin) - Fakt) / (HoeM - HoeMin))
             Else
                 faktL = 1
             End If
