@@ -17,6 +17,7 @@ Namespace PMT
 
             ' Output mode creates the file or truncates an existing one.
             FileOpen(Dateinummer, PfadDateiName, OpenMode.Output)
+            Try
 
             Zeile = LTrim("")
             PrintLine(Dateinummer, Zeile)
@@ -67,7 +68,9 @@ Namespace PMT
             Zeile = LTrim("")
             PrintLine(Dateinummer, Zeile)
 
+            Finally
             FileClose(Dateinummer)
+            End Try
 
             ' Reached only when every write and the close succeeded, since any exception skips
             ' this line.
