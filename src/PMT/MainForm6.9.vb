@@ -105,6 +105,9 @@ Namespace PMT
                 If UiDefaults.Durations(LastIndex) = 0 Then
                     AddGridItem(ReadSecondList(Me), SharedState.NoPredecessorsText)
                     BottomLeftValues(LastIndex) = ColumnStarts(LastIndex) + UiDefaults.Factors(LastIndex)
+                    SetGridCell(ReadResultPanel(Me), LastIndex, 1, FormatValue(ColumnStarts(LastIndex), ""))
+                    Dim firstStartCell As CellRange = GetGridCellRange(ReadResultPanel(Me), LastIndex, 1)
+                    SetCellStyleBackColor(firstStartCell.StyleNew, _colorPalette(1))
                     AddGridItem(ReadSecondList(Me), ConcatFourStrings(SharedState.EarlyStartLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(177004)))
                     AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyFinishLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5690), FormatValue(BottomLeftValues(LastIndex), "")}))
                 End If

@@ -83,10 +83,9 @@ Public Class Issue15Tests
                 f.Button1.PerformClick()
                 Application.DoEvents()
             Next
-            ' ES, EF, LS, LF, total float by hand (the start activity's ES cell stays empty: it has
-            ' no predecessor to write it):
+            ' ES, EF, LS, LF, total float by hand:
             Dim expected = {
-                {-1, 0, 0, 0, 0}, {0, 3, 6, 9, 6}, {0, 9, 0, 9, 0}, {9, 13, 9, 13, 0},
+                {0, 0, 0, 0, 0}, {0, 3, 6, 9, 6}, {0, 9, 0, 9, 0}, {9, 13, 9, 13, 0},
                 {0, 7, 1, 8, 1}, {0, 6, 2, 8, 2}, {7, 12, 8, 13, 1}, {13, 13, 13, 13, 0}}
             For r = 1 To 8
                 For c = 1 To 5
