@@ -213,7 +213,7 @@ Namespace PMT
                     AddHandler g.KeyPress, AddressOf NumeinInt
                 End If
             Next
-            For Each g In GroupBox4.Controls
+            For Each g In GroupBox5.Controls
                 If TypeOf g Is TextBox Then
                     AddHandler g.KeyPress, AddressOf Numein
                 End If
