@@ -108,11 +108,13 @@ Namespace PMT
 
         Private Sub OnReadMinValue(ByVal sender As Object, ByVal e As EventArgs) Handles InputBox1.LostFocus
             ' Text that is not numeric makes Single.Parse throw, so nothing below runs.
-            MaxValue = Single.Parse(Ein1.Text)
-            If MaxValue <= 0 Then
+            Dim value1 As Single = Single.Parse(Ein1.Text)
+            If value1 <= 0 Then
                 MsgBox(GetObjectFromId(170300), MsgBoxStyle.Critical)
                 Ein1.Focus()
+                Exit Sub
             End If
+            MaxValue = value1
             InitializeModel()
             Glsys.Clear(ClearFlags.Content)
             ' One row stays, and every listed result below it is removed.
@@ -121,11 +123,13 @@ Namespace PMT
         End Sub
 
         Private Sub OnReadMaxValue(ByVal sender As Object, ByVal e As EventArgs) Handles InputBox2.LostFocus
-            MaxValue2 = Single.Parse(Ein2.Text)
-            If MaxValue2 <= 0 Then
+            Dim value2 As Single = Single.Parse(Ein2.Text)
+            If value2 <= 0 Then
                 MsgBox(GetObjectFromId(170300), MsgBoxStyle.Critical)
                 Ein2.Focus()
+                Exit Sub
             End If
+            MaxValue2 = value2
             InitializeModel()
             Glsys.Clear(ClearFlags.Content)
             List2.Rows.Count = 1
@@ -133,11 +137,13 @@ Namespace PMT
         End Sub
 
         Private Sub OnReadScaleValue(ByVal sender As Object, ByVal e As EventArgs) Handles InputBox3.LostFocus
-            Scale = Single.Parse(Ein3.Text)
-            If Scale <= 0 Then
+            Dim value3 As Single = Single.Parse(Ein3.Text)
+            If value3 <= 0 Then
                 MsgBox(GetObjectFromId(170300), MsgBoxStyle.Critical)
                 Ein3.Focus()
+                Exit Sub
             End If
+            Scale = value3
             InitializeModel()
             Glsys.Clear(ClearFlags.Content)
             List2.Rows.Count = 1
