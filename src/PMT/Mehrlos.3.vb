@@ -89,18 +89,19 @@ Namespace PMT
         Private Sub RefreshChartView(sender As Object, e As EventArgs) Handles NPbox.LostFocus
             ' Val returns 0 for text without a leading number, so such input falls into the lower
             ' bound check.
-            _maxAllowedValue = CInt(Val(GetPictureBox(Me).Text))
-            _pageSize = _maxAllowedValue
+            Dim newValue As Integer = CInt(Val(GetPictureBox(Me).Text))
             ' Out-of-range input returns before the grid and charts are rebuilt, so they keep
             ' showing the previous count.
-            If _maxAllowedValue < 2 Then
+            If newValue < 2 Then
                 SetItemValue(GetPictureBox(Me), 2, Localization.SharedState.ValueRangeMessage)
                 Exit Sub
             End If
-            If _maxAllowedValue > 10 Then
+            If newValue > 10 Then
                 InvokeSecondaryAction(GetPictureBox(Me), 10, Localization.SharedState.ValueRangeMessage)
                 Exit Sub
             End If
+            _maxAllowedValue = newValue
+            _pageSize = _maxAllowedValue
             GetC1Sizer1(Me).Grid.Rows(1).Size = GetGlsys(Me).Rows(0).HeightDisplay * (_maxAllowedValue + 1)
             ResetGridContents()
             PopulateStatisticsGrid()
