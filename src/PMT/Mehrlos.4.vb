@@ -126,13 +126,14 @@ Namespace PMT
                     If _medianValues(idx) <= 0 Then
                         lotSize = 1
                     Else
+                        lotSize = CSng(SquareRoot(2 * _medianValues(idx) * _columnWidths(idx) / (_rangeValues(idx) * (1 - _margins(idx)))))
                         totalTime += lotSize / _baseValues(idx)
-                        capacity -= _margins(idx)
                         _gains(idx) = lotSize
                     End If
+                    capacity -= _margins(idx)
                 Next
 
-                ' After subtracting each planned product's ratio, a negative remainder means the
+                ' After subtracting each product's ratio, a negative remainder means the
                 ' shared machine is overloaded.
                 If capacity < 0 Then
                     ShowMessageBox(ConcatStrings(Localization.SharedState.CapacityExceededMessage, GetResourceObject(28152)), MsgBoxStyle.Critical, Nothing)
