@@ -281,7 +281,7 @@ Namespace PMT
             ' so 2.5 gives 2 ticks. Tick lines sit at achse - skala * idx, for example 1700 - 100
             ' = 1600 for idx 1.
             For idx = 1 To CInt(_totalValue)
-                tickPos = achse + 103 - skala * (idx + 1)
+                tickPos = achse + 3 - skala * idx
                 zeile = GetResourceObject(23254) & (versatzA - 35).ToString(FlexGridHelpers.Culture) & GetResourceObject(23200) & tickPos.ToString(FlexGridHelpers.Culture) & GetResourceObject(24600) & idx.ToString() & GetResourceObject(23496)
                 svg = svg & GetResourceObject(2424) & zeile
                 tickPos = achse - skala * idx
