@@ -63,6 +63,7 @@ Partial Public Class MultRegression
         Else
             Ergeb(0, 3) = GetResourceObject(201348) & Format(cycleLength, GetResourceObject(2254)) & GetResourceObject(5740)
             Ergeb(0, 4) = GetResourceObject(201374) & Format(cycleLength, GetResourceObject(2254)) & GetResourceObject(5740)
+            Ergeb(0, 5) = GetResourceObject(201400)
         End If
 
         For row = 1 To _rowCount
@@ -202,7 +203,7 @@ Partial Public Class MultRegression
 
         Dim n2 As Double = n / 2
 
-        bet = 2.0 * betai(n2, 0.5, 1.0 / (1.0 + x * x / n))
+        bet = betai(n2, 0.5, 1.0 / (1.0 + x * x / n))
 
         ' bet depends only on x², so the results for x and -x sum to 1.
         If (x > 0) Then
@@ -240,16 +241,16 @@ Partial Public Class MultRegression
         boolforzfind = True
         f = bisectionfunc(x2, n)
         fl = bisectionfunc(x1, n)
-        While (fl > 0 And f > 0)
+        If (fl > 0 And f > 0) Then
             x2 = -x2
             f = bisectionfunc(x2, n)
             fl = bisectionfunc(x1, n)
-        End While
+        End If
 
-        ' Without a sign change there is no bracket, and Nothing returns 0 for a Double.
+        ' Without a sign change there is no bracket, and NaN is returned.
         If (fl * f >= 0) Then
             boolforzfind = False
-            Return Nothing
+            Return Double.NaN
         End If
 
         ' The bracket is oriented so that rtb always sits on the side where the function is at or

@@ -495,9 +495,9 @@ Namespace PMT
                 Call TDistribution(tValue, _rowCount - nSel)
                 pT = 0
                 If tValue > 0 Then
-                    pT = CDbl(1 - TDistribution(tValue, _rowCount - nSel))
+                    pT = CDbl(2 * (1 - TDistribution(tValue, _rowCount - nSel)))
                 Else
-                    pT = CDbl(TDistribution(tValue, _rowCount - nSel))
+                    pT = CDbl(2 * TDistribution(tValue, _rowCount - nSel))
                 End If
                 List2.AddItem(CStr(GetResourceObject(199874)) & CStr(c) & CStr(GetResourceObject(98784)) & _coefficients(r).ToString(CStr(GetResourceObject(109960))) & CStr(GetResourceObject(5522)) & Math.Sqrt(msRes * matR(r, r)).ToString(CStr(GetResourceObject(72840))) & CStr(GetResourceObject(5522)) & tValue.ToString(CStr(GetResourceObject(72840))) & CStr(GetResourceObject(5522)) & pT.ToString(CStr(GetResourceObject(72840))))
                 With List2
