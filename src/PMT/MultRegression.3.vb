@@ -20,7 +20,7 @@ Partial Public Class MultRegression
 	End Sub
 
 	Public Sub NumeinFG(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
-		ErrorProvider1.SetError(Ergeb.Editor, "")
+		ErrorProvider1.SetError(sender, "")
 		If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Geometry.UiDefaults.DefaultValue And sender.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1) Or (e.KeyChar = "" And sender.Text.IndexOf("") = -1)) Then
 			ErrorProvider1.SetError(sender, Localization.SharedState.OkOnly2)
 			e.Handled = True
