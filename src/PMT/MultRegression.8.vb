@@ -24,7 +24,7 @@ Partial Public Class MultRegression
     Public Function determinant(ByVal Norder As Integer) As Double
         Dim sum As Double
         Dim i0, jVari, iEqua, iNext As Integer
-        Dim swapValue As Single
+        Dim swapValue As Double
         Dim joinCol As Boolean
 
         sum = 1
@@ -49,7 +49,7 @@ Partial Public Class MultRegression
                     End If
                     If _inverseMatrix(i0, jVari) <> 0 Then
                         For iEqua = i0 To Norder
-                            swapValue = CSng(_inverseMatrix(iEqua, jVari))
+                            swapValue = _inverseMatrix(iEqua, jVari)
                             _inverseMatrix(iEqua, jVari) = _inverseMatrix(iEqua, i0)
                             _inverseMatrix(iEqua, i0) = swapValue
                         Next
