@@ -240,6 +240,7 @@ Partial Public Class NCForm
                 bestIndex = bestAcceptNumber(1)
                 bestSampleSize(0) = sampleSizes(CInt(bestIndex), 0)
                 bestAcceptNumber(0) = bestAcceptNumber(1)
+                bestDeviation(0) = Single.PositiveInfinity
                 searchPending = True
             Else
                 Exit Do
