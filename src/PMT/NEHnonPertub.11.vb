@@ -97,19 +97,20 @@ Partial Public Class NEHnonPertub
         KopfNode = Nothing
         ChildNode = Nothing
         ChildNode2 = Nothing
-        ' Only the grid and row-value loops below can set this back to True. A rejected structure
+        ' Only a failed load below can set this back to True. A rejected structure
         ' only shows a message and leaves it False.
         _loadFailed = False
         pflicht = False
 
+        Try
         XmlDom.Load(Pfaddateiname)
         ' Item(1) is the second child node, so the first child at each level is never checked.
-        If XmlDom.ChildNodes.Item(1).Name = LookupByIndex(26306) Then
-            If XmlDom.ChildNodes.Item(1).ChildNodes.Item(1).Name = LookupByIndex(202834) Then
+        If XmlDom.ChildNodes.Count > 1 AndAlso XmlDom.ChildNodes.Item(1).Name = LookupByIndex(26306) Then
+            If XmlDom.ChildNodes.Item(1).ChildNodes.Count > 1 AndAlso XmlDom.ChildNodes.Item(1).ChildNodes.Item(1).Name = LookupByIndex(202834) Then
 
                 KopfNode = XmlDom.DocumentElement.SelectSingleNode(LookupByIndex(203552))
-                ' The two counts are read outside the Try, so a missing node or non-numeric text
-                ' throws to the caller.
+                ' The two counts are read outside the inner Try, so a missing node or non-numeric text
+                ' is handled by the outer Catch.
                 _columnCount = CInt(KopfNode.InnerText)
                 SetTextBoxText(GetNaufControl(Me), CStr(_columnCount))
 
@@ -170,6 +171,10 @@ Partial Public Class NEHnonPertub
         Else
             MsgBox(LookupByIndex(26370), MsgBoxStyle.Critical, Me.Text)
         End If
+        Catch ex As Exception
+            _loadFailed = True
+            MsgBox(LookupByIndex(26370), MsgBoxStyle.Critical, Me.Text)
+        End Try
     End Sub
 
 End Class
