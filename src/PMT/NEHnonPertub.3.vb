@@ -29,6 +29,8 @@ Partial Public Class NEHnonPertub
         _columnCount = CInt(Val(Nauf.Text))
         ColumnCount = CInt(Val(Nmasch.Text))
 
+        GridSystem.Cols.Count = _columnCount + 1
+        GridSystem.Rows.Count = ColumnCount + 2
         GridSystem(0, 0) = Localization.SharedState.CornerText
 
         For i As Integer = 1 To ColumnCount
@@ -47,9 +49,9 @@ Partial Public Class NEHnonPertub
             .Font = New Font(.Font.Name, Geometry.UiDefaults.Scale10, .Font.Style, .Font.Unit)
         End With
 
-        ' Height covers the header row and ColumnCount rows; for example a 20-pixel row and
-        ' ColumnCount 3 give 80.
-        C1Sizer1.Grid.Rows(1).Size = GridSystem.Rows(0).HeightDisplay * (ColumnCount + 1)
+        ' Height covers the header row, ColumnCount rows and the extra row; for example a 20-pixel
+        ' row and ColumnCount 3 give 100.
+        C1Sizer1.Grid.Rows(1).Size = GridSystem.Rows(0).HeightDisplay * (ColumnCount + 2)
 
         With GridSystem
             ' With no fixed rows or columns, the label cells are ordinary editable cells.
