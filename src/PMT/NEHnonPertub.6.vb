@@ -245,7 +245,7 @@ Partial Public Class NEHnonPertub
             ' the job now being inserted.
             rng = List1.GetCellRange(_currentIndex + 1, 1, _currentIndex + 1, 2)
             rng.StyleNew.BackColor = FlexGridHelpers.Palette(_keyRow(_currentIndex))
-            List1.AddItem(SharedState.JobText & LookupByIndex(2248) & _currentIndex.ToString() & LookupByIndex(202982) & _processTimes(_keyRow(_currentIndex)).ToString())
+            List1.AddItem(SharedState.JobText & LookupByIndex(2248) & _keyRow(_currentIndex).ToString() & LookupByIndex(202982) & _processTimes(_keyRow(_currentIndex)).ToString())
             rng = List1.GetCellRange(List1.Rows.Count - 1, 0, List1.Rows.Count - 1, List1.Cols.Count - 1)
             rng.StyleNew.ForeColor = Color.Blue
             rng.StyleNew.BackColor = Color.AliceBlue
