@@ -22,7 +22,7 @@ Namespace PMT
                 For other = 1 To _currentValue
                     ' A nonzero off-diagonal entry counts as True, so any link to another row
                     ' marks this row as linked.
-                    If row <> other And _valueMatrix(row, other) Then
+                    If row <> other AndAlso _valueMatrix(row, other) <> 0 Then
                         isolated = 0
                     End If
                 Next
