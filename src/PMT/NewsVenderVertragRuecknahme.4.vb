@@ -114,7 +114,7 @@ Partial Public Class NewsVenderVertragRuecknahme
         zScoreText = ReplaceText(ZScore.ToString(CStr(ResolveResource(72840))), ResolveResource(33012), "", 1, -1, CompareMethod.Binary)
         AddGridItem(GetList1(Me), ConcatStringArray(New String() {Localization.SharedState.OrderQuantityLabel, ResolveResource(205616), OrderQuantity.ToString(), signText, zScoreText, ResolveResource(118318), DemandStdDeviation.ToString(), ResolveResource(5522), _margin.ToString(CStr(ResolveResource(109660)))}))
         profit = GewinnSupplyChain(_margin)
-        AddGridItem(GetList1(Me), ResolveResource(2248))
+        AddGridItem(GetList1(Me), ConcatStrings(ResolveResource(2248), profit.ToString(CStr(ResolveResource(109660)))))
 
         'Ruecknahmevertrag
         SalvageValue = RetailPrice + BuybackPrice - (RetailPrice - WholesalePrice) * (RetailPrice - BuybackShare) / (RetailPrice - ProductionCost)
@@ -144,8 +144,9 @@ Partial Public Class NewsVenderVertragRuecknahme
         ' contract values, not the earlier ones.
         orderQuantityText = OrderQuantity.ToString()
         stdDeviationText = DemandStdDeviation.ToString(CStr(ResolveResource(109660)))
-        zScoreText = ZScore.ToString(CStr(ResolveResource(72840)))
-        AddGridItem(GetList1(Me), ConcatStringArray(New String() {Localization.SharedState.OrderQuantityLabel, ResolveResource(205616), OrderQuantity.ToString(CStr(ResolveResource(109660))), ResolveResource(118328), zScoreText, ResolveResource(118318), stdDeviationText, ResolveResource(5522), _margin.ToString(CStr(ResolveResource(109660)))}))
+        signText = If(ZScore < 0, ResolveResource(2414), ResolveResource(118328))
+        zScoreText = ReplaceText(ZScore.ToString(CStr(ResolveResource(72840))), ResolveResource(33012), "", 1, -1, CompareMethod.Binary)
+        AddGridItem(GetList1(Me), ConcatStringArray(New String() {Localization.SharedState.OrderQuantityLabel, ResolveResource(205616), OrderQuantity.ToString(CStr(ResolveResource(109660))), signText, zScoreText, ResolveResource(118318), stdDeviationText, ResolveResource(5522), _margin.ToString(CStr(ResolveResource(109660)))}))
 
         'Werte fuer die Formeln aufbereiten
         retailPriceText = RetailPrice.ToString(CStr(ResolveResource(109660)))
