@@ -126,6 +126,7 @@ Partial Public Class PMTMain
                     End Select
                 Loop
             Catch ex As Exception
+                MessageBox.Show(Me, ex.Message, openXMLDialog.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ' Close sits after the Try block, and the Catch takes every exception, so the file is
             ' released whether reading finished or stopped early.
