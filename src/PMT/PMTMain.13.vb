@@ -59,9 +59,9 @@ Namespace PMT
                             Return blnReadyToRun
                         End If
 
-                        ' The first three characters are read as a version number, so output
-                        ' starting "3.7" gives 3.7 and passes.
-                        If ToSingleValue2(GetSubstring(sOut, 0, 3)) >= 3.5 Then
+                        ' The leading major and minor numbers are read as a version, so output
+                        ' starting "3.7" passes.
+                        If IsPythonVersionSupported(sOut) Then
                             If StringContains(sOut, GetItemByIndex(238638)) Then
                                 blnReadyToRun = True
                             Else
@@ -104,7 +104,7 @@ Namespace PMT
                         ElseIf StringContains(sOut, GetItemByIndex(238580)) Then
                             ShowMessage(ConcatStrings(GetItemByIndex(238594), GetStringText(sOut)))
                             blnReadyToRun = False
-                        ElseIf ToSingleValue2(GetSubstring(sOut, 0, 3)) >= 3.5 Then
+                        ElseIf IsPythonVersionSupported(sOut) Then
                             If StringContains(sOut, GetItemByIndex(238638)) Then
                                 blnReadyToRun = True
                             Else
@@ -120,6 +120,21 @@ Namespace PMT
             End Try
 
             Return blnReadyToRun
+        End Function
+
+        Private Function IsPythonVersionSupported(sOut As String) As Boolean
+            Dim parts() As String = sOut.Split("."c)
+            Dim major, minor As Integer
+            If parts.Length >= 2 AndAlso Integer.TryParse(parts(0), major) Then
+                Dim i As Integer = 0
+                While i < parts(1).Length AndAlso Char.IsDigit(parts(1)(i))
+                    i += 1
+                End While
+                If Integer.TryParse(parts(1).Substring(0, i), minor) Then
+                    Return major > 3 OrElse (major = 3 AndAlso minor >= 5)
+                End If
+            End If
+            Return ToSingleValue2(GetSubstring(sOut, 0, 3)) >= 3.5
         End Function
     End Class
 End Namespace
