@@ -30,14 +30,14 @@ Partial Public Class PMTMain
         ' + 0) / 2 / 255 ≈ 0.42. ScaleFactor is the threshold this is compared against.
         _Luminanz = FlexGridHelpers.HighlightColor.GetBrightness()
         Schriftfarbe = GetBlackColor()
-        ' A bright highlight takes black text and a dark one takes white text. The two names
+        ' A bright highlight takes black text and a dark one takes white text. The two colours
         ' checked below keep black text even though they fall under the threshold.
         If _Luminanz > FlexGridHelpers.ScaleFactor Then
             Schriftfarbe = GetBlackColor()
         Else
             Schriftfarbe = GetWhiteColor()
             Favoriten = FlexGridHelpers.HighlightColor.Name
-            If Favoriten = "177, 199, 234" OrElse Favoriten = "Control" Then
+            If (FlexGridHelpers.HighlightColor.R = 177 AndAlso FlexGridHelpers.HighlightColor.G = 199 AndAlso FlexGridHelpers.HighlightColor.B = 234) OrElse Favoriten = "Control" Then
                 Schriftfarbe = GetBlackColor()
             End If
         End If
@@ -61,13 +61,13 @@ Partial Public Class PMTMain
 
             ' This repeats the threshold test above, so captions and tile text stay consistent. On
             ' a dark highlight the captions take the highlight colour itself, except for the same
-            ' two names.
+            ' two colours.
             If _Luminanz > FlexGridHelpers.ScaleFactor Then
                 SetGroupForeColor(GetTileControl(Me), Schriftfarbe)
             Else
                 SetGroupForeColor(GetTileControl(Me), aktfarbe)
                 Favoriten = FlexGridHelpers.HighlightColor.Name
-                If Favoriten = "177, 199, 234" OrElse Favoriten = "Control" Then
+                If (FlexGridHelpers.HighlightColor.R = 177 AndAlso FlexGridHelpers.HighlightColor.G = 199 AndAlso FlexGridHelpers.HighlightColor.B = 234) OrElse Favoriten = "Control" Then
                     SetGroupForeColor(GetTileControl(Me), GetBlackColor())
                 End If
             End If
