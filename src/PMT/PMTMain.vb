@@ -56,7 +56,7 @@ Partial Public Class PMTMain
         ' UiDefaults.ContentTopic.
         If Not FlexGridHelpers.IsReady Then
 
-            Help.ShowHelp(Me, UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, UiDefaults.ContentTopic)
             Exit Sub
         End If
 
