@@ -137,7 +137,7 @@ Partial Public Class POMGantt
                             Next
 
                             tooltipString = ""
-                            If operations Is Nothing Then
+                            If operations.Count = 0 Then
                                 _labelText = ""
                             ElseIf lineCaptions <> _labelText Then
                                 _labelText = lineCaptions
@@ -331,7 +331,11 @@ Partial Public Class POMGantt
 
                 If HoveredJob.Key <> _dragOperation.Job Then
                     HoveredJob = CType(_jobs(_dragOperation.Job), Job)
-                    If HoveredJob.HoverStyle Is Nothing Then Return
+                    If HoveredJob.HoverStyle IsNot Nothing Then
+                        For i As Integer = 0 To HoveredJob._operations.Count - 1
+                            InvalidateOperation(HoveredJob._operations(i), CType(HoveredJob.HoverStyle, GanttProperties.OperationProperties))
+                        Next
+                    End If
                 End If
                 HoveredOperation = _dragOperation
             End If
