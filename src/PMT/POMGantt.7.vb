@@ -13,6 +13,7 @@ Namespace PMT
 #Region " Private Members "
 
         Private _customDrawHandler As CustomDrawEventHandler
+        Private _bufferTarget As Graphics
 
 #End Region ' Private Members
 
@@ -121,8 +122,13 @@ Namespace PMT
                 _graphicsBuffer.Dispose()
                 _graphicsBuffer = Nothing
             End If
+            If _bufferTarget IsNot Nothing Then
+                _bufferTarget.Dispose()
+                _bufferTarget = Nothing
+            End If
+            _bufferTarget = Me.CreateGraphics()
             ' Math.Max keeps the buffer at least 1x1 when the control has zero size.
-            _graphicsBuffer = _bufferContext.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Math.Max(1, Me.Width), Math.Max(1, Me.Height)))
+            _graphicsBuffer = _bufferContext.Allocate(_bufferTarget, New Rectangle(0, 0, Math.Max(1, Me.Width), Math.Max(1, Me.Height)))
             _canvasInfo = New CanvasInfo(_graphicsBuffer.Graphics, Me)
 
             '  Render the canvas.
@@ -216,6 +222,7 @@ Namespace PMT
                     Catch ex As Exception
                         ' Any save failure is rethrown with text from LookupText, without the
                         ' original exception.
+                        b.Dispose()
                         Throw New Exception(CStr(LookupText(253782)))
                     End Try
                 End If
