@@ -273,7 +273,7 @@ Partial Public Class POMGantt
     Public Sub [Zoom](ByVal zoomStartDate As Double, ByVal zoomTimeSpan As Double, ByVal zoomFirstResource As String, ByVal zoomResourceSpan As Integer)
         Dim firstRes As Integer
         firstRes = FindResource(zoomFirstResource)
-        If zoomResourceSpan = -1 Then Throw New GanttError(GanttError.ErrorTypes.UnknownResource)
+        If firstRes = -1 Then Throw New GanttError(GanttError.ErrorTypes.UnknownResource)
         Call Me.Zoom(zoomStartDate, zoomTimeSpan, firstRes, zoomResourceSpan)
 
     End Sub
