@@ -188,6 +188,8 @@ Partial Public Class POMGantt
                                     SetPeriodCount(CurrentRange, GetPeriodCount(CurrentRange) + 1)
                                     StartValue = GetPeriodTotal(CurrentRange)
                                     rangeIndex += 1
+                                Else
+                                    rangeIndex += 1
                                 End If
                             ElseIf rangeIndex < GetListCount(Ranges) - 1 Then
                                 ' The operation exactly fills the gap between two neighbouring
@@ -215,7 +217,11 @@ Partial Public Class POMGantt
                                         AppendPeriod(Ranges(rangeIndex + 1), StartValue)
                                     End If
                                     Exit Do
+                                Else
+                                    rangeIndex += 1
                                 End If
+                            Else
+                                rangeIndex += 1
                             End If
                         Loop
                     End If
