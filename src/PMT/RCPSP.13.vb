@@ -96,6 +96,7 @@ Partial Public Class rcpsp
 		For c = 1 To NumRes
 			' An activity that alone needs more than a resource's capacity could never be
 			' scheduled, so the run stops before it starts.
+			ResKap(c) = CInt(Val(fgDaten(c, 3)))
 			If maxBedarf(c) > ResKap(c) Then
 				fehlerRes = fehlerRes & "" & Format(c, "")
 			End If
@@ -355,6 +356,7 @@ Partial Public Class rcpsp
 				' and nothing will refill it. Time cannot advance, so the run stops.
 				If anzA = 0 Then
 					MsgBox(Local.strFehler & "", MsgBoxStyle.OkOnly)
+					fgProtokoll.EndUpdate()
 					Exit Sub
 				End If
 
