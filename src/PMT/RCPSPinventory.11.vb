@@ -65,6 +65,7 @@ Partial Public Class RCPSPinventory
         ' A resource whose single largest demand exceeds its capacity could never start that
         ' activity. The run is refused before any counters are reset.
         For res = 1 To _resourceCount
+            ActivityStarts(res) = CInt(CSng(CStr(GetSystemGrid(Me)(res, 3))))
             If maxDemand(res) > ActivityStarts(res) Then
                 missing = missing & GetResourceByIndex(2248) & Format(res, GetResourceByIndex(2254))
             End If
@@ -80,6 +81,8 @@ Partial Public Class RCPSPinventory
         _pageIndex = 0
         _pageCount = 0
         _pendingIndex = 0
+        Array.Clear(_rankBuffer, 0, _rankBuffer.Length)
+        Array.Clear(_sortBuffer, 0, _sortBuffer.Length)
         For res = 1 To _resourceCount
             ' The capacity text is converted through Single, so a fractional value is rounded. An
             ' empty or non-numeric cell throws.
@@ -196,8 +199,8 @@ Partial Public Class RCPSPinventory
                             _indexBuffer(slot) = activity
                             If Not UiDefaults.IsDebugMode Then
                                 GetList2Grid(Me).AddItem(SharedState.TextActivity & GetResourceByIndex(2248) & UiDefaults.LabelTexts(activity) & GetResourceByIndex(2248) & SharedState.TextEligible)
-                                Exit For
                             End If
+                            Exit For
                         End If
                     Next
                 End If
@@ -333,6 +336,7 @@ Partial Public Class RCPSPinventory
                     Exit Sub
                 ElseIf _rowIndex = 0 Then
                     MsgBox(SharedState.TextNoSchedule & GetResourceByIndex(180934))
+                    GetList2Grid(Me).EndUpdate()
                     Exit Sub
                 Else
                     If Not UiDefaults.IsDebugMode Then
