@@ -53,6 +53,7 @@ Namespace PMT
 
             errorList = ""
             For res = 1 To _resourceCount
+                ActivityStarts(res) = CInt(Val(CStr(GridSystem(res, 3))))
                 If maxDemand(res) > ActivityStarts(res) Then
                     errorList = errorList & GetResourceByIndex(2248) & Format(res, GetResourceByIndex(2254))
                 End If
