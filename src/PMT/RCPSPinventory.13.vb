@@ -45,12 +45,6 @@ Namespace PMT
             Dim periodValue As Single
 
             periods = New List(Of UiDefaults.PeriodData)
-            ' This reading gives the initial stock period at time 0.
-            ScheduleHorizon = CInt(ReadFloat(ConvertToString2(GetGridCell(GetSystemGrid(Me), _resourceCount + 1, 3))))
-            entry = New UiDefaults.PeriodData()
-            SetPeriode(entry, 0.0F)
-            ApplyPeriode(entry, ScheduleHorizon)
-            periods.Add(entry)
             BeginGridUpdate(GetList2Grid(Me))
 
             ' resource of each activity, at most 20 resources
@@ -106,11 +100,16 @@ Namespace PMT
                 freeCapacity(res) = ActivityStarts(res)
             Next
 
-            ' The stock level sits in the row after the last resource. It is reread because
-            ' _resourceCount may have changed since the first read.
+            ' The stock level sits in the row after the last resource, so it is read once
+            ' _resourceCount is known. This reading gives the initial stock period at time 0.
             ScheduleHorizon = CInt(ReadFloat(ConvertToString2(GetGridCell(GetSystemGrid(Me), _resourceCount + 1, 3))))
+            entry = New UiDefaults.PeriodData()
+            SetPeriode(entry, 0.0F)
+            ApplyPeriode(entry, ScheduleHorizon)
+            periods.Add(entry)
 
             Do While _bestValue > 7
+                _bestValue = _bestValue - 7
             Loop
 
             RankActivities(_bestValue)
@@ -303,6 +302,7 @@ Namespace PMT
                     ' so no schedule exists and the method leaves.
                     If CompareObjectEqual(runningCount, 0, False) Then
                         ShowMessageBox(ConcatStrings(SharedState.TextNoSchedule, GetResourceByIndex(180934)), MsgBoxStyle.OkOnly, Nothing)
+                        EndGridUpdate(GetList2Grid(Me))
                         Exit Sub
                     End If
 
