@@ -171,9 +171,9 @@ Partial Public Class RCPSPinventory
                     sl = ""
                     For p = 0 To GetIntListCount(unscheduled) - 1
                         k = unscheduled(p)
-                        ' Only activities with a positive Slots entry from x are pushed; start 4
-                        ' with lag 5 raises u(k) to at least 9.
-                        If GetFloatMatrixValue(Geometry.UiDefaults.Slots, x, k) > 0.0F Then
+                        ' Only activities with a positive Slots entry or positive lag from x are
+                        ' pushed; start 4 with lag 5 raises u(k) to at least 9.
+                        If GetFloatMatrixValue(Geometry.UiDefaults.Slots, x, k) > 0.0F OrElse GetIntMatrixValue(lags, x, k) > 0 Then
                             u(k) = MaxInt(u(k), s(x) + GetIntMatrixValue(lags, x, k))
                             sl = ConcatFourStrings(GetResourceByIndex(262682), k.ToString(), GetResourceByIndex(5690), u(k).ToString())
                             AddGridItem(GetList2Grid(Me), sl)
