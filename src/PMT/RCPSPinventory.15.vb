@@ -325,6 +325,7 @@ Namespace PMT
                     ' scheduling stops with a message.
                     If runningCount = 0 Then
                         MsgBox(SharedState.NoProgressText & GetResourceByIndex(180934), MsgBoxStyle.OkOnly)
+                        EndGridUpdate(GetList2Grid(Me))
                         Exit Sub
                     End If
 
