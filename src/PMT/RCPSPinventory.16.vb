@@ -80,6 +80,7 @@ Partial Public Class RCPSPinventory
             ' Every resource whose largest single demand exceeds ActivityStarts(e) is added to z.
             ' A non-empty z stops the run before any activity is scheduled.
             For e = 1 To _resourceCount
+                ActivityStarts(e) = CInt(ReadFloat(ConvertToString2(GetGridCell(GetSystemGrid(Me), e, 5))))
                 If y(e) > ActivityStarts(e) Then
                     z = z & GetResourceByIndex(2248) & FormatValue(e, GetResourceByIndex(2254))
                 End If
