@@ -108,6 +108,8 @@ Partial Public Class RCPSPinventory
                         End If
                     End If
                 Loop
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is FormatException OrElse TypeOf ex Is OverflowException
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly)
             Catch ex As Exception
             End Try
 
