@@ -46,9 +46,8 @@ Partial Public Class RCPSPinventory
         doc.Load(Pfaddateiname)
 
         ' Index 1 assumes a node, usually the XML declaration, comes before the root element. A
-        ' file with only the root leaves index 1 empty, so reading its name throws instead of
-        ' showing the message.
-        If doc.ChildNodes.Item(1).Name <> GetResourceByIndex(26306) Then
+        ' file with only the root leaves index 1 empty, so the message is shown for it.
+        If doc.ChildNodes.Item(1) Is Nothing OrElse doc.ChildNodes.Item(1).Name <> GetResourceByIndex(26306) Then
             MsgBox(GetResourceByIndex(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
