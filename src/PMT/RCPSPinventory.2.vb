@@ -142,8 +142,8 @@ Partial Public Class RCPSPinventory
             Case 6
                 ' Adds the successors' Factors, not their Amounts, so the result is the same in
                 ' any loop order. For example, a factor of 2 with successors of 3 and 4 gives 9.
-                ' The last activity is not updated here and keeps its earlier value.
-                For act = _activityCount - 1 To 1 Step -1
+                ' The last activity is updated here as well, so no earlier value is kept.
+                For act = _activityCount To 1 Step -1
                     Amounts(act) = CInt(UiDefaults.Factors(act))
                     For other = 1 To UiDefaults.ChildCounts(act)
                         Amounts(act) = CInt(Amounts(act) + UiDefaults.Factors(UiDefaults.Ranks(act, other)))
