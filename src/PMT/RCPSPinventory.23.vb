@@ -18,6 +18,7 @@ Partial Public Class RCPSPinventory
         collG.Reset()
         collG.Refresh()
         Dim perc As Single = 1
+        Dim spanSet As Boolean = False
         With collG
             .Defaults.Chart.MinorTickStep.LabelShift = 999999
             .Defaults.Operation.ShadowWidth = 0
@@ -114,18 +115,20 @@ Partial Public Class RCPSPinventory
                         ' With perc at 1, times are passed unscaled.
                         .CreateOperation(CStr(i), CStr(i), CStr(i), GetResourceByIndex(181990) & CStr(Geometry.UiDefaults.LabelTexts(i)) & GetResourceByIndex(182004) & Amounts(i).ToString() & GetResourceByIndex(5740), _
                                          _startTimes(i) * perc, _finishTimes(i) * perc, gTask1.Id)
-                        ' TimeSpan is overwritten by every drawn activity, so the last one drawn
-                        ' sets the span. A finish of 12 gives 12.3, leaving a small margin after
-                        ' the bar.
-                        collG.TimeSpan = _finishTimes(i) + 0.3
+                        ' TimeSpan follows the latest finish among the drawn activities. A finish
+                        ' of 12 gives 12.3, leaving a small margin after the bar.
+                        If Not spanSet OrElse _finishTimes(i) + 0.3 > collG.TimeSpan Then collG.TimeSpan = _finishTimes(i) + 0.3
+                        spanSet = True
                     ElseIf ResourceTypes(i) = 2 Then
                         .CreateOperation(CStr(i), CStr(i), CStr(i), GetResourceByIndex(182026) & Geometry.UiDefaults.LabelTexts(i), _
                                          _startTimes(i) * perc, _finishTimes(i) * perc, gTask2.Id)
-                        collG.TimeSpan = _finishTimes(i) + 0.3
+                        If Not spanSet OrElse _finishTimes(i) + 0.3 > collG.TimeSpan Then collG.TimeSpan = _finishTimes(i) + 0.3
+                        spanSet = True
                     ElseIf ResourceTypes(i) = 3 Then
                         .CreateOperation(CStr(i), CStr(i), CStr(i), GetResourceByIndex(182040) & CStr(Geometry.UiDefaults.LabelTexts(i)) & GetResourceByIndex(182004) & Amounts(i).ToString() & GetResourceByIndex(5740), _
                                          _startTimes(i) * perc, (_startTimes(i) + Geometry.UiDefaults.Factors(i)) * perc, gTask3.Id)
-                        collG.TimeSpan = _finishTimes(i) + 0.3
+                        If Not spanSet OrElse _finishTimes(i) + 0.3 > collG.TimeSpan Then collG.TimeSpan = _finishTimes(i) + 0.3
+                        spanSet = True
                     End If
                 End If
             Next
