@@ -44,15 +44,15 @@ Namespace PMT
             Me.ResultGrid(0, 5) = ""
 
             ReDim Projekte(200)
-            Projekte = Split(Auswertung, vbCrLf, -1, CompareMethod.Binary)
+            Projekte = Split(Replace(Auswertung, vbCrLf, vbLf), vbLf, -1, CompareMethod.Binary)
 
             AktuelleIteration = 0
             LetztesProjekt = ""
             AktuellerProNr = 0
 
-            ' Lines are read until one contains this marker text. The loop has no other exit, so
-            ' the marker must be present in the file.
-            Do While Not Projekte(AktuelleIteration).Contains(GetResourceByIndex(10496))
+            ' Lines are read until one contains this marker text, or until the last line has been
+            ' read if the marker is missing.
+            Do While AktuelleIteration < Projekte.Length AndAlso Not Projekte(AktuelleIteration).Contains(GetResourceByIndex(10496))
                 ReDim Resultate(10)
                 Resultate = Split(Projekte(AktuelleIteration), ";", -1, CompareMethod.Binary)
                 AktuelleIteration = AktuelleIteration + 1
