@@ -74,6 +74,8 @@ Partial Public Class RCPSPinventory
                     Else
                         Variances(aktIndex) = _currentMode
                     End If
+                Else
+                    Variances(aktIndex) = _currentMode
                 End If
                 _floats(aktIndex) = Variances(aktIndex)
                 _currentMode = CInt(Variances(aktIndex))
