@@ -40,10 +40,10 @@ Namespace PMT
             ' Namen des Arbeitsverzeichnisses ermitteln
             DName = Path.GetDirectoryName(SFileDialog.FileName)
 
-            ' Labels live at indexes 1 to 30, and index 0 stays unused. An activity count above
-            ' 30, or a successor number outside 1 to 30, raises an index error partway through
+            ' Labels live at indexes 1 to _activityCount (at least 30), and index 0 stays unused.
+            ' A successor number outside that range raises an index error partway through
             ' writing.
-            ReDim Spalte(30)
+            ReDim Spalte(Math.Max(30, _activityCount))
             For i = 1 To _activityCount
                 Spalte(i) = Replace(Geometry.UiDefaults.LabelTexts(i), GetResourceByIndex(33012), "")
             Next
