@@ -110,8 +110,8 @@ Namespace PMT
         End Sub
 
         Public Sub ReadInputData()
-            ' Any failed conversion, such as non-numeric text, ends the read silently. Entries
-            ' already read stay filled and the remaining ones keep their old values.
+            ' Any failed conversion, such as non-numeric text, ends the read and is passed on to
+            ' the caller. Entries already read stay filled and the remaining ones keep their old values.
             Try
                 ' Rows and columns start at 1, so each array needs an upper bound of at least the
                 ' count.
@@ -131,6 +131,7 @@ Namespace PMT
                     ActivityDemands(a) = CInt(InputGrid.GetData(a, demandCol))
                 Next
             Catch ex As Exception
+                Throw
             End Try
         End Sub
     End Class
