@@ -215,7 +215,7 @@ Public Class Resource
         If ViewTypeValue = ViewTypes.Loads And Not CustomLoadDataValue And _operationCount > 0 Then
             ' Built from the operations, two points each: the start with its CapacityUsage and the
             ' end with 0.
-            LoadDataValue = New Double(1, (_operationCount - 1) * 2) {}
+            LoadDataValue = New Double(1, _operationCount * 2 - 1) {}
             periodStart = Double.MaxValue
             periodEnd = Double.MinValue
         End If
@@ -240,7 +240,7 @@ Public Class Resource
             ' capacity at its start and back to the base at its end. Example: Capacity 1 and a
             ' span 8..16 at 0.5 give (periodStart,1),(8,0.5),(16,1). The points run in time order
             ' only because the spans were sorted first.
-            CapacityDataValue = New Double(1, TimeSpanCountValue * 2 + 1) {}
+            CapacityDataValue = New Double(1, TimeSpanCountValue * 2) {}
             CapacityDataValue(0, 0) = periodStart
             CapacityDataValue(1, 0) = CapacityValue
             For i = 0 To CShort(TimeSpanCountValue - 1)
@@ -395,11 +395,13 @@ Public Class Resource
                     capacityPoints(1, z) = CapacityDataValue(1, z)
                     _maxValue = CSng(Math.Max(_maxValue, CapacityDataValue(1, z)))
                 Next
+                ReDim Preserve capacityPoints(1, CapacityDataValue.GetUpperBound(1))
                 For z = 0 To LoadDataValue.GetUpperBound(1)
                     loadPoints(0, z) = LoadDataValue(0, z)
                     loadPoints(1, z) = LoadDataValue(1, z)
                     _maxValue = CSng(Math.Max(_maxValue, LoadDataValue(1, z)))
                 Next
+                ReDim Preserve loadPoints(1, LoadDataValue.GetUpperBound(1))
             End If
 
             z = 0
@@ -425,7 +427,7 @@ Public Class Resource
                     Else
                         loadDone = True
                     End If
-                ElseIf capacityPoints(0, x) < loadPoints(0, y) And Not capacityDone Then
+                ElseIf (capacityPoints(0, x) < loadPoints(0, y) Or loadDone) And Not capacityDone Then
                     merged(0, z) = CSng(capacityPoints(0, x))
                     merged(1, z) = CSng(capacityPoints(1, x))
                     merged(2, z) = lastLoad
