@@ -29,6 +29,11 @@ Partial Public Class SampleSizeForm
         eps = 0.00002
         Teiler = Teilungen
         Abstand = (MaxWert - MinWert) / Teiler
+        If Abstand = 0 Then
+            AchseMin = MinWert
+            AchseMax = MaxWert
+            Exit Sub
+        End If
         ' Fix truncates toward zero, so for spacings below 1 one is subtracted to get the floor of
         ' log10.
         Mag = CInt(Fix(CSng(Math.Log(Abstand) / Math.Log(10))))
