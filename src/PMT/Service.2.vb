@@ -11,9 +11,10 @@ Namespace PMT
             Dim grid As C1FlexGrid
 
             BeginGridUpdate(GetItemList(Me))
+            Try
             ' Despite its name, _startValue holds the step box value and is the increment every
-            ' view adds per row. CSng throws on non-numeric text, which leaves the method before
-            ' EndGridUpdate.
+            ' view adds per row. CSng throws on non-numeric text, and EndGridUpdate still runs
+            ' when it does.
             _startValue = CSng(GetTextBoxText(GetStepValue(Me)))
             ' _pointCount is the number of buffered points. Views that stop early lower it, and
             ' the inverse expectation view always runs the full 1000.
@@ -79,7 +80,8 @@ Namespace PMT
                 Else
                     pValue = 0
                 End If
-                ' This view is capped at 500 rows, not at _pointCount.
+                ' This view is capped at 500 rows, so _pointCount starts at 500.
+                _pointCount = 500
                 For idx = 1 To 500
                     Try
                         pValue += _startValue
@@ -183,7 +185,9 @@ Namespace PMT
             grid = Nothing
             Bild()
             AutoSizeColumns(Nothing, Nothing)
-            EndGridUpdate(GetItemList(Me))
+            Finally
+                EndGridUpdate(GetItemList(Me))
+            End Try
         End Sub
 
     End Class
