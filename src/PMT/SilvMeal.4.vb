@@ -135,6 +135,7 @@ Partial Public Class SilvMeal
                     _holdingCostSeries(_clickCount - 1) = _costValues(_clickCount - 1)
                     _costValues(_clickCount - 1) = _dragOffsetX
                     _unitCost = _dragOffsetX
+                    AddGridItem(GetFirstList(Me), Format(_columnIndex, CreateLookupValue(2254)) & CreateLookupValue(5522) & Format(_rowHeights(_columnIndex), CreateLookupValue(2254)) & CreateLookupValue(5522) & Format(_clickCount, CreateLookupValue(2254)) & CreateLookupValue(5522) & Format(_dragOffsetX, CreateLookupValue(31726)))
                     detail = CreateLookupValue(54468) & GetTextBoxText(GetThirdTextBox(Me)) & CreateLookupValue(276816) & GetTextBoxText(GetThirdTextBox(Me))
                     AddGridItem(GetSecondList(Me), CreateLookupValue(276828) & Format(_columnIndex, CreateLookupValue(2254)) & CreateLookupValue(5734) & Format(_clickCount, CreateLookupValue(2254)) & CreateLookupValue(241004) & detail)
                     ' The new lot's total restarts at the per-lot cost, replacing the zero set
