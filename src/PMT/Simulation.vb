@@ -382,13 +382,14 @@ Partial Public Class Simulation
         frmSimulation.Grid.AddItem("Station Status")
         For Each currentStation In Stations
             ' Shares of servicing, failure, blocking and starving, as percentages of their sum. If
-            ' all four are zero, the Decimal division throws.
+            ' all four are zero, each share is shown as 0.
+            Dim totalDuration As Decimal = StationDurationTotalServicingAndFailure(currentStation) + StationDurationTotalBlocking(currentStation) + StationDurationTotalStarving(currentStation)
             frmSimulation.Grid.AddItem(
                 currentStation.Name + vbTab +
-                (StationDurationTotalServicing(currentStation) * 100 / (StationDurationTotalServicingAndFailure(currentStation) + StationDurationTotalBlocking(currentStation) + StationDurationTotalStarving(currentStation))).ToString("0.00") + vbTab +
-                ((StationDurationTotalServicingAndFailure(currentStation) - StationDurationTotalServicing(currentStation)) * 100 / (StationDurationTotalServicingAndFailure(currentStation) + StationDurationTotalBlocking(currentStation) + StationDurationTotalStarving(currentStation))).ToString("0.00") + vbTab +
-                (StationDurationTotalBlocking(currentStation) * 100 / (StationDurationTotalServicingAndFailure(currentStation) + StationDurationTotalBlocking(currentStation) + StationDurationTotalStarving(currentStation))).ToString("0.00") + vbTab +
-             (StationDurationTotalStarving(currentStation) * 100 / (StationDurationTotalServicingAndFailure(currentStation) + StationDurationTotalBlocking(currentStation) + StationDurationTotalStarving(currentStation))).ToString("0.00") + vbTab)
+                If(totalDuration > 0, StationDurationTotalServicing(currentStation) * 100 / totalDuration, 0D).ToString("0.00") + vbTab +
+                If(totalDuration > 0, (StationDurationTotalServicingAndFailure(currentStation) - StationDurationTotalServicing(currentStation)) * 100 / totalDuration, 0D).ToString("0.00") + vbTab +
+                If(totalDuration > 0, StationDurationTotalBlocking(currentStation) * 100 / totalDuration, 0D).ToString("0.00") + vbTab +
+             If(totalDuration > 0, StationDurationTotalStarving(currentStation) * 100 / totalDuration, 0D).ToString("0.00") + vbTab)
         Next
         frmSimulation.Grid.AddItem("")
         frmSimulation.Grid.AddItem("Finished Parts")
@@ -406,7 +407,7 @@ Partial Public Class Simulation
                 frmSimulation.Grid.AddItem(vbTab + "Buffer usage: " + vbTab + "fraction of time" + vbTab + vbTab + "fraction of buffers used")
 
                 For I As Integer = 0 To UsedBufferSpacesDistribution(currentBuffer).Length - 1
-                    frmSimulation.Grid.AddItem(vbTab + I.ToString + vbTab + (UsedBufferSpacesDistribution(currentBuffer)(I) / _SimulationTime).ToString("0.00"))
+                    frmSimulation.Grid.AddItem(vbTab + I.ToString + vbTab + If(_SimulationTime - _LastResetTime > 0, UsedBufferSpacesDistribution(currentBuffer)(I) / (_SimulationTime - _LastResetTime), 0D).ToString("0.00"))
                 Next
             End If
         Next
@@ -537,7 +538,7 @@ Partial Public Class Simulation
         Private _TotalServicingAtBeginOfCurrentServicing As Decimal = -1
         Private _CurrentServiceDuration As Decimal = 0
         Private _FailureDurationInCurrentServicing As Decimal = 0
-        Private _ServicingAtFailureBegin As Decimal = -1
+        Private _ServicingAtFailureBegin As Decimal = 0
         Private _BeginOfCurrentFailure As Decimal = -1
         Private _EndOfLastFailure As Decimal = -1
         Private _CurrentRepairDuration As Decimal = 0
