@@ -171,10 +171,10 @@ Partial Public Class StaticUncertainty
         Dim period As Integer
 
         fileNumber = FreeFile()
-        ' OpenMode.Output replaces any existing file content.
-        FileOpen(fileNumber, PfadDateiName, OpenMode.Output)
         ' Read from grid cell (1, 7) just before writing, so the saved total matches the grid.
         _runningTotal = CDbl(CStr(GetGridCellValue(GetResultGrid(Me), 1, 7)))
+        ' OpenMode.Output replaces any existing file content.
+        FileOpen(fileNumber, PfadDateiName, OpenMode.Output)
 
         line = LTrim(GetResource(25404))
         PrintLine(fileNumber, line)
