@@ -20,17 +20,10 @@ Partial Public Class StaticUncertainty
         node = Nothing
         childNode = Nothing
 
-        ' The arrays must already be allocated before this call, because Array.Clear throws on
-        ' Nothing.
-        Array.Clear(Visited, 0, Visited.Length)
-        Array.Clear(Amounts, 0, Amounts.Length)
-        Array.Clear(AmountsSnapshot, 0, AmountsSnapshot.Length)
-        HasUnsavedChanges = False
-
         xmlDoc.Load(Pfaddateiname)
 
         ' Expects the root element as the second top-level node, after the XML declaration. On a
-        ' mismatch, nothing beyond the cleared arrays is changed.
+        ' mismatch, nothing is changed.
         If xmlDoc.ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).Name <> GetResource(26306) Then
             MsgBox(GetResource(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
@@ -43,14 +36,18 @@ Partial Public Class StaticUncertainty
 
         ' Clearing happens only after both structure checks pass, so a rejected file leaves the
         ' base values, capacities and scale untouched.
+        ' The arrays must already be allocated before this call, because Array.Clear throws on
+        ' Nothing.
         Array.Clear(BaseValues, 0, BaseValues.Length)
         Array.Clear(Capacities, 0, Capacities.Length)
         Array.Clear(Visited, 0, Visited.Length)
+        Array.Clear(Amounts, 0, Amounts.Length)
+        Array.Clear(AmountsSnapshot, 0, AmountsSnapshot.Length)
+        HasUnsavedChanges = False
         Scale = 1.0
         _runningTotal = 0.0
 
-        ' A missing or unparsable required field stops reading the remaining header fields without
-        ' any message. The item loop still runs.
+        ' A missing or unparsable required field shows a message and stops loading.
         Try
             node = xmlDoc.DocumentElement.SelectSingleNode(GetResource(289948))
             PeriodCount = CInt(node.InnerText)
@@ -84,7 +81,7 @@ Partial Public Class StaticUncertainty
             End Try
 
             ' This field is optional. If it is absent, Scale stays 1.0 and the stock balance
-            ' controls keep their current state.
+            ' box shows that value.
             Try
                 node = xmlDoc.DocumentElement.SelectSingleNode(GetResource(291794))
                 If node IsNot Nothing Then
@@ -96,16 +93,23 @@ Partial Public Class StaticUncertainty
                     StockBalanceLabel.Text = GetResource(291908)
                     StockBalanceBox.Visible = True
                     StockBalanceLabel.Visible = True
+                Else
+                    PreviousScale = Scale
+                    StockBalanceBox.Text = Scale.ToString(CStr(GetResource(6982)))
                 End If
             Catch ex As Exception
             End Try
         Catch ex As Exception
+            MsgBox(GetResource(26370), MsgBoxStyle.Critical, Me.Text)
+            Exit Sub
         End Try
 
         Try
             For Each node In xmlDoc.DocumentElement.SelectSingleNode(GetResource(290386))
+                Try
 
                 ' The index is found in a first pass so the item's fields can appear in any order.
+                index = -1
                 For Each childNode In node.ChildNodes
                     keyName = childNode.Name
                     If keyName = GetResource(26654) Then
@@ -113,6 +117,7 @@ Partial Public Class StaticUncertainty
                         Exit For
                     End If
                 Next
+                If index < 0 Then Continue For
 
                 For Each childNode In node.ChildNodes
                     fieldName = childNode.Name
@@ -136,12 +141,16 @@ Partial Public Class StaticUncertainty
                         Amounts(index) = CDbl(ReadHelperState(childNode.InnerText))
                     End If
                 Next
+                Catch ex As Exception
+                    HasUnsavedChanges = True
+                End Try
             Next
         Catch ex As Exception
-            ' Items read before the failure keep their values. A missing item list also lands
-            ' here.
+            ' A missing item list lands here. A faulty item is skipped above; either shows the
+            ' message below.
             HasUnsavedChanges = True
         End Try
+        If HasUnsavedChanges Then MsgBox(GetResource(26370), MsgBoxStyle.Critical, Me.Text)
 
     End Sub
 
