@@ -340,7 +340,7 @@ Partial Public Class StaticUncertainty
                     SetGridCellValue(GetInputGrid(Me), row, 7, GetResource(33012))
                 End If
 
-                If Visited(i + 1) = 1 Or i = PeriodCount Then
+                If i = PeriodCount OrElse Amounts(i + 1) > 0 Then
                     range = GetGridCellRange(GetInputGrid(Me), row, 6, row, 6)
                     SetCellStyleBackColor(range.StyleNew, GetLightGreenColor())
                 Else
