@@ -14,7 +14,7 @@ Partial Public Class StaticUncertainty
             Help.ShowHelp(Me, Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27110))
         Else
             ' When the helpers are not ready, this fixed topic is opened instead.
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "Introduction/Static_uncertainty_distributions.htm")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.Topic, "Introduction/Static_uncertainty_distributions.htm")
 
         End If
     End Sub
