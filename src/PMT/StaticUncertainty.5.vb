@@ -180,7 +180,7 @@ Namespace PMT
                 ' Holding costs per order block
                 row = 1
                 totalCost = 0
-                targetRange = GetGridCellRange(GetResultGrid(Me), 1, HeaderColumn, PeriodCount, HeaderColumn)
+                targetRange = GetGridCellRange(GetResultGrid(Me), 1, HeaderColumn, PeriodCount + 1, HeaderColumn)
                 targetRange.Clear(ClearFlags.Content)
                 row = 1
                 ' Each block starts at its order period with the fixed cost when an amount is
