@@ -121,6 +121,7 @@ Namespace PMT
                     End If
                 Next
             Catch ex As Exception
+                Throw
             End Try
             row = PeriodCount + 1
 
