@@ -106,7 +106,7 @@ Partial Public Class StaticUncertainty
             If BaseValues(firstIndex) = 0 AndAlso _runningTotal < 0 AndAlso CumulativeDemand(firstIndex - 1) = 0 Then
                 meanShortfall = -_runningTotal * Scale
                 varianceShortfall = -_runningTotal * Scale * (1 - Scale)
-                Amounts(firstIndex) = meanShortfall + 3 * varianceShortfall
+                Amounts(firstIndex) = meanShortfall + 3 * Math.Sqrt(varianceShortfall)
             End If
 
             Do
