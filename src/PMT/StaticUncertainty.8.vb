@@ -116,7 +116,10 @@ Namespace PMT
                     Next t
 
                     ' Servicegrad ermitteln
-                    If IsEnabled Then
+                    If Allocations(ziel) = 0 Then
+                        ' Without demand in the range the target counts as met.
+                        level = ServiceLevel
+                    ElseIf IsEnabled Then
                         level = 1 - Buffer(ziel) / Allocations(ziel)
                     Else
                         level = 1 - CumulativeProduction(ziel) / Capacity(ziel)
@@ -239,7 +242,9 @@ Namespace PMT
                         Next t
 
                         ' Servicegrad ermitteln
-                        If IsEnabled Then
+                        If Allocations(endIdx) = 0 Then
+                            level = ServiceLevel
+                        ElseIf IsEnabled Then
                             level = 1 - Buffer(endIdx) / Allocations(endIdx)
                         Else
                             level = 1 - CumulativeProduction(endIdx) / Capacity(endIdx)
@@ -263,8 +268,8 @@ Namespace PMT
                     Amounts(startIdx) = Capacity(endIdx) - Capacity(startIdx - 1)
                     If startIdx = 1 Then
                         offset = 0
-                        If _runningTotal > 0 Then
-                            offset = _runningTotal
+                        If _runningTotal < 0 Then
+                            offset = -_runningTotal
                         End If
                         Amounts(startIdx) = Amounts(startIdx) + offset
                     End If
