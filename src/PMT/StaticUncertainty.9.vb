@@ -150,7 +150,7 @@ Partial Public Class StaticUncertainty
                         Gradient = (CumulativeDemand(i) - Capacity(i) + _runningTotal) / Price(i)
                         Accumulator = TransformHelperValue(Gradient) * Price(i)
                     Else
-                        Accumulator = Math.Min(CumulativeDemand(i) - Capacity(i), 0)
+                        Accumulator = -Math.Min(0, CumulativeDemand(i) - Capacity(i) + _runningTotal)
                     End If
                     Buffer2(i) = Accumulator
 
@@ -218,8 +218,13 @@ Partial Public Class StaticUncertainty
 
     Private Sub RefreshResults(sender As Object, e As EventArgs) Handles NPbox.Leave
 
-        ' CInt throws on non-numeric text.
-        PeriodCount = CInt(NpBox.Text)
+        ' Non-numeric text puts the current count back into the box.
+        Try
+            PeriodCount = CInt(NpBox.Text)
+        Catch ex As Exception
+            NpBox.Text = CStr(PeriodCount)
+            Exit Sub
+        End Try
 
         ' Out-of-range counts reset the box and exit before the grids are resized.
         If PeriodCount < 1 Then
