@@ -48,6 +48,7 @@ Partial Public Class StaticUncertainty
                 Next
                 SetTextBoxText(GetSafetyBox(Me), GetResource(50762))
                 SetTextBoxText(GetHoldingCostBox(Me), GetResource(28086))
+                Exit Select
 
                 SetTextBoxText(GetNpBox(Me), GetResource(31782))
                 SetTextBoxText(GetBetaTarget(Me), FormatValue(0.95, GetResource(5492)))
@@ -173,7 +174,7 @@ Partial Public Class StaticUncertainty
             Case 3
                 SetTextBoxText(GetNpBox(Me), GetResource(31782))
                 SetTextBoxText(GetBetaTarget(Me), FormatValue(0.99, GetResource(5492)))
-                SetTextBoxText(GetVariationBox(Me), FormatValue(0.3, GetResource(5492)))
+                SetTextBoxText(GetVariationBox(Me), FormatValue(0.2, GetResource(5492)))
                 PeriodCount = 6
                 Bound = 0.2
                 BaseValues(1) = 20
