@@ -39,6 +39,10 @@ Namespace PMT
             _elapsedTicks = 0
             lastPeriod = 0
 
+            ' Start and end are read before the first planning segment is searched.
+            _startIndex = ToIntegerFromString(GetTextBoxText(GetTbStart(Me)))
+            EndPeriod = ToIntegerFromString(GetTextBoxText(GetTbEnde(Me)))
+
             'Ende des ersten Planungsabschnitts suchen
             For index As Integer = _startIndex + 1 To EndPeriod
                 If ChangeFlags(index) = 1 Then
@@ -57,10 +61,6 @@ Namespace PMT
             SetCellValue(GetGrid(Me), 0, 5, GetString(289220))
             SetCellValue(GetGrid(Me), 0, 6, GetString(288868))
 
-            ' Start and end are read again only after the first planning segment was found, so the
-            ' search above used the values from the previous call.
-            _startIndex = ToIntegerFromString(GetTextBoxText(GetTbStart(Me)))
-            EndPeriod = ToIntegerFromString(GetTextBoxText(GetTbEnde(Me)))
             ' There is one header row, then the periods, then summary rows up to offset 13.
             SetRowCount(GetGridRows(GetGrid(Me)), _periodCount + 11 + 3)
 
@@ -209,15 +209,14 @@ Namespace PMT
                 deliveryCount += 1
             Next
 
-            ' These rows use _periodCount, while the summary uses EndPeriod. The two interleave
-            ' without overlap (offsets 4 to 6 against 1 to 3 and 7 to 10) only when both are
-            ' equal.
-            SetCellValue(GetGrid(Me), _periodCount + 4, 0, Localization.SharedState.DeliveriesText)
-            SetCellValue(GetGrid(Me), _periodCount + 4, 2, FormatValue(deliveryCount, GetString(2254)))
-            SetCellValue(GetGrid(Me), _periodCount + 5, 0, Localization.SharedState.DeliveriesWithStockText)
-            SetCellValue(GetGrid(Me), _periodCount + 5, 2, FormatValue(deliveriesWithStock, GetString(2254)))
-            SetCellValue(GetGrid(Me), _periodCount + 6, 0, GetString(292766))
-            SetCellValue(GetGrid(Me), _periodCount + 6, 2, FormatValue(deliveriesWithStock / deliveryCount, GetString(2452)))
+            ' These rows use EndPeriod, like the summary. The two interleave without overlap
+            ' (offsets 4 to 6 against 1 to 3 and 7 to 10).
+            SetCellValue(GetGrid(Me), EndPeriod + 4, 0, Localization.SharedState.DeliveriesText)
+            SetCellValue(GetGrid(Me), EndPeriod + 4, 2, FormatValue(deliveryCount, GetString(2254)))
+            SetCellValue(GetGrid(Me), EndPeriod + 5, 0, Localization.SharedState.DeliveriesWithStockText)
+            SetCellValue(GetGrid(Me), EndPeriod + 5, 2, FormatValue(deliveriesWithStock, GetString(2254)))
+            SetCellValue(GetGrid(Me), EndPeriod + 6, 0, GetString(292766))
+            SetCellValue(GetGrid(Me), EndPeriod + 6, 2, FormatValue(deliveriesWithStock / deliveryCount, GetString(2452)))
 
             cost = 0
             For period = _startIndex To EndPeriod
@@ -329,12 +328,12 @@ Namespace PMT
             End If
 
             ' These rows overwrite the headers and columns 1 and 2 written earlier for rows 1 to
-            ' _periodCount.
+            ' EndPeriod.
             If runCount = 1 Then
                 SetCellValue(GetGrid(Me), 0, 1, GetString(293018))
                 SetCellValue(GetGrid(Me), 0, 4, GetString(291432))
                 SetCellValue(GetGrid(Me), 0, 5, GetString(291460))
-                For row As Integer = 1 To _periodCount
+                For row As Integer = 1 To EndPeriod
                     SetCellValue(GetGrid(Me), row, 1, Values(row).ToString(CStr(GetString(199756))))
                     SetCellValue(GetGrid(Me), row, 2, "")
                 Next
