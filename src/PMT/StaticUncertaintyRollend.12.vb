@@ -91,6 +91,7 @@ Partial Public Class StaticUncertaintyRollend
         Dim period As Integer
         Dim sample As Single
         Try
+            If CInt(NpBox.Text) > Demand.Length - 1 Then Exit Sub
             _periodCount = CInt(NpBox.Text)
             SafetyFactor = CSng(CvBox.Text)
             mean = 100.0F
