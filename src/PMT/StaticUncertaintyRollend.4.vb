@@ -46,6 +46,7 @@ Partial Public Class StaticUncertaintyRollend
                 Next
                 SBox.Text = ""
                 HBox.Text = ""
+                Exit Select
 
                 NpBox.Text = ""
                 BetaTarget.Text = Format(0.95, "")
