@@ -177,7 +177,7 @@ Partial Public Class StaticUncertaintyRollend
 
         Call RefreshPlanGrid(Nothing, Nothing)
 
-        Me.StatusLabel.Text = Localization.SharedState.Caption1 & "" & Format(Schedule(_periodCount + 1), "")
+        Me.StatusLabel.Text = Localization.SharedState.Caption1 & "" & Format(Schedule(CInt(Me.TbEnde.Text) + 1), "")
     End Sub
 
 End Class
