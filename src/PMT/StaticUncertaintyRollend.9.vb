@@ -92,8 +92,10 @@ Partial Public Class StaticUncertaintyRollend
 
             OpenXMLFile(SFile)
 
-            Geometry.UiDefaults.CurrentFilePath = _exportFilePath
-            Me.Text = Geometry.UiDefaults.TitleText & ": " & Geometry.UiDefaults.CurrentFilePath
+            If Not LoadFailed Then
+                Geometry.UiDefaults.CurrentFilePath = _exportFilePath
+                Me.Text = Geometry.UiDefaults.TitleText & ": " & Geometry.UiDefaults.CurrentFilePath
+            End If
         End If
 
         ' Unless LoadFailed is set, the rest also runs when the dialog is cancelled, and then uses
