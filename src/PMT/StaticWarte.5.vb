@@ -12,24 +12,24 @@ Partial Public Class StaticWarte
         If _periodCount >= 2 Then
             If _periodCount <= 30 Then
                 Me.Grid3.Cols.Count = 11
-                ' Row 0 holds period numbers, row 1 the first values and row 2 the second values.
-                ' The arrays are read from index 1.
-                Me.Grid3.Rows.Count = 3
+                ' Row p holds period p, as in Reset: column 0 the period number, column 1 the first
+                ' values and column 2 the second values. The arrays are read from index 1.
+                Me.Grid3.Rows.Count = _periodCount + 1
                 AutoSizeGridColumns(Nothing, Nothing)
                 iRow = 0
-                Me.Grid3(iRow, 0) = ""
+                Me.Grid3(0, iRow) = ""
                 For iCol As Int32 = 1 To _periodCount Step 1
-                    Me.Grid3(iRow, iCol) = Format(iCol, "")
+                    Me.Grid3(iCol, iRow) = Format(iCol, "")
                 Next
                 iRow = iRow + 1
-                Me.Grid3(iRow, 0) = ""
+                Me.Grid3(0, iRow) = ""
                 For iCol As Int32 = 1 To _periodCount Step 1
-                    Me.Grid3(iRow, iCol) = Format(FirstColumnValues(iCol), "")
+                    Me.Grid3(iCol, iRow) = Format(FirstColumnValues(iCol), "")
                 Next
                 iRow = iRow + 1
-                Me.Grid3(iRow, 0) = ""
+                Me.Grid3(0, iRow) = ""
                 For iCol As Int32 = 1 To _periodCount Step 1
-                    Me.Grid3(iRow, iCol) = Format(SecondColumnValues(iCol), "")
+                    Me.Grid3(iCol, iRow) = Format(SecondColumnValues(iCol), "")
                 Next
                 Me.ToolStripStatusLabel1.Text = Nothing
             Else
@@ -50,7 +50,7 @@ Partial Public Class StaticWarte
             If _bestCost > 0 Then
                 For iPF As Int32 = 1 To _periodCount Step 1
                     SecondColumnValues(iPF) = FirstColumnValues(iPF) * _bestCost
-                    Me.Grid3(2, iPF) = Format(SecondColumnValues(iPF), "")
+                    Me.Grid3(iPF, 2) = Format(SecondColumnValues(iPF), "")
                 Next
             End If
         Catch ex As Exception
@@ -61,7 +61,7 @@ Partial Public Class StaticWarte
     Private Sub ReadScaleFactor(sender As Object, e As EventArgs) Handles Betaziel.Leave
 
         Threshold = Val(Me.Betaziel.Text)
-        Me.Grid3.Rows.Count = 3
+        Me.Grid3.Rows.Count = _periodCount + 1
 
     End Sub
     Private Sub OnGridRowColChanged(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs)
