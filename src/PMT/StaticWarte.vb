@@ -128,12 +128,12 @@ Partial Public Class StaticWarte
     Private Sub ShowHelpRequested(sender As System.Object, e As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim FormularIndex As String
         ' When IsReady is false the help path is not built, and F1 opens the fixed content topic
-        ' by TopicId instead.
+        ' instead.
         If Helpers.FlexGridHelpers.IsReady Then
             FormularIndex = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27200))
             Help.ShowHelp(Me, FormularIndex)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, System.Windows.Forms.HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         End If
     End Sub
 
