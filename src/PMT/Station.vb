@@ -369,8 +369,8 @@ Partial Public Class Station
     ''' <returns>the standard in xm format</returns>
     Public Function toXML() As String
         ' Numbers are written with the current culture's ToString, so the decimal separator
-        ' follows that culture. Name is inserted as it stands.
-        Return ("<Item>" + "<ID>" + Me.ID.ToString + "</ID>" + "<Name>" + Me.Name + "</Name><ServiceRate>" + Me.ServiceRate.ToString + "</ServiceRate><CoefVarSerTime>" + Me.CoefficientOfVariation.ToString + "</CoefVarSerTime><MTTF>" + Me.MeanTimeToFailure.ToString + "</MTTF><MTTR>" + Me.MeanTimeToRepair.ToString + "</MTTR><CoefVarRepTime>" + Me.CoefficientOfVariationOfRepairTime.ToString + "</CoefVarRepTime><DefectQuota>" + Me.DefectQuota.ToString + "</DefectQuota><isControlStation>" + Me.IsControlStation.ToString + "</isControlStation><Position>" + "<X>" + Me.Position.X.ToString + "</X>" + "<Y>" + Me.Position.Y.ToString + "</Y>" + "</Position>" + "</Item>")
+        ' follows that culture. Name is escaped for XML.
+        Return ("<Item>" + "<ID>" + Me.ID.ToString + "</ID>" + "<Name>" + System.Security.SecurityElement.Escape(Me.Name) + "</Name><ServiceRate>" + Me.ServiceRate.ToString + "</ServiceRate><CoefVarSerTime>" + Me.CoefficientOfVariation.ToString + "</CoefVarSerTime><MTTF>" + Me.MeanTimeToFailure.ToString + "</MTTF><MTTR>" + Me.MeanTimeToRepair.ToString + "</MTTR><CoefVarRepTime>" + Me.CoefficientOfVariationOfRepairTime.ToString + "</CoefVarRepTime><DefectQuota>" + Me.DefectQuota.ToString + "</DefectQuota><isControlStation>" + Me.IsControlStation.ToString + "</isControlStation><Position>" + "<X>" + Me.Position.X.ToString + "</X>" + "<Y>" + Me.Position.Y.ToString + "</Y>" + "</Position>" + "</Item>")
     End Function
 
     Private Shared Function GetResourceString(id As Integer) As String

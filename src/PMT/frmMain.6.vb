@@ -41,7 +41,7 @@ Partial Public Class frmMain
                 ' Convert.ToInt16 throws FormatException on non-numeric text and OverflowException
                 ' outside -32768..32767.
                 If UCase(mStationItems.Groups(1).Value) = "ID" Then StationID = Convert.ToInt16(mStationItems.Groups(2).Value)
-                If UCase(mStationItems.Groups(1).Value) = "NAME" Then StationName = mStationItems.Groups(2).Value
+                If UCase(mStationItems.Groups(1).Value) = "NAME" Then StationName = System.Net.WebUtility.HtmlDecode(mStationItems.Groups(2).Value)
                 If UCase(mStationItems.Groups(1).Value) = "SERVICERATE" Then Length = ParseAmount(mStationItems.Groups(2).Value)
                 If UCase(mStationItems.Groups(1).Value) = "COEFVARSERTIME" Then Width = ParseAmount(mStationItems.Groups(2).Value)
                 If UCase(mStationItems.Groups(1).Value) = "MTTF" Then Height = ParseAmount(mStationItems.Groups(2).Value)
