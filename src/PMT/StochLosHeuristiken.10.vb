@@ -223,6 +223,10 @@ Partial Public Class StochLosHeuristiken
                             Inventory2(row) = Inventory2(row - 1) + Buffer(row)
                         Next
 
+                        If ObjectToInteger(nextPeriod) > IterationCount Then
+                            firstPeriod = IterationCount + 1
+                        End If
+
                         Exit For
                     End If
 
@@ -260,6 +264,10 @@ Partial Public Class StochLosHeuristiken
                     End If
                 Next
             Loop While lastPeriod <= IterationCount And firstPeriod <= IterationCount
+
+            For row = 1 To IterationCount
+                Inventory2(row) = Inventory2(row - 1) + Buffer(row)
+            Next
 
             SetGridCell(GetFg3(Me), 0, AmountColumn, Localization.SharedState.Caption2)
 
