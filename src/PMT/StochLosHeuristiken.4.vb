@@ -37,7 +37,7 @@ Namespace PMT
             End If
 
             With FG1
-                .Cols.Count = 8
+                If Not ShowDetails Then .Cols.Count = 8
                 ' With no fixed rows or columns, every cell is a data cell and nothing acts as a
                 ' header.
                 .Cols.Fixed = 0
@@ -57,9 +57,9 @@ Namespace PMT
                 .AllowEditing = True
                 .ContextMenuStrip = ContextMenuStrip1
                 For i = 1 To .Cols.Count - 1
-                    ' Column 0 is left out of the split, so columns 1 to 7 each get a seventh of
-                    ' the client width while column 0 keeps its own width. At 703 px, 703 / 7 =
-                    ' 100.43 rounds to 100.
+                    ' Column 0 is left out of the split, so the other columns share the client
+                    ' width equally while column 0 keeps its own width. With 8 columns at 703 px,
+                    ' 703 / 7 = 100.43 rounds to 100.
                     .Cols(i).Width = CInt(.ClientSize.Width / (.Cols.Count - 1))
                     .Cols(i).TextAlign = TextAlignEnum.RightCenter
                 Next
