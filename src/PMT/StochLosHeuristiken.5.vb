@@ -53,7 +53,7 @@ Partial Public Class StochLosHeuristiken
         ' width.
         currentgrid.Cols(0).Width = 150
         For i = 0 To currentgrid.Cols.Count - 1
-            currentgrid.Cols(i).Width = CInt((currentgrid.ClientSize.Width - currentgrid.Cols(0).Width) / (currentgrid.Cols.Count - 1))
+            If i > 0 Then currentgrid.Cols(i).Width = CInt((currentgrid.ClientSize.Width - currentgrid.Cols(0).Width) / (currentgrid.Cols.Count - 1))
             currentgrid.Cols(i).TextAlign = TextAlignEnum.CenterCenter
             currentgrid.Cols(i).TextAlignFixed = TextAlignEnum.CenterCenter
         Next
