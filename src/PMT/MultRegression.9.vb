@@ -151,7 +151,7 @@ Partial Public Class MultRegression
 
     Private Sub OnChartPaint(sender As Object, e As PaintEventArgs) Handles FlexChart1.Paint
 
-        Dim MYPEN As New Pen(Color.Blue, 2)
+        Using MYPEN As New Pen(Color.Blue, 2)
         Try
 
             updateMarkerPosition()
@@ -167,6 +167,7 @@ Partial Public Class MultRegression
             End If
         Catch ex As Exception
         End Try
+        End Using
     End Sub
     Public Sub updateMarkerPosition()
 
