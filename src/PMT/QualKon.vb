@@ -119,9 +119,15 @@ Namespace PMT
                     ' extension makes Enum.Parse throw before the file is opened, and the
                     ' exception ends the save with its message.
                     format = CType([Enum].Parse(GetType(ImageFormat), CStr(extension), True), ImageFormat)
-                    Using stream As Stream = saveFileDialog1.OpenFile()
-                        FlexChart1.SaveImage(stream, format, Global.Geometry.UiDefaults.LevelCount, Global.Geometry.UiDefaults.SlotCount)
-                    End Using
+                    Try
+                        Using stream As Stream = saveFileDialog1.OpenFile()
+                            FlexChart1.SaveImage(stream, format, Global.Geometry.UiDefaults.LevelCount, Global.Geometry.UiDefaults.SlotCount)
+                        End Using
+                    Catch
+                        ' A failed save removes the file it left behind before the message shows.
+                        File.Delete(saveFileDialog1.FileName)
+                        Throw
+                    End Try
                 End If
             Catch ex As Exception
                 MessageBox.Show(Me, ex.Message)
