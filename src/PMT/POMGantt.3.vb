@@ -80,7 +80,7 @@ Partial Public Class POMGantt
                             ' visible end stops the scan.
                             If GetTimeSpanStartPeriod(span) - start >= GetCurrentPeriod() Then Exit For
                             If GetTimeSpanEndPeriod(span) > start Then
-                                spanStart = CSng(GetTimeSpanStartPeriod(span) - start)
+                                spanStart = GetLargerSingle(CSng(GetTimeSpanStartPeriod(span) - start), 0F)
                                 ' The bar end is cut at the visible period.
                                 spanEnd = CSng(GetSmallerDouble(GetTimeSpanEndPeriod(span) - start, GetCurrentPeriod()))
                                 rect1 = New RectangleF(areainfo.ChartArea.Left + spanStart * GetTickSpacingX(areainfo), GetResourceRectangle(res).Top, (spanEnd - spanStart) * GetTickSpacingX(areainfo), GetResourceRectangle(res).Height)
