@@ -226,9 +226,8 @@ Partial Public Class POMGantt
                                         ' duration times the spacing. With start 110, end 115,
                                         ' origin 100 and spacing 4, the span starts 40 px right of
                                         ' the chart left and is 20 px wide. A span starting before
-                                        ' origin gets a negative offset and begins left of the
-                                        ' chart area.
-                                        rect = New RectangleF(CSng(drawcanvas.ChartArea.Left + (GetTimeSpanStartPeriod(tstart) - origin) * GetTickSpacingX(drawcanvas)), GetOperationRectangle(currentoper).Top, CSng((GetTimeSpanEndPeriod(tstart) - GetTimeSpanStartPeriod(tstart)) * GetTickSpacingX(drawcanvas)), GetOperationRectangle(currentoper).Height)
+                                        ' origin is cut at the chart area's left edge.
+                                        rect = New RectangleF(CSng(drawcanvas.ChartArea.Left + (Math.Max(GetTimeSpanStartPeriod(tstart), origin) - origin) * GetTickSpacingX(drawcanvas)), GetOperationRectangle(currentoper).Top, CSng((GetTimeSpanEndPeriod(tstart) - Math.Max(GetTimeSpanStartPeriod(tstart), origin)) * GetTickSpacingX(drawcanvas)), GetOperationRectangle(currentoper).Height)
                                         gradientbrush = New LinearGradientBrush(rect, GetTransparentColor(), GetRedColor(), LinearGradientMode.ForwardDiagonal)
                                         SetLinearGradientInterpolation(gradientbrush, GetOperationTimeSpanFill(Defaults.OperationStore))
                                         FillRectangleFWithBrush(canvas.Canvas, gradientbrush, rect)
