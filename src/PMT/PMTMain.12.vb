@@ -307,7 +307,7 @@ Partial Public Class PMTMain
             ElseIf tmp.Contains("Error") Then
                 EndMessgeBox("Could not install openpyxl or notebook <" & tmp.ToString)
                 Return False
-            ElseIf CSng(tmp.Substring(0, 3)) >= 3.5 Then
+            ElseIf IsPythonVersionSupported(tmp) Then
                 ' Success also requires "Successfully" to appear somewhere in the output.
                 If tmp.Contains("Successfully") Then
                     Return True
