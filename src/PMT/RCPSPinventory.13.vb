@@ -72,7 +72,7 @@ Namespace PMT
 
             overloadList = ""
             For res = 1 To _resourceCount
-                ' This check uses ActivityStarts as they stand before the grid reload below.
+                ActivityStarts(res) = CInt(ReadFloat(ConvertToString2(GetGridCell(GetSystemGrid(Me), res, 3))))
                 If maxUsage(res) > ActivityStarts(res) Then
                     overloadList = CStr(ConcatThreeStrings(overloadList, GetResourceByIndex(2248), FormatValue(res, GetResourceByIndex(2254))))
                 End If
