@@ -71,6 +71,7 @@ Namespace PMT
             For res = 1 To _resourceCount
                 ' A resource is listed when a single activity needs more than ActivityStarts(res).
                 ' Such an activity could never start, so the run stops before scheduling.
+                ActivityStarts(res) = CInt(ReadFloat(CStr(GetGridCell(GetSystemGrid(Me), res, 5))))
                 If maxDemand(res) > ActivityStarts(res) Then
                     overloadList = overloadList & GetResourceByIndex(2248) & Format(res, GetResourceByIndex(2254))
                 End If
