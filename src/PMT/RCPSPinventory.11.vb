@@ -90,8 +90,9 @@ Partial Public Class RCPSPinventory
             _rowBuffer(res) = ActivityStarts(res)
         Next
 
-        Do
-        Loop While _bestValue > 7
+        Do While _bestValue > 7
+            _bestValue = _bestValue - 7
+        Loop
         RankActivities(_bestValue)
 
         If Not UiDefaults.IsDebugMode Then
