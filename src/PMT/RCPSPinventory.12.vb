@@ -77,6 +77,7 @@ Namespace PMT
             Next
 
             Do While _bestValue > 7
+                _bestValue = _bestValue - 7
             Loop
             RankActivities(_bestValue)
 
