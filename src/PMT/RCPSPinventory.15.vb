@@ -99,8 +99,9 @@ Namespace PMT
                 available(res) = ActivityStarts(res)
             Next
 
-            Do
-            Loop While _bestValue > 7
+            Do While _bestValue > 7
+                _bestValue = _bestValue - 7
+            Loop
 
             ' _bestValue from 1 to 7 picks the priority rule, and the caption below names the same
             ' rule.
