@@ -101,6 +101,7 @@ Partial Public Class RCPSPinventory
                 Next
 
                 Do While _bestValue > 7
+                    _bestValue = _bestValue - 7
                 Loop
 
                 RankActivities(_bestValue)
