@@ -67,9 +67,9 @@ Partial Public Class SilvMeal
 
     Private Sub OnSizerResizeColumns(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles PrimarySizer.SplitterMoved
         Me.FlexList1.Cols(3).Width = CInt(Me.FlexList1.ClientSize.Width / 3)
-        Me.FlexList1.Cols(0).Width = CInt((Me.FlexList1.ClientSize.Width - Me.FlexList1.Cols(0).Width) / 3)
-        Me.FlexList1.Cols(1).Width = CInt((Me.FlexList1.ClientSize.Width - Me.FlexList1.Cols(0).Width) / 3)
-        Me.FlexList1.Cols(2).Width = CInt((Me.FlexList1.ClientSize.Width - Me.FlexList1.Cols(0).Width) / 3)
+        Me.FlexList1.Cols(0).Width = CInt((Me.FlexList1.ClientSize.Width - Me.FlexList1.Cols(3).Width) / 3)
+        Me.FlexList1.Cols(1).Width = CInt((Me.FlexList1.ClientSize.Width - Me.FlexList1.Cols(3).Width) / 3)
+        Me.FlexList1.Cols(2).Width = CInt((Me.FlexList1.ClientSize.Width - Me.FlexList1.Cols(3).Width) / 3)
 
     End Sub
 
