@@ -17,14 +17,14 @@ Partial Class StaticUncertaintyRollend
 
     ''' <summary>
     ''' F1 handler: uses the same path as HilfeAufrufen once FlexGridHelpers.IsReady is true;
-    ''' otherwise it falls back to the fixed UiDefaults.ContentTopic, opened by topic ID.
+    ''' otherwise it falls back to the fixed UiDefaults.ContentTopic.
     ''' </summary>
     Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         If Helpers.FlexGridHelpers.IsReady Then
             Dim helpPath As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27110)
             Help.ShowHelp(Me, helpPath)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         End If
     End Sub
 
