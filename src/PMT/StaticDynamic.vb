@@ -16,13 +16,13 @@ Namespace PMT
 
         Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
             Dim helpUrl As String
-            ' When IsReady is false, help falls back to the ContentTopic ID instead of the built
+            ' When IsReady is false, help falls back to the ContentTopic instead of the built
             ' path.
             If Helpers.FlexGridHelpers.IsReady Then
                 helpUrl = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27100))
                 Help.ShowHelp(Me, helpUrl)
             Else
-                Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+                Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
             End If
         End Sub
 
