@@ -174,7 +174,7 @@ Partial Public Class StaticUncertaintyRollend
 
                 NpBox.Text = ""
                 BetaTarget.Text = Format(0.99, "")
-                CvBox.Text = Format(0.3, "")
+                CvBox.Text = Format(0.2, "")
                 _periodCount = 6
                 SafetyFactor = 0.2F
                 Demand(1) = 20
