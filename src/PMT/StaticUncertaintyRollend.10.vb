@@ -16,14 +16,16 @@ Partial Public Class StaticUncertaintyRollend
         xmlDoc.XmlResolver = Nothing
         LoadFailed = False
         xmlDoc.Load(Pfaddateiname)
-        ' On a mismatch the method returns before Reset, so the dialog's current inputs stay
-        ' unchanged.
+        ' On a mismatch the method sets LoadFailed and returns before Reset, so the dialog's
+        ' current inputs stay unchanged.
         If xmlDoc.ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).Name <> "" Then
             MsgBox("", MsgBoxStyle.Critical, Me.Text)
+            LoadFailed = True
             Exit Sub
         End If
         If xmlDoc.ChildNodes(1).ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).ChildNodes(1).Name <> "" Then
             MsgBox("", MsgBoxStyle.Critical, Me.Text)
+            LoadFailed = True
             Exit Sub
         End If
         Reset()
