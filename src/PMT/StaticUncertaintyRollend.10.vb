@@ -54,8 +54,9 @@ Partial Public Class StaticUncertaintyRollend
             ' Any exception inside this loop stops it and sets LoadFailed; periods already read
             ' keep their new values.
             For Each node In xmlDoc.DocumentElement.SelectSingleNode("")
-                ' The index is found in a separate pass so it may come after the values. If it is
-                ' missing, stelle keeps the previous period's index.
+                ' The index is found in a separate pass so it may come after the values. An item
+                ' without it is skipped.
+                stelle = -1
                 For Each einstellung In node.ChildNodes
                     Dim was As String = einstellung.Name
                     If was = "XMLDatei" Then
@@ -63,6 +64,7 @@ Partial Public Class StaticUncertaintyRollend
                         Exit For
                     End If
                 Next
+                If stelle < 0 Then Continue For
                 For Each einstellung In node.ChildNodes
                     Dim was As String = einstellung.Name
                     If was = "ExpUnsicherheit" Then
