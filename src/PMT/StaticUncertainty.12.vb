@@ -23,14 +23,16 @@ Partial Public Class StaticUncertainty
         xmlDoc.Load(Pfaddateiname)
 
         ' Expects the root element as the second top-level node, after the XML declaration. On a
-        ' mismatch, nothing is changed.
+        ' mismatch, nothing is changed and HasUnsavedChanges tells the caller the load failed.
         If xmlDoc.ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).Name <> GetResource(26306) Then
             MsgBox(GetResource(26370), MsgBoxStyle.Critical, Me.Text)
+            HasUnsavedChanges = True
             Exit Sub
         End If
 
         If xmlDoc.ChildNodes(1).ChildNodes.Count <= 1 OrElse xmlDoc.ChildNodes(1).ChildNodes(1).Name <> GetResource(289928) Then
             MsgBox(GetResource(26370), MsgBoxStyle.Critical, Me.Text)
+            HasUnsavedChanges = True
             Exit Sub
         End If
 
