@@ -232,11 +232,14 @@ Partial Public Class StaticUncertainty
 
             If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                 Filename = .FileName
-                ' The path is stored before opening, so it stays set even if OpenXMLFile fails.
+                ' The path is stored before opening, so the next dialog starts at it even if
+                ' OpenXMLFile fails; the title names it only after a successful load.
                 _lastFilePath = Filename
                 OpenXMLFile(Filename)
-                Geometry.UiDefaults.CurrentFilePath = _lastFilePath
-                Me.Text = Geometry.UiDefaults.TitleText & GetResource(2414) & Geometry.UiDefaults.CurrentFilePath
+                If Not HasUnsavedChanges Then
+                    Geometry.UiDefaults.CurrentFilePath = _lastFilePath
+                    Me.Text = Geometry.UiDefaults.TitleText & GetResource(2414) & Geometry.UiDefaults.CurrentFilePath
+                End If
             End If
         End With
 
