@@ -31,8 +31,8 @@ Partial Public Class StaticDynamic
             Me.Text = Geometry.UiDefaults.EmptyValue & LookupResource(2414) & Geometry.UiDefaults.NullValue
         End If
 
-        ' _hasLoadError is set only by the per-period Try block, so a failure there stops here and
-        ' the grids keep their previous contents.
+        ' _hasLoadError is set by a failed file load or the per-period Try block, so a failure
+        ' there stops here and the grids keep their previous contents.
         If _hasLoadError Then Return
 
         ProtocolGrid.Clear()
@@ -91,7 +91,13 @@ Partial Public Class StaticDynamic
 
         ' Reset first so a failure in an earlier load does not block this one.
         _hasLoadError = False
-        doc.Load(Pfaddateiname)
+        Try
+            doc.Load(Pfaddateiname)
+        Catch ex As Exception
+            _hasLoadError = True
+            MsgBox("Fehler beim Durchsuchen der XML-Datei.", MsgBoxStyle.Critical, Me.Text)
+            Return
+        End Try
 
         ' Index 1 is the second top-level node, which is the root only when one node, such as an
         ' XML declaration, comes before it.
@@ -159,6 +165,7 @@ Partial Public Class StaticDynamic
         Catch ex As Exception
             ' Values stored before the failure stay in the arrays and text boxes.
             _hasLoadError = True
+            MsgBox("Fehler beim Durchsuchen der XML-Datei.", MsgBoxStyle.Critical, Me.Text)
         End Try
 
     End Sub
