@@ -142,6 +142,11 @@ Partial Public Class StaticDynamic
             r = Me.Grid3.Rows.Count
             c = Me.Grid3.Cols.Count
 
+        ElseIf Me.ContextMenuStrip1.SourceControl.Name = LookupResource(58726) Then
+
+            r = Me.ProtocolGrid.Rows.Count
+            c = Me.ProtocolGrid.Cols.Count
+
         Else
 
             r = Me.Grid1.Rows.Count
