@@ -49,8 +49,13 @@ Partial Class StaticUncertainty
         Dim iSpalte As Integer
 
         ' A value of exactly 1 returns before Reset, so capacities and the shown tab stay
-        ' unchanged.
-        Bound = CDbl(Me.VariationBox.Text)
+        ' unchanged. Non-numeric text puts the current value back into the box.
+        Try
+            Bound = CDbl(Me.VariationBox.Text)
+        Catch ex As Exception
+            Me.VariationBox.Text = CStr(Bound)
+            Exit Sub
+        End Try
         If Bound = 1 Then
             Exit Sub
         End If
