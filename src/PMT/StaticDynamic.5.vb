@@ -190,6 +190,8 @@ tastfehler:
 
         Space(1024)
         fNummer = FreeFile()
+        ' BetaTarget must hold a number, or CSng throws before the file is opened.
+        _firstValue = CSng(BetaTarget.Text)
         ' Output mode replaces an existing file.
         FileOpen(fNummer, PfadDateiName, OpenMode.Output)
 
@@ -205,8 +207,6 @@ tastfehler:
         PrintLine(fNummer, node)
         node = LTrim("" & Format(_averageValue, "") & "")
         PrintLine(fNummer, node)
-        ' BetaTarget must hold a number, or CSng throws before the period rows are written.
-        _firstValue = CSng(BetaTarget.Text)
         node = LTrim("" & Format(_firstValue, "") & "")
         PrintLine(fNummer, node)
         PrintLine(fNummer, "")
