@@ -37,6 +37,7 @@ Partial Public Class GanttForm
         Catch ex As Exception
             ' Errors from the dialogs are shown to the user and not rethrown.
             MsgBox("Error_unexpected error: " & ex.Message)
+            CType(sender, WebBrowser).Dispose()
         End Try
 
     End Sub
