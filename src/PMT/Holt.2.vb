@@ -90,6 +90,7 @@ Partial Public Class Holt
             stream.Position = 0
             Clipboard.SetImage(Image.FromStream(stream))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
