@@ -85,7 +85,13 @@ Partial Public Class KANBAN
                 End If
             ElseIf SpaltenNummer = 2 Then
                 If PosNummer <= _columnCount Then
-                    Inputs(PosNummer) = CSng(sender.Editor.Text)
+                    If _activeIndex = -1 Then
+                        Inputs(PosNummer) = CSng(sender.Editor.Text)
+                        _heightRatios(PosNummer) = 1.0 / Inputs(PosNummer)
+                    Else
+                        _heightRatios(PosNummer) = CSng(sender.Editor.Text)
+                        Inputs(PosNummer) = 1.0 / _heightRatios(PosNummer)
+                    End If
                     RowIndex = 0
                     DirtyFlag = False
                 End If
