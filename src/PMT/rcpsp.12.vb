@@ -77,6 +77,7 @@ Namespace PMT
             Next
 
             Do While Regel > 7
+                Regel = Regel - 7
             Loop
             Priorit(Regel)
             If Not POMVersion Then
