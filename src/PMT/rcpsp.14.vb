@@ -96,6 +96,7 @@ Namespace PMT
             Next
 
             Do While Regel > 7
+                Regel = Regel - 7
             Loop
 
             Priorit(Regel)
