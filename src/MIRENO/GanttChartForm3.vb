@@ -32,6 +32,7 @@ Partial Public Class GanttChartForm3
         Catch ex As Exception
             ' Errors are shown to the user and not rethrown.
             MsgBox("Fehler beim Drucken: " & ex.ToString)
+            DirectCast(sender, WebBrowser).Dispose()
         End Try
     End Sub
 
