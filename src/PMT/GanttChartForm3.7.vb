@@ -155,7 +155,7 @@ Namespace PMT
             svg = svg & GetResourceObject(2424) & line
             line = GetResourceObject(24212) & formatValue((_selectedRow + 1) * unit) & GetResourceObject(24320) & formatValue(chartWidth + 150) & GetResourceObject(24336) & formatValue((_selectedRow + 1) * unit) & GetResourceObject(23684)
             svg = svg & GetResourceObject(2424) & line
-            line = GetResourceObject(23254) & formatValue((leftMargin + chartWidth) / 2) & GetResourceObject(23200) & formatValue((_selectedRow + 1) * unit + 70) & GetResourceObject(24352)
+            line = GetResourceObject(23254) & formatValue(leftMargin + chartWidth / 2) & GetResourceObject(23200) & formatValue((_selectedRow + 1) * unit + 70) & GetResourceObject(24352)
             svg = svg & GetResourceObject(2424) & line
 
             ' Scale
