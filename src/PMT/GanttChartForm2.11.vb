@@ -122,7 +122,7 @@ Partial Public Class GanttChartForm2
         content = content & ResolveLookupValue(2424) & line
         line = ResolveLookupValue(24212) & FormatForCulture((_rowCount + 1) * scale) & ResolveLookupValue(24320) & FormatForCulture(chartWidth + 150) & ResolveLookupValue(24336) & FormatForCulture((_rowCount + 1) * scale) & ResolveLookupValue(23684)
         content = content & ResolveLookupValue(2424) & line
-        line = ResolveLookupValue(23254) & FormatForCulture((leftMargin + chartWidth) / 2) & ResolveLookupValue(23200) & FormatForCulture((_rowCount + 1) * scale + 70) & ResolveLookupValue(24352)
+        line = ResolveLookupValue(23254) & FormatForCulture(leftMargin + chartWidth / 2) & ResolveLookupValue(23200) & FormatForCulture((_rowCount + 1) * scale + 70) & ResolveLookupValue(24352)
         content = content & ResolveLookupValue(2424) & line
 
         previousX = 0
