@@ -216,9 +216,9 @@ Namespace PMT
                         CStr(GetResourceByIndex(23684)))
             svg = svg & CStr(GetResourceByIndex(2424)) & line
 
-            ' With the default sizes the title x is (100 + 1600) / 2 = 850.
+            ' With the default sizes the title x is 100 + 1600 / 2 = 900, the middle of the axis.
             line = CStr(CStr(GetResourceByIndex(23254)) &
-                        CallByName((leftMargin + chartWidth) / 2.0F, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
+                        CallByName(leftMargin + chartWidth / 2.0F, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(23200)) &
                         CallByName((_activityCount + 1) * rowHeight + 70, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(24352)))
