@@ -274,8 +274,8 @@ Namespace PMT
             part = GetLookupItem(23254)
             lateArgs = New Object() {FlexGridHelpers.Culture}
             copyBack = New Boolean() {True}
-            ' (margin + chartWidth) / 2 is 850. The y value is 70 below the bottom edge.
-            formatted = LateGetMember((margin + chartWidth) / 2, Nothing, GetLookupItem(25878), lateArgs, Nothing, Nothing, copyBack)
+            ' margin + chartWidth / 2 is 900, the middle of the axis. The y value is 70 below the bottom edge.
+            formatted = LateGetMember(margin + chartWidth / 2, Nothing, GetLookupItem(25878), lateArgs, Nothing, Nothing, copyBack)
             If copyBack(0) Then FlexGridHelpers.Culture = CopyObjectValue(lateArgs(0))
             part = ConcatenateObjects(ConcatenateObjects(part, formatted), GetLookupItem(23200))
             lateArgs = New Object() {FlexGridHelpers.Culture}
