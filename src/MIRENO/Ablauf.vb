@@ -184,8 +184,8 @@ Partial Public Class Ablauf
         zeile = CStr(GetResourceObject(24212)) & CStr(ReadDataValue(((_columnCount + 1) * einheit).ToString())) & CStr(GetResourceObject(24320)) & CStr(ReadDataValue((breite + rand).ToString())) & CStr(GetResourceObject(24336)) & CStr(ReadDataValue(((_columnCount + 1) * einheit).ToString())) & CStr(GetResourceObject(23684))
         svg = svg & CStr(GetResourceObject(2424)) & zeile
 
-        ' The caption is centred at x 850, 70 units below the bottom edge.
-        zeile = CStr(GetResourceObject(23254)) & CStr(ReadDataValue(((rand + breite) / 2).ToString())) & CStr(GetResourceObject(23200)) & CStr(ReadDataValue(((_columnCount + 1) * einheit + 70).ToString())) & CStr(GetResourceObject(24352))
+        ' The caption is centred at x 900, the middle of the axis, 70 units below the bottom edge.
+        zeile = CStr(GetResourceObject(23254)) & CStr(ReadDataValue((rand + breite / 2).ToString())) & CStr(GetResourceObject(23200)) & CStr(ReadDataValue(((_columnCount + 1) * einheit + 70).ToString())) & CStr(GetResourceObject(24352))
         svg = svg & CStr(GetResourceObject(2424)) & zeile
 
         ' spalte is reused here as the scale step counter. Above 30 steps, only multiples of 5 get
