@@ -343,7 +343,7 @@ Namespace PMT
             line = CStr(CStr(GetResourceByIndex(173732)) &
                         CallByName(leftMargin + chartWidth, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(24336)) &
-                        CallByName(profileHeight, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
+                        CallByName(bottomY - profileHeight, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(24320)) &
                         CallByName(leftMargin + chartWidth, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(23950)) &
