@@ -273,7 +273,11 @@ Namespace PMT
                 SetInvalidLoadPen(GetResourceStyle(loadResource), Pens.Gray)
             End If
 
-            SetPomGanttTimeSpan(GetPomGanttChart(Me), _values(RowCount))
+            Dim spanEnd As Single = _values(RowCount)
+            For rowIndex = 1 To RowCount
+                If _values(rowIndex) > spanEnd Then spanEnd = _values(rowIndex)
+            Next
+            SetPomGanttTimeSpan(GetPomGanttChart(Me), spanEnd)
             ' The horizontal scroll bar never shows, so the full span set above is the only
             ' visible range.
             SetHScrollBarMode(GetChartSettings(CType(GetPomGanttChart(Me), POMGantt).Defaults), GanttProperties.ScrollBarMode.VisibleNever)
