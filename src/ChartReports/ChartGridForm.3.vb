@@ -49,6 +49,7 @@ Partial Public Class ChartGridForm
             ms.Position = 0
             Clipboard.SetImage(Image.FromStream(ms))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
