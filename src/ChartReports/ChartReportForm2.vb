@@ -60,6 +60,7 @@ Partial Public Class ChartReportForm2
             DirectCast(MS, MemoryStream).Position = 0
             Clipboard.SetImage(Image.FromStream(MS))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
