@@ -97,6 +97,7 @@ Partial Class GridEditorForm
             CType(stream, System.IO.Stream).Position = 0
             Clipboard.SetImage(Image.FromStream(stream))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
