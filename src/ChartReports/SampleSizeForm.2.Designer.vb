@@ -152,6 +152,7 @@ Partial Class SampleSizeForm
             ' place image from memory stream on the clipboard
             Clipboard.SetImage(Image.FromStream(s))
         Catch exc As Exception
+            MessageBox.Show(Me, exc.Message)
         End Try
     End Sub
 
