@@ -176,6 +176,7 @@ Partial Public Class Winters
             stream.Position = 0
             Clipboard.SetImage(Image.FromStream(stream))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
