@@ -164,6 +164,7 @@ Partial Class DiagramForm
             Clipboard.SetImage(Image.FromStream(memStrm))
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
