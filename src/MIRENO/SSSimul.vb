@@ -175,6 +175,7 @@ Partial Public Class SSSimul
             ' image exists. Any failure is swallowed and the clipboard is left unchanged.
             System.Windows.Forms.Clipboard.SetImage(System.Drawing.Image.FromStream(ms))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
