@@ -39,6 +39,7 @@ Partial Public Class ABCLOT
             MyImageStream.Position = 0
             Clipboard.SetImage(Image.FromStream(MyImageStream))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
     Sub FlexchartDrucken()
