@@ -59,6 +59,7 @@ Partial Public Class BstMeng
             Clipboard.SetImage(Image.FromStream(ms))
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
