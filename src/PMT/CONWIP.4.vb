@@ -228,6 +228,7 @@ Partial Public Class CONWIP
             ms.Position = 0
             Clipboard.SetImage(Image.FromStream(ms))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
