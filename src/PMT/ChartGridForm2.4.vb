@@ -112,6 +112,7 @@ Partial Class ChartGridForm2
             ms.Position = 0
             Clipboard.SetImage(Image.FromStream(ms))
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
