@@ -119,6 +119,7 @@ Partial Public Class ZeitReih
 			stream.Position = 0
 			Clipboard.SetImage(Bitmap.FromStream(stream))
 		Catch ex As Exception
+			MessageBox.Show(Me, ex.Message)
 		End Try
 	End Sub
 
