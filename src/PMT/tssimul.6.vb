@@ -59,6 +59,7 @@ Partial Public Class tssimul
             My.Computer.Clipboard.SetImage(Image.FromStream(CType(s, Stream)))
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
