@@ -72,13 +72,13 @@ Partial Class Holt
 
     Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim helpPath As String
-        ' When IsReady is false, help falls back to the content topic by topic id instead of the
+        ' When IsReady is false, help falls back to the content topic instead of the
         ' formatted help path.
         If Helpers.FlexGridHelpers.IsReady Then
             helpPath = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23230)
             Help.ShowHelp(Me, helpPath)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         End If
     End Sub
 End Class
