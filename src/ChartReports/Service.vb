@@ -132,7 +132,7 @@ Partial Public Class Service
             Help.ShowHelp(Me, help1)
         Else
             ' If the helper is not ready, help opens at the content topic from UiDefaults instead.
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         End If
     End Sub
 
