@@ -24,10 +24,10 @@ Partial Public Class DISPOSTF
 
     Private Sub HandleHelpRequest(ByVal sender As Object, ByVal hlpevent As System.Windows.Forms.HelpEventArgs) Handles Me.HelpRequested
         Dim filename As String
-        ' Until the helpers are ready, help opens the content topic by topic ID instead of the
+        ' Until the helpers are ready, help opens the content topic instead of the
         ' help file.
         If Not Helpers.FlexGridHelpers.IsReady Then
-            Call System.Windows.Forms.Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, System.Windows.Forms.HelpNavigator.TopicId, "")
+            Call System.Windows.Forms.Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         Else
             filename = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23200))
             Call System.Windows.Forms.Help.ShowHelp(Me, filename)
