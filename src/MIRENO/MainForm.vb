@@ -169,7 +169,7 @@ Namespace PMT
                 strHelpString = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12120)
                 Help.ShowHelp(Me, strHelpString)
             Else
-                Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+                Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
             End If
         End Sub
 
