@@ -48,13 +48,12 @@ Partial Public Class COLMINPR
     End Sub
 
     Private Overloads Sub OnHelpRequested(ByVal a As Object, ByVal b As HelpEventArgs) Handles Me.HelpRequested
-        ' When the helpers are not ready, help falls back to the default content topic by topic
-        ' ID.
+        ' When the helpers are not ready, help falls back to the default content topic.
         If FlexGridHelpers.IsReady Then
             Dim helpPath As String = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(21200)
             Help.ShowHelp(Me, helpPath)
         Else
-            Help.ShowHelp(Me, UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, UiDefaults.ContentTopic)
         End If
     End Sub
 End Class
