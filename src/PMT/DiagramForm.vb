@@ -77,7 +77,7 @@ Partial Public Class DiagramForm
             helpPath = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(21900)
             Help.ShowHelp(Me, helpPath)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         End If
     End Sub
 End Class
