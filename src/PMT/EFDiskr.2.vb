@@ -22,12 +22,12 @@ Partial Public Class EFDiskr
     Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles MyBase.HelpRequested
         Dim helpUrl As String
         ' Uses the same help target as HilfeAufrufen when IsReady holds. Otherwise it falls back
-        ' to the ContentTopic topic id.
+        ' to the ContentTopic help file.
         If Helpers.FlexGridHelpers.IsReady Then
             helpUrl = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(26500))
             Help.ShowHelp(Me, helpUrl)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         End If
     End Sub
 
