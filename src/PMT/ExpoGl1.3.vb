@@ -68,12 +68,12 @@ Partial Public Class ExpoGl1
     Private Sub OnHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
         Dim hp As String
 
-        ' Without the helper, help opens by topic id instead.
+        ' Without the helper, help opens the content topic instead.
         If Helpers.FlexGridHelpers.IsReady Then
             hp = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23210)
             Help.ShowHelp(Me, hp)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         End If
 
     End Sub
