@@ -74,7 +74,7 @@ Partial Public Class GridEditorForm
             Dim HilfeDatei As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(12230)
             Help.ShowHelp(Me, HilfeDatei)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         End If
     End Sub
 
