@@ -91,13 +91,12 @@ Partial Public Class MainForm3
     Private Sub OnHelpRequested(ByVal sender As Object, ByVal e As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
         Dim gutno As String
 
-        ' When the helpers are not ready, the help key falls back to the default content topic,
-        ' opened by topic ID.
+        ' When the helpers are not ready, the help key falls back to the default content topic.
         If Helpers.FlexGridHelpers.IsReady = True Then
             gutno = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(13200)
             Help.ShowHelp(Me, gutno)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, System.Windows.Forms.HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         End If
     End Sub
 End Class
