@@ -7,7 +7,7 @@ Partial Public Class MultRegression
         Dim helpPath As String
         If Not Helpers.FlexGridHelpers.IsReady Then
             ' Local help is not ready, so open the topic in the main help file.
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         Else
             helpPath = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(23260)
             Help.ShowHelp(Me, helpPath)
