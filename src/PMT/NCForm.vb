@@ -71,13 +71,13 @@ Namespace PMT
         Private Overloads Sub OnHelpRequested(sender As System.Object, hlpevent As System.Windows.Forms.HelpEventArgs) Handles MyBase.HelpRequested
             ''F1-HILFE
             Dim helpFile As String
-            ' If the helpers are not ready, this falls back to the topic id from UiDefaults
+            ' If the helpers are not ready, this falls back to the help file from UiDefaults
             ' instead of the built help file path.
             If FlexGridHelpers.IsReady Then
                 helpFile = FlexGridHelpers.HelpFilePath & FlexGridHelpers.ColorNames(31105)
                 Help.ShowHelp(Me, helpFile)
             Else
-                Help.ShowHelp(Me, UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+                Help.ShowHelp(Me, UiDefaults.ContentTopic)
             End If
         End Sub
 
