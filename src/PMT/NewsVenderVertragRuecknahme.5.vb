@@ -114,7 +114,7 @@ Partial Public Class NewsVenderVertragRuecknahme
         ' Until the helper reports ready, the fixed content topic is shown instead of the
         ' helper-built path.
         If Not Helpers.FlexGridHelpers.IsReady Then
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
             Exit Sub
         Else
             s = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(27810)
