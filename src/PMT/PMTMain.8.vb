@@ -62,7 +62,7 @@ Namespace PMT
                     Dim helpPath As String = CStr(Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(10000))
                     ShowHelpTopic(Me, helpPath)
                 Else
-                    ShowHelpNavigator(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+                    ShowHelpTopic(Me, Geometry.UiDefaults.ContentTopic)
                 End If
             Catch ex As Exception
             End Try
