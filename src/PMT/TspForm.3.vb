@@ -139,7 +139,7 @@ Partial Public Class TspForm
             helpFile = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(25220)
             Help.ShowHelp(Me, helpFile)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic)
         End If
     End Sub
 #End Region
