@@ -205,7 +205,7 @@ Partial Module pomall
     End Sub
 
     Private Sub Hilfe_Click(ByVal sender As System.Object, ByVal e As System.Object)
-        Help.ShowHelp(Frm_Hauptmenue3, HilfeDatei, HelpNavigator.TopicId, "")
+        Help.ShowHelp(Frm_Hauptmenue3, HilfeDatei)
     End Sub
 
     Function FormTitelausText(ByVal Pfad) As Object
