@@ -55,13 +55,13 @@ Namespace PMT
         Private Sub HandleHelpRequested(sender As Object, hlpevent As HelpEventArgs) Handles Me.HelpRequested
             Dim hilfepfad As String
 
-            ' Only when IsReady is True is the built path used; otherwise a fixed topic ID is
+            ' Only when IsReady is True is the built path used; otherwise the fixed help file is
             ' shown.
             If (Global.Helpers.FlexGridHelpers.IsReady = True) Then
                 hilfepfad = Global.Helpers.FlexGridHelpers.HelpFilePath & Global.Helpers.FlexGridHelpers.ColorNames(31200)
                 Help.ShowHelp(Me, hilfepfad)
             Else
-                Help.ShowHelp(Me, Global.Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "")
+                Help.ShowHelp(Me, Global.Geometry.UiDefaults.ContentTopic)
             End If
         End Sub
 
