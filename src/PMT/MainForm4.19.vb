@@ -38,13 +38,13 @@ Namespace PMT
                 Exit Sub
             End Try
 
-            ' Index 1 skips the first document child, usually the XML declaration, so the root
-            ' must be the second node and its expected tag the root's second child.
-            If doc.ChildNodes.Count <= 1 OrElse doc.ChildNodes(1).Name <> ResolveLocalizedText(26306) Then
+            ' The root is checked whether or not an XML declaration precedes it, and its expected
+            ' tag is the root's second child.
+            If doc.DocumentElement.Name <> ResolveLocalizedText(26306) Then
                 MsgBox(ResolveLocalizedText(26370), MsgBoxStyle.Critical, Text)
                 Exit Sub
             End If
-            If doc.ChildNodes(1).ChildNodes.Count <= 1 OrElse doc.ChildNodes(1).ChildNodes(1).Name <> ResolveLocalizedText(54004) Then
+            If doc.DocumentElement.ChildNodes.Count <= 1 OrElse doc.DocumentElement.ChildNodes(1).Name <> ResolveLocalizedText(54004) Then
                 MsgBox(ResolveLocalizedText(26370), MsgBoxStyle.Critical, Text)
                 Exit Sub
             End If
