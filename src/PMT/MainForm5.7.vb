@@ -45,13 +45,12 @@ Namespace PMT
                 Exit Sub
             End Try
 
-            ' Index 1 skips the document's first top-level node; the second one must carry the
-            ' expected root name.
-            If xmlDokument.ChildNodes.Count <= 1 OrElse xmlDokument.ChildNodes(1).Name <> CStr(ConvertIndexToValue(26306)) Then
+            ' The document's root element must carry the expected root name.
+            If xmlDokument.DocumentElement.Name <> CStr(ConvertIndexToValue(26306)) Then
                 MsgBox(ConvertIndexToValue(26370), MsgBoxStyle.Critical, Me.Text)
                 Exit Sub
             End If
-            If xmlDokument.ChildNodes(1).ChildNodes.Count <= 1 OrElse xmlDokument.ChildNodes(1).ChildNodes(1).Name <> CStr(ConvertIndexToValue(33028)) Then
+            If xmlDokument.DocumentElement.ChildNodes.Count <= 1 OrElse xmlDokument.DocumentElement.ChildNodes(1).Name <> CStr(ConvertIndexToValue(33028)) Then
                 MsgBox(ConvertIndexToValue(26370), MsgBoxStyle.Critical, Me.Text)
                 Exit Sub
             End If
