@@ -29,11 +29,10 @@ Partial Public Class Mehrlos
         Try
             Dim wb As WebBrowser = DirectCast(sender, WebBrowser)
 
-            wb.ShowPageSetupDialog()
-
-            ' DocumentCompleted can fire before the whole document has loaded, so the print dialog
+            ' DocumentCompleted can fire before the whole document has loaded, so the dialogs
             ' and Dispose wait for ReadyState Complete.
             If wb.ReadyState.Equals(WebBrowserReadyState.Complete) Then
+                wb.ShowPageSetupDialog()
                 wb.ShowPrintDialog()
                 wb.Dispose()
             End If
