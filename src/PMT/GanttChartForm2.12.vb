@@ -22,10 +22,9 @@ Partial Public Class GanttChartForm2
         Try
             Dim wb = CType(sender, WebBrowser)
 
-            wb.ShowPageSetupDialog()
-
-            ' The browser is only disposed once fully loaded; otherwise it stays alive.
+            ' The dialogs and Dispose wait until it is fully loaded; otherwise the browser stays alive.
             If wb.ReadyState = WebBrowserReadyState.Complete Then
+                wb.ShowPageSetupDialog()
                 wb.ShowPrintDialog()
                 wb.Dispose()
             End If
