@@ -25,11 +25,10 @@ Partial Public Class GanttChartForm
     Private Sub OnSvgDocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
         Dim s As System.Windows.Forms.WebBrowserReadyState
         Try
-            DirectCast(sender, WebBrowser).ShowPageSetupDialog()
-            ' ReadyState is read again after the modal page-setup dialog closes.
             s = DirectCast(sender, WebBrowser).ReadyState
 
             If s.Equals(WebBrowserReadyState.Complete) Then
+                DirectCast(sender, WebBrowser).ShowPageSetupDialog()
                 DirectCast(sender, WebBrowser).ShowPrintDialog()
                 DirectCast(sender, WebBrowser).Dispose()
             End If
