@@ -36,14 +36,13 @@ Partial Public Class Talteno
             Exit Sub
         End Try
 
-        ' ChildNodes is zero-based, so the root element must be the second top-level node, after a
-        ' leading declaration. A file whose root comes first fails this check.
-        If xDocument.ChildNodes.Count <= 1 OrElse xDocument.ChildNodes(1).Name <> CreateItemByIndex(26306) Then
+        ' The root element is checked whether or not a declaration comes before it.
+        If xDocument.DocumentElement.Name <> CreateItemByIndex(26306) Then
             MsgBox(Localization.SharedState.MessagePrefix & CreateItemByIndex(2248), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
 
-        If xDocument.ChildNodes(1).ChildNodes.Count <= 1 OrElse xDocument.ChildNodes(1).ChildNodes(1).Name <> CreateItemByIndex(45090) Then
+        If xDocument.DocumentElement.ChildNodes.Count <= 1 OrElse xDocument.DocumentElement.ChildNodes(1).Name <> CreateItemByIndex(45090) Then
             MsgBox(Localization.SharedState.MessagePrefix & CreateItemByIndex(2248), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
