@@ -28,16 +28,15 @@ Partial Public Class DISPOSTF
         Call ResetValues()
         Call xmlcardlayout.Load(Pfaddateiname)
 
-        ' Index 1 assumes the XML declaration sits at index 0. Without a declaration the root
-        ' element is at index 0, and the file is rejected.
-        If xmlcardlayout.ChildNodes.Count <= 1 OrElse xmlcardlayout.ChildNodes(1).Name <> GetResourceByIndex(26306) Then
+        ' The root element is checked whether or not an XML declaration comes before it.
+        If xmlcardlayout.DocumentElement.Name <> GetResourceByIndex(26306) Then
             MsgBox(GetResourceByIndex(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
 
         ' The root's second child selects the layout. Only the first layout carries a row count,
         ' so the other one leaves RowCount at its previous value.
-        key = xmlcardlayout.ChildNodes(1).ChildNodes(1).Name
+        key = xmlcardlayout.DocumentElement.ChildNodes(1).Name
         If key = GetResourceByIndex(45076) Then
             xmlrecord = xmlcardlayout.DocumentElement.SelectSingleNode(GetResourceByIndex(45100))
             UiDefaults.MaxIndex = CInt(xmlrecord.InnerText)
