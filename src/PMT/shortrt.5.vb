@@ -86,13 +86,13 @@ Partial Public Class shortrt
             Exit Sub
         End Try
 
-        ' The root element must be the second top-level node, after the XML declaration.
-        If xmldokument.ChildNodes.Count <= 1 OrElse xmldokument.ChildNodes(1).Name <> "Wurzelknoten" Then
+        ' The root element is checked whether or not an XML declaration comes before it.
+        If xmldokument.DocumentElement.Name <> "Wurzelknoten" Then
             MsgBox("Fehler beim Einlesen der XML-Datei", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
 
-        If xmldokument.ChildNodes(1).ChildNodes.Count <= 1 OrElse xmldokument.ChildNodes(1).ChildNodes(1).Name <> "" Then
+        If xmldokument.DocumentElement.ChildNodes.Count <= 1 OrElse xmldokument.DocumentElement.ChildNodes(1).Name <> "" Then
             MsgBox("Fehler beim Einlesen der XML-Datei", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
