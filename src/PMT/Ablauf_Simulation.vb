@@ -147,10 +147,10 @@ Namespace PMT
             XMLDokument.XmlResolver = Nothing
             XMLDokument.Load(Pfaddateiname) ' öffnen bzw. laden
 
-            ' Index 1 is the second node of the document, so a leading node (such as a
-            ' declaration) is expected before the root; any other layout gets the error message.
-            If XMLDokument.ChildNodes.Count > 1 AndAlso XMLDokument.ChildNodes(1).Name = GetResourceObject(26306) Then
-                If XMLDokument.ChildNodes(1).ChildNodes.Count > 1 AndAlso XMLDokument.ChildNodes(1).ChildNodes(1).Name = GetResourceObject(26416) Then
+            ' The root element is checked whether or not a declaration comes before it; any other
+            ' layout gets the error message.
+            If XMLDokument.DocumentElement.Name = GetResourceObject(26306) Then
+                If XMLDokument.DocumentElement.ChildNodes.Count > 1 AndAlso XMLDokument.DocumentElement.ChildNodes(1).Name = GetResourceObject(26416) Then
                     ' Clearing first makes columns missing from the file read as 0 instead of
                     ' keeping values from the last file.
                     Array.Clear(_cellHeights, 0, _cellHeights.Length)
