@@ -21,13 +21,13 @@ Partial Public Class StochLosHeuristiken
         loXml.Load(Pfaddateiname)
 
         '*** Aufbau der Datei pruefen
-        If loXml.ChildNodes.Count <= 1 OrElse loXml.ChildNodes(1).Name <> "stochlosheuristik" Then
+        If loXml.DocumentElement.Name <> "stochlosheuristik" Then
             MsgBox("Die ausgewählte Datei ist keine gültige Parameterdatei.", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
-        ' Index 1 skips the first child at each level, so the root is expected after a leading
-        ' node such as the XML declaration.
-        If loXml.ChildNodes(1).ChildNodes.Count <= 1 OrElse loXml.ChildNodes(1).ChildNodes(1).Name <> "parameter" Then
+        ' The root is found whether or not an XML declaration comes before it; its second child
+        ' must be the parameter element.
+        If loXml.DocumentElement.ChildNodes.Count <= 1 OrElse loXml.DocumentElement.ChildNodes(1).Name <> "parameter" Then
             MsgBox("Die ausgewählte Datei ist keine gültige Parameterdatei.", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
