@@ -61,14 +61,13 @@ Partial Public Class NIPPA
         Try
         xDok.Load(Pfaddateiname)
 
-        ' The root element must be the node at index 1 of the document, so one node has to come
-        ' before it. The next check expects the second child of that root to have the expected
-        ' name.
-        If xDok.ChildNodes.Count <= 1 OrElse xDok.ChildNodes(1).Name <> GetResourceByIndex(26306) Then
+        ' The root element is checked whether or not a declaration comes before it. The next
+        ' check expects the second child of that root to have the expected name.
+        If xDok.DocumentElement.Name <> GetResourceByIndex(26306) Then
             MsgBox(GetResourceByIndex(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
-        If xDok.ChildNodes(1).ChildNodes.Count <= 1 OrElse xDok.ChildNodes(1).ChildNodes(1).Name <> GetResourceByIndex(44668) Then
+        If xDok.DocumentElement.ChildNodes.Count <= 1 OrElse xDok.DocumentElement.ChildNodes(1).Name <> GetResourceByIndex(44668) Then
             MsgBox(GetResourceByIndex(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
