@@ -14,13 +14,12 @@ Partial Public Class MainForm3
 
         _loadFailed = False
         doc.Load(Pfaddateiname)
-        ' Index 1, not 0, is checked, so one node before the root element (such as an XML
-        ' declaration) is expected; without it, the check looks at the wrong node.
-        If doc.ChildNodes.Count <= 1 OrElse doc.ChildNodes(1).Name <> GetResourceText(26306) Then
+        ' The root element is checked whether or not an XML declaration comes before it.
+        If doc.DocumentElement.Name <> GetResourceText(26306) Then
             MsgBox(GetResourceText(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
-        If doc.ChildNodes(1).ChildNodes.Count <= 1 OrElse doc.ChildNodes(1).ChildNodes(1).Name <> GetResourceText(98336) Then
+        If doc.DocumentElement.ChildNodes.Count <= 1 OrElse doc.DocumentElement.ChildNodes(1).Name <> GetResourceText(98336) Then
             MsgBox(GetResourceText(26370), MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
