@@ -24,23 +24,22 @@ Partial Public Class rcpsp
         OptionButton.Visible = False
         AllesNeu()
         doc.Load(Pfaddateiname)
-        ' Index 1 skips the first child node, normally the XML declaration, so the root element is
-        ' expected in second place.
-        If doc.ChildNodes.Count <= 1 OrElse doc.ChildNodes(1).Name <> Local.strVorgGraph Then
+        ' The root element is checked whether or not an XML declaration comes before it.
+        If doc.DocumentElement.Name <> Local.strVorgGraph Then
             MsgBox("Kein gültiges Format bei RCPSP-Modell gefunden.", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
 
         ' The root's second child names the creator format; only these four element names are
         ' accepted, and that name selects every later path.
-        If doc.ChildNodes(1).ChildNodes.Count <= 1 OrElse Not (doc.ChildNodes(1).ChildNodes(1).Name = StdName Or doc.ChildNodes(1).ChildNodes(1).Name = ZName Or doc.ChildNodes(1).ChildNodes(1).Name = LinkName Or doc.ChildNodes(1).ChildNodes(1).Name = GridName) Then
+        If doc.DocumentElement.ChildNodes.Count <= 1 OrElse Not (doc.DocumentElement.ChildNodes(1).Name = StdName Or doc.DocumentElement.ChildNodes(1).Name = ZName Or doc.DocumentElement.ChildNodes(1).Name = LinkName Or doc.DocumentElement.ChildNodes(1).Name = GridName) Then
             MsgBox("Kein gültiges Format bei RCPSP-Modell gefunden.", MsgBoxStyle.Critical, Me.Text)
             Exit Sub
         End If
-        Erstellerelement = doc.ChildNodes(1).ChildNodes(1).Name
+        Erstellerelement = doc.DocumentElement.ChildNodes(1).Name
 
         ' Only the Std and Z formats allow adding single activities.
-        If doc.ChildNodes(1).ChildNodes(1).Name = StdName Or doc.ChildNodes(1).ChildNodes(1).Name = ZName Then
+        If doc.DocumentElement.ChildNodes(1).Name = StdName Or doc.DocumentElement.ChildNodes(1).Name = ZName Then
             IsAnfangsfolge = False
             OneNewNode.Enabled = True
         Else
