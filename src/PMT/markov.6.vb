@@ -115,12 +115,13 @@ Partial Public Class markov
 
     Private Sub ValidateSecondaryReading(sender As Object, e As EventArgs) Handles Ein1.LostFocus
         'validaciones
-        SecondaryRatio = CSng(ein1.Text)
-        ' Even after the warning, the matrices and grids are still reset below.
-        If SecondaryRatio <= 0 Then
+        Dim value1 As Single = CSng(ein1.Text)
+        If value1 <= 0 Then
             MsgBox(LookupItem(170300), MsgBoxStyle.Critical)
             ein1.Focus()
+            Exit Sub
         End If
+        SecondaryRatio = value1
 
         ResetMatrices()
         Button1.Text = LookupItem(169742)
@@ -132,11 +133,13 @@ Partial Public Class markov
 
     Private Sub ValidateTertiaryReading(sender As Object, e As EventArgs) Handles Ein2.LostFocus
         'validaciones
-        TertiaryRatio = CSng(ein2.Text)
-        If TertiaryRatio <= 0 Then
+        Dim value2 As Single = CSng(ein2.Text)
+        If value2 <= 0 Then
             MsgBox(LookupItem(170300), MsgBoxStyle.Critical)
             ein2.Focus()
+            Exit Sub
         End If
+        TertiaryRatio = value2
 
         ResetMatrices()
         Button1.Text = LookupItem(169742)
@@ -148,10 +151,12 @@ Partial Public Class markov
 
     Private Sub ValidatePrimaryReading(sender As Object, e As EventArgs) Handles Lamein.LostFocus
         'validaciones
-        PrimaryRatio = CSng(Lamein.Text)
-        If PrimaryRatio <= 0 Then
+        Dim value3 As Single = CSng(Lamein.Text)
+        If value3 <= 0 Then
             MsgBox(LookupItem(170396), MsgBoxStyle.Critical)
+            Exit Sub
         End If
+        PrimaryRatio = value3
 
         ResetMatrices()
 
