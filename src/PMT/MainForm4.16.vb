@@ -15,8 +15,7 @@ Partial Public Class MainForm4
 
 
     ''' <summary>
-    ''' Any exception from model generation is swallowed, so a failed run leaves no trace from this
-    ''' handler.
+    ''' Any exception from model generation ends the action and its message is shown.
     ''' </summary>
     Private Sub OnGenerateClicked(ByVal a As System.Object, ByVal b As System.EventArgs) Handles PythonModellToolStripMenuItem.Click
 
@@ -24,7 +23,7 @@ Partial Public Class MainForm4
         Try
             PythonModellerzeugen()
         Catch ex As Exception
-
+            MessageBox.Show(Me, ex.Message)
         End Try
 
     End Sub
