@@ -78,6 +78,7 @@ Namespace PMT
                 ' because that activity could never start. For example, demand 5 on a level with
                 ' capacity 3 is listed in the error message.
                 For e = 1 To _activityCount
+                    FillRatios(e) = CSng(CStr(GetGlsys(Me)(e, 5)))
                     If y(e) > FillRatios(e) Then
                         z = z & GetResourceObject(2248) & Format(e, GetResourceObject(2254))
                     End If
