@@ -122,6 +122,7 @@ Partial Public Class rcpsp
 		Next c
 
 		Do While Regel > 7
+			Regel = Regel - 7
 		Loop
 
 		Priorit(Regel)
