@@ -118,6 +118,7 @@ Vorwaerts:
         If UiDefaults.Durations(ResultCount) = 0 Then
             _startTimes(ResultCount) = 0
             _finishTimes(ResultCount) = _startTimes(ResultCount) + UiDefaults.Factors(ResultCount)
+            SetGridCell(GetResultGrid(Me), ResultCount, 1, Format(_startTimes(ResultCount), ""))
         End If
 
         For i = 1 To UiDefaults.Durations(ResultCount)

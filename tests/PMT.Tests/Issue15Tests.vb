@@ -266,7 +266,7 @@ Public Class Issue15Tests
             Application.DoEvents()
             ' The example network is MainForm6's: ES, EF, LS, LF and float worked out by hand.
             Dim expected = {
-                {-1, 0, 0, 0, 0}, {0, 3, 6, 9, 6}, {0, 9, 0, 9, 0}, {9, 13, 9, 13, 0},
+                {0, 0, 0, 0, 0}, {0, 3, 6, 9, 6}, {0, 9, 0, 9, 0}, {9, 13, 9, 13, 0},
                 {0, 7, 1, 8, 1}, {0, 6, 2, 8, 2}, {7, 12, 8, 13, 1}, {13, 13, 13, 13, 0}}
             For r = 1 To 8
                 For c = 1 To 5
