@@ -99,14 +99,13 @@ Partial Public Class StaticDynamic
             Return
         End Try
 
-        ' Index 1 is the second top-level node, which is the root only when one node, such as an
-        ' XML declaration, comes before it.
-        If doc.ChildNodes.Count <= 1 OrElse Not doc.ChildNodes(1).Name = LookupResource(26306) Then
+        ' The document element is the root, whether or not an XML declaration comes before it.
+        If Not doc.DocumentElement.Name = LookupResource(26306) Then
             MsgBox("Fehler beim Durchsuchen der XML-Datei.", MsgBoxStyle.Critical, Me.Text)
             Return
         End If
 
-        If doc.ChildNodes(1).ChildNodes.Count <= 1 OrElse Not doc.ChildNodes(1).ChildNodes(1).Name = LookupResource(289928) Then
+        If doc.DocumentElement.ChildNodes.Count <= 1 OrElse Not doc.DocumentElement.ChildNodes(1).Name = LookupResource(289928) Then
             MsgBox("Fehler beim Durchsuchen der XML-Datei.", MsgBoxStyle.Critical, Me.Text)
             Return
         End If
