@@ -134,9 +134,9 @@ Partial Public Class StockPolicyForm
             Exit Sub
         End Try
 
-        ' Expects the root element as the document's second child node, after the XML declaration;
-        ' other files are ignored.
-        If doc.ChildNodes.Item(1).Name = LookupResource(26306) Then
+        ' Expects the root element, whether or not an XML declaration comes before it; other files
+        ' are ignored.
+        If doc.DocumentElement.Name = LookupResource(26306) Then
 
             If doc.DocumentElement.SelectSingleNode(LookupResource(281380)) IsNot Nothing Then
                 inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(281380)).InnerText
