@@ -58,6 +58,7 @@ Partial Public Class MainForm4
 
         ' Output mode replaces any existing content of the file.
         FileOpen(FNr, PfadDateiName, OpenMode.Output)
+        Try
         s = LTrim(ResolveLocalizedText(25404))
         PrintLine(FNr, s)
         PrintLine(FNr, ResolveLocalizedText(25450))
@@ -108,7 +109,9 @@ Partial Public Class MainForm4
         PrintLine(FNr, ResolveLocalizedText(274486))
         s = LTrim(ResolveLocalizedText(26210))
         PrintLine(FNr, s)
+        Finally
         FileClose(FNr)
+        End Try
 
         UiDefaults.ShowWarnings2 = False
     End Sub
