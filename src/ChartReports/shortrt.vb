@@ -16,6 +16,7 @@ Partial Public Class shortrt
 
         ' Output mode replaces any existing file at this path.
         FileOpen(x, PfadDateiName, OpenMode.Output)
+        Try
 
         Zeile = LTrim("")
         Print(x, Zeile)
@@ -66,7 +67,9 @@ Partial Public Class shortrt
         Zeile = LTrim("")
         Print(x, Zeile)
 
+        Finally
         FileClose(x)
+        End Try
 
         Geometry.UiDefaults.ShowWarnings2 = False
 
