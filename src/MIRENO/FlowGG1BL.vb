@@ -72,6 +72,7 @@ Partial Public Class FlowGG1BL
         Dateinummer = FreeFile()
 
         FileOpen(CInt(Dateinummer), Datei, OpenMode.Output)
+        Try
 
         ' The first line holds the constant 7, which Lesen skips; the second holds the station
         ' count.
@@ -94,7 +95,9 @@ Partial Public Class FlowGG1BL
         Y = ""
         Print(CInt(Dateinummer), Y)
 
+        Finally
         FileClose(CInt(Dateinummer))
+        End Try
     End Sub
 
     Public Sub Lesen(ByVal Datei As String)
