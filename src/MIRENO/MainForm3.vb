@@ -85,6 +85,7 @@ Partial Public Class MainForm3
 
 		' Output mode creates the file or overwrites an existing one.
 		FileOpen(lFile, PfadDateiName, OpenMode.Output)
+		Try
 
 		Call InitializeGrid()
 
@@ -141,7 +142,9 @@ Partial Public Class MainForm3
 		sTemp = LTrim(GetResourceText(26210))
 		PrintLine(lFile, sTemp)
 
+		Finally
 		FileClose(lFile)
+		End Try
 
 		Geometry.UiDefaults.ShowWarnings2 = False
 	End Sub
