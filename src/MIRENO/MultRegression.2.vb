@@ -39,6 +39,7 @@ Partial Public Class MultRegression
         ' with another open file handle.
         _fileNumber = FreeFile()
         FileOpen(_fileNumber, _fileName, OpenMode.Output)
+        Try
 
         PredictorCount = CInt(TbUnabVariablen.Text)
         ' The file begins with a header holding the row count and predictor count, followed by one
@@ -57,7 +58,9 @@ Partial Public Class MultRegression
             Print(_fileNumber, CStr(value) & GetResourceObject(2424))
         Next
 
+        Finally
         FileClose(_fileNumber)
+        End Try
     End Sub
 
     Private Sub ResetGrid(ByVal a As Object, ByVal b As EventArgs)
