@@ -24,6 +24,7 @@ Partial Public Class TRPROB
         fn = FreeFile()
         ' Output mode replaces any existing file of that name.
         FileOpen(fn, Datei, OpenMode.Output)
+        Try
         ' The header is three lines: the value 7, then the row count with a trailing semicolon,
         ' then the column count.
         PrintLine(fn, CStr(Trenner) & "")
@@ -48,7 +49,9 @@ Partial Public Class TRPROB
             ausgabe = ausgabe & Format(_rowValues(j), "") & Abst
         Next j
         PrintLine(fn, ausgabe)
+        Finally
         FileClose(fn)
+        End Try
 
     End Sub
 
