@@ -120,6 +120,7 @@ Partial Public Class ABCLOT
         brr = 7
         i = FreeFile()
         FileOpen(i, Datei, OpenMode.Output)
+        Try
         Print(i, brr & vbCrLf)
         Print(i, _productCount & SpA)
         Print(i, _columnCount & vbCrLf)
@@ -144,7 +145,9 @@ Partial Public Class ABCLOT
             myline = myline & WeightsC(Index).ToString("0.00", Helpers.FlexGridHelpers.Culture) & vbCrLf
             Print(i, myline)
         Next
+        Finally
         FileClose(i)
+        End Try
     End Sub
 
     Sub Lesen(ByVal Datei As String)
