@@ -20,6 +20,7 @@ Namespace PMT
 
             ' XML-Datei schreiben ---------------------------------------------------------
             FileOpen(xmlDatei, PfadDateiName, OpenMode.Output)
+            Try
 
             Zeile = LTrim(GetResourceObject(25404))
             Print(xmlDatei, Zeile)
@@ -49,7 +50,9 @@ Namespace PMT
             Zeile = LTrim(GetResourceObject(26210))
             Print(xmlDatei, Zeile)
 
+            Finally
             FileClose(xmlDatei)
+            End Try
 
             Geometry.UiDefaults.ShowWarnings2 = False
 
