@@ -140,6 +140,7 @@ Partial Public Class ChartReportForm
                 FileClose(Datnr)
                 Exit Sub
             End Try
+            FileClose(Datnr)
 
             ' z always stands one past the last stored value, whether the loop ended on EOF, a bad
             ' value or the limit. So z - 1 is the count read.
@@ -154,8 +155,6 @@ Partial Public Class ChartReportForm
 
             _productCount = z
             TextBox_Waehrungsbereich.Text = CStr(_productCount)
-
-            FileClose(Datnr)
 
         End If
 
