@@ -311,10 +311,13 @@ Partial Public Class ChartReportForm
     Public Sub DatenSchreiben(ByVal datei As String)
         Dim Datnr As Integer = FreeFile()
         FileOpen(Datnr, datei, OpenMode.Output)
+        Try
         For Nr As Integer = 1 To _productCount
             WriteLine(Datnr, _gridValues(Nr))
         Next
+        Finally
         FileClose(Datnr)
+        End Try
     End Sub
 
 End Class
