@@ -26,6 +26,7 @@ Partial Public Class DiagramForm
         fs = FreeFile()
         ' OpenMode.Output creates the file, or replaces what an existing file holds.
         FileOpen(CInt(fs), Datei, OpenMode.Output)
+        Try
 
         ' Print adds no line break, so record boundaries come only from the text appended after
         ' each value.
@@ -100,7 +101,9 @@ Partial Public Class DiagramForm
         Zeile = Zeile & CallByName(Volumes(3, 2, 1), GetResourceObject(25878), CallType.Get, FlexGridHelpers.Culture) & GetResourceObject(2424)
         Print(CInt(fs), Zeile)
 
+        Finally
         FileClose(CInt(fs))
+        End Try
 
     End Sub
 End Class
