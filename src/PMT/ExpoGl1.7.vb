@@ -134,6 +134,7 @@ Partial Public Class ExpoGl1
         _currentPage = FreeFile()
         ' Output mode replaces any existing file.
         FileOpen(_currentPage, _selectedFilePath, OpenMode.Output)
+        Try
 
         For I = 1 To _binCount
             ' Print adds no line break, so all values end up on one line. Str always uses a period
@@ -141,7 +142,9 @@ Partial Public Class ExpoGl1
             Print(_currentPage, Str(_colWidths(I)) + ";")
         Next
 
+        Finally
         FileClose(_currentPage)
+        End Try
 
     End Sub
 
