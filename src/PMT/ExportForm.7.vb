@@ -36,6 +36,7 @@ Namespace PMT
             ' OpenMode.Output creates the file, or empties an existing one, before the first
             ' Print.
             FileOpen(CInt(hndFile), Datei, OpenMode.Output)
+            Try
 
             ' Print adds no line end of its own, so a record ends only where the text from
             ' GetLocalizedString(2424) is appended. The header is therefore two records. The first
@@ -552,7 +553,9 @@ Namespace PMT
 
             ' All records have been printed by this point. Only after the close does the file on
             ' disk hold the complete output.
+            Finally
             FileClose(CInt(hndFile))
+            End Try
 
         End Sub
 #End Region
