@@ -62,6 +62,7 @@ Partial Public Class GanttChartForm2
 
         F = FreeFile()
         FileOpen(F, Datei, OpenMode.Output)
+        Try
 
         ' Print adds no line break, so every record ends with ResolveLookupValue(2424).
         Print(F, m & ResolveLookupValue(2424))
@@ -138,7 +139,9 @@ Partial Public Class GanttChartForm2
 
         End If
 
+        Finally
         FileClose(F)
+        End Try
 
     End Sub
 
