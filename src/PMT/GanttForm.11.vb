@@ -12,6 +12,7 @@ Namespace PMT
 
             ' Output mode creates the file or replaces an existing one.
             FileOpen(fileNumber, PfadDateiName, OpenMode.Output)
+            Try
 
             line = LTrim("<?xml version=" + Chr(34) + "1.0" + Chr(34) + " encoding=" + Chr(34) + "UTF-8" + Chr(34) + "?>")
             PrintLine(fileNumber, line)
@@ -81,7 +82,9 @@ Namespace PMT
 
             line = LTrim("</PMT-Data>")
             PrintLine(fileNumber, line)
+            Finally
             FileClose(fileNumber)
+            End Try
 
             ' This is reached only when every write and the close succeed; if one throws, the flag
             ' stays set.
