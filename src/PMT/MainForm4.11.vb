@@ -73,6 +73,7 @@ Partial Public Class MainForm4
 
             F = FreeFile()
             FileOpen(F, FilePath, OpenMode.Output)
+            Try
             ' File layout is the row count and column count, then per row two figures and the
             ' label, then per column the figure and label, then the cell matrix. Text 2424 closes
             ' each group.
@@ -94,7 +95,9 @@ Partial Public Class MainForm4
                 ' The last cell goes separately so each matrix row ends with text 2424.
                 Print(F, CStr(CellValues(RN, _columnCount)) & ResolveLocalizedText(2424))
             Next
+            Finally
             FileClose(F)
+            End Try
         End If
 
     End Sub
