@@ -12,6 +12,7 @@ Partial Public Class NEHnonPertub
 
         fnr = FreeFile()
         FileOpen(fnr, PfadDateiName, OpenMode.Output)
+        Try
         ClearGrid(GetList1(Me))
         ConfigureGrid()
 
@@ -51,7 +52,9 @@ Partial Public Class NEHnonPertub
         PrintLine(fnr, LookupByIndex(203508))
         line = LTrim(LookupByIndex(26210))
         PrintLine(fnr, line)
+        Finally
         FileClose(fnr)
+        End Try
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 
