@@ -175,6 +175,7 @@ Partial Public Class StaticUncertainty
         _runningTotal = CDbl(CStr(GetGridCellValue(GetResultGrid(Me), 1, 7)))
         ' OpenMode.Output replaces any existing file content.
         FileOpen(fileNumber, PfadDateiName, OpenMode.Output)
+        Try
 
         line = LTrim(GetResource(25404))
         PrintLine(fileNumber, line)
@@ -212,7 +213,9 @@ Partial Public Class StaticUncertainty
         PrintLine(fileNumber, GetResource(289816))
         line = LTrim(GetResource(26210))
         PrintLine(fileNumber, line)
+        Finally
         FileClose(fileNumber)
+        End Try
 
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
