@@ -22,6 +22,7 @@ Partial Public Class StaticUncertaintyRollend
         fNr = FreeFile()
 
         FileOpen(fNr, PfadDateiName, OpenMode.Output)
+        Try
 
         SZeile = LTrim("<Root>")
         Print(fNr, SZeile)
@@ -60,7 +61,9 @@ Partial Public Class StaticUncertaintyRollend
         SZeile = LTrim("</Root>")
         Print(fNr, SZeile)
 
+        Finally
         FileClose(fNr)
+        End Try
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 
