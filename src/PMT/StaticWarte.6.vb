@@ -19,6 +19,7 @@ Partial Public Class StaticWarte
         ' VB file handles.
         iDateiNr = FreeFile()
         FileOpen(iDateiNr, PfadDateiName, OpenMode.Output)
+        Try
 
         schreibstring = LTrim(GetResourceObject(25404))
         PrintLine(iDateiNr, schreibstring)
@@ -60,7 +61,9 @@ Partial Public Class StaticWarte
         schreibstring = LTrim(GetResourceObject(26210))
         PrintLine(iDateiNr, schreibstring)
 
+        Finally
         FileClose(iDateiNr)
+        End Try
 
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
