@@ -33,6 +33,7 @@ Partial Public Class Talteno
 
         ' OpenMode.Output creates the file or overwrites an existing one.
         FileOpen(filenumber, PfadDateiName, OpenMode.Output)
+        Try
         sZeile = LTrim("<?xml version=""1.0"" encoding=""UTF-8""?> ")
         PrintLine(filenumber, sZeile)
         PrintLine(filenumber, "")
@@ -78,7 +79,9 @@ Partial Public Class Talteno
         PrintLine(filenumber, "")
         sZeile = LTrim("</file>")
         PrintLine(filenumber, sZeile)
+        Finally
         FileClose(filenumber)
+        End Try
 
         ' Reached only when all writes finish without an exception.
         UiDefaults.ShowWarnings2 = False
