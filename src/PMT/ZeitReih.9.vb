@@ -92,6 +92,7 @@ Partial Public Class ZeitReih
         Next
 
         _dataReader = New StreamReader(dateipfad)
+        Try
 
         GetErgeb(Me).Rows.Count = 1
 
@@ -267,7 +268,9 @@ Partial Public Class ZeitReih
 
         End If
 
+        Finally
         _dataReader.Close()
+        End Try
 
         _selectedIndex = -1
 
