@@ -13,10 +13,11 @@ Partial Public Class frmMain
     Private Sub SaveLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' With no file name chosen, nothing is written and OnConfirmClick is called instead.
         If dlgSave.FileName <> "" Then
+            Dim fileWriter As StreamWriter = Nothing
             Try
                 ' FileMode.Create truncates an existing file before writing.
                 Dim infoWriter As New FileStream(dlgSave.FileName, FileMode.Create)
-                Dim fileWriter As New StreamWriter(infoWriter)
+                fileWriter = New StreamWriter(infoWriter)
 
                 'header
                 fileWriter.WriteLine("<PMT>")
@@ -35,6 +36,8 @@ Partial Public Class frmMain
                 fileWriter.Close()
             Catch ex As Exception
                 MessageBox.Show("File error", "LOG error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0, False)
+            Finally
+                If fileWriter IsNot Nothing Then fileWriter.Close()
             End Try
         Else
             OnConfirmClick(Nothing, Nothing)
@@ -93,9 +96,10 @@ Partial Public Class frmMain
 
             'read file
             code = ""
+            Dim fileReader As StreamReader = Nothing
             Try
                 Dim infoReader As New FileStream(dlgOpen.FileName, FileMode.Open)
-                Dim fileReader As New StreamReader(infoReader)
+                fileReader = New StreamReader(infoReader)
                 code = fileReader.ReadToEnd
                 fileReader.Close()
             Catch ex As Exception
@@ -107,6 +111,8 @@ Partial Public Class frmMain
                 ToolStrip2.Enabled = True
                 MenuStrip1.Enabled = True
                 Exit Sub
+            Finally
+                If fileReader IsNot Nothing Then fileReader.Close()
             End Try
 
             ' Singleline lets the dot cross line breaks, and the greedy match spans from the first
