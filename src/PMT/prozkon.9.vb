@@ -203,6 +203,7 @@ Partial Public Class prozkon
 
         FreewriteFile = FreeFile()
         FileOpen(FreewriteFile, Datei, OpenMode.Output)
+        Try
 
         ' File layout: the constant 7, then "columns;points", then one line per time point with
         ' six-decimal values joined by ";"; for example, 1 column and 3 points gives "7", "1;3"
@@ -228,7 +229,9 @@ Partial Public Class prozkon
         dest = ""
         Print(FreewriteFile, dest)
 
+        Finally
         FileClose(FreewriteFile)
+        End Try
     End Sub
     Sub Lesen(Datei As String)
 
