@@ -19,6 +19,7 @@ Partial Public Class rcpsp
 
         fileLfd = FreeFile()
         FileOpen(fileLfd, PfadDateiName, OpenMode.Output)
+        Try
         s = AddQuotes("<?xml version='1.0' encoding='utf-8'?>" & vbCrLf)
         Print(fileLfd, s)
         Print(fileLfd, "<project xmlns=""http://schemas.microsoft.com/project/2007"">" & vbCrLf)
@@ -92,7 +93,9 @@ Partial Public Class rcpsp
 
         ' The flag is cleared only after the file is closed, so an exception while writing leaves
         ' it set.
+        Finally
         FileClose(fileLfd)
+        End Try
         Speichernabfragen = False
 
     End Sub
