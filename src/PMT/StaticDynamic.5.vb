@@ -194,6 +194,7 @@ tastfehler:
         _firstValue = CSng(BetaTarget.Text)
         ' Output mode replaces an existing file.
         FileOpen(fNummer, PfadDateiName, OpenMode.Output)
+        Try
 
         node = LTrim("")
         PrintLine(fNummer, node)
@@ -225,7 +226,9 @@ tastfehler:
         PrintLine(fNummer, "")
         node = LTrim("    </root>")
         PrintLine(fNummer, node)
+        Finally
         FileClose(fNummer)
+        End Try
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 
