@@ -200,6 +200,7 @@ Partial Public Class ZeitReih
 		FileNumber = FreeFile()
 
 		FileOpen(FileNumber, Kurs_File, OpenMode.Output)
+		Try
 
 		' The series is read from index 1, so index 0 is never written. Print adds no line break,
 		' so all values end up on one line, each followed by ";".
@@ -207,7 +208,9 @@ Partial Public Class ZeitReih
 			Print(FileNumber, CStr(_seriesValues(iCount)) & ";")
 		Next
 
+		Finally
 		FileClose(FileNumber)
+		End Try
 
 	End Sub
 
