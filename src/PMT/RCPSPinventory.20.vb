@@ -18,6 +18,7 @@ Namespace PMT
             SpaceString(1024)
             a = GetFreeFileNumber()
             OpenFile(a, PfadDateiName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+            Try
             i = CStr(LeftTrimString(GetResourceByIndex(25404)))
             PrintToFile(a, New Object() {i})
             PrintToFile(a, New Object() {GetResourceByIndex(25450)})
@@ -100,7 +101,9 @@ Namespace PMT
             PrintToFile(a, New Object() {GetResourceByIndex(264052)})
             i = CStr(LeftTrimString(GetResourceByIndex(26210)))
             PrintToFile(a, New Object() {i})
+            Finally
             CloseFiles(New Integer() {a})
+            End Try
 
             ' This is reached only if every write above succeeded.
             Geometry.UiDefaults.ShowWarnings2 = False
