@@ -20,6 +20,7 @@ Partial Public Class StockPolicyForm
         ' already open elsewhere.
         Dateinummer = GetFreeFileNumber()
         OpenFileHandle(Dateinummer, PfadDateiName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+        Try
 
         ' The first and last lines and the value lines have leading spaces trimmed. The resource
         ' lines in between are written exactly as stored.
@@ -68,7 +69,9 @@ Partial Public Class StockPolicyForm
         PrintToFile(Dateinummer, New Object() {Aktuellezeile})
 
         ' ############################## Close file.
+        Finally
         CloseFiles(New Integer() {Dateinummer})
+        End Try
 
     End Sub
 
