@@ -14,6 +14,7 @@ Partial Public Class MainForm5
         FileNum = NextFreeFileNumber() ' Nächste freie Filenummer besorgen
 
         OpenFileForAccess(FileNum, PfadDateiName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+        Try
 
         stmp = TrimLeading(ConvertIndexToValue(25404))
         PrintToFile(FileNum, New Object() {stmp})
@@ -77,7 +78,9 @@ Partial Public Class MainForm5
         stmp = TrimLeading(ConvertIndexToValue(26210))
         PrintToFile(FileNum, New Object() {stmp})
 
+        Finally
         CloseFiles(New Integer() {FileNum})
+        End Try
         ' The flag is cleared only after the file has been fully written and closed.
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
