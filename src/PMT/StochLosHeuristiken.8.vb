@@ -12,6 +12,7 @@ Partial Public Class StochLosHeuristiken
         CreateSpaces(1024)
         fileNumber = GetFreeFileNumber()
         OpenFileStream(fileNumber, PfadDateiName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+        Try
 
         line = CStr(TrimLeadingSpaces(ResolveIndexedValue(25404)))
         PrintToFile(fileNumber, New Object() {line})
@@ -50,7 +51,9 @@ Partial Public Class StochLosHeuristiken
         PrintToFile(fileNumber, New Object() {line})
         ' The file is closed before the warning flag is cleared. A failing write leaves the flag
         ' unchanged.
+        Finally
         CloseFiles(New Integer() {fileNumber})
+        End Try
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 
