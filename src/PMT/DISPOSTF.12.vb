@@ -17,6 +17,7 @@ Partial Public Class DISPOSTF
         CreateSpaces(1024)
         fh = GetFreeFileNumber()
         OpenFileHandle(fh, PfadDateiName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+        Try
         line = CStr(TrimLeadingText(GetResourceByIndex(25404)))
         PrintToFile(fh, New Object() {line})
         PrintToFile(fh, New Object() {GetResourceByIndex(25450)})
@@ -109,7 +110,9 @@ Partial Public Class DISPOSTF
         PrintToFile(fh, New Object() {GetResourceByIndex(48130)})
         line = CStr(TrimLeadingText(GetResourceByIndex(26210)))
         PrintToFile(fh, New Object() {line})
+        Finally
         CloseFileHandles(New Integer() {fh})
+        End Try
         ' The flag is cleared only after the file is closed, so an exception while writing leaves
         ' it unchanged.
         Geometry.UiDefaults.ShowWarnings2 = False
