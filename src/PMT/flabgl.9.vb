@@ -15,6 +15,7 @@ Partial Public Class flabgl
         dP = GetFreeFileNumber()
 
         OpenFileHandle(dP, PfadDateiName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+        Try
 
         tempStr = TrimLeading(GetLookupItem(25404))
         PrintToFile(dP, tempStr)
@@ -70,7 +71,9 @@ Partial Public Class flabgl
         tempStr = TrimLeading(GetLookupItem(26210))
         PrintToFile(dP, tempStr)
         ' The file is closed only after the closing lines are written.
+        Finally
         CloseFileHandles(New Integer() {dP})
+        End Try
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 End Class
