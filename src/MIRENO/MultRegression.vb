@@ -44,6 +44,7 @@ Namespace PMT
             ComboBox1.Items.Clear()
             ' The reader is opened before the layout is known and is closed at CloseFile.
             fileReader = New System.IO.StreamReader(_fileName)
+            Try
             Ergeb.Rows.Count = 1
 
             ' The layout is chosen from the file name: this branch and the next read free-form
@@ -290,7 +291,9 @@ FormatResult:
             TabControl1.SelectedIndex = 0
 ' The row and predictor limit checks jump straight here and skip the grid and chart reset above.
 CloseFile:
+            Finally
             fileReader.Close()
+            End Try
         End Sub
     End Class
 End Namespace
