@@ -89,7 +89,7 @@ Namespace PMT
         End Sub
 
         Private Sub ShowHelp(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.HelpButtonClicked
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "IMAGES_Administration/OptionIMAGESAdministration.htm")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.Topic, "IMAGES_Administration/OptionIMAGESAdministration.htm")
         End Sub
 
         Private Sub RefreshButtonStates(sender As Object, e As EventArgs) Handles VAMHeuristikToolStripMenuItem.Click
