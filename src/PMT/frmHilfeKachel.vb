@@ -390,7 +390,7 @@ Public Class frmHilfeKachel
             Dim Hilfe As String = Helpers.FlexGridHelpers.HelpFilePath & Helpers.FlexGridHelpers.ColorNames(10000)
             Help.ShowHelp(Me, Hilfe)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, "PMT/PMTHilfe.htm")
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.Topic, "PMT/PMTHilfe.htm")
         End If
     End Sub
 
