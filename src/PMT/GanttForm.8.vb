@@ -95,7 +95,6 @@ Namespace PMT
                 ' levelCapacity is the capacity still free on each level. Starting an activity
                 ' lowers it and finishing one raises it again.
                 For e = 1 To _activityCount
-                    FillRatios(e) = CSng(CStr(GetGlsys(Me)(e, 5)))
                     levelCapacity(e) = FillRatios(e)
                 Next
                 Do While _colorIndex > 7

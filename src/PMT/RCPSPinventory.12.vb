@@ -72,7 +72,6 @@ Namespace PMT
             ' capacity and go down when an activity starts and up when it finishes.
             Dim available(20) As Object
             For res = 1 To _resourceCount
-                ActivityStarts(res) = CInt(Val(CStr(GridSystem(res, 3))))
                 available(res) = ActivityStarts(res)
             Next
 

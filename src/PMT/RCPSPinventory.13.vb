@@ -94,9 +94,8 @@ Namespace PMT
             ' late-bound.
             freeCapacity = New Object(20) {}
             For res = 1 To _resourceCount
-                ' Capacities are reloaded from column 3 of the system grid. Free capacity starts
-                ' at the full amount.
-                ActivityStarts(res) = CInt(ReadFloat(ConvertToString2(GetGridCell(GetSystemGrid(Me), res, 3))))
+                ' Free capacity starts at the full amount, read from column 3 of the system grid
+                ' for the check above.
                 freeCapacity(res) = ActivityStarts(res)
             Next
 

@@ -95,7 +95,6 @@ Namespace PMT
             For res = 1 To _resourceCount
                 ' ActivityStarts keeps the capacity read from column 5 of the system grid, while
                 ' available is the working copy changed as activities start and finish.
-                ActivityStarts(res) = CInt(ReadFloat(CStr(GetGridCell(GetSystemGrid(Me), res, 5))))
                 available(res) = ActivityStarts(res)
             Next
 
