@@ -131,9 +131,9 @@ Partial Public Class StochLosHeuristiken
         Next i
 
         cr = GetCellRange11(GetFg3(Me), 1, AmountColumn, IterationCount, AmountColumn)
-        ' Old styles are cleared first so that amounts from an earlier run with other setups leave
+        ' Old amounts and styles are cleared first so that an earlier run with other setups leaves
         ' no marks.
-        cr.Clear(C1.Win.C1FlexGrid.ClearFlags.Style)
+        cr.Clear(C1.Win.C1FlexGrid.ClearFlags.Content Or C1.Win.C1FlexGrid.ClearFlags.Style)
 
         totalCosts = 0
         ' A lot's cost is written on the row before the next setup, which is the lot's last
