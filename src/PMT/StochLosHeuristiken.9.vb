@@ -48,8 +48,12 @@ Partial Public Class StochLosHeuristiken
             If ShowDetails Then
                 zeilen = fg1.Rows.Count
             Else
-                ' CInt throws unless NPbox holds a whole number; for example, "12" gives 13 rows.
-                zeilen = CInt(NPbox.Text) + 1
+                ' Nothing is copied unless NPbox holds a number; for example, "12" gives 13 rows.
+                Try
+                    zeilen = CInt(NPbox.Text) + 1
+                Catch ex As InvalidCastException
+                    Exit Sub
+                End Try
             End If
             spalten = fg1.Cols.Count
         End If
