@@ -386,7 +386,7 @@ Partial Public Class StockPolicyForm
                     ' Holding cost on half the order quantity plus stock above the mean and the
                     ' expected shortage, plus ordering cost ValueFour * ValueSeven / quantity.
                     ' With 50, 10 and 22.36 the ordering part is 22.36.
-                    _maxHeight = CSng(ValueThree * (_orderQuantity / 2.0 + _safetyStock - (_strike - deficitMean) + expectedShortage) + ValueFour * (ValueSeven / _orderQuantity))
+                    _maxHeight = CSng(ValueThree * (_orderQuantity / 2.0 + _safetyStock - (_strike + deficitMean) + expectedShortage) + ValueFour * (ValueSeven / _orderQuantity))
                     reportLine = ConcatStringArray(New String() {reportLine, LookupResource(280934), FormatValue(ValueThree, LookupResource(31726)), LookupResource(19244), FormatValue(ValueThree * (_orderQuantity / 2.0 + _safetyStock - _strike - ValueSeven + expectedShortage), LookupResource(5492))})
                     AddGridItem(GetList2(Me), reportLine)
                     reportLine = ConcatStrings(SharedState.TextOrderingCost, LookupResource(19244))
@@ -524,6 +524,7 @@ Partial Public Class StockPolicyForm
                         SetControlEnabled(GetSetupTab(Me), True)
                         SetControlEnabled(GetServiceTab(Me), True)
                         SetControlEnabled(GetEvaluationRight(Me), True)
+                        _startDensity *= _minWidth
                         GoTo StoreResults
                     End If
                     _tolerance = SFKT(_startDensity)
