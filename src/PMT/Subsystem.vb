@@ -390,7 +390,7 @@ Public Class Subsystem
             For i As Integer = 1 To _successorSystems.Count - 1
                 If (_successorSystems(i).DownstreamCoefficientOfVariation^2 + 1)/_successorSystems(i).DownstreamServiceRate^2 > maxSuccessorSecondMoment Then maxSuccessorSecondMoment = (_successorSystems(i).DownstreamCoefficientOfVariation^2 + 1)/_successorSystems(i).DownstreamServiceRate^2
                 If 2/(_station2.ModifiedServiceRate * _successorSystems(i).DownstreamServiceRate) > maxSuccessorCrossTerm Then maxSuccessorCrossTerm = 2/(_station2.ModifiedServiceRate * _successorSystems(i).DownstreamServiceRate)
-                If 2/_successorSystems(i).DownstreamServiceRate > maxSuccessorDoubleServiceTime Then maxSuccessorDoubleServiceTime = 2/_successorSystems(i).DownstreamServiceRate
+                If 1/_successorSystems(i).DownstreamServiceRate > maxSuccessorDoubleServiceTime Then maxSuccessorDoubleServiceTime = 1/_successorSystems(i).DownstreamServiceRate
             Next
             For Each n As Subsystem In ParallelSubsystems
                 If (n.UpstreamCoefficientOfVariation^2 + 1)/n.UpstreamServiceRate^2 > maxParallelSecondMoment Then maxParallelSecondMoment = (n.UpstreamCoefficientOfVariation^2 + 1)/n.UpstreamServiceRate^2
