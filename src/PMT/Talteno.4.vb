@@ -63,7 +63,8 @@ Partial Public Class Talteno
 
         Me.AddFlow1.Clear()
         Me.AddFlow1.ScrollbarsDisplayMode = ScrollbarsDisplayMode.AddFlowSize
-        ' Any failure silently leaves whatever nodes and links were already added.
+        ' Any failure leaves whatever nodes and links were already added and shows the error.
+        Me.ErrorProvider1.SetError(Me.AddFlow1, "")
         Try
             i = 1
             Do Until i > n
@@ -112,6 +113,7 @@ Partial Public Class Talteno
                 End If
             Next
         Catch ex As Exception
+            Me.ErrorProvider1.SetError(Me.AddFlow1, ex.Message)
         End Try
     End Sub
 
@@ -181,7 +183,7 @@ Partial Public Class Talteno
                         Else
                             ' A zero slot means no link yet. The link is refused if col already
                             ' lists row as a child, so a pair is linked in one direction only.
-                            If UiDefaults.Slots(row, col) = 0 Then
+                            If UiDefaults.Slots(row, col) = 0 AndAlso valor > 0 Then
                                 For m = 1 To UiDefaults.ChildCounts(col)
                                     If UiDefaults.Ranks(col, m) = row Then
                                         Me.DailyGridBV1_BV.Editor.Text = "0"
