@@ -30,7 +30,7 @@ Partial Public Class TspForm
 
     Private Sub FillGrid()
         With SystemGrid
-            .Clear(ClearFlags.Content)
+            .Clear(ClearFlags.Content Or ClearFlags.Style)
             ' One extra row and column hold the city labels. For example, 5 cities give a 6 by 6
             ' grid.
             .Cols.Count = CityCount + 1
