@@ -21,6 +21,7 @@ Partial Public Class Uniloc
         If Llk.Text = "" Then GoTo DatoErrado
         If C2k.Text = "" Then GoTo DatoErrado
         If C3k.Text = "" Then GoTo DatoErrado
+        On Error GoTo DatoErrado
         _baseline(1) = CSng(Xpk.Text)
         _baseline(2) = CSng(Ypk.Text)
         _columnCount = CInt(Llk.Text)
@@ -72,6 +73,7 @@ Partial Public Class Uniloc
             _gridValues(10, 2) = CSng(TextBox20.Text)
             _weights(10) = CSng(TextBox30.Text)
         End If
+        On Error GoTo 0
         _accumulator = 0
         For i = 1 To _columnCount
             _accumulator = _accumulator + _weights(i)
