@@ -9,8 +9,9 @@ Partial Public Class Uniloc
 
     Private Sub RefreshControlStates(sender As Object, e As EventArgs) Handles LLK.Leave
         Dim ctl As Control
-        ' A count of zero or less falls back to 3, and the 3 is written back into llk.
-        _columnCount = CInt(llk.Text)
+        ' A count that is not a number, or is zero or less, falls back to 3, and the 3 is written
+        ' back into llk.
+        _columnCount = If(IsNumeric(llk.Text), CInt(llk.Text), 0)
         If _columnCount <= 0 Then
             _columnCount = 3
             llk.Text = CStr(3)
@@ -65,14 +66,14 @@ Partial Public Class Uniloc
     Public Sub TextLostFocus(sender As Object, e As EventArgs)
         ' Columns 1 to 3 are always read. Columns 4 to 10 are read only up to _columnCount,
         ' matching the visible fields.
-        _baseline(1) = CSng(xpk.Text)
-        _baseline(2) = CSng(ypk.Text)
-        _gridValues(1, 1) = CSng(TextBox1.Text)
-        _gridValues(1, 2) = CSng(TextBox11.Text)
-        _gridValues(2, 1) = CSng(TextBox2.Text)
-        _gridValues(2, 2) = CSng(TextBox12.Text)
-        _gridValues(3, 1) = CSng(TextBox3.Text)
-        _gridValues(3, 2) = CSng(TextBox13.Text)
+        If IsNumeric(xpk.Text) Then _baseline(1) = CSng(xpk.Text)
+        If IsNumeric(ypk.Text) Then _baseline(2) = CSng(ypk.Text)
+        If IsNumeric(TextBox1.Text) Then _gridValues(1, 1) = CSng(TextBox1.Text)
+        If IsNumeric(TextBox11.Text) Then _gridValues(1, 2) = CSng(TextBox11.Text)
+        If IsNumeric(TextBox2.Text) Then _gridValues(2, 1) = CSng(TextBox2.Text)
+        If IsNumeric(TextBox12.Text) Then _gridValues(2, 2) = CSng(TextBox12.Text)
+        If IsNumeric(TextBox3.Text) Then _gridValues(3, 1) = CSng(TextBox3.Text)
+        If IsNumeric(TextBox13.Text) Then _gridValues(3, 2) = CSng(TextBox13.Text)
         If _columnCount >= 4 Then
             _gridValues(4, 1) = CSng(TextBox4.Text)
             _gridValues(4, 2) = CSng(TextBox14.Text)
