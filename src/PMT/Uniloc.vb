@@ -32,19 +32,19 @@ Namespace PMT
                     .Visible = True
                     .Text = Format(_gridValues(10, 1), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox20
                     .Visible = True
                     .Text = Format(_gridValues(10, 2), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox30
                     .Visible = True
                     .Text = Format(_weights(10), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
             End If
 
@@ -57,19 +57,19 @@ Namespace PMT
                     .Visible = True
                     .Text = Format(_gridValues(9, 1), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox19
                     .Visible = True
                     .Text = Format(_gridValues(9, 2), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox29
                     .Visible = True
                     .Text = Format(_weights(9), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
             End If
 
@@ -82,19 +82,19 @@ Namespace PMT
                     .Visible = True
                     .Text = Format(_gridValues(8, 1), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox18
                     .Visible = True
                     .Text = Format(_gridValues(8, 2), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox28
                     .Visible = True
                     .Text = Format(_weights(8), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
             End If
 
@@ -107,19 +107,19 @@ Namespace PMT
                     .Visible = True
                     .Text = Format(_gridValues(7, 1), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox17
                     .Visible = True
                     .Text = Format(_gridValues(7, 2), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox27
                     .Visible = True
                     .Text = Format(_weights(7), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
             End If
 
@@ -132,19 +132,19 @@ Namespace PMT
                     .Visible = True
                     .Text = Format(_gridValues(6, 1), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox16
                     .Visible = True
                     .Text = Format(_gridValues(6, 2), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox26
                     .Visible = True
                     .Text = Format(_weights(6), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
             End If
 
@@ -157,19 +157,19 @@ Namespace PMT
                     .Visible = True
                     .Text = Format(_gridValues(5, 1), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox15
                     .Visible = True
                     .Text = Format(_gridValues(5, 2), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox25
                     .Visible = True
                     .Text = Format(_weights(5), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
             End If
 
@@ -182,19 +182,19 @@ Namespace PMT
                     .Visible = True
                     .Text = Format(_gridValues(4, 1), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox14
                     .Visible = True
                     .Text = Format(_gridValues(4, 2), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox24
                     .Visible = True
                     .Text = Format(_weights(4), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
             End If
 
@@ -207,19 +207,19 @@ Namespace PMT
                     .Visible = True
                     .Text = Format(_gridValues(3, 1), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox13
                     .Visible = True
                     .Text = Format(_gridValues(3, 2), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
                 With TextBox23
                     .Visible = True
                     .Text = Format(_weights(3), "")
                     .Width = 40
-                    .Anchor = CType(Me.Left, AnchorStyles)
+                    .Anchor = AnchorStyles.Left
                 End With
             End If
 
@@ -229,38 +229,38 @@ Namespace PMT
                 .Visible = True
                 .Text = Format(_gridValues(2, 1), "")
                 .Width = 40
-                .Anchor = CType(Me.Left, AnchorStyles)
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox12
                 .Visible = True
                 .Text = Format(_gridValues(2, 2), "")
                 .Width = 40
-                .Anchor = CType(Me.Left, AnchorStyles)
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox22
                 .Visible = True
                 .Text = Format(_weights(2), "")
                 .Width = 40
-                .Anchor = CType(Me.Left, AnchorStyles)
+                .Anchor = AnchorStyles.Left
             End With
 
             With TextBox1
                 .Visible = True
                 .Text = Format(_gridValues(1, 1), "")
                 .Width = 40
-                .Anchor = CType(Me.Left, AnchorStyles)
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox11
                 .Visible = True
                 .Text = Format(_gridValues(1, 2), "")
                 .Width = 40
-                .Anchor = CType(Me.Left, AnchorStyles)
+                .Anchor = AnchorStyles.Left
             End With
             With TextBox21
                 .Visible = True
                 .Text = Format(_weights(1), "")
                 .Width = 40
-                .Anchor = CType(Me.Left, AnchorStyles)
+                .Anchor = AnchorStyles.Left
             End With
 
             Xpk.Enabled = True
