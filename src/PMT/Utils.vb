@@ -3,10 +3,10 @@ Public Class Utils
 #Region " Fields "
 
     ''' <summary>
-    ''' Read once per process from the installed UI culture's currency separator. The parsers swap
+    ''' Read once per process from the current culture's number decimal separator. The parsers swap
     ''' it in and the non-localized formatter swaps it out.
     ''' </summary>
-    Private Shared _localeSeparator As String = System.Globalization.CultureInfo.InstalledUICulture.NumberFormat.CurrencyDecimalSeparator
+    Private Shared _localeSeparator As String = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
 
 #End Region
 
