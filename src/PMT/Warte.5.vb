@@ -32,10 +32,10 @@ Partial Public Class Warte
                 state = state + 1
             Loop While state < 300 AndAlso _samples(CInt(state - 1)) > 0.002
 
-            Dim xValues(CInt(state)) As Double
-            Dim yValues(CInt(state)) As Double
+            Dim xValues(CInt(state) - 1) As Double
+            Dim yValues(CInt(state) - 1) As Double
 
-            For _sampleIndex = 0 To CInt(state)
+            For _sampleIndex = 0 To CInt(state) - 1
                 xValues(_sampleIndex) = _sampleIndex
                 yValues(_sampleIndex) = _samples(_sampleIndex)
             Next
