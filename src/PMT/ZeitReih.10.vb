@@ -21,7 +21,7 @@ Partial Public Class ZeitReih
         ComboBox1.Items.Clear()
         ComboBox1.Visible = False
         If col < 2 Then Exit Sub
-        If row >= PointCount And col >= 5 And row = 0 And col = 0 Then Exit Sub
+        If row > PointCount Or col > 5 Or row = 0 Or col = 0 Then Exit Sub
         If ScrollOffset = 0 Then Exit Sub
 
         If col = 2 Then
@@ -82,10 +82,10 @@ Partial Public Class ZeitReih
             ' e.g. WindowSize 4, PointCount 12, j 2 gives i = 6 and 10.
             For i = WindowSize + j To PointCount - WindowSize + j Step WindowSize
                 pos = i
-                k = -1
+                k = 0
                 ' Positions past PointCount - WindowSize / 2 fall back to the first-cycle entry j,
                 ' e.g. WindowSize 4, PointCount 12, j 4 turns i = 12 into pos 4.
-                If i > PointCount - WindowSize / 2 Then pos = j
+                If i > PointCount - WindowSize / 2 Then pos = j : k = -1
                 If pos = WindowSize + j Then
                     eintrag = "<s309870>" & Format(pos, "<s2254>") & "<s309882>" & Format(AltValues(pos), "<s6982>")
                 ElseIf pos = PointCount - WindowSize + j Or k = -1 Then
