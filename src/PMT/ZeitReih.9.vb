@@ -253,11 +253,17 @@ Partial Public Class ZeitReih
 
                     ' When the second field is missing or not an integer, the value replaces the
                     ' slot instead of being added to it.
-                    _seriesValues(tmp) = CSng(strSplit(0))
+                    If IsNumeric(strSplit(0)) Then
+
+                        _seriesValues(tmp) = CSng(strSplit(0))
+
+                    End If
 
                 End Try
 
             Next
+
+            i = tmp
 
         End If
 
