@@ -2,14 +2,14 @@ Namespace PMT
 Public Class diaMessage
 
 
-    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
     ''' <summary>
-    ''' This handler serves the OK button, so closing always yields Cancel.
+    ''' This handler closes the dialog with Cancel.
     ''' </summary>
-    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
     End Sub
 
