@@ -11,7 +11,7 @@ Namespace PMT
             SetFileDialogFilter(dialog, GetLookupItem(60952))
             SetDialogTitle(dialog, Localization.SharedState.FileFilter)
 
-            If CompareStrings(_defaultFileName, "", False) <> 0 Then
+            If CompareStrings(_defaultFileName, "", False) = 0 Then
                 SetDialogFileName(dialog, GetLookupItem(61024))
             Else
                 SetDialogFileName(dialog, _defaultFileName)
