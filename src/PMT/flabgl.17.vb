@@ -5,12 +5,13 @@ Namespace PMT
         Inherits System.Windows.Forms.Form
 
         ''' <summary>
-        ''' Any exception while starting the process is discarded, and the user sees no message.
+        ''' Any exception while starting the process is reported to the user in a message box.
         ''' </summary>
         Private Sub OnExportClick(sender As Object, e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
             Try
                 StartProcess2(GetLookupItem(7084))
             Catch ex As Exception
+                ShowMessageBox(ex.Message, MsgBoxStyle.OkOnly, GetFormText(Me))
             End Try
         End Sub
 
