@@ -90,7 +90,7 @@ Partial Public Class flabgl
                 Next
                 strline = ConcatStrings(strline, GetLookupItem(16906))
                 strline = ReplaceText(strline, GetLookupItem(16768), GetLookupItem(14346), 1, -1, CompareMethod.Binary)
-                If i = _maxIndex - 1 AndAlso j = Geometry.UiDefaults.ChildCounts(i) Then
+                If i = _maxIndex - 1 AndAlso j > Geometry.UiDefaults.ChildCounts(i) Then
                     strline = ReplaceText(strline, GetLookupItem(16906), GetLookupItem(14346), 1, -1, CompareMethod.Binary)
                 End If
                 WriteTextLine(sw, strline)
