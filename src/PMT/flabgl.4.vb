@@ -8,6 +8,16 @@ Namespace PMT
         Private Sub HandleNoOpEvent(sender As Object, e As EventArgs)
         End Sub
 
+        Private zoomFonts As New List(Of Font)
+
+        ' Fonts created for zooming are disposed once replaced; fonts supplied elsewhere are left alone.
+        Private Sub SetZoomFont(grid As C1.Win.C1FlexGrid.C1FlexGrid, newFont As Font)
+            Dim oldFont As Font = grid.Font
+            grid.Font = newFont
+            If zoomFonts.Remove(oldFont) Then oldFont.Dispose()
+            zoomFonts.Add(newFont)
+        End Sub
+
         ''' <summary>
         ''' Builds the same topic as the F1 handler's ready branch.
         ''' </summary>
@@ -73,28 +83,28 @@ Namespace PMT
                         ' Font cannot be changed in place, so a new one is built with the same
                         ' name, style and unit and only the size changed. Keeping the unit keeps
                         ' the size in the same scale.
-                        systemGrid.Font = New Font(systemGrid.Font.Name, newSize, systemGrid.Font.Style, systemGrid.Font.Unit)
+                        SetZoomFont(systemGrid, New Font(systemGrid.Font.Name, newSize, systemGrid.Font.Style, systemGrid.Font.Unit))
                         e.Handled = True
                         systemGrid = Nothing
 
                         Dim inputGrid As C1.Win.C1FlexGrid.C1FlexGrid = DirectCast(GetInputGrid(Me), C1.Win.C1FlexGrid.C1FlexGrid)
                         newSize = inputGrid.Font.Size
                         newSize = newSize * 1.1
-                        inputGrid.Font = New Font(inputGrid.Font.Name, newSize, inputGrid.Font.Style, inputGrid.Font.Unit)
+                        SetZoomFont(inputGrid, New Font(inputGrid.Font.Name, newSize, inputGrid.Font.Style, inputGrid.Font.Unit))
                         e.Handled = True
                         inputGrid = Nothing
 
                         Dim protocolGrid As C1.Win.C1FlexGrid.C1FlexGrid = DirectCast(GetProtocolGrid(Me), C1.Win.C1FlexGrid.C1FlexGrid)
                         newSize = protocolGrid.Font.Size
                         newSize = newSize * 1.1
-                        protocolGrid.Font = New Font(protocolGrid.Font.Name, newSize, protocolGrid.Font.Style, protocolGrid.Font.Unit)
+                        SetZoomFont(protocolGrid, New Font(protocolGrid.Font.Name, newSize, protocolGrid.Font.Style, protocolGrid.Font.Unit))
                         e.Handled = True
                         protocolGrid = Nothing
 
                         Dim outputGrid As C1.Win.C1FlexGrid.C1FlexGrid = DirectCast(GetOutputGrid(Me), C1.Win.C1FlexGrid.C1FlexGrid)
                         newSize = outputGrid.Font.Size
                         newSize = newSize * 1.1
-                        outputGrid.Font = New Font(outputGrid.Font.Name, newSize, outputGrid.Font.Style, outputGrid.Font.Unit)
+                        SetZoomFont(outputGrid, New Font(outputGrid.Font.Name, newSize, outputGrid.Font.Style, outputGrid.Font.Unit))
                         e.Handled = True
                         outputGrid = Nothing
 
@@ -104,28 +114,28 @@ Namespace PMT
                         ' Dividing by 1.1 undoes one enlarging step, for example 11 pt back to 10
                         ' pt.
                         newSize = newSize / 1.1
-                        systemGrid.Font = New Font(systemGrid.Font.Name, newSize, systemGrid.Font.Style, systemGrid.Font.Unit)
+                        SetZoomFont(systemGrid, New Font(systemGrid.Font.Name, newSize, systemGrid.Font.Style, systemGrid.Font.Unit))
                         e.Handled = True
                         systemGrid = Nothing
 
                         Dim inputGrid As C1.Win.C1FlexGrid.C1FlexGrid = DirectCast(GetInputGrid(Me), C1.Win.C1FlexGrid.C1FlexGrid)
                         newSize = inputGrid.Font.Size
                         newSize = newSize / 1.1
-                        inputGrid.Font = New Font(inputGrid.Font.Name, newSize, inputGrid.Font.Style, inputGrid.Font.Unit)
+                        SetZoomFont(inputGrid, New Font(inputGrid.Font.Name, newSize, inputGrid.Font.Style, inputGrid.Font.Unit))
                         e.Handled = True
                         inputGrid = Nothing
 
                         Dim protocolGrid As C1.Win.C1FlexGrid.C1FlexGrid = DirectCast(GetProtocolGrid(Me), C1.Win.C1FlexGrid.C1FlexGrid)
                         newSize = protocolGrid.Font.Size
                         newSize = newSize / 1.1
-                        protocolGrid.Font = New Font(protocolGrid.Font.Name, newSize, protocolGrid.Font.Style, protocolGrid.Font.Unit)
+                        SetZoomFont(protocolGrid, New Font(protocolGrid.Font.Name, newSize, protocolGrid.Font.Style, protocolGrid.Font.Unit))
                         e.Handled = True
                         protocolGrid = Nothing
 
                         Dim outputGrid As C1.Win.C1FlexGrid.C1FlexGrid = DirectCast(GetOutputGrid(Me), C1.Win.C1FlexGrid.C1FlexGrid)
                         newSize = outputGrid.Font.Size
                         newSize = newSize / 1.1
-                        outputGrid.Font = New Font(outputGrid.Font.Name, newSize, outputGrid.Font.Style, outputGrid.Font.Unit)
+                        SetZoomFont(outputGrid, New Font(outputGrid.Font.Name, newSize, outputGrid.Font.Style, outputGrid.Font.Unit))
                         e.Handled = True
                         outputGrid = Nothing
 
