@@ -207,7 +207,7 @@ Namespace PMT
                 .Cols.Count = 3
                 .Cols.Fixed = 0
                 v = .GetCellRange(0, 0, 0, .Cols.Count - 1)
-                v.Style = GetOutputGrid(Me).Styles(GetLookupItem(21908))
+                v.Style = GetProtocolGrid(Me).Styles(GetLookupItem(21908))
                 GetProtocolGrid(Me)(0, 0) = Localization.SharedState.ResultTitle
                 ' Only the first column is widened to the client width, so the other two keep
                 ' their default width.
