@@ -101,7 +101,9 @@ Public Class frmCalculation
                     ' Lines whose text starts with "#s" get a half-transparent background across
                     ' the whole row.
                     If Message.Substring(0, 2) = "#s" Then
-                        e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(128, 255, 255, 128)), 0, 30 + LineNumber * 14, pbCalcLogBox.Width + 2, 14)
+                        Using HighlightBrush As New SolidBrush(Color.FromArgb(128, 255, 255, 128))
+                            e.Graphics.FillRectangle(HighlightBrush, 0, 30 + LineNumber * 14, pbCalcLogBox.Width + 2, 14)
+                        End Using
                     End If
 
                     X = 20
@@ -305,7 +307,7 @@ Public Class frmCalculation
         Else
             If Calculation Is Nothing Then Exit Sub
 
-            If Not Calculation.Finished Or Calculation.Cancelled Then tmrUpdate.Enabled = True
+            If Not (Calculation.Finished Or Calculation.Cancelled) Then tmrUpdate.Enabled = True
         End If
     End Sub
 
