@@ -10,9 +10,12 @@ Public Class frmInfo
       Dim lgd As Drawing2D.LinearGradientBrush
       lgd = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(Me.Width, Me.Height), Color.FromArgb(192, 192, 255), Color.FromArgb(0, 0, 255))
       e.Graphics.FillRectangle(lgd, 0, 0, Me.Width, Me.Height)
+      lgd.Dispose()
       ' Me.Width and Me.Height give the outer window size, fixed at 472x345, which is larger than
       ' the 456x306 client area.
-      e.Graphics.FillRectangle(New SolidBrush(Color.FromArgb(192, 255, 255, 255)), 10, 10, Me.Width - 26, Me.Height - 43)
+      Using sb As New SolidBrush(Color.FromArgb(192, 255, 255, 255))
+         e.Graphics.FillRectangle(sb, 10, 10, Me.Width - 26, Me.Height - 43)
+      End Using
    End Sub
 
 End Class
