@@ -18,13 +18,14 @@ Partial Public Class frmMain
 
         For Each _currentStation In Me.Stations
             If GetStationPosition(_currentStation).X < minX Then minX = GetStationPosition(_currentStation).X
+            If GetBufferCount(_currentStation.PredecessorBuffers) > 0 AndAlso GetStationPosition(_currentStation).X - 64 - 32 < minX Then minX = GetStationPosition(_currentStation).X - 64 - 32
             If GetStationPosition(_currentStation).X > maxX Then maxX = GetStationPosition(_currentStation).X
             If GetStationPosition(_currentStation).Y < minY Then minY = GetStationPosition(_currentStation).Y
             If GetStationPosition(_currentStation).Y > maxY Then maxY = GetStationPosition(_currentStation).Y
         Next
 
-        ' The bounds come from station positions only, so this 20-unit pad is the only room added
-        ' around them.
+        ' The bounds come from station positions and the left edge of predecessor buffers, and this
+        ' 20-unit pad is the only room added around them.
         minX = minX - 20
         minY = minY - 20
         maxX = maxX + 20
