@@ -100,6 +100,12 @@ Partial Public Class frmMain
             If Not (_components Is Nothing) Then
                 _components.Dispose()
             End If
+            ' _captionFont and _nameFont share the form's own Font, so they are not disposed here.
+            For Each d As IDisposable In New IDisposable() {_gridPen, _stationPen, _basePen, _borderPen, _accentPen2, _accentPen, _linePen, _errorPen,
+                    _accentBrush, _bufferBrush, _baseBrush, DarkBrush, _dotBrush, _highlightBrush, LightBrush, _captionBrush, _translucentBrush,
+                    _errorBrush, _subTextBrush, _disabledBrush, _titleFont, _labelFont, _centerFormat, _farFormat}
+                If d IsNot Nothing Then d.Dispose()
+            Next
         End If
         ' Base disposal runs whether disposing is True or False.
         MyBase.Dispose(disposing)
