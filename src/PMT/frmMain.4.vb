@@ -109,26 +109,26 @@ Partial Public Class frmMain
         hasCycle = False
         cycleStart = Nothing
         cycleEnd = Nothing
-        ' The loop search starts only at stations without predecessors, and visited is reset for
-        ' each start. A station reached a second time from the same start is reported.
+        ' The loop search starts at every station with successors, and visited is reset for
+        ' each start. A loop is reported when the search leads back to its start.
         For Each _currentStation In Stations
-            If GetStationCount(_currentStation.PredecessorStations) = 0 Then
+            If GetStationCount(_currentStation.SuccessorStations) > 0 Then
                 visited = New List(Of Station)
                 queue = New Queue(Of Station)
                 queue.Enqueue(_currentStation)
                 While GetStationQueueCount(queue) > 0 And Not hasCycle
                     _connectingStation = queue.Dequeue()
                     For Each successor As Station In _connectingStation.SuccessorStations
-                        If visited.Contains(successor) Then
+                        If successor Is _currentStation Then
                             hasCycle = True
                             ' cycleStart is the station the search began at, and cycleEnd is the
-                            ' station reached again.
+                            ' station that leads back to it.
                             cycleStart = _currentStation
-                            cycleEnd = successor
+                            cycleEnd = _connectingStation
                             ' This leaves only the successor loop. hasCycle then ends the While,
                             ' and the check below ends the outer For.
                             Exit For
-                        Else
+                        ElseIf Not visited.Contains(successor) Then
                             queue.Enqueue(successor)
                             visited.Add(successor)
                         End If
