@@ -26,9 +26,19 @@ Partial Public Class frmSimulation
             sum += result(index)
         Next
 
-        ' The largest share takes the whole difference, so the shares add up to count.
+        ' An excess is taken one at a time from the current largest share; a shortfall goes
+        ' to the largest share. Either way the shares add up to count.
         If sum > count Then
-            result(maxIndex) -= sum - count
+            Do While sum > count
+                maxIndex = 0
+                For index = 1 To lastIndex
+                    If result(index) > result(maxIndex) Then
+                        maxIndex = index
+                    End If
+                Next
+                result(maxIndex) -= 1
+                sum -= 1
+            Loop
         ElseIf sum < count Then
             result(maxIndex) += count - sum
         End If
