@@ -17,10 +17,11 @@ Namespace PMT
 
                     simulationTime = GetSimulationTime(_simulation)
                     If _isRunning Then
-                        ' While running, statistics count only from the reset-statistics point, so
-                        ' the reset value is subtracted. The result can be zero or negative just
-                        ' after the reset point. The header below still shows the raw simulation
-                        ' time.
+                        ' _isRunning is set when the statistics are reset and stays set through
+                        ' pause and end, so from then on they count only from the reset-statistics
+                        ' point, and the reset value is subtracted. The result can be zero or
+                        ' negative just after the reset point. The header below still shows the
+                        ' raw simulation time.
                         simulationTime = simulationTime - GetResetStatisticsUpDown(Me).Value
                     End If
 
@@ -82,9 +83,9 @@ Namespace PMT
 
                         ' Failed, starved and blocked all fill the same 48x8 strip, and later
                         ' fills paint over earlier ones. When several flags are set, blocked (red)
-                        ' wins over starved (green), which wins over failed (red).
+                        ' wins over starved (green), which wins over failed (yellow).
                         If IsStationFailed(_simulation, currentStation) Then
-                            .FillRectangle(Brushes.Red, GetStationPosition(currentStation).X + 16, GetStationPosition(currentStation).Y + 20, 48, 8)
+                            .FillRectangle(Brushes.Yellow, GetStationPosition(currentStation).X + 16, GetStationPosition(currentStation).Y + 20, 48, 8)
                         End If
 
                         If IsStationStarved(_simulation, currentStation) Then
