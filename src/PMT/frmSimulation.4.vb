@@ -72,10 +72,14 @@ Partial Public Class frmSimulation
 
     Private Sub OnSpeedColorsPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlSpeedColors.Paint
 
-        FillGraphicsRectangle(GetPaintGraphics(e), New LinearGradientBrush(New Point(0, 0), New Point(CInt(RoundValue(GetControlWidth(GetSpeedColorsPanel(Me)) / 2)), 0), GetGreenColor(), GetYellowColor()), 0, 0, ConvertToShort(GetControlWidth(GetSpeedColorsPanel(Me)) / 2), GetControlHeight(GetSpeedColorsPanel(Me)))
+        Using leftBrush As New LinearGradientBrush(New Point(0, 0), New Point(CInt(RoundValue(GetControlWidth(GetSpeedColorsPanel(Me)) / 2)), 0), GetGreenColor(), GetYellowColor())
+            FillGraphicsRectangle(GetPaintGraphics(e), leftBrush, 0, 0, ConvertToShort(GetControlWidth(GetSpeedColorsPanel(Me)) / 2), GetControlHeight(GetSpeedColorsPanel(Me)))
+        End Using
         ' Right half runs yellow to red, starting one pixel past the midpoint; e.g. width 200
         ' gives a fill from 101 with width 100.
-        FillGraphicsRectangle(GetPaintGraphics(e), New LinearGradientBrush(New Point(CInt(RoundValue(GetControlWidth(GetSpeedColorsPanel(Me)) / 2)), 0), New Point(GetControlWidth(GetSpeedColorsPanel(Me)), 0), GetYellowColor(), GetRedColor()), ConvertToShort(GetControlWidth(GetSpeedColorsPanel(Me)) / 2) + 1, 0, ConvertToShort(GetControlWidth(GetSpeedColorsPanel(Me)) / 2), GetControlHeight(GetSpeedColorsPanel(Me)))
+        Using rightBrush As New LinearGradientBrush(New Point(CInt(RoundValue(GetControlWidth(GetSpeedColorsPanel(Me)) / 2)), 0), New Point(GetControlWidth(GetSpeedColorsPanel(Me)), 0), GetYellowColor(), GetRedColor())
+            FillGraphicsRectangle(GetPaintGraphics(e), rightBrush, ConvertToShort(GetControlWidth(GetSpeedColorsPanel(Me)) / 2) + 1, 0, ConvertToShort(GetControlWidth(GetSpeedColorsPanel(Me)) / 2), GetControlHeight(GetSpeedColorsPanel(Me)))
+        End Using
     End Sub
 
     Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
