@@ -12,7 +12,6 @@ Partial Public Class frmSimulation
         _simulation = New Simulation(frmMain.Stations, frmMain.Buffers, CInt(nudSeed.Value))
         btnPause.Enabled = False
         btnStart.Enabled = True
-        btnPause.Enabled = True
         nudResetStatistics.Enabled = True
         nudSimulationDuration.Enabled = True
         nudSeed.Enabled = True
@@ -150,6 +149,7 @@ Partial Public Class frmSimulation
                 .HighLight = HighLightEnum.Never
                 .AllowMerging = AllowMergingEnum.Nodes
                 .AutoClipboard = True
+                RemoveHandler .MouseDown, AddressOf ErgebnisTabelledrucken
                 AddHandler .MouseDown, AddressOf ErgebnisTabelledrucken
             End With
 
@@ -170,6 +170,8 @@ Partial Public Class frmSimulation
 
             reportForm.KeyPreview = True
             reportForm.ShowDialog(Me)
+            reportForm.Controls.Remove(Geometry.UiDefaults.C1TableReport)
+            reportForm.Dispose()
         End If
     End Sub
 
