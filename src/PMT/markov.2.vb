@@ -79,10 +79,10 @@ Partial Public Class markov
         ' At most one column per 100 pixels of form width; a width of 850 gives 8.
         maxCols = CInt(Math.Truncate(Me.Width / 100))
 
-        glsys.BeginUpdate()
-
         ' CInt throws if NPbox does not hold a number.
         RetryCount = CInt(NPbox.Text)
+
+        glsys.BeginUpdate()
 
         FillCells(RetryCount)
 
