@@ -22,9 +22,9 @@ Partial Module pomall
 
     ''' <summary>
     ''' IFLAG = 1 turns x into the upper-tail probability prob; IFLAG = 2 turns the upper-tail
-    ''' probability prob into x. Only x is ByRef.
+    ''' probability prob into x. Both x and prob are ByRef.
     ''' </summary>
-    Public Sub NORMVERT(ByVal IFLAG As Integer, ByRef x As Double, ByVal prob As Double)
+    Public Sub NORMVERT(ByVal IFLAG As Integer, ByRef x As Double, ByRef prob As Double)
 
         'Compute the cumulative standard Normal probability.
 
