@@ -19,9 +19,9 @@ Namespace PMT
             ' any other sender type.
             item = CType(sender, System.Windows.Forms.ToolStripMenuItem)
             ' The dispatch sits inside a loop bounded by colMRUFiles.Count. When that collection
-            ' is empty the loop body never runs, and the click does nothing at all.
+            ' is empty the loop body still runs once, so the click is always dispatched.
             iCnt = Module1.colMRUFiles.Count
-            For iIdx = 1 To iCnt
+            For iIdx = 1 To System.Math.Max(iCnt, 1)
                 ' The menu item's Tag, not its caption, selects the arm. Renaming a caption
                 ' changes nothing here, but a changed Tag must still match one of these keys
                 ' exactly.
