@@ -73,7 +73,7 @@ Partial Module pomall
     Sub FloydWarshall(ByVal graph As Object, ByVal verticesCount As Integer)
         Dim result(verticesCount - 1, verticesCount - 1) As Integer
         ' graph must be an Integer(,) of at least verticesCount by verticesCount, or the cast or
-        ' indexing fails. Working on a copy leaves the caller's array unchanged.
+        ' indexing fails. The paths are computed on a copy and then written back into the caller's array.
         For i = 0 To verticesCount - 1
             For j = 0 To verticesCount - 1
                 result(i, j) = CType(graph, Integer(,))(i, j)
@@ -97,6 +97,11 @@ Partial Module pomall
             Next
         Next
 
+        For i = 0 To verticesCount - 1
+            For j = 0 To verticesCount - 1
+                CType(graph, Integer(,))(i, j) = result(i, j)
+            Next
+        Next
 
     End Sub
 End Module
