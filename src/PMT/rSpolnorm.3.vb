@@ -106,7 +106,7 @@ Partial Public Class rSpolnorm
         With C1FlexGrid1
             .Cols.Fixed = 0
             .Cols.Count = 2
-            .Rows.Count = 4
+            .Rows.Count = Math.Max(4, NumLieferzeit + 1)
             .Cols(0).TextAlign = TextAlignEnum.CenterCenter
             .Cols(1).TextAlign = TextAlignEnum.CenterCenter
             .Cols(0).TextAlignFixed = TextAlignEnum.CenterCenter
