@@ -25,9 +25,9 @@ Partial Public Class rSpolnorm
                 s1 = s1 + ProbLieferant(i)
             Next
 
-            ' Only the first five characters of the formatted sum are compared, so Single rounding
-            ' noise such as 1.0000001 is cut to 1.000 and passes.
-            s1 = CSng(Strings.Left(Format(s1, ""), 5))
+            ' The sum is rounded to three decimals before comparing, so Single rounding
+            ' noise such as 1.0000001 or 0.99999994 becomes 1.000 and passes.
+            s1 = CSng(Math.Round(s1, 3))
             If s1 = 1.0 Then
                 pruefdaten = 0
             Else
@@ -47,10 +47,11 @@ Partial Public Class rSpolnorm
         flp2 = 3
         Dim ZbZellbereich As CellRange
 
-        ' CInt rounds, so 2.6 becomes 3, and throws on non-numeric text.
-        numWBZLieferant = CInt(ML.Text)
+        ' CInt rounds, so 2.6 becomes 3; non-numeric text is treated as 0.
+        numWBZLieferant = If(IsNumeric(ML.Text), CInt(ML.Text), 0)
         If numWBZLieferant < 1 Then
             MsgBox("Bitte die Spaltenbreite für den Lieferanten" & vbLf & "ganzzahlig mit 1 und größer angeben!", MsgBoxStyle.Critical, Me.Text)
+            numWBZLieferant = 1
             ML.Text = Str(1)
             ML.SelectAll()
             Exit Sub
