@@ -66,6 +66,7 @@ Namespace PMT
             For Res = 1 To NumRes
                 ' If one activity alone needs more than a resource's capacity, it could never
                 ' become eligible and the loop below would not finish, so this case ends here.
+                ResKap(Res) = CInt(Val(CStr(RessourcenGrid(Res, 3))))
                 If MaxBedarf(Res) > ResKap(Res) Then
                     Ueberschritten = Ueberschritten & "" & Format(Res, "")
                 End If
@@ -80,6 +81,8 @@ Namespace PMT
             AnzahlEinplanbar = 1
             AnzahlAktiv = 0
             AnzahlBeendet = 0
+            Array.Clear(MengeA, 0, MengeA.Length)
+            Array.Clear(MengeC, 0, MengeC.Length)
             HilfsIndex = 0
             AktuellePeriode = 0
 
