@@ -68,8 +68,8 @@ Namespace PMT
 
             Ueberschritten = ""
             For AktRes = 1 To NumRes
-                ' This compares against ResKap as it stands here; ResKap is reloaded from the grid
-                ' below.
+                ' ResKap is read from the grid here so the comparison uses the current capacities.
+                ResKap(AktRes) = CInt(Val(CStr(C1FlexGrid3(AktRes, 5))))
                 If MaxBedarf(AktRes) > ResKap(AktRes) Then
                     Ueberschritten = Ueberschritten & "" & Format(AktRes, "")
                 End If
