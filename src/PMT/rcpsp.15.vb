@@ -78,6 +78,7 @@ Partial Public Class rcpsp
 			For k = 1 To NumRes
 				' If one task alone needs more than its resource's capacity, it can never be
 				' placed, so the step is cancelled and only the display is refreshed.
+				ResKap(k) = CInt(Val(CStr(flexVorgaenge(k, 5))))
 				If rr(k) > ResKap(k) Then
 					s = s & "" & Format(k, "")
 				End If
