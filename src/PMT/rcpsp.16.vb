@@ -35,7 +35,7 @@ Namespace PMT
             aktVorgang = 0
             zeit = 0
             druckstring = ""
-            ' rk covers periods 0 to 200; a start plus duration beyond that is out of range.
+            ' rk covers periods 0 to 200 at first and is grown below to the deadline plus the longest duration.
             Planungshorizont = 200
             ReDim rk(NumRes + 1, Planungshorizont)
             anzRueck = anzRueck
@@ -72,6 +72,10 @@ Namespace PMT
                 ' length by maxT.
                 deltaij(NumVor - 1, 0) = 0 - maxT
             End If
+            For lauf = 0 To NumVor - 1
+                Planungshorizont = Math.Max(Planungshorizont, maxT + p(lauf))
+            Next
+            ReDim rk(NumRes + 1, Planungshorizont)
             S(0) = 0
             If Protokoll Then
                 druckstring = "" & knoten.ToString() & "" & ES(knoten).ToString()
@@ -484,6 +488,7 @@ Namespace PMT
                                 Next
                             Next
                         Next
+                        ListE.Clear()
                     Else
                         If Protokoll Then
                             druckstring = "" & tstar.ToString() & "" & tmin.ToString()
@@ -562,7 +567,7 @@ Namespace PMT
                             ' ListE, so it is not retried in this pass.
                             ES(aktVorgang) = Math.Max(ES(aktVorgang), tstar)
                             If Protokoll Then
-                                druckstring = "" & KnotBez(knoten + 1) & ""
+                                druckstring = "" & KnotBez(aktVorgang + 1) & ""
                                 fgProtokoll.AddItem(druckstring)
                                 druckstring = "" & KnotBez(aktVorgang + 1) & "" & ES(aktVorgang).ToString()
                                 fgProtokoll.AddItem(druckstring)
