@@ -189,7 +189,7 @@ Partial Public Class rcpsp
 
         For row = 0 To verticesCount - 1
             For col = 0 To verticesCount - 1
-                If dist(row, col) = INF Then
+                If dist(row, col) = INF OrElse dist(row, col) = -INF Then
                     Console.Write("INF    ")
                 Else
                     Console.Write(CStr(dist(row, col)) & ", ")
