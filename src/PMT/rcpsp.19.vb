@@ -95,6 +95,7 @@ Partial Public Class rcpsp
                         ' becomes 2.
                         ResNr(Knot) = CInt(CSng(node.ChildNodes(3).InnerText))
                         ResBed(Knot) = CInt(CSng(node.ChildNodes(4).InnerText))
+                        kjr(Knot, ResNr(Knot)) = ResBed(Knot)
 
                         Knotenposition(Knot, 1) = CInt(node.ChildNodes(5).InnerText)
                         Knotenposition(Knot, 2) = CInt(node.ChildNodes(6).InnerText)
