@@ -47,7 +47,7 @@ Partial Public Class rcpsp
         For j = 1 To AnzKnoten
             Print(fileLfd, "<Activity>" & vbCrLf)
             Print(fileLfd, "<ID>" & Format(j, "0") & "</ID>" & vbCrLf)
-            Print(fileLfd, "<Name>" & CStr(KnotBez(j)) & "</Name>" & vbCrLf)
+            Print(fileLfd, "<Name>" & XmlText(CStr(KnotBez(j))) & "</Name>" & vbCrLf)
             Print(fileLfd, "<Duration>" & Format(d(j), "#0") & "</Duration>" & vbCrLf)
             Print(fileLfd, "<Requirements>" & vbCrLf)
             For i = 1 To NumRes
@@ -99,6 +99,33 @@ Partial Public Class rcpsp
         Speichernabfragen = False
 
     End Sub
+
+    ''' <summary>
+    ''' Returns the text as XML element content. Markup characters and non-ASCII characters are
+    ''' written as references, so the output stays ASCII whatever code page the file is written in.
+    ''' </summary>
+    Private Function XmlText(ByVal t As String) As String
+        If t Is Nothing Then Return ""
+        Dim sb As New System.Text.StringBuilder()
+        Dim n As Integer = 0
+        Do While n < t.Length
+            If Char.IsSurrogatePair(t, n) Then
+                sb.Append("&#" & Char.ConvertToUtf32(t, n).ToString() & ";")
+                n += 2
+            Else
+                Dim c As Char = t(n)
+                Select Case c
+                    Case "&"c : sb.Append("&amp;")
+                    Case "<"c : sb.Append("&lt;")
+                    Case ">"c : sb.Append("&gt;")
+                    Case Else
+                        If AscW(c) > 127 Then sb.Append("&#" & AscW(c).ToString() & ";") Else sb.Append(c)
+                End Select
+                n += 1
+            End If
+        Loop
+        Return sb.ToString()
+    End Function
 
 
 End Class
