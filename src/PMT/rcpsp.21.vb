@@ -102,7 +102,7 @@ Partial Public Class rcpsp
             Else
                 .Defaults.Operation.Palette(0) = Color.White
                 .Defaults.Operation.Palette(1) = Color.White
-                .Defaults.Chart.TextBrush = CType(Brushes.White, SolidBrush)
+                .Defaults.Chart.TextBrush = CType(Brushes.Black, SolidBrush)
                 .Defaults.Chart.HeaderBrush = CType(Brushes.White, SolidBrush)
                 .Defaults.Chart.BackBrush = Brushes.White
                 .Defaults.Chart.Minor.GridLine.Width = 0.1
