@@ -164,6 +164,7 @@ Partial Public Class rcpsp
                 m = getmetaFile(Me.AddFlowChart, False, True, True)
                 Dim bildFormat As System.Drawing.Imaging.ImageFormat = getImageFormatFromDlg(dlg.FilterIndex)
                 Call m.Save(dlg.FileName, bildFormat)
+                m.Dispose()
             End If
         End If
     End Sub
