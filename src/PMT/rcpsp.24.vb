@@ -148,11 +148,9 @@ Partial Public Class rcpsp
             minZelle = CInt(Val(movedOperation.Tag))
             nv = minZelle
 
-            ' A start before 0 is set to 0 and the handler returns without recomputing, refilling
-            ' the table or highlighting.
+            ' A start before 0 is set to 0 before the predecessors and successors are recomputed.
             If movedOperation.Start < 0 Then
                 movedOperation.Start = 0
-                Exit Sub
             End If
 
             'Frühester Anfang nach den Vorgängern
