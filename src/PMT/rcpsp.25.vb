@@ -9,11 +9,12 @@ Partial Public Class rcpsp
         DatDateiSchreiben(My.Resources.reUPK)
     End Sub
     Private Sub OnlineOptimierenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
-        ' Any exception from the optimisation run is caught and discarded, so the user sees no
+        ' Any exception from the optimisation run is caught and shown to the user in a
         ' message.
         Try
             OptimierungAnstossen(My.Resources.reUPK)
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(Me, ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
