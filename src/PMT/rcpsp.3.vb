@@ -143,7 +143,7 @@ Namespace PMT
                 Case 6
                     ' Adds the task's own duration to those of its direct successors only, e.g. 3
                     ' + 2 + 4 = 9.
-                    For a = NumVor - 1 To 1 Step -1
+                    For a = NumVor To 1 Step -1
                         Prio(a) = CInt(d(a))
                         For b = 1 To numn(a)
                             Prio(a) = CInt(Prio(a) + d(nachf(a, b)))
