@@ -115,6 +115,11 @@ Partial Class rcpsp
     Private Sub GanttanzeigeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         GanttanzeigeToolStripMenuItem.Checked = Not GanttanzeigeToolStripMenuItem.Checked
         Spaetestzulaessig = GanttanzeigeToolStripMenuItem.Checked
+        If Spaetestzulaessig Then
+            GanttanzeigeToolStripMenuItem.Text = Local.strGanttSpaetest
+        Else
+            GanttanzeigeToolStripMenuItem.Text = Local.strGanttFruehest
+        End If
     End Sub
 
     Private Sub Button1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
