@@ -120,11 +120,13 @@ Partial Public Class rcpsp
         ' that shared data.
         DatenUebergabe()
         Module1.MasterModul = "netzplntl_ini"
-        ' Show does not wait for the window to close, so the data below are read back right after
-        ' it opens.
-        My.Forms.frmNetz.Show(Me)
+        ' ShowDialog waits for the window to close, so the data below are read back after editing.
+        My.Forms.frmNetz.ShowDialog(Me)
         Diagramm.Annotations.Clear()
 
+        NumVor = Module1.AnzKnoten
+        AnzahlTextBox.Text = NumVor & ""
+        DatenUebernahme()
         ErgebnisGrid.Clear(ClearFlags.Content)
         'Fehlende Daten für die Tabelle eingeben
         ErgebnisGrid(0, 0) = Local.strVorgang
@@ -137,9 +139,6 @@ Partial Public Class rcpsp
             ErgebnisGrid(i, 0) = KnotBez(i)
         Next i
 
-        NumVor = Module1.AnzKnoten
-        AnzahlTextBox.Text = NumVor & ""
-        DatenUebernahme()
         Gridaufbau()
         bild3(0)
         TabControl1.SelectedIndex = 2
