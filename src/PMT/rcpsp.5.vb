@@ -237,6 +237,7 @@ Namespace PMT
                     Next
                 Next
 
+                zeile = ""
                 For i = 0 To NumVor - 1
                     zeile = zeile & "" & CStr(Module1.KnotBez(i + 1))
                 Next
