@@ -35,7 +35,7 @@ Partial Public Class rcpsp
             If e.Row > 0 Then
                 ' And binds tighter than Or, so the check on the existing editor text applies only
                 ' to the AscSondertasten term, not to digits or Entf.
-                If IstNummerischenWert(e.KeyChar) Or IstEntf(e.KeyChar) Or AscSondertasten(Asc(e.KeyChar), strPunkt, False) = 0 And InStr(tbtEinstellungen.Editor.EditText, strPunkt) = -1 Then
+                If IstNummerischenWert(e.KeyChar) Or IstEntf(e.KeyChar) Or AscSondertasten(Asc(e.KeyChar), strPunkt, False) = 0 And InStr(tbtEinstellungen.Editor.EditText, strPunkt) = 0 Then
                     'nur numersiche Werte und Dezimalpunkt, BACKSPACE und ESC,...
                 Else
                     WertefehlerMeldung(.tbtEinstellungen, tbtEinstellungen.Editor.EditText, Local.strEingabefehlerNumerischenWerteingeben)
