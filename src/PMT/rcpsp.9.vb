@@ -106,7 +106,11 @@ Partial Public Class rcpsp
             For r = 1 To NumRes
                 Me.C1FlexGrid2.SetData(r, 3, ResKap(r).ToString)
             Next
-            ' An exception anywhere above skips building the demand grid, with no message.
+        Catch ex As Exception
+        End Try
+
+        Try
+            ' The demand grid is rebuilt even when filling the cells above failed.
             fgkjrAufbauen()
             Me.C1FlexGrid4.Refresh()
         Catch ex As Exception
