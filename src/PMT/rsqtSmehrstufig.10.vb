@@ -27,7 +27,7 @@ Partial Public Class rsqtSmehrstufig
         While m >= 1 AndAlso ProbZ(m - 1) < 0.0000001
             m -= 1
         End While
-        ReDim Preserve ProbZ(m)
+        ReDim Preserve ProbZ(m - 1)
     End Sub
 
     Private Sub BerechnenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
