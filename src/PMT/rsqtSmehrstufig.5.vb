@@ -143,10 +143,10 @@ Partial Class rsqtSmehrstufig
         End With
 
         With Diagramm2
+            Diagramm2.Reset()
             .Header.Visible = True
             .Header.Style.Font = New Font("verdana", 14)
             .Header.Text = ""
-            Diagramm2.Reset()
             ' Chart type and axes are configured after Reset so that the reset cannot clear them.
             .ChartGroups(0).ChartType = C1.Win.C1Chart.Chart2DTypeEnum.Bar
             .ChartArea.AxisX.AnnoFormat = CType(2, C1.Win.C1Chart.FormatEnum)
@@ -169,12 +169,12 @@ Partial Class rsqtSmehrstufig
         End With
 
         With GCC1
+            GCC1.Reset()
             .Legend.Visible = True
             .Legend.Compass = C1.Win.C1Chart.CompassEnum.East
             .Header.Visible = True
             .Header.Style.Font = New Font("verdana", 14)
             .Header.Text = ""
-            GCC1.Reset()
             .ChartGroups(0).ChartType = C1.Win.C1Chart.Chart2DTypeEnum.XYPlot
             With .ChartArea.AxisX
                 .AnnoFormat = CType(2, C1.Win.C1Chart.FormatEnum)
