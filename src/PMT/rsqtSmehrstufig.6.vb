@@ -3,13 +3,13 @@ Partial Public Class rsqtSmehrstufig
 	Inherits System.Windows.Forms.Form
 
 	Sub NumeinFGL(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
-		ErrorProvider1.SetError(C1FlexGridAnzeige.Editor, "")
+		ErrorProvider1.SetError(CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Editor, "")
 
 		' Column 0 takes only digits and control keys, so no decimal point is allowed there.
 		If e.Col = 0 Then
 			If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Then
 			Else
-				ErrorProvider1.SetError(C1FlexGridAnzeige.Editor, "")
+				ErrorProvider1.SetError(CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Editor, "")
 				e.Handled = True
 				Exit Sub
 			End If
@@ -17,9 +17,9 @@ Partial Public Class rsqtSmehrstufig
 
 		' VB And binds tighter than Or, so a decimal point is accepted only while the editor text
 		' has none yet.
-		If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = strPunkt And C1FlexGridAnzeige.Editor.Text.IndexOf(strPunkt) = -1 Then
+		If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = strPunkt And CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Editor.Text.IndexOf(strPunkt) = -1 Then
 		Else
-			ErrorProvider1.SetError(C1FlexGridAnzeige.Editor, "")
+			ErrorProvider1.SetError(CType(sender, C1.Win.C1FlexGrid.C1FlexGrid).Editor, "")
 			e.Handled = True
 		End If
 	End Sub
