@@ -113,7 +113,7 @@ Namespace PMT
             Dim i As Integer
             Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
             If rbNichtidentisch.Checked Then
-                txtAnzRet.Text = ""
+                txtAnzRet.Text = CStr(3)
                 AnzRet = CInt(CDbl(txtAnzRet.Text))
                 MyDown(1) = 100
                 MyDown(2) = 50
@@ -160,7 +160,7 @@ Namespace PMT
                 Next
                 grid = Nothing
 
-                txtAnzLieferant.Text = ""
+                txtAnzLieferant.Text = CStr(3)
                 ' This resizes and clears FlexLief before rows 1 to 3 are filled.
                 ML_LostFocus(Nothing, Nothing)
                 FlexLief.SetData(1, 0, 4)
