@@ -49,6 +49,7 @@ Partial Public Class rsqtSmehrstufig
 
             End With
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -163,6 +164,7 @@ Partial Public Class rsqtSmehrstufig
             ProbWarten(jrek) = gam / (1 - brek(0))
 
         Next jrek
+        Return True
     End Function
 End Class
 End Namespace
