@@ -106,6 +106,7 @@ Partial Public Class rsqtSmehrstufig
 
         fgProtokoll.Rows.Count = 0
         stufen = CInt(Val(txtStufen.Text))
+        If stufen < 1 Then Exit Sub
 
         ' For 2 to 5 stages, pA becomes the convolution of that many arrival distributions. Any
         ' other value leaves pA single-stage.
@@ -183,7 +184,7 @@ Partial Public Class rsqtSmehrstufig
         Array.Copy(pS, pB, pS.Length)
 
         ' Yes keeps a single service distribution and uses arrival rate 1/mittelA. No convolves
-        ' service over all stages and uses stufen/mittelA.
+        ' service over all stages and uses stufen/mittelA while pA is still single-stage.
         If MsgBox("", MsgBoxStyle.YesNo, "") = MsgBoxResult.Yes Then
             auswahlJa = True
             fgProtokoll.AddItem("")
@@ -227,7 +228,7 @@ Partial Public Class rsqtSmehrstufig
         fgProtokoll.AddItem("" & Format(mittelA, ""))
         fgProtokoll.AddItem("" & Format(mittelB, ""))
 
-        If auswahlJa Then
+        If auswahlJa OrElse (stufen >= 2 AndAlso stufen <= 5) Then
             ankunftsrate = 1 / mittelA
         Else
             ankunftsrate = stufen / mittelA
@@ -238,9 +239,9 @@ Partial Public Class rsqtSmehrstufig
         auslastung = ankunftsrate * mittelB
         fgProtokoll.AddItem("" & Format(auslastung, ""))
 
-        ' Row k holds the k-fold convolution of pA1, and rows up to stufen+1 are written. More
-        ' than 9 stages exceeds the first bound of 10.
-        ReDim verteil(10, 1000)
+        ' Row k holds the k-fold convolution of pA1, and rows up to stufen+1 are written. Both
+        ' bounds grow with the number of stages: each convolution adds up to pA1.Length entries.
+        ReDim verteil(Math.Max(10, stufen + 1), Math.Max(1000, (stufen + 1) * pA1.Length))
         ReDim faltung(pA1.Length)
         ReDim faltTmp(pA1.Length)
         Array.Copy(pA1, faltTmp, pA1.Length)
