@@ -65,6 +65,7 @@ Namespace PMT
                     Case Keys.L
                         With AddFlow1
                             .Zoom = 1.0F
+                            _labelFontSize = 8.0F
                             .Refresh()
                         End With
                     Case Keys.N
