@@ -104,7 +104,7 @@ Partial Public Class shortrt
 
         ' Child order is fixed: row number, label, then the two size values. The row number is
         ' used directly as the table index.
-        For Each WurzelAuszug In xmldokument.DocumentElement.SelectSingleNode("Wurzelknoten/Userinput/Eingabenplaner")
+        For Each WurzelAuszug In xmldokument.SelectNodes("Wurzelknoten/Userinput/Eingabenplaner")
             zeile = CInt(WurzelAuszug.ChildNodes(0).InnerText)
             UiDefaults.LabelTexts(zeile) = Trim(WurzelAuszug.ChildNodes(1).InnerText)
             UiDefaults.Sizes(zeile, 1) = CInt(WurzelAuszug.ChildNodes(2).InnerText)
@@ -114,7 +114,7 @@ Partial Public Class shortrt
         UiDefaults.LinkCount = 0
         ' LinkCount is 1-based. In each link, child 1 is the source, child 2 the target and child
         ' 3 the value, which lands in Slots(source, target); a repeated pair overwrites that slot.
-        For Each WurzelAuszug In xmldokument.DocumentElement.SelectSingleNode("Wurzelknoten/shortindex/mainline")
+        For Each WurzelAuszug In xmldokument.SelectNodes("Wurzelknoten/shortindex/mainline")
             UiDefaults.LinkCount = UiDefaults.LinkCount + 1
             UiDefaults.LinkTable(UiDefaults.LinkCount, 1) = CInt(WurzelAuszug.ChildNodes(1).InnerText)
             UiDefaults.LinkTable(UiDefaults.LinkCount, 2) = CInt(WurzelAuszug.ChildNodes(2).InnerText)
