@@ -62,6 +62,10 @@ Namespace PMT
                     Return nullstelle
                 End If
 
+                'Funktionswerte an den neuen Intervallgrenzen holen:
+                fb = funcd(b)
+                fa = funcd(a)
+
             End If
 
             'Suche so ausrichten, dass f(rtb) < 0:
@@ -139,8 +143,8 @@ Namespace PMT
                 fxDummy = CSng(Me.EFehl(CInt(x0))) ' Minuend
                 Dim FA2 As Integer = 0
 
-                ' On 99999 or an exception funcd returns 0, which FindRoot then takes as an exact
-                ' root.
+                ' On 99999 or an exception funcd sets state 1 and returns 0, and the caller then
+                ' reports that no solution was found.
                 If fxDummy <> 99999 Then
 
                     funcd = fxDummy - _gain   'Subtrahend, konstant
@@ -152,6 +156,7 @@ Namespace PMT
                 End If
 
             Catch
+                _convergenceState = 1
             End Try
 
         End Function
