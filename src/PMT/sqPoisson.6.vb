@@ -188,8 +188,8 @@ Partial Public Class sqPoisson
             ' The range runs up to twice the typed value, so the thumb starts midway. For example,
             ' 15 gives a maximum of 30 and a value of 15. Val returns 0 for non-numeric text,
             ' which gives 0 and 0.
-            GetHScrollBarTwo(Me).Maximum = CInt(Val(GetPeinTextBox(Me).Text) * 2)
-            GetHScrollBarTwo(Me).Value = CInt(Val(GetPeinTextBox(Me).Text))
+            GetHScrollBarTwo(Me).Maximum = CInt(Math.Max(GetHScrollBarTwo(Me).Minimum, Val(GetPeinTextBox(Me).Text) * 2))
+            GetHScrollBarTwo(Me).Value = CInt(Math.Max(GetHScrollBarTwo(Me).Minimum, Val(GetPeinTextBox(Me).Text)))
         Else
             GetHScrollBarTwo(Me).Visible = False
         End If
