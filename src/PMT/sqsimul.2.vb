@@ -70,6 +70,9 @@ Namespace PMT
                     ' The scan stops at the first value that is not positive, and ML gets the
                     ' count of rows before it. For example, values in slots 1 to 3 and zero in
                     ' slot 4 give ML = 3.
+                    fgProbL(0, 0) = GetCaqrcObject(41060)
+                    fgProbL(0, 1) = GetCaqrcObject(41066)
+                    ML.Text = CStr(10)
                     For g = 1 To 10
                         If Geometry.UiDefaults.DistributionValues(g) > 0 Then
                             fgProbL(g, 0) = Format(Geometry.UiDefaults.DistributionValues(g), GetCaqrcObject(2254))
