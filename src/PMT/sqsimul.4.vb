@@ -111,8 +111,11 @@ Namespace PMT
                         Try
                             OpenFileForAccess(_initialSize, _exportPath, OpenMode.Input, OpenAccess.Default, OpenShare.Default, -1)
                         Catch ex As Exception
+                            ShowMessageBox(ex.Message, MsgBoxStyle.Critical, GetFormText(Me))
                             Return
                         End Try
+                    Else
+                        Return
                     End If
                 End If
 
@@ -180,7 +183,7 @@ Namespace PMT
                                     ' from period 3 and 25 from period 5 put 20 in slot 5. The
                                     ' other 10 go in slot 3, and 15 stay queued.
                                     remaining = SlotValues(i)
-                                    While GetListCount(RecordList) > 0
+                                    While GetListCount(RecordList) > 0 AndAlso remaining > 0
                                         arrival = RecordList(0)
                                         slot = CInt(RoundValue(_elapsedTicks2 - GetArrivalTime(arrival)))
                                         ' The histogram grows to fit the longest wait seen.
@@ -355,6 +358,7 @@ Namespace PMT
                                         Exit For
                                     End If
                                 Next
+                                If i > 50 OrElse orderQuantity <= 0 Then Exit Do
                             End If
                             _leadTime = _serviceLevel + _demandVariance
                         Loop While _leadTime <= ConvertToFloat(GetTextBoxText(GetReorderPointControl(Me)))
