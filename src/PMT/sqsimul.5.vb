@@ -129,13 +129,13 @@ Namespace PMT
             GetDiskreteDistributionMenuItem(Me).Checked = False
             GetGammaDistributionMenuItem(Me).Checked = False
             GetExternalFileMenuItem(Me).Checked = False
+            ResetBuffers()
             ' Mode 1 goes with the normal menu item. It enables the parameter inputs and locks the
             ' row count.
             _currentPeriod = 1
             GetEvRControl(Me).Enabled = True
             GetParameterControl(Me).Enabled = True
             GetMrControl(Me).Enabled = False
-            ResetBuffers()
             ChartReset()
             GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.StartCaption
         End Sub
@@ -145,6 +145,7 @@ Namespace PMT
             GetDiskreteDistributionMenuItem(Me).Checked = True
             GetGammaDistributionMenuItem(Me).Checked = False
             GetExternalFileMenuItem(Me).Checked = False
+            ResetBuffers()
             ' Mode 2 goes with the discrete menu item. It locks the parameter inputs and unlocks
             ' the row count.
             _currentPeriod = 2
@@ -172,7 +173,6 @@ Namespace PMT
             GetFgProb(Me)(5, 1) = GetCaqrcObject(267572)
             ' The row count is taken from the text set just above.
             _bestRun = CInt(GetMrControl(Me).Text)
-            ResetBuffers()
             ChartReset()
             GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.StartCaption
         End Sub
@@ -182,12 +182,12 @@ Namespace PMT
             GetDiskreteDistributionMenuItem(Me).Checked = False
             GetGammaDistributionMenuItem(Me).Checked = True
             GetExternalFileMenuItem(Me).Checked = False
+            ResetBuffers()
             ' Mode 0 goes with the gamma menu item.
             _currentPeriod = 0
             GetEvRControl(Me).Enabled = True
             GetParameterControl(Me).Enabled = True
             GetMrControl(Me).Enabled = False
-            ResetBuffers()
             ChartReset()
             GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.StartCaption
         End Sub
