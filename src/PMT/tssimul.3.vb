@@ -84,6 +84,9 @@ Partial Public Class tssimul
                 ' that is not positive; that gap stops the loop and the row limit becomes the
                 ' count of filled rows. For example, with quantities in slots 1 to 3 and slot 4 at
                 ' zero, the limit text is 3.
+                SetGridCell(GetFgProbL(Me), 0, 0, GetResourceByIndex(41060))
+                SetGridCell(GetFgProbL(Me), 0, 1, GetResourceByIndex(41066))
+                SetTextBoxText(GetMlControl(Me), ConvertIntToText(10))
                 For g = 1 To 10
                     If UiDefaults.Quantities(g) > 0 Then
                         SetGridCell(GetFgProbL(Me), g, 0, FormatValue(UiDefaults.Quantities(g), GetResourceByIndex(2254)))
