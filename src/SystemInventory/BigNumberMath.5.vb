@@ -40,10 +40,8 @@ Partial Friend NotInheritable Class BigNumberMath
 		#Region "Public Methods"
 		Public Function ReadField() As Boolean
 			Dim result As Boolean = False
-			If _fieldState = FieldState.EndOfData Then
-				If _fieldState = FieldState.Closed Then
-					Return result
-				End If
+			If _fieldState = FieldState.EndOfData OrElse _fieldState = FieldState.Closed Then
+				Return result
 			End If
 			_fieldState = FieldState.Reading
 			result = ParseField()
@@ -154,7 +152,7 @@ Partial Friend NotInheritable Class BigNumberMath
 					result = False
 				Case 9, 13, 32
 					SkipSpaces()
-					ParseField()
+					result = ParseField()
 				Case 10
 					ReadChar()
 				Case 91
