@@ -41,6 +41,8 @@ Namespace SystemInventory
                 ' ignored, which keeps the record the same size on every machine.
                 Exit For
             Next
+            moCollection.Dispose()
+            moClass.Dispose()
             moClass = New ManagementClass(DirectCast(GetItemByIndex(310914), String))
             moCollection = moClass.GetInstances
             For Each objMO In moCollection
@@ -55,6 +57,8 @@ Namespace SystemInventory
                 RegisterTarget(InvokeNoArgs(doc), row)
                 Exit For
             Next
+            moCollection.Dispose()
+            moClass.Dispose()
             moClass = New ManagementClass(DirectCast(GetItemByIndex(310962), String))
             moCollection = moClass.GetInstances
             For Each objMO In moCollection
@@ -80,6 +84,8 @@ Namespace SystemInventory
                 Exit For
             Next
 
+            moCollection.Dispose()
+            moClass.Dispose()
             WriteTo(doc, sw)
             Return DirectCast(ToByteArray(ms), Byte())
         End Function
@@ -154,8 +160,11 @@ Namespace SystemInventory
             ' FileMode.Create overwrites an existing file at this path, so any earlier content is
             ' lost.
             fs = New FileStream(DirectCast(p_path, String), FileMode.Create, FileAccess.ReadWrite)
-            fs.Write(data, 0, data.Length)
-            fs.Close()
+            Try
+                fs.Write(data, 0, data.Length)
+            Finally
+                fs.Close()
+            End Try
         End Sub
 
         ''' <summary>
