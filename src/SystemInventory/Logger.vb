@@ -256,11 +256,11 @@ Partial Friend NotInheritable Class BigNumberMath
         End Function
 
         Public Sub CopyTo(ByVal array As Array, ByVal index As Int32) Implements ICollection.CopyTo
-            Me._table.CopyTo(array, index)
+            Me._entries.CopyTo(array, index)
         End Sub
 
         Public Sub CopyTo2(ByVal array() As DictionaryEntry, ByVal index As Integer)
-            Me._table.CopyTo(array, index)
+            Me._entries.CopyTo(array, index)
         End Sub
 
         Public Sub Insert2(ByVal index As Int32, ByVal key As Object, ByVal value As Object)
