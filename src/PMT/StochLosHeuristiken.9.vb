@@ -75,9 +75,13 @@ Partial Public Class StochLosHeuristiken
             If ShowDetails Then
                 zeilen = fg1.Rows.Count
             Else
-                ' Keep this sizing in step with the clearing handler so both act on the same
+                ' Keep this sizing in step with the copying handler so both act on the same
                 ' range.
-                zeilen = CInt(NPbox.Text) + 1
+                Try
+                    zeilen = CInt(NPbox.Text) + 1
+                Catch ex As InvalidCastException
+                    Exit Sub
+                End Try
             End If
             spalten = fg1.Cols.Count
         End If
