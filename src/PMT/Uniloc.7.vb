@@ -75,32 +75,32 @@ Partial Public Class Uniloc
         If IsNumeric(TextBox3.Text) Then _gridValues(3, 1) = CSng(TextBox3.Text)
         If IsNumeric(TextBox13.Text) Then _gridValues(3, 2) = CSng(TextBox13.Text)
         If _columnCount >= 4 Then
-            _gridValues(4, 1) = CSng(TextBox4.Text)
-            _gridValues(4, 2) = CSng(TextBox14.Text)
+            If IsNumeric(TextBox4.Text) Then _gridValues(4, 1) = CSng(TextBox4.Text)
+            If IsNumeric(TextBox14.Text) Then _gridValues(4, 2) = CSng(TextBox14.Text)
         End If
         If _columnCount >= 5 Then
-            _gridValues(5, 1) = CSng(TextBox5.Text)
-            _gridValues(5, 2) = CSng(TextBox15.Text)
+            If IsNumeric(TextBox5.Text) Then _gridValues(5, 1) = CSng(TextBox5.Text)
+            If IsNumeric(TextBox15.Text) Then _gridValues(5, 2) = CSng(TextBox15.Text)
         End If
         If _columnCount >= 6 Then
-            _gridValues(6, 1) = CSng(TextBox6.Text)
-            _gridValues(6, 2) = CSng(TextBox16.Text)
+            If IsNumeric(TextBox6.Text) Then _gridValues(6, 1) = CSng(TextBox6.Text)
+            If IsNumeric(TextBox16.Text) Then _gridValues(6, 2) = CSng(TextBox16.Text)
         End If
         If _columnCount >= 7 Then
-            _gridValues(7, 1) = CSng(TextBox7.Text)
-            _gridValues(7, 2) = CSng(TextBox17.Text)
+            If IsNumeric(TextBox7.Text) Then _gridValues(7, 1) = CSng(TextBox7.Text)
+            If IsNumeric(TextBox17.Text) Then _gridValues(7, 2) = CSng(TextBox17.Text)
         End If
         If _columnCount >= 8 Then
-            _gridValues(8, 1) = CSng(TextBox8.Text)
-            _gridValues(8, 2) = CSng(TextBox18.Text)
+            If IsNumeric(TextBox8.Text) Then _gridValues(8, 1) = CSng(TextBox8.Text)
+            If IsNumeric(TextBox18.Text) Then _gridValues(8, 2) = CSng(TextBox18.Text)
         End If
         If _columnCount >= 9 Then
-            _gridValues(9, 1) = CSng(TextBox9.Text)
-            _gridValues(9, 2) = CSng(TextBox19.Text)
+            If IsNumeric(TextBox9.Text) Then _gridValues(9, 1) = CSng(TextBox9.Text)
+            If IsNumeric(TextBox19.Text) Then _gridValues(9, 2) = CSng(TextBox19.Text)
         End If
         If _columnCount >= 10 Then
-            _gridValues(10, 1) = CSng(TextBox10.Text)
-            _gridValues(10, 2) = CSng(TextBox20.Text)
+            If IsNumeric(TextBox10.Text) Then _gridValues(10, 1) = CSng(TextBox10.Text)
+            If IsNumeric(TextBox20.Text) Then _gridValues(10, 2) = CSng(TextBox20.Text)
         End If
         ' BuildLayout runs only after every value is stored.
         BuildLayout(0)
