@@ -98,18 +98,22 @@ Partial Public Class StockPolicyForm
 
     Public Sub FlexchartClipboard()
         Try
-            Dim ms As System.IO.MemoryStream = New System.IO.MemoryStream
+            Using ms As System.IO.MemoryStream = New System.IO.MemoryStream
 
-            ' copy to memory stream
-            SaveChartImage(GetFlexChart1(Me), ms, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
-            ' The stream must be rewound, or Image.FromStream would start reading at the end of
-            ' the PNG data.
-            ms.Position = 0
-            ' copy to clipboard
-            Dim img As Bitmap = Image.FromStream(ms)
-            Clipboard.SetImage(img)
+                ' copy to memory stream
+                SaveChartImage(GetFlexChart1(Me), ms, C1.Win.Chart.ImageFormat.Png, Geometry.UiDefaults.DefaultDpi, Geometry.UiDefaults.DefaultDpiY)
+                ' The stream must be rewound, or Image.FromStream would start reading at the end of
+                ' the PNG data.
+                ms.Position = 0
+                ' copy to clipboard: the clipboard keeps the picture it is given, so it gets a copy
+                ' that does not need the stream, and the stream's own image is released here.
+                Using img As Image = Image.FromStream(ms)
+                    Clipboard.SetImage(New Bitmap(img))
+                End Using
+            End Using
 
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message)
         End Try
     End Sub
 
