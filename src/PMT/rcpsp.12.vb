@@ -55,6 +55,7 @@ Namespace PMT
 
             RESliste = ""
             For k = 1 To NumRes
+                ResKap(k) = CInt(Val(grdDaten(k, 3).ToString()))
                 If Menge(k) > ResKap(k) Then
                     RESliste = RESliste & "" & Format(k, "")
                 End If
