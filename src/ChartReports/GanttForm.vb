@@ -55,9 +55,8 @@ Partial Public Class GanttForm
                 Next row
                 ApplyGridStyle(RowCount, _criticalPath, order)
             Case 6
-                ' Entry RowCount is not assigned here and keeps its earlier value. Each other
-                ' entry is its own factor plus the factor of each direct successor.
-                For row = RowCount - 1 To 1 Step -1
+                ' Each entry is its own factor plus the factor of each direct successor.
+                For row = RowCount To 1 Step -1
                     _criticalPath(row) = CInt(Geometry.UiDefaults.Factors(row))
                     For col = 1 To Geometry.UiDefaults.ChildCounts(row)
                         _criticalPath(row) = CInt(_criticalPath(row) + Geometry.UiDefaults.Factors(Geometry.UiDefaults.Ranks(row, col)))
