@@ -45,9 +45,9 @@ Partial Public Class tssimul
                 flag = 1
             End If
         Next
-        ' Only the first five characters of the formatted total are kept, so later digits are cut,
-        ' not rounded: 1.0004 becomes "1.000" and passes as 1.
-        total = CSng(Strings.Left(Format(total, ""), 5))
+        ' The total is rounded to three decimals, so Single noise such as 0.99999994 or 1.0000001
+        ' passes as 1.
+        total = CSng(Math.Round(total, 3))
         If total = 1.0 Then
             If flag = 1 Then
                 MsgBox(ResourceKeys.CellText.DbbBtSP7kpf, MsgBoxStyle.Critical, Me.Text)
