@@ -194,11 +194,12 @@ Namespace PMT
             Dim cells As C1.Win.C1FlexGrid.CellRange
 
             nMax = 10
-            ' CInt throws on non-numeric text.
-            PeriodCount = CInt(ML.Text)
+            ' Non-numeric text counts as 0 and is refused below.
+            PeriodCount = If(IsNumeric(ML.Text), CInt(ML.Text), 0)
 
             If PeriodCount <= 0 Then
                 MsgBox(Resources2.Keys2.l2FBIRnu5Bu & LookupResource(41212), MsgBoxStyle.Critical, Me.Text)
+                PeriodCount = 1
                 ML.Text = CStr(1)
                 ML.Focus()
                 Exit Sub
