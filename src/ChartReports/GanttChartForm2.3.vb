@@ -218,10 +218,11 @@ Partial Public Class GanttChartForm2
     End Sub
 
     Private Sub RunSafely(sender As Object, e As EventArgs) Handles _onlineOptimizeMenuItem.Click
-        ' Any exception from starting the process is discarded, so a failed start is silent.
+        ' A failed start is reported to the user.
         Try
             StartProcess2(ResolveLookupValue(7084))
         Catch ex As Exception
+            ShowMessageBox(ex.Message, MsgBoxStyle.Critical, GetFormText(Me))
         End Try
     End Sub
 
