@@ -93,6 +93,7 @@ Partial Class ABCLOT
         Try
             Process.Start("")
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
 
