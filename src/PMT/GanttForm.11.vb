@@ -45,7 +45,7 @@ Namespace PMT
             For i = 1 To Geometry.UiDefaults.MaxIndex
                 PrintLine(fileNumber, "  <Parameter")
                 PrintLine(fileNumber, "    Nb=" + Chr(34) & Format(i, "") & Chr(34))
-                PrintLine(fileNumber, "    Var=" + Chr(34) & Geometry.UiDefaults.LabelTexts(i) & Chr(34))
+                PrintLine(fileNumber, "    Var=" + Chr(34) & System.Security.SecurityElement.Escape(CStr(Geometry.UiDefaults.LabelTexts(i))) & Chr(34))
                 PrintLine(fileNumber, "    Color=" + Chr(34) & Format(Geometry.UiDefaults.Factors(i), "") & Chr(34))
                 PrintLine(fileNumber, "    Messages=" + Chr(34) & Format(Levels(i), "") & Chr(34))
                 PrintLine(fileNumber, "    Logging=" + Chr(34) & Format(RawValues(i), "") & Chr(34))
