@@ -28,7 +28,7 @@ Public Class frmHilfeKachel
             Me.WindowState = FormWindowState.Maximized
         End If
         Me.StartPosition = FormStartPosition.WindowsDefaultLocation
-        Me.WindowState = FormWindowState.Normal
+        If Not Geometry.UiDefaults.StartMaximized Then Me.WindowState = FormWindowState.Normal
         ' The minimum equals the start size, so the user can enlarge the window but never shrink
         ' it below 566 × 566.
         Me.MinimumSize = New System.Drawing.Size(566, 566)
@@ -407,16 +407,14 @@ Public Class frmHilfeKachel
             ' InStr is 1-based and returns 0 when the marker is absent.
             Dim i1 As Integer = InStr(s1, "<tr><td>V1.0</td>")
             Dim i2 As Integer = InStr(s1, "<tr><td>V1.6")
-            ' This takes the text from one character after the start of the first marker up to
-            ' just before the second. Example: i1 = 10 and i2 = 50 give Mid(s1, 11, 39), which is
-            ' characters 11 to 49. If only the second marker is missing, i2 = 0 and the length
-            ' turns negative, so Mid throws and the Catch handles it. If only the first is
-            ' missing, the text is taken from the page start.
-            Dim x1 As String = Mid(s1, i1 + 1, i2 - i1 - 1)
+            ' This takes the text from just after the end of the first marker up to just before
+            ' the second, without its markup. Example: i1 = 10 and i2 = 50 give Mid(s1, 27, 23),
+            ' which is characters 27 to 49. If only the second marker is missing, the length
+            ' turns negative, so Mid throws and the Catch handles it.
+            Dim x1 As String = System.Text.RegularExpressions.Regex.Replace(Mid(s1, i1 + Len("<tr><td>V1.0</td>"), i2 - i1 - Len("<tr><td>V1.0</td>")), "<[^>]*>", "").Trim
             x2 = My.Application.Info.Version.ToString
-            ' x1 and x2 are Strings, so the comparison is done as text, character by character,
-            ' not as numbers.
-            If x1 > x2 Then
+            ' x1 is read as a Version, so the comparison is done number by number, not as text.
+            If New Version(x1) > My.Application.Info.Version Then
                 MsgBox(Localization.SharedState.NewVersionText & ": " & x1 & ".", MsgBoxStyle.Information, Me.Text)
             Else
                 MsgBox(Localization.SharedState.CurrentVersionText & ": " & x2 & ".", MsgBoxStyle.Information, Me.Text)
