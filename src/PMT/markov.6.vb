@@ -115,7 +115,9 @@ Partial Public Class markov
 
     Private Sub ValidateSecondaryReading(sender As Object, e As EventArgs) Handles Ein1.LostFocus
         'validaciones
-        Dim value1 As Single = CSng(ein1.Text)
+        ' Text that is not a number counts as 0 and gets the same message.
+        Dim value1 As Single
+        If IsNumeric(ein1.Text) Then value1 = CSng(ein1.Text)
         If value1 <= 0 Then
             MsgBox(LookupItem(170300), MsgBoxStyle.Critical)
             ein1.Focus()
@@ -133,7 +135,9 @@ Partial Public Class markov
 
     Private Sub ValidateTertiaryReading(sender As Object, e As EventArgs) Handles Ein2.LostFocus
         'validaciones
-        Dim value2 As Single = CSng(ein2.Text)
+        ' Text that is not a number counts as 0 and gets the same message.
+        Dim value2 As Single
+        If IsNumeric(ein2.Text) Then value2 = CSng(ein2.Text)
         If value2 <= 0 Then
             MsgBox(LookupItem(170300), MsgBoxStyle.Critical)
             ein2.Focus()
@@ -151,7 +155,9 @@ Partial Public Class markov
 
     Private Sub ValidatePrimaryReading(sender As Object, e As EventArgs) Handles Lamein.LostFocus
         'validaciones
-        Dim value3 As Single = CSng(Lamein.Text)
+        ' Text that is not a number counts as 0 and gets the same message.
+        Dim value3 As Single
+        If IsNumeric(Lamein.Text) Then value3 = CSng(Lamein.Text)
         If value3 <= 0 Then
             MsgBox(LookupItem(170396), MsgBoxStyle.Critical)
             Exit Sub
@@ -169,6 +175,8 @@ Partial Public Class markov
 
     Private Sub ProcessRetries(sender As Object, e As EventArgs) Handles NPbox.LostFocus
         'validaciones
+        ' Text that is not a number is read as 0, as Val does above, and the box shows it.
+        If Not IsNumeric(NPbox.Text) Then NPbox.Text = CStr(0)
         RetryCount = CInt(NPbox.Text)
         If chkUnendlich.Checked Then
             ' The clamp to 0 changes only the field. The text in NPbox is left unchanged.
