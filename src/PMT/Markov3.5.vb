@@ -107,8 +107,9 @@ Namespace PMT
         End Sub
 
         Private Sub OnReadMinValue(ByVal sender As Object, ByVal e As EventArgs) Handles InputBox1.LostFocus
-            ' Text that is not numeric makes Single.Parse throw, so nothing below runs.
-            Dim value1 As Single = Single.Parse(Ein1.Text)
+            ' Text that is not a number counts as 0 and gets the same message.
+            Dim value1 As Single
+            Single.TryParse(Ein1.Text, value1)
             If value1 <= 0 Then
                 MsgBox(GetObjectFromId(170300), MsgBoxStyle.Critical)
                 Ein1.Focus()
@@ -123,7 +124,9 @@ Namespace PMT
         End Sub
 
         Private Sub OnReadMaxValue(ByVal sender As Object, ByVal e As EventArgs) Handles InputBox2.LostFocus
-            Dim value2 As Single = Single.Parse(Ein2.Text)
+            ' Text that is not a number counts as 0 and gets the same message.
+            Dim value2 As Single
+            Single.TryParse(Ein2.Text, value2)
             If value2 <= 0 Then
                 MsgBox(GetObjectFromId(170300), MsgBoxStyle.Critical)
                 Ein2.Focus()
@@ -137,7 +140,9 @@ Namespace PMT
         End Sub
 
         Private Sub OnReadScaleValue(ByVal sender As Object, ByVal e As EventArgs) Handles InputBox3.LostFocus
-            Dim value3 As Single = Single.Parse(Ein3.Text)
+            ' Text that is not a number counts as 0 and gets the same message.
+            Dim value3 As Single
+            Single.TryParse(Ein3.Text, value3)
             If value3 <= 0 Then
                 MsgBox(GetObjectFromId(170300), MsgBoxStyle.Critical)
                 Ein3.Focus()
@@ -151,6 +156,9 @@ Namespace PMT
         End Sub
 
         Private Sub OnReadIndices(ByVal sender As Object, ByVal e As EventArgs) Handles NPbox2.LostFocus
+            ' Text that is not a number is read as 0, the form's start value, and the box shows it.
+            If Not Integer.TryParse(NPbox2.Text, Nothing) Then NPbox2.Text = CStr(0)
+            If Not Integer.TryParse(NPBox3.Text, Nothing) Then NPBox3.Text = CStr(0)
             GridRows = Integer.Parse(NPbox2.Text)
             ColumnCount = Integer.Parse(NPBox3.Text)
             ' A negative row index is raised to 0 before the upper-limit check.
@@ -170,7 +178,9 @@ Namespace PMT
         End Sub
 
         Private Sub OnValidateIndices(ByVal sender As Object, ByVal e As EventArgs) Handles NPBox3.LostFocus
-            ' Both boxes are parsed here, so text that is not a number in either box throws.
+            ' Both boxes are parsed here; text that is not a number is read as 0 and shown.
+            If Not Integer.TryParse(NPbox2.Text, Nothing) Then NPbox2.Text = CStr(0)
+            If Not Integer.TryParse(NPBox3.Text, Nothing) Then NPBox3.Text = CStr(0)
             GridRows = Integer.Parse(NPbox2.Text)
             ColumnCount = Integer.Parse(NPBox3.Text)
             If ColumnCount < 0 Then
