@@ -118,12 +118,12 @@ Partial Public Class tssimul
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), False)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), False)
         SetMenuItemChecked(GetExterneDateiMenuItem(Me), False)
-        ' The stage is set before ResetSimulationState because the reset reads it.
+        ' The reset runs before the stage changes, so a file opened in stage 3 is closed.
+        ResetSimulationState()
         _currentStage = 1
         SetControlEnabled(GetStartControl(Me), True)
         SetControlEnabled(GetSvRControl(Me), True)
         SetControlEnabled(GetMrControl(Me), False)
-        ResetSimulationState()
         ChartReset()
         SetButtonText(GetFirstButton(Me), GetResourceByIndex(5418) & Localization.SharedState.StartCaptionSuffix)
     End Sub
@@ -133,6 +133,7 @@ Partial Public Class tssimul
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), True)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), False)
         SetMenuItemChecked(GetExterneDateiMenuItem(Me), False)
+        ResetSimulationState()
         ' Stage 2 is discrete input.
         _currentStage = 2
         SetControlEnabled(GetStartControl(Me), False)
@@ -146,7 +147,6 @@ Partial Public Class tssimul
         SetGridCell(GetFgProb(Me), 2, 1, 0.4)
         SetGridCell(GetFgProb(Me), 3, 1, 0.3)
         SetControlEnabled(GetMrControl(Me), True)
-        ResetSimulationState()
         ChartReset()
         SetButtonText(GetFirstButton(Me), GetResourceByIndex(5418) & Localization.SharedState.StartCaptionSuffix)
     End Sub
@@ -156,12 +156,12 @@ Partial Public Class tssimul
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), False)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), True)
         SetMenuItemChecked(GetExterneDateiMenuItem(Me), False)
+        ResetSimulationState()
         ' Stage 0 is gamma input.
         _currentStage = 0
         SetControlEnabled(GetStartControl(Me), True)
         SetControlEnabled(GetSvRControl(Me), True)
         SetControlEnabled(GetMrControl(Me), False)
-        ResetSimulationState()
         ChartReset()
         SetButtonText(GetFirstButton(Me), GetResourceByIndex(5418) & Localization.SharedState.StartCaptionSuffix)
     End Sub
