@@ -214,8 +214,8 @@ Partial Public Class sqPoisson
             HScrollBar3.Visible = True
             ' The scroll range is twice the current quantity, with the thumb at the quantity
             ' itself. Non-numeric text gives 0 for both.
-            HScrollBar3.Maximum = CInt(Val(OrderQuantityTextBox.Text) * 2)
-            HScrollBar3.Value = CInt(Val(OrderQuantityTextBox.Text))
+            HScrollBar3.Maximum = CInt(Math.Max(HScrollBar3.Minimum, Val(OrderQuantityTextBox.Text) * 2))
+            HScrollBar3.Value = CInt(Math.Max(HScrollBar3.Minimum, Val(OrderQuantityTextBox.Text)))
         Else
             ' All three inputs must be positive, so the division by the holding cost never sees
             ' zero. Val returns 0 for non-numeric text, which falls through to the fixed quantity
