@@ -225,6 +225,7 @@ NextStep:
             ' or below it.
             Do
                 If _floatValue5 <= CSng(TxtBPoint.Text) Then
+                    If Array.IndexOf(IntTableB, 0, 1) < 0 Then Exit Do
                     For i = 1 To 50
                         If IntTableB(i) = 0 Then
                             orderCount += 1
@@ -243,6 +244,7 @@ NextStep:
                     Next
                 End If
                 _floatValue5 = _floatValue6 + _floatValue7
+                If CSng(TxtBLevel.Text) <= CSng(TxtBPoint.Text) Then Exit Do
             Loop While _floatValue5 <= CSng(TxtBPoint.Text)
 
             If orderCount > 0 Then
