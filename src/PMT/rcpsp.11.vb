@@ -88,7 +88,6 @@ Namespace PMT
 
             'Kapazität der Ressourcen eintragen
             For Res = 1 To NumRes
-                ResKap(Res) = CInt(Val(CStr(RessourcenGrid(Res, 3))))
                 RestKapazitaet(Res) = ResKap(Res)
             Next
 

@@ -73,7 +73,6 @@ Namespace PMT
             ReDim Res(20)
             For k = 1 To NumRes
                 ' Res is the running free capacity and starts at full capacity.
-                ResKap(k) = CInt(Val(grdDaten(k, 3).ToString()))
                 Res(k) = ResKap(k)
             Next
 

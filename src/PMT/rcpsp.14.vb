@@ -91,7 +91,6 @@ Namespace PMT
             ' finishing a task raises it again.
             ReDim Restkapazitaet(20)
             For AktRes = 1 To NumRes
-                ResKap(AktRes) = CInt(Val(CStr(C1FlexGrid3(AktRes, 5))))
                 Restkapazitaet(AktRes) = ResKap(AktRes)
             Next
 
