@@ -4,18 +4,6 @@
 ' figures where the program keeps them as numbers: fields and chart series.
 Public Class Issue11Tests
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        Try
-            f.Show()
-        Catch ex As Exception
-            ' Load parses defaults read from the hidden string pool and stops there.
-        End Try
-        Application.DoEvents()
-        Return f
-    End Function
-
     Private Shared Function Field(Of T)(target As Object, name As String) As T
         Return CType(target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), T)
     End Function
@@ -56,7 +44,7 @@ Public Class Issue11Tests
 
     <Fact>
     Public Sub SqSimulReordersWhenThePositionReachesTheReorderPoint()
-        Dim f = Open(Of PMT.sqsimul)(AddressOf Helpers.FlexGridHelpers.GetSqSimul)
+        Dim f = OpenPastLoadErrors(Of PMT.sqsimul)(AddressOf Helpers.FlexGridHelpers.GetSqSimul)
         Try
             ' Demand 10 a period (sigma 0), q = 30, s = 15, lead time 1: stock 45 falls to 15 in
             ' period 3, when 30 are ordered (due in period 5: order count L + 1 = 2). An arrival
@@ -85,7 +73,7 @@ Public Class Issue11Tests
 
     <Fact>
     Public Sub SqSimulBackordersAndCountsTheServiceLevels()
-        Dim f = Open(Of PMT.sqsimul)(AddressOf Helpers.FlexGridHelpers.GetSqSimul)
+        Dim f = OpenPastLoadErrors(Of PMT.sqsimul)(AddressOf Helpers.FlexGridHelpers.GetSqSimul)
         Try
             ' Demand 10, q = 10, s = 5, lead time 5: stock 15 gives 5, then -5 and -15; each
             ' review orders until the position (net + on order) is above 5 again.
@@ -133,7 +121,7 @@ Public Class Issue11Tests
 
     <Fact>
     Public Sub SsSimulOrdersUpToTheOrderLevel()
-        Dim f = Open(Of PMT.SSSimul)(AddressOf Helpers.FlexGridHelpers.GetSsSimul)
+        Dim f = OpenPastLoadErrors(Of PMT.SSSimul)(AddressOf Helpers.FlexGridHelpers.GetSsSimul)
         Try
             ' Demand 10 (sigma 0), S = 50, s = 20, lead time 1: stock 35 falls to 15 in period 2,
             ' when S - 15 = 35 are ordered; they arrive in period 4, and period 5 orders 30.
@@ -160,7 +148,7 @@ Public Class Issue11Tests
 
     <Fact>
     Public Sub SsSimulBackordersAndCountsTheServiceLevels()
-        Dim f = Open(Of PMT.SSSimul)(AddressOf Helpers.FlexGridHelpers.GetSsSimul)
+        Dim f = OpenPastLoadErrors(Of PMT.SSSimul)(AddressOf Helpers.FlexGridHelpers.GetSsSimul)
         Try
             ' Demand 10, S = 20, s = 5, lead time 2: stock 12.5 gives 2.5, -7.5, -17.5; the 17.5
             ' ordered in period 1 arrive in period 4 to a backlog (stock 0, then -10).
@@ -185,7 +173,7 @@ Public Class Issue11Tests
 #Region "SampleSizeForm (demand during lead time)"
     <Fact>
     Public Sub SampleSizeFormCountsTheLeadTimeDemandInItsBins()
-        Dim f = Open(Of PMT.SampleSizeForm)(AddressOf Helpers.FlexGridHelpers.GetDdlt)
+        Dim f = OpenPastLoadErrors(Of PMT.SampleSizeForm)(AddressOf Helpers.FlexGridHelpers.GetDdlt)
         Try
             ' Discrete method: lead time 1 or 2 periods (0.5 each), demand 5 a period, so the
             ' demand during lead time is 5 or 10. Its largest value 10 gives bins 1 wide from 0
@@ -220,7 +208,7 @@ Public Class Issue11Tests
 
 #Region "StaticUncertainty (static-uncertainty strategy, beta service level)"
     Private Shared Function OpenSu(periods As Integer, beta As String, variation As String) As PMT.StaticUncertainty
-        Dim f = Open(Of PMT.StaticUncertainty)(AddressOf Helpers.FlexGridHelpers.GetFavoriteForm4)
+        Dim f = OpenPastLoadErrors(Of PMT.StaticUncertainty)(AddressOf Helpers.FlexGridHelpers.GetFavoriteForm4)
         f.NPbox.Text = CStr(periods)
         f.betaziel.Text = beta
         f.CVBox.Text = variation
@@ -278,7 +266,7 @@ Public Class Issue11Tests
 #Region "StaticDynamic (static-dynamic strategy)"
     <Fact>
     Public Sub StaticDynamicSetsTheOrderLevelByTheInverseLossFunction()
-        Dim f = Open(Of PMT.StaticDynamic)(AddressOf Helpers.FlexGridHelpers.GetStaticDynamic)
+        Dim f = OpenPastLoadErrors(Of PMT.StaticDynamic)(AddressOf Helpers.FlexGridHelpers.GetStaticDynamic)
         Try
             ' Beta service level 0.95, one period, demand 100, variation 0.2 (sigma 20): the
             ' order level meets G(z) = (1 - 0.95) · 100 / 20 = 0.25, z = 0.345, S = 106.9.
@@ -312,7 +300,7 @@ Public Class Issue11Tests
 #Region "StaticWarte (waiting-time view) and its spin control"
     <Fact>
     Public Sub StaticWarteSpinButtonsMoveQuantityBetweenLots()
-        Dim f = Open(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
+        Dim f = OpenPastLoadErrors(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
         Try
             ' Lots of 50 (period 1) and 30 (period 3), step 10: the up button moves 10 from the next
             ' lot into the selected one, the down button moves it back.
@@ -350,7 +338,7 @@ Public Class Issue11Tests
 
 #Region "tssimul ((t,S) policy)"
     Private Shared Function StartTs(mean As String, cycle As String, level As String, leadTime As String) As PMT.tssimul
-        Dim f = Open(Of PMT.tssimul)(AddressOf Helpers.FlexGridHelpers.GetTsSimul)
+        Dim f = OpenPastLoadErrors(Of PMT.tssimul)(AddressOf Helpers.FlexGridHelpers.GetTsSimul)
         f.NormalverteilungToolStripMenuItem.PerformClick()
         f.ExpectedValueBox.Text = mean
         f.ServerInput.Text = "0"
@@ -413,7 +401,7 @@ Public Class Issue11Tests
 #Region "StochLosHeuristiken (heuristics and the optimal plan under a fill-rate target)"
     <Fact>
     Public Sub StochLosHeuristikenSizesTheLotForTheFillRate()
-        Dim f = Open(Of PMT.StochLosHeuristiken)(AddressOf Helpers.FlexGridHelpers.GetStochLosHeuristiken)
+        Dim f = OpenPastLoadErrors(Of PMT.StochLosHeuristiken)(AddressOf Helpers.FlexGridHelpers.GetStochLosHeuristiken)
         Try
             ' One period, demand 100, variation 0.2 (sigma 20), beta 0.95: the lot leaves an
             ' expected shortage of 5, G(z) = 0.25, z = 0.345, lot 106.9; the expected stock at the
@@ -445,7 +433,7 @@ Public Class Issue11Tests
 #Region "StaticUncertaintyRollend (rolling static-uncertainty plan)"
     <Fact>
     Public Sub StaticUncertaintyRollendPlansTheWindowForTheFillRate()
-        Dim f = Open(Of PMT.StaticUncertaintyRollend)(AddressOf Helpers.FlexGridHelpers.GetStaticUncertaintyRollend)
+        Dim f = OpenPastLoadErrors(Of PMT.StaticUncertaintyRollend)(AddressOf Helpers.FlexGridHelpers.GetStaticUncertaintyRollend)
         Try
             ' Window period 1 to 1, no opening stock, demand 100, variation 0.2 (sigma 20), beta
             ' 0.95: the lot in period 1 is 100 + 0.345 · 20 = 106.9, as in the static plan.

@@ -13,14 +13,6 @@ Public Class Issue12Tests
         GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {EventArgs.Empty})
     End Sub
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     ' Opens a form whose Load stops on a hidden example text, as a person who answers the
     ' program's error dialog with Continue: the window stays open and takes typed input.
     Private Shared Function OpenPastLoadError(Of T As Form)(getter As Func(Of Object, Object)) As T

@@ -3,14 +3,6 @@
 ' own buttons and boxes.
 Public Class Issue28BTests
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     Private Shared Function Field(Of T)(target As Object, name As String) As T
         Return CType(target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), T)
     End Function

@@ -2,21 +2,9 @@
 ' module's own tests open it.
 Public Class Issue28ETests
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        Try
-            f.Show()
-        Catch ex As Exception
-            ' Load parses defaults read from the hidden string pool and stops there.
-        End Try
-        Application.DoEvents()
-        Return f
-    End Function
-
     <Fact>
     Public Sub FlowGG1RefusesAStepWithAnEmptyServiceTimeBox()
-        Dim f = Open(Of PMT.FlowGG1)(AddressOf Helpers.FlexGridHelpers.GetFlowGg1)
+        Dim f = OpenPastLoadErrors(Of PMT.FlowGG1)(AddressOf Helpers.FlexGridHelpers.GetFlowGg1)
         Try
             f.LAMBDA.Text = "0.08"
             f.CVa1.Text = "1"
@@ -42,7 +30,7 @@ Public Class Issue28ETests
     ''' </summary>
     <Fact>
     Public Sub SsSimulDiscreteCheckReportsAnEmptyCountAsNotNumeric()
-        Dim f = Open(Of PMT.SSSimul)(AddressOf Helpers.FlexGridHelpers.GetSsSimul)
+        Dim f = OpenPastLoadErrors(Of PMT.SSSimul)(AddressOf Helpers.FlexGridHelpers.GetSsSimul)
         Try
             ' The discrete mode empties the count box; the lead-time count is 1.
             f.DiskreteVerteilungToolStripMenuItem.PerformClick()
@@ -58,7 +46,7 @@ Public Class Issue28ETests
 
     <Fact>
     Public Sub LoadFactorsRefuseANegativeEntryInBothMatrices()
-        Dim f = Open(Of PMT.ChartGridForm)(AddressOf Helpers.FlexGridHelpers.GetHpprGr)
+        Dim f = OpenPastLoadErrors(Of PMT.ChartGridForm)(AddressOf Helpers.FlexGridHelpers.GetHpprGr)
         Try
             ' Sample: resource 1 needs 0.4 of product 1, whose program is 100 in period 1: 104.
             Assert.Equal(104.0, f.FlexChart1.Series(0).GetValues(0)(0), 3)

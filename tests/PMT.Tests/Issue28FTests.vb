@@ -3,14 +3,6 @@
 ' form as opened by the launcher's getter.
 Public Class Issue28FTests
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     Private Shared Function Field(f As Object, name As String) As Object
         Return f.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
     End Function

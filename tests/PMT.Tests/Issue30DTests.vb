@@ -2,14 +2,6 @@
 ' a person uses it.
 Public Class Issue30DTests
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     Private Shared Function Field(Of T)(o As Object, name As String) As T
         Return CType(o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o), T)
     End Function

@@ -2,14 +2,6 @@
 ' person would use it.
 Public Class Issue30ETests
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
 #Region "Service (service levels of the normal distribution)"
     <Fact>
     Public Sub ServiceQuantileViewPlotsOnlyItsOwnRows()

@@ -2,18 +2,6 @@
 ' form as a person would use it.
 Public Class Issue30FTests
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        Try
-            f.Show()
-        Catch ex As Exception
-            ' Load parses defaults read from the hidden string pool and stops there.
-        End Try
-        Application.DoEvents()
-        Return f
-    End Function
-
     Private Shared Function Field(Of T)(target As Object, name As String) As T
         Return CType(target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), T)
     End Function
@@ -26,7 +14,7 @@ Public Class Issue30FTests
 #Region "StaticUncertainty (static-uncertainty strategy)"
     <Fact>
     Public Sub StaticUncertaintyExampleOneKeepsItsSixPeriods()
-        Dim f = Open(Of PMT.StaticUncertainty)(AddressOf Helpers.FlexGridHelpers.GetFavoriteForm4)
+        Dim f = OpenPastLoadErrors(Of PMT.StaticUncertainty)(AddressOf Helpers.FlexGridHelpers.GetFavoriteForm4)
         Try
             Try
                 f.Beispiel1ToolStripMenuItem.PerformClick()
@@ -45,7 +33,7 @@ Public Class Issue30FTests
 
     <Fact>
     Public Sub StaticUncertaintyPeriodCountBoxLeftEmptyKeepsTheCount()
-        Dim f = Open(Of PMT.StaticUncertainty)(AddressOf Helpers.FlexGridHelpers.GetFavoriteForm4)
+        Dim f = OpenPastLoadErrors(Of PMT.StaticUncertainty)(AddressOf Helpers.FlexGridHelpers.GetFavoriteForm4)
         Try
             Dim count = Field(Of Integer)(f, "PeriodCount")
             f.NPbox.Text = ""
@@ -61,7 +49,7 @@ Public Class Issue30FTests
 #Region "StaticWarte (waiting-time view)"
     <Fact>
     Public Sub StaticWarteTwelvePeriodsGetOneRowEach()
-        Dim f = Open(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
+        Dim f = OpenPastLoadErrors(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
         Try
             f.NPbox.Text = "12"
             LeaveBox(f.NPbox)

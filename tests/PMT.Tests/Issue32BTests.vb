@@ -2,14 +2,6 @@
 ' program opens it.
 Public Class Issue32BTests
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
 #Region "Warte (queueing)"
     <Fact>
     Public Sub WarteChartEndsAtTheLastStateItComputed()

@@ -2,14 +2,6 @@
 ' shown through the module's own form as the program opens it.
 Public Class Issue32CTests
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
-
     Private Shared Function Field(f As Object, name As String) As Object
         Return f.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f)
     End Function

@@ -2,18 +2,6 @@
 ' person would use it.
 Public Class Issue32ETests
 
-    Private Shared Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
-        TestApp.StartWithoutArguments()
-        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
-        Try
-            f.Show()
-        Catch ex As Exception
-            ' Load parses defaults read from the hidden string pool and stops there.
-        End Try
-        Application.DoEvents()
-        Return f
-    End Function
-
     Private Shared Function Field(Of T)(target As Object, name As String) As T
         Return CType(target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), T)
     End Function
@@ -25,7 +13,7 @@ Public Class Issue32ETests
 #Region "sqPoisson ((s,q) policy, Poisson demand)"
     <Fact>
     Public Sub SqPoissonTakesNegativeInputsWhenTheirSlidersAreSwitchedOn()
-        Dim f = Open(Of PMT.sqPoisson)(AddressOf Helpers.FlexGridHelpers.GetSqPoisson)
+        Dim f = OpenPastLoadErrors(Of PMT.sqPoisson)(AddressOf Helpers.FlexGridHelpers.GetSqPoisson)
         Try
             f.PeinTextBox.Text = "-5"
             f.ReorderPointCheckBox.Checked = True
@@ -46,7 +34,7 @@ Public Class Issue32ETests
 #Region "sqsimul ((s,q) policy with review period)"
     <Fact>
     Public Sub SqSimulWithOrderQuantityZeroEndsTheReview()
-        Dim f = Open(Of PMT.sqsimul)(AddressOf Helpers.FlexGridHelpers.GetSqSimul)
+        Dim f = OpenPastLoadErrors(Of PMT.sqsimul)(AddressOf Helpers.FlexGridHelpers.GetSqSimul)
         Try
             ' Demand 10 a period (sigma 0), q = 0, s = 15, lead time 1, review every period. The
             ' start click's check of the lead-time table needs a hidden format string, so the test
@@ -87,7 +75,7 @@ Public Class Issue32ETests
 #Region "SSSimul ((s,S) policy)"
     <Fact>
     Public Sub SsSimulWithTheOrderLevelBelowTheReorderPointEndsTheReview()
-        Dim f = Open(Of PMT.SSSimul)(AddressOf Helpers.FlexGridHelpers.GetSsSimul)
+        Dim f = OpenPastLoadErrors(Of PMT.SSSimul)(AddressOf Helpers.FlexGridHelpers.GetSsSimul)
         Try
             ' Demand 10 a period (sigma 0), S = 10, s = 20, lead time 1. As in sqsimul, the test
             ' sets up what the start click would: one lead time with probability 1, stock

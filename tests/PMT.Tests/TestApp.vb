@@ -29,4 +29,25 @@ Public Module TestApp
         answer.Start()
         started = True
     End Sub
+
+    ' A module's form as the launcher's getter makes it, shown.
+    Public Function Open(Of T As Form)(getter As Func(Of Object, Object)) As T
+        StartWithoutArguments()
+        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ' The same, for a form whose Load parses defaults read from the hidden string pool and stops there.
+    Public Function OpenPastLoadErrors(Of T As Form)(getter As Func(Of Object, Object)) As T
+        StartWithoutArguments()
+        Dim f = DirectCast(getter(Helpers.FlexGridHelpers.GetDefaultScreen()), T)
+        Try
+            f.Show()
+        Catch ex As Exception
+        End Try
+        Application.DoEvents()
+        Return f
+    End Function
 End Module
