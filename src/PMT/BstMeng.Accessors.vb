@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of BstMeng (issue 8). The designer piece names its controls in English; the code
+''' Accessors of BstMeng. The designer piece names its controls in English; the code
 ''' and the older field list use the German names. Each designer name is a property over the
 ''' field of the same control, so the designer's assignment fills the field (and its WithEvents
 ''' wiring).

@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of COLMINPR (issue 8). The designer piece and the code pieces name the form's controls
+''' Accessors of COLMINPR. The designer piece and the code pieces name the form's controls
 ''' differently from its field list; each other name is a property over the field of the same
 ''' control, so the designer's assignment fills the field (and its WithEvents wiring).
 ''' </summary>

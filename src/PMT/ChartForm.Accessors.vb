@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of ChartForm (issue 8). The designer piece reaches every control through a pair
+''' Accessors of ChartForm. The designer piece reaches every control through a pair
 ''' SetX(Me, control) / GetX(Me); each pair reads and writes the form's field of that control.
 ''' </summary>
 Partial Public Class ChartForm

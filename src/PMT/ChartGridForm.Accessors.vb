@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of ChartGridForm (capacity load factors, issue 9). The designer piece creates the
+''' Accessors of ChartGridForm (capacity load factors). The designer piece creates the
 ''' controls under new names (MainMenu, NetPriceBox, ItemGrid…); the older field list and the code
 ''' use the German ones (NPBox, list1…). JoinDesignerNames points each older field at the control
 ''' the designer made, so both names reach the same control.

@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of ChartReportForm (ABC analysis, issue 9). The designer piece and the code name the
+''' Accessors of ChartReportForm (ABC analysis). The designer piece and the code name the
 ''' controls differently from the field list in ChartReportForm.Designer.vb: each other name is a
 ''' property over the field of the same control, so the designer's assignment fills the field (and
 ''' its WithEvents wiring).

@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of ChartReportForm2 (issue 8). The designer piece names some controls differently
+''' Accessors of ChartReportForm2. The designer piece names some controls differently
 ''' from the field list; each such name is a property over the field of the same control, so the
 ''' designer's assignment fills the field (and its WithEvents wiring).
 ''' </summary>

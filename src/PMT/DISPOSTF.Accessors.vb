@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of DISPOSTF (MRP by low-level codes, issue 9). The designer piece
+''' Accessors of DISPOSTF (MRP by low-level codes). The designer piece
 ''' (MIRENO/DISPOSTF.Designer.vb) creates the controls under English names (GlsysGrid,
 ''' LosgroessenMenuItem…); the older field list (PMT/DISPOSTF.Designer.vb) and the code use German
 ''' and other names. JoinDesignerNames points each older field at the control the designer made; the

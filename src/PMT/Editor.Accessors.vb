@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of Editor (the graph editor, issue 9). The designer piece (PMT/Editor.vb) creates the
+''' Accessors of Editor (the graph editor). The designer piece (PMT/Editor.vb) creates the
 ''' controls under English names (StationGrid, NewMenuItem…); the older field list
 ''' (ChartReports/Editor.designer.vb) and the code use German and other English names.
 ''' JoinDesignerNames points each older field at the control the designer made; the names no

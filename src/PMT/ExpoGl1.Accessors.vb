@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' The form's own controls as its helper calls name them (issue 7).
+''' The form's own controls as its helper calls name them.
 ''' </summary>
 Partial Public Class ExpoGl1
 

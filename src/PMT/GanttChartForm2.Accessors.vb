@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of GanttChartForm2 (PLSP, issue 9). The designer piece makes the controls through
+''' Accessors of GanttChartForm2 (PLSP). The designer piece makes the controls through
 ''' setters SetX(Me, …) into the fields of PMT/GanttChartForm2.vb (_mainMenuStrip, _demandGrid…);
 ''' the code reaches them through getters GetX(Me) and, in places, through the German field list
 ''' of the other designer pieces, which JoinDesignerNames points at the same controls.

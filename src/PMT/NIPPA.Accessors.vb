@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of NIPPA (multi-level lot sizing, issue 9). The designer piece (PMT/NIPPA.Designer.vb)
+''' Accessors of NIPPA (multi-level lot sizing). The designer piece (PMT/NIPPA.Designer.vb)
 ''' names the controls in English; the field list (PMT/NIPPA.9.vb) and the code use the German
 ''' names: each designer name is a property over the field of the same control, so the designer's
 ''' assignment fills the field and its WithEvents wiring.

@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 
 Namespace PMT
 ''' <summary>
-''' Accessors of SSSimul (issue 11). The designer piece, the field list and the code pieces each
+''' Accessors of SSSimul. The designer piece, the field list and the code pieces each
 ''' name the controls their own way; every other name is a property over the field list's field of
 ''' the same control, so the designer's assignment fills that field (and its WithEvents wiring).
 ''' </summary>

@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 
 Namespace PMT
 ''' <summary>
-''' Accessors of SampleSizeForm (issue 11). The designer piece names its controls in English; the
+''' Accessors of SampleSizeForm. The designer piece names its controls in English; the
 ''' field lists of the other pieces name most of them otherwise and no code uses those names, so the
 ''' designer's names that no piece declares are declared here.
 ''' </summary>

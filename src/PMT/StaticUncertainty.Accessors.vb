@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 
 Namespace PMT
 ''' <summary>
-''' Accessors of StaticUncertainty (issue 11). The designer piece names its controls in English; the
+''' Accessors of StaticUncertainty. The designer piece names its controls in English; the
 ''' field list and the older code use the German names. Each designer name is a property over the
 ''' field of the same control, so the designer's assignment fills the field (and its WithEvents wiring).
 ''' </summary>

@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 
 Namespace PMT
 ''' <summary>
-''' Accessors of StaticUncertaintyRollend (issue 11). The designer piece reaches each control through
+''' Accessors of StaticUncertaintyRollend. The designer piece reaches each control through
 ''' a numbered setter and a named getter; the code pieces name the two grids in many ways. All of them
 ''' lead to the field list's controls.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 
 Namespace PMT
 ''' <summary>
-''' Accessors of StaticWarte (issue 11). The designer piece and the code name some controls in
+''' Accessors of StaticWarte. The designer piece and the code name some controls in
 ''' English; the field list uses the German names. Each such name is a property over the field of the
 ''' same control, so the designer's assignment fills the field (and its WithEvents wiring).
 ''' </summary>

@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' The production plan of the stochastic lot-sizing heuristics (issue 11): FindProduktionsPlan is
+''' The production plan of the stochastic lot-sizing heuristics: FindProduktionsPlan is
 ''' called by the plan view, the Dijkstra search and the simulation but was missing from the tree.
 ''' It is FindLotSize (PMT/StochLosHeuristiken.7.vb) for every planning range
 ''' Breakpoints(a) .. Breakpoints(a + 1) - 1, a = 1 .. Iterations, without its log: each range's

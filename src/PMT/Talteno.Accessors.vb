@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of Talteno (MRP by linear equations, issue 9). The designer piece creates the
+''' Accessors of Talteno (MRP by linear equations). The designer piece creates the
 ''' controls under new names (SystemGrid, AddFlow…), the code reaches them under several older ones
 ''' (glsys, F1Parameter, C1FlexGridSystem…): each other name is a property over the field in
 ''' Talteno.Designer.vb, so the designer's assignment fills the field and its WithEvents wiring.

@@ -1,7 +1,7 @@
 Namespace PMT
 ''' <summary>
 ''' The controls that InitializeComponent creates under their own names, and the form's controls as
-''' its helper calls name them (issue 7).
+''' its helper calls name them.
 ''' </summary>
 Partial Public Class Winters
 

@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 
 Namespace PMT
 ''' <summary>
-''' Accessors of tssimul (issue 11). The designer piece names its controls its own way; the field
+''' Accessors of tssimul. The designer piece names its controls its own way; the field
 ''' list and the code use other names. Each designer name is a property over the field of the same
 ''' control, so the designer's assignment fills the field (and its WithEvents wiring).
 ''' </summary>

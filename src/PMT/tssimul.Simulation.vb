@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 
 Namespace PMT
 ''' <summary>
-''' The period loop of the (t,S) simulation (issue 11), missing from the tree and written from the
+''' The period loop of the (t,S) simulation, missing from the tree and written from the
 ''' form's inputs, result boxes, chart and the sibling (s,q) simulation (sqsimul): every t periods
 ''' (the order cycle) the inventory position is raised to the order level S; each order draws its
 ''' lead time from the lead-time table and arrives lead time + 1 period-starts later. Unserved

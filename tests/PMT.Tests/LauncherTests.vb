@@ -1,6 +1,6 @@
 Imports C1.Win.C1Tile
 
-' The launcher (issue 2). A test creates PMTMain itself, so it begins behind the licence gate,
+' The launcher. A test creates PMTMain itself, so it begins behind the licence gate,
 ' which runs only at the program's start (My.MyApplication.OnCreateMainForm).
 Public Class LauncherTests
 

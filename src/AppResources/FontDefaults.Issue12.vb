@@ -1,7 +1,0 @@
-Namespace AppResources
-    Partial Friend Module FontDefaults
-        ' Text lines the kanban screen builds for its station list (issue 12).
-        Public LineText As Object = ""
-        Public RowText As Object = ""
-    End Module
-End Namespace

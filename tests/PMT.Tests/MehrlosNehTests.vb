@@ -1,0 +1,61 @@
+' Mends of Mehrlos and NEHnonPertub, each run through the module's own form as
+' a person uses it.
+Public Class MehrlosNehTests
+
+    Private Shared Function Field(Of T)(o As Object, name As String) As T
+        Return CType(o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o), T)
+    End Function
+
+#Region "Mehrlos"
+    ' Product 1 has no setup cost but needs 150 / 200 = 0.75 of the machine, product 2 needs
+    ' 100 / 250 = 0.4: together 1.15, more than the machine has. The common cycle stops with its
+    ' message (answered by the test app) instead of planning a negative shortest cycle.
+    <Fact>
+    Public Sub MehrlosCommonCycleStopsWhenAProductWithoutSetupCostOverloadsTheMachine()
+        Dim f = Open(Of PMT.Mehrlos)(AddressOf Helpers.FlexGridHelpers.GetMehrlos)
+        Try
+            f.NPbox.Text = "2"
+            GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.NPbox, New Object() {EventArgs.Empty})
+            f.glsys.Focus()
+            ' Columns: demand rate, production rate, setup time, setup cost, holding cost.
+            Dim rows = {New String() {"150", "200", "1", "0", "2"}, New String() {"100", "250", "1", "40", "1"}}
+            For r = 1 To 2
+                For c = 1 To 5
+                    f.glsys.StartEditing(r, c)
+                    f.glsys.Editor.Text = rows(r - 1)(c - 1)
+                    f.glsys.FinishEditing()
+                Next
+            Next
+            f.Button1.Text = Helpers.FlexGridHelpers.GetResourceObject(5418) & Localization.SharedState.IndividualLotsCaption
+            f.Button1.PerformClick()
+            Dim commonCycle As String = Helpers.FlexGridHelpers.GetResourceObject(5418) & Localization.SharedState.CommonCycleCaption
+            Assert.Equal(commonCycle, f.Button1.Text)
+            f.Button1.PerformClick()
+            ' The run stopped early: the caption still names the common cycle and no cycle was set.
+            Assert.Equal(commonCycle, f.Button1.Text)
+            Assert.Equal(0.0!, Field(Of Single)(f, "_fillLevel"))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+#End Region
+
+#Region "NEHnonPertub"
+    ' A file that is not well-formed XML is rejected with the form's message (answered by the
+    ' test app); the form stays usable and does not lay out the grid from it.
+    <Fact>
+    Public Sub NehOpeningAMalformedFileIsRejected()
+        Dim f = Open(Of PMT.NEHnonPertub)(AddressOf Helpers.FlexGridHelpers.GetNehNoPerturb)
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "neh-broken.xml")
+        Try
+            IO.File.WriteAllText(file, "<a><b></a>")
+            f.OpenXMLFile(file)
+            Assert.True(Field(Of Boolean)(f, "_loadFailed"))
+        Finally
+            f.Close()
+            IO.File.Delete(file)
+        End Try
+    End Sub
+#End Region
+
+End Class
