@@ -2,7 +2,7 @@ Namespace Helpers
 Partial Module FlexGridHelpers
 
 #Region "Form getters"
-    ' ChartReports/PMTMain.vb's HandleCommand13Click and HandleCommand22Click name these getters;
+    ' PMT/PMTMain.CommandHandlers.vb's HandleCommand13Click and HandleCommand22Click name these getters;
     ' no class of the tree answers to them (shared/LAUNCHER.md), so, like GetTransferReportForm,
     ' they ask My.Forms for a form of that name.
     Friend Function GetCommand13Form(ByVal forms As Object) As Object

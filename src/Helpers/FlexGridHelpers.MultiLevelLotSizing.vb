@@ -93,120 +93,120 @@ Partial Module FlexGridHelpers
 #End Region
 
 #Region "Written again from other classes' helper pieces"
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetBmpImageFormat() As Object
         Return System.Drawing.Imaging.ImageFormat.Bmp
     End Function
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetControlHandle(target As Object) As IntPtr
         Return DirectCast(target, Control).Handle
     End Function
 
-    ' As PMT/NewsVenderVertragRuecknahme.6.vb
+    ' As PMT/NewsVenderVertragRuecknahme.ControlHelpers.vb
     Friend Function GetControlHeight(control As Object) As Integer
         Return DirectCast(control, Control).Height
     End Function
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Function GetControlVisible(ByVal control As Object) As Boolean
         Return DirectCast(control, Control).Visible
     End Function
 
-    ' As PMT/NewsVenderVertragRuecknahme.6.vb
+    ' As PMT/NewsVenderVertragRuecknahme.ControlHelpers.vb
     Friend Function GetControlWidth(control As Object) As Integer
         Return DirectCast(control, Control).Width
     End Function
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Function GetFilterIndex(a As Object) As Integer
         ' FilterIndex is 1-based, so the first entry in the filter list is 1, not 0.
         Return DirectCast(a, System.Windows.Forms.FileDialog).FilterIndex
     End Function
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetGifImageFormat() As Object
         Return System.Drawing.Imaging.ImageFormat.Gif
     End Function
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetJpegImageFormat() As Object
         Return System.Drawing.Imaging.ImageFormat.Jpeg
     End Function
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetPngImageFormat() As Object
         Return System.Drawing.Imaging.ImageFormat.Png
     End Function
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Function GetSourceControl(a As Object) As Object
         ' SourceControl is Nothing when the menu was not opened from a control. Callers passing
         ' the result on must handle that case.
         Return DirectCast(a, System.Windows.Forms.ContextMenuStrip).SourceControl
     End Function
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Function GetWmfImageFormat() As Object
     	Return System.Drawing.Imaging.ImageFormat.Wmf
     End Function
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub PrintFlow(ByVal target As Object, ByVal flow As Object)
     	DirectCast(target, Lassalle.PrnFlow.PrnFlow).Print(DirectCast(flow, Lassalle.Flow.AddFlow))
     End Sub
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function PutMetafileOnClipboard(hWnd As IntPtr, metafile As Object) As Boolean
         Clipboard.SetImage(DirectCast(metafile, System.Drawing.Imaging.Metafile))
         Return True
     End Function
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Sub SetCheckPathExists(a As Object, b As Boolean)
         DirectCast(a, System.Windows.Forms.FileDialog).CheckPathExists = b
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetFileDialogDefaultExt(ByVal dialog As Object, ByVal extension As Object)
         ' Give the extension without a leading dot. It is appended only when the typed name
         ' has no extension.
         DirectCast(dialog, FileDialog).DefaultExt = DirectCast(extension, String)
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetFileDialogFilter(ByVal dialog As Object, ByVal filter As Object)
         ' The filter is description and pattern pairs joined by "|", for example
         ' "Images|*.png|All|*.*". An odd number of parts throws ArgumentException.
         DirectCast(dialog, FileDialog).Filter = DirectCast(filter, String)
     End Sub
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Sub SetFitToPage(a As Object, b As Boolean)
         DirectCast(a, Lassalle.PrnFlow.PrnFlow).FitToPage = b
     End Sub
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Sub SetItemSelected(a As Object, b As Boolean)
         DirectCast(a, Lassalle.Flow.Item).Selected = b
     End Sub
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Sub SetRestoreDirectory(a As Object, b As Boolean)
         DirectCast(a, System.Windows.Forms.FileDialog).RestoreDirectory = b
     End Sub
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Sub SetValidateNames(a As Object, b As Boolean)
         DirectCast(a, System.Windows.Forms.FileDialog).ValidateNames = b
     End Sub
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function SizeToSizeF(value As Size) As SizeF
         Return value
     End Function
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Function StartProcess(a As Object) As Object
         ' Process.Start returns Nothing when no new process is started, for example when a
         ' document is handed to an instance that is already running. Callers must not assume a
@@ -285,32 +285,32 @@ Partial Module FlexGridHelpers
     End Sub
 #End Region
 #Region "Written again from other classes' helper pieces"
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Function GetAliceBlueColor() As Color
     	Return Color.AliceBlue
     End Function
 
-    ' As ChartReports/TraSub1.2.vb
+    ' As PMT/TraSub1.DesignerHelpers.vb
     Friend Function GetCellBorder(style As Object) As Object
         Return DirectCast(style, C1.Win.C1FlexGrid.CellStyle).Border
     End Function
 
-    ' As ChartReports/TraSub1.2.vb
+    ' As PMT/TraSub1.DesignerHelpers.vb
     Friend Function GetClientSize(control As Object) As Size
         Return DirectCast(control, Control).ClientSize
     End Function
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Function GetColumnAt(cols As Object, index As Integer) As Object
         Return DirectCast(cols, ColumnCollection).Item(index)
     End Function
 
-    ' As ChartReports/TraSub1.2.vb
+    ' As PMT/TraSub1.DesignerHelpers.vb
     Friend Function GetEmptyAreaStyle(styles As Object) As Object
         Return DirectCast(styles, C1.Win.C1FlexGrid.CellStyleCollection).EmptyArea
     End Function
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Function GetGridStyles(ByVal grid As Object) As Object
         Return DirectCast(grid, C1FlexGridBase).Styles
     End Function
@@ -320,150 +320,150 @@ Partial Module FlexGridHelpers
         Return CType(a, System.Management.ManagementBaseObject).Item(CType(b, String))
     End Function
 
-    ' As PMT/DISPOSTF.19.vb
+    ' As PMT/DISPOSTF.DesignerHelpers.vb
     Friend Function GetResourceByIndex(index As Integer) As Object
         Return StringResources.IndexLookup.LBWVlwKjXnk(index)
     End Function
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Function GetToolStripFont(ByVal toolStrip As Object) As Object
         Return DirectCast(toolStrip, ToolStrip).Font
     End Function
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetCellBackColor(ByVal style As Object, ByVal color As Color)
         DirectCast(style, CellStyle).BackColor = color
     End Sub
 
-    ' As PMT/FlowGG1BL.4.vb
+    ' As PMT/FlowGG1BL.ChartWrappers.vb
     Friend Sub SetColumnCollectionCount(ByVal target As Object, ByVal value As Integer)
         DirectCast(target, ColumnCollection).Count = value
     End Sub
 
-    ' As PMT/FlowGG1BL.4.vb
+    ' As PMT/FlowGG1BL.ChartWrappers.vb
     Friend Sub SetColumnCollectionFixed(ByVal target As Object, ByVal value As Integer)
         DirectCast(target, ColumnCollection).Fixed = value
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetColumnWidth(column As Object, value As Integer)
         DirectCast(column, Column).Width = value
     End Sub
 
-    ' As PMT/QualKon.2.vb
+    ' As PMT/QualKon.LayoutHelpers.vb
     Friend Sub SetControlDock(instance As Object, value As DockStyle)
         DirectCast(instance, Control).Dock = value
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetControlVisible(control As Object, value As Boolean)
         DirectCast(control, Control).Visible = value
     End Sub
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub SetFlowCanDrawLink(ByVal target As Object, ByVal value As Boolean)
     	DirectCast(target, AddFlow).CanDrawLink = value
     End Sub
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub SetFlowCanDrawNode(ByVal target As Object, ByVal value As Boolean)
     	DirectCast(target, AddFlow).CanDrawNode = value
     End Sub
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub SetFlowCanMultiLink(ByVal target As Object, ByVal value As Boolean)
     	DirectCast(target, AddFlow).CanMultiLink = value
     End Sub
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub SetFlowGridColor(ByVal target As Object, ByVal value As Color)
     	DirectCast(target, AddFlow).GridColor = value
     End Sub
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub SetFlowGridSnap(ByVal target As Object, ByVal value As Boolean)
     	DirectCast(target, AddFlow).GridSnap = value
     End Sub
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub SetFlowGridStyle(ByVal target As Object, ByVal value As GridStyle)
     	DirectCast(target, AddFlow).GridStyle = value
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetFormKeyPreview(ByVal form As Object, ByVal value As Boolean)
         DirectCast(form, Form).KeyPreview = value
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetFormStartPosition(form As Object, value As FormStartPosition)
         ' Takes effect only when the form is first shown, so it must be set before Show or
         ' ShowDialog.
         DirectCast(form, Form).StartPosition = value
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetFormWindowState(ByVal form As Object, ByVal state As FormWindowState)
         DirectCast(form, Form).WindowState = state
     End Sub
 
-    ' As PMT/NIPPA.9.vb
+    ' As PMT/NIPPA.LayoutHelpers.vb
     Friend Sub SetItemFillColor(a As Object, b As System.Drawing.Color)
         DirectCast(a, Lassalle.Flow.Item).FillColor = b
     End Sub
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub SetItemSelectable(ByVal target As Object, ByVal value As Boolean)
     	DirectCast(target, Item).IsSelectable = value
     End Sub
 
-    ' As PMT/QualKon.2.vb
+    ' As PMT/QualKon.LayoutHelpers.vb
     Friend Sub SetMenuItemChecked(instance As Object, value As Boolean)
         ' Checked and CheckState are linked, so setting either one updates the other. When both
         ' helpers are called on one item, the later call decides the final state.
         DirectCast(instance, ToolStripMenuItem).Checked = value
     End Sub
 
-    ' As ChartReports/TraSub1.2.vb
+    ' As PMT/TraSub1.DesignerHelpers.vb
     Friend Sub SetRowCollectionFixed(rows As Object, value As Integer)
         DirectCast(rows, C1.Win.C1FlexGrid.RowCollection).Fixed = value
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetRowCount(rows As Object, value As Integer)
         ' FlexGrid row counts include the fixed rows, so one header row and ten data rows give a
         ' count of 11.
         DirectCast(rows, RowCollection).Count = value
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetScrollableBorderStyle(ByVal control As Object, ByVal value As C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum)
         ' This is the control-level border enum from Util.BaseControls, not the cell border
         ' enum that SetCellBorderStyle takes.
         DirectCast(control, C1.Win.C1FlexGrid.Util.BaseControls.ScrollableControl).BorderStyle = value
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetToolStripAutoSize(ByVal toolStrip As Object, ByVal value As Boolean)
         DirectCast(toolStrip, ToolStrip).AutoSize = value
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetToolStripFont(ByVal toolStrip As Object, ByVal value As Object)
         DirectCast(toolStrip, ToolStrip).Font = DirectCast(value, System.Drawing.Font)
     End Sub
 
-    ' As PMT/DISPOSTF.19.vb
+    ' As PMT/DISPOSTF.DesignerHelpers.vb
     Friend Sub SetToolStripItemText(target As Object, value As Object)
         DirectCast(target, System.Windows.Forms.ToolStripItem).Text = DirectCast(value, String)
     End Sub
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub SetContentItemEditable(ByVal target As Object, ByVal value As Boolean)
     	DirectCast(target, ContentItem).IsEditable = value
     End Sub
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub SetScrollableAutoScroll(ByVal target As Object, ByVal value As Boolean)
     	DirectCast(target, ScrollableControl).AutoScroll = value
     End Sub
@@ -681,34 +681,34 @@ Partial Module FlexGridHelpers
     End Function
 #End Region
 #Region "Written again from other classes' helper pieces"
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Function ConcatStringArray(parts As Object) As Object
         ' The argument must be a String array; an Object array holding strings fails the cast.
         ' Nothing elements are treated as empty strings.
         Return String.Concat(DirectCast(parts, String()))
     End Function
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Function ConcatThreeStrings(first As Object, second As Object, third As Object) As Object
         Return String.Concat(DirectCast(first, String), DirectCast(second, String), DirectCast(third, String))
     End Function
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Function GetFormTitle(form As Object) As Object
         Return DirectCast(form, Form).Text
     End Function
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetItemBounds(target As Object) As RectangleF
         Return DirectCast(target, Lassalle.Flow.Item).Bounds
     End Function
 
-    ' As PMT/NIPPA.9.vb
+    ' As PMT/NIPPA.LayoutHelpers.vb
     Friend Sub SetItemTag(a As Object, b As Object)
         DirectCast(a, Lassalle.Flow.Item).Tag = b
     End Sub
 
-    ' As PMT/FlowGG1BL.4.vb
+    ' As PMT/FlowGG1BL.ChartWrappers.vb
     Friend Function ToIntegerValue(ByVal value As Object) As Integer
         Return CInt(value)
     End Function
@@ -967,24 +967,24 @@ Partial Module FlexGridHelpers
 #Region "Grid cells"
 #End Region
 #Region "Written again from other classes' helper pieces"
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Function AndObjects(ByVal left As Object, ByVal right As Object) As Object
     	' Both operands are evaluated before the call, so nothing short-circuits. Booleans give a
     	' logical result and integers a bitwise one, so AndObjects(6, 3) returns 2.
     	Return left And right
     End Function
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Function ExportFlowMetafile(ByVal target As Object, ByVal first As Boolean, ByVal second As Boolean, ByVal third As Boolean) As Object
     	Return DirectCast(target, AddFlow).ExportMetafile(first, second, third)
     End Function
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub RefreshControl(ByVal control As Object)
         DirectCast(control, Control).Refresh()
     End Sub
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Function ToBooleanValue(ByVal value As Object) As Boolean
     	' Numbers convert as nonzero to True and zero to False. Strings must read as a Boolean or
     	' a number, or the conversion throws.
@@ -1130,7 +1130,7 @@ Partial Module FlexGridHelpers
     End Sub
 #End Region
 #Region "Written again from other classes' helper pieces"
-    ' As ChartReports/shortrt.4.vb
+    ' As PMT/shortrt.ControlAccessors.vb
     Friend Function GetControlChildren(target As Object) As Object
         Return DirectCast(target, System.Windows.Forms.Control).Controls
     End Function
@@ -1140,12 +1140,12 @@ Partial Module FlexGridHelpers
         Return Color.Red
     End Function
 
-    ' As PMT/FlowGG1BL.4.vb
+    ' As PMT/FlowGG1BL.ChartWrappers.vb
     Friend Function ParseValue(ByVal text As Object) As Double
         Return Val(DirectCast(text, String))
     End Function
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetCellFixedTextAlign(ByVal target As Object, ByVal value As TextAlignEnum)
         DirectCast(target, RowCol).TextAlignFixed = value
     End Sub
@@ -1154,7 +1154,7 @@ Partial Module FlexGridHelpers
         DirectCast(form, Form).MainMenuStrip = value
     End Sub
 
-    ' As PMT/DISPOSTF.19.vb
+    ' As PMT/DISPOSTF.DesignerHelpers.vb
     Friend Sub SetToolStripImageScalingSize(target As Object, value As System.Drawing.Size)
         DirectCast(target, System.Windows.Forms.ToolStrip).ImageScalingSize = value
     End Sub
@@ -1319,119 +1319,119 @@ Partial Module FlexGridHelpers
         DirectCast(gantt, PMT.POMGantt).CopyToClipboard()
     End Sub
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Function CreateGanttResource(a As Object, b As Object, c As Object) As Object
         Return DirectCast(a, PMT.POMGantt).CreateResource(DirectCast(b, String), DirectCast(c, String))
     End Function
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Function GetGanttOperation(properties As Object) As Object
         Return DirectCast(properties, PMT.GanttProperties).Operation
     End Function
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Function GetOperationCaptionFont(a As Object) As Object
         Return DirectCast(a, PMT.GanttProperties.OperationProperties).CaptionFont
     End Function
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub RefreshGantt(gantt As Object)
         DirectCast(gantt, PMT.POMGantt).Refresh()
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub ResetGantt(gantt As Object)
         DirectCast(gantt, PMT.POMGantt).Reset()
     End Sub
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Sub SaveGanttImage(a As Object, b As Object, imageWidth As Integer, imageHeight As Integer, c As Object)
         DirectCast(a, PMT.POMGantt).SaveImage(DirectCast(b, String), imageWidth, imageHeight, DirectCast(c, System.Drawing.Imaging.ImageFormat))
     End Sub
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Sub SetArrowWidth(target As Object, value As Single)
         DirectCast(target, PMT.GanttProperties.ChartProperties).ArrowWidth = value
     End Sub
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Sub SetChartAreaBrush(target As Object, value As Object)
         DirectCast(target, PMT.GanttProperties.ChartProperties).ChartAreaBrush = DirectCast(value, Brush)
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetChartCaptionX(chart As Object, value As Object)
         DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionX = DirectCast(value, String)
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetChartCaptionY(chart As Object, value As Object)
         DirectCast(chart, PMT.GanttProperties.ChartProperties).CaptionY = DirectCast(value, String)
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetChartEvenPeriodBrush(chart As Object, value As Object)
         DirectCast(chart, PMT.GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(value, SolidBrush)
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetChartOddPeriodBrush(chart As Object, value As Object)
         ' Only a SolidBrush is accepted here, while SetChartAreaBrush takes any Brush. A hatch or
         ' gradient brush throws InvalidCastException.
         DirectCast(chart, PMT.GanttProperties.ChartProperties).OddPeriodBrush = DirectCast(value, SolidBrush)
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetChartTickLabelSpacing(chart As Object, value As Single)
         DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLabelSpacing = value
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetChartTickLengthX(chart As Object, value As Single)
         DirectCast(chart, PMT.GanttProperties.ChartProperties).TickLengthX = value
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetChartUnits(chart As Object, value As PMT.GanttProperties.DateUnits)
         DirectCast(chart, PMT.GanttProperties.ChartProperties).Units = value
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetOperationAllowDragging(operation As Object, value As PMT.POMGantt.DragTypes)
         DirectCast(operation, PMT.GanttProperties.OperationProperties).AllowDragging = value
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetOperationShadowWidth(operation As Object, value As Single)
         DirectCast(operation, PMT.GanttProperties.OperationProperties).ShadowWidth = value
     End Sub
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Sub SetOperationStyle(target As Object, value As Object)
         DirectCast(target, PMT.Operation).Style = DirectCast(value, PMT.GanttProperties.OperationProperties)
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetResourceCapacityPen(resource As Object, value As Object)
         DirectCast(resource, PMT.GanttProperties.ResourceProperties).CapacityPen = DirectCast(value, Pen)
     End Sub
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Sub SetResourceLabelFont(a As Object, b As Object)
         DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont = DirectCast(b, System.Drawing.Font)
     End Sub
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Sub SetResourceLoadLabelFont(target As Object, value As Object)
         DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont = DirectCast(value, Font)
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetResourceLoadPen(resource As Object, value As Object)
         DirectCast(resource, PMT.GanttProperties.ResourceProperties).LoadPen = DirectCast(value, Pen)
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetSaveDialogOverwritePrompt(ByVal dialog As Object, ByVal value As Boolean)
         ' This asks before replacing an existing file, which OpenSaveFileStream would
         ' otherwise truncate without warning.
@@ -1443,49 +1443,49 @@ Partial Module FlexGridHelpers
         DirectCast(tickStep, PMT.GanttProperties.TickStep).Time = value
     End Sub
 
-    ' As ChartReports/FlowMMC.vb
+    ' As PMT/FlowMMC.ChartHelpers.vb
     Friend Function ConvertToText(ByVal value As Object) As Object
         Return CStr(value)
     End Function
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Function GetChartMajorTickStep(chart As Object) As Object
         Return DirectCast(chart, PMT.GanttProperties.ChartProperties).MajorTickStep
     End Function
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Function GetChartMinorTickStep(chart As Object) As Object
         Return DirectCast(chart, PMT.GanttProperties.ChartProperties).MinorTickStep
     End Function
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetFileDialogFilterIndex(target As Object) As Integer
         Return DirectCast(target, FileDialog).FilterIndex
     End Function
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Function GetFontSizeInPoints(a As Object) As Single
         ' SizeInPoints converts from the font's own unit. For example, a 16-pixel font on a 96 dpi
         ' display reports 12 points.
         Return DirectCast(a, System.Drawing.Font).SizeInPoints
     End Function
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetOperationStyle(target As Object) As Object
         Return DirectCast(target, PMT.Operation).Style
     End Function
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetRedPen() As Object
         Return Pens.Red
     End Function
 
-    ' As PMT/rcpsp.30.vb
+    ' As PMT/rcpsp.GanttWrappers.vb
     Friend Function GetResourceLabelFont(a As Object) As Object
         Return DirectCast(a, PMT.GanttProperties.ResourceProperties).LabelFont
     End Function
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetResourceLoadLabelFont(target As Object) As Object
         Return DirectCast(target, PMT.GanttProperties.ResourceProperties).LoadLabelFont
     End Function
@@ -1495,46 +1495,46 @@ Partial Module FlexGridHelpers
         Return target.LabelFont
     End Function
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Function GetWhiteBrush() As Object
         ' Brushes.White and the pens below are shared system objects. They must not be disposed or
         ' changed, and their properties cannot be set.
         Return Brushes.White
     End Function
 
-    ' As PMT/RCPSPinventory.34.vb
+    ' As PMT/RCPSPinventory.GanttAccessors.vb
     Friend Function GetYellowGreenPen() As Object
         Return Pens.YellowGreen
     End Function
 
-    ' As PMT/Uniloc.8.vb
+    ' As PMT/Uniloc.SharedHelpers.vb
     Friend Sub RunStartupTask()
     	Global.Bootstrap.Bootstrapper.WarmUp()
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetFileDialogCheckPathExists(ByVal dialog As Object, ByVal value As Boolean)
         DirectCast(dialog, FileDialog).CheckPathExists = value
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetFileDialogRestoreDirectory(ByVal dialog As Object, ByVal value As Boolean)
         ' Without this, browsing to another folder can change the process's current directory,
         ' and with it every relative path resolved later.
         DirectCast(dialog, FileDialog).RestoreDirectory = value
     End Sub
 
-    ' As PMT/QualKon.3.vb
+    ' As PMT/QualKon.ControlWrappers.vb
     Friend Sub SetFileDialogValidateNames(ByVal dialog As Object, ByVal value As Boolean)
         DirectCast(dialog, FileDialog).ValidateNames = value
     End Sub
 
-    ' As PMT/Ablauf.9.vb
+    ' As PMT/Ablauf.UiHelpers.vb
     Friend Sub SetShowImageMargin(menu As Object, value As Boolean)
         DirectCast(menu, ToolStripDropDownMenu).ShowImageMargin = value
     End Sub
 
-    ' As PMT/ABCLOT.16.vb
+    ' As PMT/ABCLOT.LayoutHelpers.vb
     Friend Sub SuspendPanelLayout(target As Object)
         DirectCast(target, Control).SuspendLayout()
     End Sub

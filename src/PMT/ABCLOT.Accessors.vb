@@ -1,6 +1,6 @@
 Namespace PMT
 ''' <summary>
-''' Accessors of ABCLOT (capacitated lot sizing). The designer piece (PMT/ABCLOT.2.vb)
+''' Accessors of ABCLOT (capacitated lot sizing). The designer piece (PMT/ABCLOT.Layout.vb)
 ''' makes its controls through setters SetX(Me, …) with English names; the fields
 ''' (PMT/ABCLOT*.designer.vb) keep the German names, and the code reaches some controls under
 ''' further names (ResultsGrid, Costs, EastMenuItem…): each is written here once, over its field.

@@ -1,7 +1,7 @@
 Namespace PMT
 ''' <summary>
 ''' Accessors of DISPOSTF (MRP by low-level codes). The designer piece
-''' (MIRENO/DISPOSTF.Designer.vb) creates the controls under English names (GlsysGrid,
+''' (PMT/DISPOSTF.Layout.Designer.vb) creates the controls under English names (GlsysGrid,
 ''' LosgroessenMenuItem…); the older field list (PMT/DISPOSTF.Designer.vb) and the code use German
 ''' and other names. JoinDesignerNames points each older field at the control the designer made; the
 ''' names no piece declares are properties over the designer's fields.

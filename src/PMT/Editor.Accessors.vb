@@ -2,7 +2,7 @@ Namespace PMT
 ''' <summary>
 ''' Accessors of Editor (the graph editor). The designer piece (PMT/Editor.vb) creates the
 ''' controls under English names (StationGrid, NewMenuItem…); the older field list
-''' (ChartReports/Editor.designer.vb) and the code use German and other English names.
+''' (PMT/Editor.Controls.Designer.vb) and the code use German and other English names.
 ''' JoinDesignerNames points each older field at the control the designer made; the names no
 ''' piece declares are properties over the designer's fields.
 ''' </summary>

@@ -1,8 +1,8 @@
 Namespace PMT
 Partial Public Class GanttChartForm3
 
-    ' The designer (ChartReports/GanttChartForm3.Designer.vb) names the controls differently
-    ' from their WithEvents fields (PMT/GanttChartForm3.8.vb, PMT/GanttChartForm3.Designer.vb).
+    ' The designer (PMT/GanttChartForm3.Layout.Designer.vb) names the controls differently
+    ' from their WithEvents fields (PMT/GanttChartForm3.StartCaptions.vb, PMT/GanttChartForm3.Designer.vb).
 
     Friend Property ExampleMenuItem As ToolStripMenuItem
         Get

@@ -380,11 +380,11 @@ Partial Public Class GanttForm
 #End Region
 
 #Region "Copied from the helper pieces of rcpsp and RCPSPinventory (same bodies)"
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Function GetFillColors(a As Object) As Object
         Return DirectCast(a, GanttProperties.OperationProperties).FillColors
     End Function
-    ' from PMT/RCPSPinventory.34.vb
+    ' from PMT/RCPSPinventory.GanttAccessors.vb
     Friend Shared Function GetGridPen(target As Object) As Object
         Return DirectCast(target, GanttProperties.TickStep).GridPen
     End Function
@@ -396,23 +396,23 @@ Partial Public Class GanttForm
     Friend Shared Function GetMinorTickStep(chart As Object) As GanttProperties.TickStep
         Return DirectCast(chart, GanttProperties.ChartProperties).MinorTickStep
     End Function
-    ' from PMT/FlowGG1BL.4.vb
+    ' from PMT/FlowGG1BL.ChartWrappers.vb
     Friend Shared Function GetOpenFileDialog(ByVal target As Object) As Object
         Return DirectCast(target, GanttForm).OpenFileDialog1
     End Function
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Function GetOperationKey(a As Object) As Object
         Return DirectCast(a, Operation).Key
     End Function
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Function GetOperationStartDate(a As Object) As Double
         Return DirectCast(a, Operation).StartDate
     End Function
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Function GetOperationStyle(a As Object) As Object
         Return DirectCast(a, Operation).Style
     End Function
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Function GetResourceStyle(a As Object) As Object
         Return DirectCast(a, Resource).Style
     End Function
@@ -424,39 +424,39 @@ Partial Public Class GanttForm
     Friend Shared Sub ResetGantt(gantt As Object)
         DirectCast(gantt, POMGantt).Reset()
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetAllowDragging(a As Object, value As POMGantt.DragTypes)
         DirectCast(a, GanttProperties.OperationProperties).AllowDragging = value
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetArrowWidth(a As Object, value As Single)
         DirectCast(a, GanttProperties.ChartProperties).ArrowWidth = value
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetCapacityBrush(a As Object, b As Object)
         DirectCast(a, GanttProperties.ResourceProperties).CapacityBrush = DirectCast(b, System.Drawing.Brush)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetCapacityPen(a As Object, b As Object)
         DirectCast(a, GanttProperties.ResourceProperties).CapacityPen = DirectCast(b, System.Drawing.Pen)
     End Sub
-    ' from PMT/RCPSPinventory.34.vb
+    ' from PMT/RCPSPinventory.GanttAccessors.vb
     Friend Shared Sub SetCaptionFont(target As Object, value As Object)
         DirectCast(target, GanttProperties.OperationProperties).CaptionFont = DirectCast(value, Font)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetCaptionFontX(a As Object, b As Object)
         DirectCast(a, GanttProperties.ChartProperties).CaptionFontX = DirectCast(b, System.Drawing.Font)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetCaptionFontY(a As Object, b As Object)
         DirectCast(a, GanttProperties.ChartProperties).CaptionFontY = DirectCast(b, System.Drawing.Font)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetCaptionY(a As Object, b As Object)
         DirectCast(a, GanttProperties.ChartProperties).CaptionY = DirectCast(b, String)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetChartAreaBrush(a As Object, b As Object)
         ' ChartAreaBrush accepts any Brush. The odd and even period setters below only accept a
         ' SolidBrush.
@@ -466,47 +466,47 @@ Partial Public Class GanttForm
     Friend Shared Sub SetChartUnits(chart As Object, value As GanttProperties.DateUnits)
         DirectCast(chart, GanttProperties.ChartProperties).Units = value
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetCustomLoadData(a As Object, value As Boolean)
         DirectCast(a, Resource).CustomLoadData = value
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetEvenPeriodBrush(a As Object, b As Object)
         DirectCast(a, GanttProperties.ChartProperties).EvenPeriodBrush = DirectCast(b, System.Drawing.SolidBrush)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetHScrollBarMode(a As Object, value As GanttProperties.ScrollBarMode)
         DirectCast(a, GanttProperties.ChartProperties).HScrollBarMode = value
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetInvalidLoadBrush(a As Object, b As Object)
         DirectCast(a, GanttProperties.ResourceProperties).InvalidLoadBrush = DirectCast(b, System.Drawing.Brush)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetInvalidLoadPen(a As Object, b As Object)
         DirectCast(a, GanttProperties.ResourceProperties).InvalidLoadPen = DirectCast(b, System.Drawing.Pen)
     End Sub
-    ' from PMT/RCPSPinventory.34.vb
+    ' from PMT/RCPSPinventory.GanttAccessors.vb
     Friend Shared Sub SetLabelFont(target As Object, value As Object)
         DirectCast(target, GanttProperties.TickStep).LabelFont = DirectCast(value, Font)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetLabelFontY(a As Object, b As Object)
         DirectCast(a, GanttProperties.ChartProperties).LabelFontY = DirectCast(b, System.Drawing.Font)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetLoadBrush(a As Object, b As Object)
         DirectCast(a, GanttProperties.ResourceProperties).LoadBrush = DirectCast(b, System.Drawing.Brush)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetLoadFormat(a As Object, b As Object)
         DirectCast(a, GanttProperties.ResourceProperties).LoadFormat = DirectCast(b, String)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetLoadPen(a As Object, b As Object)
         DirectCast(a, GanttProperties.ResourceProperties).LoadPen = DirectCast(b, System.Drawing.Pen)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetOddPeriodBrush(a As Object, b As Object)
         ' A hatch, texture or gradient brush throws InvalidCastException here. The stock brushes
         ' returned by the Get...Brush helpers are SolidBrush instances, so they pass.
@@ -516,31 +516,31 @@ Partial Public Class GanttForm
     Friend Shared Sub SetOperationShadowWidth(operation As Object, value As Single)
         DirectCast(operation, GanttProperties.OperationProperties).ShadowWidth = value
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetOperationStartDate(a As Object, Value As Double)
         DirectCast(a, Operation).StartDate = Value
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetOperationStyle(a As Object, b As Object)
         DirectCast(a, Operation).Style = DirectCast(b, GanttProperties.OperationProperties)
     End Sub
-    ' from PMT/RCPSPinventory.34.vb
+    ' from PMT/RCPSPinventory.GanttAccessors.vb
     Friend Shared Sub SetResourceCapacityData(target As Object, value As Object)
         DirectCast(target, Resource).CapacityData = DirectCast(value, Double(,))
     End Sub
-    ' from PMT/RCPSPinventory.34.vb
+    ' from PMT/RCPSPinventory.GanttAccessors.vb
     Friend Shared Sub SetResourceLoadData(target As Object, value As Object)
         DirectCast(target, Resource).LoadData = DirectCast(value, Double(,))
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetResourceStyle(a As Object, b As Object)
         DirectCast(a, Resource).Style = DirectCast(b, GanttProperties.ResourceProperties)
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetResourceViewType(a As Object, value As Resource.ViewTypes)
         DirectCast(a, Resource).ViewType = value
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetTickCapacity(a As Object, value As Single)
         DirectCast(a, GanttProperties.TickStep).Capacity = value
     End Sub
@@ -552,15 +552,15 @@ Partial Public Class GanttForm
     Friend Shared Sub SetTickLabelSpacing(chart As Object, value As Single)
         DirectCast(chart, GanttProperties.ChartProperties).TickLabelSpacing = value
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetTickLengthX(a As Object, value As Single)
         DirectCast(a, GanttProperties.ChartProperties).TickLengthX = value
     End Sub
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Sub SetTickTime(a As Object, value As Single)
         DirectCast(a, GanttProperties.TickStep).Time = value
     End Sub
-    ' from PMT/Ablauf.9.vb
+    ' from PMT/Ablauf.UiHelpers.vb
     Friend Shared Function ToInt(value As Object) As Integer
         ' CInt parses with the current culture and rounds fractions to even, so "2.5" gives 2.
         ' Non-numeric text throws InvalidCastException, and values beyond the Int32 range throw

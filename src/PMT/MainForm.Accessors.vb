@@ -522,7 +522,7 @@ Partial Public Class MainForm
     End Function
 
     ''' <summary>
-    ''' The base form's Dispose, as Dispose (ChartReports/MainForm.Designer.vb) ends.
+    ''' The base form's Dispose, as Dispose (PMT/MainForm.Declarations.Designer.vb) ends.
     ''' </summary>
     Private Sub DisposeFormCore(ByVal target As Object, ByVal disposing As Boolean)
         MyBase.Dispose(disposing)

@@ -9,7 +9,7 @@ Partial Public Class NCForm
     ''' </summary>
     Friend langnumber As Object = ""
 
-    ' The grid jobs of the context menu, the same helpers as QualKon's twins (QualKon.3.vb).
+    ' The grid jobs of the context menu, the same helpers as QualKon's twins (QualKon.ControlWrappers.vb).
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Sub Flextocopy(ByVal grid As Object, ByVal documentName As Object)
         FlexGridHelpers.PrintGridReport(grid, documentName)

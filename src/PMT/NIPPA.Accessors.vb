@@ -1,7 +1,7 @@
 Namespace PMT
 ''' <summary>
 ''' Accessors of NIPPA (multi-level lot sizing). The designer piece (PMT/NIPPA.Designer.vb)
-''' names the controls in English; the field list (PMT/NIPPA.9.vb) and the code use the German
+''' names the controls in English; the field list (PMT/NIPPA.LayoutHelpers.vb) and the code use the German
 ''' names: each designer name is a property over the field of the same control, so the designer's
 ''' assignment fills the field and its WithEvents wiring.
 ''' </summary>

@@ -368,7 +368,7 @@ Partial Public Class RCPSPinventory
     Friend Shared Function AddStyle(styles As Object, name As Object) As CellStyle
         Return DirectCast(styles, CellStyleCollection).Add(CStr(name))
     End Function
-    ' from PMT/FlowGG1BL.4.vb
+    ' from PMT/FlowGG1BL.ChartWrappers.vb
     Friend Shared Sub AddToolStripItemClickHandler(ByVal target As Object, ByVal handler As Object)
         AddHandler DirectCast(target, System.Windows.Forms.ToolStripItem).Click, DirectCast(handler, System.EventHandler)
     End Sub
@@ -376,18 +376,18 @@ Partial Public Class RCPSPinventory
     Friend Shared Function GetFlowExtent(flow As Object) As SizeF
         Return DirectCast(flow, Lassalle.Flow.AddFlow).Extent
     End Function
-    ' from PMT/Ablauf.9.vb
+    ' from PMT/Ablauf.UiHelpers.vb
     Friend Shared Function GetGanttChart(properties As Object) As Object
         Return DirectCast(properties, GanttProperties).Chart
     End Function
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Function GetGanttOperation(properties As Object) As GanttProperties.OperationProperties
         Return DirectCast(properties, GanttProperties).Operation
     End Function
     Friend Shared Function GetGanttOperation(gantt As Object, index As Integer) As Operation
         Return DirectCast(gantt, POMGantt).GetOperation(index)
     End Function
-    ' from PMT/FlowGG1BL.4.vb
+    ' from PMT/FlowGG1BL.ChartWrappers.vb
     Friend Shared Function GetGridCell(ByVal target As Object, ByVal row As Integer, ByVal col As Integer) As Object
         Return DirectCast(target, C1FlexGridBase).Item(row, col)
     End Function
@@ -423,7 +423,7 @@ Partial Public Class RCPSPinventory
     Friend Shared Function GetPaleGreenColor() As Color
         Return Color.PaleGreen
     End Function
-    ' from PMT/Ablauf.9.vb
+    ' from PMT/Ablauf.UiHelpers.vb
     Friend Shared Function GetPrintMenuItem(form As Object) As Object
         Return DirectCast(form, Ablauf).DruckenToolStripMenuItem
     End Function
@@ -431,7 +431,7 @@ Partial Public Class RCPSPinventory
     Friend Shared Function GetVerticalScrollBarWidth() As Integer
         Return SystemInformation.VerticalScrollBarWidth
     End Function
-    ' from PMT/rcpsp.30.vb
+    ' from PMT/rcpsp.GanttWrappers.vb
     Friend Shared Function GetWhiteBrush() As Object
         ' Stock brushes from System.Drawing.Brushes are shared objects. Disposing one throws
         ' ArgumentException, so whatever receives this must never dispose it.

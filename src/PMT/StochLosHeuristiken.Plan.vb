@@ -2,7 +2,7 @@ Namespace PMT
 ''' <summary>
 ''' The production plan of the stochastic lot-sizing heuristics: FindProduktionsPlan is
 ''' called by the plan view, the Dijkstra search and the simulation but was missing from the tree.
-''' It is FindLotSize (PMT/StochLosHeuristiken.7.vb) for every planning range
+''' It is FindLotSize (PMT/StochLosHeuristiken.LotSize.vb) for every planning range
 ''' Breakpoints(a) .. Breakpoints(a + 1) - 1, a = 1 .. Iterations, without its log: each range's
 ''' lot is raised until the range's fill rate 1 - CumulativeDemands / Capacities reaches the target
 ''' beta (InitialTemperature). Deltas(t) is the expected shortage new in period t,

@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class TspForm
 
     ' The pieces name the form's controls in several ways; each name points at its field in
-    ' MIRENO/TspForm.Designer.vb.
+    ' PMT/TspForm.Layout.Designer.vb.
     Friend Property BeispieleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
         Get
             Return ExampleMenuItem

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class Warte
 
     ' The designer and some pieces name the form's controls differently from the field
-    ' declarations in Warte.vb; these names reach the same fields (see the setters in Warte.7.vb).
+    ' declarations in Warte.vb; these names reach the same fields (see the setters in Warte.ConstructorAndHelpers.vb).
     Friend Property FlexGrid1 As C1FlexGrid
         Get
             Return list1
@@ -194,7 +194,7 @@ Partial Public Class Warte
         End Set
     End Property
 
-    ' Caption accessors used by the constructor (Warte.7.vb), in the order of the designer's
+    ' Caption accessors used by the constructor (Warte.ConstructorAndHelpers.vb), in the order of the designer's
     ' labels, button and menu items.
     Friend Shared Function Ea90BQxUusa2N5JyYrdl(ByVal target As Object) As Object
         Return DirectCast(target, Warte).lblMaximalAnzahlKunden

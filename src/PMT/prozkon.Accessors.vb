@@ -79,7 +79,7 @@ Partial Public Class prozkon
         ErrorProvider1 = value
     End Sub
 
-    ' The grid jobs of the context menu, the same helpers as QualKon's twins (QualKon.3.vb).
+    ' The grid jobs of the context menu, the same helpers as QualKon's twins (QualKon.ControlWrappers.vb).
     <MethodImpl(MethodImplOptions.NoInlining)>
     Friend Shared Sub ForwardHelperA(ByVal grid As Object, ByVal documentName As Object)
         FlexGridHelpers.PrintGridReport(grid, documentName)

@@ -80,7 +80,7 @@ Namespace Global.Lassalle.Flow
 
     ''' <summary>
     ''' How a link is drawn where it crosses another (old API, DefLinkProp.Jump = Jump.Arc in
-    ''' PMT/rcpsp.7.vb). Not in the analysis' type list because that use did not bind; kept, not
+    ''' PMT/rcpsp.Load.vb). Not in the analysis' type list because that use did not bind; kept, not
     ''' acted on.
     ''' </summary>
     Public Enum Jump

@@ -10,7 +10,7 @@
 ' the module SizerGridTypes. Visual Basic promotes them to the namespace (so
 ' C1.Win.C1Sizer.RowCollection and an unqualified RowCollection in a file that imports only
 ' C1.Win.C1Sizer both work), but with lower priority than types declared directly in an imported
-' namespace. A file that imports both C1.Win.C1FlexGrid and C1.Win.C1Sizer (PMT/Ablauf.9.vb)
+' namespace. A file that imports both C1.Win.C1FlexGrid and C1.Win.C1Sizer (PMT/Ablauf.UiHelpers.vb)
 ' therefore gets C1FlexGrid's RowCollection / ColumnCollection for the unqualified names, which is
 ' what it means, instead of an ambiguity error (BC30561). This needs C1FlexGrid's types to be
 ' declared directly in their namespace (not inside a module).

@@ -1,5 +1,5 @@
 ' Stand-in for the Logging library's LogWriter (not defined anywhere in src/; called from
-' PMT/POMGantt.10.vb). Appends each message, with a time stamp, to a text file in the user's
+' PMT/POMGantt.HelperTypes.vb). Appends each message, with a time stamp, to a text file in the user's
 ' local application-data folder (PMT\ErrorLog.txt), or in the temp folder if that cannot be
 ' written. Logging never throws to the caller.
 

@@ -1,6 +1,0 @@
-Namespace PMT
-Partial Public Class tssimul
-    Inherits System.Windows.Forms.Form
-
-End Class
-End Namespace
