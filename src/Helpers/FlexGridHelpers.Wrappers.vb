@@ -18,10 +18,6 @@ Partial Module FlexGridHelpers
         Return StringResources.IndexLookup.GetString(index)
     End Function
 
-    Friend Function KgCjIXvau7u7ChFuCD5U(ByVal index As Integer) As String
-        Return StringResources.IndexLookup.GetString(index)
-    End Function
-
     Friend Function GetResourceString(ByVal index As Integer) As String
         Return StringResources.IndexLookup.GetString(index)
     End Function
