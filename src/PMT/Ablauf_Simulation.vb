@@ -62,7 +62,7 @@ Namespace PMT
         'Datei auswählen, einlesen und Tabellen einrichten
         '==============================================================================================================
 
-        Private Sub HandleFileDialogClick(ByVal sender As Object, ByVal e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Private Sub OnOpenClick(ByVal sender As Object, ByVal e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
             Dim Dateiname As String
             Dim Dialog As System.Windows.Forms.OpenFileDialog
             Dim i As Integer
@@ -205,7 +205,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub RecalculateAverages(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub ScaleGanttFontsToHeight(ByVal sender As Object, ByVal e As EventArgs)
             Dim Faktor As Double
             Dim Hoehe As Double
 
