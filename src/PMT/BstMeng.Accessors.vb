@@ -248,7 +248,7 @@ Partial Public Class BstMeng
         Return f.TableLayoutPanel1
     End Function
 
-    Friend Shared Function GetComponentContainer(f As BstMeng) As Object
+    Friend Shared Function GetErrorProvider(f As BstMeng) As Object
         Return f.ErrorProvider1
     End Function
 #End Region

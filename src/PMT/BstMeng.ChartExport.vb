@@ -142,7 +142,7 @@ Partial Public Class BstMeng
 #End Region
 
 #Region "Events"
-    Private Sub AdjustSizerWidth(sender As Object, e As System.EventArgs) Handles Me.Resize
+    Private Sub OnFormResize(sender As Object, e As System.EventArgs) Handles Me.Resize
         ' On every form resize, the first column of List2 is stretched to the grid's full client
         ' width.
         List2.Cols(0).Width = List2.ClientSize.Width

@@ -6,7 +6,7 @@ Partial Public Class BstMeng
 
     Private Grmn As Single
 
-    Private Sub FormLoaded(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

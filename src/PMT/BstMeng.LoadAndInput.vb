@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class BstMeng
         Inherits System.Windows.Forms.Form
 
-        Private Sub BuildMainLayout(sender As Object, e As EventArgs) Handles MyBase.Load
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim grid As C1FlexGrid
             Dim headerRange As CellRange
             Dim mainStrip As MenuStrip
@@ -107,11 +107,11 @@ Namespace PMT
                 End If
             Next
             ' Runs last, after fonts and sizes are set, passing Nothing as sender and args.
-            AdjustSizerWidth(Nothing, Nothing)
+            OnFormResize(Nothing, Nothing)
             RecalculateCharts(Nothing, Nothing)
         End Sub
 
-        Private Sub ShowCriticalWarning(sender As Object, e As EventArgs) Handles txtC1.LostFocus
+        Private Sub ValidateStorageCost(sender As Object, e As EventArgs) Handles txtC1.LostFocus
             ' Zero and negative amounts both fail. The box is then reset to its default text, so
             ' it never keeps a non-positive amount.
             If GetHelperFloat(GetTextBoxText(GetC1TextBox(Me))) <= 0 Then
@@ -120,7 +120,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub ShowCriticalWarningAlt(sender As Object, e As EventArgs) Handles txtC3.LostFocus
+        Private Sub ValidateOrderCost(sender As Object, e As EventArgs) Handles txtC3.LostFocus
             ' Applies the same rule to the C3 box.
             If GetHelperFloat(GetTextBoxText(GetC3TextBox(Me))) <= 0 Then
                 MsgBox(Localization.SharedState.MessagePrefix & GetLocalizedText(28152), MsgBoxStyle.Critical, GetFormText(Me))
@@ -131,26 +131,26 @@ Namespace PMT
         Public Sub Numein(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
             ' Clears any earlier error first, so a message from a rejected key does not stay after
             ' a valid one.
-            SetValidationError(GetComponentContainer(Me), DirectCast(sender, Control), "")
+            SetValidationError(GetErrorProvider(Me), DirectCast(sender, Control), "")
             ' Accepts digits, control keys such as Backspace, and the DefaultValue character only
             ' when the late-bound call on the sender returns -1. Any other key is rejected.
             If Not (IsDigitChar(GetPressedKeyChar(e)) Or IsControlChar(GetPressedKeyChar(e)) Or (GetPressedKeyChar(e) = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, GetLocalizedText(2510), CallType.Get), GetLocalizedText(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1)) Then
-                SetValidationError(GetComponentContainer(Me), DirectCast(sender, Control), Localization.SharedState.OkOnly2)
+                SetValidationError(GetErrorProvider(Me), DirectCast(sender, Control), Localization.SharedState.OkOnly2)
                 ' Marking the key handled keeps the rejected character out of the text box.
                 SetKeyPressHandled(e, True)
             End If
         End Sub
 
-        Private Sub ApplyGridDefaults(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
-            ' Adds under the same key that RefreshGridDefaults removes.
+        Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+            ' Adds under the same key that OnExcelSaveClick removes.
             AddSharedHandler(DirectCast(GetMenuSourceControl(GetPrimaryContextMenu(Me)), C1FlexGrid), GetLocalizedText(2540))
         End Sub
 
-        Private Sub RefreshGridDefaults(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
             RemoveSharedHandler(DirectCast(GetMenuSourceControl(GetPrimaryContextMenu(Me)), C1FlexGrid), GetLocalizedText(2540))
         End Sub
 
-        Private Sub SyncGridSelection(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+        Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
             Dim rowCount As Integer
             Dim colCount As Integer
             If GetControlName(GetMenuSourceControl(GetPrimaryContextMenu(Me))) = GetLocalizedText(20636) Then
@@ -162,14 +162,14 @@ Namespace PMT
             ApplyRowRange(DirectCast(GetMenuSourceControl(GetPrimaryContextMenu(Me)), C1FlexGrid), rowCount, colCount)
         End Sub
 
-        Private Sub RefreshGridSelection(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+        Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
             Dim rowCount As Integer
             Dim colCount As Integer
             If GetControlName(GetMenuSourceControl(GetPrimaryContextMenu(Me))) = GetLocalizedText(20636) Then
                 rowCount = GetRowCount(GetGridRows(GetSecondList(Me)))
                 colCount = GetColumnCount(GetGridCols(GetSecondList(Me)))
             End If
-            ' Uses the same name check and zero defaults as SyncGridSelection.
+            ' Uses the same name check and zero defaults as OnCopyClick.
             ApplyColumnRange(DirectCast(GetMenuSourceControl(GetPrimaryContextMenu(Me)), C1FlexGrid), rowCount, colCount)
         End Sub
 
