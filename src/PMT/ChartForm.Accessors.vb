@@ -231,7 +231,7 @@ Partial Public Class ChartForm
         Return form.BildKopierenToolStripMenuItem
     End Function
 
-    Friend Shared Function GetDynamicChild(form As ChartForm) As System.Windows.Forms.ErrorProvider
+    Friend Shared Function GetErrorProvider(form As ChartForm) As System.Windows.Forms.ErrorProvider
         Return form.ErrorProvider1
     End Function
 

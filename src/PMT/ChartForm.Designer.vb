@@ -47,7 +47,7 @@ Partial Class ChartForm
         BeginInitialize(GetPrimaryGrid(Me))
         SuspendControlLayout(GetLayoutPanel(Me))
         SuspendControlLayout(GetMainMenuStrip(Me))
-        BeginInitialize(GetDynamicChild(Me))
+        BeginInitialize(GetErrorProvider(Me))
         SuspendControlLayout(GetGridContextMenu(Me))
         SuspendControlLayout(GetChartContextMenu(Me))
         SuspendHostLayout(Me)
@@ -293,7 +293,7 @@ Partial Class ChartForm
         '
         'Error provider
         '
-        SetErrorProviderContainer(GetDynamicChild(Me), Me)
+        SetErrorProviderContainer(GetErrorProvider(Me), Me)
         '
         'Grid context menu
         '
@@ -349,7 +349,7 @@ Partial Class ChartForm
         PerformControlLayout(GetLayoutPanel(Me))
         ResumeControlLayout(GetMainMenuStrip(Me), False)
         PerformControlLayout(GetMainMenuStrip(Me))
-        FinishInitialization(GetDynamicChild(Me))
+        FinishInitialization(GetErrorProvider(Me))
         ResumeControlLayout(GetGridContextMenu(Me), False)
         ResumeControlLayout(GetChartContextMenu(Me), False)
         ResumeContainerLayout(Me, False)

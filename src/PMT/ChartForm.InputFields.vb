@@ -7,7 +7,7 @@ Partial Public Class ChartForm
     Private MaxFirstArraysDim As Integer
 
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -23,7 +23,7 @@ Partial Public Class ChartForm
         XValues(MaxFirstArraysDim) = CSng(ReferenceTextBox.Text)
     End Sub
 
-    Private Sub CalculateRatios(ByVal sender As Object, ByVal e As System.EventArgs) Handles DjTextBox.LostFocus
+    Private Sub StoreFourthSeries(ByVal sender As Object, ByVal e As System.EventArgs) Handles DjTextBox.LostFocus
         ' CSng throws on text that is not a number.
         MinValues(MaxFirstArraysDim) = CSng(SourceTextBox.Text)
 

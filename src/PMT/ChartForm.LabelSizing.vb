@@ -32,7 +32,7 @@ Partial Public Class ChartForm
         End Try
     End Sub
 
-    Private Sub HandleHelpRequest(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpClick(ByVal sender As Object, ByVal e As System.EventArgs)
         HilfeAufrufen()
     End Sub
 

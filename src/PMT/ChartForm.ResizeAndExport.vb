@@ -20,7 +20,7 @@ Partial Public Class ChartForm
     ''' <summary>
     ''' This is also called directly with Nothing arguments, which are never read.
     ''' </summary>
-    Private Sub LoadGridData(ByVal a As Object, ByVal b As EventArgs) Handles Me.Resize
+    Private Sub OnFormResize(ByVal a As Object, ByVal b As EventArgs) Handles Me.Resize
         Dim i As Int32
 
         Dim gx As C1FlexGrid = DirectCast(GetPrimaryGrid(Me), C1FlexGrid)
@@ -63,17 +63,17 @@ Partial Public Class ChartForm
 
     End Sub
 
-    Private Sub ResetGridView(ByVal a As Object, ByVal b As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal a As Object, ByVal b As EventArgs) Handles DruckenToolStripMenuItem.Click
         SetHelperValue(DirectCast(GetContextMenuSourceControl(GetGridContextMenu(Me)), C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal a As Object, ByVal b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
         BindHelperValue(DirectCast(GetContextMenuSourceControl(GetGridContextMenu(Me)), C1FlexGrid), GetResourceObject(2540))
 
     End Sub
 
-    Private Sub HighlightGridRange(ByVal a As Object, ByVal b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal a As Object, ByVal b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim iRows, i2Cols As Int32
 
@@ -94,10 +94,10 @@ Partial Public Class ChartForm
 
     End Sub
 
-    Private Sub SelectGridRange(ByVal a As Object, ByVal b As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal a As Object, ByVal b As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim iRows, i2Cols As Int32
 
-        ' This uses the same name matching as HighlightGridRange, so a grid with no matching name
+        ' This uses the same name matching as OnTexCopyClick, so a grid with no matching name
         ' also passes 0 rows and 0 columns.
         Select Case CStr(GetControlName(GetContextMenuSourceControl(GetGridContextMenu(Me))))
 
@@ -195,21 +195,21 @@ Partial Public Class ChartForm
 
     End Sub
 
-    Private Sub OnSaveClick(ByVal a As Object, ByVal b As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal a As Object, ByVal b As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(ByVal a As Object, ByVal b As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal a As Object, ByVal b As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(ByVal a As Object, ByVal b As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal a As Object, ByVal b As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnSizerResize(ByVal a As Object, ByVal b As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(ByVal a As Object, ByVal b As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' Sizer changes rerun the same column and heading layout as a form resize.
-        LoadGridData(Nothing, Nothing)
+        OnFormResize(Nothing, Nothing)
     End Sub
 
     Private Sub OnLayoutRefresh(ByVal a As Object, ByVal b As EventArgs)
@@ -229,7 +229,7 @@ Partial Public Class ChartForm
                 .Text = GetResourceObject(2650)
                 ' Keeps the font name, style and unit, and makes it 2 units larger.
                 .Font = New Font(.Font.Name, .Font.Size + 2.0F, .Font.Style, .Font.Unit)
-                AddHandler popupMenu.Click, AddressOf HandleHelpRequest
+                AddHandler popupMenu.Click, AddressOf OnHelpClick
             End With
 
             Dim itemCount As Integer = GetArrangedElementCount(GetToolStripItems(GetMainMenuStrip(Me)))

@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class ChartForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub InitializeComponent(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ctrl As Control
         Dim mainGrid As C1FlexGrid
         Dim headerRange As CellRange
@@ -164,7 +164,7 @@ Partial Public Class ChartForm
         AddMouseLeaveHandler(styledButton, New EventHandler(AddressOf pomall.Button_MouseLeave))
         styledButton = Nothing
 
-        LoadGridData(Nothing, Nothing)
+        OnFormResize(Nothing, Nothing)
     End Sub
 End Class
 End Namespace
