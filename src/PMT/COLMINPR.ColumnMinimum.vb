@@ -143,7 +143,7 @@ Partial Public Class COLMINPR
         SetEditCancel(e, True)
     End Sub
 
-    Private Sub ApplyCellStyles(sender As Object, e As EventArgs) Handles NTbox.LostFocus
+    Private Sub ValidateSizeBox(sender As Object, e As EventArgs) Handles NTbox.LostFocus
         Dim range As CellRange
 
         ' The size entry is kept between 2 and 50 inclusive, and the grid is restyled only inside
@@ -165,15 +165,15 @@ Partial Public Class COLMINPR
         End If
     End Sub
 
-    Private Sub ConfigureFlexGrid(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyGridConfiguration(CType(GetContextMenuSource(GetContextMenuStrip1(Me)), C1FlexGrid), GetString(2540))
     End Sub
 
-    Private Sub ResetFlexGrid(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ResetGridConfiguration(CType(GetContextMenuSource(GetContextMenuStrip1(Me)), C1FlexGrid), GetString(2540))
     End Sub
 
-    Private Sub RefreshGridSelection(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -186,7 +186,7 @@ Partial Public Class COLMINPR
         UpdateGridSelection(CType(GetContextMenuSource(GetContextMenuStrip1(Me)), C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub RefreshGridLayout(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -197,7 +197,7 @@ Partial Public Class COLMINPR
         UpdateGridLayout(CType(GetContextMenuSource(GetContextMenuStrip1(Me)), C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub ClearLabelsInLayout(sender As Object, e As EventArgs)
+    Private Sub SelectFirstLayoutLabel(sender As Object, e As EventArgs)
         Dim child As Control = Nothing
         Try
             ' The first Label found in a TableLayoutPanel inside a C1Sizer gets the selection. Any
