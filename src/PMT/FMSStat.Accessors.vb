@@ -150,7 +150,7 @@ Partial Public Class FMSStat
     ''' <summary>
     ''' Anchor of the shown rate, ratio and count boxes (left, as the table's columns).
     ''' </summary>
-    Friend Shared Function ReadControlLeft(ByVal target As Object) As Integer
+    Friend Shared Function GetBoxAnchor(ByVal target As Object) As Integer
         Return AnchorStyles.Left
     End Function
 

@@ -23,7 +23,7 @@ Namespace PMT
             ' -1 means the statistics have not been loaded for this run, so they are loaded once
             ' before any stage uses them.
             If _selectedRow = -1 Then
-                LoadStatistics()
+                ReadStationInputs()
                 _selectedRow = 0
             End If
             ' List2 is cut back to its header row on every click, so each stage shows only its own

@@ -11,7 +11,7 @@ Partial Public Class FMSStat
     Dim _fourthBuckets(10) As Single
     Dim _fifthBuckets(10) As Single
 
-    Private Sub FillStatisticsGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -24,7 +24,7 @@ Partial Public Class FMSStat
         ForwardRangeSecond(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         FormatGridColumns(Nothing, Nothing)
     End Sub
 
@@ -62,7 +62,7 @@ Partial Public Class FMSStat
         lblAnzahlServer.Text = Localization.SharedState.ServerCount & ""
     End Sub
 
-    Private Sub LoadHelpContent(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Try
             lblAnzahlStationen.Select()
         Catch ex As Exception

@@ -7,7 +7,7 @@ Partial Public Class FMSStat
     ''' Modes 1, 2 and 3 fill slots 1 to 4, 6 and 3; slot 0 is never written, so each array needs at
     ''' least seven elements. Any other value still resets layout, selection and grids.
     ''' </summary>
-    Private Sub UpdateStatistics(ByVal na As Integer)
+    Private Sub LoadExample(ByVal na As Integer)
         If na = 1 Then
             ' Set before the label, which is formatted from it.
             _currentIndex = 4
@@ -69,16 +69,16 @@ Partial Public Class FMSStat
         SetGridRowCount(ReadGridRows(GetList2(Me)), 1)
     End Sub
 
-    Private Sub OnStatModeOne(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        UpdateStatistics(1)
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        LoadExample(1)
     End Sub
 
-    Private Sub OnStatModeTwo(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        UpdateStatistics(2)
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub OnStatModeThree(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        UpdateStatistics(3)
+    Private Sub OnExample3Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
 End Class
 End Namespace

@@ -10,7 +10,7 @@ Partial Class FMSStat
         End If
         Me.KeyPreview = True
         Me.AcceptButton = Me.Button1
-        UpdateStatistics(1)
+        LoadExample(1)
 
         CustomStyle = Me.List1.Styles.Add("")
         CustomStyle.ForeColor = Color.Red

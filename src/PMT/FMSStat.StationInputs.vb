@@ -80,7 +80,7 @@ Partial Public Class FMSStat
         Next
     End Sub
 
-    Public Sub LoadStatistics()
+    Public Sub ReadStationInputs()
         ' The arrays are indexed from 1, so they need an upper bound of at least 10 before this
         ' call. Stations 1 to 3 are always read, and CSng throws on an empty box.
         _arrivalRates(1) = CSng(TextBox1.Text)
@@ -140,19 +140,19 @@ Partial Public Class FMSStat
         End If
     End Sub
 
-    Private Sub HandleReset(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub ApplyGridAction(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ForwardPairFirst(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupEntry(2540))
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ForwardPairSecond(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupEntry(2540))
     End Sub
 
-    Private Sub RefreshGridLayout(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = GetLookupEntry(32502) Then
