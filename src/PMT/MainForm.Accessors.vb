@@ -33,7 +33,7 @@ Partial Public Class MainForm
         Return DirectCast(target, MainForm).KopierenToolStripMenuItem
     End Function
 
-    Friend Shared Function GetDisplayComponent(ByVal target As Object) As Object
+    Friend Shared Function GetErrorProvider(ByVal target As Object) As Object
         Return DirectCast(target, MainForm).ErrorProvider1
     End Function
 
@@ -517,7 +517,7 @@ Partial Public Class MainForm
         DirectCast(target, MainForm).TabPage3 = value
     End Sub
 
-    Friend Shared Function GetFormHost(ByVal target As Object) As Object
+    Friend Shared Function GetChartView(ByVal target As Object) As Object
         Return DirectCast(target, MainForm).FlexChart1
     End Function
 
@@ -700,11 +700,11 @@ Partial Public Class MainForm
     End Property
 
     ' A box's value left its range: show the message and put the limit in (as ShowIndexError).
-    Friend Shared Sub SetIndexedValue(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+    Friend Shared Sub ShowLowerLimitError(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
         Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
     End Sub
 
-    Friend Shared Sub SetIndexedCell(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+    Friend Shared Sub ShowUpperLimitError(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
         Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
     End Sub
 

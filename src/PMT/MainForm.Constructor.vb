@@ -30,7 +30,7 @@ Partial Public Class MainForm
     ''' Sizes are taken from whichever of the three grids opened the context menu. If no name
     ''' matches, both counts stay 0 when passed on.
     ''' </summary>
-    Private Sub RefreshFirstGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If Me.ContextMenuStrip1.SourceControl.Name = CreateFromIndex(32502) Then
@@ -49,10 +49,10 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Uses the same grid lookup as RefreshFirstGrid, then calls SetGridRange instead of
+    ''' Uses the same grid lookup as OnTexCopyClick, then calls SetGridRange instead of
     ''' SetGridCell.
     ''' </summary>
-    Private Sub RefreshSecondGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If Me.ContextMenuStrip1.SourceControl.Name = CreateFromIndex(32502) Then
@@ -133,7 +133,7 @@ Partial Public Class MainForm
     ''' Only the first Label inside a TableLayoutPanel under a top-level C1Sizer is selected. The
     ''' method then returns, and later panels are left untouched.
     ''' </summary>
-    Private Sub ApplyLabelStylesToPanels(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub SelectFirstLayoutLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Dim p As Control
         Try
             Dim m As Control

@@ -131,7 +131,7 @@ Namespace PMT
 
             ' With AcceptButton set, pressing Enter in the panel text boxes clicks Button1.
             Me.AcceptButton = Button1
-            ReleaseFormState(GetFormHost(Me))
+            ReleaseFormState(GetChartView(Me))
 
             With MenuStrip1
                 ' The new Font keeps the name, style and unit and changes only the size to

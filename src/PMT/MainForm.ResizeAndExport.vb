@@ -65,7 +65,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -81,9 +81,9 @@ Partial Public Class MainForm
         SampleCount = CInt(Me.NpBox.Text)
 
         If SampleCount < 3 Then
-            Me.SetIndexedValue(Me.NpBox, 3, Localization.SharedState.RangeHint)
+            Me.ShowLowerLimitError(Me.NpBox, 3, Localization.SharedState.RangeHint)
         ElseIf SampleCount > 10 Then
-            Me.SetIndexedCell(Me.NpBox, 10, Localization.SharedState.RangeHint)
+            Me.ShowUpperLimitError(Me.NpBox, 10, Localization.SharedState.RangeHint)
         Else
             Me.Button1.Enabled = True
             Me.NpBox.Enabled = True
@@ -145,7 +145,7 @@ Partial Public Class MainForm
     ''' A sizer layout changes the grid sizes, so the widths are recomputed from the new client
     ''' size.
     ''' </summary>
-    Private Sub OnSizerLayout(sender As Object, e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(sender As Object, e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         FormatGridColumns(Nothing, Nothing)
     End Sub
 
@@ -217,24 +217,24 @@ Partial Public Class MainForm
         cp.PrintChart(eDruckart)
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnGridStateSave(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' Acts on the grid the menu was opened over. Saving and loading must use the same key.
         AssignControlValue(DirectCast(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "Schichtverhältnis")
     End Sub
 
-    Private Sub OnGridStateLoad(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         BindControlValue(DirectCast(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "Schichtverhältnis")
     End Sub
 

@@ -169,7 +169,7 @@ Partial Public Class MainForm
         EndGridUpdate(GetList1(Me))
         EndGridUpdate(GetList2(Me))
         EndGridUpdate(GetList3(Me))
-        OnSizerLayout(Nothing, Nothing)
+        OnSplitterMoved(Nothing, Nothing)
     End Sub
 
 End Class
