@@ -27,14 +27,14 @@ Partial Public Class RCPSPinventory
         ' Other pieces name two of the designer's controls differently: they are the same controls.
         List2 = List2Grid
         GAMSResultEinlesenToolStripMenuItem2 = GAMSResultEinlesenToolStripMenuItem
-        AddHandler Me.Load, AddressOf ApplyGridLayout2
-        AddHandler Me.Shown, AddressOf ReloadActivities
+        AddHandler Me.Load, AddressOf OnFormLoad
+        AddHandler Me.Shown, AddressOf OnFormShown
         AddHandler Me.FormClosed, AddressOf HandleFormClosed
         AddHandler Me.KeyPress, AddressOf HandleKeyPress
         AddHandler Button1.Click, AddressOf RunSchedule
         AddHandler cmdWeiter.Click, AddressOf OnInteractiveRequested
-        AddHandler NetzplanToolStripMenuItem.Click, AddressOf OnFormLoad3
-        AddHandler EndeToolStripMenuItem.Click, AddressOf OnFormLoad
+        AddHandler NetzplanToolStripMenuItem.Click, AddressOf OnNetworkPlanClick
+        AddHandler EndeToolStripMenuItem.Click, AddressOf OnExitClick
         AddHandler OeffnenToolStripMenuItem.Click, AddressOf OpenInventoryFile
         AddHandler SpeichernToolStripMenuItem.Click, AddressOf SaveInventoryData
         AddHandler VollstToolStripMenuItem.Click, AddressOf VollstToolStripMenuItem_Click
@@ -46,8 +46,8 @@ Partial Public Class RCPSPinventory
         AddHandler KapazitaetsbedarfToolStripMenuItem.Click, AddressOf UpdateSaveStates
         AddHandler PositionswertToolStripMenuItem.Click, AddressOf UpdateExportStates
         AddHandler GesamtanzahlAllerNachfolgerToolStripMenuItem.Click, AddressOf UpdateEditStates
-        AddHandler NRBox.TextChanged, AddressOf RefreshActivityCount
-        AddHandler NRBox.Validated, AddressOf ReloadAndSaveActivities
+        AddHandler NRBox.TextChanged, AddressOf ReadResourceCount
+        AddHandler NRBox.Validated, AddressOf UpdateResourceGrid
         ' Model files for the solvers.
         AddHandler OPLDateiErzeugenToolStripMenuItem.Click, AddressOf SaveOplFiles
         AddHandler GAMSDateiErzeugenToolStripMenuItem.Click, AddressOf ExportGamsModel
@@ -56,12 +56,12 @@ Partial Public Class RCPSPinventory
         AddHandler AMPLDateiNeosErzeugenToolStripMenuItem.Click, AddressOf HandleWriteSecondFileClick
         AddHandler OnlineOptimierenToolStripMenuItem.Click, AddressOf HandleExecuteClick
         AddHandler SystemGrid.ValidateEdit, AddressOf OnValidateEdit
-        AddHandler C1Sizer1.SplitterMoved, AddressOf OnSizerGridChanged
+        AddHandler C1Sizer1.SplitterMoved, AddressOf OnSplitterMoved
         ' Grid context menu: copy, copy as TeX, save as Excel, print.
-        AddHandler KopierenToolStripMenuItem.Click, AddressOf H0ToolStripMenuItem_Click
-        AddHandler TeXFormatToolStripMenuItem.Click, AddressOf OnFormLoad2
-        AddHandler ExcelSpeichernToolStripMenuItem.Click, AddressOf N7ToolStripMenuItem_Click
-        AddHandler DruckenToolStripMenuItem.Click, AddressOf PairToolStripMenuItem_Click
+        AddHandler KopierenToolStripMenuItem.Click, AddressOf OnCopyClick
+        AddHandler TeXFormatToolStripMenuItem.Click, AddressOf OnTexCopyClick
+        AddHandler ExcelSpeichernToolStripMenuItem.Click, AddressOf OnExcelSaveClick
+        AddHandler DruckenToolStripMenuItem.Click, AddressOf OnPrintClick
         ' Network diagram context menu.
         AddHandler AfSvgToolStripMenuItem.Click, AddressOf OnExportChartClick
         AddHandler AddflowSpeichernImWMFToolStripMenuItem.Click, AddressOf OnSaveChartClick
@@ -72,10 +72,10 @@ Partial Public Class RCPSPinventory
         AddHandler GanttSpeichernSvgToolStripMenuItem.Click, AddressOf OnExportImageClick
         AddHandler GanttSpeichernToolStripMenuItem.Click, AddressOf OnSaveGanttClick
         AddHandler GanttKopierenToolStripMenuItem.Click, AddressOf OnCopyGanttClick
-        AddHandler GanttDruckenToolStripMenuItem.Click, AddressOf OnFormLoad4
+        AddHandler GanttDruckenToolStripMenuItem.Click, AddressOf OnPrintGanttClick
         AddHandler ZeichenVergroessernToolStripMenuItem.Click, AddressOf OnIncreaseFontClick
         AddHandler ZeichenVerkleinernToolStripMenuItem.Click, AddressOf OnDecreaseFontClick
-        AddHandler PomGantt1.Resize, AddressOf UpdateTimeScale
+        AddHandler PomGantt1.Resize, AddressOf ScaleGanttFontsToHeight
     End Sub
 #End Region
 
@@ -89,7 +89,7 @@ Partial Public Class RCPSPinventory
     Friend Shared Function GetSystemGrid(form As RCPSPinventory) As Object
         Return form.SystemGrid
     End Function
-    Friend Shared Function GetStoredValue(form As RCPSPinventory) As Object
+    Friend Shared Function GetOperationGrid(form As RCPSPinventory) As Object
         Return form.OperationGrid
     End Function
     Friend Shared Function GetFirstGantt(form As RCPSPinventory) As Object
@@ -122,7 +122,7 @@ Partial Public Class RCPSPinventory
     Friend Shared Function GetResourceCountLabel(form As RCPSPinventory) As Object
         Return form.lblAnzahlRessourcen
     End Function
-    Friend Shared Function GetStateObject(form As RCPSPinventory) As Object
+    Friend Shared Function GetErrorProvider(form As RCPSPinventory) As Object
         Return form.ErrorProvider1
     End Function
     Friend Shared Function GetSaveFileDialog(form As RCPSPinventory) As Object
@@ -194,7 +194,7 @@ Partial Public Class RCPSPinventory
     Friend Shared Function GetEndeToolStripMenuItem(form As RCPSPinventory) As Object
         Return form.EndeToolStripMenuItem
     End Function
-    Friend Shared Function GetExcelCopyMenuItem(form As RCPSPinventory) As Object
+    Friend Shared Function GetTexCopyMenuItem(form As RCPSPinventory) As Object
         Return form.TeXFormatToolStripMenuItem
     End Function
     Friend Shared Function GetExcelSaveMenuItem(form As RCPSPinventory) As Object
@@ -569,31 +569,31 @@ Partial Public Class RCPSPinventory
         DirectCast(sizer, C1.Win.C1Sizer.C1Sizer).SplitterWidth = value
     End Sub
     ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
-    Friend Shared Sub ApplyPendingChanges(form As Object)
+    Friend Shared Sub CenterForm(form As Object)
         PMT.pomall.Zentrier(form)
     End Sub
     ''' <summary>Colours of the menus (pomall.UpdateClsMenuRendererColors).</summary>
-    Friend Shared Sub ResetState()
+    Friend Shared Sub UpdateMenuRendererColors()
         PMT.pomall.UpdateClsMenuRendererColors()
     End Sub
     ''' <summary>The program's forms (GetDefaultScreen).</summary>
-    Friend Shared Function GetDefaultValue() As Object
+    Friend Shared Function GetMyForms() As Object
         Return GetDefaultScreen()
     End Function
     Friend Shared Sub ShowModalDialog(form As Object, owner As Object)
         ShowFormDialog(form, owner)
     End Sub
     ''' <summary>Priority orders (pomall's index sorts of integer values).</summary>
-    Friend Shared Sub ForwardFirstOperation(count As Integer, values As Object, order As Object)
+    Friend Shared Sub SortWithIndexAscending(count As Integer, values As Object, order As Object)
         PMT.pomall.piksort2up(count, values, order)
     End Sub
-    Friend Shared Sub ForwardSecondOperation(count As Integer, values As Object, order As Object)
+    Friend Shared Sub SortWithIndexDescending(count As Integer, values As Object, order As Object)
         PMT.pomall.piksort2down(count, values, order)
     End Sub
 #End Region
 
 #Region "Arrays, numbers, text, files"
-    Friend Shared Sub SetOperationOffset(operation As Object, value As Single)
+    Friend Shared Sub SetOperationShadowWidth(operation As Object, value As Single)
         DirectCast(operation, GanttProperties.OperationProperties).ShadowWidth = value
     End Sub
     Friend Shared Sub ShowHelpTopic(form As Object, url As Object)
@@ -688,10 +688,10 @@ Partial Public Class RCPSPinventory
     Friend Shared Function GetPeriode(entry As Object) As Single
         Return DirectCast(entry, Geometry.UiDefaults.PeriodData).Periode
     End Function
-    Friend Shared Sub ApplyPeriode(entry As Object, value As Single)
+    Friend Shared Sub SetMaterialbedarf(entry As Object, value As Single)
         DirectCast(entry, Geometry.UiDefaults.PeriodData).Materialbedarf = value
     End Sub
-    Friend Shared Function ComputePeriode(entry As Object) As Single
+    Friend Shared Function GetMaterialbedarf(entry As Object) As Single
         Return DirectCast(entry, Geometry.UiDefaults.PeriodData).Materialbedarf
     End Function
 #End Region

@@ -103,7 +103,7 @@ Partial Public Class RCPSPinventory
                         Amounts(act) = CInt(UiDefaults.Factors(act))
                     End If
                 Next act
-                Call ForwardFirstOperation(_activityCount, Amounts, order)
+                Call SortWithIndexAscending(_activityCount, Amounts, order)
 
             Case 2
                 For act = 1 To _activityCount
@@ -111,7 +111,7 @@ Partial Public Class RCPSPinventory
                         Amounts(act) = CInt(UiDefaults.Factors(act))
                     End If
                 Next act
-                Call ForwardSecondOperation(_activityCount, Amounts, order)
+                Call SortWithIndexDescending(_activityCount, Amounts, order)
 
             Case 3
                 For act = 1 To _activityCount
@@ -119,13 +119,13 @@ Partial Public Class RCPSPinventory
                         Amounts(act) = UiDefaults.ChildCounts(act)
                     End If
                 Next act
-                Call ForwardSecondOperation(_activityCount, Amounts, order)
+                Call SortWithIndexDescending(_activityCount, Amounts, order)
 
             Case 4
                 For act = 1 To _activityCount
                     Amounts(act) = CInt(Residuals(act))
                 Next act
-                Call ForwardSecondOperation(_activityCount, Amounts, order)
+                Call SortWithIndexDescending(_activityCount, Amounts, order)
 
             Case 5
                 For act = 1 To _activityCount
@@ -137,7 +137,7 @@ Partial Public Class RCPSPinventory
                     ' factor. For example, a factor of 3 with values 2 and 4 gives 18.
                     Amounts(act) = CInt(UiDefaults.Factors(act) * total)
                 Next act
-                Call ForwardSecondOperation(_activityCount, Amounts, order)
+                Call SortWithIndexDescending(_activityCount, Amounts, order)
 
             Case 6
                 ' Adds the successors' Factors, not their Amounts, so the result is the same in
@@ -149,7 +149,7 @@ Partial Public Class RCPSPinventory
                         Amounts(act) = CInt(Amounts(act) + UiDefaults.Factors(UiDefaults.Ranks(act, other)))
                     Next other
                 Next act
-                Call ForwardSecondOperation(_activityCount, Amounts, order)
+                Call SortWithIndexDescending(_activityCount, Amounts, order)
 
             Case 7
                 ReDim direct(_activityCount, _activityCount)
@@ -195,7 +195,7 @@ Partial Public Class RCPSPinventory
                         End If
                     Next act
                 Next other
-                Call ForwardSecondOperation(_activityCount, Amounts, order)
+                Call SortWithIndexDescending(_activityCount, Amounts, order)
 
         End Select
 

@@ -11,7 +11,7 @@ Partial Public Class RCPSPinventory
 
 
 
-    Private Sub RefreshActivityCount(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReadResourceCount(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             ' If parsing fails, the assignment is skipped and _resourceCount keeps its previous
             ' value.
@@ -24,7 +24,7 @@ Partial Public Class RCPSPinventory
         OPLDateienSchreiben()
     End Sub
 
-    Private Sub RunSecondaryHandler(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReapplyGridLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' ApplyGridLayout receives no sender or event args here, so it must not rely on them.
         ApplyGridLayout(Nothing, Nothing)
     End Sub
@@ -168,7 +168,7 @@ Partial Public Class RCPSPinventory
         SetToolStripItemText(GetEndeToolStripMenuItem(Me), Localization.SharedState.ExitText)
         SetToolStripItemText(GetBerechnungenToolStripMenuItem(Me), Localization.SharedState.CalculationsText)
         SetToolStripItemText(GetCopyMenuItem(Me), Localization.SharedState.CopyText)
-        SetToolStripItemText(GetExcelCopyMenuItem(Me), Localization.SharedState.ExcelCopyText)
+        SetToolStripItemText(GetTexCopyMenuItem(Me), Localization.SharedState.ExcelCopyText)
         SetToolStripItemText(GetExcelSaveMenuItem(Me), Localization.SharedState.ExcelSaveText)
         SetToolStripItemText(GetPrintMenuItem(Me), Localization.SharedState.PrintText)
         ' The network SVG and WMF items share their suffix resources with the Gantt save items
@@ -210,14 +210,14 @@ Partial Public Class RCPSPinventory
         RankActivities(_bestValue)
     End Sub
 
-    Private Sub ReloadActivities(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnFormShown(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             SelectControl(GetOperationCountLabel(Me))
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub ReloadAndSaveActivities(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateResourceGrid(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             ' If parsing fails, FillResourceGrid is skipped along with the assignment.
             Me._resourceCount = ToIntegerValue(GetTextBoxText(GetNrBox(Me)))
@@ -226,7 +226,7 @@ Partial Public Class RCPSPinventory
         End Try
     End Sub
 
-    Private Sub ResetOnDisplay(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ReloadInputData(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ReadInputData()
     End Sub
 

@@ -204,7 +204,7 @@ Partial Public Class RCPSPinventory
         Return DirectCast(target, Operation).Style
     End Function
 
-    Friend Shared Sub DispatchToChartHelper(index As Integer, first As Object, second As Object)
+    Friend Shared Sub SortKeyedPairs(index As Integer, first As Object, second As Object)
         Global.Helpers.FlexGridHelpers.SortKeyedArrays(index, first, second)
     End Sub
 
@@ -270,11 +270,11 @@ Partial Public Class RCPSPinventory
         Return DirectCast(target, ContextMenuStrip).SourceControl
     End Function
 
-    Friend Shared Sub CallChartHelperPair(first As Object, second As Object)
+    Friend Shared Sub PrintGrid(first As Object, second As Object)
         Global.Helpers.FlexGridHelpers.PrintGridReport(first, second)
     End Sub
 
-    Friend Shared Sub CallChartHelperN7(first As Object, second As Object)
+    Friend Shared Sub ExportGrid(first As Object, second As Object)
         Global.Helpers.FlexGridHelpers.ExportGridToFile(first, second)
     End Sub
 
@@ -282,11 +282,11 @@ Partial Public Class RCPSPinventory
         Return DirectCast(target, Control).Name
     End Function
 
-    Friend Shared Sub CallChartHelperH0(target As Object, first As Integer, second As Integer)
+    Friend Shared Sub CopyGridReport(target As Object, first As Integer, second As Integer)
         Global.Helpers.FlexGridHelpers.ExportMatrixReport(target, first, second)
     End Sub
 
-    Friend Shared Sub CallChartHelperGc(target As Object, first As Integer, second As Integer)
+    Friend Shared Sub CopyGridSelection(target As Object, first As Integer, second As Integer)
         Global.Helpers.FlexGridHelpers.SortMatrix(target, first, second)
     End Sub
 

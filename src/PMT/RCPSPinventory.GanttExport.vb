@@ -22,7 +22,7 @@ Namespace PMT
             DirectCast(sender, WebBrowser).ShowPrintDialog()
             DirectCast(sender, WebBrowser).Dispose()
         End Sub
-        Private Sub OnFormLoad4(sender As Object, e As EventArgs)
+        Private Sub OnPrintGanttClick(sender As Object, e As EventArgs)
             ' The path is fixed, so every call targets the same desktop file.
             Dim PfadDesktop = Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + "\Ressource.png"
             ExportReport(PfadDesktop)

@@ -98,7 +98,7 @@ Partial Public Class RCPSPinventory
     Private Sub HandleOperationMouse(op As Operation, e As MouseEventArgs)
     End Sub
 
-    Private Sub UpdateTimeScale(sender As Object, e As EventArgs)
+    Private Sub ScaleGanttFontsToHeight(sender As Object, e As EventArgs)
         Dim height As Double = GetControlHeight(GetFirstGantt(Me))
         If _elapsedSeconds > 0 Then
             ' Fonts scale by the ratio of the new height to the last stored one, so 600 / 400 =

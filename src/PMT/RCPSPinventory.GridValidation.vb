@@ -27,7 +27,7 @@ Partial Public Class RCPSPinventory
         End If
 
         ' The earlier error is cleared first so it only remains if this edit fails.
-        SetValidationError(GetStateObject(Me), CType(sender, Control), "")
+        SetValidationError(GetErrorProvider(Me), CType(sender, Control), "")
         Try
             ' The parse result is discarded. If it throws, the edit is rejected in the Catch
             ' block.
@@ -58,7 +58,7 @@ Partial Public Class RCPSPinventory
         Catch ex As Exception
             ' On failure, the cell is blanked and the edit cancelled. Exiting here keeps the
             ' previous results.
-            SetValidationError(GetStateObject(Me), CType(sender, Control), ResourceKeys.CellText.InvalidValueText)
+            SetValidationError(GetErrorProvider(Me), CType(sender, Control), ResourceKeys.CellText.InvalidValueText)
             LateSetMember(LateGetMember(sender, Nothing, GetResourceByIndex(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceByIndex(2510), New Object() {""}, Nothing, Nothing, False, True)
             SetValidateEditCancel(e, True)
             Exit Sub

@@ -49,14 +49,14 @@ Partial Public Class RCPSPinventory
 
         ' The flag is cleared on every key press, so a valid key removes the message left by an
         ' earlier rejected one.
-        SetValidationError(GetStateObject(Me), GetGridEditor(Flex), "")
+        SetValidationError(GetErrorProvider(Me), GetGridEditor(Flex), "")
 
         If GetEditColumn(e) > 0 Then
             ' And binds tighter than Or, so the "not yet present" test applies only to the
             ' separator key: digits and control keys always pass, and a second separator is
             ' flagged.
             If Not (IsDigitChar(GetEditKeyChar(e)) Or IsControlChar(GetEditKeyChar(e)) Or CStr(GetEditKeyChar(e)) = Global.Geometry.UiDefaults.DefaultValue And FindTextIndex(GetControlText(GetGridEditor(Flex)), Global.Geometry.UiDefaults.DefaultValue) = -1) Then
-                SetValidationError(GetStateObject(Me), GetGridEditor(Flex), Global.Localization.SharedState.OkOnly2)
+                SetValidationError(GetErrorProvider(Me), GetGridEditor(Flex), Global.Localization.SharedState.OkOnly2)
                 SetKeyHandled(e, True)
             End If
         End If
@@ -66,12 +66,12 @@ Partial Public Class RCPSPinventory
 
         Dim Flex As C1FlexGrid = DirectCast(sender, C1FlexGrid)
 
-        SetValidationError(GetStateObject(Me), GetGridEditor(Flex), "")
+        SetValidationError(GetErrorProvider(Me), GetGridEditor(Flex), "")
 
         ' Unlike NumeinFGKont, row 0 is skipped here too, and no decimal separator is accepted.
         If GetEditColumn(e) > 0 And GetEditRow(e) > 0 Then
             If Not (IsDigitChar(GetEditKeyChar(e)) Or IsControlChar(GetEditKeyChar(e))) Then
-                SetValidationError(GetStateObject(Me), GetGridEditor(Flex), Global.Localization.SharedState.NumbersOnlyText)
+                SetValidationError(GetErrorProvider(Me), GetGridEditor(Flex), Global.Localization.SharedState.NumbersOnlyText)
                 SetKeyHandled(e, True)
             End If
         End If

@@ -142,16 +142,16 @@ Partial Public Class RCPSPinventory
         Next
     End Sub
 
-    Private Sub PairToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub OnPrintClick(sender As Object, e As EventArgs)
         ' If SourceControl is not a C1FlexGrid, CType throws InvalidCastException.
-        CallChartHelperPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceByIndex(2540))
+        PrintGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceByIndex(2540))
     End Sub
 
-    Private Sub N7ToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        CallChartHelperN7(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceByIndex(2540))
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs)
+        ExportGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceByIndex(2540))
     End Sub
 
-    Private Sub H0ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub OnCopyClick(sender As Object, e As EventArgs)
         ' Both counts stay 0 if the source grid's name matches none of the three names.
         Dim rowCount As Integer
         Dim colCount As Integer
@@ -165,7 +165,7 @@ Partial Public Class RCPSPinventory
             rowCount = ResultGrid.Rows.Count
             colCount = ResultGrid.Cols.Count
         End If
-        CallChartHelperH0(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+        CopyGridReport(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
 End Class

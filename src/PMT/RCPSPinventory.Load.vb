@@ -8,7 +8,7 @@ Partial Public Class RCPSPinventory
     ''' fonts. The tab control is hidden at the start and shown again only after every grid and font
     ''' has been set.
     ''' </summary>
-    Private Sub ApplyGridLayout2(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs)
         Dim i As Integer
         Dim j As Integer
         Dim u As Size
@@ -26,7 +26,7 @@ Partial Public Class RCPSPinventory
         Geometry.UiDefaults.StatusText = GetResourceByIndex(175866)
         ' Hidden here; the last line shows it again once page 0 is selected.
         SetControlVisible(GetTabControl1(Me), False)
-        ApplyPendingChanges(Me)
+        CenterForm(Me)
         If Geometry.UiDefaults.StartMaximized Then
             SetWindowState(Me, FormWindowState.Maximized)
         End If
@@ -47,7 +47,7 @@ Partial Public Class RCPSPinventory
         ' Every later loop bound and grid row count is derived from this value, so the sample data
         ' below must fill indices 1 to 8.
         _activityCount = 8
-        ResetState()
+        UpdateMenuRendererColors()
         ResultCount = 0
 
         ' Slots 1 to 20 are cleared, not just 1 to 8, so no values remain from an earlier, larger
@@ -374,7 +374,7 @@ Partial Public Class RCPSPinventory
         SetButtonAutoSize(btn, True)
 
         AddKeyPressEditHandler(GetSystemGrid(Me), New KeyPressEditEventHandler(AddressOf NumeinFG))
-        AddKeyPressEditHandler(GetStoredValue(Me), New KeyPressEditEventHandler(AddressOf NumeinFG))
+        AddKeyPressEditHandler(GetOperationGrid(Me), New KeyPressEditEventHandler(AddressOf NumeinFG))
         ' Runs after every grid has its rows, columns and font. It receives Nothing for sender and
         ' e, so it must not rely on either.
         ApplyGridLayout(Nothing, Nothing)

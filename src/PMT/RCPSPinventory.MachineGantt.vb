@@ -42,7 +42,7 @@ Partial Public Class RCPSPinventory
         ' customize time axis
         SetTickLabelShift(GetMajorTickStep(GetGanttChart(chart.Defaults)), 999999)
         SetTickLabelShift(GetMinorTickStep(GetGanttChart(chart.Defaults)), 0)
-        SetOperationOffset(GetGanttOperation(chart.Defaults), 0)
+        SetOperationShadowWidth(GetGanttOperation(chart.Defaults), 0)
         SetChartUnits(GetGanttChart(chart.Defaults), GanttProperties.DateUnits.Hours)
         SetTickDateFormat(GetMajorTickStep(GetGanttChart(chart.Defaults)), GetResourceByIndex(21776))
         SetTickDateFormat(GetMinorTickStep(GetGanttChart(chart.Defaults)), GetResourceByIndex(21776))
@@ -168,7 +168,7 @@ Partial Public Class RCPSPinventory
                 u(v) = v
             Next
 
-            DispatchToChartHelper(points, pr, u)
+            SortKeyedPairs(points, pr, u)
 
             ' cumulative load
             ReDim w(1, points)

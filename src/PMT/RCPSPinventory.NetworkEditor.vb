@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class RCPSPinventory
     Inherits Form
 
-    Private Sub OnSizerGridChanged(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs)
         Dim i As Integer
         ' System grid columns 0-3 take 15%, 15%, 20% and 20% of the client width, which is 70% in
         ' all. At a width of 1000 that gives 150, 150, 200 and 200.
@@ -88,7 +88,7 @@ Partial Public Class RCPSPinventory
         End If
     End Sub
 
-    Private Sub OnFormLoad3(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnNetworkPlanClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim i As Integer
         Geometry.UiDefaults.MaxIndex = _activityCount
         ' The tables are filled before the modal dialog and read back after it returns, so
@@ -97,7 +97,7 @@ Partial Public Class RCPSPinventory
         ResetArrays()
         DatenUebergabe()
         Geometry.UiDefaults.EmptyText = GetResourceByIndex(53992)
-        ShowModalDialog(GetEditor(GetDefaultValue()), Me)
+        ShowModalDialog(GetEditor(GetMyForms()), Me)
         ClearItems(GetAddFlowControl(Me).Items)
         ClearGrid(GetResultGrid(Me), C1.Win.C1FlexGrid.ClearFlags.Content)
         GetResultGrid(Me)

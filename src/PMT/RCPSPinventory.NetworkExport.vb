@@ -11,7 +11,7 @@ Partial Public Class RCPSPinventory
     Inherits Form
 
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs)
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs)
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -27,7 +27,7 @@ Partial Public Class RCPSPinventory
 
         ' When the source control's name matches none of the branches, rowCount and colCount stay
         ' 0 and the helper is called with those zeros.
-        CallChartHelperGc(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+        CopyGridSelection(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
     Public Sub afChartSpeichern()
 

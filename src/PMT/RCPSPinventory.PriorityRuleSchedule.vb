@@ -46,7 +46,7 @@ Partial Public Class RCPSPinventory
 
         For row = 1 To _activityCount
             For res = 1 To _resourceCount
-                _precedenceMatrix(row, res) = CInt(GetStoredValue(Me)(row, res))
+                _precedenceMatrix(row, res) = CInt(GetOperationGrid(Me)(row, res))
             Next
         Next
 

@@ -32,7 +32,7 @@ Namespace PMT
             ' Time axis
             SetTickLabelShift(GetMajorTickStep(GetGanttChart(chart.Defaults)), 999999)
             SetTickLabelShift(GetMinorTickStep(GetGanttChart(chart.Defaults)), 0)
-            SetOperationOffset(GetGanttOperation(chart.Defaults), 0)
+            SetOperationShadowWidth(GetGanttOperation(chart.Defaults), 0)
             SetChartUnits(GetGanttChart(chart.Defaults), GanttProperties.DateUnits.Hours)
             SetTickDateFormat(GetMajorTickStep(GetGanttChart(chart.Defaults)), GetResourceByIndex(21776))
             SetTickDateFormat(GetMinorTickStep(GetGanttChart(chart.Defaults)), GetResourceByIndex(21776))
@@ -144,7 +144,7 @@ Namespace PMT
                 CType(GetFillColors(operationType), Color())(1) = Color.LightGray
             End If
             SetOperationHeight(operationType, 1)
-            SetOperationOffset(operationType, 0)
+            SetOperationShadowWidth(operationType, 0)
 
             ' Activities
             usageIndex = 0
@@ -187,7 +187,7 @@ Namespace PMT
                     CType(GetFillColors(GetOperationStyle(ganttOperation)), Color())(0) = Color.White
                     CType(GetFillColors(GetOperationStyle(ganttOperation)), Color())(1) = Color.White
                 End If
-                SetOperationOffset(GetOperationStyle(ganttOperation), 0)
+                SetOperationShadowWidth(GetOperationStyle(ganttOperation), 0)
                 ganttOperation = Nothing
 
                 ' Each activity that uses the current resource adds two events: plus its demand at
@@ -218,7 +218,7 @@ Namespace PMT
             ' The loop below pairs usageTimes(n) with _resourceUsage(1, usageOrder(n)). After this
             ' call, usageOrder(n) must still be the original event index whose time is
             ' usageTimes(n).
-            DispatchToChartHelper(usageIndex, usageTimes, usageOrder)
+            SortKeyedPairs(usageIndex, usageTimes, usageOrder)
 
             ' ReDim leaves column 0 at zero, and that column is the baseline read as n - 1 when n
             ' = 1. Row 0 holds the event time and row 1 the running usage. For example, events (2,

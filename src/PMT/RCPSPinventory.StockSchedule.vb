@@ -104,7 +104,7 @@ Namespace PMT
             ScheduleHorizon = CInt(ReadFloat(ConvertToString2(GetGridCell(GetSystemGrid(Me), _resourceCount + 1, 3))))
             entry = New UiDefaults.PeriodData()
             SetPeriode(entry, 0.0F)
-            ApplyPeriode(entry, ScheduleHorizon)
+            SetMaterialbedarf(entry, ScheduleHorizon)
             periods.Add(entry)
 
             Do While _bestValue > 7
@@ -338,7 +338,7 @@ Namespace PMT
                                 AddGridItem(GetList2Grid(Me), ConcatFourStrings(GetResourceByIndex(262496), currentTime.ToString(), GetResourceByIndex(6116), ScheduleHorizon.ToString()))
                                 entry = New UiDefaults.PeriodData()
                                 SetPeriode(entry, currentTime)
-                                ApplyPeriode(entry, ScheduleHorizon)
+                                SetMaterialbedarf(entry, ScheduleHorizon)
                                 periods.Add(entry)
                             End If
                         End If
@@ -422,7 +422,7 @@ Namespace PMT
                         AddGridItem(GetList2Grid(Me), ConcatFourStrings(GetResourceByIndex(262384), currentTime.ToString(), GetResourceByIndex(6116), ScheduleHorizon.ToString()))
                         entry = New UiDefaults.PeriodData()
                         SetPeriode(entry, currentTime)
-                        ApplyPeriode(entry, ScheduleHorizon)
+                        SetMaterialbedarf(entry, ScheduleHorizon)
                         periods.Add(entry)
                     End If
                 End If
@@ -466,7 +466,7 @@ Namespace PMT
             For Each period As UiDefaults.PeriodData In periods
                 periodValue = GetPeriode(period)
                 col1 = CStr(LeftPadString(periodValue.ToString(), 10))
-                periodValue = ComputePeriode(period)
+                periodValue = GetMaterialbedarf(period)
                 col2 = CStr(LeftPadString(periodValue.ToString(), 10))
                 AddGridItem(GetList2Grid(Me), ConcatThreeStrings(col1, GetResourceByIndex(2248), col2))
             Next
