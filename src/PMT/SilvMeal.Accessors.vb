@@ -396,7 +396,7 @@ Partial Public Class SilvMeal
     End Function
 
     ''' <summary>The demand of the period being entered.</summary>
-    Friend Shared Function GetDataTable(f As SilvMeal) As TextBox
+    Friend Shared Function GetDataTextBox(f As SilvMeal) As TextBox
         Return f.DataTextBox
     End Function
 

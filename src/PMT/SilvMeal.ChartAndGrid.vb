@@ -65,7 +65,7 @@ Partial Public Class SilvMeal
 
     End Sub
 
-    Private Sub OnSizerResizeColumns(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles PrimarySizer.SplitterMoved
+    Private Sub OnSplitterMoved(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles PrimarySizer.SplitterMoved
         Me.FlexList1.Cols(3).Width = CInt(Me.FlexList1.ClientSize.Width / 3)
         Me.FlexList1.Cols(0).Width = CInt((Me.FlexList1.ClientSize.Width - Me.FlexList1.Cols(3).Width) / 3)
         Me.FlexList1.Cols(1).Width = CInt((Me.FlexList1.ClientSize.Width - Me.FlexList1.Cols(3).Width) / 3)
@@ -74,16 +74,16 @@ Partial Public Class SilvMeal
     End Sub
 
 
-    Private Sub OnPrintClick2(sender As Object, e As EventArgs) Handles DataTextBox.Enter
+    Private Sub OnDataTextBoxEnter(sender As Object, e As EventArgs) Handles DataTextBox.Enter
         Me.txtDiscrete.SelectAll()
 
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles Cost1TextBox.Enter
+    Private Sub OnCost1TextBoxEnter(sender As Object, e As EventArgs) Handles Cost1TextBox.Enter
         Me.txtSilverMod.SelectAll()
     End Sub
 
-    Private Sub OnExportClick(sender As Object, e As EventArgs) Handles Cost3TextBox.Enter
+    Private Sub OnCost3TextBoxEnter(sender As Object, e As EventArgs) Handles Cost3TextBox.Enter
         Me.txtSilverFix.SelectAll()
     End Sub
 
@@ -100,16 +100,16 @@ Partial Public Class SilvMeal
 
     End Sub
 
-    Private Sub SaveGridLayout(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
         ' The grid is whichever control opened the menu. It must be a C1FlexGrid, or CType throws.
         SaveGridSettings(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub RestoreGridLayout(sender As Object, e As EventArgs) Handles SaveExcelMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles SaveExcelMenuItem.Click
         LoadGridSettings(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub PopulateGridValues(sender As Object, e As EventArgs) Handles CopyMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles CopyMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = "" Then
@@ -123,7 +123,7 @@ Partial Public Class SilvMeal
         FillGridValues(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub UpdateGridCells(sender As Object, e As EventArgs) Handles TexClipboardMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TexClipboardMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = "" Then

@@ -82,15 +82,15 @@ Namespace PMT
             PrintWithScale(pr, scale)
         End Sub
 
-        Private Sub OnSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveImageMenuItem.Click
+        Private Sub OnSaveImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveImageMenuItem.Click
             FlexchartSpeichern()
         End Sub
 
-        Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyImageMenuItem.Click
+        Private Sub OnCopyImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyImageMenuItem.Click
             FlexchartClipboard()
         End Sub
 
-        Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintImageMenuItem.Click
+        Private Sub OnPrintImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintImageMenuItem.Click
             FlexchartDrucken()
         End Sub
 
@@ -130,7 +130,7 @@ Namespace PMT
             BildKopierenToolStripMenuItem.Text = Localization.SharedState.CopyImageText
         End Sub
 
-        Private Sub OnRefreshClick(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub SelectSetupCostLabel(ByVal sender As Object, ByVal e As EventArgs)
             lblRuestkosten.Select()
         End Sub
 

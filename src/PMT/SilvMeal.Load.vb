@@ -7,7 +7,7 @@ Partial Public Class SilvMeal
     ''' Load-style handler that resets per-screen counters, fills default inputs, and lays out and
     ''' styles both grids, the menu, the Panel1 inputs and btnAddBack.
     ''' </summary>
-    Private Sub ApplyGridLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim Selon As C1.Win.C1FlexGrid.CellRange
         Dim Selon2 As C1.Win.C1FlexGrid.CellRange

@@ -33,8 +33,8 @@ Partial Public Class SilvMeal
         _dragStartX = CSng(GetTextBoxText(GetFirstTextBox(Me)))
         _dragStartY = CSng(GetTextBoxText(GetThirdTextBox(Me)))
         ' An empty demand changes no state; focus just returns to the entry box.
-        If Len(GetTextBoxText(GetDataTable(Me))) = 0 Then
-            FocusControl(GetDataTable(Me))
+        If Len(GetTextBoxText(GetDataTextBox(Me))) = 0 Then
+            FocusControl(GetDataTextBox(Me))
             Exit Sub
         End If
 
@@ -45,11 +45,11 @@ Partial Public Class SilvMeal
             If _lastIndex = -1 Then
                 _columnIndex = 1
                 _clickCount = _columnIndex
-                _rowHeights(_clickCount) = CSng(GetTextBoxText(GetDataTable(Me)))
+                _rowHeights(_clickCount) = CSng(GetTextBoxText(GetDataTextBox(Me)))
                 ' A zero first demand is refused before anything is stored or logged, so the run
                 ' still waits for its first period.
                 If _rowHeights(_clickCount) = 0 Then
-                    FocusControl(GetDataTable(Me))
+                    FocusControl(GetDataTextBox(Me))
                     Exit Sub
                 End If
                 ' A lot's total quantity is kept only at the lot's first period in _columnWidths.
@@ -82,7 +82,7 @@ Partial Public Class SilvMeal
                     MsgBox(ResourceKeys.CellText.TooManyPeriodsMessage & CreateLookupValue(28152), MsgBoxStyle.Critical, GetFormText(Me))
                     Exit Sub
                 End If
-                _rowHeights(_clickCount) = CSng(GetTextBoxText(GetDataTable(Me)))
+                _rowHeights(_clickCount) = CSng(GetTextBoxText(GetDataTextBox(Me)))
                 ' Demand in period t is carried (t - start) periods at h each. With a per-lot cost
                 ' of 100, h = 1, d2 = 20 and d3 = 30, the total is 100 + 20 = 120, then 120 + 60 =
                 ' 180.
@@ -161,9 +161,9 @@ Partial Public Class SilvMeal
                 ' In this method _clickCount is the offset of the current period from the lot's
                 ' first period, not the period number.
                 _clickCount = 0
-                _rowHeights(_columnIndex) = CSng(GetTextBoxText(GetDataTable(Me)))
+                _rowHeights(_columnIndex) = CSng(GetTextBoxText(GetDataTextBox(Me)))
                 If _rowHeights(_columnIndex) = 0 Then
-                    FocusControl(GetDataTable(Me))
+                    FocusControl(GetDataTextBox(Me))
                     Exit Sub
                 End If
                 _columnWidths(_columnIndex) = _rowHeights(_columnIndex + _clickCount)
@@ -192,14 +192,14 @@ Partial Public Class SilvMeal
                     MsgBox(ResourceKeys.CellText.TooManyPeriodsMessage & CreateLookupValue(28152), MsgBoxStyle.Critical, GetFormText(Me))
                     Exit Sub
                 End If
-                _rowHeights(_columnIndex + _clickCount) = CSng(GetTextBoxText(GetDataTable(Me)))
+                _rowHeights(_columnIndex + _clickCount) = CSng(GetTextBoxText(GetDataTextBox(Me)))
                 ' Period value is d * k * (k + 1) for offset k. With d2 = 20 it is 20 * 1 * 2 =
                 ' 40. With d3 = 30 it is 30 * 2 * 3 = 180, both within 200. With d4 = 40 it is 40
                 ' * 3 * 4 = 480, which closes the lot.
                 _dragOffsetY = _rowHeights(_columnIndex + _clickCount) * _clickCount * (_clickCount + 1)
                 _costValues(_columnIndex + _clickCount - 1) = _dragOffsetY
                 _holdingCostSeries(_columnIndex + _clickCount - 1) = Double.NaN
-                detail = CreateLookupValue(276868) & GetTextBoxText(GetDataTable(Me)) & CreateLookupValue(5354) & Format(_clickCount, CreateLookupValue(2254)) & CreateLookupValue(5354) & Format(_clickCount + 1, CreateLookupValue(2254)) & CreateLookupValue(44742) & Format(_dragOffsetY, CreateLookupValue(5492))
+                detail = CreateLookupValue(276868) & GetTextBoxText(GetDataTextBox(Me)) & CreateLookupValue(5354) & Format(_clickCount, CreateLookupValue(2254)) & CreateLookupValue(5354) & Format(_clickCount + 1, CreateLookupValue(2254)) & CreateLookupValue(44742) & Format(_dragOffsetY, CreateLookupValue(5492))
                 ' A tie with the limit still extends the lot.
                 If _dragOffsetY <= _unitCost Then
                     _columnWidths(_columnIndex) = _columnWidths(_columnIndex) + _rowHeights(_columnIndex + _clickCount)
@@ -245,9 +245,9 @@ Partial Public Class SilvMeal
             If _lastIndex = -1 Then
                 _columnIndex = 1
                 _clickCount = _columnIndex
-                _rowHeights(_clickCount) = CSng(GetTextBoxText(GetDataTable(Me)))
+                _rowHeights(_clickCount) = CSng(GetTextBoxText(GetDataTextBox(Me)))
                 If _rowHeights(_clickCount) = 0 Then
-                    FocusControl(GetDataTable(Me))
+                    FocusControl(GetDataTextBox(Me))
                     Exit Sub
                 End If
                 _columnWidths(_columnIndex) = _rowHeights(_clickCount)
@@ -274,13 +274,13 @@ Partial Public Class SilvMeal
                     MsgBox(ResourceKeys.CellText.TooManyPeriodsMessage & CreateLookupValue(28152), MsgBoxStyle.Critical, GetFormText(Me))
                     Exit Sub
                 End If
-                _rowHeights(_clickCount) = CSng(GetTextBoxText(GetDataTable(Me)))
+                _rowHeights(_clickCount) = CSng(GetTextBoxText(GetDataTextBox(Me)))
                 ' A demand of zero or less advances the period and logs a row. The open lot, its
                 ' total and its cost values are left as they were.
                 If _rowHeights(_clickCount) <= 0 Then
                     AddGridItem(GetFirstList(Me), Format(_clickCount, CreateLookupValue(2254)) & CreateLookupValue(275446) & Format(_clickCount, CreateLookupValue(2254)) & CreateLookupValue(5522) & Format(_dragOffsetX, CreateLookupValue(31726)))
                 Else
-                    _rowHeights(_clickCount) = CSng(GetTextBoxText(GetDataTable(Me)))
+                    _rowHeights(_clickCount) = CSng(GetTextBoxText(GetDataTextBox(Me)))
                     ' Same holding-cost total as Silver-Meal: 100 + 1 * 1 * 20 = 120 for d2 = 20,
                     ' then 120 + 2 * 30 = 180 for d3 = 30.
                     _scrollMaximum = _scrollMaximum + (_clickCount - _columnIndex) * _dragStartX * _rowHeights(_clickCount)
@@ -345,8 +345,8 @@ Partial Public Class SilvMeal
         ' Scrolls the lot grid so its newest row is in view.
         SetGridTopRow(GetFirstList(Me), GetRowCount(GetGridRows2(GetFirstList(Me))) - 1)
         ' Selecting the entry text lets the next demand be typed over the last one.
-        SelectAllText(GetDataTable(Me))
-        FocusControl(GetDataTable(Me))
+        SelectAllText(GetDataTextBox(Me))
+        FocusControl(GetDataTextBox(Me))
 
         Try
             Dim chart As C1.Win.Chart.FlexChart = CType(GetChartView(Me), C1.Win.Chart.FlexChart)

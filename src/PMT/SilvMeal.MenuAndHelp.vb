@@ -8,7 +8,7 @@ Partial Public Class SilvMeal
     ''' Shared by both method handlers. They must reset the same state and differ only in the
     ''' checked menu item, the chart title suffix and the row-1 header texts.
     ''' </summary>
-    Private Sub ApplyChartSettings(sender As Object, e As EventArgs) Handles GroffMenuItem.Click
+    Private Sub SelectGroffMethod(sender As Object, e As EventArgs) Handles GroffMenuItem.Click
         Dim chart As Object
 
         SetToolStripMenuItemChecked(GetSlidingLotSizeMenuItem(Me), False)
@@ -52,10 +52,10 @@ Partial Public Class SilvMeal
     End Sub
 
     ''' <summary>
-    ''' Same reset as ApplyChartSettings. Change both together so the methods start from identical
+    ''' Same reset as SelectGroffMethod. Change both together so the methods start from identical
     ''' state.
     ''' </summary>
-    Private Sub ResetChartLayout(sender As Object, e As EventArgs) Handles SilverMealMenuItem.Click
+    Private Sub SelectSilverMealMethod(sender As Object, e As EventArgs) Handles SilverMealMenuItem.Click
         Dim chart As Object
 
         SetToolStripMenuItemChecked(GetSlidingLotSizeMenuItem(Me), False)
@@ -92,7 +92,7 @@ Partial Public Class SilvMeal
         LateSetMemberComplex(LateGetMember(GetGridCellRange(GetFirstList(Me), 1, 0, 1, 3), Nothing, CreateLookupValue(276656), New Object() {}, Nothing, Nothing, Nothing), Nothing, CreateLookupValue(276676), New Object() {Helpers.FlexGridHelpers.AccentColor}, Nothing, Nothing, False, True)
     End Sub
 
-    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles ExitMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles ExitMenuItem.Click
         CloseForm(Me)
     End Sub
 

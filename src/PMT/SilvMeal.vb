@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class SilvMeal
     Inherits System.Windows.Forms.Form
 
-    Private Sub ExportReport(sender As Object, e As EventArgs) Handles DynamicLotSizeMenuItem.Click
+    Private Sub SelectSlidingLotSizeMethod(sender As Object, e As EventArgs) Handles DynamicLotSizeMenuItem.Click
         ' Exactly one lot-sizing method stays checked; the other two are cleared.
         GetSlidingLotSizeMenuItem(Me).Checked = True
         GetGroffMenuItem(Me).Checked = False
