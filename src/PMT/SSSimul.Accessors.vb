@@ -761,15 +761,15 @@ Partial Public Class SSSimul
 #Region "Random draws (the same as sqsimul's)"
     ''' <summary>A standard normal draw.</summary>
     Friend Shared Function GetHelperSingle() As Single
-        Return sqsimul.ReadTimeStep()
+        Return sqsimul.DrawStandardNormal()
     End Function
     ''' <summary>A draw from the discrete distribution values(1..n) with cumulative probabilities cumulative(0..n).</summary>
     Friend Shared Function CalcHelperSingle(values As Single(), cumulative As Single(), n As Integer) As Single
-        Return sqsimul.ComputeMetric(values, cumulative, n)
+        Return sqsimul.DrawDiscrete(values, cumulative, n)
     End Function
     ''' <summary>A gamma draw with shape and scale.</summary>
     Friend Shared Function CreateHelperObject(shape As Single, scale As Single) As Object
-        Return sqsimul.MakePair(shape, scale)
+        Return sqsimul.DrawGamma(shape, scale)
     End Function
 #End Region
 

@@ -81,11 +81,11 @@ Partial Public Class SampleSizeForm
 #Region "Random draws (the same as sqsimul's)"
     ''' <summary>A standard normal draw.</summary>
     Friend Shared Function GetHelperRandom() As Single
-        Return sqsimul.ReadTimeStep()
+        Return sqsimul.DrawStandardNormal()
     End Function
     ''' <summary>A gamma draw with shape and scale.</summary>
     Friend Shared Function CalculateHelperValue(shape As Single, scale As Single) As Object
-        Return sqsimul.MakePair(shape, scale)
+        Return sqsimul.DrawGamma(shape, scale)
     End Function
 #End Region
 

@@ -344,7 +344,7 @@ Partial Public Class sqsimul
     Friend Shared Function GetParameterControl(f As sqsimul) As TextBox
         Return f.SigmaValueBox
     End Function
-    Friend Shared Function GetPaymentTextBox(f As sqsimul) As TextBox
+    Friend Shared Function GetSigmaValueBox(f As sqsimul) As TextBox
         Return f.SigmaValueBox
     End Function
     Friend Shared Function GetQuantityControl(f As sqsimul) As TextBox
@@ -410,7 +410,7 @@ Partial Public Class sqsimul
     Friend Shared Function GetFirstButton(f As sqsimul) As Button
         Return f.Button1
     End Function
-    Friend Shared Function GetSimulationState(f As sqsimul) As Timer
+    Friend Shared Function GetTimer(f As sqsimul) As Timer
         Return f.Timer1
     End Function
     Friend Shared Function GetTabControl1(f As sqsimul) As TabControl
@@ -456,26 +456,26 @@ Partial Public Class sqsimul
 
 #Region "Grid jobs of the context menu (pomall)"
     ''' <summary>Saves the grid as an Excel file.</summary>
-    Friend Shared Sub AttachItem(grid As C1FlexGrid, workbook As Object)
+    Friend Shared Sub SaveGridAsExcel(grid As C1FlexGrid, workbook As Object)
         pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
     ''' <summary>Prints the grid.</summary>
-    Friend Shared Sub DetachItem(grid As C1FlexGrid, title As Object)
+    Friend Shared Sub PrintGrid(grid As C1FlexGrid, title As Object)
         pomall.fgDrucken(grid, title)
     End Sub
     ''' <summary>Copies the grid to the clipboard.</summary>
-    Friend Shared Sub ApplyCellRange(grid As C1FlexGrid, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGrid(grid As C1FlexGrid, rows As Integer, cols As Integer)
         pomall.fgKopieren(grid, rows, cols)
     End Sub
     ''' <summary>Copies the grid to the clipboard as a TeX table.</summary>
-    Friend Shared Sub ResetCellRange(grid As C1FlexGrid, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGridAsTex(grid As C1FlexGrid, rows As Integer, cols As Integer)
         pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 #End Region
 
 #Region "Random draws (pomall's generators)"
     ''' <summary>A standard normal draw (pomall.N01Gen).</summary>
-    Friend Shared Function ReadTimeStep() As Single
+    Friend Shared Function DrawStandardNormal() As Single
         Return pomall.N01Gen()
     End Function
 
@@ -483,12 +483,12 @@ Partial Public Class sqsimul
     ''' A draw from a discrete distribution: values(1..n) with cumulative probabilities
     ''' cumulative(1..n) (pomall.disc).
     ''' </summary>
-    Friend Shared Function ComputeMetric(values As Single(), cumulative As Single(), n As Integer) As Single
+    Friend Shared Function DrawDiscrete(values As Single(), cumulative As Single(), n As Integer) As Single
         Return pomall.disc(values, cumulative, n)
     End Function
 
     ''' <summary>A gamma draw with shape and scale (pomall.GamGen).</summary>
-    Friend Shared Function MakePair(shape As Single, scale As Single) As Object
+    Friend Shared Function DrawGamma(shape As Single, scale As Single) As Object
         Return pomall.GamGen(shape, scale)
     End Function
 #End Region
@@ -497,10 +497,10 @@ Partial Public Class sqsimul
     Friend Shared Function GetArrivalTime(item As Geometry.UiDefaults.ArrivalTimes) As Single
         Return item.Ankunft
     End Function
-    Friend Shared Function GetArrivalFloat(item As Geometry.UiDefaults.ArrivalTimes) As Single
+    Friend Shared Function GetArrivalEnd(item As Geometry.UiDefaults.ArrivalTimes) As Single
         Return item.Ende
     End Function
-    Friend Shared Sub AdvanceItem(item As Object, quantity As Single)
+    Friend Shared Sub SetArrivalEnd(item As Object, quantity As Single)
         DirectCast(item, Geometry.UiDefaults.ArrivalTimes).Ende = quantity
     End Sub
     Friend Shared Sub SetArrivalValue(item As Object, period As Single)
@@ -515,7 +515,7 @@ Partial Public Class sqsimul
     Private Sub DisposeFormBase(disposing As Boolean)
         MyBase.Dispose(disposing)
     End Sub
-    Friend Shared Function GetGridColumnCount(grid As Object) As ColumnCollection
+    Friend Shared Function GetGridColumns(grid As Object) As ColumnCollection
         Return DirectCast(grid, C1FlexGridBase).Cols
     End Function
 

@@ -7,7 +7,7 @@ Namespace PMT
     Partial Public Class sqsimul
         Inherits System.Windows.Forms.Form
 
-        Private Sub UpdateGridSizing(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+        Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
             Dim rowCount As Integer
             Dim colCount As Integer
 
@@ -16,7 +16,7 @@ Namespace PMT
             If ContextMenuStrip1.SourceControl.Name = "" Then
                 rowCount = FgWarten.Rows.Count
                 colCount = FgWarten.Cols.Count
-                ResetCellRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+                CopyGridAsTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
             End If
         End Sub
 
@@ -114,7 +114,7 @@ Namespace PMT
         Private Sub OnCopyImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
             FlexchartClipboard()
         End Sub
-        Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
+        Private Sub OnPrintImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
             FlexchartDrucken()
         End Sub
         ''' <summary>
@@ -228,7 +228,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub UpdateMenuState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtReview.Leave
+        Private Sub ValidateReviewBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtReview.Leave
             ' Val reads the leading number, so empty or non-numeric text gives 0, and CInt rounds
             ' 0.5 down to 0, so both trigger processing.
             If CInt(Val(ReviewTextBox.Text)) < 1 Then
@@ -238,7 +238,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnHelpRequested(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub OnHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
             HilfeAufrufen()
         End Sub
     End Class

@@ -52,7 +52,7 @@ Partial Public Class sqsimul
                 ' Keeps the default font's name, style and unit and only enlarges it by two
                 ' points.
                 .Font = New Font(.Font.Name, .Font.Size + 2.0F, .Font.Style, .Font.Unit)
-                AddHandler item.Click, AddressOf OnHelpRequested
+                AddHandler item.Click, AddressOf OnHelpClick
             End With
             Dim itemCount As Integer = MenuStrip1.Items.Count
             ' Count - 1 puts the entry before the last existing item; on an empty strip the index
@@ -111,7 +111,7 @@ Partial Public Class sqsimul
         CopyImageMenuItem.Text = SharedState.CopyImageText
     End Sub
 
-    Private Sub OnGridFlagsChanged(sender As Object, e As EventArgs) Handles WartezeitverteilungToolStripMenuItem.CheckedChanged
+    Private Sub OnWaitTimeMenuCheckedChanged(sender As Object, e As EventArgs) Handles WartezeitverteilungToolStripMenuItem.CheckedChanged
         If WaitTimeDistributionMenuItem.Checked Then
             UiDefaults.ShowWaitTimes = True
         Else
@@ -121,7 +121,7 @@ Partial Public Class sqsimul
         End If
     End Sub
 
-    Private Sub OnRefreshRequested(sender As Object, e As EventArgs) Handles WartezeitverteilungToolStripMenuItem.Click
+    Private Sub OnWaitTimeMenuClick(sender As Object, e As EventArgs) Handles WartezeitverteilungToolStripMenuItem.Click
         If WaitTimeDistributionMenuItem.Checked Then
             UiDefaults.ShowWaitTimes = True
             UiDefaults.RefreshWaitTimes = True
@@ -131,24 +131,24 @@ Partial Public Class sqsimul
         End If
     End Sub
 
-    Private Sub OnGridReset(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' The context menu must have been opened on a C1FlexGrid, or CType throws
         ' InvalidCastException.
-        AttachItem(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+        SaveGridAsExcel(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnGridRefresh(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
-        DetachItem(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnGridUpdate2(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then
             ' Sizes come from FgWarten, and FlexGrid counts include fixed rows and columns.
             rowCount = FgWarten.Rows.Count
             colCount = FgWarten.Cols.Count
-            ApplyCellRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+            CopyGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
         End If
     End Sub
 End Class

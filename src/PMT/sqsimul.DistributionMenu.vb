@@ -117,14 +117,14 @@ Namespace PMT
             If interval < 1 Then
                 Return
             End If
-            GetSimulationState(Me).Interval = interval
-            GetSimulationState(Me).Start()
-            Do While GetSimulationState(Me).Enabled
+            GetTimer(Me).Interval = interval
+            GetTimer(Me).Start()
+            Do While GetTimer(Me).Enabled
                 My.Application.DoEvents()
             Loop
         End Sub
 
-        Private Sub OnRunButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles NormalverteilungToolStripMenuItem.Click
+        Private Sub SelectNormalDistribution(ByVal sender As Object, ByVal e As EventArgs) Handles NormalverteilungToolStripMenuItem.Click
             GetNormalDistributionMenuItem(Me).Checked = True
             GetDiskreteDistributionMenuItem(Me).Checked = False
             GetGammaDistributionMenuItem(Me).Checked = False
@@ -140,7 +140,7 @@ Namespace PMT
             GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.StartCaption
         End Sub
 
-        Private Sub OnStatusUpdate(ByVal sender As Object, ByVal e As EventArgs) Handles DiskreteVerteilungToolStripMenuItem.Click
+        Private Sub SelectDiscreteDistribution(ByVal sender As Object, ByVal e As EventArgs) Handles DiskreteVerteilungToolStripMenuItem.Click
             GetNormalDistributionMenuItem(Me).Checked = False
             GetDiskreteDistributionMenuItem(Me).Checked = True
             GetGammaDistributionMenuItem(Me).Checked = False
@@ -177,7 +177,7 @@ Namespace PMT
             GetFirstButton(Me).Text = GetCaqrcObject(5418) & Localization.SharedState.StartCaption
         End Sub
 
-        Private Sub OnStopButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles GammaverteilungToolStripMenuItem.Click
+        Private Sub SelectGammaDistribution(ByVal sender As Object, ByVal e As EventArgs) Handles GammaverteilungToolStripMenuItem.Click
             GetNormalDistributionMenuItem(Me).Checked = False
             GetDiskreteDistributionMenuItem(Me).Checked = False
             GetGammaDistributionMenuItem(Me).Checked = True

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class sqsimul
         Inherits Form
 
-        Private Sub OnRefreshRequested2(sender As Object, e As EventArgs) Handles ExterneDateiToolStripMenuItem.Click
+        Private Sub SelectExternalFileDistribution(sender As Object, e As EventArgs) Handles ExterneDateiToolStripMenuItem.Click
             ' Only the external file menu item stays checked, so the distribution choices remain
             ' mutually exclusive.
             SetMenuItemChecked(GetNormalDistributionMenuItem(Me), False)
@@ -13,42 +13,42 @@ Namespace PMT
             SetMenuItemChecked(GetExternalFileMenuItem(Me), True)
             _currentPeriod = 3
             SetControlEnabled(GetEvRControl(Me), False)
-            SetControlEnabled(GetPaymentTextBox(Me), False)
+            SetControlEnabled(GetSigmaValueBox(Me), False)
             SetControlEnabled(GetMrControl(Me), False)
             ResetBuffers()
             ChartReset()
             SetButtonText(GetFirstButton(Me), ConcatStrings(GetCaqrcObject(5418), Localization.SharedState.StartCaption))
         End Sub
 
-        Private Sub OnExportRequested(sender As Object, e As EventArgs) Handles Timer1.Tick
-            StopTimer(GetSimulationState(Me))
+        Private Sub OnTimer1Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+            StopTimer(GetTimer(Me))
         End Sub
 
         Private Sub OnScaleChanged(sender As Object, e As EventArgs) Handles Text1.TextChanged
             ' A scale of zero or less stops the timer and sets the period count to 0.
             If ParseDouble(GetTextBoxText(GetText1Box(Me))) > 0 Then
-                SetTimerEnabled(GetSimulationState(Me), True)
+                SetTimerEnabled(GetTimer(Me), True)
                 ' The scale is stored in tenths, for example 1.2 becomes 12 periods.
                 _periodCount = CInt(RoundValue(ParseDouble(GetTextBoxText(GetText1Box(Me))) * 10.0))
             Else
-                SetTimerEnabled(GetSimulationState(Me), False)
+                SetTimerEnabled(GetTimer(Me), False)
                 _periodCount = 0
             End If
         End Sub
 
-        Private Sub OnSortToggled(sender As Object, e As EventArgs) Handles chkAutomatisch.CheckedChanged
+        Private Sub OnAutomaticCheckedChanged(sender As Object, e As EventArgs) Handles chkAutomatisch.CheckedChanged
             If IsCheckBoxChecked(GetAutomaticCheckBox(Me)) Then
                 ' Automatic mode uses -1 as the run count while the timer runs; manual mode resets
                 ' it to 0 and stops the timer.
                 _runCount = -1
-                SetTimerEnabled(GetSimulationState(Me), True)
+                SetTimerEnabled(GetTimer(Me), True)
             Else
                 _runCount = 0
-                SetTimerEnabled(GetSimulationState(Me), False)
+                SetTimerEnabled(GetTimer(Me), False)
             End If
         End Sub
 
-        Private Sub OnResizeGridColumns(sender As Object, e As EventArgs) Handles GraphikToolStripMenuItem.Click
+        Private Sub ToggleGraphMenuItem(sender As Object, e As EventArgs) Handles GraphikToolStripMenuItem.Click
             ' Each call flips the graph menu item between checked and unchecked.
             If IsMenuChecked(GetGraphMenuItem(Me)) Then
                 SetMenuItemChecked(GetGraphMenuItem(Me), False)
@@ -64,19 +64,19 @@ Namespace PMT
             ' Both probability grids split their client width evenly between the first two
             ' columns.
             Dim probLGrid As C1FlexGrid = CType(GetFgProbL(Me), C1FlexGrid)
-            column = GetColumnAt(GetGridColumnCount(probLGrid), 0)
+            column = GetColumnAt(GetGridColumns(probLGrid), 0)
             gridSize = GetClientSize(probLGrid)
             SetColumnWidth(column, CInt(RoundValue(gridSize.Width / 2)))
-            column = GetColumnAt(GetGridColumnCount(probLGrid), 1)
+            column = GetColumnAt(GetGridColumns(probLGrid), 1)
             gridSize = GetClientSize(probLGrid)
             SetColumnWidth(column, CInt(RoundValue(gridSize.Width / 2)))
             probLGrid = Nothing
 
             Dim probGrid As C1FlexGrid = CType(GetFgProb(Me), C1FlexGrid)
-            column = GetColumnAt(GetGridColumnCount(probGrid), 0)
+            column = GetColumnAt(GetGridColumns(probGrid), 0)
             gridSize = GetClientSize(probGrid)
             SetColumnWidth(column, CInt(RoundValue(gridSize.Width / 2)))
-            column = GetColumnAt(GetGridColumnCount(probGrid), 1)
+            column = GetColumnAt(GetGridColumns(probGrid), 1)
             gridSize = GetClientSize(probGrid)
             SetColumnWidth(column, CInt(RoundValue(gridSize.Width / 2)))
             probGrid = Nothing
@@ -84,20 +84,20 @@ Namespace PMT
             Dim waitGrid As C1FlexGrid = CType(GetFgWarten(Me), C1FlexGrid)
             ' The waiting grid splits its width one third to two thirds, for example 300 pixels
             ' gives 100 and 200.
-            column = GetColumnAt(GetGridColumnCount(waitGrid), 0)
+            column = GetColumnAt(GetGridColumns(waitGrid), 0)
             gridSize = GetClientSize(waitGrid)
             SetColumnWidth(column, CInt(RoundValue(gridSize.Width / 3)))
-            column = GetColumnAt(GetGridColumnCount(waitGrid), 1)
+            column = GetColumnAt(GetGridColumns(waitGrid), 1)
             gridSize = GetClientSize(waitGrid)
             SetColumnWidth(column, CInt(RoundValue(gridSize.Width / 3 * 2)))
             waitGrid = Nothing
         End Sub
 
-        Private Sub OnRowColChanged(sender As Object, e As RowColEventArgs) Handles fgProb.AfterEdit
+        Private Sub OnFgProbAfterEdit(sender As Object, e As RowColEventArgs) Handles fgProb.AfterEdit
             Summeausgeben()
         End Sub
 
-        Private Sub OnRowColChangedLast(sender As Object, e As RowColEventArgs) Handles fgProbL.AfterEdit
+        Private Sub OnFgProbLAfterEdit(sender As Object, e As RowColEventArgs) Handles fgProbL.AfterEdit
             SummeausgebenL()
         End Sub
 
@@ -120,14 +120,14 @@ Namespace PMT
 
             sum = 0
             ' Only rows 1 to _lastColumn are summed, matching the rows left filled by
-            ' OnGridUpdate.
+            ' ValidateMLCount.
             For row = 1 To _lastColumn
                 sum += ConvertToFloat(ToStringValue2(GetCellValue(GetFgProbL(Me), row, 1)))
             Next
             SetTextBoxText(GetSumLTextBox(Me), FormatValue(sum, GetCaqrcObject(31726)))
         End Sub
 
-        Private Sub OnGridUpdate(sender As Object, e As EventArgs) Handles ML.Leave
+        Private Sub ValidateMLCount(sender As Object, e As EventArgs) Handles ML.Leave
             Dim range As CellRange
 
             ' Counts below 1 after rounding are rejected; the text box is refilled and selected so
@@ -153,7 +153,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnGridRefresh2(sender As Object, e As EventArgs) Handles MarginResultBox.Leave
+        Private Sub ValidateMRCount(sender As Object, e As EventArgs) Handles MarginResultBox.Leave
             Dim range As CellRange
 
             If CInt(RoundValue(ParseDouble(GetTextBoxText(GetMrControl(Me))))) >= 1 Then
@@ -176,7 +176,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnChartSettingsChanged(sender As Object, e As EventArgs) Handles ExpectedValueBox.TextChanged
+        Private Sub OnExpectedValueChanged(sender As Object, e As EventArgs) Handles ExpectedValueBox.TextChanged
             Geometry.UiDefaults.EvRValue = ConvertToFloat(GetTextBoxText(GetEvRControl(Me)))
             ' Buffers are reset before the chart series are cleared, so the next redraw starts
             ' from empty data.
@@ -184,8 +184,8 @@ Namespace PMT
             ChartReset()
         End Sub
 
-        Private Sub OnPaymentSettingsChanged(sender As Object, e As EventArgs) Handles SigmaValueBox.TextChanged
-            Geometry.UiDefaults.PaymentValue = ConvertToFloat(GetTextBoxText(GetPaymentTextBox(Me)))
+        Private Sub OnSigmaValueChanged(sender As Object, e As EventArgs) Handles SigmaValueBox.TextChanged
+            Geometry.UiDefaults.PaymentValue = ConvertToFloat(GetTextBoxText(GetSigmaValueBox(Me)))
             ResetBuffers()
             ChartReset()
         End Sub

@@ -108,7 +108,7 @@ Namespace PMT
             ResetBuffers()
             ' The run handler is invoked directly with null sender and arguments, so it must not
             ' rely on either.
-            OnRunButtonClick(Nothing, Nothing)
+            SelectNormalDistribution(Nothing, Nothing)
             ' The counter is reset after the start-up run so that run does not count.
             _runCount = 0
             Text1.Text = GetCaqrcObject(2254)

@@ -190,20 +190,20 @@ Namespace PMT
                                         If slot > Geometry.UiDefaults.WaitingHistogram.Length - 1 Then
                                             ReDim Preserve Geometry.UiDefaults.WaitingHistogram(slot)
                                         End If
-                                        If remaining >= GetArrivalFloat(arrival) Then
-                                            remaining = remaining - GetArrivalFloat(arrival)
+                                        If remaining >= GetArrivalEnd(arrival) Then
+                                            remaining = remaining - GetArrivalEnd(arrival)
                                             ' CountOrders switches the histogram between counting
                                             ' backorders and summing quantities.
                                             If Geometry.UiDefaults.CountOrders Then
                                                 Geometry.UiDefaults.WaitingHistogram(slot) = Geometry.UiDefaults.WaitingHistogram(slot) + 1
                                             Else
-                                                Geometry.UiDefaults.WaitingHistogram(slot) = Geometry.UiDefaults.WaitingHistogram(slot) + GetArrivalFloat(arrival)
+                                                Geometry.UiDefaults.WaitingHistogram(slot) = Geometry.UiDefaults.WaitingHistogram(slot) + GetArrivalEnd(arrival)
                                             End If
                                             RecordList.Remove(arrival)
                                         Else
                                             ' A partly cleared backorder stays at the head of the
                                             ' queue with its reduced amount.
-                                            AdvanceItem(arrival, ToSingleValue(GetArrivalFloat(arrival) - remaining))
+                                            SetArrivalEnd(arrival, ToSingleValue(GetArrivalEnd(arrival) - remaining))
                                             If Geometry.UiDefaults.CountOrders Then
                                                 Geometry.UiDefaults.WaitingHistogram(slot) = Geometry.UiDefaults.WaitingHistogram(slot) + 1
                                             Else
@@ -218,7 +218,7 @@ Namespace PMT
                                     Try
                                         firstRow = GetFixedRowCount(GetGridRows(waitGrid))
                                         lastRow = GetRowCount(GetGridRows(waitGrid)) - 1
-                                        gridColumn = CType(GetColumnAt(GetGridColumnCount(waitGrid), 1), C1.Win.C1FlexGrid.Column)
+                                        gridColumn = CType(GetColumnAt(GetGridColumns(waitGrid), 1), C1.Win.C1FlexGrid.Column)
                                         ' Column 1 minimum goes into the column's user data for
                                         ' the owner-draw pass. Failures here are ignored.
                                         aggregate = AggregateRange(waitGrid, C1.Win.C1FlexGrid.AggregateEnum.Min, firstRow, GetColumnIndex(gridColumn), lastRow, GetColumnIndex(gridColumn))
@@ -245,11 +245,11 @@ Namespace PMT
                         Case 1
                             ' Normal demand: the draw is scaled by the standard deviation and
                             ' shifted by the mean.
-                            demand = ReadTimeStep() * ConvertToFloat(GetTextBoxText(GetStdDevControl(Me))) + ConvertToFloat(GetTextBoxText(GetEvRControl(Me)))
+                            demand = DrawStandardNormal() * ConvertToFloat(GetTextBoxText(GetStdDevControl(Me))) + ConvertToFloat(GetTextBoxText(GetEvRControl(Me)))
                         Case 2
-                            demand = ComputeMetric(PeakLevels, RecoveryLevels, _bestRun)
+                            demand = DrawDiscrete(PeakLevels, RecoveryLevels, _bestRun)
                         Case 0
-                            demand = ToSingleValue(MakePair(_meanDemand, _demandStdDev))
+                            demand = ToSingleValue(DrawGamma(_meanDemand, _demandStdDev))
                         Case 3
                             Try
                                 ' File mode reads one value per period. End of file stops the
@@ -312,7 +312,7 @@ Namespace PMT
                         If _backorderRate > 0 Then
                             pending = New Geometry.UiDefaults.ArrivalTimes()
                             SetArrivalValue(pending, _elapsedTicks2)
-                            AdvanceItem(pending, _backorderRate)
+                            SetArrivalEnd(pending, _backorderRate)
                             RecordList.Add(CType(pending, Geometry.UiDefaults.ArrivalTimes))
                         End If
                     End If
@@ -344,7 +344,7 @@ Namespace PMT
                                 ' because the countdown runs at the start of each following
                                 ' period. A lead time of 2 placed in period 10 arrives in period
                                 ' 13.
-                                _gridRowCount = CInt(RoundValue(ComputeMetric(StepWeights, StepRates, _lastColumn)))
+                                _gridRowCount = CInt(RoundValue(DrawDiscrete(StepWeights, StepRates, _lastColumn)))
                                 For i = 1 To 50
                                     If SlotIndexes(i) = 0 Then
                                         ordersPlaced += 1

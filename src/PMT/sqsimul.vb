@@ -7,7 +7,7 @@ Partial Public Class sqsimul
     ''' <summary>
     ''' The elapsed count is set to zero before CloseForm runs.
     ''' </summary>
-    Private Sub ResetElapsed(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         _elapsedTicks2 = 0
         CloseForm(Me)
     End Sub
