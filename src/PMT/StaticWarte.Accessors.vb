@@ -138,18 +138,18 @@ Partial Public Class StaticWarte
     Friend Shared Function GetGrid1(f As StaticWarte) As C1FlexGrid
         Return f.DetailGrid
     End Function
-    Friend Shared Function InvokeWaitFormHelper(f As StaticWarte) As SaveFileDialog
+    Friend Shared Function GetSaveFileDialog(f As StaticWarte) As SaveFileDialog
         Return f.SaveFileDialog1
     End Function
 #End Region
 
     ''' <summary>The standard normal first-order loss function G(z) (FlexGridHelpers.StandardNormalLoss).</summary>
-    Friend Shared Function ApplyHelperTransform(z As Double) As Double
+    Friend Shared Function ComputeStandardNormalLoss(z As Double) As Double
         Return Helpers.FlexGridHelpers.StandardNormalLoss(z)
     End Function
 
     ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
-    Friend Shared Sub ApplyHelperOption(grid As Object, title As Object)
+    Friend Shared Sub PrintGrid(grid As Object, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
 

@@ -153,7 +153,7 @@ Namespace PMT
                         ' Gap between cumulative output and demand, in units of _lowerLimits(j). A
                         ' zero divisor yields Infinity or NaN, not an exception.
                         _penalty = (cumulative(k) - _minimumStock(j)) / _lowerLimits(j)
-                        _matrixB(j, k) = CSng(ApplyHelperTransform(_penalty)) * _lowerLimits(j)
+                        _matrixB(j, k) = CSng(ComputeStandardNormalLoss(_penalty)) * _lowerLimits(j)
                     Next
                 Next
                 If IsPaused Then

@@ -19,7 +19,7 @@ Partial Public Class StaticWarte
     ''' needs at least 11 elements. Any other index skips all presets and keeps the previous
     ''' _periodCount.
     ''' </summary>
-    Private Sub RunStage(ByVal index As Integer)
+    Private Sub LoadExample(ByVal index As Integer)
         Dim row As Integer
         Dim grid As C1FlexGrid
         Dim range As CellRange
@@ -197,16 +197,16 @@ Partial Public Class StaticWarte
 
     End Sub
 
-    Private Sub OnFirstStageEvent(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        RunStage(1)
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        LoadExample(1)
     End Sub
 
-    Private Sub OnSecondStageEvent(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        RunStage(2)
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub OnThirdStageEvent(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        RunStage(3)
+    Private Sub OnExample3Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
 
 #End Region

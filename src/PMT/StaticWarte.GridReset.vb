@@ -3,7 +3,7 @@ Namespace PMT
 Partial Public Class StaticWarte
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim iRows As Integer
         Dim iCols As Integer
 
@@ -64,7 +64,7 @@ Exit_ValidateEdit:
 
     End Sub
 
-    Private Sub OnRefreshTick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ApplyPeriodCount(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Val reads only the leading number, so empty text gives 0 and falls into the lower-limit
         ' branch.
         _periodCount = CInt(Val(NPbox.Text))
@@ -147,7 +147,7 @@ Exit_ValidateEdit:
 
     End Sub
 
-    Private Sub OnClearButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sbox.Leave
+    Private Sub OnSboxLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sbox.Leave
         ' Buffer levels are zeroed before Reset so the rebuilt grids start from empty buffers;
         ' this throws if _bufferLevels is Nothing.
         Array.Clear(_bufferLevels, 0, _bufferLevels.Length)
@@ -155,7 +155,7 @@ Exit_ValidateEdit:
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub OnResetButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Hbox.Leave
+    Private Sub OnHboxLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Hbox.Leave
         Array.Clear(_bufferLevels, 0, _bufferLevels.Length)
         Reset()
         TabControl1.SelectedIndex = 0
@@ -171,7 +171,7 @@ Exit_ValidateEdit:
 
     End Sub
 
-    Private Sub OnToggleStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlphaServicegradToolStripMenuItem.Click
+    Private Sub OnAlphaServiceLevelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlphaServicegradToolStripMenuItem.Click
         ' The alpha and beta menu items are always left with opposite check states.
         If BetaServicegradToolStripMenuItem.Checked Then
             BetaServicegradToolStripMenuItem.Checked = False

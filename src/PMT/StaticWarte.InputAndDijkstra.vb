@@ -58,7 +58,7 @@ Partial Public Class StaticWarte
 
     End Sub
 
-    Private Sub ReadScaleFactor(sender As Object, e As EventArgs) Handles Betaziel.Leave
+    Private Sub ReadBetaTarget(sender As Object, e As EventArgs) Handles Betaziel.Leave
 
         Threshold = Val(Me.Betaziel.Text)
         Me.Grid3.Rows.Count = _periodCount + 1
@@ -193,9 +193,9 @@ Partial Public Class StaticWarte
         Loop
     End Sub
 
-    Private Sub OnExportClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim sFileName As String
-        Dim dlgSave As SaveFileDialog = CType(InvokeWaitFormHelper(Me), SaveFileDialog)
+        Dim dlgSave As SaveFileDialog = CType(GetSaveFileDialog(Me), SaveFileDialog)
         dlgSave.DefaultExt = ""
         dlgSave.Filter = ""
         dlgSave.Title = Global.Localization.SharedState.XmlFilter

@@ -13,7 +13,7 @@ Namespace PMT
                 Me.WindowState = FormWindowState.Maximized
             End If
             Me.KeyPreview = True
-            RunStage(1)
+            LoadExample(1)
             Button1.Text = GetResourceObject(5418) & ResourceKeys.CellText.StartSuffix
             rbAktLosOptimieren.Checked = True
             ToolStripStatusLabel1.Text = Nothing

@@ -8,7 +8,7 @@ Partial Public Class StaticWarte
     Dim _penalty As Single
     Dim SelectedIndex As Integer
 
-    Private Sub RunStartupSequence(sender As Object, e As EventArgs) Handles BetaServicegradToolStripMenuItem.Click
+    Private Sub OnBetaServiceLevelClick(sender As Object, e As EventArgs) Handles BetaServicegradToolStripMenuItem.Click
         If AlphaServicegradToolStripMenuItem.Checked Then
             AlphaServicegradToolStripMenuItem.Checked = False
             BetaServicegradToolStripMenuItem.Checked = True
@@ -49,12 +49,12 @@ Partial Public Class StaticWarte
                 _bestSolution(iM) = _bestSolution(iM - 1) + LastColumnValues(iM)
                 ' _lowerLimits(iM) is a divisor here and below, so it must be nonzero.
                 _penalty = (_bestSolution(iM) - _minimumStock(iM)) / _lowerLimits(iM)
-                _currentOutput = CSng(ApplyHelperTransform(_penalty)) * _lowerLimits(iM)
+                _currentOutput = CSng(ComputeStandardNormalLoss(_penalty)) * _lowerLimits(iM)
                 _errors(iM) = _currentOutput
 
                 If iM > 1 Then
                     _penalty = (_bestSolution(iM) - _minimumStock(iM - 1)) / _lowerLimits(iM - 1)
-                    _backlog(iM) = CSng(ApplyHelperTransform(_penalty)) * _lowerLimits(iM - 1)
+                    _backlog(iM) = CSng(ComputeStandardNormalLoss(_penalty)) * _lowerLimits(iM - 1)
                 Else
                     _backlog(iM) = 0
                 End If
@@ -70,7 +70,7 @@ Partial Public Class StaticWarte
                 End If
 
                 _penalty = (_bestSolution(iM) - _minimumStock(iM)) / _lowerLimits(iM)
-                _adjustedValues(iM) = _bestSolution(iM) - _minimumStock(iM) + CSng(ApplyHelperTransform(_penalty)) * _lowerLimits(iM)
+                _adjustedValues(iM) = _bestSolution(iM) - _minimumStock(iM) + CSng(ComputeStandardNormalLoss(_penalty)) * _lowerLimits(iM)
             Next iM
         Next
 
@@ -104,7 +104,7 @@ Partial Public Class StaticWarte
     Private Sub OnUnusedEvent(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnLoadRebalance(sender As Object, e As EventArgs) Handles NumericUpDnWithUpDnBtnEventHandlers1.DownButtonClicked
+    Private Sub PushIncrementToLaterPeriod(sender As Object, e As EventArgs) Handles NumericUpDnWithUpDnBtnEventHandlers1.DownButtonClicked
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -131,7 +131,7 @@ Partial Public Class StaticWarte
         Grid3.EndUpdate()
     End Sub
 
-    Private Sub OnStockAdjustment(sender As Object, e As EventArgs) Handles NumericUpDnWithUpDnBtnEventHandlers1.UpButtonClicked
+    Private Sub PullIncrementFromLaterPeriod(sender As Object, e As EventArgs) Handles NumericUpDnWithUpDnBtnEventHandlers1.UpButtonClicked
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -156,7 +156,7 @@ Partial Public Class StaticWarte
         Grid3.EndUpdate()
     End Sub
 
-    Private Sub OnCapacityCheck(sender As Object, e As EventArgs) Handles NumericUpIsoliert.ValueChanged
+    Private Sub IncreaseSelectedPeriod(sender As Object, e As EventArgs) Handles NumericUpIsoliert.ValueChanged
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -174,7 +174,7 @@ Partial Public Class StaticWarte
         Grid3.EndUpdate()
     End Sub
 
-    Private Sub OnBufferRefresh(sender As Object, e As EventArgs) Handles NumericDownIsoliert.ValueChanged
+    Private Sub DecreaseSelectedPeriod(sender As Object, e As EventArgs) Handles NumericDownIsoliert.ValueChanged
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -191,7 +191,7 @@ Partial Public Class StaticWarte
         Grid3.EndUpdate()
     End Sub
 
-    Private Sub OnBacklogUpdate(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
+    Private Sub PullUnitFromLaterPeriod(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
         Dim iZ As Integer
         Dim iR As Integer
 
@@ -214,7 +214,7 @@ Partial Public Class StaticWarte
         Grid3.EndUpdate()
     End Sub
 
-    Private Sub OnScheduleAdvance(sender As Object, e As EventArgs) Handles NumericUpDown2.ValueChanged
+    Private Sub PushUnitToLaterPeriod(sender As Object, e As EventArgs) Handles NumericUpDown2.ValueChanged
         Dim iZ As Integer
         Dim iR As Integer
 

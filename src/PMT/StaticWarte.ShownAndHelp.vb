@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class StaticWarte
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' Any exception while setting focus is swallowed, so loading continues.
         Try
             lblAnzahlPerioden.Select()

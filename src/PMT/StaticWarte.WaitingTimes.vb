@@ -154,14 +154,14 @@ Namespace PMT
                 End If
 
                 ' Each entry is standardised by _lowerLimits(j), passed through
-                ' ApplyHelperTransform and scaled back. Example: cumulativeValues(k) = 120,
+                ' ComputeStandardNormalLoss and scaled back. Example: cumulativeValues(k) = 120,
                 ' _minimumStock(j) = 100 and _lowerLimits(j) = 10 give 10 ×
-                ' ApplyHelperTransform(2). A zero _lowerLimits(j) makes the Single division yield
+                ' ComputeStandardNormalLoss(2). A zero _lowerLimits(j) makes the Single division yield
                 ' Infinity or NaN instead of throwing.
                 For j = 0 To _periodCount + 1
                     For k = 0 To _periodCount + 1
                         _penalty = (cumulativeValues(k) - _minimumStock(j)) / _lowerLimits(j)
-                        _matrixB(j, k) = CSng(ApplyHelperTransform(_penalty)) * _lowerLimits(j)
+                        _matrixB(j, k) = CSng(ComputeStandardNormalLoss(_penalty)) * _lowerLimits(j)
                     Next
                 Next
 

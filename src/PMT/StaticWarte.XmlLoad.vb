@@ -109,7 +109,7 @@ Partial Public Class StaticWarte
         End Try
     End Sub
 
-    Private Sub FormatGridStyles(ByVal sender As Object, ByVal e As EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub OnTabControl1SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TabControl1.SelectedIndexChanged
         Dim crg As CellRange
         Dim g As Integer
         Dim selectedTab As Integer
@@ -185,15 +185,15 @@ Partial Public Class StaticWarte
         AutoSizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub ResetGridContent(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperSetting(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Tabelle")
     End Sub
 
-    Private Sub ApplyGridSettings(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
-        ApplyHelperOption(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Tabelle")
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Tabelle")
     End Sub
 
-    Private Sub FillGridCells(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 

@@ -113,7 +113,7 @@ Partial Public Class StaticWarte
         DruckenToolStripMenuItem.Text = Localization.SharedState.Drucken
     End Sub
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
         FormularInitialisieren(Me)
     End Sub
 
