@@ -32,11 +32,11 @@ Partial Class StockPolicyForm
         Return CType(target, StockPolicyForm).EvaluationRight
     End Function
 
-    Friend Shared Function GetHoldingTab(ByVal target As Object) As Object
+    Friend Shared Function GetHoldingCostBox(ByVal target As Object) As Object
         Return CType(target, StockPolicyForm).HoldTextBox
     End Function
 
-    Friend Shared Function GetSetupTab(ByVal target As Object) As Object
+    Friend Shared Function GetSetupCostBox(ByVal target As Object) As Object
         Return CType(target, StockPolicyForm).SetupTextBox
     End Function
 
@@ -72,7 +72,7 @@ Partial Class StockPolicyForm
         Return CType(target, StockPolicyForm).ServiceRight
     End Function
 
-    Friend Shared Function GetServiceTab(ByVal target As Object) As Object
+    Friend Shared Function GetServiceLevelBox(ByVal target As Object) As Object
         Return CType(target, StockPolicyForm).ServTextBox
     End Function
 

@@ -273,7 +273,7 @@ Namespace PMT
             Dim copyBack() As Boolean
 
             ' Clears any earlier error, so a rejected key's message goes away on the next key.
-            SetControlError(GetSaveFileDialog(Me), CType(sender, Control), "")
+            SetControlError(GetErrorProvider(Me), CType(sender, Control), "")
 
             i = IsDigitChar(GetKeyPressChar(e)) Or IsControlChar(GetKeyPressChar(e))
             isSeparator = (CharToString(GetKeyPressChar(e)) = Geometry.UiDefaults.DefaultValue)
@@ -288,7 +288,7 @@ Namespace PMT
             End If
 
             If Not (i Or (isSeparator And position = -1)) Then
-                SetControlError(GetSaveFileDialog(Me), CType(sender, Control), Localization.SharedState.OkOnly2)
+                SetControlError(GetErrorProvider(Me), CType(sender, Control), Localization.SharedState.OkOnly2)
                 ' Marking the key handled stops the character from reaching the text box.
                 SetKeyPressHandled(e, True)
             End If

@@ -22,15 +22,15 @@ Partial Public Class StockPolicyForm
         End If
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As EventArgs) Handles PrintMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles PrintMenuItem.Click
         fgDrucken(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
     End Sub
 
-    Private Sub ApplyGridTheme(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelSaveMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelSaveMenuItem.Click
         fgAlsExcelSpeichern(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
     End Sub
 
-    Private Sub FillGridRows(ByVal sender As Object, ByVal e As EventArgs) Handles CopyMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles CopyMenuItem.Click
         Dim nRows As Integer
         Dim nCols As Integer
 
@@ -47,7 +47,7 @@ Partial Public Class StockPolicyForm
         fgKopieren(DirectCast(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), nRows, nCols)
     End Sub
 
-    Private Sub FillGridSummary(ByVal sender As Object, ByVal e As EventArgs) Handles PasteTeXMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles PasteTeXMenuItem.Click
         Dim nRows As Integer
         Dim nCols As Integer
 
@@ -189,7 +189,7 @@ Partial Public Class StockPolicyForm
         End Try
     End Sub
 
-    Private Sub OnFormLoadInitialize(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCloseClick(ByVal sender As Object, ByVal e As EventArgs)
         CloseForm(Me)
     End Sub
 

@@ -62,7 +62,7 @@ Partial Public Class StockPolicyForm
     ''' <summary>
     ''' Only moves focus; no figures are reset here.
     ''' </summary>
-    Private Sub OnClearClick(sender As System.Object, e As System.EventArgs)
+    Private Sub SelectDemandLabel(sender As System.Object, e As System.EventArgs)
         DemandLabel.Select()
     End Sub
 

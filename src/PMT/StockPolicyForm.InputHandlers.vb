@@ -8,11 +8,11 @@ Namespace PMT
 Partial Public Class StockPolicyForm
     Inherits Form
 
-    Private Sub HandleLoad(sender As Object, e As EventArgs) Handles EndMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndMenuItem.Click
         CloseForm(Me)
     End Sub
 
-    Private Sub HandleSizerLayout(sender As Object, e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(sender As Object, e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         Dim grid As C1FlexGrid
 
         If IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
@@ -46,7 +46,7 @@ Partial Public Class StockPolicyForm
             SetControlVisible(GetReorderPointBox(Me), True)
             SetTextBoxReadOnly(GetReorderPointBox(Me), False)
             SetTextBoxText(GetReorderPointBox(Me), FormatValue(_safetyStock, LookupResource(5492)))
-            SetControlEnabled(GetServiceTab(Me), False)
+            SetControlEnabled(GetServiceLevelBox(Me), False)
             FocusControl(GetReorderPointBox(Me))
 
             grid = CType(GetList2(Me), C1FlexGrid)
@@ -93,15 +93,15 @@ Partial Public Class StockPolicyForm
             SetTextBoxReadOnly(GetReorderPointBox(Me), True)
             ' The service level is capped at 0.999 before the tab is enabled and the density chart
             ' is rebuilt.
-            If Val(GetTextBoxText(GetServiceTab(Me))) > 0.999 Then
-                SetTextBoxText(GetServiceTab(Me), DoubleToText(0.999))
+            If Val(GetTextBoxText(GetServiceLevelBox(Me))) > 0.999 Then
+                SetTextBoxText(GetServiceLevelBox(Me), DoubleToText(0.999))
             End If
-            SetControlEnabled(GetServiceTab(Me), True)
+            SetControlEnabled(GetServiceLevelBox(Me), True)
             BuildDensityChart()
         End If
 
         ' The status button shows the active suffix when any of the three checks is set.
-        ' HandleVisibilityChange applies the same rule.
+        ' UpdateStatusButtonText applies the same rule.
         If IsCheckBoxChecked(GetDeficitCheck(Me)) Or IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Or IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
             SetButtonText(GetButton1Control(Me), ConcatStrings(LookupResource(5418), SharedState.ActiveSuffix))
         Else
@@ -109,7 +109,7 @@ Partial Public Class StockPolicyForm
         End If
     End Sub
 
-    Private Sub HandleVisibilityChange(sender As Object, e As EventArgs)
+    Private Sub UpdateStatusButtonText(sender As Object, e As EventArgs)
         If IsCheckBoxChecked(GetDeficitCheck(Me)) Or IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Or IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
             SetButtonText(GetButton1Control(Me), ConcatStrings(LookupResource(5418), SharedState.ActiveSuffix))
         Else
@@ -117,14 +117,14 @@ Partial Public Class StockPolicyForm
         End If
     End Sub
 
-    Private Sub EnsureMinimumWidth(sender As Object, e As EventArgs) Handles EvaluationLeft.Leave
+    Private Sub ValidateEvaluationLeft(sender As Object, e As EventArgs) Handles EvaluationLeft.Leave
         ' A left bound at or below zero is reset to 1.0, not to 0.
         If ParseSingle(GetTextBoxText(GetEvaluationLeft(Me))) <= 0.0F Then
             WriteHelperDouble(GetEvaluationLeft(Me), 1.0)
         End If
     End Sub
 
-    Private Sub HandleLayoutTick(sender As Object, e As EventArgs) Handles EvaluationRight.Leave
+    Private Sub ValidateEvaluationRight(sender As Object, e As EventArgs) Handles EvaluationRight.Leave
         ' A right bound at or below zero is reset to 0 and the chart is left alone.
         If ParseSingle(GetTextBoxText(GetEvaluationRight(Me))) <= 0 Then
             WriteHelperSingle(GetEvaluationRight(Me), 0.0F)
@@ -148,12 +148,12 @@ Partial Public Class StockPolicyForm
         SetControlEnabled(GetEvaluationRight(Me), True)
         SetControlEnabled(GetServiceRight(Me), True)
         SetControlEnabled(GetEvaluationLeft(Me), True)
-        SetControlEnabled(GetHoldingTab(Me), True)
-        SetControlEnabled(GetSetupTab(Me), True)
-        SetControlEnabled(GetServiceTab(Me), True)
+        SetControlEnabled(GetHoldingCostBox(Me), True)
+        SetControlEnabled(GetSetupCostBox(Me), True)
+        SetControlEnabled(GetServiceLevelBox(Me), True)
     End Sub
 
-    Private Sub HandleCommandClick(sender As Object, e As EventArgs) Handles MissingMenuItem.Click
+    Private Sub ToggleServiceLevelMode(sender As Object, e As EventArgs) Handles MissingMenuItem.Click
         ' ParseMode toggles between 0 and 1. Each branch swaps the menu and label texts, then sets
         ' the deficit check and the service level text for that mode.
         If ParseMode = 1 Then
@@ -161,8 +161,8 @@ Partial Public Class StockPolicyForm
             SetLabelText(GetServiceLevelLabel(Me), ConcatStrings(LookupResource(279630), SharedState.Separator))
             ParseMode = 0
             SetControlEnabled(GetDeficitCheck(Me), True)
-            SetControlEnabled(GetServiceTab(Me), True)
-            SetTextBoxText(GetServiceTab(Me), LookupResource(280508))
+            SetControlEnabled(GetServiceLevelBox(Me), True)
+            SetTextBoxText(GetServiceLevelBox(Me), LookupResource(280508))
             ' This reset runs after the mode switch. It clears both grids to one row, marks the
             ' button inactive and re-enables the inputs.
             NeuInitiliasieren()
@@ -171,13 +171,13 @@ Partial Public Class StockPolicyForm
             SetLabelText(GetServiceLevelLabel(Me), ConcatStrings(LookupResource(5418), SharedState.ModeSuffix))
             ParseMode = 1
             SetControlEnabled(GetDeficitCheck(Me), False)
-            SetControlEnabled(GetServiceTab(Me), True)
-            SetTextBoxText(GetServiceTab(Me), LookupResource(280520))
+            SetControlEnabled(GetServiceLevelBox(Me), True)
+            SetTextBoxText(GetServiceLevelBox(Me), LookupResource(280520))
             NeuInitiliasieren()
         End If
     End Sub
 
-    Private Sub EnsureMinimumHeight(sender As Object, e As EventArgs) Handles OrderQuantityTextBox.Leave
+    Private Sub ValidateOrderQuantity(sender As Object, e As EventArgs) Handles OrderQuantityTextBox.Leave
         ' An order quantity at or below zero is written back as 0.
         If ParseSingle(GetTextBoxText(GetOrderQuantityBox(Me))) <= 0.0F Then
             WriteHelperSingle(GetOrderQuantityBox(Me), 0.0F)

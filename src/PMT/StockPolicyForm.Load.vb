@@ -7,7 +7,7 @@ Namespace PMT
         ''' <summary>
         ''' Order matters here. Hard-coded defaults are set first, positive configured defaults
         ''' override them, and fonts are applied before the splitter is sized from Button1.
-        ''' FillGridCells runs last, on grids that are already set up.
+        ''' OnFormResize runs last, on grids that are already set up.
         ''' </summary>
         Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim ctl As Control
@@ -209,7 +209,7 @@ Namespace PMT
 
             OptionsMenuItem.Text = Localization.SharedState.OptionsMenuText
 
-            FillGridCells(Nothing, Nothing)
+            OnFormResize(Nothing, Nothing)
         End Sub
 
     End Class

@@ -23,11 +23,11 @@ Partial Public Class StockPolicyForm
             ' Economic order quantity √(2·D·S/H). All three inputs must be above zero, which also
             ' keeps the holding cost out of a division by zero. For example, D = 1000, S = 50 and
             ' H = 2 give √50000 ≈ 223.6.
-            If Val(GetTextBoxText(GetHoldingTab(Me))) > 0.0 And
-               Val(GetTextBoxText(GetSetupTab(Me))) > 0.0 And
+            If Val(GetTextBoxText(GetHoldingCostBox(Me))) > 0.0 And
+               Val(GetTextBoxText(GetSetupCostBox(Me))) > 0.0 And
                Val(GetTextBoxText(GetEvaluationRight(Me))) > 0.0 Then
-                ValueThree = ParseSingle(GetTextBoxText(GetHoldingTab(Me)))
-                ValueFour = ParseSingle(GetTextBoxText(GetSetupTab(Me)))
+                ValueThree = ParseSingle(GetTextBoxText(GetHoldingCostBox(Me)))
+                ValueFour = ParseSingle(GetTextBoxText(GetSetupCostBox(Me)))
                 ValueSeven = ParseSingle(GetTextBoxText(GetEvaluationRight(Me)))
                 SetTextBoxText(GetOrderQuantityBox(Me), FormatValue(SquareRoot(2.0F * ValueSeven * ValueFour / ValueThree), LookupResource(5492)))
             Else
@@ -38,8 +38,8 @@ Partial Public Class StockPolicyForm
 
             FocusControl(GetOrderQuantityBox(Me))
             SetRowCount(GetGridRows(GetList1(Me)), 1)
-            SetControlEnabled(GetHoldingTab(Me), False)
-            SetControlEnabled(GetSetupTab(Me), False)
+            SetControlEnabled(GetHoldingCostBox(Me), False)
+            SetControlEnabled(GetSetupCostBox(Me), False)
             SetControlEnabled(GetEvaluationRight(Me), True)
             SetControlEnabled(GetServiceRight(Me), True)
             SetControlEnabled(GetEvaluationLeft(Me), True)
@@ -58,8 +58,8 @@ Partial Public Class StockPolicyForm
             grid = Nothing
         Else
             SetTextBoxReadOnly(GetOrderQuantityBox(Me), True)
-            SetControlEnabled(GetHoldingTab(Me), True)
-            SetControlEnabled(GetSetupTab(Me), True)
+            SetControlEnabled(GetHoldingCostBox(Me), True)
+            SetControlEnabled(GetSetupCostBox(Me), True)
         End If
 
         ' This final check decides the button text and replaces any text set above.
@@ -83,11 +83,11 @@ Partial Public Class StockPolicyForm
             SetControlVisible(GetOrderQuantityBox(Me), True)
             SetTextBoxReadOnly(GetOrderQuantityBox(Me), False)
 
-            If Val(GetTextBoxText(GetHoldingTab(Me))) > 0.0 And
-               Val(GetTextBoxText(GetSetupTab(Me))) > 0.0 And
+            If Val(GetTextBoxText(GetHoldingCostBox(Me))) > 0.0 And
+               Val(GetTextBoxText(GetSetupCostBox(Me))) > 0.0 And
                Val(GetTextBoxText(GetEvaluationRight(Me))) > 0.0 Then
-                ValueThree = ParseSingle(GetTextBoxText(GetHoldingTab(Me)))
-                ValueFour = ParseSingle(GetTextBoxText(GetSetupTab(Me)))
+                ValueThree = ParseSingle(GetTextBoxText(GetHoldingCostBox(Me)))
+                ValueFour = ParseSingle(GetTextBoxText(GetSetupCostBox(Me)))
                 ValueSeven = ParseSingle(GetTextBoxText(GetEvaluationRight(Me)))
                 SetTextBoxText(GetOrderQuantityBox(Me), FormatValue(SquareRoot(2.0F * ValueSeven * ValueFour / ValueThree), LookupResource(5492)))
             Else
@@ -96,8 +96,8 @@ Partial Public Class StockPolicyForm
 
             FocusControl(GetOrderQuantityBox(Me))
             SetRowCount(GetGridRows(GetList1(Me)), 1)
-            SetControlEnabled(GetHoldingTab(Me), False)
-            SetControlEnabled(GetSetupTab(Me), False)
+            SetControlEnabled(GetHoldingCostBox(Me), False)
+            SetControlEnabled(GetSetupCostBox(Me), False)
             SetControlEnabled(GetEvaluationRight(Me), True)
             SetControlEnabled(GetServiceRight(Me), True)
             SetControlEnabled(GetEvaluationLeft(Me), True)
@@ -105,13 +105,13 @@ Partial Public Class StockPolicyForm
             SetLabelText(GetServiceLevelLabel(Me), ConcatStrings(LookupResource(279630), SharedState.ServiceLevelSuffix))
             ' The service field shows ValueOne, and ParseMode is reset to 0 whenever the
             ' order-quantity mode is shown.
-            SetTextBoxText(GetServiceTab(Me), FormatValue(ValueOne, LookupResource(5492)))
+            SetTextBoxText(GetServiceLevelBox(Me), FormatValue(ValueOne, LookupResource(5492)))
             ParseMode = 0
             SetButtonText(GetButton1Control(Me), ConcatStrings(LookupResource(5418), SharedState.ButtonSuffixActive))
         Else
             SetTextBoxReadOnly(GetOrderQuantityBox(Me), True)
-            SetControlEnabled(GetHoldingTab(Me), True)
-            SetControlEnabled(GetSetupTab(Me), True)
+            SetControlEnabled(GetHoldingCostBox(Me), True)
+            SetControlEnabled(GetSetupCostBox(Me), True)
         End If
 
         If IsCheckBoxChecked(GetDeficitCheck(Me)) Or
@@ -269,7 +269,7 @@ Partial Public Class StockPolicyForm
 #End Region
 
 #Region "Spaltenbreiten setzen"
-    Private Sub FillGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub OnFormResize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Any exception while setting widths, such as a column index beyond the current column
         ' count, is discarded.
         Try
@@ -294,8 +294,8 @@ Partial Public Class StockPolicyForm
     Private Sub ClampRateToZero(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HoldTextBox.Leave
         ' A holding cost of zero or less is written back as 0, which later makes the order
         ' quantity fall back to 100.
-        If ParseSingle(GetTextBoxText(GetHoldingTab(Me))) <= 0.0 Then
-            WriteHelperSingle(GetHoldingTab(Me), 0.0F)
+        If ParseSingle(GetTextBoxText(GetHoldingCostBox(Me))) <= 0.0 Then
+            WriteHelperSingle(GetHoldingCostBox(Me), 0.0F)
         End If
     End Sub
 

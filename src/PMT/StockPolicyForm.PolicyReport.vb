@@ -106,8 +106,8 @@ Partial Public Class StockPolicyForm
             If IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Then
                 _orderQuantity = ParseSingle(GetTextBoxText(GetOrderQuantityBox(Me)))
             Else
-                ValueThree = ParseSingle(GetTextBoxText(GetHoldingTab(Me)))
-                ValueFour = ParseSingle(GetTextBoxText(GetSetupTab(Me)))
+                ValueThree = ParseSingle(GetTextBoxText(GetHoldingCostBox(Me)))
+                ValueFour = ParseSingle(GetTextBoxText(GetSetupCostBox(Me)))
                 ' Square-root order quantity. Example: ValueSeven 10, ValueFour 50 and ValueThree
                 ' 2 give sqrt(500) = 22.36.
                 _orderQuantity = CSng(SquareRoot(2.0 * ValueSeven * ValueFour / ValueThree))
@@ -123,7 +123,7 @@ Partial Public Class StockPolicyForm
             ' 0.0, quantity 22.36 gives 1 - 0.6 / 22.36 = 0.973. The divisor is re-parsed from the
             ' box text with Val, so it carries the displayed rounding. Text that Val reads as 0
             ' makes this Double division give Infinity or NaN instead of throwing.
-            SetTextBoxText(GetServiceTab(Me), FormatValue(1 - (_cycleStock * _minHeight - _cycleStock * _maxWidth) / Val(GetTextBoxText(GetOrderQuantityBox(Me))), LookupResource(6982)))
+            SetTextBoxText(GetServiceLevelBox(Me), FormatValue(1 - (_cycleStock * _minHeight - _cycleStock * _maxWidth) / Val(GetTextBoxText(GetOrderQuantityBox(Me))), LookupResource(6982)))
             If IsCheckBoxChecked(GetDeficitCheck(Me)) Then
                 ' Without the deficit, _defaultGap equals _strike (85), so both arms pass the same
                 ' argument; only the row label at 108/110 differs.
@@ -169,31 +169,31 @@ Partial Public Class StockPolicyForm
             ' 373, Start at 536, NextIteration at 538), only NextIteration reaches the step branch
             ' at 376. Changing any of those caption texts changes which branch runs.
             If CompareStrings(GetButtonText(GetButton1Control(Me)), ConcatStrings(LookupResource(5418), SharedState.TextStart), False) = 0 Or CompareStrings(GetButtonText(GetButton1Control(Me)), ConcatStrings(LookupResource(5418), SharedState.TextIterate), False) = 0 Then
-                ValueThree = ParseSingle(GetTextBoxText(GetHoldingTab(Me)))
-                ValueFour = ParseSingle(GetTextBoxText(GetSetupTab(Me)))
+                ValueThree = ParseSingle(GetTextBoxText(GetHoldingCostBox(Me)))
+                ValueFour = ParseSingle(GetTextBoxText(GetSetupCostBox(Me)))
                 ' ParseMode 0 reads the service box as a level and stores its complement in
                 ' ValueOne. Any other mode reads the same box as the cost ValueFive.
                 If ParseMode = 0 Then
-                    ValueOne = CSng(1.0 - ParseSingle(GetTextBoxText(GetServiceTab(Me))))
+                    ValueOne = CSng(1.0 - ParseSingle(GetTextBoxText(GetServiceLevelBox(Me))))
                     ' Rejects entries of 0.9999 or above (ValueOne at most 0.0001) and entries of
                     ' 0 or below (ValueOne at least 1). Rejection jumps to StoreResults with the
                     ' inputs still enabled.
                     If ValueOne <= 0.0001 Then
                         ShowMessageBox(ConcatStrings(LookupResource(280770), SharedState.TextServiceLevelTooLow), MsgBoxStyle.Critical, SharedState.SharedSlot002)
-                        FocusControl(GetServiceTab(Me))
+                        FocusControl(GetServiceLevelBox(Me))
                         GoTo StoreResults
                     ElseIf ValueOne >= 1 Then
                         ShowMessageBox(ConcatStrings(LookupResource(280770), SharedState.TextValueOutOfRange), MsgBoxStyle.Critical, SharedState.SharedSlot002)
-                        FocusControl(GetServiceTab(Me))
+                        FocusControl(GetServiceLevelBox(Me))
                         GoTo StoreResults
                     End If
                 Else
-                    ValueFive = ParseSingle(GetTextBoxText(GetServiceTab(Me)))
+                    ValueFive = ParseSingle(GetTextBoxText(GetServiceLevelBox(Me)))
                     ' Rejects a ValueFive of 0.0001 or less, because it is a divisor in the ratios
                     ' at 332 and 473.
                     If ValueFive <= 0.0001 Then
                         ShowMessageBox(ConcatThreeStrings(SharedState.TextShortageCost, LookupResource(2248), SharedState.TextValueOutOfRange), MsgBoxStyle.Critical, SharedState.SharedSlot002)
-                        FocusControl(GetServiceTab(Me))
+                        FocusControl(GetServiceLevelBox(Me))
                         GoTo StoreResults
                     End If
                 End If
@@ -231,9 +231,9 @@ Partial Public Class StockPolicyForm
                 SetControlEnabled(GetEvaluationRight(Me), False)
                 SetControlEnabled(GetServiceRight(Me), False)
                 SetControlEnabled(GetEvaluationLeft(Me), False)
-                SetControlEnabled(GetHoldingTab(Me), False)
-                SetControlEnabled(GetSetupTab(Me), False)
-                SetControlEnabled(GetServiceTab(Me), False)
+                SetControlEnabled(GetHoldingCostBox(Me), False)
+                SetControlEnabled(GetSetupCostBox(Me), False)
+                SetControlEnabled(GetServiceLevelBox(Me), False)
             End If
             ' While the order quantity box is editable, List1 is cleared to its header row on
             ' every call.
@@ -458,16 +458,16 @@ Partial Public Class StockPolicyForm
                 ' stay locked. The service input is locked the same way when a reorder point is
                 ' entered.
                 If IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Then
-                    SetControlEnabled(GetHoldingTab(Me), False)
-                    SetControlEnabled(GetSetupTab(Me), False)
+                    SetControlEnabled(GetHoldingCostBox(Me), False)
+                    SetControlEnabled(GetSetupCostBox(Me), False)
                 Else
-                    SetControlEnabled(GetHoldingTab(Me), True)
-                    SetControlEnabled(GetSetupTab(Me), True)
+                    SetControlEnabled(GetHoldingCostBox(Me), True)
+                    SetControlEnabled(GetSetupCostBox(Me), True)
                 End If
                 If IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
-                    SetControlEnabled(GetServiceTab(Me), False)
+                    SetControlEnabled(GetServiceLevelBox(Me), False)
                 Else
-                    SetControlEnabled(GetServiceTab(Me), True)
+                    SetControlEnabled(GetServiceLevelBox(Me), True)
                 End If
                 SetButtonText(GetButton1Control(Me), ConcatStrings(LookupResource(5418), SharedState.TextIterate))
                 BuildComparisonChart()
@@ -520,9 +520,9 @@ Partial Public Class StockPolicyForm
                         SetControlEnabled(GetEvaluationRight(Me), True)
                         SetControlEnabled(GetServiceRight(Me), True)
                         SetControlEnabled(GetEvaluationLeft(Me), True)
-                        SetControlEnabled(GetHoldingTab(Me), True)
-                        SetControlEnabled(GetSetupTab(Me), True)
-                        SetControlEnabled(GetServiceTab(Me), True)
+                        SetControlEnabled(GetHoldingCostBox(Me), True)
+                        SetControlEnabled(GetSetupCostBox(Me), True)
+                        SetControlEnabled(GetServiceLevelBox(Me), True)
                         SetControlEnabled(GetEvaluationRight(Me), True)
                         _startDensity *= _minWidth
                         GoTo StoreResults
@@ -641,16 +641,16 @@ Partial Public Class StockPolicyForm
                     SetControlEnabled(GetServiceRight(Me), True)
                     SetControlEnabled(GetEvaluationLeft(Me), True)
                     If IsCheckBoxChecked(GetOrderQuantityCheck(Me)) Then
-                        SetControlEnabled(GetHoldingTab(Me), False)
-                        SetControlEnabled(GetSetupTab(Me), False)
+                        SetControlEnabled(GetHoldingCostBox(Me), False)
+                        SetControlEnabled(GetSetupCostBox(Me), False)
                     Else
-                        SetControlEnabled(GetHoldingTab(Me), True)
-                        SetControlEnabled(GetSetupTab(Me), True)
+                        SetControlEnabled(GetHoldingCostBox(Me), True)
+                        SetControlEnabled(GetSetupCostBox(Me), True)
                     End If
                     If IsCheckBoxChecked(GetReorderPointCheck(Me)) Then
-                        SetControlEnabled(GetServiceTab(Me), False)
+                        SetControlEnabled(GetServiceLevelBox(Me), False)
                     Else
-                        SetControlEnabled(GetServiceTab(Me), True)
+                        SetControlEnabled(GetServiceLevelBox(Me), True)
                     End If
                     SetButtonText(GetButton1Control(Me), ConcatStrings(LookupResource(5418), SharedState.TextStart))
                 Else

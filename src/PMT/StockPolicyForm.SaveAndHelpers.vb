@@ -45,11 +45,11 @@ Partial Public Class StockPolicyForm
         Aktuellezeile = TrimLeadingSpaces(ConcatThreeStrings(LookupResource(282240), Wert.ToString(LookupResource(6982), Helpers.FlexGridHelpers.Culture), LookupResource(282264)))
         PrintToFile(Dateinummer, New Object() {Aktuellezeile})
 
-        Wert = CDbl(GetTextBoxText(GetHoldingTab(Me)))
+        Wert = CDbl(GetTextBoxText(GetHoldingCostBox(Me)))
         Aktuellezeile = TrimLeadingSpaces(ConcatThreeStrings(LookupResource(282278), Wert.ToString(LookupResource(6982), Helpers.FlexGridHelpers.Culture), LookupResource(282320)))
         PrintToFile(Dateinummer, New Object() {Aktuellezeile})
 
-        Wert = CDbl(GetTextBoxText(GetSetupTab(Me)))
+        Wert = CDbl(GetTextBoxText(GetSetupCostBox(Me)))
         Aktuellezeile = TrimLeadingSpaces(ConcatThreeStrings(LookupResource(282352), Wert.ToString(LookupResource(6982), Helpers.FlexGridHelpers.Culture), LookupResource(282390)))
         PrintToFile(Dateinummer, New Object() {Aktuellezeile})
 
@@ -80,7 +80,7 @@ Partial Public Class StockPolicyForm
     ''' Only unlocks the order-quantity input and never locks it again. A repeated call leaves the
     ''' same state.
     ''' </summary>
-    Private Sub ToggleFormControls(ByVal sender As Object, ByVal e As EventArgs) Handles OrderQuantityTextBox.DoubleClick
+    Private Sub UnlockOrderQuantity(ByVal sender As Object, ByVal e As EventArgs) Handles OrderQuantityTextBox.DoubleClick
         SetCheckBoxChecked(GetOrderQuantityCheck(Me), True)
         ' Enabling alone is not enough: a read-only box stays uneditable, so both the enabled and
         ' read-only states are set.
@@ -91,7 +91,7 @@ Partial Public Class StockPolicyForm
     ''' <summary>
     ''' Same unlock steps as for the order quantity, applied to the reorder-point check box and box.
     ''' </summary>
-    Private Sub UpdateFormControls(ByVal sender As Object, ByVal e As EventArgs) Handles ReorderPointTextBox.DoubleClick
+    Private Sub UnlockReorderPoint(ByVal sender As Object, ByVal e As EventArgs) Handles ReorderPointTextBox.DoubleClick
         SetCheckBoxChecked(GetReorderPointCheck(Me), True)
         SetControlEnabled(GetReorderPointBox(Me), True)
         SetTextBoxReadOnly(GetReorderPointBox(Me), False)
@@ -354,7 +354,7 @@ Partial Public Class StockPolicyForm
         Return CType(target, StockPolicyForm).MenuStrip1
     End Function
 
-    Friend Shared Function GetSaveFileDialog(ByVal target As Object) As Object
+    Friend Shared Function GetErrorProvider(ByVal target As Object) As Object
         Return CType(target, StockPolicyForm).GetErrorProvider1()
     End Function
 
