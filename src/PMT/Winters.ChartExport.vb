@@ -28,7 +28,7 @@ Partial Public Class Winters
 
     End Sub
 
-    Private Sub ResetScaleIfAbove(sender As Object, e As EventArgs) Handles Beta.Leave
+    Private Sub CapBetaAtOne(sender As Object, e As EventArgs) Handles Beta.Leave
         ' Beta is capped at 1.
         If CDbl(Beta.Text) > 1 Then
             Beta.Text = 1.0F

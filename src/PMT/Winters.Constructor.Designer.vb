@@ -51,7 +51,7 @@ Partial Class Winters
         CopyImageToolStripMenuItem.Text = Localization.SharedState.CopyImageText
     End Sub
 
-    Private Sub OnRefreshClicked(sender As Object, e As EventArgs)
+    Private Sub SelectSeasonCountLabel(sender As Object, e As EventArgs)
         Try
             lblAnzahlSaisonPerioden.Select()
         Catch ex As Exception

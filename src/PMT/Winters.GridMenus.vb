@@ -5,14 +5,14 @@ Namespace PMT
         ''' <summary>
         ''' Applies a fixed setting to the grid that opened the context menu.
         ''' </summary>
-        Private Sub OnGridRefresh(sender As Object, e As EventArgs) Handles PrintToolStripMenuItem.Click
+        Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles PrintToolStripMenuItem.Click
             PrintGridReport(GetSourceControl(GetGridContextMenu(Me)), GetString(2540))
         End Sub
 
         ''' <summary>
         ''' Applies the size of the grid that opened the context menu to that grid as a range.
         ''' </summary>
-        Private Sub UpdateGridSelection(sender As Object, e As EventArgs) Handles CopyToolStripMenuItem.Click
+        Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles CopyToolStripMenuItem.Click
             Dim rowCount, colCount As Integer
             ' If the menu's source grid matches neither name, rowCount and colCount stay 0 and
             ' that is what gets applied.
@@ -28,9 +28,9 @@ Namespace PMT
         End Sub
 
         ''' <summary>
-        ''' Same grid lookup as UpdateGridSelection, but the size is applied as an offset.
+        ''' Same grid lookup as OnCopyClick, but the size is applied as an offset.
         ''' </summary>
-        Private Sub LayoutGridRange(sender As Object, e As EventArgs) Handles TeXClipboardToolStripMenuItem.Click
+        Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXClipboardToolStripMenuItem.Click
             Dim rowCount, colCount As Integer
             If CompareStrings(GetControlName(GetSourceControl(GetGridContextMenu(Me))), GetString(32502), False) = 0 Then
                 rowCount = GetRowCount(GetRows(GetFirstGrid(Me)))
@@ -43,7 +43,7 @@ Namespace PMT
             fgKopierenTex(GetSourceControl(GetGridContextMenu(Me)), rowCount, colCount)
         End Sub
 
-        Private Sub InitializeColumnWidths(sender As Object, e As EventArgs) Handles NZein.Leave
+        Private Sub ApplySeasonLength(sender As Object, e As EventArgs) Handles NZein.Leave
             ' Only 4 or 12 are accepted. Any other value resets the field to 4, refocuses it and
             ' leaves the factors and fields unchanged.
             If Not (ConvertToInteger(GetTextBoxText(GetNZein(Me))) = 4 Or ConvertToInteger(GetTextBoxText(GetNZein(Me))) = 12) Then

@@ -7,7 +7,7 @@ Namespace PMT
 Partial Public Class Winters
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
     Private Sub HandleNoOpEvent(ByVal sender As System.Object, ByVal e As System.EventArgs)
