@@ -11,8 +11,8 @@ Partial Public Class Inst1
     Private Sub BuildChart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim itext As String = Me.Button1.Text
         If itext = "" & Localization.SharedState.StartCaption Then
-            ComputeResults()
-            ' The step sequence restarts only when ComputeResults leaves _finished False.
+            ValidateInputTable()
+            ' The step sequence restarts only when ValidateInputTable leaves _finished False.
             If Not _finished Then
                 _index = 0
                 ' Keeps only the first grid row, dropping the rows of earlier steps.

@@ -30,7 +30,7 @@ Partial Public Class Inst1
 
     End Sub
 
-    Private Sub ResetFormState(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
 
         Me.Close()
 
@@ -49,7 +49,7 @@ Partial Public Class Inst1
 
     End Sub
 
-    Private Sub ProcessCalculationSteps(ByVal sender As Object, ByVal e As EventArgs) Handles MlTextBox.Leave
+    Private Sub OnMlTextBoxLeave(ByVal sender As Object, ByVal e As EventArgs) Handles MlTextBox.Leave
 
         _itemCount = CInt(MlTextBox.Text)
 
@@ -82,7 +82,7 @@ Partial Public Class Inst1
 
     End Sub
 
-    Private Sub UpdateChartSeries(ByVal sender As Object, ByVal e As EventArgs) Handles NAggregateBox.Leave
+    Private Sub OnNAggregateBoxLeave(ByVal sender As Object, ByVal e As EventArgs) Handles NAggregateBox.Leave
 
         _columnCount = CInt(NAggregateBox.Text)
 
@@ -96,7 +96,7 @@ Partial Public Class Inst1
 
     End Sub
 
-    Private Sub ComputeResults()
+    Private Sub ValidateInputTable()
 
         Dim n As Integer
         Dim Summe, Fehler As Single
@@ -148,25 +148,25 @@ Partial Public Class Inst1
 
     End Sub
 
-    Private Sub SelectOptionOne(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
 
         FillPresetTable(1)
 
     End Sub
 
-    Private Sub SelectOptionTwo(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
 
         FillPresetTable(2)
 
     End Sub
 
-    Private Sub SelectOptionThree(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+    Private Sub OnExample3Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
 
         FillPresetTable(3)
 
     End Sub
 
-    Private Sub SelectOptionFour(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
+    Private Sub OnExample4Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
 
         FillPresetTable(4)
 

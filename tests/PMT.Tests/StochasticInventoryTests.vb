@@ -384,7 +384,7 @@ Public Class StochasticInventoryTests
             f.NAggregateBox.Text = "10"
             f.cVorbox.Text = "1"
             f.CRepBox.Text = "5"
-            Raise(f, "UpdateChartSeries")
+            Raise(f, "OnNAggregateBoxLeave")
             Raise(f, "OnLowerBoundChanged")
             Raise(f, "OnUpperBoundChanged")
             ' The button's caption is its state; the start caption is a hidden text.
