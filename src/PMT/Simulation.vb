@@ -24,12 +24,12 @@ Partial Public Class Simulation
                 ' Only the station's internal failure clock is used here. The returned time is not
                 ' queued because no servicing has started. Time to failure is drawn with a
                 ' coefficient of variation of 1, which makes it exponential.
-                StationInterfaces(s).ComputeStarvationTimeForStation(0, getGammaDistributedRandomNumber(s.MeanTimeToFailure, 1))
+                StationInterfaces(s).EndFailure(0, getGammaDistributedRandomNumber(s.MeanTimeToFailure, 1))
             End If
             ' Stations without predecessors start their first part at time 0. All others wait
             ' until every predecessor has delivered one part.
             If s.PredecessorStations.Count = 0 Then
-                Dim t As Decimal = StationInterfaces(s).ComputeServiceTimeForStation(_SimulationTime, getGammaDistributedRandomNumber(1 / s.ServiceRate, s.CoefficientOfVariation))
+                Dim t As Decimal = StationInterfaces(s).StartServicing(_SimulationTime, getGammaDistributedRandomNumber(1 / s.ServiceRate, s.CoefficientOfVariation))
                 FutureEventList.AddEvent(t, s)
             Else
                 For Each p As Station In s.PredecessorStations
@@ -72,7 +72,7 @@ Partial Public Class Simulation
         Get
             ' Time-weighted mean occupancy since the last reset, or 0 if no time has passed.
             ' Example: 2 parts for 3 units and then 0 for 1 unit gives 6 / 4 = 1.5.
-            Return If(_SimulationTime - _LastResetTime > 0, BufferInterfaces(b).ComputeAverage(_SimulationTime) / (_SimulationTime - _LastResetTime), 0)
+            Return If(_SimulationTime - _LastResetTime > 0, BufferInterfaces(b).GetUsedSpacesTimeIntegral(_SimulationTime) / (_SimulationTime - _LastResetTime), 0)
         End Get
     End Property
     ReadOnly Property UsedBufferSpacesDistribution(b As Buffer) As Decimal()
@@ -145,7 +145,7 @@ Partial Public Class Simulation
     End Property
     ReadOnly Property StationBlocked(s As Station) As Boolean
         Get
-            Return StationInterfaces(s).IsFailed
+            Return StationInterfaces(s).IsBlocked
         End Get
     End Property
     Function getGammaDistributedRandomNumber(mu As Decimal, zeta As Decimal) As Decimal
@@ -250,15 +250,15 @@ Partial Public Class Simulation
             ' The queue does not store the kind of event. It is found by matching the current time
             ' against the station's end-of-servicing, next-failure and end-of-repair times, in
             ' that order. An event that matches none of them is dropped with no effect.
-            If StationInterfaces(NextEvent._targetStation).GetNextEventTime = _SimulationTime Then
+            If StationInterfaces(NextEvent._targetStation).GetEndOfServicingTime = _SimulationTime Then
                 'servicing event
-                StationInterfaces(NextEvent._targetStation).AdvanceTime(_SimulationTime)
+                StationInterfaces(NextEvent._targetStation).EndServicing(_SimulationTime)
                 ' The scrap draw comes before any service-time draw, and changing the order of RNG
                 ' calls changes every result for a given seed. A scrapped part is counted as a
                 ' defect instead of a finished part and is not passed to any successor.
                 If RNG.NextDouble < CDbl(NextEvent._targetStation.Scrapping) Then
                     'the part is removed as defect
-                    StationInterfaces(NextEvent._targetStation).RecordTransfer()
+                    StationInterfaces(NextEvent._targetStation).RecordDefectPart()
                 ElseIf NextEvent._targetStation.SuccessorStations.Count > 0 Then
                     'hand the part on to the successors
                     For Each CurrentReportingStation In NextEvent._targetStation.SuccessorStations
@@ -268,13 +268,13 @@ Partial Public Class Simulation
                         If StationInterfaces(CurrentReportingStation).GetPendingPredecessors.Contains(NextEvent._targetStation) Then
                             StationInterfaces(CurrentReportingStation).GetPendingPredecessors.Remove(NextEvent._targetStation)
                             If StationInterfaces(CurrentReportingStation).GetPendingPredecessors.Count = 0 Then
-                                Dim nextServicingEvent As Decimal = StationInterfaces(CurrentReportingStation).ComputeServiceTimeForStation(_SimulationTime, getGammaDistributedRandomNumber(1 / CurrentReportingStation.ServiceRate, CurrentReportingStation.CoefficientOfVariation))
+                                Dim nextServicingEvent As Decimal = StationInterfaces(CurrentReportingStation).StartServicing(_SimulationTime, getGammaDistributedRandomNumber(1 / CurrentReportingStation.ServiceRate, CurrentReportingStation.CoefficientOfVariation))
                                 FutureEventList.AddEvent(nextServicingEvent, CurrentReportingStation)
                             End If
                         ElseIf BufferInterfaces(CurrentReportingStation.getBufferAfterPredecessorStation(NextEvent._targetStation)).GetUsedSpaces >= CurrentReportingStation.getBufferAfterPredecessorStation(NextEvent._targetStation).BufferSpaces Then
                             'the buffer is full, so the station is blocked
                             StationInterfaces(NextEvent._targetStation).AddBlockingStation(CurrentReportingStation)
-                            StationInterfaces(NextEvent._targetStation).StartStarvation(_SimulationTime)
+                            StationInterfaces(NextEvent._targetStation).StartBlocking(_SimulationTime)
                         Else
                             ' Otherwise the part is stored in the buffer between the two stations.
                             BufferInterfaces(CurrentReportingStation.getBufferAfterPredecessorStation(NextEvent._targetStation)).SetUsedSpaces(BufferInterfaces(CurrentReportingStation.getBufferAfterPredecessorStation(NextEvent._targetStation)).GetUsedSpaces + 1, _SimulationTime)
@@ -292,9 +292,9 @@ Partial Public Class Simulation
                     ' A station still blocked by any successor keeps its finished part and starts
                     ' nothing.
                     If StationInterfaces(CurrentReportingStation).GetBlockingStations.Count = 0 Then
-                        StationInterfaces(CurrentReportingStation).UpdateStatus(_SimulationTime)
+                        StationInterfaces(CurrentReportingStation).EndBlocking(_SimulationTime)
                         If CurrentReportingStation.PredecessorStations.Count = 0 Then
-                            Dim nextInterval As Decimal = StationInterfaces(CurrentReportingStation).ComputeServiceTimeForStation(_SimulationTime, getGammaDistributedRandomNumber(1 / CurrentReportingStation.ServiceRate, CurrentReportingStation.CoefficientOfVariation))
+                            Dim nextInterval As Decimal = StationInterfaces(CurrentReportingStation).StartServicing(_SimulationTime, getGammaDistributedRandomNumber(1 / CurrentReportingStation.ServiceRate, CurrentReportingStation.CoefficientOfVariation))
                             FutureEventList.AddEvent(nextInterval, CurrentReportingStation)
                         Else
                             ' Each predecessor is first marked pending and removed again if a part
@@ -302,7 +302,7 @@ Partial Public Class Simulation
                             ' is checked before the buffer.
                             For Each PredecessorStation As Station In CurrentReportingStation.PredecessorStations
                                 StationInterfaces(CurrentReportingStation).GetPendingPredecessors.Add(PredecessorStation)
-                                StationInterfaces(CurrentReportingStation).UpdateServicing(_SimulationTime)
+                                StationInterfaces(CurrentReportingStation).StartStarving(_SimulationTime)
                                 If StationInterfaces(PredecessorStation).GetBlockingStations.Contains(CurrentReportingStation) Then
                                     'the blocked predecessor hands over its part
                                     StationInterfaces(PredecessorStation).GetBlockingStations.Remove(CurrentReportingStation)
@@ -315,19 +315,19 @@ Partial Public Class Simulation
                                 End If
                             Next
                             If StationInterfaces(CurrentReportingStation).GetPendingPredecessors.Count = 0 Then
-                                Dim nextArrival As Decimal = StationInterfaces(CurrentReportingStation).ComputeServiceTimeForStation(_SimulationTime, getGammaDistributedRandomNumber(1 / CurrentReportingStation.ServiceRate, CurrentReportingStation.CoefficientOfVariation))
+                                Dim nextArrival As Decimal = StationInterfaces(CurrentReportingStation).StartServicing(_SimulationTime, getGammaDistributedRandomNumber(1 / CurrentReportingStation.ServiceRate, CurrentReportingStation.CoefficientOfVariation))
                                 FutureEventList.AddEvent(nextArrival, CurrentReportingStation)
                             End If
                         End If
                     End If
                 End While
-            ElseIf StationInterfaces(NextEvent._targetStation).GetNextServiceTime = _SimulationTime Then
+            ElseIf StationInterfaces(NextEvent._targetStation).GetNextFailureTime = _SimulationTime Then
                 'failure event
                 Dim repairEnd As Decimal = StationInterfaces(NextEvent._targetStation).StartFailure(_SimulationTime, getGammaDistributedRandomNumber(NextEvent._targetStation.MeanTimeToRepair, NextEvent._targetStation.CoefficientOfVariationOfRepairTime))
                 FutureEventList.AddEvent(repairEnd, NextEvent._targetStation)
-            ElseIf StationInterfaces(NextEvent._targetStation).GetFailureTime = _SimulationTime Then
+            ElseIf StationInterfaces(NextEvent._targetStation).GetEndOfRepairTime = _SimulationTime Then
                 'repair finished event
-                Dim nextEventTime As Decimal = StationInterfaces(NextEvent._targetStation).ComputeStarvationTimeForStation(_SimulationTime, getGammaDistributedRandomNumber(NextEvent._targetStation.MeanTimeToFailure, 1))
+                Dim nextEventTime As Decimal = StationInterfaces(NextEvent._targetStation).EndFailure(_SimulationTime, getGammaDistributedRandomNumber(NextEvent._targetStation.MeanTimeToFailure, 1))
                 FutureEventList.AddEvent(nextEventTime, NextEvent._targetStation)
             End If
 
@@ -366,7 +366,7 @@ Partial Public Class Simulation
     Sub ResetStatistics()
         _LastResetTime = _SimulationTime
         For Each s As Station In StationInterfaces.Keys
-            StationInterfaces(s).ApplyTimeStep(_SimulationTime)
+            StationInterfaces(s).ResetStatistics(_SimulationTime)
         Next
         For Each b As Buffer In BufferInterfaces.Keys
             BufferInterfaces(b).ResetStatistics2(_SimulationTime)
@@ -461,7 +461,7 @@ Partial Public Class Simulation
                 Return _UsedBufferSpaces
             End Get
         End Property
-        ReadOnly Property ComputeAverage(currTime As Decimal) As Decimal
+        ReadOnly Property GetUsedSpacesTimeIntegral(currTime As Decimal) As Decimal
             Get
                 Return _UsedBufferSpacesTimeIntegral + (currTime - _TimeOfCurrentBufferSpaces) * _UsedBufferSpaces
             End Get
@@ -581,15 +581,15 @@ Partial Public Class Simulation
         Public Sub AddPendingPredecessor(a As Station)
             _Predecessors.Add(a)
         End Sub
-        Public Function ComputeServiceTimeForStation(T As Decimal, NextInterval As Decimal) As Decimal
+        Public Function StartServicing(T As Decimal, NextInterval As Decimal) As Decimal
             _BeginOfCurrentServicing = T
             _TotalServicingAtBeginOfCurrentServicing = _TotalServicing
             _CurrentServiceDuration = NextInterval
             _ServiceMode = ServiceMode.Servicing
-            ' Starving must be closed before blocking. Otherwise UpdateStatus would reopen
+            ' Starving must be closed before blocking. Otherwise EndBlocking would reopen
             ' starving at T while the station is servicing.
-            If _Starved Then UpdateRepairProgress(T)
-            If _Blocked Then UpdateStatus(T)
+            If _Starved Then EndStarving(T)
+            If _Blocked Then EndBlocking(T)
             ' Failures are clocked in accumulated servicing time, not elapsed time, so a station
             ' only fails while it is servicing. Example: with 10 units serviced so far, the next
             ' failure due at 12 and a new interval of 5, the failure is scheduled at T + 2 instead
@@ -615,7 +615,7 @@ Partial Public Class Simulation
             _EndOfFailureTime = T + NextInterval
             Return _EndOfFailureTime
         End Function
-        Public Function ComputeStarvationTimeForStation(T As Decimal, NextInterval As Decimal) As Decimal
+        Public Function EndFailure(T As Decimal, NextInterval As Decimal) As Decimal
             ' Each repair pushes the end of the current servicing back by its length. Example: a
             ' servicing begun at 5 and lasting 4, with one 3-unit repair, ends at 12.
             _FailureDurationInCurrentServicing += _CurrentRepairDuration
@@ -637,7 +637,7 @@ Partial Public Class Simulation
         ''' Closes the current servicing and adds its repairs to the combined total. The return
         ''' value is always 0.
         ''' </summary>
-        Public Function AdvanceTime(T As Decimal) As Decimal
+        Public Function EndServicing(T As Decimal) As Decimal
             _TotalServicing += _CurrentServiceDuration
             _TotalServicingAndFailure += _CurrentServiceDuration + _FailureDurationInCurrentServicing
             _FailureDurationInCurrentServicing = 0
@@ -645,12 +645,12 @@ Partial Public Class Simulation
             _ServiceMode = ServiceMode.Idle
             Return 0
         End Function
-        ReadOnly Property GetNextEventTime As Decimal
+        ReadOnly Property GetEndOfServicingTime As Decimal
             Get
                 Return _EndOfServicingTime
             End Get
         End Property
-        ReadOnly Property GetFailureTime As Decimal
+        ReadOnly Property GetEndOfRepairTime As Decimal
             Get
                 Dim Result As Decimal
                 ' A station with availability 1 reports -1 instead of its stored time, so its
@@ -663,7 +663,7 @@ Partial Public Class Simulation
                 Return Result
             End Get
         End Property
-        ReadOnly Property GetNextServiceTime As Decimal
+        ReadOnly Property GetNextFailureTime As Decimal
             Get
                 Dim Result As Decimal
                 If _station.Availability <> 1 Then
@@ -733,12 +733,12 @@ Partial Public Class Simulation
         ''' <summary>
         ''' Marks the station blocked from T, and a repeated call keeps the first start time. If the
         ''' station was starving, its starving time is closed at T but the flag stays set, so
-        ''' UpdateStatus reopens starving when the block ends.
+        ''' EndBlocking reopens starving when the block ends.
         ''' </summary>
-        Public Sub StartStarvation(T As Decimal)
+        Public Sub StartBlocking(T As Decimal)
             If _Blocked Then Return
             If _Starved Then
-                UpdateRepairProgress(T)
+                EndStarving(T)
                 _Starved = True
             End If
             _Blocked = True
@@ -748,20 +748,20 @@ Partial Public Class Simulation
         ''' Ends blocking at T and adds its length to the total. If the starved flag was kept while
         ''' blocked, starving restarts at T.
         ''' </summary>
-        Public Sub UpdateStatus(T As Decimal)
+        Public Sub EndBlocking(T As Decimal)
             If Not _Blocked Then Return
             _Blocked = False
             _TotalBlocking += T - _BeginOfCurrentBlocking
             If _Starved Then
                 _Starved = False
-                UpdateServicing(T)
+                StartStarving(T)
             End If
         End Sub
         ''' <summary>
         ''' Starts starving at T. While blocked only the flag is set and no starving time runs, so
         ''' blocking and starving never overlap in the totals.
         ''' </summary>
-        Public Sub UpdateServicing(T As Decimal)
+        Public Sub StartStarving(T As Decimal)
             If _Starved Then Return
             If _Blocked Then
                 _Starved = True
@@ -774,7 +774,7 @@ Partial Public Class Simulation
         ''' Ends starving at T. Elapsed time is added only if no block was running, matching the
         ''' rule in GetTotalStarving.
         ''' </summary>
-        Public Sub UpdateRepairProgress(T As Decimal)
+        Public Sub EndStarving(T As Decimal)
             If Not _Starved Then Return
             If _Blocked Then
                 _Starved = False
@@ -784,9 +784,9 @@ Partial Public Class Simulation
             End If
         End Sub
         ''' <summary>
-        ''' Returns the blocked flag set by StartStarvation and cleared by UpdateStatus.
+        ''' Returns the blocked flag set by StartBlocking and cleared by EndBlocking.
         ''' </summary>
-        ReadOnly Property IsFailed As Boolean
+        ReadOnly Property IsBlocked As Boolean
             Get
                 Return _Blocked
             End Get
@@ -820,13 +820,13 @@ Partial Public Class Simulation
             End Get
         End Property
         ''' <summary>
-        ''' Undoes the count AdvanceTime just made, so a scrapped part appears only as a defect.
+        ''' Undoes the count EndServicing just made, so a scrapped part appears only as a defect.
         ''' </summary>
-        Public Sub RecordTransfer()
+        Public Sub RecordDefectPart()
             _DefectParts += 1
             _TotalProcessedParts -= 1
         End Sub
-        Public Sub ApplyTimeStep(T As Decimal)
+        Public Sub ResetStatistics(T As Decimal)
             'preserve Servicing and InFailure
             _TotalServicingAndFailureAtReset = _TotalServicingAndFailure
             If _ServiceMode = ServiceMode.Servicing Then _TotalServicingAndFailureAtReset += T - _BeginOfCurrentServicing
@@ -838,13 +838,13 @@ Partial Public Class Simulation
             ' Open blocking and starving intervals are closed and reopened at T, so after the
             ' totals are zeroed they count only from the reset.
             If _Blocked Then
-                UpdateStatus(T)
-                StartStarvation(T)
+                EndBlocking(T)
+                StartBlocking(T)
             End If
             _TotalBlocking = 0
             If _Starved Then
-                UpdateRepairProgress(T)
-                UpdateServicing(T)
+                EndStarving(T)
+                StartStarving(T)
             End If
             _TotalStarving = 0
             _ProcessedPartsAtReset = _TotalProcessedParts
