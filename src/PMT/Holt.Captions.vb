@@ -65,7 +65,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub RunCalculation(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Private Sub FocusAlphaLabel(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
             Try
 

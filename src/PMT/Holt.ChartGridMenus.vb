@@ -17,7 +17,7 @@ Partial Public Class Holt
         Me.List2.Cols(0).Width = Me.List2.ClientSize.Width
     End Sub
 
-    Private Sub OnCloseClick(ByVal a As Object, ByVal b As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal a As Object, ByVal b As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -114,22 +114,22 @@ Partial Public Class Holt
         PrintChart(printer, scale)
     End Sub
 
-    Private Sub OnSaveClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         ' Ein Diagramm als Datei speichern
         FlexchartSpeichern(CType(Me.ContextMenuStrip2.SourceControl, C1.Win.Chart.FlexChart))
     End Sub
 
-    Private Sub OnCopyClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         ' Kopieren des Diagrammes in die Zwischenablage (für weitere Bearbeitung)
         FlexchartClipboard(CType(Me.ContextMenuStrip2.SourceControl, C1.Win.Chart.FlexChart))
     End Sub
 
-    Private Sub OnPrintClick2(ByVal a As Object, ByVal b As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         ' Drucken eines Diagrammes
         FlexchartDrucken(CType(Me.ContextMenuStrip2.SourceControl, C1.Win.Chart.FlexChart))
     End Sub
 
-    Private Sub OnGridExportClick(ByVal a As Object, ByVal b As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal a As Object, ByVal b As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         PrintGridReport(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceText(2540))
     End Sub
 
@@ -161,12 +161,12 @@ Partial Public Class Holt
         End Try
     End Sub
 
-    Private Sub OnGridResetClick(ByVal a As Object, ByVal b As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal a As Object, ByVal b As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ExportGridToFile(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceText(2540))
     End Sub
 
 
-    Private Sub RefreshGridSelection(ByVal a As Object, ByVal b As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal a As Object, ByVal b As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim hoch As Integer
         Dim spalte As Integer
         ' If the source control matches neither name, both counts stay 0 and are still passed on.
@@ -180,7 +180,7 @@ Partial Public Class Holt
         fgKopieren(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), hoch, spalte)
     End Sub
 
-    Private Sub RefreshGridRanges(ByVal a As Object, ByVal b As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal a As Object, ByVal b As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim hoch As Integer
         Dim spalte As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = GetResourceText(31264) Then

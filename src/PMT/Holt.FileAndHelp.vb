@@ -4,7 +4,7 @@ Partial Class Holt
 
 
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CloseForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Close()
     End Sub
 
@@ -60,7 +60,7 @@ Partial Class Holt
         End If
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CloseDataFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
         FileClose(_dataCount)
     End Sub
 

@@ -6,7 +6,7 @@ Partial Public Class Holt
 
     Private _columnIndex As Integer
 
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim ctl As Control
         Dim grd As C1FlexGrid
         Dim Rng As CellRange
