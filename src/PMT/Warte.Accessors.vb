@@ -196,27 +196,27 @@ Partial Public Class Warte
 
     ' Caption accessors used by the constructor (Warte.ConstructorAndHelpers.vb), in the order of the designer's
     ' labels, button and menu items.
-    Friend Shared Function Ea90BQxUusa2N5JyYrdl(ByVal target As Object) As Object
+    Friend Shared Function GetMaxCustomersLabel(ByVal target As Object) As Object
         Return DirectCast(target, Warte).lblMaximalAnzahlKunden
     End Function
 
-    Friend Shared Function CLYGkSxUC4wSYCxSWauH(ByVal target As Object) As Object
+    Friend Shared Function GetParallelServerLabel(ByVal target As Object) As Object
         Return DirectCast(target, Warte).lblAnzahlParallelerServer
     End Function
 
-    Friend Shared Function eY70fpxUYUWt51omPg4L(ByVal target As Object) As Object
+    Friend Shared Function GetArrivalRateLabel(ByVal target As Object) As Object
         Return DirectCast(target, Warte).lblAnkunftsrate
     End Function
 
-    Friend Shared Function GXDHtmxUGT0f0kwNt9wt(ByVal target As Object) As Object
+    Friend Shared Function GetServiceRateLabel(ByVal target As Object) As Object
         Return DirectCast(target, Warte).lblBedienrate
     End Function
 
-    Friend Shared Function vVU6TjxUxbQWiMbjkGkf(ByVal target As Object) As Object
+    Friend Shared Function GetServiceTimeVarianceLabel(ByVal target As Object) As Object
         Return DirectCast(target, Warte).lblVarianzderBedienzeit
     End Function
 
-    Friend Shared Function STVZa9xUJ1pKkUkhPosc(ByVal target As Object) As Object
+    Friend Shared Function GetButton1(ByVal target As Object) As Object
         Return DirectCast(target, Warte).Button1
     End Function
 
@@ -240,53 +240,53 @@ Partial Public Class Warte
         Return DirectCast(target, Warte).BildDruckenToolStripMenuItem
     End Function
 
-    Friend Shared Function R3we6UxUodw0DasTK5Nc(ByVal target As Object) As Object
+    Friend Shared Function GetSaveImageItem(ByVal target As Object) As Object
         Return DirectCast(target, Warte).BildSpeichernToolStripMenuItem
     End Function
 
-    Friend Shared Function uIxY8XxUUtdVw9Zp5YNA(ByVal target As Object) As Object
+    Friend Shared Function GetCopyImageItem(ByVal target As Object) As Object
         Return DirectCast(target, Warte).BildKopierenToolStripMenuItem
     End Function
 
-    Friend Shared Sub iycYd1xD3w9U3VdBfvl2(ByVal target As Object, ByVal value As Object)
+    Friend Shared Sub SetToolStripItemText(ByVal target As Object, ByVal value As Object)
         DirectCast(target, ToolStripItem).Text = CStr(value)
     End Sub
 
-    Friend Shared Sub gV5PbXxURSKAiaFf8SxC(ByVal target As Object, ByVal value As Object)
+    Friend Shared Sub SetLabelText(ByVal target As Object, ByVal value As Object)
         DirectCast(target, Control).Text = CStr(value)
     End Sub
 
-    Friend Shared Sub AwGPKkxUNJy89Fd4lEv9(ByVal target As Object, ByVal value As Object)
+    Friend Shared Sub SetGroupBoxText(ByVal target As Object, ByVal value As Object)
         DirectCast(target, Control).Text = CStr(value)
     End Sub
 
-    Friend Shared Sub XIHmoXxUVXdEZyJUjsNA(ByVal target As Object, ByVal value As Object)
+    Friend Shared Sub SetButtonText(ByVal target As Object, ByVal value As Object)
         DirectCast(target, Control).Text = CStr(value)
     End Sub
 
     ' Form set-up and chart style shared by the module screens (pomall).
-    Friend Shared Sub InvokeExternalSetup(ByVal target As Object)
+    Friend Shared Sub CenterForm(ByVal target As Object)
         pomall.Zentrier(target)
     End Sub
 
-    Friend Shared Sub InvokeExternalCleanup(ByVal target As Object)
+    Friend Shared Sub ApplyChartStyle(ByVal target As Object)
         pomall.FlexchartStil(target)
     End Sub
 
     ' Grid jobs of the grids' context menu (pomall).
-    Friend Shared Sub ForwardAssignToBridge(ByVal grid As Object, ByVal value As Object)
+    Friend Shared Sub SaveGridAsExcel(ByVal grid As Object, ByVal value As Object)
         pomall.fgAlsExcelSpeichern(grid, value)
     End Sub
 
-    Friend Shared Sub ForwardInvokeToBridge(ByVal grid As Object, ByVal value As Object)
+    Friend Shared Sub PrintGrid(ByVal grid As Object, ByVal value As Object)
         pomall.fgDrucken(grid, value)
     End Sub
 
-    Friend Shared Sub ForwardGridRangeOpA(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGrid(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         pomall.fgKopieren(grid, rows, cols)
     End Sub
 
-    Friend Shared Sub ForwardGridRangeOpB(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGridAsTex(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 

@@ -43,7 +43,7 @@ Partial Public Class Warte
 
     End Sub
 
-    Private Sub RefreshStatus(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+    Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
 
         Dim summary As String
 
@@ -67,21 +67,21 @@ Partial Public Class Warte
         If Option2.Checked Then
             ' Squared reciprocal, e.g. mebmue = 4 gives 0.0625.
             mebvart.Text = CStr((1 / CSng(mebmue.Text)) ^ 2)
-            BuildChart()
+            CalculateMM1()
         End If
 
         If Option3.Checked Then
             mebvart.Text = CStr((1 / CSng(mebmue.Text)) ^ 2)
-            RenderPlots()
+            CalculateMMc()
         End If
 
         If Option1.Checked Then
             mebvart.Text = CStr((1 / CSng(mebmue.Text)) ^ 2)
-            BuildChart2()
+            CalculateMMcK()
         End If
 
         If Option4.Checked Then
-            UpdateParameters()
+            CalculateMG1()
         End If
 
         FlexGrid1.AddItem(Format(_fraction, LookupResource(6982)) & LookupResource(5522) & Format(_deltaTotal, LookupResource(31726)) & LookupResource(5522) & Format(_difference, LookupResource(31726)) & LookupResource(5522) & Format(_normalizedValue, LookupResource(31726)) & LookupResource(5522) & Format(_averageValue, LookupResource(31726)) & LookupResource(5522) & Format(_accumulator, LookupResource(6982)))

@@ -37,7 +37,7 @@ Partial Public Class Warte
         ' entry. The caption assignments below still run.
         Try
             Dim helpItem As New ToolStripMenuItem
-            iycYd1xD3w9U3VdBfvl2(helpItem, LookupResource(2650))
+            SetToolStripItemText(helpItem, LookupResource(2650))
             ' The help entry keeps its font family, style and unit but is 2 points larger, for
             ' example 9 pt becomes 11 pt.
             SetToolStripItemFont(helpItem, New Font(CStr(GetFontName(GetToolStripItemFont(helpItem))), GetFontSize(GetToolStripItemFont(helpItem)) + 2.0F, GetFontStyle(GetToolStripItemFont(helpItem)), GetFontUnit(GetToolStripItemFont(helpItem))))
@@ -55,35 +55,35 @@ Partial Public Class Warte
         ' These captions are set after InitializeComponent, so they replace whatever text the
         ' designer assigned.
         SetFormText(Me, Localization.SharedState.TTSBmBo8Dro)
-        iycYd1xD3w9U3VdBfvl2(GetEndToolStripMenuItem(Me), Localization.SharedState.vJKButEenGY)
-        AwGPKkxUNJy89Fd4lEv9(GetGroupBox(Me), Localization.SharedState.BMoBVmgInKF)
+        SetToolStripItemText(GetEndToolStripMenuItem(Me), Localization.SharedState.vJKButEenGY)
+        SetGroupBoxText(GetGroupBox(Me), Localization.SharedState.BMoBVmgInKF)
         ' Each label gets the translated text first and a looked-up resource string appended after
         ' it.
-        gV5PbXxURSKAiaFf8SxC(Ea90BQxUusa2N5JyYrdl(Me), ConcatStrings(Localization.SharedState.SiCBVxsyyCZ, LookupResource(306308)))
-        gV5PbXxURSKAiaFf8SxC(CLYGkSxUC4wSYCxSWauH(Me), ConcatStrings(Localization.SharedState.AuqBVt4JQs6, LookupResource(306320)))
-        gV5PbXxURSKAiaFf8SxC(eY70fpxUYUWt51omPg4L(Me), ConcatStrings(Localization.SharedState.TRRByFerUnF, LookupResource(306332)))
-        gV5PbXxURSKAiaFf8SxC(GXDHtmxUGT0f0kwNt9wt(Me), ConcatStrings(Localization.SharedState.FmDBVnIbHOU, LookupResource(306354)))
-        gV5PbXxURSKAiaFf8SxC(vVU6TjxUxbQWiMbjkGkf(Me), ConcatStrings(Localization.SharedState.gooBVYlTEpZ, LookupResource(2656)))
+        SetLabelText(GetMaxCustomersLabel(Me), ConcatStrings(Localization.SharedState.SiCBVxsyyCZ, LookupResource(306308)))
+        SetLabelText(GetParallelServerLabel(Me), ConcatStrings(Localization.SharedState.AuqBVt4JQs6, LookupResource(306320)))
+        SetLabelText(GetArrivalRateLabel(Me), ConcatStrings(Localization.SharedState.TRRByFerUnF, LookupResource(306332)))
+        SetLabelText(GetServiceRateLabel(Me), ConcatStrings(Localization.SharedState.FmDBVnIbHOU, LookupResource(306354)))
+        SetLabelText(GetServiceTimeVarianceLabel(Me), ConcatStrings(Localization.SharedState.gooBVYlTEpZ, LookupResource(2656)))
         ' Unlike the labels above, here the resource string comes first and the translated text
         ' follows it.
-        XIHmoXxUVXdEZyJUjsNA(STVZa9xUJ1pKkUkhPosc(Me), ConcatStrings(LookupResource(5418), Localization.SharedState.CIFBuyNGQZZ))
-        iycYd1xD3w9U3VdBfvl2(GetCopyMenuItem(Me), Localization.SharedState.YegBjFFWKwt)
-        iycYd1xD3w9U3VdBfvl2(GetTeXFormatClipboardMenuItem(Me), Localization.SharedState.z9gBj3QCGIH)
-        iycYd1xD3w9U3VdBfvl2(GetExcelSaveMenuItem(Me), Localization.SharedState.if1BjcH7TKu)
-        iycYd1xD3w9U3VdBfvl2(GetPrintMenuItem(Me), Localization.SharedState.XNuBjsM6hXE)
-        iycYd1xD3w9U3VdBfvl2(GetPrintImageItem(Me), Localization.SharedState.EH9BjfS1Dmk)
-        iycYd1xD3w9U3VdBfvl2(R3we6UxUodw0DasTK5Nc(Me), Localization.SharedState.pTqBj1nGIM8)
-        iycYd1xD3w9U3VdBfvl2(uIxY8XxUUtdVw9Zp5YNA(Me), Localization.SharedState.MAbBjWPchBI)
+        SetButtonText(GetButton1(Me), ConcatStrings(LookupResource(5418), Localization.SharedState.CIFBuyNGQZZ))
+        SetToolStripItemText(GetCopyMenuItem(Me), Localization.SharedState.YegBjFFWKwt)
+        SetToolStripItemText(GetTeXFormatClipboardMenuItem(Me), Localization.SharedState.z9gBj3QCGIH)
+        SetToolStripItemText(GetExcelSaveMenuItem(Me), Localization.SharedState.if1BjcH7TKu)
+        SetToolStripItemText(GetPrintMenuItem(Me), Localization.SharedState.XNuBjsM6hXE)
+        SetToolStripItemText(GetPrintImageItem(Me), Localization.SharedState.EH9BjfS1Dmk)
+        SetToolStripItemText(GetSaveImageItem(Me), Localization.SharedState.pTqBj1nGIM8)
+        SetToolStripItemText(GetCopyImageItem(Me), Localization.SharedState.MAbBjWPchBI)
 
     End Sub
 
     ' --> System
 
-    Private Sub InvokeGuardedHandler(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         ' Any exception from moving the focus is ignored, so this handler never raises an error to
         ' its caller.
         Try
-            SelectControl(Ea90BQxUusa2N5JyYrdl(Me))
+            SelectControl(GetMaxCustomersLabel(Me))
         Catch ex As Exception
         End Try
     End Sub

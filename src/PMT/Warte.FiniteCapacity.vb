@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class Warte
     Inherits System.Windows.Forms.Form
 
-	Private Sub BuildChart2()
+	Private Sub CalculateMMcK()
 		Dim count As Integer
 		Dim sum, term, denominator, idx, maxValue As Single
 		Dim newSeries As C1.Win.Chart.Series
@@ -30,23 +30,23 @@ Partial Public Class Warte
 
 		_accumulator = 0
 		For idx = 0 To _meanServiceTime - 1
-			_accumulator = _accumulator + _fraction ^ idx / ComputePower(CInt(idx))
+			_accumulator = _accumulator + _fraction ^ idx / Factorial(CInt(idx))
 		Next
 		' A ratio of exactly 1 would make the geometric formula divide by zero, so the tail
 		' becomes (capacity − servers + 1) equal terms. For example, 2 servers and capacity 5 give
 		' 4 terms.
 		If _fraction / _meanServiceTime = 1 Then
-			_accumulator = _accumulator + _fraction ^ _meanServiceTime * (_maxIterations - _meanServiceTime + 1) / ComputePower(CInt(_meanServiceTime))
+			_accumulator = _accumulator + _fraction ^ _meanServiceTime * (_maxIterations - _meanServiceTime + 1) / Factorial(CInt(_meanServiceTime))
 		Else
-			_accumulator = _accumulator + _fraction ^ _meanServiceTime * (1 - (_fraction / _meanServiceTime) ^ (_maxIterations - _meanServiceTime + 1)) / (ComputePower(CInt(_meanServiceTime)) * (1 - _fraction / _meanServiceTime))
+			_accumulator = _accumulator + _fraction ^ _meanServiceTime * (1 - (_fraction / _meanServiceTime) ^ (_maxIterations - _meanServiceTime + 1)) / (Factorial(CInt(_meanServiceTime)) * (1 - _fraction / _meanServiceTime))
 		End If
 		_accumulator = 1 / _accumulator
 
 		If _fraction / _meanServiceTime = 1 Then
-			_difference = _accumulator * _fraction ^ _meanServiceTime * (_maxIterations - _meanServiceTime) * (_maxIterations - _meanServiceTime + 1) / (2 * ComputePower(CInt(_meanServiceTime)))
+			_difference = _accumulator * _fraction ^ _meanServiceTime * (_maxIterations - _meanServiceTime) * (_maxIterations - _meanServiceTime + 1) / (2 * Factorial(CInt(_meanServiceTime)))
 		Else
-			_difference = _accumulator * _fraction ^ (_meanServiceTime + 1) / (ComputePower(CInt(_meanServiceTime - 1)) * (_meanServiceTime - _fraction) ^ 2) * (1 - (_fraction / _meanServiceTime) ^ (_maxIterations - _meanServiceTime) - (_maxIterations - _meanServiceTime) * (_fraction / _meanServiceTime) ^ (_maxIterations - _meanServiceTime) * (1 - _fraction / _meanServiceTime))
-			_difference = _accumulator * _fraction ^ (_meanServiceTime + 1) / (ComputePower(CInt(_meanServiceTime - 1)) * (_meanServiceTime - _fraction) ^ 2) * (1 - (_fraction / _meanServiceTime) ^ (_maxIterations - _meanServiceTime + 1) - (_maxIterations - _meanServiceTime + 1) * (_fraction / _meanServiceTime) ^ (_maxIterations - _meanServiceTime) * (1 - _fraction / _meanServiceTime))
+			_difference = _accumulator * _fraction ^ (_meanServiceTime + 1) / (Factorial(CInt(_meanServiceTime - 1)) * (_meanServiceTime - _fraction) ^ 2) * (1 - (_fraction / _meanServiceTime) ^ (_maxIterations - _meanServiceTime) - (_maxIterations - _meanServiceTime) * (_fraction / _meanServiceTime) ^ (_maxIterations - _meanServiceTime) * (1 - _fraction / _meanServiceTime))
+			_difference = _accumulator * _fraction ^ (_meanServiceTime + 1) / (Factorial(CInt(_meanServiceTime - 1)) * (_meanServiceTime - _fraction) ^ 2) * (1 - (_fraction / _meanServiceTime) ^ (_maxIterations - _meanServiceTime + 1) - (_maxIterations - _meanServiceTime + 1) * (_fraction / _meanServiceTime) ^ (_maxIterations - _meanServiceTime) * (1 - _fraction / _meanServiceTime))
 		End If
 
 		' sum is the expected number of idle servers, so denominator is the busy servers times
@@ -54,9 +54,9 @@ Partial Public Class Warte
 		sum = 0
 		For idx = 0 To _meanServiceTime
 			If idx <= _meanServiceTime Then
-				term = _fraction ^ idx / ComputePower(CInt(idx)) * _accumulator
+				term = _fraction ^ idx / Factorial(CInt(idx)) * _accumulator
 			Else
-				term = _fraction ^ _maxIterations / (ComputePower(CInt(_meanServiceTime)) * _meanServiceTime ^ (idx - _meanServiceTime)) * _accumulator
+				term = _fraction ^ _maxIterations / (Factorial(CInt(_meanServiceTime)) * _meanServiceTime ^ (idx - _meanServiceTime)) * _accumulator
 			End If
 			sum += (_meanServiceTime - idx) * term
 		Next
@@ -70,9 +70,9 @@ Partial Public Class Warte
 		' _samples must reach index capacity.
 		For idx = 1 To _maxIterations
 			If idx <= _meanServiceTime Then
-				_samples(CInt(idx)) = _fraction ^ idx / ComputePower(CInt(idx)) * _accumulator
+				_samples(CInt(idx)) = _fraction ^ idx / Factorial(CInt(idx)) * _accumulator
 			Else
-				_samples(CInt(idx)) = _fraction ^ idx / (_meanServiceTime ^ (idx - _meanServiceTime) * ComputePower(CInt(_meanServiceTime))) * _accumulator
+				_samples(CInt(idx)) = _fraction ^ idx / (_meanServiceTime ^ (idx - _meanServiceTime) * Factorial(CInt(_meanServiceTime))) * _accumulator
 			End If
 			If _samples(CInt(idx)) > 0.002 Then
 				count = count + 1
@@ -153,10 +153,10 @@ Partial Public Class Warte
 		StatusLabel.Text = LookupResource(306142) & Format((1 - _accumulator) * _maxWaitTime, LookupResource(6982))
 	End Sub
 
-	Private Sub SyncPercentValue(sender As Object, e As System.EventArgs) Handles ServerCount.TextChanged
+	Private Sub OnServerCountTextChanged(sender As Object, e As System.EventArgs) Handles ServerCount.TextChanged
 		If IsNumeric(ServerCount.Text) Then
 			_maxIterations = CInt(ServerCount.Text)
-			' This writes the shared _maxIterations field. BuildChart2 reads it again from input
+			' This writes the shared _maxIterations field. CalculateMMcK reads it again from input
 			' 21.
 			If (_maxIterations < 1 Or _maxIterations > 100) Then
 				ServerCount.Select(1, 100)
@@ -166,7 +166,7 @@ Partial Public Class Warte
 	End Sub
 
 
-	Private Sub OnLoadTimerTick(sender As Object, e As System.EventArgs) Handles meblambda.Leave
+	Private Sub OnMeblambdaLeave(sender As Object, e As System.EventArgs) Handles meblambda.Leave
 		If CSng(meblambda.Text) = 0 Then
 			MsgBox("Kein Startwert vorhanden", MsgBoxStyle.Critical, LookupResource(26306))
 			meblambda.Text = Format(0.01, LookupResource(5492))
@@ -174,7 +174,7 @@ Partial Public Class Warte
 		End If
 	End Sub
 
-	Private Sub OnCheckPercentLimit(sender As Object, e As System.EventArgs) Handles mebmue.Leave
+	Private Sub OnMebmueLeave(sender As Object, e As System.EventArgs) Handles mebmue.Leave
 		' Input 3 is a divisor, so zero or negative values are replaced with 999.
 		If CSng(mebmue.Text) <= 0 Then
 			MsgBox("Kein gültiger Endwert vorhanden", MsgBoxStyle.Critical, LookupResource(26306))
@@ -183,7 +183,7 @@ Partial Public Class Warte
 		End If
 	End Sub
 
-	Private Sub OnPercentChanged(sender As Object, e As System.EventArgs) Handles MaximalCustomerCount.TextChanged
+	Private Sub OnMaximalCustomerCountTextChanged(sender As Object, e As System.EventArgs) Handles MaximalCustomerCount.TextChanged
 		If IsNumeric(MaximalCustomerCount.Text) Then
 			_maxIterations = CInt(MaximalCustomerCount.Text)
 			If (_maxIterations < 1 Or _maxIterations > 100) Then

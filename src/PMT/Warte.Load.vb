@@ -14,12 +14,12 @@ Partial Public Class Warte
         Dim headerRange1 As C1.Win.C1FlexGrid.CellRange
         Dim headerRange2 As C1.Win.C1FlexGrid.CellRange
 
-        InvokeExternalSetup(Me)
+        CenterForm(Me)
         Geometry.UiDefaults.ActiveFormName = LookupResource(32934)
         If Geometry.UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
-        InvokeExternalCleanup(FlexChart1)
+        ApplyChartStyle(FlexChart1)
         ' Lets the form receive key events before the focused control does.
         Me.KeyPreview = True
         _serverCountValue = -1

@@ -11,7 +11,7 @@ Partial Public Class Warte
     ''' <summary>
     ''' Nothing is reset unless Option2 is checked.
     ''' </summary>
-    Private Sub OnWarteLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option2.CheckedChanged
+    Private Sub OnOption2CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option2.CheckedChanged
         If Option2.Checked Then
             ' Setting the count to 1 drops every row except the first.
             FlexGrid2.Rows.Count = 1
@@ -26,7 +26,7 @@ Partial Public Class Warte
         End If
     End Sub
 
-    Private Sub OnWarteShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option3.CheckedChanged
+    Private Sub OnOption3CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option3.CheckedChanged
         FlexGrid2.Rows.Count = 1
         ServerCount.Enabled = True
         MaximalCustomerCount.Enabled = False
@@ -37,7 +37,7 @@ Partial Public Class Warte
         FlexChart1.Visible = True
     End Sub
 
-    Private Sub OnChartStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option1.CheckedChanged
+    Private Sub OnOption1CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option1.CheckedChanged
         FlexGrid2.Rows.Count = 1
         ServerCount.Enabled = True
         MaximalCustomerCount.Enabled = True
@@ -48,7 +48,7 @@ Partial Public Class Warte
         FlexChart1.Visible = True
     End Sub
 
-    Private Sub UpdateChartZoomLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option4.CheckedChanged
+    Private Sub OnOption4CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Option4.CheckedChanged
         FlexGrid2.Rows.Count = 1
         ServerCount.Enabled = False
         MaximalCustomerCount.Enabled = False
@@ -64,22 +64,22 @@ Partial Public Class Warte
         FlexChart1.Visible = False
     End Sub
 
-    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' Passes Nothing for both arguments so the column autosize handler can be reused on every
         ' sizer resize.
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' ContextMenuStrip1 must have been opened on a C1FlexGrid, or this cast throws.
-        ForwardAssignToBridge(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+        SaveGridAsExcel(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ApplyGridLayout(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
-        ForwardInvokeToBridge(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub UpdateGridSize(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim r As Integer
         Dim c As Integer
         ' The name test decides whether FlexGrid1 or FlexGrid2 supplies the counts. They are not
@@ -91,10 +91,10 @@ Partial Public Class Warte
             r = FlexGrid2.Rows.Count
             c = FlexGrid2.Cols.Count
         End If
-        ForwardGridRangeOpA(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), r, c)
+        CopyGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), r, c)
     End Sub
 
-    Private Sub RefreshGridLayout(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim r As Integer
         Dim c As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -104,7 +104,7 @@ Partial Public Class Warte
             r = FlexGrid2.Rows.Count
             c = FlexGrid2.Cols.Count
         End If
-        ForwardGridRangeOpB(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), r, c)
+        CopyGridAsTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), r, c)
     End Sub
 
     Public Sub FlexchartSpeichern()
@@ -164,15 +164,15 @@ Partial Public Class Warte
         prn.Print(scale)
     End Sub
 
-    Private Sub OnSaveChartClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 End Class

@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class Warte
     Inherits System.Windows.Forms.Form
 
-    Private Sub BuildChart()
+    Private Sub CalculateMM1()
         Dim state As Single
         Dim series As C1.Win.Chart.Series
 
@@ -71,7 +71,7 @@ Partial Public Class Warte
         End With
     End Sub
 
-    Private Sub RenderPlots()
+    Private Sub CalculateMMc()
         Dim index As Integer, count As Integer
         Dim series As C1.Win.Chart.Series
         Dim maxValue As Double
@@ -91,16 +91,16 @@ Partial Public Class Warte
         _accumulator = 0
 
         For index = 0 To CInt(_meanServiceTime - 1)
-            _accumulator = CSng(_accumulator + _fraction ^ index / ComputePower(index))
+            _accumulator = CSng(_accumulator + _fraction ^ index / Factorial(index))
         Next
 
         ' The c-th term carries the geometric tail of the remaining states. This needs _fraction
         ' below _meanServiceTime, or the divisor is zero or negative.
-        _accumulator = CSng(_accumulator + _fraction ^ _meanServiceTime / (ComputePower(CInt(_meanServiceTime)) * (1.0 - _fraction / _meanServiceTime)))
+        _accumulator = CSng(_accumulator + _fraction ^ _meanServiceTime / (Factorial(CInt(_meanServiceTime)) * (1.0 - _fraction / _meanServiceTime)))
         _accumulator = CSng(1.0 / _accumulator)
         ' Mean queue length. With rates 2 and 4 and one server, P0 = 0.5 and this gives
         ' 0.25/0.25·0.5 = 0.5, the same as the single-server form.
-        _difference = CSng(_fraction ^ (_meanServiceTime + 1) / (ComputePower(CInt(_meanServiceTime - 1)) * (_meanServiceTime - _fraction) ^ 2) * _accumulator)
+        _difference = CSng(_fraction ^ (_meanServiceTime + 1) / (Factorial(CInt(_meanServiceTime - 1)) * (_meanServiceTime - _fraction) ^ 2) * _accumulator)
         _deltaTotal = _difference + _fraction
         _averageValue = _difference / _minWaitTime
         _normalizedValue = _averageValue + 1 / _maxWaitTime
@@ -108,10 +108,10 @@ Partial Public Class Warte
         index = 1
         For index = 1 To 200
             If index < _meanServiceTime Then
-                _samples(index) = CSng(_fraction ^ index / ComputePower(index) * _accumulator)
+                _samples(index) = CSng(_fraction ^ index / Factorial(index) * _accumulator)
             Else
                 ' At or above the server count, each further state divides by c instead of by n.
-                _samples(index) = CSng(_fraction ^ index / (_meanServiceTime ^ (index - _meanServiceTime) * ComputePower(CInt(_meanServiceTime))) * _accumulator)
+                _samples(index) = CSng(_fraction ^ index / (_meanServiceTime ^ (index - _meanServiceTime) * Factorial(CInt(_meanServiceTime))) * _accumulator)
             End If
 
             ' Only values above 0.002 are counted. The first smaller one ends the scan.
@@ -186,19 +186,19 @@ Partial Public Class Warte
     ''' <summary>
     ''' Returns a! as a late-bound Object. 0 gives 1 and 4 gives 24.
     ''' </summary>
-    Private Function ComputePower(ByVal a As Integer) As Object
+    Private Function Factorial(ByVal a As Integer) As Object
 
-        ComputePower = 1
+        Factorial = 1
 
         For factor As Object = 1 To a
 
-            ComputePower = ComputePower * factor
+            Factorial = Factorial * factor
 
         Next factor
 
     End Function
 
-    Private Sub UpdateParameters()
+    Private Sub CalculateMG1()
         Dim serviceTime As Single, variance As Single
 
         _minWaitTime = CSng(meblambda.Text)
