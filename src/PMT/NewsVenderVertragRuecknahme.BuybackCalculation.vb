@@ -202,7 +202,7 @@ Partial Public Class NewsVenderVertragRuecknahme
 
         ' Runs only after every row and style is in place. Sender and event args are Nothing, so
         ' that handler must not depend on them.
-        HandleGridLoad(Nothing, Nothing)
+        OnList1Resize(Nothing, Nothing)
 
     End Sub
 

@@ -57,11 +57,11 @@ Partial Public Class NewsVenderVertragRuecknahme
         Return DirectCast(menu, ContextMenuStrip).SourceControl
     End Function
 
-    Friend Shared Sub ApplyHelperValue(grid As Object, title As Object)
+    Friend Shared Sub PrintGrid(grid As Object, title As Object)
         Global.Helpers.FlexGridHelpers.PrintGridReport(grid, title)
     End Sub
 
-    Friend Shared Sub ApplyHelperUpdate(grid As Object, target As Object)
+    Friend Shared Sub SaveGridToFile(grid As Object, target As Object)
         Global.Helpers.FlexGridHelpers.ExportGridToFile(grid, target)
     End Sub
 
@@ -69,11 +69,11 @@ Partial Public Class NewsVenderVertragRuecknahme
         Return DirectCast(control, Control).Name
     End Function
 
-    Friend Shared Sub SetHelperPosition(grid As Object, first As Integer, second As Integer)
+    Friend Shared Sub CopyGridAsReport(grid As Object, first As Integer, second As Integer)
         Global.Helpers.FlexGridHelpers.ExportMatrixReport(grid, first, second)
     End Sub
 
-    Friend Shared Sub SetHelperSize(grid As Object, first As Integer, second As Integer)
+    Friend Shared Sub CopyWholeGrid(grid As Object, first As Integer, second As Integer)
         Global.Helpers.FlexGridHelpers.SortMatrix(grid, first, second)
     End Sub
 

@@ -97,7 +97,7 @@ Partial Public Class NewsVenderVertragRuecknahme
     End Function
 
 
-    Private Sub OnDecrementClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbEinstandspreis.Enter
+    Private Sub OnTbEinstandspreisEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbEinstandspreis.Enter
         ' Val yields 0 for non-numeric text, so an empty field sets the minimum to 0.
         tbEinstandspreis.Minimum = CDec(Val(tbProduktionskosten.Text))
         tbEinstandspreis.Maximum = CDec(Val(tbPreis.Text) - 1)
@@ -123,11 +123,11 @@ Partial Public Class NewsVenderVertragRuecknahme
         Help.ShowHelp(Me, s)
     End Sub
 
-    Private Sub HandleRecalculate(sender As Object, e As EventArgs) Handles BerechnenToolStripMenuItem.Click
+    Private Sub OnCalculateClick(sender As Object, e As EventArgs) Handles BerechnenToolStripMenuItem.Click
         berechnen()
     End Sub
 
-    Private Sub HandleGridLoad(sender As Object, e As EventArgs) Handles List1.Resize
+    Private Sub OnList1Resize(sender As Object, e As EventArgs) Handles List1.Resize
 
         With CType(List1, C1FlexGrid)
             ' Each column gets half the client width, and CInt rounds half to even, so a width of
@@ -148,17 +148,17 @@ Partial Public Class NewsVenderVertragRuecknahme
     End Sub
 
 
-    Private Sub HandleTransferOut(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
 
-        Call ApplyHelperValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+        Call PrintGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
-    Private Sub HandleGridFormatReset(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
-        Call ApplyHelperUpdate(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+        Call SaveGridToFile(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
 
     End Sub
 
-    Private Sub HandleGridFill(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim Row As Integer
         Dim Col As Integer
@@ -169,11 +169,11 @@ Partial Public Class NewsVenderVertragRuecknahme
             Col = List1.Cols.Count
         End If
 
-        Call SetHelperPosition(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), Row, Col)
+        Call CopyGridAsReport(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), Row, Col)
 
     End Sub
 
-    Private Sub HandleGridValidating(sender As Object, e As CancelEventArgs)
+    Private Sub CopyWholeContextGrid(sender As Object, e As CancelEventArgs)
 
 
         Dim Row As Integer
@@ -184,7 +184,7 @@ Partial Public Class NewsVenderVertragRuecknahme
             Col = List1.Cols.Count
         End If
 
-        Call SetHelperSize(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), Row, Col)
+        Call CopyWholeGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), Row, Col)
 
 
     End Sub
@@ -221,7 +221,7 @@ Partial Public Class NewsVenderVertragRuecknahme
 
     End Sub
 
-    Private Sub HandleFormShown(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         ' The form closes itself as soon as it is shown.
         Me.Close()
     End Sub
