@@ -14,7 +14,7 @@ Partial Class Optionen
     End Property
 
     ' The label under the solver choice opens the Python page.
-    Private Sub HandleLoad(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPythonHintLabelClick(ByVal sender As Object, ByVal e As EventArgs)
         PythonInfo()
     End Sub
 

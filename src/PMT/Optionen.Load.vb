@@ -53,8 +53,8 @@ Namespace PMT
             End If
             SetLabelText(GetPythonHintLabel(Me), Localization.SharedState.PythonHintText)
             ' The handler is added on every run, so running this method twice makes one click call
-            ' HandleLoad twice.
-            AddControlClickHandler(GetPythonHintLabel(Me), New EventHandler(AddressOf HandleLoad))
+            ' OnPythonHintLabelClick twice.
+            AddControlClickHandler(GetPythonHintLabel(Me), New EventHandler(AddressOf OnPythonHintLabelClick))
             SetTextBoxText(GetMenuFontSizeTextBox(Me), Geometry.UiDefaults.Scale10.ToString())
             SetTextBoxText(GetRibbonFontSizeTextBox(Me), Geometry.UiDefaults.Scale13.ToString())
             SetTextBoxText(GetTooltipFontSizeTextBox(Me), Geometry.UiDefaults.Scale8.ToString())

@@ -6,7 +6,7 @@ Partial Class Optionen
     ''' Copies the dialog's current choices into the shared defaults each time this runs. It never
     ''' reads e, so the close reason does not change what is stored.
     ''' </summary>
-    Private Sub HandleClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub OnFormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         Global.Geometry.UiDefaults.ScaleNoneFlag = GetRadioChecked(GetNoneRadio(Me))
         Global.Geometry.UiDefaults.ScaleToFitFlag = GetRadioChecked(GetFitRadio(Me))
         Global.Geometry.UiDefaults.ScaleToWidthFlag = GetRadioChecked(GetMaxRadio(Me))

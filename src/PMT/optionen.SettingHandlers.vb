@@ -36,54 +36,54 @@ Partial Public Class Optionen
     Private Sub CancelButtonClick(sender As Object, e As EventArgs) Handles Cancel_Button.Click
         Me.DialogResult = DialogResult.Cancel
     End Sub
-    Private Sub SaveFormWidth(sender As Object, e As EventArgs) Handles tbLeft.TextChanged
+    Private Sub OnTbLeftTextChanged(sender As Object, e As EventArgs) Handles tbLeft.TextChanged
         ' Val reads only the leading number and gives 0 for empty text. For example, "12abc"
         ' stores 12 and "" stores 0.
         Geometry.UiDefaults.ColumnCount = CInt(Val(tbLeft.Text))
     End Sub
-    Private Sub SaveFormHeight(sender As Object, e As EventArgs) Handles tbWidth.TextChanged
+    Private Sub OnTbWidthTextChanged(sender As Object, e As EventArgs) Handles tbWidth.TextChanged
         Geometry.UiDefaults.LevelCount = CInt(Val(tbWidth.Text))
     End Sub
-    Private Sub SaveFormLeft(sender As Object, e As EventArgs) Handles tbHeight.TextChanged
+    Private Sub OnTbHeightTextChanged(sender As Object, e As EventArgs) Handles tbHeight.TextChanged
         Geometry.UiDefaults.SlotCount = CInt(Val(tbHeight.Text))
     End Sub
-    Private Sub SaveFormTop(sender As Object, e As EventArgs) Handles tbTop.TextChanged
+    Private Sub OnTbTopTextChanged(sender As Object, e As EventArgs) Handles tbTop.TextChanged
         Geometry.UiDefaults.BatchSize = CInt(Val(tbTop.Text))
     End Sub
-    Private Sub SaveRadioButton1Checked(sender As Object, e As EventArgs) Handles rbNone.CheckedChanged
+    Private Sub OnRbNoneCheckedChanged(sender As Object, e As EventArgs) Handles rbNone.CheckedChanged
         Geometry.UiDefaults.ScaleNoneFlag = rbNone.Checked
     End Sub
-    Private Sub SaveRadioButton2Checked(sender As Object, e As EventArgs) Handles rbFit.CheckedChanged
+    Private Sub OnRbFitCheckedChanged(sender As Object, e As EventArgs) Handles rbFit.CheckedChanged
         Geometry.UiDefaults.ScaleToFitFlag = rbFit.Checked
     End Sub
-    Private Sub SaveRadioButton3Checked(sender As Object, e As EventArgs) Handles rbMax.CheckedChanged
+    Private Sub OnRbMaxCheckedChanged(sender As Object, e As EventArgs) Handles rbMax.CheckedChanged
         Geometry.UiDefaults.ScaleToWidthFlag = rbMax.Checked
     End Sub
-    Private Sub SaveCheckBoxOneChecked(sender As Object, e As EventArgs) Handles rbWidth.CheckedChanged
+    Private Sub OnRbWidthCheckedChanged(sender As Object, e As EventArgs) Handles rbWidth.CheckedChanged
         Geometry.UiDefaults.ScaleToHeightFlag = rbWidth.Checked
     End Sub
-    Private Sub SaveCheckBoxTwoChecked(sender As Object, e As EventArgs) Handles rbHeight.CheckedChanged
+    Private Sub OnRbHeightCheckedChanged(sender As Object, e As EventArgs) Handles rbHeight.CheckedChanged
         c1rbHeight = rbHeight.Checked
     End Sub
-    Private Sub EnableOnCheck(sender As Object, e As EventArgs) Handles rbSkalierungJa.Click
+    Private Sub OnRbSkalierungJaClick(sender As Object, e As EventArgs) Handles rbSkalierungJa.Click
         ' Set the radio button and the stored flag together, so the control and
         ' afSkalierung stay in step.
         rbSkalierungJa.Checked = True
         afSkalierung = True
     End Sub
-    Private Sub DisableOnUncheck(sender As Object, e As EventArgs) Handles rbSkalierungNein.Click
+    Private Sub OnRbSkalierungNeinClick(sender As Object, e As EventArgs) Handles rbSkalierungNein.Click
         rbSkalierungJa.Checked = False
         afSkalierung = False
     End Sub
-    Private Sub SaveTextBoxOneValue(sender As Object, e As EventArgs) Handles txtMenuFontsize.TextChanged
+    Private Sub OnTxtMenuFontsizeTextChanged(sender As Object, e As EventArgs) Handles txtMenuFontsize.TextChanged
         ' CSng, unlike Val, throws on empty or non-numeric text, such as a box cleared with
         ' Backspace.
         Geometry.UiDefaults.Scale10 = CSng(txtMenuFontsize.Text)
     End Sub
-    Private Sub SaveTextBoxTwoValue(sender As Object, e As EventArgs) Handles txtRibbonFontsize.TextChanged
+    Private Sub OnTxtRibbonFontsizeTextChanged(sender As Object, e As EventArgs) Handles txtRibbonFontsize.TextChanged
         Geometry.UiDefaults.Scale13 = CSng(txtRibbonFontsize.Text)
     End Sub
-    Private Sub SaveTextBoxThreeValue(sender As Object, e As EventArgs) Handles txtTooltipFontsize.TextChanged
+    Private Sub OnTxtTooltipFontsizeTextChanged(sender As Object, e As EventArgs) Handles txtTooltipFontsize.TextChanged
         Geometry.UiDefaults.Scale8 = CSng(txtTooltipFontsize.Text)
     End Sub
     ''' <summary>
@@ -123,37 +123,37 @@ Partial Public Class Optionen
         chkOPL.Text = Localization.SharedState.OplCaption
         chkGAMS.Text = Localization.SharedState.GamsCaption
     End Sub
-    Private Sub SaveCheckBoxThreeChecked(sender As Object, e As EventArgs) Handles OptionenGanttCheckBox.CheckedChanged
+    Private Sub OnOptionenGanttCheckBoxCheckedChanged(sender As Object, e As EventArgs) Handles OptionenGanttCheckBox.CheckedChanged
         GanttJa = OptionenGanttCheckBox.Checked
     End Sub
-    Private Sub SaveNumericOneValue(sender As Object, e As EventArgs) Handles tbPythonCPU.TextChanged
+    Private Sub OnTbPythonCPUTextChanged(sender As Object, e As EventArgs) Handles tbPythonCPU.TextChanged
         ' Text that is not numeric leaves the previous BatchSize unchanged.
         If IsNumeric(tbPythonCPU.Text) Then
             Helpers.FlexGridHelpers.BatchSize = CInt(Val(tbPythonCPU.Text))
         End If
     End Sub
-    Private Sub SaveFlagOne(sender As Object, e As EventArgs) Handles chkGAMS.CheckedChanged
+    Private Sub OnChkGAMSCheckedChanged(sender As Object, e As EventArgs) Handles chkGAMS.CheckedChanged
         If chkGAMS.Checked Then
             Geometry.UiDefaults.IsActiveFlag = True
         Else
             Geometry.UiDefaults.IsActiveFlag = False
         End If
     End Sub
-    Private Sub SaveFlagTwo(sender As Object, e As EventArgs) Handles chkAMPL.CheckedChanged
+    Private Sub OnChkAMPLCheckedChanged(sender As Object, e As EventArgs) Handles chkAMPL.CheckedChanged
         If chkAMPL.Checked Then
             Geometry.UiDefaults.IsLockedFlag = True
         Else
             Geometry.UiDefaults.IsLockedFlag = False
         End If
     End Sub
-    Private Sub SaveFlagThree(sender As Object, e As EventArgs) Handles chkOPL.CheckedChanged
+    Private Sub OnChkOPLCheckedChanged(sender As Object, e As EventArgs) Handles chkOPL.CheckedChanged
         If chkOPL.Checked Then
             Geometry.UiDefaults.IsVisibleFlag = True
         Else
             Geometry.UiDefaults.IsVisibleFlag = False
         End If
     End Sub
-    Private Sub SaveFloatValue(sender As Object, e As EventArgs) Handles tbSVG.TextChanged
+    Private Sub OnTbSVGTextChanged(sender As Object, e As EventArgs) Handles tbSVG.TextChanged
         ' Text that is not numeric keeps the previous Opacity. Val yields a Double, which is
         ' narrowed to Single here.
         If IsNumeric(tbSVG.Text) Then
