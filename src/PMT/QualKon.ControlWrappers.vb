@@ -56,7 +56,7 @@ Namespace PMT
         End Sub
 
         <MethodImpl(MethodImplOptions.NoInlining)>
-        Friend Shared Sub ReleaseComponent(ByVal target As Object)
+        Friend Shared Sub SetUpForm(ByVal target As Object)
             ' The target is passed to FlexGridHelpers.ConfigureFormControls. Nothing is released
             ' in this method.
             FlexGridHelpers.ConfigureFormControls(target)
@@ -351,14 +351,14 @@ Namespace PMT
         End Function
 
         <MethodImpl(MethodImplOptions.NoInlining)>
-        Friend Shared Sub AssignObjectValue(ByVal first As Object, ByVal second As Object)
+        Friend Shared Sub PrintGrid(ByVal first As Object, ByVal second As Object)
             ' Both arguments are passed unchanged to FlexGridHelpers.PrintGridReport. Nothing is
             ' assigned in this method.
             FlexGridHelpers.PrintGridReport(first, second)
         End Sub
 
         <MethodImpl(MethodImplOptions.NoInlining)>
-        Friend Shared Sub ApplyObjectPair(ByVal first As Object, ByVal second As Object)
+        Friend Shared Sub SaveGridToFile(ByVal first As Object, ByVal second As Object)
             ' Both arguments are passed unchanged to FlexGridHelpers.ExportGridToFile.
             FlexGridHelpers.ExportGridToFile(first, second)
         End Sub
@@ -383,14 +383,14 @@ Namespace PMT
         End Function
 
         <MethodImpl(MethodImplOptions.NoInlining)>
-        Friend Shared Sub ProcessCellRange(ByVal grid As Object, ByVal first As Integer, ByVal second As Integer)
+        Friend Shared Sub CopyGridAsReport(ByVal grid As Object, ByVal first As Integer, ByVal second As Integer)
             ' The grid and both integers are passed unchanged to
             ' FlexGridHelpers.ExportMatrixReport.
             FlexGridHelpers.ExportMatrixReport(grid, first, second)
         End Sub
 
         <MethodImpl(MethodImplOptions.NoInlining)>
-        Friend Shared Sub ApplyGridSelection(ByVal grid As Object, ByVal first As Integer, ByVal second As Integer)
+        Friend Shared Sub CopyWholeGrid(ByVal grid As Object, ByVal first As Integer, ByVal second As Integer)
             ' The grid and both integers are passed unchanged to FlexGridHelpers.SortMatrix.
             FlexGridHelpers.SortMatrix(grid, first, second)
         End Sub

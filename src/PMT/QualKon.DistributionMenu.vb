@@ -16,7 +16,7 @@ Partial Public Class QualKon : Inherits System.Windows.Forms.Form
             With HilfeItem
                 .Text = ""
                 .Font = New Font(.Font.Name, .Font.Size + 2.0F, .Font.Style, .Font.Unit)
-                AddHandler .Click, AddressOf OnHelpRequested
+                AddHandler .Click, AddressOf OnHelpClick
             End With
             ' With an empty MenuStrip1, Anzahl - 1 is -1 and Insert throws; the empty Catch then
             ' leaves the form without the help entry.
@@ -28,11 +28,11 @@ Partial Public Class QualKon : Inherits System.Windows.Forms.Form
         End Try
     End Sub
 
-    Private Sub OnFormEvent(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub ToggleInputState(ByVal sender As Object, ByVal e As EventArgs) Handles PoissonverteilungToolStripMenuItem.Click
+    Private Sub OnPoissonDistributionClick(ByVal sender As Object, ByVal e As EventArgs) Handles PoissonverteilungToolStripMenuItem.Click
         PoissonverteilungToolStripMenuItem.Checked = True
         BinomialverteilungToolStripMenuItem.Checked = False
         ' Poisson mode sets -1 here and binomial mode sets 0 before the redraw.
@@ -41,7 +41,7 @@ Partial Public Class QualKon : Inherits System.Windows.Forms.Form
         Button1_Click(Nothing, Nothing)
     End Sub
 
-    Private Sub RefreshInputState(ByVal sender As Object, ByVal e As EventArgs) Handles BinomialverteilungToolStripMenuItem.Click
+    Private Sub OnBinomialDistributionClick(ByVal sender As Object, ByVal e As EventArgs) Handles BinomialverteilungToolStripMenuItem.Click
         PoissonverteilungToolStripMenuItem.Checked = False
         BinomialverteilungToolStripMenuItem.Checked = True
         _lastIndex = 0

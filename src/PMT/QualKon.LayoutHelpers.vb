@@ -33,7 +33,7 @@ Partial Class QualKon
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Function CallRefreshInternal(instance As Object) As Object
+    Friend Shared Function GetFormErrorProvider(instance As Object) As Object
         ' This returns whatever GetErrorProvider1 returns, typed as Object, so callers must cast
         ' it before use.
         Return DirectCast(instance, QualKon).GetErrorProvider1()

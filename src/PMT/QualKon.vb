@@ -7,7 +7,7 @@ Namespace PMT
     Partial Public Class QualKon
         Inherits System.Windows.Forms.Form
 
-        Private Sub HandleFormLoad(a As Object, b As EventArgs) Handles MyBase.Load
+        Private Sub OnFormLoad(a As Object, b As EventArgs) Handles MyBase.Load
             InitializeForm()
         End Sub
 
@@ -51,18 +51,18 @@ Namespace PMT
             End With
         End Sub
 
-        Private Sub OnSizerResized(a As Object, b As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+        Private Sub OnSplitterMoved(a As Object, b As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
             'Spaltenweite des Grids anpassen'
             AutoSizeGridColumns(Nothing, Nothing)
         End Sub
 
-        Private Sub LoadGridSizeCache(a As Object, b As EventArgs) Handles NumericUpDown1.ValueChanged
+        Private Sub OnNumericUpDown1ValueChanged(a As Object, b As EventArgs) Handles NumericUpDown1.ValueChanged
             _cachedHeight = CLng(NumericUpDown1.Value)
             _cachedWidth = CLng(NumericUpDown2.Value)
             RefreshChart(Nothing, Nothing)
         End Sub
 
-        Private Sub ApplyGridLayout2(a As Object, b As EventArgs) Handles NumericUpDown2.ValueChanged
+        Private Sub OnNumericUpDown2ValueChanged(a As Object, b As EventArgs) Handles NumericUpDown2.ValueChanged
             ' Both values are cached before the maximum changes, so _cachedHeight holds the value
             ' as it was before any clamping.
             _cachedHeight = CLng(NumericUpDown1.Value)
@@ -73,31 +73,31 @@ Namespace PMT
             RefreshChart(Nothing, Nothing)
         End Sub
 
-        Private Sub ConfigureGridFormat(a As Object, b As EventArgs) Handles DruckenToolStripMenuItem.Click
-            AssignObjectValue(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
+        Private Sub OnPrintClick(a As Object, b As EventArgs) Handles DruckenToolStripMenuItem.Click
+            PrintGrid(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
         End Sub
 
-        Private Sub ApplyGridStyle(a As Object, b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
-            ApplyObjectPair(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
+        Private Sub OnExcelSaveClick(a As Object, b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+            SaveGridToFile(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
         End Sub
 
-        Private Sub UpdateGridCells(a As Object, b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+        Private Sub OnTexCopyClick(a As Object, b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
             Dim rowCount, colCount As Integer
             ' rowCount and colCount stay 0 unless the source control's Name is the empty string.
             If ContextMenuStrip1.SourceControl.Name = "" Then
                 rowCount = list1.Rows.Count
                 colCount = list1.Cols.Count
             End If
-            ProcessCellRange(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
+            CopyGridAsReport(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
         End Sub
 
-        Private Sub RedrawGridCells(a As Object, b As EventArgs) Handles KopierenToolStripMenuItem.Click
+        Private Sub OnCopyClick(a As Object, b As EventArgs) Handles KopierenToolStripMenuItem.Click
             Dim rowCount, colCount As Integer
             If ContextMenuStrip1.SourceControl.Name = "" Then
                 rowCount = list1.Rows.Count
                 colCount = list1.Cols.Count
             End If
-            ApplyGridSelection(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
+            CopyWholeGrid(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
         End Sub
 
         Public Sub FlexchartSpeichern()
@@ -166,15 +166,15 @@ Namespace PMT
             printer.PrintChart(scale)
         End Sub
 
-        Private Sub OnSaveChartClick(a As Object, b As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+        Private Sub OnSaveImageClick(a As Object, b As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
             FlexchartSpeichern()
         End Sub
 
-        Private Sub OnCopyChartClick(a As Object, b As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+        Private Sub OnCopyImageClick(a As Object, b As EventArgs) Handles BildKopierenToolStripMenuItem.Click
             FlexchartClipboard()
         End Sub
 
-        Private Sub OnPrintChartClick(a As Object, b As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+        Private Sub OnPrintImageClick(a As Object, b As EventArgs) Handles BildDruckenToolStripMenuItem.Click
             FlexchartDrucken()
         End Sub
 
@@ -185,7 +185,7 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub OnHelpRequested(a0 As Object, a1 As EventArgs)
+        Private Sub OnHelpClick(a0 As Object, a1 As EventArgs)
             HilfeAufrufen()
         End Sub
     End Class
