@@ -19,14 +19,14 @@ Partial Public Class sqPoisson
 #End Region
 
 
-    Private Sub OnHorizontalScroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar2.Scroll
+    Private Sub OnHScrollBar2Scroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar2.Scroll
 
         GetPeinTextBox(Me).Text = e.NewValue.ToString()
 
         RecalculateGrid(Nothing, Nothing)
 
     End Sub
-    Private Sub OnVerticalScroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar3.Scroll
+    Private Sub OnHScrollBar3Scroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs) Handles HScrollBar3.Scroll
 
         GetOrderQuantityTextBox(Me).Text = e.NewValue.ToString()
 
@@ -93,7 +93,7 @@ Partial Public Class sqPoisson
         Return System.Drawing.Rectangle.Intersect(C1Sizer1.Grid.Rows(row).Bounds, C1Sizer1.Grid.Columns(col).Bounds)
     End Function
 
-    Private Sub OnShownRefresh(sender As Object, e As System.EventArgs) Handles Me.ClientSizeChanged
+    Private Sub OnFormClientSizeChanged(sender As Object, e As System.EventArgs) Handles Me.ClientSizeChanged
         ' The sizer grid needs at least three rows and two columns. Until then the indexing throws
         ' and the bounds stay as they are.
         Try
@@ -157,7 +157,7 @@ Partial Public Class sqPoisson
 
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As System.EventArgs) Handles PeinTextBox.TextChanged
+    Private Sub OnPeinTextBoxTextChanged(sender As Object, e As System.EventArgs) Handles PeinTextBox.TextChanged
         Try
             ' Both non-numeric text and a value outside the scrollbar range throw here. The
             ' scrollbar then keeps its old position.
@@ -168,7 +168,7 @@ Partial Public Class sqPoisson
         End Try
 
     End Sub
-    Private Sub OnCopyAllClick(sender As Object, e As System.EventArgs) Handles OrderQuantityTextBox.TextChanged
+    Private Sub OnOrderQuantityTextBoxTextChanged(sender As Object, e As System.EventArgs) Handles OrderQuantityTextBox.TextChanged
         Try
             GetHScrollBarThree(Me).Value = CInt(GetOrderQuantityTextBox(Me).Text)
 
@@ -177,11 +177,11 @@ Partial Public Class sqPoisson
         End Try
 
     End Sub
-    Private Sub OnHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SelectDemandLabel(ByVal sender As System.Object, ByVal e As System.EventArgs)
         GetDemandLabel(Me).Select()
     End Sub
 
-    Private Sub ApplyGridSettings(sender As System.Object, e As System.EventArgs) Handles ReorderPointCheckBox.CheckedChanged
+    Private Sub OnReorderPointCheckBoxCheckedChanged(sender As System.Object, e As System.EventArgs) Handles ReorderPointCheckBox.CheckedChanged
 
         If GetReorderPointCheckBox(Me).Checked Then
             GetHScrollBarTwo(Me).Visible = True

@@ -156,14 +156,14 @@ Partial Public Class sqPoisson
 
 #End Region ' ------------------------------------------------------------------------------------------------------------
 
-    Private Sub OnClearGridClick(a As Object, b As EventArgs) Handles PrintMenuItem.Click
+    Private Sub OnPrintClick(a As Object, b As EventArgs) Handles PrintMenuItem.Click
 
         ' Prints whichever grid opened the context menu.
         CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid).PrintGrid("Poisson")
 
     End Sub
 
-    Private Sub OnFormatGridClick(a As Object, b As EventArgs) Handles ExcelSaveMenuItem.Click
+    Private Sub OnExcelSaveClick(a As Object, b As EventArgs) Handles ExcelSaveMenuItem.Click
 
         CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid).PrintGrid("Poisson")
 

@@ -8,7 +8,7 @@ Partial Public Class sqPoisson
     Inherits System.Windows.Forms.Form
 
     'Einstellungen beim Laden der Form
-    Private Sub OnFormLoadSetup(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim probabilityGrid As C1FlexGrid
         Dim listGrid As C1FlexGrid
         Dim headerRange As CellRange

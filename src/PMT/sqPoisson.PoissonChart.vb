@@ -6,7 +6,7 @@ Partial Public Class sqPoisson
     Dim fYvVIttOleh As Single
 
 
-    Private Sub ColorGridCells(sender As Object, e As EventArgs) Handles KopierenMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenMenuItem.Click
         Dim Zeilenzahl, Spaltenzahl As Integer
 
         ' Row and column counts are taken only when the source control has an empty name.
@@ -19,7 +19,7 @@ Partial Public Class sqPoisson
         fgKopieren(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilenzahl, Spaltenzahl)
     End Sub
 
-    Private Sub ApplySourceGridOperation(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardMenuItem.Click
         Dim Zeilenzahl, Spaltenzahl As Integer
 
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -90,15 +90,15 @@ Partial Public Class sqPoisson
         chartPrinter.Print(scale)
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles ImageCopyMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles ImageCopyMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles ImagePrintMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles ImagePrintMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles EndMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndMenuItem.Click
         Me.Close()
     End Sub
 
@@ -182,7 +182,7 @@ Partial Public Class sqPoisson
         End Try
     End Sub
 
-    Private Sub OnBuildChartClick(sender As Object, e As EventArgs) Handles EvrTextBox.TextChanged
+    Private Sub OnEvrTextBoxTextChanged(sender As Object, e As EventArgs) Handles EvrTextBox.TextChanged
         BuildPoissonChart()
     End Sub
 
@@ -239,11 +239,11 @@ Partial Public Class sqPoisson
         End If
     End Sub
 
-    Private Sub OnGridSelectionChanged(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles ProbabilityGrid.AfterEdit
+    Private Sub OnProbabilityGridAfterEdit(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles ProbabilityGrid.AfterEdit
         SummeausgebenL()
     End Sub
 
-    Private Sub OnRangeChanged(sender As Object, e As EventArgs) Handles MlTextBox.Leave
+    Private Sub OnMlTextBoxLeave(sender As Object, e As EventArgs) Handles MlTextBox.Leave
         _currentPageIndex = CInt(Val(MlTextBox.Text))
 
         ' The input is capped at 10. A larger value is reset to 10 and passed on instead of
