@@ -9,15 +9,15 @@ Partial Public Class Talteno
 
 #Region "Context Menu"
 
-    Private Sub OnSetGridRowsClick(ByVal a As System.Object, ByVal b As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal a As System.Object, ByVal b As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyGridOption(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), CreateItemByIndex(2540))
     End Sub
 
-    Private Sub OnSetGridColumnsClick(ByVal a As System.Object, ByVal b As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal a As System.Object, ByVal b As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyGridFormat(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), CreateItemByIndex(2540))
     End Sub
 
-    Private Sub OnGridRangeFormat(ByVal a As System.Object, ByVal b As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal a As System.Object, ByVal b As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim zeile As Integer
         Dim spalte As Integer
 
@@ -33,7 +33,7 @@ Partial Public Class Talteno
         MergeGridCells(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), zeile, spalte)
     End Sub
 
-    Private Sub OnGridRangeReset(ByVal a As System.Object, ByVal b As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal a As System.Object, ByVal b As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim zeile As Integer
         Dim spalte As Integer
 

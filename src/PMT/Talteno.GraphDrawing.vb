@@ -150,7 +150,7 @@ Partial Public Class Talteno
         bild3()
     End Sub
 
-    Private Sub OnSizerResized(ByVal a As Object, ByVal b As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(ByVal a As Object, ByVal b As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ResizeGridColumns(Nothing, Nothing)
         bild3()
     End Sub
@@ -214,7 +214,7 @@ Partial Public Class Talteno
     Private Sub OnEmptyEvent(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnShownLayout(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 End Class

@@ -54,7 +54,7 @@ Partial Public Class Talteno
         AddHandler saveImageItem.Click, AddressOf OnSaveImageAsClicked
     End Sub
 
-    Private Sub OnRefreshClicked(sender As Object, e As EventArgs)
+    Private Sub SelectProductCountLabel(sender As Object, e As EventArgs)
         Try
             lblAnzahlProdukte.Select()
         Catch ex As Exception
@@ -88,15 +88,15 @@ Partial Public Class Talteno
         End If
     End Sub
 
-    Private Sub OnSaveChartClicked(sender As System.Object, e As System.EventArgs) Handles BildSpeichernImWMFFormatToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As System.Object, e As System.EventArgs) Handles BildSpeichernImWMFFormatToolStripMenuItem.Click
         ChartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClicked(sender As System.Object, e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As System.Object, e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         ChartClipboard()
     End Sub
 
-    Private Sub ChartDruckenToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As System.Object, e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         ChartDrucken()
     End Sub
 
@@ -104,7 +104,7 @@ Partial Public Class Talteno
 
 #Region "KeyPress"
 
-    Private Sub OnFormKeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles AddFlow1.KeyDown
+    Private Sub OnAddFlow1KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles AddFlow1.KeyDown
         ' KeyData includes modifiers, so Ctrl+A or Shift+A matches none of these cases.
         Dim pressedKey As Keys = e.KeyData
         Select Case pressedKey

@@ -7,7 +7,7 @@ Partial Public Class Talteno
     Private DataPath As String
 
 
-    Private Sub OpenFileClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
+    Private Sub OnOpenClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
 
         Dim strFileName As String
 
@@ -47,7 +47,7 @@ Partial Public Class Talteno
     End Sub
 
 
-    Private Sub RefreshGridLayout(sender As Object, e As EventArgs) Handles GozintographToolStripMenuItem.Click
+    Private Sub OnGozintographClick(sender As Object, e As EventArgs) Handles GozintographToolStripMenuItem.Click
 
         ' The column at index K+1 is reset to the window color: rows 0 to K in glsys and rows 1 to
         ' K in ergeb, so both grids look unmarked before the editor opens.

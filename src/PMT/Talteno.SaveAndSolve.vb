@@ -121,7 +121,7 @@ Partial Public Class Talteno
 
     End Sub
 #End Region
-    Private Sub FormatGridCells(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub OnSetUpOrSolveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim i As Integer
         Dim j As Integer
 
