@@ -472,12 +472,12 @@ Partial Public Class StaticDynamic
 
 #Region "Normal distribution"
     ''' <summary>The standard normal first-order loss function G(z) = E[(Z - z)+] (FlexGridHelpers.StandardNormalLoss).</summary>
-    Friend Shared Function InvokeSecondaryBridgeHelper(z As Double) As Double
+    Friend Shared Function NormalLoss(z As Double) As Double
         Return Helpers.FlexGridHelpers.StandardNormalLoss(z)
     End Function
 
     ''' <summary>The upper tail P(Z > z) (pomall.N01FehlProb).</summary>
-    Friend Shared Function InvokeTertiaryBridgeHelper(z As Double) As Double
+    Friend Shared Function NormalUpperTail(z As Double) As Double
         Return pomall.N01FehlProb(z)
     End Function
 
@@ -485,7 +485,7 @@ Partial Public Class StaticDynamic
     ''' The inverse of the loss function: the z with G(z) = value (G falls from +infinity to 0, so
     ''' bisection on [-10, 10] finds it). A value of 0 or less gives 10.
     ''' </summary>
-    Friend Shared Function InvokeBridgeDoubleHelper(value As Double) As Double
+    Friend Shared Function InverseNormalLoss(value As Double) As Double
         Dim lo As Double = -10, hi As Double = 10
         If value <= 0 Then Return hi
         For k As Integer = 1 To 100
@@ -497,7 +497,7 @@ Partial Public Class StaticDynamic
 #End Region
 
     ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
-    Friend Shared Sub ApplyHelperOption(grid As Object, title As Object)
+    Friend Shared Sub PrintGrid(grid As Object, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
 

@@ -112,27 +112,27 @@ Partial Public Class StaticDynamic
         print.Print(scale)
     End Sub
 
-    Private Sub OnSaveChartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperSetting(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResource(2540))
     End Sub
 
-    Private Sub ClearGridStyle(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
-        ApplyHelperOption(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResource(2540))
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGrid(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResource(2540))
     End Sub
 
-    Private Sub ApplyGridSelection(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim r, c As Integer
 
@@ -158,7 +158,7 @@ Partial Public Class StaticDynamic
 
     End Sub
 
-    Private Sub ClearGridSelection(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim r, c As Integer
 
@@ -236,7 +236,7 @@ Partial Public Class StaticDynamic
 
     End Sub
 
-    Private Sub ConfigureGridColumns(sender As Object, e As EventArgs) Handles NPbox.Leave
+    Private Sub OnNPBoxLeave(sender As Object, e As EventArgs) Handles NPbox.Leave
         ' Val reads only the leading number, so empty or non-numeric text gives 0 and takes the
         ' lower bound branch.
         Me._periodCount = CInt(Val(Me.NPBox.Text))

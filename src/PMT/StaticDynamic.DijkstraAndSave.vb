@@ -159,7 +159,7 @@ tastfehler:
         Loop
     End Sub
 
-    Private Sub OnExportButtonClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
 
         Dim dlg As New SaveFileDialog()
         Dim DateiPfadname As String = ""

@@ -7,23 +7,23 @@ Partial Public Class StaticDynamic
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub OnModeOneClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        RefreshSeries(1)
+    Private Sub OnExample1Click(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        LoadExample(1)
     End Sub
 
-    Private Sub OnModeTwoClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        RefreshSeries(2)
+    Private Sub OnExample2Click(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub OnModeThreeClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        RefreshSeries(3)
+    Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
 
     ''' <summary>
     ''' Loads preset 1, 2 or 3. Any other value matches no Case, so the count and values from the
     ''' previous load stay and are shown again.
     ''' </summary>
-    Private Sub RefreshSeries(tOption As Integer)
+    Private Sub LoadExample(tOption As Integer)
         Dim i As Integer
         Dim sel As CellRange
 

@@ -33,7 +33,7 @@ Namespace PMT
             GetBetaServiceGradMenuItem(Me).Visible = False
             GetMenuItemTwo(Me).Visible = False
 
-            RefreshSeries(1)
+            LoadExample(1)
             _pendingState = 1
             GetButton1(Me).Text = LookupResource(5418) & SharedState.StartCaption
             _scrollPosition = 0

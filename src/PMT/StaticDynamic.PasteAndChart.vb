@@ -113,7 +113,7 @@ Partial Public Class StaticDynamic
 		End Try
 	End Sub
 
-	Private Sub RefreshChart(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+	Private Sub OnFormShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 		Try
 			' This only moves focus to the label; no chart is rebuilt here.
 			PeriodCountLabel.Select()

@@ -6,7 +6,7 @@ Namespace PMT
         ''' The caption of Button1 selects the mode: one caption computes the plan and fills the
         ''' grids, the other resets the status strip and the chart.
         ''' </summary>
-        Private Sub RunSimulation(sender As Object, e As EventArgs) Handles Button1.Click
+        Private Sub OnButton1Click(sender As Object, e As EventArgs) Handles Button1.Click
             Dim t, g, i, j As Integer
             ' Tables are indexed from 1 and use column i + 1 up to _periodCount + 1, and the
             ' summary arrays below end at index 20. _periodCount must therefore not exceed 20.
@@ -222,7 +222,7 @@ Namespace PMT
                     rng.StyleNew.ForeColor = Color.Blue
                     For g = 1 To _periodCount
                         For i = g To _periodCount
-                            factors(g, i) = CSng(InvokeBridgeDoubleHelper(ratios(g, i)))
+                            factors(g, i) = CSng(InverseNormalLoss(ratios(g, i)))
                         Next
                     Next
                     With ProtocolGrid
@@ -283,7 +283,7 @@ Namespace PMT
                             ' t). The cost tables and the cost matrix price this sum.
                             For t = g To i
                                 zScore = (orderLevels(g, i) - demandSum(g, t)) / deviationSum(g, t)
-                                shortages(g, i) = shortages(g, i) + orderLevels(g, i) - demandSum(g, t) + CSng(InvokeSecondaryBridgeHelper(zScore)) * deviationSum(g, t)
+                                shortages(g, i) = shortages(g, i) + orderLevels(g, i) - demandSum(g, t) + CSng(NormalLoss(zScore)) * deviationSum(g, t)
                             Next
                         Next
                     Next
@@ -458,7 +458,7 @@ Namespace PMT
                                             For g = t To i
                                                 If deviationSum(t, i) > 0 Then
                                                     zValue = (level - demandSum(t, g)) / deviationSum(t, g)
-                                                    probability = InvokeTertiaryBridgeHelper(zValue)
+                                                    probability = NormalUpperTail(zValue)
                                                     probabilitySum += 1 - probability
                                                 Else
                                                     ' This stops the whole run with a message; the grids
@@ -494,7 +494,7 @@ Namespace PMT
                                                 level += 0.1
                                                 probabilitySum = 0
                                                 zValue = (level - demandSum(t, i)) / deviationSum(t, i)
-                                                probability = InvokeTertiaryBridgeHelper(zValue)
+                                                probability = NormalUpperTail(zValue)
                                                 probabilitySum += 1 - probability
                                                 If probabilitySum > threshold Then Exit For
                                                 factors(t, i) = CSng(zValue)
@@ -537,7 +537,7 @@ Namespace PMT
                         For i = g To _periodCount
                             For t = g To i
                                 zScore = (orderLevels(g, i) - demandSum(g, t)) / deviationSum(g, t)
-                                shortages(g, i) = shortages(g, i) + orderLevels(g, i) - demandSum(g, t) + CSng(InvokeSecondaryBridgeHelper(zScore)) * deviationSum(g, t)
+                                shortages(g, i) = shortages(g, i) + orderLevels(g, i) - demandSum(g, t) + CSng(NormalLoss(zScore)) * deviationSum(g, t)
                             Next
                         Next
                     Next
@@ -703,15 +703,15 @@ Namespace PMT
                         ' are measured against its level in _buffer.
                         lastPeriod = t
                         zScore = (_buffer(t) - _openValues(t)) / _standardDeviations(t)
-                        _highValues(t) = _buffer(t) - _openValues(t) + CSng(InvokeSecondaryBridgeHelper(zScore)) * _standardDeviations(t)
-                        _cumulativeCosts(t) = CSng(InvokeSecondaryBridgeHelper(zScore)) * _standardDeviations(t)
+                        _highValues(t) = _buffer(t) - _openValues(t) + CSng(NormalLoss(zScore)) * _standardDeviations(t)
+                        _cumulativeCosts(t) = CSng(NormalLoss(zScore)) * _standardDeviations(t)
                         shortfallSum(t) = _cumulativeCosts(t)
                         shortfall(t) = _cumulativeCosts(t)
                         demandTotal(t) = _baseValues(t)
                     Else
                         zScore = (_buffer(CInt(lastPeriod)) - _openValues(t)) / _standardDeviations(t)
-                        _highValues(t) = _buffer(CInt(lastPeriod)) - _openValues(t) + CSng(InvokeSecondaryBridgeHelper(zScore)) * _standardDeviations(t)
-                        _cumulativeCosts(t) = CSng(InvokeSecondaryBridgeHelper(zScore)) * _standardDeviations(t)
+                        _highValues(t) = _buffer(CInt(lastPeriod)) - _openValues(t) + CSng(NormalLoss(zScore)) * _standardDeviations(t)
+                        _cumulativeCosts(t) = CSng(NormalLoss(zScore)) * _standardDeviations(t)
                         ' _cumulativeCosts accumulates within a cycle, so the per-period shortfall
                         ' is its difference to the previous period. shortfallSum and demandTotal
                         ' restart at each order.

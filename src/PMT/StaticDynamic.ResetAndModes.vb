@@ -88,31 +88,31 @@ Partial Public Class StaticDynamic
         DistributeColumnWidths(Nothing, Nothing)
     End Sub
 
-    Private Sub HandleResetEvent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles betaziel.Leave
+    Private Sub OnBetazielLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles betaziel.Leave
         Array.Clear(_buffer, 0, _buffer.Length)
         Reset()
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleRefreshTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbox.Leave
+    Private Sub OnSBoxLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbox.Leave
         Array.Clear(_buffer, 0, _buffer.Length)
         Reset()
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleStateChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles hbox.Leave
+    Private Sub OnHBoxLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles hbox.Leave
         Array.Clear(_buffer, 0, _buffer.Length)
         Reset()
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleLayoutUpdate(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ClearBufferAndReset(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Array.Clear(_buffer, 0, _buffer.Length)
         Reset()
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleVisibilityChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BetaServicegradToolStripMenuItem.Click
+    Private Sub OnBetaServiceLevelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BetaServicegradToolStripMenuItem.Click
         ' Leaves the other mode items as they are when this one is already checked; only an
         ' unchecked item unchecks the other two.
         If Not BetaServiceGradMenuItem.Checked Then
@@ -128,7 +128,7 @@ Partial Public Class StaticDynamic
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlphaServicegradToolStripMenuItem.Click
+    Private Sub OnAlphaServiceLevelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlphaServicegradToolStripMenuItem.Click
         If Not AlphaServiceGradMenuItem.Checked Then
             AlphaServiceGradMenuItem.Checked = True
             BetaServiceGradMenuItem.Checked = False
@@ -141,7 +141,7 @@ Partial Public Class StaticDynamic
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub HandleCellEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlphaCToolStripMenuItem.Click
+    Private Sub OnAlphaCClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlphaCToolStripMenuItem.Click
         If Not AlphaCMenuItem.Checked Then
             AlphaServiceGradMenuItem.Checked = False
             BetaServiceGradMenuItem.Checked = False
@@ -166,7 +166,7 @@ Partial Public Class StaticDynamic
         _accumulatedVelocity = 0
     End Sub
 
-    Private Sub HandleDirtyCheck(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MengenBestimmenToolStripMenuItem.Click
+    Private Sub OnDetermineQuantityClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MengenBestimmenToolStripMenuItem.Click
         ' The flag is read before Reset, so Reset already sees the current menu state.
         _isCalculating = DetermineQuantityMenuItem.Checked
         Reset()

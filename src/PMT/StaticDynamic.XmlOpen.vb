@@ -7,7 +7,7 @@ Partial Public Class StaticDynamic
     Inherits Form
 
 
-    Private Sub HandleImportClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
+    Private Sub OnOpenClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
 
         Dim systemuebergabe As String
         Dim dialog As OpenFileDialog = Me.OpenFileDialog1

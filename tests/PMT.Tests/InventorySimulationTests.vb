@@ -292,7 +292,7 @@ Public Class InventorySimulationTests
     Public Sub StaticDynamicInverseLossFunctionInvertsTheLossFunction()
         For Each z In {-1.0, 0.0, 0.345, 1.5}
             Dim g = Helpers.FlexGridHelpers.StandardNormalLoss(z)
-            Assert.Equal(z, PMT.StaticDynamic.InvokeBridgeDoubleHelper(g), 2)
+            Assert.Equal(z, PMT.StaticDynamic.InverseNormalLoss(g), 2)
         Next
     End Sub
 #End Region
