@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class DISPOSTF
     Inherits System.Windows.Forms.Form
 
-    Private Sub PopulateGrid(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub OnButton1Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim level, target As Integer
         Dim range As CellRange
         Dim answer, labelWidth, colWidth As Integer

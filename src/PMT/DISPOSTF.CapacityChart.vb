@@ -148,7 +148,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub HandleLoad(sender As Object, e As EventArgs) Handles NpBox.Validated
+        Private Sub OnNpBoxValidated(sender As Object, e As EventArgs) Handles NpBox.Validated
             ' CInt throws if the text is not numeric.
             RowCount = CInt(NpBox.Text)
             ' ExecutionCount receives the entered value before the upper limit of 30 is applied.
@@ -163,15 +163,15 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub ApplyGridSettings(sender As Object, e As EventArgs) Handles ExcelSaveMenuItem.Click
+        Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelSaveMenuItem.Click
             ApplyPairValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceByIndex(2540))
         End Sub
 
-        Private Sub ResetGridStyle(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
+        Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
             BindPairValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceByIndex(2540))
         End Sub
 
-        Private Sub FillGridCells(sender As Object, e As EventArgs) Handles TeXFormatClipboardMenuItem.Click
+        Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatClipboardMenuItem.Click
             Dim rows As Integer
             Dim cols As Integer
 

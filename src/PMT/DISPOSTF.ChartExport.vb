@@ -8,7 +8,7 @@ Namespace PMT
 Partial Public Class DISPOSTF
     Inherits Form
 
-    Private Sub FormLoad(a As Object, b As EventArgs) Handles CopyMenuItem.Click
+    Private Sub OnCopyClick(a As Object, b As EventArgs) Handles CopyMenuItem.Click
 
         Dim rowTotal As Integer
         Dim colTotal As Integer
@@ -107,18 +107,18 @@ Partial Public Class DISPOSTF
 
     End Sub
 
-    Private Sub OnSaveChartClick(a As Object, b As EventArgs) Handles BildSaveMenuItem.Click
+    Private Sub OnSaveImageClick(a As Object, b As EventArgs) Handles BildSaveMenuItem.Click
 
         FlexchartSpeichern()
     End Sub
 
 
-    Private Sub OnCopyChartClick(a As Object, b As EventArgs) Handles BildCopyMenuItem.Click
+    Private Sub OnCopyImageClick(a As Object, b As EventArgs) Handles BildCopyMenuItem.Click
 
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClick(a As Object, b As EventArgs) Handles BildPrintMenuItem.Click
+    Private Sub OnPrintImageClick(a As Object, b As EventArgs) Handles BildPrintMenuItem.Click
 
         FlexchartDrucken()
 
@@ -177,7 +177,7 @@ Partial Public Class DISPOSTF
 
     End Sub
 
-    Private Sub OnExportChartClick(a As Object, b As EventArgs) Handles AddFlowSvgMenuItem.Click
+    Private Sub OnSvgExportClick(a As Object, b As EventArgs) Handles AddFlowSvgMenuItem.Click
 
         Dim SaveFileDlg As New SaveFileDialog
         SaveFileDlg.Filter = GetResourceByIndex(35726)

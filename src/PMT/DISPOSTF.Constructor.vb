@@ -98,7 +98,7 @@ Partial Public Class DISPOSTF
         ActionButton.Text = "" & SharedState.ActionButtonText
     End Sub
 
-    Private Sub UpdateDirtyFlag(sender As Object, e As EventArgs) Handles InteraktivCheckBox.CheckedChanged
+    Private Sub OnInteraktivCheckBoxCheckedChanged(sender As Object, e As EventArgs) Handles InteraktivCheckBox.CheckedChanged
         ' Mirrors the checkbox state exactly: checked sets the flag, unchecked clears it.
         If InteraktivCheckBox.Checked Then
             _isCalculated2 = True
@@ -107,7 +107,7 @@ Partial Public Class DISPOSTF
         End If
     End Sub
 
-    Private Sub ClearPanelLabels(sender As Object, e As EventArgs)
+    Private Sub SelectFirstPanelLabel(sender As Object, e As EventArgs)
         Try
             ' Only searches the path Form, then C1Sizer, then TableLayoutPanel, then Label; labels
             ' nested any deeper are not reached.

@@ -67,7 +67,7 @@ Partial Public Class DISPOSTF
         Textbreite = bsize.Width
         MeasureTextWidth = Textbreite
     End Function
-    Private Sub InitializeForm(sender As Object, ee As System.EventArgs) Handles GozintographMenuItem.Click
+    Private Sub OnGozintographClick(sender As Object, ee As System.EventArgs) Handles GozintographMenuItem.Click
         _isCalculated = False
         ' The form's arrays go to the shared tables first, so the dialog editor opens on the
         ' current data. DatenUebernahme then reads the edited values back.
@@ -163,15 +163,15 @@ Partial Public Class DISPOSTF
         EndGridUpdate(GetGlsysGrid(Me))
         ConcatStrings(GetResourceByIndex(5418), Localization.SharedState.DoneText)
     End Sub
-    Private Sub SelectModeOne(sender As Object, e As System.EventArgs) Handles Beispiel1MenuItem.Click
-        RunSequence(1)
+    Private Sub OnExample1Click(sender As Object, e As System.EventArgs) Handles Beispiel1MenuItem.Click
+        LoadExample(1)
     End Sub
-    Private Sub SelectModeTwo(sender As Object, e As System.EventArgs) Handles Beispiel2MenuItem.Click
-        RunSequence(2)
+    Private Sub OnExample2Click(sender As Object, e As System.EventArgs) Handles Beispiel2MenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub SelectModeThree(sender As Object, e As System.EventArgs) Handles Beispiel3MenuItem.Click
-        RunSequence(3)
+    Private Sub OnExample3Click(sender As Object, e As System.EventArgs) Handles Beispiel3MenuItem.Click
+        LoadExample(3)
     End Sub
 
 #End Region

@@ -171,7 +171,7 @@ Partial Class DISPOSTF
     ''' This returns the result of GetErrorProvider1, not a field. Its value is whatever that method
     ''' hands back when the call is made.
     ''' </summary>
-    Friend Shared Function GetFormContainer(target As Object) As Object
+    Friend Shared Function GetErrorProvider(target As Object) As Object
         Return DirectCast(target, DISPOSTF).GetErrorProvider1()
     End Function
 
@@ -214,7 +214,7 @@ Partial Class DISPOSTF
     ''' This returns the result of GetContextMenuStrip3. It pairs with ApplyContextMenuStrip, which
     ''' sets the strip through the matching setter.
     ''' </summary>
-    Friend Shared Function GetFormStateValue(target As Object) As Object
+    Friend Shared Function GetDiagramContextMenu(target As Object) As Object
         Return DirectCast(target, DISPOSTF).GetContextMenuStrip3()
     End Function
 

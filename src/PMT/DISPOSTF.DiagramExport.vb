@@ -66,15 +66,15 @@ Partial Public Class DISPOSTF
         End If
     End Sub
 
-    Private Sub OnSaveChartClicked(sender As Object, e As EventArgs) Handles AddFlowSaveMenuItem.Click
+    Private Sub OnSaveDiagramImageClick(sender As Object, e As EventArgs) Handles AddFlowSaveMenuItem.Click
         Call afChartSpeichern()
     End Sub
 
-    Private Sub OnCopyChartClicked(sender As Object, e As EventArgs) Handles AddFlowCopyMenuItem.Click
+    Private Sub OnCopyDiagramImageClick(sender As Object, e As EventArgs) Handles AddFlowCopyMenuItem.Click
         Call afChartClipboard()
     End Sub
 
-    Private Sub OnPrintChartClicked(sender As Object, e As EventArgs) Handles AddFlowPrintMenuItem.Click
+    Private Sub OnPrintDiagramImageClick(sender As Object, e As EventArgs) Handles AddFlowPrintMenuItem.Click
         Call afChartDrucken()
     End Sub
 
@@ -82,7 +82,7 @@ Partial Public Class DISPOSTF
 
 #Region "Events"
 
-    Private Sub OnGridValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles GlsysGrid.ValidateEdit
+    Private Sub OnGlsysGridValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles GlsysGrid.ValidateEdit
         Dim intRow As Integer
         Dim intCol As Integer
 
@@ -132,7 +132,7 @@ Partial Public Class DISPOSTF
 
     End Sub
 
-    Private Sub OnMenuOpening(sender As Object, e As EventArgs) Handles FesteLosgroesseMenuItem.Click
+    Private Sub OnFixedLotSizeClick(sender As Object, e As EventArgs) Handles FesteLosgroesseMenuItem.Click
         Dim objItem As ToolStripMenuItem
         ' This loop unchecks every drop-down entry, so the fixed-size choice must be checked after
         ' it. Otherwise it would be cleared again if it sits in the same list.

@@ -9,7 +9,7 @@ Partial Public Class DISPOSTF
     ''' at the top run for every mode. Any other mode leaves only those resets done, but it still
     ''' sizes the result grid, enables the action button and shows the data.
     ''' </summary>
-    Private Sub RunSequence(ByVal mode As Integer)
+    Private Sub LoadExample(ByVal mode As Integer)
         Dim i As Integer
 
         ClearGrid(GetErgebGrid(Me), ClearFlags.Content)
@@ -672,9 +672,9 @@ Partial Public Class DISPOSTF
             _bonuses(20) = 10.0F
 
             _dispatchState = -1
-            ' Only this scenario calls RefreshMenuState here, with Nothing for both arguments,
+            ' Only this scenario calls OnFixedRangeClick here, with Nothing for both arguments,
             ' after _dispatchState is reset.
-            RefreshMenuState(Nothing, Nothing)
+            OnFixedRangeClick(Nothing, Nothing)
 
             ' Groups nodes 1-10, 11-15 and 16-20 as 1, 2 and 3. This replaces the 1 that the
             ' earlier loop gave every node.

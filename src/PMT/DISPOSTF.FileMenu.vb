@@ -51,7 +51,7 @@ Partial Public Class DISPOSTF
         bild3(0, 0)
     End Sub
 
-    Private Sub OnOpenFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OeffnenMenuItem.Click
+    Private Sub OnOpenClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OeffnenMenuItem.Click
         Dim FileName As String
         With Me.OpenFileDialog1
             .DefaultExt = ""
@@ -80,7 +80,7 @@ Partial Public Class DISPOSTF
         CType(Me.FlexChart1, C1.Win.Chart.FlexChart).Series.Clear()
     End Sub
 
-    Private Sub OnSaveFileClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernMenuItem.Click
+    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeichernMenuItem.Click
         Dim FileName As String
         With Me.SaveFileDialog1
             .DefaultExt = ""

@@ -9,7 +9,7 @@ Namespace PMT
         ''' totals, 4 amounts, 5 per-row settings in columns 1 to 8. Arrays use grid coordinates, so
         ''' index 0 lines up with the fixed header and is never written here.
         ''' </summary>
-        Private Sub OnGridValidateEdit2(ByVal sender As Object, ByVal e As ValidateEditEventArgs) Handles ErgebGrid.ValidateEdit
+        Private Sub OnErgebGridValidateEdit(ByVal sender As Object, ByVal e As ValidateEditEventArgs) Handles ErgebGrid.ValidateEdit
             Dim row As Integer
             Dim col As Integer
             Dim cellValue As Long
@@ -23,7 +23,7 @@ Namespace PMT
                 col = e.Col
                 If e.Row > 0 And e.Row <= SeriesCount And e.Col > 0 And e.Col <= RowCount Then
                     ' Clears an earlier flag before parsing, so a corrected entry removes it.
-                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, "")
+                    SetControlError(GetErrorProvider(Me), GetErgebGrid(Me).Editor, "")
                     Try
                         ' CLng rounds a fraction rather than throwing, so "12.6" is stored as 13
                         ' and "2.5" as 2. Only text that cannot be read as a number reaches the
@@ -38,7 +38,7 @@ Namespace PMT
                             _bestPeriod = -1
                         End If
                     Catch ex As Exception
-                        SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, Localization.SharedState.InvalidNumberText)
+                        SetControlError(GetErrorProvider(Me), GetErgebGrid(Me).Editor, Localization.SharedState.InvalidNumberText)
                         ' Cancelling keeps the editor open, with its text replaced by what
                         ' ParseLong2 makes of the bad entry.
                         GetErgebGrid(Me).Editor.Text = CStr(ParseLong2(GetErgebGrid(Me).Editor.Text))
@@ -54,7 +54,7 @@ Namespace PMT
                 col = e.Col
                 ' Totals sit only in grid row 1. The column, up to SeriesCount, picks the entry.
                 If e.Row = 1 And e.Col > 0 And e.Col <= SeriesCount Then
-                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, "")
+                    SetControlError(GetErrorProvider(Me), GetErgebGrid(Me).Editor, "")
                     Try
                         rowTotal = CLng(GetErgebGrid(Me).Editor.Text)
                         If Not rowTotal < 0 Then
@@ -62,7 +62,7 @@ Namespace PMT
                             _bestPeriod = -1
                         End If
                     Catch ex As Exception
-                        SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, Localization.SharedState.InvalidNumberText)
+                        SetControlError(GetErrorProvider(Me), GetErgebGrid(Me).Editor, Localization.SharedState.InvalidNumberText)
                         GetErgebGrid(Me).Editor.Text = CStr(ParseLong2(GetErgebGrid(Me).Editor.Text))
                         e.Cancel = True
                     End Try
@@ -73,7 +73,7 @@ Namespace PMT
                 row = e.Row
                 col = e.Col
                 If e.Row = 1 And e.Col > 0 And e.Col <= SeriesCount Then
-                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, "")
+                    SetControlError(GetErrorProvider(Me), GetErgebGrid(Me).Editor, "")
                     Try
                         columnTotal = CLng(GetErgebGrid(Me).Editor.Text)
                         If Not columnTotal < 0 Then
@@ -81,7 +81,7 @@ Namespace PMT
                             _bestPeriod = -1
                         End If
                     Catch ex As Exception
-                        SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, Localization.SharedState.InvalidNumberText)
+                        SetControlError(GetErrorProvider(Me), GetErgebGrid(Me).Editor, Localization.SharedState.InvalidNumberText)
                         GetErgebGrid(Me).Editor.Text = CStr(ParseLong2(GetErgebGrid(Me).Editor.Text))
                         e.Cancel = True
                     End Try
@@ -92,7 +92,7 @@ Namespace PMT
                 row = e.Row
                 col = e.Col
                 If e.Row > 0 And e.Row <= SeriesCount And e.Col > 0 And e.Col <= RowCount Then
-                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, "")
+                    SetControlError(GetErrorProvider(Me), GetErgebGrid(Me).Editor, "")
                     Try
                         amount = CLng(GetErgebGrid(Me).Editor.Text)
                         If Not amount < 0 Then
@@ -100,7 +100,7 @@ Namespace PMT
                             _bestPeriod = -1
                         End If
                     Catch ex As Exception
-                        SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, Localization.SharedState.InvalidNumberText)
+                        SetControlError(GetErrorProvider(Me), GetErgebGrid(Me).Editor, Localization.SharedState.InvalidNumberText)
                         GetErgebGrid(Me).Editor.Text = CStr(ParseLong2(GetErgebGrid(Me).Editor.Text))
                         e.Cancel = True
                     End Try
@@ -111,7 +111,7 @@ Namespace PMT
                 row = e.Row
                 col = e.Col
                 If e.Row > 0 And e.Row <= SeriesCount And e.Col > 0 And e.Col <= 8 Then
-                    SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, "")
+                    SetControlError(GetErrorProvider(Me), GetErgebGrid(Me).Editor, "")
                     Try
                         value = CSng(GetErgebGrid(Me).Editor.Text)
                         If value >= 0 Then
@@ -161,7 +161,7 @@ Namespace PMT
                             End Select
                         End If
                     Catch ex As Exception
-                        SetControlError(GetFormContainer(Me), GetErgebGrid(Me).Editor, Localization.SharedState.InvalidNumberText)
+                        SetControlError(GetErrorProvider(Me), GetErgebGrid(Me).Editor, Localization.SharedState.InvalidNumberText)
                         GetErgebGrid(Me).Editor.Text = CStr(ParseLong2(GetErgebGrid(Me).Editor.Text))
                         e.Cancel = True
                     End Try

@@ -5,7 +5,7 @@ Partial Public Class DISPOSTF
     Private _dispatchState As Integer
     Private _currentPeriod As Integer
 
-    Private Sub ResetMenuChecks(ByVal sender As Object, ByVal e As System.EventArgs) Handles WagnerWhitinMenuItem.Click
+    Private Sub OnWagnerWhitinClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles WagnerWhitinMenuItem.Click
         ' Every entry under the lot-size menu must be a ToolStripMenuItem, or the loop's cast
         ' throws.
         For Each MenuChild As ToolStripMenuItem In Me.LotSizesToolStripMenuItem.DropDownItems

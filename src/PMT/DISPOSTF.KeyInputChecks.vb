@@ -11,7 +11,7 @@ Partial Public Class DISPOSTF
 
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As KeyPressEditEventArgs)
         ' Clears the mark from an earlier rejected key, so it shows only for the latest one.
-        SetControlError(GetFormContainer(Me), GetEditor(GetGlsysGrid(Me)), "")
+        SetControlError(GetErrorProvider(Me), GetEditor(GetGlsysGrid(Me)), "")
 
         ' Column 0 is exempt from the check.
         If GetKeyPressColumn(e) <> 0 Then
@@ -20,7 +20,7 @@ Partial Public Class DISPOSTF
             If Not (IsDigitChar(GetKeyPressChar(e)) Or IsControlChar(GetKeyPressChar(e)) Or
                     (CompareStrings(CharToString(GetKeyPressChar(e)), Geometry.UiDefaults.DefaultValue, False) = 0 And
                      IndexOfText(GetControlText(GetEditor(GetGlsysGrid(Me))), Geometry.UiDefaults.DefaultValue) = -1)) Then
-                SetControlError(GetFormContainer(Me), GetEditor(GetGlsysGrid(Me)), Localization.SharedState.OkOnly2)
+                SetControlError(GetErrorProvider(Me), GetEditor(GetGlsysGrid(Me)), Localization.SharedState.OkOnly2)
                 ' Keeps the rejected character out of the editor.
                 SetKeyPressHandled(e, True)
             End If
@@ -28,13 +28,13 @@ Partial Public Class DISPOSTF
     End Sub
 
     Public Sub NumeinFGE(ByVal sender As Object, ByVal e As KeyPressEditEventArgs)
-        SetControlError(GetFormContainer(Me), GetEditor(GetErgebGrid(Me)), "")
+        SetControlError(GetErrorProvider(Me), GetEditor(GetErgebGrid(Me)), "")
 
         ' Same rule, applied to every column.
         If Not (IsDigitChar(GetKeyPressChar(e)) Or IsControlChar(GetKeyPressChar(e)) Or
                 (CompareStrings(CharToString(GetKeyPressChar(e)), Geometry.UiDefaults.DefaultValue, False) = 0 And
                  IndexOfText(GetControlText(GetEditor(GetErgebGrid(Me))), Geometry.UiDefaults.DefaultValue) = -1)) Then
-            SetControlError(GetFormContainer(Me), GetEditor(GetErgebGrid(Me)), Localization.SharedState.OkOnly2)
+            SetControlError(GetErrorProvider(Me), GetEditor(GetErgebGrid(Me)), Localization.SharedState.OkOnly2)
             SetKeyPressHandled(e, True)
         End If
     End Sub

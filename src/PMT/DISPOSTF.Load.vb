@@ -40,7 +40,7 @@ Partial Public Class DISPOSTF
 
         ' The column loops below read Cols.Count as it stands once this call returns. Any columns
         ' added later get no width or alignment from this setup.
-        RunSequence(1)
+        LoadExample(1)
 
         With GlsysGrid
             .Rows.Fixed = 0

@@ -209,7 +209,7 @@ Partial Public Class DISPOSTF
         Call PopulateGrid(0)
         Call bild3(0, 0)
         List1.Clear(ClearFlags.Content)
-        Call DisableExportMenus(Nothing, Nothing)
+        Call OnSilverMealClick(Nothing, Nothing)
 
     End Sub
 End Class

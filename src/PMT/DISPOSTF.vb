@@ -8,11 +8,11 @@ Namespace PMT
 Partial Public Class DISPOSTF
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub EnableExportMenus(ByVal sender As Object, ByVal e As System.EventArgs) Handles LotForLotMenuItem.Click
+    Private Sub OnLotForLotClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles LotForLotMenuItem.Click
 
         ' Every entry is unticked first, so only the one set below stays ticked. The loop casts
         ' each entry to ToolStripMenuItem, so a separator in this drop-down would throw
@@ -28,7 +28,7 @@ Partial Public Class DISPOSTF
         LotForLotToolStripMenuItem.Checked = True
     End Sub
 
-    Private Sub DisableExportMenus(ByVal sender As Object, ByVal e As System.EventArgs) Handles SilverMealMenuItem.Click
+    Private Sub OnSilverMealClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SilverMealMenuItem.Click
 
         For Each tx As ToolStripMenuItem In LotSizesToolStripMenuItem.DropDownItems
             tx.Checked = False
@@ -39,7 +39,7 @@ Partial Public Class DISPOSTF
         SilverMealToolStripMenuItem.Checked = True
     End Sub
 
-    Private Sub RefreshMenuState(ByVal sender As Object, ByVal e As System.EventArgs) Handles FesteReichweiteMenuItem.Click
+    Private Sub OnFixedRangeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles FesteReichweiteMenuItem.Click
 
         For Each tx As ToolStripMenuItem In LotSizesToolStripMenuItem.DropDownItems
             tx.Checked = False
