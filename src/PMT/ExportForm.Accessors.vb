@@ -70,7 +70,7 @@ Partial Class ExportForm
     End Function
 
     ' Wrappers of ExportForm (numbers, messages, diagram items)
-    Friend Shared Function GetHelperValue(text As Object) As Double
+    Friend Shared Function TextToDouble(text As Object) As Double
         Return Val(text)
     End Function
 
@@ -82,16 +82,16 @@ Partial Class ExportForm
         DirectCast(provider, ErrorProvider).SetError(DirectCast(control, Control), CStr(message))
     End Sub
 
-    Friend Shared Sub SetHelperIndexedValue(target As Object, value As Object, message As Object)
+    Friend Shared Sub ShowErrorAndSetText(target As Object, value As Object, message As Object)
         MsgBox(message, MsgBoxStyle.Critical)
         DirectCast(target, Control).Text = CStr(value)
     End Sub
 
-    Friend Shared Sub HandleFormError(form As Object)
+    Friend Shared Sub CenterForm(form As Object)
         PMT.pomall.Zentrier(form)
     End Sub
 
-    Friend Shared Sub ReleaseObject(chart As Object)
+    Friend Shared Sub ApplyChartStyle(chart As Object)
         PMT.pomall.FlexchartStil(chart)
     End Sub
 
@@ -134,7 +134,7 @@ Partial Class ExportForm
     Friend Shared Function WhiteColor() As Color
         Return Color.White
     End Function
-    Friend Shared Sub AttachHelperValue(grid As Object, workbook As Object)
+    Friend Shared Sub SaveGridAsExcel(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
 End Class

@@ -134,29 +134,29 @@ Namespace PMT
         Public Sub FlexchartDrucken()
         End Sub
 
-        Private Sub HandleSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+        Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
             FlexchartSpeichern()
         End Sub
 
-        Private Sub HandleClipboardClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+        Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
             FlexchartClipboard()
         End Sub
 
-        Private Sub HandlePrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+        Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
             FlexchartDrucken()
         End Sub
 
-        Private Sub HandleFlexGridAction(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+        Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
             ' SourceControl is the control ContextMenuStrip1 was opened on, and this cast requires
             ' it to be a C1FlexGrid.
             SetHelperValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLocalizedString(2540))
         End Sub
 
-        Private Sub HandleFlexGridReset(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
-            AttachHelperValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLocalizedString(2540))
+        Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+            SaveGridAsExcel(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLocalizedString(2540))
         End Sub
 
-        Private Sub RefreshGridLayout(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+        Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
             Dim rowCount As Integer
             Dim colCount As Integer
             ' Grids are identified by comparing their control name with localized strings. If no

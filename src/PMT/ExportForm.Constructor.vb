@@ -55,7 +55,7 @@ Partial Class ExportForm
                 ' Keeps the default font's name, style and unit, and adds 2 to its size in that
                 ' unit.
                 .Font = New Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
-                AddHandler .Click, AddressOf HandleHelpClick
+                AddHandler .Click, AddressOf OnHelpClick
             End With
             itemCount = MenuStrip1.Items.Count
             ' Inserting at Count - 1 puts the entry before the last existing item; with 3 items it

@@ -92,19 +92,19 @@ Partial Public Class ExportForm
         End Select
     End Function
 
-    Private Sub HandleChartSaveClick(sender As Object, e As EventArgs) Handles AddflowSpeichernImWMFFormatToolStripMenuItem.Click
+    Private Sub OnSaveDiagramImageClick(sender As Object, e As EventArgs) Handles AddflowSpeichernImWMFFormatToolStripMenuItem.Click
         afChartSpeichern()
     End Sub
 
-    Private Sub HandleChartClipboardClick(sender As Object, e As EventArgs) Handles AddflowKopierenToolStripMenuItem.Click
+    Private Sub OnCopyDiagramImageClick(sender As Object, e As EventArgs) Handles AddflowKopierenToolStripMenuItem.Click
         afChartClipboard()
     End Sub
 
-    Private Sub HandleChartPrintClick(sender As Object, e As EventArgs) Handles AddflowDruckenToolStripMenuItem.Click
+    Private Sub OnPrintDiagramImageClick(sender As Object, e As EventArgs) Handles AddflowDruckenToolStripMenuItem.Click
         afChartDrucken()
     End Sub
 
-    Private Sub HandleHelpClick(sender As Object, e As EventArgs)
+    Private Sub OnHelpClick(sender As Object, e As EventArgs)
         HilfeAufrufen()
     End Sub
 

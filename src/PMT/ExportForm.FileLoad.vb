@@ -78,25 +78,25 @@ Partial Public Class ExportForm
                         Select Case _bounds(1)
                             Case 1
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _floatTable3(Tbl, z) = CSng(GetHelperValue(Zeile(0)))
-                                _floatTable1(Tbl, z) = CSng(GetHelperValue(Zeile(1)))
-                                _floatTable2(Tbl, z) = CSng(GetHelperValue(Zeile(2)))
-                                _cubeValues1(Tbl, 1, z) = CSng(GetHelperValue(Zeile(3)))
+                                _floatTable3(Tbl, z) = CSng(TextToDouble(Zeile(0)))
+                                _floatTable1(Tbl, z) = CSng(TextToDouble(Zeile(1)))
+                                _floatTable2(Tbl, z) = CSng(TextToDouble(Zeile(2)))
+                                _cubeValues1(Tbl, 1, z) = CSng(TextToDouble(Zeile(3)))
                             Case 2
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _floatTable3(Tbl, z) = CSng(GetHelperValue(Zeile(0)))
-                                _floatTable1(Tbl, z) = CSng(GetHelperValue(Zeile(1)))
-                                _floatTable2(Tbl, z) = CSng(GetHelperValue(Zeile(2)))
-                                _cubeValues1(Tbl, 1, z) = CSng(GetHelperValue(Zeile(3)))
-                                _cubeValues1(Tbl, 2, z) = CSng(GetHelperValue(Zeile(4)))
+                                _floatTable3(Tbl, z) = CSng(TextToDouble(Zeile(0)))
+                                _floatTable1(Tbl, z) = CSng(TextToDouble(Zeile(1)))
+                                _floatTable2(Tbl, z) = CSng(TextToDouble(Zeile(2)))
+                                _cubeValues1(Tbl, 1, z) = CSng(TextToDouble(Zeile(3)))
+                                _cubeValues1(Tbl, 2, z) = CSng(TextToDouble(Zeile(4)))
                             Case 3
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _floatTable3(Tbl, z) = CSng(GetHelperValue(Zeile(0)))
-                                _floatTable1(Tbl, z) = CSng(GetHelperValue(Zeile(1)))
-                                _floatTable2(Tbl, z) = CSng(GetHelperValue(Zeile(2)))
-                                _cubeValues1(Tbl, 1, z) = CSng(GetHelperValue(Zeile(3)))
-                                _cubeValues1(Tbl, 2, z) = CSng(GetHelperValue(Zeile(4)))
-                                _cubeValues1(Tbl, 3, z) = CSng(GetHelperValue(Zeile(5)))
+                                _floatTable3(Tbl, z) = CSng(TextToDouble(Zeile(0)))
+                                _floatTable1(Tbl, z) = CSng(TextToDouble(Zeile(1)))
+                                _floatTable2(Tbl, z) = CSng(TextToDouble(Zeile(2)))
+                                _cubeValues1(Tbl, 1, z) = CSng(TextToDouble(Zeile(3)))
+                                _cubeValues1(Tbl, 2, z) = CSng(TextToDouble(Zeile(4)))
+                                _cubeValues1(Tbl, 3, z) = CSng(TextToDouble(Zeile(5)))
                         End Select
                     Next z
                 ElseIf Tbl = 2 Then
@@ -104,28 +104,28 @@ Partial Public Class ExportForm
                         Select Case _bounds(2)
                             Case 1
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _floatTable3(Tbl, z) = CSng(GetHelperValue(Zeile(0)))
-                                _floatTable1(Tbl, z) = CSng(GetHelperValue(Zeile(1)))
-                                _floatTable2(Tbl, z) = CSng(GetHelperValue(Zeile(2)))
+                                _floatTable3(Tbl, z) = CSng(TextToDouble(Zeile(0)))
+                                _floatTable1(Tbl, z) = CSng(TextToDouble(Zeile(1)))
+                                _floatTable2(Tbl, z) = CSng(TextToDouble(Zeile(2)))
                                 ' Set 2 columns follow set 1's in the shared column axis. With
                                 ' _bounds(1) = 2 and _bounds(2) = 3, set 2 fills columns 3, 4 and
                                 ' 5.
-                                _cubeValues1(Tbl, _bounds(1) + 1, z) = CSng(GetHelperValue(Zeile(3)))
+                                _cubeValues1(Tbl, _bounds(1) + 1, z) = CSng(TextToDouble(Zeile(3)))
                             Case 2
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _floatTable3(Tbl, z) = CSng(GetHelperValue(Zeile(0)))
-                                _floatTable1(Tbl, z) = CSng(GetHelperValue(Zeile(1)))
-                                _floatTable2(Tbl, z) = CSng(GetHelperValue(Zeile(2)))
-                                _cubeValues1(Tbl, _bounds(1) + 1, z) = CSng(GetHelperValue(Zeile(3)))
-                                _cubeValues1(Tbl, _bounds(1) + 2, z) = CSng(GetHelperValue(Zeile(4)))
+                                _floatTable3(Tbl, z) = CSng(TextToDouble(Zeile(0)))
+                                _floatTable1(Tbl, z) = CSng(TextToDouble(Zeile(1)))
+                                _floatTable2(Tbl, z) = CSng(TextToDouble(Zeile(2)))
+                                _cubeValues1(Tbl, _bounds(1) + 1, z) = CSng(TextToDouble(Zeile(3)))
+                                _cubeValues1(Tbl, _bounds(1) + 2, z) = CSng(TextToDouble(Zeile(4)))
                             Case 3
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _floatTable3(Tbl, z) = CSng(GetHelperValue(Zeile(0)))
-                                _floatTable1(Tbl, z) = CSng(GetHelperValue(Zeile(1)))
-                                _floatTable2(Tbl, z) = CSng(GetHelperValue(Zeile(2)))
-                                _cubeValues1(Tbl, _bounds(1) + 1, z) = CSng(GetHelperValue(Zeile(3)))
-                                _cubeValues1(Tbl, _bounds(1) + 2, z) = CSng(GetHelperValue(Zeile(4)))
-                                _cubeValues1(Tbl, _bounds(1) + 3, z) = CSng(GetHelperValue(Zeile(5)))
+                                _floatTable3(Tbl, z) = CSng(TextToDouble(Zeile(0)))
+                                _floatTable1(Tbl, z) = CSng(TextToDouble(Zeile(1)))
+                                _floatTable2(Tbl, z) = CSng(TextToDouble(Zeile(2)))
+                                _cubeValues1(Tbl, _bounds(1) + 1, z) = CSng(TextToDouble(Zeile(3)))
+                                _cubeValues1(Tbl, _bounds(1) + 2, z) = CSng(TextToDouble(Zeile(4)))
+                                _cubeValues1(Tbl, _bounds(1) + 3, z) = CSng(TextToDouble(Zeile(5)))
                         End Select
                     Next z
                 End If
@@ -139,16 +139,16 @@ Partial Public Class ExportForm
                         Select Case _bounds(1)
                             Case 1
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _cubeValues2(Tbl, 1, z) = CSng(GetHelperValue(Zeile(0)))
+                                _cubeValues2(Tbl, 1, z) = CSng(TextToDouble(Zeile(0)))
                             Case 2
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _cubeValues2(Tbl, 1, z) = CSng(GetHelperValue(Zeile(0)))
-                                _cubeValues2(Tbl, 2, z) = CSng(GetHelperValue(Zeile(1)))
+                                _cubeValues2(Tbl, 1, z) = CSng(TextToDouble(Zeile(0)))
+                                _cubeValues2(Tbl, 2, z) = CSng(TextToDouble(Zeile(1)))
                             Case 3
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _cubeValues2(Tbl, 1, z) = CSng(GetHelperValue(Zeile(0)))
-                                _cubeValues2(Tbl, 2, z) = CSng(GetHelperValue(Zeile(1)))
-                                _cubeValues2(Tbl, 3, z) = CSng(GetHelperValue(Zeile(2)))
+                                _cubeValues2(Tbl, 1, z) = CSng(TextToDouble(Zeile(0)))
+                                _cubeValues2(Tbl, 2, z) = CSng(TextToDouble(Zeile(1)))
+                                _cubeValues2(Tbl, 3, z) = CSng(TextToDouble(Zeile(2)))
                         End Select
                     Next z
                 ElseIf Tbl = 2 Then
@@ -156,16 +156,16 @@ Partial Public Class ExportForm
                         Select Case _bounds(2)
                             Case 1
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _cubeValues2(Tbl, _bounds(1) + 1, z) = CSng(GetHelperValue(Zeile(0)))
+                                _cubeValues2(Tbl, _bounds(1) + 1, z) = CSng(TextToDouble(Zeile(0)))
                             Case 2
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _cubeValues2(Tbl, _bounds(1) + 1, z) = CSng(GetHelperValue(Zeile(0)))
-                                _cubeValues2(Tbl, _bounds(1) + 2, z) = CSng(GetHelperValue(Zeile(1)))
+                                _cubeValues2(Tbl, _bounds(1) + 1, z) = CSng(TextToDouble(Zeile(0)))
+                                _cubeValues2(Tbl, _bounds(1) + 2, z) = CSng(TextToDouble(Zeile(1)))
                             Case 3
                                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                                _cubeValues2(Tbl, _bounds(1) + 1, z) = CSng(GetHelperValue(Zeile(0)))
-                                _cubeValues2(Tbl, _bounds(1) + 2, z) = CSng(GetHelperValue(Zeile(1)))
-                                _cubeValues2(Tbl, _bounds(1) + 3, z) = CSng(GetHelperValue(Zeile(2)))
+                                _cubeValues2(Tbl, _bounds(1) + 1, z) = CSng(TextToDouble(Zeile(0)))
+                                _cubeValues2(Tbl, _bounds(1) + 2, z) = CSng(TextToDouble(Zeile(1)))
+                                _cubeValues2(Tbl, _bounds(1) + 3, z) = CSng(TextToDouble(Zeile(2)))
                         End Select
                     Next z
                 End If
@@ -175,14 +175,14 @@ Partial Public Class ExportForm
             ' _floatTable7.
             For z As Integer = 1 To _lastHeight
                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                _floatTable4(1, z) = CSng(GetHelperValue(Zeile(0)))
-                _floatTable4(2, z) = CSng(GetHelperValue(Zeile(1)))
-                _floatTable7(1, z) = CSng(GetHelperValue(Zeile(2)))
-                _floatTable7(2, z) = CSng(GetHelperValue(Zeile(3)))
-                _floatTable7(3, z) = CSng(GetHelperValue(Zeile(4)))
-                _floatTable7(4, z) = CSng(GetHelperValue(Zeile(5)))
-                _floatTable7(5, z) = CSng(GetHelperValue(Zeile(6)))
-                _floatTable7(6, z) = CSng(GetHelperValue(Zeile(7)))
+                _floatTable4(1, z) = CSng(TextToDouble(Zeile(0)))
+                _floatTable4(2, z) = CSng(TextToDouble(Zeile(1)))
+                _floatTable7(1, z) = CSng(TextToDouble(Zeile(2)))
+                _floatTable7(2, z) = CSng(TextToDouble(Zeile(3)))
+                _floatTable7(3, z) = CSng(TextToDouble(Zeile(4)))
+                _floatTable7(4, z) = CSng(TextToDouble(Zeile(5)))
+                _floatTable7(5, z) = CSng(TextToDouble(Zeile(6)))
+                _floatTable7(6, z) = CSng(TextToDouble(Zeile(7)))
             Next z
 
             ' One line per column per set, with five constants each. With 2 sets and 3 columns,
@@ -190,28 +190,28 @@ Partial Public Class ExportForm
             For Tbl As Integer = 1 To _choiceIndex
                 For Sp As Integer = 1 To _columnSum
                     Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                    _floatTable5(Tbl, Sp) = CSng(GetHelperValue(Zeile(0)))
-                    _floatTable6(Tbl, Sp) = CSng(GetHelperValue(Zeile(1)))
-                    _floatTable9(Tbl, Sp) = CSng(GetHelperValue(Zeile(2)))
-                    _floatTable10(Tbl, Sp) = CSng(GetHelperValue(Zeile(3)))
-                    _floatTable8(Tbl, Sp) = CSng(GetHelperValue(Zeile(4)))
+                    _floatTable5(Tbl, Sp) = CSng(TextToDouble(Zeile(0)))
+                    _floatTable6(Tbl, Sp) = CSng(TextToDouble(Zeile(1)))
+                    _floatTable9(Tbl, Sp) = CSng(TextToDouble(Zeile(2)))
+                    _floatTable10(Tbl, Sp) = CSng(TextToDouble(Zeile(3)))
+                    _floatTable8(Tbl, Sp) = CSng(TextToDouble(Zeile(4)))
                 Next Sp
             Next Tbl
 
             ' A single line with two values, followed by a fixed block of six lines with six
             ' values each.
             Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-            _floatVector(1) = CSng(GetHelperValue(Zeile(0)))
-            _floatVector(2) = CSng(GetHelperValue(Zeile(1)))
+            _floatVector(1) = CSng(TextToDouble(Zeile(0)))
+            _floatVector(2) = CSng(TextToDouble(Zeile(1)))
 
             For Sp As Integer = 1 To 6
                 Zeile = Split(sr.ReadLine, Geometry.UiDefaults.delimiter)
-                _floatTable11(Sp, 1) = CSng(GetHelperValue(Zeile(0)))
-                _floatTable11(Sp, 2) = CSng(GetHelperValue(Zeile(1)))
-                _floatTable11(Sp, 3) = CSng(GetHelperValue(Zeile(2)))
-                _floatTable11(Sp, 4) = CSng(GetHelperValue(Zeile(3)))
-                _floatTable11(Sp, 5) = CSng(GetHelperValue(Zeile(4)))
-                _floatTable11(Sp, 6) = CSng(GetHelperValue(Zeile(5)))
+                _floatTable11(Sp, 1) = CSng(TextToDouble(Zeile(0)))
+                _floatTable11(Sp, 2) = CSng(TextToDouble(Zeile(1)))
+                _floatTable11(Sp, 3) = CSng(TextToDouble(Zeile(2)))
+                _floatTable11(Sp, 4) = CSng(TextToDouble(Zeile(3)))
+                _floatTable11(Sp, 5) = CSng(TextToDouble(Zeile(4)))
+                _floatTable11(Sp, 6) = CSng(TextToDouble(Zeile(5)))
             Next Sp
 
             ' The form is updated only after every section parsed. On failure the arrays keep

@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class ExportForm
     Inherits Form
 
-    Private Sub RefreshGrid(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -42,13 +42,13 @@ Partial Public Class ExportForm
         End Try
     End Sub
 
-    Private Sub UpdateGridValues(ByVal sender As Object, ByVal e As EventArgs) Handles ProdBox.Validated
+    Private Sub OnProdBoxValidated(ByVal sender As Object, ByVal e As EventArgs) Handles ProdBox.Validated
         ' Val returns 0 for empty or non-numeric text, so such input takes the "too small" branch.
         If Val(ProdBox.Text) < 1 Then
             SetHelperIndexed(ProdBox, 1, "Wert zu klein")
             ProdBox.Text = CStr(2)
         ElseIf Val(ProdBox.Text) > 3 Then
-            SetHelperIndexedValue(ProdBox, 3, "Wert zu groß")
+            ShowErrorAndSetText(ProdBox, 3, "Wert zu groß")
             ProdBox.Text = CStr(3)
         Else
             _bounds(1) = CInt(Val(ProdBox.Text))
@@ -58,12 +58,12 @@ Partial Public Class ExportForm
         End If
     End Sub
 
-    Private Sub RecalculateGrid(ByVal sender As Object, ByVal e As EventArgs) Handles ProdBox2.Validated
+    Private Sub OnProdBox2Validated(ByVal sender As Object, ByVal e As EventArgs) Handles ProdBox2.Validated
         If Val(ProdBox2.Text) < 1 Then
             SetHelperIndexed(ProdBox2, 1, "Wert zu klein")
             ProdBox2.Text = CStr(2)
         ElseIf Val(ProdBox2.Text) > 3 Then
-            SetHelperIndexedValue(ProdBox2, 3, "Wert zu groß")
+            ShowErrorAndSetText(ProdBox2, 3, "Wert zu groß")
             ProdBox2.Text = CStr(3)
         Else
             _bounds(2) = CInt(Val(ProdBox2.Text))
@@ -72,12 +72,12 @@ Partial Public Class ExportForm
         End If
     End Sub
 
-    Private Sub ApplyMarginSettings(ByVal sender As Object, ByVal e As EventArgs) Handles PerBox.Validated
+    Private Sub OnPerBoxValidated(ByVal sender As Object, ByVal e As EventArgs) Handles PerBox.Validated
         If Val(PerBox.Text) < 2 Then
             SetHelperIndexed(PerBox, 2, "Wert außerhalb des zulässigen Bereichs")
             PerBox.Text = CStr(2)
         ElseIf Val(PerBox.Text) > 24 Then
-            SetHelperIndexedValue(PerBox, 24, "Wert außerhalb des zulässigen Bereichs")
+            ShowErrorAndSetText(PerBox, 24, "Wert außerhalb des zulässigen Bereichs")
             PerBox.Text = CStr(24)
         Else
             _lastHeight = CInt(Val(PerBox.Text))
@@ -167,7 +167,7 @@ Partial Public Class ExportForm
     ''' <summary>
     ''' The node size comes from the diagram's size, so the diagram is redrawn on every resize.
     ''' </summary>
-    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer3.SplitterMoved
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer3.SplitterMoved
         GozintoInit()
     End Sub
 

@@ -18,7 +18,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnFormInitialized(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+        Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             CloseForm(Me)
         End Sub
 

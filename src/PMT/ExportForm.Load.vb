@@ -13,7 +13,7 @@ Namespace PMT
             Dim col As Integer
             Dim row As Integer, slot As Integer, series As Integer
 
-            HandleFormError(Me)
+            CenterForm(Me)
             Geometry.UiDefaults.CurrentModule = GetLocalizedString(30786)
             If Geometry.UiDefaults.StartMaximized Then
                 Me.WindowState = FormWindowState.Maximized
@@ -22,7 +22,7 @@ Namespace PMT
             Me.KeyPreview = True
 
             Geometry.UiDefaults.CurrentModule = GetLocalizedString(30786)
-            HandleFormError(Me)
+            CenterForm(Me)
             If Geometry.UiDefaults.StartMaximized Then
                 Me.WindowState = FormWindowState.Maximized
             End If
@@ -269,7 +269,7 @@ Namespace PMT
 
             ' The chart is released and helper state reset before the flow diagram is drawn
             ' further down.
-            ReleaseObject(Me.FlexChart1)
+            ApplyChartStyle(Me.FlexChart1)
             ResetHelperState()
 
             With Me.MenuStrip1

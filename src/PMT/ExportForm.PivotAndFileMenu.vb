@@ -73,19 +73,19 @@ Partial Public Class ExportForm
         Matrix(Ir + 1, Jc + 1) = piv
     End Sub
 
-    Private Sub OnRunClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub OnTabControl1SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl2.SelectedIndexChanged
+    Private Sub OnTabControl2SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl2.SelectedIndexChanged
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub OnResetClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl3.SelectedIndexChanged
+    Private Sub OnTabControl3SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl3.SelectedIndexChanged
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub SaveFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
+    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
         With Me.SaveFileDialog1
             .DefaultExt = ""
             .Filter = ("Excel files(*.xls)|*.xls*")
@@ -104,7 +104,7 @@ Partial Public Class ExportForm
         End With
     End Sub
 
-    Private Sub OpenFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+    Private Sub OnOpenClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         With Me.OpenFileDialog1
             .DefaultExt = ""
             .Filter = ("Excel files(*.xls)|*.xls*")

@@ -138,19 +138,19 @@ Partial Public Class ExportForm
         GozintoInit()
     End Sub
 
-    Private Sub RunExampleOne(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+    Private Sub OnExample1Click(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         Beispiel(1)
     End Sub
 
-    Private Sub RunExampleTwo(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+    Private Sub OnExample2Click(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         Beispiel(2)
     End Sub
 
-    Private Sub RunExampleThree(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+    Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         Beispiel(3)
     End Sub
 
-    Private Sub RunExampleFour(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
+    Private Sub OnExample4Click(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
         Beispiel(4)
     End Sub
 
