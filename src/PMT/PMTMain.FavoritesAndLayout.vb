@@ -133,11 +133,11 @@ Partial Public Class PMTMain
         End Try
     End Function
 
-    Private Sub OnPrimaryActionClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowGanttView(ByVal sender As Object, ByVal e As EventArgs)
         ShowFormDialog(GetGanttView(GetDefaultScreen()), Me)
     End Sub
 
-    Private Sub OnSecondaryActionClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowFlowView(ByVal sender As Object, ByVal e As EventArgs)
         ShowFormDialog(GetFlowView(GetDefaultScreen()), Me)
     End Sub
 
@@ -146,17 +146,17 @@ Partial Public Class PMTMain
 
     End Sub
 
-    Private Sub OnViewModeChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowOptionsThirdPage(ByVal sender As Object, ByVal e As EventArgs)
         GetOptionen(GetDefaultScreen()).OptionTabs.SelectedIndex = 2
         ShowDialogForm(GetOptionen(GetDefaultScreen()))
 
     End Sub
 
-    Private Sub OnExportClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowMmsView(ByVal sender As Object, ByVal e As EventArgs)
         ShowControl(GetMmsView(GetDefaultScreen()))
     End Sub
 
-    Private Sub OnRefreshClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowNewsVendorReturn(ByVal sender As Object, ByVal e As EventArgs)
         ShowDialogForm(GetNewsVendorReturn(GetDefaultScreen()))
 
     End Sub
@@ -171,7 +171,7 @@ Partial Public Class PMTMain
         Me.Panel1.Visible = True
     End Sub
 
-    Private Sub RefreshTileLayout()
+    Private Sub CloseMainWindow()
         Me.Close()
     End Sub
 

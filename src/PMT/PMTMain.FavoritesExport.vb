@@ -35,7 +35,7 @@ Partial Public Class PMTMain
         End Try
     End Sub
 
-    Private Sub ExportSettingsToXml()
+    Private Sub ExportFavoritesToXml()
         Dim encoding As System.Text.UnicodeEncoding
         Dim defaultName As String
         Dim dialog As SaveFileDialog
@@ -46,7 +46,7 @@ Partial Public Class PMTMain
         encoding = New System.Text.UnicodeEncoding()
         defaultName = CStr(GetItemByIndex(238032))
 
-        dialog = CType(InvokeMainRoutine(Me), SaveFileDialog)
+        dialog = CType(GetSaveFileDialog(Me), SaveFileDialog)
         SetDefaultExtension(dialog, GetItemByIndex(25320))
         SetFileFilter(dialog, GetItemByIndex(238076))
         SetDialogTitle(dialog, ResourceKeys.CellText.XmlFilter)

@@ -133,7 +133,7 @@ Partial Public Class PMTMain
     End Function
 
 #Region "Accessors"
-    Friend Shared Function InvokeMainRoutine(ByVal f As PMTMain) As SaveFileDialog
+    Friend Shared Function GetSaveFileDialog(ByVal f As PMTMain) As SaveFileDialog
         Return f.SaveFileDialog1
     End Function
 

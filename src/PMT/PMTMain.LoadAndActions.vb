@@ -16,24 +16,24 @@ Partial Class PMTMain
     ''' These action handlers ignore sender and e, so several controls or menu items can share one
     ''' handler and get the same result.
     ''' </summary>
-    Private Sub RunFirstAction(sender As Object, e As EventArgs)
+    Private Sub OnRefreshFavoritesClick(sender As Object, e As EventArgs)
         RefreshFavoritesSafely()
     End Sub
 
-    Private Sub RunSecondAction(sender As Object, e As EventArgs)
-        ExportSettingsToXml()
+    Private Sub OnExportFavoritesClick(sender As Object, e As EventArgs)
+        ExportFavoritesToXml()
     End Sub
 
-    Private Sub RunThirdAction(sender As Object, e As EventArgs)
+    Private Sub OnImportFavoritesClick(sender As Object, e As EventArgs)
         ImportFavoritesFromXml()
     End Sub
 
-    Private Sub RunFourthAction(sender As Object, e As EventArgs)
-        ApplyLocalization()
+    Private Sub OnShowHelpTileClick(sender As Object, e As EventArgs)
+        ShowHelpTile()
     End Sub
 
-    Private Sub RunFifthAction(sender As Object, e As EventArgs)
-        RefreshTileLayout()
+    Private Sub OnExitClick(sender As Object, e As EventArgs)
+        CloseMainWindow()
     End Sub
 End Class
 End Namespace

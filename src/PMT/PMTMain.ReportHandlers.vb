@@ -5,47 +5,47 @@ Namespace PMT
         Private Sub OnLoadIdle(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub ShowReportOne(sender As Object, e As EventArgs)
+        Private Sub ShowSfLp1(sender As Object, e As EventArgs)
             ShowFormDialog(GetSfLp1(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportTwo(sender As Object, e As EventArgs)
+        Private Sub ShowWarte(sender As Object, e As EventArgs)
             ShowFormDialog(GetWarte(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub SendToPrinter(sender As Object, e As EventArgs)
+        Private Sub ShowOptionsDialog(sender As Object, e As EventArgs)
             ShowDialogForm(GetOptionen(GetDefaultScreen()))
         End Sub
 
-        Private Sub ShowReportThree(sender As Object, e As EventArgs)
+        Private Sub ShowTrprob(sender As Object, e As EventArgs)
             ShowFormDialog(GetTrprob(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportFour(sender As Object, e As EventArgs)
+        Private Sub ShowCwvrp(sender As Object, e As EventArgs)
             ShowFormDialog(GetCwvrp(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportFive(sender As Object, e As EventArgs)
+        Private Sub ShowDdlt(sender As Object, e As EventArgs)
             ShowFormDialog(GetDdlt(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ResetPaymentState(sender As Object, e As EventArgs)
+        Private Sub ReloadSettings(sender As Object, e As EventArgs)
             ParseXmlSettings()
         End Sub
 
-        Private Sub RefreshMainView(sender As Object, e As EventArgs)
+        Private Sub CloseMainForm(sender As Object, e As EventArgs)
             CloseForm(Me)
         End Sub
 
-        Private Sub ShowReportSix(sender As Object, e As EventArgs)
+        Private Sub ShowProzkon(sender As Object, e As EventArgs)
             ShowFormDialog(GetProzkon(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportSeven(sender As Object, e As EventArgs)
+        Private Sub ShowQualKon(sender As Object, e As EventArgs)
             ShowFormDialog(GetQualKon(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub LoadStartupData(sender As Object, e As EventArgs)
+        Private Sub OpenWebLink2(sender As Object, e As EventArgs)
             ' A failure to start the process is swallowed, so the menu action does nothing instead
             ' of raising an error. The other link handlers follow the same pattern.
             Try
@@ -68,7 +68,7 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub ExportPaymentData(sender As Object, e As EventArgs)
+        Private Sub OpenVersionLink(sender As Object, e As EventArgs)
             Try
                 Dim versionText As String = ""
                 ' The installed assembly version is appended to the address, so the page that
@@ -79,26 +79,26 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub ShowErrorMessageOne(sender As Object, e As EventArgs)
+        Private Sub OpenWebLink3(sender As Object, e As EventArgs)
             Try
                 StartProcess2("")
             Catch ex As Exception
             End Try
         End Sub
 
-        Private Sub ShowReportEight(sender As Object, e As EventArgs)
+        Private Sub ShowShortRt(sender As Object, e As EventArgs)
             ShowFormDialog(GetShortRt(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportNine(sender As Object, e As EventArgs)
+        Private Sub ShowFrmSnp2(sender As Object, e As EventArgs)
             ShowFormDialog(GetFrmSnp2(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportTen(sender As Object, e As EventArgs)
+        Private Sub ShowAboutBox(sender As Object, e As EventArgs)
             ShowFormDialog(GetAboutBox1(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportEleven(sender As Object, e As EventArgs)
+        Private Sub ShowPlsp(sender As Object, e As EventArgs)
             ShowFormDialog(GetPlsp(GetDefaultScreen()), Me)
         End Sub
 
@@ -156,7 +156,7 @@ Namespace PMT
         Private Sub OnPanelIdle(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub SendPaymentMessage(sender As Object, e As EventArgs)
+        Private Sub OpenLocalizedLink(sender As Object, e As EventArgs)
             Dim pageAddress As String = Nothing
             Try
                 If CStr(GetCultureName(GetParentCulture(Localization.SharedState.SharedSlot001))) <> "" Then
@@ -172,28 +172,28 @@ Namespace PMT
         Private Sub OnResizeIdle(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub ShowReportTwelve(sender As Object, e As EventArgs)
+        Private Sub ShowKanban(sender As Object, e As EventArgs)
             ShowFormDialog(GetKanban(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportThirteen(sender As Object, e As EventArgs)
+        Private Sub ShowConWip(sender As Object, e As EventArgs)
             ShowFormDialog(GetConWip(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportFourteen(sender As Object, e As EventArgs)
+        Private Sub ShowStaticDynamic(sender As Object, e As EventArgs)
             ShowFormDialog(GetStaticDynamic(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportFifteen(sender As Object, e As EventArgs)
+        Private Sub ShowStaticUncertainty(sender As Object, e As EventArgs)
             ShowFormDialog(GetReportFifteenForm(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportSixteen(sender As Object, e As EventArgs)
+        Private Sub ShowStaticUncertaintyRollend(sender As Object, e As EventArgs)
             ShowFormDialog(GetStaticUncertaintyRollend(GetDefaultScreen()), Me)
         End Sub
 
         ' Compares the published version with the installed one
-        Private Sub ParseAndShowTotal(sender As Object, e As EventArgs)
+        Private Sub CheckForNewVersion(sender As Object, e As EventArgs)
             Dim pageAddress As String = Nothing, localVersion As String = Nothing
             pageAddress = ""
             Try
@@ -233,29 +233,29 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub ShowReportSeventeen(sender As Object, e As EventArgs)
+        Private Sub ShowStochLosHeuristiken(sender As Object, e As EventArgs)
             ShowFormDialog(GetStochLosHeuristiken(GetDefaultScreen()), Me)
         End Sub
 
         Private Sub OnClosingIdle(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub ShowReportEighteen(sender As Object, e As EventArgs)
+        Private Sub ShowSqPoisson(sender As Object, e As EventArgs)
             ShowFormDialog(GetSqPoisson(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReportNineteen(sender As Object, e As EventArgs)
+        Private Sub ShowStaticWarte(sender As Object, e As EventArgs)
             ShowFormDialog(GetStaticWarte(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowSummaryReport(sender As Object, e As EventArgs)
+        Private Sub ShowTrprob2(sender As Object, e As EventArgs)
             ShowFormDialog(GetTrprob(GetDefaultScreen()), Me)
         End Sub
 
         Private Sub OnLayoutIdle(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub InitializeSettings(sender As Object, e As EventArgs)
+        Private Sub StoreWindowBounds(sender As Object, e As EventArgs)
             ' Stores this window's size and position in Geometry.UiDefaults for code that reads
             ' them from there.
             Geometry.UiDefaults.LargeSize = GetFormSize(Me)
@@ -269,62 +269,62 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub ReloadMainView(sender As Object, e As EventArgs)
+        Private Sub CloseMainForm2(sender As Object, e As EventArgs)
             CloseForm(Me)
         End Sub
 
         Private Sub OnActivatedIdle(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub ReloadFormData(sender As Object, e As EventArgs)
+        Private Sub CloseMainForm3(sender As Object, e As EventArgs)
             CloseForm(Me)
         End Sub
 
-        Private Sub ShowDailyReport(sender As Object, e As EventArgs)
+        Private Sub ShowFlabgl(sender As Object, e As EventArgs)
             ShowFormDialog(GetFlabgl(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowMonthlyReport(sender As Object, e As EventArgs)
+        Private Sub ShowSfLp1Again(sender As Object, e As EventArgs)
             ShowFormDialog(GetSfLp1(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowYearlyReport(sender As Object, e As EventArgs)
+        Private Sub ShowUnitLocation(sender As Object, e As EventArgs)
             ShowFormDialog(GetUnitLocation(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowAuditReport(sender As Object, e As EventArgs)
+        Private Sub ShowAbc(sender As Object, e As EventArgs)
             ShowFormDialog(GetAbc(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowRefundReport(sender As Object, e As EventArgs)
+        Private Sub ShowFlBlumen(sender As Object, e As EventArgs)
             ShowFormDialog(GetFlBlumen(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowTaxReport(sender As Object, e As EventArgs)
+        Private Sub ShowHpprGr(sender As Object, e As EventArgs)
             ShowFormDialog(GetHpprGr(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowCustomerReport(sender As Object, e As EventArgs)
+        Private Sub ShowAbcLot(sender As Object, e As EventArgs)
             ShowFormDialog(GetAbcLot(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowVendorReport(sender As Object, e As EventArgs)
+        Private Sub ShowColMinPr(sender As Object, e As EventArgs)
             ShowFormDialog(GetColMinPr(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowInvoiceReport(sender As Object, e As EventArgs)
+        Private Sub ShowFrmCompPoisson(sender As Object, e As EventArgs)
             ShowFormDialog(GetFrmCompPoisson(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowBatchReport(sender As Object, e As EventArgs)
+        Private Sub ShowDdlt2(sender As Object, e As EventArgs)
             ShowFormDialog(GetDdlt(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowPaymentReport(sender As Object, e As EventArgs)
+        Private Sub ShowShortRt2(sender As Object, e As EventArgs)
             ShowFormDialog(GetShortRt(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowLedgerReport(sender As Object, e As EventArgs)
+        Private Sub ShowMarkov3(sender As Object, e As EventArgs)
             ShowFormDialog(GetMarkov3(GetDefaultScreen()), Me)
         End Sub
 
@@ -332,39 +332,39 @@ Namespace PMT
             ShowFormDialog(GetTransferReportForm(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowRecurringReport(sender As Object, e As EventArgs)
+        Private Sub ShowKarGg1(sender As Object, e As EventArgs)
             ShowFormDialog(GetKarGg1(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowDepositReport(sender As Object, e As EventArgs)
+        Private Sub ShowMehrlos(sender As Object, e As EventArgs)
             ShowFormDialog(GetMehrlos(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowWithdrawalReport(sender As Object, e As EventArgs)
+        Private Sub ShowBstMeng(sender As Object, e As EventArgs)
             ShowFormDialog(GetBstMeng(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowStatementReport(sender As Object, e As EventArgs)
+        Private Sub ShowLosKon(sender As Object, e As EventArgs)
             ShowFormDialog(GetLosKon(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowReconcileReport(sender As Object, e As EventArgs)
+        Private Sub ShowEfDiskr(sender As Object, e As EventArgs)
             ShowFormDialog(GetEfDiskr(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowForecastReport(sender As Object, e As EventArgs)
+        Private Sub ShowDynLex(sender As Object, e As EventArgs)
             ShowFormDialog(GetDynLex(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowBudgetReport(sender As Object, e As EventArgs)
+        Private Sub ShowExpoSetting(sender As Object, e As EventArgs)
             ShowFormDialog(GetExpoSetting(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowPayrollReport(sender As Object, e As EventArgs)
+        Private Sub ShowExpoGl2(sender As Object, e As EventArgs)
             ShowFormDialog(GetExpoGl2(GetDefaultScreen()), Me)
         End Sub
 
-        Private Sub ShowArchiveReport(sender As Object, e As EventArgs)
+        Private Sub ShowDdlTfalt(sender As Object, e As EventArgs)
             ShowFormDialog(GetDdlTfalt(GetDefaultScreen()), Me)
         End Sub
 

@@ -10,7 +10,7 @@ Partial Public Class PMTMain
     ''' name. Each setting gets its own element directly under the root, and each value is stored as
     ''' its ToString text, so the reader must parse that same text back.
     ''' </summary>
-    Private Sub WriteReportXml()
+    Private Sub WriteSettingsXml()
         Dim file As XmlTextWriter
         Dim i As Integer
         Dim sFullFilesFolder As String

@@ -40,7 +40,7 @@ Partial Public Class PMTMain
 
         ' This runs on every close, after the window state is saved; e.Cancel is never set here,
         ' so closing always goes ahead.
-        WriteReportXml()
+        WriteSettingsXml()
     End Sub
 
     Public Sub HilfeAufrufen()
@@ -65,7 +65,7 @@ Partial Public Class PMTMain
         Help.ShowHelp(Me, strModuleID)
     End Sub
 
-    Private Sub ApplyLocalization()
+    Private Sub ShowHelpTile()
         ShowFormDialog(GetHelpTile(GetDefaultScreen()), Me)
     End Sub
 
