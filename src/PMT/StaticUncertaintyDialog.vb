@@ -205,15 +205,15 @@ Partial Public Class StaticUncertainty
     ''' <summary>
     ''' Each mode button loads its own example scenario.
     ''' </summary>
-    Private Sub OnModeOneClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         RunScenario(1)
     End Sub
 
-    Private Sub OnModeTwoClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         RunScenario(2)
     End Sub
 
-    Private Sub OnModeThreeClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+    Private Sub OnExample3Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         RunScenario(3)
     End Sub
 End Class
