@@ -273,10 +273,10 @@ Partial Public Class GanttChartForm3
     Friend Shared Function GetGanttChart(defaults As GanttProperties) As GanttProperties.ChartProperties
         Return defaults.ChartStore
     End Function
-    Friend Shared Function GetDesignerState(f As GanttChartForm3) As ErrorProvider
+    Friend Shared Function GetErrorProvider(f As GanttChartForm3) As ErrorProvider
         Return f.ErrorProvider1
     End Function
-    ' Called with the flex grids and with the sizer's grid (RunSetupSteps sizes sizer row 1).
+    ' Called with the flex grids and with the sizer's grid (LoadExample sizes sizer row 1).
     Friend Shared Function GetGridRows(grid As Object) As Object
         If TypeOf grid Is C1.Win.C1Sizer.Grid Then Return DirectCast(grid, C1.Win.C1Sizer.Grid).Rows
         Return DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGridBase).Rows
@@ -307,10 +307,10 @@ Partial Public Class GanttChartForm3
     End Sub
 
     ' Copy and TeX copy of the grid the context menu was opened on (pomall).
-    Friend Shared Sub ApplyHelperRange(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGrid(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
-    Friend Shared Sub ApplyHelperSpan(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGridAsTex(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 

@@ -7,7 +7,7 @@ Namespace PMT
         ''' own column count and preset values. Any other mode leaves _columnIndex at its previous
         ''' value (0 before the first run), so the list grid reuses the last width.
         ''' </summary>
-        Private Sub RunSetupSteps(ByVal mode As Integer)
+        Private Sub LoadExample(ByVal mode As Integer)
             Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
 
             ' Runs before any mode branch so bars and cells from the previous period do not carry
@@ -178,16 +178,16 @@ Namespace PMT
             ResizeColumnsToFit(Nothing, Nothing)
         End Sub
 
-        Private Sub OnStepOneClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-            Call RunSetupSteps(1)
+        Private Sub OnExample1Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+            Call LoadExample(1)
         End Sub
 
-        Private Sub OnStepTwoClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-            Call RunSetupSteps(2)
+        Private Sub OnExample2Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+            Call LoadExample(2)
         End Sub
 
-        Private Sub OnStepThreeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-            Call RunSetupSteps(3)
+        Private Sub OnExample3Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+            Call LoadExample(3)
         End Sub
     End Class
 End Namespace

@@ -120,15 +120,15 @@ Partial Public Class GanttChartForm3
 #End Region
 
 #Region "Kontextmenü"
-    Private Sub OnGridActionPrimary(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperOperation(CType(GridContextMenu.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub OnGridActionSecondary(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperCommand(CType(GridContextMenu.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub UpdateGridRange(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim rowCount As Integer, colCount As Integer
 
@@ -141,10 +141,10 @@ Partial Public Class GanttChartForm3
             colCount = MainGrid.Cols.Count
         End If
 
-        ApplyHelperRange(CType(GridContextMenu.SourceControl, C1FlexGrid), rowCount, colCount)
+        CopyGrid(CType(GridContextMenu.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub UpdateGridSelection(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim rowCount As Integer, colCount As Integer
 
@@ -156,16 +156,16 @@ Partial Public Class GanttChartForm3
             colCount = MainGrid.Cols.Count
         End If
 
-        ApplyHelperSpan(CType(GridContextMenu.SourceControl, C1FlexGrid), rowCount, colCount)
+        CopyGridAsTex(CType(GridContextMenu.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 #End Region
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
         'Speichern
         POMGanttSpeichern()
     End Sub
 
-    Private Sub OnExportSvgClick(sender As Object, e As EventArgs) Handles GanttChartdruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles GanttChartdruckenToolStripMenuItem.Click
 
         Dim fileName As Object
 
@@ -175,7 +175,7 @@ Partial Public Class GanttChartForm3
         WriteSvgReport(CStr(fileName))
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
         POMGanttKopieren()
     End Sub
 

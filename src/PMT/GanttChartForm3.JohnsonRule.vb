@@ -2,11 +2,11 @@ Namespace PMT
     Partial Public Class GanttChartForm3
         Inherits Form
 
-        Private Sub HandleRefreshClick2(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
-            RunSetupSteps(4)
+        Private Sub OnExample4Click(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
+            LoadExample(4)
         End Sub
 
-        Private Sub FillGrid(sender As Object, e As EventArgs) Handles Button1.Click
+        Private Sub RunJohnsonStep(sender As Object, e As EventArgs) Handles Button1.Click
             Dim minTime As Single
             Dim minJob, machine, job, col As Integer
             Dim range As C1.Win.C1FlexGrid.CellRange
@@ -102,7 +102,7 @@ Namespace PMT
                 If _currentIndex + _groupIndex = _columnIndex + 2 Then
                     SetButtonText(GetButton1(Me), ConcatStrings(GetResourceObject(5418), ResourceKeys.CellText.StartSuffix))
                     _barCount = -1
-                    RunLiftingTransform()
+                    CalculateMakespan()
                     gantt()
                     SetSelectedTab(GetMainTabControl(Me), GetSecondTabPage(Me))
                 End If

@@ -24,7 +24,7 @@ Namespace PMT
                 SetWindowState(Me, FormWindowState.Maximized)
             End If
             SetKeyPreview(Me, True)
-            RunSetupSteps(1)
+            LoadExample(1)
             ' Number of numbered columns, rounded from the entered text. For example, an entry of
             ' 12 gives headings 1 to 12 and, with the label column, 13 grid columns. At zero or
             ' below, the heading loop does not run.
@@ -141,7 +141,7 @@ Namespace PMT
         Public Sub NumeinFG(sender As Object, e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
             ' Clears the previous error on every keystroke, including those in column 0, before
             ' any check.
-            ShowFieldError(GetDesignerState(Me), GetGridEditor(GetMainGrid(Me)), "")
+            ShowFieldError(GetErrorProvider(Me), GetGridEditor(GetMainGrid(Me)), "")
             ' Column 0 holds the row labels, and keys there are not filtered.
             If GetKeyPressColumn(e) = 0 Then
                 Exit Sub
@@ -152,7 +152,7 @@ Namespace PMT
             ' separator per cell. Or and And do not short-circuit, so all the calls run for every
             ' key.
             If Not (IsDigitChar(GetKeyPressChar(e)) Or IsControlChar(GetKeyPressChar(e)) Or CompareTexts(CharToText(GetKeyPressChar(e)), Geometry.UiDefaults.DefaultValue, False) = 0 And FindTextIndex(GetControlText(GetGridEditor(GetMainGrid(Me))), Geometry.UiDefaults.DefaultValue) = -1) Then
-                ShowFieldError(GetDesignerState(Me), GetGridEditor(GetMainGrid(Me)), Localization.SharedState.OkOnly2)
+                ShowFieldError(GetErrorProvider(Me), GetGridEditor(GetMainGrid(Me)), Localization.SharedState.OkOnly2)
                 SetKeyPressHandled(e, True)
             End If
         End Sub

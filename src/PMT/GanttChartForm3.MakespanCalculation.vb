@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class GanttChartForm3
     Inherits System.Windows.Forms.Form
 
-    Private Sub RunLiftingTransform()
+    Private Sub CalculateMakespan()
         Dim i As Integer
         Dim n As Integer
 

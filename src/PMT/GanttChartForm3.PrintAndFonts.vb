@@ -69,7 +69,7 @@ Partial Public Class GanttChartForm3
     ''' Makes each of the seven chart fonts 2 units larger, keeping its name and style, then redraws
     ''' once at the end.
     ''' </summary>
-    Private Sub ApplyFontDefaults(sender As Object, e As EventArgs) Handles ZeichenVergrößernToolStripMenuItem.Click
+    Private Sub IncreaseFontSizes(sender As Object, e As EventArgs) Handles ZeichenVergrößernToolStripMenuItem.Click
         Dim fontSize As Single
         Dim loadLabelFont As Font = CType(GanttX, POMGantt).Defaults.Resource.LoadLabelFont
         fontSize = loadLabelFont.Size
@@ -114,7 +114,7 @@ Partial Public Class GanttChartForm3
     ''' <summary>
     ''' Makes each of the seven chart fonts one point smaller and redraws the chart.
     ''' </summary>
-    Private Sub ResetFontDefaults(sender As Object, e As EventArgs) Handles ZeichenVerkleinernToolStripMenuItem.Click
+    Private Sub DecreaseFontSizes(sender As Object, e As EventArgs) Handles ZeichenVerkleinernToolStripMenuItem.Click
         Dim fontSize As Single
         Dim loadLabelFont As Font = CType(GanttX, POMGantt).Defaults.Resource.LoadLabelFont
         ' SizeInPoints is paired with the constructor that takes no unit, which builds the font in
