@@ -44,7 +44,7 @@ Partial Class Inst1
         TabControl1.TabPages(1).Text = Localization.SharedState.TabPage2Text
     End Sub
 
-    Private Sub HandleCalculateClick(sender As Object, e As EventArgs)
+    Private Sub RefreshLifetimeCountLabel(sender As Object, e As EventArgs)
         Try
             lblAnzahlLebensdauern.Refresh()
         Catch ex As Exception

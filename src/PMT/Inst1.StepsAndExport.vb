@@ -8,7 +8,7 @@ Partial Public Class Inst1
     ''' The button caption is the state: the start caption computes and restarts the sequence, the
     ''' reset caption clears everything, and any other caption advances one step.
     ''' </summary>
-    Private Sub BuildChart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim itext As String = Me.Button1.Text
         If itext = "" & Localization.SharedState.StartCaption Then
             ValidateInputTable()
@@ -89,7 +89,7 @@ Partial Public Class Inst1
         End If
     End Sub
 
-    Private Sub OnGridRowColChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
+    Private Sub OnProbGridAfterEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
         Summeausgeben()
     End Sub
 
@@ -105,19 +105,19 @@ Partial Public Class Inst1
         Me.FlexChart1.Series.Clear()
     End Sub
 
-    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         AutoSizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub OnGridLoad(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         fgDrucken(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
     End Sub
 
-    Private Sub OnGridLayoutChanged(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         fgAlsExcelSpeichern(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "Testspalten")
     End Sub
 
-    Private Sub ApplyGridRange(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = "" Then
@@ -130,7 +130,7 @@ Partial Public Class Inst1
         fgKopierenTex(CType(Me.ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub RefreshGridOutline(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
         If Me.ContextMenuStrip1.SourceControl.Name = "" Then
@@ -208,15 +208,15 @@ Partial Public Class Inst1
         cp.PrintPreview(xscale)
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
