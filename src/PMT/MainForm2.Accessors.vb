@@ -67,7 +67,7 @@ Partial Public Class MainForm2
     End Function
 
     ''' <summary>The error marks of the form.</summary>
-    Friend Shared Function GetFormLayout(f As MainForm2) As ErrorProvider
+    Friend Shared Function GetErrorProvider(f As MainForm2) As ErrorProvider
         Return f.ErrorProvider1
     End Function
 #End Region

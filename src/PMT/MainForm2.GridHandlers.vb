@@ -5,12 +5,12 @@ Partial Public Class MainForm2
     Inherits System.Windows.Forms.Form
 
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As KeyPressEditEventArgs)
-        SetControlError(GetFormLayout(Me), GetGridEditor(GetSystemGrid(Me)), "")
+        SetControlError(GetErrorProvider(Me), GetGridEditor(GetSystemGrid(Me)), "")
         ' VB's And binds tighter than Or, so the key passes if it is a digit, a control key, or
         ' the DefaultValue character while the editor text doesn't yet contain it. That character
         ' can appear at most once.
         If Not (IsDigitChar(GetKeyPressChar(e)) Or IsControlChar(GetKeyPressChar(e)) Or CompareStrings(CharToText(GetKeyPressChar(e)), Geometry.UiDefaults.DefaultValue, False) = 0 And FindSubstringIndex(GetEditorText(GetGridEditor(GetSystemGrid(Me))), Geometry.UiDefaults.DefaultValue) = -1) Then
-            SetControlError(GetFormLayout(Me), GetGridEditor(GetSystemGrid(Me)), Localization.SharedState.OkOnly2)
+            SetControlError(GetErrorProvider(Me), GetGridEditor(GetSystemGrid(Me)), Localization.SharedState.OkOnly2)
             SetKeyPressHandled(e, True)
         End If
     End Sub
@@ -57,7 +57,7 @@ Partial Public Class MainForm2
     ''' <summary>
     ''' Column widths are recalculated on every sizer resize so the grids keep filling their space.
     ''' </summary>
-    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
@@ -158,7 +158,7 @@ Partial Public Class MainForm2
         col = GetValidateColumn(e)
 
         If row <= _columnCount And col > 0 Then
-            SetControlError(GetFormLayout(Me), GetSystemGrid(Me), "")
+            SetControlError(GetErrorProvider(Me), GetSystemGrid(Me), "")
             Try
                 Dim value As Single = ParseFloatText(GetEditorText(GetGridEditor(GetSystemGrid(Me))))
                 ' Negative numbers are dropped silently. Nothing is stored and no error is shown.
@@ -179,7 +179,7 @@ Partial Public Class MainForm2
                     SetButtonBaseText(GetButton1(Me), BoxValue(122574))
                 End If
             Catch ex As Exception
-                SetControlError(GetFormLayout(Me), GetSystemGrid(Me), Localization.SharedState.OkOnly2)
+                SetControlError(GetErrorProvider(Me), GetSystemGrid(Me), Localization.SharedState.OkOnly2)
                 SetControlText(GetGridEditor(GetSystemGrid(Me)), "")
                 SetValidateCancel(e, True)
             End Try
@@ -188,16 +188,16 @@ Partial Public Class MainForm2
         End If
     End Sub
 
-    Private Sub ApplyGridStyle(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ' CType throws if the menu's source control is not a FlexGrid.
         StyleGridControl(CType(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), BoxValue(2540))
     End Sub
 
-    Private Sub ResetGridStyle(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         LinkGridControl(CType(GetContextSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), BoxValue(2540))
     End Sub
 
-    Private Sub RecalculateCell(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 

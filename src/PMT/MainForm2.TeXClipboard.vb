@@ -19,7 +19,7 @@ Namespace PMT
 Partial Public Class MainForm2
     Inherits Form
 
-    Private Sub MainFormLoad(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -39,7 +39,7 @@ Partial Public Class MainForm2
     End Sub
 
 
-    Private Sub RefreshProductCount(sender As Object, e As EventArgs)
+    Private Sub FocusProductCountLabel(sender As Object, e As EventArgs)
         ' Any exception from ActivateControl is caught and dropped, so this handler never passes
         ' an error on.
         Try

@@ -34,7 +34,7 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub HandleFormLoad2(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+        Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             Me.Close()
         End Sub
 
