@@ -129,32 +129,32 @@ Partial Public Class Markov3
         Return DirectCast(target, Markov3).InputBox3
     End Function
 
-    Friend Shared Function GetActiveTabHost(ByVal target As Object) As Object
+    Friend Shared Function GetErrorProvider(ByVal target As Object) As Object
         Return DirectCast(target, Markov3).ErrorProvider1
     End Function
 
-    Friend Shared Sub ReleaseSharedObject(ByVal target As Object)
+    Friend Shared Sub CenterForm(ByVal target As Object)
         pomall.Zentrier(target)
     End Sub
 
-    Friend Shared Sub ReleaseComponent(ByVal target As Object)
+    Friend Shared Sub ApplyChartStyle(ByVal target As Object)
         pomall.FlexchartStil(target)
     End Sub
 
     ' Grid jobs of the grids' context menu (pomall).
-    Friend Shared Sub PrepareLateBoundIndex(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGrid(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         pomall.fgKopieren(grid, rows, cols)
     End Sub
 
-    Friend Shared Sub PrepareLateBoundRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGridAsTex(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 
-    Friend Shared Sub InvokeAssign(ByVal grid As Object, ByVal value As Object)
+    Friend Shared Sub PrintGrid(ByVal grid As Object, ByVal value As Object)
         pomall.fgDrucken(grid, value)
     End Sub
 
-    Friend Shared Sub SetLateProperty(ByVal grid As Object, ByVal value As Object)
+    Friend Shared Sub SaveGridAsExcel(ByVal grid As Object, ByVal value As Object)
         pomall.fgAlsExcelSpeichern(grid, value)
     End Sub
 

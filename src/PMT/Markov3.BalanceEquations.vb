@@ -98,50 +98,50 @@ Partial Public Class Markov3
         '   Matriz de transición
         row = 1
         ' Rows are added in the same order the states were labelled, so row r is the equation for
-        ' state r. Columns come from CountMatches on the same level pairs stored in StatePairs,
+        ' state r. Columns come from FindStatePair on the same level pairs stored in StatePairs,
         ' so labelling must finish before this block.
-        col = CountMatches(0, 0)
+        col = FindStatePair(0, 0)
         ' In every row the diagonal entry is minus the sum of the rates that state can leave by.
         ' Boundary states leave out the moves they cannot make, as in row 1 here. Adding a
         ' transition means updating that diagonal too.
         SetMatrixItem(TransitionMatrix, row, col, -MaxValue)
-        col = CountMatches(0, 1)
+        col = FindStatePair(0, 1)
         SetMatrixItem(TransitionMatrix, row, col, Scale)
         For k = 1 To ChartType
             row = row + 1
-            col = CountMatches(0, k)
+            col = FindStatePair(0, k)
             SetMatrixItem(TransitionMatrix, row, col, -(MaxValue + Scale))
-            col = CountMatches(1, k - 1)
+            col = FindStatePair(1, k - 1)
             SetMatrixItem(TransitionMatrix, row, col, MaxValue2)
-            col = CountMatches(0, k + 1)
+            col = FindStatePair(0, k + 1)
             SetMatrixItem(TransitionMatrix, row, col, Scale)
         Next k
         row = row + 1
-        col = CountMatches(0, ChartType + 1)
+        col = FindStatePair(0, ChartType + 1)
         SetMatrixItem(TransitionMatrix, row, col, -(MaxValue + Scale))
-        col = CountMatches(1, ChartType)
+        col = FindStatePair(1, ChartType)
         SetMatrixItem(TransitionMatrix, row, col, MaxValue2)
 
         For k = 1 To SelectedIndex
             row = row + 1
-            col = CountMatches(k, 0)
+            col = FindStatePair(k, 0)
             SetMatrixItem(TransitionMatrix, row, col, -(MaxValue + MaxValue2))
-            col = CountMatches(k - 1, 0)
+            col = FindStatePair(k - 1, 0)
             SetMatrixItem(TransitionMatrix, row, col, MaxValue)
-            col = CountMatches(k, 1)
+            col = FindStatePair(k, 1)
             SetMatrixItem(TransitionMatrix, row, col, Scale)
         Next k
 
         For k = 1 To SelectedIndex
             For m = 1 To ChartType
                 row = row + 1
-                col = CountMatches(k, m)
+                col = FindStatePair(k, m)
                 SetMatrixItem(TransitionMatrix, row, col, -(MaxValue + MaxValue2 + Scale))
-                col = CountMatches(k - 1, m)
+                col = FindStatePair(k - 1, m)
                 SetMatrixItem(TransitionMatrix, row, col, MaxValue)
-                col = CountMatches(k + 1, m - 1)
+                col = FindStatePair(k + 1, m - 1)
                 SetMatrixItem(TransitionMatrix, row, col, MaxValue2)
-                col = CountMatches(k, m + 1)
+                col = FindStatePair(k, m + 1)
                 SetMatrixItem(TransitionMatrix, row, col, Scale)
             Next m
         Next k
@@ -149,45 +149,45 @@ Partial Public Class Markov3
         If SelectedIndex - 1 >= 1 Then
             For k = 1 To SelectedIndex - 1
                 row = row + 1
-                col = CountMatches(k, ChartType + 1)
+                col = FindStatePair(k, ChartType + 1)
                 SetMatrixItem(TransitionMatrix, row, col, -(MaxValue + Scale))
-                col = CountMatches(k - 1, ChartType + 1)
+                col = FindStatePair(k - 1, ChartType + 1)
                 SetMatrixItem(TransitionMatrix, row, col, MaxValue)
-                col = CountMatches(k + 1, ChartType)
+                col = FindStatePair(k + 1, ChartType)
                 SetMatrixItem(TransitionMatrix, row, col, MaxValue2)
             Next k
         End If
         row = row + 1
-        col = CountMatches(SelectedIndex, ChartType + 1)
+        col = FindStatePair(SelectedIndex, ChartType + 1)
         ' This corner state only has the Scale move out, so its diagonal is just -Scale.
         SetMatrixItem(TransitionMatrix, row, col, -Scale)
-        col = CountMatches(SelectedIndex - 1, ChartType + 1)
+        col = FindStatePair(SelectedIndex - 1, ChartType + 1)
         SetMatrixItem(TransitionMatrix, row, col, MaxValue)
-        col = CountMatches(SelectedIndex + 1, ChartType)
+        col = FindStatePair(SelectedIndex + 1, ChartType)
         SetMatrixItem(TransitionMatrix, row, col, MaxValue2)
 
         row = row + 1
-        col = CountMatches(SelectedIndex + 1, 0)
+        col = FindStatePair(SelectedIndex + 1, 0)
         SetMatrixItem(TransitionMatrix, row, col, -MaxValue2)
-        col = CountMatches(SelectedIndex, 0)
+        col = FindStatePair(SelectedIndex, 0)
         SetMatrixItem(TransitionMatrix, row, col, MaxValue)
-        col = CountMatches(SelectedIndex + 1, 1)
+        col = FindStatePair(SelectedIndex + 1, 1)
         SetMatrixItem(TransitionMatrix, row, col, Scale)
         If ChartType - 1 >= 1 Then
             For k = 1 To ChartType - 1
                 row = row + 1
-                col = CountMatches(SelectedIndex + 1, k)
+                col = FindStatePair(SelectedIndex + 1, k)
                 SetMatrixItem(TransitionMatrix, row, col, -(MaxValue2 + Scale))
-                col = CountMatches(SelectedIndex, k)
+                col = FindStatePair(SelectedIndex, k)
                 SetMatrixItem(TransitionMatrix, row, col, MaxValue)
-                col = CountMatches(SelectedIndex + 1, k + 1)
+                col = FindStatePair(SelectedIndex + 1, k + 1)
                 SetMatrixItem(TransitionMatrix, row, col, Scale)
             Next k
         End If
         row = row + 1
-        col = CountMatches(SelectedIndex + 1, ChartType)
+        col = FindStatePair(SelectedIndex + 1, ChartType)
         SetMatrixItem(TransitionMatrix, row, col, -(MaxValue2 + Scale))
-        col = CountMatches(SelectedIndex, ChartType)
+        col = FindStatePair(SelectedIndex, ChartType)
         SetMatrixItem(TransitionMatrix, row, col, MaxValue)
         ' The right-hand side has 1 only in the last position. This matches the normalising row
         ' written below.

@@ -16,11 +16,11 @@ Partial Public Class Markov3
     Dim ColumnValues As Single() = New Single(3) {}
     Dim CellData(,) As Object = New Object(65, 2) {}
 
-    Private Sub ConfigureGrid(ByVal Sender As Object, ByVal E As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
-        SetLateProperty(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
+    Private Sub OnExcelSaveClick(ByVal Sender As Object, ByVal E As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        SaveGridAsExcel(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGridValues(ByVal Sender As Object, ByVal E As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal Sender As Object, ByVal E As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -31,10 +31,10 @@ Partial Public Class Markov3
             colCount = Glsys.Cols.Count
         End If
         ' If the source grid matches neither branch, both counts stay 0.
-        PrepareLateBoundIndex(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
+        CopyGrid(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub UpdateGridRange(ByVal Sender As Object, ByVal E As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal Sender As Object, ByVal E As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -45,7 +45,7 @@ Partial Public Class Markov3
             colCount = Glsys.Cols.Count
         End If
         ' If the source grid matches neither branch, both counts stay 0.
-        PrepareLateBoundRange(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
+        CopyGridAsTex(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
     ''' <summary>
@@ -141,12 +141,12 @@ Partial Public Class Markov3
         GT.Cols(1).Width = 0.36 * GT.ClientSize.Width
         GT = Nothing
     End Sub
-    Private Sub OnSizerResized(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' The sender and arguments are unused, so Nothing is passed.
         OnResizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub OnFormInitialized(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -193,7 +193,7 @@ Partial Public Class Markov3
 
     End Sub
 
-    Private Sub OnRecalculateClick(ByVal Sender As Object, ByVal E As System.EventArgs)
+    Private Sub FocusProcessLabel(ByVal Sender As Object, ByVal E As System.EventArgs)
         Try
             LblProc1.Select()
         Catch ex As Exception

@@ -28,7 +28,7 @@ Partial Public Class Markov3
     ''' <summary>
     ''' Returns the first 1-based row of StatePairs that matches both states, or 0 when none does.
     ''' </summary>
-    Private Function CountMatches(fromState As Integer, toState As Integer) As Integer
+    Private Function FindStatePair(fromState As Integer, toState As Integer) As Integer
 
         Dim index As Integer
 
@@ -46,7 +46,7 @@ Partial Public Class Markov3
     ''' same row steps to InitialProbabilities columns 1 to Iterations. StateCount must not exceed
     ''' 65, the size of the static buffers.
     ''' </summary>
-    Private Sub TrainModel()
+    Private Sub SolveGaussJordan()
 
         Static IndexBuffer(65) As Integer
         Static SeedBuffer(65) As Integer

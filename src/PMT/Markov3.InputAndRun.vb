@@ -14,28 +14,28 @@ Partial Public Class Markov3
     Public Sub Numein(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         ' Clearing the message first means an accepted key removes an error left by an earlier
         ' rejected key.
-        SetErrorMessage(GetActiveTabHost(Me), CType(sender, Control), "")
+        SetErrorMessage(GetErrorProvider(Me), CType(sender, Control), "")
         ' digits, control keys and a single separator
         If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or
                 (CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And
                  CallByName(CallByName(sender, CStr(GetObjectFromId(2510)), CallType.Get),
                             CStr(GetObjectFromId(2522)), CallType.Get, Geometry.UiDefaults.DefaultValue) = -1)) Then
-            SetErrorMessage(GetActiveTabHost(Me), CType(sender, Control), Localization.SharedState.OkOnly2)
+            SetErrorMessage(GetErrorProvider(Me), CType(sender, Control), Localization.SharedState.OkOnly2)
             ' Marking the key handled stops the character from reaching the control.
             e.Handled = True
         End If
     End Sub
 
     Public Sub NumeinInt(ByVal sender As Object, ByVal e As KeyPressEventArgs)
-        SetErrorMessage(GetActiveTabHost(Me), CType(sender, Control), "")
+        SetErrorMessage(GetErrorProvider(Me), CType(sender, Control), "")
         ' integers only
         If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar)) Then
-            SetErrorMessage(GetActiveTabHost(Me), CType(sender, Control), Localization.SharedState.IntegersOnly)
+            SetErrorMessage(GetErrorProvider(Me), CType(sender, Control), Localization.SharedState.IntegersOnly)
             e.Handled = True
         End If
     End Sub
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+    Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
         ' The button caption is the only state switch, so each branch must match exactly the
         ' caption the other branch sets.
         If CStr(GetButton1(Me).Text) = CStr(GetObjectFromId(169742)) Then
@@ -50,7 +50,7 @@ Partial Public Class Markov3
             Iterations = 1
             ' Mode, FirstCharCode and Iterations are set before training, and training runs before
             ' transitions and the chart.
-            TrainModel()
+            SolveGaussJordan()
             CalculateTransitions()
             BuildChart(3)
             GetButton1(Me).Text = GetObjectFromId(169742)

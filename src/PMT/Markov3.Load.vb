@@ -12,7 +12,7 @@ Namespace PMT
             Dim rng As CellRange
 
             Geometry.UiDefaults.ActiveScreenName = ""
-            ReleaseSharedObject(Me)
+            CenterForm(Me)
             If Geometry.UiDefaults.StartMaximized Then
                 Me.WindowState = FormWindowState.Maximized
             End If
@@ -118,7 +118,7 @@ Namespace PMT
                 .ContextMenuStrip = ContextMenuStrip1
             End With
 
-            ReleaseComponent(FlexChart1)
+            ApplyChartStyle(FlexChart1)
 
             With MenuStrip1
                 ' Only the size changes, to Scale10. Name, style and unit are kept, and the Font

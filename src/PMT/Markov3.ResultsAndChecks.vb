@@ -47,10 +47,10 @@ Namespace PMT
             List2.AddItem(GetObjectFromId(171222) & Format(RowValues(3), GetObjectFromId(31726)))
             e = 0
             ' The loop runs SelectedIndex + 2 times, from 0 to SelectedIndex + 1. With
-            ' SelectedIndex 1 it adds three probabilities, each at the row that CountMatches
+            ' SelectedIndex 1 it adds three probabilities, each at the row that FindStatePair
             ' returns.
             For a = 0 To SelectedIndex + 1
-                b = CountMatches(a, 0)
+                b = FindStatePair(a, 0)
                 e = e + InitialProbabilities(b, 1)
             Next
             ' The remainder 1 - e is scaled by Scale. For example, Scale 10 and e 0.75 give g =
@@ -196,8 +196,8 @@ Namespace PMT
             Button1.Text = GetObjectFromId(169742)
         End Sub
 
-        Private Sub OnGridLoaded(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
-            InvokeAssign(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetObjectFromId(2540))
+        Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
+            PrintGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetObjectFromId(2540))
         End Sub
     End Class
 End Namespace
