@@ -4,7 +4,7 @@ Namespace PMT
 
         Dim dataFirstMember() As Single
 
-        Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
             Dim i As Integer
             Dim sCaption As String
             Dim myChart As C1.Win.Chart.FlexChart
@@ -20,7 +20,7 @@ Namespace PMT
             ' validating, the other means validation passed and the chart may be drawn. Any other
             ' caption does nothing.
             If sCaption = LookupResource(5418) & Resources2.Keys2.Od4BIn2wbrL Then
-                CalculateValues()
+                ValidateInputs()
                 Exit Sub
             End If
 
@@ -28,7 +28,7 @@ Namespace PMT
                 Exit Sub
             End If
 
-            SolveLeastSquares()
+            CalculateShortages()
 
             ' A chart needs at least two periods.
             If PeriodCount <= 1 Then
@@ -120,7 +120,7 @@ Namespace PMT
             myChart = Nothing
 
         End Sub
-        Public Sub CalculateValues()
+        Public Sub ValidateInputs()
             Dim lSumme As Single
             Dim lFehler As Single
             Dim i As Integer
@@ -183,7 +183,7 @@ Namespace PMT
             txtSumD.Text = Format(lWert, LookupResource(31726))
         End Sub
 
-        Private Sub OnGridRowColChanged(ByVal sender As Object, ByVal c As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
+        Private Sub OnProbGridAfterEdit(ByVal sender As Object, ByVal c As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
             Summeausgeben()
             ' Any grid edit resets the caption, so a chart cannot be drawn from data that has not
             ' been checked again.

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class EFDiskr
         Inherits System.Windows.Forms.Form
 
-        Private Sub RunWorkflow(ByVal a As Integer)
+        Private Sub LoadExample(ByVal a As Integer)
             ' Only the contents are cleared, so rows beyond the new sample stay empty. Without
             ' this, going from sample 1 (nine rows) to sample 3 (five rows) would leave old values
             ' in rows 6 to 9.
@@ -109,28 +109,28 @@ Namespace PMT
         ''' Load checks BestellpunktS, while Activated checks FehlmengeEF. Windows Forms raises Load
         ''' before Activated on first show, so Activated's state is the one that remains.
         ''' </summary>
-        Private Sub HandleFormLoad(ByVal a As Object, ByVal b As System.EventArgs) Handles BestellpunktSMenuItem.Click
+        Private Sub OnReorderPointClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BestellpunktSMenuItem.Click
             SetToolStripMenuItemChecked(GetFehlmengeEFMenuItem(Me), False)
             SetToolStripMenuItemChecked(GetBestellpunktSMenuItem(Me), True)
-            SolveLeastSquares()
+            CalculateShortages()
         End Sub
 
-        Private Sub HandleActivated(ByVal a As Object, ByVal b As System.EventArgs) Handles FehlmengeEFMenuItem.Click
+        Private Sub OnShortageClick(ByVal a As Object, ByVal b As System.EventArgs) Handles FehlmengeEFMenuItem.Click
             SetToolStripMenuItemChecked(GetFehlmengeEFMenuItem(Me), True)
             SetToolStripMenuItemChecked(GetBestellpunktSMenuItem(Me), False)
-            SolveLeastSquares()
+            CalculateShortages()
         End Sub
 
-        Private Sub OnStepOneClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel1MenuItem.Click
-            RunWorkflow(1)
+        Private Sub OnExample1Click(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel1MenuItem.Click
+            LoadExample(1)
         End Sub
 
-        Private Sub OnStepTwoClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel2MenuItem.Click
-            RunWorkflow(2)
+        Private Sub OnExample2Click(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel2MenuItem.Click
+            LoadExample(2)
         End Sub
 
-        Private Sub OnStepThreeClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel3MenuItem.Click
-            RunWorkflow(3)
+        Private Sub OnExample3Click(ByVal a As Object, ByVal b As System.EventArgs) Handles Beispiel3MenuItem.Click
+            LoadExample(3)
         End Sub
     End Class
 End Namespace

@@ -12,7 +12,7 @@ Partial Public Class EFDiskr
     ''' Load handler. Sets up both grids, scales fonts to UiDefaults.Scale10 and limits typed input
     ''' to numbers.
     ''' </summary>
-    Private Sub OnFormLoad2(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Dim ctrl As Control
         ConfigureFormControls(Me)
         UiDefaults.ime_tabl = "EFDiskr"
@@ -100,7 +100,7 @@ Partial Public Class EFDiskr
             .AutoClipboard = True
         End With
 
-        RunWorkflow(1)
+        LoadExample(1)
 
         With Me.MenuStrip1
             .Font = New System.Drawing.Font(.Font.Name, UiDefaults.Scale10, .Font.Style, .Font.Unit)

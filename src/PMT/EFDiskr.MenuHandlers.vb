@@ -77,15 +77,15 @@ Partial Public Class EFDiskr
     End Sub
 
 
-    Private Sub ApplyGridFormat(ByVal a As Object, ByVal b As System.EventArgs) Handles DruckenMenuItem.Click
+    Private Sub OnPrintClick(ByVal a As Object, ByVal b As System.EventArgs) Handles DruckenMenuItem.Click
         fgDrucken(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As System.EventArgs) Handles ExcelDateiSpeichernMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal a As Object, ByVal b As System.EventArgs) Handles ExcelDateiSpeichernMenuItem.Click
         fgAlsExcelSpeichern(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGridValues(ByVal a As Object, ByVal b As System.EventArgs) Handles KopierenMenuItem.Click
+    Private Sub OnCopyClick(ByVal a As Object, ByVal b As System.EventArgs) Handles KopierenMenuItem.Click
         Dim z As Integer
         Dim s As Integer
         ' The row and column counts come from the grid whose context menu was opened. If no branch
@@ -101,7 +101,7 @@ Partial Public Class EFDiskr
     End Sub
 
 
-    Private Sub UpdateGridSums(ByVal a As Object, ByVal b As System.EventArgs) Handles TeXFormatInsClipboardMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal a As Object, ByVal b As System.EventArgs) Handles TeXFormatInsClipboardMenuItem.Click
         Dim z As Integer
         Dim s As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -180,15 +180,15 @@ Partial Public Class EFDiskr
     End Sub
 
 
-    Private Sub OnSaveClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles BildSpeichernMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BildSpeichernMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles BildKopierenMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BildKopierenMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClicked(ByVal a As Object, ByVal b As System.EventArgs) Handles BildDruckenMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal a As Object, ByVal b As System.EventArgs) Handles BildDruckenMenuItem.Click
         FlexchartDrucken()
     End Sub
 

@@ -29,7 +29,7 @@ Partial Public Class EFDiskr
         End If
     End Sub
 
-    Private Sub SolveLeastSquares()
+    Private Sub CalculateShortages()
         Dim period, level, higher As Integer
         Dim g() As Double
         ' The last demand value is taken as the highest level. Every Demands value becomes an

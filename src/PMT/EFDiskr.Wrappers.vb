@@ -5,11 +5,11 @@ Namespace PMT
         ''' <summary>
         ''' The range is passed on unchecked, so any check on the indices rests with the helper.
         ''' </summary>
-        Friend Shared Sub CallPrimaryHelper(ByVal target As Object, ByVal startIndex As Integer, ByVal endIndex As Integer)
+        Friend Shared Sub CopyGridAsTex(ByVal target As Object, ByVal startIndex As Integer, ByVal endIndex As Integer)
             Global.Helpers.FlexGridHelpers.ExportMatrixReport(target, startIndex, endIndex)
         End Sub
 
-        Friend Shared Sub CallSecondaryHelper(ByVal target As Object, ByVal startIndex As Integer, ByVal endIndex As Integer)
+        Friend Shared Sub CopyGrid(ByVal target As Object, ByVal startIndex As Integer, ByVal endIndex As Integer)
             Global.Helpers.FlexGridHelpers.SortMatrix(target, startIndex, endIndex)
         End Sub
 
@@ -113,7 +113,7 @@ Namespace PMT
             DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintCtrl(scale)
         End Sub
 
-        Friend Shared Sub TriggerExternalReset()
+        Friend Shared Sub WarmUpStringPool()
             Global.Bootstrap.Bootstrapper.WarmUp()
         End Sub
 
