@@ -3,7 +3,7 @@ Partial Public Class tspol
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub RecalculateCosts(ByVal sender As Object, ByVal e As System.EventArgs) Handles EvRTextBox.Leave
+    Private Sub OnEvRTextBoxLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles EvRTextBox.Leave
 
         ' Non-positive entries are written back as 0 and LastValue keeps its previous value, so
         ' only positive input reaches the chart.
@@ -19,7 +19,7 @@ Partial Public Class tspol
         End If
     End Sub
 
-    Private Sub ShowRowNumbers(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub ReportEachLeadTime(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         ' Each pass writes the lead time into its field and rebuilds the report, so the report
         ' runs 13 times and the field ends at 13.
@@ -77,7 +77,7 @@ Partial Public Class tspol
     End Sub
 
 
-    Private Sub ResetLabelsInSizers(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FocusFirstSizerLabel(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
             ' Only three levels are searched: form, sizer, table layout panel; selection stops at
@@ -126,7 +126,7 @@ Partial Public Class tspol
     End Sub
 
 
-    Private Sub ReleaseResources(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FocusEvonDLabel(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
             ' Any error while moving the selection is ignored.

@@ -33,7 +33,7 @@ Partial Public Class tspol
         End If
     End Sub
 
-    Private Sub OnSizerResized(ByVal sender As System.Object, ByVal e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(ByVal sender As System.Object, ByVal e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' ArrangeGridColumns ignores its sender and e, so Nothing is passed for both.
         Me.ArrangeGridColumns(Nothing, Nothing)
     End Sub
@@ -79,15 +79,15 @@ Partial Public Class tspol
         End If
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
         fgDrucken(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), GetLocalizedObject(2540))
     End Sub
 
-    Private Sub ResetGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelSaveToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelSaveToolStripMenuItem.Click
         fgAlsExcelSpeichern(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), GetLocalizedObject(2540))
     End Sub
 
-    Private Sub MergeHeaderCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' The row and column counts come from the grid that matches the menu source's name. If
@@ -102,10 +102,10 @@ Partial Public Class tspol
         fgKopierenTex(DirectCast(GetSourceControl(GetFirstContextMenu(Me)), C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub MergeGridRange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
-        ' This uses the same source-name lookup as MergeHeaderCells. Unmatched names leave both
+        ' This uses the same source-name lookup as OnTexCopyClick. Unmatched names leave both
         ' counts at 0.
         If CompareStrings(GetControlName(GetSourceControl(GetFirstContextMenu(Me))), GetLocalizedObject(20636), False) = 0 Then
             rowCount = GetRowCount(GetGridRows(GetSecondListControl(Me)))
@@ -192,15 +192,15 @@ Partial Public Class tspol
         PrintChart(cp, chartScale)
     End Sub
 
-    Private Sub SaveMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveImageToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveImageToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub ClipboardMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyImageToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyImageToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub PrintMenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintImageToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintImageToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 

@@ -20,7 +20,7 @@ Partial Public Class tspol
     Private _scaleFactor As Single
 
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles EndToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndToolStripMenuItem.Click
         Me.Close()
     End Sub
 
