@@ -7,7 +7,7 @@ Partial Public Class Uniloc
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub PopulateCells()
+    Private Sub CalculateCenterOfGravity()
         Dim a, b, e, g As Single
         Dim i As Integer
         Dim j As Control
@@ -121,7 +121,7 @@ DatoErrado:
         _locationCount = -1
     End Sub
 
-    Private Sub OnGridResized(sender As Object, e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(sender As Object, e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         With List1
             .AllowMerging = AllowMergingEnum.Spill
             .Cols.Count = 3
@@ -131,10 +131,10 @@ DatoErrado:
             .Cols(1).Width = CInt(.ClientSize.Width / 3)
             .Cols(2).Width = CInt(.ClientSize.Width / 3)
         End With
-        OnFormLoad(Nothing, Nothing)
+        OnFormResize(Nothing, Nothing)
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub OnFormResize(sender As Object, e As EventArgs) Handles Me.Resize
         With List1
             ' Star widths are cleared so the fixed widths set on resize stay in effect.
             .Cols(0).StarWidth = ""

@@ -17,7 +17,7 @@ Partial Public Class Uniloc
     ''' Loads preset layout a, computes the weighted centre of its points plus the reference point,
     ''' and redraws the diagram.
     ''' </summary>
-    Private Sub ComputeTable(ByVal a As Integer)
+    Private Sub LoadExample(ByVal a As Integer)
         Dim point As Integer
         Dim weight As Single
         Dim sumY As Single

@@ -110,24 +110,24 @@ Partial Public Class Uniloc
 
     End Sub
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
 
         Me.Close()
     End Sub
 
-    Private Sub ConfigureGrid(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
 
-        ApplyObjectPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Änderungsvergleich")
-
-    End Sub
-
-    Private Sub ClearGridFormat(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
-
-        ApplyObjectPairSecond(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Änderungsvergleich")
+        PrintGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Änderungsvergleich")
 
     End Sub
 
-    Private Sub RefreshGridCellValues(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+
+        SaveGridToFile(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Änderungsvergleich")
+
+    End Sub
+
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' The menu acts only on the grid with the matching name. Row and column counts come from
@@ -135,17 +135,17 @@ Partial Public Class Uniloc
         If ContextMenuStrip1.SourceControl.Name = GetResourceObject(31264) Then
             rowCount = List1.Rows.Count
             colCount = List1.Cols.Count
-            ApplyIndexPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+            CopyGridAsTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
         End If
     End Sub
 
-    Private Sub RefreshGridRowValues(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = GetResourceObject(31264) Then
             rowCount = List1.Rows.Count
             colCount = List1.Cols.Count
-            ApplyIndexPairSecond(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+            CopyGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
         End If
     End Sub
 

@@ -96,9 +96,9 @@ Partial Public Class Uniloc
         End Try
         flex = Nothing
 
-        ' The title goes in before ComputeTable(1), so mode one is the starting table.
+        ' The title goes in before LoadExample(1), so mode one is the starting table.
         Me.List1(0, 0) = Localization.SharedState.GridTitle
-        ComputeTable(1)
+        LoadExample(1)
 
         For Each ctrTbl In TableLayoutPanel1.Controls
             If ctrTbl.Name.StartsWith("") Then
@@ -182,15 +182,15 @@ Partial Public Class Uniloc
         btnStyled = Nothing
 
         ' This is called last so the load logic sees fully styled controls.
-        OnFormLoad(Nothing, Nothing)
+        OnFormResize(Nothing, Nothing)
     End Sub
 
-    Private Sub SetModeOne(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        Call ComputeTable(1)
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        Call LoadExample(1)
     End Sub
 
-    Private Sub SetModeTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        Call ComputeTable(2)
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        Call LoadExample(2)
     End Sub
 
 

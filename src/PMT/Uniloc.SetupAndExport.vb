@@ -142,7 +142,7 @@ Partial Public Class Uniloc
         GetSvgMenuItem(Me).Visible = False
 
     End Sub
-    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub OnFormShown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Any failure while moving focus back to the first input is ignored.
         Try
             SelectControl(GetDemandLocationCountLabel(Me))

@@ -169,19 +169,19 @@ Partial Public Class Uniloc
 		Return DirectCast(target, ContextMenuStrip).SourceControl
 	End Function
 
-	Friend Shared Sub ApplyObjectPair(ByVal first As Object, ByVal second As Object)
+	Friend Shared Sub PrintGrid(ByVal first As Object, ByVal second As Object)
 		Global.Helpers.FlexGridHelpers.PrintGridReport(first, second)
 	End Sub
 
-	Friend Shared Sub ApplyObjectPairSecond(ByVal first As Object, ByVal second As Object)
+	Friend Shared Sub SaveGridToFile(ByVal first As Object, ByVal second As Object)
 		Global.Helpers.FlexGridHelpers.ExportGridToFile(first, second)
 	End Sub
 
-	Friend Shared Sub ApplyIndexPair(ByVal target As Object, ByVal first As Integer, ByVal second As Integer)
+	Friend Shared Sub CopyGridAsTex(ByVal target As Object, ByVal first As Integer, ByVal second As Integer)
 		Global.Helpers.FlexGridHelpers.ExportMatrixReport(target, first, second)
 	End Sub
 
-	Friend Shared Sub ApplyIndexPairSecond(ByVal target As Object, ByVal first As Integer, ByVal second As Integer)
+	Friend Shared Sub CopyGrid(ByVal target As Object, ByVal first As Integer, ByVal second As Integer)
 		Global.Helpers.FlexGridHelpers.SortMatrix(target, first, second)
 	End Sub
 
@@ -296,7 +296,7 @@ Partial Public Class Uniloc
 		DirectCast(target, Image).Save(DirectCast(fileName, String), DirectCast(format, ImageFormat))
 	End Sub
 
-	Friend Shared Sub RunStartupTask()
+	Friend Shared Sub WarmUpStringPool()
 		Global.Bootstrap.Bootstrapper.WarmUp()
 	End Sub
 

@@ -7,9 +7,9 @@ Partial Public Class Uniloc
     Private _maxIterations As Integer
     Private _locationCount As Integer
 
-    Private Sub OnNextStepClicked(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+    Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
 
-        Me.ComputeTable(3)
+        Me.LoadExample(3)
 
     End Sub
 
@@ -43,7 +43,7 @@ Partial Public Class Uniloc
         'Erster Aufruf: Tabelle vorbereiten
         If _iterationCount = -1 Then
             SetRowCount2(GetGridRows(GetList1(Me)), 1)
-            PopulateCells()
+            CalculateCenterOfGravity()
             If _locationCount = 0 Then
                 _iterationCount = 0
                 _maxIterations = 0
