@@ -17,7 +17,7 @@ Partial Class shortrt
         Return DirectCast(target, shortrt).ContextMenuStrip1
     End Function
 
-    Friend Shared Function GetHostPanel(target As Object) As System.Windows.Forms.ErrorProvider
+    Friend Shared Function GetErrorProvider(target As Object) As System.Windows.Forms.ErrorProvider
         Return DirectCast(target, shortrt).ErrorProvider1
     End Function
 End Class

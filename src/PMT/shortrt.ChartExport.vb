@@ -5,12 +5,12 @@ Namespace PMT
 Partial Public Class shortrt
     Inherits System.Windows.Forms.Form
 
-    Private Sub InitializeGrid(sender As System.Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As System.Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' A menu opened on a control that is not a C1FlexGrid makes this cast throw.
         ApplyHelperTarget(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGrid(sender As System.Object, e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As System.Object, e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         ' If no branch matches, both counts stay 0 and are passed on as 0.
         Dim RowsNum As Integer
         Dim ColsNum As Integer
@@ -29,7 +29,7 @@ Partial Public Class shortrt
         ApplyHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), RowsNum, ColsNum)
     End Sub
 
-    Private Sub RedrawGrid(sender As System.Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As System.Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim RowsNum As Integer
         Dim ColsNum As Integer
 

@@ -76,7 +76,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnEditClick(sender As Object, e As EventArgs) Handles Me.Shown
+        Private Sub OnFormShown(sender As Object, e As EventArgs) Handles Me.Shown
             lblAnzahlKnoten.Select()
         End Sub
 

@@ -524,7 +524,7 @@ Partial Class shortrt
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub ApplyFormHelper(target As Object)
+    Friend Shared Sub ConfigureForm(target As Object)
         ' Passes the form itself to the shared helper without any cast.
         Global.Helpers.FlexGridHelpers.ConfigureFormControls(target)
     End Sub

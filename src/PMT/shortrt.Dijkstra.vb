@@ -7,7 +7,7 @@ Namespace PMT
     Partial Public Class shortrt
         Inherits System.Windows.Forms.Form
 
-        Private Sub RefreshGridCells(sender As Object, e As EventArgs) Handles Button1.Click
+        Private Sub RunDijkstraStep(sender As Object, e As EventArgs) Handles Button1.Click
             Dim i, j As Integer
             Dim minValue As Long
             Dim nodeText As String
@@ -25,7 +25,7 @@ Namespace PMT
                 SetRowCount(GetFlexGridRows(GetList2(Me)), 1)
                 _isDirty = False
                 bild3()
-                FillGrid(Nothing, Nothing)
+                FormatGridsAndDrawNetwork(Nothing, Nothing)
                 nodeText = CStr(ShowInputBoxPrompt(SharedState.InputPromptText, GetFormText(Me), ConvertToText(1), -1, -1))
                 ' Empty input, which includes a cancelled prompt, stops here and leaves the
                 ' cleared state as it is.

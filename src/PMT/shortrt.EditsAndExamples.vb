@@ -9,16 +9,16 @@ Partial Public Class shortrt
     Inherits Form
 
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperPair(CType(GetContextMenuSourceControl(GetContextMenuStrip(Me)), C1FlexGrid), BoxInt(2540))
     End Sub
 
-    Private Sub OnSizerChanged(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' The grid is refilled whenever the sizer layout changes.
-        FillGrid(Nothing, Nothing)
+        FormatGridsAndDrawNetwork(Nothing, Nothing)
     End Sub
 
-    Private Sub HandleRangeEvent(sender As Object, e As RangeEventArgs) Handles glsys.BeforeRowColChange
+    Private Sub PreventDiagonalSelection(sender As Object, e As RangeEventArgs) Handles glsys.BeforeRowColChange
         ' Any selection that covers a diagonal cell (n, n), for n from 1 to _columnCount, is
         ' cancelled. The scan stops at the first match.
         For row As Integer = 1 To _columnCount
@@ -53,7 +53,7 @@ Partial Public Class shortrt
             Exit Sub
         End If
 
-        SetControlError(GetHostPanel(Me), GetGridSys(Me), "")
+        SetControlError(GetErrorProvider(Me), GetGridSys(Me), "")
 
         ' Cells past the node count take no distance. The editor text is cleared, but the edit is
         ' not cancelled.
@@ -63,7 +63,7 @@ Partial Public Class shortrt
             Exit Sub
         End If
 
-        SetControlError(GetHostPanel(Me), GetGridSys(Me), "")
+        SetControlError(GetErrorProvider(Me), GetGridSys(Me), "")
 
         Try
             Dim val As Single = ParseStringAsFloat(GetControlText(GetGridEditor(GetGridSys(Me))))
@@ -88,7 +88,7 @@ Partial Public Class shortrt
 
         Catch ex As Exception
             ' Unparsable text shows the error, clears the editor and cancels the edit.
-            SetControlError(GetHostPanel(Me), GetGridSys(Me), SharedState.OkOnly2)
+            SetControlError(GetErrorProvider(Me), GetGridSys(Me), SharedState.OkOnly2)
             SetControlText(GetGridEditor(GetGridSys(Me)), "")
             SetValidateEditCancel(e, True)
         End Try

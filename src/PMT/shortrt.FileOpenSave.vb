@@ -170,7 +170,7 @@ Partial Public Class shortrt
         _isDirty = False
 
         bild3()
-        FillGrid(Nothing, Nothing)
+        FormatGridsAndDrawNetwork(Nothing, Nothing)
     End Sub
 
 End Class

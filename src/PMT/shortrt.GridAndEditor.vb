@@ -18,7 +18,7 @@ Partial Public Class shortrt
         End If
     End Sub
 
-    Private Sub FillGrid(ByVal a As Object, ByVal b As System.EventArgs)
+    Private Sub FormatGridsAndDrawNetwork(ByVal a As Object, ByVal b As System.EventArgs)
 
         Try
             Dim flx1B As C1FlexGrid
@@ -101,11 +101,11 @@ Partial Public Class shortrt
                 End If
             Next q
         Next ip
-        FillGrid(Nothing, Nothing)
+        FormatGridsAndDrawNetwork(Nothing, Nothing)
         glsys.EndUpdate()
     End Sub
 
-    Private Sub ProcessData(ByVal a As Object, ByVal b As System.EventArgs) Handles EditorToolStripMenuItem.Click
+    Private Sub OnEditorClick(ByVal a As Object, ByVal b As System.EventArgs) Handles EditorToolStripMenuItem.Click
         Dim koordx As Integer
 
         ' Weights go out to the link list before the dialog and come back after it; swapping these
@@ -135,7 +135,7 @@ Partial Public Class shortrt
         _isDirty = False
         bild3()
         Button1.Text = "" & Localization.SharedState.ButtonSuffix
-        FillGrid(Nothing, Nothing)
+        FormatGridsAndDrawNetwork(Nothing, Nothing)
 
     End Sub
 

@@ -5,7 +5,7 @@ Partial Public Class shortrt
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

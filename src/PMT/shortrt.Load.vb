@@ -10,7 +10,7 @@ Partial Public Class shortrt
         Dim Range2 As C1.Win.C1FlexGrid.CellRange
 
         Geometry.UiDefaults.CurrentTitle = ""
-        ApplyFormHelper(Me)
+        ConfigureForm(Me)
         Me.KeyPreview = True
 
         If Geometry.UiDefaults.StartMaximized Then
@@ -193,7 +193,7 @@ Partial Public Class shortrt
             AddHandler .MouseLeave, AddressOf PMT.pomall.Button_MouseLeave
         End With
 
-        FillGrid(Nothing, Nothing)
+        FormatGridsAndDrawNetwork(Nothing, Nothing)
 
         ' The selection at row 1, column 2 is kept after focus moves to Button1.
         Me.glsys.Focus()
