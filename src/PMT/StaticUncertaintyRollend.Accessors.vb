@@ -633,7 +633,7 @@ Partial Public Class StaticUncertaintyRollend
     Friend Shared Function GetChartPanel(f As StaticUncertaintyRollend) As StatusStrip
         Return f.StatusStrip1
     End Function
-    Friend Shared Function GetGridHost(f As StaticUncertaintyRollend) As ContextMenuStrip
+    Friend Shared Function GetGridContextMenu(f As StaticUncertaintyRollend) As ContextMenuStrip
         Return f.ContextMenuStrip1
     End Function
 #End Region
@@ -644,12 +644,12 @@ Partial Public Class StaticUncertaintyRollend
     End Sub
 
     ''' <summary>A standard normal draw (pomall.N01Gen).</summary>
-    Friend Shared Function GetSingleValue() As Single
+    Friend Shared Function DrawStandardNormal() As Single
         Return pomall.N01Gen()
     End Function
 
     ''' <summary>The standard normal first-order loss function G(z) (FlexGridHelpers.StandardNormalLoss).</summary>
-    Friend Shared Function ConvertDouble(z As Double) As Double
+    Friend Shared Function NormalLoss(z As Double) As Double
         Return Helpers.FlexGridHelpers.StandardNormalLoss(z)
     End Function
 

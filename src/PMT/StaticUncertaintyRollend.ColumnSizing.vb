@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form
 
-    Private Sub FillGridCells(ByVal a As System.Object, ByVal b As System.EventArgs) Handles MyBase.Resize
+    Private Sub ResizeGridColumns(ByVal a As System.Object, ByVal b As System.EventArgs) Handles MyBase.Resize
         Dim j As Integer
 
         With Me.GrdFlxRes

@@ -86,7 +86,7 @@ Partial Public Class StaticUncertaintyRollend
 #End Region
 
 #Region "Berechnung"
-    Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As EventArgs) Handles ZeitreihenErzeugenToolStripMenuItem.Click
+    Private Sub OnGenerateSeriesClick(ByVal sender As Object, ByVal e As EventArgs) Handles ZeitreihenErzeugenToolStripMenuItem.Click
         Dim mean, spread As Single
         Dim period As Integer
         Dim sample As Single
@@ -112,7 +112,7 @@ Partial Public Class StaticUncertaintyRollend
             Next
             ' Runs only after Demand and Deviation are filled for every period, since it reads
             ' both.
-            RunTransform()
+            DrawRandomValues()
         Catch ex As Exception
         End Try
     End Sub
@@ -137,7 +137,7 @@ Partial Public Class StaticUncertaintyRollend
     ''' Draws each Values entry in [Demand, Demand + Deviation); before any calculation _periodCount
     ''' is 0 and nothing is drawn.
     ''' </summary>
-    Private Sub RunTransform()
+    Private Sub DrawRandomValues()
         Dim period As Integer
         Dim mean, spread, sample As Single
         For period = 1 To _periodCount
@@ -151,16 +151,16 @@ Partial Public Class StaticUncertaintyRollend
 #End Region
 
 #Region "Sonstiges"
-    Private Sub OnResetClick(ByVal sender As Object, ByVal e As EventArgs) Handles GenerierenToolStripMenuItem.Click
+    Private Sub OnGenerateClick(ByVal sender As Object, ByVal e As EventArgs) Handles GenerierenToolStripMenuItem.Click
         Array.Clear(Values, 0, Values.Length)
         TbStart.Text = ""
         In0Box.Text = ""
         BetaTarget.Text = (0.95).ToString()
         ' Refills the cleared Values at once from the existing Demand and Deviation.
-        RunTransform()
+        DrawRandomValues()
     End Sub
 
-    Private Sub OnSaveImageClick(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         Try
             PeriodCountLabel.Select()
         Catch ex As Exception

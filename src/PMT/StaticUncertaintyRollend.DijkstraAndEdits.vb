@@ -69,7 +69,7 @@ Partial Public Class StaticUncertaintyRollend
         End If
     End Sub
 
-    Private Sub ApplyGridRangeStyles(a As Object, b As RangeEventArgs)
+    Private Sub RestrictGridSelectionToPeriods(a As Object, b As RangeEventArgs)
         Dim cellRange As CellRange
         cellRange = b.NewRange
         If cellRange.ContainsRow(0) Then

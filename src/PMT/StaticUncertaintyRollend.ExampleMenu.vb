@@ -5,14 +5,14 @@ Partial Public Class StaticUncertaintyRollend
     ''' <summary>
     ''' The three handlers ignore sender and e and differ only in style number.
     ''' </summary>
-    Private Sub SelectItemOne(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-ApplyGridStyles(1)
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+LoadExample(1)
     End Sub
-    Private Sub SelectItemTwo(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-ApplyGridStyles(2)
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+LoadExample(2)
     End Sub
-    Private Sub SelectItemThree(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-ApplyGridStyles(3)
+    Private Sub OnExample3Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+LoadExample(3)
     End Sub
 End Class
 End Namespace

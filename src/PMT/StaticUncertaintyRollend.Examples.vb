@@ -8,7 +8,7 @@ Partial Public Class StaticUncertaintyRollend
     ''' Loads scenario 1, 2 or 3 into the input boxes and arrays, then rebuilds both grids around
     ''' the period count. Period values sit at indices 1 to _periodCount, and index 0 is not used.
     ''' </summary>
-    Private Sub ApplyGridStyles(scenario As Integer)
+    Private Sub LoadExample(scenario As Integer)
 
         ' Both arrays are cleared first so any period a case leaves unset reads 0. Case 2 sets
         ' only periods 1 and 4, and case 3 sets no change flags at all.
@@ -213,7 +213,7 @@ Partial Public Class StaticUncertaintyRollend
         StatusLabel.Text = Nothing
 
         ' This runs only after both grids are cleared and resized to the new period count.
-        FillGridCells(Nothing, Nothing)
+        ResizeGridColumns(Nothing, Nothing)
 
         ParameterGrid(0, 0) = ""
         ParameterGrid(0, 1) = ""

@@ -3,7 +3,7 @@ Partial Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim ctrl As Control
         Dim i As Int32
 
@@ -17,7 +17,7 @@ Partial Class StaticUncertaintyRollend
         ' The form sees key events before its controls do.
         Me.KeyPreview = True
         Me.ToolStripStatusLabel1.Text = Nothing
-        ApplyGridStyles(1)
+        LoadExample(1)
         Me.Button1.Text = "" & Localization.SharedState.CalculateCaption
         Me.ToolStripStatusLabel1.Text = Nothing
         Me.ToolStripProgressBar1.Visible = False
@@ -105,7 +105,7 @@ Partial Class StaticUncertaintyRollend
             End If
         Next
 
-        FillGridCells(Nothing, Nothing)
+        ResizeGridColumns(Nothing, Nothing)
 
         ' These handlers are attached on every load, and AddHandler run twice makes the check fire
         ' twice per key.

@@ -81,11 +81,11 @@ Partial Public Class StaticUncertaintyRollend
                 For period = firstPeriod To lastPeriod
                     Target(period) = Target(period - 1) + Availability(period)
                     Gradient = (Target(period) - CumulativeDemand(period)) / StandardDeviation(period)
-                    Margin = CSng(ConvertDouble(Gradient)) * StandardDeviation(period)
+                    Margin = CSng(NormalLoss(Gradient)) * StandardDeviation(period)
                     Surplus(period) = Margin
                     If period > firstPeriod Then
                         Gradient = (Target(period) - CumulativeDemand(period - 1)) / StandardDeviation(period - 1)
-                        Slack(period) = CSng(ConvertDouble(Gradient)) * StandardDeviation(period - 1)
+                        Slack(period) = CSng(NormalLoss(Gradient)) * StandardDeviation(period - 1)
                         Reserve = Slack(period)
                     Else
                         Slack(period) = 0
@@ -102,7 +102,7 @@ Partial Public Class StaticUncertaintyRollend
                     End If
                     ' Gradient is recomputed because the slack step above overwrote it.
                     Gradient = (Target(period) - CumulativeDemand(period)) / StandardDeviation(period)
-                    Deficit(period) = Target(period) - CumulativeDemand(period) + CSng(ConvertDouble(Gradient)) * StandardDeviation(period)
+                    Deficit(period) = Target(period) - CumulativeDemand(period) + CSng(NormalLoss(Gradient)) * StandardDeviation(period)
                 Next period
                 ' This needs a nonzero capacity in the last period.
                 achieved = 1 - CumulativeCost(lastPeriod) / Capacity(lastPeriod)
@@ -132,13 +132,13 @@ Partial Public Class StaticUncertaintyRollend
             For period = LinkIndex(block) To LinkIndex(block + 1) - 1
                 Target(period) = Target(period - 1) + Availability(period)
                 Gradient = (Target(period) - CumulativeDemand(period)) / StandardDeviation(period)
-                Margin = CSng(ConvertDouble(Gradient)) * StandardDeviation(period)
+                Margin = CSng(NormalLoss(Gradient)) * StandardDeviation(period)
                 Surplus(period) = Margin
                 ' Unlike the planning pass, slack is zeroed only at period 1. Later block starts
                 ' still use the previous period's demand.
                 If period > 1 Then
                     Gradient = (Target(period) - CumulativeDemand(period - 1)) / StandardDeviation(period - 1)
-                    Slack(period) = CSng(ConvertDouble(Gradient)) * StandardDeviation(period - 1)
+                    Slack(period) = CSng(NormalLoss(Gradient)) * StandardDeviation(period - 1)
                     Reserve = Slack(period)
                 Else
                     Slack(period) = 0
@@ -152,7 +152,7 @@ Partial Public Class StaticUncertaintyRollend
                     CumulativeCost(period) = Cost(period)
                 End If
                 Gradient = (Target(period) - CumulativeDemand(period)) / StandardDeviation(period)
-                Deficit(period) = Target(period) - CumulativeDemand(period) + CSng(ConvertDouble(Gradient)) * StandardDeviation(period)
+                Deficit(period) = Target(period) - CumulativeDemand(period) + CSng(NormalLoss(Gradient)) * StandardDeviation(period)
             Next period
         Next block
 
@@ -183,7 +183,7 @@ Partial Public Class StaticUncertaintyRollend
                 C1FlexGrid1.Rows.Count = _periodCount + 1
                 C1FlexGrid2.Cols.Count = 7
                 C1FlexGrid2.Rows.Count = _periodCount + 11
-                FillGridCells(Nothing, Nothing)
+                ResizeGridColumns(Nothing, Nothing)
                 For row = 1 To _periodCount
                     C1FlexGrid1(row, 0) = Format(row, "")
                 Next row

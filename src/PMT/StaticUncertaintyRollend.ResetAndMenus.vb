@@ -3,7 +3,7 @@ Namespace PMT
 Partial Public Class StaticUncertaintyRollend
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub OnTabControlSelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         Dim selectedTab As Integer
 
         ' Only tabs 0 and 1 change control visibility. Any other index leaves the controls as they
@@ -26,36 +26,36 @@ Partial Public Class StaticUncertaintyRollend
             RefreshControl(GetChartPanel(Me))
             SetControlVisible(GetFirstButton(Me), True)
         End If
-        FillGridCells(Nothing, Nothing)
+        ResizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub ApplyGridSetting(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
-        AssignObjectValue(CType(GetSourceControl(GetGridHost(Me)), C1FlexGrid), GetString(2540))
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+        AssignObjectValue(CType(GetSourceControl(GetGridContextMenu(Me)), C1FlexGrid), GetString(2540))
     End Sub
 
-    Private Sub RefreshGridSetting(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
-        SetObjectReference(CType(GetSourceControl(GetGridHost(Me)), C1FlexGrid), GetString(2540))
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        SetObjectReference(CType(GetSourceControl(GetGridContextMenu(Me)), C1FlexGrid), GetString(2540))
     End Sub
 
-    Private Sub RestoreColumnWidths(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim gr, nr As Integer
 
         ' The row count comes from the entered count, rounded and plus eleven. An entry of 12 gives
         ' 23, which matches the result grid built by Reset.
-        If CompareStrings(GetControlName(GetSourceControl(GetGridHost(Me))), GetString(288680), False) <> 0 Then
+        If CompareStrings(GetControlName(GetSourceControl(GetGridContextMenu(Me))), GetString(288680), False) <> 0 Then
             nr = CInt(RoundValue(ValFromString(GetTextBoxText(GetNpBox(Me))) + 11))
             gr = GetColumnCount(GetGridColumns(GetResultGrid(Me)))
         Else
             nr = GetRowCount(GetGridRows(GetDataGrid(Me)))
             gr = GetColumnCount(GetGridColumns(GetDataGrid(Me)))
         End If
-        InvokeWithIntPair(CType(GetSourceControl(GetGridHost(Me)), C1FlexGrid), nr, gr)
+        InvokeWithIntPair(CType(GetSourceControl(GetGridContextMenu(Me)), C1FlexGrid), nr, gr)
     End Sub
 
-    Private Sub RestoreRowHeights(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim gr, nr As Integer
 
-        If CompareStrings(GetControlName(GetSourceControl(GetGridHost(Me))), GetString(288680), False) <> 0 Then
+        If CompareStrings(GetControlName(GetSourceControl(GetGridContextMenu(Me))), GetString(288680), False) <> 0 Then
             ' Here the offset is eleven, matching the result grid's row count in Reset. An entry
             ' of 12 gives 23.
             nr = CInt(RoundValue(ValFromString(GetTextBoxText(GetNpBox(Me))) + 11))
@@ -64,7 +64,7 @@ Partial Public Class StaticUncertaintyRollend
             nr = GetRowCount(GetGridRows(GetDataGrid(Me)))
             gr = GetColumnCount(GetGridColumns(GetDataGrid(Me)))
         End If
-        ProcessIntPair(CType(GetSourceControl(GetGridHost(Me)), C1FlexGrid), nr, gr)
+        ProcessIntPair(CType(GetSourceControl(GetGridContextMenu(Me)), C1FlexGrid), nr, gr)
     End Sub
 
     ''' <summary>
@@ -88,7 +88,7 @@ Partial Public Class StaticUncertaintyRollend
         ' The result grid gets ten more rows than the data grid, so 12 periods give 23 rows.
         SetRowCount(GetGridRows(GetResultGrid(Me)), _periodCount + 11)
         SetStatusText(GetStatusLabel(Me), "")
-        FillGridCells(Nothing, Nothing)
+        ResizeGridColumns(Nothing, Nothing)
 
         SetCellValue(GetDataGrid(Me), 0, 0, GetString(7742))
         SetCellValue(GetDataGrid(Me), 0, 1, GetString(288750))
@@ -119,23 +119,23 @@ Partial Public Class StaticUncertaintyRollend
         _demandMean = 0
     End Sub
 
-    Private Sub OnResetButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SInput.Leave
+    Private Sub OnSInputLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SInput.Leave
         ' Each of these handlers returns to the first tab before rebuilding the grids.
         SetTabSelectedIndex(GetTabControl(Me), 0)
         Reset()
     End Sub
 
-    Private Sub OnDefaultButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HInput.Leave
+    Private Sub OnHInputLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HInput.Leave
         SetTabSelectedIndex(GetTabControl(Me), 0)
         Reset()
     End Sub
 
-    Private Sub OnClearButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles In0Box.Leave
+    Private Sub OnIn0BoxLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles In0Box.Leave
         SetTabSelectedIndex(GetTabControl(Me), 0)
         Reset()
     End Sub
 
-    Private Sub CaptureOriginalSizes(ByVal sender As Object, ByVal e As System.EventArgs) Handles betaziel.Leave
+    Private Sub OnBetaTargetLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles betaziel.Leave
         ' Both fields take the same parsed value from the same text box.
         _savedWidth = ConvertToFloat(GetTextBoxText(GetBetaTarget(Me)))
         CostFactor = ConvertToFloat(GetTextBoxText(GetBetaTarget(Me)))

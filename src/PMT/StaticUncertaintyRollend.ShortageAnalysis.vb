@@ -91,7 +91,7 @@ Namespace PMT
                 End If
             Next
 
-            FillGridCells(Nothing, Nothing)
+            ResizeGridColumns(Nothing, Nothing)
             RefreshControl(GetGrid(Me))
 
             ClearArray(shortageSum, 0, shortageSum.Length)
@@ -129,7 +129,7 @@ Namespace PMT
                     Else
                         expected = Demand(period)
                         spread = Deviation(period)
-                        currentDemand = GetSingleValue() * ConvertToFloat(FloatToString(spread)) + ConvertToFloat(FloatToString(expected))
+                        currentDemand = DrawStandardNormal() * ConvertToFloat(FloatToString(spread)) + ConvertToFloat(FloatToString(expected))
                     End If
 
                     demands(period) = currentDemand
@@ -342,7 +342,7 @@ Namespace PMT
             _periodCount2 = _startIndex
             SetProgressValue(GetProgressBar(Me), 0)
             SetToolStripItemVisible(GetProgressBar(Me), False)
-            FillGridCells(Nothing, Nothing)
+            ResizeGridColumns(Nothing, Nothing)
         End Sub
 
     End Class

@@ -71,7 +71,7 @@ Partial Public Class StaticUncertaintyRollend
 
 #Region "XML-OPEN"
 
-    Private Sub HandleLoadClick(sender As Object, e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
+    Private Sub OnOpenClick(sender As Object, e As System.EventArgs) Handles ÖffnenToolStripMenuItem.Click
         Dim SFile As String
         Dim OpenDlg As OpenFileDialog
         Dim i As Integer
@@ -115,9 +115,9 @@ Partial Public Class StaticUncertaintyRollend
         FG_uncertaintyOutput.Rows.Count = _periodCount + 11
 
         StatusLabel.Text = ""
-        FillGridCells(Nothing, Nothing)
+        ResizeGridColumns(Nothing, Nothing)
 
-        ' Set after FillGridCells, so these captions are what stays in row 0.
+        ' Set after ResizeGridColumns, so these captions are what stays in row 0.
         FG_uncertaintyInput.SetData(0, 0, "")
         FG_uncertaintyInput.SetData(0, 1, "")
         FG_uncertaintyInput.SetData(0, 2, Localization.SharedState.ErrorText & "")
