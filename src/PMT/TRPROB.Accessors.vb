@@ -101,7 +101,7 @@ Partial Class TRPROB
         Return DirectCast(target, TRPROB).KopierenToolStripMenuItem
     End Function
 
-    Friend Shared Function ReadFormState(target As Object) As System.Windows.Forms.ErrorProvider
+    Friend Shared Function GetErrorProvider(target As Object) As System.Windows.Forms.ErrorProvider
         Return DirectCast(target, TRPROB).ErrorProvider1
     End Function
 
@@ -145,7 +145,7 @@ Partial Class TRPROB
         DirectCast(target, TRPROB).Button1 = DirectCast(value, System.Windows.Forms.Button)
     End Sub
 
-    Friend Shared Sub ConfigureSaveDialog(target As Object, value As Object)
+    Friend Shared Sub SetSaveFileDialog(target As Object, value As Object)
         DirectCast(target, TRPROB).SaveFileDialog1 = DirectCast(value, System.Windows.Forms.SaveFileDialog)
     End Sub
 

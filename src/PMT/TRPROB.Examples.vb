@@ -20,7 +20,7 @@ Partial Public Class TRPROB
     ''' 900+1200+600+400+1700+1100+1000 = 6900. Any other number changes no data and only rebuilds
     ''' the table and resets state.
     ''' </summary>
-    Private Sub RunStateMachine(ByVal problemNumber As Integer)
+    Private Sub LoadExample(ByVal problemNumber As Integer)
         If problemNumber = 1 Then
             SetTextBoxText(GetNABox(Me), ConvertIntToString(3))
             SetTextBoxText(GetNBBox(Me), ConvertIntToString(4))

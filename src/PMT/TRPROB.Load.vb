@@ -25,7 +25,7 @@ Partial Public Class TRPROB
         Me.ergeb.Cols.Count = 20
         DefaultLimit = 16
         _secondaryLimit = 13
-        RunStateMachine(4)
+        LoadExample(4)
 
         With Me.list2
             .Rows.Count = 1

@@ -14,7 +14,7 @@ Namespace PMT
         ''' This finds the gap between the two cheapest costs in each column listed in v, looking
         ''' only at the rows listed in u.
         ''' </summary>
-        Public Sub Sub6300(ByRef u() As Integer, ByRef v() As Integer, ByRef w() As Integer, ByVal M1 As Integer, ByVal n1 As Integer)
+        Public Sub CalculateColumnPenalties(ByRef u() As Integer, ByRef v() As Integer, ByRef w() As Integer, ByVal M1 As Integer, ByVal n1 As Integer)
             Dim Wert2 As Integer
             ' Costs must stay below this sentinel, or they will not count as the cheapest.
             Wert2 = 999999999
@@ -49,7 +49,7 @@ Namespace PMT
         ''' This finds the gap between the two cheapest costs in each row listed in u, looking only
         ''' at the columns listed in v. The results go into w(1..m1) in the same order as u.
         ''' </summary>
-        Public Sub Sub6000(ByRef u() As Integer, ByRef v() As Integer, ByRef w() As Integer, ByVal m1 As Integer, ByVal n1 As Integer)
+        Public Sub CalculateRowPenalties(ByRef u() As Integer, ByRef v() As Integer, ByRef w() As Integer, ByVal m1 As Integer, ByVal n1 As Integer)
             Dim Wert, Min2, Min1, Grenze, Pos As Integer
             Grenze = 999999999
             Pos = 0
@@ -77,8 +77,8 @@ Namespace PMT
             Next
         End Sub
 
-        Private Sub OnToolbarClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel4ToolStripMenuItem.Click
-            RunStateMachine(4)
+        Private Sub OnExample4Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel4ToolStripMenuItem.Click
+            LoadExample(4)
         End Sub
 
         Private Sub OnGridResize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles list2.Resize

@@ -55,15 +55,15 @@ Partial Public Class TRPROB
 
     End Sub
 
-    Private Sub RefreshGrid(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         InvokeHelperPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ResetGrid(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         InvokeHelperSecond(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub FillGridCells(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim zel, spa As Integer
 
@@ -83,7 +83,7 @@ Partial Public Class TRPROB
 
     End Sub
 
-    Private Sub UpdateGridSizes(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim zel As Integer
         Dim spa As Integer
@@ -140,7 +140,7 @@ Partial Public Class TRPROB
     End Sub
 
 
-    Private Sub ProcessGridData(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles Me.Shown
 
         Try
             lblAnzahlNachfrager.Select()

@@ -16,7 +16,7 @@ Partial Public Class TRPROB
         End If
     End Sub
 
-    Private Sub RunPathSearch(sender As Object, e As EventArgs) Handles NABox.Leave
+    Private Sub UpdateRowCount(sender As Object, e As EventArgs) Handles NABox.Leave
         Button1.Enabled = True
         _rowCount = CInt(Val(NABox.Text))
         ' An out-of-range count is pinned to the limit, and the method returns without rebuilding
@@ -148,7 +148,7 @@ Partial Public Class TRPROB
         End If
 
         ' This runs on every click, including the click that just loaded and balanced the input.
-        ProcessRecords()
+        RunSolverStep()
 
         If Button1.Text = GetResourceString(5418) & SharedState.ResultCaption Then
             For _rowIndex = 1 To _rowCount
@@ -167,7 +167,7 @@ Partial Public Class TRPROB
         ElseIf Button1.Text = GetResourceString(5418) & SharedState.NextCaption Then
             Button1.Text = GetResourceString(5418) & SharedState.ResetCaption
         ElseIf Button1.Text = GetResourceString(5418) & SharedState.ResetCaption Then
-            RunStateMachine(9)
+            LoadExample(9)
             Button1.Text = GetResourceString(5418) & SharedState.StartCaption
             list2.Rows.Count = 1
         End If

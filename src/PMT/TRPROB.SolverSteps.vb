@@ -7,7 +7,7 @@ Namespace PMT
         ''' rows and columns, 1 makes one allocation of the starting solution, 5 clears the step
         ''' log, and 6 runs one improvement step. An optimal result sets _bestValue back to 0.
         ''' </summary>
-        Private Sub ProcessRecords()
+        Private Sub RunSolverStep()
             Dim attempts As Integer
             Dim message As String
             ' These are Static, so lists, allocations and the running cost carry over from one
@@ -56,8 +56,8 @@ Namespace PMT
                 _cachedValue2 = _columnCount
                 _cachedValue6 = 0
                 _cachedCounter = 0
-                Sub6000(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
-                Sub6300(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
+                CalculateRowPenalties(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
+                CalculateColumnPenalties(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
                 FillCells(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
                 _bestValue = 1
                 Exit Sub
@@ -186,14 +186,14 @@ RemoveRow:
                 _cachedArray8(_cachedValue15) = _cachedArray8(_cachedValue1)
                 _cachedArray2(_cachedValue15) = _cachedArray2(_cachedValue1)
                 _cachedValue1 = _cachedValue1 - 1
-                Sub6300(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
+                CalculateColumnPenalties(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
                 FillCells(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
                 Exit Sub
 RemoveColumn:
                 _cachedArray4(_cachedValue7) = _cachedArray4(_cachedValue2)
                 _cachedArray8(_rowCount + _cachedValue7) = _cachedArray8(_rowCount + _cachedValue2)
                 _cachedValue2 = _cachedValue2 - 1
-                Sub6000(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
+                CalculateRowPenalties(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
                 FillCells(_cachedArray2, _cachedArray4, _cachedArray8, _cachedValue1, _cachedValue2)
                 Exit Sub
             End If

@@ -17,22 +17,22 @@ Partial Class TRPROB
     Friend WithEvents SpeichernToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     ''' <summary>
-    ''' The three selection handlers differ only in the choice number passed to RunStateMachine, so
+    ''' The three selection handlers differ only in the choice number passed to LoadExample, so
     ''' that number alone tells the selections apart.
     ''' </summary>
-    Private Sub OnSelectionOneClick(sender As Object, e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        RunStateMachine(1)
+    Private Sub OnExample1Click(sender As Object, e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        LoadExample(1)
     End Sub
 
-    Private Sub OnSelectionTwoClick(sender As Object, e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        RunStateMachine(2)
+    Private Sub OnExample2Click(sender As Object, e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub OnSelectionThreeClick(sender As Object, e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        RunStateMachine(3)
+    Private Sub OnExample3Click(sender As Object, e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
 
-    Private Sub OnFormLoadHandler(sender As Object, e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         CloseForm(Me)
     End Sub
 End Class

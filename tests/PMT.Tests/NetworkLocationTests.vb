@@ -87,8 +87,8 @@ Public Class NetworkLocationTests
             Assert.Equal(1, CInt(Field(f, "_bestValue")))
             ' Vogel penalties: the gap between the two cheapest costs of each row and column.
             Dim w(29) As Integer
-            f.Sub6000({0, 1, 2}, {0, 1, 2, 3}, w, 2, 3)
-            f.Sub6300({0, 1, 2}, {0, 1, 2, 3}, w, 2, 3)
+            f.CalculateRowPenalties({0, 1, 2}, {0, 1, 2, 3}, w, 2, 3)
+            f.CalculateColumnPenalties({0, 1, 2}, {0, 1, 2, 3}, w, 2, 3)
             Assert.Equal({10, 10, 40, 10, 20}, w.Skip(1).Take(5).ToArray())
         Finally
             f.Close()
