@@ -466,7 +466,7 @@ Partial Public Class ABCLOT
         Return SaveFileDialog1
     End Function
 
-    Friend Shared Function CallFormHelper(ByVal target As Object) As Object
+    Friend Shared Function GetSaveFileDialog(ByVal target As Object) As Object
         Return DirectCast(target, ABCLOT).SaveFileDialog1
     End Function
 
@@ -500,11 +500,11 @@ Partial Public Class ABCLOT
         Next
     End Sub
 
-    Private Shared Sub SendHelperValue(ByVal count As Integer, ByVal keys() As Single, ByVal items() As Integer)
+    Private Shared Sub SortByThresholds(ByVal count As Integer, ByVal keys() As Single, ByVal items() As Integer)
         SortAscending(count, keys, items)
     End Sub
 
-    Private Shared Sub SendHelperMessage(ByVal count As Integer, ByVal keys() As Single, ByVal items() As Integer)
+    Private Shared Sub SortByRatios(ByVal count As Integer, ByVal keys() As Single, ByVal items() As Integer)
         SortAscending(count, keys, items)
     End Sub
 

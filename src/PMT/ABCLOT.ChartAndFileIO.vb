@@ -62,10 +62,10 @@ Partial Public Class ABCLOT
     Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
-    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
     Private Sub OnOpenDataClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click

@@ -175,34 +175,34 @@ Partial Public Class ABCLOT
     ''' <summary>
     ''' These three handlers keep exactly one criterion checked, and _endPeriod records which one.
     ''' </summary>
-    Private Sub OnOptionAChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SilverMealKriteriumToolStripMenuItem.Click
+    Private Sub OnSilverMealClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SilverMealKriteriumToolStripMenuItem.Click
         SilverMealCriteriaMenuItem.Checked = True
         UnitCostMenuItem.Checked = False
         HoldingCostMenuItem.Checked = False
         _endPeriod = 1
     End Sub
 
-    Private Sub OnOptionBChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StückkostenToolStripMenuItem.Click
+    Private Sub OnUnitCostClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StückkostenToolStripMenuItem.Click
         SilverMealCriteriaMenuItem.Checked = False
         UnitCostMenuItem.Checked = True
         HoldingCostMenuItem.Checked = False
         _endPeriod = 2
     End Sub
 
-    Private Sub OnOptionCChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LagerkostenToolStripMenuItem.Click
+    Private Sub OnHoldingCostClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LagerkostenToolStripMenuItem.Click
         SilverMealCriteriaMenuItem.Checked = False
         UnitCostMenuItem.Checked = False
         HoldingCostMenuItem.Checked = True
         _endPeriod = 3
     End Sub
 
-    Private Sub OnOptionDChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OstenToolStripMenuItem.Click
+    Private Sub OnEastClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OstenToolStripMenuItem.Click
         EastMenuItem.Checked = True
         SouthMenuItem.Checked = False
         _isLoaded = 1
     End Sub
 
-    Private Sub OnOptionEChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SüdenToolStripMenuItem.Click
+    Private Sub OnSouthClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SüdenToolStripMenuItem.Click
         EastMenuItem.Checked = False
         SouthMenuItem.Checked = True
         _isLoaded = 2

@@ -10,7 +10,7 @@ Partial Public Class ABCLOT
         Dim Inhalt As String, Eintrag As String, Pfad As String
         Dim SD1 As SaveFileDialog, Dateiname As String, Wert As String
         'Datei speichern
-        SD1 = CType(CallFormHelper(Me), SaveFileDialog)
+        SD1 = CType(GetSaveFileDialog(Me), SaveFileDialog)
         'Speichern-Dialog vorbereiten
         SD1.DefaultExt = LoadResourceString(7204)
         SD1.Filter = LoadResourceString(7214)

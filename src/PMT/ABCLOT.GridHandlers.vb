@@ -62,7 +62,7 @@ Partial Public Class ABCLOT
         resultsGrid = Nothing
     End Sub
 
-    Private Sub ApplyLayoutSettings(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.Validated
+    Private Sub ApplyProductCount(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.Validated
         _productCount = CInt(RoundValue(ParseValue(GetTextBoxText(GetNpBox(Me)))))
         ' The product count is kept within 2–50. An out-of-range entry is rewritten in the box and
         ' returns without rebuilding the grid; only a value in range reaches PopulateGrid.
@@ -165,12 +165,12 @@ Partial Public Class ABCLOT
     Private Sub OnPlaceholderEvent(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub InitializeGridData(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         ' This handler only closes the form.
         CloseForm(Me)
     End Sub
 
-    Private Sub ComputeColumnLayout(ByVal sender As Object, ByVal e As System.EventArgs) Handles NTBox.Validated
+    Private Sub ApplyColumnCount(ByVal sender As Object, ByVal e As System.EventArgs) Handles NTBox.Validated
         _columnCount = ParseInteger(GetTextBoxText(GetNtBox(Me)))
 
         ' The shared setting gets the value as typed, before the 2–50 clamp below, so it can hold
@@ -194,15 +194,15 @@ Partial Public Class ABCLOT
         PopulateGrid(0)
     End Sub
 
-    Private Sub AutoSizeGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         SetBridgeTarget(GetContextMenuSourceControl(GetContextMenuStrip1(Me)), LoadResourceString(2540))
     End Sub
 
-    Private Sub ResetGridFormat(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         AssignBridgeValue(GetContextMenuSourceControl(GetContextMenuStrip1(Me)), LoadResourceString(2540))
     End Sub
 
-    Private Sub FillCellRange(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -222,7 +222,7 @@ Partial Public Class ABCLOT
         SetBridgeCell(GetContextMenuSourceControl(GetContextMenuStrip1(Me)), rowCount, colCount)
     End Sub
 
-    Private Sub ApplyCellStyles(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 

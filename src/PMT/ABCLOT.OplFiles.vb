@@ -18,7 +18,7 @@ Namespace PMT
             myLv = 0
             myDateiName = ""
             myZahl = ""
-            myDialog = CallFormHelper(Me)
+            myDialog = GetSaveFileDialog(Me)
             SetFileDialogDefaultExt(myDialog, "")
             SetFileDialogFilter(myDialog, LoadResourceString(14032))
             SetFileDialogTitle(myDialog, LoadResourceString(14074))

@@ -13,7 +13,7 @@ Namespace PMT
             Dim j, i As Integer
             Dim dateiname, wert As String
             Dim save1 As SaveFileDialog
-            save1 = CType(CallFormHelper(Me), SaveFileDialog)
+            save1 = CType(GetSaveFileDialog(Me), SaveFileDialog)
             save1.DefaultExt = LoadResourceString(19402)
             save1.Filter = LoadResourceString(19410)
             save1.Title = LoadResourceString(19470)

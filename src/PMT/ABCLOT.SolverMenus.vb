@@ -89,7 +89,7 @@ Partial Class ABCLOT
         AMPLDateienSchreiben("BIN")
     End Sub
 
-    Private Sub OnRunScriptClick(sender As Object, e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
+    Private Sub OnOnlineOptimizeClick(sender As Object, e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
         Try
             Process.Start("")
         Catch ex As Exception

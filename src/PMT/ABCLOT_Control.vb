@@ -74,8 +74,8 @@ Namespace PMT
                 WeightsF(i) = Ratios(i)
                 WeightsE(i) = Thresholds(i)
             Next
-            SendHelperValue(_productCount, Thresholds, IndexesC)
-            SendHelperMessage(_productCount, Ratios, IndexesB)
+            SortByThresholds(_productCount, Thresholds, IndexesC)
+            SortByRatios(_productCount, Ratios, IndexesB)
             For i = 1 To _productCount
                 Ratios(i) = WeightsF(i)
                 Thresholds(i) = WeightsE(i)
