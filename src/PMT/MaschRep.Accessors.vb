@@ -195,8 +195,8 @@ Partial Public Class MaschRep
         BuildChart()
     End Sub
 
-    Private Sub OnEndeClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
-        HandleFormLoad(sender, e)
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+        CloseForm(sender, e)
     End Sub
 
     Private Sub drucken()
@@ -207,11 +207,11 @@ Partial Public Class MaschRep
         pomall.fgAlsExcelSpeichern(Me.ContextMenuStrip1.SourceControl, "")
     End Sub
 
-    Friend Shared Sub SelectGridRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGrid(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         pomall.fgKopieren(grid, rows, cols)
     End Sub
 
-    Friend Shared Sub ApplyGridColumnRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGridAsTex(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 

@@ -74,7 +74,7 @@ Partial Public Class MaschRep
         End With
     End Sub
 
-    Private Sub UpdateGridSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' The counts stay 0 unless the clicked control's name is empty. In that case list2's size
@@ -83,10 +83,10 @@ Partial Public Class MaschRep
             rowCount = Me.list2.Rows.Count
             colCount = Me.list2.Cols.Count
         End If
-        SelectGridRange(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+        CopyGrid(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub RefreshGridContent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' The counts stay 0 unless the clicked control's name is empty. In that case list2's size
@@ -95,7 +95,7 @@ Partial Public Class MaschRep
             rowCount = Me.list2.Rows.Count
             colCount = Me.list2.Cols.Count
         End If
-        ApplyGridColumnRange(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+        CopyGridAsTex(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
 #Region "Print"
@@ -164,13 +164,13 @@ Partial Public Class MaschRep
         newPrinter.PrintChart(scale)
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
-    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
@@ -204,7 +204,7 @@ Partial Public Class MaschRep
 
     End Sub
 
-    Private Sub OnPreviewClick(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         Try
             Me.lblBedienzeit.Select()
         Catch ex As Exception

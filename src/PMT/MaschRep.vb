@@ -5,11 +5,11 @@ Partial Public Class MaschRep
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub ApplyGridLayout(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         drucken()
     End Sub
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs)
+    Private Sub CloseForm(sender As Object, e As EventArgs)
         Me.Close()
     End Sub
 
@@ -81,7 +81,7 @@ Partial Public Class MaschRep
         End If
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         exportToExcel()
     End Sub
 End Class
