@@ -236,15 +236,15 @@ Partial Public Class FlowMMC
     End Function
 
     ' Grid jobs of the grids' context menu (pomall).
-    Friend Shared Sub ApplyHelperPair(ByVal grid As Object, ByVal value As Object)
+    Friend Shared Sub SaveGridAsExcel(ByVal grid As Object, ByVal value As Object)
         pomall.fgAlsExcelSpeichern(grid, value)
     End Sub
 
-    Friend Shared Sub MergeHelperItems(ByVal grid As Object, ByVal value As Object)
+    Friend Shared Sub PrintGrid(ByVal grid As Object, ByVal value As Object)
         pomall.fgDrucken(grid, value)
     End Sub
 
-    Friend Shared Sub ApplyHelperRange(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGridAsTex(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 

@@ -83,19 +83,19 @@ Partial Public Class FlowMMC
 
 #End Region
 
-    Private Sub OnSaveFlexchartClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnClipboardClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnSizerResized(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' Resizing the sizer changes the panel widths, so the grid columns are aligned again.
         AlignGridColumns(Nothing, Nothing)
     End Sub

@@ -12,7 +12,7 @@ Namespace PMT
         ''' Passes both indices through unchanged, in the same order; their meaning is set by
         ''' SortMatrix.
         ''' </summary>
-        Friend Shared Sub ForwardIndexedCall(ByVal target As Object, ByVal first As Integer, ByVal second As Integer)
+        Friend Shared Sub CopyGrid(ByVal target As Object, ByVal first As Integer, ByVal second As Integer)
             Helpers.FlexGridHelpers.SortMatrix(target, first, second)
         End Sub
 

@@ -134,15 +134,15 @@ Partial Public Class FlowMMC
         Next
     End Sub
 
-    Private Sub ApplyGridLayout(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
-        ApplyHelperPair(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), GetLocalizedText(2540))
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        SaveGridAsExcel(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), GetLocalizedText(2540))
     End Sub
 
-    Private Sub ResetGridLayout(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
-        MergeHelperItems(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), GetLocalizedText(2540))
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGrid(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), GetLocalizedText(2540))
     End Sub
 
-    Private Sub ApplySelectedGridRange(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows, cols As Integer
 
         ' The counts come from whichever grid opened the menu. If neither name matches, rows and
@@ -154,10 +154,10 @@ Partial Public Class FlowMMC
             rows = GetRowCount(GetRows(GetGridTwo(Me)))
             cols = GetColumnCount(GetColumns(GetGridTwo(Me)))
         End If
-        ApplyHelperRange(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
+        CopyGridAsTex(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub RefreshGridValues(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows, cols As Integer
 
         If GetControlName(GetSourceControl(GetContextMenu(Me))) = GetLocalizedText(32502) Then
@@ -167,7 +167,7 @@ Partial Public Class FlowMMC
             rows = GetRowCount(GetRows(GetGridTwo(Me)))
             cols = GetColumnCount(GetColumns(GetGridTwo(Me)))
         End If
-        ForwardIndexedCall(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
+        CopyGrid(CType(GetSourceControl(GetContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), rows, cols)
     End Sub
 End Class
 End Namespace

@@ -40,7 +40,7 @@ Partial Public Class FlowMMC
 
 #Region "Help"
 
-	Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+	Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
 
 		Me.Close()
 
