@@ -63,7 +63,7 @@ Partial Public Class markov
 
     End Sub
 
-    Private Sub UpdateGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
         ' If the menu's source control matches neither name, both counts stay 0 and are still
         ' passed on. The cast below requires the source control to be a C1FlexGrid.
@@ -77,9 +77,9 @@ Partial Public Class markov
         SetHelperPosition(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub RefreshGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
-        ' The same name matching as UpdateGridValues, but the counts go to SetHelperSize.
+        ' The same name matching as OnTexCopyClick, but the counts go to SetHelperSize.
         If ContextMenuStrip1.SourceControl.Name = LookupItem(32454) Then
             rowCount = list2.Rows.Count
             colCount = list2.Cols.Count
@@ -90,7 +90,7 @@ Partial Public Class markov
         SetHelperSize(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub HandleButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         ' Exceptions from moving the focus are ignored.
         Try
             lblProc1.Select()

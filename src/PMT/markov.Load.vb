@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class markov
     Inherits System.Windows.Forms.Form
 
-    Private Sub ApplyGridFormatting(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim col As Integer
         Dim ctl As Control
         Dim lebar As Double

@@ -16,7 +16,7 @@ Partial Public Class markov
     Dim zeilen1 As Integer
 
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
 
     End Sub
