@@ -358,16 +358,16 @@ Partial Public Class StaticUncertainty
 
 #Region "Normal distribution (pomall)"
     ''' <summary>The standard normal first-order loss function E[(Z - z)+] = φ(z) − z·(1 − Φ(z)) (FlexGridHelpers.StandardNormalLoss; pomall.N01ErwFehl subtracts z·Φ(z) instead).</summary>
-    Friend Shared Function TransformHelperValue(z As Double) As Double
+    Friend Shared Function NormalLoss(z As Double) As Double
         Return Helpers.FlexGridHelpers.StandardNormalLoss(z)
     End Function
     ''' <summary>A standard normal draw (pomall.N01Gen).</summary>
-    Friend Shared Function ReadHelperRatio() As Single
+    Friend Shared Function DrawStandardNormal() As Single
         Return pomall.N01Gen()
     End Function
 #End Region
 
-    Friend Shared Sub RunHelperAction(target As Object)
+    Friend Shared Sub ConfigureForm(target As Object)
         ConfigureFormControls(target)
     End Sub
 

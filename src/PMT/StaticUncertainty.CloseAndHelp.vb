@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class StaticUncertainty
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

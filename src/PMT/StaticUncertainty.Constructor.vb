@@ -162,7 +162,7 @@ Partial Public Class StaticUncertainty
         End Try
     End Sub
 
-    Private Sub RefreshGrid(sender As Object, e As EventArgs) Handles ßcServicegradToolStripMenuItem.Click
+    Private Sub OnServiceLevelClick(sender As Object, e As EventArgs) Handles ßcServicegradToolStripMenuItem.Click
         ' Each call flips the mode and relabels both the menu item and the header cell of
         ' NoteColumn.
         If IsEnabled Then
@@ -199,7 +199,7 @@ Partial Public Class StaticUncertainty
         End Try
     End Sub
 
-    Private Sub RunCleanup(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Try
             ' Any failure to move focus is ignored.
             LblAnzahlPerioden.Select()

@@ -130,7 +130,7 @@ Partial Public Class StaticUncertainty
 
     End Sub
 
-    Private Sub InitializeData(ByVal sender As Object, ByVal e As EventArgs) Handles OptimierenToolStripMenuItem.Click
+    Private Sub OnOptimizeClick(ByVal sender As Object, ByVal e As EventArgs) Handles OptimierenToolStripMenuItem.Click
         Optimieren()
         ' Copies elements 0 to 50 after Optimieren has run, so both arrays need at least 51
         ' elements.
@@ -140,7 +140,7 @@ Partial Public Class StaticUncertainty
     End Sub
 
 #Region "Save/Load StaticUncertainty"
-    Private Sub OnSaveClick2(ByVal sender As Object, ByVal e As EventArgs) Handles SpeichernToolStripMenuItem.Click
+    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim Path As SaveFileDialog = SaveFileDialog1
         Dim Filename As String
         With Path

@@ -9,7 +9,7 @@ Partial Public Class StaticUncertainty
 
     Private PeriodCount As Integer
 
-    Private Sub OnSimulationTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub OnTabSelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         Dim AktTab As Integer
 
         ' Only tabs 0 and 1 switch the controls. Any other index only refits the columns.
@@ -34,15 +34,15 @@ Partial Public Class StaticUncertainty
         AutoFitGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub OnGridSetup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         SetHelperValue(CType(GetContextSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResource(2540))
     End Sub
 
-    Private Sub OnGridRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         SetHelperItem(CType(GetContextSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResource(2540))
     End Sub
 
-    Private Sub RecalculateGridRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim AnzZeilen As Integer
         Dim AnzSpalten As Integer
 
@@ -58,7 +58,7 @@ Partial Public Class StaticUncertainty
         SetHelperRange(CType(GetContextSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), AnzZeilen, AnzSpalten)
     End Sub
 
-    Private Sub FillGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim AnzZeilen As Integer
         Dim AnzSpalten As Integer
 

@@ -9,7 +9,7 @@ Partial Public Class StaticUncertainty
     ''' Lays out the uncertainty screen. Each run attaches another copy of the key-press handlers at
     ''' the end, so it is meant to run once per form.
     ''' </summary>
-    Private Sub ConfigureFlexGrids(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim idx As Integer
         Dim g As Control
         Dim i As C1FlexGrid
@@ -22,7 +22,7 @@ Partial Public Class StaticUncertainty
         Dim k As Size
         Dim styles As Object
 
-        RunHelperAction(Me)
+        ConfigureForm(Me)
         Geometry.UiDefaults.CurrentModuleName = GetResource(291362)
         If Geometry.UiDefaults.StartMaximized Then
             SetFormWindowState(Me, FormWindowState.Maximized)

@@ -56,14 +56,14 @@ Partial Public Class StaticUncertainty
                 ' varianzCum 16 give 5.
                 standardabweichung = (Price(i) ^ 2 + varianzCum(i)) ^ 0.5
                 Gradient = (CumulativeDemand(i) - Capacity(i) + _runningTotal) / standardabweichung
-                Accumulator = TransformHelperValue(Gradient) * standardabweichung
+                Accumulator = NormalLoss(Gradient) * standardabweichung
                 Buffer2(i) = Accumulator
 
                 ' Pairs the previous period's Price with this period's cumulative variance,
                 ' varianzCum(i), not varianzCum(i-1).
                 standardabweichungVorher = (Price(i - 1) ^ 2 + varianzCum(i)) ^ 0.5
                 Gradient = (CumulativeDemand(i) - Capacity(i - 1) + _runningTotal) / standardabweichungVorher
-                MarginalCosts(i) = TransformHelperValue(Gradient) * standardabweichungVorher
+                MarginalCosts(i) = NormalLoss(Gradient) * standardabweichungVorher
                 MarginalCost = MarginalCosts(i)
 
                 ' A nonzero Visited restarts the Buffer sum at this period. Otherwise Buffer keeps
@@ -81,7 +81,7 @@ Partial Public Class StaticUncertainty
                 ' Clamped so Adjustments is never negative.
                 If Price(i) > 0 Or Scale < 1 Then
                     Gradient = (CumulativeDemand(i) - Capacity(i) + _runningTotal) / standardabweichung
-                    Adjustments(i) = Math.Max(0, CumulativeDemand(i) - Capacity(i) + _runningTotal + TransformHelperValue(Gradient) * standardabweichung)
+                    Adjustments(i) = Math.Max(0, CumulativeDemand(i) - Capacity(i) + _runningTotal + NormalLoss(Gradient) * standardabweichung)
                 Else
                     Adjustments(i) = Math.Max(CumulativeDemand(i) - Capacity(i) + _runningTotal, 0)
                 End If
@@ -148,7 +148,7 @@ Partial Public Class StaticUncertainty
 
                     If Price(i) > 0 Then
                         Gradient = (CumulativeDemand(i) - Capacity(i) + _runningTotal) / Price(i)
-                        Accumulator = TransformHelperValue(Gradient) * Price(i)
+                        Accumulator = NormalLoss(Gradient) * Price(i)
                     Else
                         Accumulator = -Math.Min(0, CumulativeDemand(i) - Capacity(i) + _runningTotal)
                     End If
@@ -161,7 +161,7 @@ Partial Public Class StaticUncertainty
                     Else
                         If Price(i - 1) > 0 Then
                             Gradient = (CumulativeDemand(i) - Capacity(i - 1) + _runningTotal) / Price(i - 1)
-                            MarginalCost = TransformHelperValue(Gradient) * Price(i - 1)
+                            MarginalCost = NormalLoss(Gradient) * Price(i - 1)
                         Else
                             MarginalCost = -Math.Min(0, CumulativeDemand(i) - Capacity(i - 1) + _runningTotal)
                         End If
@@ -178,7 +178,7 @@ Partial Public Class StaticUncertainty
 
                     If Price(i) > 0 Then
                         Gradient = (CumulativeDemand(i) - Capacity(i) + _runningTotal) / Price(i)
-                        Adjustments(i) = CumulativeDemand(i) - Capacity(i) + _runningTotal + TransformHelperValue(Gradient) * Price(i)
+                        Adjustments(i) = CumulativeDemand(i) - Capacity(i) + _runningTotal + NormalLoss(Gradient) * Price(i)
                     Else
                         ' Unlike the yield variant, this value is not clamped at zero.
                         Adjustments(i) = CumulativeDemand(i) - Capacity(i) + _runningTotal
@@ -250,7 +250,7 @@ Partial Public Class StaticUncertainty
     Private Sub OnNoOpEvent(sender As Object, e As EventArgs)
     End Sub
 
-    Private Sub OnYieldChanged(sender As Object, e As EventArgs) Handles betaziel.Leave
+    Private Sub OnBetaTargetLeave(sender As Object, e As EventArgs) Handles betaziel.Leave
         ' CDbl throws on non-numeric text.
         BetaValue = CDbl(BetaTarget.Text)
         TabControl1.SelectedIndex = 0

@@ -120,14 +120,14 @@ Partial Public Class StaticUncertainty
 
                     sigma = (Price(t) ^ 2 + cumulativeVariance(t)) ^ 0.5
                     Gradient = (CumulativeDemand(t) - Capacity(t) + _runningTotal) / sigma
-                    Accumulator = TransformHelperValue(Gradient) * sigma
+                    Accumulator = NormalLoss(Gradient) * sigma
                     Buffer2(t) = Accumulator
 
                     ' Uses the previous period's Price, so Accumulator − MarginalCost is the
                     ' increment this period adds.
                     sigmaPrevious = (Price(t - 1) ^ 2 + cumulativeVariance(t)) ^ 0.5
                     Gradient = (CumulativeDemand(t) - Capacity(t - 1) + _runningTotal) / sigmaPrevious
-                    MarginalCosts(t) = TransformHelperValue(Gradient) * sigmaPrevious
+                    MarginalCosts(t) = NormalLoss(Gradient) * sigmaPrevious
                     MarginalCost = MarginalCosts(t)
 
                     ' Both branches produce the same Production. A period marked on the path
@@ -143,7 +143,7 @@ Partial Public Class StaticUncertainty
 
                     CumulativeProduction(t) = CumulativeProduction(t - 1) + Production(t)
                     Gradient = (CumulativeDemand(t) - Capacity(t) + _runningTotal) / sigma
-                    Adjustments(t) = Math.Max(0, CumulativeDemand(t) - Capacity(t) + _runningTotal + TransformHelperValue(Gradient) * sigma)
+                    Adjustments(t) = Math.Max(0, CumulativeDemand(t) - Capacity(t) + _runningTotal + NormalLoss(Gradient) * sigma)
                 Next
 
                 If IsEnabled Then

@@ -45,7 +45,7 @@ Partial Class StaticUncertainty
         Next
     End Sub
 
-    Private Sub RunSimulation(ByVal quelle As System.Object, ByVal e As System.EventArgs) Handles CVBox.Leave
+    Private Sub OnVariationBoxLeave(ByVal quelle As System.Object, ByVal e As System.EventArgs) Handles CVBox.Leave
         Dim iSpalte As Integer
 
         ' A value of exactly 1 returns before Reset, so capacities and the shown tab stay
@@ -82,7 +82,7 @@ Partial Class StaticUncertainty
         Me.TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub ValidateSelectedCell(ByVal quelle As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fg3.BeforeEdit
+    Private Sub OnResultGridBeforeEdit(ByVal quelle As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fg3.BeforeEdit
         ' Auto scaling is on only while the current cell is row 1 in column FourthColumn.
         If e.Row = 1 And e.Col = FourthColumn Then
             _autoScale = True
@@ -179,15 +179,15 @@ Partial Class StaticUncertainty
 
 #End Region
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 

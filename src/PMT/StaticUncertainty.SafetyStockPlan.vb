@@ -75,7 +75,7 @@ Namespace PMT
                         If Price(t) > 0 Then
                             ' Gap between cumulative demand and capacity, scaled by Price.
                             Gradient = (CumulativeDemand(t) - Capacity(t) + _runningTotal) / Price(t)
-                            Accumulator = TransformHelperValue(Gradient) * Price(t)
+                            Accumulator = NormalLoss(Gradient) * Price(t)
                             Buffer2(t) = Accumulator
                         Else
                             ' With Price 0 nothing is uncertain, and this is the plain shortfall,
@@ -90,7 +90,7 @@ Namespace PMT
                             MarginalCost = -MinValue(0, CumulativeDemand(t) + _runningTotal)
                         ElseIf Price(t - 1) > 0 Then
                             Gradient = (CumulativeDemand(t) - Capacity(t - 1) + _runningTotal) / Price(t - 1)
-                            MarginalCost = TransformHelperValue(Gradient) * Price(t - 1)
+                            MarginalCost = NormalLoss(Gradient) * Price(t - 1)
                         Else
                             MarginalCost = -MinValue(0, CumulativeDemand(t) - Capacity(t - 1) + _runningTotal)
                         End If
@@ -109,7 +109,7 @@ Namespace PMT
 
                         If Price(t) > 0 Then
                             Gradient = (CumulativeDemand(t) - Capacity(t) + _runningTotal) / Price(t)
-                            Adjustments(t) = CumulativeDemand(t) - Capacity(t) + _runningTotal + TransformHelperValue(Gradient) * Price(t)
+                            Adjustments(t) = CumulativeDemand(t) - Capacity(t) + _runningTotal + NormalLoss(Gradient) * Price(t)
                         Else
                             Adjustments(t) = CumulativeDemand(t) - Capacity(t) + _runningTotal
                         End If
@@ -203,7 +203,7 @@ Namespace PMT
 
                             If Price(t) > 0 Then
                                 Gradient = (CumulativeDemand(t) - Capacity(t) + _runningTotal) / Price(t)
-                                Accumulator = TransformHelperValue(Gradient) * Price(t)
+                                Accumulator = NormalLoss(Gradient) * Price(t)
                                 Buffer2(t) = Accumulator
                             Else
                                 Accumulator = -MinValue(0, CumulativeDemand(t) - Capacity(t) + _runningTotal)
@@ -216,7 +216,7 @@ Namespace PMT
                                 MarginalCost = -MinValue(0, CumulativeDemand(t) + _runningTotal)
                             ElseIf Price(t - 1) > 0 Then
                                 Gradient = (CumulativeDemand(t) - Capacity(t - 1) + _runningTotal) / Price(t - 1)
-                                MarginalCost = TransformHelperValue(Gradient) * Price(t - 1)
+                                MarginalCost = NormalLoss(Gradient) * Price(t - 1)
                             Else
                                 MarginalCost = -MinValue(0, CumulativeDemand(t) - Capacity(t - 1) + _runningTotal)
                             End If
@@ -235,7 +235,7 @@ Namespace PMT
 
                             If Price(t) > 0 Then
                                 Gradient = (CumulativeDemand(t) - Capacity(t) + _runningTotal) / Price(t)
-                                Adjustments(t) = CumulativeDemand(t) - Capacity(t) + _runningTotal + TransformHelperValue(Gradient) * Price(t)
+                                Adjustments(t) = CumulativeDemand(t) - Capacity(t) + _runningTotal + NormalLoss(Gradient) * Price(t)
                             Else
                                 Adjustments(t) = CumulativeDemand(t) - Capacity(t) + _runningTotal
                             End If

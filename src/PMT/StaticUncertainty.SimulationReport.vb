@@ -169,7 +169,7 @@ Partial Public Class StaticUncertainty
 
                 ' With no positive capacity, demand is exactly the base value.
                 If capacity > 0 Then
-                    sample = ReadHelperRatio() * ConvertHelperToDouble(DoubleToText(capacity)) + ConvertHelperToDouble(DoubleToText(baseValue))
+                    sample = DrawStandardNormal() * ConvertHelperToDouble(DoubleToText(capacity)) + ConvertHelperToDouble(DoubleToText(baseValue))
                 Else
                     sample = baseValue
                 End If
@@ -177,7 +177,7 @@ Partial Public Class StaticUncertainty
                 ' A drawn amount of zero or less makes the period count as having no delivery for
                 ' the rest of this run.
                 If Scale > 0 Then
-                    Amounts(i) = ReadHelperRatio() * ConvertHelperToDouble(DoubleToText(sdAmount(i))) + ConvertHelperToDouble(DoubleToText(meanAmount(i)))
+                    Amounts(i) = DrawStandardNormal() * ConvertHelperToDouble(DoubleToText(sdAmount(i))) + ConvertHelperToDouble(DoubleToText(meanAmount(i)))
                 End If
 
                 sampled(i) = sample
