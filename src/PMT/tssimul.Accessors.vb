@@ -513,10 +513,10 @@ Partial Public Class tssimul
 #End Region
 
 #Region "Accessors"
-    Friend Shared Function GetSimulationState(f As tssimul) As ErrorProvider
+    Friend Shared Function GetErrorProvider(f As tssimul) As ErrorProvider
         Return f.ErrorProvider1
     End Function
-    Friend Shared Function InvokeStateGetter(f As tssimul) As Timer
+    Friend Shared Function GetTimer(f As tssimul) As Timer
         Return f.Timer1
     End Function
     Friend Shared Function GetFgProb(f As tssimul) As C1FlexGrid

@@ -107,7 +107,7 @@ Partial Public Class tssimul
         SetToolStripItemText(GetCopyImageMenuItem(Me), Localization.SharedState.CopyImageText)
     End Sub
 
-    Private Sub HandleGridRefresh(ByVal sender As Object, ByVal e As System.EventArgs) Handles WartezeitverteilungToolStripMenuItem.CheckedChanged
+    Private Sub OnWaitingTimeDistributionCheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles WartezeitverteilungToolStripMenuItem.CheckedChanged
         ' Only unchecking clears the waiting-time grid. ClearFlags.Content removes cell data and
         ' keeps styles and layout.
         If IsMenuItemChecked(GetWartezeitverteilungMenuItem(Me)) Then
@@ -118,7 +118,7 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub HandleSettingsChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles WartezeitverteilungToolStripMenuItem.Click
+    Private Sub OnWaitingTimeDistributionClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles WartezeitverteilungToolStripMenuItem.Click
         ' Checking this item also sets WaitingTimeDistributionActive. Unchecking clears only
         ' WaitingTimeSettingsActive and leaves the distribution flag as it was.
         If IsMenuItemChecked(GetWartezeitverteilungMenuItem(Me)) Then
@@ -129,17 +129,17 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub ApplyGridStyle(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' CType throws InvalidCastException if the control that opened the context menu is not a
         ' C1FlexGrid. Register and unregister must use the same resource key to stay paired.
         RegisterControlPair(CType(GetContextMenuSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), GetResourceByIndex(2540))
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         UnregisterControlPair(CType(GetContextMenuSourceControl(GetContextMenuStrip1(Me)), C1.Win.C1FlexGrid.C1FlexGrid), GetResourceByIndex(2540))
     End Sub
 
-    Private Sub HandleCellPaint(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -154,11 +154,11 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub UpdateCellValues(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
-        ' This uses the same name check as HandleCellPaint, but ApplyColumnRange replaces
+        ' This uses the same name check as OnCopyClick, but ApplyColumnRange replaces
         ' ApplyRowColRange.
         If GetControlName(GetContextMenuSourceControl(GetContextMenuStrip1(Me))) = GetResourceByIndex(284128) Then
             rowCount = GetRowCount(GetGridRows(GetFgWarten(Me)))

@@ -7,12 +7,12 @@ Partial Public Class tssimul
     Public Sub NumeinFG(sender As Object, e As KeyPressEditEventArgs)
         ' Clear any earlier hint on every key press, so a message stays only while the rejected
         ' key is the latest one.
-        SetValidationError(GetSimulationState(Me), GetGridEditor(GetFgProb(Me)), "")
+        SetValidationError(GetErrorProvider(Me), GetGridEditor(GetFgProb(Me)), "")
         ' Column 0 takes whole numbers only, so the decimal separator is refused here before the
         ' general rule below.
         If GetEditColumn(e) = 0 Then
             If Not (IsDigitChar(GetEditKeyChar(e)) Or IsControlChar(GetEditKeyChar(e))) Then
-                SetValidationError(GetSimulationState(Me), GetGridEditor(GetFgProb(Me)), Localization.SharedState.WholeNumberHint)
+                SetValidationError(GetErrorProvider(Me), GetGridEditor(GetFgProb(Me)), Localization.SharedState.WholeNumberHint)
                 SetEditHandled(e, True)
                 Exit Sub
             End If
@@ -20,33 +20,33 @@ Partial Public Class tssimul
         ' Value columns accept digits, control keys and one decimal separator. A second separator
         ' is rejected because the editor text already contains one.
         If Not (IsDigitChar(GetEditKeyChar(e)) Or IsControlChar(GetEditKeyChar(e)) Or (CStr(GetEditKeyChar(e)) = Geometry.UiDefaults.DefaultValue And IndexOfText(GetControlText(GetGridEditor(GetFgProb(Me))), Geometry.UiDefaults.DefaultValue) = -1)) Then
-            SetValidationError(GetSimulationState(Me), GetGridEditor(GetFgProb(Me)), Localization.SharedState.OkOnly2)
+            SetValidationError(GetErrorProvider(Me), GetGridEditor(GetFgProb(Me)), Localization.SharedState.OkOnly2)
             SetEditHandled(e, True)
         End If
     End Sub
 
     Public Sub NumeinFGL(sender As Object, e As KeyPressEditEventArgs)
-        SetValidationError(GetSimulationState(Me), GetGridEditor(GetFgProbL(Me)), "")
+        SetValidationError(GetErrorProvider(Me), GetGridEditor(GetFgProbL(Me)), "")
         If GetEditColumn(e) = 0 Then
             If Not (IsDigitChar(GetEditKeyChar(e)) Or IsControlChar(GetEditKeyChar(e))) Then
-                SetValidationError(GetSimulationState(Me), GetGridEditor(GetFgProbL(Me)), Localization.SharedState.WholeNumberHint)
+                SetValidationError(GetErrorProvider(Me), GetGridEditor(GetFgProbL(Me)), Localization.SharedState.WholeNumberHint)
                 SetEditHandled(e, True)
                 Exit Sub
             End If
         End If
         If Not (IsDigitChar(GetEditKeyChar(e)) Or IsControlChar(GetEditKeyChar(e)) Or (CStr(GetEditKeyChar(e)) = Geometry.UiDefaults.DefaultValue And IndexOfText(GetControlText(GetGridEditor(GetFgProbL(Me))), Geometry.UiDefaults.DefaultValue) = -1)) Then
-            SetValidationError(GetSimulationState(Me), GetGridEditor(GetFgProbL(Me)), Localization.SharedState.OkOnly2)
+            SetValidationError(GetErrorProvider(Me), GetGridEditor(GetFgProbL(Me)), Localization.SharedState.OkOnly2)
             SetEditHandled(e, True)
         End If
     End Sub
 
     Public Sub Numein(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
-        SetValidationError(GetSimulationState(Me), CType(sender, Control), "")
+        SetValidationError(GetErrorProvider(Me), CType(sender, Control), "")
         ' Text boxes get the same rule as the grid's value columns: digits, control keys, and the
         ' decimal separator only while the box holds none. The text is read late-bound, so any
         ' sending control must expose those members by name.
         If Not (IsDigitChar(GetPressedKey(e)) Or IsControlChar(GetPressedKey(e)) Or (CStr(GetPressedKey(e)) = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, GetResourceByIndex(2510), CallType.Get), GetResourceByIndex(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1)) Then
-            SetValidationError(GetSimulationState(Me), CType(sender, Control), Localization.SharedState.OkOnly2)
+            SetValidationError(GetErrorProvider(Me), CType(sender, Control), Localization.SharedState.OkOnly2)
             SetKeyPressHandled(e, True)
         End If
     End Sub
@@ -101,19 +101,19 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub UpdateProgress(a As Integer)
+    Private Sub PauseFor(a As Integer)
         ' Intervals below 1 return at once, since a Windows Forms timer rejects them.
         If a < 1 Then Exit Sub
-        SetTimerInterval(InvokeStateGetter(Me), a)
-        StartTimer(InvokeStateGetter(Me))
+        SetTimerInterval(GetTimer(Me), a)
+        StartTimer(GetTimer(Me))
         ' Pending events are pumped while the timer is enabled, so the window stays responsive
         ' during the wait. The loop runs until something stops the timer.
-        Do While IsTimerEnabled(InvokeStateGetter(Me))
+        Do While IsTimerEnabled(GetTimer(Me))
             ProcessPendingEvents(GetDefaultSetting())
         Loop
     End Sub
 
-    Private Sub HandleModeChange(sender As Object, e As EventArgs) Handles NormalverteilungToolStripMenuItem.Click
+    Private Sub OnNormalDistributionClick(sender As Object, e As EventArgs) Handles NormalverteilungToolStripMenuItem.Click
         SetMenuItemChecked(GetNormalverteilungMenuItem(Me), True)
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), False)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), False)
@@ -128,7 +128,7 @@ Partial Public Class tssimul
         SetButtonText(GetFirstButton(Me), GetResourceByIndex(5418) & Localization.SharedState.StartCaptionSuffix)
     End Sub
 
-    Private Sub HandleStartClick(sender As Object, e As EventArgs) Handles DiskreteVerteilungToolStripMenuItem.Click
+    Private Sub OnDiscreteDistributionClick(sender As Object, e As EventArgs) Handles DiskreteVerteilungToolStripMenuItem.Click
         SetMenuItemChecked(GetNormalverteilungMenuItem(Me), False)
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), True)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), False)
@@ -151,7 +151,7 @@ Partial Public Class tssimul
         SetButtonText(GetFirstButton(Me), GetResourceByIndex(5418) & Localization.SharedState.StartCaptionSuffix)
     End Sub
 
-    Private Sub HandleStopClick(sender As Object, e As EventArgs) Handles GammaverteilungToolStripMenuItem.Click
+    Private Sub OnGammaDistributionClick(sender As Object, e As EventArgs) Handles GammaverteilungToolStripMenuItem.Click
         SetMenuItemChecked(GetNormalverteilungMenuItem(Me), False)
         SetMenuItemChecked(GetDiskreteVerteilungMenuItem(Me), False)
         SetMenuItemChecked(GetGammaverteilungMenuItem(Me), True)

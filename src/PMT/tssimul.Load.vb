@@ -106,7 +106,7 @@ Partial Public Class tssimul
         ResetSimulationState()
         ' The mode handler is called directly with no sender and no event args, so it must not
         ' rely on either.
-        HandleModeChange(Nothing, Nothing)
+        OnNormalDistributionClick(Nothing, Nothing)
         _periodCount = 0
         SetTextBoxText(GetFirstTextBox(Me), GetResourceByIndex(2254))
         ' The run counter is the first text box's value times ten, rounded to a whole number. For

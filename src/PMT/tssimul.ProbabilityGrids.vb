@@ -71,7 +71,7 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub RefreshSummary(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -91,11 +91,11 @@ Partial Public Class tssimul
         End With
     End Sub
 
-    Private Sub HandleRowColChanged(ByVal sender As Object, ByVal e As RowColEventArgs) Handles fgProb.AfterEdit
+    Private Sub OnProbGridAfterEdit(ByVal sender As Object, ByVal e As RowColEventArgs) Handles fgProb.AfterEdit
         Summeausgeben()
     End Sub
 
-    Private Sub HandleColumnChanged(ByVal sender As Object, ByVal e As RowColEventArgs) Handles fgProbL.AfterEdit
+    Private Sub OnProbLGridAfterEdit(ByVal sender As Object, ByVal e As RowColEventArgs) Handles fgProbL.AfterEdit
         SummeausgebenL()
     End Sub
 
@@ -121,7 +121,7 @@ Partial Public Class tssimul
         Me.sumL.Text = Format(sum, "")
     End Sub
 
-    Private Sub HandleClearGridCells(ByVal sender As Object, ByVal e As EventArgs) Handles ReorderPointBox.Leave
+    Private Sub OnReorderPointBoxLeave(ByVal sender As Object, ByVal e As EventArgs) Handles ReorderPointBox.Leave
         Dim rng As CellRange
         ' A count below one empties the box and selects it for new input.
         If CInt(Val(Me.ml.Text)) >= 1 Then
@@ -144,7 +144,7 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub HandleGridReset(ByVal sender As Object, ByVal e As EventArgs) Handles RateInput.Leave
+    Private Sub OnRateInputLeave(ByVal sender As Object, ByVal e As EventArgs) Handles RateInput.Leave
         Dim rng As CellRange
         If CInt(Val(Me.mr.Text)) >= 1 Then
             _columnLimit = CInt(Me.mr.Text)
@@ -163,24 +163,24 @@ Partial Public Class tssimul
         End If
     End Sub
 
-    Private Sub HandleChartSetupOne(ByVal sender As Object, ByVal e As EventArgs) Handles ExpectedValueBox.Leave
+    Private Sub OnExpectedValueBoxLeave(ByVal sender As Object, ByVal e As EventArgs) Handles ExpectedValueBox.Leave
         AppResources.FontDefaults.Evr = CSng(Me.svL.Text)
         ResetSimulationState()
         ChartReset()
     End Sub
 
-    Private Sub HandleChartSetupTwo(ByVal sender As Object, ByVal e As EventArgs) Handles ServerInput.Leave
+    Private Sub OnServerInputLeave(ByVal sender As Object, ByVal e As EventArgs) Handles ServerInput.Leave
         AppResources.FontDefaults.Svr = CSng(Me.svR.Text)
         ResetSimulationState()
         ChartReset()
     End Sub
 
-    Private Sub HandleClearAndReset(ByVal sender As Object, ByVal e As EventArgs) Handles OrderLevelBox.Leave
+    Private Sub OnOrderLevelBoxLeave(ByVal sender As Object, ByVal e As EventArgs) Handles OrderLevelBox.Leave
         ResetSimulationState()
         ChartReset()
     End Sub
 
-    Private Sub HandleGridChartSetup(ByVal sender As Object, ByVal e As EventArgs) Handles OrderCycleBox.Leave
+    Private Sub OnOrderCycleBoxLeave(ByVal sender As Object, ByVal e As EventArgs) Handles OrderCycleBox.Leave
         If CInt(Val(Me.bzykl.Text)) >= 1 Then
             ResetSimulationState()
             ChartReset()

@@ -98,7 +98,7 @@ Partial Public Class tssimul
         Do
             ordered = 0
             If nextPeriod Then
-                UpdateProgress(_currentRun)
+                PauseFor(_currentRun)
                 SetTextBoxText(Meldung, "")
                 _elapsedPeriods += 1
                 _gainFactor = _elapsedPeriods
