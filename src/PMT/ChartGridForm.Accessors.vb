@@ -46,7 +46,7 @@ Partial Public Class ChartGridForm
     Friend WithEvents ToolTip1 As New ToolTip()
 
     ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
-    Private Sub ApplyGridSetup()
+    Private Sub CenterForm()
         PMT.pomall.Zentrier(Me)
     End Sub
 

@@ -93,7 +93,7 @@ Partial Public Class ChartGridForm
 
 #Region "Grid-Kontextmenue"
 
-    Private Sub FillGrid(sender As Object, e As EventArgs) Handles CopyMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles CopyMenuItem.Click
 
         Dim Zeilen As Integer
         Dim Spalten As Integer
@@ -133,7 +133,7 @@ Partial Public Class ChartGridForm
 
 #Region "Refresh"
 
-    Private Sub RefreshGrid(sender As Object, e As EventArgs) Handles TeXFormatMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatMenuItem.Click
 
         Dim Zeilen As Integer
         Dim Spalten As Integer

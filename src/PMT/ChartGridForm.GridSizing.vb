@@ -64,7 +64,7 @@ Partial Class ChartGridForm
         Me.FormatGrid2.EndUpdate()
     End Sub
 
-    Private Sub CheckPrimaryLimits(sender As Object, e As EventArgs) Handles YearBox.Validated
+    Private Sub OnYearBoxValidated(sender As Object, e As EventArgs) Handles YearBox.Validated
         ' Val returns 0 for empty or non-numeric text, so such input meets the lower-limit case.
         ' In Select Case True only the first true case runs.
         Select Case True
@@ -87,7 +87,7 @@ Partial Class ChartGridForm
         FormatGrids(Nothing, Nothing)
     End Sub
 
-    Private Sub CheckSecondaryLimits(sender As Object, e As EventArgs) Handles NetPriceBox.Validated
+    Private Sub OnNetPriceBoxValidated(sender As Object, e As EventArgs) Handles NetPriceBox.Validated
         Select Case True
             Case Val(Me.NPBox.Text) <= 0
                 SetLowerLimit(Me.NPBox, 1, GetResourceObject(2334))
@@ -105,7 +105,7 @@ Partial Class ChartGridForm
         FormatGrids(Nothing, Nothing)
     End Sub
 
-    Private Sub CheckTertiaryLimits(sender As Object, e As EventArgs) Handles NetTotalBox.Validated
+    Private Sub OnNetTotalBoxValidated(sender As Object, e As EventArgs) Handles NetTotalBox.Validated
         Select Case True
             Case Val(Me.NTBox.Text) <= 0
                 SetLowerLimit(Me.NTBox, 1, GetResourceObject(6828))
@@ -124,7 +124,7 @@ Partial Class ChartGridForm
     End Sub
 
     Private Sub HandleRangeChanged(sender As Object, e As C1.Win.C1FlexGrid.RangeEventArgs) Handles ResultGrid.AfterSelChange
-        CopyMatrixSelection(Nothing, Nothing)
+        ShowResultBreakdown(Nothing, Nothing)
     End Sub
 
 End Class

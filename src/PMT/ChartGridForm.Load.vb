@@ -8,13 +8,13 @@ Namespace PMT
         ''' Sets up the screen in a fixed order: counts first, then grid sizes, styles, default
         ''' values, fonts, chart and input handlers. Each step relies on the sizes set before it.
         ''' </summary>
-        Private Sub ApplyGridStyles(sender As Object, e As EventArgs) Handles Me.Load
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
             Dim n As Integer
             Dim m As Integer
             Dim ctl As Control
 
             Geometry.UiDefaults.CurrentTitle = ""
-            ApplyGridSetup()
+            CenterForm()
             If Geometry.UiDefaults.StartMaximized Then
                 Me.WindowState = FormWindowState.Maximized
             End If

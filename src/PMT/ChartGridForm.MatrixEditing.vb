@@ -15,7 +15,7 @@ Namespace PMT
     ''' Result cell (r, c) is the sum over i = 1..SeriesCount of LeftMatrix(r, i) * _matrixValues(i,
     ''' c). This shows that sum by highlighting its inputs and listing each term.
     ''' </summary>
-    Private Sub CopyMatrixSelection(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowResultBreakdown(ByVal sender As Object, ByVal e As EventArgs)
         Dim rowIndex As Long
         Dim colIndex As Long
         Dim i As Long
@@ -100,7 +100,7 @@ Namespace PMT
         FormatGrid2.EndUpdate()
     End Sub
 
-    Private Sub ClearGridSelection(ByVal sender As Object, ByVal e As EventArgs) Handles FormatGrid2.Click
+    Private Sub OnFormatGrid2Click(ByVal sender As Object, ByVal e As EventArgs) Handles FormatGrid2.Click
         PreviewGrid.BeginUpdate()
         FormatGrid2.BeginUpdate()
         PreviewGrid.Clear(ClearFlags.Style)
@@ -195,12 +195,12 @@ Namespace PMT
         End Try
     End Sub
 
-    Private Sub ResetGridFormat(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelExportMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelExportMenuItem.Click
         ' SourceControl is the grid the context menu was opened on.
         ClearFlexGridFormat(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As Object, ByVal e As EventArgs) Handles PrintMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles PrintMenuItem.Click
         SetFlexGridFormat(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 

@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class ChartGridForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles EndMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndMenuItem.Click
         CloseForm(Me)
     End Sub
 
