@@ -56,16 +56,16 @@ Partial Public Class MultRegression
         cp.Print(C1.Chart.Printing.ChartPrinter.PrintScale.ScaleToFit, CType(druckbereich, Rectangle), ps, False, True)
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
 
     End Sub
 
-    Private Sub OnClipboardClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
     Sub SetupRangeSelector()
@@ -92,7 +92,7 @@ Partial Public Class MultRegression
         SetupRangeSelector()
     End Sub
 
-    Private Sub UpdateRangeState(sender As Object, e As EventArgs) Handles ResiduenToolStripMenuItem.Click
+    Private Sub OnResidualsClick(sender As Object, e As EventArgs) Handles ResiduenToolStripMenuItem.Click
         ' The last three grid columns are shown or hidden together with the Residuen menu check.
         For spalte = Ergeb.Cols.Count - 3 To Ergeb.Cols.Count - 1
             Ergeb.Cols(spalte).Visible = ResiduenToolStripMenuItem.Checked
@@ -124,7 +124,7 @@ Partial Public Class MultRegression
         End If
     End Sub
 
-    Private Sub SyncScrollbarVisibility(sender As Object, e As EventArgs) Handles PrognosewerteToolStripMenuItem.Click
+    Private Sub OnPredictionValuesClick(sender As Object, e As EventArgs) Handles PrognosewerteToolStripMenuItem.Click
         PrognosewerteToolStripMenuItem.Checked = True
         PrognosefehlerToolStripMenuItem.Checked = False
         ResiduenToolStripMenuItem.Checked = False
@@ -141,7 +141,7 @@ Partial Public Class MultRegression
     Private Sub OnChartMouseMove(sender As Object, e As MouseEventArgs)
     End Sub
 
-    Private Sub FillGridColumns(sender As Object, e As EventArgs) Handles XvariablenVerbergenToolStripMenuItem1.Click
+    Private Sub OnHideXVariablesClick(sender As Object, e As EventArgs) Handles XvariablenVerbergenToolStripMenuItem1.Click
         ' Predictor columns run from 2 to PredictorCount + 1; with 3 predictors that is columns 2,
         ' 3 and 4.
         For spalte = 2 To PredictorCount + 1

@@ -4,7 +4,7 @@ Partial Public Class MultRegression
 
     Private SelectedChart As Integer
 
-    Private Sub RunRegression(sender As Object, e As EventArgs) Handles ColumnGraphikToolStripMenuItem.Click
+    Private Sub OnColumnChartClick(sender As Object, e As EventArgs) Handles ColumnGraphikToolStripMenuItem.Click
         ' Only one graphic type stays checked in the menu.
         LineGraphikToolStripMenuItem.Checked = False
         ColumnGraphikToolStripMenuItem.Checked = True

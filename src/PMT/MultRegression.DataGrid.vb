@@ -169,15 +169,15 @@ Partial Public Class MultRegression
         End If
     End Sub
 
-    Private Sub ApplyGridLayout(ByVal a As Object, ByVal b As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal a As Object, ByVal b As EventArgs) Handles DruckenToolStripMenuItem.Click
         PrintGridReport(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub RefreshGridLayout(ByVal a As Object, ByVal b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal a As Object, ByVal b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ExportGridToFile(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub MergeGridCells(ByVal a As Object, ByVal b As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal a As Object, ByVal b As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer, cols As Integer
 
         If ContextMenuStrip1.SourceControl.Name = GetResourceObject(4756) Then
@@ -192,7 +192,7 @@ Partial Public Class MultRegression
         End If
     End Sub
 
-    Private Sub UnmergeGridCells(ByVal a As Object, ByVal b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal a As Object, ByVal b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows As Integer, cols As Integer
 
         If ContextMenuStrip1.SourceControl.Name = GetResourceObject(4756) Then

@@ -314,7 +314,7 @@ Partial Public Class MultRegression
 
 
 #Region "mouse functions"
-    Private Sub OnCalculateClicked(sender As Object, e As EventArgs)
+    Private Sub FocusCountLabel(sender As Object, e As EventArgs)
         Try
             GetCountLabel(Me).Select()
         Catch ex As Exception
@@ -322,7 +322,7 @@ Partial Public Class MultRegression
     End Sub
 
 
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles LineGraphikToolStripMenuItem.Click
+    Private Sub OnLineChartClick(sender As Object, e As EventArgs) Handles LineGraphikToolStripMenuItem.Click
 
         GetLineGraphMenuItem(Me).Checked = True
         GetColumnGraphMenuItem(Me).Checked = False

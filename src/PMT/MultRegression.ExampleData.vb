@@ -12,7 +12,7 @@ Partial Public Class MultRegression
     Dim _scratchInt10 As Integer
 
     'Lädt ein Beispiel und baut die Datenmatrix auf
-    Private Sub RunRegression(ByVal auswahl As Integer)
+    Private Sub LoadExample(ByVal auswahl As Integer)
         Dim k As Long
 
         ' Cleared first because the dummy loops below only write ones, so every other cell of AI

@@ -5,13 +5,13 @@ Namespace PMT
 Partial Public Class MultRegression
 
     ''' <summary>The Residuen menu item ticks itself on each click; its Click handler
-    ''' (UpdateRangeState) reads the tick.</summary>
-    Friend Shared Sub SetToolStripItemFlag(ByVal item As ToolStripMenuItem, ByVal value As Boolean)
+    ''' (OnResidualsClick) reads the tick.</summary>
+    Friend Shared Sub SetCheckOnClick(ByVal item As ToolStripMenuItem, ByVal value As Boolean)
         item.CheckOnClick = value
     End Sub
 
     ''' <summary>The measures list keeps the order in which the regression adds its lines.</summary>
-    Friend Shared Sub SetComboBoxFlag(ByVal box As ComboBox, ByVal value As Boolean)
+    Friend Shared Sub SetComboBoxSorted(ByVal box As ComboBox, ByVal value As Boolean)
         box.Sorted = value
     End Sub
 

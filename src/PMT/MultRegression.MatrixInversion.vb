@@ -168,7 +168,7 @@ Partial Public Class MultRegression
         ResizeColumnsToFit(Nothing, Nothing)
     End Sub
 
-    Private Sub PollForReady(sender As Object, e As EventArgs) Handles TbBeobachtungen.Leave, TbUnabVariablen.Leave
+    Private Sub ApplyObservationCount(sender As Object, e As EventArgs) Handles TbBeobachtungen.Leave, TbUnabVariablen.Leave
         Dim minCount As Integer
 
         If ParseInteger(GetTextBoxText(GetObservationsTextBox(Me))) < minCount Then

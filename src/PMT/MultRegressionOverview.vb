@@ -24,7 +24,7 @@ Namespace PMT
             Me.KeyPreview = True
             FlexchartStil(FlexChart1)
             FlexChart1.Legend.Position = CType(3, C1.Chart.Position)
-            SetToolStripItemFlag(ResiduenToolStripMenuItem, True)
+            SetCheckOnClick(ResiduenToolStripMenuItem, True)
 
             With Ergeb
                 .Cols.Count = 6
@@ -96,12 +96,12 @@ Namespace PMT
 
             ' The first regression runs before the optional page exists and before fonts are
             ' rescaled.
-            RunRegression(1)
+            LoadExample(1)
             Button1.Focus()
             IsSplitMode = False
             PrognosewerteToolStripMenuItem.Checked = True
             PrognosefehlerToolStripMenuItem.Checked = False
-            SetComboBoxFlag(ComboBox1, False)
+            SetComboBoxSorted(ComboBox1, False)
 
             ' The hidden page's controls are created only when UseCache is true. Any later code
             ' that touches them, such as the handler loop at the end, must check the same flag.
@@ -145,7 +145,7 @@ Namespace PMT
                     .UseVisualStyleBackColor = True
                 End With
                 ' The scratch button fills the results grid directly. It does not go through
-                ' RunRegression.
+                ' LoadExample.
                 AddHandler _scratchButton.Click, AddressOf FillResultsGrid
                 _sampleSizeBox.Anchor = AnchorStyles.Left
                 _sampleSizeBox.Name = CStr(GetResourceObject(199594))
