@@ -41,7 +41,7 @@ Partial Public Class Ablauf
     ''' Only modes 1 to 4 load a preset; each one fills slots 1 to 20, so the arrays need at least
     ''' 21 elements, and slot 0 is never written.
     ''' </summary>
-    Private Sub FormatGridColumns(mode As Integer)
+    Private Sub LoadExample(mode As Integer)
         If mode = 3 Then
             NPbox.Text = "7"
             _columnCount = CInt(NPbox.Text)
@@ -200,7 +200,7 @@ Partial Public Class Ablauf
                 .Cols(mode).TextAlignFixed = TextAlignEnum.CenterCenter
             Next
         End With
-        RunGanttExport()
+        ApplySequencingRule()
         Ergeb.EndUpdate()
     End Sub
 

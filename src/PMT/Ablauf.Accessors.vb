@@ -265,7 +265,7 @@ Partial Public Class Ablauf
     Friend Shared Function GetGanttChartSpeichernSvgToolStripMenuItem(f As Ablauf) As ToolStripMenuItem
         Return f.GanttChartSpeichernToolStripMenuItemSVG
     End Function
-    Friend Shared Function GetDefaultContextMenu(f As Ablauf) As ErrorProvider
+    Friend Shared Function GetErrorProvider(f As Ablauf) As ErrorProvider
         Return f.ErrorProvider1
     End Function
 

@@ -21,15 +21,15 @@ Partial Public Class Ablauf
     Dim _priorities(20) As Single
     Dim _timestampBuffer(20) As Long
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles radFCFS.Click
-        RunGanttExport()
+    Private Sub OnFcfsClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles radFCFS.Click
+        ApplySequencingRule()
     End Sub
 
     Private Sub HandlePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
 
     End Sub
 
-    Private Sub HandleSizerEvent(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' Every sizer change re-runs the column auto-sizing.
         AutoSizeColumns(Nothing, Nothing)
     End Sub

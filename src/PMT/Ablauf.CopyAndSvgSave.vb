@@ -8,7 +8,7 @@ Partial Public Class Ablauf
 #End Region
 
 #Region "Context menu"
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim zeile As Integer
         Dim spalte As Integer
         ' The grid the menu was opened on decides whose row and column counts are passed on.
@@ -27,7 +27,7 @@ Partial Public Class Ablauf
         DispatchIntPairEventOne(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), zeile, spalte)
     End Sub
 
-    Private Sub RefreshGridLayout(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim zeile As Integer
         Dim spalte As Integer
         If ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(20636)) Then
@@ -45,7 +45,7 @@ Partial Public Class Ablauf
 #End Region
 
 #Region "Export"
-    Private Sub OnExportButtonClick(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItemSVG.Click
+    Private Sub OnSaveSvgClick(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItemSVG.Click
         Dim dialog As SaveFileDialog
         dialog = New SaveFileDialog()
         _exportInProgress = False
@@ -61,7 +61,7 @@ Partial Public Class Ablauf
             ' The report is written only while the Gantt chart is visible; otherwise the chosen
             ' file is left untouched.
             If PomGantt1.Visible Then
-                WriteMeasurementReport(dialog.FileName)
+                WriteSvgGantt(dialog.FileName)
             End If
         End If
     End Sub

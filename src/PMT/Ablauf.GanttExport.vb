@@ -33,10 +33,10 @@ Partial Public Class Ablauf
 
     End Sub
 
-    Private Sub OnSaveClicked(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
         POMGanttSpeichern()
     End Sub
-    Private Sub OnCopyClicked(sender As Object, e As EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
         POMGanttKopieren()
     End Sub
     Public Sub POMGanttKopieren()
@@ -191,25 +191,25 @@ Partial Public Class Ablauf
 
         PomGantt1.Refresh()
     End Sub
-    Private Sub OnToolItemOneClicked(sender As Object, e As EventArgs) Handles radKOZ.Click
-        RunGanttExport()
+    Private Sub OnKozClick(sender As Object, e As EventArgs) Handles radKOZ.Click
+        ApplySequencingRule()
     End Sub
 #End Region
 
-    Private Sub OnToolItemTwoClicked(sender As Object, e As EventArgs) Handles radLiefertermin.Click
-        RunGanttExport()
+    Private Sub OnLieferterminClick(sender As Object, e As EventArgs) Handles radLiefertermin.Click
+        ApplySequencingRule()
     End Sub
 
-    Private Sub OnToolItemThreeClicked(sender As Object, e As EventArgs) Handles radHodgson.Click
-        RunGanttExport()
+    Private Sub OnHodgsonClick(sender As Object, e As EventArgs) Handles radHodgson.Click
+        ApplySequencingRule()
     End Sub
 
-    Private Sub OnToolItemFourClicked(sender As Object, e As EventArgs) Handles radAuftragsIndex.Click
-        RunGanttExport()
+    Private Sub OnAuftragsIndexClick(sender As Object, e As EventArgs) Handles radAuftragsIndex.Click
+        ApplySequencingRule()
     End Sub
 
-    Private Sub OnToolItemFiveClicked(sender As Object, e As EventArgs) Handles radLOZ.Click
-        RunGanttExport()
+    Private Sub OnLozClick(sender As Object, e As EventArgs) Handles radLOZ.Click
+        ApplySequencingRule()
     End Sub
 
     Private Sub SaveXmlWithDialog(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click

@@ -92,23 +92,23 @@ Namespace PMT
             SetColumnWidth(GetColumnAt(GetGridCols(listGrid), 1), CInt(RoundValue(GetFormClientSize(listGrid).Width * 0.2)))
         End Sub
 
-        Private Sub OnModeOneClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-            FormatGridColumns(1)
+        Private Sub OnExample1Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+            LoadExample(1)
         End Sub
 
-        Private Sub OnModeTwoClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-            FormatGridColumns(2)
+        Private Sub OnExample2Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+            LoadExample(2)
         End Sub
 
-        Private Sub OnModeThreeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-            FormatGridColumns(3)
+        Private Sub OnExample3Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+            LoadExample(3)
         End Sub
 
-        Private Sub OnModeFourClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel4ToolStripMenuItem.Click
-            FormatGridColumns(4)
+        Private Sub OnExample4Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel4ToolStripMenuItem.Click
+            LoadExample(4)
         End Sub
 
-        Private Sub OnFormLoad2(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+        Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
             DisposeComponent2(Me)
             CloseForm(Me)
         End Sub
@@ -119,7 +119,7 @@ Namespace PMT
 
             ' The previous error is cleared first, so a valid entry removes an earlier message.
             If GetValidateEditColumn(e) <= 3 And GetValidateEditRow(e) <= _columnCount Then
-                SetProviderError(GetDefaultContextMenu(Me), GetGlsys(Me), "")
+                SetProviderError(GetErrorProvider(Me), GetGlsys(Me), "")
                 Try
                     Dim value As Single = ParseFloat(GetControlText(GetGridEditor(GetGlsys(Me))))
                     ' A negative value leaves the stored value unchanged without cancelling the
@@ -137,7 +137,7 @@ Namespace PMT
                         End Select
                     End If
                 Catch ex As Exception
-                    SetProviderError(GetDefaultContextMenu(Me), GetGlsys(Me), Localization.SharedState.OkOnly2)
+                    SetProviderError(GetErrorProvider(Me), GetGlsys(Me), Localization.SharedState.OkOnly2)
                     SetControlText(GetGridEditor(GetGlsys(Me)), "")
                     SetValidateEditCancel(e, True)
                 End Try
@@ -146,7 +146,7 @@ Namespace PMT
             End If
 
             ' The chart export runs after every edit, including cancelled or ignored ones.
-            RunGanttExport()
+            ApplySequencingRule()
         End Sub
 
         Private Sub ResetArrays(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.LostFocus
@@ -183,13 +183,13 @@ Namespace PMT
             Next
         End Sub
 
-        Private Sub OnGridActionOneClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
             ' Acts on whichever grid opened the context menu. That control must be a C1FlexGrid
             ' for the cast to succeed.
             DispatchObjectEventOne(CType(GetContextMenuSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResourceObject(2540))
         End Sub
 
-        Private Sub OnGridActionTwoClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+        Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
             DispatchObjectEventTwo(CType(GetContextMenuSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResourceObject(2540))
         End Sub
     End Class

@@ -71,7 +71,7 @@ Partial Public Class Ablauf
         BeginComponentInit(GetC1Sizer4(Me))
         SuspendC1SizerLayout(GetC1Sizer4(Me))
         SuspendControlLayout(GetContextMenuStrip4(Me))
-        BeginComponentInit(GetDefaultContextMenu(Me))
+        BeginComponentInit(GetErrorProvider(Me))
         SuspendControlLayout(GetContextMenuStrip1(Me))
         SuspendRootLayout(Me)
         '
@@ -438,7 +438,7 @@ Partial Public Class Ablauf
         '
         'ErrorProvider
         '
-        SetErrorProviderContainerControl(GetDefaultContextMenu(Me), Me)
+        SetErrorProviderContainerControl(GetErrorProvider(Me), Me)
         '
         'ContextMenuStrip1
         '
@@ -500,7 +500,7 @@ Partial Public Class Ablauf
         EndControlInit(GetC1Sizer4(Me))
         ResumeSizerLayout(GetC1Sizer4(Me), False)
         ResumeControlLayout(GetContextMenuStrip4(Me), False)
-        EndControlInit(GetDefaultContextMenu(Me))
+        EndControlInit(GetErrorProvider(Me))
         ResumeControlLayout(GetContextMenuStrip1(Me), False)
         ResumeChildLayout(Me, False)
         PerformChildLayout(Me)

@@ -2,7 +2,7 @@ Namespace PMT
     Partial Class Ablauf
         Inherits System.Windows.Forms.Form
 
-        Private Sub ConfigureControls(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
             Dim CG As Control
             Dim listHeader As C1.Win.C1FlexGrid.CellRange
             Dim glsysHeader As C1.Win.C1FlexGrid.CellRange
@@ -159,9 +159,9 @@ Namespace PMT
 
             AutoSizeColumns(Nothing, Nothing)
             ' Setting Checked raises CheckedChanged when the button was unchecked, so its handlers
-            ' run here, before FormatGridColumns.
+            ' run here, before LoadExample.
             RadFCFS.Checked = True
-            FormatGridColumns(1)
+            LoadExample(1)
 
             ' Numein is attached to every TextBox directly inside TableLayoutPanel1, and each run
             ' adds another handler, so running this setup twice would call Numein twice per key.

@@ -51,19 +51,19 @@ Namespace PMT
                     For row = 1 To _columnCount
                         _priorities(row) = _cellWidths(row)
                     Next
-                    ForwardFirstCall(_columnCount, _priorities, _indexBuffer)
+                    SortByKeys(_columnCount, _priorities, _indexBuffer)
                     SetGridCell(GetList2(Me), 0, 0, GetResourceObject(21736))
                 Case 2
                     For row = 1 To _columnCount
                         _priorities(row) = _cellHeights(row)
                     Next
-                    ForwardFirstCall(_columnCount, _priorities, _indexBuffer)
+                    SortByKeys(_columnCount, _priorities, _indexBuffer)
                     SetGridCell(GetList2(Me), 0, 0, ConcatStrings(Localization.SharedState.SptTitle, GetResourceObject(2656)))
                 Case 3
                     For row = 1 To _columnCount
                         _priorities(row) = _cellOffsets(row)
                     Next
-                    ForwardFirstCall(_columnCount, _priorities, _indexBuffer)
+                    SortByKeys(_columnCount, _priorities, _indexBuffer)
                     SetGridCell(GetList2(Me), 0, 0, ConcatStrings(Localization.SharedState.EddTitle, GetResourceObject(2656)))
                 Case 4
                     SetGridCell(GetList2(Me), 0, 0, ConcatStrings(Localization.SharedState.MooreTitle, GetResourceObject(2656)))
@@ -73,7 +73,7 @@ Namespace PMT
                     For row = 1 To _columnCount
                         _priorities(row) = _cellOffsets(row)
                     Next
-                    ForwardFirstCall(_columnCount, _priorities, _indexBuffer)
+                    SortByKeys(_columnCount, _priorities, _indexBuffer)
                     pending = New System.Collections.Specialized.NameValueCollection()
                     moved = New System.Collections.Specialized.NameValueCollection()
                     ' Keys are job numbers in due-date order and values are their due dates.

@@ -9,7 +9,7 @@ Partial Public Class Ablauf
     ''' entry gets a band of 100 units, and the plot is 1600 units wide after a 100-unit left
     ''' margin.
     ''' </summary>
-    Private Sub WriteMeasurementReport(dateiname As String)
+    Private Sub WriteSvgGantt(dateiname As String)
 
         Dim spalte As Integer
         Dim zähler As Integer

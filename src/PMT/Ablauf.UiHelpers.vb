@@ -200,7 +200,7 @@ Partial Public Class Ablauf
         DirectCast(rows, RowCollection).Fixed = value
     End Sub
 
-    Friend Shared Sub ForwardFirstCall(count As Integer, keys As Object, values As Object)
+    Friend Shared Sub SortByKeys(count As Integer, keys As Object, values As Object)
         Global.Helpers.FlexGridHelpers.SortKeyedArrays(count, keys, values)
     End Sub
 

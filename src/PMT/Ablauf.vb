@@ -14,7 +14,7 @@ Partial Public Class Ablauf
     ''' Rebuilds the grid for the selected sequencing rule, then draws the chart. modus stays 0 if
     ''' no rule button is checked.
     ''' </summary>
-    Private Sub RunGanttExport()
+    Private Sub ApplySequencingRule()
         Dim modus As Integer
         Dim spalte As Integer
         Dim letzteSpalte As Integer

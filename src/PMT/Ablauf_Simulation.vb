@@ -125,7 +125,7 @@ Namespace PMT
                 Next
                 GridErgeb = Nothing
 
-                RunGanttExport()
+                ApplySequencingRule()
                 Ergeb.EndUpdate()
             End If
 
