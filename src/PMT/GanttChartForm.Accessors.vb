@@ -8,7 +8,7 @@ Partial Public Class GanttChartForm
     Friend Shared Function GetC1Sizer(f As GanttChartForm) As C1.Win.C1Sizer.C1Sizer
         Return f._sizer
     End Function
-    Friend Shared Function GetContentPanel(f As GanttChartForm) As System.Windows.Forms.ErrorProvider
+    Friend Shared Function GetErrorProvider(f As GanttChartForm) As System.Windows.Forms.ErrorProvider
         Return f._errorProvider
     End Function
     Friend Shared Function GetContextMenuStrip1(f As GanttChartForm) As System.Windows.Forms.ContextMenuStrip
@@ -305,20 +305,20 @@ Partial Public Class GanttChartForm
             _orderCountTextBox = value
         End Set
     End Property
-    Friend Shared Function GetFormValue(f As GanttChartForm) As SaveFileDialog
+    Friend Shared Function GetSaveFileDialog(f As GanttChartForm) As SaveFileDialog
         Return f._saveFileDialog
     End Function
     ' Grid jobs of the context menu on the grid it was opened on (pomall): copy, TeX copy, Excel, print.
-    Friend Shared Sub ApplyGridRange(grid As C1.Win.C1FlexGrid.C1FlexGrid, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGrid(grid As C1.Win.C1FlexGrid.C1FlexGrid, rows As Integer, cols As Integer)
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
-    Friend Shared Sub FormatGridCells(grid As C1.Win.C1FlexGrid.C1FlexGrid, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGridAsTex(grid As C1.Win.C1FlexGrid.C1FlexGrid, rows As Integer, cols As Integer)
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
-    Friend Shared Sub BindGridEvent(grid As C1.Win.C1FlexGrid.C1FlexGrid, title As Object)
+    Friend Shared Sub SaveGridAsExcel(grid As C1.Win.C1FlexGrid.C1FlexGrid, title As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, title)
     End Sub
-    Friend Shared Sub ReleaseGridBinding(grid As C1.Win.C1FlexGrid.C1FlexGrid, title As Object)
+    Friend Shared Sub PrintGrid(grid As C1.Win.C1FlexGrid.C1FlexGrid, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
     ' The designer's own names of the same controls (ChartReports and PMT GanttChartForm.Designer.vb, left out).

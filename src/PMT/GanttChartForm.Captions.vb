@@ -76,7 +76,7 @@ Partial Public Class GanttChartForm
         ZeichenVergrößernToolStripMenuItem.Text = Localization.SharedState.ZoomInMenuText
     End Sub
 
-    Private Sub RunDataImport(sender As Object, e As EventArgs) Handles _actionButton.Click
+    Private Sub FocusOrderCountLabel(sender As Object, e As EventArgs) Handles _actionButton.Click
         Try
             lblAnzahlAuftrage.Select()
         Catch ex As Exception
@@ -87,7 +87,7 @@ Partial Public Class GanttChartForm
     ''' Flips LoadSucceeded and keeps the arrival-times menu check equal to it, so the flag and the
     ''' tick never disagree.
     ''' </summary>
-    Private Sub OnFilterToggled(sender As Object, e As EventArgs) Handles _arrivalTimesMenuItem.Click
+    Private Sub OnArrivalTimesClick(sender As Object, e As EventArgs) Handles _arrivalTimesMenuItem.Click
         If LoadSucceeded Then
             LoadSucceeded = False
             AnkunftszeitenToolstripMenuItem.Checked = False

@@ -5,7 +5,7 @@ Namespace PMT
         Inherits Form
 
 
-        Public Function Interpolate(ByVal nK As Object, ByVal Prot As Object) As Single
+        Public Function ComputeMakespan(ByVal nK As Object, ByVal Prot As Object) As Single
 
             Dim i As Integer
             Dim j As Integer

@@ -121,15 +121,15 @@ Partial Public Class GanttChartForm
         End If
     End Sub
 
-    Private Sub ConfigureGrid(sender As Object, e As EventArgs) Handles _excelSaveMenuItem.Click
-        BindGridEvent(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupItem(2540))
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles _excelSaveMenuItem.Click
+        SaveGridAsExcel(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupItem(2540))
     End Sub
 
-    Private Sub ResetGridLayout(sender As Object, e As EventArgs) Handles _printMenuItem.Click
-        ReleaseGridBinding(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupItem(2540))
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles _printMenuItem.Click
+        PrintGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupItem(2540))
     End Sub
 
-    Private Sub ApplyGridRange(sender As Object, e As EventArgs) Handles _copyMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles _copyMenuItem.Click
         Dim rows, cols As Integer
         ' If the menu opened on neither grid, rows and cols stay 0.
         If ContextMenuStrip1.SourceControl.Name = GetLookupItem(32502) Then
@@ -139,10 +139,10 @@ Partial Public Class GanttChartForm
             rows = Glsys.Rows.Count
             cols = Glsys.Cols.Count
         End If
-        ApplyGridRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
+        CopyGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub ApplyGridSelection(sender As Object, e As EventArgs) Handles _texFormatInsClipboardMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles _texFormatInsClipboardMenuItem.Click
         Dim rows, cols As Integer
         If ContextMenuStrip1.SourceControl.Name = GetLookupItem(32502) Then
             rows = ListGrid.Rows.Count
@@ -151,22 +151,22 @@ Partial Public Class GanttChartForm
             rows = Glsys.Rows.Count
             cols = Glsys.Cols.Count
         End If
-        FormatGridCells(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
+        CopyGridAsTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub ExportToDocuments(sender As Object, e As EventArgs) Handles _ganttPrintMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles _ganttPrintMenuItem.Click
         Dim reportPath As Object
         _exportRequested = True
         ' The folder path and the looked-up name are joined without a separator.
         reportPath = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & GetLookupItem(120372)
-        WriteReport(CStr(reportPath))
+        WriteSvgGantt(CStr(reportPath))
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles _ganttSaveMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles _ganttSaveMenuItem.Click
         POMGanttSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles _copyGanttMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles _copyGanttMenuItem.Click
         POMGanttKopieren()
     End Sub
 

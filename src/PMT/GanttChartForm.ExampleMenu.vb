@@ -4,22 +4,22 @@ Partial Public Class GanttChartForm
 
     ''' <summary>
     ''' The four option handlers differ only in the view number, 1 through 4, that they pass to
-    ''' ApplyGridFormatting.
+    ''' LoadExample.
     ''' </summary>
-    Private Sub OnOptionOneSelected(sender As System.Object, e As System.EventArgs) Handles _example1MenuItem.Click
-        ApplyGridFormatting(1)
+    Private Sub OnExample1Click(sender As System.Object, e As System.EventArgs) Handles _example1MenuItem.Click
+        LoadExample(1)
     End Sub
 
-    Private Sub OnOptionTwoSelected(sender As System.Object, e As System.EventArgs) Handles _example2MenuItem.Click
-        ApplyGridFormatting(2)
+    Private Sub OnExample2Click(sender As System.Object, e As System.EventArgs) Handles _example2MenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub OnOptionThreeSelected(sender As System.Object, e As System.EventArgs) Handles _example3MenuItem.Click
-        ApplyGridFormatting(3)
+    Private Sub OnExample3Click(sender As System.Object, e As System.EventArgs) Handles _example3MenuItem.Click
+        LoadExample(3)
     End Sub
 
-    Private Sub OnOptionFourSelected(sender As System.Object, e As System.EventArgs) Handles _example4MenuItem.Click
-        ApplyGridFormatting(4)
+    Private Sub OnExample4Click(sender As System.Object, e As System.EventArgs) Handles _example4MenuItem.Click
+        LoadExample(4)
     End Sub
 
 End Class

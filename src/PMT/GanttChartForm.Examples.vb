@@ -9,7 +9,7 @@ Namespace PMT
         ''' is loaded: the chart and grid are still cleared, but _fixedRows, _rowCount and
         ''' ColumnFactors keep their previous values.
         ''' </summary>
-        Private Sub ApplyGridFormatting(mode As Integer)
+        Private Sub LoadExample(mode As Integer)
             ' The chart and grid are cleared before the new sizes are set, because each sample
             ' writes only the cells it covers. A value from a larger earlier problem would
             ' otherwise remain outside the new sample's range.

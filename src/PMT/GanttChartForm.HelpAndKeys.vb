@@ -7,7 +7,7 @@ Partial Public Class GanttChartForm
 
 
 
-    Private Sub RefreshChartLayout(ByVal sender As Object, ByVal e As System.EventArgs) Handles _exitMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _exitMenuItem.Click
         Call Me.Dispose()
         Call Me.Close()
     End Sub

@@ -116,7 +116,7 @@ Partial Public Class GanttChartForm
             ' This large starting value lets the first trial always win. A sequence whose cost is
             ' not below it is never recorded, and _orderIndices then keeps its old contents.
             _zoomFactor = 100000000.0F
-            _totalCost = Interpolate(_currentIndex2, recalc)
+            _totalCost = ComputeMakespan(_currentIndex2, recalc)
             If _totalCost < _zoomFactor Then
                 _zoomFactor = _totalCost
                 ' The count is _currentIndex2 + 1 because positions start at 1, so the copy
@@ -130,7 +130,7 @@ Partial Public Class GanttChartForm
             secondJob = _machineIds(1)
             _breakpoints(1) = firstJob
             _breakpoints(2) = secondJob
-            _totalCost = Interpolate(_currentIndex2, recalc)
+            _totalCost = ComputeMakespan(_currentIndex2, recalc)
             If _totalCost < _zoomFactor Then
                 _zoomFactor = _totalCost
                 CopyArray(_breakpoints, _orderIndices, _currentIndex2 + 1)
@@ -142,7 +142,7 @@ Partial Public Class GanttChartForm
             CopyArray(_orderIndices, _breakpoints, _currentIndex2 + 1)
             ' The best order is evaluated again so that _totalCost matches the sequence shown, not
             ' the last trial.
-            _totalCost = Interpolate(_currentIndex2, False)
+            _totalCost = ComputeMakespan(_currentIndex2, False)
             info = _orderIndices(1).ToString()
             ' _machineCount is a field, so this loop leaves it at _currentIndex2 + 1.
             For _machineCount = 2 To _currentIndex2
@@ -273,7 +273,7 @@ Partial Public Class GanttChartForm
                                 _breakpoints(_machineCount) = _priorities(_machineCount - 1)
                         End Select
                     Next
-                    _totalCost = Interpolate(_currentIndex2, recalc)
+                    _totalCost = ComputeMakespan(_currentIndex2, recalc)
                     ' Strictly less than keeps the earliest position when two insertions tie.
                     If _totalCost < _zoomFactor Then
                         _zoomFactor = _totalCost
@@ -285,7 +285,7 @@ Partial Public Class GanttChartForm
                 ' be updated before the next click.
                 CopyArray(_orderIndices, _priorities, _currentIndex2 + 1)
                 CopyArray(_orderIndices, _breakpoints, _currentIndex2 + 1)
-                _totalCost = Interpolate(_currentIndex2, False)
+                _totalCost = ComputeMakespan(_currentIndex2, False)
                 info = _orderIndices(1).ToString()
                 For _machineCount = 2 To _currentIndex2
                     info = CStr(ConcatThreeStrings(info, GetLookupItem(2414), _orderIndices(_machineCount).ToString()))

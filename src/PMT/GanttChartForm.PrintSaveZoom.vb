@@ -112,7 +112,7 @@ Partial Public Class GanttChartForm
     ''' <summary>
     ''' Enlarges all seven chart fonts by 2 in each font's Size. Each font keeps its own Unit.
     ''' </summary>
-    Private Sub ApplyFontDefaults(ByVal sender As Object, ByVal e As System.EventArgs) Handles _zoomInMenuItem.Click
+    Private Sub IncreaseFontSizes(ByVal sender As Object, ByVal e As System.EventArgs) Handles _zoomInMenuItem.Click
         Dim newfontsize As Single
         Dim fontResourceLoad As Font
         Dim fontResource As Font
@@ -173,7 +173,7 @@ Partial Public Class GanttChartForm
     ''' pt. A font at 1 pt or less keeps its size, since the Font constructor rejects a size of zero
     ''' or below.
     ''' </summary>
-    Private Sub ResetFontDefaults(ByVal sender As Object, ByVal e As System.EventArgs) Handles _zoomOutMenuItem.Click
+    Private Sub DecreaseFontSizes(ByVal sender As Object, ByVal e As System.EventArgs) Handles _zoomOutMenuItem.Click
         Dim newfontsize As Single
         Dim fontResourceLoad As Font
         Dim fontResource As Font
@@ -234,7 +234,7 @@ Partial Public Class GanttChartForm
     ''' Any mouse button opens the rename prompt with the current caption filled in. InputBox
     ''' returns an empty string on Cancel, and that empty string is stored as the caption.
     ''' </summary>
-    Private Sub OnOperationMouseDown(oper As Operation, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _ganttChart.OperationDblClick
+    Private Sub OnOperationDoubleClick(oper As Operation, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _ganttChart.OperationDblClick
         SetOperationCaption(oper, InputBox(GetLookupItem(203024), Me.Text, GetOperationCaption(oper)))
         RefreshGantt(GetPomGantt(Me))
     End Sub

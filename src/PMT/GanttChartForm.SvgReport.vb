@@ -10,7 +10,7 @@ Namespace PMT
         ''' DruckenSVG or StartProcess. Every piece is appended after the same separator item,
         ''' lookup 2424, so the order of the appends is the order of the elements in the file.
         ''' </summary>
-        Private Sub WriteReport(ByVal filePath As String)
+        Private Sub WriteSvgGantt(ByVal filePath As String)
             Dim barCount As Integer
             Dim unit As Integer, chartWidth As Integer, chartHeight As Integer
             Dim margin As Single

@@ -6,7 +6,7 @@ Partial Public Class GanttChartForm
     Inherits Form
 
 #Region "Events"
-    Private Sub OnSaveClick2(sender As Object, e As EventArgs) Handles _ganttChartSaveMenuItem.Click
+    Private Sub OnSaveSvgClick(sender As Object, e As EventArgs) Handles _ganttChartSaveMenuItem.Click
         Dim dlg As SaveFileDialog
         dlg = New SaveFileDialog
         _exportRequested = False
@@ -27,7 +27,7 @@ Partial Public Class GanttChartForm
             Return
         End If
         GetImageFormat(dlg.FilterIndex)
-        WriteReport(dlg.FileName)
+        WriteSvgGantt(dlg.FileName)
     End Sub
 
 #End Region

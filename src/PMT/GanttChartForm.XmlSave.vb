@@ -163,10 +163,10 @@ Partial Public Class GanttChartForm
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 
-    Private Sub OnExportClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _saveMenuItem.Click
+    Private Sub OnSaveClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _saveMenuItem.Click
         Dim Pfaddateiname As String
         Dim SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
-        SaveFileDialog1 = CType(GetFormValue(Me), System.Windows.Forms.SaveFileDialog)
+        SaveFileDialog1 = CType(GetSaveFileDialog(Me), System.Windows.Forms.SaveFileDialog)
         'Dialog veranlassen, um den Pfad einzugeben
         SetFileDialogDefaultExt(SaveFileDialog1, GetLookupItem(25320))
         SetFileDialogFilter(SaveFileDialog1, GetLookupItem(203056))

@@ -16,7 +16,7 @@ Partial Public Class GanttChartForm
             Me.WindowState = FormWindowState.Maximized
         End If
         Me.KeyPreview = True
-        ApplyGridFormatting(1)
+        LoadExample(1)
 
         With StatusStrip1
             .BackColor = Geometry.UiDefaults.LightBlueColor
