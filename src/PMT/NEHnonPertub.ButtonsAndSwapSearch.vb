@@ -77,7 +77,7 @@ Partial Class NEHnonPertub
 
    End Sub
 
-   Private Sub SafeRefreshForm(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+   Private Sub FocusOrderCountLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
 
       Try
          Me.OrderCountLabel.Select()
@@ -88,7 +88,7 @@ Partial Class NEHnonPertub
 
    End Sub
 
-   Private Sub UpdateButtonState(ByVal sender As Object, ByVal e As System.EventArgs) Handles AnkunftszeitenToolstripMenuItem.Click
+   Private Sub OnArrivalTimesClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AnkunftszeitenToolstripMenuItem.Click
 
       If Not IsExportEnabled Then
          IsExportEnabled = True
@@ -103,7 +103,7 @@ Partial Class NEHnonPertub
 
    End Sub
 
-   Private Sub FillGridRows(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnPlanaendern.Click
+   Private Sub SwapScheduleColumns(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnPlanaendern.Click
       Dim SourceCol As Integer
       Dim TargetCol As Integer
       Dim StartRow As Integer
@@ -124,7 +124,7 @@ Partial Class NEHnonPertub
 
    End Sub
 
-   Private Sub UpdateValueLabel(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnNPBerechnen.Click
+   Private Sub EvaluateSchedule(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnNPBerechnen.Click
       Dim ValueText As String
 
       ConfigureGrid()
@@ -140,7 +140,7 @@ Partial Class NEHnonPertub
 
    End Sub
 
-   Private Sub RunSimulation(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+   Private Sub SearchBestSwap(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
       Dim Machine As Integer
       Dim Product As Integer
       Dim Row As Integer
@@ -156,9 +156,9 @@ Partial Class NEHnonPertub
 
             ' Swap, evaluate, swap again: the swap is its own inverse, so the grid returns to its
             ' prior order before the next candidate is tried.
-            FillGridRows(Nothing, Nothing)
-            UpdateValueLabel(Nothing, Nothing)
-            FillGridRows(Nothing, Nothing)
+            SwapScheduleColumns(Nothing, Nothing)
+            EvaluateSchedule(Nothing, Nothing)
+            SwapScheduleColumns(Nothing, Nothing)
 
             ' Only a strictly lower total replaces the best, so ties keep the earlier order. With
             ' _averageLoad starting at 99999, the first total below that is always kept.
@@ -192,10 +192,10 @@ Partial Class NEHnonPertub
          Next
       Next
 
-      UpdateValueLabel(Nothing, Nothing)
+      EvaluateSchedule(Nothing, Nothing)
       ganttnp()
 
-      ' Overwrites the status set by UpdateValueLabel with the best total found.
+      ' Overwrites the status set by EvaluateSchedule with the best total found.
       Me.StatusLabel.Text = Localization.SharedState.ResultText & "" & CStr(_averageLoad)
 
    End Sub

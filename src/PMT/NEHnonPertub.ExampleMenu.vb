@@ -3,22 +3,22 @@ Partial Public Class NEHnonPertub
     Inherits Form
 
     ''' <summary>
-    ''' Each step button passes only its own number, 1 to 4, to FillGridCells.
+    ''' Each step button passes only its own number, 1 to 4, to LoadExample.
     ''' </summary>
-    Private Sub OnStep1Clicked(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        FillGridCells(1)
+    Private Sub OnExample1Click(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        LoadExample(1)
     End Sub
 
-    Private Sub OnStep2Clicked(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        FillGridCells(2)
+    Private Sub OnExample2Click(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub OnStep3Clicked(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        FillGridCells(3)
+    Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
 
-    Private Sub OnStep4Clicked(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
-        FillGridCells(4)
+    Private Sub OnExample4Click(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
+        LoadExample(4)
     End Sub
 
 End Class

@@ -9,7 +9,7 @@ Partial Public Class NEHnonPertub
     ''' other a no branch runs, so the grid keeps its previous size and _columnCount its previous
     ''' value.
     ''' </summary>
-    Private Sub FillGridCells(ByVal a As Integer)
+    Private Sub LoadExample(ByVal a As Integer)
         Dim grid As C1FlexGrid
         Dim j, o As Integer
 

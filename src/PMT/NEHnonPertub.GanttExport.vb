@@ -9,7 +9,7 @@ Namespace PMT
 Partial Public Class NEHnonPertub
     Inherits System.Windows.Forms.Form
 
-    Private Sub PopulateGrid(a As Object, b As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(a As Object, b As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
         If ContextMenuStrip1.SourceControl.Name = LookupByIndex(32502) Then
@@ -24,11 +24,11 @@ Partial Public Class NEHnonPertub
         ProcessGridIndexE(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub OnSaveClick(a As Object, b As EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(a As Object, b As EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
         POMGanttSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(a As Object, b As EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(a As Object, b As EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
         POMGanttKopieren()
     End Sub
 
@@ -94,7 +94,7 @@ Partial Public Class NEHnonPertub
 
     End Sub
 
-    Private Sub ApplyDefaultFonts(a As Object, b As EventArgs) Handles ZeichenVergroessernToolStripMenuItem.Click
+    Private Sub EnlargeDefaultFonts(a As Object, b As EventArgs) Handles ZeichenVergroessernToolStripMenuItem.Click
 
         Dim schriftgr As Single
         Dim defaultfont As Font
@@ -232,7 +232,7 @@ Partial Public Class NEHnonPertub
 
     End Sub
 
-    Private Sub HandleOperationMouseDown(a As Operation, b As MouseEventArgs) Handles PomGantt1.OperationDblClick
+    Private Sub OnOperationDoubleClick(a As Operation, b As MouseEventArgs) Handles PomGantt1.OperationDblClick
         ' InputBox returns an empty string on Cancel, and that string becomes the caption. Passing
         ' -1 for both positions keeps the default placement.
         a.Caption = InputBox(LookupByIndex(203024), Me.Text, a.Caption, -1, -1)

@@ -6,7 +6,7 @@ Partial Public Class NEHnonPertub
 
 #Region "Generer l'affichage de la GRID 1"
 
-    Private Sub OnFormLoad2(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         ReleaseExternalInstance(Me)
 
@@ -22,7 +22,7 @@ Partial Public Class NEHnonPertub
         fgSchedule.Cols.Count = 21
         fgSchedule.Rows.Count = 11
 
-        FillGridCells(1)
+        LoadExample(1)
 
         ' Val yields 0 for empty or non-numeric text, so the label loops below then run zero
         ' times; CInt rounds fractional entries.

@@ -6,7 +6,7 @@ Namespace PMT
 Partial Public Class NEHnonPertub
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleGridRefresh(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+    Private Sub RunNehStep(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
         Dim idx, jdx As Integer
         Dim rng As CellRange
         Dim pos As Integer

@@ -58,7 +58,7 @@ Partial Public Class NEHnonPertub
         Geometry.UiDefaults.ShowWarnings2 = False
     End Sub
 
-    Private Sub OnOpenButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles OeffnenToolStripMenuItem.Click
+    Private Sub OnOpenClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles OeffnenToolStripMenuItem.Click
         Dim Datafile As String, FileDialog As OpenFileDialog
 
         FileDialog = GetOpenFileDialog(Me)
