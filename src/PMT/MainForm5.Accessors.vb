@@ -42,7 +42,7 @@ Partial Class MainForm5
     Friend Shared Function GetKapaTextBox(target As Object) As System.Windows.Forms.TextBox
         Return DirectCast(target, MainForm5).NKapBox
     End Function
-    Friend Shared Function ExtractFormText(target As Object) As SaveFileDialog
+    Friend Shared Function GetSaveFileDialog(target As Object) As SaveFileDialog
         Return DirectCast(target, MainForm5).SaveFileDialog1
     End Function
 
@@ -51,7 +51,7 @@ Partial Class MainForm5
         Return DirectCast(target, LoginForm1).Label
     End Function
 
-    Friend Shared Sub ApplyHelperLayout(target As Object)
+    Friend Shared Sub ConfigureForm(target As Object)
         Global.Helpers.FlexGridHelpers.ConfigureFormControls(target)
     End Sub
 

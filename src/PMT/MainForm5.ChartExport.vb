@@ -12,15 +12,15 @@ Partial Public Class MainForm5
     ''' Acts on whichever grid opened the context menu, with the same looked-up value as the layout
     ''' action.
     ''' </summary>
-    Private Sub OnGridFormatClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         SetHelperValue(CType(GetContextMenuStrip1(Me).SourceControl, C1FlexGrid), ConvertIndexToValue(2540))
     End Sub
 
-    Private Sub OnGridLayoutClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         AssignHelperValue(CType(GetContextMenuStrip1(Me).SourceControl, C1FlexGrid), ConvertIndexToValue(2540))
     End Sub
 
-    Private Sub OnGridRangeApplied(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim rowCount As Integer = 0
         Dim colCount As Integer = 0
@@ -44,7 +44,7 @@ Partial Public Class MainForm5
 
     End Sub
 
-    Private Sub OnGridRangeSelected(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim rowCount As Integer = 0
         Dim colCount As Integer = 0
@@ -224,7 +224,7 @@ Partial Public Class MainForm5
 
     End Sub
 
-    Private Sub OnSaveChartAsClicked(sender As Object, e As EventArgs) Handles AddFlowSVGToolstripmenuitem.Click
+    Private Sub OnSaveSvgClick(sender As Object, e As EventArgs) Handles AddFlowSVGToolstripmenuitem.Click
 
         Dim metafile As Object
         Dim l_SaveFileDialog As System.Windows.Forms.SaveFileDialog

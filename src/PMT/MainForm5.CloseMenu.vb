@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class MainForm5
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoad(a As Object, b As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(a As Object, b As System.EventArgs) Handles EndeToolStripMenuItem.Click
         CloseForm(Me)
     End Sub
 End Class

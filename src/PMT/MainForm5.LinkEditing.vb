@@ -71,15 +71,15 @@ Partial Public Class MainForm5
         Return False
     End Function
 
-    Private Sub HandleModeOneClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+    Private Sub OnExample1Click(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         Call beispiel(1)
     End Sub
 
-    Private Sub HandleModeTwoClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+    Private Sub OnExample2Click(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         Call beispiel(2)
     End Sub
 
-    Private Sub HandleModeThreeClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+    Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         Call beispiel(3)
     End Sub
 

@@ -16,11 +16,11 @@ Partial Public Class MainForm5
     ''' diagram, menu and buttons. The NpTextBox value and the SystemGrid row labels take _rowCount
     ''' as it stands after beispiel(1) runs.
     ''' </summary>
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
         Dim i, j As Integer
 
         UiDefaults.TitleText = ConvertIndexToValue(32934)
-        ApplyHelperLayout(Me)
+        ConfigureForm(Me)
         ' With KeyPreview on, the form sees key events before the focused control does.
         Me.KeyPreview = True
 
@@ -244,7 +244,7 @@ Partial Public Class MainForm5
             AddHandler .MouseLeave, AddressOf FlexGridHelpers.Button_MouseLeave
         End With
 
-        ApplyCellStyles(Nothing, Nothing)
+        SizeGridColumns(Nothing, Nothing)
 
         glsys.Focus()
         ' Row 1 and column 2 must exist. Focus then moves to Button1, but the grid keeps this

@@ -28,7 +28,7 @@ Partial Public Class MainForm5
 
 #Region "Spaltenbreite"
 
-    Private Sub ApplyCellStyles(ByVal a As Object, ByVal b As EventArgs)
+    Private Sub SizeGridColumns(ByVal a As Object, ByVal b As EventArgs)
 
         Dim r As Integer
         Dim range As CellRange
@@ -132,7 +132,7 @@ Partial Public Class MainForm5
             glsys(_rowCount + 1, B) = _costs(B)
         Next
 
-        ApplyCellStyles(Nothing, Nothing)
+        SizeGridColumns(Nothing, Nothing)
         glsys.EndUpdate()
 
     End Sub
@@ -140,7 +140,7 @@ Partial Public Class MainForm5
 
 #Region "NeuEinlesen()/Speichern und Übergabe"
 
-    Private Sub ResetState(ByVal a As Object, ByVal b As EventArgs) Handles EditorToolStripMenuItem.Click
+    Private Sub OnEditorClick(ByVal a As Object, ByVal b As EventArgs) Handles EditorToolStripMenuItem.Click
         Dim count As Integer
 
         ' Values are pushed out before the dialog opens, so the editor works on the current data.
@@ -175,7 +175,7 @@ Partial Public Class MainForm5
 
         bild3()
         Button1.Text = "" & Localization.SharedState.ButtonSuffix
-        ApplyCellStyles(Nothing, Nothing)
+        SizeGridColumns(Nothing, Nothing)
 
     End Sub
 #End Region

@@ -208,8 +208,8 @@ Namespace PMT
         ''' <summary>
         ''' Re-applies the grid cell styles whenever the sizer layout changes.
         ''' </summary>
-        Private Sub OnLayoutChanged(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
-            ApplyCellStyles(Nothing, Nothing)
+        Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+            SizeGridColumns(Nothing, Nothing)
         End Sub
 
         Private Sub OnGridRangeSelected(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs)

@@ -2,11 +2,11 @@ Namespace PMT
 Partial Public Class MainForm5
     Inherits System.Windows.Forms.Form
 
-    Private Sub ExportClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
+    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim dialog As SaveFileDialog
         Dim fileName As String
 
-        dialog = CType(ExtractFormText(Me), SaveFileDialog)
+        dialog = CType(GetSaveFileDialog(Me), SaveFileDialog)
         SetDialogDefaultExt(dialog, ConvertIndexToValue(25320))
         SetDialogFilter(dialog, ConvertIndexToValue(33110))
         SetDialogTitle(dialog, Localization.SharedState.XmlFilter)

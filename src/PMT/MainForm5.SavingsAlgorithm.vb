@@ -4,7 +4,7 @@ Imports C1.Win.C1FlexGrid
 Namespace PMT
 Partial Public Class MainForm5
     Inherits System.Windows.Forms.Form
-    Private Sub BuildReport(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub RunSavingsAlgorithm(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim FirstKey As Integer
         Dim SecondKey As Integer
         Dim colorIndex As Integer
@@ -60,7 +60,7 @@ Partial Public Class MainForm5
         For k = 1 To _rowCount
             demands(k) = CInt(_costs(k))
         Next
-        ApplyCellStyles(Nothing, Nothing)
+        SizeGridColumns(Nothing, Nothing)
         Try
             _customerCount = CInt(GetDepotTextBox(Me).Text)
         Catch ex As Exception

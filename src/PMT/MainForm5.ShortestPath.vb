@@ -89,10 +89,10 @@ Partial Public Class MainForm5
             End Select
         End If
     End Sub
-    Private Sub OnRefreshClick(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+    Private Sub OnFormShown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         Me.Label1.Select()
     End Sub
-    Private Sub OnRefreshIntervalChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NKapBox.TextChanged
+    Private Sub OnNKapBoxTextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles NKapBox.TextChanged
         Try
             Me._exportLevel = Integer.Parse(Me.NKapBox.Text)
         Catch ex As Exception
@@ -100,7 +100,7 @@ Partial Public Class MainForm5
             Me._exportLevel = 10
         End Try
     End Sub
-    Private Sub OnWidthChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtDepot.TextChanged
+    Private Sub OnDepotTextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtDepot.TextChanged
         Try
             Me._customerCount = Integer.Parse(Me.txtDepot.Text)
         Catch ex As Exception

@@ -174,7 +174,7 @@ Namespace PMT
             Next
 
             bild3()
-            ApplyCellStyles(Nothing, Nothing)
+            SizeGridColumns(Nothing, Nothing)
         End Sub
 
     End Class
