@@ -18,41 +18,41 @@ Partial Public Class MainForm6
         AddHandler Me.Load, AddressOf HandleFormLoad
         AddHandler Me.Shown, AddressOf OnStartup
         AddHandler Me.KeyPress, AddressOf HandleKeyPressZoom
-        AddHandler Button1.Click, AddressOf HandleFormLoad2
-        AddHandler NetzplanToolStripMenuItem.Click, AddressOf OnFormLoad
-        AddHandler EndeToolStripMenuItem.Click, AddressOf InitializeLayout
-        AddHandler ÖffnenToolStripMenuItem.Click, AddressOf OpenButton_Click
-        AddHandler SpeichernToolStripMenuItem.Click, AddressOf SaveButton_Click
-        AddHandler FrühestmöglichToolStripMenuItem.Click, AddressOf UpdateDisplayMode
+        AddHandler Button1.Click, AddressOf RunCriticalPathStep
+        AddHandler NetzplanToolStripMenuItem.Click, AddressOf OnNetworkPlanClick
+        AddHandler EndeToolStripMenuItem.Click, AddressOf OnExitClick
+        AddHandler ÖffnenToolStripMenuItem.Click, AddressOf OnOpenClick
+        AddHandler SpeichernToolStripMenuItem.Click, AddressOf OnSaveClick
+        AddHandler FrühestmöglichToolStripMenuItem.Click, AddressOf SetEarliestMode
         AddHandler SpätestzulässigToolStripMenuItem.Click, AddressOf SetLatestMode
         AddHandler BeidesToolStripMenuItem.Click, AddressOf SetBothMode
         AddHandler glsys.ValidateEdit, AddressOf OnValidateEdit
         AddHandler glsys.KeyPressEdit, AddressOf NumeinFGKont
         AddHandler C1Sizer1.SplitterMoved, AddressOf ResizeGridColumns
         ' Grid context menu: copy, copy as TeX, save as Excel, print.
-        AddHandler KopierenToolStripMenuItem.Click, AddressOf RefreshGridRange
-        AddHandler TeXFormatInsClipboardToolStripMenuItem.Click, AddressOf ApplyGridRange
-        AddHandler ExcelDateiSpeichernToolStripMenuItem.Click, AddressOf ResetGridOptions
-        AddHandler DruckenToolStripMenuItem.Click, AddressOf SetGridOptionsOnShow
+        AddHandler KopierenToolStripMenuItem.Click, AddressOf OnCopyClick
+        AddHandler TeXFormatInsClipboardToolStripMenuItem.Click, AddressOf OnTexCopyClick
+        AddHandler ExcelDateiSpeichernToolStripMenuItem.Click, AddressOf OnExcelSaveClick
+        AddHandler DruckenToolStripMenuItem.Click, AddressOf OnPrintClick
         ' Network diagram context menu.
-        AddHandler afSVGToolStripMenuItem1.Click, AddressOf OnExportImageClick
+        AddHandler afSVGToolStripMenuItem1.Click, AddressOf OnSaveNetworkSvgClick
         AddHandler AddflowSpeichernImWMFFormatToolStripMenuItem.Click, AddressOf OnSaveChartImageClick
         AddHandler AddflowKopierenToolStripMenuItem.Click, AddressOf OnCopyChartClick
         AddHandler AddflowDruckenToolStripMenuItem.Click, AddressOf OnPrintChartClick
-        AddHandler AddflowKnotenVergrößern.Click, AddressOf ScrollDown
-        AddHandler AddflowKnotenVerkleinern.Click, AddressOf ScrollUp
-        AddHandler AddflowKnotenGroesse.SelectedIndexChanged, AddressOf SyncCellWidth
+        AddHandler AddflowKnotenVergrößern.Click, AddressOf EnlargeNodes
+        AddHandler AddflowKnotenVerkleinern.Click, AddressOf ShrinkNodes
+        AddHandler AddflowKnotenGroesse.SelectedIndexChanged, AddressOf OnNodeSizeChanged
         AddHandler AddFlow1.KeyDown, AddressOf HandleKeyShortcuts
         ' Gantt context menu.
-        AddHandler GanttChartSpeichernToolStripMenuItemSVG.Click, AddressOf OnSaveClick
+        AddHandler GanttChartSpeichernToolStripMenuItemSVG.Click, AddressOf OnSaveGanttSvgClick
         AddHandler GanttChartSpeichernToolStripMenuItem.Click, AddressOf OnSaveGanttClick
         AddHandler GanttChartkopierenToolStripMenuItem.Click, AddressOf OnCopyGanttClick
-        AddHandler GanttChartdruckenToolStripMenuItem.Click, AddressOf OnFormLoad2
+        AddHandler GanttChartdruckenToolStripMenuItem.Click, AddressOf OnPrintGanttClick
         AddHandler ZeichenVergrößernToolStripMenuItem.Click, AddressOf GrowFontStyles
         AddHandler ZeichenVerkleinernToolStripMenuItem.Click, AddressOf ShrinkFontStyles
-        AddHandler PomGantt1.OperationClick, AddressOf HandleOperationMouseDown
+        AddHandler PomGantt1.OperationClick, AddressOf OnOperationClick
         AddHandler PomGantt1.Resize, AddressOf gantVu_Resize
-        AddHandler TabControl1.SelectedIndexChanged, AddressOf ResetGridFlags
+        AddHandler TabControl1.SelectedIndexChanged, AddressOf OnTabSelectedIndexChanged
     End Sub
 #End Region
 
@@ -172,11 +172,11 @@ Partial Public Class MainForm6
 #End Region
 
 #Region "String pool and text"
-    Friend Shared Function ResolveExternalObject(index As Integer) As String
+    Friend Shared Function LookupString(index As Integer) As String
         Return StringResources.IndexLookup.GetString(index)
     End Function
     ''' <summary>A number as SVG writes it: with a decimal point.</summary>
-    Friend Shared Function DelegateToHelper(text As Object) As String
+    Friend Shared Function CommaToPoint(text As Object) As String
         Return CStr(text).Replace(",", ".")
     End Function
     ''' <summary>A prompt, title or number as the input box takes it.</summary>
@@ -290,11 +290,11 @@ Partial Public Class MainForm6
         Return DirectCast(target, Lassalle.Flow.Item).DrawColor
     End Function
     ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
-    Friend Shared Sub RunSupportRoutine(form As Object)
+    Friend Shared Sub CenterForm(form As Object)
         PMT.pomall.Zentrier(form)
     End Sub
     ''' <summary>Colours of the menus (pomall.UpdateClsMenuRendererColors).</summary>
-    Friend Shared Sub RunSupportInit()
+    Friend Shared Sub UpdateMenuRendererColors()
         PMT.pomall.UpdateClsMenuRendererColors()
     End Sub
     ''' <summary>The program's forms (GetDefaultScreen).</summary>
@@ -306,16 +306,16 @@ Partial Public Class MainForm6
         Return GetEditor(forms)
     End Function
     ' Grid jobs of the context menu, joined to pomall's.
-    Friend Shared Sub SetDynamicCell(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGrid(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
-    Friend Shared Sub InvokeDynamicCell(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGridAsTex(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
-    Friend Shared Sub InvokeDynamicAction(grid As Object, workbook As Object)
+    Friend Shared Sub SaveGridAsExcel(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
-    Friend Shared Sub SetDynamicValue(grid As Object, title As Object)
+    Friend Shared Sub PrintGrid(grid As Object, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
 #End Region

@@ -7,14 +7,14 @@ Namespace PMT
     Partial Public Class MainForm6
         Inherits Form
 
-        Private Sub HandleFormLoad2(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub RunCriticalPathStep(ByVal sender As Object, ByVal e As EventArgs)
             Dim activity, peer, linkNo, driver, isolatedFound As Integer
             Dim linked(20) As Integer
             Dim message As String
 
             ' The caption of this button is the only record of which step comes next, so changing
             ' any of the caption strings changes which branch a click runs.
-            If CompareStrings(GetButtonText(GetButton1(Me)), ConcatStrings(ResolveExternalObject(5418), SharedState.StartCaption), False) = 0 Then
+            If CompareStrings(GetButtonText(GetButton1(Me)), ConcatStrings(LookupString(5418), SharedState.StartCaption), False) = 0 Then
                 ResetGantt(ReadGanttView(Me))
                 RefreshGantt(ReadGanttView(Me))
                 ' Every activity's early and late values are set back to zero here, so the forward
@@ -54,7 +54,7 @@ Namespace PMT
                     ' pass needs every successor's late start.
                     For peer = 1 To UiDefaults.Durations(activity)
                         If UiDefaults.PredecessorTable(activity, peer) >= activity Then
-                            message = CStr(ResolveExternalObject(176718))
+                            message = CStr(LookupString(176718))
                             ShowMessageBox(message, MsgBoxStyle.Critical, GetFormTitle(Me))
                             Exit Sub
                         End If
@@ -71,7 +71,7 @@ Namespace PMT
                     End If
                 Next
                 isolatedFound = 0
-                message = CStr(ResolveExternalObject(176878))
+                message = CStr(LookupString(176878))
                 For activity = 1 To ItemCount
                     If linked(activity) = 0 Then
                         isolatedFound = 1
@@ -85,11 +85,11 @@ Namespace PMT
                     Exit Sub
                 End If
 
-                SetButtonText(GetButton1(Me), ConcatStrings(ResolveExternalObject(5418), SharedState.ForwardPassCaption))
+                SetButtonText(GetButton1(Me), ConcatStrings(LookupString(5418), SharedState.ForwardPassCaption))
                 ' The next click starts the forward pass.
                 bild3(0)
 
-            ElseIf CompareStrings(GetButtonText(GetButton1(Me)), ConcatStrings(ResolveExternalObject(5418), SharedState.ForwardPassCaption), False) = 0 Then
+            ElseIf CompareStrings(GetButtonText(GetButton1(Me)), ConcatStrings(LookupString(5418), SharedState.ForwardPassCaption), False) = 0 Then
                 ' Forward pass, one activity per click
                 _columnCount = 1
                 _highlightLeftColumn = True
@@ -101,28 +101,28 @@ Namespace PMT
                 If UiDefaults.Durations(LastIndex) = 0 Then
                     ColumnStarts(LastIndex) = 0.0F
                 End If
-                AddGridItem(ReadSecondList(Me), ConcatThreeStrings(SharedState.ActivityHeading, ResolveExternalObject(2248), UiDefaults.LabelTexts(LastIndex)))
+                AddGridItem(ReadSecondList(Me), ConcatThreeStrings(SharedState.ActivityHeading, LookupString(2248), UiDefaults.LabelTexts(LastIndex)))
                 If UiDefaults.Durations(LastIndex) = 0 Then
                     AddGridItem(ReadSecondList(Me), SharedState.NoPredecessorsText)
                     BottomLeftValues(LastIndex) = ColumnStarts(LastIndex) + UiDefaults.Factors(LastIndex)
                     SetGridCell(ReadResultPanel(Me), LastIndex, 1, FormatValue(ColumnStarts(LastIndex), ""))
                     Dim firstStartCell As CellRange = GetGridCellRange(ReadResultPanel(Me), LastIndex, 1)
                     SetCellStyleBackColor(firstStartCell.StyleNew, _colorPalette(1))
-                    AddGridItem(ReadSecondList(Me), ConcatFourStrings(SharedState.EarlyStartLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(177004)))
-                    AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyFinishLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5690), FormatValue(BottomLeftValues(LastIndex), "")}))
+                    AddGridItem(ReadSecondList(Me), ConcatFourStrings(SharedState.EarlyStartLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(177004)))
+                    AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyFinishLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(5690), FormatValue(BottomLeftValues(LastIndex), "")}))
                 End If
                 If UiDefaults.Durations(LastIndex) > 0 Then
-                    AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.ComputeHeading, ResolveExternalObject(2248), SharedState.EarlyStartLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(57464)}))
+                    AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.ComputeHeading, LookupString(2248), SharedState.EarlyStartLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(57464)}))
                 End If
                 For linkNo = 1 To UiDefaults.Durations(LastIndex)
                     peer = UiDefaults.PredecessorTable(LastIndex, linkNo)
-                    AddGridItem(ReadSecondList(Me), ConcatFourStrings(SharedState.PredecessorLabel, ResolveExternalObject(2248), UiDefaults.LabelTexts(peer), ResolveExternalObject(2656)))
+                    AddGridItem(ReadSecondList(Me), ConcatFourStrings(SharedState.PredecessorLabel, LookupString(2248), UiDefaults.LabelTexts(peer), LookupString(2656)))
                     ' For a negative lag, the text piece placed between the finish and the lag is
                     ' left out, and the formatted lag keeps its own sign.
                     If UiDefaults.Slots(peer, LastIndex) >= 0.0F Then
-                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyFinishLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(peer), ResolveExternalObject(50838), SharedState.LagLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(peer), ResolveExternalObject(5734), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5690), FormatValue(BottomLeftValues(peer), ""), ResolveExternalObject(50796), FormatValue(UiDefaults.Slots(peer, LastIndex), ""), ResolveExternalObject(44742), FormatValue(BottomLeftValues(peer) + UiDefaults.Slots(peer, LastIndex), "")}))
+                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyFinishLabel, LookupString(54468), UiDefaults.LabelTexts(peer), LookupString(50838), SharedState.LagLabel, LookupString(54468), UiDefaults.LabelTexts(peer), LookupString(5734), UiDefaults.LabelTexts(LastIndex), LookupString(5690), FormatValue(BottomLeftValues(peer), ""), LookupString(50796), FormatValue(UiDefaults.Slots(peer, LastIndex), ""), LookupString(44742), FormatValue(BottomLeftValues(peer) + UiDefaults.Slots(peer, LastIndex), "")}))
                     Else
-                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyFinishLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(peer), ResolveExternalObject(50838), SharedState.LagLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(peer), ResolveExternalObject(5734), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5690), FormatValue(BottomLeftValues(peer), ""), FormatValue(UiDefaults.Slots(peer, LastIndex), ""), ResolveExternalObject(44742), FormatValue(BottomLeftValues(peer) + UiDefaults.Slots(peer, LastIndex), "")}))
+                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyFinishLabel, LookupString(54468), UiDefaults.LabelTexts(peer), LookupString(50838), SharedState.LagLabel, LookupString(54468), UiDefaults.LabelTexts(peer), LookupString(5734), UiDefaults.LabelTexts(LastIndex), LookupString(5690), FormatValue(BottomLeftValues(peer), ""), FormatValue(UiDefaults.Slots(peer, LastIndex), ""), LookupString(44742), FormatValue(BottomLeftValues(peer) + UiDefaults.Slots(peer, LastIndex), "")}))
                     End If
                     ' The early start is the largest predecessor finish plus lag. For example, a
                     ' predecessor finishing at 5 with lag 2 gives 7, and one finishing at 6 with
@@ -145,23 +145,23 @@ Namespace PMT
                 Dim finishCell As CellRange = GetGridCellRange(ReadResultPanel(Me), LastIndex, 2)
                 SetCellStyleBackColor(finishCell.StyleNew, _colorPalette(2))
                 If UiDefaults.Durations(LastIndex) > 0 Then
-                    AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyStartLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5690), FormatValue(ColumnStarts(LastIndex), "")}))
-                    AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyFinishLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5690), FormatValue(BottomLeftValues(driver) + UiDefaults.Slots(driver, LastIndex), ""), ResolveExternalObject(50796), FormatValue(UiDefaults.Factors(LastIndex), ""), ResolveExternalObject(44742), FormatValue(BottomLeftValues(LastIndex), "")}))
+                    AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyStartLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(5690), FormatValue(ColumnStarts(LastIndex), "")}))
+                    AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.EarlyFinishLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(5690), FormatValue(BottomLeftValues(driver) + UiDefaults.Slots(driver, LastIndex), ""), LookupString(50796), FormatValue(UiDefaults.Factors(LastIndex), ""), LookupString(44742), FormatValue(BottomLeftValues(LastIndex), "")}))
                 End If
                 If LastIndex = ItemCount Then
-                    SetButtonText(GetButton1(Me), ConcatStrings(ResolveExternalObject(5418), SharedState.BackwardPassCaption))
+                    SetButtonText(GetButton1(Me), ConcatStrings(LookupString(5418), SharedState.BackwardPassCaption))
                     ' Setting the index one past the last activity makes the first backward click
                     ' step down onto the last activity.
                     LastIndex = ItemCount + 1
                 End If
 
-            ElseIf CompareStrings(GetButtonText(GetButton1(Me)), ConcatStrings(ResolveExternalObject(5418), SharedState.BackwardPassCaption), False) = 0 Then
+            ElseIf CompareStrings(GetButtonText(GetButton1(Me)), ConcatStrings(LookupString(5418), SharedState.BackwardPassCaption), False) = 0 Then
                 ' Backward pass, one activity per click
                 SetRowCollectionCount(GetGridRows(ReadSecondList(Me)), 1)
                 ' After activity 1 has been handled, one more click only moves on to the float
                 ' step.
                 If LastIndex = 1 Then
-                    SetButtonText(GetButton1(Me), ConcatStrings(ResolveExternalObject(5418), SharedState.CriticalPathCaption))
+                    SetButtonText(GetButton1(Me), ConcatStrings(LookupString(5418), SharedState.CriticalPathCaption))
                 Else
                     LastIndex = LastIndex - 1
                     _highlightLeftColumn = False
@@ -170,7 +170,7 @@ Namespace PMT
                         _rowCount = -1
                         ' For an activity with no successors, the user may type a late finish. The
                         ' activity's early finish is offered as the default.
-                        message = CStr(ShowInputBox(ToStringValue(ConcatStrings(SharedState.LateFinishPrompt, ResolveExternalObject(2656))), ToStringValue(GetFormTitle(Me)), ToStringValue(BottomLeftValues(LastIndex)), -1, -1))
+                        message = CStr(ShowInputBox(ToStringValue(ConcatStrings(SharedState.LateFinishPrompt, LookupString(2656))), ToStringValue(GetFormTitle(Me)), ToStringValue(BottomLeftValues(LastIndex)), -1, -1))
                         message = CStr(DispatchSupportQuery(message))
                         ' An empty answer uses the early finish. An answer that is neither empty
                         ' nor numeric leaves the value zeroed at the start.
@@ -183,25 +183,25 @@ Namespace PMT
                         Dim endCell As CellRange = GetGridCellRange(ReadResultPanel(Me), LastIndex, 4)
                         SetCellStyleBackColor(endCell.StyleNew, _colorPalette(4))
                     End If
-                    AddGridItem(ReadSecondList(Me), ConcatThreeStrings(SharedState.ActivityHeading, ResolveExternalObject(2248), UiDefaults.LabelTexts(LastIndex)))
+                    AddGridItem(ReadSecondList(Me), ConcatThreeStrings(SharedState.ActivityHeading, LookupString(2248), UiDefaults.LabelTexts(LastIndex)))
                     If UiDefaults.ChildCounts(LastIndex) = 0 Then
                         AddGridItem(ReadSecondList(Me), SharedState.NoSuccessorsText)
-                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateFinishLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5690), FormatValue(BottomRightValues(LastIndex), "")}))
-                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateStartLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5690), FormatValue(BottomRightValues(LastIndex) - UiDefaults.Factors(LastIndex), "")}))
+                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateFinishLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(5690), FormatValue(BottomRightValues(LastIndex), "")}))
+                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateStartLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(5690), FormatValue(BottomRightValues(LastIndex) - UiDefaults.Factors(LastIndex), "")}))
                     End If
                     If UiDefaults.ChildCounts(LastIndex) > 0 Then
                         ' This large starting value lets the first successor always replace it,
                         ' and the smallest value that follows wins.
                         BottomRightValues(LastIndex) = 9999999.0F
-                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.ComputeHeading, ResolveExternalObject(2248), SharedState.LateFinishLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(57464)}))
+                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.ComputeHeading, LookupString(2248), SharedState.LateFinishLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(57464)}))
                     End If
                     For linkNo = 1 To UiDefaults.ChildCounts(LastIndex)
                         peer = UiDefaults.Ranks(LastIndex, linkNo)
-                        AddGridItem(ReadSecondList(Me), ConcatFourStrings(SharedState.SuccessorLabel, ResolveExternalObject(2248), UiDefaults.LabelTexts(peer), ResolveExternalObject(2656)))
+                        AddGridItem(ReadSecondList(Me), ConcatFourStrings(SharedState.SuccessorLabel, LookupString(2248), UiDefaults.LabelTexts(peer), LookupString(2656)))
                         If UiDefaults.Slots(LastIndex, peer) >= 0.0F Then
-                            AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateStartLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(peer), ResolveExternalObject(177014), SharedState.LagLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5734), UiDefaults.LabelTexts(peer), ResolveExternalObject(5690), FormatValue(LateStart(peer), ""), ResolveExternalObject(33012), FormatValue(UiDefaults.Slots(LastIndex, peer), ""), ResolveExternalObject(44742), FormatValue(LateStart(peer) - UiDefaults.Slots(LastIndex, peer), "")}))
+                            AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateStartLabel, LookupString(54468), UiDefaults.LabelTexts(peer), LookupString(177014), SharedState.LagLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(5734), UiDefaults.LabelTexts(peer), LookupString(5690), FormatValue(LateStart(peer), ""), LookupString(33012), FormatValue(UiDefaults.Slots(LastIndex, peer), ""), LookupString(44742), FormatValue(LateStart(peer) - UiDefaults.Slots(LastIndex, peer), "")}))
                         Else
-                            AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateStartLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(peer), ResolveExternalObject(177014), SharedState.LagLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5734), UiDefaults.LabelTexts(peer), ResolveExternalObject(5690), FormatValue(LateStart(peer), ""), ResolveExternalObject(50796), FormatValue(UiDefaults.Slots(LastIndex, peer) * -1.0F, ""), ResolveExternalObject(44742), FormatValue(LateStart(peer) - UiDefaults.Slots(LastIndex, peer), "")}))
+                            AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateStartLabel, LookupString(54468), UiDefaults.LabelTexts(peer), LookupString(177014), SharedState.LagLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(5734), UiDefaults.LabelTexts(peer), LookupString(5690), FormatValue(LateStart(peer), ""), LookupString(50796), FormatValue(UiDefaults.Slots(LastIndex, peer) * -1.0F, ""), LookupString(44742), FormatValue(LateStart(peer) - UiDefaults.Slots(LastIndex, peer), "")}))
                         End If
                         ' The late finish is the smallest of each successor's late start minus its
                         ' lag. For example, a late start of 10 with lag 2 gives 8, and 9 with lag
@@ -223,12 +223,12 @@ Namespace PMT
                     Dim lateStartCell As CellRange = GetGridCellRange(ReadResultPanel(Me), LastIndex, 3)
                     SetCellStyleBackColor(lateStartCell.StyleNew, _colorPalette(3))
                     If UiDefaults.ChildCounts(LastIndex) > 0 Then
-                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateFinishLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5690), FormatValue(BottomRightValues(LastIndex), "")}))
-                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateStartLabel, ResolveExternalObject(54468), UiDefaults.LabelTexts(LastIndex), ResolveExternalObject(5690), FormatValue(LateStart(driver) - UiDefaults.Slots(LastIndex, driver), ""), ResolveExternalObject(33012), FormatValue(UiDefaults.Factors(LastIndex), ""), ResolveExternalObject(44742), FormatValue(LateStart(LastIndex), "")}))
+                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateFinishLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(5690), FormatValue(BottomRightValues(LastIndex), "")}))
+                        AddGridItem(ReadSecondList(Me), ConcatStrings(New String() {SharedState.LateStartLabel, LookupString(54468), UiDefaults.LabelTexts(LastIndex), LookupString(5690), FormatValue(LateStart(driver) - UiDefaults.Slots(LastIndex, driver), ""), LookupString(33012), FormatValue(UiDefaults.Factors(LastIndex), ""), LookupString(44742), FormatValue(LateStart(LastIndex), "")}))
                     End If
                 End If
 
-            ElseIf CompareStrings(GetButtonText(GetButton1(Me)), ConcatStrings(ResolveExternalObject(5418), SharedState.CriticalPathCaption), False) = 0 Then
+            ElseIf CompareStrings(GetButtonText(GetButton1(Me)), ConcatStrings(LookupString(5418), SharedState.CriticalPathCaption), False) = 0 Then
                 ' Total float and critical activities
                 Dim floatColumn As CellRange = GetCellRange13(ReadResultPanel(Me), 1, 5, ItemCount, 5)
                 SetCellStyleBackColor(floatColumn.StyleNew, GetAliceBlueColor())
@@ -249,7 +249,7 @@ Namespace PMT
                     ' share a positive float.
                     If TotalFloat(activity) = _maxValue Then
                         Dim floatCell As CellRange = GetCellRange13(ReadResultPanel(Me), activity, 5, activity, 5)
-                        floatCell.Style = CType(GetCellStyleByName(GetGridStyles(ReadResultPanel(Me)), ResolveExternalObject(42252)), CellStyle)
+                        floatCell.Style = CType(GetCellStyleByName(GetGridStyles(ReadResultPanel(Me)), LookupString(42252)), CellStyle)
                     End If
                 Next
                 _showLabels = True
@@ -264,7 +264,7 @@ Namespace PMT
                 SelectTabPage(ReadTabControl(Me), 1)
                 ' Restoring the start caption makes the next click reset everything and begin
                 ' again.
-                SetButtonText(GetButton1(Me), ConcatStrings(ResolveExternalObject(5418), SharedState.StartCaption))
+                SetButtonText(GetButton1(Me), ConcatStrings(LookupString(5418), SharedState.StartCaption))
                 bild3(0)
             End If
         End Sub

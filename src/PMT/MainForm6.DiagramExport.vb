@@ -24,49 +24,49 @@ Partial Public Class MainForm6
 
     End Sub
 
-    Private Sub SetGridOptionsOnShow(ByVal sender As Object, ByVal e As EventArgs)
-        Call SetDynamicValue(CType(ContextMenu1.SourceControl, C1FlexGrid), ResolveExternalObject(2540))
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs)
+        Call PrintGrid(CType(ContextMenu1.SourceControl, C1FlexGrid), LookupString(2540))
 
     End Sub
 
-    Private Sub ResetGridOptions(ByVal sender As Object, ByVal e As EventArgs)
-        Call InvokeDynamicAction(CType(ContextMenu1.SourceControl, C1FlexGrid), ResolveExternalObject(2540))
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As EventArgs)
+        Call SaveGridAsExcel(CType(ContextMenu1.SourceControl, C1FlexGrid), LookupString(2540))
     End Sub
 
-    Private Sub RefreshGridRange(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim idx As Integer
         Dim idz As Integer
         ' The menu's source grid is picked by its Name. If no name matches, both counts stay 0 and
         ' 0,0 is passed on.
-        If ContextMenu1.SourceControl.Name = ResolveExternalObject(32454) Then
+        If ContextMenu1.SourceControl.Name = LookupString(32454) Then
             idx = SecondList.Rows.Count
             idz = SecondList.Cols.Count
-        ElseIf ContextMenu1.SourceControl.Name = ResolveExternalObject(1318) Then
+        ElseIf ContextMenu1.SourceControl.Name = LookupString(1318) Then
             idx = SystemPanel.Rows.Count
             idz = SystemPanel.Cols.Count
-        ElseIf ContextMenu1.SourceControl.Name = ResolveExternalObject(4756) Then
+        ElseIf ContextMenu1.SourceControl.Name = LookupString(4756) Then
             idx = ResultPanel.Rows.Count
             idz = ResultPanel.Cols.Count
         End If
         ' The cast requires the menu to have been opened on a C1FlexGrid.
-        Call SetDynamicCell(CType(ContextMenu1.SourceControl, C1FlexGrid), idx, idz)
+        Call CopyGrid(CType(ContextMenu1.SourceControl, C1FlexGrid), idx, idz)
     End Sub
 
-    Private Sub ApplyGridRange(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As EventArgs)
         ' If no branch matches, idx and idz are both passed as 0.
         Dim idx As Integer = 0
         Dim idz As Integer
-        If ContextMenu1.SourceControl.Name = ResolveExternalObject(32454) Then
+        If ContextMenu1.SourceControl.Name = LookupString(32454) Then
             idx = SecondList.Rows.Count
             idz = SecondList.Cols.Count
-        ElseIf ContextMenu1.SourceControl.Name = ResolveExternalObject(1318) Then
+        ElseIf ContextMenu1.SourceControl.Name = LookupString(1318) Then
             idx = SystemPanel.Rows.Count
             idz = SystemPanel.Cols.Count
-        ElseIf ContextMenu1.SourceControl.Name = ResolveExternalObject(4756) Then
+        ElseIf ContextMenu1.SourceControl.Name = LookupString(4756) Then
             idx = ResultPanel.Rows.Count
             idz = ResultPanel.Cols.Count
         End If
-        Call InvokeDynamicCell(CType(ContextMenu1.SourceControl, C1FlexGrid), idx, idz)
+        Call CopyGridAsTex(CType(ContextMenu1.SourceControl, C1FlexGrid), idx, idz)
     End Sub
 
 
@@ -159,9 +159,9 @@ Partial Public Class MainForm6
         Dim afFiletype As Integer
 
         ChartSave = New System.Windows.Forms.SaveFileDialog
-        ChartSave.Filter = ResolveExternalObject(24948)
-        ChartSave.DefaultExt = ResolveExternalObject(2622)
-        ChartSave.FileName = ResolveExternalObject(2632)
+        ChartSave.Filter = LookupString(24948)
+        ChartSave.DefaultExt = LookupString(2622)
+        ChartSave.FileName = LookupString(2632)
         ChartSave.OverwritePrompt = True
         ChartSave.CheckPathExists = True
         ChartSave.RestoreDirectory = False
@@ -215,14 +215,14 @@ Partial Public Class MainForm6
         Call Me.afChartSpeichern()
     End Sub
 
-    Private Sub OnExportImageClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnSaveNetworkSvgClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim FlowSave As System.Windows.Forms.SaveFileDialog
         Dim dialog As System.Windows.Forms.DialogResult
 
         FlowSave = New System.Windows.Forms.SaveFileDialog
-        FlowSave.Filter = ResolveExternalObject(35726)
-        FlowSave.DefaultExt = ResolveExternalObject(22030)
-        FlowSave.FileName = ResolveExternalObject(177022) & Localization.SharedState.CurrentFileTitle
+        FlowSave.Filter = LookupString(35726)
+        FlowSave.DefaultExt = LookupString(22030)
+        FlowSave.FileName = LookupString(177022) & Localization.SharedState.CurrentFileTitle
         FlowSave.OverwritePrompt = True
         FlowSave.CheckPathExists = True
         FlowSave.RestoreDirectory = False
@@ -237,7 +237,7 @@ Partial Public Class MainForm6
             Exit Sub
         End If
 
-        Call SaveDiagramReport(FlowSave.FileName)
+        Call WriteSvgNetwork(FlowSave.FileName)
         ' This opens the saved file in its associated application. It runs only if the save did
         ' not throw.
         Call Process.Start(FlowSave.FileName)

@@ -6,7 +6,7 @@ Partial Class MainForm6
     ''' The signature matches EventHandler, so this can be attached to any standard event; sender
     ''' and e are not read.
     ''' </summary>
-    Private Sub InitializeLayout(sender As Object, e As EventArgs)
+    Private Sub OnExitClick(sender As Object, e As EventArgs)
         DisposeComponent(Me)
         CloseForm(Me)
     End Sub

@@ -37,7 +37,7 @@ Partial Public Class MainForm6
         SetOperationShadowWidth(GetOperationProperties(grafico.Defaults), 0)
         SetOperationAllowDragging(GetOperationProperties(grafico.Defaults), POMGantt.DragTypes.UnRestricted)
         SetChartUnits(GetChartProperties(grafico.Defaults), GanttProperties.DateUnits.Hours)
-        SetTickDateFormat(GetMajorTickStep(GetChartProperties(grafico.Defaults)), ResolveExternalObject(21776))
+        SetTickDateFormat(GetMajorTickStep(GetChartProperties(grafico.Defaults)), LookupString(21776))
         SetTickLabelSpacing(GetChartProperties(grafico.Defaults), 7)
         SetChartCaptionX(GetChartProperties(grafico.Defaults), Global.Localization.SharedState.XAxisCaption)
         SetTickLabelShift(GetMajorTickStep(GetChartProperties(grafico.Defaults)), 0)
@@ -50,7 +50,7 @@ Partial Public Class MainForm6
 
         SetResourceCapacityPen(GetResourceProperties(grafico.Defaults), Pens.YellowGreen)
         SetResourceLoadPen(GetResourceProperties(grafico.Defaults), Pens.Red)
-        SetResourceLoadFormat(GetResourceProperties(grafico.Defaults), ResolveExternalObject(2254))
+        SetResourceLoadFormat(GetResourceProperties(grafico.Defaults), LookupString(2254))
         SetResourceLoadBrush(GetResourceProperties(grafico.Defaults), Brushes.Red)
         SetResourceInvalidLoadPen(GetResourceProperties(grafico.Defaults), Pens.Red)
         SetResourceInvalidLoadBrush(GetResourceProperties(grafico.Defaults), Brushes.Red)
@@ -159,7 +159,7 @@ Partial Public Class MainForm6
             SetOperationHeight(totalType, 0)
             SetOperationShadowWidth(totalType, 0)
 
-            CreateGanttResource(grafico, CStr(ItemCount + 1), ResolveExternalObject(21808))
+            CreateGanttResource(grafico, CStr(ItemCount + 1), LookupString(21808))
             ' r is ItemCount + 1 here because the early-bar loop above has just finished, and mode
             ' 2 always runs that loop. The total bar therefore lands on the resource created on
             ' the line above. Moving or reusing r between the two breaks that link.

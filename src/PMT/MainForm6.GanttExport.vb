@@ -8,7 +8,7 @@ Partial Public Class MainForm6
 
     Private Start() As Single
 
-    Private Sub OnSaveClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnSaveGanttSvgClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         Dim mySFD As New SaveFileDialog
         SaveRequested = False
         With mySFD
@@ -23,7 +23,7 @@ Partial Public Class MainForm6
         If mySFD.ShowDialog(Me) <> DialogResult.OK Then : Exit Sub : End If
         If Not GetControlVisible(ReadGanttView(Me)) Then : Exit Sub : End If
         ReadGanttView(Me)
-        WriteReportFile(mySFD.FileName)
+        WriteSvgGantt(mySFD.FileName)
     End Sub
 
     Public Sub POMGanttSpeichern()

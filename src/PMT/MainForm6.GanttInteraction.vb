@@ -13,7 +13,7 @@ Partial Public Class MainForm6
     ''' <summary>
     ''' Colors the operations linked to the clicked one light blue and lets them be dragged freely.
     ''' </summary>
-    Private Sub HandleOperationMouseDown(ByVal op As Operation, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub OnOperationClick(ByVal op As Operation, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim opColor As Color
         Dim i, j, k, n As Integer
         Dim o, p, s, u As Integer
@@ -96,7 +96,7 @@ Partial Public Class MainForm6
         _elapsedTime = currentHeight
     End Sub
 
-    Private Sub ScrollDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EnlargeNodes(ByVal sender As Object, ByVal e As System.EventArgs)
         ' At the last entry nothing changes and the diagram is not rebuilt.
         If cbAddflowSize.SelectedIndex < cbAddflowSize.Items.Count - 1 Then
             cbAddflowSize.SelectedIndex = cbAddflowSize.SelectedIndex + 1
@@ -104,14 +104,14 @@ Partial Public Class MainForm6
         End If
     End Sub
 
-    Private Sub ScrollUp(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShrinkNodes(ByVal sender As Object, ByVal e As System.EventArgs)
         If cbAddflowSize.SelectedIndex > 0 Then
             cbAddflowSize.SelectedIndex = cbAddflowSize.SelectedIndex - 1
             bild3(0)
         End If
     End Sub
 
-    Private Sub SyncCellWidth(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnNodeSizeChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim newWidth As Single
 
         ' Val gives 0 when the text is not numeric.
@@ -122,7 +122,7 @@ Partial Public Class MainForm6
         DocumentView.DroppedDown = False
     End Sub
 
-    Private Sub ResetGridFlags(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnTabSelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         If TabControl1.SelectedTab.Name = "" Then
         End If
         If TabControl1.SelectedTab.Name = "" Then

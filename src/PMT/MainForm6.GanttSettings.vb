@@ -89,7 +89,7 @@ Partial Public Class MainForm6
         RefreshGantt(ReadGanttView(Me))
     End Sub
 
-    Private Sub UpdateDisplayMode(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SetEarliestMode(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Exactly one of the three menu items stays checked, matching ScheduleMode.
         SetMenuChecked(ReadEarliestMenuItem(Me), True)
         SetMenuChecked(ReadLatestMenuItem(Me), False)

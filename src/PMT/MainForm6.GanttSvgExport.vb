@@ -14,7 +14,7 @@ Partial Public Class MainForm6
         POMGanttSpeichern()
     End Sub
 
-    Private Sub WriteReportFile(ByVal datei As String)
+    Private Sub WriteSvgGantt(ByVal datei As String)
         Dim nr, zeilenHoehe, breite, hoehe As Integer
         Dim xStart As Single
         Dim kopf, stil, defs, rahmen, fuss, svg, zeile As String
@@ -90,7 +90,7 @@ Partial Public Class MainForm6
             ' its row.
             yOben = (nr + 1 - 0.9) / ItemCount * hoehe
             balkenHoehe = ((nr + 1 - 0.1) / ItemCount * hoehe - yOben) * 1
-            zeile = "" & StringToText(farbe) & "" & DelegateToHelper(xLinks.ToString()) & "" & DelegateToHelper(yOben.ToString()) & "" & DelegateToHelper((xRechts - xLinks).ToString()) & "" & DelegateToHelper(balkenHoehe.ToString()) & ""
+            zeile = "" & StringToText(farbe) & "" & CommaToPoint(xLinks.ToString()) & "" & CommaToPoint(yOben.ToString()) & "" & CommaToPoint((xRechts - xLinks).ToString()) & "" & CommaToPoint(balkenHoehe.ToString()) & ""
             svg = svg & "" & zeile
             xMitte = (xRechts + xLinks) / 2
             yText = (nr + 1 - 0.5) * zeilenHoehe
@@ -99,14 +99,14 @@ Partial Public Class MainForm6
             ' below the row centre.
             If xRechts > xLinks Then
                 yText = yText + 12
-                zeile = "" & DelegateToHelper(xMitte.ToString()) & "" & DelegateToHelper(yText.ToString()) & "" & beschriftung & ""
+                zeile = "" & CommaToPoint(xMitte.ToString()) & "" & CommaToPoint(yText.ToString()) & "" & beschriftung & ""
                 svg = svg & "" & zeile
             End If
         Next
 
         ' The baseline sits at (ItemCount + 1) * 100, just under the last bar's bottom at
         ' (ItemCount + 0.9) * 100.
-        zeile = "" & DelegateToHelper(((ItemCount + 1) * zeilenHoehe).ToString()) & ""
+        zeile = "" & CommaToPoint(((ItemCount + 1) * zeilenHoehe).ToString()) & ""
         svg = svg & "" & zeile
 
         ' Zeilennummern
@@ -116,18 +116,18 @@ Partial Public Class MainForm6
         yMitte = (hoehe + 200) / 2
         For nr = 1 To ItemCount
             yZeile = (nr + 0.5) / ItemCount * hoehe
-            zeile = "" & DelegateToHelper(xNummer.ToString()) & "" & DelegateToHelper(yZeile.ToString()) & "" & nr.ToString() & ""
+            zeile = "" & CommaToPoint(xNummer.ToString()) & "" & CommaToPoint(yZeile.ToString()) & "" & nr.ToString() & ""
             svg = svg & "" & zeile
             yZeile = nr / ItemCount * hoehe
-            zeile = "" & xText.ToString("") & "" & DelegateToHelper(yZeile.ToString()) & "" & DelegateToHelper(yZeile.ToString()) & ""
+            zeile = "" & xText.ToString("") & "" & CommaToPoint(yZeile.ToString()) & "" & CommaToPoint(yZeile.ToString()) & ""
             svg = svg & "" & zeile
         Next
 
-        zeile = "" & DelegateToHelper(xAchse.ToString()) & "" & DelegateToHelper(yMitte.ToString()) & "" & DelegateToHelper(xAchse.ToString()) & "" & DelegateToHelper(yMitte.ToString()) & ""
+        zeile = "" & CommaToPoint(xAchse.ToString()) & "" & CommaToPoint(yMitte.ToString()) & "" & CommaToPoint(xAchse.ToString()) & "" & CommaToPoint(yMitte.ToString()) & ""
         svg = svg & "" & zeile
-        zeile = "" & DelegateToHelper(((ItemCount + 1) * zeilenHoehe).ToString()) & "" & DelegateToHelper((breite + 150).ToString()) & "" & DelegateToHelper(((ItemCount + 1) * zeilenHoehe).ToString()) & ""
+        zeile = "" & CommaToPoint(((ItemCount + 1) * zeilenHoehe).ToString()) & "" & CommaToPoint((breite + 150).ToString()) & "" & CommaToPoint(((ItemCount + 1) * zeilenHoehe).ToString()) & ""
         svg = svg & "" & zeile
-        zeile = "" & DelegateToHelper(((xStart + breite) / 2).ToString()) & "" & DelegateToHelper(((ItemCount + 1) * zeilenHoehe + 70).ToString()) & ""
+        zeile = "" & CommaToPoint(((xStart + breite) / 2).ToString()) & "" & CommaToPoint(((ItemCount + 1) * zeilenHoehe + 70).ToString()) & ""
         svg = svg & "" & zeile
 
         ' Tagesskala
@@ -136,9 +136,9 @@ Partial Public Class MainForm6
             ' days give 12 ticks.
             If tage <= 30 OrElse nr Mod 5 = 0 Then
                 tickX = nr / tage * breite
-                zeile = "" & DelegateToHelper(DoubleToText(xStart + ParseDouble(tickX.ToString()))) & "" & DelegateToHelper(((ItemCount + 1) * zeilenHoehe + 40).ToString()) & "" & nr.ToString() & ""
+                zeile = "" & CommaToPoint(DoubleToText(xStart + ParseDouble(tickX.ToString()))) & "" & CommaToPoint(((ItemCount + 1) * zeilenHoehe + 40).ToString()) & "" & nr.ToString() & ""
                 svg = svg & "" & zeile
-                zeile = "" & DelegateToHelper((xStart + tickX).ToString()) & "" & DelegateToHelper((xStart + tickX).ToString()) & "" & DelegateToHelper(((ItemCount + 1) * zeilenHoehe + 10).ToString()) & ""
+                zeile = "" & CommaToPoint((xStart + tickX).ToString()) & "" & CommaToPoint((xStart + tickX).ToString()) & "" & CommaToPoint(((ItemCount + 1) * zeilenHoehe + 10).ToString()) & ""
                 svg = svg & "" & zeile
             End If
         Next
@@ -176,12 +176,12 @@ Partial Public Class MainForm6
         CType(sender, WebBrowser).Dispose()
     End Sub
 
-    Private Sub OnFormLoad2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintGanttClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim pfad As Object
         ' Loading always takes the print path.
         SaveRequested = True
         pfad = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & ""
-        WriteReportFile(CStr(pfad))
+        WriteSvgGantt(CStr(pfad))
     End Sub
 
     Private Sub OnCopyGanttClick(ByVal sender As Object, ByVal e As System.EventArgs)

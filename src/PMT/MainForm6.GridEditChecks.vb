@@ -51,11 +51,11 @@ Partial Public Class MainForm6
                     ReadResultPanel(Me)
                     SetGridCell(ReadResultPanel(Me), 0, 0, Localization.SharedState.Header0Text)
                     ' Headers 1 to 5 all get the same suffix appended.
-                    SetGridCell(ReadResultPanel(Me), 0, 1, ConcatStrings(Localization.SharedState.Header1Text, ResolveExternalObject(175842)))
-                    SetGridCell(ReadResultPanel(Me), 0, 2, ConcatStrings(Localization.SharedState.Header2Text, ResolveExternalObject(175842)))
-                    SetGridCell(ReadResultPanel(Me), 0, 3, ConcatStrings(Localization.SharedState.Header3Text, ResolveExternalObject(175842)))
-                    SetGridCell(ReadResultPanel(Me), 0, 4, ConcatStrings(Localization.SharedState.Header4Text, ResolveExternalObject(175842)))
-                    SetGridCell(ReadResultPanel(Me), 0, 5, ConcatStrings(Localization.SharedState.Header5Text, ResolveExternalObject(175842)))
+                    SetGridCell(ReadResultPanel(Me), 0, 1, ConcatStrings(Localization.SharedState.Header1Text, LookupString(175842)))
+                    SetGridCell(ReadResultPanel(Me), 0, 2, ConcatStrings(Localization.SharedState.Header2Text, LookupString(175842)))
+                    SetGridCell(ReadResultPanel(Me), 0, 3, ConcatStrings(Localization.SharedState.Header3Text, LookupString(175842)))
+                    SetGridCell(ReadResultPanel(Me), 0, 4, ConcatStrings(Localization.SharedState.Header4Text, LookupString(175842)))
+                    SetGridCell(ReadResultPanel(Me), 0, 5, ConcatStrings(Localization.SharedState.Header5Text, LookupString(175842)))
 
                     bild3(0)
                     ResetGantt(ReadGanttView(Me))

@@ -50,7 +50,7 @@ Partial Public Class MainForm6
             helpPath = CStr(ConcatStrings(Helpers.FlexGridHelpers.HelpFilePath, Helpers.FlexGridHelpers.ColorNames(25100)))
             Call ShowHelp(Me, helpPath)
         Else
-            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, ResolveExternalObject(175852))
+            Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.TopicId, LookupString(175852))
         End If
 
     End Sub

@@ -13,8 +13,8 @@ Partial Public Class MainForm6
         Dim ctrl As Control
         Dim tableItems As IEnumerator = Nothing
 
-        UiDefaults.AppCaption = ResolveExternalObject(175866)
-        RunSupportRoutine(Me)
+        UiDefaults.AppCaption = LookupString(175866)
+        CenterForm(Me)
 
         If UiDefaults.StartMaximized Then
             SetFormWindowState(Me, FormWindowState.Maximized)
@@ -29,7 +29,7 @@ Partial Public Class MainForm6
         ClearArrayRange(UiDefaults.Slots, 0, GetArrayLength(UiDefaults.Slots))
         ItemCount = CInt(RoundValue(ParseDoubleValue(GetTextBoxText(GetNpBox(Me)))))
         LastIndex = 0
-        RunSupportInit()
+        UpdateMenuRendererColors()
 
         ' Task tables are indexed from 1, and slot 0 is left untouched.
         For index = 1 To 20
@@ -41,16 +41,16 @@ Partial Public Class MainForm6
         ' Labels 2 to 29 get the prefix plus the index minus one, so label 3 ends in "2". Labels 1
         ' and 8 are overwritten just after, so this loop must run first.
         For index = 2 To 29
-            UiDefaults.LabelTexts(index) = ConcatStrings(ResolveExternalObject(175896), FormatValue(index - 1, ""))
+            UiDefaults.LabelTexts(index) = ConcatStrings(LookupString(175896), FormatValue(index - 1, ""))
         Next
 
-        UiDefaults.LabelTexts(1) = ResolveExternalObject(151544)
-        UiDefaults.LabelTexts(8) = ResolveExternalObject(5464)
+        UiDefaults.LabelTexts(1) = LookupString(151544)
+        UiDefaults.LabelTexts(8) = LookupString(5464)
         _selectedIndex = 0
 
         FillGridCells()
 
-        SetButtonText(GetButton1(Me), ConcatStrings(ResolveExternalObject(5418), SharedState.VersionText))
+        SetButtonText(GetButton1(Me), ConcatStrings(LookupString(5418), SharedState.VersionText))
 
         ' The count is shrunk to one row and then grown, so rows 1 to ItemCount are newly added
         ' rows.

@@ -37,7 +37,7 @@ Partial Public Class MainForm6
 
     Private Sub FillGridCells()
 
-        SystemPanel.SetData(0, 1, ResolveExternalObject(125976))
+        SystemPanel.SetData(0, 1, LookupString(125976))
         SystemPanel.SetData(0, 0, SharedState.FirstColumnTitle)
         SystemPanel.SetData(0, 2, SharedState.SystemValueTitle)
 
@@ -51,11 +51,11 @@ Partial Public Class MainForm6
         ResultPanel.Rows.Count = ItemCount + 1
 
         ResultPanel.SetData(0, 0, SharedState.FirstColumnTitle)
-        ResultPanel.SetData(0, 1, SharedState.ResultTitle1 & ResolveExternalObject(175842))
-        ResultPanel.SetData(0, 2, SharedState.ResultTitle2 & ResolveExternalObject(175842))
-        ResultPanel.SetData(0, 3, SharedState.ResultTitle3 & ResolveExternalObject(175842))
-        ResultPanel.SetData(0, 4, SharedState.ResultTitle4 & ResolveExternalObject(175842))
-        ResultPanel.SetData(0, 5, SharedState.ResultTitle5 & ResolveExternalObject(175842))
+        ResultPanel.SetData(0, 1, SharedState.ResultTitle1 & LookupString(175842))
+        ResultPanel.SetData(0, 2, SharedState.ResultTitle2 & LookupString(175842))
+        ResultPanel.SetData(0, 3, SharedState.ResultTitle3 & LookupString(175842))
+        ResultPanel.SetData(0, 4, SharedState.ResultTitle4 & LookupString(175842))
+        ResultPanel.SetData(0, 5, SharedState.ResultTitle5 & LookupString(175842))
 
         For jh1 = 1 To ItemCount
             ResultPanel.SetData(jh1, 0, UiDefaults.LabelTexts(jh1))
@@ -163,9 +163,9 @@ Partial Public Class MainForm6
                     PosX = (UiDefaults.Sizes(j, 1) - BreiMin) * faktB + (2 * margin)
                     PosY = ((UiDefaults.Sizes(j, 2) - HoeMin) * faktL) + (2 * margin)
 
-                    If Button1.Text = ResolveExternalObject(5418) & SharedState.ToggleCaption Then
+                    If Button1.Text = LookupString(5418) & SharedState.ToggleCaption Then
 
-                        D1Node = New Node(PosX, PosY, hb, (wi + hn), Format(UiDefaults.Factors(j), ResolveExternalObject(175906)), AddFlow1)
+                        D1Node = New Node(PosX, PosY, hb, (wi + hn), Format(UiDefaults.Factors(j), LookupString(175906)), AddFlow1)
                         D1Node.Font = New Font(.Font.Name, 10 * _fontScale, .Font.Style, .Font.Unit)
                         D1Node.FillColor = Color.White
                         AddFlow1.AddNode(D1Node)
@@ -181,7 +181,7 @@ Partial Public Class MainForm6
 
                 ' This must be the exact negation of the test above: captioned nodes are drawn
                 ' empty, plain nodes carry only the formatted factor.
-                If Button1.Text <> ResolveExternalObject(5418) & SharedState.ToggleCaption Then
+                If Button1.Text <> LookupString(5418) & SharedState.ToggleCaption Then
 
                     'Kopfcaption
 
@@ -268,7 +268,7 @@ Partial Public Class MainForm6
                 D1Node.Selectable = True
                 ' The item number is stored as text on the node; the link pass reads it back with
                 ' CInt to index ChildCounts, Ranks and Slots, so it must stay a plain integer.
-                D1Node.Properties(ResolveExternalObject(33074)).Value = Format(j, ResolveExternalObject(2254))
+                D1Node.Properties(LookupString(33074)).Value = Format(j, LookupString(2254))
 
             Next
 
@@ -281,7 +281,7 @@ Partial Public Class MainForm6
 
                 For Each nOD As Node In NodeL
 
-                    linknr = CInt(nOD.Properties(ResolveExternalObject(33074)).Value)
+                    linknr = CInt(nOD.Properties(LookupString(33074)).Value)
 
                     If UiDefaults.ChildCounts(linknr) > 0 Then
 
@@ -289,7 +289,7 @@ Partial Public Class MainForm6
 
                             For Each D2Node In NodeL
 
-                                If D2Node.Properties(ResolveExternalObject(33074)).Value = UiDefaults.Ranks(linknr, i) Then
+                                If D2Node.Properties(LookupString(33074)).Value = UiDefaults.Ranks(linknr, i) Then
                                     ' Targets are found by list position, so NodeL must hold the
                                     ' nodes in the order they were added, one per item 1 to NoN;
                                     ' rank r maps to index r - 1.
@@ -311,7 +311,7 @@ Partial Public Class MainForm6
                                 ' A zero slot value leaves the link unlabelled.
                                 If UiDefaults.Slots(linknr, UiDefaults.Ranks(linknr, i)) <> 0 Then
 
-                                    .Text = Format(UiDefaults.Slots(linknr, UiDefaults.Ranks(linknr, i)), ResolveExternalObject(2440))
+                                    .Text = Format(UiDefaults.Slots(linknr, UiDefaults.Ranks(linknr, i)), LookupString(2440))
                                     .Font = New Font(.Font.Name, 8 * _fontScale, .Font.Style, .Font.Unit)
 
                                 Else

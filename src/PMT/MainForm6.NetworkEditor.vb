@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class MainForm6
     Inherits Form
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnNetworkPlanClick(sender As Object, e As EventArgs)
         Dim index As Integer
         Geometry.UiDefaults.MaxIndex = ItemCount
         ResetGantt(ReadGanttView(Me))
@@ -16,17 +16,17 @@ Partial Public Class MainForm6
         ' Copies factors and link values into Offsets and LinkValues, which DatenUebernahme reads
         ' back after the dialog.
         DatenUebergabe()
-        Geometry.UiDefaults.EmptyText = ResolveExternalObject(53980)
+        Geometry.UiDefaults.EmptyText = LookupString(53980)
         ShowFormDialog(GetEditorFromHost(GetSharedEditorValue()), Me)
         ClearItemList(CType(ReadAddFlow(Me), Lassalle.Flow.AddFlow).Items)
         CalculateColumnSpans()
         ReadResultPanel(Me)
         SetGridCell(ReadResultPanel(Me), 0, 0, Localization.SharedState.CornerHeader)
-        SetGridCell(ReadResultPanel(Me), 0, 1, ConcatStrings(Localization.SharedState.Column1Header, ResolveExternalObject(175842)))
-        SetGridCell(ReadResultPanel(Me), 0, 2, ConcatStrings(Localization.SharedState.Column2Header, ResolveExternalObject(175842)))
-        SetGridCell(ReadResultPanel(Me), 0, 3, ConcatStrings(Localization.SharedState.Column3Header, ResolveExternalObject(175842)))
-        SetGridCell(ReadResultPanel(Me), 0, 4, ConcatStrings(Localization.SharedState.Column4Header, ResolveExternalObject(175842)))
-        SetGridCell(ReadResultPanel(Me), 0, 5, ConcatStrings(Localization.SharedState.Column5Header, ResolveExternalObject(175842)))
+        SetGridCell(ReadResultPanel(Me), 0, 1, ConcatStrings(Localization.SharedState.Column1Header, LookupString(175842)))
+        SetGridCell(ReadResultPanel(Me), 0, 2, ConcatStrings(Localization.SharedState.Column2Header, LookupString(175842)))
+        SetGridCell(ReadResultPanel(Me), 0, 3, ConcatStrings(Localization.SharedState.Column3Header, LookupString(175842)))
+        SetGridCell(ReadResultPanel(Me), 0, 4, ConcatStrings(Localization.SharedState.Column4Header, LookupString(175842)))
+        SetGridCell(ReadResultPanel(Me), 0, 5, ConcatStrings(Localization.SharedState.Column5Header, LookupString(175842)))
 
         ' Takes the count the dialog may have changed, before the grids are sized from it.
         ItemCount = Geometry.UiDefaults.MaxIndex
@@ -42,7 +42,7 @@ Partial Public Class MainForm6
             SetGridCell(ReadResultPanel(Me), index, 0, Geometry.UiDefaults.LabelTexts(index))
         Next
         SetControlEnabled(GetNpBox(Me), True)
-        SetButtonText(GetButton1(Me), ConcatStrings(ResolveExternalObject(5418), Localization.SharedState.ButtonCaption))
+        SetButtonText(GetButton1(Me), ConcatStrings(LookupString(5418), Localization.SharedState.ButtonCaption))
         FocusControl(GetButton1(Me))
     End Sub
 
@@ -69,7 +69,7 @@ Partial Public Class MainForm6
         ' Below two tasks the user is warned and the count is forced to 1, so the grids below
         ' still get one data row.
         If Geometry.UiDefaults.MaxIndex < 2 Then
-            ShowMessageBox(ConcatStrings(Localization.SharedState.TooFewItemsMessage, ResolveExternalObject(28152)), MsgBoxStyle.Critical, GetFormTitle(Me))
+            ShowMessageBox(ConcatStrings(Localization.SharedState.TooFewItemsMessage, LookupString(28152)), MsgBoxStyle.Critical, GetFormTitle(Me))
             Geometry.UiDefaults.MaxIndex = 1
         End If
         ItemCount = Geometry.UiDefaults.MaxIndex
@@ -136,7 +136,7 @@ Partial Public Class MainForm6
             SetRowCollectionCount(GetGridRows(ReadResultPanel(Me)), ItemCount + 1)
             SetColumnCount(GetGridColumns(ReadResultPanel(Me)), 6)
             EndGridUpdate(ReadSystemPanel(Me))
-            SetButtonText(GetButton1(Me), ConcatStrings(ResolveExternalObject(5418), Localization.SharedState.ButtonCaption))
+            SetButtonText(GetButton1(Me), ConcatStrings(LookupString(5418), Localization.SharedState.ButtonCaption))
         End If
     End Sub
 
@@ -161,7 +161,7 @@ Partial Public Class MainForm6
         ClearGrid(ReadSystemPanel(Me), ClearFlags.Content)
         ClearGrid(ReadResultPanel(Me), ClearFlags.Content)
         SetControlVisible(ReadResultPanel(Me), True)
-        SetButtonText(GetButton1(Me), ConcatStrings(ResolveExternalObject(5418), Localization.SharedState.ButtonCaption))
+        SetButtonText(GetButton1(Me), ConcatStrings(LookupString(5418), Localization.SharedState.ButtonCaption))
         LastIndex = 0
         ResetCellSizes()
     End Sub

@@ -11,7 +11,7 @@ Namespace PMT
         ''' until every node, caption and link has been read. The order is: header, extent line,
         ''' fixed lines, nodes, captions, links, then the closing text.
         ''' </summary>
-        Private Sub SaveDiagramReport(fileName As String)
+        Private Sub WriteSvgNetwork(fileName As String)
             Dim index As Integer
             Dim header As String
             Dim extentWidth As Integer
@@ -42,73 +42,73 @@ Namespace PMT
             Dim pnt As PointF
             Dim outSW As StreamWriter
 
-            Dim culture As New CultureInfo(CStr(ResolveExternalObject(35796)))
-            header = CStr(ResolveExternalObject(35810))
+            Dim culture As New CultureInfo(CStr(LookupString(35796)))
+            header = CStr(LookupString(35810))
             ' CInt rounds to the nearest whole number, with halves going to the even number. So an
             ' extent of 640.6 gives 641, and 412.5 gives 412.
             sz = GetFlowExtent(ReadAddFlow(Me))
             extentWidth = CInt(sz.Width)
             sz = GetFlowExtent(ReadAddFlow(Me))
             extentHeight = CInt(sz.Height)
-            extentLine = ResolveExternalObject(35856) & extentWidth.ToString() & ResolveExternalObject(22480) & extentHeight.ToString() _
-                & ResolveExternalObject(22504) & extentWidth.ToString() & ResolveExternalObject(2248) & extentHeight.ToString() & ResolveExternalObject(35954)
+            extentLine = LookupString(35856) & extentWidth.ToString() & LookupString(22480) & extentHeight.ToString() _
+                & LookupString(22504) & extentWidth.ToString() & LookupString(2248) & extentHeight.ToString() & LookupString(35954)
 
             ' Each later piece is added with the separator in front of it rather than after it.
             ' The header therefore stays the first line, and no separator comes before it.
             ftxt = header
-            ftxt = ftxt & ResolveExternalObject(2424) & extentLine
-            buf = CStr(ResolveExternalObject(22570))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(61332))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(36018))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22718))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(36106))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(48420))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22856))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22898))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22980))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(48548))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(36018))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22718))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(36106))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(61388))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22856))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22898))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22980))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(36326))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(36018))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22718))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(36106))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(36380))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22856))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22898))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(22980))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
-            buf = CStr(ResolveExternalObject(23002))
-            ftxt = ftxt & ResolveExternalObject(2424) & buf
+            ftxt = ftxt & LookupString(2424) & extentLine
+            buf = CStr(LookupString(22570))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(61332))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(36018))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22718))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(36106))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(48420))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22856))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22898))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22980))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(48548))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(36018))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22718))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(36106))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(61388))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22856))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22898))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22980))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(36326))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(36018))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22718))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(36106))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(36380))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22856))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22898))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(22980))
+            ftxt = ftxt & LookupString(2424) & buf
+            buf = CStr(LookupString(23002))
+            ftxt = ftxt & LookupString(2424) & buf
 
             ' Each list keeps the order of the items in the diagram, filtered by type. Each
             ' section below numbers its items from 0 again, so a node and a link can both be item
@@ -119,54 +119,54 @@ Namespace PMT
 
             For index = 0 To nodes.Count - 1
                 nd = nodes(index)
-                buf = ResolveExternalObject(36670) & index.ToString() & ResolveExternalObject(22538)
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
+                buf = LookupString(36670) & index.ToString() & LookupString(22538)
+                ftxt = ftxt & LookupString(2424) & buf
                 ' Numbers are written with the culture created above, so the decimal separator
                 ' does not depend on the machine's settings.
-                buf = ResolveExternalObject(36748) & GetItemBounds(nd).X.ToString(culture) & ResolveExternalObject(23200) & GetItemBounds(nd).Y.ToString(culture) _
-                    & ResolveExternalObject(23214) & GetItemBounds(nd).Width.ToString(culture) & ResolveExternalObject(22480) & GetItemBounds(nd).Height.ToString(culture) _
-                    & ResolveExternalObject(36798)
-                fillCol = ResolveExternalObject(36806) & CStr(GetItemFillColor(nd).R) & ResolveExternalObject(7648) & CStr(GetItemFillColor(nd).G) _
-                    & ResolveExternalObject(7648) & CStr(GetItemFillColor(nd).B) & ResolveExternalObject(36828)
-                buf = buf & ResolveExternalObject(36836) & fillCol & ResolveExternalObject(36926)
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
+                buf = LookupString(36748) & GetItemBounds(nd).X.ToString(culture) & LookupString(23200) & GetItemBounds(nd).Y.ToString(culture) _
+                    & LookupString(23214) & GetItemBounds(nd).Width.ToString(culture) & LookupString(22480) & GetItemBounds(nd).Height.ToString(culture) _
+                    & LookupString(36798)
+                fillCol = LookupString(36806) & CStr(GetItemFillColor(nd).R) & LookupString(7648) & CStr(GetItemFillColor(nd).G) _
+                    & LookupString(7648) & CStr(GetItemFillColor(nd).B) & LookupString(36828)
+                buf = buf & LookupString(36836) & fillCol & LookupString(36926)
+                ftxt = ftxt & LookupString(2424) & buf
                 ' This is X + Width / 2. For X = 100 and Width = 80, xcenter is 140. The vertical
                 ' centre is pushed down by 2, so Y = 50 and Height = 30 give 67.
                 xcenter = (2 * GetItemBounds(nd).X + GetItemBounds(nd).Width) / 2
                 ycenter = (2 * GetItemBounds(nd).Y + GetItemBounds(nd).Height) / 2 + 2
-                buf = ResolveExternalObject(36942) & xcenter.ToString(culture) & ResolveExternalObject(23200) & ycenter.ToString(culture) _
-                    & ResolveExternalObject(36966) & System.Security.SecurityElement.Escape(GetItemText(nd)) & ResolveExternalObject(37174)
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
-                buf = CStr(ResolveExternalObject(37192))
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
+                buf = LookupString(36942) & xcenter.ToString(culture) & LookupString(23200) & ycenter.ToString(culture) _
+                    & LookupString(36966) & System.Security.SecurityElement.Escape(GetItemText(nd)) & LookupString(37174)
+                ftxt = ftxt & LookupString(2424) & buf
+                buf = CStr(LookupString(37192))
+                ftxt = ftxt & LookupString(2424) & buf
             Next
 
             For index = 0 To captions.Count - 1
                 comp = captions(index)
-                buf = ResolveExternalObject(48872) & index.ToString() & ResolveExternalObject(22538)
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
-                buf = ResolveExternalObject(36748) & GetItemBounds(comp).X.ToString(culture) & ResolveExternalObject(23200) & GetItemBounds(comp).Y.ToString(culture) _
-                    & ResolveExternalObject(23214) & GetItemBounds(comp).Width.ToString(culture) & ResolveExternalObject(22480) & GetItemBounds(comp).Height.ToString(culture) _
-                    & ResolveExternalObject(36798)
-                captionFill = ResolveExternalObject(36806) & CStr(GetItemFillColor(comp).R) & ResolveExternalObject(7648) & CStr(GetItemFillColor(comp).G) _
-                    & ResolveExternalObject(7648) & CStr(GetItemFillColor(comp).B) & ResolveExternalObject(36828)
-                buf = buf & ResolveExternalObject(177034) & captionFill & ResolveExternalObject(36926)
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
+                buf = LookupString(48872) & index.ToString() & LookupString(22538)
+                ftxt = ftxt & LookupString(2424) & buf
+                buf = LookupString(36748) & GetItemBounds(comp).X.ToString(culture) & LookupString(23200) & GetItemBounds(comp).Y.ToString(culture) _
+                    & LookupString(23214) & GetItemBounds(comp).Width.ToString(culture) & LookupString(22480) & GetItemBounds(comp).Height.ToString(culture) _
+                    & LookupString(36798)
+                captionFill = LookupString(36806) & CStr(GetItemFillColor(comp).R) & LookupString(7648) & CStr(GetItemFillColor(comp).G) _
+                    & LookupString(7648) & CStr(GetItemFillColor(comp).B) & LookupString(36828)
+                buf = buf & LookupString(177034) & captionFill & LookupString(36926)
+                ftxt = ftxt & LookupString(2424) & buf
                 ' Captions are pushed down by 4 rather than the 2 used for nodes. Y = 50 and
                 ' Height = 30 give 69.
                 xcenter1 = (2 * GetItemBounds(comp).X + GetItemBounds(comp).Width) / 2
                 height1 = (2 * GetItemBounds(comp).Y + GetItemBounds(comp).Height) / 2 + 4
-                buf = ResolveExternalObject(36942) & xcenter1.ToString(culture) & ResolveExternalObject(23200) & height1.ToString(culture) _
-                    & ResolveExternalObject(36966) & System.Security.SecurityElement.Escape(GetItemText(comp)) & ResolveExternalObject(37174)
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
-                buf = CStr(ResolveExternalObject(37192))
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
+                buf = LookupString(36942) & xcenter1.ToString(culture) & LookupString(23200) & height1.ToString(culture) _
+                    & LookupString(36966) & System.Security.SecurityElement.Escape(GetItemText(comp)) & LookupString(37174)
+                ftxt = ftxt & LookupString(2424) & buf
+                buf = CStr(LookupString(37192))
+                ftxt = ftxt & LookupString(2424) & buf
             Next
 
             For index = 0 To links.Count - 1
                 lk = links(index)
-                buf = ResolveExternalObject(37204) & index.ToString() & ResolveExternalObject(22538)
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
+                buf = LookupString(37204) & index.ToString() & LookupString(22538)
+                ftxt = ftxt & LookupString(2424) & buf
                 ' Only the first two points are read, so a link with bends is reported as its
                 ' first segment only. A link with fewer than two points makes Item(1) throw, and
                 ' the report is then not written.
@@ -182,35 +182,35 @@ Namespace PMT
                 End With
                 ' Links report their draw colour, while nodes and captions report their fill
                 ' colour.
-                linkCol = ResolveExternalObject(37236) & CStr(GetItemDrawColor(lk).R) & ResolveExternalObject(7648) & CStr(GetItemDrawColor(lk).G) _
-                    & ResolveExternalObject(7648) & CStr(GetItemDrawColor(lk).B) & ResolveExternalObject(5740)
+                linkCol = LookupString(37236) & CStr(GetItemDrawColor(lk).R) & LookupString(7648) & CStr(GetItemDrawColor(lk).G) _
+                    & LookupString(7648) & CStr(GetItemDrawColor(lk).B) & LookupString(5740)
                 ' Color equality compares the colour's name and known-colour state as well as its
                 ' ARGB value. A colour built from ARGB 255,0,0 is not equal to Color.Red and falls
                 ' to the Else branch. The red and the other branches differ only in their closing
                 ' text.
                 If GetItemDrawColor(lk) = Color.Red Then
-                    buf = ResolveExternalObject(38888) & linkCol & ResolveExternalObject(49124) & Convert.ToString(p0x, culture) & ResolveExternalObject(23950) & Convert.ToString(p0y, culture) _
-                        & ResolveExternalObject(24320) & Convert.ToString(p1x, culture) & ResolveExternalObject(24336) & Convert.ToString(p1y, culture) & ResolveExternalObject(49178)
+                    buf = LookupString(38888) & linkCol & LookupString(49124) & Convert.ToString(p0x, culture) & LookupString(23950) & Convert.ToString(p0y, culture) _
+                        & LookupString(24320) & Convert.ToString(p1x, culture) & LookupString(24336) & Convert.ToString(p1y, culture) & LookupString(49178)
                 ElseIf GetItemDrawColor(lk) = Color.Blue Then
-                    buf = ResolveExternalObject(38888) & linkCol & ResolveExternalObject(61568) & Convert.ToString(p0x, culture) & ResolveExternalObject(23950) & Convert.ToString(p0y, culture) _
-                        & ResolveExternalObject(24320) & Convert.ToString(p1x, culture) & ResolveExternalObject(24336) & Convert.ToString(p1y, culture) & ResolveExternalObject(49310)
+                    buf = LookupString(38888) & linkCol & LookupString(61568) & Convert.ToString(p0x, culture) & LookupString(23950) & Convert.ToString(p0y, culture) _
+                        & LookupString(24320) & Convert.ToString(p1x, culture) & LookupString(24336) & Convert.ToString(p1y, culture) & LookupString(49310)
                 Else
-                    buf = ResolveExternalObject(38888) & linkCol & ResolveExternalObject(49124) & Convert.ToString(p0x, culture) & ResolveExternalObject(23950) & Convert.ToString(p0y, culture) _
-                        & ResolveExternalObject(24320) & Convert.ToString(p1x, culture) & ResolveExternalObject(24336) & Convert.ToString(p1y, culture) & ResolveExternalObject(61674)
+                    buf = LookupString(38888) & linkCol & LookupString(49124) & Convert.ToString(p0x, culture) & LookupString(23950) & Convert.ToString(p0y, culture) _
+                        & LookupString(24320) & Convert.ToString(p1x, culture) & LookupString(24336) & Convert.ToString(p1y, culture) & LookupString(61674)
                 End If
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
+                ftxt = ftxt & LookupString(2424) & buf
                 ' The points are held as Object, so this addition is resolved at run time. With
                 ' p0x = 10 and p1x = 30, xc is 20.
                 xc = CDbl((p0x + p1x) / 2)
                 yc = CDbl((p0y + p1y) / 2)
-                buf = ResolveExternalObject(36942) & xc.ToString(culture) & ResolveExternalObject(23200) & yc.ToString(culture) _
-                    & ResolveExternalObject(36966) & System.Security.SecurityElement.Escape(GetItemText(lk)) & ResolveExternalObject(37174)
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
-                buf = CStr(ResolveExternalObject(37192))
-                ftxt = ftxt & ResolveExternalObject(2424) & buf
+                buf = LookupString(36942) & xc.ToString(culture) & LookupString(23200) & yc.ToString(culture) _
+                    & LookupString(36966) & System.Security.SecurityElement.Escape(GetItemText(lk)) & LookupString(37174)
+                ftxt = ftxt & LookupString(2424) & buf
+                buf = CStr(LookupString(37192))
+                ftxt = ftxt & LookupString(2424) & buf
             Next
 
-            ftxt = ftxt & ResolveExternalObject(39030)
+            ftxt = ftxt & LookupString(39030)
             ' File.CreateText replaces any existing file at fileName and writes UTF-8. WriteLine
             ' adds a final line break after the closing text.
             outSW = File.CreateText(fileName)

@@ -39,22 +39,22 @@ Namespace PMT
             LoadXmlFile(xmlD1, Pfaddateiname)
             ' The document's first child must carry the expected root name, otherwise no activity
             ' data is read.
-            If CompareStrings(GetXmlNodeName(GetXmlNodeAt(GetChildNodes(xmlD1), 1)), ResolveExternalObject(26306), False) <> 0 Then
-                ShowMessageBox(ResolveExternalObject(26370), MsgBoxStyle.Critical, GetFormTitle(Me))
+            If CompareStrings(GetXmlNodeName(GetXmlNodeAt(GetChildNodes(xmlD1), 1)), LookupString(26306), False) <> 0 Then
+                ShowMessageBox(LookupString(26370), MsgBoxStyle.Critical, GetFormTitle(Me))
                 Exit Sub
             End If
 
-            formatKey1 = CStr(ResolveExternalObject(53980))
-            formatKey2 = CStr(ResolveExternalObject(53992))
-            formatKey3 = CStr(ResolveExternalObject(53954))
-            formatKey4 = CStr(ResolveExternalObject(175918))
+            formatKey1 = CStr(LookupString(53980))
+            formatKey2 = CStr(LookupString(53992))
+            formatKey3 = CStr(LookupString(53954))
+            formatKey4 = CStr(LookupString(175918))
             ' The first child of the root names the file format. Four names are accepted, and the
             ' same name later decides which paths and child positions are read.
             If Not (CompareStrings(GetXmlNodeName(GetXmlNodeAt(GetChildNodes(GetXmlNodeAt(GetChildNodes(xmlD1), 1)), 1)), formatKey2, False) = 0 Or
                     CompareStrings(GetXmlNodeName(GetXmlNodeAt(GetChildNodes(GetXmlNodeAt(GetChildNodes(xmlD1), 1)), 1)), formatKey1, False) = 0 Or
                     CompareStrings(GetXmlNodeName(GetXmlNodeAt(GetChildNodes(GetXmlNodeAt(GetChildNodes(xmlD1), 1)), 1)), formatKey3, False) = 0 Or
                     CompareStrings(GetXmlNodeName(GetXmlNodeAt(GetChildNodes(GetXmlNodeAt(GetChildNodes(xmlD1), 1)), 1)), formatKey4, False) = 0) Then
-                ShowMessageBox(ResolveExternalObject(26370), MsgBoxStyle.Critical, GetFormTitle(Me))
+                ShowMessageBox(LookupString(26370), MsgBoxStyle.Critical, GetFormTitle(Me))
                 Exit Sub
             End If
 
@@ -63,19 +63,19 @@ Namespace PMT
             ' The first format reads activities and links from fixed paths. The other three build
             ' their paths from the format name, so each format keeps its data under its own
             ' element.
-            If CompareStrings(formatName, ResolveExternalObject(53980), False) = 0 Then
-                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ResolveExternalObject(175930)).Item(0), XmlNode)
-                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(ResolveExternalObject(176046), formatName, ResolveExternalObject(176114))).Item(0), XmlNode)
+            If CompareStrings(formatName, LookupString(53980), False) = 0 Then
+                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), LookupString(175930)).Item(0), XmlNode)
+                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(LookupString(176046), formatName, LookupString(176114))).Item(0), XmlNode)
                 ' Counts above 30 are refused. The accepted count becomes MaxIndex and ItemCount,
                 ' which bound every later loop over activities.
                 If ParseIntegerText(GetXmlInnerText(xmlKn2)) > 30 Then
-                    ShowMessageBox(ResolveExternalObject(176158), MsgBoxStyle.Critical, GetFormTitle(Me))
+                    ShowMessageBox(LookupString(176158), MsgBoxStyle.Critical, GetFormTitle(Me))
                     Exit Sub
                 End If
                 UiDefaults.MaxIndex = ParseIntegerText(GetXmlInnerText(xmlKn2))
                 ItemCount = UiDefaults.MaxIndex
-                SetTextBoxText(GetNpBox(Me), FormatValue(ItemCount, ResolveExternalObject(2254)))
-                For Each xmlKn2 In SelectXmlNode(GetDocumentElement(xmlD1), ResolveExternalObject(176238))
+                SetTextBoxText(GetNpBox(Me), FormatValue(ItemCount, LookupString(2254)))
+                For Each xmlKn2 In SelectXmlNode(GetDocumentElement(xmlD1), LookupString(176238))
                     ' Child 0 is the activity number and is used directly as the array index, so
                     ' activities are stored by their own number, not by file order. An activity
                     ' number absent from the file leaves that entry as it was.
@@ -90,7 +90,7 @@ Namespace PMT
                     SetArrayItem(UiDefaults.Sizes, index, 2, ParseIntegerText(GetXmlInnerText(GetXmlNodeAt(GetChildNodes(xmlKn2), 4))))
                 Next
                 UiDefaults.LinkCount = 0
-                For Each xmlKn2 In SelectXmlNode(GetDocumentElement(xmlD1), ResolveExternalObject(176342))
+                For Each xmlKn2 In SelectXmlNode(GetDocumentElement(xmlD1), LookupString(176342))
                     UiDefaults.LinkCount += 1
                     ' Links are stored by row in file order, with column 1 holding the source
                     ' activity and column 2 the target. Child 0 of a link is not read.
@@ -109,15 +109,15 @@ Namespace PMT
             ElseIf CompareStrings(formatName, formatKey2, False) = 0 OrElse
                    CompareStrings(formatName, formatKey3, False) = 0 OrElse
                    CompareStrings(formatName, formatKey4, False) = 0 Then
-                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(ResolveExternalObject(176046), formatName, ResolveExternalObject(176114))).Item(0), XmlNode)
+                xmlKn2 = CType(SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(LookupString(176046), formatName, LookupString(176114))).Item(0), XmlNode)
                 If ParseIntegerText(GetXmlInnerText(xmlKn2)) > 30 Then
-                    ShowMessageBox(ResolveExternalObject(176158), MsgBoxStyle.Critical, GetFormTitle(Me))
+                    ShowMessageBox(LookupString(176158), MsgBoxStyle.Critical, GetFormTitle(Me))
                     Exit Sub
                 End If
                 UiDefaults.MaxIndex = ParseIntegerText(GetXmlInnerText(xmlKn2))
                 ItemCount = UiDefaults.MaxIndex
-                SetTextBoxText(GetNpBox(Me), FormatValue(ItemCount, ResolveExternalObject(2254)))
-                For Each xmlKn2 In SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(ResolveExternalObject(176046), formatName, ResolveExternalObject(176432)))
+                SetTextBoxText(GetNpBox(Me), FormatValue(ItemCount, LookupString(2254)))
+                For Each xmlKn2 In SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(LookupString(176046), formatName, LookupString(176432)))
                     ' A failing activity entry is skipped so the remaining entries still load.
                     Try
                         If CompareStrings(formatName, formatKey1, False) = 0 Then
@@ -143,7 +143,7 @@ Namespace PMT
                     End Try
                 Next
                 UiDefaults.LinkCount = 0
-                For Each xmlKn2 In SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(ResolveExternalObject(176046), formatName, ResolveExternalObject(176464)))
+                For Each xmlKn2 In SelectXmlNode(GetDocumentElement(xmlD1), ConcatThreeStrings(LookupString(176046), formatName, LookupString(176464)))
                     UiDefaults.LinkCount += 1
                     SetArrayItem(UiDefaults.LinkTable, UiDefaults.LinkCount, 1, ParseIntegerText(GetXmlInnerText(GetXmlNodeAt(GetChildNodes(xmlKn2), 1))))
                     SetArrayItem(UiDefaults.LinkTable, UiDefaults.LinkCount, 2, ParseIntegerText(GetXmlInnerText(GetXmlNodeAt(GetChildNodes(xmlKn2), 2))))
@@ -216,24 +216,24 @@ Namespace PMT
                 _columnCount = -1
                 BeginGridUpdate(ReadSystemPanel(Me))
                 SetGridCell(ReadSystemPanel(Me), 0, 0, SharedState.CornerHeader)
-                SetGridCell(ReadSystemPanel(Me), 0, 1, ResolveExternalObject(125976))
+                SetGridCell(ReadSystemPanel(Me), 0, 1, LookupString(125976))
                 SetGridCell(ReadSystemPanel(Me), 0, 2, SharedState.SystemColumn2Header)
                 For index = 1 To ItemCount
                     SetGridCell(ReadSystemPanel(Me), index, 0, UiDefaults.LabelTexts(index))
                 Next
 
                 SetGridCell(ReadResultPanel(Me), 0, 0, SharedState.CornerHeader)
-                SetGridCell(ReadResultPanel(Me), 0, 1, ConcatStrings(SharedState.Column1Header, ResolveExternalObject(175842)))
-                SetGridCell(ReadResultPanel(Me), 0, 2, ConcatStrings(SharedState.Column2Header, ResolveExternalObject(175842)))
-                SetGridCell(ReadResultPanel(Me), 0, 3, ConcatStrings(SharedState.Column3Header, ResolveExternalObject(175842)))
-                SetGridCell(ReadResultPanel(Me), 0, 4, ConcatStrings(SharedState.Column4Header, ResolveExternalObject(175842)))
-                SetGridCell(ReadResultPanel(Me), 0, 5, ConcatStrings(SharedState.Column5Header, ResolveExternalObject(175842)))
+                SetGridCell(ReadResultPanel(Me), 0, 1, ConcatStrings(SharedState.Column1Header, LookupString(175842)))
+                SetGridCell(ReadResultPanel(Me), 0, 2, ConcatStrings(SharedState.Column2Header, LookupString(175842)))
+                SetGridCell(ReadResultPanel(Me), 0, 3, ConcatStrings(SharedState.Column3Header, LookupString(175842)))
+                SetGridCell(ReadResultPanel(Me), 0, 4, ConcatStrings(SharedState.Column4Header, LookupString(175842)))
+                SetGridCell(ReadResultPanel(Me), 0, 5, ConcatStrings(SharedState.Column5Header, LookupString(175842)))
                 For index = 1 To ItemCount
                     SetGridCell(ReadResultPanel(Me), index, 0, UiDefaults.LabelTexts(index))
                 Next
 
                 For index = 1 To ItemCount
-                    SetGridCell(ReadSystemPanel(Me), index, 1, FormatValue(UiDefaults.Factors(index), ResolveExternalObject(2440)))
+                    SetGridCell(ReadSystemPanel(Me), index, 1, FormatValue(UiDefaults.Factors(index), LookupString(2440)))
                 Next
                 ' The factor cells, rows 1 to ItemCount of column 1, get their own style with the
                 ' info colour.
@@ -248,11 +248,11 @@ Namespace PMT
                 Next
 
                 SetGridCell(ReadResultPanel(Me), 0, 0, SharedState.CornerHeader)
-                SetGridCell(ReadResultPanel(Me), 0, 1, ConcatStrings(SharedState.Column1Header, ResolveExternalObject(175842)))
-                SetGridCell(ReadResultPanel(Me), 0, 2, ConcatStrings(SharedState.Column2Header, ResolveExternalObject(175842)))
-                SetGridCell(ReadResultPanel(Me), 0, 3, ConcatStrings(SharedState.Column3Header, ResolveExternalObject(175842)))
-                SetGridCell(ReadResultPanel(Me), 0, 4, ConcatStrings(SharedState.Column4Header, ResolveExternalObject(175842)))
-                SetGridCell(ReadResultPanel(Me), 0, 5, ConcatStrings(SharedState.Column5Header, ResolveExternalObject(175842)))
+                SetGridCell(ReadResultPanel(Me), 0, 1, ConcatStrings(SharedState.Column1Header, LookupString(175842)))
+                SetGridCell(ReadResultPanel(Me), 0, 2, ConcatStrings(SharedState.Column2Header, LookupString(175842)))
+                SetGridCell(ReadResultPanel(Me), 0, 3, ConcatStrings(SharedState.Column3Header, LookupString(175842)))
+                SetGridCell(ReadResultPanel(Me), 0, 4, ConcatStrings(SharedState.Column4Header, LookupString(175842)))
+                SetGridCell(ReadResultPanel(Me), 0, 5, ConcatStrings(SharedState.Column5Header, LookupString(175842)))
                 For index = 1 To ItemCount
                     SetGridCell(ReadResultPanel(Me), index, 0, UiDefaults.LabelTexts(index))
                 Next
@@ -262,7 +262,7 @@ Namespace PMT
                 ' Selection starts on the first factor cell before grid updates end.
                 SelectGridRange(systemPanel, 1, 1)
                 EndGridUpdate(ReadSystemPanel(Me))
-                SetButtonText(GetButton1(Me), ConcatStrings(ResolveExternalObject(5418), SharedState.ButtonCaption))
+                SetButtonText(GetButton1(Me), ConcatStrings(LookupString(5418), SharedState.ButtonCaption))
             End If
             ' Reached only when the file was accepted, since every rejection above exits first.
             bild3(0)

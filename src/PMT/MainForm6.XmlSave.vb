@@ -79,7 +79,7 @@ Namespace PMT
 
 #Region "Projekt:Direkt"
 
-        Private Sub OpenButton_Click(ByVal Sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnOpenClick(ByVal Sender As Object, ByVal e As System.EventArgs)
             Dim Dateiname As String
             Dim ofd As OpenFileDialog
 
@@ -107,7 +107,7 @@ Namespace PMT
             Me.Text = UiDefaults.EmptyValue & "" & UiDefaults.NullValue
         End Sub
 
-        Private Sub SaveButton_Click(ByVal Sender As Object, ByVal e As System.EventArgs)
+        Private Sub OnSaveClick(ByVal Sender As Object, ByVal e As System.EventArgs)
             Dim Dateiname As String
             Dim ofd As SaveFileDialog
 

@@ -96,7 +96,7 @@ Public Class ProjectSchedulingTests
             ' The last step draws the Gantt chart (earliest mode: one bar per activity) and shows it;
             ' the button is back at its start caption.
             Assert.Equal(1, f.TabControl1.SelectedIndex)
-            Assert.Equal(f.Button1.Text, PMT.MainForm6.ResolveExternalObject(5418) & Localization.SharedState.StartCaption)
+            Assert.Equal(f.Button1.Text, PMT.MainForm6.LookupString(5418) & Localization.SharedState.StartCaption)
             Dim op4 = f.PomGantt1.GetOperation(4)
             Dim op8 = f.PomGantt1.GetOperation(8)
             Assert.Equal(4.0 / 13.0, (op4.EndDate - op4.StartDate) / (op8.EndDate - op4.StartDate * 0), 3)
@@ -171,7 +171,7 @@ Public Class ProjectSchedulingTests
             Geometry.UiDefaults.PredecessorTable(2, 1) = 3
             f.Button1.PerformClick()
             Application.DoEvents()
-            Assert.Equal(PMT.MainForm6.ResolveExternalObject(5418) & Localization.SharedState.StartCaption, f.Button1.Text)
+            Assert.Equal(PMT.MainForm6.LookupString(5418) & Localization.SharedState.StartCaption, f.Button1.Text)
         Finally
             Geometry.UiDefaults.PredecessorTable(2, 1) = 1
             t.Stop()

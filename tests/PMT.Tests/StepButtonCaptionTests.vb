@@ -111,7 +111,7 @@ Public Class StepButtonCaptionTests
         t.Start()
         Try
             ' The Netzplan menu stops at the editor (a hidden pool name): the caption its takeover sets.
-            f.Button1.Text = PMT.MainForm6.ResolveExternalObject(5418) & Localization.SharedState.ButtonCaption
+            f.Button1.Text = PMT.MainForm6.LookupString(5418) & Localization.SharedState.ButtonCaption
             For i = 1 To 19
                 f.Button1.PerformClick()
                 Application.DoEvents()
