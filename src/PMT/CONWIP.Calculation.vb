@@ -33,7 +33,7 @@ Partial Public Class CONWIP
     Private _isLoaded As Boolean
     Private _locked As Boolean
 
-    Private Sub HandleRefreshClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -113,7 +113,7 @@ Partial Public Class CONWIP
         StatusLabel.Text = Localization.SharedState.Caption2 & "" & Format(_peakValue, "") & "" & Localization.SharedState.Caption4 & "" & Format(_panOffset, "")
         StatusLabel.BackColor = Color.AliceBlue
         ApplyCellStyles()
-        OnFormLoad(Nothing, Nothing)
+        ResizeGridColumns(Nothing, Nothing)
         List1.Refresh()
     End Sub
 

@@ -113,11 +113,11 @@ Partial Public Class CONWIP
         StatusLabel.BackColor = Color.AliceBlue
     End Sub
 
-    Private Sub HandleGridResize(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.Enter
+    Private Sub OnNPboxEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.Enter
         NpBox.SelectAll()
     End Sub
 
-    Private Sub HandleTimerTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KartenTextbox.LostFocus
+    Private Sub OnKartenTextboxLostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles KartenTextbox.LostFocus
         Dim Bereich As CellRange
 
         Try
@@ -140,7 +140,7 @@ Partial Public Class CONWIP
         End Try
     End Sub
 
-    Private Sub HandleApplyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.LostFocus
+    Private Sub OnNPboxLostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPbox.LostFocus
         Dim y, x As Integer
         Dim s As String
         Dim Bereich As CellRange

@@ -12,7 +12,7 @@ Partial Public Class CONWIP
     Dim _lineStates() As Integer
 
     '===================================
-    Private Sub ApplyLayout(ByVal ScenSelect As Integer)
+    Private Sub LoadExample(ByVal ScenSelect As Integer)
 
         Dim Pcol As Integer
 
@@ -83,7 +83,7 @@ Partial Public Class CONWIP
         StatusLabel.BackColor = Color.AliceBlue
         ' This is called directly to resize and realign the columns after the rows have been
         ' rebuilt.
-        OnFormLoad(Nothing, Nothing)
+        ResizeGridColumns(Nothing, Nothing)
 
     End Sub
     '===================================
@@ -144,25 +144,25 @@ Partial Public Class CONWIP
 
     End Sub
     '===================================
-    Private Sub OnLayoutModeOne(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+    Private Sub OnExample1Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
 
-        ApplyLayout(1)
-
-    End Sub
-    '===================================
-    Private Sub OnLayoutModeTwo(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-
-        ApplyLayout(2)
+        LoadExample(1)
 
     End Sub
     '===================================
-    Private Sub OnLayoutModeThree(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+    Private Sub OnExample2Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
 
-        ApplyLayout(3)
+        LoadExample(2)
 
     End Sub
     '===================================
-    Private Sub OnFormLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub OnExample3Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+
+        LoadExample(3)
+
+    End Sub
+    '===================================
+    Private Sub ResizeGridColumns(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 
         Dim Pcol As Integer
 

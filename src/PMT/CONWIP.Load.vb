@@ -7,7 +7,7 @@ Namespace PMT
 Partial Public Class CONWIP
     Inherits Form
 
-    Private Sub FlexGridFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim ctrl As Control
         Dim rangeTypeFG As CellRange
@@ -20,7 +20,7 @@ Partial Public Class CONWIP
         End If
         Me.KeyPreview = True
         _currentIndex = 0
-        ApplyLayout(1)
+        LoadExample(1)
 
         With Me.glsys
             .Cols.Count = 5
@@ -122,7 +122,7 @@ Partial Public Class CONWIP
             .AutoSize = True
         End With
 
-        OnFormLoad(Nothing, Nothing)
+        ResizeGridColumns(Nothing, Nothing)
 
         ' The handlers are added on every call, so running this load routine twice would check
         ' each key twice.

@@ -58,31 +58,31 @@ Partial Public Class CONWIP
     '###################################################################################
     'Subs def
     ' Diagramm speichern
-    Private Sub OnSaveFlexchartClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub FlexchartClipboardToolStripMenuIte_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub FlexchartDrucken_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnAutoSizeGridClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' The menu must have been opened from a C1FlexGrid, or this cast throws an
         ' InvalidCastException.
         ApplyDataSource(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnFitGridClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         ' The menu must have been opened from a C1FlexGrid, or this cast throws an
         ' InvalidCastException.
         BindGridData(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer, colCount As Integer
         ' A source grid with an empty name uses List1's full size. Any other grid takes its row
         ' count from NPbox plus one.
@@ -98,7 +98,7 @@ Partial Public Class CONWIP
         MergeGridRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub FillGridRows(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer, colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then
             rowCount = List1.Rows.Count
@@ -111,9 +111,9 @@ Partial Public Class CONWIP
         FillGridRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub OnResetClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub OnFormResize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Reset reruns the load handler, so that handler must not rely on sender or e.
-        OnFormLoad(Nothing, Nothing)
+        ResizeGridColumns(Nothing, Nothing)
     End Sub
 
     Public Sub New()
@@ -151,7 +151,7 @@ Partial Public Class CONWIP
         TabControl1.TabPages(2).Text = SharedState.Tab3Caption1 & "" & SharedState.Tab3Caption2 & "" & SharedState.Tab3Caption3
     End Sub
 
-    Private Sub OnLoadDataClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Try
             ' Moving focus to the label may fail, and any error is ignored.
             lblAnzahlStationen.Select()
