@@ -8,7 +8,7 @@ Partial Public Class GanttChartForm
     ''' Runs when the form opens. It sizes both grids from the order and machine counts, so those
     ''' text boxes must already hold their values.
     ''' </summary>
-    Private Sub InitializeGrids(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         ApplySizing(Me)
         Geometry.UiDefaults.ActiveTitle = GetLookupItem(98456)
