@@ -49,11 +49,11 @@ Partial Class DiagramForm
         Return DirectCast(target, DiagramForm).FlexChart1
     End Function
     ' Wrappers of DiagramForm (arrays, grids, messages)
-    Friend Shared Sub DrawCell(values As Single(,,), a As Integer, b As Integer, c As Integer, value As Single)
+    Friend Shared Sub SetArrayValue3(values As Single(,,), a As Integer, b As Integer, c As Integer, value As Single)
         values(a, b, c) = value
     End Sub
 
-    Friend Shared Sub DrawText(values As Single(,), a As Integer, b As Integer, value As Single)
+    Friend Shared Sub SetArrayValue2(values As Single(,), a As Integer, b As Integer, value As Single)
         values(a, b) = value
     End Sub
 
@@ -65,7 +65,7 @@ Partial Class DiagramForm
         Return values(a, b, c)
     End Function
 
-    Friend Shared Function MeasureWidth(values As Single(,,), a As Integer, b As Integer, c As Integer) As Single
+    Friend Shared Function ReadArrayValue3(values As Single(,,), a As Integer, b As Integer, c As Integer) As Single
         Return values(a, b, c)
     End Function
 
@@ -97,39 +97,39 @@ Partial Class DiagramForm
         DirectCast(grid, C1.Win.C1FlexGrid.C1FlexGrid).AutoSizeRows(r1, c1, r2, c2, extra, flags)
     End Sub
 
-    Friend Shared Function GetBaseForm(target As Object) As Object
+    Friend Shared Function GetErrorProvider1(target As Object) As Object
         Return DirectCast(target, DiagramForm).ErrorProvider1
     End Function
 
-    Friend Shared Sub ReleaseExternalResource(form As Object)
+    Friend Shared Sub CenterForm(form As Object)
         PMT.pomall.Zentrier(form)
     End Sub
 
-    Friend Shared Sub ReleaseObject(chart As Object)
+    Friend Shared Sub ApplyFlexChartStyle(chart As Object)
         PMT.pomall.FlexchartStil(chart)
     End Sub
 
-    Friend Shared Sub AssignIndexedValue(box As Object, minimum As Integer, name As Object)
+    Friend Shared Sub ShowMinMessage(box As Object, minimum As Integer, name As Object)
         PMT.pomall.MinMeld(box, minimum, name)
     End Sub
 
-    Friend Shared Sub StoreIndexedValue(box As Object, maximum As Integer, name As Object)
+    Friend Shared Sub ShowMaxMessage(box As Object, maximum As Integer, name As Object)
         PMT.pomall.MaxMeld(box, maximum, name)
     End Sub
 
-    Friend Shared Sub AssignLateBoundValue(grid As Object, title As Object)
+    Friend Shared Sub PrintGrid(grid As Object, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
 
-    Friend Shared Sub InvokeLateBoundAction(grid As Object, workbook As Object)
+    Friend Shared Sub SaveGridAsExcel(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
 
-    Friend Shared Sub SetLateBoundLocation(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGridAsTex(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 
-    Friend Shared Sub SetLateBoundSize(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGrid(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 End Class

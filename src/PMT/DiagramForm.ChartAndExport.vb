@@ -178,36 +178,36 @@ Partial Class DiagramForm
 #End Region
 
 #Region "Menüauswahl"
-    Private Sub SaveMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
 
         FlexchartSpeichern()
     End Sub
 
-    Private Sub ClipboardMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
 
         FlexchartClipboard()
     End Sub
 
-    Private Sub PrintMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
 
         FlexchartDrucken()
     End Sub
 
-    Private Sub GridLayoutClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
 
         ' SourceControl is the control that opened ContextMenuStrip1. The cast throws if that
         ' control is not a C1FlexGrid.
-        AssignLateBoundValue(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceObject(2540))
+        PrintGrid(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub GridResetClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
-        InvokeLateBoundAction(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceObject(2540))
+        SaveGridAsExcel(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceObject(2540))
     End Sub
 #End Region
 
 #Region "Tabellengröße"
-    Private Sub RefreshGridCells(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
 
@@ -243,7 +243,7 @@ Partial Class DiagramForm
 
         Try
             ' Any failure here is swallowed, so the grid keeps its previous size.
-            SetLateBoundSize(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilen, Spalten)
+            CopyGrid(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilen, Spalten)
         Catch ex As Exception
         End Try
     End Sub

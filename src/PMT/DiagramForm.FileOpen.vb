@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class DiagramForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub BrowseButtonClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
+    Private Sub OnOpenClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
         Dim xOpenDialog As OpenFileDialog    '- Öffen Dialog zum Laden neuer Dateien
         xOpenDialog = OpenFileDialog1
         xOpenDialog.DefaultExt = ""

@@ -237,7 +237,7 @@ Partial Public Class DiagramForm
 
     End Sub
 
-    Private Sub OnLayoutChanged(sender As Object, e As EventArgs) Handles TabControl3.SelectedIndexChanged
+    Private Sub OnTabControl3SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl3.SelectedIndexChanged
         InitializeGridLayouts(Nothing, Nothing)
     End Sub
 
@@ -249,7 +249,7 @@ Partial Public Class DiagramForm
         InitializeGridLayouts(Nothing, Nothing)
     End Sub
 
-    Private Sub OnExampleSelected(sender As Object, e As EventArgs) Handles Beispiel5ToolStripMenuItem.Click
+    Private Sub OnExample5Click(sender As Object, e As EventArgs) Handles Beispiel5ToolStripMenuItem.Click
         Beispiel(5)
     End Sub
 

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class DiagramForm
         Inherits System.Windows.Forms.Form
 
-        Private Sub ApplyGridSettings(ByVal sender As Object, ByVal e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+        Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
             Dim zeilen As Integer
             Dim spalten As Integer
 
@@ -41,7 +41,7 @@ Namespace PMT
             ' The cast throws for a source that is not a FlexGrid. The empty Catch drops that and
             ' any failure from the shared routine.
             Try
-                SetLateBoundLocation(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), zeilen, spalten)
+                CopyGridAsTex(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), zeilen, spalten)
             Catch ex As Exception
             End Try
 

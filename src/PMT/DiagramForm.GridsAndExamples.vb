@@ -144,46 +144,46 @@ Partial Public Class DiagramForm
         EndGridUpdate(GetList21(Me))
     End Sub
 
-    Private Sub RunExampleOne(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+    Private Sub OnExample1Click(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
 
         Beispiel(1)
 
     End Sub
 
 
-    Private Sub RunExampleTwo(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+    Private Sub OnExample2Click(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
 
         Beispiel(2)
 
     End Sub
 
 
-    Private Sub RunExampleThree(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+    Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
 
         Beispiel(3)
 
     End Sub
 
 
-    Private Sub RunExampleFour(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
+    Private Sub OnExample4Click(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
 
         Beispiel(4)
 
     End Sub
 
 
-    Private Sub PopulateChartLabels(sender As Object, e As EventArgs) Handles PerBox.Validated
+    Private Sub OnPerBoxValidated(sender As Object, e As EventArgs) Handles PerBox.Validated
 
         ' The allowed range is 2 to 24. A value outside it is reset to the nearest bound, and the
         ' method returns without rebuilding, so the grids and chart keep their current content.
         If ParseStringValue(GetTextBoxText(GetPerBox(Me))) < 2 Then
-            AssignIndexedValue(GetPerBox(Me), 2, GetResourceObject(6828))
+            ShowMinMessage(GetPerBox(Me), 2, GetResourceObject(6828))
             SetTextBoxText(GetPerBox(Me), IntegerToText(2))
             Exit Sub
         End If
 
         If ParseStringValue(GetTextBoxText(GetPerBox(Me))) > 24 Then
-            StoreIndexedValue(GetPerBox(Me), 24, GetResourceObject(6828))
+            ShowMaxMessage(GetPerBox(Me), 24, GetResourceObject(6828))
             SetTextBoxText(GetPerBox(Me), 24.ToString())
             Exit Sub
         End If
@@ -210,18 +210,18 @@ Partial Public Class DiagramForm
     End Sub
 
 
-    Private Sub ConfigureChartScale(sender As Object, e As EventArgs) Handles ProdBox.Validated
+    Private Sub OnProdBoxValidated(sender As Object, e As EventArgs) Handles ProdBox.Validated
 
         ' The allowed range is 1 to 3. A value outside it is handled and the method returns
         ' without rebuilding.
         If ParseStringValue(GetTextBoxText(GetProdBox(Me))) < 1 Then
-            AssignIndexedValue(GetProdBox(Me), 1, GetResourceObject(101486))
+            ShowMinMessage(GetProdBox(Me), 1, GetResourceObject(101486))
             SetTextBoxText(GetProdBox(Me), IntegerToText(1))
             Exit Sub
         End If
 
         If ParseStringValue(GetTextBoxText(GetProdBox(Me))) > 3 Then
-            StoreIndexedValue(GetProdBox(Me), 3, GetResourceObject(2334))
+            ShowMaxMessage(GetProdBox(Me), 3, GetResourceObject(2334))
             SetTextBoxText(GetProdBox(Me), 3.ToString())
             Exit Sub
         End If
@@ -229,7 +229,7 @@ Partial Public Class DiagramForm
         ' The checked value is rounded to a whole number before it is stored.
         LayerCount = CInt(RoundValue(ParseStringValue(GetTextBoxText(GetProdBox(Me)))))
 
-        ' The same reset-and-rebuild order is used as in PopulateChartLabels: empty all grids,
+        ' The same reset-and-rebuild order is used as in OnPerBoxValidated: empty all grids,
         ' rebuild, then clear the chart.
         SetRowCount2(GetGridRows(GetDataGroup0(Me)), 0)
         SetRowCount2(GetGridRows(GetDataGroup1(Me)), 0)

@@ -14,11 +14,11 @@ Partial Public Class DiagramForm
     ''' adds the six edit handlers at the end again, so running it twice makes NumeinFG fire twice
     ''' per key.
     ''' </summary>
-    Private Sub OnFormLoad2(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim col, i, j, k As Integer
 
         UiDefaults.CurrentFormName = ""
-        ReleaseExternalResource(Me)
+        CenterForm(Me)
         If UiDefaults.StartMaximized Then
             Me.WindowState = FormWindowState.Maximized
         End If
@@ -235,7 +235,7 @@ Partial Public Class DiagramForm
             Next
         Next
 
-        ReleaseObject(FlexChart1)
+        ApplyFlexChartStyle(FlexChart1)
         ResetHelperState()
         Beispiel(1)
 

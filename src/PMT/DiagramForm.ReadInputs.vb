@@ -29,23 +29,23 @@ Partial Public Class DiagramForm
         ' The cursor starts at 0 and is incremented before each read, so layer 1 takes rows 1 to
         ' 6, always from column 3.
         row = row + 1
-        Call DrawText(MarginValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+        Call SetArrayValue2(MarginValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
         row = row + 1
-        Call DrawText(PhaseValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+        Call SetArrayValue2(PhaseValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
         row = row + 1
-        Call DrawText(Coefficients, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+        Call SetArrayValue2(Coefficients, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
         row = row + 1
-        Call DrawText(GainValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+        Call SetArrayValue2(GainValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
         row = row + 1
-        Call DrawText(TiltValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+        Call SetArrayValue2(TiltValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
         row = row + 1
         ' Every item slot for a layer gets the value from the same row. For example, with
         ' ItemLimit = 4, slots 1 to 4 all hold that single value.
         For item = 1 To ItemLimit
-            Call DrawCell(CellSamples, idx + 1, 1, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue3(CellSamples, idx + 1, 1, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
         Next
         ' Only item 1 is tested, because every slot for this layer was just given the same value.
-        If MeasureWidth(CellSamples, idx + 1, 1, 1) > 0 Then
+        If ReadArrayValue3(CellSamples, idx + 1, 1, 1) > 0 Then
             _isDirty = True
         End If
         ' Layer 1 is always read, even when LayerCount is 0 or 1. The double increment skips one
@@ -53,40 +53,40 @@ Partial Public Class DiagramForm
         If LayerCount > 1 Then
             row = row + 1
             row = row + 1
-            Call DrawText(MarginValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(MarginValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             row = row + 1
-            Call DrawText(PhaseValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(PhaseValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             row = row + 1
-            Call DrawText(Coefficients, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(Coefficients, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             row = row + 1
-            Call DrawText(GainValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(GainValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             row = row + 1
-            Call DrawText(TiltValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(TiltValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             row = row + 1
             For item = 1 To ItemLimit
-                Call DrawCell(CellSamples, idx + 1, 2, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+                Call SetArrayValue3(CellSamples, idx + 1, 2, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             Next
-            If MeasureWidth(CellSamples, idx + 1, 2, 1) > 0 Then
+            If ReadArrayValue3(CellSamples, idx + 1, 2, 1) > 0 Then
                 _isDirty = True
             End If
         End If
         If LayerCount > 2 Then
             row = row + 1
             row = row + 1
-            Call DrawText(MarginValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(MarginValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             row = row + 1
-            Call DrawText(PhaseValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(PhaseValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             row = row + 1
-            Call DrawText(Coefficients, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(Coefficients, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             row = row + 1
-            Call DrawText(GainValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(GainValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             row = row + 1
-            Call DrawText(TiltValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(TiltValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             row = row + 1
             For item = 1 To ItemLimit
-                Call DrawCell(CellSamples, idx + 1, 3, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+                Call SetArrayValue3(CellSamples, idx + 1, 3, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
             Next
-            If MeasureWidth(CellSamples, idx + 1, 3, 1) > 0 Then
+            If ReadArrayValue3(CellSamples, idx + 1, 3, 1) > 0 Then
                 _isDirty = True
             End If
         End If
@@ -95,7 +95,7 @@ Partial Public Class DiagramForm
         row = row + 1
         row = row + 1
         For item = 1 To ItemLimit
-            Call DrawText(EdgeValues, idx + 1, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
+            Call SetArrayValue2(EdgeValues, idx + 1, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3))))
         Next
         row = row + 1
         Thresholds(idx + 1) = ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup0(Me), row, 3)))
@@ -108,43 +108,43 @@ Partial Public Class DiagramForm
             ' This table uses the same row layout as the first one, and its values go to slot 2.
             Call GetConstantsGroup1(Me)
             row = row + 1
-            Call DrawText(MarginValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+            Call SetArrayValue2(MarginValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
             row = row + 1
-            Call DrawText(PhaseValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+            Call SetArrayValue2(PhaseValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
             row = row + 1
-            Call DrawText(Coefficients, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+            Call SetArrayValue2(Coefficients, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
             row = row + 1
-            Call DrawText(GainValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+            Call SetArrayValue2(GainValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
             row = row + 1
-            Call DrawText(TiltValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+            Call SetArrayValue2(TiltValues, idx + 1, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
             row = row + 1
             For item = 1 To ItemLimit
-                Call DrawCell(CellSamples, idx + 1, 1, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                Call SetArrayValue3(CellSamples, idx + 1, 1, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
             Next
-            If MeasureWidth(CellSamples, idx + 1, 1, 1) > 0 Then
+            If ReadArrayValue3(CellSamples, idx + 1, 1, 1) > 0 Then
                 _isDirty = True
             End If
             If LayerCount > 1 Then
                 row = row + 1
                 row = row + 1
                 For item = 1 To ItemLimit
-                    Call DrawText(MarginValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                    Call SetArrayValue2(MarginValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 Next
                 row = row + 1
                 For item = 1 To ItemLimit
-                    Call DrawText(PhaseValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                    Call SetArrayValue2(PhaseValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 Next
                 row = row + 1
-                Call DrawText(Coefficients, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                Call SetArrayValue2(Coefficients, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 row = row + 1
-                Call DrawText(GainValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                Call SetArrayValue2(GainValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 row = row + 1
-                Call DrawText(TiltValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                Call SetArrayValue2(TiltValues, idx + 1, 2, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 row = row + 1
                 For item = 1 To ItemLimit
-                    Call DrawCell(CellSamples, idx + 1, 2, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                    Call SetArrayValue3(CellSamples, idx + 1, 2, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 Next
-                If MeasureWidth(CellSamples, idx + 1, 2, 1) > 0 Then
+                If ReadArrayValue3(CellSamples, idx + 1, 2, 1) > 0 Then
                     _isDirty = True
                 End If
             End If
@@ -152,30 +152,30 @@ Partial Public Class DiagramForm
                 row = row + 1
                 row = row + 1
                 For item = 1 To ItemLimit
-                    Call DrawText(MarginValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                    Call SetArrayValue2(MarginValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 Next
                 row = row + 1
                 For item = 1 To ItemLimit
-                    Call DrawText(PhaseValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                    Call SetArrayValue2(PhaseValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 Next
                 row = row + 1
-                Call DrawText(Coefficients, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                Call SetArrayValue2(Coefficients, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 row = row + 1
-                Call DrawText(GainValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                Call SetArrayValue2(GainValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 row = row + 1
-                Call DrawText(TiltValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                Call SetArrayValue2(TiltValues, idx + 1, 3, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 row = row + 1
                 For item = 1 To ItemLimit
-                    Call DrawCell(CellSamples, idx + 1, 3, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                    Call SetArrayValue3(CellSamples, idx + 1, 3, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
                 Next
-                If MeasureWidth(CellSamples, idx + 1, 3, 1) > 0 Then
+                If ReadArrayValue3(CellSamples, idx + 1, 3, 1) > 0 Then
                     _isDirty = True
                 End If
             End If
             row = row + 1
             row = row + 1
             For item = 1 To ItemLimit
-                Call DrawText(EdgeValues, idx + 1, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
+                Call SetArrayValue2(EdgeValues, idx + 1, item, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup1(Me), row, 3))))
             Next
             row = row + 1
             For item = 1 To ItemLimit
@@ -187,16 +187,16 @@ Partial Public Class DiagramForm
             ' row skipped between each.
             row = 0
             row = row + 1
-            Call DrawCell(Volumes, 1, 2, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup2(Me), row, 3))))
+            Call SetArrayValue3(Volumes, 1, 2, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup2(Me), row, 3))))
             If LayerCount > 1 Then
                 row = row + 1
                 row = row + 1
-                Call DrawCell(Volumes, 2, 2, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup2(Me), row, 3))))
+                Call SetArrayValue3(Volumes, 2, 2, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup2(Me), row, 3))))
             End If
             If LayerCount > 2 Then
                 row = row + 1
                 row = row + 1
-                Call DrawCell(Volumes, 3, 2, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup2(Me), row, 3))))
+                Call SetArrayValue3(Volumes, 3, 2, 1, ConvertToSingle(ObjectToText(GetGridCell(GetConstantsGroup2(Me), row, 3))))
             End If
         End If
 
@@ -205,15 +205,15 @@ Partial Public Class DiagramForm
         ' layers exist.
         For idx = 1 To ItemLimit
             Call GetDataGroup0(Me)
-            Call DrawText(Gains, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 1))))
-            Call DrawText(BandValues, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 2))))
-            Call DrawText(ChannelValues, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 3))))
-            Call DrawCell(BlockValues, 1, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 4))))
+            Call SetArrayValue2(Gains, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 1))))
+            Call SetArrayValue2(BandValues, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 2))))
+            Call SetArrayValue2(ChannelValues, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 3))))
+            Call SetArrayValue3(BlockValues, 1, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 4))))
             If LayerCount > 1 Then
-                Call DrawCell(BlockValues, 1, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 5))))
+                Call SetArrayValue3(BlockValues, 1, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 5))))
             End If
             If LayerCount > 2 Then
-                Call DrawCell(BlockValues, 1, 3, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 6))))
+                Call SetArrayValue3(BlockValues, 1, 3, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup0(Me), idx, 6))))
             End If
         Next
 
@@ -221,15 +221,15 @@ Partial Public Class DiagramForm
         If ColumnCount > 1 Then
             Call GetDataGroup1(Me)
             For idx = 1 To ItemLimit
-                Call DrawText(Gains, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 1))))
-                Call DrawText(BandValues, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 2))))
-                Call DrawText(ChannelValues, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 3))))
-                Call DrawCell(BlockValues, 2, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 4))))
+                Call SetArrayValue2(Gains, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 1))))
+                Call SetArrayValue2(BandValues, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 2))))
+                Call SetArrayValue2(ChannelValues, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 3))))
+                Call SetArrayValue3(BlockValues, 2, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 4))))
                 If LayerCount > 1 Then
-                    Call DrawCell(BlockValues, 2, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 5))))
+                    Call SetArrayValue3(BlockValues, 2, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 5))))
                 End If
                 If LayerCount > 2 Then
-                    Call DrawCell(BlockValues, 2, 3, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 6))))
+                    Call SetArrayValue3(BlockValues, 2, 3, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup1(Me), idx, 6))))
                 End If
             Next
         End If
@@ -239,12 +239,12 @@ Partial Public Class DiagramForm
         If HasOverride Then
             For idx = 1 To ItemLimit
                 Call GetDataGroup2(Me)
-                Call DrawText(Deviations, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup2(Me), idx, 1))))
+                Call SetArrayValue2(Deviations, 1, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup2(Me), idx, 1))))
                 If LayerCount > 1 Then
-                    Call DrawText(Deviations, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup2(Me), idx, 2))))
+                    Call SetArrayValue2(Deviations, 2, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup2(Me), idx, 2))))
                 End If
                 If LayerCount > 2 Then
-                    Call DrawText(Deviations, 3, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup2(Me), idx, 3))))
+                    Call SetArrayValue2(Deviations, 3, idx, ConvertToSingle(ObjectToText(GetGridCell(GetDataGroup2(Me), idx, 3))))
                 End If
             Next
         End If

@@ -9,7 +9,7 @@ Partial Public Class DiagramForm
 
 #End Region
 
-    Private Sub RunSearch(ByRef constraintCount As Object, ByRef variableCount As Object, ByRef rowLimit As Object, ByRef columnLimit As Object, ByRef lessCount As Object, ByRef greaterCount As Object, ByRef equalCount As Object, ByRef status As Object)
+    Private Sub SolveSimplex(ByRef constraintCount As Object, ByRef variableCount As Object, ByRef rowLimit As Object, ByRef columnLimit As Object, ByRef lessCount As Object, ByRef greaterCount As Object, ByRef equalCount As Object, ByRef status As Object)
         Dim eps As Double
         Dim bmax As Double
         Dim m12 As Integer
@@ -54,7 +54,7 @@ Partial Public Class DiagramForm
             _sampleValues(CInt(constraintCount + 2), k) = -q1
         Next
 Phase1Step:
-        EvaluateScore(rowLimit, columnLimit, constraintCount + 1, nl1, 0, kp, bmax)
+        FindPivotColumn(rowLimit, columnLimit, constraintCount + 1, nl1, 0, kp, bmax)
         ' The phase-one row cannot improve but its value is still below zero, so no feasible point
         ' exists.
         If bmax <= eps And _sampleValues(CInt(constraintCount + 2), 1) < -eps Then
@@ -67,7 +67,7 @@ Phase1Step:
             If m12 <= constraintCount Then
                 For ip = m12 To CInt(constraintCount)
                     If _firstCounts(ip) = ip + variableCount Then
-                        EvaluateScore(rowLimit, columnLimit, ip, nl1, 1, kp, bmax)
+                        FindPivotColumn(rowLimit, columnLimit, ip, nl1, 1, kp, bmax)
                         If bmax > 0 Then GoTo PivotStep
                     End If
                 Next
@@ -85,7 +85,7 @@ Phase1Step:
             Next
             GoTo Phase2
         End If
-        RunSimplex(variableCount, rowLimit, columnLimit, nl2, ip, kp, q1)
+        FindPivotRow(variableCount, rowLimit, columnLimit, nl2, ip, kp, q1)
         If ip = 0 Then
             status = -1
             Exit Sub
@@ -119,13 +119,13 @@ SwapStep:
         ' A nonzero ir means phase one is still running.
         If ir <> 0 Then GoTo Phase1Step
 Phase2:
-        EvaluateScore(rowLimit, columnLimit, 0, nl1, 0, kp, bmax)
+        FindPivotColumn(rowLimit, columnLimit, 0, nl1, 0, kp, bmax)
         ' No positive objective entry remains, so the current basis is optimal.
         If bmax <= 0 Then
             status = 0
             Exit Sub
         End If
-        RunSimplex(variableCount, rowLimit, columnLimit, nl2, ip, kp, q1)
+        FindPivotRow(variableCount, rowLimit, columnLimit, nl2, ip, kp, q1)
         If ip = 0 Then
             ' No pivot row was found, so the objective is unbounded.
             status = 1
@@ -139,7 +139,7 @@ Phase2:
     ''' Scans the _levels(1..count) columns of row rowIndex+1 for the best entry. Only a strictly
     ''' greater value replaces it, so ties keep the earliest column.
     ''' </summary>
-    Private Sub EvaluateScore(ByRef rowLimit As Object, ByRef columnLimit As Object, ByRef rowIndex As Object, ByRef count As Object, ByRef absoluteMode As Object, ByRef bestIndex As Object, ByRef bestValue As Object)
+    Private Sub FindPivotColumn(ByRef rowLimit As Object, ByRef columnLimit As Object, ByRef rowIndex As Object, ByRef count As Object, ByRef absoluteMode As Object, ByRef bestIndex As Object, ByRef bestValue As Object)
         Dim k As Integer
         Dim test As Double
 

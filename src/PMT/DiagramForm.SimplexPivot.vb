@@ -18,7 +18,7 @@ Partial Public Class DiagramForm
     ''' row whose quotients, compared column by column, are smaller first wins. pivotRow stays 0
     ''' when no row qualifies.
     ''' </summary>
-    Private Sub RunSimplex(ByRef columnCount As Object, ByRef totalColumns As Object, ByRef totalRows As Object, _
+    Private Sub FindPivotRow(ByRef columnCount As Object, ByRef totalColumns As Object, ByRef totalRows As Object, _
            ByRef rowCount As Object, ByRef pivotRow As Object, ByRef pivotColumn As Object, ByRef minRatio As Object)
 
         Dim wkErr, ratio, bestQuot, candQuot As Double

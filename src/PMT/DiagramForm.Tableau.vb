@@ -9,7 +9,7 @@ Partial Public Class DiagramForm
     Private _rangeEnd As Integer
 
     ''' <summary>
-    ''' Builds the planning LP as the tableau that RunSearch (the two-phase simplex) reads, solves it
+    ''' Builds the planning LP as the tableau that SolveSimplex (the two-phase simplex) reads, solves it
     ''' and shows the result. Variables, per plant p (ColumnCount), product k (LayerCount) and period
     ''' t (ItemLimit), numbered in the ranges ErgebnisAusgabe reads back:
     '''   production x(p,k,t) 1.._stepCount; initial stock I(p,k,0) _sampleStart.._sampleCount;
@@ -153,7 +153,7 @@ Partial Public Class DiagramForm
 
         rows = 500
         cols = 700
-        RunSearch(_rowCount, nVar, rows, cols, nLess, nGreater, nEqual, status)
+        SolveSimplex(_rowCount, nVar, rows, cols, nLess, nGreater, nEqual, status)
 
         SetRowCount2(GetGridRows(GetList1(Me)), 0)
         If status = 0 Then
