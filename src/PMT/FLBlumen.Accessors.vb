@@ -67,11 +67,11 @@ Partial Public Class FLBlumen
     End Sub
 
     ' A box's value left its range: show the message and put the limit in (as ShowIndexError).
-    Friend Shared Sub SetHelperValue(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+    Friend Shared Sub ShowMinMessage(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
         Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
     End Sub
 
-    Friend Shared Sub SetHelperItem(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
+    Friend Shared Sub ShowMaxMessage(ByVal target As Object, ByVal value As Integer, ByVal message As Object)
         Global.Helpers.FlexGridHelpers.ShowIndexError(target, value, message)
     End Sub
 

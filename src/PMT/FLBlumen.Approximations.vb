@@ -9,7 +9,7 @@ Namespace PMT
 Partial Public Class FLBlumen
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnReportFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

@@ -46,7 +46,7 @@ Partial Public Class FLBlumen
         BildKopierenToolStripMenuItem.Text = SharedState.BildKopierenText
     End Sub
 
-    Private Sub ApplyLabelLayout(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         Try
             For Each g As Control In Me.Controls
                 If TypeOf g Is C1Sizer Then

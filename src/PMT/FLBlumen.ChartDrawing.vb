@@ -154,7 +154,7 @@ Partial Public Class FLBlumen
 
     End Sub
 
-    Private Sub HandleStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DToolStripMenuItem.Click
+    Private Sub OnDToolStripMenuItemClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DToolStripMenuItem.Click
         ' Keeps DToolStripMenuItem and DToolStripMenuItem1 opposite to each other. This handler
         ' does not redraw.
         If Me.DToolStripMenuItem.Checked Then
@@ -166,8 +166,8 @@ Partial Public Class FLBlumen
         End If
     End Sub
 
-    Private Sub HandleRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles DToolStripMenuItem1.Click
-        ' Same pairing as HandleStateChanged, seen from DToolStripMenuItem1, followed by a redraw.
+    Private Sub OnDToolStripMenuItem1Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DToolStripMenuItem1.Click
+        ' Same pairing as OnDToolStripMenuItemClick, seen from DToolStripMenuItem1, followed by a redraw.
         If Me.DToolStripMenuItem1.Checked Then
             _hasResults = False
             Me.DToolStripMenuItem.Checked = False
@@ -178,29 +178,29 @@ Partial Public Class FLBlumen
         Call Bild()
     End Sub
 
-    Private Sub ToggleFirstOptionHandler(ByVal sender As Object, ByVal e As System.EventArgs) Handles AndersonMoodieToolStripMenuItem.Click
+    Private Sub OnAndersonMoodieClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AndersonMoodieToolStripMenuItem.Click
         ' The state is flipped before Bild runs because Bild reads Checked to decide which series
         ' to build.
         Me.AndersonMoodieToolStripMenuItem.Checked = Not Me.AndersonMoodieToolStripMenuItem.Checked
         Call Bild()
     End Sub
 
-    Private Sub ToggleSecondOptionHandler(ByVal sender As Object, ByVal e As System.EventArgs) Handles BasuToolStripMenuItem.Click
+    Private Sub OnBasuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BasuToolStripMenuItem.Click
         Me.BasuToolStripMenuItem.Checked = Not Me.BasuToolStripMenuItem.Checked
         Call Bild()
     End Sub
 
-    Private Sub ToggleThirdOptionHandler(ByVal sender As Object, ByVal e As System.EventArgs) Handles BlumenfeldToolStripMenuItem.Click
+    Private Sub OnBlumenfeldClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles BlumenfeldToolStripMenuItem.Click
         Me.BlumenfeldToolStripMenuItem.Checked = Not Me.BlumenfeldToolStripMenuItem.Checked
         Call Bild()
     End Sub
 
-    Private Sub ToggleFourthOptionHandler(ByVal sender As Object, ByVal e As System.EventArgs) Handles KnottToolStripMenuItem.Click
+    Private Sub OnKnottClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KnottToolStripMenuItem.Click
         Me.KnottToolStripMenuItem.Checked = Not Me.KnottToolStripMenuItem.Checked
         Call Bild()
     End Sub
 
-    Private Sub ToggleFifthOptionHandler(ByVal sender As Object, ByVal e As System.EventArgs) Handles MartinToolStripMenuItem.Click
+    Private Sub OnMartinClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MartinToolStripMenuItem.Click
         Me.MartinToolStripMenuItem.Checked = Not Me.MartinToolStripMenuItem.Checked
         Call Bild()
     End Sub

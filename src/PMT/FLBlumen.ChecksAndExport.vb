@@ -23,7 +23,7 @@ Partial Public Class FLBlumen
 
     End Sub
 
-    Private Sub FAboutTheProgramm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
+    Private Sub OnFormResize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
 
         With List1
             List1(0, 0) = SharedState.CornerCaption
@@ -41,22 +41,22 @@ Partial Public Class FLBlumen
     Private Sub CheckMstatRange(ByVal sender As Object, ByVal e As EventArgs) Handles Mstat.LostFocus
 
         ' Mstat must convert with CInt; an empty box counts as below 2. Below 2 it goes to
-        ' SetHelperValue with 2, above 50 to SetHelperItem with 50, and 2 through 50 stay as typed.
+        ' ShowMinMessage with 2, above 50 to ShowMaxMessage with 50, and 2 through 50 stay as typed.
         If Mstat.Text = "" OrElse CInt(Mstat.Text) < 2 Then
-            SetHelperValue(Mstat, 2, SharedState.MstatRangeMessage)
+            ShowMinMessage(Mstat, 2, SharedState.MstatRangeMessage)
         ElseIf CInt(Mstat.Text) > 50 Then
-            SetHelperItem(Mstat, 50, SharedState.MstatRangeMessage)
+            ShowMaxMessage(Mstat, 50, SharedState.MstatRangeMessage)
         End If
 
     End Sub
 
-    Private Sub ClampGridScroll(ByVal sender As Object, ByVal e As EventArgs) Handles Nmax.LostFocus
+    Private Sub CheckNmaxRange(ByVal sender As Object, ByVal e As EventArgs) Handles Nmax.LostFocus
 
         ' Same 2 to 50 rule as Mstat, here for Nmax.
         If Nmax.Text = "" OrElse CInt(Nmax.Text) < 2 Then
-            SetHelperValue(Nmax, 2, SharedState.NmaxRangeMessage)
+            ShowMinMessage(Nmax, 2, SharedState.NmaxRangeMessage)
         ElseIf CInt(Nmax.Text) > 50 Then
-            SetHelperItem(Nmax, 50, SharedState.NmaxRangeMessage)
+            ShowMaxMessage(Nmax, 50, SharedState.NmaxRangeMessage)
         End If
 
     End Sub
@@ -143,16 +143,16 @@ Partial Public Class FLBlumen
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnGridUpdateClick(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ' SourceControl is the grid that opened the menu, so one menu serves several grids.
         ApplyHelperValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnGridClearClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperOption(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub AutoFitGridRange(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim rowCount, colCount As Integer
         ' Only the grid with this name sends List1's row and column counts. Any other grid sends 0
@@ -165,7 +165,7 @@ Partial Public Class FLBlumen
 
     End Sub
 
-    Private Sub ApplyGridRange(ByVal sender As Object, ByVal e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim rowCount, colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then
