@@ -198,11 +198,11 @@ Partial Public Class frmSimulation
     End Property
 
     ' Mouse down on the report grid: print it with its title, and copy it (pomall's grid jobs).
-    Friend Shared Sub InvokeHelperWithOwner(grid As Object, title As Object)
+    Friend Shared Sub PrintGrid(grid As Object, title As Object)
         fgDrucken(grid, title)
     End Sub
 
-    Friend Shared Sub InvokeHelperWithRange(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGrid(grid As Object, rows As Integer, cols As Integer)
         fgKopieren(grid, rows, cols)
     End Sub
 

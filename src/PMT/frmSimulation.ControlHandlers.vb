@@ -6,7 +6,7 @@ Namespace PMT
 Partial Public Class frmSimulation
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnStartButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPause.Click
+    Private Sub OnPauseButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPause.Click
 
         ProcessPendingMessages()
 
@@ -27,7 +27,7 @@ Partial Public Class frmSimulation
         InvalidateControl(pbSimulation)
     End Sub
 
-    Private Sub OnPrintResultsClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopyReportToClipboard.Click
+    Private Sub OnCopyReportClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopyReportToClipboard.Click
         ErgebnisTabelledrucken(Nothing, Nothing)
     End Sub
 

@@ -6,7 +6,7 @@ Partial Public Class frmSimulation
 
 
 
-    Private Sub RunSimulation(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ResetSimulation(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim minX, maxX, minY, maxY As Integer
 
         _simulation = New Simulation(frmMain.Stations, frmMain.Buffers, CInt(nudSeed.Value))
@@ -65,10 +65,10 @@ Partial Public Class frmSimulation
         _farFormat.Alignment = StringAlignment.Far
         _farFormat.Trimming = StringTrimming.EllipsisCharacter
 
-        RunSimulation(Nothing, Nothing)
+        ResetSimulation(Nothing, Nothing)
     End Sub
 
-    Private Sub ShowReport(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStart.Click
+    Private Sub OnStartButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnStart.Click
         nudResetStatistics.Enabled = False
         nudSimulationDuration.Enabled = False
         nudSeed.Enabled = False
@@ -177,8 +177,8 @@ Partial Public Class frmSimulation
 
     ' The handler for the MouseDown events for the grid.
     Public Sub ErgebnisTabelledrucken(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        InvokeHelperWithOwner(Geometry.UiDefaults.C1TableReport, "Ergebnis")
-        InvokeHelperWithRange(Geometry.UiDefaults.C1TableReport, Geometry.UiDefaults.C1TableReport.Rows.Count, Geometry.UiDefaults.C1TableReport.Cols.Count)
+        PrintGrid(Geometry.UiDefaults.C1TableReport, "Ergebnis")
+        CopyGrid(Geometry.UiDefaults.C1TableReport, Geometry.UiDefaults.C1TableReport.Rows.Count, Geometry.UiDefaults.C1TableReport.Cols.Count)
     End Sub
 
     Public Sub frmReport_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
