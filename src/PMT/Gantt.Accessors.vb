@@ -300,22 +300,22 @@ Partial Public Class Gantt
     Friend Shared Sub SetJobProcessingTime(o As Geometry.UiDefaults.ProductionOrder, value As Single)
         o.JobProcessingTime = value
     End Sub
-    Friend Shared Function ComputeJobWeight(o As Geometry.UiDefaults.ProductionOrder) As Single
+    Friend Shared Function GetJobWeight(o As Geometry.UiDefaults.ProductionOrder) As Single
         Return o.JobWeight
     End Function
-    Friend Shared Sub ScaleJobByFactor(o As Geometry.UiDefaults.ProductionOrder, value As Single)
+    Friend Shared Sub SetJobWeight(o As Geometry.UiDefaults.ProductionOrder, value As Single)
         o.JobWeight = value
     End Sub
     Friend Shared Function GetItemIndex(o As Geometry.UiDefaults.ProductionOrder) As Integer
         Return o.ItemIndex
     End Function
-    Friend Shared Sub AdjustJob(o As Geometry.UiDefaults.ProductionOrder, value As Integer)
+    Friend Shared Sub SetItemIndex(o As Geometry.UiDefaults.ProductionOrder, value As Integer)
         o.ItemIndex = value
     End Sub
-    Friend Shared Function ComputeJobTotal(o As Geometry.UiDefaults.ProductionOrder) As Integer
+    Friend Shared Function GetJobTotal(o As Geometry.UiDefaults.ProductionOrder) As Integer
         Return o.JobTotal
     End Function
-    Friend Shared Sub RecalculateJob(o As Geometry.UiDefaults.ProductionOrder, value As Integer)
+    Friend Shared Sub SetJobTotal(o As Geometry.UiDefaults.ProductionOrder, value As Integer)
         o.JobTotal = value
     End Sub
     Friend Shared Function GetItemScore(o As Geometry.UiDefaults.ProductionOrder) As Single
@@ -327,16 +327,16 @@ Partial Public Class Gantt
         DirectCast(gantt, POMGantt).SaveImage(fileName, width, height, format)
     End Sub
     ' Grid jobs of the table's context menu (pomall): copy, TeX copy, Excel, print.
-    Friend Shared Sub ApplyHelperRange(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGrid(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
-    Friend Shared Sub ApplyHelperIndex(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGridAsTex(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
-    Friend Shared Sub ApplyHelperPair(grid As Object, title As Object)
+    Friend Shared Sub SaveGridAsExcel(grid As Object, title As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, title)
     End Sub
-    Friend Shared Sub ApplyHelperValue(grid As Object, title As Object)
+    Friend Shared Sub PrintGrid(grid As Object, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
 

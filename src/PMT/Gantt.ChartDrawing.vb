@@ -147,11 +147,11 @@ Namespace PMT
             Next
 
             ' Keyed by machine and period minus one, so a job in period p lands in column p - 1.
-            ' Only orders whose ComputeJobTotal is 1 are recorded. The extra column at index
+            ' Only orders whose GetJobTotal is 1 are recorded. The extra column at index
             ' lastPeriod stays empty.
             table = New Object(machineCount, lastPeriod) {}
             For Each task As Geometry.UiDefaults.ProductionOrder In _tasks
-                If ComputeJobTotal(task) = 1 Then
+                If GetJobTotal(task) = 1 Then
                     cellMachine = GetJobMachine(task)
                     cellPeriod = GetJobPeriod(task)
                     cellProduct = GetJobProduct(task)
@@ -178,10 +178,10 @@ Namespace PMT
                         End If
                     Next
 
-                    ' First pass: orders with ComputeJobTotal of 1 are drawn before any other
+                    ' First pass: orders with GetJobTotal of 1 are drawn before any other
                     ' order on the machine in this period.
                     For Each task As Geometry.UiDefaults.ProductionOrder In machineTasks
-                        If ComputeJobTotal(task) = 1 Then
+                        If GetJobTotal(task) = 1 Then
                             taskName = CStr(GetJobName(task))
                             product = GetJobProduct(task)
                             machine = GetJobMachine(task)
@@ -199,7 +199,7 @@ Namespace PMT
                             ' fixed text is used. Details takes priority when both are checked.
                             If GetCheckBoxChecked(GetDetailsCheckBox(Me)) Then
                                 If showQuantities Then
-                                    op = CType(CreateOperation2(chart, ConvertIntToString(opIndex), ConvertIntToString(machine), ConvertIntToString(opIndex), ConcatThreeStrings(taskName, LoadObjectByIndex(2424), ComputeJobWeight(task).ToString(CStr(LoadObjectByIndex(2254)))), _startTimes(opIndex) * timeScale, _endTimes(opIndex) * timeScale, GetOperationTypeId(barType)), Operation)
+                                    op = CType(CreateOperation2(chart, ConvertIntToString(opIndex), ConvertIntToString(machine), ConvertIntToString(opIndex), ConcatThreeStrings(taskName, LoadObjectByIndex(2424), GetJobWeight(task).ToString(CStr(LoadObjectByIndex(2254)))), _startTimes(opIndex) * timeScale, _endTimes(opIndex) * timeScale, GetOperationTypeId(barType)), Operation)
                                 Else
                                     op = CType(CreateOperation2(chart, ConvertIntToString(opIndex), ConvertIntToString(machine), ConvertIntToString(opIndex), ConcatThreeStrings(taskName, LoadObjectByIndex(2424), GetJobProcessingTime(task).ToString(CStr(LoadObjectByIndex(5492)))), _startTimes(opIndex) * timeScale, _endTimes(opIndex) * timeScale, GetOperationTypeId(barType)), Operation)
                                 End If
@@ -252,13 +252,13 @@ Namespace PMT
                         ' the last period that cell is never filled. Orders that match are held
                         ' back, and their changeover and production bars are drawn after all other
                         ' orders on the machine. If several match, the last one wins.
-                        If ComputeJobTotal(task) <> 1 AndAlso CountItems(machineTasks) > 1 AndAlso IsEqualObject(table(machine, period), taskProduct, False) Then
+                        If GetJobTotal(task) <> 1 AndAlso CountItems(machineTasks) > 1 AndAlso IsEqualObject(table(machine, period), taskProduct, False) Then
                             summaryScore = GetItemScore(task)
                             summaryTime = GetJobProcessingTime(task)
-                            summaryWeight = ComputeJobWeight(task)
+                            summaryWeight = GetJobWeight(task)
                             summaryProduct = taskProduct
                             summaryName = GetJobName(task)
-                        ElseIf ComputeJobTotal(task) <> 1 Then
+                        ElseIf GetJobTotal(task) <> 1 Then
                             taskName = CStr(GetJobName(task))
                             product = GetJobProduct(task)
                             machine = GetJobMachine(task)
@@ -285,7 +285,7 @@ Namespace PMT
                                 _endTimes(opIndex) = _startTimes(opIndex) + GetJobProcessingTime(task)
                                 If GetCheckBoxChecked(GetDetailsCheckBox(Me)) Then
                                     If showQuantities Then
-                                        op = CType(CreateOperation2(chart, ConvertIntToString(opIndex), ConvertIntToString(machine), ConvertIntToString(opIndex), ConcatThreeStrings(taskName, LoadObjectByIndex(2424), ComputeJobWeight(task).ToString(CStr(LoadObjectByIndex(2254)))), _startTimes(opIndex) * timeScale, _endTimes(opIndex) * timeScale, GetOperationTypeId(barType)), Operation)
+                                        op = CType(CreateOperation2(chart, ConvertIntToString(opIndex), ConvertIntToString(machine), ConvertIntToString(opIndex), ConcatThreeStrings(taskName, LoadObjectByIndex(2424), GetJobWeight(task).ToString(CStr(LoadObjectByIndex(2254)))), _startTimes(opIndex) * timeScale, _endTimes(opIndex) * timeScale, GetOperationTypeId(barType)), Operation)
                                     Else
                                         op = CType(CreateOperation2(chart, ConvertIntToString(opIndex), ConvertIntToString(machine), ConvertIntToString(opIndex), ConcatThreeStrings(taskName, LoadObjectByIndex(2424), GetJobProcessingTime(task).ToString(CStr(LoadObjectByIndex(5492)))), _startTimes(opIndex) * timeScale, _endTimes(opIndex) * timeScale, GetOperationTypeId(barType)), Operation)
                                     End If

@@ -89,11 +89,11 @@ Partial Public Class Gantt
         End Try
     End Sub
 
-    Private Sub OnSaveClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GanttChartSpeichernToolStripMenuItem.Click
         POMGanttSpeichern()
     End Sub
 
-    Private Sub OnCopyClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GanttChartkopierenToolStripMenuItem.Click
         POMGanttKopieren()
     End Sub
     Public Sub POMGanttKopieren()
@@ -151,7 +151,7 @@ Partial Public Class Gantt
         Return F
     End Function
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Dispose()
         Me.Close()
     End Sub
@@ -178,15 +178,15 @@ Partial Public Class Gantt
         End Try
     End Sub
 
-    Private Sub OnGridMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
-        ApplyHelperPair(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        SaveGridAsExcel(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub ApplyGridSettings(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
-        ApplyHelperValue(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGrid(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGridCells(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
         ' For any other source control name, both counts stay 0.
@@ -194,17 +194,17 @@ Partial Public Class Gantt
             Zeilen = fg.Rows.Count
             Spalten = fg.Cols.Count
         End If
-        ApplyHelperRange(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilen, Spalten)
+        CopyGrid(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilen, Spalten)
     End Sub
 
-    Private Sub UpdateGridCells(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
         If MainContextMenu.SourceControl.Name = "" Then
             Zeilen = fg.Rows.Count
             Spalten = fg.Cols.Count
         End If
-        ApplyHelperIndex(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilen, Spalten)
+        CopyGridAsTex(CType(MainContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), Zeilen, Spalten)
     End Sub
 
     Private Sub OnDetailsChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDetails.CheckedChanged
@@ -215,11 +215,11 @@ Partial Public Class Gantt
         gantt()
     End Sub
 
-    Private Sub OnFilterChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkProdukte.CheckedChanged
+    Private Sub OnProductsChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkProdukte.CheckedChanged
         gantt()
     End Sub
 
-    Private Sub OnSettingsChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMengen.CheckedChanged
+    Private Sub OnQuantitiesChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMengen.CheckedChanged
         gantt()
     End Sub
 End Class
