@@ -94,7 +94,7 @@ Partial Class KANBAN
         printer.PrintChart(scale)
     End Sub
 
-    Private Sub HandleSaveClick(sender As Object, e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         Try
             If FlexChart1.Visible Then
                 FlexchartSpeichern(FlexChart1)
@@ -106,7 +106,7 @@ Partial Class KANBAN
         End Try
     End Sub
 
-    Private Sub HandleClipboardClick(sender As Object, e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         Try
             If FlexChart1.Visible Then
                 FlexchartClipboard(FlexChart1)
@@ -118,11 +118,11 @@ Partial Class KANBAN
         End Try
     End Sub
 
-    Private Sub HandlePrintClick(sender As Object, e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub HandleExportClick(sender As Object, e As System.EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
         Try
             lblAnzahlStationen.Select()
         Catch ex As Exception

@@ -20,7 +20,7 @@ Partial Public Class KANBAN
 #End Region
 
 #Region "VB6 Quelltext portiert"
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

@@ -23,7 +23,7 @@ Partial Public Class KANBAN
             Exit Sub
         End If
 
-        ' This cell in the last row is set to a fixed 1 by LoadBoardData, so a selection that
+        ' This cell in the last row is set to a fixed 1 by OnNPboxLostFocus, so a selection that
         ' touches it is refused.
         If e.NewRange.Contains(_columnCount, 1) Then
             e.Cancel = True
@@ -108,12 +108,12 @@ Partial Public Class KANBAN
         ToolStripStatusLabel1.BackColor = Color.AliceBlue
     End Sub
 
-    Private Sub ResetGridLayout(sender As Object, e As EventArgs) Handles NPbox.Enter
+    Private Sub OnNPboxEnter(sender As Object, e As EventArgs) Handles NPbox.Enter
         NpBox.SelectAll()
     End Sub
 #End Region
 
-    Private Sub LoadBoardData(sender As Object, e As EventArgs) Handles NPbox.LostFocus
+    Private Sub OnNPboxLostFocus(sender As Object, e As EventArgs) Handles NPbox.LostFocus
         Dim PosIndex As Integer
         Dim FillWert1 As String
         Dim FillWert2 As String
@@ -132,7 +132,7 @@ Partial Public Class KANBAN
             Exit Sub
         End If
 
-        SetColumnCount()
+        UpdateRowCount()
         StationList.Rows.Count = 1
 
         ' Both source values are read once, before the loop writes every row.
@@ -184,15 +184,15 @@ Partial Public Class KANBAN
         DirtyFlag = False
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         InvokeHelperPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResourceByIndex(2540))
     End Sub
 
-    Private Sub ResetGridStyle(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         InvokeHelperAssign(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), LookupResourceByIndex(2540))
     End Sub
 
-    Private Sub SelectCellAt(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim AnzZeilen As Integer
         Dim AnzSpalten As Integer
 
@@ -208,7 +208,7 @@ Partial Public Class KANBAN
         InvokeHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), AnzZeilen, AnzSpalten)
     End Sub
 
-    Private Sub FocusCellAt(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim AnzZeilen As Integer
         Dim AnzSpalten As Integer
 

@@ -20,7 +20,7 @@ Partial Public Class KANBAN
         End If
         Me.KeyPreview = True
         _activeIndex = -1
-        BuildGrid(1)
+        LoadExample(1)
 
         With glSystem
             .Rows.DefaultSize = -1

@@ -10,7 +10,7 @@ Partial Public Class KANBAN
     ''' 4 changes no inputs and only redraws from the current values. Loops address indices 1 to 20,
     ''' so the arrays need at least 21 elements; index 0 is not used here.
     ''' </summary>
-    Private Sub BuildGrid(ByVal mode As Integer)
+    Private Sub LoadExample(ByVal mode As Integer)
         Dim i As Integer
 
         ' Each preset clears entries 1 to 20 first, so values left by a larger preset (mode 2
@@ -131,7 +131,7 @@ Partial Public Class KANBAN
             _heightRatios(i) = 1 / Inputs(i)
         Next
 
-        SetColumnCount()
+        UpdateRowCount()
         FormatCells()
         ' Status bar, row pointer and dirty flag are reset so the new layout starts unmodified.
         SetStatusLabelValue(GetToolStripStatusLabel(Me), Nothing)
@@ -142,7 +142,7 @@ Partial Public Class KANBAN
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub SetColumnCount()
+    Private Sub UpdateRowCount()
         ' One extra row for the header in row 0, so station i sits in row i.
         SetRowCount(GetFlexGridRows(GetGlSystem(Me)), _columnCount + 1)
     End Sub
@@ -196,16 +196,16 @@ Partial Public Class KANBAN
         SetCellBackColor(range.StyleNew, GetInfoColor())
     End Sub
 
-    Private Sub HandleModeOne(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        BuildGrid(1)
+    Private Sub OnExample1Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        LoadExample(1)
     End Sub
 
-    Private Sub HandleModeTwo(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        BuildGrid(2)
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub HandleModeThree(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        BuildGrid(3)
+    Private Sub OnExample3Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
 
     Private Sub AutoSizeColumns(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
