@@ -445,10 +445,10 @@ Partial Class MainForm3
         Return DirectCast(target, MainForm3).MIPSeparator
     End Function
 
-    Friend Shared Function GetUcbPanel(target As Object) As System.Windows.Forms.ErrorProvider
+    Friend Shared Function GetErrorProvider1(target As Object) As System.Windows.Forms.ErrorProvider
         Return DirectCast(target, MainForm3).ErrorProvider1
     End Function
-    Friend Shared Function InvokeFormMethod(target As Object) As SaveFileDialog
+    Friend Shared Function GetSaveFileDialog1(target As Object) As SaveFileDialog
         Return DirectCast(target, MainForm3).SaveFileDialog1
     End Function
     ' The form sets it on a tab page too, not only on buttons (the shared helper takes buttons only).

@@ -9,7 +9,7 @@ Namespace PMT
 Partial Public Class MainForm3
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnExportButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles AMPLDateilokalErzeugenToolStripMenuItem.Click
+    Private Sub OnAmplExportClick(ByVal sender As Object, ByVal e As EventArgs) Handles AMPLDateilokalErzeugenToolStripMenuItem.Click
         AMPLDatdateischreiben()
     End Sub
 
@@ -26,7 +26,7 @@ Partial Public Class MainForm3
         Dim objReader As StreamWriter
         Dim objReaderS As StreamWriter
 
-        dlg = CType(InvokeFormMethod(Me), SaveFileDialog)
+        dlg = CType(GetSaveFileDialog1(Me), SaveFileDialog)
         SetDialogDefaultExtension(dlg, GetResourceText(7204))
         SetDialogFilter(dlg, GetResourceText(64466))
         SetDialogTitle(dlg, GetResourceText(10556))
@@ -167,12 +167,12 @@ Partial Public Class MainForm3
     End Sub
 
 
-    Private Sub OnRunModelButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles PythonModellToolStripMenuItem.Click
+    Private Sub OnPythonModelClick(ByVal sender As Object, ByVal e As EventArgs) Handles PythonModellToolStripMenuItem.Click
 
         Try
             ' An exception from either call ends the action and its message is shown. If the chart
             ' refresh throws, the script is not generated.
-            RefreshChart(Nothing, Nothing)
+            OnClearIntermediateResultsClick(Nothing, Nothing)
             PythonModellerzeugen()
         Catch ex As Exception
             ShowMessage(ex.Message, MsgBoxStyle.OkOnly, GetFormText(Me))

@@ -231,7 +231,7 @@ Namespace PMT
 
                 ' Pending changes skip the chart and reload the grid instead.
                 If _hasPendingChanges Then
-                    LoadGrid()
+                    ClusterRows()
                 Else
                     chart = FlexChart1
                     chart.Series.Clear()

@@ -11,7 +11,7 @@ Namespace PMT
         ''' pair. The loop stops once two clusters remain. Their member order becomes the final row
         ''' order.
         ''' </summary>
-        Private Sub LoadGrid()
+        Private Sub ClusterRows()
             Dim clusterA, clusterB, idx, basePos, i, joinA, joinB As Integer
             Dim range As CellRange
             Dim members As List(Of Integer)

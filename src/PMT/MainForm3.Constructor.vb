@@ -69,7 +69,7 @@ Partial Public Class MainForm3
         GAMSResultEinlesenToolStripMenuItem2.Text = Localization.SharedState.GamsResultImportText
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DisposeAndClose(ByVal sender As Object, ByVal e As System.EventArgs)
 
         DisposeComponent(_components)
         CloseForm(Me)

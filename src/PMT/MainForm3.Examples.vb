@@ -2,7 +2,7 @@ Namespace PMT
 Partial Class MainForm3
     Inherits System.Windows.Forms.Form
 
-    Private Sub RunLayoutSteps(ByVal index As Integer)
+    Private Sub LoadExample(ByVal index As Integer)
 
         Dim layoutCase As Integer
         Dim grid As C1.Win.C1FlexGrid.C1FlexGrid
@@ -152,7 +152,7 @@ Partial Class MainForm3
 
         ClearSeries(CType(GetFlexChart1(Me), C1.Win.Chart.FlexChart).Series)
 
-        SetupForm(Nothing, Nothing)
+        OnNaufLeave(Nothing, Nothing)
         AutoSizeColumns(Nothing, Nothing)
 
     End Sub

@@ -8,13 +8,13 @@ Namespace PMT
         ''' Asks the user where to save and writes the plain-text report there. Nothing is written
         ''' if the dialog is cancelled or returns an empty file name.
         ''' </summary>
-        Private Sub WriteReport(reportName As String)
+        Private Sub WriteGamsFile(reportName As String)
             Dim index As Integer
             Dim valueText As String
             Dim column As Integer
             Dim cellText As String
 
-            Dim dialog As SaveFileDialog = InvokeFormMethod(Me)
+            Dim dialog As SaveFileDialog = GetSaveFileDialog1(Me)
             SetDialogDefaultExtension(dialog, GetResourceText(7204))
             SetDialogFilter(dialog, GetResourceText(7214))
             SetDialogTitle(dialog, GetResourceText(7266))

@@ -103,7 +103,7 @@ Partial Public Class MainForm3
         End With
     End Sub
 
-    Private Sub SetupForm(a As Object, b As System.EventArgs) Handles NAUF.Leave
+    Private Sub OnNaufLeave(a As Object, b As System.EventArgs) Handles NAUF.Leave
         _rowCount = CInt(Nauf.Text)
         ' Only 1 to 20 orders are accepted. Out-of-range input returns before any rebuild.
         If _rowCount <= 0 Then
@@ -130,15 +130,15 @@ Partial Public Class MainForm3
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub ApplyGridSettings(a As Object, b As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(a As Object, b As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         InvokeLateBoundPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceText(2540))
     End Sub
 
-    Private Sub ResetGridSettings(a As Object, b As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(a As Object, b As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         InvokeLateBoundCall(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetResourceText(2540))
     End Sub
 
-    Private Sub RefreshGridLayout(a As Object, b As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(a As Object, b As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
 
@@ -154,7 +154,7 @@ Partial Public Class MainForm3
         SetLateBoundRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rows, cols)
     End Sub
 
-    Private Sub RefreshGridSizes(a As Object, b As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(a As Object, b As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer
         Dim cols As Integer
 

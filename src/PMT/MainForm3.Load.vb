@@ -14,7 +14,7 @@ Namespace PMT
         ''' Sets up the form: sizes glsys from the counts in nauf and nmasch, styles both grids,
         ''' scales fonts and finally attaches the key filter for grid edits.
         ''' </summary>
-        Private Sub ApplyGridStyling(sender As Object, e As EventArgs) Handles Me.Load
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
             Dim i As Integer
             Dim headerRange As CellRange
 
@@ -27,7 +27,7 @@ Namespace PMT
             KeyPreview = True
 
             MIPanschalten()
-            RunLayoutSteps(1)
+            LoadExample(1)
 
             ActiveTabIndex = 1
             txtStation.Text = ActiveTabIndex.ToString()

@@ -4,12 +4,12 @@ Namespace PMT
     Partial Public Class MainForm3
         Inherits Form
 
-        Private Sub RefreshChart(sender As Object, e As EventArgs) Handles ZwischenergebnisseLöschenToolStripMenuItem.Click
+        Private Sub OnClearIntermediateResultsClick(sender As Object, e As EventArgs) Handles ZwischenergebnisseLöschenToolStripMenuItem.Click
             Me.List1.Rows.Count = 0
             Me.FlexChart1.Series.Clear()
         End Sub
 
-        Private Sub ResetView(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+        Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             Me.Close()
         End Sub
 
@@ -37,7 +37,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub ÖffnenToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Private Sub OnOpenClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
 
             Dim Dlg As OpenFileDialog
             Dim s As String
@@ -64,11 +64,11 @@ Namespace PMT
             ' This runs even when the dialog is cancelled, so the selection and the chart are
             ' reset either way.
             _selectedIndex = -1
-            RefreshChart(Nothing, Nothing)
+            OnClearIntermediateResultsClick(Nothing, Nothing)
 
         End Sub
 
-        Private Sub UpdateControlStates(sender As Object, e As EventArgs) Handles SpringereinsatzzeitenZeichnenToolStripMenuItem.Click
+        Private Sub OnDrawJumperTimesClick(sender As Object, e As EventArgs) Handles SpringereinsatzzeitenZeichnenToolStripMenuItem.Click
             ' The menu check is flipped, and _isDirty always ends up equal to the new Checked
             ' value.
             If Me.SpringereinsatzzeitenZeichnenToolStripMenuItem.Checked Then
@@ -80,7 +80,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub RunSafely(sender As Object, e As EventArgs) Handles Me.Shown
+        Private Sub OnFormShown(sender As Object, e As EventArgs) Handles Me.Shown
             ' Any exception from Select is swallowed, so this handler never throws.
             Try
                 Me.lblAnzahlWerkstuecke.Select()
@@ -92,7 +92,7 @@ Namespace PMT
             Help.ShowHelp(Me, Geometry.UiDefaults.ContentTopic, HelpNavigator.Topic, "IMAGES_Administration/OptionIMAGESAdministration.htm")
         End Sub
 
-        Private Sub RefreshButtonStates(sender As Object, e As EventArgs) Handles VAMHeuristikToolStripMenuItem.Click
+        Private Sub OnVamHeuristicClick(sender As Object, e As EventArgs) Handles VAMHeuristikToolStripMenuItem.Click
             ' This works like the toggle above: _hasPendingChanges always equals the new Checked
             ' value.
             If Me.VAMHeuristikToolStripMenuItem.Checked Then
@@ -104,9 +104,9 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub ReloadChart(sender As Object, e As EventArgs) Handles GAMSDateiErzeugenToolStripMenuItem.Click
-            RefreshChart(Nothing, Nothing)
-            WriteReport("")
+        Private Sub OnGamsExportClick(sender As Object, e As EventArgs) Handles GAMSDateiErzeugenToolStripMenuItem.Click
+            OnClearIntermediateResultsClick(Nothing, Nothing)
+            WriteGamsFile("")
         End Sub
 
         Private Sub ImportGamsResults(sender As Object, e As EventArgs) Handles GAMSResultEinlesenToolStripMenuItem2.Click

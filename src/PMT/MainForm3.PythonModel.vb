@@ -14,7 +14,7 @@ Partial Public Class MainForm3
         Dim FileDepot As SaveFileDialog
         Dim NeuerWriter As System.IO.StreamWriter
 
-        FileDepot = InvokeFormMethod(Me)
+        FileDepot = GetSaveFileDialog1(Me)
         SetDialogDefaultExtension(FileDepot, GetResourceText(19402))
         SetDialogFilter(FileDepot, GetResourceText(19410))
         SetDialogTitle(FileDepot, GetResourceText(19470))

@@ -164,22 +164,22 @@ Partial Public Class MainForm3
         AutoSizeColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub SelectFirstTab(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        RunLayoutSteps(1)
+    Private Sub OnExample1Click(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        LoadExample(1)
     End Sub
 
-    Private Sub SelectSecondTab(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        RunLayoutSteps(2)
+    Private Sub OnExample2Click(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub SelectThirdTab(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        RunLayoutSteps(3)
+    Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
 
-    Private Sub SaveSelectedRow(sender As Object, e As EventArgs) Handles txtStation.Leave
+    Private Sub OnTxtStationLeave(sender As Object, e As EventArgs) Handles txtStation.Leave
         ' CInt throws if the text is not numeric.
         ActiveTabIndex = CInt(txtStation.Text)
-        RefreshChart(Nothing, Nothing)
+        OnClearIntermediateResultsClick(Nothing, Nothing)
     End Sub
 
 End Class

@@ -30,19 +30,19 @@ Partial Public Class MainForm3
 		Charteinstellung.Print(scale)
 	End Sub
 
-	Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+	Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
 		Call FlexchartSpeichern()
 	End Sub
 
-	Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+	Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
 		Call FlexchartClipboard()
 	End Sub
 
-	Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+	Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
 		Call FlexchartDrucken()
 	End Sub
 
-	Private Sub RunExportSequence(sender As Object, e As EventArgs) Handles NMASCH.Leave
+	Private Sub OnNmaschLeave(sender As Object, e As EventArgs) Handles NMASCH.Leave
 		' CInt throws if the text is not numeric; only counts from 1 to 10 get past these checks.
 		_columnCount2 = CInt(Nmasch.Text)
 		' A count of zero or less is reset to 2 and the rest of the sequence is skipped.

@@ -76,7 +76,7 @@ Partial Public Class MainForm3
         BeginInitObject(GetFlexChart1(Me))
         SuspendControlLayout(GetTableLayoutPanel3(Me))
         SuspendControlLayout(GetContextMenuStrip1(Me))
-        BeginInitObject(GetUcbPanel(Me))
+        BeginInitObject(GetErrorProvider1(Me))
         SuspendControlLayout(GetContextMenuStrip4(Me))
         SuspendControlLayout(GetMenuStrip1(Me))
         SuspendControlLayout(GetContextMenuStrip2(Me))
@@ -366,7 +366,7 @@ Partial Public Class MainForm3
         '
         'ErrorProvider
         '
-        SetErrorProviderContainer(GetUcbPanel(Me), Me)
+        SetErrorProviderContainer(GetErrorProvider1(Me), Me)
         '
         'ContextMenuStrip4
         '
@@ -588,7 +588,7 @@ Partial Public Class MainForm3
         ResumeControlLayout(GetTableLayoutPanel3(Me), False)
         PerformControlLayout(GetTableLayoutPanel3(Me))
         ResumeControlLayout(GetContextMenuStrip1(Me), False)
-        EndInitComponent(GetUcbPanel(Me))
+        EndInitComponent(GetErrorProvider1(Me))
         ResumeControlLayout(GetContextMenuStrip4(Me), False)
         ResumeControlLayout(GetMenuStrip1(Me), False)
         PerformControlLayout(GetMenuStrip1(Me))
