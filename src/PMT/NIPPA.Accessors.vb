@@ -274,7 +274,7 @@ Partial Public Class NIPPA
     End Sub
 
     ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
-    Friend Shared Sub HandleFormEvent(ByVal form As Object)
+    Friend Shared Sub CenterForm(ByVal form As Object)
         PMT.pomall.Zentrier(form)
     End Sub
 
@@ -282,7 +282,7 @@ Partial Public Class NIPPA
         Return DirectCast(form, NIPPA).Button1
     End Function
 
-    Friend Shared Function GetPictureBox(ByVal form As Object) As Object
+    Friend Shared Function GetNPbox(ByVal form As Object) As Object
         Return DirectCast(form, NIPPA).NPbox
     End Function
 
@@ -294,7 +294,7 @@ Partial Public Class NIPPA
         Return DirectCast(form, NIPPA).ToolStripStatusLabel1
     End Function
 
-    Friend Shared Function RefreshFromForm(ByVal form As Object) As Object
+    Friend Shared Function GetSaveFileDialog1(ByVal form As Object) As Object
         Return DirectCast(form, NIPPA).SaveFileDialog1
     End Function
 #End Region

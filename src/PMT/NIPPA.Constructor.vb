@@ -54,7 +54,7 @@ Partial Public Class NIPPA
         Me.GozintographMenuItem.Text = Localization.SharedState.GozintographText
     End Sub
 
-    Private Sub HandleFormEvent(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

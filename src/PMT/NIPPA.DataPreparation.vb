@@ -23,9 +23,9 @@ Partial Public Class NIPPA
         ' When no column count is stored, the box shows 10 but _columnLimit keeps its value;
         ' AutoSizeColumns turns a 0 into 10.
         If Geometry.UiDefaults.ColumnCount <= 0 Then
-            SetTextBoxText(GetPictureBox(Me), IntToString(10))
+            SetTextBoxText(GetNPbox(Me), IntToString(10))
         Else
-            SetTextBoxText(GetPictureBox(Me), DoubleToString(ToDoubleValue(Geometry.UiDefaults.ColumnCount)))
+            SetTextBoxText(GetNPbox(Me), DoubleToString(ToDoubleValue(Geometry.UiDefaults.ColumnCount)))
             _columnLimit = Geometry.UiDefaults.ColumnCount
         End If
 
@@ -233,7 +233,7 @@ Partial Public Class NIPPA
 
         If col > 0 And col <= _columnLimit Then
 
-            SetControlError(GetInnerPanel(Me), GetSystemGrid(Me), "")
+            SetControlError(GetErrorProvider1(Me), GetSystemGrid(Me), "")
 
             Try
                 value = ParseFloat(GetControlText(GetGridEditor(GetSystemGrid(Me))))
@@ -249,7 +249,7 @@ Partial Public Class NIPPA
 
                 ' Text that cannot be parsed shows an error, clears the editor and cancels the
                 ' edit.
-                SetControlError(GetInnerPanel(Me), GetSystemGrid(Me), Localization.SharedState.OkOnly2)
+                SetControlError(GetErrorProvider1(Me), GetSystemGrid(Me), Localization.SharedState.OkOnly2)
                 SetControlText(GetGridEditor(GetSystemGrid(Me)), "")
                 SetValidateEditCancel(e, True)
 

@@ -5,7 +5,7 @@ Namespace PMT
         Inherits System.Windows.Forms.Form
 
 
-        Private Sub HandleSizerResize(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+        Private Sub OnSplitterMoved(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
             AutoSizeColumns(Nothing, Nothing)
             bild3()
         End Sub

@@ -20,7 +20,7 @@ Partial Public Class NIPPA
 
         If mode = 0 Then
 
-            _columnLimit = CInt(RoundValue(ParseNumber(GetTextBoxText(GetPictureBox(Me)))))
+            _columnLimit = CInt(RoundValue(ParseNumber(GetTextBoxText(GetNPbox(Me)))))
 
             ClearGrid(GetSystemGrid(Me), ClearFlags.Content Or ClearFlags.Style)
             ClearGrid(GetResultGrid(Me), ClearFlags.Content)
@@ -158,7 +158,7 @@ Partial Public Class NIPPA
 
         Dim saveFileDialog1 As SaveFileDialog
         Dim Rt As String
-        saveFileDialog1 = CType(RefreshFromForm(Me), SaveFileDialog)
+        saveFileDialog1 = CType(GetSaveFileDialog1(Me), SaveFileDialog)
 
         SetFileDialogDefaultExt(saveFileDialog1, GetResourceByIndex(25320))
         SetFileDialogFilter(saveFileDialog1, GetResourceByIndex(206664))

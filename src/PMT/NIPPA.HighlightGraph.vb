@@ -183,18 +183,18 @@ Partial Public Class NIPPA
 
     End Sub
 
-    Private Sub OnGridRefreshRequested(sender As System.Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As System.Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ForwardPairOperation(ContextMenuStrip1.SourceControl, "A4:I125")
 
     End Sub
 
-    Private Sub OnGridUpdateRequested(sender As System.Object, e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As System.Object, e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
 
         ForwardPairUpdate(ContextMenuStrip1.SourceControl, "A4:I125")
 
     End Sub
 
-    Private Sub FillGridCells(sender As System.Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As System.Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim zeilind As Integer
         Dim colind As Integer
 
@@ -217,7 +217,7 @@ Partial Public Class NIPPA
 
     End Sub
 
-    Private Sub FillGridRowValues(sender As System.Object, e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As System.Object, e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim zeilind As Integer
         Dim colind As Integer

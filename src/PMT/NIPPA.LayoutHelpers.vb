@@ -176,7 +176,7 @@ Partial Class NIPPA
     ''' <summary>
     ''' The dialog is only handed to SetSaveFileDialog; nothing here calls ShowDialog.
     ''' </summary>
-    Friend Shared Sub ShowSaveDialog(a As Object, b As Object)
+    Friend Shared Sub SetSaveFileDialog1(a As Object, b As Object)
         DirectCast(a, NIPPA).SetSaveFileDialog(DirectCast(b, System.Windows.Forms.SaveFileDialog))
     End Sub
 
@@ -211,7 +211,7 @@ Partial Class NIPPA
     ''' <summary>
     ''' The strip is only handed to SetContextMenuStrip3; nothing here displays it.
     ''' </summary>
-    Friend Shared Sub ShowContextMenu(a As Object, b As Object)
+    Friend Shared Sub SetContextMenu3(a As Object, b As Object)
         DirectCast(a, NIPPA).SetContextMenuStrip3(DirectCast(b, System.Windows.Forms.ContextMenuStrip))
     End Sub
 
@@ -289,7 +289,7 @@ Partial Class NIPPA
     ''' <summary>
     ''' Returns whatever GetErrorProvider yields, not a panel field.
     ''' </summary>
-    Friend Shared Function GetInnerPanel(a As Object) As Object
+    Friend Shared Function GetErrorProvider1(a As Object) As Object
         Return DirectCast(a, NIPPA).GetErrorProvider()
     End Function
 
@@ -300,7 +300,7 @@ Partial Class NIPPA
     ''' <summary>
     ''' Returns GetContextMenuStrip3, not ContextMenuStrip1.
     ''' </summary>
-    Friend Shared Function GetMenuHost(a As Object) As Object
+    Friend Shared Function GetContextMenu3(a As Object) As Object
         Return DirectCast(a, NIPPA).GetContextMenuStrip3()
     End Function
 

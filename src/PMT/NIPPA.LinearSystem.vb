@@ -11,21 +11,21 @@ Partial Public Class NIPPA
 
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As KeyPressEditEventArgs)
         ' Clear the previous error so only the current key is judged.
-        SetControlError(GetInnerPanel(Me), GetGridEditor(GetSystemGrid(Me)), "")
+        SetControlError(GetErrorProvider1(Me), GetGridEditor(GetSystemGrid(Me)), "")
         ' Column 0 takes any key.
         If e.Col = 0 Then Exit Sub
         ' And binds tighter than Or, so the separator is accepted only while the editor text holds
         ' none yet. Digits and control keys always pass.
         If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And IndexOfText(GetControlText(GetGridEditor(GetSystemGrid(Me))), Geometry.UiDefaults.DefaultValue) = -1 Then Exit Sub
-        SetControlError(GetInnerPanel(Me), GetGridEditor(GetSystemGrid(Me)), Localization.SharedState.OkOnly2)
+        SetControlError(GetErrorProvider1(Me), GetGridEditor(GetSystemGrid(Me)), Localization.SharedState.OkOnly2)
         ' Marking the key handled keeps it out of the cell.
         e.Handled = True
     End Sub
 
     Public Sub NumeinFGE(ByVal sender As Object, ByVal e As KeyPressEditEventArgs)
-        SetControlError(GetInnerPanel(Me), GetGridEditor(GetResultGrid(Me)), "")
+        SetControlError(GetErrorProvider1(Me), GetGridEditor(GetResultGrid(Me)), "")
         If Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue And IndexOfText(GetControlText(GetGridEditor(GetResultGrid(Me))), Geometry.UiDefaults.DefaultValue) = -1 Then Exit Sub
-        SetControlError(GetInnerPanel(Me), GetGridEditor(GetResultGrid(Me)), Localization.SharedState.OkOnly2)
+        SetControlError(GetErrorProvider1(Me), GetGridEditor(GetResultGrid(Me)), Localization.SharedState.OkOnly2)
         e.Handled = True
     End Sub
 

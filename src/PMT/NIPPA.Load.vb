@@ -10,7 +10,7 @@ Namespace PMT
         ''' Runs when the window opens. It lays out and styles the grids, diagram, menu and status
         ''' bars and fonts, then attaches the numeric-entry checks.
         ''' </summary>
-        Private Sub SetUpGrids(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        Private Sub OnFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
             Dim index As Integer
 
@@ -18,7 +18,7 @@ Namespace PMT
 
             Geometry.UiDefaults.TitleText = GetResourceByIndex(59424)
 
-            HandleFormEvent(Me)
+            CenterForm(Me)
 
             If Geometry.UiDefaults.StartMaximized Then
                 Me.WindowState = FormWindowState.Maximized

@@ -8,7 +8,7 @@ Namespace PMT
         ''' Runs one step of the optimisation per click: reset, build, or apply the last choice and
         ''' then score every merge.
         ''' </summary>
-        Private Sub FormatGridCells(sender As Object, e As EventArgs) Handles Button1.Click
+        Private Sub RunOptimizationStep(sender As Object, e As EventArgs) Handles Button1.Click
             Dim r As Integer
             Dim g As Integer
             Dim i As Integer
