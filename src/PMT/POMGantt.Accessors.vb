@@ -139,10 +139,10 @@ Partial Public Class POMGantt
         Return target.ResourceScaleWidth
     End Function
     ' Height taken by rows of fixed (absolute) height, and the sum of the relative row heights.
-    Friend Shared Function GetCanvasInfoData(target As CanvasInfo) As Single
+    Friend Shared Function GetTotalResourceHeight(target As CanvasInfo) As Single
         Return CSng(target.GetTotalResourceHeight)
     End Function
-    Friend Shared Function GetCanvasInfoBounds(target As CanvasInfo) As Double
+    Friend Shared Function GetTotalRowHeight(target As CanvasInfo) As Double
         Return CDbl(target.GetTotalRowHeight)
     End Function
 
@@ -192,7 +192,7 @@ Partial Public Class POMGantt
     Friend Shared Function GetResourceLineStyle(target As ResourceLineData) As Pen
         Return target.LineStyle
     End Function
-    Friend Shared Sub DrawResourceLineSegment(line As ResourceLineData, slicerStart As Double, slicerEnd As Double, chartMinimum As Double, chartMaximum As Double, info As CanvasInfo, chartBottom As Double, chartTop As Double, maxExtreme As Double)
+    Friend Shared Sub ComputeLinePixelPoints(line As ResourceLineData, slicerStart As Double, slicerEnd As Double, chartMinimum As Double, chartMaximum As Double, info As CanvasInfo, chartBottom As Double, chartTop As Double, maxExtreme As Double)
         line.ComputePixelPoints(slicerStart, slicerEnd, chartMinimum, chartMaximum, info, chartBottom, chartTop, maxExtreme)
     End Sub
 
@@ -280,22 +280,22 @@ Partial Public Class POMGantt
     End Sub
 
     ' ViewportState, used as a (start, end, count) range by MergeOverlappingRanges
-    Friend Shared Function GetPeriodAverage(target As ViewportState) As Double
-        Return target.GetWidth()
+    Friend Shared Function GetRangeStart(target As ViewportState) As Double
+        Return target.GetStartPeriod()
     End Function
-    Friend Shared Sub AppendPeriod(target As ViewportState, value As Double)
-        target.SetWidth(value)
+    Friend Shared Sub SetRangeStart(target As ViewportState, value As Double)
+        target.SetStartPeriod(value)
     End Sub
-    Friend Shared Function GetPeriodTotal(target As ViewportState) As Double
-        Return target.GetHeight()
+    Friend Shared Function GetRangeEnd(target As ViewportState) As Double
+        Return target.GetEndPeriod()
     End Function
-    Friend Shared Sub SetPeriodValue(target As ViewportState, value As Double)
-        target.SetHeight(value)
+    Friend Shared Sub SetRangeEnd(target As ViewportState, value As Double)
+        target.SetEndPeriod(value)
     End Sub
-    Friend Shared Function GetPeriodCount(target As ViewportState) As Integer
+    Friend Shared Function GetRangeCount(target As ViewportState) As Integer
         Return target.Count
     End Function
-    Friend Shared Sub SetPeriodCount(target As ViewportState, value As Integer)
+    Friend Shared Sub SetRangeCount(target As ViewportState, value As Integer)
         target.Count = value
     End Sub
 

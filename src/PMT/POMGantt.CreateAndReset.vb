@@ -188,10 +188,10 @@ Partial Public Class POMGantt
         AddHandler MouseMove, AddressOf HandleMouseMove
         AddHandler MouseMove, AddressOf HandleChartMouseMove
         AddHandler MouseDoubleClick, AddressOf HandleMouseDoubleClick
-        AddHandler MouseWheel, AddressOf OnMouseDown
-        AddHandler Resize, AddressOf OnRefreshRequested
-        AddHandler hsbGantt.Scroll, AddressOf HandleScrollChange
-        AddHandler vsbGantt.Scroll, AddressOf OnScroll
+        AddHandler MouseWheel, AddressOf HandleMouseWheel
+        AddHandler Resize, AddressOf HandleResize
+        AddHandler hsbGantt.Scroll, AddressOf HandleHorizontalScroll
+        AddHandler vsbGantt.Scroll, AddressOf HandleVerticalScroll
 
         _selectedResource2 = Nothing
         ScrollOffset = Double.NaN

@@ -25,7 +25,7 @@ Partial Public Class POMGantt
         End Get
     End Property
 
-    Private Sub OnScroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub HandleVerticalScroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
         ' An unchanged position skips the span reset and table refresh.
         If _firstResource = e.NewValue Then Exit Sub
         _firstResource = e.NewValue

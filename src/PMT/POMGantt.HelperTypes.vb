@@ -249,20 +249,20 @@ Namespace Scheduling
             endPeriod = endValue
         End Sub
 
-        Public Function GetWidth() As Double
+        Public Function GetStartPeriod() As Double
             Return startPeriod
         End Function
 
-        Public Sub SetWidth(value As Double)
+        Public Sub SetStartPeriod(value As Double)
             startPeriod = value
         End Sub
         Dim startPeriod As Double
 
-        Public Function GetHeight() As Double
+        Public Function GetEndPeriod() As Double
             Return endPeriod
         End Function
 
-        Public Sub SetHeight(value As Double)
+        Public Sub SetEndPeriod(value As Double)
             endPeriod = value
         End Sub
         Dim endPeriod As Double

@@ -48,7 +48,7 @@ Namespace PMT
 
         '  Without modifier keys the wheel scrolls through the resources,
         '  with the Shift key it scrolls through time.
-        Private Sub OnMouseDown(ByVal a As Object, ByVal b As MouseEventArgs)
+        Private Sub HandleMouseWheel(ByVal a As Object, ByVal b As MouseEventArgs)
             If ModifierKeys = Keys.None Then
                 ' _resources is a 1-based Collection, so the first resource index can't go below
                 ' 1. Wheel up (positive Delta) moves back a resource.
@@ -84,7 +84,7 @@ Namespace PMT
         Private Sub HandleNoOp(ByVal a As Object, ByVal b As System.EventArgs)
         End Sub
 
-        Private Sub OnRefreshRequested(ByVal a As Object, ByVal b As System.EventArgs)
+        Private Sub HandleResize(ByVal a As Object, ByVal b As System.EventArgs)
             Call RenderEntireCanvas()
         End Sub
 

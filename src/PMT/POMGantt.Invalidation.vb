@@ -135,7 +135,7 @@ Partial Public Class POMGantt
     ''' <summary>
     ''' Runs separately for each resource with a fresh list, taking operations in the order of the
     ''' array GetResourceOperations returns. Each range is built as (start, end) of an operation,
-    ''' and GetPeriodCount is read as a stacking count.
+    ''' and GetRangeCount is read as a stacking count.
     ''' </summary>
     Private Sub MergeOverlappingRanges()
         Dim Ranges As List(Of ViewportState)
@@ -157,16 +157,16 @@ Partial Public Class POMGantt
                 If GetListCount(Ranges) = 0 Then
                     Ranges.Add(New ViewportState(GetOperationStartDate(thisOperation), GetOperationEndDate(thisOperation)))
                 Else
-                    ' Only the last range is checked first. If its GetPeriodTotal equals the
-                    ' operation's start and its count is 1, SetPeriodValue extends it. For
+                    ' Only the last range is checked first. If its GetRangeEnd equals the
+                    ' operation's start and its count is 1, SetRangeEnd extends it. For
                     ' example, last range (8, 10) and operation (10, 12) becomes one range ending
-                    ' at 12. If GetPeriodTotal is below the start, as with operation (11, 12), a
+                    ' at 12. If GetRangeEnd is below the start, as with operation (11, 12), a
                     ' new range is added.
                     LastRange = Ranges(GetListCount(Ranges) - 1)
 
-                    If GetPeriodTotal(LastRange) = GetOperationStartDate(thisOperation) AndAlso GetPeriodCount(LastRange) = 1 Then
-                        SetPeriodValue(LastRange, GetOperationEndDate(thisOperation))
-                    ElseIf GetPeriodTotal(LastRange) < GetOperationStartDate(thisOperation) Then
+                    If GetRangeEnd(LastRange) = GetOperationStartDate(thisOperation) AndAlso GetRangeCount(LastRange) = 1 Then
+                        SetRangeEnd(LastRange, GetOperationEndDate(thisOperation))
+                    ElseIf GetRangeEnd(LastRange) < GetOperationStartDate(thisOperation) Then
                         Ranges.Add(New ViewportState(GetOperationStartDate(thisOperation), GetOperationEndDate(thisOperation)))
                     Else
                         ' Any other case walks the list from the front, using StartValue and
@@ -178,15 +178,15 @@ Partial Public Class POMGantt
                         Do While rangeIndex < GetListCount(Ranges)
                             CurrentRange = Ranges(rangeIndex)
 
-                            If GetPeriodAverage(CurrentRange) <= StartValue And StartValue <= EndValue Then
+                            If GetRangeStart(CurrentRange) <= StartValue And StartValue <= EndValue Then
                                 ' A range with exactly the same start and end only gains one in
                                 ' its count.
-                                If GetPeriodAverage(CurrentRange) = StartValue And EndValue = GetPeriodTotal(CurrentRange) Then
-                                    SetPeriodCount(CurrentRange, GetPeriodCount(CurrentRange) + 1)
+                                If GetRangeStart(CurrentRange) = StartValue And EndValue = GetRangeEnd(CurrentRange) Then
+                                    SetRangeCount(CurrentRange, GetRangeCount(CurrentRange) + 1)
                                     Exit Do
-                                ElseIf GetPeriodAverage(CurrentRange) = StartValue And GetPeriodTotal(CurrentRange) < EndValue Then
-                                    SetPeriodCount(CurrentRange, GetPeriodCount(CurrentRange) + 1)
-                                    StartValue = GetPeriodTotal(CurrentRange)
+                                ElseIf GetRangeStart(CurrentRange) = StartValue And GetRangeEnd(CurrentRange) < EndValue Then
+                                    SetRangeCount(CurrentRange, GetRangeCount(CurrentRange) + 1)
+                                    StartValue = GetRangeEnd(CurrentRange)
                                     rangeIndex += 1
                                 Else
                                     rangeIndex += 1
@@ -195,26 +195,26 @@ Partial Public Class POMGantt
                                 ' The operation exactly fills the gap between two neighbouring
                                 ' ranges that both have count 1. The first range takes over the
                                 ' second's end and the second is removed.
-                                If (GetPeriodTotal(CurrentRange) = StartValue And EndValue = GetPeriodAverage(Ranges(rangeIndex + 1))) AndAlso
-                                   (GetPeriodCount(CurrentRange) = 1 And GetPeriodCount(Ranges(rangeIndex + 1)) = 1) Then
-                                    SetPeriodValue(CurrentRange, GetPeriodTotal(Ranges(rangeIndex + 1)))
+                                If (GetRangeEnd(CurrentRange) = StartValue And EndValue = GetRangeStart(Ranges(rangeIndex + 1))) AndAlso
+                                   (GetRangeCount(CurrentRange) = 1 And GetRangeCount(Ranges(rangeIndex + 1)) = 1) Then
+                                    SetRangeEnd(CurrentRange, GetRangeEnd(Ranges(rangeIndex + 1)))
                                     RemoveListItemAt(Ranges, rangeIndex + 1)
                                     Exit Do
-                                ElseIf GetPeriodTotal(CurrentRange) < StartValue And EndValue < GetPeriodAverage(Ranges(rangeIndex + 1)) Then
+                                ElseIf GetRangeEnd(CurrentRange) < StartValue And EndValue < GetRangeStart(Ranges(rangeIndex + 1)) Then
                                     Ranges.Insert(rangeIndex + 1, New ViewportState(StartValue, EndValue))
                                     Exit Do
-                                ElseIf GetPeriodTotal(CurrentRange) = StartValue And EndValue < GetPeriodAverage(Ranges(rangeIndex + 1)) Then
-                                    If GetPeriodCount(CurrentRange) = 1 Then
-                                        SetPeriodValue(CurrentRange, EndValue)
+                                ElseIf GetRangeEnd(CurrentRange) = StartValue And EndValue < GetRangeStart(Ranges(rangeIndex + 1)) Then
+                                    If GetRangeCount(CurrentRange) = 1 Then
+                                        SetRangeEnd(CurrentRange, EndValue)
                                     Else
                                         Ranges.Insert(rangeIndex + 1, New ViewportState(StartValue, EndValue))
                                     End If
                                     Exit Do
-                                ElseIf GetPeriodTotal(CurrentRange) < StartValue And EndValue = GetPeriodAverage(Ranges(rangeIndex + 1)) Then
-                                    If GetPeriodCount(Ranges(rangeIndex + 1)) <> 1 Then
+                                ElseIf GetRangeEnd(CurrentRange) < StartValue And EndValue = GetRangeStart(Ranges(rangeIndex + 1)) Then
+                                    If GetRangeCount(Ranges(rangeIndex + 1)) <> 1 Then
                                         Ranges.Insert(rangeIndex + 1, New ViewportState(StartValue, EndValue))
                                     Else
-                                        AppendPeriod(Ranges(rangeIndex + 1), StartValue)
+                                        SetRangeStart(Ranges(rangeIndex + 1), StartValue)
                                     End If
                                     Exit Do
                                 Else

@@ -385,7 +385,7 @@ Partial Public Class POMGantt
         End Get
     End Property
 
-    Private Sub HandleScrollChange(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub HandleHorizontalScroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
         ' The scroll position is taken as the new StartDate period.
         Me.StartDate = e.NewValue
         RenderEntireCanvas()

@@ -64,7 +64,7 @@ Namespace PMT
                     Else
                         ' Example: chart area 500, canvas data 100, height value 1 and bounds 4
                         ' give a row of 100.
-                        rowHeight = CSng((canvas.ChartArea.Height - GetCanvasInfoData(canvas)) * resProps.Height.Value / GetCanvasInfoBounds(canvas))
+                        rowHeight = CSng((canvas.ChartArea.Height - GetTotalResourceHeight(canvas)) * resProps.Height.Value / GetTotalRowHeight(canvas))
                         barHeight = Math.Min(Defaults.ChartStore.ResourceSpacingStore * rowHeight, Defaults.ChartStore.MaxBarHeight)
                         res._halfGap = (rowHeight - barHeight) / 2.0F
                         SetResourceRectangle(res, New RectangleF(canvas.ChartArea.Left, top, canvas.ChartArea.Width, rowHeight))
@@ -235,7 +235,7 @@ Namespace PMT
                     ' Lines are drawn for every visible resource, whatever its maximum value.
                     lastLine = GetResourceLineCount(res.Lines) - 1
                     For lineIndex = 0 To lastLine
-                        DrawResourceLineSegment(res.Lines(lineIndex), visibleStart, visibleStart + GetCurrentPeriod(), ViewStart, ChartHeight, canvas, barHeight, GetResourceInnerRectangle(res).Top, res._maxValue)
+                        ComputeLinePixelPoints(res.Lines(lineIndex), visibleStart, visibleStart + GetCurrentPeriod(), ViewStart, ChartHeight, canvas, barHeight, GetResourceInnerRectangle(res).Top, res._maxValue)
                     Next
 
                     ' The next row starts below this one.
