@@ -71,7 +71,7 @@ Partial Public Class prozkon
     End Function
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Function GetComputedState(ByVal f As prozkon) As ErrorProvider
+    Friend Shared Function GetErrorProvider1(ByVal f As prozkon) As ErrorProvider
         Return f.ErrorProvider1
     End Function
 
@@ -81,42 +81,42 @@ Partial Public Class prozkon
 
     ' The grid jobs of the context menu, the same helpers as QualKon's twins (QualKon.ControlWrappers.vb).
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub ForwardHelperA(ByVal grid As Object, ByVal documentName As Object)
+    Friend Shared Sub PrintGrid(ByVal grid As Object, ByVal documentName As Object)
         FlexGridHelpers.PrintGridReport(grid, documentName)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub ForwardHelperB(ByVal grid As Object, ByVal sheetName As Object)
+    Friend Shared Sub SaveGridToFile(ByVal grid As Object, ByVal sheetName As Object)
         FlexGridHelpers.ExportGridToFile(grid, sheetName)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub ForwardHelperC(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGridAsTex(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         FlexGridHelpers.ExportMatrixReport(grid, rows, cols)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub ForwardHelperD(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGrid(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         FlexGridHelpers.SortMatrix(grid, rows, cols)
     End Sub
 
     ''' <summary>
     ''' Puts the sample size back into its box and marks the box with the message.
     ''' </summary>
-    Private Sub SetBridgeValue(ByVal box As Object, ByVal value As Integer, ByVal message As Object)
+    Private Sub SetBoxToLimit(ByVal box As Object, ByVal value As Integer, ByVal message As Object)
         DirectCast(box, TextBox).Text = CStr(value)
         ErrorProvider1.SetError(DirectCast(box, Control), CStr(message))
     End Sub
 
-    Private Sub SetBridgeItem(ByVal box As Object, ByVal value As Integer, ByVal message As Object)
-        SetBridgeValue(box, value, message)
+    Private Sub SetBoxToMaximum(ByVal box As Object, ByVal value As Integer, ByVal message As Object)
+        SetBoxToLimit(box, value, message)
     End Sub
 
     ''' <summary>
     ''' A value of a data file: Speichern writes them with a period (FlexGridHelpers.Culture), which
     ''' Val reads whatever the culture.
     ''' </summary>
-    Private Shared Function GetBridgeValue(ByVal text As Object) As Object
+    Private Shared Function ParseFileValue(ByVal text As Object) As Object
         Return Val(CStr(text))
     End Function
 End Class

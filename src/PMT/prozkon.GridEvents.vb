@@ -102,7 +102,7 @@ Partial Public Class prozkon
         row = e.Row
         If e.Col < ColumnCount Or row < 1 Then Exit Sub
         If e.Col = ColumnCount And e.Row <= CurrentIndex Then
-            GetComputedState(Me).SetError(GetGlobalSystem(Me), "")
+            GetErrorProvider1(Me).SetError(GetGlobalSystem(Me), "")
             Try
                 Dim value As Single = CSng(GetGlobalSystem(Me).Editor.Text)
                 ' A negative number leaves the stored value unchanged and shows no error.
@@ -110,20 +110,20 @@ Partial Public Class prozkon
                     _valueMatrix(row, ColumnCount) = value
                 End If
             Catch ex As Exception
-                GetComputedState(Me).SetError(GetGlobalSystem(Me), Localization.SharedState.OkOnly2)
+                GetErrorProvider1(Me).SetError(GetGlobalSystem(Me), Localization.SharedState.OkOnly2)
                 GetGlobalSystem(Me).Editor.Text = ""
                 e.Cancel = True
             End Try
         ElseIf e.Col = ColumnCount + 1 And e.Row <= CurrentIndex Then
-            GetComputedState(Me).SetError(GetGlobalSystem(Me), "")
+            GetErrorProvider1(Me).SetError(GetGlobalSystem(Me), "")
             Try
                 Dim value As Single = CSng(GetGlobalSystem(Me).Editor.Text)
                 If value >= 0 Then
-                    HandleGridRefresh(Nothing, Nothing)
+                    AddSampleColumn(Nothing, Nothing)
                     _valueMatrix(row, ColumnCount) = value
                 End If
             Catch ex As Exception
-                GetComputedState(Me).SetError(GetGlobalSystem(Me), Localization.SharedState.OkOnly2)
+                GetErrorProvider1(Me).SetError(GetGlobalSystem(Me), Localization.SharedState.OkOnly2)
                 GetGlobalSystem(Me).Editor.Text = ""
                 e.Cancel = True
             End Try
@@ -133,15 +133,15 @@ Partial Public Class prozkon
         End If
     End Sub
 
-    Private Sub ResetGridSettings(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
-        ForwardHelperA(GetContextMenu(Me).SourceControl, GetResourceObject(2540))
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGrid(GetContextMenu(Me).SourceControl, GetResourceObject(2540))
     End Sub
 
-    Private Sub ApplyGridSettings(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
-        ForwardHelperB(GetContextMenu(Me).SourceControl, GetResourceObject(2540))
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        SaveGridToFile(GetContextMenu(Me).SourceControl, GetResourceObject(2540))
     End Sub
 
-    Private Sub ApplyGridDimensions(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rows As Integer, cols As Integer
         ' If no name matches, rows and cols stay 0 when passed on.
         If GetContextMenu(Me).SourceControl.Name = GetResourceObject(32454) Then
@@ -154,10 +154,10 @@ Partial Public Class prozkon
             rows = GetGlobalSystem(Me).Rows.Count
             cols = GetGlobalSystem(Me).Cols.Count
         End If
-        ForwardHelperC(GetContextMenu(Me).SourceControl, rows, cols)
+        CopyGridAsTex(GetContextMenu(Me).SourceControl, rows, cols)
     End Sub
 
-    Private Sub UpdateRowTotals(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rows As Integer, cols As Integer
         If GetContextMenu(Me).SourceControl.Name = GetResourceObject(32454) Then
             rows = GetSecondList(Me).Rows.Count
@@ -169,7 +169,7 @@ Partial Public Class prozkon
             rows = GetGlobalSystem(Me).Rows.Count
             cols = GetGlobalSystem(Me).Cols.Count
         End If
-        ForwardHelperD(GetContextMenu(Me).SourceControl, rows, cols)
+        CopyGrid(GetContextMenu(Me).SourceControl, rows, cols)
     End Sub
 
 End Class

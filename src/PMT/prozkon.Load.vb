@@ -174,7 +174,7 @@ Namespace PMT
 
             SetContextMenuStrip(GetChartView(Me), GetSecondContextMenu(Me))
             ' This runs only after all three grids have their sizes and header cells set.
-            HandleGridRefresh(Nothing, Nothing)
+            AddSampleColumn(Nothing, Nothing)
 
             ' Schriftart und Schriftgrößen einstellen:
             With CType(GetMenuStrip(Me), MenuStrip)

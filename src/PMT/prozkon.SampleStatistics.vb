@@ -97,7 +97,7 @@ Partial Public Class prozkon
         End Try
     End Sub
 
-    Private Sub OnToggleChanged(sender As Object, e As System.EventArgs) Handles XKarteToolStripMenuItem.Click
+    Private Sub OnXKarteClick(sender As Object, e As System.EventArgs) Handles XKarteToolStripMenuItem.Click
         ' The menu checks are set before the recalculation because CalculateTable picks its method
         ' from XKarteToolStripMenuItem.Checked.
         XKarteToolStripMenuItem.Checked = True
@@ -106,7 +106,7 @@ Partial Public Class prozkon
         WerteTabelle()
     End Sub
 
-    Private Sub OnRefreshClicked(sender As Object, e As System.EventArgs) Handles RKarteToolStripMenuItem.Click
+    Private Sub OnRKarteClick(sender As Object, e As System.EventArgs) Handles RKarteToolStripMenuItem.Click
         XKarteToolStripMenuItem.Checked = False
         RKarteToolStripMenuItem.Checked = True
         CheckColumns(Nothing, Nothing)

@@ -106,11 +106,11 @@ Partial Public Class prozkon
             ' layout.
             If CurrentIndex < 2 Then
                 CurrentIndex = 2
-                SetBridgeValue(NpBox, 2, "Bitte eine Anzahl zwischen 2 und 10 eingeben.")
+                SetBoxToLimit(NpBox, 2, "Bitte eine Anzahl zwischen 2 und 10 eingeben.")
                 Exit Sub
             ElseIf CurrentIndex > 10 Then
                 CurrentIndex = 10
-                SetBridgeItem(NpBox, 10, "Bitte eine Anzahl zwischen 2 und 10 eingeben.")
+                SetBoxToMaximum(NpBox, 10, "Bitte eine Anzahl zwischen 2 und 10 eingeben.")
                 Exit Sub
             End If
 
@@ -130,7 +130,7 @@ Partial Public Class prozkon
 
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Try
             lblStichprobenumfang.Select()
         Catch ex As Exception
@@ -277,7 +277,7 @@ Partial Public Class prozkon
                 zeile = Split(reader.ReadLine, Trenner)
 
                 For SpaltenZaehler = 1 To ColumnCount
-                    _valueMatrix(ZeilenZähler, SpaltenZaehler) = CDbl(GetBridgeValue(zeile(SpaltenZaehler - 1)))
+                    _valueMatrix(ZeilenZähler, SpaltenZaehler) = CDbl(ParseFileValue(zeile(SpaltenZaehler - 1)))
                 Next
 
             Next

@@ -55,7 +55,7 @@ Partial Public Class prozkon
         End With
     End Sub
 
-    Private Sub HandleGridRefresh(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub AddSampleColumn(sender As Object, e As EventArgs) Handles Button2.Click
         Dim Eingabe As Integer
         Dim Bereich As CellRange
 
