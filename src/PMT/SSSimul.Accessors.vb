@@ -708,7 +708,7 @@ Partial Public Class SSSimul
     Friend Shared Function GetResultChart(f As SSSimul) As C1.Win.Chart.FlexChart
         Return f.FlexChart1
     End Function
-    Friend Shared Function GetInstanceValue(f As SSSimul) As Timer
+    Friend Shared Function GetTimer1(f As SSSimul) As Timer
         Return f.Timer1
     End Function
     Friend Shared Function GetGraphMenuItem(f As SSSimul) As ToolStripMenuItem
@@ -760,15 +760,15 @@ Partial Public Class SSSimul
 
 #Region "Random draws (the same as sqsimul's)"
     ''' <summary>A standard normal draw.</summary>
-    Friend Shared Function GetHelperSingle() As Single
+    Friend Shared Function DrawStandardNormal() As Single
         Return sqsimul.DrawStandardNormal()
     End Function
     ''' <summary>A draw from the discrete distribution values(1..n) with cumulative probabilities cumulative(0..n).</summary>
-    Friend Shared Function CalcHelperSingle(values As Single(), cumulative As Single(), n As Integer) As Single
+    Friend Shared Function DrawDiscrete(values As Single(), cumulative As Single(), n As Integer) As Single
         Return sqsimul.DrawDiscrete(values, cumulative, n)
     End Function
     ''' <summary>A gamma draw with shape and scale.</summary>
-    Friend Shared Function CreateHelperObject(shape As Single, scale As Single) As Object
+    Friend Shared Function DrawGamma(shape As Single, scale As Single) As Object
         Return sqsimul.DrawGamma(shape, scale)
     End Function
 #End Region

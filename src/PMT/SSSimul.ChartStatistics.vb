@@ -44,7 +44,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub OnHelpRequested(sender As Object, e As EventArgs)
+        Private Sub OnHelpClick(sender As Object, e As EventArgs)
             HilfeAufrufen()
         End Sub
 

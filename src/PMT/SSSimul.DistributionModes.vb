@@ -126,14 +126,14 @@ Namespace PMT
 
             ' This blocks the caller while still pumping messages, so other handlers can run
             ' inside this loop. It ends only when something disables the timer, such as
-            ' OnExportClick or a non-positive scale.
+            ' OnTimer1Tick or a non-positive scale.
             Do While Timer1.Enabled
                 My.Application.DoEvents()
             Loop
 
         End Sub
 
-        Private Sub OnModeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NormalverteilungToolStripMenuItem.Click
+        Private Sub OnNormalDistributionClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NormalverteilungToolStripMenuItem.Click
 
             mnuNormalDistribution.Checked = True
             mnuDiscreteDistribution.Checked = False
@@ -155,7 +155,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub OnDiscreteModeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DiskreteVerteilungToolStripMenuItem.Click
+        Private Sub OnDiscreteDistributionClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DiskreteVerteilungToolStripMenuItem.Click
 
             mnuNormalDistribution.Checked = False
             mnuDiscreteDistribution.Checked = True
@@ -186,7 +186,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub OnStepChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles GammaverteilungToolStripMenuItem.Click
+        Private Sub OnGammaDistributionClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GammaverteilungToolStripMenuItem.Click
 
             mnuNormalDistribution.Checked = False
             mnuDiscreteDistribution.Checked = False
@@ -207,7 +207,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub OnStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExterneDateiToolStripMenuItem.Click
+        Private Sub OnExternalFileClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExterneDateiToolStripMenuItem.Click
 
             mnuNormalDistribution.Checked = False
             mnuDiscreteDistribution.Checked = False
@@ -226,7 +226,7 @@ Namespace PMT
 
         End Sub
 
-        Private Sub OnExportClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Private Sub OnTimer1Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
             Timer1.Stop()
 

@@ -13,19 +13,19 @@ Namespace PMT
         ''' so its sum stays 0.
         ''' </summary>
 
-        Private Sub OnToggleEditing(sender As Object, e As EventArgs) Handles chkAutomatisch.CheckedChanged
+        Private Sub OnAutomaticCheckedChanged(sender As Object, e As EventArgs) Handles chkAutomatisch.CheckedChanged
             If (IsCheckBoxChecked(GetAutomaticCheckBox(Me))) Then
                 ' -1 while automatic refresh is on, 0 while it is off; the timer follows the same
                 ' check box.
                 _intValue2 = -1
-                SetTimerEnabled(GetInstanceValue(Me), True)
+                SetTimerEnabled(GetTimer1(Me), True)
             Else
                 _intValue2 = 0
-                SetTimerEnabled(GetInstanceValue(Me), False)
+                SetTimerEnabled(GetTimer1(Me), False)
             End If
         End Sub
 
-        Private Sub OnRefreshGridState(sender As Object, e As EventArgs) Handles GraphikToolStripMenuItem.Click
+        Private Sub OnGraphMenuClick(sender As Object, e As EventArgs) Handles GraphikToolStripMenuItem.Click
             If (IsMenuItemChecked(GetGraphMenuItem(Me))) Then
                 AssignMenuItemChecked(GetGraphMenuItem(Me), False)
             Else
@@ -33,7 +33,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnCenterCells(sender As Object, e As EventArgs) Handles MyBase.Resize
+        Private Sub OnFormResize(sender As Object, e As EventArgs) Handles MyBase.Resize
             Dim lowGrid As C1FlexGrid
             Dim grid As C1FlexGrid
             Dim size As Size
@@ -59,11 +59,11 @@ Namespace PMT
         '*************************************
         ' Anzeige des Summenwertes
         '
-        Private Sub OnSelectionChangedSum(sender As Object, e As RowColEventArgs) Handles fgProb.AfterEdit
+        Private Sub OnFgProbAfterEdit(sender As Object, e As RowColEventArgs) Handles fgProb.AfterEdit
             Summeausgeben()
         End Sub
 
-        Private Sub OnSelectionChangedSumLocal(sender As Object, e As RowColEventArgs) Handles fgProbL.AfterEdit
+        Private Sub OnFgProbLAfterEdit(sender As Object, e As RowColEventArgs) Handles fgProbL.AfterEdit
             SummeausgebenL()
         End Sub
 
@@ -88,11 +88,11 @@ Namespace PMT
             SetTextBoxText(GetSumLTextBox(Me), FormatText(Summe, GetLocalizedResource(31726)))
         End Sub
 
-        Private Sub OnResetLayout(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+        Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             CloseForm(Me)
         End Sub
 
-        Private Sub OnMergeCellsAndClear(sender As Object, e As EventArgs) Handles ML.Leave
+        Private Sub OnMlLeave(sender As Object, e As EventArgs) Handles ML.Leave
             Dim range As CellRange
             ' A count below 1 is refused: the box is refilled with a resource text and selected
             ' for re-entry.
@@ -117,7 +117,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnRebuildMergedGrid(sender As Object, e As EventArgs) Handles MR.Leave
+        Private Sub OnMrLeave(sender As Object, e As EventArgs) Handles MR.Leave
             Dim range As CellRange
             If (CInt(ParseNumericValue(GetTextBoxText(GetMrValue(Me)))) >= 1) Then
                 _intValue5 = ParseInteger(GetTextBoxText(GetMrValue(Me)))
@@ -136,19 +136,19 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub OnRefreshChart(sender As Object, e As EventArgs) Handles EvR.TextChanged
+        Private Sub OnEvrTextChanged(sender As Object, e As EventArgs) Handles EvR.TextChanged
             AppResources.FontDefaults.Evr = ConvertToFloat(GetTextBoxText(GetEvrValue(Me)))
             ResetState()
             ChartReset()
         End Sub
 
-        Private Sub OnUpdateChartSeries(sender As Object, e As EventArgs) Handles SvR.TextChanged
+        Private Sub OnSvrTextChanged(sender As Object, e As EventArgs) Handles SvR.TextChanged
             AppResources.FontDefaults.Svr = ConvertToFloat(GetTextBoxText(GetSvrValue(Me)))
             ResetState()
             ChartReset()
         End Sub
 
-        Private Sub OnPaginateChart(sender As Object, e As EventArgs) Handles BNiveau.Leave
+        Private Sub OnBNiveauLeave(sender As Object, e As EventArgs) Handles BNiveau.Leave
             ' Keeps BLevel above BPoint: with BPoint 10 and Evr 2, a BLevel of 8 becomes 12.
             If (ParseNumericValue(GetTextBoxText(GetBLevelControl(Me))) <= ParseNumericValue(GetTextBoxText(GetBPointControl(Me)))) Then
                 SetTextBoxText(GetBLevelControl(Me), DoubleToString(ParseNumericValue(GetTextBoxText(GetBPointControl(Me))) + ParseDouble(GetTextBoxText(GetEvrValue(Me)))))
@@ -157,7 +157,7 @@ Namespace PMT
             ChartReset()
         End Sub
 
-        Private Sub OnDecrementPage(sender As Object, e As EventArgs) Handles Bpunkt.Leave
+        Private Sub OnBpunktLeave(sender As Object, e As EventArgs) Handles Bpunkt.Leave
             ' Keeps BPoint below BLevel: with BLevel 12, a BPoint of 15 becomes 11.
             If (ParseNumericValue(GetTextBoxText(GetBPointControl(Me))) >= ParseNumericValue(GetTextBoxText(GetBLevelControl(Me)))) Then
                 SetTextBoxText(GetBPointControl(Me), DoubleToString(ParseNumericValue(GetTextBoxText(GetBLevelControl(Me))) - 1.0))

@@ -5,7 +5,7 @@ Namespace PMT
     Partial Public Class SSSimul
         Inherits Form
 
-        Private Sub LoadFileAndChart(sender As Object, e As EventArgs) Handles Button1.Click
+        Private Sub RunSimulation(sender As Object, e As EventArgs) Handles Button1.Click
             Dim demand As Single
             Dim orderCount As Integer
             Dim i As Integer
@@ -154,13 +154,13 @@ NextStep:
             End If
 
             If _intValue1 = 1 Then
-                demand = GetHelperSingle() * CSng(TxtSvr.Text) + CSng(TxtEvr.Text)
+                demand = DrawStandardNormal() * CSng(TxtSvr.Text) + CSng(TxtEvr.Text)
             ElseIf _intValue1 = 2 Then
-                demand = CalcHelperSingle(ShortValuesA, ShortValuesC, _intValue5)
+                demand = DrawDiscrete(ShortValuesA, ShortValuesC, _intValue5)
             ElseIf _intValue1 = 0 Then
                 shape = CSng(CSng(TxtEvr.Text) ^ 2 / CSng(TxtSvr.Text) ^ 2)
                 scale = CSng(1 / (CSng(TxtEvr.Text) / CSng(TxtSvr.Text) ^ 2))
-                demand = CSng(CreateHelperObject(shape, scale))
+                demand = CSng(DrawGamma(shape, scale))
             ElseIf _intValue1 = 3 Then
                 Try
                     If EOF(_bufferSize) Then
@@ -231,7 +231,7 @@ NextStep:
                             orderCount += 1
                             SampleBuffer(i) = CSng(TxtBLevel.Text) - _floatValue5
                             _floatValue7 += SampleBuffer(i)
-                            _intValue8 = CInt(CalcHelperSingle(ShortValuesD, ShortValuesF, _intValue4))
+                            _intValue8 = CInt(DrawDiscrete(ShortValuesD, ShortValuesF, _intValue4))
                             ' The lead time is stored one higher because counters are decremented
                             ' at the start of the next period, before arrivals are checked. An
                             ' order placed in period 5 with lead time 2 gets 3, reaches 0 in

@@ -50,7 +50,7 @@ Partial Public Class SSSimul
                 .Text = GetLocalizedResource(2650)
                 ' Keeps the menu font's name, style and unit, with the size two units larger.
                 .Font = New Font(.Font.Name, .Font.Size + 2.0F, .Font.Style, .Font.Unit)
-                AddHandler .Click, AddressOf OnHelpRequested
+                AddHandler .Click, AddressOf OnHelpClick
             End With
             ItemCount = MenuBar.Items.Count
             ' Inserts Help just before the last top-level item. On an empty menu bar the index is
@@ -119,7 +119,7 @@ Partial Public Class SSSimul
     ''' <summary>
     ''' A failed refresh is ignored.
     ''' </summary>
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles MyBase.Shown
 
         Try
 

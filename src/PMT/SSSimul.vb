@@ -10,7 +10,7 @@ Namespace PMT
         ''' tables, sizes and styles the tables, applies the UiDefaults.Scale10 font size and
         ''' attaches the numeric key handlers.
         ''' </summary>
-        Private Sub ApplyFontsAndGridLayout(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
             Dim ctl As Control
             Dim grdLow As C1.Win.C1FlexGrid.C1FlexGrid
             Dim grd As C1.Win.C1FlexGrid.C1FlexGrid
