@@ -199,20 +199,20 @@ Partial Public Class TspForm
     Friend Shared Function GetAddFlow(f As TspForm) As Lassalle.Flow.AddFlow
         Return f.AddFlow1
     End Function
-    Friend Shared Function GetComponents(f As TspForm) As System.Windows.Forms.ErrorProvider
+    Friend Shared Function GetErrorProvider1(f As TspForm) As System.Windows.Forms.ErrorProvider
         Return f.ErrorProvider1
     End Function
     Friend Shared Function GetOrderCountLabel(f As TspForm) As System.Windows.Forms.Label
         Return f.OrderCountLabel
     End Function
 
-    Friend Shared Sub ApplyGridSpan(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGridAsTex(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
-    Friend Shared Sub ForwardGridValue(grid As Object, title As Object)
+    Friend Shared Sub SaveGridAsExcel(grid As Object, title As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, title)
     End Sub
-    Friend Shared Sub ForwardGridPair(grid As Object, title As Object)
+    Friend Shared Sub PrintGrid(grid As Object, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
     ' The drawing as an enhanced metafile on the clipboard (the window handle is the owner).
@@ -228,7 +228,7 @@ Partial Public Class TspForm
     Friend Shared Function GetFlowExtent(flow As Lassalle.Flow.AddFlow) As SizeF
         Return flow.Extent
     End Function
-    Friend Shared Function GetImageByIndex(key As Integer) As Object
+    Friend Shared Function GetResourceText(key As Integer) As Object
         Return StringResources.IndexLookup.GetString(key)
     End Function
     Friend Shared Function StrPrT1(key As Integer) As String

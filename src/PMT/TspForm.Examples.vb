@@ -9,7 +9,7 @@ Partial Public Class TspForm
     ''' and the run state and sets Rounds to 1, but leaves CityCount, NaBox and Distances as they
     ''' were.
     ''' </summary>
-    Private Sub ConfigureFormControls(ByVal WSH As Integer)
+    Private Sub LoadExample(ByVal WSH As Integer)
         Dim b As Control
         SystemGrid.Clear()
         AddFlow1.DeleteAll()

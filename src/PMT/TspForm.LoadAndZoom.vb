@@ -52,7 +52,7 @@ Partial Public Class TspForm
         BuildGraph()
     End Sub
 
-    Private Sub ApplyFontToControls(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ReleaseResource(Me)
         UiDefaults.ActiveModule = ""
         If UiDefaults.StartMaximized Then
@@ -64,7 +64,7 @@ Partial Public Class TspForm
         ' Enter clicks Button1, even though its text is blank.
         Me.AcceptButton = Me.Button1
         Me.Button1.Text = ""
-        ConfigureFormControls(1)
+        LoadExample(1)
 
         With Me.SystemGrid
             .Rows.Fixed = 0

@@ -65,7 +65,7 @@ Partial Public Class TspForm
         IsRunning = False
     End Sub
 
-    Private Sub RunSolver(ByVal sender As Object, ByVal e As EventArgs) Handles NaTextBox.LostFocus
+    Private Sub OnNaTextBoxLostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles NaTextBox.LostFocus
         ' Val yields 0 for non-numeric text, so an empty box is refused as below 2.
         CityCount = CInt(Val(NaBox.Text))
         If CityCount < 2 Then
@@ -87,10 +87,10 @@ Partial Public Class TspForm
         End If
     End Sub
 
-    Private Sub UpdateProgress(ByVal sender As Object, ByVal e As EventArgs) Handles NbTextBox.LostFocus
+    Private Sub OnNbTextBoxLostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles NbTextBox.LostFocus
         ButtonOne.Enabled = True
         Rounds = CInt(Val(NbBox.Text))
-        ' Unlike RunSolver, an out-of-range start falls back to 1 here.
+        ' Unlike OnNaTextBoxLostFocus, an out-of-range start falls back to 1 here.
         If Rounds > CityCount Then
             Rounds = 1
             NbBox.Text = CStr(1)
@@ -99,19 +99,19 @@ Partial Public Class TspForm
     End Sub
 
 #Region "von Menu"
-    Private Sub SelectAlgorithmOne(ByVal sender As Object, ByVal e As EventArgs) Handles ExampleOneMenuItem.Click
-        ConfigureFormControls(1)
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExampleOneMenuItem.Click
+        LoadExample(1)
     End Sub
-    Private Sub SelectAlgorithmTwo(ByVal sender As Object, ByVal e As EventArgs) Handles ExampleTwoMenuItem.Click
-        ConfigureFormControls(2)
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExampleTwoMenuItem.Click
+        LoadExample(2)
     End Sub
-    Private Sub SelectAlgorithmThree(ByVal sender As Object, ByVal e As EventArgs) Handles ExampleThreeMenuItem.Click
-        ConfigureFormControls(3)
+    Private Sub OnExample3Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExampleThreeMenuItem.Click
+        LoadExample(3)
     End Sub
-    Private Sub ShowAboutBox(ByVal sender As Object, ByVal e As EventArgs) Handles EndMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles EndMenuItem.Click
         Me.Close()
     End Sub
-    Private Sub ToggleRunState(ByVal sender As Object, ByVal e As EventArgs) Handles ClosestInsertionMenuItem.Click
+    Private Sub OnClosestInsertionClick(ByVal sender As Object, ByVal e As EventArgs) Handles ClosestInsertionMenuItem.Click
         ListGrid.Rows.Count = 1
         ClosestInsertionMenuItem.Checked = True
         FarthestInsertionMenuItem.Checked = False
@@ -119,7 +119,7 @@ Partial Public Class TspForm
         ' exactly one menu item checked.
         CurrentStep = 0
     End Sub
-    Private Sub StopRun(ByVal sender As Object, ByVal e As EventArgs) Handles FarthestInsertionMenuItem.Click
+    Private Sub OnFarthestInsertionClick(ByVal sender As Object, ByVal e As EventArgs) Handles FarthestInsertionMenuItem.Click
         ListGrid.Rows.Count = 1
         ClosestInsertionMenuItem.Checked = False
         FarthestInsertionMenuItem.Checked = True

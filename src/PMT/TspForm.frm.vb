@@ -58,26 +58,26 @@ Namespace PMT
                         End If
                     End If
                 Next
-                GetListGrid(Me).AddItem(GetImageByIndex(267164) & Iteration & GetImageByIndex(2656))
+                GetListGrid(Me).AddItem(GetResourceText(267164) & Iteration & GetResourceText(2656))
                 If CurrentStep = 0 Then
-                    GetListGrid(Me).AddItem(GetImageByIndex(301090) & nextCity & GetImageByIndex(301192) & bestCost)
+                    GetListGrid(Me).AddItem(GetResourceText(301090) & nextCity & GetResourceText(301192) & bestCost)
                 Else
-                    GetListGrid(Me).AddItem(GetImageByIndex(301232) & nextCity & GetImageByIndex(301192) & bestCost)
+                    GetListGrid(Me).AddItem(GetResourceText(301232) & nextCity & GetResourceText(301192) & bestCost)
                 End If
                 minIncrease = infinity
                 current = Rounds
-                GetListGrid(Me).AddItem(GetImageByIndex(301340) & nextCity & GetImageByIndex(301392))
+                GetListGrid(Me).AddItem(GetResourceText(301340) & nextCity & GetResourceText(301392))
                 ' Before this pass the tour holds Iteration cities, so walking Iteration
                 ' successors visits every edge once.
                 For Candidate = 1 To Iteration
                     successor = Parents(current)
-                    line = GetImageByIndex(301412) & current & GetImageByIndex(301422) & nextCity & GetImageByIndex(301436) & successor
-                    line = line & GetImageByIndex(301450) & Distances(current, nextCity) & GetImageByIndex(50796) & Distances(nextCity, successor) & GetImageByIndex(33012) & Distances(current, successor)
+                    line = GetResourceText(301412) & current & GetResourceText(301422) & nextCity & GetResourceText(301436) & successor
+                    line = line & GetResourceText(301450) & Distances(current, nextCity) & GetResourceText(50796) & Distances(nextCity, successor) & GetResourceText(33012) & Distances(current, successor)
                     ' Cost of putting nextCity between current and successor. For example, 4 + 5 -
                     ' 6 = 3. With a zero diagonal, the first pass gives the full two-city round
                     ' trip.
                     increase = Distances(current, nextCity) + Distances(nextCity, successor) - Distances(current, successor)
-                    line = line & GetImageByIndex(44742) & increase
+                    line = line & GetResourceText(44742) & increase
                     GetListGrid(Me).AddItem(line)
                     ' A strict comparison keeps the first edge among equal increases.
                     If increase < minIncrease Then
@@ -92,7 +92,7 @@ Namespace PMT
                 Parents(nextCity) = insertBefore
                 Parents(insertAfter) = nextCity
                 TotalCost = TotalCost + minIncrease
-                GetListGrid(Me).AddItem(GetImageByIndex(301472))
+                GetListGrid(Me).AddItem(GetResourceText(301472))
                 line = ""
                 For Candidate = 1 To CityCount
                     If Parents(Candidate) = 0 Then
@@ -105,22 +105,22 @@ Namespace PMT
                         If edgeCost < MinCosts(Candidate) Then
                             MinCosts(Candidate) = CInt(edgeCost)
                         End If
-                        line = line & Candidate & GetImageByIndex(2414) & MinCosts(Candidate) & GetImageByIndex(19306)
+                        line = line & Candidate & GetResourceText(2414) & MinCosts(Candidate) & GetResourceText(19306)
                     Else
-                        line = line & Candidate & GetImageByIndex(301600)
+                        line = line & Candidate & GetResourceText(301600)
                     End If
                 Next
                 GetListGrid(Me).AddItem(line)
-                GetListGrid(Me).AddItem(GetImageByIndex(301614) & Format(TotalCost, ""))
+                GetListGrid(Me).AddItem(GetResourceText(301614) & Format(TotalCost, ""))
                 city = Rounds
                 line = CStr(city)
                 ' After this pass the tour holds Iteration + 1 cities. Rounds is appended to close
                 ' the loop.
                 For stepIndex = 1 To Iteration
                     city = Parents(city)
-                    line = line & GetImageByIndex(301714) & city
+                    line = line & GetResourceText(301714) & city
                 Next
-                line = line & GetImageByIndex(301714) & Rounds
+                line = line & GetResourceText(301714) & Rounds
                 GetListGrid(Me).AddItem(line)
             Next
             current = Rounds
@@ -134,14 +134,14 @@ Namespace PMT
 #End Region
 
 #Region "Form_Size"
-        Private Sub OnSizerResize(ByVal sender As Object, ByVal e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+        Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
             BuildGraph()
         End Sub
 
         Private Sub OnValidateEdit(sender As Object, e As ValidateEditEventArgs) Handles SystemGrid.ValidateEdit
             ' Row 0 and column 0 are headers, so only cells from 1 to CityCount are stored.
             If e.Col <= CityCount And e.Row <= CityCount Then
-                SetControlError(GetComponents(Me), GetSystemGrid(Me), "")
+                SetControlError(GetErrorProvider1(Me), GetSystemGrid(Me), "")
                 Try
                     ' Text that is not a number throws here. The error is shown and the edit is
                     ' cancelled.
@@ -156,7 +156,7 @@ Namespace PMT
                     End If
                 Catch ex As Exception
                     'Wenn Eingabe falsch ist, Eingabe verwerfen.
-                    SetControlError(GetComponents(Me), GetSystemGrid(Me), Global.Localization.SharedState.OkOnly2)
+                    SetControlError(GetErrorProvider1(Me), GetSystemGrid(Me), Global.Localization.SharedState.OkOnly2)
                     GetSystemGrid(Me).Editor.Text = ""
                     e.Cancel = True
                 End Try
@@ -181,20 +181,20 @@ Namespace PMT
 
 #Region "TspForm.ctx"
 
-        Private Sub ApplyGridHeader(sender As Object, e As EventArgs) Handles ExcelSaveMenuItem.Click
-            ForwardGridValue(CType(GetContextMenuStrip(Me).SourceControl, C1FlexGrid), GetImageByIndex(2540))
+        Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelSaveMenuItem.Click
+            SaveGridAsExcel(CType(GetContextMenuStrip(Me).SourceControl, C1FlexGrid), GetResourceText(2540))
         End Sub
 
-        Private Sub ApplyGridFooter(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
-            ForwardGridPair(CType(GetContextMenuStrip(Me).SourceControl, C1FlexGrid), GetImageByIndex(2540))
+        Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles PrintMenuItem.Click
+            PrintGrid(CType(GetContextMenuStrip(Me).SourceControl, C1FlexGrid), GetResourceText(2540))
         End Sub
 
-        Private Sub OnApplyGridRange(sender As Object, e As EventArgs) Handles CopyMenuItem.Click
+        Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles CopyMenuItem.Click
             Dim rowCount, colCount As Integer
-            If GetContextMenuStrip(Me).SourceControl.Name = GetImageByIndex(32454) Then
+            If GetContextMenuStrip(Me).SourceControl.Name = GetResourceText(32454) Then
                 rowCount = GetListGrid(Me).Rows.Count
                 colCount = GetListGrid(Me).Cols.Count
-            ElseIf GetContextMenuStrip(Me).SourceControl.Name = GetImageByIndex(1318) Then
+            ElseIf GetContextMenuStrip(Me).SourceControl.Name = GetResourceText(1318) Then
                 rowCount = GetSystemGrid(Me).Rows.Count
                 colCount = GetSystemGrid(Me).Cols.Count
             End If
@@ -202,16 +202,16 @@ Namespace PMT
             ApplyGridRange(CType(GetContextMenuStrip(Me).SourceControl, C1FlexGrid), rowCount, colCount)
         End Sub
 
-        Private Sub OnApplyGridSpan(sender As Object, e As EventArgs) Handles TexClipboardMenuItem.Click
+        Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TexClipboardMenuItem.Click
             Dim rowCount, colCount As Integer
-            If GetContextMenuStrip(Me).SourceControl.Name = GetImageByIndex(32454) Then
+            If GetContextMenuStrip(Me).SourceControl.Name = GetResourceText(32454) Then
                 rowCount = GetListGrid(Me).Rows.Count
                 colCount = GetListGrid(Me).Cols.Count
-            ElseIf GetContextMenuStrip(Me).SourceControl.Name = GetImageByIndex(1318) Then
+            ElseIf GetContextMenuStrip(Me).SourceControl.Name = GetResourceText(1318) Then
                 rowCount = GetSystemGrid(Me).Rows.Count
                 colCount = GetSystemGrid(Me).Cols.Count
             End If
-            ApplyGridSpan(CType(GetContextMenuStrip(Me).SourceControl, C1FlexGrid), rowCount, colCount)
+            CopyGridAsTex(CType(GetContextMenuStrip(Me).SourceControl, C1FlexGrid), rowCount, colCount)
         End Sub
 
 #End Region
