@@ -107,7 +107,7 @@ Public Class frmHilfeKachel
             Dim tileHelp As New C1.Win.C1Tile.Tile
             tileHelp.HorizontalSize = 2
             tileHelp.Text = Localization.SharedState.UserGuideText
-            AddHandler tileHelp.Click, AddressOf Me.Button1_Click
+            AddHandler tileHelp.Click, AddressOf Me.OnHelpClick
             .Tiles.Add(tileHelp)
         End With
         Me.C1TileControl1.Groups.Add(grpHelp)
@@ -148,7 +148,7 @@ Public Class frmHilfeKachel
     ''' Kachel Eigenschaften festlegen
     ''' </summary>
     ''' <remarks>Für jedes Farbschema werden Kachel-, Markierungs-, Hover- und Schriftfarbe gesetzt.</remarks>
-    Private Sub Tile_Change(ByVal farbschema As Integer)
+    Private Sub ApplyColorScheme(ByVal farbschema As Integer)
 
         ' Every colour starts as Color.Empty. A scheme number outside 0 to 24 matches no Case, and
         ' those empty colours are then assigned to the control and to every tile.
@@ -383,7 +383,7 @@ Public Class frmHilfeKachel
     ''' <summary>
     ''' Startet die Standarthilfe im Browser
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnHelpClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Two help sources exist. The first is a help file path built from the helper's Format and
         ' ColorNames(10000). Otherwise, the topic "PMT/PMTHilfe.htm" is opened from ContentTopic.
         If Helpers.FlexGridHelpers.IsReady Then
