@@ -130,7 +130,7 @@ Partial Public Class ChartGridForm2
     End Function
 
     ''' <summary>The production rate P.</summary>
-    Friend Shared Function GetPanel(f As ChartGridForm2) As TextBox
+    Friend Shared Function GetQuantityBox(f As ChartGridForm2) As TextBox
         Return f.QuantityBox
     End Function
 

@@ -14,17 +14,17 @@ Partial Class ChartGridForm2
         End If
     End Sub
 
-    Private Sub SyncChartWidthOnResize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub OnFormResize(sender As Object, e As EventArgs) Handles Me.Resize
         ' Column 0 is stretched to the grid's client width after every resize, so the single
         ' column always fills the grid.
         list2.Cols(0).Width = list2.ClientSize.Width
     End Sub
 
-    Private Sub OnSizerLayoutChanged(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(sender As Object, e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         list2.Cols(0).Width = list2.ClientSize.Width
     End Sub
 
-    Private Sub ReloadChartSeries(sender As Object, e As EventArgs)
+    Private Sub ClearResults(sender As Object, e As EventArgs)
         FlexChart1.Series.Clear()
         ' Only row 0 is kept. Together with clearing the series, this means changed inputs never
         ' leave old results on screen.
@@ -46,15 +46,15 @@ Partial Class ChartGridForm2
         list2.Rows.Count = 1
     End Sub
 
-    Private Sub SetupGridLayout(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         SetHelperValuePair(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LookupObject(2540))
     End Sub
 
-    Private Sub ResetGridLayout(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         InvokeHelperOperation(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LookupObject(2540))
     End Sub
 
-    Private Sub FillGridData(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         ' For any other source control both counts stay 0, and 0 is what gets passed on.
@@ -65,7 +65,7 @@ Partial Class ChartGridForm2
         ApplyHelperRange(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub RefreshGridData(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = LookupObject(32454) Then
@@ -186,7 +186,7 @@ Partial Class ChartGridForm2
         End Try
     End Sub
 
-    Private Sub SafeRefreshForm(sender As Object, e As EventArgs)
+    Private Sub SafeSelectProdRateLabel(sender As Object, e As EventArgs)
         Try
             lblProdRate.Select()
         Catch ex As Exception

@@ -24,8 +24,8 @@ Partial Public Class ChartGridForm2
 
         SetControlEnabled(GetBedarf(Me), True)
         SetControlEnabled(GetRuestzeitBox(Me), True)
-        SetControlEnabled(GetPanel(Me), True)
-        SetTextBoxText(GetPanel(Me), LookupObject(5342))
+        SetControlEnabled(GetQuantityBox(Me), True)
+        SetTextBoxText(GetQuantityBox(Me), LookupObject(5342))
         SetTextBoxText(GetBedarf(Me), DoubleToString(1.5))
         SetTextBoxText(GetRuestzeitBox(Me), LookupObject(28086))
         SetTextBoxText(GetLosgroesseBox(Me), LookupObject(42286))
@@ -112,7 +112,7 @@ Partial Public Class ChartGridForm2
         Next
 
         ' Called with no sender so the chart width is synced before any resize happens.
-        SyncChartWidthOnResize(Nothing, Nothing)
+        OnFormResize(Nothing, Nothing)
     End Sub
 End Class
 

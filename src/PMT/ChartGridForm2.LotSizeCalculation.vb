@@ -7,7 +7,7 @@ Namespace PMT
         Private Sub HandleCalculate(sender As Object, e As EventArgs) Handles Button1.Click
             Dim line As String = ""
 
-            Periods = ComputeSingleValue(GetTextBoxText(GetPanel(Me)))
+            Periods = ComputeSingleValue(GetTextBoxText(GetQuantityBox(Me)))
             Rate = ComputeSingleValue(GetTextBoxText(GetBedarf(Me)))
             ' Equal rates are rejected too, because 1 - Rate / Periods is a divisor further down
             ' and must stay above zero.

@@ -27,7 +27,7 @@ Partial Public Class ChartGridForm2
     End Sub
 
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
