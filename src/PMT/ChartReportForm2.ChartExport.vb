@@ -8,7 +8,7 @@ Partial Public Class ChartReportForm2
     Inherits Form
 
 
-    Private Sub RefreshGrid(ByVal sender As Object, ByVal e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
         If ContextMenuStrip1.SourceControl.Name = "" Then

@@ -93,7 +93,7 @@ Partial Public Class ChartReportForm2
         RunCalculation(Nothing, Nothing)
 
     End Sub
-    Private Sub ValidateSelectionOnLoad(sender As Object, e As System.EventArgs) Handles Bedarf.LostFocus
+    Private Sub ValidateDemandBox(sender As Object, e As System.EventArgs) Handles Bedarf.LostFocus
         ' Zero is rejected along with negatives. CSng parses with the current culture and throws
         ' on text it cannot convert.
         If Bedarf.Text = "" OrElse CSng(Bedarf.Text) <= 0 Then
@@ -101,19 +101,19 @@ Partial Public Class ChartReportForm2
             Bedarf.Text = GetResourceObject(28086)
         End If
     End Sub
-    Private Sub WarnIfSelectionEmpty(sender As Object, e As System.EventArgs) Handles PrimaryTextBox.LostFocus
+    Private Sub ValidateProductionRateBox(sender As Object, e As System.EventArgs) Handles PrimaryTextBox.LostFocus
         If PValue.Text = "" OrElse CSng(PValue.Text) <= 0 Then
             MsgBox(GetResourceObject(61222), MsgBoxStyle.Critical, Me.Text)
             PValue.Text = GetResourceObject(28086)
         End If
     End Sub
-    Private Sub WarnIfSecondSelectionEmpty(sender As Object, e As System.EventArgs) Handles txtC1.LostFocus
+    Private Sub ValidateHoldingCostBox(sender As Object, e As System.EventArgs) Handles txtC1.LostFocus
         If TxtC1.Text = "" OrElse CSng(TxtC1.Text) <= 0 Then
             MsgBox(GetResourceObject(61222), MsgBoxStyle.Critical, Me.Text)
             TxtC1.Text = GetResourceObject(28086)
         End If
     End Sub
-    Private Sub WarnIfRowSelectionEmpty(sender As Object, e As System.EventArgs) Handles txtC3.LostFocus
+    Private Sub ValidateSetupCostBox(sender As Object, e As System.EventArgs) Handles txtC3.LostFocus
         If TxtC3.Text = "" OrElse CSng(TxtC3.Text) <= 0 Then
             MsgBox(GetResourceObject(61222), MsgBoxStyle.Critical, Me.Text)
             TxtC3.Text = GetResourceObject(28086)
@@ -133,16 +133,16 @@ Partial Public Class ChartReportForm2
         End If
     End Sub
 
-    Private Sub ApplyGridSettings(sender As Object, e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         ' The menu's source control must be a C1FlexGrid, or the cast throws.
         RunHelperFirst(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub ResetGridSettings(sender As Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         RunHelperSecond(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), GetResourceObject(2540))
     End Sub
 
-    Private Sub RefreshGridMerge(sender As Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim gridRows As Integer, gridCols As Integer
         ' gridRows and gridCols stay 0 unless the menu was opened on the grid with that name.
         If ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(20636)) Then

@@ -5,7 +5,7 @@ Partial Class ChartReportForm2
     ''' <summary>
     ''' Runs when the Ende menu item is clicked, and closes the form.
     ''' </summary>
-    Private Sub HandleFormLoad(sender As Object, e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         CloseForm(Me)
     End Sub
 End Class
