@@ -335,7 +335,7 @@ Partial Class DDLTFALT
         Return CType(target, DDLTFALT).C1Sizer2
     End Function
 
-    Friend Shared Function GetComputedValue(ByVal target As Object) As Object
+    Friend Shared Function GetErrorProvider(ByVal target As Object) As Object
         Return CType(target, DDLTFALT).ErrorProvider1
     End Function
 

@@ -189,7 +189,7 @@ Namespace PMT
             _lastRowIndex = -1
         End Sub
 
-        Private Sub HandleValidateInput(sender As Object, e As EventArgs) Handles MlTextBox.Leave
+        Private Sub ValidateMlBox(sender As Object, e As EventArgs) Handles MlTextBox.Leave
             ' Non-numeric input is replaced by a resource default before parsing.
             If Not IsNumeric(GetTextBoxText(GetMLControl(Me))) Then
                 SetTextBoxText(GetMLControl(Me), LookupResource(28086))

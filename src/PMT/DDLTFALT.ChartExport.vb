@@ -24,7 +24,7 @@ Partial Public Class DDLTFALT
     Dim _extendedTotals(1001) As Double
 
 
-    Private Sub RefreshGrid(sender As System.Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As System.Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim rowCount As Integer
         Dim colCount As Integer
@@ -120,7 +120,7 @@ Partial Public Class DDLTFALT
         FlexchartSpeichern()
     End Sub
 
-    Private Sub KopiereInsClipboardToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
@@ -178,7 +178,7 @@ Partial Public Class DDLTFALT
 #End Region
 
 #Region "C1Sizer1_AfterResizeColumn"
-    Private Sub OnSizerResized(sender As Object,
+    Private Sub OnSplitterMoved(sender As Object,
                e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' This passes Nothing for both arguments, so AdjustGridColumnAlignment must not rely on
         ' sender or e.
@@ -188,7 +188,7 @@ Partial Public Class DDLTFALT
 
 #End Region
 
-    Private Sub ClearSumLabels(sender As System.Object, e As System.EventArgs)
+    Private Sub SelectFirstLabel(sender As System.Object, e As System.EventArgs)
 
         Try
             For Each c As Control In Me.Controls

@@ -5,7 +5,7 @@ Partial Public Class DDLTFALT
     ''' <summary>
     ''' Runs when the Ende menu item is clicked, and closes the form.
     ''' </summary>
-    Private Sub HandleClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         CloseForm(Me)
     End Sub
 

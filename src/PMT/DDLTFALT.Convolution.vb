@@ -9,7 +9,7 @@ Namespace PMT
         ''' The button caption selects the stage: Calculate, then Solve, then New, which goes back
         ''' to Calculate.
         ''' </summary>
-        Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+        Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
             Dim rowText As String
             Dim demand As Integer
             Dim maxRows As Integer
@@ -58,8 +58,8 @@ Namespace PMT
                         ' button shows New, so nothing is charted, listed or stored.
                         If MaxIndex > 1001 Then
                             MsgBox(LookupResource(42294), MsgBoxStyle.Critical, Text)
-                            HandleValidateInput(Nothing, Nothing)
-                            InitializeData(Nothing, Nothing)
+                            ValidateMlBox(Nothing, Nothing)
+                            ValidateMrBox(Nothing, Nothing)
                             GetButton1(Me).Text = LookupResource(5418) & ResourceKeys.CellText.NewCaption
                             Exit Sub
                         End If
@@ -221,8 +221,8 @@ Namespace PMT
             ElseIf buttonText = LookupResource(5418) & ResourceKeys.CellText.NewCaption Then
                 GetMLControl(Me).Enabled = True
                 GetMRControl(Me).Enabled = True
-                HandleValidateInput(Nothing, Nothing)
-                InitializeData(Nothing, Nothing)
+                ValidateMlBox(Nothing, Nothing)
+                ValidateMrBox(Nothing, Nothing)
                 GetListGrid(Me).Rows.Count = 0
                 GetButton1(Me).Text = LookupResource(5418) & ResourceKeys.CellText.CalculateCaption
             End If

@@ -3,7 +3,7 @@ Partial Public Class DDLTFALT
 	Inherits System.Windows.Forms.Form
 
 
-	Private Sub InitializeData(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MrTextBox.Leave
+	Private Sub ValidateMrBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MrTextBox.Leave
 		If Not IsNumeric(GetTextBoxText(GetMRControl(Me))) Then
 			SetTextBoxText(GetMRControl(Me), LookupResource(28086))
 		End If
@@ -159,23 +159,23 @@ Partial Public Class DDLTFALT
 		Next
 	End Sub
 
-	Private Sub SetModeOne(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-		ApplyLayoutStep(1)
+	Private Sub OnExample1Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+		LoadExample(1)
 	End Sub
 
-	Private Sub SetModeTwo(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-		ApplyLayoutStep(2)
+	Private Sub OnExample2Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+		LoadExample(2)
 	End Sub
 
-	Private Sub SetModeThree(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-		ApplyLayoutStep(3)
+	Private Sub OnExample3Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+		LoadExample(3)
 	End Sub
 
 	Private Sub OnCellChangedSum(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
 		Summeausgeben()
 	End Sub
 
-	Private Sub OnRowColChangedSum(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProbL.AfterEdit
+	Private Sub OnProbLGridAfterEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProbL.AfterEdit
 		Summeausgeben()
 	End Sub
 
@@ -183,7 +183,7 @@ Partial Public Class DDLTFALT
 		AdjustGridColumnAlignment(Nothing, Nothing)
 	End Sub
 
-	Private Sub OnFormatGrid(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub PrintListGrid(ByVal sender As Object, ByVal e As System.EventArgs)
 		fgDrucken(GetListGrid(Me), LookupResource(4732))
 	End Sub
 
@@ -195,7 +195,7 @@ Partial Public Class DDLTFALT
 		fgDrucken(CType(GetSourceControl(GetMainContextMenu(Me)), C1.Win.C1FlexGrid.C1FlexGrid), LookupResource(2540))
 	End Sub
 
-	Private Sub InitializeGridStyles(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+	Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 		Dim rowCount, colCount As Integer
 
 		If CompareStrings(GetControlName(GetSourceControl(GetMainContextMenu(Me))), LookupResource(31264), False) = 0 Then

@@ -17,7 +17,7 @@ Partial Public Class DDLTFALT
     ''' the tables and rewrites the headers, and _inputCount and CurrentStep keep their earlier
     ''' values.
     ''' </summary>
-    Private Sub ApplyLayoutStep(ByVal mode As Integer)
+    Private Sub LoadExample(ByVal mode As Integer)
 
         ' Contents are cleared first so that no row from the previous mode stays behind in the
         ' rows the new mode does not overwrite.

@@ -130,7 +130,7 @@ Partial Public Class DDLTFALT
             rngP.StyleNew.ForeColor = Color.Blue
         End With
 
-        ApplyLayoutStep(1)
+        LoadExample(1)
 
         With CType(GetMainMenuStrip(Me), MenuStrip)
             ' The font is rebuilt keeping its name, style and unit. Only the size changes, to

@@ -70,7 +70,7 @@ Partial Public Class DDLTFALT
         BeginInitializing(GetListGrid(Me))
         SuspendControlLayout(GetTableLayoutPanel(Me))
         SuspendControlLayout(GetSecondContextMenu(Me))
-        BeginInitializing(GetComputedValue(Me))
+        BeginInitializing(GetErrorProvider(Me))
         SuspendControlLayout(GetMainContextMenu(Me))
         SuspendPanelLayout(Me)
         '
@@ -447,7 +447,7 @@ Partial Public Class DDLTFALT
         '
         'ErrorProvider
         '
-        SetErrorProviderContainerControl(GetComputedValue(Me), Me)
+        SetErrorProviderContainerControl(GetErrorProvider(Me), Me)
         '
         'MainContextMenu
         '
@@ -522,7 +522,7 @@ Partial Public Class DDLTFALT
         ResumeControlLayout(GetTableLayoutPanel(Me), False)
         PerformControlLayout(GetTableLayoutPanel(Me))
         ResumeControlLayout(GetSecondContextMenu(Me), False)
-        EndComponentInit(GetComputedValue(Me))
+        EndComponentInit(GetErrorProvider(Me))
         ResumeControlLayout(GetMainContextMenu(Me), False)
         ResumePageLayout(Me, False)
         PerformPageLayout(Me)
