@@ -63,11 +63,11 @@ Partial Public Class Editor
         End With
     End Sub
 
-    Private Sub LockMainGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles PufferGrid.Leave
+    Private Sub HideBufferGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles PufferGrid.Leave
         PufferGrid.Visible = False
     End Sub
 
-    Private Sub OnMainGridValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles PufferGrid.ValidateEdit
+    Private Sub OnBufferGridValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles PufferGrid.ValidateEdit
         ' Clear the old message first so a valid entry removes it.
         ErrorProvider1.SetError(PufferGrid, "")
         Try
@@ -85,7 +85,7 @@ Partial Public Class Editor
         StationGrid.Visible = False
     End Sub
 
-    Private Sub OnSecondaryGridValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles StationGrid.ValidateEdit
+    Private Sub OnStationGridValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles StationGrid.ValidateEdit
         ' Cell (0,0) is exempt from the numeric check.
         If e.Col = 0 And e.Row = 0 Then
             Exit Sub
@@ -170,11 +170,11 @@ Partial Public Class Editor
         Me.Close()
     End Sub
 
-    Private Sub ResetSettingsClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewMenuItem.Click
-        ConfirmAndResetSettings(Nothing, Nothing)
+    Private Sub OnNewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NewMenuItem.Click
+        ConfirmAndClearDiagram(Nothing, Nothing)
     End Sub
 
-    Private Sub UpdateControlStates(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertNodeMenuItem.Click
+    Private Sub OnInsertNodeMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertNodeMenuItem.Click
         ' Menu item and toolbar button toggle together. Arrow insertion is always switched off, so
         ' only one insert mode is active.
         If InsertNodeMenuItem.Checked Then
@@ -189,8 +189,8 @@ Partial Public Class Editor
         ToolStripButton3.Checked = False
     End Sub
 
-    Private Sub ShowSettingsDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteNodeMenuItem.Click
-        ProcessSelectedFlowItems(Nothing, Nothing)
+    Private Sub OnDeleteNodeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteNodeMenuItem.Click
+        DeleteSelectedItems(Nothing, Nothing)
     End Sub
 
 End Class

@@ -10,7 +10,7 @@ Partial Class Editor
     Private Offsets(30) As Integer
     Private Lengths(30) As Integer
 
-    Private Sub RefreshControlStates2(ByVal a As Object, ByVal b As System.EventArgs) Handles InsertArrowMenuItem.Click
+    Private Sub OnInsertArrowMenuClick(ByVal a As Object, ByVal b As System.EventArgs) Handles InsertArrowMenuItem.Click
         If InsertArrowToolStripMenuItem.Checked Then
             InsertArrowToolStripMenuItem.Checked = False
             ToolStripButton4.Checked = False
@@ -23,37 +23,37 @@ Partial Class Editor
         ToolStripButton3.Checked = False
     End Sub
 
-    Private Sub OnFirstItemClick(a As Object, b As EventArgs) Handles DeleteArrowMenuItem.Click
+    Private Sub OnDeleteArrowClick(a As Object, b As EventArgs) Handles DeleteArrowMenuItem.Click
 
-            ProcessSelectedFlowItems(Nothing, Nothing)
+            DeleteSelectedItems(Nothing, Nothing)
 
     End Sub
 
-    Private Sub OnSecondItemClick(ByVal a As Object, ByVal b As System.EventArgs) Handles LargerMenuItem.Click
+    Private Sub OnLargerClick(ByVal a As Object, ByVal b As System.EventArgs) Handles LargerMenuItem.Click
 
             OnZoomInClick(Nothing, Nothing)
 
     End Sub
 
-    Private Sub OnThirdItemClick(a As Object, b As EventArgs) Handles SmallerMenuItem.Click
+    Private Sub OnSmallerClick(a As Object, b As EventArgs) Handles SmallerMenuItem.Click
 
             OnZoomOutClick(Nothing, Nothing)
 
     End Sub
 
-    Private Sub OnFourthItemClick(a As Object, b As EventArgs) Handles NormalMenuItem.Click
+    Private Sub OnNormalSizeClick(a As Object, b As EventArgs) Handles NormalMenuItem.Click
 
             OnResetZoomClick(Nothing, Nothing)
 
     End Sub
 
-    Private Sub OnFifthItemClick(a As Object, b As EventArgs) Handles FitMenuItem.Click
+    Private Sub OnFitClick(a As Object, b As EventArgs) Handles FitMenuItem.Click
 
             ArrangeNodes(Nothing, Nothing)
 
     End Sub
 
-    Private Sub OnSixthItemClick(ByVal a As System.Object, ByVal b As System.EventArgs) Handles PrintMenuItem.Click
+    Private Sub OnPrintClick(ByVal a As System.Object, ByVal b As System.EventArgs) Handles PrintMenuItem.Click
 
             SaveChartAsImage(Nothing, Nothing)
 

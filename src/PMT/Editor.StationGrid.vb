@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class Editor
     Inherits Form
 
-    Private Sub RefreshFlowGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles StationGrid.Click
+    Private Sub RefreshNodeLabels(ByVal sender As Object, ByVal e As System.EventArgs) Handles StationGrid.Click
 
         Dim Dong As Integer
         Dim Do_Thi_Kq As Integer

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class Editor
     Inherits Form
 
-    Private Sub ConfirmAndResetSettings(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+    Private Sub ConfirmAndClearDiagram(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         ' The default button is No, so pressing Enter keeps the diagram. Any answer other than Yes
         ' returns before anything is cleared.
         If ShowMessageDialog(ConcatStrings(Localization.SharedState.MessagePrefix, GetResourceByIndex(2650)), Localization.SharedState.MessageCaption, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then
@@ -32,14 +32,14 @@ Partial Public Class Editor
         SetToolStripButtonChecked(GetToolStripButtonThree(Me), False)
     End Sub
 
-    Private Sub ProcessSelectedFlowItems(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
+    Private Sub DeleteSelectedItems(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         ' Deletion runs only when the selection collection exists.
         If CType(GetAddFlow1(Me), AddFlow).SelectedItems IsNot Nothing Then
             DeleteSelectedFlow(GetAddFlow1(Me))
         End If
     End Sub
 
-    Private Sub RefreshControlStates(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
+    Private Sub ToggleInsertArrowMode(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         If GetMenuItemChecked(GetInsertArrowMenuItem(Me)) Then
             SetMenuItemChecked(GetInsertArrowMenuItem(Me), False)
             SetToolStripButtonChecked(GetToolStripButtonFour(Me), False)
