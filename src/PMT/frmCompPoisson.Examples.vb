@@ -73,7 +73,7 @@ Partial Public Class frmCompPoisson
 
         CheckAktualisieren(iBeispiel)
         FlexChart1.Visible = False
-        RecalculateGrid(Nothing, Nothing)
+        ValidateMrBox(Nothing, Nothing)
         MR.Enabled = True
         Button1.Text = "" & Localization.SharedState.LabelSuffix
         Button1.Enabled = True
@@ -141,25 +141,25 @@ Partial Public Class frmCompPoisson
 
     End Sub
     '*****
-    Private Sub OnGridResize(sender As Object, e As EventArgs) Handles Lambda.Enter
+    Private Sub OnLambdaEnter(sender As Object, e As EventArgs) Handles Lambda.Enter
         Lambda.Select(0, Lambda.TextLength)
     End Sub
 
-    Private Sub RefreshTotal(sender As Object, e As EventArgs) Handles Lambda.Leave
+    Private Sub ReadLambda(sender As Object, e As EventArgs) Handles Lambda.Leave
         ' Throws if Lambda is empty or not numeric.
         _maxValue = CSng(Lambda.Text)
         Button1.Text = "" & Localization.SharedState.LabelSuffix
     End Sub
 
-    Private Sub OnModeOneClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+    Private Sub OnExample1Click(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         ApplyScenario(1)
     End Sub
 
-    Private Sub OnModeTwoClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+    Private Sub OnExample2Click(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
         ApplyScenario(2)
     End Sub
 
-    Private Sub OnModeThreeClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+    Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
         ApplyScenario(3)
     End Sub
     '*****

@@ -94,19 +94,19 @@ Partial Public Class frmCompPoisson
         End If
     End Sub
 
-    Private Sub OnGridRowChanged(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
+    Private Sub OnProbGridAfterEdit(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles fgProb.AfterEdit
         Summeausgeben()
     End Sub
 
-    Private Sub OnGridButtonClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         fgDrucken(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub OnGridResetClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         fgAlsExcelSpeichern(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub FillGridValues(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         ' If the source name matches no branch, both counts keep their default of 0.
         Dim rowCount, colCount As Integer
 
@@ -120,7 +120,7 @@ Partial Public Class frmCompPoisson
         fgKopieren(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub FillGridRows(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If ContextMenuStrip1.SourceControl.Name = "" Then
@@ -220,7 +220,7 @@ Partial Public Class frmCompPoisson
         FlexchartDrucken()
     End Sub
 
-    Private Sub LoadPoissonSeries(sender As Object, e As EventArgs) Handles Lambda.Leave
+    Private Sub ReadLambdaAndClearResults(sender As Object, e As EventArgs) Handles Lambda.Leave
         ' CSng throws on non-numeric text, and nothing here catches it.
         _maxValue = CSng(Lambda.Text)
         With FlexChart1

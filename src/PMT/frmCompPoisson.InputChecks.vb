@@ -32,11 +32,11 @@ Partial Public Class frmCompPoisson
         End If
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub UpdateButtonState(ByVal sender As Object, ByVal e As EventArgs) Handles AutomatischeAnzeigeToolStripMenuItem.Click
+    Private Sub OnAutoDisplayClick(ByVal sender As Object, ByVal e As EventArgs) Handles AutomatischeAnzeigeToolStripMenuItem.Click
         If AutomatischeAnzeigeToolStripMenuItem.Checked Then
             AutomatischeAnzeigeToolStripMenuItem.Checked = False
         Else
@@ -44,7 +44,7 @@ Partial Public Class frmCompPoisson
         End If
     End Sub
 
-    Private Sub RecalculateGrid(ByVal sender As Object, ByVal e As EventArgs) Handles MR.Leave
+    Private Sub ValidateMrBox(ByVal sender As Object, ByVal e As EventArgs) Handles MR.Leave
         Dim Bereich As CellRange
 
         fgProb(0, 0) = ""

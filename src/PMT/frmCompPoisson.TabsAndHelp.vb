@@ -2,7 +2,7 @@ Namespace PMT
     Partial Class frmCompPoisson
         Inherits System.Windows.Forms.Form
 
-        Private Sub OnTabControlSelecting(sender As Object, e As TabControlEventArgs) Handles TabControl1.Selected
+        Private Sub OnTabControlSelected(sender As Object, e As TabControlEventArgs) Handles TabControl1.Selected
             Dim index As Integer = e.TabPageIndex
             ' Only tabs 0 and 1 change the search box and label; any other index leaves them as
             ' they were.
