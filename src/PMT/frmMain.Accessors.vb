@@ -655,11 +655,11 @@ Partial Public Class frmMain
         Return form.scrlVertical
     End Function
 
-    Friend Shared Function GetViewportState(form As frmMain) As Timer
+    Friend Shared Function GetRefreshTimer(form As frmMain) As Timer
         Return form.tmrRefreshView
     End Function
 
-    Friend Shared Function GetStationListState(form As frmMain) As System.Drawing.Printing.PrintDocument
+    Friend Shared Function GetPrintDocument(form As frmMain) As System.Drawing.Printing.PrintDocument
         Return form.prntDocument
     End Function
 
@@ -675,7 +675,7 @@ Partial Public Class frmMain
         Return form.mnuLocateBuffersAutomatically
     End Function
 
-    Friend Shared Function GetPrimaryPanel(form As frmMain) As ErrorProvider
+    Friend Shared Function GetErrorProvider(form As frmMain) As ErrorProvider
         Return form.ErrorProvider1
     End Function
 
@@ -1087,15 +1087,15 @@ Partial Public Class frmMain
         AddHandler Me.Load, AddressOf HandleFormLoad2
         AddHandler Me.FormClosing, AddressOf ConfirmClose
         AddHandler Me.HelpRequested, AddressOf OnHelpRequested
-        AddHandler Me.Resize, AddressOf RefreshLayout
+        AddHandler Me.Resize, AddressOf OnFormResize
         AddHandler pbADSystem.Paint, AddressOf DrawSystem
-        AddHandler pbADSystem.MouseDown, AddressOf HandleCanvasMouseDown2
-        AddHandler pbADSystem.MouseMove, AddressOf HandleCanvasMouseDown
-        AddHandler pbADSystem.MouseUp, AddressOf HandleCanvasMouseMove
+        AddHandler pbADSystem.MouseDown, AddressOf HandleCanvasMouseDown
+        AddHandler pbADSystem.MouseMove, AddressOf HandleCanvasMouseMove
+        AddHandler pbADSystem.MouseUp, AddressOf HandleCanvasMouseUp
         AddHandler pbADSystem.Resize, AddressOf OnRedrawRequested
         AddHandler scrlHorizontal.ValueChanged, AddressOf UpdateAutoScrollOffset
         AddHandler scrlVertical.ValueChanged, AddressOf UpdateAutoScrollOffset
-        AddHandler tmrRefreshView.Tick, AddressOf OnSelectionChanged
+        AddHandler tmrRefreshView.Tick, AddressOf OnRefreshTimerTick
         AddHandler prntDocument.PrintPage, AddressOf DrawStationPage
 
         AddHandler mnuNew.Click, AddressOf NewLayout
@@ -1104,62 +1104,62 @@ Partial Public Class frmMain
         AddHandler ÖffnenToolStripButton.Click, AddressOf LoadLayout
         AddHandler mnuSave.Click, AddressOf SaveLayout
         AddHandler SpeichernToolStripButton.Click, AddressOf SaveLayout
-        AddHandler mnuSaveAs.Click, AddressOf OnConfirmClick
-        AddHandler mnuPageSetup.Click, AddressOf ReloadStations
-        AddHandler mnuPrint.Click, AddressOf ConfigureAndApply
-        AddHandler DruckenToolStripButton.Click, AddressOf ConfigureAndApply
+        AddHandler mnuSaveAs.Click, AddressOf OnSaveAsClick
+        AddHandler mnuPageSetup.Click, AddressOf OnPageSetupClick
+        AddHandler mnuPrint.Click, AddressOf OnPrintClick
+        AddHandler DruckenToolStripButton.Click, AddressOf OnPrintClick
         AddHandler mnuPrintPreview.Click, AddressOf ShowPrintPreview
-        AddHandler EndeToolStripMenuItem.Click, AddressOf SetupMainForm
+        AddHandler EndeToolStripMenuItem.Click, AddressOf OnExitClick
 
-        AddHandler mnuUndo.Click, AddressOf ProcessActionStack
-        AddHandler RückgängigToolStripMenuItem.Click, AddressOf ProcessActionStack
-        AddHandler mnuRedo.Click, AddressOf ApplyUserAction
-        AddHandler WiederherstellenToolStripMenuItem.Click, AddressOf ApplyUserAction
-        AddHandler CutMenuItem.Click, AddressOf UpdateCommandState
-        AddHandler ToolStripMenuItem4.Click, AddressOf UpdateCommandState
-        AddHandler AusschneidenToolStripButton.Click, AddressOf UpdateCommandState
-        AddHandler mnuCopy.Click, AddressOf ShowSuccessorSummary
-        AddHandler KopierenToolStripMenuItem.Click, AddressOf ShowSuccessorSummary
-        AddHandler KopierenToolStripButton.Click, AddressOf ShowSuccessorSummary
+        AddHandler mnuUndo.Click, AddressOf OnUndoClick
+        AddHandler RückgängigToolStripMenuItem.Click, AddressOf OnUndoClick
+        AddHandler mnuRedo.Click, AddressOf OnRedoClick
+        AddHandler WiederherstellenToolStripMenuItem.Click, AddressOf OnRedoClick
+        AddHandler CutMenuItem.Click, AddressOf OnCutClick
+        AddHandler ToolStripMenuItem4.Click, AddressOf OnCutClick
+        AddHandler AusschneidenToolStripButton.Click, AddressOf OnCutClick
+        AddHandler mnuCopy.Click, AddressOf OnCopyClick
+        AddHandler KopierenToolStripMenuItem.Click, AddressOf OnCopyClick
+        AddHandler KopierenToolStripButton.Click, AddressOf OnCopyClick
         AddHandler mnuPaste.Click, AddressOf HandlePaste
         AddHandler EinfügenToolStripMenuItem.Click, AddressOf HandlePaste
         AddHandler EinfügenToolStripButton.Click, AddressOf HandlePaste
         AddHandler mnuDelete.Click, AddressOf DeleteSelection
         AddHandler mnuContextDelete.Click, AddressOf DeleteSelection
-        AddHandler mnuSelectAllStations.Click, AddressOf ResetStationSelection
-        AddHandler mnuSelectAllBuffers.Click, AddressOf ResetBufferSelection
-        AddHandler mnuNewStation.Click, AddressOf OnStateRefreshRequested
-        AddHandler btnNewStation.Click, AddressOf btnZuweisungHinzufügen_Click
-        AddHandler mnuGotoSelection.Click, AddressOf DragSelectedItems
+        AddHandler mnuSelectAllStations.Click, AddressOf SelectAllStations
+        AddHandler mnuSelectAllBuffers.Click, AddressOf SelectAllBuffers
+        AddHandler mnuNewStation.Click, AddressOf OnNewStationMenuClick
+        AddHandler btnNewStation.Click, AddressOf OnNewStationClick
+        AddHandler mnuGotoSelection.Click, AddressOf ScrollToSelection
         AddHandler mnuRelocateBuffers.Click, AddressOf ApplyToSelectedStations
-        AddHandler mnuLocateBuffersAutomatically.Click, AddressOf ToggleDisplayMode
+        AddHandler mnuLocateBuffersAutomatically.Click, AddressOf ToggleLocateBuffersAutomatically
 
         For Each zoomItem As ToolStripMenuItem In New ToolStripMenuItem() {mnuZoom25, mnuZoom50, mnuZoom75, mnuZoom100, mnuZoom125, mnuZoom150, mnuZoom200, mnuZoom400}
-            AddHandler zoomItem.Click, AddressOf RefreshStatusLabels
+            AddHandler zoomItem.Click, AddressOf OnZoomMenuItemClick
             AddHandler zoomItem.Click, AddressOf SubmitRatio
         Next
         AddHandler comboZoom.SelectedIndexChanged, AddressOf SubmitRatio
         AddHandler comboZoom.KeyPress, AddressOf OnInputKeyPress
         AddHandler mnuShowGrid.Click, AddressOf ToggleGrid
-        AddHandler mnuSnapToGrid.Click, AddressOf ToggleLabels
+        AddHandler mnuSnapToGrid.Click, AddressOf ToggleSnapToGrid
         AddHandler mnuVisualAlignmentHelp.Click, AddressOf ToggleOutline
         AddHandler mnuGotoOrigin.Click, AddressOf ResetScrollBars
-        AddHandler mnuAntialiasing.Click, AddressOf OnSmoothingChanged
+        AddHandler mnuAntialiasing.Click, AddressOf ToggleAntialiasing
         AddHandler mnuGlassEffect.Click, AddressOf UpdateBrushes
-        AddHandler mnuShowCaptions.Click, AddressOf ToggleTrail
+        AddHandler mnuShowCaptions.Click, AddressOf ToggleCaptions
         For Each decimalsItem As ToolStripMenuItem In New ToolStripMenuItem() {mnuAmountOfDecimals0, mnuAmountOfDecimals1, mnuAmountOfDecimals2, mnuAmountOfDecimals3, mnuAmountOfDecimals4, mnuAmountOfDecimals5, mnuAmountOfDecimals6, mnuAmountOfDecimals7}
-            AddHandler decimalsItem.Click, AddressOf UpdateControlStates
+            AddHandler decimalsItem.Click, AddressOf OnDecimalsMenuItemClick
         Next
 
         AddHandler mnuCalculation.Click, AddressOf OnValidateNetworkRequested
         AddHandler btnCalculation.Click, AddressOf ValidateNetwork
-        AddHandler mnuSimulation.Click, AddressOf OnUpdateMenuRequested
-        AddHandler btnSimulation.Click, AddressOf UpdateMenuItems
+        AddHandler mnuSimulation.Click, AddressOf OnSimulationMenuClick
+        AddHandler btnSimulation.Click, AddressOf OnSimulationClick
 
         AddHandler btnStationPropertiesAcceptChanges.Click, AddressOf ApplyParameters
         AddHandler btnBufferPropertiesAcceptChanges.Click, AddressOf ApplyBufferSpacing
         AddHandler txtBufferPropertiesBufferSpaces.KeyPress, AddressOf ApplyBufferSpacingOnEnter
-        AddHandler chkStationPropertiesAvailability.CheckStateChanged, AddressOf UpdateCheckBoxes
+        AddHandler chkStationPropertiesAvailability.CheckStateChanged, AddressOf OnAvailabilityCheckStateChanged
         For Each box As TextBox In New TextBox() {txtStationPropertiesName, txtStationPropertiesServiceRate, txtStationPropertiesCoefficientOfVariation, txtStationPropertiesMTTF, txtStationPropertiesMTTR, txtStationPropertiesCoefficientOfVariationOfRepairTime, txtStationPropertiesDefectQuota}
             AddHandler box.KeyPress, AddressOf ConfirmOnEnter
         Next

@@ -71,34 +71,34 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub ToggleDisplayMode(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ToggleLocateBuffersAutomatically(ByVal sender As Object, ByVal e As EventArgs)
         ConnectModeActive = Not ConnectModeActive
         SetMenuChecked(GetLocateBuffersAutomaticallyMenuItem(Me), ConnectModeActive)
     End Sub
 
-    Private Sub ReloadStations(ByVal sender As Object, ByVal e As EventArgs)
-        SetPageSetupDocument(GetPageSetupDialog(Me), GetStationListState(Me))
+    Private Sub OnPageSetupClick(ByVal sender As Object, ByVal e As EventArgs)
+        SetPageSetupDocument(GetPageSetupDialog(Me), GetPrintDocument(Me))
         ShowDialogResult(GetPageSetupDialog(Me))
     End Sub
 
     Private Sub ShowPrintPreview(ByVal sender As Object, ByVal e As EventArgs)
         ' Print preview uses the page settings chosen in page setup.
-        SetDefaultPageSettings(GetStationListState(Me), GetPageSettings(GetPageSetupDialog(Me)))
+        SetDefaultPageSettings(GetPrintDocument(Me), GetPageSettings(GetPageSetupDialog(Me)))
         _needsRefresh = 1
         _clickCount = 1
 
         Dim preview As New PrintPreviewDialog()
-        SetPreviewDocument(preview, GetStationListState(Me))
+        SetPreviewDocument(preview, GetPrintDocument(Me))
         ShowControl(preview)
     End Sub
 
-    Private Sub ConfigureAndApply(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs)
         If ShowDialogResult(GetPrintDialog(Me)) = DialogResult.OK Then
-            SetPrinterSettings(GetStationListState(Me), GetPrinterSettings(GetPrintDialog(Me)))
-            SetDefaultPageSettings(GetStationListState(Me), GetPageSettings(GetPageSetupDialog(Me)))
+            SetPrinterSettings(GetPrintDocument(Me), GetPrinterSettings(GetPrintDialog(Me)))
+            SetDefaultPageSettings(GetPrintDocument(Me), GetPageSettings(GetPageSetupDialog(Me)))
             _needsRefresh = 1
             _clickCount = 1
-            PrintDocument(GetStationListState(Me))
+            PrintDocument(GetPrintDocument(Me))
         End If
     End Sub
 

@@ -5,7 +5,7 @@ Partial Public Class frmMain
 
 
 
-    Private Sub HandleCanvasMouseDown2(sender As Object, e As MouseEventArgs)
+    Private Sub HandleCanvasMouseDown(sender As Object, e As MouseEventArgs)
         ' This runs before any state check, so open panel values are applied while the earlier
         ' selection is still in place.
         If GetControlVisible(GetBufferPropertiesPanel(Me)) Then

@@ -55,11 +55,11 @@ Partial Public Class frmMain
         Return True
     End Function
 
-    Private Sub RefreshLayout(sender As Object, e As EventArgs)
+    Private Sub OnFormResize(sender As Object, e As EventArgs)
         RedrawControl(GetSystemPictureBox(Me))
     End Sub
 
-    Private Sub HandleCanvasMouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub HandleCanvasMouseMove(sender As Object, e As MouseEventArgs)
         Dim previousLocation As Point = MouseLocation
 
         _dragStartPoint.X = e.X
@@ -157,7 +157,7 @@ Partial Public Class frmMain
 
         Else
 
-            SetTimerEnabled(GetViewportState(Me), True)
+            SetTimerEnabled(GetRefreshTimer(Me), True)
 
         End If
 

@@ -5,7 +5,7 @@ Partial Public Class frmMain
 
 #Region "Action"
 
-    Private Sub HandleCanvasMouseMove(a As Object, b As MouseEventArgs)
+    Private Sub HandleCanvasMouseUp(a As Object, b As MouseEventArgs)
 
         Dim endPoint As Point
         Dim startPoint As Point
@@ -173,13 +173,13 @@ Partial Public Class frmMain
                         movedStations.Add(_currentStation)
                     Next
 
-                    ' The move is pushed before the out-of-view check, so ProcessActionStack runs
+                    ' The move is pushed before the out-of-view check, so OnUndoClick runs
                     ' with it on top of the undo stack.
                     action.Push(New UserAction(UserActionTypes.MoveStations, movedStations, movedBuffers, endPoint.X - startPoint.X, endPoint.Y - startPoint.Y, Nothing, Nothing))
                     _undoStack.Push(action)
 
                     If outOfView Then
-                        ProcessActionStack(Nothing, Nothing)
+                        OnUndoClick(Nothing, Nothing)
                         ShowMessageBox(GetLocalizedValue(88084), GetLocalizedValue(88366), MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions), False)
                     End If
 
@@ -228,7 +228,7 @@ Partial Public Class frmMain
                     _undoStack.Push(item2)
 
                     If bufferOutOfView Then
-                        ProcessActionStack(Nothing, Nothing)
+                        OnUndoClick(Nothing, Nothing)
                         ShowMessageBox(GetLocalizedValue(88406), GetLocalizedValue(88366), MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions), False)
                     End If
 

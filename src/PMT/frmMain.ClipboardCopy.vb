@@ -103,7 +103,7 @@ Partial Public Class frmMain
         Return lstBuffers
     End Function
 
-    Private Sub ShowSuccessorSummary(sender As Object, e As EventArgs)
+    Private Sub OnCopyClick(sender As Object, e As EventArgs)
         Dim box As TextBox
         Dim stationsXml As String
         Dim buffersXml As String

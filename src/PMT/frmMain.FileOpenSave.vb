@@ -11,7 +11,7 @@ Partial Public Class frmMain
 #Region "Menu Events"
 
     Private Sub SaveLayout(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' With no file name chosen, nothing is written and OnConfirmClick is called instead.
+        ' With no file name chosen, nothing is written and OnSaveAsClick is called instead.
         If dlgSave.FileName <> "" Then
             Dim fileWriter As StreamWriter = Nothing
             Try
@@ -40,7 +40,7 @@ Partial Public Class frmMain
                 If fileWriter IsNot Nothing Then fileWriter.Close()
             End Try
         Else
-            OnConfirmClick(Nothing, Nothing)
+            OnSaveAsClick(Nothing, Nothing)
         End If
     End Sub
 
@@ -182,8 +182,8 @@ Partial Public Class frmMain
 
                 ' Later saves go to the file just opened.
                 dlgSave.FileName = dlgOpen.FileName
-                ResetStationSelection(Nothing, Nothing)
-                DragSelectedItems(Nothing, Nothing)
+                SelectAllStations(Nothing, Nothing)
+                ScrollToSelection(Nothing, Nothing)
                 txtCommand.Text = "Data model loaded."
             Else
                 MessageBox.Show("The file does not contain a valid P-MT data model.", "Open file", MessageBoxButtons.OK, MessageBoxIcon.Error, _

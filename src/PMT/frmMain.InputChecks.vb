@@ -11,13 +11,13 @@ Partial Class frmMain
         ' is neither cleared nor set.
         If CType(sender, TextBox).Name <> CStr(GetLocalizedValue(87148)) Then
             ' Clear any earlier hint first, so that a valid key removes a stale one.
-            SetControlError(GetPrimaryPanel(Me), CType(sender, Control), "")
+            SetControlError(GetErrorProvider(Me), CType(sender, Control), "")
             ' Or and And do not short-circuit, so both late-bound CallByName calls run on every
             ' key, even digits. The separator is accepted only when the inner call returns -1. Any
             ' other result rejects it.
             If Not ((Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar)) Or ((CStr(e.KeyChar) = Geometry.UiDefaults.DefaultValue) And (CallByName(CallByName(sender, CStr(GetLocalizedValue(2510)), CallType.Get), CStr(GetLocalizedValue(2522)), CallType.Get, Geometry.UiDefaults.DefaultValue) = -1))) Then
                 ' A rejected key shows the hint next to the field.
-                SetControlError(GetPrimaryPanel(Me), CType(sender, Control), Localization.SharedState.OkOnly2)
+                SetControlError(GetErrorProvider(Me), CType(sender, Control), Localization.SharedState.OkOnly2)
                 ' Marking the key handled keeps the character out of the field's text.
                 e.Handled = True
             End If
@@ -33,7 +33,7 @@ Partial Class frmMain
     ''' <summary>
     ''' Despite its name, this handler tears the form down.
     ''' </summary>
-    Private Sub SetupMainForm(sender As Object, e As EventArgs)
+    Private Sub OnExitClick(sender As Object, e As EventArgs)
         Me.Dispose()
         Me.Close()
     End Sub

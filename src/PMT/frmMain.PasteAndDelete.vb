@@ -85,9 +85,9 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub UpdateCommandState(sender As Object, e As EventArgs)
+    Private Sub OnCutClick(sender As Object, e As EventArgs)
         If state = States.SelectedStations Then
-            ShowSuccessorSummary(sender, e)
+            OnCopyClick(sender, e)
             DeleteSelection(sender, e)
         End If
     End Sub
@@ -174,7 +174,7 @@ Partial Public Class frmMain
         RefreshControls()
     End Sub
 
-    Private Sub OnConfirmClick(sender As Object, e As EventArgs)
+    Private Sub OnSaveAsClick(sender As Object, e As EventArgs)
         ' The layout is saved only if the dialog returns OK.
         If dlgPrintPreview.ShowDialog() = DialogResult.OK Then
             SaveLayout(Nothing, Nothing)

@@ -33,20 +33,20 @@ Partial Public Class frmMain
 
         ' In landscape the printable area keeps its portrait sides, so width and height, and left
         ' and top, are read crosswise.
-        If IsLandscape(GetDefaultPageSettings(GetStationListState(Me))) Then
-            stepX = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Height - GetMarginLeft(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))) - GetMarginRight(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
-            stepY = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Width - GetMarginTop(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))) - GetMarginBottom(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
-            X0 = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Top + GetMarginLeft(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
-            Y0 = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Left + GetMarginTop(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
-            X1 = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Bottom - GetMarginRight(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
-            Y1 = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Right - GetMarginBottom(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
+        If IsLandscape(GetDefaultPageSettings(GetPrintDocument(Me))) Then
+            stepX = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Height - GetMarginLeft(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))) - GetMarginRight(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
+            stepY = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Width - GetMarginTop(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))) - GetMarginBottom(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
+            X0 = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Top + GetMarginLeft(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
+            Y0 = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Left + GetMarginTop(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
+            X1 = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Bottom - GetMarginRight(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
+            Y1 = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Right - GetMarginBottom(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
         Else
-            stepX = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Width - GetMarginLeft(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))) - GetMarginRight(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
-            stepY = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Height - GetMarginTop(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))) - GetMarginBottom(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
-            X0 = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Left + GetMarginLeft(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
-            Y0 = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Top + GetMarginTop(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
-            X1 = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Right - GetMarginRight(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
-            Y1 = CInt(GetPrintableArea(GetDefaultPageSettings(GetStationListState(Me))).Bottom - GetMarginBottom(GetMargins(GetDefaultPageSettings(GetStationListState(Me)))))
+            stepX = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Width - GetMarginLeft(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))) - GetMarginRight(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
+            stepY = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Height - GetMarginTop(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))) - GetMarginBottom(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
+            X0 = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Left + GetMarginLeft(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
+            Y0 = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Top + GetMarginTop(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
+            X1 = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Right - GetMarginRight(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
+            Y1 = CInt(GetPrintableArea(GetDefaultPageSettings(GetPrintDocument(Me))).Bottom - GetMarginBottom(GetMargins(GetDefaultPageSettings(GetPrintDocument(Me)))))
         End If
 
         ' Example: a span of 1500 with stepX 700 gives 3 columns. With no stations the span is

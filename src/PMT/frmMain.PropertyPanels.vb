@@ -138,7 +138,7 @@ Namespace PMT
                 If mttf < 0 Or mttr < 0 Then chkAvailability.CheckState = CheckState.Indeterminate
                 ' Called directly because the failure-time fields stay enabled only when the box
                 ' is fully checked. Unchecked and indeterminate both disable them.
-                UpdateCheckBoxes(Nothing, Nothing)
+                OnAvailabilityCheckStateChanged(Nothing, Nothing)
 
                 If repairVariation < 0 Then
                     txtRepairTimeVariation.Text = ""
@@ -187,7 +187,7 @@ Namespace PMT
             Me.Focus()
         End Sub
 
-        Private Sub UpdateCheckBoxes(sender As Object, e As EventArgs)
+        Private Sub OnAvailabilityCheckStateChanged(sender As Object, e As EventArgs)
             If chkAvailability.CheckState = CheckState.Checked Then
                 txtMttf.Enabled = True
                 txtMttr.Enabled = True

@@ -13,7 +13,7 @@ Partial Public Class frmMain
     ''' Redoes the most recently undone group of edits, reselects what it touched, moves the group
     ''' to the undo stack and redraws the layout.
     ''' </summary>
-    Private Sub ApplyUserAction(sender As Object, e As EventArgs)
+    Private Sub OnRedoClick(sender As Object, e As EventArgs)
         Dim actionStack As Stack(Of UserAction)
         Dim action As UserAction
         Dim redoneActions As Stack(Of UserAction)

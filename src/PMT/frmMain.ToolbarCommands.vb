@@ -6,7 +6,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Add new station.
     ''' </summary>
-    Private Sub btnZuweisungHinzufügen_Click(sender As Object, e As EventArgs)
+    Private Sub OnNewStationClick(sender As Object, e As EventArgs)
         'At most six stations can be added
         If GetStationCount(Stations) < 6 Then
             ' Values in an open property panel are applied before the state changes.
@@ -47,8 +47,8 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub OnStateRefreshRequested(sender As Object, e As EventArgs)
-        btnZuweisungHinzufügen_Click(Nothing, Nothing)
+    Private Sub OnNewStationMenuClick(sender As Object, e As EventArgs)
+        OnNewStationClick(Nothing, Nothing)
     End Sub
 
     ''' <summary>
@@ -170,7 +170,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Apply open property panels and start the simulation.
     ''' </summary>
-    Private Sub UpdateMenuItems(sender As Object, e As EventArgs)
+    Private Sub OnSimulationClick(sender As Object, e As EventArgs)
         If GetControlVisible(GetBufferPropertiesPanel(Me)) Then
             ApplyBufferSpacing(Nothing, Nothing)
         End If
@@ -190,14 +190,14 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub OnUpdateMenuRequested(sender As Object, e As EventArgs)
-        UpdateMenuItems(Nothing, Nothing)
+    Private Sub OnSimulationMenuClick(sender As Object, e As EventArgs)
+        OnSimulationClick(Nothing, Nothing)
     End Sub
 
     ''' <summary>
     ''' Select all station items
     ''' </summary>
-    Private Sub ResetStationSelection(sender As Object, e As EventArgs)
+    Private Sub SelectAllStations(sender As Object, e As EventArgs)
         ' Select-all works only when idle or while something is already selected, not during other
         ' modes.
         If _state = States.Initial Or _state = States.SelectedBuffers Or _state = States.SelectedStations Then
@@ -216,7 +216,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Select all buffer items
     ''' </summary>
-    Private Sub ResetBufferSelection(sender As Object, e As EventArgs)
+    Private Sub SelectAllBuffers(sender As Object, e As EventArgs)
         If _state = States.Initial Or _state = States.SelectedBuffers Or _state = States.SelectedStations Then
             ClearBuffers(_selectedBuffers)
             ClearStations(_selectedStations)
@@ -265,7 +265,7 @@ Partial Public Class frmMain
         RedrawControl(GetSystemPictureBox(Me))
     End Sub
 
-    Private Sub OnSelectionChanged(sender As Object, e As EventArgs)
+    Private Sub OnRefreshTimerTick(sender As Object, e As EventArgs)
         ' _dragIndex keeps the last state as an integer. A redraw happens when the state has
         ' changed, or on every call while in a state other than idle or a selection. The timer is
         ' always stopped.
@@ -273,7 +273,7 @@ Partial Public Class frmMain
             RedrawControl(GetSystemPictureBox(Me))
             _dragIndex = CInt(_state)
         End If
-        SetTimerEnabled(GetViewportState(Me), False)
+        SetTimerEnabled(GetRefreshTimer(Me), False)
     End Sub
 
 End Class

@@ -18,7 +18,7 @@ Partial Public Class frmMain
 #Region "Undo/Redo"
 
     'Makes Undo
-    Private Sub ProcessActionStack(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnUndoClick(ByVal sender As Object, ByVal e As EventArgs)
         Dim userActionGroup As Stack(Of UserAction)
 
         ' With an empty undo history nothing changes, not even the redraw.

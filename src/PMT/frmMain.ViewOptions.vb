@@ -53,7 +53,7 @@ Partial Public Class frmMain
 
 #Region "Filter CheckBoxes"
 
-  Private Sub RefreshStatusLabels(ByVal a As Object, ByVal b As EventArgs)
+  Private Sub OnZoomMenuItemClick(ByVal a As Object, ByVal b As EventArgs)
     ' This sets only the combo box text and leaves _zoomLevel unchanged.
     If a Is Zoom25MenuItem Then
       ZoomComboBox.Text = CStr(GetLocalizedValue(82534))
@@ -87,7 +87,7 @@ Partial Public Class frmMain
     SystemPictureBox.Refresh()
   End Sub
 
-  Private Sub ToggleLabels(ByVal a As Object, ByVal b As EventArgs)
+  Private Sub ToggleSnapToGrid(ByVal a As Object, ByVal b As EventArgs)
     LabelsVisible = Not LabelsVisible
     SnapToGridMenuItem.Checked = LabelsVisible
   End Sub
@@ -95,7 +95,7 @@ Partial Public Class frmMain
 
 #End Region
 
-  Private Sub OnSmoothingChanged(ByVal a As Object, ByVal b As EventArgs)
+  Private Sub ToggleAntialiasing(ByVal a As Object, ByVal b As EventArgs)
 
     ' Any mode other than AntiAlias switches to AntiAlias.
     If _smoothingMode = SmoothingMode.AntiAlias Then
@@ -134,7 +134,7 @@ Partial Public Class frmMain
     VerticalScrollBar.Value = 0
   End Sub
 
-  Private Sub DragSelectedItems(ByVal a As Object, ByVal b As EventArgs)
+  Private Sub ScrollToSelection(ByVal a As Object, ByVal b As EventArgs)
     ' 200000 marks "nothing found". If nothing is selected, or the state is neither case below, no
     ' scrolling happens.
     Dim p As New Point(200000, 200000)
@@ -167,13 +167,13 @@ Partial Public Class frmMain
     End If
   End Sub
 
-  Private Sub ToggleTrail(ByVal a As Object, ByVal b As EventArgs)
+  Private Sub ToggleCaptions(ByVal a As Object, ByVal b As EventArgs)
     TrailEnabled = Not TrailEnabled
     ShowCaptionsMenuItem.Checked = TrailEnabled
     SystemPictureBox.Refresh()
   End Sub
 
-  Private Sub UpdateControlStates(ByVal a As Object, ByVal b As EventArgs)
+  Private Sub OnDecimalsMenuItemClick(ByVal a As Object, ByVal b As EventArgs)
     ' All items are cleared first so that only the sender ends up checked. An unknown sender
     ' leaves ControlState unchanged.
     Decimals0MenuItem.Checked = False
