@@ -601,7 +601,7 @@ Partial Public Class GanttChartForm2
         DirectCast(target, GanttChartForm2)._menuSeparator = DirectCast(value, ToolStripSeparator)
     End Sub
 
-    Friend Shared Function GetMenuItemOne(ByVal target As Object) As Object
+    Friend Shared Function GetMenuSeparator(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._menuSeparator
     End Function
 
@@ -720,11 +720,11 @@ Partial Public Class GanttChartForm2
         End Get
     End Property
 
-    Friend Shared Function GetFormState(ByVal target As Object) As Object
+    Friend Shared Function GetModelSaveDialog(ByVal target As Object) As Object
         Return DirectCast(target, GanttChartForm2)._saveFileDialog
     End Function
 
-    Friend Shared Function InvokeGeneratedLayout(ByVal target As Object) As ErrorProvider
+    Friend Shared Function GetErrorProviderControl(ByVal target As Object) As ErrorProvider
         Return DirectCast(target, GanttChartForm2)._errorProvider
     End Function
 

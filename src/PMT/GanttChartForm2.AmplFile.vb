@@ -11,7 +11,7 @@ Partial Public Class GanttChartForm2
         Dim Wert As String
         Dim Verzeichnis, Dateiname, Datum As String
         Dim SaveFileDialogAMPL As SaveFileDialog
-        SaveFileDialogAMPL = GetFormState(Me)
+        SaveFileDialogAMPL = GetModelSaveDialog(Me)
         SaveFileDialogAMPL.DefaultExt = ResolveLookupValue(7204)
         SaveFileDialogAMPL.Filter = ResolveLookupValue(64466)
         SaveFileDialogAMPL.Title = ResolveLookupValue(10556)

@@ -20,7 +20,7 @@ Partial Public Class GanttChartForm2
         If c > 0 And c <= _columnCount Then
             ' Clear any earlier error marker first, so a valid entry removes the error left by a
             ' previous bad one.
-            InvokeGeneratedLayout(Me).SetError(GetSystemGrid(Me), "")
+            GetErrorProviderControl(Me).SetError(GetSystemGrid(Me), "")
 
             Try
                 ' CSng uses the current culture and throws on empty or non-numeric text, which
@@ -39,7 +39,7 @@ Partial Public Class GanttChartForm2
                 End If
             Catch ex As Exception
                 ' Fehler in der Eingabe. Die Eingabe wird zurückgesetzt!
-                InvokeGeneratedLayout(Me).SetError(GetSystemGrid(Me), Localization.SharedState.OkOnly2)
+                GetErrorProviderControl(Me).SetError(GetSystemGrid(Me), Localization.SharedState.OkOnly2)
                 GetSystemGrid(Me).Editor.Text = ""
                 ' Cancelling keeps the cell in edit mode with the cleared text instead of
                 ' committing the bad value.
@@ -52,7 +52,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub LoadGanttValues(ByVal a As Object, ByVal b As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles _costGrid.ValidateEdit
+    Private Sub OnCostGridValidateEdit(ByVal a As Object, ByVal b As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles _costGrid.ValidateEdit
         Dim i As Integer
         Dim c As Integer
 
@@ -75,15 +75,15 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub ApplyGridSettings(ByVal a As Object, ByVal b As System.EventArgs) Handles _excelSaveMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _excelSaveMenuItem.Click
         ForwardValueToHelper(CType(GetContextMenuStripOne(Me).SourceControl, C1FlexGrid), ResolveLookupValue(2540))
     End Sub
 
-    Private Sub ResetGridLayout(ByVal a As Object, ByVal b As System.EventArgs) Handles _druckenMenuItem.Click
+    Private Sub OnPrintClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _druckenMenuItem.Click
         ForwardSecondaryToHelper(CType(GetContextMenuStripOne(Me).SourceControl, C1FlexGrid), ResolveLookupValue(2540))
     End Sub
 
-    Private Sub UpdateGridCell(ByVal a As Object, ByVal b As System.EventArgs) Handles _copyMenuItem.Click
+    Private Sub OnCopyClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _copyMenuItem.Click
         Dim ZeilenAnz As Integer
         Dim SpaltenAnz As Integer
 
@@ -100,7 +100,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub RefreshGridCell(ByVal a As Object, ByVal b As System.EventArgs) Handles _texClipboardMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _texClipboardMenuItem.Click
         Dim ZeilenAnz As Integer
         Dim SpaltenAnz As Integer
 
@@ -116,7 +116,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub SetDefaultExportPath(ByVal a As Object, ByVal b As System.EventArgs) Handles _ganttPrintMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _ganttPrintMenuItem.Click
         _isDirty = True
 
         ' The folder sits under the user's Documents folder, and the trailing backslash lets a
@@ -126,12 +126,12 @@ Partial Public Class GanttChartForm2
         WriteReport(Pfad)
     End Sub
 
-    Private Sub OnSaveClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _ganttSaveMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _ganttSaveMenuItem.Click
         POMGanttSpeichern()
 
     End Sub
 
-    Private Sub OnCopyClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _ganttCopyMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal a As Object, ByVal b As System.EventArgs) Handles _ganttCopyMenuItem.Click
         POMGanttKopieren()
     End Sub
 

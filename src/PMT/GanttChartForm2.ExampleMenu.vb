@@ -88,7 +88,7 @@ Partial Public Class GanttChartForm2
         RefreshGrid(GetResultGrid(Me))
 
     End Sub
-    Private Sub RunAddExample(ByVal sender As Object, ByVal e As EventArgs) Handles _bearbeitenMenuItem.Click
+    Private Sub RunBacadd(ByVal sender As Object, ByVal e As EventArgs) Handles _bearbeitenMenuItem.Click
         BACADD()
     End Sub
 
@@ -109,7 +109,7 @@ Partial Public Class GanttChartForm2
         Beispiel(4)
 
     End Sub
-    Private Sub UpdateEnabledState(ByVal sender As Object, ByVal e As EventArgs) Handles _protocolMenuItem.Click
+    Private Sub OnProtocolClick(ByVal sender As Object, ByVal e As EventArgs) Handles _protocolMenuItem.Click
 
         ' Toggles the menu check, and _horizon follows it: 1 when checked, 0 when not.
         If GetMenuItemChecked(GetLogMenuItem(Me)) Then

@@ -94,7 +94,7 @@ Partial Public Class GanttChartForm2
             FillGrid(Nothing, Nothing)
             _isDefined = False
 
-            ' The resource section is read only when _isDirty2 is set, which OnOpenDialogClick
+            ' The resource section is read only when _isDirty2 is set, which OnOpenWithSolutionClick
             ' does and OnOpenClick does not; otherwise any trailing lines are ignored.
             If _isDirty2 Then
                 d = Reader.ReadLine
@@ -162,7 +162,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub OnOpenDialogClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _openWithSolutionMenuItem.Click
+    Private Sub OnOpenWithSolutionClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _openWithSolutionMenuItem.Click
         Dim OpenFileDialog1 As OpenFileDialog = Me.OpenFileDialog1
         With OpenFileDialog1
             .DefaultExt = ResolveLookupValue(219538)
@@ -188,7 +188,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub OnSaveClick2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _saveMenuItem.Click
+    Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _saveMenuItem.Click
         Dim SaveFileDialog1 As SaveFileDialog = Me.SaveFileDialog1
         With SaveFileDialog1
             .DefaultExt = ResolveLookupValue(219538)

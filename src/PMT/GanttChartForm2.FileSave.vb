@@ -6,7 +6,7 @@ Partial Public Class GanttChartForm2
 
 #End Region
 
-    Private Sub RefreshControls(sender As Object, e As EventArgs) Handles _manualProductSelectMenuItem.Click
+    Private Sub OnManualSelectionClick(sender As Object, e As EventArgs) Handles _manualProductSelectMenuItem.Click
 
         ' _isMinimizing always mirrors the menu check state after a toggle.
         If GetMenuItemChecked(GetManualSelectionMenuItem(Me)) Then
@@ -25,7 +25,7 @@ Partial Public Class GanttChartForm2
 
     End Sub
 
-    Private Sub UpdateAverages(sender As Object, e As EventArgs)
+    Private Sub ScaleGanttFontsToHeight(sender As Object, e As EventArgs)
 
         Dim factor As Double
         Dim newHeight As Double

@@ -20,7 +20,7 @@ Partial Public Class GanttChartForm2
 
 		'SaveFileDialog instanzieren
 
-		SfdGAMS = GetFormState(Me)
+		SfdGAMS = GetModelSaveDialog(Me)
 
 		'Standardverzeichnis und Dateityp festsetzen
 

@@ -32,7 +32,7 @@ Partial Public Class GanttChartForm2
         End If
     End Sub
 
-    Private Sub ApplyFontDefaults(sender As Object, e As EventArgs) Handles _zoomInMenuItem.Click
+    Private Sub EnlargeFontDefaults(sender As Object, e As EventArgs) Handles _zoomInMenuItem.Click
         Dim size As Single
         Dim resourceLoadFont As System.Drawing.Font
         Dim resourceFont As System.Drawing.Font
@@ -154,7 +154,7 @@ Partial Public Class GanttChartForm2
         RefreshGantt(GetGanttControl(Me))
     End Sub
 
-    Private Sub RefreshTimeline(sender As Object, e As EventArgs) Handles _npTextBox.Validated
+    Private Sub OnNpBoxValidated(sender As Object, e As EventArgs) Handles _npTextBox.Validated
         _rowCount = CInt(RoundValue(ParseVbNumber(GetTextBoxText(GetNpBox(Me)))))
         ' A value outside 2..10 is clamped and written back to the box, but the chart is not
         ' rebuilt in that branch. For example, typing 12 stores 10 and leaves the current view
@@ -175,13 +175,13 @@ Partial Public Class GanttChartForm2
         End If
     End Sub
 
-    Private Sub RefreshView(sender As Object, e As EventArgs) Handles _npTextBox.Enter
+    Private Sub OnNpBoxEnter(sender As Object, e As EventArgs) Handles _npTextBox.Enter
         ' Selecting all the text lets the next entry replace the count instead of being appended
         ' to it.
         SelectAllText(GetNpBox(Me))
     End Sub
 
-    Private Sub RefreshColumns(sender As Object, e As EventArgs) Handles NTBox.Validated
+    Private Sub OnNtBoxValidated(sender As Object, e As EventArgs) Handles NTBox.Validated
         _columnCount = CInt(RoundValue(ParseVbNumber(GetTextBoxText(GetNtBox(Me)))))
         ' The shared ColumnCount gets the unclamped value before the range check. Typing 50 stores
         ' 50 there, while _columnCount becomes 40.
@@ -200,11 +200,11 @@ Partial Public Class GanttChartForm2
         End If
     End Sub
 
-    Private Sub RefreshSecondaryView(sender As Object, e As EventArgs) Handles NTBox.Enter
+    Private Sub OnNtBoxEnter(sender As Object, e As EventArgs) Handles NTBox.Enter
         SelectAllText(GetNtBox(Me))
     End Sub
 
-    Private Sub ResetLayout(sender As Object, e As EventArgs) Handles _endeMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles _endeMenuItem.Click
         CloseForm(Me)
     End Sub
 
@@ -217,7 +217,7 @@ Partial Public Class GanttChartForm2
         AMPLDateiSchreiben(CStr(ResolveLookupValue(7072)))
     End Sub
 
-    Private Sub RunSafely(sender As Object, e As EventArgs) Handles _onlineOptimizeMenuItem.Click
+    Private Sub OnOnlineOptimizeClick(sender As Object, e As EventArgs) Handles _onlineOptimizeMenuItem.Click
         ' A failed start is reported to the user.
         Try
             StartProcess2(ResolveLookupValue(7084))

@@ -20,7 +20,7 @@ Namespace PMT
 
             ' The form's SaveFileDialog only carries the path here and is never shown. CType
             ' throws if the stored object is of another type.
-            saveDialog = CType(GetFormState(Me), SaveFileDialog)
+            saveDialog = CType(GetModelSaveDialog(Me), SaveFileDialog)
             saveDialog.DefaultExt = CStr(ResolveLookupValue(19402))
             saveDialog.Filter = CStr(ResolveLookupValue(19410))
             saveDialog.Title = CStr(ResolveLookupValue(19470))
