@@ -116,7 +116,7 @@ Partial Class MainForm4
         DirectCast(target, MainForm4).TableLayoutPanel1 = DirectCast(value, TableLayoutPanel)
     End Sub
 
-    Friend Shared Sub SetNoteBox(target As Object, value As Object)
+    Friend Shared Sub SetNbBox(target As Object, value As Object)
         DirectCast(target, MainForm4).NBBox = DirectCast(value, TextBox)
     End Sub
 
@@ -128,7 +128,7 @@ Partial Class MainForm4
         DirectCast(target, MainForm4).lblAnzahlNachfrageorte = DirectCast(value, Label)
     End Sub
 
-    Friend Shared Sub SetNameBox(target As Object, value As Object)
+    Friend Shared Sub SetNaBox(target As Object, value As Object)
         DirectCast(target, MainForm4).NABox = DirectCast(value, TextBox)
     End Sub
 
@@ -176,7 +176,7 @@ Partial Class MainForm4
         DirectCast(target, MainForm4).BildDruckenToolStripMenuItem = DirectCast(value, ToolStripMenuItem)
     End Sub
 
-    Friend Shared Sub ConfigureSaveDialog(target As Object, value As Object)
+    Friend Shared Sub SetSaveFileDialog(target As Object, value As Object)
         DirectCast(target, MainForm4).SaveFileDialog1 = DirectCast(value, SaveFileDialog)
     End Sub
 
@@ -228,7 +228,7 @@ Partial Class MainForm4
         Return DirectCast(target, MainForm4).lblAnzahlStandorte
     End Function
 
-    Friend Shared Function GetHostControl(target As Object) As ContextMenuStrip
+    Friend Shared Function GetGridContextMenu(target As Object) As ContextMenuStrip
         Return DirectCast(target, MainForm4).FlexgridContextMenuStrip
     End Function
 
@@ -236,7 +236,7 @@ Partial Class MainForm4
         Return DirectCast(target, MainForm4).lblAnzahlNachfrageorte
     End Function
 
-    Friend Shared Function GetRootPanel(target As Object) As ContextMenuStrip
+    Friend Shared Function GetSecondContextMenu(target As Object) As ContextMenuStrip
         Return DirectCast(target, MainForm4).AddflowContextMenuStrip
     End Function
 
@@ -348,18 +348,18 @@ Partial Class MainForm4
         Return DirectCast(target, MainForm4).PythonToolStripSeparator
     End Function
 
-    Friend Shared Function GetContextMenu(target As Object) As ErrorProvider
+    Friend Shared Function GetErrorProvider(target As Object) As ErrorProvider
         Return DirectCast(target, MainForm4).ErrorProvider1
     End Function
 
     Friend Shared Function GetOpenFileDialog(target As Object) As OpenFileDialog
         Return DirectCast(target, MainForm4).OpenFileDialog1
     End Function
-    Friend Shared Function RunFormAction(target As Object) As SaveFileDialog
+    Friend Shared Function GetSaveFileDialog(target As Object) As SaveFileDialog
         Return DirectCast(target, MainForm4).SaveFileDialog1
     End Function
 
-    Friend Shared Sub ApplyErrorProvider(target As Object, value As Object)
+    Friend Shared Sub SetErrorProvider(target As Object, value As Object)
         DirectCast(target, MainForm4).ErrorProvider1 = DirectCast(value, ErrorProvider)
     End Sub
 

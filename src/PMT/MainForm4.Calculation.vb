@@ -9,7 +9,7 @@ Namespace PMT
         ''' _rowCount + 1 holds the column totals, column _maxColumn + 1 the row amounts, and column
         ''' _maxColumn + 2 a per-row value.
         ''' </summary>
-        Private Sub RecalculateGrid()
+        Private Sub ReadSupplyGrid()
             For _columnIndex2 = 1 To _rowCount
                 For _columnIndex3 = 1 To _maxColumn
                     _cellValues(_columnIndex2, _columnIndex3) = CInt(GetCellValue(GetSupplyGrid(Me), _columnIndex2, _columnIndex3))

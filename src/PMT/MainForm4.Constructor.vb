@@ -114,7 +114,7 @@ Partial Public Class MainForm4
         Button1.Text = Localization.SharedState.CalculateCaption
     End Sub
 
-    Private Sub OnRefreshRequested(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub OnFormShown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         lblAnzahlStandorte.Select()
     End Sub
 

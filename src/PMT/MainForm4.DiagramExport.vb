@@ -239,14 +239,14 @@ Partial Public Class MainForm4
     Private Sub ExportGridClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
         ' CType throws InvalidCastException if the control found is not a C1FlexGrid.
-        AssignObject(CType(GetSourceControl(GetHostControl(Me)), C1FlexGrid), ResolveLocalizedText(2540))
+        AssignObject(CType(GetSourceControl(GetGridContextMenu(Me)), C1FlexGrid), ResolveLocalizedText(2540))
     End Sub
 
     Private Sub PrintGridClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
 
         ' Uses the same lookup and cast as the export click, so it fails the same way if the
         ' control is not a C1FlexGrid.
-        InvokeHelperAction(CType(GetSourceControl(GetHostControl(Me)), C1FlexGrid), ResolveLocalizedText(2540))
+        InvokeHelperAction(CType(GetSourceControl(GetGridContextMenu(Me)), C1FlexGrid), ResolveLocalizedText(2540))
     End Sub
 End Class
 End Namespace

@@ -9,18 +9,18 @@ Partial Public Class MainForm4
   End Sub
 
   ''' <summary>
-  ''' The three labelling handlers differ only in the mode number passed to RunWorkflow.
+  ''' The three labelling handlers differ only in the mode number passed to LoadExample.
   ''' </summary>
-  Private Sub HandleModeOneClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-    Call RunWorkflow(1)
+  Private Sub OnExample1Click(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+    Call LoadExample(1)
   End Sub
 
-  Private Sub HandleModeTwoClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-    Call RunWorkflow(2)
+  Private Sub OnExample2Click(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+    Call LoadExample(2)
   End Sub
 
-  Private Sub HandleModeThreeClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-    Call RunWorkflow(3)
+  Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+    Call LoadExample(3)
   End Sub
 
   Sub AllesLoeschen()

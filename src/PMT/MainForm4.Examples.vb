@@ -10,7 +10,7 @@ Partial Public Class MainForm4
     ''' runs, and every call then goes through the common tail after them. A mode outside 0 to 5
     ''' runs only the reset at the top and that tail.
     ''' </summary>
-    Private Sub RunWorkflow(ByVal mode As Integer)
+    Private Sub LoadExample(ByVal mode As Integer)
         _currentStep = 0
         HasErrors = False
         IsLoaded = False

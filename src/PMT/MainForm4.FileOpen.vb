@@ -8,7 +8,7 @@ Namespace PMT
 #Region "Class Fields"
 #End Region
 
-        Private Sub OpenButton_Click(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
+        Private Sub OnOpenClick(sender As Object, e As EventArgs) Handles ÖffnenToolStripMenuItem.Click
             Dim row, col, i As Integer
             Dim parts() As String
             Dim textDialog As OpenFileDialog

@@ -2,7 +2,7 @@ Namespace PMT
 Partial Public Class MainForm4
     Inherits System.Windows.Forms.Form
 
-    Private Sub ExportButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
+    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SpeichernToolStripMenuItem.Click
         Dim RN As Integer
         Dim CN As Integer
         Dim F As Integer

@@ -13,7 +13,7 @@ Partial Public Class MainForm4
 
         ' Nothing is written unless the dialog returns OK and a non-empty file name; on cancel the
         ' method returns with no file created.
-        asav = RunFormAction(Me)
+        asav = GetSaveFileDialog(Me)
         SetDialogDefaultExt(asav, ResolveLocalizedText(7204))
         SetDialogFilter(asav, ResolveLocalizedText(7214))
         SetDialogTitle(asav, ResolveLocalizedText(7266))

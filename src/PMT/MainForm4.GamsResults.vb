@@ -115,7 +115,7 @@ Partial Public Class MainForm4
         AMPLDateiSchreiben(CStr(ResolveLocalizedText(7072)))
     End Sub
 
-    Private Sub HandleRunClick(ByVal sender As Object, ByVal e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
+    Private Sub OnOnlineOptimizeClick(ByVal sender As Object, ByVal e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
         ' A failed start is reported to the user.
         Try
             Process.Start(CStr(ResolveLocalizedText(7084)))

@@ -5,7 +5,7 @@ Partial Class MainForm4
     ''' <summary>
     ''' Context-menu handler that passes the clicked grid and its row and column counts to MoveItem.
     ''' </summary>
-    Private Sub FormLoadPopulateGrid(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         ' Both counts start at 0 and stay 0 if no branch matches, and MoveItem is then called with
         ' 0 and 0.
         Dim rowCount As Integer
@@ -28,9 +28,9 @@ Partial Class MainForm4
     End Sub
 
     ''' <summary>
-    ''' Same lookup as FormLoadPopulateGrid, but passes the grid and its counts to ResizeItem.
+    ''' Same lookup as OnCopyClick, but passes the grid and its counts to ResizeItem.
     ''' </summary>
-    Private Sub RebuildGridAfterLoad(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         ' Both counts start at 0 and stay 0 if no branch matches, and ResizeItem is then called
         ' with 0 and 0.
         Dim rowCount As Integer

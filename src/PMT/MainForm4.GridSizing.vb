@@ -98,7 +98,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub InitializeSeries(ByVal sender As Object, ByVal e As EventArgs) Handles NABox.Leave
+        Private Sub OnNaBoxLeave(ByVal sender As Object, ByVal e As EventArgs) Handles NABox.Leave
             Dim i As Integer
 
             SetControlEnabled(GetActionButton(Me), True)
@@ -170,7 +170,7 @@ Namespace PMT
             PopulateGrid()
         End Sub
 
-        Private Sub RefreshChart(ByVal sender As Object, ByVal e As EventArgs) Handles NBBox.Leave
+        Private Sub OnNbBoxLeave(ByVal sender As Object, ByVal e As EventArgs) Handles NBBox.Leave
             Dim i As Integer
 
             SetControlEnabled(GetActionButton(Me), True)

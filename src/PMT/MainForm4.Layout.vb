@@ -34,8 +34,8 @@ Partial Public Class MainForm4
         SetPythonSeparator(Me, New System.Windows.Forms.ToolStripSeparator())
         SetPythonModelMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
         SetExitMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
-        ApplyErrorProvider(Me, New System.Windows.Forms.ErrorProvider(_components))
-        ConfigureSaveDialog(Me, New System.Windows.Forms.SaveFileDialog())
+        SetErrorProvider(Me, New System.Windows.Forms.ErrorProvider(_components))
+        SetSaveFileDialog(Me, New System.Windows.Forms.SaveFileDialog())
         SetOpenDialog(Me, New System.Windows.Forms.OpenFileDialog())
         SetLeftSizer(Me, New C1.Win.C1Sizer.C1Sizer())
         SetFlowControl(Me, New Lassalle.Flow.AddFlow())
@@ -44,10 +44,10 @@ Partial Public Class MainForm4
         SetDemandList(Me, New C1.Win.C1FlexGrid.C1FlexGrid())
         SetRightSizer(Me, New C1.Win.C1Sizer.C1Sizer())
         SetLayoutPanel(Me, New System.Windows.Forms.TableLayoutPanel())
-        SetNoteBox(Me, New System.Windows.Forms.TextBox())
+        SetNbBox(Me, New System.Windows.Forms.TextBox())
         SetLocationCountLabel(Me, New System.Windows.Forms.Label())
         SetDemandCountLabel(Me, New System.Windows.Forms.Label())
-        SetNameBox(Me, New System.Windows.Forms.TextBox())
+        SetNaBox(Me, New System.Windows.Forms.TextBox())
         SetActionButton(Me, New System.Windows.Forms.Button())
         SetGridContextMenu(Me, New System.Windows.Forms.ContextMenuStrip(_components))
         SetCopyMenuItem(Me, New System.Windows.Forms.ToolStripMenuItem())
@@ -62,7 +62,7 @@ Partial Public Class MainForm4
         ' Each suspend or begin-init here is paired with a resume or end-init further down; one
         ' left unpaired keeps that control's layout or initialization deferred.
         SuspendControlLayout(GetMainMenu(Me))
-        StartInitialize(GetContextMenu(Me))
+        StartInitialize(GetErrorProvider(Me))
         StartInitialize(GetLeftSizer(Me))
         SuspendSizerLayout(GetLeftSizer(Me))
         StartInitialize(GetLocationGrid(Me))
@@ -71,8 +71,8 @@ Partial Public Class MainForm4
         StartInitialize(GetRightSizer(Me))
         SuspendSizerLayout(GetRightSizer(Me))
         SuspendControlLayout(GetLayoutPanel(Me))
-        SuspendControlLayout(GetHostControl(Me))
-        SuspendControlLayout(GetRootPanel(Me))
+        SuspendControlLayout(GetGridContextMenu(Me))
+        SuspendControlLayout(GetSecondContextMenu(Me))
         SuspendHostLayout(Me)
         ' The order of this array is the left-to-right order of the top menu; the same holds for
         ' each drop-down array below.
@@ -144,7 +144,7 @@ Partial Public Class MainForm4
         SetToolStripItemName(GetExitMenuItem(Me), ResolveLocalizedText(696))
         SetToolStripItemSize(GetExitMenuItem(Me), New System.Drawing.Size(45, 20))
         SetToolStripItemText(GetExitMenuItem(Me), ResolveLocalizedText(742))
-        SetErrorProviderContainer(GetContextMenu(Me), Me)
+        SetErrorProviderContainer(GetErrorProvider(Me), Me)
         SetFileDialogFileName(GetOpenFileDialog(Me), ResolveLocalizedText(5114))
         ' The sizer arranges its children by the grid set at 145, so the locations and sizes below
         ' are starting bounds. They tile the 800x520 area: columns 4+346+4+442+4 = 800 and rows
@@ -265,12 +265,12 @@ Partial Public Class MainForm4
         SetControlTabIndex(GetActionButton(Me), 0)
         SetButtonText(GetActionButton(Me), ResolveLocalizedText(672))
         SetButtonVisualStyleBackColor(GetActionButton(Me), True)
-        AddToolStripItems(GetToolStripItems(GetHostControl(Me)), New System.Windows.Forms.ToolStripItem() {GetCopyMenuItem(Me), GetTeXClipboardMenuItem(Me), GetExcelSaveMenuItem(Me), GetPrintMenuItem(Me)})
-        SetControlName(GetHostControl(Me), ResolveLocalizedText(1728))
+        AddToolStripItems(GetToolStripItems(GetGridContextMenu(Me)), New System.Windows.Forms.ToolStripItem() {GetCopyMenuItem(Me), GetTeXClipboardMenuItem(Me), GetExcelSaveMenuItem(Me), GetPrintMenuItem(Me)})
+        SetControlName(GetGridContextMenu(Me), ResolveLocalizedText(1728))
         ' None of these items gets an image, so the image margin is hidden and the 168-pixel item
         ' width covers the text only.
-        SetDropDownShowImageMargin(GetHostControl(Me), False)
-        SetControlSize(GetHostControl(Me), New System.Drawing.Size(169, 92))
+        SetDropDownShowImageMargin(GetGridContextMenu(Me), False)
+        SetControlSize(GetGridContextMenu(Me), New System.Drawing.Size(169, 92))
         SetToolStripItemName(GetCopyMenuItem(Me), ResolveLocalizedText(1766))
         SetToolStripItemSize(GetCopyMenuItem(Me), New System.Drawing.Size(168, 22))
         SetToolStripItemText(GetCopyMenuItem(Me), ResolveLocalizedText(1820))
@@ -283,9 +283,9 @@ Partial Public Class MainForm4
         SetToolStripItemName(GetPrintMenuItem(Me), ResolveLocalizedText(2088))
         SetToolStripItemSize(GetPrintMenuItem(Me), New System.Drawing.Size(168, 22))
         SetToolStripItemText(GetPrintMenuItem(Me), ResolveLocalizedText(2140))
-        AddToolStripItems(GetToolStripItems(GetRootPanel(Me)), New System.Windows.Forms.ToolStripItem() {GetAfSvgMenuItem(Me), GetImageSaveWmfMenuItem(Me), GetImageCopyMenuItem(Me), GetImagePrintMenuItem(Me)})
-        SetControlName(GetRootPanel(Me), ResolveLocalizedText(1414))
-        SetControlSize(GetRootPanel(Me), New System.Drawing.Size(198, 92))
+        AddToolStripItems(GetToolStripItems(GetSecondContextMenu(Me)), New System.Windows.Forms.ToolStripItem() {GetAfSvgMenuItem(Me), GetImageSaveWmfMenuItem(Me), GetImageCopyMenuItem(Me), GetImagePrintMenuItem(Me)})
+        SetControlName(GetSecondContextMenu(Me), ResolveLocalizedText(1414))
+        SetControlSize(GetSecondContextMenu(Me), New System.Drawing.Size(198, 92))
         SetToolStripItemName(GetAfSvgMenuItem(Me), ResolveLocalizedText(175276))
         SetToolStripItemSize(GetAfSvgMenuItem(Me), New System.Drawing.Size(197, 22))
         SetToolStripItemText(GetAfSvgMenuItem(Me), ResolveLocalizedText(31918))
@@ -320,7 +320,7 @@ Partial Public Class MainForm4
         ApplyControlLayout(GetMainMenu(Me))
         ' Grids and sizers end initialization before the sizers resume layout, so the sizers lay
         ' out children whose initialization is complete.
-        EndInitialize(GetContextMenu(Me))
+        EndInitialize(GetErrorProvider(Me))
         EndInitialize(GetLeftSizer(Me))
         ResumeSizerLayout(GetLeftSizer(Me), False)
         EndInitialize(GetLocationGrid(Me))
@@ -330,8 +330,8 @@ Partial Public Class MainForm4
         ResumeSizerLayout(GetRightSizer(Me), False)
         ResumeControlLayout(GetLayoutPanel(Me), False)
         ApplyControlLayout(GetLayoutPanel(Me))
-        ResumeControlLayout(GetHostControl(Me), False)
-        ResumeControlLayout(GetRootPanel(Me), False)
+        ResumeControlLayout(GetGridContextMenu(Me), False)
+        ResumeControlLayout(GetSecondContextMenu(Me), False)
         ' The form resumes last, so its single layout and autoscale pass sees every child already
         ' configured.
         ResumeControlLayoutDeferred(Me, False)

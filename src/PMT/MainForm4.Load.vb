@@ -86,7 +86,7 @@ Partial Public Class MainForm4
             .ContextMenuStrip = FlexgridContextMenuStrip
         End With
 
-        RunWorkflow(0)
+        LoadExample(0)
 
         With MenuStrip1
             ' Name, style and unit are kept. Only the size changes to Scale10.

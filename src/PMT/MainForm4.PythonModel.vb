@@ -36,10 +36,10 @@ Partial Public Class MainForm4
         ' there.
         Sili = SFD.FileName & ResolveLocalizedText(19558)
 
-        ' The flag is set before RecalculateGrid runs. Every count and array below is read only
+        ' The flag is set before ReadSupplyGrid runs. Every count and array below is read only
         ' after it returns.
         FirstPassDone = 1
-        RecalculateGrid()
+        ReadSupplyGrid()
 
         Using sCSV As StreamWriter = File.CreateText(Sili)
 

@@ -35,7 +35,7 @@ Partial Public Class MainForm4
     ''' </summary>
     Public Sub PythonModellerzeugenUndLoesen()
 
-        RecalculateGrid()
+        ReadSupplyGrid()
 
         Try
 

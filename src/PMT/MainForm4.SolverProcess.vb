@@ -291,7 +291,7 @@ Partial Public Class MainForm4
     End Sub
 
 
-    Private Sub RefreshChartData(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditorToolStripMenuItem.Click
+    Private Sub OnEditorClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditorToolStripMenuItem.Click
         IsLoaded = False
         DatenUebergabe()
         Geometry.UiDefaults.EmptyText = ""
