@@ -90,7 +90,7 @@ Partial Public Class SampleSizeForm
 #End Region
 
     ''' <summary>Prints the grid (pomall.fgDrucken).</summary>
-    Friend Shared Sub ApplyHelperOption(grid As Object, title As Object)
+    Friend Shared Sub PrintGridWithTitle(grid As Object, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
 

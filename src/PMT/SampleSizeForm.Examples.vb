@@ -13,7 +13,7 @@ Partial Public Class SampleSizeForm
     ''' and chart. Any mode other than 1 to 3 skips the Select, so SampleCount, GridLimit and both
     ''' grids keep their previous contents.
     ''' </summary>
-    Private Sub RunChartUpdate(mode As Integer)
+    Private Sub LoadExample(mode As Integer)
         Allesinit()
         Phase = 1
         SetRadioChecked(GetRadioButton1(Me), True)

@@ -64,7 +64,7 @@ Namespace PMT
         ''' sits directly on the form. Panels placed on the form itself, or nested any deeper, are
         ''' not searched.
         ''' </summary>
-        Private Sub CheckLayoutLabels(sender As Object, e As EventArgs) Handles MyBase.Shown
+        Private Sub OnFormShown(sender As Object, e As EventArgs) Handles MyBase.Shown
             ' Any exception from the walk or from SelectControl is swallowed. The handler then
             ' returns silently, and whatever SelectControl already did stays in place.
             Try

@@ -26,7 +26,7 @@ Namespace PMT
             _chartState = -1
             ChartMode = 1
             _elapsedTicks = 0
-            RunChartUpdate(1)
+            LoadExample(1)
             Me.Nbox.Text = ""
             ' BaseValue and Spread must be set before the two derived values below, which are
             ' computed once here.

@@ -58,15 +58,15 @@ Partial Class SampleSizeForm
         Me.SampleSizeLabel.Text = Localization.SharedState.SampleSizeLabelText
     End Sub
 
-    Private Sub OnEnableGridClick(sender As Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperSetting(CType(Me.GridContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub OnDisableGridClick(sender As Object, e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
-        ApplyHelperOption(CType(Me.GridContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
+    Private Sub OnPrintClick(sender As Object, e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGridWithTitle(CType(Me.GridContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub OnApplyRangeClick(sender As Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim iRow As Integer
         Dim iCol As Integer
 
@@ -86,7 +86,7 @@ Partial Class SampleSizeForm
         ApplyHelperRange(CType(Me.GridContextMenu.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), iRow, iCol)
     End Sub
 
-    Private Sub ClearGridCells(sender As Object, e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim iRow As Integer
         Dim iCol As Integer
 
@@ -173,15 +173,15 @@ Partial Class SampleSizeForm
         printer.Print(ps)
     End Sub
 
-    Private Sub OnSaveButtonClick(sender As Object, e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As System.EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyButtonClick(sender As Object, e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As System.EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintButtonClick(sender As Object, e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As System.EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
@@ -189,7 +189,7 @@ Partial Class SampleSizeForm
         Me.Close()
     End Sub
 
-    Private Sub InitializeGridLayout(sender As Object, e As System.EventArgs) Handles RadioButton1.Click
+    Private Sub ResetToPhaseOne(sender As Object, e As System.EventArgs) Handles RadioButton1.Click
         Allesinit()
         Phase = 1
         Me.SumDTextBox.Visible = True

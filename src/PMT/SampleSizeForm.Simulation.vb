@@ -15,7 +15,7 @@ Partial Public Class SampleSizeForm
     ''' Draws random samples, totals each one and bins the totals. The button caption decides
     ''' whether parameters are re-read or more runs are added to the running counts.
     ''' </summary>
-    Private Sub BuildChartReport(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub RunSimulation(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim sampleSize As Integer
         Dim rowText As String
         Dim upperSum As Single

@@ -51,7 +51,7 @@ Partial Class SampleSizeForm
         probabilityGridLeft = Nothing
     End Sub
 
-    Private Sub HandleLeftRecalculate(sender As Object, e As EventArgs) Handles ML.Leave
+    Private Sub ValidateMlBox(sender As Object, e As EventArgs) Handles ML.Leave
         ' The reset runs before validation, so results are cleared even when the entry is
         ' rejected.
         Allesinit()
@@ -99,7 +99,7 @@ Partial Class SampleSizeForm
     End Sub
 
     ''' <summary>
-    ''' This differs from WriteReportFooter only in the Phase value. Both set the count box to 1 and
+    ''' This differs from ResetToPhaseThree only in the Phase value. Both set the count box to 1 and
     ''' write row 1 from BaseValue and Spread.
     ''' </summary>
     Private Sub ResetToPhaseTwo(sender As Object, e As EventArgs) Handles RadioButton2.Click
@@ -119,7 +119,7 @@ Partial Class SampleSizeForm
     ''' <summary>
     ''' This is the same as ResetToPhaseTwo but with Phase 3.
     ''' </summary>
-    Private Sub WriteReportFooter(sender As Object, e As EventArgs) Handles RadioButton3.Click
+    Private Sub ResetToPhaseThree(sender As Object, e As EventArgs) Handles RadioButton3.Click
         Allesinit()
         Phase = 3
         SetTextBoxText(GetMRControl(Me), IntToString(1))
@@ -133,7 +133,7 @@ Partial Class SampleSizeForm
         SetGridCell(GetProbabilityGrid(Me), 1, 1, ComputePower(Spread, ParseDouble((2).ToString())))
     End Sub
 
-    Private Sub HandleRecalculate(sender As Object, e As EventArgs) Handles MR.Leave
+    Private Sub ValidateMrBox(sender As Object, e As EventArgs) Handles MR.Leave
         Allesinit()
 
         If Not IsNumericValue(GetTextBoxText(GetMRControl(Me))) Then
@@ -176,11 +176,11 @@ Partial Class SampleSizeForm
     ''' <summary>
     ''' The sum is recomputed after every row or column change in the grid.
     ''' </summary>
-    Private Sub OnGridRowChanged(sender As Object, e As RowColEventArgs) Handles ProbabilityGridLeft.AfterEdit
+    Private Sub OnProbabilityGridLeftAfterEdit(sender As Object, e As RowColEventArgs) Handles ProbabilityGridLeft.AfterEdit
         Summeausgeben()
     End Sub
 
-    Private Sub OnGridColumnChanged(sender As Object, e As RowColEventArgs) Handles ProbabilityGrid.AfterEdit
+    Private Sub OnProbabilityGridAfterEdit(sender As Object, e As RowColEventArgs) Handles ProbabilityGrid.AfterEdit
         Summeausgeben()
     End Sub
 
@@ -210,19 +210,19 @@ Partial Class SampleSizeForm
         Next
     End Sub
 
-    Private Sub OnFirstPageClick(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        RunChartUpdate(1)
+    Private Sub OnExample1Click(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        LoadExample(1)
     End Sub
 
-    Private Sub OnSecondPageClick(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        RunChartUpdate(2)
+    Private Sub OnExample2Click(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub OnThirdPageClick(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        RunChartUpdate(3)
+    Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
 
-    Private Sub OnLayoutClick(sender As Object, e As EventArgs) Handles MainTabControl.SelectedIndexChanged
+    Private Sub OnTabSelectedIndexChanged(sender As Object, e As EventArgs) Handles MainTabControl.SelectedIndexChanged
         ' sender and e are unused, so passing Nothing is fine.
         ApplyGridLayout(Nothing, Nothing)
     End Sub
