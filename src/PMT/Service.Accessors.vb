@@ -20,7 +20,7 @@ Partial Class Service
         Return CType(target, Service).ItemList
     End Function
 
-    Friend Shared Function GetMyTextBox(ByVal target As Object) As Object
+    Friend Shared Function GetMuTextBox(ByVal target As Object) As Object
         Return CType(target, Service).txtMu
     End Function
 

@@ -65,19 +65,19 @@ Partial Public Class Service
         ' match none and skip the layout update.
         If schrittweite <= 0.0001F Then
             txtStep.Text = ""
-            UpdateGridLayout()
+            CalculateTable()
         ElseIf schrittweite <= 0.001F Then
             txtStep.Text = ""
-            UpdateGridLayout()
+            CalculateTable()
         ElseIf schrittweite <= 0.01F Then
             txtStep.Text = ""
-            UpdateGridLayout()
+            CalculateTable()
         ElseIf schrittweite <= 0.1F Then
             txtStep.Text = ""
-            UpdateGridLayout()
+            CalculateTable()
         ElseIf schrittweite <= 1.0F Then
             txtStep.Text = ""
-            UpdateGridLayout()
+            CalculateTable()
         End If
     End Sub
 

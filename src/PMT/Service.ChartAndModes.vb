@@ -65,7 +65,7 @@ Partial Public Class Service
         c1FlexChartLine = Nothing
     End Sub
 
-    Private Sub OnToolbarRefresh(sender As Object, e As EventArgs) Handles FehlmengenwahrscheinlichkeitToolStripMenuItem.Click
+    Private Sub OnShortageProbabilityClick(sender As Object, e As EventArgs) Handles FehlmengenwahrscheinlichkeitToolStripMenuItem.Click
         FehlmengenwahrscheinlichkeitToolStripMenuItem.Checked = True
         ErwartungswertToolStripMenuItem.Checked = False
         VFErwartungswertToolStripMenuItem.Checked = False
@@ -78,11 +78,11 @@ Partial Public Class Service
         ' Setting Rows.Count to 1 keeps only the first row and drops all result rows before the
         ' layout is rebuilt.
         ItemList.Rows.Count = 1
-        UpdateGridLayout()
+        CalculateTable()
         ItemList.EndUpdate()
     End Sub
 
-    Private Sub OnToolbarStateChanged(sender As Object, e As EventArgs) Handles ErwartungswertToolStripMenuItem.Click
+    Private Sub OnExpectedValueClick(sender As Object, e As EventArgs) Handles ErwartungswertToolStripMenuItem.Click
         FehlmengenwahrscheinlichkeitToolStripMenuItem.Checked = False
         ErwartungswertToolStripMenuItem.Checked = True
         VFErwartungswertToolStripMenuItem.Checked = False
@@ -90,11 +90,11 @@ Partial Public Class Service
         ' Unlike the other modes, this one leaves the start and step inputs as they are.
         _interactionState = 3
         ItemList.Rows.Count = 1
-        UpdateGridLayout()
+        CalculateTable()
         ItemList.EndUpdate()
     End Sub
 
-    Private Sub OnToolbarUpdate(sender As Object, e As EventArgs) Handles VFErwartungswertToolStripMenuItem.Click
+    Private Sub OnVfExpectedValueClick(sender As Object, e As EventArgs) Handles VFErwartungswertToolStripMenuItem.Click
         FehlmengenwahrscheinlichkeitToolStripMenuItem.Checked = False
         ErwartungswertToolStripMenuItem.Checked = False
         VFErwartungswertToolStripMenuItem.Checked = True
@@ -104,11 +104,11 @@ Partial Public Class Service
         txtStep.Text = Format(0.01, "")
         ItemList.BeginUpdate()
         ItemList.Rows.Count = 1
-        UpdateGridLayout()
+        CalculateTable()
         ItemList.EndUpdate()
     End Sub
 
-    Private Sub OnToolbarReset(sender As Object, e As EventArgs) Handles VFFehlmengenToolStripMenuItem.Click
+    Private Sub OnVfShortageClick(sender As Object, e As EventArgs) Handles VFFehlmengenToolStripMenuItem.Click
         FehlmengenwahrscheinlichkeitToolStripMenuItem.Checked = False
         ErwartungswertToolStripMenuItem.Checked = False
         VFErwartungswertToolStripMenuItem.Checked = False
@@ -117,7 +117,7 @@ Partial Public Class Service
         txtStart.Text = Format(0.0, "")
         txtStep.Text = Format(0.01, "")
         ItemList.Rows.Count = 1
-        UpdateGridLayout()
+        CalculateTable()
         ItemList.EndUpdate()
     End Sub
 

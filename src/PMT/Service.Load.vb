@@ -74,7 +74,7 @@ Partial Public Class Service
             ' Only text boxes placed directly in TableLayoutPanel1 get the key filter.
             If TypeOf Ctrl Is TextBox Then AddHandler CType(Ctrl, TextBox).KeyPress, AddressOf Me.Numein
         Next
-        OnToolbarUpdate(Nothing, Nothing)
+        OnVfExpectedValueClick(Nothing, Nothing)
     End Sub
 
     Public Sub Numein(sender As Object, e As KeyPressEventArgs)
@@ -102,16 +102,16 @@ Partial Public Class Service
         End With
     End Sub
 
-    Private Sub RefreshGridStatus(sender As Object, e As EventArgs) Handles txtStart.Leave
+    Private Sub OnStartBoxLeave(sender As Object, e As EventArgs) Handles txtStart.Leave
         If Me.txtStart.Text = "" Then
             Me.txtStart.Text = Format(0.001, LoadStringResource(31726))
         End If
         ' One row leaves only the fixed header row.
         Me.ItemList.Rows.Count = 1
-        UpdateGridLayout()
+        CalculateTable()
     End Sub
 
-    Private Sub PollGridState(sender As Object, e As EventArgs) Handles txtStep.Leave
+    Private Sub OnStepBoxLeave(sender As Object, e As EventArgs) Handles txtStep.Leave
         If Me.txtStep.Text = "" Then
             Me.txtStep.Text = Format(0.0005, LoadStringResource(6982))
         End If
@@ -121,7 +121,7 @@ Partial Public Class Service
         ' follow.
         Me.ItemList.BeginUpdate()
         Me.ItemList.Rows.Count = 1
-        UpdateGridLayout()
+        CalculateTable()
         Me.ItemList.EndUpdate()
     End Sub
 End Class

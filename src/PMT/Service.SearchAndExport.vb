@@ -83,7 +83,7 @@ Partial Class Service
         End If
     End Sub
 
-    Private Sub OnSizerResized(ByVal sender As System.Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
+    Private Sub OnSplitterMoved(ByVal sender As System.Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs) Handles C1Sizer1.SplitterMoved
         ' Columns are re-fitted each time the sizer layout changes.
         AutoSizeColumns(Nothing, Nothing)
     End Sub
@@ -92,7 +92,7 @@ Partial Class Service
 
     End Sub
 
-    Private Sub RefreshGridLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSigma.Leave
+    Private Sub ValidateSigmaBox(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSigma.Leave
         ' Val gives 0 for empty or non-numeric text, so such input fails this check. Selecting the
         ' text lets the user type over it.
         If Val(txtSigma.Text) < 0.0005 Then
@@ -101,15 +101,15 @@ Partial Class Service
         End If
     End Sub
 
-    Private Sub ApplyGridSetting(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelSaveToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelSaveToolStripMenuItem.Click
         fgAlsExcelSpeichern(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LoadStringResource(2540))
     End Sub
 
-    Private Sub ApplyGridFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintToolStripMenuItem.Click
         fgDrucken(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), LoadStringResource(2540))
     End Sub
 
-    Private Sub SetGridSize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXClipboardToolStripMenuItem.Click
         Dim rowCount As Integer, colCount As Integer
         ' The counts are filled only for the named grid. Any other source grid gets 0 for both.
         If ContextMenuStrip1.SourceControl.Name = LoadStringResource(32454) Then
@@ -119,7 +119,7 @@ Partial Class Service
         fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub ResetGridCellSize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
         Dim rowCount As Integer, colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = LoadStringResource(32454) Then
             rowCount = ItemList.Rows.Count
@@ -212,15 +212,15 @@ Partial Class Service
         Call FlexchartDrucken()
     End Sub
 
-    Private Sub RefreshChartLayout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnenToolStripMenuItem.Click
-        ' This uses a different threshold from RefreshGridLayout.
+    Private Sub OnCalculateClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BerechnenToolStripMenuItem.Click
+        ' This uses a different threshold from ValidateSigmaBox.
         If Val(txtSigma.Text) < 0.001 Then
             FocusControl(txtSigma)
             txtSigma.SelectAll()
         Else
             ' The grid is cut back to its header row before the layout is rebuilt.
             ItemList.Rows.Count = 1
-            UpdateGridLayout()
+            CalculateTable()
             ItemList.EndUpdate()
         End If
     End Sub
@@ -233,7 +233,7 @@ Partial Class Service
 
     End Sub
 
-    Private Sub AdjustChartSize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub OnFormResize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' Portrait screens, where height is greater than width, are left unchanged.
         If Screen.PrimaryScreen.Bounds.Height > Screen.PrimaryScreen.Bounds.Width Then Exit Sub
         ' Only windows narrower than 900 pixels get the first sizer column fixed at 300 and the

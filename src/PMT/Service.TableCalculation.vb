@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class Service
         Inherits System.Windows.Forms.Form
 
-        Private Sub UpdateGridLayout()
+        Private Sub CalculateTable()
             Dim idx As Integer
             Dim zValue As Double, pValue As Double, xValue As Double
             Dim clearLimit As Integer, stepLimit As Integer, rowLimit As Integer, endLimit As Integer
@@ -28,7 +28,7 @@ Namespace PMT
             Next
 
             If IsMenuItemChecked(GetFehlmengenwahrscheinlichkeitMenuItem(Me)) Then
-                _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
+                _mean = CSng(GetTextBoxText(GetMuTextBox(Me)))
                 _standardDeviation = CSng(GetTextBoxText(GetSigmaTextBox(Me)))
                 SetChartTitleContent(GetFlexChartHeader(GetFlexChart1(Me)), Localization.SharedState.FehlmengenTitle)
                 SetGridCell(GetItemList(Me), 0, 0, Localization.SharedState.QuantityLabel)
@@ -63,7 +63,7 @@ Namespace PMT
                 SetAxisTitle(GetAxisY(GetFlexChart1(Me)), Localization.SharedState.ProbabilityLabel)
 
             ElseIf IsMenuItemChecked(GetVFFehlmengenMenuItem(Me)) Then
-                _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
+                _mean = CSng(GetTextBoxText(GetMuTextBox(Me)))
                 _standardDeviation = CSng(GetTextBoxText(GetSigmaTextBox(Me)))
                 SetChartTitleContent(GetFlexChartHeader(GetFlexChart1(Me)), Localization.SharedState.VFFehlmengenTitle)
                 SetGridCell(GetItemList(Me), 0, 0, Localization.SharedState.ProbabilityLabel)
@@ -111,7 +111,7 @@ Namespace PMT
                 SetAxisTitle(GetAxisY(GetFlexChart1(Me)), Localization.SharedState.QuantityLabel)
 
             ElseIf IsMenuItemChecked(GetVFErwartungswertMenuItem(Me)) Then
-                _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
+                _mean = CSng(GetTextBoxText(GetMuTextBox(Me)))
                 _standardDeviation = CSng(GetTextBoxText(GetSigmaTextBox(Me)))
                 SetChartTitleContent(GetFlexChartHeader(GetFlexChart1(Me)), Localization.SharedState.VFErwartungswertTitle)
                 SetGridCell(GetItemList(Me), 0, 0, LoadStringResource(42502) & Localization.SharedState.ExpectedValueLabel & LoadStringResource(59340))
@@ -144,7 +144,7 @@ Namespace PMT
                 SetAxisTitle(GetAxisY(GetFlexChart1(Me)), Localization.SharedState.QuantityLabel)
 
             ElseIf IsMenuItemChecked(GetErwartungswertMenuItem(Me)) Then
-                _mean = CSng(GetTextBoxText(GetMyTextBox(Me)))
+                _mean = CSng(GetTextBoxText(GetMuTextBox(Me)))
                 _standardDeviation = CSng(GetTextBoxText(GetSigmaTextBox(Me)))
                 SetChartTitleContent(GetFlexChartHeader(GetFlexChart1(Me)), Localization.SharedState.ErwartungswertTitle)
                 SetGridCell(GetItemList(Me), 0, 0, Localization.SharedState.QuantityLabel)

@@ -5,7 +5,7 @@ Partial Class Service
     ''' <summary>
     ''' Closes the form whenever this runs, so any event wired to this handler ends the form's life.
     ''' </summary>
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 End Class
