@@ -339,16 +339,16 @@ Partial Public Class StochLosHeuristiken
 #End Region
 
     ''' <summary>A standard normal draw (pomall.N01Gen).</summary>
-    Friend Shared Function GetHelperFloat() As Single
+    Friend Shared Function NextStandardNormal() As Single
         Return pomall.N01Gen()
     End Function
 
     ''' <summary>The standard normal first-order loss function G(z) (FlexGridHelpers.StandardNormalLoss).</summary>
-    Friend Shared Function ConvertDouble(z As Double) As Double
+    Friend Shared Function NormalLoss(z As Double) As Double
         Return Helpers.FlexGridHelpers.StandardNormalLoss(z)
     End Function
 
-    Friend Shared Sub ReleaseObject(target As Object)
+    Friend Shared Sub SetupFormControls(target As Object)
         ConfigureFormControls(target)
     End Sub
 

@@ -86,7 +86,7 @@ Partial Public Class StochLosHeuristiken
         PrintMenuItem.Text = SharedState.PrintText
     End Sub
 
-    Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

@@ -6,7 +6,7 @@ Partial Public Class StochLosHeuristiken
     Dim IterationCount As Integer
     Dim ScaleFactor As Single
 
-    Private Sub PopulateGrid(ByVal example As Integer)
+    Private Sub LoadExample(ByVal example As Integer)
         Dim row As Integer
         Dim rg As C1.Win.C1FlexGrid.CellRange
 
@@ -191,9 +191,9 @@ Partial Public Class StochLosHeuristiken
         FgProt.Rows.Count = 0
     End Sub
 
-    Private Sub OnRefreshRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
         ' A refresh always reloads scenario 1, whichever scenario was shown before.
-        PopulateGrid(1)
+        LoadExample(1)
     End Sub
 End Class
 End Namespace

@@ -8,7 +8,7 @@ Partial Public Class StochLosHeuristiken
     ''' Indexes 0 and 1 hide the replication inputs and tab 2 shows them. Any other index leaves the
     ''' caption and visibility as they were.
     ''' </summary>
-    Private Sub RunInitialLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub OnTabSelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         Select Case TabControl1.SelectedIndex
             Case 0, 1
                 Button1.Text = ResolveIndexedValue(5418) & Localization.SharedState.ButtonCaption
@@ -23,16 +23,16 @@ Partial Public Class StochLosHeuristiken
         AutoSizeGridColumns(Nothing, Nothing)
     End Sub
 
-    Private Sub ApplyGridStyle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ' CType fails if the menu was opened on a control that is not a C1FlexGrid.
         AssignHelperValues(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ReapplyGridStyle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperPair(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub FillGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim zeilen As Integer
         Dim spalten As Integer
 
@@ -61,7 +61,7 @@ Partial Public Class StochLosHeuristiken
         ClearHelperRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), zeilen, spalten)
     End Sub
 
-    Private Sub UpdateGridCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim zeilen As Integer
         Dim spalten As Integer
 

@@ -3,7 +3,7 @@ Namespace PMT
         Inherits System.Windows.Forms.Form
 
 
-        Private Sub RecalculateGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles betaziel.Leave
+        Private Sub OnBetazielLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles betaziel.Leave
             Dim BereichFg3, BereichFg1 As C1.Win.C1FlexGrid.CellRange
             InitialTemperature = ConvertToFloat(GetTextBoxText(GetBetaziel(Me)))
             ' Row 1 onward is cleared so the header row stays; Fg3 keeps the columns before
@@ -15,7 +15,7 @@ Namespace PMT
             SetTabControlSelectedIndex(GetTabControl1(Me), 0)
         End Sub
 
-        Private Sub ProcessSelectedRange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbox.Leave
+        Private Sub OnSBoxLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbox.Leave
             Dim BereichFg3, BereichFg1 As C1.Win.C1FlexGrid.CellRange
             BereichFg3 = GetCellRange11(GetFg3(Me), 1, TitleRow, GetRowCount(GetGridRows(GetFg3(Me))) - 1, GetColumnCount(GetGridColumns(GetFg3(Me))) - 1)
             BereichFg3.Clear(C1.Win.C1FlexGrid.ClearFlags.All)
@@ -24,7 +24,7 @@ Namespace PMT
             SetTabControlSelectedIndex(GetTabControl1(Me), 0)
         End Sub
 
-        Private Sub ClearSelectedCells(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles hbox.Leave
+        Private Sub OnHBoxLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles hbox.Leave
             Dim BereichFg3, BereichFg1 As C1.Win.C1FlexGrid.CellRange
             BereichFg3 = GetCellRange11(GetFg3(Me), 1, TitleRow, GetRowCount(GetGridRows(GetFg3(Me))) - 1, GetColumnCount(GetGridColumns(GetFg3(Me))) - 1)
             BereichFg3.Clear(C1.Win.C1FlexGrid.ClearFlags.All)
@@ -33,7 +33,7 @@ Namespace PMT
             SetTabControlSelectedIndex(GetTabControl1(Me), 0)
         End Sub
 
-        Private Sub RunIterationLoop(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NPbox.Leave
+        Private Sub OnNpBoxLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NPbox.Leave
             Dim von As Integer
             Dim Bereich As C1.Win.C1FlexGrid.CellRange
             IterationCount = ConvertToInteger(GetTextBoxText(GetNPbox(Me)))
@@ -61,7 +61,7 @@ Namespace PMT
             SetTabControlSelectedIndex(GetTabControl1(Me), 0)
         End Sub
 
-        Private Sub SetButtonEnabledStates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SilverMealToolStripMenuItem.Click
+        Private Sub OnSilverMealClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SilverMealToolStripMenuItem.Click
             ' The four sizing heuristics are exclusive: each handler checks one item and unchecks
             ' the other three.
             SetMenuItemChecked(GetSilverMealMenuItem(Me), True)
@@ -70,21 +70,21 @@ Namespace PMT
             SetMenuItemChecked(GetGroffMenuItem(Me), False)
         End Sub
 
-        Private Sub UpdateMenuItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StückkostenToolStripMenuItem.Click
+        Private Sub OnUnitCostClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StückkostenToolStripMenuItem.Click
             SetMenuItemChecked(GetUnitCostMenuItem(Me), True)
             SetMenuItemChecked(GetSilverMealMenuItem(Me), False)
             SetMenuItemChecked(GetTotalCostMenuItem(Me), False)
             SetMenuItemChecked(GetGroffMenuItem(Me), False)
         End Sub
 
-        Private Sub RefreshControlStates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GesamtkostenverfahrenToolStripMenuItem.Click
+        Private Sub OnTotalCostClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GesamtkostenverfahrenToolStripMenuItem.Click
             SetMenuItemChecked(GetTotalCostMenuItem(Me), True)
             SetMenuItemChecked(GetUnitCostMenuItem(Me), False)
             SetMenuItemChecked(GetSilverMealMenuItem(Me), False)
             SetMenuItemChecked(GetGroffMenuItem(Me), False)
         End Sub
 
-        Private Sub ToggleLockState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProtokollToolStripMenuItem1.Click
+        Private Sub OnProtocolClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ProtokollToolStripMenuItem1.Click
             ' ShowDetails always mirrors the check state of the log item.
             If IsMenuItemChecked(GetLog2MenuItem(Me)) Then
                 SetMenuItemChecked(GetLog2MenuItem(Me), False)
@@ -95,7 +95,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub UpdateToolStripItems(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroffToolStripMenuItem.Click
+        Private Sub OnGroffClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroffToolStripMenuItem.Click
             SetMenuItemChecked(GetTotalCostMenuItem(Me), False)
             SetMenuItemChecked(GetUnitCostMenuItem(Me), False)
             SetMenuItemChecked(GetSilverMealMenuItem(Me), False)
@@ -191,7 +191,7 @@ Namespace PMT
             End Try
         End Sub
 
-        Private Sub HandleSaveRequest(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        Private Sub OnFormShown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
             Try
                 SelectControl(GetLblAnzahlPerioden(Me))
             Catch ex As Exception

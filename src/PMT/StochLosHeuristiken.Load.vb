@@ -8,7 +8,7 @@ Namespace PMT
             Dim i As Integer
             Dim g As Control
 
-            ReleaseObject(Me)
+            SetupFormControls(Me)
             Geometry.UiDefaults.FormTitle = ""
             If Geometry.UiDefaults.MaximizeWindows Then
                 WindowState = FormWindowState.Maximized
@@ -29,7 +29,7 @@ Namespace PMT
             LogToolStripMenuItem.Visible = False
             OptimizeToolStripMenuItem.Visible = False
 
-            PopulateGrid(1)
+            LoadExample(1)
 
             If ShowDetails Then
                 FG1.Cols.Count = 22

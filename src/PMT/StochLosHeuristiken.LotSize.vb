@@ -56,11 +56,11 @@ Partial Public Class StochLosHeuristiken
                 ' A zero deviation makes this Single division Infinity or NaN rather than
                 ' throwing.
                 DemandRate = (Inventory2(period) - Inventory(period)) / _deviations(period)
-                CostLimit = CSng(ConvertDouble(DemandRate)) * _deviations(period)
+                CostLimit = CSng(NormalLoss(DemandRate)) * _deviations(period)
                 ' Period 1 has no predecessor, so its lower bound is fixed at 0.
                 If period > 1 Then
                     DemandRate = (Inventory2(period) - Inventory(period - 1)) / _deviations(period - 1)
-                    CostBound = CSng(ConvertDouble(DemandRate)) * _deviations(period - 1)
+                    CostBound = CSng(NormalLoss(DemandRate)) * _deviations(period - 1)
                 Else
                     CostBound = 0.0F
                 End If
@@ -76,7 +76,7 @@ Partial Public Class StochLosHeuristiken
                     CumulativeDemands(period) = CumulativeDemands(period - 1) + Deltas(period)
                 End If
                 DemandRate = (Inventory2(period) - Inventory(period)) / _deviations(period)
-                Costs(period) = Inventory2(period) - Inventory(period) + CSng(ConvertDouble(DemandRate)) * _deviations(period)
+                Costs(period) = Inventory2(period) - Inventory(period) + CSng(NormalLoss(DemandRate)) * _deviations(period)
             Next
 
             ' Only the end period's running total decides convergence. Example: cumulative 10
@@ -108,11 +108,11 @@ Partial Public Class StochLosHeuristiken
         For period = startPeriod To lastPeriod3
             If period > 1 Then
                 DemandRate = (Inventory2(period) - Inventory(period - 1)) / _deviations(period - 1)
-                CostBound = CSng(ConvertDouble(DemandRate)) * _deviations(period - 1)
+                CostBound = CSng(NormalLoss(DemandRate)) * _deviations(period - 1)
                 Temp2 = Inventory2(period).ToString("#,##0.00") & " *" & Inventory(period - 1).ToString("#,##0.00") & " /" & _deviations(period - 1).ToString("#,##0.00")
-                tempValue = CSng(ConvertDouble(DemandRate))
+                tempValue = CSng(NormalLoss(DemandRate))
                 fgProt.AddItem(CStr(ResolveIndexedValue(297864)) & Temp2 & CStr(ResolveIndexedValue(19244)) & tempValue.ToString(CStr(ResolveIndexedValue(72840))))
-                tempValue = CSng(ConvertDouble(DemandRate))
+                tempValue = CSng(NormalLoss(DemandRate))
                 fgProt.AddItem(CStr(ResolveIndexedValue(5522)) & CStr(Localization.SharedState.LogText1) & CStr(ResolveIndexedValue(2248)) & CStr(Localization.SharedState.LogText2) & CStr(ResolveIndexedValue(2248)) & CStr(Localization.SharedState.LogText4) & CStr(ResolveIndexedValue(54468)) & period.ToString() & CStr(ResolveIndexedValue(6116)) & tempValue.ToString(CStr(ResolveIndexedValue(72840))) & CStr(ResolveIndexedValue(5354)) & _deviations(period - 1).ToString("#,##0.00") & CStr(ResolveIndexedValue(19244)) & CostBound.ToString("#,##0.00"))
             Else
                 CostBound = 0.0F
@@ -120,13 +120,13 @@ Partial Public Class StochLosHeuristiken
             End If
 
             DemandRate = (Inventory2(period) - Inventory(period)) / _deviations(period)
-            CostLimit = CSng(ConvertDouble(DemandRate)) * _deviations(period)
+            CostLimit = CSng(NormalLoss(DemandRate)) * _deviations(period)
             Temp = Inventory2(period).ToString("#,##0.00") & " *" & Inventory(period).ToString("#,##0.00") & " /" & _deviations(period).ToString("#,##0.00")
-            tempValue = CSng(ConvertDouble(DemandRate))
+            tempValue = CSng(NormalLoss(DemandRate))
             fgProt.AddItem(CStr(ResolveIndexedValue(297864)) & Temp & CStr(ResolveIndexedValue(297786)) & tempValue.ToString(CStr(ResolveIndexedValue(72840))))
-            tempValue = CSng(ConvertDouble(DemandRate))
+            tempValue = CSng(NormalLoss(DemandRate))
             fgProt.AddItem(CStr(ResolveIndexedValue(5522)) & CStr(Localization.SharedState.LogText1) & CStr(ResolveIndexedValue(2248)) & CStr(Localization.SharedState.LogText2) & CStr(ResolveIndexedValue(2248)) & CStr(Localization.SharedState.LogText3) & CStr(ResolveIndexedValue(54468)) & period.ToString() & CStr(ResolveIndexedValue(6116)) & tempValue.ToString(CStr(ResolveIndexedValue(72840))) & CStr(ResolveIndexedValue(5354)) & _deviations(period).ToString("#,##0.00") & CStr(ResolveIndexedValue(19244)) & CostLimit.ToString("#,##0.00"))
-            Costs(period) = Inventory2(period) - Inventory(period) + CSng(ConvertDouble(DemandRate)) * _deviations(period)
+            Costs(period) = Inventory2(period) - Inventory(period) + CSng(NormalLoss(DemandRate)) * _deviations(period)
             fgProt.AddItem(CStr(ResolveIndexedValue(5522)) & CStr(Localization.SharedState.LogText8) & CStr(ResolveIndexedValue(2248)) & CStr(Localization.SharedState.LogText2) & CStr(ResolveIndexedValue(2248)) & CStr(Localization.SharedState.LogText3) & CStr(ResolveIndexedValue(54468)) & period.ToString() & CStr(ResolveIndexedValue(6116)) & Inventory2(period).ToString("#,##0.00") & " *" & Inventory(period).ToString("#,##0.00") & CStr(ResolveIndexedValue(50796)) & nMenge(period).ToString("#,##0.00") & CStr(ResolveIndexedValue(19244)) & Costs(period).ToString("#,##0.00"))
 
             ' Only the costs row just added is highlighted, from column 1 to the last column,

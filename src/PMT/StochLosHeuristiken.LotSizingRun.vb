@@ -292,7 +292,7 @@ Partial Public Class StochLosHeuristiken
                 ' cumulative deviation. For example, 120 supplied against 100 demanded with
                 ' deviation 5 gives 4.
                 DemandRate = (Inventory2(period) - Inventory(period)) / _deviations(period)
-                CostLimit = CSng(ConvertDouble(DemandRate)) * _deviations(period)
+                CostLimit = CSng(NormalLoss(DemandRate)) * _deviations(period)
                 _gains(period) = CostLimit
 
                 SetGridCell(GetFg3(Me), period, SummaryColumn, FormatValue(OrderFlags(period), ResolveIndexedValue(2254)))

@@ -3,14 +3,14 @@ Partial Public Class StochLosHeuristiken
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub HandleStepTwoClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        PopulateGrid(2)
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
-    Private Sub HandleStepThreeClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        PopulateGrid(3)
+    Private Sub OnExample3Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
-    Private Sub HandleStepFourClick(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
-        PopulateGrid(4)
+    Private Sub OnExample4Click(ByVal sender As Object, ByVal e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
+        LoadExample(4)
     End Sub
     Public Sub Optimieren()
         Dim i As Int32

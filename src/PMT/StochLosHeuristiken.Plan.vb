@@ -62,10 +62,10 @@ Partial Public Class StochLosHeuristiken
                 For period = startPeriod To endPeriod
                     Inventory2(period) = Inventory2(period - 1) + Buffer(period)
                     DemandRate = (Inventory2(period) - Inventory(period)) / _deviations(period)
-                    CostLimit = CSng(ConvertDouble(DemandRate)) * _deviations(period)
+                    CostLimit = CSng(NormalLoss(DemandRate)) * _deviations(period)
                     If period > 1 Then
                         DemandRate = (Inventory2(period) - Inventory(period - 1)) / _deviations(period - 1)
-                        CostBound = CSng(ConvertDouble(DemandRate)) * _deviations(period - 1)
+                        CostBound = CSng(NormalLoss(DemandRate)) * _deviations(period - 1)
                     Else
                         CostBound = 0.0F
                     End If
@@ -76,7 +76,7 @@ Partial Public Class StochLosHeuristiken
                         CumulativeDemands(period) = CumulativeDemands(period - 1) + Deltas(period)
                     End If
                     DemandRate = (Inventory2(period) - Inventory(period)) / _deviations(period)
-                    Costs(period) = Inventory2(period) - Inventory(period) + CSng(ConvertDouble(DemandRate)) * _deviations(period)
+                    Costs(period) = Inventory2(period) - Inventory(period) + CSng(NormalLoss(DemandRate)) * _deviations(period)
                 Next
 
                 ak = 1.0F - CumulativeDemands(endPeriod) / Capacities(endPeriod)

@@ -111,9 +111,9 @@ Namespace PMT
                 For period = _periodIndex To _currentPeriod
                     baseValue = BaseValues(period)
                     maxStock = MaxStocks(period)
-                    ' The loss is baseValue plus GetHelperFloat() scaled by maxStock. For example,
+                    ' The loss is baseValue plus NextStandardNormal() scaled by maxStock. For example,
                     ' 0.25 * 40 + 10 = 20. Both inputs pass through a text round trip before use.
-                    lossValue = GetHelperFloat() * ConvertToFloat(FloatToText(maxStock)) + ConvertToFloat(FloatToText(baseValue))
+                    lossValue = NextStandardNormal() * ConvertToFloat(FloatToText(maxStock)) + ConvertToFloat(FloatToText(baseValue))
                     losses(period) = lossValue
                     sumLosses(period) = sumLosses(period) + lossValue
                     totalLoss += lossValue
