@@ -105,20 +105,20 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Private Sub OnGridSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 
         ' The menu must be opened from a C1FlexGrid, or CType throws.
         BindHandler(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Grid")
 
     End Sub
 
-    Private Sub OnGridRefresh(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
 
         UnbindHandler(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "Grid")
 
     End Sub
 
-    Private Sub ApplyGridDefaults(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
 
         Dim rowCount As Integer, colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "C1FlexGrid1" Then
@@ -131,7 +131,7 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Private Sub ResizeGridColumns(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 
         Dim rowCount As Integer, colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = "C1FlexGrid1" Then

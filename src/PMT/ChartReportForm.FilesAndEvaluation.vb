@@ -34,13 +34,13 @@ Partial Public Class ChartReportForm
 
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
 
         Me.Close()
 
     End Sub
 
-    Private Sub ValidateSampleCount(ByVal sender As Object, ByVal e As EventArgs) Handles NPbox.Validated
+    Private Sub ValidateProductCount(ByVal sender As Object, ByVal e As EventArgs) Handles NPbox.Validated
 
         ' Counts above 100 are capped to match the 100-value read limit.
         If Not IsNumeric(TextBox_Waehrungsbereich.Text) Then Exit Sub

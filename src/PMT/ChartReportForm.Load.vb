@@ -49,16 +49,16 @@ Partial Public Class ChartReportForm
 
 	End Sub
 
-	Private Sub SelectTab1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-		InitializePrices(1)
+	Private Sub OnExample1Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+		LoadExample(1)
 	End Sub
 
-	Private Sub SelectTab2(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-		InitializePrices(2)
+	Private Sub OnExample2Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+		LoadExample(2)
 	End Sub
 
-	Private Sub SelectTab3(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-		InitializePrices(3)
+	Private Sub OnExample3Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+		LoadExample(3)
 	End Sub
 
 	Public Sub HilfeAufrufen()
@@ -122,7 +122,7 @@ Partial Public Class ChartReportForm
 
 	End Sub
 
-	Private Sub InitializeLayout(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
+	Private Sub OnFormLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Load
 
 		Dim ctlCurrent As Control
 		Dim rngHeader As C1.Win.C1FlexGrid.CellRange
@@ -195,7 +195,7 @@ Partial Public Class ChartReportForm
 			End If
 		Next
 
-		InitializePrices(1)
+		LoadExample(1)
 
 		AddHandler C1FlexGrid1.KeyPressEdit, AddressOf NumeinFG
 

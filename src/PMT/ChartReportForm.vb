@@ -12,7 +12,7 @@ Partial Public Class ChartReportForm
     ''' Menudepth 1, 2 or 3 picks a fixed set of 8, 10 or 20 values. Any other value keeps the
     ''' previous values and count, but the grid is still refilled and evaluated.
     ''' </summary>
-    Private Sub InitializePrices(ByVal Menudepth As Integer)
+    Private Sub LoadExample(ByVal Menudepth As Integer)
 
         glsys.Clear(C1.Win.C1FlexGrid.ClearFlags.Content)
         FlexChart1.Visible = False
