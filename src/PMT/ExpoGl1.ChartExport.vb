@@ -9,7 +9,7 @@ Partial Public Class ExpoGl1
 
 
 
-    Private Sub OnFormLoad(a As Object, b As EventArgs)
+    Private Sub OnAxisScrollbarValueChanged(a As Object, b As EventArgs)
 
         ' The axis starts at the scrollbar's current range.
         FlexChart1.AxisX.Min = _axisScrollbar.LowerValue
@@ -94,26 +94,26 @@ Partial Public Class ExpoGl1
         printer.PrintPreview(printscale)
     End Sub
 
-    Private Sub OnSaveButtonClick(a As Object, b As EventArgs) Handles BildSpeichernMenuItem.Click
+    Private Sub OnSaveImageClick(a As Object, b As EventArgs) Handles BildSpeichernMenuItem.Click
         FlexchartSpeichern(CType(ContextMenuStrip2.SourceControl, C1.Win.Chart.FlexChart))
     End Sub
 
-    Private Sub OnCopyButtonClick(a As Object, b As EventArgs) Handles BildKopierenMenuItem.Click
+    Private Sub OnCopyImageClick(a As Object, b As EventArgs) Handles BildKopierenMenuItem.Click
         FlexchartClipboard(CType(ContextMenuStrip2.SourceControl, C1.Win.Chart.FlexChart))
     End Sub
 
-    Private Sub OnPrintButtonClick(a As Object, b As EventArgs) Handles BildDruckenMenuItem.Click
+    Private Sub OnPrintImageClick(a As Object, b As EventArgs) Handles BildDruckenMenuItem.Click
         FlexchartDrucken()
     End Sub
 
 #End Region
 #Region "control C1FlexGrid"
 
-    Private Sub OnGridButtonClick(a As Object, b As EventArgs) Handles PrintMenuItem.Click
+    Private Sub OnPrintClick(a As Object, b As EventArgs) Handles PrintMenuItem.Click
         PrintGridReport(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnGridRefreshClick(a As Object, b As EventArgs) Handles ExcelSaveMenuItem.Click
+    Private Sub OnExcelSaveClick(a As Object, b As EventArgs) Handles ExcelSaveMenuItem.Click
         ExportGridToFile(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
@@ -154,7 +154,7 @@ Partial Public Class ExpoGl1
 
     End Sub
 
-    Private Sub OnFormShown(a As Object, b As EventArgs) Handles EndeMenuItem.Click
+    Private Sub OnExitClick(a As Object, b As EventArgs) Handles EndeMenuItem.Click
         Me.Close()
     End Sub
 #End Region

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class ExpoGl1
         Inherits Form
 
-        Private Sub InitializeGrids(sender As Object, e As EventArgs) Handles Me.Load
+        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Me.Load
             Dim ctl As Control
             Dim range As CellRange
             Dim styles As Object

@@ -86,7 +86,7 @@ Partial Public Class ExpoGl1
         End Try
     End Sub
 
-    Private Sub RefreshChangeState(ByVal a As Object, b As EventArgs) Handles Durchschnitte2OrdnungMenuItem.Click
+    Private Sub OnSecondOrderAveragesClick(ByVal a As Object, b As EventArgs) Handles Durchschnitte2OrdnungMenuItem.Click
         ' Second-order averaging and sensitivity analysis are never both checked after this
         ' handler runs.
         If Me.Durchschnitte2OrdnungMenuItem.Checked Then

@@ -171,14 +171,14 @@ Partial Public Class ExpoGl1
 
     End Sub
 
-    Private Sub UpdateProgressValue(sender As Object, e As EventArgs) Handles Alpha.Leave
+    Private Sub OnAlphaLeave(sender As Object, e As EventArgs) Handles Alpha.Leave
 
         ' An alpha of 0.25 gives a scrollbar value of 25.
         HScrollBar1.Value = CInt(CSng(Alpha.Text) * 100.0!)
 
     End Sub
 
-    Private Sub UpdateControlState(sender As Object, e As EventArgs) Handles SensitivitaetsanalyseMenuItem.Click
+    Private Sub OnSensitivityClick(sender As Object, e As EventArgs) Handles SensitivitaetsanalyseMenuItem.Click
 
         If SensitivitaetsanalyseMenuItem.Checked Then
             HScrollBar1.Visible = True
@@ -190,7 +190,7 @@ Partial Public Class ExpoGl1
 
     End Sub
 
-    Private Sub HandleRowColChanged(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles C1FlexGrid1.AfterEdit
+    Private Sub OnGridAfterEdit(sender As Object, e As C1.Win.C1FlexGrid.RowColEventArgs) Handles C1FlexGrid1.AfterEdit
         Dim alpha As Single
 
         _selectedRow = e.Row
@@ -225,7 +225,7 @@ Partial Public Class ExpoGl1
 
     End Sub
 
-    Private Sub RefreshChartScale(sender As Object, e As EventArgs) Handles HScrollBar1.ValueChanged
+    Private Sub OnScrollBarValueChanged(sender As Object, e As EventArgs) Handles HScrollBar1.ValueChanged
         Dim waag As Single
 
         ' A scrollbar value of 37 gives an alpha of 0.37.
@@ -244,7 +244,7 @@ Partial Public Class ExpoGl1
         ' The scrollbar is created once, so the handler is attached only once.
         If _axisScrollbar Is Nothing Then
             _axisScrollbar = New C1.Win.Chart.Interaction.AxisScrollbar(CType(FlexChart1, C1.Win.Chart.FlexChart).AxisX)
-            AddHandler _axisScrollbar.ValueChanged, AddressOf OnFormLoad
+            AddHandler _axisScrollbar.ValueChanged, AddressOf OnAxisScrollbarValueChanged
         End If
 
     End Sub
