@@ -195,27 +195,27 @@ Partial Public Class ExpoGl2
 
     End Sub
 
-    Private Sub OnSaveMenuClick(ByVal a As Object, ByVal b As EventArgs) Handles SaveImageMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal a As Object, ByVal b As EventArgs) Handles SaveImageMenuItem.Click
         FlexchartSpeichern(CType(ChartContextMenu.SourceControl, FlexChart))
     End Sub
 
-    Private Sub OnCopyMenuClick(ByVal a As Object, ByVal b As EventArgs) Handles CopyImageMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal a As Object, ByVal b As EventArgs) Handles CopyImageMenuItem.Click
         FlexchartClipboard(CType(ChartContextMenu.SourceControl, FlexChart))
     End Sub
 
-    Private Sub OnPrintMenuClick(ByVal a As Object, ByVal b As EventArgs) Handles PrintImageMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal a As Object, ByVal b As EventArgs) Handles PrintImageMenuItem.Click
         FlexchartDrucken(CType(ChartContextMenu.SourceControl, FlexChart))
     End Sub
 
-    Private Sub OnGridExportClick(ByVal a As Object, ByVal b As EventArgs) Handles PrintMenuItem.Click
+    Private Sub OnPrintClick(ByVal a As Object, ByVal b As EventArgs) Handles PrintMenuItem.Click
         Call PrintGridReport(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
     End Sub
 
-    Private Sub OnGridImportClick(ByVal a As Object, ByVal b As EventArgs) Handles ExcelSaveMenuItem.Click
+    Private Sub OnExcelSaveClick(ByVal a As Object, ByVal b As EventArgs) Handles ExcelSaveMenuItem.Click
         Call ExportGridToFile(CType(GridContextMenu.SourceControl, C1FlexGrid), "MR")
     End Sub
 
-    Private Sub ApplyGridCellMerge(ByVal a As Object, ByVal b As EventArgs) Handles CopyMenuItem.Click
+    Private Sub OnCopyClick(ByVal a As Object, ByVal b As EventArgs) Handles CopyMenuItem.Click
 
         Dim i As Integer
         Dim j As Integer
@@ -234,7 +234,7 @@ Partial Public Class ExpoGl2
 
     End Sub
 
-    Private Sub ClearGridCellMerge(ByVal a As Object, ByVal b As EventArgs) Handles TexClipboardMenuItem.Click
+    Private Sub OnTexCopyClick(ByVal a As Object, ByVal b As EventArgs) Handles TexClipboardMenuItem.Click
 
         Dim erster As Integer
         Dim zweiter As Integer
@@ -252,7 +252,7 @@ Partial Public Class ExpoGl2
 
     End Sub
 
-    Private Sub OnGridLoadedAlign(ByVal a As Object, ByVal b As System.EventArgs) Handles Me.Shown
+    Private Sub OnFormShown(ByVal a As Object, ByVal b As System.EventArgs) Handles Me.Shown
         ' Both arguments are Nothing, because AlignGridColumns never reads them.
         AlignGridColumns(Nothing, Nothing)
     End Sub

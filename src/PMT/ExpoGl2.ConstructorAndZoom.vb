@@ -185,7 +185,7 @@ Partial Public Class ExpoGl2
         DirectCast(target, ExpoGl2).OpenFileDialog1 = DirectCast(value, OpenFileDialog)
     End Sub
 
-    Friend Shared Sub InvokeSaveDialog(target As Object, value As Object)
+    Friend Shared Sub AssignSaveFileDialog(target As Object, value As Object)
         ' Goes through SetSaveFileDialog rather than assigning a field like the other setters.
         DirectCast(target, ExpoGl2).SetSaveFileDialog(DirectCast(value, SaveFileDialog))
     End Sub

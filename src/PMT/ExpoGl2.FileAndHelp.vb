@@ -8,7 +8,7 @@ Partial Public Class ExpoGl2
     Private sLoadedFile As String
     Private bFirstCall As Boolean
 
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitMenuItem.Click
         Me.Close()
     End Sub
 

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class ExpoGl2
         Inherits System.Windows.Forms.Form
 
-        Private Sub HandleFormLoad2(ByVal a As Object, ByVal b As System.EventArgs) Handles Me.Load
+        Private Sub OnFormLoad(ByVal a As Object, ByVal b As System.EventArgs) Handles Me.Load
             Dim ctl As Control
 
             ResetForm(Me)
