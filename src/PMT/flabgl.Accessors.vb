@@ -237,7 +237,7 @@ Partial Class flabgl
         Return DirectCast(target, flabgl).fgProt
     End Function
 
-    Friend Shared Function GetAddFlowMenuItem(target As Object) As Lassalle.Flow.AddFlow
+    Friend Shared Function GetAddFlow(target As Object) As Lassalle.Flow.AddFlow
         Return DirectCast(target, flabgl).AddFlow1
     End Function
 
@@ -432,11 +432,11 @@ Partial Class flabgl
     Friend Shared Function GetOpenFileDialog(target As Object) As System.Windows.Forms.OpenFileDialog
         Return DirectCast(target, flabgl).OpenFileDialog1
     End Function
-    Friend Shared Function GetTabPageNames(target As Object) As System.Windows.Forms.ContextMenuStrip
+    Friend Shared Function GetDiagramContextMenu(target As Object) As System.Windows.Forms.ContextMenuStrip
         Return DirectCast(target, flabgl).ContextMenuStrip3
     End Function
 
-    Friend Shared Function GetDesignerState(target As Object) As System.Windows.Forms.ErrorProvider
+    Friend Shared Function GetErrorProvider(target As Object) As System.Windows.Forms.ErrorProvider
         Return DirectCast(target, flabgl).ErrorProvider1
     End Function
 
@@ -455,7 +455,7 @@ Partial Class flabgl
     Friend Shared Sub ApplyContextMenu(target As Object, value As Object)
         DirectCast(target, flabgl).ContextMenuStrip3 = DirectCast(value, Windows.Forms.ContextMenuStrip)
     End Sub
-    Friend Shared Function InvokeFormInitializer(target As Object) As SaveFileDialog
+    Friend Shared Function GetSaveFileDialog(target As Object) As SaveFileDialog
         Return DirectCast(target, flabgl).SaveFileDialog1
     End Function
     ' The designer gives the layout panel its column and row counts through the same helpers the

@@ -7,7 +7,7 @@ Namespace PMT
         ''' <summary>
         ''' Any exception while starting the process is reported to the user in a message box.
         ''' </summary>
-        Private Sub OnExportClick(sender As Object, e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
+        Private Sub OnOptimizeOnlineClick(sender As Object, e As EventArgs) Handles OnlineOptimierenToolStripMenuItem.Click
             Try
                 StartProcess2(GetLookupItem(7084))
             Catch ex As Exception
@@ -16,7 +16,7 @@ Namespace PMT
         End Sub
 
         Public Sub AMPLDateiSchreiben(Version As String)
-            Dim saveDlg As SaveFileDialog = InvokeFormInitializer(Me)
+            Dim saveDlg As SaveFileDialog = GetSaveFileDialog(Me)
             SetFileDialogDefaultExt(saveDlg, GetLookupItem(7204))
             SetFileDialogFilter(saveDlg, GetLookupItem(64466))
             SetDialogTitle(saveDlg, GetLookupItem(10556))
@@ -189,7 +189,7 @@ Namespace PMT
         ''' Values are recalculated on load only when the cycle time box has focus. A failure in
         ''' PythonModellerzeugen is discarded, so loading continues.
         ''' </summary>
-        Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles PythonModellToolStripMenuItem.Click
+        Private Sub OnPythonModelClick(sender As Object, e As EventArgs) Handles PythonModellToolStripMenuItem.Click
             If IsFocused(GetCycleTimeBox(Me)) Then
                 RecalculateValues(Nothing, Nothing)
             End If

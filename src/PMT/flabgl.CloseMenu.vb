@@ -6,7 +6,7 @@ Partial Public Class flabgl
     ''' Runs when the Ende menu item is clicked, and closes the window. It
     ''' ignores sender and e.
     ''' </summary>
-    Private Sub HandleFormAction(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         CloseWindow(Me)
     End Sub
 End Class

@@ -29,7 +29,7 @@ Partial Public Class flabgl
             End If
         End If
     End Sub
-    Private Sub OnSaveClicked(sender As System.Object, e As System.EventArgs) Handles AddFlowSVGToolstripmenuitem.Click
+    Private Sub OnSaveSvgClick(sender As System.Object, e As System.EventArgs) Handles AddFlowSVGToolstripmenuitem.Click
         Dim sfd = New SaveFileDialog()
         sfd.Filter = "PNG (*.png)|*.png|JPEG (*.jpeg)|*.jpeg|Bitmap (*.bmp)|*.bmp|GIF (*.gif)|*.gif"
         sfd.DefaultExt = ""

@@ -15,7 +15,7 @@ Partial Public Class flabgl
         Dim iZahl As Integer
         Dim sZkE As String
 
-        dlg = DirectCast(InvokeFormInitializer(Me), SaveFileDialog)
+        dlg = DirectCast(GetSaveFileDialog(Me), SaveFileDialog)
         SetFileDialogDefaultExt(dlg, GetLookupItem(7204))
         SetFileDialogFilter(dlg, GetLookupItem(7214))
         SetDialogTitle(dlg, GetLookupItem(7266))

@@ -7,7 +7,7 @@ Namespace PMT
     Partial Public Class flabgl
         Inherits System.Windows.Forms.Form
 
-        Private Sub HandleFormLoad(sender As Object, e As EventArgs) Handles GAMSResultEinlesenToolStripMenuItem2.Click
+        Private Sub OnReadGamsResultsClick(sender As Object, e As EventArgs) Handles GAMSResultEinlesenToolStripMenuItem2.Click
             ResetGrid(CStr(SharedState.GridCaption))
             list2.AddItem(SharedState.ResultHeader & "")
             GAMSErgebnisEinlesen()

@@ -140,7 +140,7 @@ Namespace PMT
                         outputGrid = Nothing
 
                     Case "("c
-                        Dim flow As Object = GetAddFlowMenuItem(Me)
+                        Dim flow As Object = GetAddFlow(Me)
                         ' The Double literal 1.1 makes the product a Double, so CSng narrows it
                         ' back to Single. A zoom of 1.0 becomes 1.1.
                         SetFlowZoom(flow, CSng(GetFlowZoom(flow) * 1.1))
@@ -148,7 +148,7 @@ Namespace PMT
                         e.Handled = True
 
                     Case ")"c
-                        Dim flow As Object = GetAddFlowMenuItem(Me)
+                        Dim flow As Object = GetAddFlow(Me)
                         SetFlowZoom(flow, CSng(GetFlowZoom(flow) / 1.1))
                         RefreshControl(flow)
                         e.Handled = True

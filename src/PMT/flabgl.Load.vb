@@ -230,7 +230,7 @@ Namespace PMT
             GetTabControl(Me)
             ApplyFlowDefaults(GetFlexChart(Me))
 
-            With GetAddFlowMenuItem(Me)
+            With GetAddFlow(Me)
                 .CanDrawLink = False
                 .CanDrawNode = False
                 .LinkModel.LineStyle = Lassalle.Flow.LineStyle.Polyline

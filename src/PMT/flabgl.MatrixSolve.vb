@@ -203,7 +203,7 @@ Partial Public Class flabgl
         Dim td As SaveFileDialog
         Dim AdresseFürDaten As String
 
-        td = InvokeFormInitializer(Me)
+        td = GetSaveFileDialog(Me)
         SetFileDialogDefaultExt(td, GetLookupItem(25320))
         SetFileDialogFilter(td, GetLookupItem(59656))
         SetDialogTitle(td, SharedState.XmlFilter)

@@ -52,16 +52,16 @@ Partial Public Class flabgl
         ' A zero spread, where all tasks sit in one column or row, would divide by zero, so the
         ' scale stays 1.
         If xmax - xmin > 0.0! Then
-            RefreshControl(GetAddFlowMenuItem(Me))
+            RefreshControl(GetAddFlow(Me))
             ' Leaves 90 units (9 × Wprn) of margin. For a width of 890 and x from 0 to 400, rx =
             ' (890 - 90) / 400 = 2.
-            rx = (GetControlWidth(GetAddFlowMenuItem(Me)) - 9.0! * Wprn) / (xmax - xmin)
+            rx = (GetControlWidth(GetAddFlow(Me)) - 9.0! * Wprn) / (xmax - xmin)
         Else
             rx = 1.0!
         End If
         If ymax - ymin > 0.0! Then
-            RefreshControl(GetAddFlowMenuItem(Me))
-            ry = (GetControlHeight(GetAddFlowMenuItem(Me)) - 8.0! * Wprn) / (ymax - ymin)
+            RefreshControl(GetAddFlow(Me))
+            ry = (GetControlHeight(GetAddFlow(Me)) - 8.0! * Wprn) / (ymax - ymin)
         Else
             ry = 1.0!
         End If
@@ -71,22 +71,22 @@ Partial Public Class flabgl
             rx = 1.0!
             ry = 1.0!
         End If
-        ClearFlow(GetAddFlowMenuItem(Me))
+        ClearFlow(GetAddFlow(Me))
 
         Try
-            Dim flow As Object = GetAddFlowMenuItem(Me)
+            Dim flow As Object = GetAddFlow(Me)
             SetGridStyle(flow, CType(2, GridStyle))
             SetControlBackColor(flow, WindowColor())
 
             For index = 1 To mikPer
-                Dim AddNode As AddFlow = CType(GetAddFlowMenuItem(Me), AddFlow)
+                Dim AddNode As AddFlow = CType(GetAddFlow(Me), AddFlow)
                 ' The 2 × Wprn offset puts the smallest coordinate 20 units in from the edge.
                 Dim imx As Single = (UiDefaults.Sizes(index, 1) - xmin) * rx + 2.0! * Wprn
                 Dim imy As Single = (UiDefaults.Sizes(index, 2) - ymin) * ry + 2.0! * Wprn
-                nod = New Node(imx, imy, NodeSize, NodeSize, UiDefaults.LabelTexts(index), CType(GetAddFlowMenuItem(Me), AddFlow))
+                nod = New Node(imx, imy, NodeSize, NodeSize, UiDefaults.LabelTexts(index), CType(GetAddFlow(Me), AddFlow))
                 ' The label font scales with the node at a quarter of NodeSize.
                 SetItemFont(nod, New System.Drawing.Font(CStr(GetFontName(GetControlFont(AddNode))), NodeSize / 4.0!, GetFontStyle(GetControlFont(AddNode)), GetFontUnit(GetControlFont(AddNode))))
-                AddFlowNode(GetAddFlowMenuItem(Me), nod)
+                AddFlowNode(GetAddFlow(Me), nod)
                 Dim mas2 As String = GetLookupItem(59500) & FormatValue(UiDefaults.Factors(index), GetLookupItem(59508))
                 If ShowValues = 0 Then
                     mas2 = mas2 & GetLookupItem(59526) & LabelValues(index).ToString()
@@ -109,8 +109,8 @@ Partial Public Class flabgl
                 End If
             Next
             'связываем графики работ
-            Dim colPrt2 As List(Of Node) = CType(GetAddFlowMenuItem(Me), AddFlow).Items.OfType(Of Node)().ToList()
-            With GetAddFlowMenuItem(Me)
+            Dim colPrt2 As List(Of Node) = CType(GetAddFlow(Me), AddFlow).Items.OfType(Of Node)().ToList()
+            With GetAddFlow(Me)
                 For Each nod In colPrt2
                     index = CInt(GetPropertyValue(GetPropertyBagValue(GetItemProperties(nod), GetLookupItem(33074))))
                     If UiDefaults.ChildCounts(index) > 0 Then
@@ -125,8 +125,8 @@ Partial Public Class flabgl
                             Next
 
                             node2 = colPrt2(linkIndex)
-                            Dim link1 As New Link(nod, node2, "", CType(GetAddFlowMenuItem(Me), AddFlow))
-                            AddFlowLink(GetAddFlowMenuItem(Me), link1)
+                            Dim link1 As New Link(nod, node2, "", CType(GetAddFlow(Me), AddFlow))
+                            AddFlowLink(GetAddFlow(Me), link1)
                             SetIsStretchable(link1, True)
                             SetItemBackMode(link1, CType(1, BackMode))
                         Next
@@ -145,7 +145,7 @@ Partial Public Class flabgl
         AdjustScrollBars()
     End Sub
 
-    Private Sub UpdateControlStates(sender As Object, e As EventArgs) Handles AnzahlNachfolgerToolStripMenuItem.Click
+    Private Sub OnSuccessorCountClick(sender As Object, e As EventArgs) Handles AnzahlNachfolgerToolStripMenuItem.Click
         ' Exactly one of the four criterion items ends up checked, and all four handlers reset the
         ' button caption the same way.
         SetMenuItemChecked(GetAnzahlNachfolgerMenuItem(Me), True)
@@ -155,7 +155,7 @@ Partial Public Class flabgl
         SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CalculateCaption)
     End Sub
 
-    Private Sub RefreshControlStates(sender As Object, e As EventArgs) Handles RangwertToolStripMenuItem.Click
+    Private Sub OnRankValueClick(sender As Object, e As EventArgs) Handles RangwertToolStripMenuItem.Click
         SetMenuItemChecked(GetRangwertMenuItem(Me), True)
         SetMenuItemChecked(GetAnzahlNachfolgerMenuItem(Me), False)
         SetMenuItemChecked(GetElementzeitMenuItem(Me), False)
@@ -163,7 +163,7 @@ Partial Public Class flabgl
         SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CalculateCaption)
     End Sub
 
-    Private Sub SetToolbarEnabled(sender As Object, e As EventArgs) Handles ElementzeitToolStripMenuItem.Click
+    Private Sub OnElementTimeClick(sender As Object, e As EventArgs) Handles ElementzeitToolStripMenuItem.Click
         SetMenuItemChecked(GetElementzeitMenuItem(Me), True)
         SetMenuItemChecked(GetRangwertMenuItem(Me), False)
         SetMenuItemChecked(GetPositionswertMenuItem(Me), False)
@@ -171,7 +171,7 @@ Partial Public Class flabgl
         SetButtonText(GetPrimaryButton(Me), GetLookupItem(5418) & SharedState.CalculateCaption)
     End Sub
 
-    Private Sub ToggleControlState(sender As Object, e As EventArgs) Handles PositionswertToolStripMenuItem.Click
+    Private Sub OnPositionValueClick(sender As Object, e As EventArgs) Handles PositionswertToolStripMenuItem.Click
         SetMenuItemChecked(GetPositionswertMenuItem(Me), True)
         SetMenuItemChecked(GetRangwertMenuItem(Me), False)
         SetMenuItemChecked(GetElementzeitMenuItem(Me), False)

@@ -21,7 +21,7 @@ Partial Public Class flabgl
         Dim sfd As SaveFileDialog
         Dim sw As System.IO.StreamWriter
 
-        sfd = InvokeFormInitializer(Me)
+        sfd = GetSaveFileDialog(Me)
         SetFileDialogDefaultExt(sfd, GetLookupItem(19402))
         SetFileDialogFilter(sfd, GetLookupItem(19410))
         SetDialogTitle(sfd, GetLookupItem(19470))

@@ -13,7 +13,7 @@ Partial Public Class flabgl
 	End Sub
 	
 	
-	Private Sub InitializeLayout()
+	Private Sub ResetInputsAndGrids()
 		Call ResetDataArrays()
 		ClearGridContents(GetGlobalSystemGrid(Me))
 		_selectedIndex = 0
@@ -64,7 +64,7 @@ Partial Public Class flabgl
 			ClearChartSeries(.Series)
 		End With
 		
-		ClearItemList(CType(GetAddFlowMenuItem(Me), Lassalle.Flow.AddFlow).Items)
+		ClearItemList(CType(GetAddFlow(Me), Lassalle.Flow.AddFlow).Items)
 	End Sub
 End Class
 End Namespace

@@ -294,7 +294,7 @@ Partial Public Class flabgl
 
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles BerechnenToolStripMenuItem.Click
+    Private Sub OnCalculateClick(sender As Object, e As EventArgs) Handles BerechnenToolStripMenuItem.Click
         CalculateClick(Nothing, Nothing)
     End Sub
 

@@ -40,13 +40,13 @@ Namespace PMT
                 ResetGrid(SharedState.SortingTitle)
                 If ShowValues = -1 Then
                     If _maxIndex <= 0 Then Exit Sub
-                    ActivateControl(GetAddFlowMenuItem(Me))
+                    ActivateControl(GetAddFlow(Me))
                     ResetChartData()
                     For idx = 1 To _maxIndex
                         ' A task time of zero or less stops the calculation without a message.
                         If UiDefaults.Factors(idx) <= 0 Then Exit Sub
                     Next
-                    SetVisible(GetAddFlowMenuItem(Me), True)
+                    SetVisible(GetAddFlow(Me), True)
                     total = 0
                     For idx = 1 To _maxIndex
                         total += UiDefaults.Factors(idx)

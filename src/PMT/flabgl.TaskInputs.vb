@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class flabgl
         Inherits System.Windows.Forms.Form
 
-        Private Sub OnTransferClick(ByVal sender As Object, ByVal e As EventArgs) Handles VorranggraphToolStripMenuItem.Click
+        Private Sub OnPrecedenceGraphClick(ByVal sender As Object, ByVal e As EventArgs) Handles VorranggraphToolStripMenuItem.Click
             Geometry.UiDefaults.MaxIndex = _maxIndex
             ClearFlow(AddFlow1)
             ResetChartData()
@@ -121,7 +121,7 @@ Namespace PMT
             MengBox.Text = Format(TopMargin, GetLookupItem(5492))
         End Sub
 
-        Private Sub ResetGridState(ByVal sender As Object, ByVal e As EventArgs) Handles MengBox.Leave
+        Private Sub RecalculateCycleTime(ByVal sender As Object, ByVal e As EventArgs) Handles MengBox.Leave
             Dim I As Integer
             TopMargin = CSng(MengBox.Text)
             ' A quantity near zero is rejected before it is used as a divisor.

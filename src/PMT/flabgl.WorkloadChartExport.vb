@@ -159,15 +159,15 @@ Partial Public Class flabgl
         FlexchartDrucken()
     End Sub
 
-    Private Sub OnGridHeaderClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         SetHelperValue(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupItem(2540))
     End Sub
 
-    Private Sub OnGridFooterClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         SetHelperTarget(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), GetLookupItem(2540))
     End Sub
 
-    Private Sub OnGridRowActionClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         ' The name is upper-cased before matching, so the lookup texts only match in upper case. A
         ' name that matches no case does nothing.
         Dim S As String = ContextMenuStrip1.SourceControl.Name.ToUpper()
@@ -183,7 +183,7 @@ Partial Public Class flabgl
         End Select
     End Sub
 
-    Private Sub OnGridColumnActionClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim S As String = ContextMenuStrip1.SourceControl.Name.ToUpper()
         Select Case S
             Case CStr(GetLookupItem(61274))
