@@ -47,7 +47,7 @@ Partial Public Class FlowGG1
 
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 

@@ -13,7 +13,7 @@ Partial Public Class FlowGG1
     Private Accumulator As Single
     Private OroiginalWidth As Integer
 
-    Private Sub ApplyGridStyles(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ctrl As Control
 
         ForwardFormEvent(Me)

@@ -50,19 +50,19 @@ Partial Public Class FlowGG1
         PrintChartWithScale(cp, Scale)
     End Sub
 
-    Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
-    Private Sub RecalculateChart(sender As Object, e As EventArgs) Handles SensitivitätsanalyseToolStripMenuItem.Click
+    Private Sub OnSensitivityClick(sender As Object, e As EventArgs) Handles SensitivitätsanalyseToolStripMenuItem.Click
         If IsMenuItemChecked(GetSensitivityMenuItem(Me)) Then
             ' With sensitivity checked but CurrentIndex still 0, nothing changes and IsActive
             ' keeps its value.
@@ -156,7 +156,7 @@ Partial Public Class FlowGG1
         Next k
     End Sub
 
-    Private Sub OnChartMouseDown(sender As Object, e As MouseEventArgs) Handles list1.MouseClick
+    Private Sub OnGridMouseClick(sender As Object, e As MouseEventArgs) Handles list1.MouseClick
         Dim column As Integer
 
         If IsActive Then
@@ -196,7 +196,7 @@ Partial Public Class FlowGG1
         End If
     End Sub
 
-    Private Sub ComputeRates(sender As Object, e As EventArgs) Handles CVM.TextChanged
+    Private Sub OnCvmTextChanged(sender As Object, e As EventArgs) Handles CVM.TextChanged
         If IsActive Then
             If CurrentIndex2 > 0 Then
                 SecondInputs(CurrentIndex2) = GetHelperDouble(GetTextBoxText(GetCvmControl(Me)))
@@ -209,14 +209,14 @@ Partial Public Class FlowGG1
     End Sub
 
     Private Sub OnResetClick(sender As Object, e As EventArgs) Handles NeuToolStripMenuItem.Click
-        ResetChartData()
+        ResetToStartState()
     End Sub
 
     ''' <summary>
     ''' This returns the form to its start state. Grid 1 keeps only row 0, grid 2 is emptied,
     ''' sensitivity is off, the defaults are 0.08, 10, 1 and 0.1, and both labels point at row 1.
     ''' </summary>
-    Private Sub ResetChartData()
+    Private Sub ResetToStartState()
         SetCount(GetRows(GetGrid1(Me)), 1)
         SetCount(GetRows(GetGrid2(Me)), 0)
 

@@ -148,15 +148,15 @@ Partial Public Class FlowGG1
         grid = Nothing
     End Sub
 
-    Private Sub RefreshGridLayout(a As Object, b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(a As Object, b As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyHelperPair(CType(ContextMenu1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub RedrawGridContents(a As Object, b As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(a As Object, b As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyHelperValue(CType(ContextMenu1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), "")
     End Sub
 
-    Private Sub StyleGridRows(a As Object, b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(a As Object, b As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenu1.SourceControl.Name = "" Then
@@ -169,7 +169,7 @@ Partial Public Class FlowGG1
         ApplyHelperRange(CType(ContextMenu1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub MergeGridRows(a As Object, b As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(a As Object, b As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenu1.SourceControl.Name = "" Then
