@@ -20,51 +20,51 @@ Partial Public Class GanttForm
 #Region "Event wiring"
     ''' <summary>Joins the form's handlers to its controls, as the designer's Handles clauses did.</summary>
     Private Sub WireEvents()
-        AddHandler Me.Load, AddressOf InitializeLayout
-        AddHandler Me.Shown, AddressOf HandleProcessClick
+        AddHandler Me.Load, AddressOf OnFormLoad
+        AddHandler Me.Shown, AddressOf OnFormShown
         AddHandler Me.FormClosed, AddressOf OnFormClosed
         AddHandler Me.KeyPress, AddressOf AdjustFontSizeOnKeyPress
         AddHandler Button1.Click, AddressOf OnButton1Click
-        AddHandler cmdWeiter.Click, AddressOf HandleInteractiveClick
-        AddHandler NetzplanToolStripMenuItem.Click, AddressOf OnFormLoad
-        AddHandler EndeToolStripMenuItem.Click, AddressOf OnFormLoad2
+        AddHandler cmdWeiter.Click, AddressOf OnNextClick
+        AddHandler NetzplanToolStripMenuItem.Click, AddressOf OnNetworkPlanClick
+        AddHandler EndeToolStripMenuItem.Click, AddressOf OnExitClick
         AddHandler ÖffnenToolStripMenuItem.Click, AddressOf OnOpenFileClick
         AddHandler SpeichernToolStripMenuItem.Click, AddressOf OnSaveFileClick
-        AddHandler VollstToolStripMenuItem.Click, AddressOf UpdateButtonStates
-        AddHandler SchrittweiseToolStripMenuItem.Click, AddressOf ApplyLayoutState
-        AddHandler KürzesteOperationszeitToolStripMenuItem.Click, AddressOf RefreshCommandStates
-        AddHandler LängsteOperationszeitToolStripMenuItem.Click, AddressOf RefreshToolbarStates
-        AddHandler AnzahlDirekterNachfolgerToolStripMenuItem.Click, AddressOf SyncMenuStates
-        AddHandler GesamtPufferzeitToolStripMenuItem.Click, AddressOf ResetControlStates
-        AddHandler KapazitätsbedarfToolStripMenuItem.Click, AddressOf UpdateExportStates
-        AddHandler PositionswertToolStripMenuItem.Click, AddressOf RefreshViewStates
-        AddHandler GesamtanzahlAllerNachfolgerToolStripMenuItem.Click, AddressOf RefreshPrintStates
+        AddHandler VollstToolStripMenuItem.Click, AddressOf OnCompleteClick
+        AddHandler SchrittweiseToolStripMenuItem.Click, AddressOf OnStepwiseClick
+        AddHandler KürzesteOperationszeitToolStripMenuItem.Click, AddressOf OnShortestOperationTimeClick
+        AddHandler LängsteOperationszeitToolStripMenuItem.Click, AddressOf OnLongestOperationTimeClick
+        AddHandler AnzahlDirekterNachfolgerToolStripMenuItem.Click, AddressOf OnDirectSuccessorCountClick
+        AddHandler GesamtPufferzeitToolStripMenuItem.Click, AddressOf OnTotalBufferTimeClick
+        AddHandler KapazitätsbedarfToolStripMenuItem.Click, AddressOf OnCapacityDemandClick
+        AddHandler PositionswertToolStripMenuItem.Click, AddressOf OnPositionValueClick
+        AddHandler GesamtanzahlAllerNachfolgerToolStripMenuItem.Click, AddressOf OnTotalSuccessorCountClick
         ' Model files for the solvers.
         AddHandler AMPLDateilokalErzeugenToolStripMenuItem.Click, AddressOf OnExportAmplClick
         AddHandler AMPLDateiNeosErzeugenToolStripMenuItem.Click, AddressOf OnExportAmplAltClick
         AddHandler OPLDateiErzeugenToolStripMenuItem.Click, AddressOf OnExportOplClick
-        AddHandler OnlineOptimierenToolStripMenuItem.Click, AddressOf OnRunClick
+        AddHandler OnlineOptimierenToolStripMenuItem.Click, AddressOf OnOptimizeOnlineClick
         AddHandler GAMSDateiErzeugenToolStripMenuItem.Click, AddressOf OnWriteModelClick
         AddHandler GAMSResultEinlesenToolStripMenuItem2.Click, AddressOf OnReadResultsClick
-        AddHandler PythonModellToolStripMenuItem.Click, AddressOf OnGenerateClick
+        AddHandler PythonModellToolStripMenuItem.Click, AddressOf OnPythonModelClick
         AddHandler Glsys.ValidateEdit, AddressOf OnValidateEdit
-        AddHandler C1Sizer1.SplitterMoved, AddressOf CoressTableLayout
+        AddHandler C1Sizer1.SplitterMoved, AddressOf OnSplitterMoved
         ' Grid context menu: copy, copy as TeX, save as Excel, print.
-        AddHandler KopierenToolStripMenuItem.Click, AddressOf UpdateGridCells
-        AddHandler TeXFormatInsClipboardToolStripMenuItem.Click, AddressOf FillGridValues
-        AddHandler ExcelDateiSpeichernToolStripMenuItem.Click, AddressOf HandleGridResize
-        AddHandler DruckenToolStripMenuItem.Click, AddressOf HandleGridRefresh
+        AddHandler KopierenToolStripMenuItem.Click, AddressOf OnCopyClick
+        AddHandler TeXFormatInsClipboardToolStripMenuItem.Click, AddressOf OnTexCopyClick
+        AddHandler ExcelDateiSpeichernToolStripMenuItem.Click, AddressOf OnExcelSaveClick
+        AddHandler DruckenToolStripMenuItem.Click, AddressOf OnPrintClick
         ' Network diagram context menu.
-        AddHandler afSVGToolStripMenuItem1.Click, AddressOf OnSaveImageClick
-        AddHandler AddflowSpeichernImWMFFormatToolStripMenuItem.Click, AddressOf OnChartSaveClick
-        AddHandler AddflowKopierenToolStripMenuItem.Click, AddressOf OnChartCopyClick
-        AddHandler AddflowDruckenToolStripMenuItem.Click, AddressOf OnChartPrintClick
+        AddHandler afSVGToolStripMenuItem1.Click, AddressOf OnNetworkSvgSaveClick
+        AddHandler AddflowSpeichernImWMFFormatToolStripMenuItem.Click, AddressOf OnNetworkSaveClick
+        AddHandler AddflowKopierenToolStripMenuItem.Click, AddressOf OnNetworkCopyClick
+        AddHandler AddflowDruckenToolStripMenuItem.Click, AddressOf OnNetworkPrintClick
         AddHandler AddFlow1.KeyDown, AddressOf HandleShortcutKeyDown
         ' Gantt context menu.
-        AddHandler GanttChartSpeichernToolStripMenuItemSVG.Click, AddressOf SaveFileWithDialog
+        AddHandler GanttChartSpeichernToolStripMenuItemSVG.Click, AddressOf OnGanttSvgSaveClick
         AddHandler GanttChartSpeichernToolStripMenuItem.Click, AddressOf OnGanttSaveClick
         AddHandler GanttChartkopierenToolStripMenuItem.Click, AddressOf OnGanttCopyClick
-        AddHandler GanttChartdruckenToolStripMenuItem.Click, AddressOf ExportToDocumentsFolder
+        AddHandler GanttChartdruckenToolStripMenuItem.Click, AddressOf OnGanttPrintClick
         AddHandler GanttChartLatexToolStripMenuItem.Click, AddressOf OnSaveAsLatexClicked
         AddHandler ZeichenVergrößernToolStripMenuItem.Click, AddressOf IncreaseFontSizes
         AddHandler ZeichenVerkleinernToolStripMenuItem.Click, AddressOf DecreaseFontSizes
@@ -147,7 +147,7 @@ Partial Public Class GanttForm
     Friend Shared Function GetVollstMenuItem(form As GanttForm) As Object
         Return form.VollstToolStripMenuItem
     End Function
-    Friend Shared Function GetViewModel(form As GanttForm) As Object
+    Friend Shared Function GetErrorProvider(form As GanttForm) As Object
         Return form.ErrorProvider1
     End Function
     Friend Shared Function GetTableLayoutPanel1(form As GanttForm) As Object
@@ -162,7 +162,7 @@ Partial Public Class GanttForm
     Friend Shared Function GetC1Sizer1(form As GanttForm) As Object
         Return form.C1Sizer1
     End Function
-    Friend Shared Function CallFormMethod(form As GanttForm) As Object
+    Friend Shared Function GetSaveFileDialog(form As GanttForm) As Object
         Return form.SaveFileDialog1
     End Function
 
@@ -720,11 +720,11 @@ Partial Public Class GanttForm
         Return SystemInformation.HorizontalScrollBarHeight
     End Function
     ''' <summary>Places and sizes the form as the program does (pomall.Zentrier).</summary>
-    Friend Shared Sub ReleaseHelperObject(form As Object)
+    Friend Shared Sub CenterForm(form As Object)
         PMT.pomall.Zentrier(form)
     End Sub
     ''' <summary>Colours of the menus (pomall.UpdateClsMenuRendererColors).</summary>
-    Friend Shared Sub StartSession()
+    Friend Shared Sub UpdateMenuRendererColors()
         PMT.pomall.UpdateClsMenuRendererColors()
     End Sub
     ''' <summary>The program's forms (GetDefaultScreen).</summary>
@@ -739,26 +739,26 @@ Partial Public Class GanttForm
         ShowFormDialog(form, owner)
     End Sub
     ' Grid jobs of the context menu, joined to pomall's.
-    Friend Shared Sub SetBridgeRange(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGrid(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
-    Friend Shared Sub SetBridgeSpan(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGridAsTex(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
-    Friend Shared Sub BindBridgeValue(grid As Object, workbook As Object)
+    Friend Shared Sub SaveGridAsExcel(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
-    Friend Shared Sub BindBridgeItem(grid As Object, title As Object)
+    Friend Shared Sub PrintGrid(grid As Object, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
     ' Orders of the priority rules and of the load steps (pomall's index sorts).
-    Friend Shared Sub SetGridValue(count As Integer, values As Object, order As Object)
+    Friend Shared Sub SortAscendingWithIndex(count As Integer, values As Object, order As Object)
         PMT.pomall.piksort2up(count, values, order)
     End Sub
-    Friend Shared Sub ApplyGridStyle(count As Integer, values As Object, order As Object)
+    Friend Shared Sub SortDescendingWithIndex(count As Integer, values As Object, order As Object)
         PMT.pomall.piksort2down(count, values, order)
     End Sub
-    Friend Shared Sub ApplyBridgeAction(count As Integer, values As Object, order As Object)
+    Friend Shared Sub SortSinglesAscendingWithIndex(count As Integer, values As Object, order As Object)
         PMT.pomall.piksortup(count, values, order)
     End Sub
 #End Region

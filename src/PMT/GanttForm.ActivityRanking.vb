@@ -29,31 +29,31 @@ Partial Public Class GanttForm
                         _criticalPath(row) = CInt(Geometry.UiDefaults.Factors(row))
                     End If
                 Next row
-                SetGridValue(RowCount, _criticalPath, order)
+                SortAscendingWithIndex(RowCount, _criticalPath, order)
             Case 2
                 For row = 1 To RowCount
                     If Geometry.UiDefaults.Factors(row) > 0 Then
                         _criticalPath(row) = CInt(Geometry.UiDefaults.Factors(row))
                     End If
                 Next row
-                ApplyGridStyle(RowCount, _criticalPath, order)
+                SortDescendingWithIndex(RowCount, _criticalPath, order)
             Case 3
                 For row = 1 To RowCount
                     If Geometry.UiDefaults.ChildCounts(row) > 0 Then
                         _criticalPath(row) = Geometry.UiDefaults.ChildCounts(row)
                     End If
                 Next row
-                ApplyGridStyle(RowCount, _criticalPath, order)
+                SortDescendingWithIndex(RowCount, _criticalPath, order)
             Case 4
                 For row = 1 To RowCount
                     _criticalPath(row) = CInt(Scores(row))
                 Next row
-                ApplyGridStyle(RowCount, _criticalPath, order)
+                SortDescendingWithIndex(RowCount, _criticalPath, order)
             Case 5
                 For row = 1 To RowCount
                     _criticalPath(row) = CInt(Geometry.UiDefaults.Factors(row) * RawValues(row))
                 Next row
-                ApplyGridStyle(RowCount, _criticalPath, order)
+                SortDescendingWithIndex(RowCount, _criticalPath, order)
             Case 6
                 ' Each entry is its own factor plus the factor of each direct successor.
                 For row = RowCount To 1 Step -1
@@ -62,7 +62,7 @@ Partial Public Class GanttForm
                         _criticalPath(row) = CInt(_criticalPath(row) + Geometry.UiDefaults.Factors(Geometry.UiDefaults.Ranks(row, col)))
                     Next col
                 Next row
-                ApplyGridStyle(RowCount, _criticalPath, order)
+                SortDescendingWithIndex(RowCount, _criticalPath, order)
             Case 7
                 ReDim links(RowCount, RowCount)
                 ReDim reach(RowCount, RowCount)
@@ -105,7 +105,7 @@ Partial Public Class GanttForm
                         End If
                     Next row
                 Next col
-                ApplyGridStyle(RowCount, _criticalPath, order)
+                SortDescendingWithIndex(RowCount, _criticalPath, order)
         End Select
 
         For row = 1 To RowCount
@@ -113,7 +113,7 @@ Partial Public Class GanttForm
         Next row
     End Sub
 
-    Private Sub CoressTableLayout(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs)
+    Private Sub OnSplitterMoved(ByVal sender As Object, ByVal e As C1.Win.C1Sizer.C1SizerEventArgs)
         Dim col As Integer
         ' The six shares add up to the full client width.
         Glsys.Cols(0).Width = CInt(Glsys.ClientSize.Width * 0.15)

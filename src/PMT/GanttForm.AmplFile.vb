@@ -22,7 +22,7 @@ Namespace PMT
 
             ' Runs before the dialog, so it runs even when the user cancels the export.
             SEZBestimmen()
-            dialog = CallFormMethod(Me)
+            dialog = GetSaveFileDialog(Me)
             dialog.DefaultExt = GetResourceObject(7204)
             dialog.Filter = GetResourceObject(64466)
             dialog.Title = GetResourceObject(10556)

@@ -168,7 +168,7 @@ Partial Public Class GanttForm
 
     End Sub
 
-    Private Sub HandleProcessClick(sender As Object, e As EventArgs)
+    Private Sub OnFormShown(sender As Object, e As EventArgs)
         Try
             ' This moves focus to the label. Any exception is ignored.
             OperationCountLabel.Select()

@@ -81,7 +81,7 @@ Partial Public Class GanttForm
         End If
     End Sub
 
-    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnNetworkPlanClick(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim x As Integer
 

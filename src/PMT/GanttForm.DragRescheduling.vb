@@ -135,7 +135,7 @@ Partial Public Class GanttForm
         End If
     End Sub
 
-    Private Sub OnGenerateClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPythonModelClick(ByVal sender As Object, ByVal e As System.EventArgs)
 
         SetupGridColumns(CStr(ToStringValue(Global.Localization.SharedState.GridCaption)))
 

@@ -26,7 +26,7 @@ Namespace PMT
             Dim j As Integer
             Dim k As Integer
 
-            dialog = CType(CallFormMethod(Me), SaveFileDialog)
+            dialog = CType(GetSaveFileDialog(Me), SaveFileDialog)
             SetDialogOption(dialog, GetResourceObject(7204))
             dialog.Filter = CStr(GetResourceObject(7214))
             dialog.Title = CStr(GetResourceObject(7266))

@@ -127,7 +127,7 @@ nochmal:
         OPLDateienSchreiben()
     End Sub
 
-    Private Sub OnRunClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnOptimizeOnlineClick(sender As System.Object, e As System.EventArgs)
         Try
             Process.Start("SAPAnbindung")
         Catch ex As Exception

@@ -196,7 +196,7 @@ Namespace PMT
             Next
             ' The running sum below reads points through pointIndex in the order this call leaves
             ' them.
-            ApplyBridgeAction(pointCount, positions, pointIndex)
+            SortSinglesAscendingWithIndex(pointCount, positions, pointIndex)
 
             Dim loadData(1, pointCount) As Double
             ' _ganttScale ends as the peak running load. Because it starts at 0, it never goes

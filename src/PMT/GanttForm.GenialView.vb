@@ -7,19 +7,19 @@ Partial Public Class GanttForm
 
 #Region "GenialGanttView"
 
-    Private Sub OnChartSaveClick(sender As Object, e As EventArgs)
+    Private Sub OnNetworkSaveClick(sender As Object, e As EventArgs)
         Call afChartSpeichern()
     End Sub
 
-    Private Sub OnChartCopyClick(sender As Object, e As EventArgs)
+    Private Sub OnNetworkCopyClick(sender As Object, e As EventArgs)
         Call afChartClipboard()
     End Sub
 
-    Private Sub OnChartPrintClick(sender As Object, e As EventArgs)
+    Private Sub OnNetworkPrintClick(sender As Object, e As EventArgs)
         Call afChartDrucken()
     End Sub
 
-    Private Sub ExportToDocumentsFolder(sender As Object, e As EventArgs)
+    Private Sub OnGanttPrintClick(sender As Object, e As EventArgs)
         Dim svgPath As Object
 
         _exportDone = True
@@ -41,7 +41,7 @@ Partial Public Class GanttForm
         Call clipimage(Me.Gantt1)
     End Sub
 
-    Private Sub SaveFileWithDialog(sender As Object, e As EventArgs)
+    Private Sub OnGanttSvgSaveClick(sender As Object, e As EventArgs)
         Dim dlg As SaveFileDialog
 
         dlg = New SaveFileDialog

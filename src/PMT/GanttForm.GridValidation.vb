@@ -30,7 +30,7 @@ Partial Public Class GanttForm
             Exit Sub
         End If
 
-        SetControlError(GetViewModel(Me), sender, "")
+        SetControlError(GetErrorProvider(Me), sender, "")
         Try
             ' The result is discarded. This is only the numeric check, so a failure reaches the
             ' Catch before any array is written.
@@ -75,7 +75,7 @@ Partial Public Class GanttForm
             RefreshGantt(GetPomGanttChart(Me))
             SetControlVisible(GetPomGanttChart(Me), False)
         Catch ex As Exception
-            SetControlError(GetViewModel(Me), sender, Localization.SharedState.InvalidValueText)
+            SetControlError(GetErrorProvider(Me), sender, Localization.SharedState.InvalidValueText)
             ' The editor text is cleared and the edit is cancelled, so the invalid value is not
             ' committed to the cell.
             LateSetMember(LateGetMember(sender, Nothing, GetResourceObject(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceObject(2510), New Object() {""}, Nothing, Nothing, False, True)

@@ -321,7 +321,7 @@ CheckDone:
                 ' Once every activity is running or done, all start and end times are known. The
                 ' result table can then be filled without finishing the running ones.
                 If activeCount + doneCount = RowCount Then
-                    FormatGridRange(GetErgeb(Me), 0, 3)
+                    ClearGridRange(GetErgeb(Me), 0, 3)
                     GetErgeb(Me)(0, 1) = SharedState.TextStart
                     GetErgeb(Me)(0, 2) = SharedState.TextEnd
                     For a = 1 To RowCount

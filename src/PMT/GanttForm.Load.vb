@@ -10,7 +10,7 @@ Namespace PMT
         ''' labels must exist before the grids read them, and fonts and docking must be final before
         ''' the last column resize.
         ''' </summary>
-        Private Sub InitializeLayout(ByVal sender As Object, ByVal e As EventArgs)
+        Private Sub OnFormLoad(ByVal sender As Object, ByVal e As EventArgs)
             Dim idx As Integer
             Dim systemRange As CellRange
             Dim ctl As Control
@@ -34,7 +34,7 @@ Namespace PMT
             Dim gridSize As Size
 
             Geometry.UiDefaults.TitleText = GetResourceObject(175866)
-            ReleaseHelperObject(Me)
+            CenterForm(Me)
             If Geometry.UiDefaults.StartMaximized Then
                 SetWindowState(Me, FormWindowState.Maximized)
             End If
@@ -54,7 +54,7 @@ Namespace PMT
             ' The sample fills exactly indices 1 to 8 and both grids get RowCount + 1 rows, so
             ' this must change together with the sample.
             RowCount = 8
-            StartSession()
+            UpdateMenuRendererColors()
             _selectedIndex = 0
 
             ' Index 0 is never used by these tables. Slots 9 to 20 stay 0 after the sample is

@@ -6,7 +6,7 @@ Partial Public Class GanttForm
     ''' Clears every cell from row first and column last through to the grid's end; it does nothing
     ''' when first is at or beyond the row count.
     ''' </summary>
-    Private Sub FormatGridRange(grd As C1.Win.C1FlexGrid.C1FlexGrid, first As Integer, last As Integer)
+    Private Sub ClearGridRange(grd As C1.Win.C1FlexGrid.C1FlexGrid, first As Integer, last As Integer)
         For r = first To GetRowCount(GetRows(grd)) - 1
             For c = last To GetColumnCount(GetColumns(grd)) - 1
                 SetCellValue(grd, r, c, "")
@@ -17,7 +17,7 @@ Partial Public Class GanttForm
     ''' <summary>
     ''' Full calculation mode. It unchecks the stepwise item and hides the next button.
     ''' </summary>
-    Private Sub UpdateButtonStates(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCompleteClick(ByVal sender As Object, ByVal e As System.EventArgs)
         SetMenuItemChecked(GetVollstMenuItem(Me), True)
         SetMenuItemChecked(GetSchrittweiseMenuItem(Me), False)
         SetControlVisible(GetButton1(Me), True)
@@ -28,7 +28,7 @@ Partial Public Class GanttForm
     ''' <summary>
     ''' Stepwise mode. The next button is shown but left disabled; this handler never enables it.
     ''' </summary>
-    Private Sub ApplyLayoutState(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnStepwiseClick(ByVal sender As Object, ByVal e As System.EventArgs)
         SetMenuItemChecked(GetVollstMenuItem(Me), False)
         SetMenuItemChecked(GetSchrittweiseMenuItem(Me), True)
         SetLabelText(GetNextLabel(Me), Localization.SharedState.StepLabelText)
@@ -39,7 +39,7 @@ Partial Public Class GanttForm
         SetControlEnabled(GetNextButton(Me), False)
     End Sub
 
-    Private Sub HandleInteractiveClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnNextClick(ByVal sender As Object, ByVal e As System.EventArgs)
         PSSInteraktiv()
     End Sub
 
@@ -49,7 +49,7 @@ Partial Public Class GanttForm
     ''' through total successor count = 7). A new rule needs a new item unchecked in every handler
     ''' and a new index.
     ''' </summary>
-    Private Sub RefreshCommandStates(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnShortestOperationTimeClick(ByVal sender As Object, ByVal e As System.EventArgs)
         SetMenuItemChecked(GetKuerzesteOperationszeitMenuItem(Me), True)
         SetMenuItemChecked(GetLaengsteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetAnzahlDirekterNachfolgerMenuItem(Me), False)
@@ -60,7 +60,7 @@ Partial Public Class GanttForm
         _colorIndex = 1
     End Sub
 
-    Private Sub RefreshToolbarStates(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnLongestOperationTimeClick(ByVal sender As Object, ByVal e As System.EventArgs)
         SetMenuItemChecked(GetKuerzesteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetLaengsteOperationszeitMenuItem(Me), True)
         SetMenuItemChecked(GetAnzahlDirekterNachfolgerMenuItem(Me), False)
@@ -71,7 +71,7 @@ Partial Public Class GanttForm
         _colorIndex = 2
     End Sub
 
-    Private Sub SyncMenuStates(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnDirectSuccessorCountClick(ByVal sender As Object, ByVal e As System.EventArgs)
         SetMenuItemChecked(GetKuerzesteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetLaengsteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetAnzahlDirekterNachfolgerMenuItem(Me), True)
@@ -82,7 +82,7 @@ Partial Public Class GanttForm
         _colorIndex = 3
     End Sub
 
-    Private Sub ResetControlStates(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnTotalBufferTimeClick(ByVal sender As Object, ByVal e As System.EventArgs)
         SetMenuItemChecked(GetKuerzesteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetLaengsteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetAnzahlDirekterNachfolgerMenuItem(Me), False)
@@ -93,7 +93,7 @@ Partial Public Class GanttForm
         _colorIndex = 4
     End Sub
 
-    Private Sub UpdateExportStates(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnCapacityDemandClick(ByVal sender As Object, ByVal e As System.EventArgs)
         SetMenuItemChecked(GetKuerzesteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetLaengsteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetAnzahlDirekterNachfolgerMenuItem(Me), False)
@@ -104,7 +104,7 @@ Partial Public Class GanttForm
         _colorIndex = 5
     End Sub
 
-    Private Sub RefreshViewStates(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPositionValueClick(ByVal sender As Object, ByVal e As System.EventArgs)
         SetMenuItemChecked(GetKuerzesteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetLaengsteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetAnzahlDirekterNachfolgerMenuItem(Me), False)
@@ -115,7 +115,7 @@ Partial Public Class GanttForm
         _colorIndex = 6
     End Sub
 
-    Private Sub RefreshPrintStates(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnTotalSuccessorCountClick(ByVal sender As Object, ByVal e As System.EventArgs)
         SetMenuItemChecked(GetKuerzesteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetLaengsteOperationszeitMenuItem(Me), False)
         SetMenuItemChecked(GetAnzahlDirekterNachfolgerMenuItem(Me), False)
@@ -163,7 +163,7 @@ Partial Public Class GanttForm
     End Sub
 
     Private Sub OnSaveFileClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim od As SaveFileDialog = CType(CallFormMethod(Me), SaveFileDialog)
+        Dim od As SaveFileDialog = CType(GetSaveFileDialog(Me), SaveFileDialog)
         SetDialogDefaultExt(od, GetResourceObject(25320))
         SetFilter(od, GetResourceObject(181248))
         SetTitle(od, Localization.SharedState.XmlFilter)

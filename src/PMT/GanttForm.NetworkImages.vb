@@ -10,13 +10,13 @@ Partial Public Class GanttForm
     ''' <summary>
     ''' Zeilen- und Spaltenzahl der Liste übergeben, zu der das Kontextmenü gehört
     ''' </summary>
-    Private Sub FillGridValues(sender As Object, e As EventArgs)
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs)
 
         Dim rowCount As Integer
         Dim colCount As Integer
 
         ' If the source control matches none of the three names, rowCount and colCount stay 0 and
-        ' SetBridgeSpan is still called with 0 and 0.
+        ' CopyGridAsTex is still called with 0 and 0.
         If ContextMenuStrip1.SourceControl.Name = CStr(GetResourceObject(32454)) Then
             rowCount = List2.Rows.Count
             colCount = List2.Cols.Count
@@ -30,7 +30,7 @@ Partial Public Class GanttForm
 
         ' CType throws InvalidCastException if the menu was opened on a control that is not a
         ' C1FlexGrid.
-        SetBridgeSpan(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
+        CopyGridAsTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
 
     End Sub
 
@@ -136,7 +136,7 @@ Partial Public Class GanttForm
 
     End Sub
 
-    Private Sub OnSaveImageClick(sender As Object, e As EventArgs)
+    Private Sub OnNetworkSvgSaveClick(sender As Object, e As EventArgs)
         Dim sfd As New System.Windows.Forms.SaveFileDialog
         sfd.Filter = CStr(GetResourceObject(35726))
         sfd.Title = CStr(GetResourceObject(22030))

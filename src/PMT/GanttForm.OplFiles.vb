@@ -28,7 +28,7 @@ Namespace PMT
             SEZBestimmen()
 
             '-> Dateiname ermitteln
-            lo = DirectCast(CallFormMethod(Me), SaveFileDialog)
+            lo = DirectCast(GetSaveFileDialog(Me), SaveFileDialog)
             SetInitialDirectory(lo, GetResourceObject(7204))
             SetFilter(lo, GetResourceObject(189888))
             SetTitle(lo, GetResourceObject(14074))

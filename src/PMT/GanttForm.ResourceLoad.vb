@@ -168,15 +168,15 @@ Namespace PMT
         ''' The grid that opened the context menu is passed on, with the same resource key as the
         ''' refresh handler.
         ''' </summary>
-        Private Sub HandleGridResize(sender As Object, e As EventArgs)
-            BindBridgeValue(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResourceObject(2540))
+        Private Sub OnExcelSaveClick(sender As Object, e As EventArgs)
+            SaveGridAsExcel(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResourceObject(2540))
         End Sub
 
-        Private Sub HandleGridRefresh(sender As Object, e As EventArgs)
-            BindBridgeItem(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResourceObject(2540))
+        Private Sub OnPrintClick(sender As Object, e As EventArgs)
+            PrintGrid(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), GetResourceObject(2540))
         End Sub
 
-        Private Sub UpdateGridCells(sender As Object, e As EventArgs)
+        Private Sub OnCopyClick(sender As Object, e As EventArgs)
             Dim gridRows As Integer
             Dim gridCols As Integer
 
@@ -194,7 +194,7 @@ Namespace PMT
             End If
 
             ' The range is set on the grid that opened the menu, using the counts read above.
-            SetBridgeRange(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), gridRows, gridCols)
+            CopyGrid(CType(GetSourceControl(GetContextMenuStrip1(Me)), C1FlexGrid), gridRows, gridCols)
         End Sub
 
     End Class

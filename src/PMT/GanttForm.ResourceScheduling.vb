@@ -299,7 +299,7 @@ Namespace PMT
                     ' without waiting for the remaining activities to end.
                     If ObjectsEqual(AddValues(runningCount, finishedCount), RowCount, False) Then
                         ' All activities are scheduled: write the results
-                        FormatGridRange(CType(GetErgeb(Me), C1FlexGrid), 0, 3)
+                        ClearGridRange(CType(GetErgeb(Me), C1FlexGrid), 0, 3)
                         AddGridItem(GetList2(Me), GetResourceObject(180892))
                         SetCellValue(GetErgeb(Me), 0, 1, SharedState.StartLabel)
                         SetCellValue(GetErgeb(Me), 0, 2, SharedState.EndLabel)

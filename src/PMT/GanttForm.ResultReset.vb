@@ -10,7 +10,7 @@ Partial Public Class GanttForm
 
     Private _stepCount As Integer
 
-    Private Sub OnFormLoad2(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs)
         Me.Dispose()
         Me.Close()
     End Sub
