@@ -146,7 +146,7 @@ Partial Public Class GridEditorForm
         Return DirectCast(target, GridEditorForm).ContextMenuStrip2
     End Function
 
-    Friend Shared Function GetLayoutState(ByVal target As Object) As Object
+    Friend Shared Function GetErrorProvider(ByVal target As Object) As Object
         Return DirectCast(target, GridEditorForm).ErrorProvider1
     End Function
 

@@ -9,7 +9,7 @@ Partial Public Class GridEditorForm
 
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormLoadHandler(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -21,7 +21,7 @@ Partial Public Class GridEditorForm
         If _firstRowIndex = 0 Then _marginsTop(SeriesCount) = SeriesWeights(SeriesCount)
         For n = SeriesCount To 2 Step -1
             ' The first stage whose margin is below the target stops the walk; _lastRowIndex = 0
-            ' then makes ProcessChartUpdate skip the grid and chart updates.
+            ' then makes OnCalculateClick skip the grid and chart updates.
             If _marginsTop(n) < target Then
                 MsgBox("" & Format(n, ""), MsgBoxStyle.OkOnly)
                 _lastRowIndex = 0
@@ -93,7 +93,7 @@ Partial Public Class GridEditorForm
         ComputeRatio = E * (1 - (n + 1) * E ^ n + n * power) / ((1 - E) * (1 - power))
     End Function
 
-    Private Sub ProcessChartUpdate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub OnCalculateClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim n As Single
 

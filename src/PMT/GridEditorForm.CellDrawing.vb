@@ -43,7 +43,7 @@ Partial Public Class GridEditorForm
     Private Sub HandleGridMouseEvent(ByVal a As Object, ByVal b As MouseEventArgs)
     End Sub
 
-    Private Sub OnHelpRequested(ByVal a0 As Object, ByVal a1 As EventArgs)
+    Private Sub OnHelpClick(ByVal a0 As Object, ByVal a1 As EventArgs)
         HilfeAufrufen()
     End Sub
 

@@ -18,15 +18,15 @@ Partial Class GridEditorForm
     Private _centerValues(20) As Single
     Private _scaleFactors(20) As Single
 
-    Private Sub OnFlexGridFirstAction(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         LinkWrappedObjects(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub OnFlexGridSecondAction(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         BindWrappedObjects(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub FillGridColumns(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -41,7 +41,7 @@ Partial Class GridEditorForm
         SetWrappedGridRange(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub FillGridRows(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
 
@@ -155,7 +155,7 @@ Partial Class GridEditorForm
             With menuitem
                 .Text = ""
                 .Font = New Font(.Font.Name, .Font.Size + 2, .Font.Style, .Font.Unit)
-                AddHandler menuitem.Click, AddressOf Me.OnHelpRequested
+                AddHandler menuitem.Click, AddressOf Me.OnHelpClick
             End With
             Dim num As Integer = MenuStrip1.Items.Count
 
@@ -184,7 +184,7 @@ Partial Class GridEditorForm
 
     End Sub
 
-    Private Sub ApplySizerLabelFonts(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(sender As Object, e As EventArgs) Handles MyBase.Shown
         '#### Formelgrößen
 
         Try

@@ -5,7 +5,7 @@ Partial Public Class GridEditorForm
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub BuildChartData(ByVal mode As Integer)
+    Private Sub LoadExample(ByVal mode As Integer)
         Dim row, lastRow As Integer
 
         ' Mode 1 sets only rows 1 to 4 and does not zero the rest, so rows 5 to 20 keep the
@@ -183,16 +183,16 @@ Partial Public Class GridEditorForm
         range.StyleNew.BackColor = SystemColors.Info
     End Sub
 
-    Private Sub OnFirstModeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        BuildChartData(1)
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        LoadExample(1)
     End Sub
 
-    Private Sub OnSecondModeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        BuildChartData(2)
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
 
-    Private Sub OnThirdModeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        BuildChartData(3)
+    Private Sub OnExample3Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
 
     Private Sub ResizeGridColumns(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize

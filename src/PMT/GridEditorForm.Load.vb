@@ -5,7 +5,7 @@ Partial Public Class GridEditorForm
     Inherits Form
 
 
-    Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim col As Integer
         Dim ctl As Control
         Dim headerRange As CellRange
@@ -17,7 +17,7 @@ Partial Public Class GridEditorForm
         End If
         Me.KeyPreview = True
         SelectedIndex = -1
-        BuildChartData(1)
+        LoadExample(1)
 
         With Glsys
             .Cols.Fixed = 0
@@ -121,14 +121,14 @@ Partial Public Class GridEditorForm
     Public Sub NumeinFG(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.KeyPressEditEventArgs)
         ' The error is cleared on every key, so a warning shown for a rejected key goes away at
         ' the next accepted one.
-        SetControlError(GetLayoutState(Me), Glsys.Editor, "")
+        SetControlError(GetErrorProvider(Me), Glsys.Editor, "")
         ' Accepts digits, control keys such as Backspace, and the Geometry.UiDefaults.DefaultValue
         ' character only while the editor text does not already contain it, so at most one can be
         ' typed.
         If (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) _
             Or (e.KeyChar = Geometry.UiDefaults.DefaultValue And Glsys.Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1)) Then
         Else
-            SetControlError(GetLayoutState(Me), Glsys.Editor, Localization.SharedState.OkOnly2)
+            SetControlError(GetErrorProvider(Me), Glsys.Editor, Localization.SharedState.OkOnly2)
             ' Marking the key handled stops it from reaching the editor text.
             e.Handled = True
         End If

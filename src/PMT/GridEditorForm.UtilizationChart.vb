@@ -125,7 +125,7 @@ Partial Public Class GridEditorForm
     Private Sub ValidateCellEdit(sender As Object, e As ValidateEditEventArgs) Handles glsys.ValidateEdit
         Dim row As Integer, col As Integer
         ' The earlier error is cleared first, so a valid edit removes it.
-        SetControlError(GetLayoutState(Me), CType(sender, Control), "")
+        SetControlError(GetErrorProvider(Me), CType(sender, Control), "")
         Try
             ' This parse only checks that the text is numeric. Non-numeric text throws, then the
             ' catch shows the error, blanks the cell and cancels the edit.
@@ -158,7 +158,7 @@ Partial Public Class GridEditorForm
                 End If
             End If
         Catch ex As Exception
-            SetControlError(GetLayoutState(Me), CType(sender, Control), Localization.SharedState.InvalidInputMessage)
+            SetControlError(GetErrorProvider(Me), CType(sender, Control), Localization.SharedState.InvalidInputMessage)
             LateSetMember(LateGetMember(sender, Nothing, GetResourceObject(6780), New Object() {}, Nothing, Nothing, Nothing), Nothing, GetResourceObject(2510), New Object() {""}, Nothing, Nothing, False, True)
             SetValidateEditCancel(e, True)
         End Try
@@ -166,7 +166,7 @@ Partial Public Class GridEditorForm
         SetToolStripItemBackColor(GetToolStripStatusLabel1(Me), GetAliceBlueColor())
     End Sub
 
-    Private Sub OnRefreshRequested(sender As Object, e As EventArgs) Handles NPbox.Enter
+    Private Sub OnStationCountEnter(sender As Object, e As EventArgs) Handles NPbox.Enter
         SelectAllText(GetNPbox(Me))
     End Sub
 

@@ -78,7 +78,7 @@ Partial Public Class GridEditorForm
         End If
     End Sub
 
-    Private Sub OnGridKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim sf As Single
 
         Select Case e.KeyChar
