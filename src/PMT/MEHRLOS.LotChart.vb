@@ -119,7 +119,7 @@ Partial Public Class Mehrlos
 
 	End Sub
 
-	Private Sub ComputeMatrices()
+	Private Sub ComputeLotCorners()
 
 		'berechnet die Eckpunkte je Los
 		Dim a As Integer

@@ -85,12 +85,12 @@ Partial Public Class Mehrlos
     End Function
 
     ''' <summary>The form's error marks.</summary>
-    Friend Shared Function GetLayoutHelper(f As Mehrlos) As ErrorProvider
+    Friend Shared Function GetErrorProvider(f As Mehrlos) As ErrorProvider
         Return f.ErrorProvider1
     End Function
 
     ''' <summary>The product count box.</summary>
-    Friend Shared Function GetPictureBox(f As Mehrlos) As TextBox
+    Friend Shared Function GetProductCountBox(f As Mehrlos) As TextBox
         Return f.NPbox
     End Function
 
@@ -344,47 +344,47 @@ Partial Public Class Mehrlos
         DirectCast(printer, C1.Chart.Printing.ChartPrinter).PrintSetup()
     End Sub
 
-    Friend Shared Sub ApplyFormSettings(form As Object)
+    Friend Shared Sub CenterForm(form As Object)
         PMT.pomall.Zentrier(form)
     End Sub
 
-    Friend Shared Sub ApplyHelperSetup(chart As Object)
+    Friend Shared Sub ApplyChartStyle(chart As Object)
         PMT.pomall.FlexchartStil(chart)
     End Sub
 
-    Friend Shared Sub ResetHelper()
+    Friend Shared Sub UpdateMenuRendererColors()
         PMT.pomall.UpdateClsMenuRendererColors()
     End Sub
 
 
     ''' <summary>Raises the product count to its minimum, with the program's message (pomall.MinMeld).</summary>
-    Friend Shared Sub SetItemValue(box As Object, minimum As Integer, name As Object)
+    Friend Shared Sub RaiseToMinimum(box As Object, minimum As Integer, name As Object)
         PMT.pomall.MinMeld(box, minimum, name)
     End Sub
 
     ''' <summary>Caps the product count at its maximum, with the program's message (pomall.MaxMeld).</summary>
-    Friend Shared Sub InvokeSecondaryAction(box As Object, maximum As Integer, name As Object)
+    Friend Shared Sub CapAtMaximum(box As Object, maximum As Integer, name As Object)
         PMT.pomall.MaxMeld(box, maximum, name)
     End Sub
 
     ''' <summary>Sorts the event times ascending together with their row numbers (pomall.piksortup).</summary>
-    Friend Shared Sub ForwardGanttCall(count As Integer, values As Object, order As Object)
+    Friend Shared Sub SortSinglesAscendingWithIndex(count As Integer, values As Object, order As Object)
         PMT.pomall.piksortup(count, values, order)
     End Sub
 
-    Friend Shared Sub ForwardGanttAssign(grid As Object, title As Object)
+    Friend Shared Sub PrintGrid(grid As Object, title As Object)
         PMT.pomall.fgDrucken(grid, title)
     End Sub
 
-    Friend Shared Sub ForwardGanttBind(grid As Object, workbook As Object)
+    Friend Shared Sub SaveGridAsExcel(grid As Object, workbook As Object)
         PMT.pomall.fgAlsExcelSpeichern(grid, workbook)
     End Sub
 
-    Friend Shared Sub ForwardGanttRangeA(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGrid(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopieren(grid, rows, cols)
     End Sub
 
-    Friend Shared Sub ForwardGanttRangeB(grid As Object, rows As Integer, cols As Integer)
+    Friend Shared Sub CopyGridAsTex(grid As Object, rows As Integer, cols As Integer)
         PMT.pomall.fgKopierenTex(grid, rows, cols)
     End Sub
 

@@ -214,7 +214,7 @@ Namespace PMT
 
                 ' This runs before the table below, whose rows read _grid in the same way as the
                 ' individual-lots table.
-                ComputeMatrices()
+                ComputeLotCorners()
 
                 Dim matrixGrid As C1FlexGrid = CType(GetResourceList(Me), C1FlexGrid)
                 AddGridItem(matrixGrid, ConcatStringArray(New String() {Localization.SharedState.CommonTableHeader, CStr(GetResourceObject(100022)), Localization.SharedState.FromColumnHeader, CStr(GetResourceObject(5522)), Localization.SharedState.ToColumnHeader}))

@@ -54,15 +54,15 @@ Partial Public Class Mehrlos
         End Try
     End Sub
 
-    Private Sub RefreshGrid(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
-        ForwardGanttAssign(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+        PrintGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub ApplyGridFormat(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
-        ForwardGanttBind(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        SaveGridAsExcel(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
-    Private Sub RefreshGridColumns(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
 
@@ -74,10 +74,10 @@ Partial Public Class Mehrlos
             Spalten = Glsys.Cols.Count
         End If
         ' If the source control matches neither name, both counts stay 0.
-        ForwardGanttRangeA(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), Zeilen, Spalten)
+        CopyGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), Zeilen, Spalten)
     End Sub
 
-    Private Sub RefreshGridRows(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim Zeilen As Integer
         Dim Spalten As Integer
 
@@ -88,7 +88,7 @@ Partial Public Class Mehrlos
             Zeilen = Glsys.Rows.Count
             Spalten = Glsys.Cols.Count
         End If
-        ForwardGanttRangeB(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), Zeilen, Spalten)
+        CopyGridAsTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), Zeilen, Spalten)
     End Sub
 
     Public Sub FlexchartSpeichern()
@@ -149,15 +149,15 @@ Partial Public Class Mehrlos
         PrintChartWithScale(printer, scale)
     End Sub
 
-    Private Sub OnSaveClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+    Private Sub OnSaveImageClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
         FlexchartSpeichern()
     End Sub
 
-    Private Sub OnCopyClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+    Private Sub OnCopyImageClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
         FlexchartClipboard()
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+    Private Sub OnPrintImageClick(ByVal sender As Object, ByVal e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
         FlexchartDrucken()
     End Sub
 
@@ -177,11 +177,11 @@ Partial Public Class Mehrlos
 
 #End Region
 
-    Private Sub ExportToDocuments(sender As Object, e As EventArgs) Handles GanttChartdruckenToolStripMenuItem.Click
+    Private Sub OnGanttPrintClick(sender As Object, e As EventArgs) Handles GanttChartdruckenToolStripMenuItem.Click
         Dim Speicherordner As Object
 
         If Button1.Text.Contains(Localization.SharedState.ExportMarker) Then
-            ' True marks a direct export to the Documents folder. ShowSaveDialog sets it to False
+            ' True marks a direct export to the Documents folder. OnGanttSvgSaveClick sets it to False
             ' instead.
             _exportRequested = True
             Speicherordner = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & ""
@@ -189,7 +189,7 @@ Partial Public Class Mehrlos
         End If
     End Sub
 
-    Private Sub ShowSaveDialog(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItemSVG.Click
+    Private Sub OnGanttSvgSaveClick(sender As Object, e As EventArgs) Handles GanttChartSpeichernToolStripMenuItemSVG.Click
         Dim SaveFileDialog1 As SaveFileDialog
 
         If Not Button1.Text.Contains(Localization.SharedState.ExportMarker) Then Exit Sub

@@ -7,21 +7,21 @@ Namespace PMT
         Public Sub Numein(sender As Object, e As KeyPressEventArgs)
             ' Clear the previous error first, so an error shows only while the last key was
             ' rejected.
-            GetLayoutHelper(Me).SetError(sender, "")
+            GetErrorProvider(Me).SetError(sender, "")
             ' Control characters are let through so that Backspace and similar editing keys keep
             ' working.
             If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar)) Then
-                GetLayoutHelper(Me).SetError(sender, Localization.SharedState.DigitsOnlyMessage)
+                GetErrorProvider(Me).SetError(sender, Localization.SharedState.DigitsOnlyMessage)
                 e.Handled = True
             End If
         End Sub
 
         Public Sub NumeinFG(sender As Object, e As KeyPressEditEventArgs)
-            GetLayoutHelper(Me).SetError(GetGlsys(Me).Editor, "")
+            GetErrorProvider(Me).SetError(GetGlsys(Me).Editor, "")
             ' And binds tighter than Or here, so the DefaultValue character is accepted only while
             ' the editor text does not contain it yet. Digits and control keys always pass.
             If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or e.KeyChar = Geometry.UiDefaults.DefaultValue And GetGlsys(Me).Editor.Text.IndexOf(Geometry.UiDefaults.DefaultValue) = -1) Then
-                GetLayoutHelper(Me).SetError(GetGlsys(Me).Editor, Localization.SharedState.OkOnly2)
+                GetErrorProvider(Me).SetError(GetGlsys(Me).Editor, Localization.SharedState.OkOnly2)
                 e.Handled = True
             End If
         End Sub
@@ -62,42 +62,42 @@ Namespace PMT
             GetC1Sizer1(Me).Grid.Rows(1).Size = GetGlsys(Me).Rows(0).HeightDisplay * (_maxAllowedValue + 1) + 3
         End Sub
 
-        Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
+        Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeToolStripMenuItem.Click
             DisposeComponent(Me)
             CloseForm(Me)
         End Sub
 
-        Private Sub OnModeOneSelected(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        Private Sub OnExample1Click(sender As Object, e As EventArgs) Handles Beispiel1ToolStripMenuItem.Click
             SetZaehl(1)
         End Sub
 
-        Private Sub OnModeTwoSelected(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        Private Sub OnExample2Click(sender As Object, e As EventArgs) Handles Beispiel2ToolStripMenuItem.Click
             SetZaehl(2)
         End Sub
 
-        Private Sub OnModeThreeSelected(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        Private Sub OnExample3Click(sender As Object, e As EventArgs) Handles Beispiel3ToolStripMenuItem.Click
             SetZaehl(3)
         End Sub
 
-        Private Sub OnModeFourSelected(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
+        Private Sub OnExample4Click(sender As Object, e As EventArgs) Handles Beispiel4ToolStripMenuItem.Click
             SetZaehl(4)
         End Sub
 
         Private Sub OnNoOpClick(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub RefreshChartView(sender As Object, e As EventArgs) Handles NPbox.LostFocus
+        Private Sub ValidateProductCount(sender As Object, e As EventArgs) Handles NPbox.LostFocus
             ' Val returns 0 for text without a leading number, so such input falls into the lower
             ' bound check.
-            Dim newValue As Integer = CInt(Val(GetPictureBox(Me).Text))
+            Dim newValue As Integer = CInt(Val(GetProductCountBox(Me).Text))
             ' Out-of-range input returns before the grid and charts are rebuilt, so they keep
             ' showing the previous count.
             If newValue < 2 Then
-                SetItemValue(GetPictureBox(Me), 2, Localization.SharedState.ValueRangeMessage)
+                RaiseToMinimum(GetProductCountBox(Me), 2, Localization.SharedState.ValueRangeMessage)
                 Exit Sub
             End If
             If newValue > 10 Then
-                InvokeSecondaryAction(GetPictureBox(Me), 10, Localization.SharedState.ValueRangeMessage)
+                CapAtMaximum(GetProductCountBox(Me), 10, Localization.SharedState.ValueRangeMessage)
                 Exit Sub
             End If
             _maxAllowedValue = newValue

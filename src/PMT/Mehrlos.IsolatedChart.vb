@@ -418,7 +418,7 @@ Partial Public Class Mehrlos
         Next
         ' The loop below reads resarray as event times in ascending order and aufarray(r) as the
         ' original event row. This call therefore has to reorder both arrays in step.
-        ForwardGanttCall(_rowCount, resarray, aufarray)
+        SortSinglesAscendingWithIndex(_rowCount, resarray, aufarray)
 
         ' Row 0 of resrow holds the time and row 1 the running load. Column 0 is 0 for both, and
         ' it serves as the start value for r = 1.

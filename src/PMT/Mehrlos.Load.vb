@@ -19,13 +19,13 @@ Partial Public Class Mehrlos
         Dim headerRange As CellRange
 
         UiDefaults.ActiveModule = GetResourceObject(173318)
-        ApplyFormSettings(Me)
+        CenterForm(Me)
         If UiDefaults.StartMaximized Then
             WindowState = FormWindowState.Maximized
         End If
         KeyPreview = True
-        ApplyHelperSetup(FlexChart1)
-        ResetHelper()
+        ApplyChartStyle(FlexChart1)
+        UpdateMenuRendererColors()
         ' The column count must be set before the headers are written, because they go into
         ' columns 0 to 5.
         Glsys.Cols.Count = 6
