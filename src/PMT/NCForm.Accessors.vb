@@ -11,22 +11,22 @@ Partial Public Class NCForm
 
     ' The grid jobs of the context menu, the same helpers as QualKon's twins (QualKon.ControlWrappers.vb).
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub Flextocopy(ByVal grid As Object, ByVal documentName As Object)
+    Friend Shared Sub PrintGrid(ByVal grid As Object, ByVal documentName As Object)
         FlexGridHelpers.PrintGridReport(grid, documentName)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub ForwardObjectPair(ByVal grid As Object, ByVal sheetName As Object)
+    Friend Shared Sub SaveGridToFile(ByVal grid As Object, ByVal sheetName As Object)
         FlexGridHelpers.ExportGridToFile(grid, sheetName)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub FlextoExcel(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGridAsTex(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         FlexGridHelpers.ExportMatrixReport(grid, rows, cols)
     End Sub
 
     <MethodImpl(MethodImplOptions.NoInlining)>
-    Friend Shared Sub FlextoPrint(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
+    Friend Shared Sub CopyGrid(ByVal grid As Object, ByVal rows As Integer, ByVal cols As Integer)
         FlexGridHelpers.SortMatrix(grid, rows, cols)
     End Sub
 

@@ -7,12 +7,12 @@ Namespace PMT
 Partial Public Class NCForm
 	Inherits System.Windows.Forms.Form
 
-	Private Sub ApplyGridColumnWidth(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+	Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
 		' CType throws if the right-clicked control isn't a C1FlexGrid.
-		Flextocopy(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), langnumber)
+		PrintGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), langnumber)
 	End Sub
 
-	Private Sub FillGridValues(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+	Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 		Dim colstart As Integer
 		Dim colend As Integer
 		' Only an unnamed source grid takes its column range from list2; any other grid passes
@@ -21,21 +21,21 @@ Partial Public Class NCForm
 			colstart = GetRangeStart(GetStartSource(list2))
 			colend = GetRangeEnd(GetEndSource(list2))
 		End If
-		FlextoExcel(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), colstart, colend)
+		CopyGridAsTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), colstart, colend)
 	End Sub
 
-	Private Sub RebuildGridValues(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
+	Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenToolStripMenuItem.Click
 		Dim colstart As Integer
 		Dim colend As Integer
-		' As in FillGridValues, a named grid is passed bounds of 0.
+		' As in OnTexCopyClick, a named grid is passed bounds of 0.
 		If ContextMenuStrip1.SourceControl.Name = "" Then
 			colstart = GetRangeStart(GetStartSource(list2))
 			colend = GetRangeEnd(GetEndSource(list2))
 		End If
-		FlextoPrint(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), colstart, colend)
+		CopyGrid(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), colstart, colend)
 	End Sub
 
-	Private Sub LoadLabelSafely(sender As Object, e As EventArgs) Handles MyBase.Shown
+	Private Sub OnFormShown(sender As Object, e As EventArgs) Handles MyBase.Shown
 		Try
 			lblAQL.Select()
 		Catch ex As Exception

@@ -9,7 +9,7 @@ Partial Public Class NCForm
     ''' <summary>
     ''' Searches the sample size and acceptance number for both risks and lists the plans in the grid.
     ''' </summary>
-    Private Sub RecalculateGridValues()
+    Private Sub ComputeSamplingPlans()
 
         Dim index, riskIndex, acceptCount, acceptNumber As Integer
         Dim stopFlag, lambdaStep, firstTerm As Single
@@ -292,8 +292,8 @@ Partial Public Class NCForm
         g = Nothing
     End Sub
 
-    Private Sub ConfigureGridOnLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
-        ForwardObjectPair(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "")
+    Private Sub OnExcelSaveClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+        SaveGridToFile(CType(Me.ContextMenuStrip1.SourceControl, C1FlexGrid), "")
     End Sub
 
 #End Region

@@ -6,7 +6,7 @@ Namespace PMT
     Partial Public Class NCForm
         Inherits System.Windows.Forms.Form
 
-        Private Sub UpdateSettingsView(sender As Object, e As System.EventArgs) Handles MyBase.Activated
+        Private Sub OnFormActivated(sender As Object, e As System.EventArgs) Handles MyBase.Activated
             ' ViewMode is kept at 1 or more before the form repaints.
             If UiDefaults.ViewMode < 1 Then
                 UiDefaults.ViewMode = 1
@@ -14,11 +14,11 @@ Namespace PMT
             Me.Refresh()
         End Sub
 
-        Private Sub ResetView(sender As Object, e As System.EventArgs) Handles Button1.Click
-            RecalculateGridValues()
+        Private Sub OnCalculateClick(sender As Object, e As System.EventArgs) Handles Button1.Click
+            ComputeSamplingPlans()
         End Sub
 
-        Private Sub AnimateGridScroll(sender As Object, e As System.EventArgs) Handles txtein1.Leave
+        Private Sub OnAqlLeave(sender As Object, e As System.EventArgs) Handles txtein1.Leave
             ' Non-numeric text makes CSng throw here. Values at or below 0 become 0 and values at
             ' or above 1 become 1, so 1.5 shows as 1. Values in between are left as typed.
             If CSng(Me.txtein1.Text) <= 0 Then
@@ -30,7 +30,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub AnimateScrollBar(sender As Object, e As System.EventArgs) Handles txtein2.Leave
+        Private Sub OnLtpdLeave(sender As Object, e As System.EventArgs) Handles txtein2.Leave
             ' Same 0 to 1 clamp as for the first input box.
             If CSng(Me.txtein2.Text) <= 0 Then
                 Me.txtein2.Text = CStr(0.0F)
@@ -41,7 +41,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub AnimateLabelScroll(sender As Object, e As System.EventArgs) Handles txtein3.Leave
+        Private Sub OnAlphaLeave(sender As Object, e As System.EventArgs) Handles txtein3.Leave
             ' Same 0 to 1 clamp as for the first input box.
             If CSng(Me.txtein3.Text) <= 0 Then
                 Me.txtein3.Text = CStr(0.0F)
@@ -52,7 +52,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub AnimateTextScroll(sender As Object, e As System.EventArgs) Handles txtein4.Leave
+        Private Sub OnBetaLeave(sender As Object, e As System.EventArgs) Handles txtein4.Leave
             ' Same 0 to 1 clamp as for the first input box.
             If CSng(Me.txtein4.Text) <= 0 Then
                 Me.txtein4.Text = CStr(0.0F)
@@ -81,7 +81,7 @@ Namespace PMT
             End If
         End Sub
 
-        Private Sub InitializeGridLayout(sender As Object, e As System.EventArgs) Handles MyBase.Load
+        Private Sub OnFormLoad(sender As Object, e As System.EventArgs) Handles MyBase.Load
             Dim formSize As System.Drawing.Size
             Dim itm As System.Windows.Forms.Control
             Dim T As C1.Win.C1FlexGrid.C1FlexGrid

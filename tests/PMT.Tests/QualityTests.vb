@@ -84,8 +84,8 @@ Public Class QualityTests
             Application.DoEvents()
             nc.txtein1.Text = "1.5"
             nc.txtein2.Text = "-2"
-            GetType(PMT.NCForm).GetMethod("AnimateGridScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nc, {nc, EventArgs.Empty})
-            GetType(PMT.NCForm).GetMethod("AnimateScrollBar", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nc, {nc, EventArgs.Empty})
+            GetType(PMT.NCForm).GetMethod("OnAqlLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nc, {nc, EventArgs.Empty})
+            GetType(PMT.NCForm).GetMethod("OnLtpdLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nc, {nc, EventArgs.Empty})
             Assert.Equal("1", nc.txtein1.Text)
             Assert.Equal("0", nc.txtein2.Text)
         End Using
