@@ -53,7 +53,7 @@ Partial Public Class sspol
 
     End Sub
 
-    Private Sub UpdateLayoutState(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDiffSs.CheckedChanged
+    Private Sub OnDiffSsCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDiffSs.CheckedChanged
         Dim holdingCost, setupCost As Single
 
         If chkDiffSs.Checked Then
@@ -63,7 +63,7 @@ Partial Public Class sspol
             If HoldingInput.Text > 0 And SetupInput.Text > 0 And ResultInput.Text > 0 Then
                 holdingCost = CSng(HoldingInput.Text)
                 setupCost = CSng(SetupInput.Text)
-                ' Keeps the demand in the field that RecalculateZoomFactor also writes.
+                ' Keeps the demand in the field that OnResultInputLeave also writes.
                 _floatSetting4 = CSng(ResultInput.Text)
                 ' Economic order quantity is sqrt(2·D·S/H). With D = 1000, S = 50 and H = 2, this
                 ' gives sqrt(50000) ≈ 223.6.
@@ -100,15 +100,15 @@ Partial Public Class sspol
         SyncGridColumnWidths(Nothing, Nothing)
     End Sub
 
-    Private Sub ApplyGridFormat(sender As Object, e As EventArgs) Handles DruckenMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenMenuItem.Click
         fgDrucken(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), ResolveObjectByIndex(2540))
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles ExcelSaveMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelSaveMenuItem.Click
         fgAlsExcelSpeichern(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), ResolveObjectByIndex(2540))
     End Sub
 
-    Private Sub UpdateGridRange(sender As Object, e As EventArgs) Handles KopierenMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles KopierenMenuItem.Click
         Dim rowCount, colCount As Integer
 
         ' Row and column counts come from the grid that opened the context menu. If neither name
@@ -123,7 +123,7 @@ Partial Public Class sspol
         fgKopieren(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub RefreshGridRange(sender As Object, e As EventArgs) Handles TeXFormatMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatMenuItem.Click
         Dim rowCount, colCount As Integer
 
         If ContextMenuStrip1.SourceControl.Name = CStr(ResolveObjectByIndex(20636)) Then
@@ -136,7 +136,7 @@ Partial Public Class sspol
         fgKopierenTex(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub ResetZoomFactor(sender As Object, e As EventArgs) Handles UpperBoundInput.Leave
+    Private Sub OnUpperBoundInputLeave(sender As Object, e As EventArgs) Handles UpperBoundInput.Leave
         ' Val gives 0 for empty or non-numeric text, so those cases are handled here too.
         If Val(UpperBoundInput.Text) = 0 Then
             UpperBoundInput.Scale(0)
@@ -144,7 +144,7 @@ Partial Public Class sspol
         End If
     End Sub
 
-    Private Sub RecalculateZoomFactor(sender As Object, e As EventArgs) Handles ResultInput.Leave
+    Private Sub OnResultInputLeave(sender As Object, e As EventArgs) Handles ResultInput.Leave
         ' A non-positive value leaves the stored demand unchanged.
         If CSng(ResultInput.Text) <= 0 Then
             ResultInput.Scale(0)

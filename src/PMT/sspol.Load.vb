@@ -6,7 +6,7 @@ Partial Public Class sspol
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub ApplyGridFormatting(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Geometry.UiDefaults.ActiveModule = ""
         ConfigureFormControls(Me)

@@ -4,7 +4,7 @@ Namespace PMT
     Partial Public Class sspol
         Inherits Form
 
-        Private Sub BuildPageLayout(sender As Object, e As EventArgs) Handles Button1.Click
+        Private Sub OnCalculateClick(sender As Object, e As EventArgs) Handles Button1.Click
             Dim serviceFactor As Single
             Dim line As String
             Dim expectedShortage As Double

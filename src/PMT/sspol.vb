@@ -6,7 +6,7 @@ Partial Class sspol
     ''' <summary>
     ''' Runs when the Ende menu item is clicked, and closes the form.
     ''' </summary>
-    Private Sub OnFormEvent(sender As Object, e As EventArgs) Handles EndeMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As EventArgs) Handles EndeMenuItem.Click
         CloseForm(Me)
     End Sub
 End Class
