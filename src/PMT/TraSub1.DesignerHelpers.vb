@@ -404,7 +404,7 @@ Partial Public Class Trasub1
         DirectCast(args, KeyPressEventArgs).Handled = value
     End Sub
 
-    Friend Shared Sub RunExternalSetup(target As Object)
+    Friend Shared Sub ConfigureForm(target As Object)
         Global.Helpers.FlexGridHelpers.ConfigureFormControls(target)
     End Sub
 

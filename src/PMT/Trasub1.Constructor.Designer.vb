@@ -42,7 +42,7 @@ Partial Class Trasub1
         GroupBox4.Text = ResourceKeys.CellText.OptionsGroupText
     End Sub
 
-    Private Sub ApplyGridLayout(sender As Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+    Private Sub OnCopyClick(sender As Object, e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
         Dim rowCount As Integer
         Dim colCount As Integer
         If ContextMenuStrip1.SourceControl.Name = GetResourceText(32454) Then
@@ -55,19 +55,19 @@ Partial Class Trasub1
         SetExternalSize(CType(ContextMenuStrip1.SourceControl, C1.Win.C1FlexGrid.C1FlexGrid), rowCount, colCount)
     End Sub
 
-    Private Sub CloseDialog(sender As Object, e As System.EventArgs) Handles EndeToolStripMenuItem.Click
+    Private Sub OnExitClick(sender As Object, e As System.EventArgs) Handles EndeToolStripMenuItem.Click
         Me.Close()
     End Sub
 
-    Private Sub ShowSelectionStatus(sender As Object, e As System.EventArgs) Handles radVollstaendig.CheckedChanged
+    Private Sub OnCompleteCheckedChanged(sender As Object, e As System.EventArgs) Handles radVollstaendig.CheckedChanged
         Button1.Text = GetResourceText(169742)
     End Sub
 
-    Private Sub ShowRowStatus(sender As Object, e As System.EventArgs) Handles radVereinfacht.CheckedChanged
+    Private Sub OnSimplifiedCheckedChanged(sender As Object, e As System.EventArgs) Handles radVereinfacht.CheckedChanged
         Button1.Text = GetResourceText(169742)
     End Sub
 
-    Private Sub RefreshGridSafely(sender As Object, e As System.EventArgs) Handles MyBase.Shown
+    Private Sub OnFormShown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
         Try
             lblaus1.Select()
         Catch ex As Exception

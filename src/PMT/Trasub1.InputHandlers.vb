@@ -5,7 +5,7 @@ Namespace PMT
 Partial Public Class Trasub1
     Inherits Form
 
-    Private Sub OnLoadClicked(sender As Object, e As EventArgs) Handles InputOne.LostFocus
+    Private Sub OnInputOneLostFocus(sender As Object, e As EventArgs) Handles InputOne.LostFocus
         _leftMargin = GetExternalFloatValue(GetTextBoxText(GetEin1Control(Me)))
         If _leftMargin <= 0 Then
             ShowMessageBox(GetResourceText(299206), MsgBoxStyle.Critical, Nothing)
@@ -20,7 +20,7 @@ Partial Public Class Trasub1
         SetButtonText(GetButtonOne(Me), GetResourceText(169742))
     End Sub
 
-    Private Sub OnRefreshClicked(sender As Object, e As EventArgs) Handles InputTwo.LostFocus
+    Private Sub OnInputTwoLostFocus(sender As Object, e As EventArgs) Handles InputTwo.LostFocus
         _heightRatio = GetExternalFloatValue(GetTextBoxText(GetEin2Control(Me)))
         If _heightRatio <= 0 Then
             ShowMessageBox(GetResourceText(299206), MsgBoxStyle.Critical, Nothing)
@@ -33,7 +33,7 @@ Partial Public Class Trasub1
         SetButtonText(GetButtonOne(Me), GetResourceText(169742))
     End Sub
 
-    Private Sub OnExportClicked(sender As Object, e As EventArgs) Handles PufBox.LostFocus
+    Private Sub OnBufferBoxLostFocus(sender As Object, e As EventArgs) Handles PufBox.LostFocus
         _copyCount = CInt(ParseNumericValue(GetTextBoxText(GetPufferBox(Me))))
         ' Negative entries are treated as 0.
         If _copyCount < 0 Then
@@ -53,7 +53,7 @@ Partial Public Class Trasub1
         SetButtonText(GetButtonOne(Me), GetResourceText(169742))
     End Sub
 
-    Private Sub OnCloseClicked(sender As Object, e As EventArgs) Handles ReportOne.LostFocus
+    Private Sub OnReportOneLostFocus(sender As Object, e As EventArgs) Handles ReportOne.LostFocus
         ' A non-positive Rep1 value is set to 0 and focused without a message, unlike the Ein
         ' boxes.
         If GetExternalFloatValue(GetTextBoxText(GetRep1Control(Me))) <= 0 Then
@@ -67,7 +67,7 @@ Partial Public Class Trasub1
         SetButtonText(GetButtonOne(Me), GetResourceText(169742))
     End Sub
 
-    Private Sub OnResetClicked(sender As Object, e As EventArgs) Handles ReportTwo.LostFocus
+    Private Sub OnReportTwoLostFocus(sender As Object, e As EventArgs) Handles ReportTwo.LostFocus
         If GetExternalFloatValue(GetTextBoxText(GetRep2Control(Me))) <= 0 Then
             SetExternalFloatValue(GetRep2Control(Me), 0.0F)
             FocusControl(GetRep2Control(Me))
@@ -124,7 +124,7 @@ Partial Public Class Trasub1
         EndGridUpdate(GetResultGrid(Me))
     End Sub
 
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub OnCalculateClick(sender As Object, e As EventArgs) Handles Button1.Click
         ' The button caption doubles as the form's state. Caption 169742 means the grid is filled
         ' and the caption switches; caption 5418 plus the suffix means the calculation runs and
         ' the caption switches back. Any other caption does nothing.
@@ -144,15 +144,15 @@ Partial Public Class Trasub1
         End If
     End Sub
 
-    Private Sub OnAutoSizeClicked(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+    Private Sub OnExcelSaveClick(sender As Object, e As EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
         ApplyExternalPair(CType(GetContextMenuSourceControl(GetGridContextMenu(Me)), C1FlexGrid), GetResourceText(2540))
     End Sub
 
-    Private Sub OnSettingsClicked(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles DruckenToolStripMenuItem.Click
         ApplyExternalSetting(CType(GetContextMenuSourceControl(GetGridContextMenu(Me)), C1FlexGrid), GetResourceText(2540))
     End Sub
 
-    Private Sub ApplyGridStyle(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+    Private Sub OnTexCopyClick(sender As Object, e As EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
         Dim RowCount As Int32
         Dim ColCount As Int32
 

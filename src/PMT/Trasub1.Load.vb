@@ -2,13 +2,13 @@ Namespace PMT
 Partial Class Trasub1
     Inherits System.Windows.Forms.Form
 
-    Private Sub ApplyFormLayout(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub OnFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim lb As Integer
         Dim x As Control
         Dim rg As C1.Win.C1FlexGrid.CellRange
 
         Geometry.UiDefaults.ActiveFormName = ""
-        RunExternalSetup(Me)
+        ConfigureForm(Me)
         If Geometry.UiDefaults.StartMaximized Then
             WindowState = FormWindowState.Maximized
         End If

@@ -15,7 +15,7 @@ Namespace PMT
             ' The rounded count from the text box drives only the pattern drawing. Grid sizing
             ' below uses _columnCount2 instead.
             _copyCount = CInt(ParseNumericValue(GetTextBoxText(GetPufferBox(Me))))
-            DrawPattern(_copyCount)
+            BuildTransitionTable(_copyCount)
             ClearGridCells(GetMainGrid(Me), ClearFlags.Style)
 
             headerGrid = CType(GetMainGrid(Me), C1FlexGrid)

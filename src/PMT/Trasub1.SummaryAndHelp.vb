@@ -64,7 +64,7 @@ Partial Public Class Trasub1
         End If
     End Sub
 
-    Private Sub OnGridKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub HandleZoomKeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         Dim ts As Single
         Dim ziffer As Char
 

@@ -7,7 +7,7 @@ Partial Public Class Trasub1
     ''' states each, labelled, then filled by the simplified or the complete model. If neither
     ''' option is checked, the grid is only sized and labelled.
     ''' </summary>
-    Private Sub DrawPattern(ByVal bufferSize As Integer)
+    Private Sub BuildTransitionTable(ByVal bufferSize As Integer)
 
         Dim i As Integer
         Dim col As Integer
