@@ -28,7 +28,7 @@ Partial Public Class ZeitReih
         Return form.WertPeriodenzuordnungToolStripMenuItem
     End Function
 
-    Friend Shared Function GetRetrievedValue(form As ZeitReih) As ErrorProvider
+    Friend Shared Function GetErrorProvider(form As ZeitReih) As ErrorProvider
         Return form.ErrorProvider1
     End Function
 
@@ -51,7 +51,7 @@ Partial Public Class ZeitReih
     ''' <summary>
     ''' The form's tool tip, which the load gives the window box's hint.
     ''' </summary>
-    Friend Shared Function CallTimeSeriesMethod(form As ZeitReih) As ToolTip
+    Friend Shared Function GetToolTip(form As ZeitReih) As ToolTip
         Return form.ToolTip1
     End Function
 

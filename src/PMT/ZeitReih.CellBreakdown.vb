@@ -124,7 +124,7 @@ Partial Public Class ZeitReih
     End Sub
 
 
-    Private Sub HandleRowColChanged(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles Ergeb.BeforeEdit
+    Private Sub OnGridBeforeEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles Ergeb.BeforeEdit
         ' A ScrollOffset of -1 makes the grid read-only.
         If ScrollOffset = -1 Then
             Ergeb.AllowEditing = False

@@ -17,7 +17,7 @@ Partial Public Class ZeitReih
 
 
 #Region "Prozeduren - Form"
-	Private Sub UpdateDisplay(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPBox.Leave
+	Private Sub ValidatePointCount(ByVal sender As Object, ByVal e As System.EventArgs) Handles NPBox.Leave
 		Dim minPoints As Integer
 
 		' An empty window box falls back to a minimum of 10 points; otherwise at least two windows
@@ -57,7 +57,7 @@ Partial Public Class ZeitReih
 		bild0()
 	End Sub
 
-	Private Sub UpdateRowLimits(ByVal sender As Object, ByVal e As System.EventArgs) Handles NTBox.Leave
+	Private Sub ValidateWindowSize(ByVal sender As Object, ByVal e As System.EventArgs) Handles NTBox.Leave
 		' Only window sizes 4 and 12 are taken; any other value leaves WindowSize as it was and
 		' sets _selectedIndex to 0.
 		Select Case CInt(NTBox.Text)
@@ -141,14 +141,14 @@ Partial Public Class ZeitReih
 		printer.PrintChart(PS)
 	End Sub
 
-	Private Sub OnSaveClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
+	Private Sub OnSaveImageClick(sender As Object, e As EventArgs) Handles BildSpeichernToolStripMenuItem.Click
 		FlexchartSpeichern()
 	End Sub
-	Private Sub OnCopyClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
+	Private Sub OnCopyImageClick(sender As Object, e As EventArgs) Handles BildKopierenToolStripMenuItem.Click
 		FlexchartClipboard()
 	End Sub
 
-	Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
+	Private Sub OnPrintImageClick(sender As Object, e As EventArgs) Handles BildDruckenToolStripMenuItem.Click
 		FlexchartDrucken()
 	End Sub
 #End Region
@@ -217,15 +217,15 @@ Partial Public Class ZeitReih
 #End Region
 
 #Region "Prozeduren - FlexGrid"
-	Private Sub OnGridRefresh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
+	Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DruckenToolStripMenuItem.Click
 		Call PrintGridReport(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "ZeitReih_")
 	End Sub
 
-	Private Sub OnGridReset(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
+	Private Sub OnExcelSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelDateiSpeichernToolStripMenuItem.Click
 		Call ExportGridToFile(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), "ZeitReih_")
 	End Sub
 
-	Private Sub ApplyGridSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
+	Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KopierenToolStripMenuItem.Click
 		Dim iZeileR As Int32
 		Dim iZelleC As Int32
 		' The row and column counts stay 0 unless the menu was opened on Ergeb.
@@ -236,7 +236,7 @@ Partial Public Class ZeitReih
 		Call fgKopieren(CType(ContextMenuStrip1.SourceControl, C1FlexGrid), iZeileR, iZelleC)
 	End Sub
 
-	Private Sub ApplyGridValues(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
+	Private Sub OnTexCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TeXFormatInsClipboardToolStripMenuItem.Click
 		Dim iZeileR As Int32
 		Dim iZelleC As Int32
 		If ContextMenuStrip1.SourceControl.Name = "Ergeb" Then

@@ -24,16 +24,16 @@ Partial Public Class ZeitReih
             Next a
         End With
     End Sub
-    Private Sub OnFirstViewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
-        RenderSeries(1)
+    Private Sub OnExample1Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel1ToolStripMenuItem.Click
+        LoadExample(1)
     End Sub
-    Private Sub OnSecondViewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
-        RenderSeries(2)
+    Private Sub OnExample2Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel2ToolStripMenuItem.Click
+        LoadExample(2)
     End Sub
-    Private Sub OnThirdViewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
-        RenderSeries(3)
+    Private Sub OnExample3Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Beispiel3ToolStripMenuItem.Click
+        LoadExample(3)
     End Sub
-    Private Sub RefreshChart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub OnCalculateClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim x As Integer
         Dim TxtGr, TxtSgn, TxtN, TxtBk As String
         Dim SumSgn As Single

@@ -4,7 +4,7 @@ Namespace PMT
 Partial Public Class ZeitReih
     Inherits System.Windows.Forms.Form
 
-    Private Sub ApplyLayoutOnLoad(a As Object, b As EventArgs) Handles Me.Load
+    Private Sub OnFormLoad(a As Object, b As EventArgs) Handles Me.Load
 
         Dim i As Integer
         Dim c As Control
@@ -26,7 +26,7 @@ Partial Public Class ZeitReih
         End If
 
         Me.KeyPreview = True
-        SetControlToolTip(CallTimeSeriesMethod(Me), NTBox, BoxInt(309542))
+        SetControlToolTip(GetToolTip(Me), NTBox, BoxInt(309542))
         NTBox.Text = BoxInt(2200)
 
         grid = Ergeb
@@ -84,7 +84,7 @@ Partial Public Class ZeitReih
             OptionenToolStripMenuItem.Enabled = False
         End If
 
-        RenderSeries(1)
+        LoadExample(1)
 
         menuBar = MenuStrip1
         menuBar.Font = New Font(menuBar.Font.Name, Geometry.UiDefaults.Scale10, menuBar.Font.Style, menuBar.Font.Unit)
@@ -141,12 +141,12 @@ Partial Public Class ZeitReih
 
         ' Clears any earlier error first, so an error icon reflects only the most recent rejected
         ' key.
-        GetRetrievedValue(Me).SetError(CType(sender, Control), "")
+        GetErrorProvider(Me).SetError(CType(sender, Control), "")
 
         ' Or and And do not short-circuit, so both late-bound CallByName calls on the sender run
         ' on every key, even digits. The separator key passes only when that lookup returns -1.
         If Not (Char.IsDigit(e.KeyChar) Or Char.IsControl(e.KeyChar) Or (e.KeyChar = Geometry.UiDefaults.DefaultValue And CallByName(CallByName(sender, BoxInt(2510), CallType.Get), BoxInt(2522), CallType.Method, Geometry.UiDefaults.DefaultValue) = -1)) Then
-            GetRetrievedValue(Me).SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
+            GetErrorProvider(Me).SetError(CType(sender, Control), Localization.SharedState.OkOnly2)
             ' Marking the event handled drops the character before it reaches the text box.
             e.Handled = True
         End If

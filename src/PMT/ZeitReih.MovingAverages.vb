@@ -7,7 +7,7 @@ Namespace PMT
 Partial Public Class ZeitReih
     Inherits System.Windows.Forms.Form
 
-    Private Sub RenderSeries(ByVal series As Integer)
+    Private Sub LoadExample(ByVal series As Integer)
 
         ' Suspends repainting until EndUpdate, so the grid is not redrawn for every cell.
         Ergeb.BeginUpdate()

@@ -116,7 +116,7 @@ Partial Public Class ZeitReih
         End If
     End Sub
 
-    Private Sub HandleGridKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub HandleZoomKeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim i As Single
         Dim Tas As Char
 

@@ -60,7 +60,7 @@ Partial Public Class ZeitReih
         Me.DruckenToolStripMenuItem.Text = SharedState.PrintText
     End Sub
 
-    Private Sub RefreshGridFont(sender As Object, e As EventArgs) Handles SchriftKleinerToolStripMenuItem.Click
+    Private Sub ShrinkGridFont(sender As Object, e As EventArgs) Handles SchriftKleinerToolStripMenuItem.Click
         Dim fontSize As Single
         If UiDefaults.showHelpHints Then
             With Me.Ergeb
@@ -74,7 +74,7 @@ Partial Public Class ZeitReih
         End If
     End Sub
 
-    Private Sub SetGridEnabled(sender As Object, e As EventArgs) Handles EinzelwerteToolStripMenuItem.Click
+    Private Sub OnSingleValuesClick(sender As Object, e As EventArgs) Handles EinzelwerteToolStripMenuItem.Click
         ' These two options stay opposite: mapping is checked exactly when single values is not.
         If Not Me.EinzelwerteToolStripMenuItem.Checked Then
             Me.WertPeriodenzuordnungToolStripMenuItem.Checked = True
@@ -83,7 +83,7 @@ Partial Public Class ZeitReih
         End If
     End Sub
 
-    Private Sub ApplyGridState(sender As Object, e As EventArgs) Handles WertPeriodenzuordnungToolStripMenuItem.Click
+    Private Sub OnValuePeriodMappingClick(sender As Object, e As EventArgs) Handles WertPeriodenzuordnungToolStripMenuItem.Click
         If Not Me.WertPeriodenzuordnungToolStripMenuItem.Checked Then
             Me.EinzelwerteToolStripMenuItem.Checked = True
         Else
