@@ -50,9 +50,9 @@ Namespace PMT
             ' The canvas is 200 larger than the bar area in both directions, leaving room for the
             ' axes, the scale and the legend: 1800 by 1200 for 10 activities. Each dimension is
             ' written twice.
-            svgSize = CStr(CStr(GetResourceByIndex(22460)) & CallByName(chartWidth + 200, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
+            svgSize = CStr(GetResourceByIndex(22460)) & CallByName(chartWidth + 200, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                            CStr(GetResourceByIndex(22480)) & (chartHeight + 200).ToString() & CStr(GetResourceByIndex(22504)) &
-                           (chartWidth + 200).ToString() & "" & CStr(GetResourceByIndex(2248)) & (chartHeight + 200).ToString() & CStr(GetResourceByIndex(22538)))
+                           (chartWidth + 200).ToString() & "" & CStr(GetResourceByIndex(2248)) & (chartHeight + 200).ToString() & CStr(GetResourceByIndex(22538))
             svgFooter = CStr(GetResourceByIndex(22546))
 
             ' SVG paints in document order, so later pieces cover earlier ones. The header parts
@@ -85,14 +85,14 @@ Namespace PMT
             ' The two branches differ only in the opacity value: a dirty schedule uses 80 percent
             ' of FlexGridHelpers.Opacity.
             If _isDirty Then
-                line = CStr(CStr(GetResourceByIndex(23020)) &
+                line = CStr(GetResourceByIndex(23020)) &
                             CallByName(Global.Helpers.FlexGridHelpers.Opacity * 0.8, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                            CStr(GetResourceByIndex(23064)))
+                            CStr(GetResourceByIndex(23064))
                 svg = svg & CStr(GetResourceByIndex(2424)) & line
             Else
-                line = CStr(CStr(GetResourceByIndex(23020)) &
+                line = CStr(GetResourceByIndex(23020)) &
                             CallByName(Global.Helpers.FlexGridHelpers.Opacity, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                            CStr(GetResourceByIndex(23064)))
+                            CStr(GetResourceByIndex(23064))
                 svg = svg & CStr(GetResourceByIndex(2424)) & line
             End If
 
@@ -120,7 +120,7 @@ Namespace PMT
                 ' 10 free above and below within its 200 to 300 row.
                 barTop = CSng((idx + 1 - 0.9) / _activityCount * chartHeight)
                 barHeight = (CSng((idx + 1 - 0.1) / _activityCount * chartHeight) - barTop) * 1.0F
-                line = CStr(CStr(GetResourceByIndex(23096)) & label & CStr(GetResourceByIndex(23124)) &
+                line = CStr(GetResourceByIndex(23096)) & label & CStr(GetResourceByIndex(23124)) &
                             CallByName(startX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                             CStr(GetResourceByIndex(23200)) &
                             CallByName(barTop, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
@@ -128,7 +128,7 @@ Namespace PMT
                             CallByName(endX - startX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                             CStr(GetResourceByIndex(22480)) &
                             CallByName(barHeight, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                            CStr(GetResourceByIndex(23236)))
+                            CStr(GetResourceByIndex(23236))
                 svg = svg & CStr(GetResourceByIndex(2424)) & line
 
                 centerX = (endX + startX) / 2.0F
@@ -155,18 +155,18 @@ Namespace PMT
                 ' A zero-length activity still gets a zero-width bar but no text.
                 If endX > startX Then
                     textY += 12.0F
-                    line = CStr(CStr(GetResourceByIndex(23254)) &
+                    line = CStr(GetResourceByIndex(23254)) &
                                 CallByName(centerX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                                 CStr(GetResourceByIndex(23200)) &
                                 CallByName(textY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                                CStr(GetResourceByIndex(23280)) & usageText & CStr(GetResourceByIndex(23496)))
+                                CStr(GetResourceByIndex(23280)) & usageText & CStr(GetResourceByIndex(23496))
                     svg = svg & CStr(GetResourceByIndex(2424)) & line
                 End If
             Next
 
-            line = CStr(CStr(GetResourceByIndex(23544)) &
+            line = CStr(GetResourceByIndex(23544)) &
                         CallByName((_activityCount + 1) * rowHeight, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                        CStr(GetResourceByIndex(23684)))
+                        CStr(GetResourceByIndex(23684))
             svg = svg & CStr(GetResourceByIndex(2424)) & line
 
             ' activity axis
@@ -180,22 +180,22 @@ Namespace PMT
                 ' number is written. The gridline below sits at idx * rowHeight, the row's top
                 ' edge.
                 rowY = CSng((idx + 0.5) / _activityCount * chartHeight)
-                line = CStr(CStr(GetResourceByIndex(23254)) &
+                line = CStr(GetResourceByIndex(23254)) &
                             CallByName(numberX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                             CStr(GetResourceByIndex(23200)) &
                             CallByName(rowY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                            CStr(GetResourceByIndex(23754)) & idx.ToString() & CStr(GetResourceByIndex(23496)))
+                            CStr(GetResourceByIndex(23754)) & idx.ToString() & CStr(GetResourceByIndex(23496))
                 svg = svg & CStr(GetResourceByIndex(2424)) & line
                 rowY = CSng(idx / _activityCount * chartHeight)
-                line = CStr(CStr(GetResourceByIndex(23864)) & labelX.ToString(CStr(GetResourceByIndex(2254))) & CStr(GetResourceByIndex(23950)) &
+                line = CStr(GetResourceByIndex(23864)) & labelX.ToString(CStr(GetResourceByIndex(2254))) & CStr(GetResourceByIndex(23950)) &
                             CallByName(rowY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                             CStr(GetResourceByIndex(23966)) &
                             CallByName(rowY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                            CStr(GetResourceByIndex(24000)))
+                            CStr(GetResourceByIndex(24000))
                 svg = svg & CStr(GetResourceByIndex(2424)) & line
             Next
 
-            line = CStr(CStr(GetResourceByIndex(23254)) &
+            line = CStr(GetResourceByIndex(23254)) &
                         CallByName(axisLabelX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(23200)) &
                         CallByName(axisLabelY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
@@ -203,25 +203,25 @@ Namespace PMT
                         CallByName(axisLabelX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(2248)) &
                         CallByName(axisLabelY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                        CStr(GetResourceByIndex(120822)) & CStr(GetResourceByIndex(183640)) & CStr(GetResourceByIndex(23496)))
+                        CStr(GetResourceByIndex(120822)) & CStr(GetResourceByIndex(183640)) & CStr(GetResourceByIndex(23496))
             svg = svg & CStr(GetResourceByIndex(2424)) & line
 
             ' time axis
-            line = CStr(CStr(GetResourceByIndex(24212)) &
+            line = CStr(GetResourceByIndex(24212)) &
                         CallByName((_activityCount + 1) * rowHeight, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(24320)) &
                         CallByName(chartWidth + 150, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(24336)) &
                         CallByName((_activityCount + 1) * rowHeight, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                        CStr(GetResourceByIndex(23684)))
+                        CStr(GetResourceByIndex(23684))
             svg = svg & CStr(GetResourceByIndex(2424)) & line
 
             ' With the default sizes the title x is 100 + 1600 / 2 = 900, the middle of the axis.
-            line = CStr(CStr(GetResourceByIndex(23254)) &
+            line = CStr(GetResourceByIndex(23254)) &
                         CallByName(leftMargin + chartWidth / 2.0F, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(23200)) &
                         CallByName((_activityCount + 1) * rowHeight + 70, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                        CStr(GetResourceByIndex(24352)))
+                        CStr(GetResourceByIndex(24352))
             svg = svg & CStr(GetResourceByIndex(2424)) & line
 
             ' Up to a makespan of 30, every time unit is labelled; beyond that, only multiples of
@@ -229,19 +229,19 @@ Namespace PMT
             For idx = 1 To makespan
                 If makespan <= 30 OrElse idx Mod 5 = 0 Then
                     tickX = CSng(idx / makespan * chartWidth)
-                    line = CStr(CStr(GetResourceByIndex(23254)) &
+                    line = CStr(GetResourceByIndex(23254)) &
                                 CallByName(leftMargin + tickX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                                 CStr(GetResourceByIndex(23200)) &
                                 CallByName((_activityCount + 1) * rowHeight + 40, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                                CStr(GetResourceByIndex(24600)) & idx.ToString() & CStr(GetResourceByIndex(23496)))
+                                CStr(GetResourceByIndex(24600)) & idx.ToString() & CStr(GetResourceByIndex(23496))
                     svg = svg & CStr(GetResourceByIndex(2424)) & line
-                    line = CStr(CStr(GetResourceByIndex(24816)) &
+                    line = CStr(GetResourceByIndex(24816)) &
                                 CallByName(leftMargin + tickX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                                 CStr(GetResourceByIndex(24902)) &
                                 CallByName(leftMargin + tickX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                                 CStr(GetResourceByIndex(24336)) &
                                 CallByName((_activityCount + 1) * rowHeight + 10, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                                CStr(GetResourceByIndex(24934)))
+                                CStr(GetResourceByIndex(24934))
                     svg = svg & CStr(GetResourceByIndex(2424)) & line
                 End If
             Next
@@ -260,13 +260,13 @@ Namespace PMT
             ' Uses the same vertical scale as the profile: the value ActivityStarts returns for
             ' the current step becomes a horizontal line ending at the right edge of the bars.
             stepY = CSng(bottomY - ActivityStarts(_currentStep) / maxUsage * profileHeight)
-            line = CStr(CStr(GetResourceByIndex(183658)) &
+            line = CStr(GetResourceByIndex(183658)) &
                         CallByName(stepY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(24320)) &
                         CallByName(chartWidth + leftMargin, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(24336)) &
                         CallByName(stepY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                        CStr(GetResourceByIndex(24934)))
+                        CStr(GetResourceByIndex(24934))
             svg = svg & CStr(GetResourceByIndex(2424)) & line
 
             lastX = leftMargin
@@ -278,10 +278,10 @@ Namespace PMT
                 ' The first point starts the path with the GetResourceByIndex(174320) text; later
                 ' points append with GetResourceByIndex(174350).
                 If idx = 1 Then
-                    line = CStr(CStr(GetResourceByIndex(174320)) &
+                    line = CStr(GetResourceByIndex(174320)) &
                                 CallByName(pointX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                                 CStr(GetResourceByIndex(2248)) &
-                                CallByName(pointY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture))
+                                CallByName(pointY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture)
                 Else
                     line = CStr(line & CStr(GetResourceByIndex(174350)) &
                                 CallByName(pointX, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
@@ -311,14 +311,14 @@ Namespace PMT
                 ' profileHeight of 500, label 1 is at bottomY - 62.5 and its gridline at bottomY -
                 ' 125.
                 gridY = CSng(bottomY - (idx - 1 + 0.5) / maxUsage * profileHeight)
-                line = CStr(CStr(GetResourceByIndex(23254)) &
+                line = CStr(GetResourceByIndex(23254)) &
                             CStr(leftMargin + 30.0F + CDbl(chartWidth.ToString(CStr(GetResourceByIndex(2254))))) &
                             CStr(GetResourceByIndex(23200)) &
                             CallByName(gridY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                            CStr(GetResourceByIndex(24600)) & idx.ToString() & CStr(GetResourceByIndex(23496)))
+                            CStr(GetResourceByIndex(24600)) & idx.ToString() & CStr(GetResourceByIndex(23496))
                 svg = svg & CStr(GetResourceByIndex(2424)) & line
                 gridY = CSng(bottomY - idx / maxUsage * profileHeight)
-                line = CStr(CStr(GetResourceByIndex(23864)) &
+                line = CStr(GetResourceByIndex(23864)) &
                             CStr(leftMargin + CDbl(chartWidth.ToString(CStr(GetResourceByIndex(2254))))) &
                             CStr(GetResourceByIndex(23950)) &
                             CallByName(gridY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
@@ -326,21 +326,21 @@ Namespace PMT
                             (leftMargin + 20.0F + CDbl(chartWidth.ToString(CStr(GetResourceByIndex(2254))))) &
                             CStr(GetResourceByIndex(24336)) &
                             CallByName(gridY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                            CStr(GetResourceByIndex(24000)))
+                            CStr(GetResourceByIndex(24000))
                 svg = svg & CStr(GetResourceByIndex(2424)) & line
             Next
 
             ' legend
             legendY = CSng(bottomY - profileHeight / 2 - 60)
             ' The legend sits 80 right of the bars and 60 above the profile's mid-height.
-            line = CStr(CStr(GetResourceByIndex(183980)) &
+            line = CStr(GetResourceByIndex(183980)) &
                         CallByName(leftMargin + chartWidth + 80.0F, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(2248)) &
                         CallByName(legendY, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                        CStr(GetResourceByIndex(184250)) & CStr(GetResourceByIndex(4770)) & CStr(GetResourceByIndex(23496)))
+                        CStr(GetResourceByIndex(184250)) & CStr(GetResourceByIndex(4770)) & CStr(GetResourceByIndex(23496))
             svg = svg & CStr(GetResourceByIndex(2424)) & line
 
-            line = CStr(CStr(GetResourceByIndex(173732)) &
+            line = CStr(GetResourceByIndex(173732)) &
                         CallByName(leftMargin + chartWidth, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(24336)) &
                         CallByName(bottomY - profileHeight, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
@@ -348,7 +348,7 @@ Namespace PMT
                         CallByName(leftMargin + chartWidth, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
                         CStr(GetResourceByIndex(23950)) &
                         CallByName((_activityCount + 1) * rowHeight, CStr(GetResourceByIndex(25878)), CallType.Get, Global.Helpers.FlexGridHelpers.Culture) &
-                        CStr(GetResourceByIndex(23684)))
+                        CStr(GetResourceByIndex(23684))
             svg = svg & CStr(GetResourceByIndex(2424)) & line
 
             svg = svg & CStr(GetResourceByIndex(2424)) & svgFooter
