@@ -122,8 +122,8 @@ Namespace PMT
                 SetProviderError(GetErrorProvider(Me), GetGlsys(Me), "")
                 Try
                     Dim value As Single = ParseFloat(GetControlText(GetGridEditor(GetGlsys(Me))))
-                    ' A negative value leaves the stored value unchanged without cancelling the
-                    ' edit.
+                    ' A negative value is refused like text that is no number, so the cell keeps
+                    ' the stored value.
                     If value >= 0.0F Then
                         ' The column numbers map to the same arrays that ConfigureGrid writes into
                         ' those columns.
@@ -135,6 +135,10 @@ Namespace PMT
                             Case 3
                                 _cellOffsets(GetValidateEditRow(e)) = value
                         End Select
+                    Else
+                        SetProviderError(GetErrorProvider(Me), GetGlsys(Me), Localization.SharedState.OkOnly2)
+                        SetControlText(GetGridEditor(GetGlsys(Me)), "")
+                        SetValidateEditCancel(e, True)
                     End If
                 Catch ex As Exception
                     SetProviderError(GetErrorProvider(Me), GetGlsys(Me), Localization.SharedState.OkOnly2)

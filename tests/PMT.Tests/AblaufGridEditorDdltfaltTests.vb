@@ -50,6 +50,27 @@ Public Class AblaufGridEditorDdltfaltTests
         End Try
     End Sub
 
+    ' A negative processing time is refused like any other bad entry: the cell keeps the 5 that
+    ' the schedule uses, instead of showing -2 over a stored 5.
+    <Fact>
+    Public Sub NegativeEntryIsRefusedAndTheCellKeepsTheStoredValue()
+        Dim f = Open(Of PMT.Ablauf)(AddressOf Helpers.FlexGridHelpers.GetSchedule)
+        Try
+            f.Beispiel2ToolStripMenuItem.PerformClick()
+            f.glsys.StartEditing(1, 1)
+            f.glsys.Editor.Text = "5"
+            f.glsys.FinishEditing()
+            f.glsys.StartEditing(1, 1)
+            f.glsys.Editor.Text = "-2"
+            Assert.False(f.glsys.FinishEditing())
+            f.glsys.FinishEditing(True)
+            Assert.Equal("5", CStr(f.glsys(1, 1)))
+            Assert.Equal(5.0F, DirectCast(Field(f, "_cellHeights"), Single())(1))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ' ---- GridEditorForm ----
 
     ' Two stations of rate 12 with one buffer place: X = 12 * 2/3 = 8. The margin 12 is above the
