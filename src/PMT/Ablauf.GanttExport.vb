@@ -68,7 +68,7 @@ Partial Public Class Ablauf
     Public Sub POMsaveImageAs()
         Dim saveFD As New SaveFileDialog()
         Dim format As ImageFormat
-        saveFD.Filter = "BMP (*.bmp)|*.bmp|JPEG (*.jpg)|*.jpg|PNG (*.png)|*.png|TIFF (*.tiff)|*.tiff|PDF (*.PDF)|*.pdf"
+        saveFD.Filter = "BMP (*.bmp)|*.bmp|JPEG (*.jpg)|*.jpg|PNG (*.png)|*.png|TIFF (*.tiff)|*.tiff|EMF (*.emf)|*.emf"
         saveFD.DefaultExt = ""
         saveFD.FileName = ""
         saveFD.OverwritePrompt = True
