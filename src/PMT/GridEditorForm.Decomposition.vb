@@ -180,10 +180,10 @@ Partial Public Class GridEditorForm
             N3ncolCad.AddItem(itemText)
             itemText = SharedState.IndentText & GetResourceObject(70816) & Format(rate, GetResourceObject(42464))
             N3ncolCad.AddItem(itemText)
-        Loop While Math.Abs(ku - rate) >= tolerance
+        Loop While Math.Abs(ku - rate) >= tolerance AndAlso iteration < 1000
 
-        ' The two estimates differ by less than the tolerance here, and the smaller one is kept as
-        ' the result.
+        ' The two estimates differ by less than the tolerance here (or 1000 passes have run), and
+        ' the smaller one is kept as the result.
         If ku > rate Then
             ku = rate
         End If

@@ -27,7 +27,7 @@ Namespace PMT
             limitValue = 0
             ' This tolerance is absolute, not relative. At 128 and above, one Single step (about
             ' 0.0000153) is larger than it, so for values that large the loop ends only when
-            ' limitValue and estimate are exactly equal.
+            ' limitValue and estimate are exactly equal, or after 1000 passes.
             tolerance = 0.00001F
             ' _lowerBounds(1) and _marginsTop(2) through _marginsTop(SeriesCount) are seeded from
             ' the stage weights. The forward pass never writes _lowerBounds(1), and the backward
@@ -38,8 +38,8 @@ Namespace PMT
                 _marginsTop(idx) = SeriesWeights(idx)
             Next
             iteration = 0
-            ' Only the convergence test at the bottom ends this loop, or a single pass when there
-            ' are only two stages (no estimate is formed then). No iteration count is checked.
+            ' Only the convergence test at the bottom or 1000 passes end this loop, or a single
+            ' pass when there are only two stages (no estimate is formed then).
             Do
                 iteration = iteration + 1
                 ' The header row of each pass shows the pass number and is drawn white on black.
@@ -195,7 +195,7 @@ Namespace PMT
                 AddGridItem(GetList1(Me), line)
                 line = CStr(ConcatThreeStrings(ResourceKeys.CellText.Indent, GetResourceObject(70816), FormatValue(estimate, GetResourceObject(42464))))
                 AddGridItem(GetList1(Me), line)
-            Loop While SeriesCount > 2 AndAlso AbsoluteValue(limitValue - estimate) >= tolerance
+            Loop While SeriesCount > 2 AndAlso AbsoluteValue(limitValue - estimate) >= tolerance AndAlso iteration < 1000
 
             ' The result is clamped so it never exceeds the final backward estimate; the smaller
             ' of the two is kept. With two stages there is no estimate, so nothing is clamped.

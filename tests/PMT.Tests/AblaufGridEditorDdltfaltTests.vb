@@ -101,6 +101,39 @@ Public Class AblaufGridEditorDdltfaltTests
         End Try
     End Sub
 
+    ' Three stations of rate 100 with two buffer places: the two throughput estimates settle two
+    ' Single steps (0.000015) apart, above the tolerance 0.00001, and never meet. Should the
+    ' calculation not end, a watchdog makes the first rate NaN after 30 s, which ends every loop,
+    ' so the click returns.
+    <Fact>
+    Public Sub FlowLineCalculationEndsWhenTheEstimatesNeverMeet()
+        Dim goOn As Threading.ThreadExceptionEventHandler = Sub(s, e)
+                                                            End Sub
+        AddHandler Application.ThreadException, goOn
+        Dim f As PMT.GridEditorForm
+        Try
+            f = Open(Of PMT.GridEditorForm)(AddressOf Helpers.FlexGridHelpers.GetFlmm1Bl)
+        Finally
+            RemoveHandler Application.ThreadException, goOn
+        End Try
+        Try
+            f.glsys(2, 1) = "2"
+            f.glsys(2, 2) = "100"
+            f.NPbox.Text = "3"
+            LeaveBox(f.NPbox)
+            Dim hung = False
+            Using watchdog As New Threading.Timer(Sub(o)
+                                                      hung = True
+                                                      DirectCast(Field(f, "SeriesWeights"), Single())(1) = Single.NaN
+                                                  End Sub, Nothing, 30000, Threading.Timeout.Infinite)
+                f.Button1.PerformClick()
+            End Using
+            Assert.False(hung)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ' ---- DDLTFALT ----
 
     ' Lead time 1 period; demand a period 1 or 1 (0.5 each), i.e. always 1. Both entries count at
