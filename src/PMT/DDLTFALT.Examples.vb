@@ -111,13 +111,13 @@ Partial Public Class DDLTFALT
             SetGridCell(GetProbabilityGrid(Me), 5, 1, FormatValue(0.05, LookupResource(5492)))
         End If
 
-        ' This branch never calls SetRowCount, so both tables keep the row counts they already
-        ' had.
         If mode = 4 Then
             SetTextBoxText(GetMLControl(Me), LookupResource(28086))
             _inputCount = 1
+            SetRowCount(GetGridRows(GetLeftProbabilityGrid(Me)), _inputCount + 1)
             SetTextBoxText(GetMRControl(Me), LookupResource(42264))
             CurrentStep = 13
+            SetRowCount(GetGridRows(GetProbabilityGrid(Me)), CurrentStep + 1)
 
             SetGridCell(GetLeftProbabilityGrid(Me), 1, 0, LookupResource(28086))
             SetGridCell(GetLeftProbabilityGrid(Me), 1, 1, FormatValue(1.0, LookupResource(6982)))

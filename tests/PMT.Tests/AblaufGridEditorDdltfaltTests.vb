@@ -159,4 +159,20 @@ Public Class AblaufGridEditorDdltfaltTests
         End Try
     End Sub
 
+    ' Mode 4 after mode 2 (a demand table of four rows): the demand table is sized for its
+    ' thirteen entries and the lead-time table for its one, instead of writing past row 3.
+    <Fact>
+    Public Sub Example4AfterExample2FillsAllThirteenRows()
+        Dim f = Open(Of PMT.DDLTFALT)(AddressOf Helpers.FlexGridHelpers.GetDdlTfalt)
+        Try
+            f.Beispiel2ToolStripMenuItem.PerformClick()
+            Dim loadExample = GetType(PMT.DDLTFALT).GetMethod("LoadExample", BindingFlags.NonPublic Or BindingFlags.Instance)
+            loadExample.Invoke(f, New Object() {4})
+            Assert.Equal(14, f.fgProb.Rows.Count)
+            Assert.Equal(2, f.fgProbL.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
 End Class
