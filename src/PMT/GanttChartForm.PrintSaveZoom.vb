@@ -249,8 +249,9 @@ Partial Public Class GanttChartForm
 
         neueHoehe = GetControlHeight(GetPomGantt(Me))
 
-        ' While _scaleFactor is 0 or less, nothing is rescaled and the field stays unchanged.
-        If _scaleFactor > 0 Then
+        ' While _scaleFactor is 0 or less, nothing is rescaled and the field stays unchanged. A
+        ' height of 0 (the form minimized) is skipped too, so the base is not lost.
+        If _scaleFactor > 0 And neueHoehe > 0 Then
             zoomfaktor = neueHoehe / _scaleFactor 'Aktueller Faktor (zoomfaktor) zur Schablone
 
             Dim gantt As Object = GetPomGantt(Me)

@@ -93,6 +93,24 @@ Public Class SchedulingTests
         f.Close()
     End Sub
 
+    ' Minimizing the NEH screen leaves its chart 0 high (done here by hand: Xvfb has no window
+    ' manager to minimize); restored, the chart's fonts still grow with a taller window.
+    <Fact>
+    Public Sub NehChartFontsStillScaleAfterMinimize()
+        TestApp.StartWithoutArguments()
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetNeh(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.GanttChartForm)
+        f.Show()
+        Application.DoEvents()
+        f.PomGantt1.Dock = DockStyle.None
+        f.PomGantt1.Height = 0
+        f.PomGantt1.Dock = DockStyle.Fill
+        Dim before = f.PomGantt1.Defaults.Operation.CaptionFont.Size
+        f.Height += 200
+        Application.DoEvents()
+        Assert.True(f.PomGantt1.Defaults.Operation.CaptionFont.Size > before)
+        f.Close()
+    End Sub
+
     ' The same example on the NEH screen without perturbation gives the same order and makespan.
     <Fact>
     Public Sub NehWithoutPerturbationInsertsJobsOneAClick()
