@@ -54,6 +54,8 @@ Namespace PMT
             Dim hasFactors As Boolean
             Dim nodeName As String
             Dim factorName As String
+            Dim previousOrders As Integer = _fixedRows
+            Dim previousMachines As Integer = _rowCount
 
             xmlDoc = New XmlDocument()
 
@@ -90,6 +92,16 @@ Namespace PMT
             xnode = DirectCast(SelectXmlNode(GetDocumentElement(xmlDoc), GetLookupItem(203656)), XmlNode)
             _rowCount = ParseStringToInt(GetXmlNodeInnerText(xnode))
             SetTextBoxText(GetMachinesControl(Me), IntToText(_rowCount))
+
+            ' Values and ColumnFactors hold at most 10 machines and 20 orders, as the count boxes
+            ' allow. A file with more is rejected like one of another kind, and the counts held
+            ' before are put back.
+            If _rowCount > 10 Or _fixedRows > 20 Then
+                _fixedRows = previousOrders
+                _rowCount = previousMachines
+                ShowMessageBox(GetLookupItem(26370), MsgBoxStyle.Critical, GetFormText(Me))
+                Exit Sub
+            End If
 
             Try
 
