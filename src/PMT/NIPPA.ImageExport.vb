@@ -64,15 +64,15 @@ Partial Public Class NIPPA
         x = a
         Select Case x
             Case 1
-                Return System.Drawing.Imaging.ImageFormat.Png
-            Case 2
-                Return System.Drawing.Imaging.ImageFormat.Gif
-            Case 3
                 Return System.Drawing.Imaging.ImageFormat.Jpeg
+            Case 2
+                Return System.Drawing.Imaging.ImageFormat.Bmp
+            Case 3
+                Return System.Drawing.Imaging.ImageFormat.Gif
             Case 4
                 Return System.Drawing.Imaging.ImageFormat.Png
             Case 5
-                Return System.Drawing.Imaging.ImageFormat.Bmp
+                Return System.Drawing.Imaging.ImageFormat.Tiff
             Case Else
                 Return System.Drawing.Imaging.ImageFormat.Png
         End Select
@@ -94,8 +94,8 @@ Partial Public Class NIPPA
             ' a file name.
             If GetAddFlowControl(Me).Visible Then
                 Dim bmps = ExportFlowMetafile(GetAddFlowControl(Me), False, True, True)
-                ' FilterIndex is 1-based, and every index other than 2, 3 and 5 falls back to Png,
-                ' including 0, 6 and 7.
+                ' FilterIndex is 1-based and follows the filter's order; 6 and 7 (Wmf, Icon) and
+                ' any other index fall back to Png.
                 Dim s = ResolveImageFormat(dlg.FilterIndex)
                 SaveImageToFile(bmps, dlg.FileName, s)
                 bmps.Dispose()

@@ -40,6 +40,39 @@ Public Class GanttChartNippaDiagramTests
         End Try
     End Sub
 
+    ' NIPPA's picture save, with the dialog's second file type (Bitmap) and a .bmp name, writes
+    ' a bitmap.
+    <Fact>
+    Public Sub NippaSavesThePictureInTheChosenType()
+        Dim f As PMT.NIPPA = Helpers.FlexGridHelpers.GetFavoriteForm1(Forms())
+        Dim closer = CloseMessageBoxes()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "nippa-chart.bmp")
+        Dim save As New Timer With {.Interval = 100}
+        AddHandler save.Tick, Sub()
+                                  For Each o As Form In Application.OpenForms.Cast(Of Form)().Where(Function(d) d.GetType().Name = "DialogForm").ToList()
+                                      save.Stop()
+                                      Dim boxes = o.Controls.OfType(Of ComboBox)().ToList()
+                                      boxes.First(Function(c) c.Items.Count = 7).SelectedIndex = 1
+                                      boxes.First(Function(c) c.Text = "pmtChart").Text = path
+                                      o.Controls.OfType(Of Button)().First(Function(c) c.Text = "Save").PerformClick()
+                                  Next
+                              End Sub
+        Try
+            IO.File.Delete(path)
+            f.Show()
+            Application.DoEvents()
+            save.Start()
+            f.BildSpeichernImWMFFormatToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("BM", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(path), 0, 2))
+        Finally
+            save.Dispose()
+            closer.Stop()
+            f.Close()
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
     ' The PLSP screen's zoom-out takes one point off each chart font; clicked again and again, a
     ' font reaches 1 point and stays there instead of failing on a size of 0.
     <Fact>
