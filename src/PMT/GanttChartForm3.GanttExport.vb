@@ -189,8 +189,8 @@ Partial Public Class GanttChartForm3
 
         _isExporting = False
         With dlg_SaveAs
-            .Filter = "Settings(*.ini)|*.ini|Bilder(*.jpg)|*.jpg"
-            .DefaultExt = "jpg"
+            .Filter = "SVG-Dateien (*.svg)|*.svg"
+            .DefaultExt = "svg"
             .FileName = "= unbenannt ="
             .OverwritePrompt = True
             .CheckPathExists = True
