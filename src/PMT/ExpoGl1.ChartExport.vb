@@ -142,6 +142,8 @@ Partial Public Class ExpoGl1
         Dim col As Integer
         Dim row As Integer
 
+        ' A menu that was never opened has no source control.
+        If ContextMenuStrip1.SourceControl Is Nothing Then Exit Sub
         If ContextMenuStrip1.SourceControl.Name = "C1FlexGrid1" Then
             row = C1FlexGrid1.Rows.Count
             col = C1FlexGrid1.Cols.Count

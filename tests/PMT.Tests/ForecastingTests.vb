@@ -55,6 +55,18 @@ Public Class ForecastingTests
             f.Dispose()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ExpoGl1ClosingHandlerRunsBeforeTheGridMenuWasOpened()
+        Dim f = OpenExpoGl1()
+        Try
+            ' The grid's context menu was never opened, so it has no source control.
+            GetType(PMT.ExpoGl1).GetMethod("OnFormClosing", BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly).Invoke(f, New Object() {f, New System.ComponentModel.CancelEventArgs()})
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
 #End Region
 
 #Region "ExpoGl2"
