@@ -126,10 +126,10 @@ Partial Public Class sqPoisson
             FunktionY = New Double(40) {}
 
             For i = 0 To 40
-                ' Copying stops at the first k whose probability is below 0.001, even if that k
-                ' comes before the peak. The remaining entries of both arrays stay at zero and are
-                ' still passed to the series.
-                If y(i) < 0.001 Then Exit For
+                ' Copying stops at the first k past the mean whose probability is below 0.001.
+                ' The remaining entries of both arrays stay at zero and are still passed to the
+                ' series.
+                If y(i) < 0.001 AndAlso i > _lambda Then Exit For
                 OriginalXWerte(i) = x(i)
                 FunktionY(i) = y(i)
             Next

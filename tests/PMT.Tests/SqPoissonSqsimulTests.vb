@@ -29,6 +29,20 @@ Public Class SqPoissonSqsimulTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub SqPoissonChartsAMeanOfEightThoughZeroIsBelowTheThreshold()
+        Dim f = OpenPastLoadErrors(Of PMT.sqPoisson)(AddressOf Helpers.FlexGridHelpers.GetSqPoisson)
+        Try
+            ' P(0) = e^-8 < 0.001; the peak P(8) = 8^8 / 8! * e^-8 = 0.1396.
+            f.EvrTextBox.Text = "8"
+            Dim s = f.FlexChart1.Series(0)
+            Assert.Equal(8.0, s.GetValues(1)(8))
+            Assert.Equal(0.1396, s.GetValues(0)(8), 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 #Region "sqsimul ((s,q) policy with review period)"
