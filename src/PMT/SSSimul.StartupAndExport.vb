@@ -205,8 +205,8 @@ Partial Public Class SSSimul
 
         End Select
 
-        ' The scale is set after the page and printer setup dialogs have run.
-        prt.SetPrintScale(ps)
+        ' The chart is printed with this scale after the page and printer setup dialogs have run.
+        prt.Print(ps)
 
     End Sub
 
