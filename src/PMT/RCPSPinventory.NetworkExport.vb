@@ -140,7 +140,8 @@ Partial Public Class RCPSPinventory
                 ' A hidden chart is never exported, so confirming the dialog then writes no file.
                 If addFlow1.Visible Then
                     Dim metrewid As Metafile = addFlow1.ExportMetafile(False, True, True)
-                    Dim df As ImageFormat = GetImageFormat(.FilterIndex)
+                    ' FilterIndex counts this filter's entries from 1: png, jpg, emf, wmf, tiff, bmp.
+                    Dim df As ImageFormat = New ImageFormat() {ImageFormat.Png, ImageFormat.Jpeg, ImageFormat.Emf, ImageFormat.Wmf, ImageFormat.Tiff, ImageFormat.Bmp}(.FilterIndex - 1)
                     metrewid.Save(.FileName, df)
                     metrewid.Dispose()
                 End If
