@@ -33,7 +33,7 @@ Partial Public Class MainForm4
     Private Sub OnExportImageClick(sender As Object, e As EventArgs) Handles afSVGToolStripMenuItem1.Click
         Dim saveChartDialog As SaveFileDialog
         saveChartDialog = New SaveFileDialog
-        saveChartDialog.Filter = "PNG (*.png)|*.png"
+        saveChartDialog.Filter = "SVG (*.svg)|*.svg"
         saveChartDialog.DefaultExt = ""
         saveChartDialog.FileName = ""
         saveChartDialog.OverwritePrompt = True
