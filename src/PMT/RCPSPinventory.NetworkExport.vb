@@ -156,7 +156,7 @@ Partial Public Class RCPSPinventory
         Dim exportDialog As SaveFileDialog
         exportDialog = New SaveFileDialog
         With exportDialog
-            .Filter = "XML (*.xlm)|*.xlm|JPEG (*.jpg)|*.jpg|PNG (*.png)|*.png"
+            .Filter = "XML (*.xlm)|*.xlm|SVG (*.svg)|*.svg"
             .DefaultExt = ""
             .FileName = "" & Localization.SharedState.ProjectName
             .OverwritePrompt = True
