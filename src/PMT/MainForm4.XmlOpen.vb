@@ -156,12 +156,13 @@ Namespace PMT
         End Function
 
         ''' <summary>
-        ''' Indices 1, 4 and any unlisted value all give PNG.
+        ''' Index 1 gives BMP, as the first entry of saveImageAs's filter; 4 and any unlisted
+        ''' value give PNG.
         ''' </summary>
         Private Function GetImageFormat(ByVal formatIndex As Integer) As ImageFormat
             Select Case formatIndex
                 Case 1
-                    GetImageFormat = ImageFormat.Png
+                    GetImageFormat = ImageFormat.Bmp
                 Case 2
                     GetImageFormat = ImageFormat.Gif
                 Case 3

@@ -419,6 +419,39 @@ Public Class NetworkLocationTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DiscreteLocationSavesTheDiagramAsTheBitmapPickedInTheDialog()
+        Dim f = OpenLocation()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "location-diagram.bmp")
+        IO.File.Delete(file)
+        ' Mono's save dialog opens on its first file type, Bit map: the name is typed, Save pressed.
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot f AndAlso o.Modal)
+                               If d Is Nothing Then Return
+                               t.Stop()
+                               Dim all As New List(Of Control)
+                               Dim walk As Action(Of Control) = Sub(c)
+                                                                    all.Add(c)
+                                                                    For Each child As Control In c.Controls
+                                                                        walk(child)
+                                                                    Next
+                                                                End Sub
+                               walk(d)
+                               all.Where(Function(c) c.GetType() Is GetType(ComboBox)).Last().Text = file
+                               all.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                           End Sub
+        t.Start()
+        Try
+            f.BildSpeichernImWMFFormatToolStripMenuItem.PerformClick()
+            Dim bytes = IO.File.ReadAllBytes(file)
+            Assert.Equal("BM", System.Text.Encoding.ASCII.GetString(bytes, 0, 2))
+        Finally
+            t.Stop()
+            f.Close()
+        End Try
+    End Sub
     <Fact>
     Public Sub ProductionIslandsSumTheOverflowOfTheSequence()
         ' The example's counts are written with a hidden format and read back as no count, so Load
