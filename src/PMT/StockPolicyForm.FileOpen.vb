@@ -184,7 +184,7 @@ Partial Public Class StockPolicyForm
             If doc.DocumentElement.SelectSingleNode(LookupResource(282014)) IsNot Nothing Then
                 inhalt = doc.DocumentElement.SelectSingleNode(LookupResource(282014)).InnerText
                 ValueTwo = ParseSingle(ForwardToHelper(inhalt))
-                ServTextBox.Text = ValueOne.ToString(CStr(LookupResource(281150)))
+                ServTextBox.Text = ValueTwo.ToString(CStr(LookupResource(281150)))
                 ParseMode = 0
                 MissingMenuItem.Text = LookupResource(5418) & SharedState.ServiceLevelAltText
                 ServiceLevelLabel.Text = LookupResource(279630) & SharedState.ServiceLevelText
