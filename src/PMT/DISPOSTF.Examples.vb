@@ -93,12 +93,14 @@ Partial Public Class DISPOSTF
             Geometry.UiDefaults.LinkTable(7, 2) = 6
             Geometry.UiDefaults.IncomingLinkTable(6, 2) = 7
             Geometry.UiDefaults.Slots(7, 6) = 1.0F
+            Geometry.UiDefaults.LinkTable(8, 1) = 7
+            Geometry.UiDefaults.LinkTable(8, 2) = 6
 
             Geometry.UiDefaults.ChildCounts(7) = 1
             Geometry.UiDefaults.Ranks(7, 1) = 6
             Geometry.UiDefaults.Durations(7) = 0
 
-            Geometry.UiDefaults.LinkCount = 7
+            Geometry.UiDefaults.LinkCount = 8
 
             Geometry.UiDefaults.Sizes(1, 1) = 368
             Geometry.UiDefaults.Sizes(1, 2) = 96

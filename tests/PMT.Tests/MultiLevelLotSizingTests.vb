@@ -248,6 +248,24 @@ Public Class MultiLevelLotSizingTests
     End Sub
 
     <Fact>
+    Public Sub MrpSampleOneKeepsEveryLinkThroughTheGozintoHandOver()
+        Forms()
+        FreshStructure()
+        Dim f As PMT.DISPOSTF = Helpers.FlexGridHelpers.GetDisposTf(Forms())
+        f.Show()
+        Application.DoEvents()
+        f.Beispiel1MenuItem.PerformClick()
+        ' The Gozinto menu hands the links to the graph editor and takes them back; the editor
+        ' stops on a hidden font name, so the hand-over and the take-back run here alone. Item 7
+        ' goes once into item 6 before and after.
+        f.DatenUebergabe()
+        f.DatenUebernahme()
+        Assert.Equal(1.0F, CSng(Geometry.UiDefaults.Slots(7, 6)))
+        Assert.Equal(2.0F, CSng(Geometry.UiDefaults.Slots(4, 6)))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub AbcAnalysisOfZeroValuesKeepsSharesAtZero()
         Dim f As PMT.ChartReportForm = Helpers.FlexGridHelpers.GetAbc(Forms())
         ShowForm(f)
