@@ -58,7 +58,7 @@ Namespace PMT
                 SetCellValue(GetFgProb(Me), 7, 1, FormatValue(0.1, LookupResource(5492)))
             ElseIf a = 3 Then
                 SetTextBoxText(GetMLControl(Me), LookupResource(21934))
-                PeriodCount = 8
+                PeriodCount = 5
                 SetCellValue(GetFgProb(Me), 1, 0, LookupResource(2254))
                 ' The five shares here add up to 1: 0.14 + 0.54 + 0.27 + 0.04 + 0.01 = 1.00.
                 SetCellValue(GetFgProb(Me), 1, 1, FormatValue(0.14, LookupResource(5492)))
