@@ -47,21 +47,12 @@ Public Class GanttChartNippaDiagramTests
         Dim f As PMT.NIPPA = Helpers.FlexGridHelpers.GetFavoriteForm1(Forms())
         Dim closer = CloseMessageBoxes()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "nippa-chart.bmp")
-        Dim save As New Timer With {.Interval = 100}
-        AddHandler save.Tick, Sub()
-                                  For Each o As Form In Application.OpenForms.Cast(Of Form)().Where(Function(d) d.GetType().Name = "DialogForm").ToList()
-                                      save.Stop()
-                                      Dim boxes = o.Controls.OfType(Of ComboBox)().ToList()
-                                      boxes.First(Function(c) c.Items.Count = 7).SelectedIndex = 1
-                                      boxes.First(Function(c) c.Text = "pmtChart").Text = path
-                                      o.Controls.OfType(Of Button)().First(Function(c) c.Text = "Save").PerformClick()
-                                  Next
-                              End Sub
+        Dim save As Timer = Nothing
         Try
             IO.File.Delete(path)
             f.Show()
             Application.DoEvents()
-            save.Start()
+            save = AnswerSaveDialog(path, 1)
             f.BildSpeichernImWMFFormatToolStripMenuItem.PerformClick()
             Application.DoEvents()
             Assert.Equal("BM", Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(path), 0, 2))

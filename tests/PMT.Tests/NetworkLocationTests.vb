@@ -426,23 +426,7 @@ Public Class NetworkLocationTests
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "location-diagram.bmp")
         IO.File.Delete(file)
         ' Mono's save dialog opens on its first file type, Bit map: the name is typed, Save pressed.
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot f AndAlso o.Modal)
-                               If d Is Nothing Then Return
-                               t.Stop()
-                               Dim all As New List(Of Control)
-                               Dim walk As Action(Of Control) = Sub(c)
-                                                                    all.Add(c)
-                                                                    For Each child As Control In c.Controls
-                                                                        walk(child)
-                                                                    Next
-                                                                End Sub
-                               walk(d)
-                               all.Where(Function(c) c.GetType() Is GetType(ComboBox)).Last().Text = file
-                               all.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                           End Sub
-        t.Start()
+        Dim t = AnswerSaveDialog(file)
         Try
             f.BildSpeichernImWMFFormatToolStripMenuItem.PerformClick()
             Dim bytes = IO.File.ReadAllBytes(file)

@@ -310,25 +310,7 @@ Public Class ProjectSchedulingTests
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "rcpspinventory-network.jpg")
         IO.File.Delete(file)
         ' Mono's save dialog: the second file type (jpg) is picked, the name typed, Save pressed.
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot f AndAlso o.Modal)
-                               If d Is Nothing Then Return
-                               t.Stop()
-                               Dim all As New List(Of Control)
-                               Dim walk As Action(Of Control) = Sub(c)
-                                                                    all.Add(c)
-                                                                    For Each child As Control In c.Controls
-                                                                        walk(child)
-                                                                    Next
-                                                                End Sub
-                               walk(d)
-                               Dim boxes = all.Where(Function(c) c.GetType() Is GetType(ComboBox)).Cast(Of ComboBox)().ToList()
-                               boxes(0).SelectedIndex = 1
-                               boxes(1).Text = file
-                               all.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
-                           End Sub
-        t.Start()
+        Dim t = AnswerSaveDialog(file, 1)
         Try
             ' Load stops before its last lines show the tabs; they are shown, on the network page.
             f.TabControl1.Visible = True

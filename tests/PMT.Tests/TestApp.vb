@@ -50,4 +50,22 @@ Public Module TestApp
         Application.DoEvents()
         Return f
     End Function
+
+    ' Answers the next save dialog (Mono's own form) as a person would: picks the file type at
+    ' typeIndex (from 0; -1 keeps the one shown), types the file name and presses Save.
+    Public Function AnswerSaveDialog(fileName As String, Optional typeIndex As Integer = -1) As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.GetType().Name = "DialogForm")
+                               If d Is Nothing Then Return
+                               t.Stop()
+                               ' The file type box comes before the file name box.
+                               Dim boxes = d.Controls.OfType(Of ComboBox)().Where(Function(c) c.GetType() Is GetType(ComboBox)).ToList()
+                               If typeIndex >= 0 Then boxes(0).SelectedIndex = typeIndex
+                               boxes(1).Text = fileName
+                               d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                           End Sub
+        t.Start()
+        Return t
+    End Function
 End Module
