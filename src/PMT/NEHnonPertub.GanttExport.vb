@@ -233,9 +233,10 @@ Partial Public Class NEHnonPertub
     End Sub
 
     Private Sub OnOperationDoubleClick(a As Operation, b As MouseEventArgs) Handles PomGantt1.OperationDblClick
-        ' InputBox returns an empty string on Cancel, and that string becomes the caption. Passing
-        ' -1 for both positions keeps the default placement.
-        a.Caption = InputBox(LookupByIndex(203024), Me.Text, a.Caption, -1, -1)
+        ' InputBox returns an empty string on Cancel, and then the caption is kept. Passing -1 for
+        ' both positions keeps the default placement.
+        Dim newCaption As String = InputBox(LookupByIndex(203024), Me.Text, a.Caption, -1, -1)
+        If newCaption <> "" Then a.Caption = newCaption
         PomGantt1.Refresh()
     End Sub
 

@@ -56,6 +56,37 @@ Public Class MehrlosNehTests
             IO.File.Delete(file)
         End Try
     End Sub
+
+    ' Example 1 run to its end, then a double click on the first job's bar opens the caption
+    ' prompt; cancelling it keeps the bar's caption "4".
+    <Fact>
+    Public Sub NehCancelledCaptionPromptKeepsTheCaption()
+        Dim f = Open(Of PMT.NEHnonPertub)(AddressOf Helpers.FlexGridHelpers.GetNehNoPerturb)
+        Dim cancel As New Timer With {.Interval = 100}
+        AddHandler cancel.Tick, Sub()
+                                    Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot f AndAlso o.Controls.OfType(Of Button)().Any(Function(b) b.Text = "Cancel"))
+                                    If box Is Nothing Then Return
+                                    cancel.Stop()
+                                    box.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                                End Sub
+        Try
+            f.Beispiel1ToolStripMenuItem.PerformClick()
+            For i = 1 To 3
+                f.Button1.PerformClick()
+            Next
+            f.TabControl1.SelectedTab = f.TabPage2
+            Application.DoEvents()
+            Dim op = Enumerable.Range(1, 20).Select(Function(k) f.PomGantt1.Operations(CStr(k))).Where(Function(o) o.Resource = "1").OrderBy(Function(o) o.StartDate).First()
+            Assert.Equal("4", op.Caption)
+            Dim r = op.Rectangle
+            cancel.Start()
+            GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PomGantt1, New Object() {New MouseEventArgs(MouseButtons.Left, 2, CInt(r.Left + r.Width / 2), CInt(r.Top + r.Height / 2), 0)})
+            Assert.Equal("4", op.Caption)
+        Finally
+            cancel.Stop()
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 End Class
