@@ -233,6 +233,8 @@ Partial Public Class NEHnonPertub
     End Sub
 
     Private Sub OnOperationDoubleClick(a As Operation, b As MouseEventArgs) Handles PomGantt1.OperationDblClick
+        ' A double click beside the bars carries no operation.
+        If a Is Nothing Then Return
         ' InputBox returns an empty string on Cancel, and then the caption is kept. Passing -1 for
         ' both positions keeps the default placement.
         Dim newCaption As String = InputBox(LookupByIndex(203024), Me.Text, a.Caption, -1, -1)

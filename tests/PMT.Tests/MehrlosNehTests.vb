@@ -58,7 +58,7 @@ Public Class MehrlosNehTests
     End Sub
 
     ' Example 1 run to its end, then a double click on the first job's bar opens the caption
-    ' prompt; cancelling it keeps the bar's caption "4".
+    ' prompt; cancelling it keeps the bar's caption "4". A double click beside the bars is let be.
     <Fact>
     Public Sub NehCancelledCaptionPromptKeepsTheCaption()
         Dim f = Open(Of PMT.NEHnonPertub)(AddressOf Helpers.FlexGridHelpers.GetNehNoPerturb)
@@ -81,6 +81,10 @@ Public Class MehrlosNehTests
             Dim r = op.Rectangle
             cancel.Start()
             GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PomGantt1, New Object() {New MouseEventArgs(MouseButtons.Left, 2, CInt(r.Left + r.Width / 2), CInt(r.Top + r.Height / 2), 0)})
+            Assert.Equal("4", op.Caption)
+            ' A double click on the empty chart right of machine 1's last bar hits no job.
+            Dim lastBar = Enumerable.Range(1, 20).Select(Function(k) f.PomGantt1.Operations(CStr(k))).Where(Function(o) o.Resource = "1").OrderBy(Function(o) o.StartDate).Last().Rectangle
+            GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PomGantt1, New Object() {New MouseEventArgs(MouseButtons.Left, 2, CInt(lastBar.Right + 10), CInt(r.Top + r.Height / 2), 0)})
             Assert.Equal("4", op.Caption)
         Finally
             cancel.Stop()
