@@ -231,11 +231,13 @@ Partial Public Class GanttChartForm
 #Region "Events"
 
     ''' <summary>
-    ''' Any mouse button opens the rename prompt with the current caption filled in. InputBox
-    ''' returns an empty string on Cancel, and that empty string is stored as the caption.
+    ''' Any mouse button on a bar opens the rename prompt with the current caption filled in.
+    ''' InputBox returns an empty string on Cancel, and then the caption is kept.
     ''' </summary>
     Private Sub OnOperationDoubleClick(oper As Operation, ByVal e As System.Windows.Forms.MouseEventArgs) Handles _ganttChart.OperationDblClick
-        SetOperationCaption(oper, InputBox(GetLookupItem(203024), Me.Text, GetOperationCaption(oper)))
+        If oper Is Nothing Then Return
+        Dim newCaption As String = InputBox(GetLookupItem(203024), Me.Text, GetOperationCaption(oper))
+        If newCaption <> "" Then SetOperationCaption(oper, newCaption)
         RefreshGantt(GetPomGantt(Me))
     End Sub
 
