@@ -36,20 +36,23 @@ Partial Public Class rSpolnorm
     End Function
 
     ''' <summary>
-    ''' The index is the save dialog's 1-based FilterIndex. Any value outside 1 to 5 yields Png.
+    ''' The index is the save dialog's 1-based FilterIndex, in saveImageAs's filter order. Any
+    ''' value outside 1 to 6 yields Png.
     ''' </summary>
     Private Function getImageFormatFromDlg(ByVal index As Integer) As Drawing.Imaging.ImageFormat
         Select Case index
             Case 1
-                getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Bmp
-            Case 2
-                getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Gif
-            Case 3
-                getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Jpeg
-            Case 4
-                getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Tiff
-            Case 5
                 getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Wmf
+            Case 2
+                getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Emf
+            Case 3
+                getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Bmp
+            Case 4
+                getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Gif
+            Case 5
+                getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Jpeg
+            Case 6
+                getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Tiff
             Case Else
                 getImageFormatFromDlg = Drawing.Imaging.ImageFormat.Png
         End Select
