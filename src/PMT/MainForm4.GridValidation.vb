@@ -70,10 +70,15 @@ Partial Public Class MainForm4
         End If
 
         ErrorProvider1.SetError(glsys, "")
+        ' Body cells hold numbers (NumeinFG lets only digits in), so text that is no number, as
+        ' an emptied cell, is refused and the editor stays open.
+        If Not IsNumeric(Flex.Editor.Text) Then
+            e.Cancel = True
+            Exit Sub
+        End If
         IsLoaded = False
         If e.Row <= BaseOffset And e.Col <= ItemCount Then
-            ' CDbl parses with the current culture and throws on text that is not a number. The
-            ' result is then rounded to an Integer.
+            ' CDbl parses with the current culture; the result is then rounded to an Integer.
             _cellValues(e.Row, e.Col) = CInt(CDbl(Flex.Editor.Text))
         Else
             For i = 1 To _maxColumn + 3

@@ -55,6 +55,23 @@ Public Class TypedGridEditTests
     End Sub
 
     <Fact>
+    Public Sub DiscreteLocationRefusesAnEmptiedCost()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MainForm4 = DirectCast(Helpers.FlexGridHelpers.GetSfLp1(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm4)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' A transport cost cleared with Backspace is refused and its editor stays open.
+            f.glsys.StartEditing(1, 1)
+            f.glsys.Editor.Text = ""
+            Assert.False(f.glsys.FinishEditing())
+            Assert.NotNull(f.glsys.Editor)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TaltenoGozintoMenuHandsTheQuantitiesToTheEditor()
         TestApp.StartWithoutArguments()
         Dim f As PMT.Talteno = Helpers.FlexGridHelpers.GetTalteno(Helpers.FlexGridHelpers.GetDefaultScreen())
