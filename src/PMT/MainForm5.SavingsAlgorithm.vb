@@ -269,7 +269,7 @@ Partial Public Class MainForm5
             ' The pair (From, To) can only join two routes if From and To are route ends. The four
             ' branches try these cases in turn: From is the last stop and To is the first; both
             ' are first stops, so the first route is reversed; both are last stops, so the second
-            ' route is reversed; and both are first stops again.
+            ' route is reversed; and From is the first stop and To the last, so both are reversed.
             With savings(0)
                 FirstKey = .FromIndex
                 SecondKey = .ToIndex
@@ -342,7 +342,7 @@ Partial Public Class MainForm5
                             End If
                         Else
                             firstRoute = _customers.Find(Function(c) c.FirstStop = FirstKey)
-                            secondRoute = _customers.Find(Function(c) c.FirstStop = SecondKey)
+                            secondRoute = _customers.Find(Function(c) c.LastStop = SecondKey)
                             If firstRoute IsNot Nothing And secondRoute IsNot Nothing Then
                                 If Not firstRoute.Equals(secondRoute) Then
                                     If firstRoute.Load + secondRoute.Load > _exportLevel Then

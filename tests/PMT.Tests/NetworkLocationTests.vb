@@ -285,6 +285,33 @@ Public Class NetworkLocationTests
             f.Close()
         End Try
     End Sub
+    <Fact>
+    Public Sub VehicleRoutingJoinsTheFirstStopOfOneRouteToTheLastStopOfAnother()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MainForm5 = DirectCast(Helpers.FlexGridHelpers.GetCwvrp(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm5)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' The example with a road 3-4 of 15 both ways and room for all 18 units. By hand:
+            ' s(3,5) = 16 makes the trip 3-5, s(2,4) = 11 the trip 2-4, then s(3,4) = 12 + 9 - 15 = 6
+            ' joins the first stop 3 of the one to the last stop 4 of the other: 1-5-3-4-2-1.
+            For Each cell In {New Point(3, 4), New Point(4, 3)}
+                f.glsys.StartEditing(cell.X, cell.Y)
+                f.glsys.Editor.Text = "15"
+                f.glsys.FinishEditing()
+            Next
+            f.NKapBox.Text = "18"
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+            End Using
+            Dim routes = DirectCast(Field(f, "_customers"), List(Of VrpModel.Customer))
+            Assert.Equal({5, 3, 4, 2}, routes.Single().Stops)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     Private Shared Function OpenLineBalancing() As PMT.flabgl
         TestApp.StartWithoutArguments()
         Dim f As PMT.flabgl = DirectCast(Helpers.FlexGridHelpers.GetFlabgl(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.flabgl)
