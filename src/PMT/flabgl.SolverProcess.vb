@@ -67,8 +67,6 @@ Partial Public Class flabgl
                             Next i
                         ElseIf output Like "OPTIMAL*" Then
                             list2.AddItem(Localization.SharedState.OutputOPT1)
-                            ' Leaving here also skips resetting ShowValues and calling bild3.
-                            Exit Sub
                         End If
                     Catch ex As Exception
                     End Try
