@@ -194,9 +194,11 @@ Namespace PMT
                     task = task + 1
                     If task = _maxIndex Then Exit Do
                     first = groupStart(task)
-                    ' groupStart entries past the last group stay 0, which gives lastIdx = -1, so
-                    ' those passes change nothing.
+                    ' No group starts after the last one, so it ends at _maxIndex. groupStart
+                    ' entries past the last group stay 0, which gives first = 0 and lastIdx = -1,
+                    ' so those passes change nothing.
                     lastIdx = groupStart(task + 1) - 1
+                    If first > 0 And lastIdx < 0 Then lastIdx = _maxIndex
                     If first < lastIdx Then
                         limit = 9999999
                         For idx = first To lastIdx

@@ -312,6 +312,26 @@ Public Class NetworkLocationTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub LineBalancingOrdersTheLowestWeightTiesByTaskTime()
+        Dim f = OpenLineBalancing()
+        Try
+            ' Element 8's time is typed up to 7: elements 3 (time 4, its only follower 6 of time 3)
+            ' and 8 now share the lowest weight, 7, and take the last two places, shorter time first.
+            f.glsys.StartEditing(8, 1)
+            f.glsys.Editor.Text = "7"
+            f.glsys.FinishEditing()
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+            End Using
+            Dim places = DirectCast(Field(f, "RowStates"), Integer())
+            Assert.Equal({7, 8}, {places(3), places(8)})
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     Private Shared Function OpenLineBalancing() As PMT.flabgl
         TestApp.StartWithoutArguments()
         Dim f As PMT.flabgl = DirectCast(Helpers.FlexGridHelpers.GetFlabgl(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.flabgl)
