@@ -245,26 +245,28 @@ Partial Public Class MainForm5
                 GetGrid1(Me).AddItem(line)
             End If
         Next
-        ' This needs at least one positive saving, because savings(0) is read here outside any
-        ' Try.
-        k = savings(0).FromIndex
-        o = savings(0).ToIndex
-        ' This maps a stop number to a grid cell. Rows 0 and 1 are headers and the depot row is
-        ' left out, so a stop below the depot moves down one row. Column 0 holds the labels and
-        ' the depot column is left out, so a stop above the depot moves left one column. For
-        ' example, with depot 3, pair (5,2) is cell (5,2) and pair (2,5) is cell (3,4).
-        If k < _customerCount Then k = k + 1
-        If o >= _customerCount Then
-            o = o - 1
-        Else
-            o = o
+        ' The best pair is marked only when there is one: with no positive saving the list is
+        ' empty, the loop below does not run, and every customer keeps a trip of its own.
+        If savings.Count > 0 Then
+            k = savings(0).FromIndex
+            o = savings(0).ToIndex
+            ' This maps a stop number to a grid cell. Rows 0 and 1 are headers and the depot row
+            ' is left out, so a stop below the depot moves down one row. Column 0 holds the labels
+            ' and the depot column is left out, so a stop above the depot moves left one column.
+            ' For example, with depot 3, pair (5,2) is cell (5,2) and pair (2,5) is cell (3,4).
+            If k < _customerCount Then k = k + 1
+            If o >= _customerCount Then
+                o = o - 1
+            Else
+                o = o
+            End If
+            selRange = GetGrid1(Me).GetCellRange(k, o)
+            selRange.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
+            selRange.StyleNew.ForeColor = Color.Red
         End If
-        selRange = GetGrid1(Me).GetCellRange(k, o)
-        selRange.StyleNew.BackColor = Helpers.FlexGridHelpers.AccentColor
-        selRange.StyleNew.ForeColor = Color.Red
 
         iteration = 0
-        Do
+        Do While savings.Count > 0
             iteration = iteration + 1
             ' The pair (From, To) can only join two routes if From and To are route ends. The four
             ' branches try these cases in turn: From is the last stop and To is the first; both
@@ -557,7 +559,7 @@ UpdateGrids:
                     End If
                 Next
             End If
-        Loop While savings.Count > 0
+        Loop
 
         ' This is the final summary. The header cells of the savings grid are cleared, and each
         ' route is costed again with the same rule used during the steps.

@@ -313,6 +313,34 @@ Public Class NetworkLocationTests
     End Sub
 
     <Fact>
+    Public Sub VehicleRoutingKeepsSingleCustomerTripsWhenNoJoinSaves()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MainForm5 = DirectCast(Helpers.FlexGridHelpers.GetCwvrp(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm5)
+        f.Show()
+        Application.DoEvents()
+        Try
+            ' The example's roads between customers are typed to 0, none: every way between two
+            ' customers runs through the depot, so no join saves anything.
+            For Each road In {New Point(2, 3), New Point(2, 4), New Point(3, 5), New Point(4, 5)}
+                For Each cell In {road, New Point(road.Y, road.X)}
+                    f.glsys.StartEditing(cell.X, cell.Y)
+                    f.glsys.Editor.Text = "0"
+                    f.glsys.FinishEditing()
+                Next
+            Next
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+            End Using
+            Dim routes = DirectCast(Field(f, "_customers"), List(Of VrpModel.Customer))
+            Assert.Equal(4, routes.Count)
+            Assert.All(routes, Sub(r) Assert.Single(r.Stops))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LineBalancingOrdersTheLowestWeightTiesByTaskTime()
         Dim f = OpenLineBalancing()
         Try
