@@ -294,8 +294,9 @@ Partial Public Class PMTMain
             befehl = "python -m ipykernel install --user"
             input.WriteLine(befehl)
             input.Close()
-            p.WaitForExit()
+            ' Read before the wait, so a child that fills the pipe is not left blocked.
             Dim tmp = p.StandardOutput.ReadToEnd
+            p.WaitForExit()
             p.StandardOutput.Close()
             Dim Outstr(20) As String
             Outstr = Split(tmp, vbCrLf)
