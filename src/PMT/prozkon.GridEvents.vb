@@ -120,7 +120,9 @@ Partial Public Class prozkon
                 Dim value As Single = CSng(GetGlobalSystem(Me).Editor.Text)
                 If value >= 0 Then
                     AddSampleColumn(Nothing, Nothing)
-                    _valueMatrix(row, ColumnCount) = value
+                    ' Stored in the column typed in; past the 20th that index fails and the entry
+                    ' is refused below.
+                    _valueMatrix(row, e.Col) = value
                 End If
             Catch ex As Exception
                 GetErrorProvider1(Me).SetError(GetGlobalSystem(Me), Localization.SharedState.OkOnly2)

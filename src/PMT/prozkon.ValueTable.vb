@@ -71,8 +71,9 @@ Partial Public Class prozkon
 
         ColumnCount += 1
 
-        ' The grid only grows. The header row is restyled so the new column gets the same style.
-        If glsys.Cols.Count < ColumnCount + 1 Then
+        ' The grid only grows, up to the 20 columns the value table holds. The header row is
+        ' restyled so the new column gets the same style.
+        If glsys.Cols.Count < ColumnCount + 1 And ColumnCount <= 20 Then
             glsys.Cols.Count = ColumnCount + 1
             With glsys
                 Bereich = .GetCellRange(0, 0, 0, .Cols.Count - 1)
@@ -88,6 +89,8 @@ Partial Public Class prozkon
             glsys.Col = ColumnCount
             glsys.StartEditing(1, ColumnCount)
         Else
+            ' The count stays at the 20 filled columns, so the checks keep testing the last one.
+            ColumnCount = 20
             Eingabe = MsgBox("Auswahl der Spalten bereits sperren ?", MsgBoxStyle.Critical)
         End If
     End Sub

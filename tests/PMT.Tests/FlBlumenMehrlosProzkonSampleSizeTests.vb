@@ -89,6 +89,29 @@ Public Class FlBlumenMehrlosProzkonSampleSizeTests
             IO.File.Delete(path)
         End Try
     End Sub
+
+    ' Twenty samples of two typed in fill the table; one more click on the add button leaves the
+    ' count at 20 and adds no 21st column, so the last sample can still be edited.
+    <Fact>
+    Public Sub ProzkonStopsAtTwentySamples()
+        Dim f = Open(Of PMT.prozkon)(AddressOf Helpers.FlexGridHelpers.GetProzkon)
+        Try
+            f.NPBox.Text = "2"
+            f.Button1.PerformClick()
+            For c = 1 To 20
+                For r = 1 To 2
+                    f.glsys.StartEditing(r, c)
+                    f.glsys.Editor.Text = CStr(r + c)
+                    f.glsys.FinishEditing()
+                Next
+                f.Button2.PerformClick()
+            Next
+            Assert.Equal(21, f.glsys.Cols.Count)
+            Assert.True(f.glsys.StartEditing(1, 20))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 #Region "SampleSizeForm"
