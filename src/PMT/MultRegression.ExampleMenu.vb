@@ -51,7 +51,8 @@ Partial Public Class MultRegression
         If IsNumeric(TbUnabVariablen.Text) Then
             PredictorCount = CInt(TbUnabVariablen.Text)
         Else
-            TbUnabVariablen.Text = ""
+            ' The box shows the default, as the column counts below and later steps read the box.
+            TbUnabVariablen.Text = "2"
             PredictorCount = 2
         End If
 

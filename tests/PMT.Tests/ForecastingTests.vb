@@ -408,6 +408,38 @@ Public Class ForecastingTests
             f.Dispose()
         End Try
     End Sub
+
+    ' A cleared predictor box takes the default of 2 predictors: the box shows it, the grid gets
+    ' its 9 columns, and the fit (intercept 1.5, see above) and the reset run on it.
+    <Fact>
+    Public Sub MultRegressionTakesTwoPredictorsForAClearedBox()
+        TestApp.StartWithoutArguments()
+        Dim f As PMT.MultRegression = DirectCast(Helpers.FlexGridHelpers.GetMultRegression(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MultRegression)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.TbUnabVariablen.Text = ""
+            f.TbBeobachtungen.Text = "4"
+            f.TbBeobachtungen.Focus()
+            f.Button1.Focus()
+            Application.DoEvents()
+            Assert.Equal("2", f.TbUnabVariablen.Text)
+            Assert.Equal(9, f.Ergeb.Cols.Count)
+            Dim y = {3, 5, 8, 8}
+            For t = 1 To 4
+                f.Ergeb(t, 1) = y(t - 1).ToString()
+                f.Ergeb(t, 2) = "1"
+                f.Ergeb(t, 3) = t.ToString()
+            Next
+            f.Button1.PerformClick()
+            Assert.Equal(1.5, CDbl(f.Ergeb(0, 2)), 4)
+            f.Button1.PerformClick()
+            Assert.Equal(Localization.SharedState.CalculateCaption, f.Button1.Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
 #End Region
 
 #Region "Launcher"
