@@ -178,7 +178,8 @@ Partial Public Class Inst1
 
         For x = 1 To _itemCount
 
-            Summe = Summe + CSng(fgProb(x, 1).ToString)
+            ' An empty cell, as in rows just added by the count box, adds nothing.
+            If IsNumeric(fgProb(x, 1)) Then Summe = Summe + CSng(fgProb(x, 1).ToString)
 
         Next
 

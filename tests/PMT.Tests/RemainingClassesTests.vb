@@ -1,5 +1,5 @@
 ' The remaining classes (encryption helpers, footprint, the licensing library's INI reader
-' and ordered dictionary, MessageBoxForm, PMTMain's options page getter).
+' and ordered dictionary, MessageBoxForm, PMTMain's options page getter, Inst1's sum).
 Public Class RemainingClassesTests
 
 #Region "CRC-32 and encryption"
@@ -135,6 +135,26 @@ Public Class RemainingClassesTests
         Using o As New PMT.Optionen()
             Assert.Same(o.TabControl1, PMT.PMTMain.GetTabControl(o))
         End Using
+    End Sub
+
+    ' Inst1: the count box raised from 1 to 3 adds two empty probability rows; typing 0.2 into
+    ' the first shows the sum 0.2, the empty rows adding nothing.
+    <Fact>
+    Public Sub Inst1SumsAroundEmptyProbabilityCells()
+        Dim f = Open(Of PMT.Inst1)(AddressOf Helpers.FlexGridHelpers.GetInst1)
+        Dim leave = GetType(PMT.Inst1).GetMethod("OnMlTextBoxLeave", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Try
+            f.MlTextBox.Text = "1"
+            leave.Invoke(f, {f, EventArgs.Empty})
+            f.MlTextBox.Text = "3"
+            leave.Invoke(f, {f, EventArgs.Empty})
+            f.fgProb.StartEditing(1, 1)
+            f.fgProb.Editor.Text = "0.2"
+            f.fgProb.FinishEditing()
+            Assert.Equal(0.2F, CSng(f.txtSumD.Text))
+        Finally
+            f.Close()
+        End Try
     End Sub
 
     Private Shared Function FindAll(Of T As Control)(root As Control) As IEnumerable(Of T)
