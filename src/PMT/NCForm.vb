@@ -15,12 +15,14 @@ Namespace PMT
         End Sub
 
         Private Sub OnCalculateClick(sender As Object, e As System.EventArgs) Handles Button1.Click
-            ComputeSamplingPlans()
+            ' The plans are searched only when all four boxes hold numbers.
+            If IsNumeric(Me.txtein1.Text) And IsNumeric(Me.txtein2.Text) And IsNumeric(Me.txtein3.Text) And IsNumeric(Me.txtein4.Text) Then ComputeSamplingPlans()
         End Sub
 
         Private Sub OnAqlLeave(sender As Object, e As System.EventArgs) Handles txtein1.Leave
-            ' Non-numeric text makes CSng throw here. Values at or below 0 become 0 and values at
-            ' or above 1 become 1, so 1.5 shows as 1. Values in between are left as typed.
+            ' Values at or below 0 become 0 and values at or above 1 become 1, so 1.5 shows as 1.
+            ' Values in between and non-numeric text, such as an emptied box, are left as typed.
+            If Not IsNumeric(Me.txtein1.Text) Then Exit Sub
             If CSng(Me.txtein1.Text) <= 0 Then
                 Me.txtein1.Text = CStr(0.0F)
                 Me.txtein1.Refresh()
@@ -32,6 +34,7 @@ Namespace PMT
 
         Private Sub OnLtpdLeave(sender As Object, e As System.EventArgs) Handles txtein2.Leave
             ' Same 0 to 1 clamp as for the first input box.
+            If Not IsNumeric(Me.txtein2.Text) Then Exit Sub
             If CSng(Me.txtein2.Text) <= 0 Then
                 Me.txtein2.Text = CStr(0.0F)
                 Me.txtein2.Refresh()
@@ -43,6 +46,7 @@ Namespace PMT
 
         Private Sub OnAlphaLeave(sender As Object, e As System.EventArgs) Handles txtein3.Leave
             ' Same 0 to 1 clamp as for the first input box.
+            If Not IsNumeric(Me.txtein3.Text) Then Exit Sub
             If CSng(Me.txtein3.Text) <= 0 Then
                 Me.txtein3.Text = CStr(0.0F)
                 Me.txtein3.Refresh()
@@ -54,6 +58,7 @@ Namespace PMT
 
         Private Sub OnBetaLeave(sender As Object, e As System.EventArgs) Handles txtein4.Leave
             ' Same 0 to 1 clamp as for the first input box.
+            If Not IsNumeric(Me.txtein4.Text) Then Exit Sub
             If CSng(Me.txtein4.Text) <= 0 Then
                 Me.txtein4.Text = CStr(0.0F)
                 Me.txtein4.Refresh()

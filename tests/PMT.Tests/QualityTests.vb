@@ -91,6 +91,21 @@ Public Class QualityTests
         End Using
     End Sub
 
+    ' An emptied first box is left empty on leaving it, and calculating then searches no plan.
+    <Fact>
+    Public Sub NCFormLeavesAnEmptiedBoxAndSearchesNoPlan()
+        TestApp.StartWithoutArguments()
+        Using nc As New PMT.NCForm()
+            nc.Show()
+            Application.DoEvents()
+            nc.txtein1.Text = ""
+            GetType(PMT.NCForm).GetMethod("OnAqlLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(nc, {nc, EventArgs.Empty})
+            nc.Button1.PerformClick()
+            Assert.Equal("", nc.txtein1.Text)
+            Assert.Equal(1, nc.list2.Rows.Count)
+        End Using
+    End Sub
+
     ' Three samples of five: 10 12 11 13 14 (mean 12, range 4), 11 11 12 10 11 (11, 2), 13 12 14 12
     ' 14 (13, 2). Grand mean 12, mean range 8/3. X chart: 12 +- 0.577 * 8/3 = 13.5387 / 10.4613;
     ' R chart: 2.114 * 8/3 = 5.6373 and 0 * 8/3 = 0.
