@@ -76,15 +76,15 @@ Partial Public Class Optionen
         afSkalierung = False
     End Sub
     Private Sub OnTxtMenuFontsizeTextChanged(sender As Object, e As EventArgs) Handles txtMenuFontsize.TextChanged
-        ' CSng, unlike Val, throws on empty or non-numeric text, such as a box cleared with
-        ' Backspace.
-        Geometry.UiDefaults.Scale10 = CSng(txtMenuFontsize.Text)
+        ' Text that is not numeric, such as a box cleared with Backspace, leaves the previous
+        ' size unchanged.
+        If IsNumeric(txtMenuFontsize.Text) Then Geometry.UiDefaults.Scale10 = CSng(txtMenuFontsize.Text)
     End Sub
     Private Sub OnTxtRibbonFontsizeTextChanged(sender As Object, e As EventArgs) Handles txtRibbonFontsize.TextChanged
-        Geometry.UiDefaults.Scale13 = CSng(txtRibbonFontsize.Text)
+        If IsNumeric(txtRibbonFontsize.Text) Then Geometry.UiDefaults.Scale13 = CSng(txtRibbonFontsize.Text)
     End Sub
     Private Sub OnTxtTooltipFontsizeTextChanged(sender As Object, e As EventArgs) Handles txtTooltipFontsize.TextChanged
-        Geometry.UiDefaults.Scale8 = CSng(txtTooltipFontsize.Text)
+        If IsNumeric(txtTooltipFontsize.Text) Then Geometry.UiDefaults.Scale8 = CSng(txtTooltipFontsize.Text)
     End Sub
     ''' <summary>
     ''' Captions are set after InitializeComponent, so they replace the designer's text.

@@ -176,6 +176,24 @@ Public Class QualityTests
         Assert.True(Geometry.UiDefaults.ScaleToFitFlag)
     End Sub
 
+    ' A font size box cleared with Backspace keeps the size held until a number is typed.
+    <Fact>
+    Public Sub OptionenKeepsTheFontSizeOfAClearedBox()
+        TestApp.StartWithoutArguments()
+        Helpers.FlexGridHelpers.FillTileColorNames()
+        Geometry.UiDefaults.Scale10 = 12
+        Geometry.UiDefaults.PaddingValue = Helpers.FlexGridHelpers.History.IndexOf("Red")
+        Dim f = DirectCast(Helpers.FlexGridHelpers.GetOptionen(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Optionen)
+        f.Show()
+        Application.DoEvents()
+        Try
+            f.txtMenuFontsize.Text = ""
+            Assert.Equal(12.0, Geometry.UiDefaults.Scale10)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ' The help screen: a navigation group (back, language) and a help group (about, tutorials,
     ' support, user guide); the back tile closes it.
     <Fact>
