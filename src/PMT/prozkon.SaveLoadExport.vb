@@ -98,8 +98,8 @@ Partial Public Class prozkon
         With glsys
             .Clear(ClearFlags.Style)
             .Cols.Count = 2
-            ' Rows are header, one per time point, mean and standard deviation, so 5 points give 8
-            ' rows; this runs before the range check.
+            ' Rows are header, one per time point, mean and range, so 5 points give 8 rows; this
+            ' runs before the range check.
             .Rows.Count = CurrentIndex + 3
 
             ' Out-of-range input resets the box and leaves without writing labels or applying
@@ -121,7 +121,7 @@ Partial Public Class prozkon
             Next
 
             .SetData(CurrentIndex + 1, 0, "Mittelwert")
-            .SetData(CurrentIndex + 2, 0, "Standardabweichung")
+            .SetData(CurrentIndex + 2, 0, "Spannweite")
             .SetData(0, 1, "Konzentration" & Format(1, "0"))
 
         End With

@@ -90,6 +90,20 @@ Public Class FlBlumenMehrlosProzkonSampleSizeTests
         End Try
     End Sub
 
+    ' The row under the means holds each sample's range (max minus min), which the R chart
+    ' uses, and is labelled so.
+    <Fact>
+    Public Sub ProzkonLabelsTheRangeRow()
+        Dim f = Open(Of PMT.prozkon)(AddressOf Helpers.FlexGridHelpers.GetProzkon)
+        Try
+            f.NPBox.Text = "2"
+            f.Button1.PerformClick()
+            Assert.Equal("Spannweite", CStr(f.glsys(4, 0)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ' Twenty samples of two typed in fill the table; one more click on the add button leaves the
     ' count at 20 and adds no 21st column, so the last sample can still be edited.
     <Fact>
