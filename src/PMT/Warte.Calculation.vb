@@ -119,9 +119,10 @@ Partial Public Class Warte
             FlexGrid2.AddItem(_statusText)
 
             _sampleIndex = 1
-            ' Index 0 is never listed. The loop has no upper bound, so it relies on a sample at or
-            ' below 0.0001 appearing before the array ends.
-            Do While _samples(_sampleIndex) > 0.0001
+            ' Index 0 is never listed. A sample at or below 0.0001 is listed only while the next
+            ' one is larger. The loop has no upper bound, so it relies on a sample at or below
+            ' 0.0001 followed by no larger one appearing before the array ends.
+            Do While _samples(_sampleIndex) > 0.0001 OrElse _samples(_sampleIndex) < _samples(_sampleIndex + 1)
                 _statusText = LookupResource(306118) & Format(_sampleIndex, LookupResource(2254)) & LookupResource(306130) & Format(_samples(_sampleIndex), LookupResource(6982))
                 FlexGrid2.AddItem(_statusText)
                 _sampleIndex = _sampleIndex + 1

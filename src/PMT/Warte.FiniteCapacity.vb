@@ -66,15 +66,16 @@ Partial Public Class Warte
 		_normalizedValue = _deltaTotal / denominator
 
 		idx = 1
-		' Stops at the first probability of 0.002 or less, so states beyond it are not plotted.
-		' _samples must reach index capacity.
+		' Stops at the first probability of 0.002 or less that is smaller than the one before it
+		' (each state is the one before times ratio / min(state, servers)), so states beyond it
+		' are not plotted. _samples must reach index capacity.
 		For idx = 1 To _maxIterations
 			If idx <= _meanServiceTime Then
 				_samples(CInt(idx)) = _fraction ^ idx / Factorial(CInt(idx)) * _accumulator
 			Else
 				_samples(CInt(idx)) = _fraction ^ idx / (_meanServiceTime ^ (idx - _meanServiceTime) * Factorial(CInt(_meanServiceTime))) * _accumulator
 			End If
-			If _samples(CInt(idx)) > 0.002 Then
+			If _samples(CInt(idx)) > 0.002 OrElse _fraction >= Math.Min(idx, _meanServiceTime) Then
 				count = count + 1
 			Else
 				Exit For

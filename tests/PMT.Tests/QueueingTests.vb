@@ -501,6 +501,24 @@ Public Class QueueingTests
     End Sub
 
     <Fact>
+    Public Sub WarteFiniteCapacityAboveLoadOneShowsTheStatesUpToTheCapacity()
+        Dim f = Open(Of PMT.Warte)(AddressOf Helpers.FlexGridHelpers.GetWarte)
+        Try
+            ' M/M/1/5 with lambda 10, mu 1: P(n) = 10^n * P0, so P0 and P1 are tiny and P5 = 0.9.
+            f.Option1.Checked = True
+            WarteInput(f, "10", "1", "1", "5")
+            f.Button1.PerformClick()
+            Dim y = f.FlexChart1.Series(0).GetValues(0)
+            Assert.Equal(6, y.Length)
+            Assert.Equal(0.9, y(5), 4)
+            ' The list holds P0 and the states 1 to 5 below its header.
+            Assert.Equal(7, f.FlexGrid2.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MarkovOneBufferPlaceGivesThreeQuartersThroughput()
         Dim f = Open(Of PMT.markov)(AddressOf Helpers.FlexGridHelpers.GetMarkov)
         Try
