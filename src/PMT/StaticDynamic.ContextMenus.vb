@@ -93,7 +93,7 @@ Partial Public Class StaticDynamic
     Public Sub FlexchartDrucken()
         Dim print As New ChartPrinter(Me.FlexChart1, False)
         print.ShowPageSetupDialog()
-        print.ShowPrintDialog()
+        If Not print.ShowPrintDialog() Then Exit Sub
 
         Dim scale As ChartPrinter.PrintScale
         ' The flags are tested in this order and the first set one wins. If none is set, scale
