@@ -57,9 +57,9 @@ Partial Public Class Service
         Dim spalte As Object = grid.MouseCol
         Dim wert As Double = CDbl(CallByName(grid, "", CallType.Get, zeile, spalte))
         Dim wertText As String = CStr(CallByName(grid, "", CallType.Get, zeile, spalte))
-        ' CSng throws on non-numeric text. Rounding to four places sends 0.00004 to 0, which falls
-        ' into the first branch.
-        Dim schrittweite As Single = Math.Round(CSng(txtStep.Text), 4)
+        ' Val reads empty or non-numeric text as 0. Rounding to four places sends 0.00004 to 0,
+        ' which falls into the first branch.
+        Dim schrittweite As Single = Math.Round(CSng(Val(txtStep.Text)), 4)
         ItemList.Rows.Count = 1
         ' Thresholds ascend, so the first match wins; 0.005 takes the 0.01 branch. Widths above 1
         ' match none and skip the layout update.

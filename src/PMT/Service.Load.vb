@@ -112,10 +112,10 @@ Partial Public Class Service
     End Sub
 
     Private Sub OnStepBoxLeave(sender As Object, e As EventArgs) Handles txtStep.Leave
-        If Me.txtStep.Text = "" Then
+        If Not IsNumeric(Me.txtStep.Text) Then
             Me.txtStep.Text = Format(0.0005, LoadStringResource(6982))
         End If
-        ' CSng throws if the text is not numeric; the default above only covers an empty box.
+        ' The default above covers an empty or non-numeric box, so CSng reads a number.
         Dim StepSize As Double = CSng(Me.txtStep.Text)
         ' Suspend repainting while rows are cleared and the layout is rebuilt; EndUpdate must
         ' follow.

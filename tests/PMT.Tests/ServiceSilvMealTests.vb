@@ -23,6 +23,19 @@ Public Class ServiceSilvMealTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ServiceStepBoxLeftWithTextTakesTheDefaultStep()
+        Dim f = Open(Of PMT.Service)(AddressOf Helpers.FlexGridHelpers.GetService)
+        Try
+            ' A letter is typed as the step width and the box left: the default step replaces it.
+            f.txtStep.Text = "x"
+            GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.txtStep, New Object() {EventArgs.Empty})
+            Assert.True(IsNumeric(f.txtStep.Text))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 #Region "SilvMeal (Silver-Meal heuristic)"
