@@ -111,14 +111,7 @@ Public Class FmsStaticDynamicTests
     Public Sub StaticDynamicChartPrintCancelledPrintsNothing()
         Dim f = OpenPastLoadError(Of PMT.StaticDynamic)(AddressOf Helpers.FlexGridHelpers.GetStaticDynamic)
         ' The print dialog is answered with Cancel (the page setup's message is answered by TestApp).
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.GetType().Name = "DialogForm")
-                               If d Is Nothing Then Return
-                               t.Stop()
-                               d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
-                           End Sub
-        t.Start()
+        Dim t = CancelNextDialog(f)
         Try
             ' Printing, on this machine without printers, would fail.
             f.BildDruckenToolStripMenuItem.PerformClick()

@@ -413,10 +413,7 @@ Public Class ForecastingTests
     ' its 9 columns, and the fit (intercept 1.5, see above) and the reset run on it.
     <Fact>
     Public Sub MultRegressionTakesTwoPredictorsForAClearedBox()
-        TestApp.StartWithoutArguments()
-        Dim f As PMT.MultRegression = DirectCast(Helpers.FlexGridHelpers.GetMultRegression(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MultRegression)
-        f.Show()
-        Application.DoEvents()
+        Dim f = Open(Of PMT.MultRegression)(AddressOf Helpers.FlexGridHelpers.GetMultRegression)
         Try
             f.TbUnabVariablen.Text = ""
             f.TbBeobachtungen.Text = "4"

@@ -62,13 +62,7 @@ Public Class MehrlosNehTests
     <Fact>
     Public Sub NehCancelledCaptionPromptKeepsTheCaption()
         Dim f = Open(Of PMT.NEHnonPertub)(AddressOf Helpers.FlexGridHelpers.GetNehNoPerturb)
-        Dim cancel As New Timer With {.Interval = 100}
-        AddHandler cancel.Tick, Sub()
-                                    Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot f AndAlso o.Controls.OfType(Of Button)().Any(Function(b) b.Text = "Cancel"))
-                                    If box Is Nothing Then Return
-                                    cancel.Stop()
-                                    box.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
-                                End Sub
+        Dim cancel As Timer = Nothing
         Try
             f.Beispiel1ToolStripMenuItem.PerformClick()
             For i = 1 To 3
@@ -79,7 +73,7 @@ Public Class MehrlosNehTests
             Dim op = Enumerable.Range(1, 20).Select(Function(k) f.PomGantt1.Operations(CStr(k))).Where(Function(o) o.Resource = "1").OrderBy(Function(o) o.StartDate).First()
             Assert.Equal("4", op.Caption)
             Dim r = op.Rectangle
-            cancel.Start()
+            cancel = CancelNextDialog(f)
             GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PomGantt1, New Object() {New MouseEventArgs(MouseButtons.Left, 2, CInt(r.Left + r.Width / 2), CInt(r.Top + r.Height / 2), 0)})
             Assert.Equal("4", op.Caption)
             ' A double click on the empty chart right of machine 1's last bar hits no job.
@@ -87,7 +81,7 @@ Public Class MehrlosNehTests
             GetType(Control).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PomGantt1, New Object() {New MouseEventArgs(MouseButtons.Left, 2, CInt(lastBar.Right + 10), CInt(r.Top + r.Height / 2), 0)})
             Assert.Equal("4", op.Caption)
         Finally
-            cancel.Stop()
+            If cancel IsNot Nothing Then cancel.Stop()
             f.Close()
         End Try
     End Sub

@@ -287,10 +287,7 @@ Public Class NetworkLocationTests
     End Sub
     <Fact>
     Public Sub VehicleRoutingJoinsTheFirstStopOfOneRouteToTheLastStopOfAnother()
-        TestApp.StartWithoutArguments()
-        Dim f As PMT.MainForm5 = DirectCast(Helpers.FlexGridHelpers.GetCwvrp(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm5)
-        f.Show()
-        Application.DoEvents()
+        Dim f = Open(Of PMT.MainForm5)(AddressOf Helpers.FlexGridHelpers.GetCwvrp)
         Try
             ' The example with a road 3-4 of 15 both ways and room for all 18 units. By hand:
             ' s(3,5) = 16 makes the trip 3-5, s(2,4) = 11 the trip 2-4, then s(3,4) = 12 + 9 - 15 = 6
@@ -314,10 +311,7 @@ Public Class NetworkLocationTests
 
     <Fact>
     Public Sub VehicleRoutingKeepsSingleCustomerTripsWhenNoJoinSaves()
-        TestApp.StartWithoutArguments()
-        Dim f As PMT.MainForm5 = DirectCast(Helpers.FlexGridHelpers.GetCwvrp(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm5)
-        f.Show()
-        Application.DoEvents()
+        Dim f = Open(Of PMT.MainForm5)(AddressOf Helpers.FlexGridHelpers.GetCwvrp)
         Try
             ' The example's roads between customers are typed to 0, none: every way between two
             ' customers runs through the depot, so no join saves anything.

@@ -183,9 +183,7 @@ Public Class QualityTests
         Helpers.FlexGridHelpers.FillTileColorNames()
         Geometry.UiDefaults.Scale10 = 12
         Geometry.UiDefaults.PaddingValue = Helpers.FlexGridHelpers.History.IndexOf("Red")
-        Dim f = DirectCast(Helpers.FlexGridHelpers.GetOptionen(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Optionen)
-        f.Show()
-        Application.DoEvents()
+        Dim f = Open(Of PMT.Optionen)(AddressOf Helpers.FlexGridHelpers.GetOptionen)
         Try
             f.txtMenuFontsize.Text = ""
             Assert.Equal(12.0, Geometry.UiDefaults.Scale10)

@@ -68,4 +68,18 @@ Public Module TestApp
         t.Start()
         Return t
     End Function
+
+    ' Answers the next dialog that opens beside owner (an input box, Mono's print dialog) with its
+    ' Cancel button, as a person would.
+    Public Function CancelNextDialog(owner As Form) As Timer
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot owner AndAlso o.Controls.OfType(Of Button)().Any(Function(b) b.Text = "Cancel"))
+                               If d Is Nothing Then Return
+                               t.Stop()
+                               d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                           End Sub
+        t.Start()
+        Return t
+    End Function
 End Module

@@ -56,10 +56,7 @@ Public Class TypedGridEditTests
 
     <Fact>
     Public Sub DiscreteLocationRefusesAnEmptiedCost()
-        TestApp.StartWithoutArguments()
-        Dim f As PMT.MainForm4 = DirectCast(Helpers.FlexGridHelpers.GetSfLp1(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.MainForm4)
-        f.Show()
-        Application.DoEvents()
+        Dim f = Open(Of PMT.MainForm4)(AddressOf Helpers.FlexGridHelpers.GetSfLp1)
         Try
             ' A transport cost cleared with Backspace is refused and its editor stays open.
             f.glsys.StartEditing(1, 1)
