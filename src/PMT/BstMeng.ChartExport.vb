@@ -69,9 +69,9 @@ Partial Public Class BstMeng
     Public Sub FlexchartDrucken()
         Dim cp = New ChartPrinter(FlexChart1, False)
 
-        cp.ShowPageSetup()
+        If Not cp.ShowPageSetup() Then Exit Sub
         ' Print-Dialog einbinden
-        cp.ShowPrintSetup()
+        If Not cp.ShowPrintSetup() Then Exit Sub
 
         ' The first flag that is set wins, checked in the order Fit, None, FitWidth, FitHeight.
         Dim ps As ChartPrinter.PrintScale

@@ -41,6 +41,21 @@ Public Class LotSizingTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub BstMengChartPrintWithPageSetupNotConfirmedPrintsNothing()
+        Dim f = DirectCast(Open(AddressOf Helpers.FlexGridHelpers.GetBstMeng), PMT.BstMeng)
+        ' A print dialog, should one show, is answered with Cancel.
+        Dim t = CancelNextDialog(f)
+        Try
+            ' On this machine without printers the page setup shows its message (answered by
+            ' TestApp) and is not confirmed; printing anyway would fail.
+            f.BildDruckenToolStripMenuItem.PerformClick()
+        Finally
+            t.Dispose()
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 #Region "ChartReportForm2 (EPQ)"
