@@ -194,8 +194,10 @@ Partial Public Class ExpoGl1
         Dim alpha As Single
 
         _selectedRow = e.Row
-        ' Grid row numbers match period numbers because row 0 is the header. Non-numeric cell text
-        ' makes Single.Parse throw.
+        ' Grid row numbers match period numbers because row 0 is the header. Only column 1 of a
+        ' period row holds an actual value; the forecast and error columns, the next period's and
+        ' the mean squared error rows, and non-numeric cell text are taken as no value.
+        If e.Col <> 1 OrElse _selectedRow > _binCount OrElse Not IsNumeric(C1FlexGrid1.Clip) Then Exit Sub
         _colWidths(_selectedRow) = Single.Parse(C1FlexGrid1.Clip)
 
         alpha = CSng(Me.Alpha.Text)
