@@ -282,7 +282,7 @@ Partial Public Class MultRegression
 
     End Function
 
-    Private Sub BrentRootSolve(ByVal a As Double, ByVal b As Double, ByVal n As Integer, ByVal status As Integer)
+    Private Sub BrentRootSolve(ByRef a As Double, ByRef b As Double, ByVal n As Integer, ByRef status As Integer)
         Dim f1 As Double
         Dim f2 As Double
         Dim f3 As Integer
