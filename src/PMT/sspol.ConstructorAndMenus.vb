@@ -58,9 +58,9 @@ Partial Public Class sspol
 
         If chkDiffSs.Checked Then
             QeinInput.Visible = True
-            ' All three inputs must be positive before calculating. This also keeps the holding
-            ' cost away from zero in the division.
-            If HoldingInput.Text > 0 And SetupInput.Text > 0 And ResultInput.Text > 0 Then
+            ' All three inputs must be positive numbers before calculating. This also keeps the
+            ' holding cost away from zero in the division.
+            If IsNumeric(HoldingInput.Text) AndAlso IsNumeric(SetupInput.Text) AndAlso IsNumeric(ResultInput.Text) AndAlso (HoldingInput.Text > 0 And SetupInput.Text > 0 And ResultInput.Text > 0) Then
                 holdingCost = CSng(HoldingInput.Text)
                 setupCost = CSng(SetupInput.Text)
                 ' Keeps the demand in the field that OnResultInputLeave also writes.
@@ -145,7 +145,9 @@ Partial Public Class sspol
     End Sub
 
     Private Sub OnResultInputLeave(sender As Object, e As EventArgs) Handles ResultInput.Leave
-        ' A non-positive value leaves the stored demand unchanged.
+        ' A non-positive or non-numeric value, such as an emptied box, leaves the stored demand
+        ' unchanged.
+        If Not IsNumeric(ResultInput.Text) Then Exit Sub
         If CSng(ResultInput.Text) <= 0 Then
             ResultInput.Scale(0)
         Else

@@ -12,6 +12,11 @@ Namespace PMT
             Dim cellRange As CellRange
             Dim grid As C1FlexGrid
 
+            ' An empty or non-numeric cost or demand box gets the message of the check below.
+            If Not (IsNumeric(GetTextBoxText(GetHoldingInput(Me))) And IsNumeric(GetTextBoxText(GetSetupInput(Me))) And IsNumeric(GetTextBoxText(GetResultInput(Me)))) Then
+                ShowMessageBox(Localization.SharedState.PositiveValuesText, MsgBoxStyle.Critical, GetFormText(Me))
+                Exit Sub
+            End If
             _valueA = ParseSingle(GetTextBoxText(GetHoldingInput(Me)))
             _valueB = ParseSingle(GetTextBoxText(GetSetupInput(Me)))
             _floatSetting4 = ParseSingle(GetTextBoxText(GetResultInput(Me)))

@@ -234,6 +234,20 @@ Public Class StochasticInventoryTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SsPolCheckBoxWithAnEmptyCostBoxShowsNoQuantity()
+        Dim f = Open(Of PMT.sspol)(AddressOf Helpers.FlexGridHelpers.GetSsPol)
+        Try
+            ' Holding cost emptied, then the quantity box ticked: no EOQ, the box says so.
+            f.chkDiffSs.Checked = False
+            f.HoldingInput.Text = ""
+            f.chkDiffSs.Checked = True
+            Assert.Equal(Helpers.FlexGridHelpers.LookupResource(286944), f.QeinInput.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ' --- frmCompPoisson: compound Poisson demand ---
 
     <Fact>
