@@ -72,8 +72,16 @@ Partial Public Class tspol
             AddGridItem(GetFirstListControl(Me), line)
 
             CycleLength = ParseSingle(GetTextBoxText(GetCycleTextBox(Me)))
-            ' ExpectedDemand and cycleStdDev here use the typed cycle. The EOQ cycle that may
-            ' replace CycleLength at 79 only feeds the period count at 95.
+            If IsCheckBoxChecked(GetCycleCheckBox(Me)) Then
+                CycleLength = ParseSingle(GetTextBoxText(GetCycleTextBox(Me)))
+            Else
+                ' The EOQ is Q=√(2dS/h) and the cycle is Q/d. For d=100, S=50 and h=1, Q=100 and
+                ' the cycle is 1. A zero holding cost or demand rate yields infinity or NaN.
+                CycleLength = CSng(SquareRoot(2.0 * LastValue * SetupCost / HoldingCost) / LastValue)
+                SetTextBoxText(GetCycleTextBox(Me), FormatValue(CycleLength, GetLocalizedObject(2440)))
+            End If
+            ' ExpectedDemand and cycleStdDev use this cycle: the typed one, or the EOQ cycle when
+            ' the cycle box is not checked.
             ExpectedDemand = (CycleLength + LeadTime) * LastValue
             line = GetLocalizedObject(286556)
             line = ConcatStringArray(New String() {line, FormatValue(CycleLength + LeadTime, GetLocalizedObject(5492)), GetLocalizedObject(5354), FormatValue(LastValue, GetLocalizedObject(5492)), GetLocalizedObject(280550), FormatValue(ExpectedDemand, GetLocalizedObject(5492))})
@@ -87,15 +95,6 @@ Partial Public Class tspol
             line = ConcatFourStrings(line, FormatValue(cycleVariance, GetLocalizedObject(5492)), GetLocalizedObject(280756), FormatValue(cycleStdDev, GetLocalizedObject(5492)))
             AddGridItem(GetFirstListControl(Me), line)
 
-            If IsCheckBoxChecked(GetCycleCheckBox(Me)) Then
-                CycleLength = ParseSingle(GetTextBoxText(GetCycleTextBox(Me)))
-            Else
-                ' The EOQ is Q=√(2dS/h) and the cycle is Q/d. For d=100, S=50 and h=1, Q=100 and
-                ' the cycle is 1. A zero holding cost or demand rate yields infinity or NaN.
-                CycleLength = CSng(SquareRoot(2.0 * LastValue * SetupCost / HoldingCost) / LastValue)
-                SetTextBoxText(GetCycleTextBox(Me), FormatValue(CycleLength, GetLocalizedObject(2440)))
-            End If
-
             ' Both fields take the same typed level. _scaleFactor is the one the loop and the
             ' saved defaults use.
             _scaleFactor = ParseSingle(GetTextBoxText(GetLevelTextBox(Me)))
@@ -104,13 +103,12 @@ Partial Public Class tspol
             LossLeadTime = CSng(NormalLossFunction((OrderLevel - leadDemand) / leadStdDev))
             ' The fill rate is 1 minus the cycle's expected shortage divided by the cycle's
             ' demand. The shortage is the loss over cycle plus lead time minus the loss over lead
-            ' time alone. The divisor re-reads the typed cycle, not CycleLength. A typed cycle of
-            ' 0 makes the divisor 0.
-            If 1.0 - (cycleStdDev * LossCycle - leadStdDev * LossLeadTime) / ToDoubleFromObject(ParseDouble(GetTextBoxText(GetCycleTextBox(Me))) * LastValue) <= 0 Then
+            ' time alone. Both take the cycle CycleLength; a typed cycle of 0 makes the divisor 0.
+            If 1.0 - (cycleStdDev * LossCycle - leadStdDev * LossLeadTime) / (CycleLength * LastValue) <= 0 Then
                 ' A non-positive fill rate is not written as a number.
                 SetTextBoxText(GetServiceLevelField(Me), GetLocalizedObject(6982))
             Else
-                SetTextBoxText(GetServiceLevelField(Me), FormatValue(1.0 - (cycleStdDev * LossCycle - leadStdDev * LossLeadTime) / ToDoubleFromObject(ParseDouble(GetTextBoxText(GetCycleTextBox(Me))) * LastValue), GetLocalizedObject(6982)))
+                SetTextBoxText(GetServiceLevelField(Me), FormatValue(1.0 - (cycleStdDev * LossCycle - leadStdDev * LossLeadTime) / (CycleLength * LastValue), GetLocalizedObject(6982)))
             End If
             AddGridItem(GetSecondListControl(Me), ConcatThreeStrings(FormatValue(_scaleFactor, GetLocalizedObject(2254)), GetLocalizedObject(5522), GetTextBoxText(GetServiceLevelField(Me))))
             ' This scrolls so the newest row stays visible.

@@ -196,6 +196,23 @@ Public Class StochasticInventoryTests
     End Sub
 
     <Fact>
+    Public Sub TsPolGivenLevelTakesTheEoqCycleForTheDemand()
+        Dim f = Open(Of PMT.tspol)(AddressOf Helpers.FlexGridHelpers.GetTsPol)
+        Try
+            ' Level 324 given, cycle box unchecked over a typed 3: the EOQ cycle 1 is used, so
+            ' the demand over T + L is (1 + 2) * 100 = 300, not (3 + 2) * 100.
+            f.EvRTextBox.Text = "100" : f.SvRTextBox.Text = "20" : f.EvLTextBox.Text = "2"
+            f.HoldTextBox.Text = "1" : f.SetupTextBox.Text = "50" : f.ServiceLevelTextBox.Text = "0.95"
+            f.CycleCheckBox.Checked = False : f.CycleTextBox.Text = "3"
+            f.LevelCheckBox.Checked = True : f.LevelTextBox.Text = "324"
+            f.Button1.PerformClick()
+            Assert.Equal(300.0F, Field(Of Single)(f, "ExpectedDemand"))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TsPolNormalCdfAndLossFunction()
         TestApp.StartWithoutArguments()
         Using f As New PMT.tspol()
