@@ -143,14 +143,14 @@ Partial Public Class StockPolicyForm
         tolerance = 0.01F
         maxIterations = 100
 
-        ' While both ends give positive values, high is mirrored to -high and both are evaluated
-        ' again.
-        Do
+        ' When both ends give positive values, high is mirrored to -high once and both are
+        ' evaluated again.
+        For iteration = 1 To 2
             upperValue = ComputeOptionValue(high)
             lowerValue = ComputeOptionValue(low)
-            If Not (lowerValue > 0.0F And upperValue > 0.0F) Then Exit Do
+            If Not (lowerValue > 0.0F And upperValue > 0.0F) Then Exit For
             high = -high
-        Loop
+        Next
 
         ' Ends with the same sign, or one exactly zero, give no bracket, so the function returns
         ' 0.
