@@ -292,9 +292,9 @@ Partial Public Class StockPolicyForm
 
 #Region "Eingabe prüfen"
     Private Sub ClampRateToZero(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HoldTextBox.Leave
-        ' A holding cost of zero or less is written back as 0, which later makes the order
-        ' quantity fall back to 100.
-        If ParseSingle(GetTextBoxText(GetHoldingCostBox(Me))) <= 0.0 Then
+        ' A holding cost of zero or less, or an empty or non-numeric one, is written back as 0,
+        ' which later makes the order quantity fall back to 100.
+        If Not IsNumeric(GetTextBoxText(GetHoldingCostBox(Me))) OrElse ParseSingle(GetTextBoxText(GetHoldingCostBox(Me))) <= 0.0 Then
             WriteHelperSingle(GetHoldingCostBox(Me), 0.0F)
         End If
     End Sub

@@ -171,6 +171,18 @@ Public Class UnilocStochLosStockPolicyTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub StockPolicyEmptiedHoldingCostIsWrittenBackAsZero()
+        Dim f = Open(Of PMT.StockPolicyForm)(AddressOf Helpers.FlexGridHelpers.GetSqPolicy)
+        Try
+            f.HoldTextBox.Text = ""
+            Raise(f.HoldTextBox, "OnLeave")
+            Assert.Equal("0", f.HoldTextBox.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 End Class
