@@ -114,22 +114,22 @@ Partial Public Class DDLTFALT
 		For a = 1 To j
 			p(a) = n(a)
 		Next
-		piksortup(j, p, o)
+		ForwardThreeArgsToHelper(j, p, o)
 
 		Totals = New Double(j) {}
 		Totals(j) = 0
-		' Totals(a) is the weight of all entries after a. With weights 0.25, 0.5 and 0.25 this
-		' gives 0.75, 0.25 and 0.
+		' Totals(a) is the weight of all entries after a, in the sorted order p and o. With weights
+		' 0.25, 0.5 and 0.25 this gives 0.75, 0.25 and 0.
 		For a = j - 1 To 1 Step -1
-			Totals(a) = Totals(a + 1) + k(a + 1)
+			Totals(a) = Totals(a + 1) + k(o(a + 1))
 		Next
 
 		Accumulated = New Double(j) {}
 		Accumulated(j) = 0
-		' This adds each gap to the next value, times the weight above it. With n = 0, 1, 2 this
-		' gives 1.0, 0.25 and 0. It relies on the order n holds at this point.
+		' This adds each gap to the next value, times the weight above it. With sorted values 0, 1,
+		' 2 this gives 1.0, 0.25 and 0.
 		For a = j - 1 To 1 Step -1
-			Accumulated(a) = Accumulated(a + 1) + (n(a + 1) - n(a)) * Totals(a)
+			Accumulated(a) = Accumulated(a + 1) + (p(a + 1) - p(a)) * Totals(a)
 		Next
 
 		AddGridItem(GetListGrid(Me), LookupResource(42520))
@@ -140,7 +140,7 @@ Partial Public Class DDLTFALT
 
 		s = 0
 		For a = 1 To j
-			AddGridItem(GetListGrid(Me), ConcatStrings(New String() {FormatValue(n(a), LookupResource(2254)), LookupResource(5522), FormatValue(k(a), LookupResource(31814)), LookupResource(5522), FormatValue(Totals(a), LookupResource(31814)), LookupResource(5522), FormatValue(Accumulated(a), LookupResource(31814))}))
+			AddGridItem(GetListGrid(Me), ConcatStrings(New String() {FormatValue(p(a), LookupResource(2254)), LookupResource(5522), FormatValue(k(o(a)), LookupResource(31814)), LookupResource(5522), FormatValue(Totals(a), LookupResource(31814)), LookupResource(5522), FormatValue(Accumulated(a), LookupResource(31814))}))
 			s += k(a)
 		Next
 
@@ -149,8 +149,8 @@ Partial Public Class DDLTFALT
 		If ActiveMode = 1 AndAlso j <= 10 Then
 			AppResources.FontDefaults.PointCount = j
 			For a = 1 To j
-				CType(AppResources.FontDefaults.PointPositions, Integer())(a) = n(a)
-				CType(AppResources.FontDefaults.PointValues, Single())(a) = CSng(k(a))
+				CType(AppResources.FontDefaults.PointPositions, Integer())(a) = p(a)
+				CType(AppResources.FontDefaults.PointValues, Single())(a) = CSng(k(o(a)))
 			Next
 		End If
 

@@ -159,6 +159,30 @@ Public Class AblaufGridEditorDdltfaltTests
         End Try
     End Sub
 
+    ' Deficit checked, lead time 1, demand 0 or 2 (0.4, 0.6): the solve sorts the deficit sums
+    ' 0 to 4 and lists them, then shows New.
+    <Fact>
+    Public Sub DeficitSolveListsTheSortedSums()
+        Dim f = Open(Of PMT.DDLTFALT)(AddressOf Helpers.FlexGridHelpers.GetDdlTfalt)
+        Try
+            f.DefizitberechnenToolStripMenuItem.Checked = True
+            f.MlTextBox.Text = "1" : f.MrTextBox.Text = "2"
+            f.fgProbL.Rows.Count = Math.Max(f.fgProbL.Rows.Count, 2)
+            f.fgProb.Rows.Count = Math.Max(f.fgProb.Rows.Count, 3)
+            f.fgProbL(1, 0) = 1 : f.fgProbL(1, 1) = 1
+            f.fgProb(1, 0) = 0 : f.fgProb(1, 1) = 0.4
+            f.fgProb(2, 0) = 2 : f.fgProb(2, 1) = 0.6
+            Dim caption = Helpers.FlexGridHelpers.LookupResource(5418)
+            f.Button1.Text = caption & ResourceKeys.CellText.CalculateCaption
+            f.Button1.PerformClick()
+            f.Button1.Text = caption & ResourceKeys.CellText.SolveCaption
+            f.Button1.PerformClick()
+            Assert.Equal(caption & ResourceKeys.CellText.NewCaption, f.Button1.Text)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ' Mode 4 after mode 2 (a demand table of four rows): the demand table is sized for its
     ' thirteen entries and the lead-time table for its one, instead of writing past row 3.
     <Fact>
