@@ -67,6 +67,7 @@ Namespace PMT
             HasLoadError = False
             hasFactors = False
 
+            Try
             LoadXmlDocument(xmlDoc, Pfaddateiname)
 
             ' The first child of the document is checked, then the first child of that node.
@@ -83,8 +84,8 @@ Namespace PMT
 
             ' Spaltenzahl herausfinden
             xnode = DirectCast(SelectXmlNode(GetDocumentElement(xmlDoc), GetLookupItem(203552)), XmlNode)
-            ' The counts are read outside the Try, so a missing node or unparsable text here is
-            ' not caught by its handler.
+            ' The counts are read outside the inner Try, so a missing node or unparsable text here
+            ' is handled by the outer Catch.
             _fixedRows = ParseStringToInt(GetXmlNodeInnerText(xnode))
             SetTextBoxText(GetOrdersControl(Me), IntToText(_fixedRows))
 
@@ -102,6 +103,14 @@ Namespace PMT
                 ShowMessageBox(GetLookupItem(26370), MsgBoxStyle.Critical, GetFormText(Me))
                 Exit Sub
             End If
+            Catch ex As Exception
+                ' A file that is not XML of this kind, or whose counts are missing or not numbers,
+                ' is rejected the same way.
+                _fixedRows = previousOrders
+                _rowCount = previousMachines
+                ShowMessageBox(GetLookupItem(26370), MsgBoxStyle.Critical, GetFormText(Me))
+                Exit Sub
+            End Try
 
             Try
 

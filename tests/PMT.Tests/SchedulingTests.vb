@@ -111,6 +111,23 @@ Public Class SchedulingTests
         f.Close()
     End Sub
 
+    ' A file that is not well-formed XML is rejected on the NEH screen with its message (answered
+    ' by the test app) instead of ending the open; the example's counts stay.
+    <Fact>
+    Public Sub NehOpeningAMalformedFileIsRejected()
+        Dim f = TestApp.Open(Of PMT.GanttChartForm)(AddressOf Helpers.FlexGridHelpers.GetNeh)
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "neh-chart-broken.xml")
+        Try
+            f.Beispiel1ToolStripMenuItem.PerformClick()
+            IO.File.WriteAllText(file, "<a><b></a>")
+            f.OpenXMLFile(file)
+            Assert.Equal("4", f._orderCountTextBox.Text)
+        Finally
+            f.Close()
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
     ' The same example on the NEH screen without perturbation gives the same order and makespan.
     <Fact>
     Public Sub NehWithoutPerturbationInsertsJobsOneAClick()
