@@ -151,7 +151,8 @@ Namespace PMT
                             currentOperation = Nothing
                         End If
                     Catch ex As Exception
-                        Stop
+                        ' A bar that cannot be built is left out, as in the SVG report, and the
+                        ' chart is still shown.
                     End Try
                 Next
             Next
