@@ -919,7 +919,8 @@ Partial Module FlexGridHelpers
     End Function
 
     Friend Function ComputeScaleValue(value As Object) As Single
-        Return CSng(value)
+        ' An empty box or text that is not a number reads as 0.
+        Return If(IsNumeric(value), CSng(value), 0)
     End Function
 
     Friend Function GetObjectValueCopy(value As Object) As Object

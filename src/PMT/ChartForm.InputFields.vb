@@ -12,20 +12,21 @@ Partial Public Class ChartForm
     End Sub
 
     Private Sub StoreSecondSeries(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClTextBox.LostFocus
-        YValues(MaxFirstArraysDim) = CSng(ClientTextBox.Text)
+        YValues(MaxFirstArraysDim) = ComputeScaleValue(ClientTextBox.Text)
     End Sub
 
     Private Sub StoreThirdSeries(ByVal sender As Object, ByVal e As System.EventArgs) Handles CpTextBox.LostFocus
-        MaxValues(MaxFirstArraysDim) = CSng(PathTextBox.Text)
+        MaxValues(MaxFirstArraysDim) = ComputeScaleValue(PathTextBox.Text)
     End Sub
 
     Private Sub StoreFirstSeries(ByVal sender As Object, ByVal e As System.EventArgs) Handles CrTextBox.LostFocus
-        XValues(MaxFirstArraysDim) = CSng(ReferenceTextBox.Text)
+        XValues(MaxFirstArraysDim) = ComputeScaleValue(ReferenceTextBox.Text)
     End Sub
 
     Private Sub StoreFourthSeries(ByVal sender As Object, ByVal e As System.EventArgs) Handles DjTextBox.LostFocus
-        ' CSng throws on text that is not a number.
-        MinValues(MaxFirstArraysDim) = CSng(SourceTextBox.Text)
+        ' An empty box or text that is not a number reads as 0, which the check below refuses for
+        ' the first entry.
+        MinValues(MaxFirstArraysDim) = ComputeScaleValue(SourceTextBox.Text)
 
         ' Only the first entry is checked, and the value is already stored when the message shows.
         ' Focus goes back so it can be corrected.

@@ -122,5 +122,21 @@ Public Class MarkovStaticWarteChartFormTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DynamicLotSizingReadsAnEmptiedDemandBoxAsZero()
+        Dim f = Open(Of PMT.ChartForm)(AddressOf Helpers.FlexGridHelpers.GetDynLex)
+        Try
+            ' The demand is cleared and the box left (its message for the first step is answered),
+            ' then the step is entered with the box still empty.
+            f.DjTextBox.Text = ""
+            LeaveBox(f.DjTextBox)
+            EnterStep(f, "")
+            Assert.Equal(0.0F, Field(Of Single())(f, "MinValues")(1))
+            Assert.Equal(1, f.list2.Rows.Cast(Of C1.Win.C1FlexGrid.Row)().Count(Function(r) r.IsNode))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 End Class
