@@ -51,7 +51,8 @@ Partial Public Class Inst1
 
     Private Sub OnMlTextBoxLeave(ByVal sender As Object, ByVal e As EventArgs) Handles MlTextBox.Leave
 
-        _itemCount = CInt(MlTextBox.Text)
+        ' An empty box reads as 0 and gets the message below.
+        _itemCount = CInt(Val(MlTextBox.Text))
 
         If _itemCount <= 0 Then
             MsgBox("", MsgBoxStyle.Exclamation, Me.Text)
@@ -84,7 +85,8 @@ Partial Public Class Inst1
 
     Private Sub OnNAggregateBoxLeave(ByVal sender As Object, ByVal e As EventArgs) Handles NAggregateBox.Leave
 
-        _columnCount = CInt(NAggregateBox.Text)
+        ' An empty box, as left by the message below, reads as 0 and gets the message again.
+        _columnCount = CInt(Val(NAggregateBox.Text))
 
         If _columnCount <= 0 Then
             MsgBox(Localization.SharedState.InvalidCountMessage, MsgBoxStyle.Critical, Me.Text)
@@ -111,8 +113,9 @@ Partial Public Class Inst1
         Summe = 0
 
         For n = 1 To _itemCount
-            _samples(n) = CSng(fgProb(n, 0).ToString)
-            _lifetimeValues(n) = CSng(fgProb(n, 1).ToString)
+            ' A blank cell counts as 0, as in the shown sum, and meets the checks below as such.
+            _samples(n) = If(IsNumeric(fgProb(n, 0)), CSng(fgProb(n, 0).ToString), 0)
+            _lifetimeValues(n) = If(IsNumeric(fgProb(n, 1)), CSng(fgProb(n, 1).ToString), 0)
             Summe = Summe + _lifetimeValues(n)
         Next
 

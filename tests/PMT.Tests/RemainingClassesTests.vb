@@ -157,6 +157,26 @@ Public Class RemainingClassesTests
         End Try
     End Sub
 
+    ' Inst1: the count box left empty gets its message and the count 1; raised to 2 it adds a
+    ' blank row, and Calculate then gives its message (both answered) and computes nothing.
+    <Fact>
+    Public Sub Inst1GivesItsMessagesForBlankInput()
+        Dim f = Open(Of PMT.Inst1)(AddressOf Helpers.FlexGridHelpers.GetInst1)
+        Dim leave = GetType(PMT.Inst1).GetMethod("OnMlTextBoxLeave", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Try
+            f.MlTextBox.Text = ""
+            leave.Invoke(f, {f, EventArgs.Empty})
+            Assert.Equal("1", f.MlTextBox.Text)
+            leave.Invoke(f, {f, EventArgs.Empty})
+            f.MlTextBox.Text = "2"
+            leave.Invoke(f, {f, EventArgs.Empty})
+            f.Button1.PerformClick()
+            Assert.Equal(1, f.List2.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     Private Shared Function FindAll(Of T As Control)(root As Control) As IEnumerable(Of T)
         Dim found As New List(Of T)
         For Each c As Control In root.Controls
