@@ -36,12 +36,6 @@ Partial Public Class MainForm5
         totalCost = 0
         routeCost = 0
         p = 1
-        ' This check uses the depot number left from an earlier run, because _customerCount is
-        ' read again from the text box below.
-        If _customerCount > Geometry.UiDefaults.MaxIndex Then
-            ShowMessage(ConvertIndexToValue(34618), Localization.SharedState.MessageTitle)
-            Exit Sub
-        End If
         _visited(p) = 0
         GetSystemGrid(Me).AllowMerging = AllowMergingEnum.Spill
         GetGrid1(Me).Rows.Count = 0
@@ -81,6 +75,11 @@ Partial Public Class MainForm5
                 _customerCount = 1
             End If
         End Try
+        ' The depot number just read must name a stop.
+        If _customerCount < 1 Or _customerCount > Geometry.UiDefaults.MaxIndex Then
+            ShowMessage(ConvertIndexToValue(34618), Localization.SharedState.MessageTitle)
+            Exit Sub
+        End If
 
         ' Every pair starts at the sentinel 9999999, which means no link. Only positive Slots
         ' entries become direct edges, and each stop is 0 from itself.

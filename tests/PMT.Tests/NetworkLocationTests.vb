@@ -335,6 +335,22 @@ Public Class NetworkLocationTests
     End Sub
 
     <Fact>
+    Public Sub VehicleRoutingRefusesDepotZero()
+        Dim f = Open(Of PMT.MainForm5)(AddressOf Helpers.FlexGridHelpers.GetCwvrp)
+        Try
+            ' Depot 0 names no stop of the example: its message comes instead of a plan.
+            f.txtDepot.Text = "0"
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+                Assert.Single(closer.Texts)
+            End Using
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LineBalancingOrdersTheLowestWeightTiesByTaskTime()
         Dim f = OpenLineBalancing()
         Try
