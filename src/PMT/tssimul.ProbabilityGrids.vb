@@ -105,7 +105,8 @@ Partial Public Class tssimul
         ' Sums only up to the last accepted row count, not over every grid row.
         For i = 1 To _columnLimit
             'ronden erst by ausgabe
-            sum = sum + CSng(CStr(Me.fgProb(i, 1)))
+            ' An emptied cell adds nothing until a number is typed in.
+            If IsNumeric(Me.fgProb(i, 1)) Then sum = sum + CSng(CStr(Me.fgProb(i, 1)))
         Next
         Me.sumD.Text = Format(sum, "")
     End Sub
@@ -116,7 +117,7 @@ Partial Public Class tssimul
         LnZeitpunkt = _rowLimit
         For i = 1 To LnZeitpunkt
             'ronden erst by ausgabe
-            sum = sum + CSng(CStr(Me.fgProbL(i, 1)))
+            If IsNumeric(Me.fgProbL(i, 1)) Then sum = sum + CSng(CStr(Me.fgProbL(i, 1)))
         Next
         Me.sumL.Text = Format(sum, "")
     End Sub

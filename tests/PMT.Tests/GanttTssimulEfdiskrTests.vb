@@ -102,6 +102,24 @@ Public Class GanttTssimulEfdiskrTests
             f.Close()
         End Try
     End Sub
+
+    ' The discrete table's preset probabilities 0.3, 0.4, 0.3: the user empties the third to type
+    ' it anew, and the sum shows 0.7, the empty cell adding nothing.
+    <Fact>
+    Public Sub TsSimulSumsAroundAnEmptiedProbabilityCell()
+        Dim f = Open(Of PMT.tssimul)(AddressOf Helpers.FlexGridHelpers.GetTsSimul)
+        Try
+            f.DiskreteVerteilungToolStripMenuItem.PerformClick()
+            f.mr.Text = "3"
+            LeaveBox(f.mr)
+            f.fgProb.StartEditing(3, 1)
+            f.fgProb.Editor.Text = ""
+            f.fgProb.FinishEditing()
+            Assert.Equal(0.7!, CSng(f.sumD.Text), 4)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 #Region "EFDiskr (expected shortage, discrete demand)"
