@@ -109,13 +109,6 @@ Partial Public Class rcpsp
     Private Sub ÖffnenToolStripMenuItem_Click(sender As Object, e As EventArgs)
         Dim Pfad As String
         Dim Datei As OpenFileDialog
-        ' The tables and diagram are cleared before the dialog opens, so cancelling still leaves
-        ' them empty.
-        Tabelle1.Clear()
-        tblEingabe.Clear()
-        AddFlow1.SelectAll()
-        AddFlow1.DeleteSel()
-        AddFlow1.CanDrawNode = False
         Datei = OpenFileDialog1
         Datei.Filter = Local.strTextWord
         Datei.DefaultExt = ""
@@ -128,6 +121,13 @@ Partial Public Class rcpsp
             Datei.FileName = Dateiname
         End If
         If Datei.ShowDialog(Me) = DialogResult.OK Then
+            ' The tables and diagram are cleared only for a confirmed file, so cancelling keeps
+            ' the project that is loaded.
+            Tabelle1.Clear()
+            tblEingabe.Clear()
+            AddFlow1.SelectAll()
+            AddFlow1.DeleteSel()
+            AddFlow1.CanDrawNode = False
             Pfad = Datei.FileName
             ' Dateiname changes only when the user confirms a file. On cancel it keeps the
             ' previous path.
