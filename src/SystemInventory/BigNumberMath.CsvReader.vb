@@ -21,6 +21,7 @@ Partial Friend NotInheritable Class BigNumberMath
     Friend Enum WriterState
         Initial
         Document
+        Element
         Closed
     End Enum
 

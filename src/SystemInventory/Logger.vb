@@ -53,6 +53,7 @@ Partial Friend NotInheritable Class BigNumberMath
                 Return
             End If
 
+            Me._state = WriterState.Element
             Me.WriteLine(Me._prefixChar & CStr(Resources2.ResourceLookup.LBWVlwKjXnk(2248)) & name)
         End Sub
 
