@@ -271,33 +271,25 @@ Partial Public Class PMTMain
 
         Try
             Dim pipStartInfo As New ProcessStartInfo
-            Dim p As New Process()
-            With p.StartInfo
-                .FileName = Global.Helpers.FlexGridHelpers.Label
-                .UseShellExecute = False
-                .RedirectStandardInput = True
-                .RedirectStandardOutput = True
-                .CreateNoWindow = True
-            End With
+            Dim tmp As String = ""
+            ' try to upgrade pip, then install. Each step runs the interpreter at that path with its
+            ' own argument list; no shell reads the commands.
+            For Each befehl In {"-m pip install --upgrade pip", "-m pip install openpyxl", "-m pip install notebook", "-m ipykernel install --user"}
+                Dim p As New Process()
+                With p.StartInfo
+                    .FileName = Global.Helpers.FlexGridHelpers.Label
+                    .Arguments = befehl
+                    .UseShellExecute = False
+                    .RedirectStandardOutput = True
+                    .CreateNoWindow = True
+                End With
 
-            p.Start()
-            Dim input As StreamWriter = p.StandardInput
-            ' try to upgrade pip
-            befehl = "python -m pip install --upgrade pip"
-            ' These commands are written as input lines to the program at that path, not run by a
-            ' shell of their own.
-            input.WriteLine(befehl)
-            befehl = "pip install openpyxl"
-            input.WriteLine(befehl)
-            befehl = "pip install notebook"
-            input.WriteLine(befehl)
-            befehl = "python -m ipykernel install --user"
-            input.WriteLine(befehl)
-            input.Close()
-            ' Read before the wait, so a child that fills the pipe is not left blocked.
-            Dim tmp = p.StandardOutput.ReadToEnd
-            p.WaitForExit()
-            p.StandardOutput.Close()
+                p.Start()
+                ' Read before the wait, so a child that fills the pipe is not left blocked.
+                tmp &= p.StandardOutput.ReadToEnd
+                p.WaitForExit()
+                p.StandardOutput.Close()
+            Next
             Dim Outstr(20) As String
             Outstr = Split(tmp, vbCrLf)
 
