@@ -12,8 +12,9 @@ Namespace PMT
             Dim cellRange As CellRange
             Dim grid As C1FlexGrid
 
-            ' An empty or non-numeric cost or demand box gets the message of the check below.
-            If Not (IsNumeric(GetTextBoxText(GetHoldingInput(Me))) And IsNumeric(GetTextBoxText(GetSetupInput(Me))) And IsNumeric(GetTextBoxText(GetResultInput(Me)))) Then
+            ' An empty or non-numeric input box, the quantity box too while it is shown (Load
+            ' leaves it empty for the user's quantity), gets the message of the check below.
+            If Not (IsNumeric(GetTextBoxText(GetHoldingInput(Me))) And IsNumeric(GetTextBoxText(GetSetupInput(Me))) And IsNumeric(GetTextBoxText(GetResultInput(Me))) And IsNumeric(GetTextBoxText(GetServiceInput(Me))) And IsNumeric(GetTextBoxText(GetLowerBoundInput(Me))) And IsNumeric(GetTextBoxText(GetUpperBoundInput(Me)))) Or (IsControlVisible(GetQeinInput(Me)) And Not IsNumeric(GetTextBoxText(GetQeinInput(Me)))) Then
                 ShowMessageBox(Localization.SharedState.PositiveValuesText, MsgBoxStyle.Critical, GetFormText(Me))
                 Exit Sub
             End If

@@ -265,6 +265,19 @@ Public Class StochasticInventoryTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SsPolCalculateBeforeAQuantityIsTypedListsNothing()
+        Dim f = Open(Of PMT.sspol)(AddressOf Helpers.FlexGridHelpers.GetSsPol)
+        Try
+            ' Load leaves the quantity box shown and empty: Calculate gives its message only.
+            Dim rows = f.ServiceLevelGrid.Rows.Count
+            f.Button1.PerformClick()
+            Assert.Equal(rows, f.ServiceLevelGrid.Rows.Count)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ' --- frmCompPoisson: compound Poisson demand ---
 
     <Fact>
