@@ -159,7 +159,7 @@ Partial Public Class NEHnonPertub
                         JB = Nothing
                     End If
                 Catch ex As Exception
-                    Stop
+                    ' A bar that cannot be built is left out and the chart is still shown.
                 End Try
             Next
         Next
