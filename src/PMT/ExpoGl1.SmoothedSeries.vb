@@ -173,7 +173,9 @@ Partial Public Class ExpoGl1
 
     Private Sub OnAlphaLeave(sender As Object, e As EventArgs) Handles Alpha.Leave
 
-        ' An alpha of 0.25 gives a scrollbar value of 25.
+        ' An alpha of 0.25 gives a scrollbar value of 25. Text that is no alpha from 0 to 1, an
+        ' emptied box too, gives way to the alpha the scrollbar holds.
+        If Not IsNumeric(Alpha.Text) OrElse CSng(Alpha.Text) < 0 OrElse CSng(Alpha.Text) > 1 Then Alpha.Text = Format(HScrollBar1.Value / 100.0!, "")
         HScrollBar1.Value = CInt(CSng(Alpha.Text) * 100.0!)
 
     End Sub

@@ -312,6 +312,21 @@ Public Class ForecastingTests
     End Sub
 
     <Fact>
+    Public Sub ExpoGl1AlphaBoxLeftEmptyTakesTheSliderAlpha()
+        Dim f = OpenExpoGl1()
+        Try
+            f.HScrollBar1.Value = 30
+            f.Alpha.Text = ""
+            GetType(PMT.ExpoGl1).GetMethod("OnAlphaLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
+            Assert.Equal(Format(0.3F, ""), f.Alpha.Text)
+            Assert.Equal(30, f.HScrollBar1.Value)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ExpoGl2CountsErrorsInClassesOfTheChosenWidth()
         TestApp.StartWithoutArguments()
         Dim f As PMT.ExpoGl2 = DirectCast(Helpers.FlexGridHelpers.GetExpoGl2(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.ExpoGl2)
