@@ -71,7 +71,6 @@ Partial Public Class tspol
             line = ConcatThreeStrings(Localization.SharedState.VariationLabel, GetLocalizedObject(280624), FormatValue(leadStdDev / leadDemand, GetLocalizedObject(5492)))
             AddGridItem(GetFirstListControl(Me), line)
 
-            CycleLength = ParseSingle(GetTextBoxText(GetCycleTextBox(Me)))
             If IsCheckBoxChecked(GetCycleCheckBox(Me)) Then
                 CycleLength = ParseSingle(GetTextBoxText(GetCycleTextBox(Me)))
             Else
