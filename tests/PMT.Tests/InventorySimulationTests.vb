@@ -347,6 +347,9 @@ Public Class InventorySimulationTests
         f.ReorderPointBox.Text = "1"
         f.fgProbL(1, 0) = leadTime
         f.fgProbL(1, 1) = "1"
+        ' A pause of 1 ms between periods, not the hidden default's 22.5 s.
+        f.Text1.Text = "0.1"
+        GetType(PMT.tssimul).GetMethod("OnText1Leave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
         f.Button1.PerformClick()
         Return f
     End Function
