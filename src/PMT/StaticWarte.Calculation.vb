@@ -39,7 +39,7 @@ Namespace PMT
                 ' _counts and _history restarts from that period's demand. Other periods add to
                 ' the previous _history value.
                 For e = 1 To _periodCount
-                    FirstColumnValues(e) = CSng(CStr(Grid3(e, 1)))
+                    FirstColumnValues(e) = ParseSingleValue(CStr(Grid3(e, 1)))
                     If Grid3(e, 3) > 0 Then
                         ThirdColumnCodes(e) = 1
                         _replicationCount += 1
@@ -89,9 +89,8 @@ Namespace PMT
                 StatusStrip1.Refresh()
 
                 For n = 1 To _periodCount
-                    ' A blank cell becomes an empty string, which CSng cannot convert, so this
-                    ' throws.
-                    FirstColumnValues(n) = CSng(CStr(Grid3(n, 1)))
+                    ' A blank cell reads as zero.
+                    FirstColumnValues(n) = ParseSingleValue(CStr(Grid3(n, 1)))
                 Next
                 ' With a positive _bestCost, column 2 is computed as column 1 times _bestCost and
                 ' written back, for example 40 × 0.25 = 10. Otherwise column 2 is read as input.

@@ -11,6 +11,13 @@ Public Class StaticUncertaintyStaticWarteTests
         GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {EventArgs.Empty})
     End Sub
 
+    ' Pastes text with Ctrl+V at the given cell of StaticWarte's input grid.
+    Private Shared Sub PasteAt(f As PMT.StaticWarte, row As Integer, col As Integer, text As String)
+        f.Grid3.Select(row, col)
+        Clipboard.SetText(text)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.Grid3, New Object() {New KeyEventArgs(Keys.Control Or Keys.V)})
+    End Sub
+
 #Region "StaticUncertainty (static-uncertainty strategy)"
     <Fact>
     Public Sub StaticUncertaintyExampleOneKeepsItsSixPeriods()
@@ -56,6 +63,22 @@ Public Class StaticUncertaintyStaticWarteTests
             ' One row per period under the header, as the calculation reads them.
             Assert.Equal(13, f.Grid3.Rows.Count)
             Assert.Equal("12", CStr(f.Grid3(12, 0)))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StaticWarteBlankDemandCellReadsAsZero()
+        Dim f = OpenPastLoadErrors(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
+        Try
+            f.NPbox.Text = "8"
+            LeaveBox(f.NPbox)
+            ' A demand column copied with an empty line leaves period 2 blank.
+            PasteAt(f, 1, 1, "100" & vbCrLf & vbCrLf & "100")
+            f.Button1.PerformClick()
+            Assert.Equal(0.0!, Field(Of Single())(f, "FirstColumnValues")(2))
+            Assert.False(String.IsNullOrEmpty(f.ToolStripStatusLabel1.Text))
         Finally
             f.Close()
         End Try
