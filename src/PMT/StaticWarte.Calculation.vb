@@ -103,7 +103,7 @@ Namespace PMT
                     Next
                 Else
                     For n = 1 To _periodCount
-                        SecondColumnValues(n) = CSng(CStr(Grid3(n, 2)))
+                        SecondColumnValues(n) = ParseSingleValue(CStr(Grid3(n, 2)))
                     Next
                 End If
 

@@ -83,6 +83,23 @@ Public Class StaticUncertaintyStaticWarteTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub StaticWarteBlankDeviationCellReadsAsZeroWithoutCostFactor()
+        Dim f = OpenPastLoadErrors(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
+        Try
+            f.NPbox.Text = "8"
+            LeaveBox(f.NPbox)
+            ' No cost factor, so column 2 is read as entered; period 2 is left blank there.
+            f.CVBox.Text = ""
+            PasteAt(f, 1, 2, "30" & vbCrLf & vbCrLf & "30")
+            f.Button1.PerformClick()
+            Assert.Equal(0.0!, Field(Of Single())(f, "SecondColumnValues")(2))
+            Assert.False(String.IsNullOrEmpty(f.ToolStripStatusLabel1.Text))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 End Class
