@@ -40,7 +40,7 @@ Namespace PMT
                 ' the previous _history value.
                 For e = 1 To _periodCount
                     FirstColumnValues(e) = ParseSingleValue(CStr(Grid3(e, 1)))
-                    If Grid3(e, 3) > 0 Then
+                    If ParseSingleValue(CStr(Grid3(e, 3))) > 0 Then
                         ThirdColumnCodes(e) = 1
                         _replicationCount += 1
                         _counts(_replicationCount) = e

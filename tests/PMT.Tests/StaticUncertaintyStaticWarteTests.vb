@@ -100,6 +100,22 @@ Public Class StaticUncertaintyStaticWarteTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub StaticWarteBlankProductionFlagReadsAsNoProduction()
+        Dim f = OpenPastLoadErrors(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
+        Try
+            f.NPbox.Text = "8"
+            LeaveBox(f.NPbox)
+            ' The production flags of periods 1 to 3 pasted with period 2 left blank.
+            PasteAt(f, 1, 3, "1" & vbCrLf & vbCrLf & "0")
+            f.Button1.PerformClick()
+            Assert.Equal(0, Field(Of Integer())(f, "ThirdColumnCodes")(2))
+            Assert.False(String.IsNullOrEmpty(f.ToolStripStatusLabel1.Text))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 End Class
