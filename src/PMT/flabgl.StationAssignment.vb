@@ -200,8 +200,8 @@ Namespace PMT
                     lastIdx = groupStart(task + 1) - 1
                     If first > 0 And lastIdx < 0 Then lastIdx = _maxIndex
                     If first < lastIdx Then
-                        limit = 9999999
                         For idx = first To lastIdx
+                            limit = 9999999
                             found = 0
                             For jdx = idx To lastIdx
                                 If UiDefaults.Factors(sortedTasks(jdx)) < limit Then

@@ -370,6 +370,29 @@ Public Class NetworkLocationTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub LineBalancingOrdersATieOfThreeByTaskTime()
+        Dim f = OpenLineBalancing()
+        Try
+            ' Times 5, 3, 2, 3, 1, 8, 7, 9: elements 3 (2 + 8), 4 (3 + 7) and 5 (1 + 9) share the
+            ' weight 10 and take places 5 to 7 by time: 5, then 3, then 4.
+            Dim times = {5, 3, 2, 3, 1, 8, 7, 9}
+            For r = 1 To 8
+                f.glsys.StartEditing(r, 1)
+                f.glsys.Editor.Text = times(r - 1).ToString()
+                f.glsys.FinishEditing()
+            Next
+            Using closer As New MessageBoxCloser()
+                f.Button1.PerformClick()
+                Application.DoEvents()
+            End Using
+            Dim places = DirectCast(Field(f, "RowStates"), Integer())
+            Assert.Equal({5, 6, 7}, {places(5), places(3), places(4)})
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     Private Shared Function OpenLineBalancing() As PMT.flabgl
         TestApp.StartWithoutArguments()
         Dim f As PMT.flabgl = DirectCast(Helpers.FlexGridHelpers.GetFlabgl(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.flabgl)
