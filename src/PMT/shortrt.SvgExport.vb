@@ -103,13 +103,13 @@ Partial Public Class shortrt
             AllText = AllText & vbNewLine & OneText
             OneText = ""
             AllText = AllText & vbNewLine & OneText
-            ' Single.ToString and Double.ToString use the current culture, so under German
-            ' settings 12.5 is written as "12,5".
-            OneText = "" & OneNode.Bounds.X.ToString & "" & OneNode.Bounds.Y.ToString & "" & OneNode.Bounds.Width.ToString & "" & OneNode.Bounds.Height.ToString & ""
+            ' The coordinates are written with the invariant culture, so 12.5 stays "12.5" under
+            ' German settings too.
+            OneText = "" & OneNode.Bounds.X.ToString(Globalization.CultureInfo.InvariantCulture) & "" & OneNode.Bounds.Y.ToString(Globalization.CultureInfo.InvariantCulture) & "" & OneNode.Bounds.Width.ToString(Globalization.CultureInfo.InvariantCulture) & "" & OneNode.Bounds.Height.ToString(Globalization.CultureInfo.InvariantCulture) & ""
             AllText = AllText & vbNewLine & OneText
             OneText = ""
             AllText = AllText & vbNewLine & OneText
-            OneText = "" & OneNode.Bounds.X.ToString & "" & OneNode.Bounds.Y.ToString & "" & OneNode.Bounds.Width.ToString & "" & OneNode.Bounds.Height.ToString & ""
+            OneText = "" & OneNode.Bounds.X.ToString(Globalization.CultureInfo.InvariantCulture) & "" & OneNode.Bounds.Y.ToString(Globalization.CultureInfo.InvariantCulture) & "" & OneNode.Bounds.Width.ToString(Globalization.CultureInfo.InvariantCulture) & "" & OneNode.Bounds.Height.ToString(Globalization.CultureInfo.InvariantCulture) & ""
             FillText = "" & OneNode.FillColor.R & "" & OneNode.FillColor.G & "" & OneNode.FillColor.B & ""
             OneText = OneText & "" & FillText & ""
             AllText = AllText & vbNewLine & OneText
@@ -117,7 +117,7 @@ Partial Public Class shortrt
             xtext = (2 * OneNode.Bounds.X + OneNode.Bounds.Width) / 2
             ' This is the vertical centre plus 2. For example, Y=20 and Height=40 give 42.
             ytext = (2 * OneNode.Bounds.Y + OneNode.Bounds.Height) / 2 + 2
-            OneText = "" & xtext.ToString & "" & ytext.ToString & "" & OneNode.Text & ""
+            OneText = "" & xtext.ToString(Globalization.CultureInfo.InvariantCulture) & "" & ytext.ToString(Globalization.CultureInfo.InvariantCulture) & "" & OneNode.Text & ""
             AllText = AllText & vbNewLine & OneText
             OneText = ""
             AllText = AllText & vbNewLine & OneText

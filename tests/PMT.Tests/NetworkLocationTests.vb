@@ -168,6 +168,30 @@ Public Class NetworkLocationTests
             f.Close()
         End Try
     End Sub
+    <Fact>
+    Public Sub ShortestRoutesDiagramExportWritesDecimalPointsUnderGermanSettings()
+        TestApp.StartWithoutArguments()
+        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
+        Dim f As PMT.shortrt = DirectCast(Helpers.FlexGridHelpers.GetShortRt(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.shortrt)
+        f.Show()
+        Application.DoEvents()
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Dim file = Path.GetTempFileName()
+        Try
+            ' Node 1 is moved to a fractional place, as a drag at a zoom other than 1 leaves it.
+            f.AddFlow1.Items.OfType(Of Lassalle.Flow.Node)().First().Location = New PointF(104.5F, 20.25F)
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            f.GetType().GetMethod("ExportFlowData", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {file})
+            Dim text = IO.File.ReadAllText(file)
+            Assert.Contains("104.520.25", text)
+            Assert.DoesNotContain(",", text)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            f.Close()
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
     Private Shared Function OpenUniloc() As PMT.Uniloc
         TestApp.StartWithoutArguments()
         Dim f As PMT.Uniloc = DirectCast(Helpers.FlexGridHelpers.GetUnitLocation(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.Uniloc)
