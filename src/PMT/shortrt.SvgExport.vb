@@ -149,17 +149,17 @@ Partial Public Class shortrt
             StrokeText = "" & OneLink.DrawColor.R & "" & OneLink.DrawColor.G & "" & OneLink.DrawColor.B & ""
             ' All three branches build the same text, so the colour does not change this line.
             If OneLink.DrawColor = Color.Red Then
-                OneText = "" & StrokeText & "" & x1.ToString & "" & y1.ToString & "" & x2.ToString & "" & y2.ToString & ""
+                OneText = "" & StrokeText & "" & CSng(x1).ToString(Globalization.CultureInfo.InvariantCulture) & "" & CSng(y1).ToString(Globalization.CultureInfo.InvariantCulture) & "" & CSng(x2).ToString(Globalization.CultureInfo.InvariantCulture) & "" & CSng(y2).ToString(Globalization.CultureInfo.InvariantCulture) & ""
             ElseIf OneLink.DrawColor = Color.Blue Then
-                OneText = "" & StrokeText & "" & x1.ToString & "" & y1.ToString & "" & x2.ToString & "" & y2.ToString & ""
+                OneText = "" & StrokeText & "" & CSng(x1).ToString(Globalization.CultureInfo.InvariantCulture) & "" & CSng(y1).ToString(Globalization.CultureInfo.InvariantCulture) & "" & CSng(x2).ToString(Globalization.CultureInfo.InvariantCulture) & "" & CSng(y2).ToString(Globalization.CultureInfo.InvariantCulture) & ""
             Else
-                OneText = "" & StrokeText & "" & x1.ToString & "" & y1.ToString & "" & x2.ToString & "" & y2.ToString & ""
+                OneText = "" & StrokeText & "" & CSng(x1).ToString(Globalization.CultureInfo.InvariantCulture) & "" & CSng(y1).ToString(Globalization.CultureInfo.InvariantCulture) & "" & CSng(x2).ToString(Globalization.CultureInfo.InvariantCulture) & "" & CSng(y2).ToString(Globalization.CultureInfo.InvariantCulture) & ""
             End If
             AllText = AllText & vbNewLine & OneText
             ' x1 and x2 are Object, so this sum is late-bound. For example, 10 and 50 give 30.
             xmiddle = CDbl((x1 + x2) / 2)
             ymiddle = CDbl((y1 + y2) / 2)
-            OneText = "" & xmiddle.ToString & "" & ymiddle.ToString & "" & StrokeText & "" & OneLink.Text & ""
+            OneText = "" & xmiddle.ToString(Globalization.CultureInfo.InvariantCulture) & "" & ymiddle.ToString(Globalization.CultureInfo.InvariantCulture) & "" & StrokeText & "" & OneLink.Text & ""
             AllText = AllText & vbNewLine & OneText
             OneText = ""
             AllText = AllText & vbNewLine & OneText

@@ -178,8 +178,11 @@ Public Class NetworkLocationTests
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture
         Dim file = Path.GetTempFileName()
         Try
-            ' Node 1 is moved to a fractional place, as a drag at a zoom other than 1 leaves it.
-            f.AddFlow1.Items.OfType(Of Lassalle.Flow.Node)().First().Location = New PointF(104.5F, 20.25F)
+            ' Node 1 is moved to a fractional place, as a drag at a zoom other than 1 leaves it,
+            ' and linked to node 2.
+            Dim nodes = f.AddFlow1.Items.OfType(Of Lassalle.Flow.Node)().ToList()
+            nodes(0).Location = New PointF(104.5F, 20.25F)
+            f.AddFlow1.AddLink(New Lassalle.Flow.Link(nodes(0), nodes(1), "", f.AddFlow1))
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
             f.GetType().GetMethod("ExportFlowData", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {file})
             Dim text = IO.File.ReadAllText(file)
