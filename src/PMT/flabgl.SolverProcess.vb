@@ -58,13 +58,13 @@ Partial Public Class flabgl
                             list2.AddItem(Localization.SharedState.OutputLEER1)
                             Dim XY As Integer = lines.Length - 1
 
-                            For i = 1 To XY
+                            For j = 1 To XY
                                 ' Each "X(" line is listed together with the line that follows it.
-                                If lines(i) Like "X(*" Then
-                                    list2.AddItem(lines(i))
-                                    list2.AddItem(lines(i + 1))
+                                If lines(j) Like "X(*" Then
+                                    list2.AddItem(lines(j))
+                                    list2.AddItem(lines(j + 1))
                                 End If
-                            Next i
+                            Next j
                         ElseIf output Like "OPTIMAL*" Then
                             list2.AddItem(Localization.SharedState.OutputOPT1)
                         End If
