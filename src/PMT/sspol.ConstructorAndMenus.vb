@@ -139,7 +139,7 @@ Partial Public Class sspol
     Private Sub OnUpperBoundInputLeave(sender As Object, e As EventArgs) Handles UpperBoundInput.Leave
         ' Val gives 0 for empty or non-numeric text, so those cases are handled here too.
         If Val(UpperBoundInput.Text) = 0 Then
-            UpperBoundInput.Scale(0)
+            UpperBoundInput.SelectAll()
             UpperBoundInput.Focus()
         End If
     End Sub

@@ -278,6 +278,20 @@ Public Class StochasticInventoryTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SsPolEmptiedDeviationBoxKeepsItsSize()
+        Dim f = Open(Of PMT.sspol)(AddressOf Helpers.FlexGridHelpers.GetSsPol)
+        Try
+            ' Deviation box emptied and left: it is sent back for a value at its own size.
+            Dim size = f.UpperBoundInput.Size
+            f.UpperBoundInput.Text = ""
+            Raise(f, "OnUpperBoundInputLeave")
+            Assert.Equal(size, f.UpperBoundInput.Size)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ' --- frmCompPoisson: compound Poisson demand ---
 
     <Fact>
