@@ -149,7 +149,7 @@ Partial Public Class sspol
         ' unchanged.
         If Not IsNumeric(ResultInput.Text) Then Exit Sub
         If CSng(ResultInput.Text) <= 0 Then
-            ResultInput.Scale(0)
+            ResultInput.SelectAll()
         Else
             _floatSetting4 = CSng(ResultInput.Text)
         End If

@@ -292,6 +292,19 @@ Public Class StochasticInventoryTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SsPolZeroDemandBoxKeepsItsSize()
+        Dim f = Open(Of PMT.sspol)(AddressOf Helpers.FlexGridHelpers.GetSsPol)
+        Try
+            Dim size = f.ResultInput.Size
+            f.ResultInput.Text = "0"
+            Raise(f, "OnResultInputLeave")
+            Assert.Equal(size, f.ResultInput.Size)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
     ' --- frmCompPoisson: compound Poisson demand ---
 
     <Fact>
