@@ -31,14 +31,18 @@ Partial Public Class tspol
         StockoutProbability = CSng(1.0 - ParseSingle(GetTextBoxText(GetServiceLevelField(Me))))
         StockoutProbability = CSng(1.0 - ParseSingle(GetTextBoxText(GetServiceLevelField(Me))))
 
-        ' This rejects a service level of 0.9999 or more, and below it one of 0 or less. Nothing
-        ' is computed or shown in those cases.
+        ' This rejects a service level of 0.9999 or more, and below it one of 0 or less, and a
+        ' holding cost of 0 or less when the EOQ gives the cycle. Nothing is computed or shown in
+        ' those cases.
         If StockoutProbability <= 0.0001 Then
             ShowMessageBox(ConcatStrings(GetLocalizedObject(280770), Localization.SharedState.ServiceLevelTooHighMessage), MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
             FocusControl(GetServiceLevelField(Me))
         ElseIf StockoutProbability >= 1 Then
             ShowMessageBox(ConcatStrings(GetLocalizedObject(280770), Localization.SharedState.ServiceLevelTooLowMessage), MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
             FocusControl(GetServiceLevelField(Me))
+        ElseIf HoldingCost <= 0 And Not IsCheckBoxChecked(GetCycleCheckBox(Me)) Then
+            ShowMessageBox(Localization.SharedState.PositiveValuesText, MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
+            FocusControl(GetHoldField(Me))
         ElseIf IsCheckBoxChecked(GetLevelCheckBox(Me)) Then
             ' This cuts both grids back to the header row before new rows are appended.
             SetRowCount(GetGridRows(GetFirstListControl(Me)), 1)
@@ -75,7 +79,7 @@ Partial Public Class tspol
                 CycleLength = ParseSingle(GetTextBoxText(GetCycleTextBox(Me)))
             Else
                 ' The EOQ is Q=√(2dS/h) and the cycle is Q/d. For d=100, S=50 and h=1, Q=100 and
-                ' the cycle is 1. A zero holding cost or demand rate yields infinity or NaN.
+                ' the cycle is 1. A zero demand rate yields NaN.
                 CycleLength = CSng(SquareRoot(2.0 * LastValue * SetupCost / HoldingCost) / LastValue)
                 SetTextBoxText(GetCycleTextBox(Me), FormatValue(CycleLength, GetLocalizedObject(2440)))
             End If

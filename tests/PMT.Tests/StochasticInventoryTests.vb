@@ -213,6 +213,21 @@ Public Class StochasticInventoryTests
     End Sub
 
     <Fact>
+    Public Sub TsPolZeroHoldingCostWithTheEoqCycleIsRefused()
+        Dim f = Open(Of PMT.tspol)(AddressOf Helpers.FlexGridHelpers.GetTsPol)
+        Try
+            ' Holding cost 0 gives no EOQ cycle: the message (answered), the inputs stay open.
+            f.EvRTextBox.Text = "100" : f.SvRTextBox.Text = "20" : f.EvLTextBox.Text = "2"
+            f.HoldTextBox.Text = "0" : f.SetupTextBox.Text = "50" : f.ServiceLevelTextBox.Text = "0.95"
+            f.CycleCheckBox.Checked = False : f.LevelCheckBox.Checked = False
+            f.Button1.PerformClick()
+            Assert.True(f.HoldTextBox.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TsPolNormalCdfAndLossFunction()
         TestApp.StartWithoutArguments()
         Using f As New PMT.tspol()
