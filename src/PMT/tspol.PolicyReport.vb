@@ -32,15 +32,15 @@ Partial Public Class tspol
         StockoutProbability = CSng(1.0 - ParseSingle(GetTextBoxText(GetServiceLevelField(Me))))
 
         ' This rejects a service level of 0.9999 or more, and below it one of 0 or less, and a
-        ' holding cost of 0 or less when the EOQ gives the cycle. Nothing is computed or shown in
-        ' those cases.
+        ' holding cost of 0 or less unless a positive cycle is given. Nothing is computed or shown
+        ' in those cases.
         If StockoutProbability <= 0.0001 Then
             ShowMessageBox(ConcatStrings(GetLocalizedObject(280770), Localization.SharedState.ServiceLevelTooHighMessage), MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
             FocusControl(GetServiceLevelField(Me))
         ElseIf StockoutProbability >= 1 Then
             ShowMessageBox(ConcatStrings(GetLocalizedObject(280770), Localization.SharedState.ServiceLevelTooLowMessage), MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
             FocusControl(GetServiceLevelField(Me))
-        ElseIf HoldingCost <= 0 And Not IsCheckBoxChecked(GetCycleCheckBox(Me)) Then
+        ElseIf HoldingCost <= 0 AndAlso Not (IsCheckBoxChecked(GetCycleCheckBox(Me)) AndAlso ParseSingle(GetTextBoxText(GetCycleTextBox(Me))) > 0) Then
             ShowMessageBox(Localization.SharedState.PositiveValuesText, MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
             FocusControl(GetHoldField(Me))
         ElseIf IsCheckBoxChecked(GetLevelCheckBox(Me)) Then

@@ -228,6 +228,21 @@ Public Class StochasticInventoryTests
     End Sub
 
     <Fact>
+    Public Sub TsPolZeroHoldingCostUnderAFixedCycleOfZeroIsRefused()
+        Dim f = Open(Of PMT.tspol)(AddressOf Helpers.FlexGridHelpers.GetTsPol)
+        Try
+            ' A fixed cycle of 0 falls back to the EOQ, which holding cost 0 does not give.
+            f.EvRTextBox.Text = "100" : f.SvRTextBox.Text = "20" : f.EvLTextBox.Text = "2"
+            f.HoldTextBox.Text = "0" : f.SetupTextBox.Text = "50" : f.ServiceLevelTextBox.Text = "0.95"
+            f.CycleCheckBox.Checked = True : f.CycleTextBox.Text = "0" : f.LevelCheckBox.Checked = False
+            f.Button1.PerformClick()
+            Assert.True(f.EvRTextBox.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub TsPolNormalCdfAndLossFunction()
         TestApp.StartWithoutArguments()
         Using f As New PMT.tspol()
