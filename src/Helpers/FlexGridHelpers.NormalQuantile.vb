@@ -3,7 +3,7 @@ Imports Geometry
 Namespace Helpers
 Partial Module FlexGridHelpers
 
-	Public Sub ComputeNormalQuantile(i As Integer, ByRef x As Double, ByVal Err1 As Double)
+	Public Sub ComputeNormalQuantile(i As Integer, ByRef x As Double, ByRef Err1 As Double)
 		Dim a As Single
 
 		Select Case i

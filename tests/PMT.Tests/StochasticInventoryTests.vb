@@ -254,6 +254,14 @@ Public Class StochasticInventoryTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub NormalQuantileHelperGivesTheTailProbabilityInMode1()
+        ' Mode 1 takes x and gives P(Z > x): 0.1587 for x = 1.
+        Dim x As Double = 1, p As Double
+        Helpers.FlexGridHelpers.ComputeNormalQuantile(1, x, p)
+        Assert.Equal(0.1587, p, 3)
+    End Sub
+
     ' --- sspol: (s,S) policy ---
 
     <Fact>
