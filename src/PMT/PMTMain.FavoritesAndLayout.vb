@@ -235,7 +235,7 @@ Partial Public Class PMTMain
             End With
             Dim p As Process = Process.Start(pstartinfo)
 
-            p.StandardInput.WriteLine("python")
+            p.StandardInput.WriteLine("where python")
             p.StandardInput.Close()
             stdOutput = p.StandardOutput.ReadToEnd
             p.StandardOutput.Close()
@@ -257,9 +257,9 @@ Partial Public Class PMTMain
 
             If Pythonvorhanden = True Then
                 Version = sout(gefunden + 1)
-                ' The last character of the line after the match is dropped. The remaining text
-                ' becomes the executable path used below.
-                Location = Version.Substring(0, Version.Length - 1)
+                ' The match is the echoed command; the line after it is the first path that where
+                ' prints, and it becomes the executable path used below.
+                Location = Version
                 Global.Helpers.FlexGridHelpers.Label = Location
             Else
                 Return False
