@@ -33,14 +33,15 @@ Partial Class Service
                     Case 0, 3
                         xValue = CDbl(ItemList(row, 0))
                         yValue = CDbl(ItemList(row, 2))
-                        startValue = CDbl(Me.txtStart.Text)
+                        ' An empty or non-numeric start box reads as 0.
+                        startValue = If(IsNumeric(Me.txtStart.Text), CDbl(Me.txtStart.Text), 0)
                         ' The end value comes from the grid's last row, in the same column as the
                         ' row value.
                         endValue = CDbl(ItemList(lastRow, 2))
                     Case 1, 2
                         xValue = CDbl(ItemList(row, 0))
                         yValue = CDbl(ItemList(row, 1))
-                        startValue = CDbl(Me.txtStart.Text)
+                        startValue = If(IsNumeric(Me.txtStart.Text), CDbl(Me.txtStart.Text), 0)
                         endValue = CDbl(ItemList(lastRow, 1))
                 End Select
                 found = True

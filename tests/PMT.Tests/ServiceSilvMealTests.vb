@@ -36,6 +36,23 @@ Public Class ServiceSilvMealTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ServiceSearchWithTheStartBoxEmptiedDrawsTheStepFromZero()
+        Dim f = Open(Of PMT.Service)(AddressOf Helpers.FlexGridHelpers.GetService)
+        Try
+            ' Two rows as the view lists them with the real number formats (a placeholder here):
+            ' key 5 with quantity 2, and 3 last. The start box is emptied and 5 searched for.
+            f.ItemList.Rows.Count = 3
+            f.ItemList(1, 0) = "5" : f.ItemList(1, 1) = "2" : f.ItemList(2, 1) = "3"
+            f.txtStart.Text = ""
+            f.txtSearch.Text = "5"
+            Dim s = f.FlexChart1.Series(f.FlexChart1.Series.Count - 1)
+            Assert.Equal(New Double() {0, 5, 5}, s.GetValues(1))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 #Region "SilvMeal (Silver-Meal heuristic)"
