@@ -35,8 +35,9 @@ Namespace PMT
                 SetGridCell(GetItemList(Me), 0, 2, Localization.SharedState.ProbabilityLabel)
                 SetGridCell(GetItemList(Me), 0, 1, Localization.SharedState.StandardizedLabel)
                 ' Start minus step, because the loop adds the step before each row. With start 10
-                ' and step 5 this gives 5, so the rows read 10, 15, 20.
-                _stepSize = CDbl(GetTextBoxText(GetStartValue(Me))) - _startValue
+                ' and step 5 this gives 5, so the rows read 10, 15, 20. An empty or non-numeric start
+                ' box reads as 0, here and in the other views.
+                _stepSize = If(IsNumeric(GetTextBoxText(GetStartValue(Me))), CDbl(GetTextBoxText(GetStartValue(Me))), 0) - _startValue
                 stepLimit = _pointCount
                 For idx = 1 To stepLimit
                     _stepSize += _startValue
@@ -69,7 +70,7 @@ Namespace PMT
                 SetGridCell(GetItemList(Me), 0, 0, Localization.SharedState.ProbabilityLabel)
                 SetGridCell(GetItemList(Me), 0, 1, Localization.SharedState.QuantityLabel)
                 SetGridCell(GetItemList(Me), 0, 2, Localization.SharedState.StandardizedLabel)
-                pValue = CDbl(GetTextBoxText(GetStartValue(Me)))
+                pValue = If(IsNumeric(GetTextBoxText(GetStartValue(Me))), CDbl(GetTextBoxText(GetStartValue(Me))), 0)
                 ' A start of 1 or more restarts from 0.75. A start not above the step begins at 0,
                 ' so the first row equals the step. Start 0.5 with step 0.05 gives 0.45, so the
                 ' first row is 0.5.
@@ -117,8 +118,8 @@ Namespace PMT
                 SetGridCell(GetItemList(Me), 0, 0, LoadStringResource(42502) & Localization.SharedState.ExpectedValueLabel & LoadStringResource(59340))
                 SetGridCell(GetItemList(Me), 0, 1, Localization.SharedState.QuantityLabel)
                 SetGridCell(GetItemList(Me), 0, 2, Localization.SharedState.StandardizedLabel)
-                If CDbl(GetTextBoxText(GetStartValue(Me))) > _startValue Then
-                    xValue = CDbl(GetTextBoxText(GetStartValue(Me))) - _startValue
+                If If(IsNumeric(GetTextBoxText(GetStartValue(Me))), CDbl(GetTextBoxText(GetStartValue(Me))), 0) > _startValue Then
+                    xValue = If(IsNumeric(GetTextBoxText(GetStartValue(Me))), CDbl(GetTextBoxText(GetStartValue(Me))), 0) - _startValue
                 Else
                     xValue = 0
                 End If
@@ -150,7 +151,7 @@ Namespace PMT
                 SetGridCell(GetItemList(Me), 0, 0, Localization.SharedState.QuantityLabel)
                 SetGridCell(GetItemList(Me), 0, 1, Localization.SharedState.StandardizedLabel)
                 SetGridCell(GetItemList(Me), 0, 2, LoadStringResource(42502) & Localization.SharedState.ExpectedValueLabel & LoadStringResource(59340))
-                _stepSize = CDbl(GetTextBoxText(GetStartValue(Me)))
+                _stepSize = If(IsNumeric(GetTextBoxText(GetStartValue(Me))), CDbl(GetTextBoxText(GetStartValue(Me))), 0)
                 _stepSize -= _startValue
                 endLimit = _pointCount
                 For idx = 1 To endLimit

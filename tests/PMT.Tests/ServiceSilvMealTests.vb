@@ -53,6 +53,21 @@ Public Class ServiceSilvMealTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ServiceCalculateWithTheStartBoxEmptiedStartsTheViewAtZero()
+        Dim f = Open(Of PMT.Service)(AddressOf Helpers.FlexGridHelpers.GetService)
+        Try
+            ' Sigma 10, step 1, the start box emptied, then Calculate: the view's rows run 1, 2, 3...
+            f.txtSigma.Text = "10"
+            f.txtStep.Text = "1"
+            f.txtStart.Text = ""
+            f.BerechnenToolStripMenuItem.PerformClick()
+            Assert.Equal(1.0, f.FlexChart1.Series(0).GetValues(1)(0))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 #Region "SilvMeal (Silver-Meal heuristic)"
