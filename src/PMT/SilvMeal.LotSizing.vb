@@ -28,6 +28,11 @@ Partial Public Class SilvMeal
         End If
         ' Trims the step grid to its first row, so it shows only the steps for this entry.
         SetRowCount(GetGridRows2(GetSecondList(Me)), 1)
+        ' An empty or non-numeric cost box changes no state; focus goes to that box.
+        If Not (IsNumeric(GetTextBoxText(GetFirstTextBox(Me))) And IsNumeric(GetTextBoxText(GetThirdTextBox(Me)))) Then
+            FocusControl(If(IsNumeric(GetTextBoxText(GetFirstTextBox(Me))), GetThirdTextBox(Me), GetFirstTextBox(Me)))
+            Exit Sub
+        End If
         ' Both cost fields are read again on every call. They stay fixed for a run only because
         ' the first accepted entry disables their text boxes.
         _dragStartX = CSng(GetTextBoxText(GetFirstTextBox(Me)))

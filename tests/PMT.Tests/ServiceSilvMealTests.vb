@@ -94,6 +94,24 @@ Public Class ServiceSilvMealTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub SilvMealEmptiedCostBoxRefusesTheDemandAndTakesTheFocus()
+        Dim f = Open(Of PMT.SilvMeal)(AddressOf Helpers.FlexGridHelpers.GetSilvMeal)
+        Try
+            ' The holding cost box is emptied and a demand of 50 entered: nothing is listed, and
+            ' the cost boxes stay open with the focus in the empty one.
+            Dim rows = f.ResultGrid.Rows.Count
+            f.Cost1TextBox.Text = ""
+            f.DataTextBox.Text = "50"
+            f.RunButton.PerformClick()
+            Assert.Equal(rows, f.ResultGrid.Rows.Count)
+            Assert.True(f.Cost1TextBox.Enabled)
+            Assert.Same(f.Cost1TextBox, f.ActiveControl)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 End Class
