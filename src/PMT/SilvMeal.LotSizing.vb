@@ -37,8 +37,8 @@ Partial Public Class SilvMeal
         ' the first accepted entry disables their text boxes.
         _dragStartX = CSng(GetTextBoxText(GetFirstTextBox(Me)))
         _dragStartY = CSng(GetTextBoxText(GetThirdTextBox(Me)))
-        ' An empty demand changes no state; focus just returns to the entry box.
-        If Len(GetTextBoxText(GetDataTextBox(Me))) = 0 Then
+        ' An empty or non-numeric demand changes no state; focus just returns to the entry box.
+        If Not IsNumeric(GetTextBoxText(GetDataTextBox(Me))) Then
             FocusControl(GetDataTextBox(Me))
             Exit Sub
         End If

@@ -112,6 +112,22 @@ Public Class ServiceSilvMealTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub SilvMealDemandOfOnlyTheSeparatorIsRefused()
+        Dim f = Open(Of PMT.SilvMeal)(AddressOf Helpers.FlexGridHelpers.GetSilvMeal)
+        Try
+            ' A demand of only the decimal point is entered: nothing is listed and the cost boxes
+            ' stay open.
+            Dim rows = f.ResultGrid.Rows.Count
+            f.DataTextBox.Text = "."
+            f.RunButton.PerformClick()
+            Assert.Equal(rows, f.ResultGrid.Rows.Count)
+            Assert.True(f.Cost1TextBox.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 #End Region
 
 End Class
