@@ -176,7 +176,7 @@ Partial Public Class frmMain
 
     Private Sub OnSaveAsClick(sender As Object, e As EventArgs)
         ' The layout is saved only if the dialog returns OK.
-        If dlgPrintPreview.ShowDialog() = DialogResult.OK Then
+        If dlgSave.ShowDialog() = DialogResult.OK Then
             SaveLayout(Nothing, Nothing)
         End If
     End Sub

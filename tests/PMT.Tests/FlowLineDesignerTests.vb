@@ -132,14 +132,14 @@ Public Class FlowLineDesignerTests
         Application.DoEvents()
     End Sub
 
-    ' Open's file dialog (Mono's own form): the file name is typed into its name box and its
-    ' accept button pressed.
-    Private Shared Sub WithFileDialog(press As Action, path As String)
+    ' Open's or Save's file dialog (Mono's own form): the file name is typed into its name box and
+    ' its accept button pressed.
+    Private Shared Sub WithFileDialog(press As Action, path As String, Optional accept As String = "Open")
         DialogCloser.ActionFilter = Function(form) Not TypeOf form Is PMT.frmMain AndAlso form.GetType().Name = "DialogForm"
         DialogCloser.Action = Sub(form)
                                   Dim all = AllControls(form).ToList()
                                   all.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = path
-                                  all.OfType(Of Button)().First(Function(c) c.Text = "Open").PerformClick()
+                                  all.OfType(Of Button)().First(Function(c) c.Text = accept).PerformClick()
                               End Sub
         press()
         Application.DoEvents()
@@ -349,6 +349,22 @@ Public Class FlowLineDesignerTests
             Assert.Equal(16, f.Buffers(0).VerticalOffsetPosition)
             Assert.Equal(3, f.Buffers(0).ID)
             ' Later saves go to the file just opened.
+            Assert.Equal(path, f.dlgSaveAs.FileName)
+        Finally
+            Finish(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SaveWithoutAFileNameAsksForOne()
+        Dim f = FastLine()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "flowline-saved-as.pmt")
+        Try
+            ' No file name chosen yet: Save asks for one in the save dialog and writes the line there.
+            IO.File.Delete(path)
+            f.dlgSaveAs.FileName = ""
+            WithFileDialog(Sub() f.mnuSave.PerformClick(), path, "Save")
+            Assert.StartsWith("<PMT>", IO.File.ReadAllText(path))
             Assert.Equal(path, f.dlgSaveAs.FileName)
         Finally
             Finish(f)
