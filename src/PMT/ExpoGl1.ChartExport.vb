@@ -123,11 +123,11 @@ Partial Public Class ExpoGl1
 
         ' If the source is neither grid, row and col stay 0.
         If ContextMenuStrip1.SourceControl.Name = "C1FlexGrid1" Then
-            row = C1FlexGrid1.Rows.Count
-            col = C1FlexGrid1.Cols.Count
+            row = C1FlexGrid1.Rows.Count - 1
+            col = C1FlexGrid1.Cols.Count - 1
         ElseIf ContextMenuStrip1.SourceControl.Name = "C1FlexGrid2" Then
-            row = List2.Rows.Count
-            col = List2.Cols.Count
+            row = List2.Rows.Count - 1
+            col = List2.Cols.Count - 1
         End If
 
         CType(ContextMenuStrip1.SourceControl, C1FlexGrid).Select(row, col)
