@@ -145,11 +145,11 @@ Partial Public Class ExpoGl1
         ' A menu that was never opened has no source control.
         If ContextMenuStrip1.SourceControl Is Nothing Then Exit Sub
         If ContextMenuStrip1.SourceControl.Name = "C1FlexGrid1" Then
-            row = C1FlexGrid1.Rows.Count
-            col = C1FlexGrid1.Cols.Count
+            row = C1FlexGrid1.Rows.Count - 1
+            col = C1FlexGrid1.Cols.Count - 1
         ElseIf ContextMenuStrip1.SourceControl.Name = "C1FlexGrid2" Then
-            row = List2.Rows.Count
-            col = List2.Cols.Count
+            row = List2.Rows.Count - 1
+            col = List2.Cols.Count - 1
         End If
 
         CType(ContextMenuStrip1.SourceControl, C1FlexGrid).Select(row, col)
