@@ -519,7 +519,7 @@ Namespace PMT
                                 druckstring = druckstring & S(aktVorgang).ToString() & "" & (S(aktVorgang) + p(aktVorgang)).ToString() & ""
                                 fgProtokoll.AddItem(druckstring)
                             End If
-                            For zeit = tstar To tstar + p(aktVorgang)
+                            For zeit = tstar + 1 To tstar + p(aktVorgang)
                                 For res = 1 To NumRes
                                     rk(res, zeit) = rk(res, zeit) + kjr(aktVorgang + 1, res)
                                 Next
