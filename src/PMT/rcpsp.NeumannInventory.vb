@@ -480,9 +480,9 @@ Namespace PMT
                         Array.Clear(rk, 0, rk.Length)
                         For pos = 0 To ListC.Count - 1
                             lauf = ListC(pos)
-                            ' Usage is booked for periods S through S + p inclusive. S + p must
+                            ' Usage is booked for periods S + 1 through S + p inclusive. S + p must
                             ' stay within Planungshorizont, the second bound of rk.
-                            For zeit = S(lauf) To S(lauf) + p(lauf)
+                            For zeit = S(lauf) + 1 To S(lauf) + p(lauf)
                                 For res = 1 To NumRes
                                     rk(res, zeit) = rk(res, zeit) + kjr(lauf + 1, res)
                                 Next
