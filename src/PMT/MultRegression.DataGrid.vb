@@ -87,8 +87,9 @@ Partial Public Class MultRegression
         Dim range1 As CellRange
 
         Try
-            ' Shift-click pastes the clipboard into the clicked column. Any exception is
-            ' swallowed, so rows parsed before a failure stay stored.
+            ' Shift-click pastes the clipboard into the clicked column. A cell that is not a
+            ' number, or a row past the 2000 the value arrays hold, ends the paste with the form's
+            ' message; the count box takes the new row count and the rows parsed before stay stored.
             If (ModifierKeys And Keys.Shift) <> 0 Then
                 clipText = Clipboard.GetText()
                 count = CInt(CompareValues(clipText, GetResourceObject(19238)))
@@ -120,6 +121,8 @@ Partial Public Class MultRegression
                 range1.Clear(ClearFlags.Style)
             End If
         Catch ex As Exception
+            TbBeobachtungen.Text = CStr(_rowCount)
+            MsgBox(CStr(GetResourceObject(200912)), MsgBoxStyle.Information, Me.Text)
         End Try
     End Sub
 
