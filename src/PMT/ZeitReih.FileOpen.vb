@@ -20,6 +20,7 @@ Partial Public Class ZeitReih
         Dim range As CellRange
         Dim strSplit() As String
         Dim cache As Single
+        Dim gruppe As Integer
 
         OpenFileDialog1 = GetOpenFileDialog(Me)
 
@@ -191,9 +192,10 @@ Partial Public Class ZeitReih
 
         Else
 
-            ' tmp is the current slot. It moves on by exactly one whenever a line's second field
-            ' differs from tmp, however large the jump. For example, "1.5/1", "2/1", "3/2" give
-            ' slot 1 = 3.5 and slot 2 = 3.
+            ' tmp is the current slot. The first line opens slot 1, and it moves on by exactly one
+            ' whenever a line's second field differs from the line before's, however large the
+            ' jump. For example, "1.5/1", "2/1", "3/2" give slot 1 = 3.5 and slot 2 = 3, and so do
+            ' "1.5/1997", "2/1997", "3/1998".
             tmp = 0
 
             For i = 1 To 1000
@@ -241,11 +243,13 @@ Partial Public Class ZeitReih
 
                     cache = CSng(strSplit(0))
 
-                    If CInt(strSplit(1)) <> tmp Then
+                    If CInt(strSplit(1)) <> gruppe OrElse tmp = 0 Then
 
                         tmp = tmp + 1
 
                     End If
+
+                    gruppe = CInt(strSplit(1))
 
                     _seriesValues(tmp) = _seriesValues(tmp) + cache
 
