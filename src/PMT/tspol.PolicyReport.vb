@@ -22,7 +22,7 @@ Partial Public Class tspol
         Dim checkList As Object
         Dim cycleRounded As Integer
 
-        HoldingCost = ParseSingle(GetTextBoxText(GetHoldField(Me)))
+        HoldingCost = ParseSingleValue(GetTextBoxText(GetHoldField(Me)))
         SetupCost = ParseSingle(GetTextBoxText(GetSetupField(Me)))
         LastValue = ParseSingle(GetTextBoxText(GetEvR(Me)))
         PendingDelta = ParseSingle(GetTextBoxText(GetSvRField(Me)))
@@ -32,8 +32,8 @@ Partial Public Class tspol
         StockoutProbability = CSng(1.0 - ParseSingle(GetTextBoxText(GetServiceLevelField(Me))))
 
         ' This rejects a service level of 0.9999 or more, and below it one of 0 or less, and a
-        ' holding cost of 0 or less unless a positive cycle is given. Nothing is computed or shown
-        ' in those cases.
+        ' holding cost of 0 or less (an empty box reads as 0) unless a positive cycle is given.
+        ' Nothing is computed or shown in those cases.
         If StockoutProbability <= 0.0001 Then
             ShowMessageBox(ConcatStrings(GetLocalizedObject(280770), Localization.SharedState.ServiceLevelTooHighMessage), MsgBoxStyle.Critical, Localization.SharedState.SharedSlot002)
             FocusControl(GetServiceLevelField(Me))

@@ -216,9 +216,10 @@ Public Class StochasticInventoryTests
     Public Sub TsPolZeroHoldingCostWithTheEoqCycleIsRefused()
         Dim f = Open(Of PMT.tspol)(AddressOf Helpers.FlexGridHelpers.GetTsPol)
         Try
-            ' Holding cost 0 gives no EOQ cycle: the message (answered), the inputs stay open.
+            ' Holding cost left empty reads as 0, which gives no EOQ cycle: the message (answered),
+            ' the inputs stay open.
             f.EvRTextBox.Text = "100" : f.SvRTextBox.Text = "20" : f.EvLTextBox.Text = "2"
-            f.HoldTextBox.Text = "0" : f.SetupTextBox.Text = "50" : f.ServiceLevelTextBox.Text = "0.95"
+            f.HoldTextBox.Text = "" : f.SetupTextBox.Text = "50" : f.ServiceLevelTextBox.Text = "0.95"
             f.CycleCheckBox.Checked = False : f.LevelCheckBox.Checked = False
             f.Button1.PerformClick()
             Assert.True(f.HoldTextBox.Enabled)
