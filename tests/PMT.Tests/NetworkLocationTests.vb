@@ -116,12 +116,7 @@ Public Class NetworkLocationTests
     End Sub
     <Fact>
     Public Sub ShortestRoutesFromNodeOneOfTheExample()
-        TestApp.StartWithoutArguments()
-        ' The program's start (the licence dialog) puts the UI culture into the shared state.
-        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
-        Dim f As PMT.shortrt = DirectCast(Helpers.FlexGridHelpers.GetShortRt(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.shortrt)
-        f.Show()
-        Application.DoEvents()
+        Dim f = OpenShortestRoutes()
         Try
             ' The form opens on example 1: seven nodes, a link from each node to every higher one.
             ' A run starts when the button shows its next-run caption (the form's opening caption
@@ -150,11 +145,7 @@ Public Class NetworkLocationTests
 
     <Fact>
     Public Sub ShortestRoutesStartAtNodeOneForAStartOutsideTheNetwork()
-        TestApp.StartWithoutArguments()
-        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
-        Dim f As PMT.shortrt = DirectCast(Helpers.FlexGridHelpers.GetShortRt(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.shortrt)
-        f.Show()
-        Application.DoEvents()
+        Dim f = OpenShortestRoutes()
         Try
             Dim nextRun = Helpers.FlexGridHelpers.BoxInt(5418) & Localization.SharedState.NextStepCaption
             f.Button1.Text = nextRun
@@ -170,11 +161,7 @@ Public Class NetworkLocationTests
     End Sub
     <Fact>
     Public Sub ShortestRoutesDiagramExportWritesDecimalPointsUnderGermanSettings()
-        TestApp.StartWithoutArguments()
-        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
-        Dim f As PMT.shortrt = DirectCast(Helpers.FlexGridHelpers.GetShortRt(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.shortrt)
-        f.Show()
-        Application.DoEvents()
+        Dim f = OpenShortestRoutes()
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture
         Dim file = Path.GetTempFileName()
         Try
@@ -194,6 +181,16 @@ Public Class NetworkLocationTests
             IO.File.Delete(file)
         End Try
     End Sub
+
+    Private Shared Function OpenShortestRoutes() As PMT.shortrt
+        TestApp.StartWithoutArguments()
+        ' The program's start (the licence dialog) puts the UI culture into the shared state.
+        Localization.SharedState.SharedSlot001 = Globalization.CultureInfo.CurrentUICulture
+        Dim f As PMT.shortrt = DirectCast(Helpers.FlexGridHelpers.GetShortRt(Helpers.FlexGridHelpers.GetDefaultScreen()), PMT.shortrt)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
 
     Private Shared Function OpenUniloc() As PMT.Uniloc
         TestApp.StartWithoutArguments()
