@@ -11,11 +11,15 @@ Public Class StaticUncertaintyStaticWarteTests
         GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, New Object() {EventArgs.Empty})
     End Sub
 
-    ' Pastes text with Ctrl+V at the given cell of StaticWarte's input grid.
-    Private Shared Sub PasteAt(f As PMT.StaticWarte, row As Integer, col As Integer, text As String)
-        f.Grid3.Select(row, col)
+    ' Sets StaticWarte to 8 periods, pastes text with Ctrl+V from period 1 down the given column of
+    ' its input grid and calculates.
+    Private Shared Sub CalculateAfterPasting(f As PMT.StaticWarte, col As Integer, text As String)
+        f.NPbox.Text = "8"
+        LeaveBox(f.NPbox)
+        f.Grid3.Select(1, col)
         Clipboard.SetText(text)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.Grid3, New Object() {New KeyEventArgs(Keys.Control Or Keys.V)})
+        f.Button1.PerformClick()
     End Sub
 
 #Region "StaticUncertainty (static-uncertainty strategy)"
@@ -72,11 +76,8 @@ Public Class StaticUncertaintyStaticWarteTests
     Public Sub StaticWarteBlankDemandCellReadsAsZero()
         Dim f = OpenPastLoadErrors(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
         Try
-            f.NPbox.Text = "8"
-            LeaveBox(f.NPbox)
             ' A demand column copied with an empty line leaves period 2 blank.
-            PasteAt(f, 1, 1, "100" & vbCrLf & vbCrLf & "100")
-            f.Button1.PerformClick()
+            CalculateAfterPasting(f, 1, "100" & vbCrLf & vbCrLf & "100")
             Assert.Equal(0.0!, Field(Of Single())(f, "FirstColumnValues")(2))
             Assert.False(String.IsNullOrEmpty(f.ToolStripStatusLabel1.Text))
         Finally
@@ -88,12 +89,9 @@ Public Class StaticUncertaintyStaticWarteTests
     Public Sub StaticWarteBlankDeviationCellReadsAsZeroWithoutCostFactor()
         Dim f = OpenPastLoadErrors(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
         Try
-            f.NPbox.Text = "8"
-            LeaveBox(f.NPbox)
             ' No cost factor, so column 2 is read as entered; period 2 is left blank there.
             f.CVBox.Text = ""
-            PasteAt(f, 1, 2, "30" & vbCrLf & vbCrLf & "30")
-            f.Button1.PerformClick()
+            CalculateAfterPasting(f, 2, "30" & vbCrLf & vbCrLf & "30")
             Assert.Equal(0.0!, Field(Of Single())(f, "SecondColumnValues")(2))
             Assert.False(String.IsNullOrEmpty(f.ToolStripStatusLabel1.Text))
         Finally
@@ -105,11 +103,8 @@ Public Class StaticUncertaintyStaticWarteTests
     Public Sub StaticWarteBlankProductionFlagReadsAsNoProduction()
         Dim f = OpenPastLoadErrors(Of PMT.StaticWarte)(AddressOf Helpers.FlexGridHelpers.GetStaticWarte)
         Try
-            f.NPbox.Text = "8"
-            LeaveBox(f.NPbox)
             ' The production flags of periods 1 to 3 pasted with period 2 left blank.
-            PasteAt(f, 1, 3, "1" & vbCrLf & vbCrLf & "0")
-            f.Button1.PerformClick()
+            CalculateAfterPasting(f, 3, "1" & vbCrLf & vbCrLf & "0")
             Assert.Equal(0, Field(Of Integer())(f, "ThirdColumnCodes")(2))
             Assert.False(String.IsNullOrEmpty(f.ToolStripStatusLabel1.Text))
         Finally
