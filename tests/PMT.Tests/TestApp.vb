@@ -70,11 +70,12 @@ Public Module TestApp
     End Function
 
     ' Answers the next dialog that opens beside owner (an input box, Mono's print dialog) with its
-    ' Cancel button, as a person would.
+    ' Cancel button, as a person would. Only a shown form counts: Mono keeps a finished print's
+    ' hidden status dialog, which has a Cancel button too, among the open forms.
     Public Function CancelNextDialog(owner As Form) As Timer
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot owner AndAlso o.Controls.OfType(Of Button)().Any(Function(b) b.Text = "Cancel"))
+                               Dim d = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o IsNot owner AndAlso o.Visible AndAlso o.Controls.OfType(Of Button)().Any(Function(b) b.Text = "Cancel"))
                                If d Is Nothing Then Return
                                t.Stop()
                                d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
